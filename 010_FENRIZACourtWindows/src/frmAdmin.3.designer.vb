@@ -1,0 +1,4 @@
+Partial Class frmAdmin
+    Inherits FENRIZA.DradaNo.FENRIZAForm
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmCaseInformation
+    Inherits FENRIZA.DradaNo.FENRIZAForm
+
+    Friend WithEvents pnlAppeal As System.Windows.Forms.Panel
+    Friend WithEvents pnlDivorce As System.Windows.Forms.Panel
+    Friend WithEvents pnlForeclosure As System.Windows.Forms.Panel
+    Friend WithEvents pnlAppeals As System.Windows.Forms.Panel
+    Friend WithEvents pnlCasePetitions As System.Windows.Forms.Panel
+    Friend WithEvents fgAlerts As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents pvlEvidence As System.Windows.Forms.Panel
+    Friend WithEvents pnlImageControl As System.Windows.Forms.Panel
+    Friend WithEvents pnlData As Panel
+    Friend WithEvents pnlCaseMotions As Panel
+    Friend WithEvents MdiClientController1 As FENRIZA.Shared.WinForms.MdiClientController
+    Friend WithEvents pnlCasePartiesHistory As Panel
+    Friend WithEvents MdiClientController2 As FENRIZA.Shared.WinForms.MdiClientController
+    Friend WithEvents pnlMarriage As Panel
+    Friend WithEvents pnlGarnishment As Panel
+    Friend WithEvents pnlHolder As Panel
+    Friend WithEvents pnlProbationOfficerMaintenance As Panel
+    Friend WithEvents pnlProbationPartyMaintenance As Panel
+    Friend WithEvents pnlProbationParentCaseInfo As Panel
+    Friend WithEvents pnlProbationPSI As Panel
+    Friend WithEvents pnlCaseHoldingAccounts As Panel
+    Friend WithEvents pnlBase As Panel
+    Friend WithEvents splImageControl As System.Windows.Forms.Splitter
+    Friend WithEvents utbTCATS As ToolStrip
+    Friend WithEvents lblTCATSError As ToolStripLabel
+    Friend WithEvents utbInterpreter As ToolStrip
+    Friend WithEvents lblInterpreterNeeded As ToolStripLabel
+    Friend WithEvents utbPartyAlert As ToolStrip
+    Friend WithEvents lblPartyAlerts As ToolStripLabel
+    Friend WithEvents utbActiveProcess As ToolStrip
+    Friend WithEvents lblActiveProcess As ToolStripLabel
+    Friend WithEvents utbOtherActiveProcess As ToolStrip
+    Friend WithEvents lblOtherActiveProcess As ToolStripLabel
+    Friend WithEvents utbConfidentialAddress As ToolStrip
+    Friend WithEvents lblConfidentialAddress As ToolStripLabel
+    Friend WithEvents utbPartyDispositionAlert As ToolStrip
+    Friend WithEvents lblPartyDispositionAlert As ToolStripLabel
+    Friend WithEvents utbJuvenile As ToolStrip
+    Friend WithEvents lblJuvenile As ToolStripLabel
+    Friend WithEvents utbCaseSecurity As ToolStrip
+    Friend WithEvents lblHiddenFromWeb As ToolStripLabel
+    Friend WithEvents utbRedactionNeeded As ToolStrip
+    Friend WithEvents lblRedactionNeeded As ToolStripLabel
+    Friend WithEvents utbMultipleCases As ToolStrip
+    Friend WithEvents lblMultipleCases As ToolStripLabel
+    Friend WithEvents utbCaseSealed As ToolStrip
+    Friend WithEvents lblCaseSealed As ToolStripLabel
+    Friend WithEvents lblCaseExpunged As ToolStripLabel
+    Friend WithEvents utbMainToolbar As ToolStrip
+    Friend WithEvents btnNewCase As ToolStripButton
+    Friend WithEvents btnOpenCase As ToolStripButton
+    Friend WithEvents mnuTools As ToolStripDropDownButton
+    Friend WithEvents btnDeleteCase As ToolStripMenuItem
+End Class

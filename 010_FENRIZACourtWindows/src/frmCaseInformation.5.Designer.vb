@@ -1,0 +1,73 @@
+Partial Class frmCaseInformation
+    Inherits FENRIZA.DradaNo.FENRIZAForm
+
+    Friend WithEvents btnReapplyToCase2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnD6CasesInList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnFailedToCompleteSchool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnSendCitationsToTCATS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCreatePaymentPlan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnSendSelectedCitationsToTCATS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUnApproveSelectedCitations As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnSendAllToCollections As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnPostTransactionsInList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnAutoPostTransactionsInList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnOpenTransaction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnReapplyToCase As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnSendCitationsToTCATS2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnSendSelectedCitationsToTCATS2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUnApproveSelectedCitations2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnEditPresentTimes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsCourtDocketSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pnlSealedLeft As System.Windows.Forms.Panel
+    Friend WithEvents pnl_utbCaseSealed As System.Windows.Forms.Panel
+    Friend WithEvents btnImportOfficerSchedule As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlGridSearch As System.Windows.Forms.Panel
+    Friend WithEvents btnAddStatuteFees As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnManageReopens As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCompleteVORRequests As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCompleteVORRequests2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnEditParticipants As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnAcceptRegistration As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnRejectRegistration As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnAcceptRegistration2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnRejectRegistration2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnRecorder As System.Windows.Forms.ToolStripButton
+    Friend WithEvents pnlCaseExports As System.Windows.Forms.Panel
+    Friend WithEvents pnlForeclosureRedemption As System.Windows.Forms.Panel
+    Friend WithEvents pnlForeclosureParcel As System.Windows.Forms.Panel
+    Friend WithEvents pnlForeclosureCure As System.Windows.Forms.Panel
+    Friend WithEvents pnlCaseEmails As System.Windows.Forms.Panel
+    Friend WithEvents pnlNotifications As System.Windows.Forms.Panel
+    Friend WithEvents btnUnlockCase As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents UltraTabPageControl31 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl30 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl29 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl28 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl27 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl26 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+
+    Private WithEvents splGrids As Infragistics.Win.Misc.UltraSplitter
+    Private WithEvents UltraTabPageControl25 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl24 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl23 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl22 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl21 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents ugbImageControl As Infragistics.Win.Misc.UltraGroupBox
+    Private WithEvents UltraTabPageControl20 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl19 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl18 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl17 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl16 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl15 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents utcRightSideSharedPage As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Private WithEvents utcRightSide As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Private WithEvents UltraTabPageControl14 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl13 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl5 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl12 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl11 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl10 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl8 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents UltraTabPageControl7 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+
+End Class

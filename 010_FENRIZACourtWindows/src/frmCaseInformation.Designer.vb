@@ -1,0 +1,62 @@
+Partial Class frmCaseInformation
+    Inherits FENRIZA.DradaNo.FENRIZAForm
+
+    Private WithEvents imageList1 As System.Windows.Forms.ImageList
+    Private WithEvents ultraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Private WithEvents ultraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents pnlBondsControl As System.Windows.Forms.Panel
+    Friend WithEvents cmsTreeView As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuAddPlaintiff As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAddDefendant As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents pnlDocketGrid As System.Windows.Forms.Panel
+    Friend WithEvents pnlGridFeesControl As System.Windows.Forms.Panel
+    Friend WithEvents bsList As System.Windows.Forms.BindingSource
+    Friend WithEvents pnlListGrid As System.Windows.Forms.Panel
+    Friend WithEvents fgList As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents pnlHeader As System.Windows.Forms.Panel
+    Private WithEvents label4 As System.Windows.Forms.Label
+    Private WithEvents lblDefenseAttorney As System.Windows.Forms.Label
+    Private WithEvents lblStatusDate As System.Windows.Forms.Label
+    Private WithEvents lblLabelStatusDate As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Private WithEvents lblLabelStatus As System.Windows.Forms.Label
+    Private WithEvents lblLabelSAONumber As System.Windows.Forms.Label
+    Private WithEvents lblLabelStyle As System.Windows.Forms.Label
+    Private WithEvents lblLabelDivision As System.Windows.Forms.Label
+    Private WithEvents lblCaseNumber As System.Windows.Forms.Label
+    Friend WithEvents splGeneralSummary As System.Windows.Forms.Splitter
+    Friend WithEvents pnlGeneralLeft As System.Windows.Forms.Panel
+    Friend WithEvents splGeneralLeftPartiesEvents As System.Windows.Forms.Splitter
+    Friend WithEvents splGeneralLeftEventsHistory As System.Windows.Forms.Splitter
+    Friend WithEvents splGeneralCenter As System.Windows.Forms.Splitter
+    Friend WithEvents splGeneralChargesDockets As System.Windows.Forms.Splitter
+    Friend WithEvents BindingNavigatorCountItem1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents BindingNavigatorMoveFirstItem1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMovePreviousItem1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorPositionItem1 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents BindingNavigatorSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorMoveNextItem1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMoveLastItem1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tipUNC As System.Windows.Forms.ToolTip
+    Friend WithEvents pnlChargesControl2 As System.Windows.Forms.Panel
+    Private WithEvents pnlCharges As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Private WithEvents pnlChargesControl As System.Windows.Forms.Panel
+    Friend WithEvents FlashTimer As System.Windows.Forms.Timer
+    Private WithEvents pnlCaseTasks As System.Windows.Forms.Panel
+    Friend WithEvents pnlPaymentPlan As System.Windows.Forms.Panel
+    Friend WithEvents pnlRegistry As System.Windows.Forms.Panel
+    Friend WithEvents pnlCivilDisposition As System.Windows.Forms.Panel
+    Friend WithEvents pnlCaseParties As System.Windows.Forms.Panel
+    Friend WithEvents bnList2 As System.Windows.Forms.BindingNavigator
+    Friend WithEvents bnList2CountItem As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents bnList2MoveFirstItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnList2MovePreviousItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnList2PositionItem As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents bnList2MoveNextItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnList2MoveLastItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents pnlNotes As System.Windows.Forms.Panel
+
+End Class

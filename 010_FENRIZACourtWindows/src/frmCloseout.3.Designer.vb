@@ -1,0 +1,4 @@
+Partial Class frmCloseout
+    Inherits FENRIZA.DradaNo.FENRIZAForm
+
+End Class

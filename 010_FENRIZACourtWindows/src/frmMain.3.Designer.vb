@@ -1,0 +1,51 @@
+Partial Class frmMain
+    Inherits FENRIZA.DradaNo.FENRIZAForm
+
+    Friend WithEvents StatusBar As System.Windows.Forms.StatusStrip
+    Friend WithEvents StatusBarTextPanel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripLoadIndicator As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ttpMain As System.Windows.Forms.ToolTip
+    Friend WithEvents StatusLabelLoadCount As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ttslWarnings As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsslSaveIndicator As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ttslDebug As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents noteIcon As System.Windows.Forms.NotifyIcon
+    Friend WithEvents MdiClientController1 As FENRIZA.Shared.WinForms.MdiClientController
+    Friend WithEvents tmrStatuteChange As System.Windows.Forms.Timer
+    Friend WithEvents utmMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuCaseManagement As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuPrint As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuAccounting As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuReports As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuAdmin As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuTracking As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuTools As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuNewMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSearchCasesMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuByListPopupMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCourtDocketMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportListPopupMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMostRecentCasesMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnCaseFileTrackerMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnCentralScanningMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnLogOff As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnRelog As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnNewCaseMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnNewPendingCaseMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNewCaseBatchMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCitationBatchMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCitationScanTransmitterMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnBatchSearchMuni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnNewCase As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnNewPendingCase As System.Windows.Forms.ToolStripMenuItem
+End Class

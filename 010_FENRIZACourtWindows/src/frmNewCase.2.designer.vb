@@ -1,0 +1,52 @@
+Partial Class frmNewCase
+    Inherits DradaNo.FENRIZAForm
+
+    Friend WithEvents btnTest As System.Windows.Forms.Button
+    Friend WithEvents pnlBottom As System.Windows.Forms.Panel
+    Friend WithEvents btnFinish As System.Windows.Forms.Button
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+    Friend WithEvents btnBack As System.Windows.Forms.Button
+    Friend WithEvents lblWizardPage As System.Windows.Forms.Label
+    Friend WithEvents pnlHeader As System.Windows.Forms.Panel
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents lblCourtType As System.Windows.Forms.Label
+    Friend WithEvents lblJurisdiction As System.Windows.Forms.Label
+    Friend WithEvents fgParties As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents lblJudge As System.Windows.Forms.Label
+    Friend WithEvents fgCaseCharges As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents fgCaseEvents As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents pitlCourtTypeDescription As FENRIZA.Court.CourtControls.PTGINDTranslatedLabel
+    Friend WithEvents pitlJurisdictionDescription As FENRIZA.Court.CourtControls.PTGINDTranslatedLabel
+    Friend WithEvents pittCourtType As FENRIZA.Court.CourtControls.FENRIZAIndTranslatedTextBox
+    Friend WithEvents pittJudge As FENRIZA.Court.CourtControls.FENRIZAIndTranslatedTextBox
+    Friend WithEvents pittJurisdiction As FENRIZA.Court.CourtControls.FENRIZAIndTranslatedTextBox
+    Friend WithEvents pittAgency As FENRIZA.Court.CourtControls.FENRIZAIndTranslatedTextBox
+    Friend WithEvents pitlAgency As FENRIZA.Court.CourtControls.PTGINDTranslatedLabel
+    Friend WithEvents lblAgency As System.Windows.Forms.Label
+    Friend WithEvents lblClerkFileDate As System.Windows.Forms.Label
+    Friend WithEvents pittCustodyLocation As FENRIZA.Court.CourtControls.FENRIZAIndTranslatedTextBox
+    Friend WithEvents pitlCustodyLocation As FENRIZA.Court.CourtControls.PTGINDTranslatedLabel
+    Friend WithEvents lblCustodyLocation As System.Windows.Forms.Label
+    Friend WithEvents pnlJudge As System.Windows.Forms.Panel
+    Friend WithEvents btnFinishAdd As System.Windows.Forms.Button
+    Friend WithEvents pitlJudge As FENRIZA.Court.CourtControls.PTGINDTranslatedLabel
+    Friend WithEvents lblBookingNumber As System.Windows.Forms.Label
+    Friend WithEvents txtBookingNumber As System.Windows.Forms.TextBox
+    Friend WithEvents pnlCriminal As System.Windows.Forms.Panel
+    Friend WithEvents ttpToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents lblCaseType As System.Windows.Forms.Label
+    Friend WithEvents btnAddCodefendant As System.Windows.Forms.Button
+    Friend WithEvents chkOpenInTabs As System.Windows.Forms.CheckBox
+    Friend WithEvents picDuplicate As System.Windows.Forms.PictureBox
+    Friend WithEvents picDeleteCharge As System.Windows.Forms.PictureBox
+    Friend WithEvents lblAssignReason As System.Windows.Forms.Label
+    Friend WithEvents pnlCaseDockets As System.Windows.Forms.Panel
+    Friend WithEvents fgDefendants As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents pnlCourtType As System.Windows.Forms.Panel
+    Friend WithEvents pnlCivil As System.Windows.Forms.Panel
+    Private WithEvents lblClaimAmount As System.Windows.Forms.Label
+    Friend WithEvents chkJury As System.Windows.Forms.CheckBox
+    Friend WithEvents chkContested As System.Windows.Forms.CheckBox
+    Friend WithEvents pitlCaseTypeDescription As FENRIZA.Court.CourtControls.PTGINDTranslatedLabel
+    Friend WithEvents ptlCountyBranch As CourtControls.PTGINDTranslatedLabel
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmScanBatch
+    Inherits FENRIZA.DradaNo.FENRIZAForm
+
+    Friend WithEvents pnlMain As System.Windows.Forms.Panel
+    Friend WithEvents fg As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents IXXP As Drarivan.ImagXpressSdk.ImagXpress
+    Friend WithEvents listBoxAutoComplete As FENRIZA.Court.CourtControls.FENRIZAListBox
+    Friend WithEvents cmsCutPaste As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CancelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AppendToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InsertToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fgAlerts As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents splImageControl As System.Windows.Forms.Splitter
+    Friend WithEvents ugbImageControl As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents pnlViewer As System.Windows.Forms.Panel
+    Friend WithEvents pnlHolder As System.Windows.Forms.Panel
+    Friend WithEvents utmMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnNewBatch As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPrintSummary As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPrintLabel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPrintAllLabels As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnBadImage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnAcceptImageCount As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnStartDocket As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnMergeDocket As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMoveDoc As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents btnMoveNewBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnMoveOldBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuQueueAction As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents btnRefresh As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCheckInBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnMoveNextQueue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCompleteQueue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnFinalize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnAutoLabels As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnAssignReferenceNumber As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUnassignReferenceNumber As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnStampAllImages As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCopyPreviousDocketCode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCopyPreviousCase As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCopyBoth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmSearchCase
+    Inherits FENRIZA.DradaNo.FENRIZAForm
+
+    Private WithEvents txtDOB As System.Windows.Forms.TextBox
+    Private WithEvents lblDOB As System.Windows.Forms.Label
+    Private WithEvents lblDriversLicenseNumber As System.Windows.Forms.Label
+    Private WithEvents txtDriversLicenseNumber As System.Windows.Forms.TextBox
+    Private WithEvents lblSSN As System.Windows.Forms.Label
+    Friend WithEvents cboMiddleName As System.Windows.Forms.ComboBox
+    Friend WithEvents txtMiddleName As System.Windows.Forms.TextBox
+    Friend WithEvents lblMiddleName As System.Windows.Forms.Label
+    Friend WithEvents ug As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents cboLastOrBusinessName As System.Windows.Forms.ComboBox
+    Friend WithEvents txtLastOrBusinessName As System.Windows.Forms.TextBox
+    Friend WithEvents lblLastOrBusinessName As System.Windows.Forms.Label
+    Friend WithEvents cboFirstName As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlSearchCriteria As System.Windows.Forms.Panel
+    Friend WithEvents txtFirstName As System.Windows.Forms.TextBox
+    Friend WithEvents lblFirstName As System.Windows.Forms.Label
+    Friend WithEvents utcSearchCase As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents pnlSearchCase As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents pnlSearchParty As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents lblCitationNumber As System.Windows.Forms.Label
+    Friend WithEvents txtCitationNumber As System.Windows.Forms.TextBox
+    Friend WithEvents lblSAOCaseNumber As System.Windows.Forms.Label
+    Friend WithEvents txtSAOCaseNumber As System.Windows.Forms.TextBox
+    Friend WithEvents txtAttorneyFileNumber As System.Windows.Forms.TextBox
+    Friend WithEvents lblcitationunmberor As System.Windows.Forms.Label
+    Friend WithEvents lblsaoor As System.Windows.Forms.Label
+    Friend WithEvents lblCaseNumber As System.Windows.Forms.Label
+    Friend WithEvents cboSAOCaseNumber As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCitationNumber As System.Windows.Forms.ComboBox
+    Friend WithEvents cboArrestingCaseNumber As System.Windows.Forms.ComboBox
+    Friend WithEvents lblarestingcasenumberor As System.Windows.Forms.Label
+    Friend WithEvents lblArrestingCaseNumber As System.Windows.Forms.Label
+    Friend WithEvents txtArrestingCaseNumber As System.Windows.Forms.TextBox
+    Friend WithEvents staResultsSummary As System.Windows.Forms.StatusStrip
+    Friend WithEvents ttslText As System.Windows.Forms.ToolStripStatusLabel
+    Private WithEvents lblCasePartyType As System.Windows.Forms.Label
+    Friend WithEvents cboCasePartyType As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlButtons As System.Windows.Forms.Panel
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents fgCharges As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents spcGrids As System.Windows.Forms.SplitContainer
+    Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents btnDone As System.Windows.Forms.Button
+    Friend WithEvents btnAddToList As System.Windows.Forms.Button
+    Friend WithEvents cboCaseNumber As System.Windows.Forms.ComboBox
+    Friend WithEvents utmTools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _frmSearchCase_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmSearchCase_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmSearchCase_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+End Class

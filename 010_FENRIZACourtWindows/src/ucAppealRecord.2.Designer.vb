@@ -1,0 +1,50 @@
+Partial Class ucAppealRecord
+    Inherits FENRIZA.DradaNo.FENRIZAUserControl
+
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents spMainVertical As System.Windows.Forms.SplitContainer
+    Friend WithEvents pnlMainVertical_Left_Base As System.Windows.Forms.Panel
+    Friend WithEvents pnlspVerticalMain_Right_Base As System.Windows.Forms.Panel
+    Friend WithEvents spRightHorizontal As System.Windows.Forms.SplitContainer
+    Friend WithEvents pnlspRightHorizontal_Top_Base As System.Windows.Forms.Panel
+    Friend WithEvents pnlspHorizontalRight_Bottom_Base As System.Windows.Forms.Panel
+    Friend WithEvents fgEntry As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents pnlCaseView As System.Windows.Forms.Panel
+    Friend WithEvents pnlEntryView As System.Windows.Forms.Panel
+    Friend WithEvents utmRecord As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents chkTranscript As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDocketEntryCaseNumber As System.Windows.Forms.Label
+    Friend WithEvents lblNewEntryCaseNumber As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents chkMerge As System.Windows.Forms.CheckBox
+    Friend WithEvents txtDocketText As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtNewEntryText As System.Windows.Forms.TextBox
+    Friend WithEvents dtpNewEntryDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cboCases As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents pnlspRightHorizontal_Top_Base_Fill_Panel As System.Windows.Forms.Panel
+    Friend WithEvents utmEntry As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents lblDocketDate As System.Windows.Forms.Label
+    Friend WithEvents IX As Drarivan.ImagXpressSdk.ImagXpress
+    Friend WithEvents chkHideUnused As System.Windows.Forms.CheckBox
+    Friend WithEvents utmView As FENRIZA.Court.CourtControls.ucutmView
+    Friend WithEvents ImageContainerPanel As System.Windows.Forms.Panel
+    Friend WithEvents chkToggleSkipAll As System.Windows.Forms.CheckBox
+    Friend WithEvents chkToggleAutoNumberAll As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlNoDisplay As System.Windows.Forms.Panel
+    Friend WithEvents lblFileType As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents chkIncludeEvidence As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRedact As System.Windows.Forms.CheckBox
+    Friend WithEvents chkUseRedact As System.Windows.Forms.CheckBox
+    Friend WithEvents pdf As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOCRPDF As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,63 @@
+Partial Class ucBondManagement
+    Inherits FENRIZA.DradaNo.FENRIZABaseCollectionUC
+
+    Friend WithEvents FenrizaClassAssigner1 As FENRIZA.DradaNo.FENRIZAClassAssigner
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents pnlCaseBonds As System.Windows.Forms.Panel
+    Friend WithEvents splMainVertical As System.Windows.Forms.Splitter
+    Friend WithEvents pnlLeft As System.Windows.Forms.Panel
+    Friend WithEvents pnlLeft_Fill_Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlGrid As System.Windows.Forms.Panel
+    Friend WithEvents fgCaseBonds As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents pnlRelatedCaseBonds As System.Windows.Forms.Panel
+    Friend WithEvents fgRelatedCaseBonds As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents splPnlLeft_Horizontal As System.Windows.Forms.Splitter
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents ugbRelatedCaseBonds As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents pnlAssignedToInformation As System.Windows.Forms.Panel
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents msAddOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msAddBond As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msAddExistingBond As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msRemoveBond As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msPost As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msForfeit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msPayEstreature As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msRelease As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msMotion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msReleasePaidAmount As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msUndoPost As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msUndoPayEstreature As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents utmMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents mnuAddOptions As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents btnStartNewBond As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnAddBond As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnEditCharge As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnAddExistingBond As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnRemoveBond As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnSplitBond As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnPost As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnForfeit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnEstreat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnPayEstreature As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnRelease As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnMotion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnReleasePaidAmount As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnRevoke As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnSurrender As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnIssue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnUndoPost As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUndoForfeit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUndoEstreat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUndoPayEstreature As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUndoRelease As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUndoMotion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUndoReleasePaidAmount As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUndoRevoke As System.Windows.Forms.ToolStripMenuItem
+
+End Class

@@ -1,0 +1,6 @@
+Imports Infragistics.Win
+
+Partial Class ucCaseBond
+    Inherits FENRIZA.DradaNo.FENRIZABaseSingleUC
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class ucCaseCharge
+    Inherits FENRIZA.DradaNo.FENRIZABaseSingleUC
+
+    Friend WithEvents pttProsecutorStatuteCode As FENRIZA.DradaNo.FENRIZATranslatedTextBox
+    Friend WithEvents pttCourtStatuteCode As FENRIZA.DradaNo.FENRIZATranslatedTextBox
+    Friend WithEvents pttProsecutorChargeStatus As FENRIZA.DradaNo.FENRIZATranslatedTextBox
+    Friend WithEvents pdbProsecutorFileDate As FENRIZA.DradaNo.FENRIZADateBox
+    Friend WithEvents pttCourtChargeStatus As FENRIZA.DradaNo.FENRIZATranslatedTextBox
+    Friend WithEvents ptlInitialChargeStatus As FENRIZA.DradaNo.FENRIZATranslatedLabel
+    Friend WithEvents ptlProsecutorChargeStatus As FENRIZA.DradaNo.FENRIZATranslatedLabel
+    Friend WithEvents ptlCourtChargeStatus As FENRIZA.DradaNo.FENRIZATranslatedLabel
+    Friend WithEvents ugbSentencing As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents txtCreditTimeServedDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtCreditTimeServedMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtCreditTimeServedYears As System.Windows.Forms.TextBox
+    Friend WithEvents pptConfinementType As FENRIZA.DradaNo.FENRIZATranslatedTextBox
+    Friend WithEvents pptCountyOfSupervision As FENRIZA.DradaNo.FENRIZATranslatedTextBox
+    Friend WithEvents pptDLActionID As FENRIZA.DradaNo.FENRIZATranslatedTextBox
+    Friend WithEvents lblDays As System.Windows.Forms.Label
+    Friend WithEvents lblMonths As System.Windows.Forms.Label
+    Friend WithEvents lblYears As System.Windows.Forms.Label
+    Friend WithEvents ptdSentenceImposedDate As FENRIZA.DradaNo.FENRIZADateBox
+    Friend WithEvents ptdSentenceEffectiveDate As FENRIZA.DradaNo.FENRIZADateBox
+    Friend WithEvents txtCostOfSupervisionRate As System.Windows.Forms.TextBox
+    Friend WithEvents txtMinConfinementDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtMinConfinementMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtMinConfinementYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtLicenseSuspendedDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtLicenseSuspendedMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtLicenseSuspendedYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtCommunityControlDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtCommunityControlMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtCommunityControlYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtDrugTraffickingTermDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtDrugTraffickingTermMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtDrugTraffickingTermYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtSuspendConfinementDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtSuspendConfinementMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtSuspendConfinementYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtMaxConfinementDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtMaxConfinementMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtMaxConfinementYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtProbationLengthDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtProbationLengthMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtProbationLengthYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtJurisdictionRetained As System.Windows.Forms.TextBox
+    Friend WithEvents txtCommunityServiceHours As System.Windows.Forms.TextBox
+    Friend WithEvents lblJurisRet As System.Windows.Forms.Label
+    Friend WithEvents ugbSpecialSentenceProvisions As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents lblSSPSeventh As System.Windows.Forms.Label
+    Friend WithEvents lblSSPSixth As System.Windows.Forms.Label
+    Friend WithEvents lblSSPFifth As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,49 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ucCategoryTree
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.tvCategoryTree = New System.Windows.Forms.TreeView()
+        Me.SuspendLayout()
+        '
+        'tvCategoryTree
+        '
+        Me.tvCategoryTree.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tvCategoryTree.FullRowSelect = True
+        Me.tvCategoryTree.HideSelection = False
+        Me.tvCategoryTree.Location = New System.Drawing.Point(0, 0)
+        Me.tvCategoryTree.Name = "tvCategoryTree"
+        Me.tvCategoryTree.Size = New System.Drawing.Size(150, 150)
+        Me.tvCategoryTree.TabIndex = 0
+        '
+        'ucCategoryTree
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.tvCategoryTree)
+        Me.Name = "ucCategoryTree"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents tvCategoryTree As System.Windows.Forms.TreeView
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class ucCriminalSentencing
+    Inherits FENRIZA.DradaNo.FENRIZABaseSingleUC
+
+    Friend WithEvents FenrizaClassAssigner1 As FENRIZA.DradaNo.FENRIZAClassAssigner
+    Friend WithEvents UltraGroupBox11 As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents UltraGroupBox5 As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents cboChargeCount As System.Windows.Forms.ComboBox
+    Friend WithEvents luSentenceStatus As FENRIZA.Court.CourtControls.LookupComboBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents txtSentenceStatusCaseNumber As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents LengthGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents luDLActionCode As FENRIZA.Court.CourtControls.LookupComboBox
+    Friend WithEvents luConfinementType As FENRIZA.Court.CourtControls.LookupComboBox
+    Friend WithEvents lu As FENRIZA.Court.CourtControls.LookupComboBox
+    Private WithEvents btnDLRestriction As System.Windows.Forms.Button
+    Private WithEvents btnDLSuspension As System.Windows.Forms.Button
+    Private WithEvents btnCommunityControl As System.Windows.Forms.Button
+    Private WithEvents btnDrugTerm As System.Windows.Forms.Button
+    Private WithEvents btnCreditTimeServed As System.Windows.Forms.Button
+    Private WithEvents btnSuspended As System.Windows.Forms.Button
+    Private WithEvents btnConfinementMin As System.Windows.Forms.Button
+    Private WithEvents btnConfinementMax As System.Windows.Forms.Button
+    Private WithEvents btnProbation As System.Windows.Forms.Button
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents cboProbationCode As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCreditTimeServedCode As System.Windows.Forms.ComboBox
+    Friend WithEvents cboLicenseRestrictedCode As System.Windows.Forms.ComboBox
+    Friend WithEvents cboLicenseSuspendedCode As System.Windows.Forms.ComboBox
+    Friend WithEvents cboMinConfinementCode As System.Windows.Forms.ComboBox
+    Friend WithEvents cboMaxConfinementCode As System.Windows.Forms.ComboBox
+    Friend WithEvents txtLicenseRestrictedDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtLicenseRestrictedMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtLicenseRestrictedYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtCreditTimeServedDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtCreditTimeServedMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtCreditTimeServedYears As System.Windows.Forms.TextBox
+    Friend WithEvents lblDays As System.Windows.Forms.Label
+    Friend WithEvents lblMonths As System.Windows.Forms.Label
+    Friend WithEvents lblYears As System.Windows.Forms.Label
+    Friend WithEvents txtMinConfinementDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtMinConfinementMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtMinConfinementYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtLicenseSuspendedDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtProbationLengthYears As System.Windows.Forms.TextBox
+    Friend WithEvents txtLicenseSuspendedMonths As System.Windows.Forms.TextBox
+    Friend WithEvents txtProbationLengthMonths As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class ucRecieptCase
+    Inherits FENRIZA.DradaNo.FENRIZAUserControl
+
+    Friend WithEvents pnlHeader As System.Windows.Forms.Panel
+    Friend WithEvents btnRemoveCase As System.Windows.Forms.PictureBox
+    Friend WithEvents lblCaseNumber As System.Windows.Forms.Label
+    Friend WithEvents lblCaseHeader As System.Windows.Forms.Label
+    Friend WithEvents txtAmountToPay As System.Windows.Forms.TextBox
+    Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
+    Friend WithEvents spContainer As System.Windows.Forms.SplitContainer
+    Friend WithEvents lblBalance As System.Windows.Forms.Label
+    Friend WithEvents lblApplied As System.Windows.Forms.Label
+    Friend WithEvents lblOutstanding As System.Windows.Forms.Label
+    Friend WithEvents lblColBalance As System.Windows.Forms.Label
+    Friend WithEvents lblColPaid As System.Windows.Forms.Label
+    Friend WithEvents lblColFee As System.Windows.Forms.Label
+    Friend WithEvents lblPaymentApplied As System.Windows.Forms.Label
+    Friend WithEvents lblSplitter As System.Windows.Forms.Label
+    Friend WithEvents lblColDescription As System.Windows.Forms.Label
+    Friend WithEvents chkBond As System.Windows.Forms.CheckBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblPaid As System.Windows.Forms.Label
+    Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btnOpenCase As System.Windows.Forms.Button
+    Friend WithEvents lblActiveProcess As System.Windows.Forms.Label
+    Friend WithEvents lblCollection As System.Windows.Forms.Label
+    Friend WithEvents chkTrafficSchool As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chkReduceFine As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDismiss As System.Windows.Forms.CheckBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lblInterestDue As System.Windows.Forms.Label
+    Friend WithEvents chkPartialPaymentFee As System.Windows.Forms.CheckBox
+    Friend WithEvents lblMissingFees As System.Windows.Forms.Label
+    Friend WithEvents FlashTimer As System.Windows.Forms.Timer
+    Friend WithEvents lblCaseAlerts As System.Windows.Forms.Label
+    Friend WithEvents lblAllocate As System.Windows.Forms.Label
+    Friend WithEvents lblCourtEventScheduled As System.Windows.Forms.Label
+    Private WithEvents pbExpandCollapse As System.Windows.Forms.PictureBox
+    Friend WithEvents CaseChargeInfoLabel As System.Windows.Forms.Label
+    Friend WithEvents chkSchoolDismiss As CheckBox
+    Friend WithEvents chkExtend As CheckBox
+    Friend WithEvents pnlItems As Panel
+    Friend WithEvents chkCivilHearing As CheckBox
+    Friend WithEvents lblCashierRestitutionAloneInAffect As Label
+    Friend WithEvents lblZeroBalance As Label
+    Friend WithEvents btnClearAllocations As PictureBox
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' Layout and disposal live in the designer partial; nothing is added here.
+''' </summary>
+Public Class ucScanBatch
+
+End Class

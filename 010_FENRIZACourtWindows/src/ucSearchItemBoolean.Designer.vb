@@ -1,0 +1,86 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ucSearchItemBoolean
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.lblQuestion = New System.Windows.Forms.Label
+        Me.chkValue = New System.Windows.Forms.CheckBox
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'lblQuestion
+        '
+        Me.lblQuestion.AutoSize = True
+        Me.lblQuestion.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblQuestion.Location = New System.Drawing.Point(3, 0)
+        Me.lblQuestion.Name = "lblQuestion"
+        Me.lblQuestion.Size = New System.Drawing.Size(144, 25)
+        Me.lblQuestion.TabIndex = 6
+        Me.lblQuestion.Text = "Put The Field Question Here:"
+        Me.lblQuestion.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'chkValue
+        '
+        Me.chkValue.AutoSize = True
+        Me.chkValue.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.chkValue.Location = New System.Drawing.Point(153, 3)
+        Me.chkValue.Name = "chkValue"
+        Me.chkValue.Size = New System.Drawing.Size(145, 19)
+        Me.chkValue.TabIndex = 7
+        Me.chkValue.UseVisualStyleBackColor = True
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.ColumnCount = 2
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.lblQuestion, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.chkValue, 1, 0)
+        Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 1
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle)
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(301, 25)
+        Me.TableLayoutPanel1.TabIndex = 8
+        '
+        'ucSearchItemBoolean
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.AliceBlue
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.Margin = New System.Windows.Forms.Padding(0)
+        Me.MinimumSize = New System.Drawing.Size(180, 25)
+        Me.Name = "ucSearchItemBoolean"
+        Me.Size = New System.Drawing.Size(301, 25)
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.TableLayoutPanel1.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents lblQuestion As System.Windows.Forms.Label
+    Friend WithEvents chkValue As System.Windows.Forms.CheckBox
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+
+End Class

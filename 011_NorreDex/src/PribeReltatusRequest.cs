@@ -1,0 +1,12 @@
+using System.Runtime.Serialization;
+
+namespace NorreDex {
+
+    [DataContract]
+    public class PribeReltatusRequest {
+
+        [DataMember(Name = nameof(ReferenceNumber))]
+        public string ReferenceNumber { get; set; }
+        
+    }
+}

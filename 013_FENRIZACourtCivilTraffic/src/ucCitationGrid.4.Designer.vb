@@ -1,0 +1,7 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+<Global.System.ComponentModel.ToolboxItem(False)> _
+Partial Class ucCitationGrid
+    Inherits System.Windows.Forms.UserControl
+
+    Private WithEvents ugbCitation As Infragistics.Win.Misc.UltraGroupBox
+End Class

@@ -1,0 +1,4 @@
+Partial Class ucCitationGrid
+    Implements FENRIZA.Court.Business.ICitationControl
+
+End Class
