@@ -132,7 +132,7 @@ namespace NorreDex
         }
         //--- END 11535.3 (EFiling) Changes ---
 
-        internal CreatePendingPaymentResponse CreatePendingGarnoRio(CreatePendingPaymentRequest request)
+        internal CreatePendingPaymentResponse CreatePendingPioneerPayment(CreatePendingPaymentRequest request)
         {
             CreatePendingPaymentResponse result = null;
             string errorMessage = null;
