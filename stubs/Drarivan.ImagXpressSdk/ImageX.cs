@@ -1,0 +1,207 @@
+// Stand-in for the imaging toolkit's ImagXpress .NET assembly (workspace, licensing, ImageX, save options).
+// Images are decoded, held and encoded with System.Drawing; one ImageX is one page of a file.
+// The licence stays in force: UnlockRuntime refuses every code, so the workspace stays in evaluation mode.
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Drawing.Imaging;
+using System.IO;
+using System.Linq;
+using System.Runtime.InteropServices;
+
+namespace Drarivan.ImagXpressSdk
+{
+    public enum LicenseEditionType { Imaging = 0, DotNetEdition = 1, ImagXpressStandard = 2, ImagXpressProfessional = 3, DocumentImagingProfessional = 4 }
+    public enum ImageXFormat { Unknown = 0, Bmp = 1, Tiff = 2, Jpeg = 3, Png = 4, Gif = 5 }
+    public enum Compression { Unknown = 0, NoCompression = 1, Rle = 2, Group3 = 3, Group4 = 4, CcittGroup3 = 3, CcittGroup4 = 4, Lzw = 5, Jpeg = 7, Deflate = 8 }
+    public enum ColorSpace { Unknown = 0, BlackWhite = 1, Gray = 2, Rgb = 3 }
+
+    public class Licensing
+    {
+        public LicenseEditionType LicenseEditionChoice { get; set; }
+        /// <summary>No unlock code is known to the stand-in: every code is refused and evaluation mode stays.</summary>
+        public bool EvaluationMode => true;
+        public void UnlockRuntime(int key1, int key2, int key3, int key4) { }
+    }
+
+    /// <summary>The workspace that every image and processor belongs to.</summary>
+    public class ImagXpress : Component
+    {
+        public ImagXpress() { }
+        public ImagXpress(IContainer container) { container?.Add(this); }
+        public Licensing Licensing { get; } = new Licensing();
+    }
+
+    public class ImagXpressException : Exception
+    {
+        public ImagXpressException(string message, Exception inner = null) : base(message, inner) { }
+    }
+
+    public class ImageXException : ImagXpressException
+    {
+        public ImageXException(string message, Exception inner = null) : base(message, inner) { }
+    }
+
+    public class TiffOptions
+    {
+        public Compression Compression { get; set; } = Compression.NoCompression;
+        public bool MultiPage { get; set; }
+        public ColorSpace ColorSpace { get; set; }
+    }
+
+    public class SaveOptions
+    {
+        public ImageXFormat Format { get; set; } = ImageXFormat.Tiff;
+        public TiffOptions Tiff { get; } = new TiffOptions();
+    }
+
+    public class ImageXData
+    {
+        private readonly ImageX _image;
+        internal ImageXData(ImageX image) { _image = image; }
+        public int Width => _image.Bitmap.Width;
+        public int Height => _image.Bitmap.Height;
+        public int BitsPerPixel => _image.BitsPerPixel;
+    }
+
+    /// <summary>One page of an image. The pixels are held as a 32 bpp bitmap; BitsPerPixel keeps the depth of the source.</summary>
+    public class ImageX : IDisposable
+    {
+        internal Bitmap Bitmap;
+        internal event EventHandler Changed;
+
+        internal ImageX(Bitmap bitmap, int bitsPerPixel, int pageCount = 1, int page = 1)
+        {
+            Bitmap = bitmap; BitsPerPixel = bitsPerPixel; PageCount = pageCount; Page = page;
+        }
+
+        public int BitsPerPixel { get; private set; }
+        public int PageCount { get; }
+        public int Page { get; }
+        public ImageXData ImageXData => new ImageXData(this);
+        public bool IsDisposed => Bitmap == null;
+
+        internal void Replace(Bitmap bitmap, int bitsPerPixel)
+        {
+            if (!ReferenceEquals(bitmap, Bitmap)) Bitmap?.Dispose();
+            Bitmap = bitmap; BitsPerPixel = bitsPerPixel;
+            Changed?.Invoke(this, EventArgs.Empty);
+        }
+
+        public static ImageX FromFile(ImagXpress workspace, string fileName) => FromFile(workspace, fileName, 1);
+        public static ImageX FromFile(ImagXpress workspace, string fileName, int pageNumber)
+        {
+            try { return FromByteArray(workspace, File.ReadAllBytes(fileName), pageNumber); }
+            catch (IOException ex) { throw new ImageXException(ex.Message, ex); }
+            catch (UnauthorizedAccessException ex) { throw new ImageXException(ex.Message, ex); }
+        }
+
+        public static ImageX FromByteArray(ImagXpress workspace, byte[] data) => FromByteArray(workspace, data, 1);
+        public static ImageX FromByteArray(ImagXpress workspace, byte[] data, int pageNumber)
+        {
+            if (data == null) throw new ImageXException("No image data.");
+            return FromStream(workspace, new MemoryStream(data), pageNumber);
+        }
+
+        public static ImageX FromStream(ImagXpress workspace, Stream stream) => FromStream(workspace, stream, 1);
+        public static ImageX FromStream(ImagXpress workspace, Stream stream, int pageNumber)
+        {
+            if (stream == null) throw new ImageXException("No image stream.");
+            if (stream.CanSeek) stream.Position = 0;
+            Image img;
+            try { img = Image.FromStream(stream); }
+            catch (Exception ex) when (ex is ArgumentException || ex is ExternalException || ex is OutOfMemoryException)
+            { throw new ImageXException("The image format is not supported or the data is damaged.", ex); }
+            using (img)
+            {
+                int pages = img.RawFormat.Equals(ImageFormat.Tiff) ? img.GetFrameCount(FrameDimension.Page) : 1;
+                if (pageNumber < 1 || pageNumber > pages) throw new ImageXException($"Page {pageNumber} is not in the image ({pages} pages).");
+                if (pages > 1) img.SelectActiveFrame(FrameDimension.Page, pageNumber - 1);
+                return new ImageX(Pixels.Copy(img), DepthOf(img), pages, pageNumber);
+            }
+        }
+
+        public static ImageX FromBitmap(ImagXpress workspace, Image bitmap)
+        {
+            if (bitmap == null) throw new ImageXException("No bitmap.");
+            return new ImageX(Pixels.Copy(bitmap), DepthOf(bitmap));
+        }
+
+        /// <summary>The depth the file holds: the TIFF tags where the decoder widened the pixels, else the pixel format.</summary>
+        private static int DepthOf(Image img)
+        {
+            try
+            {
+                if (img.PropertyIdList.Contains(258))
+                {
+                    int bits = BitConverter.ToInt16(img.GetPropertyItem(258).Value, 0);
+                    int samples = img.PropertyIdList.Contains(277) ? BitConverter.ToInt16(img.GetPropertyItem(277).Value, 0) : 1;
+                    if (bits > 0) return bits * samples;
+                }
+            }
+            catch (ArgumentException) { }
+            int depth = Image.GetPixelFormatSize(img.PixelFormat);
+            return depth == 0 ? 24 : depth;
+        }
+
+        public ImageX Copy() => new ImageX(Pixels.Copy(Bitmap), BitsPerPixel, PageCount, Page);
+
+        public Bitmap ToBitmap(bool useDataInPlace) => Pixels.Copy(Bitmap);
+
+        /// <summary>A packed 32 bpp bottom-up DIB in global memory; the caller frees it.</summary>
+        public IntPtr ToHdib(bool useDataInPlace)
+        {
+            int w = Bitmap.Width, h = Bitmap.Height;
+            int[] px = Pixels.Get(Bitmap);
+            IntPtr dib = Marshal.AllocHGlobal(40 + w * h * 4);
+            int[] header = { 40, w, h, 1 | (32 << 16), 0, w * h * 4, 0, 0, 0, 0 };
+            Marshal.Copy(header, 0, dib, header.Length);
+            for (int y = 0; y < h; y++) Marshal.Copy(px, (h - 1 - y) * w, dib + 40 + y * w * 4, w);
+            return dib;
+        }
+
+        public void Save(string fileName, SaveOptions options)
+        {
+            using (var fs = File.Create(fileName)) SaveStream(fs, options);
+        }
+
+        public void SaveStream(Stream stream, ImageXFormat format) => SaveStream(stream, new SaveOptions { Format = format });
+
+        public void SaveStream(Stream stream, SaveOptions options)
+        {
+            if (Bitmap == null) throw new ImageXException("The image is disposed.");
+            switch (options.Format)
+            {
+                case ImageXFormat.Bmp: Bitmap.Save(stream, ImageFormat.Bmp); return;
+                case ImageXFormat.Jpeg: Bitmap.Save(stream, ImageFormat.Jpeg); return;
+                case ImageXFormat.Png: Bitmap.Save(stream, ImageFormat.Png); return;
+                case ImageXFormat.Gif: Bitmap.Save(stream, ImageFormat.Gif); return;
+            }
+            var c = options.Tiff.Compression;
+            bool bilevel = BitsPerPixel == 1 || options.Tiff.ColorSpace == ColorSpace.BlackWhite || c == Compression.Group3 || c == Compression.Group4;
+            if (!bilevel) { Bitmap.Save(stream, ImageFormat.Tiff); return; }
+            using (var mono = Pixels.ToBilevel(Bitmap))
+            {
+                var codec = ImageCodecInfo.GetImageEncoders().First(e => e.FormatID == ImageFormat.Tiff.Guid);
+                var ep = new EncoderParameters(1);
+                ep.Param[0] = new EncoderParameter(System.Drawing.Imaging.Encoder.Compression,
+                    (long)(c == Compression.Group3 ? EncoderValue.CompressionCCITT3 : c == Compression.Group4 ? EncoderValue.CompressionCCITT4 : EncoderValue.CompressionNone));
+                var buffer = new MemoryStream();
+                try { mono.Save(buffer, codec, ep); }
+                catch (Exception ex) when (ex is NotImplementedException || ex is ExternalException || ex is ArgumentException)
+                {
+                    // Where the platform's encoder writes no 1 bpp TIFF (libgdiplus), an uncompressed bilevel TIFF is written.
+                    buffer.SetLength(0);
+                    Pixels.WriteBilevelTiff(buffer, Pixels.Get(Bitmap), Bitmap.Width, Bitmap.Height, Bitmap.HorizontalResolution);
+                }
+                buffer.WriteTo(stream);
+            }
+        }
+
+        public void Dispose()
+        {
+            Bitmap?.Dispose();
+            Bitmap = null;
+        }
+    }
+}
