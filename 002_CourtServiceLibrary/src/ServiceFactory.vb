@@ -8,7 +8,7 @@ Public Class ServiceFactory
                                                         Optional psErrorURL As String = "", _
                                                         Optional psStackTrace As String = "", _
                                                         Optional pErrorID As String = "") As [String]
-        ' result is never assigned below, so callers always receive String.Empty.
+        ' result is what the error-logging service answers.
         Dim result As [String] = [String].Empty
 
         Dim FENRIZAErr As New FENRIZAError()
@@ -69,6 +69,10 @@ Public Class ServiceFactory
         End If
 
         FENRIZAErr.ErrorInfo = FENRIZAErrInfo
+
+        Using client As New FENRIZAErrorServiceClient()
+            result = client.LogError(FENRIZAErr)
+        End Using
 
         Return result
     End Function
