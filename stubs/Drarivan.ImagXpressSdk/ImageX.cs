@@ -1,4 +1,5 @@
 // Stand-in for the imaging toolkit's ImagXpress .NET assembly (workspace, licensing, ImageX, save options).
+// PDF output is written with PDFsharp.
 // Images are decoded, held and encoded with System.Drawing; one ImageX is one page of a file.
 // The licence stays in force: UnlockRuntime refuses every code, so the workspace stays in evaluation mode.
 using System;
@@ -11,8 +12,8 @@ using System.Runtime.InteropServices;
 
 namespace Drarivan.ImagXpressSdk
 {
-    public enum LicenseEditionType { Imaging = 0, DotNetEdition = 1, ImagXpressStandard = 2, ImagXpressProfessional = 3, DocumentImagingProfessional = 4 }
-    public enum ImageXFormat { Unknown = 0, Bmp = 1, Tiff = 2, Jpeg = 3, Png = 4, Gif = 5 }
+    public enum LicenseEditionType { Imaging = 0, DotNetEdition = 1, ImagXpressStandard = 2, ImagXpressProfessional = 3, Professional = 3, DocumentImagingProfessional = 4 }
+    public enum ImageXFormat { Unknown = 0, Bmp = 1, Tiff = 2, Jpeg = 3, Png = 4, Gif = 5, Pdf = 6 }
     public enum Compression { Unknown = 0, NoCompression = 1, Rle = 2, Group3 = 3, Group4 = 4, CcittGroup3 = 3, CcittGroup4 = 4, Lzw = 5, Jpeg = 7, Deflate = 8 }
     public enum ColorSpace { Unknown = 0, BlackWhite = 1, Gray = 2, Rgb = 3 }
 
@@ -176,6 +177,7 @@ namespace Drarivan.ImagXpressSdk
                 case ImageXFormat.Jpeg: Bitmap.Save(stream, ImageFormat.Jpeg); return;
                 case ImageXFormat.Png: Bitmap.Save(stream, ImageFormat.Png); return;
                 case ImageXFormat.Gif: Bitmap.Save(stream, ImageFormat.Gif); return;
+                case ImageXFormat.Pdf: SavePdf(stream); return;
             }
             var c = options.Tiff.Compression;
             bool bilevel = BitsPerPixel == 1 || options.Tiff.ColorSpace == ColorSpace.BlackWhite || c == Compression.Group3 || c == Compression.Group4;
@@ -195,6 +197,26 @@ namespace Drarivan.ImagXpressSdk
                     Pixels.WriteBilevelTiff(buffer, Pixels.Get(Bitmap), Bitmap.Width, Bitmap.Height, Bitmap.HorizontalResolution);
                 }
                 buffer.WriteTo(stream);
+            }
+        }
+
+        /// <summary>One PDF page of the image's size at its resolution (PDFsharp); a 1 bpp image stays bilevel.</summary>
+        private void SavePdf(Stream stream)
+        {
+            var png = new MemoryStream();
+            if (BitsPerPixel == 1) using (var mono = Pixels.ToBilevel(Bitmap)) mono.Save(png, ImageFormat.Png);
+            else Bitmap.Save(png, ImageFormat.Png);
+            png.Position = 0;
+            float dpiX = Bitmap.HorizontalResolution > 0 ? Bitmap.HorizontalResolution : 96, dpiY = Bitmap.VerticalResolution > 0 ? Bitmap.VerticalResolution : 96;
+            using (var doc = new PdfSharp.Pdf.PdfDocument())
+            using (var image = PdfSharp.Drawing.XImage.FromStream(png))
+            {
+                var page = doc.AddPage();
+                page.Width = PdfSharp.Drawing.XUnit.FromPoint(Bitmap.Width * 72.0 / dpiX);
+                page.Height = PdfSharp.Drawing.XUnit.FromPoint(Bitmap.Height * 72.0 / dpiY);
+                using (var g = PdfSharp.Drawing.XGraphics.FromPdfPage(page))
+                    g.DrawImage(image, 0, 0, page.Width.Point, page.Height.Point);
+                doc.Save(stream, false);
             }
         }
 

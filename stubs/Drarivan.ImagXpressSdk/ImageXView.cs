@@ -12,7 +12,7 @@ namespace Drarivan.ImagXpressSdk
     {
         Best = 0, BestFit = 0, FitBest = 0, ScaleToBest = 0, FitHeightAndWidth = 0,
         Width = 1, FitWidth = 1, FitVisibleWidth = 1,
-        Height = 2, FitHeight = 2, FitVisibleHeight = 2,
+        Height = 2, FitHeight = 2, FitVisibleHeight = 2, FitHeightOnly = 2,
     }
     /// <summary>BestFit fits the image again when it is set or the view resizes; the others keep the zoom factor.</summary>
     public enum AutoResizeType { None = 0, CropImage = 1, BestFit = 2, ResizeImage = 3 }
