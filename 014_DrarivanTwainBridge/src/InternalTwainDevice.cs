@@ -149,17 +149,17 @@ namespace DrarivanTwainBridge
 
         public TransferMode GetTransferMode()
         {
-            return _twainDevice.TransferMode;
+            return (TransferMode)_twainDevice.TransferMode;
         }
 
         public bool IsCapabilitySupported(Capability capability)
         {
-            return _twainDevice.IsCapabilitySupported(capability);
+            return _twainDevice.IsCapabilitySupported((Drarivan.TwainProSdk.Capability)capability);
         }
 
         public bool IsCapabilitySupported(AdvancedCapability capability)
         {
-            return _twainDevice.IsCapabilitySupported(capability);
+            return _twainDevice.IsCapabilitySupported((Drarivan.TwainProSdk.AdvancedCapability)capability);
         }
 
         public void OpenDataSourceManager()
@@ -208,7 +208,7 @@ namespace DrarivanTwainBridge
 
         public void SetTransferMode(TransferMode value)
         {
-            _twainDevice.TransferMode = value;
+            _twainDevice.TransferMode = (Drarivan.TwainProSdk.TransferMode)value;
         }
 
         public void StartSession()

@@ -1,5 +1,7 @@
 using System;
+using System.Diagnostics;
 using System.IO.Pipes;
+using Microsoft.Win32.SafeHandles;
 using System.Runtime.InteropServices;
 using System.Text;
 using System.Threading;
@@ -26,6 +28,15 @@ namespace DrarivanTwainBridge
         private const int MAXSTRING = 1000000;
         private bool _disposed;
 
+        /// <summary>
+        /// Mono on Unix closes every inherited descriptor when it starts a process, and cannot wait
+        /// for a pipe to drain; there the child opens the parent's pipes by their /proc paths.
+        /// </summary>
+        private static readonly bool Unix = Environment.OSVersion.Platform == PlatformID.Unix;
+
+        [DllImport("libc", SetLastError = true, EntryPoint = "open")]
+        private static extern int OpenPath(string path, int flags);
+
         [DllImport("kernel32.dll", SetLastError = true)]
         private static extern bool PeekNamedPipe(SafeHandle handle, byte[] buffer, uint nBufferSize, ref uint bytesRead, ref uint bytesAvail, ref uint BytesLeftThisMessage);
 
@@ -47,8 +58,21 @@ namespace DrarivanTwainBridge
         {
             // The client side opens the pipes from handle strings passed on the command line; here
             // pipeIn is the server's out pipe and so on.
-            _pipeIn = new AnonymousPipeClientStream(PipeDirection.In, pipeIn);
-            _pipeOut = new AnonymousPipeClientStream(PipeDirection.Out, pipeOut);
+            _pipeIn = OpenClient(PipeDirection.In, pipeIn);
+            _pipeOut = OpenClient(PipeDirection.Out, pipeOut);
+        }
+
+        private static PipeStream OpenClient(PipeDirection direction, string handle)
+        {
+            if (!handle.StartsWith("/")) return new AnonymousPipeClientStream(direction, handle);
+            var fd = OpenPath(handle, direction == PipeDirection.In ? 0 : 1);
+            if (fd < 0) throw new DrarivanTwainBridgeException($"Cannot open the pipe {handle}.");
+            return new AnonymousPipeClientStream(direction, new SafePipeHandle((IntPtr)fd, true));
+        }
+
+        private static string ProcPath(PipeStream pipe)
+        {
+            return $"/proc/{Process.GetCurrentProcess().Id}/fd/{pipe.SafePipeHandle.DangerousGetHandle()}";
         }
 
         /// <summary>
@@ -56,6 +80,7 @@ namespace DrarivanTwainBridge
         /// </summary>
         public string GetClientHandles()
         {
+            if (Unix) return $"{ProcPath(_pipeIn)} {ProcPath(_pipeOut)}";
             return
                 $"{((AnonymousPipeServerStream)_pipeIn).GetClientHandleAsString()} {((AnonymousPipeServerStream)_pipeOut).GetClientHandleAsString()}";
         }
@@ -66,6 +91,9 @@ namespace DrarivanTwainBridge
         /// </summary>
         public void DisposeClientHandles()
         {
+            // On Unix the child opens the pipes by path, maybe after this call, so the parent's
+            // copies stay until the pipes close.
+            if (Unix) return;
             ((AnonymousPipeServerStream)_pipeIn).DisposeLocalCopyOfClientHandle();
             ((AnonymousPipeServerStream)_pipeOut).DisposeLocalCopyOfClientHandle();
         }
@@ -85,7 +113,7 @@ namespace DrarivanTwainBridge
         {
             await _pipeOut.WriteAsync(buffer, 0, buffer.Length).ConfigureAwait(false);
             // Blocks until the other side has read the bytes, so each send waits for the reader.
-            _pipeOut.WaitForPipeDrain();
+            if (!Unix) _pipeOut.WaitForPipeDrain();
         }
 
         /// <summary>
