@@ -1,0 +1,32 @@
+' Stand-in for the product's missing FENRIZALib library: how a FENRIZAFilterValue compares.
+' The files name the plain equality under many spellings; they all stand for cEquals.
+Namespace FENRIZALib
+
+    Public Enum ComparisonTypes
+        cEquals = 0
+        ''' <summary>No comparison: every value passes.</summary>
+        ctNone = 1
+        ''' <summary>Equal, with case always counted.</summary>
+        EqualsExact = 2
+        ''' <summary>The value holds the filter text.</summary>
+        Contains = 3
+        ''' <summary>The value fits the filter pattern (* and ? as in Visual Basic's Like).</summary>
+        [Like] = 4
+        Equal = cEquals
+        EqualTo = cEquals
+        eEquals = cEquals
+        fenrizaEqualTo = cEquals
+        fenrizaEquals = cEquals
+        cConditionEqual = cEquals
+        ctEQ = cEquals
+        ctEqualTo = cEquals
+        ctEquals = cEquals
+        cteEQUAL = cEquals
+        cteEQUAL_TO = cEquals
+        ctCompareEX = cEquals
+        ctInteger = cEquals
+        AND_ = cEquals
+        [Equals] = cEquals
+    End Enum
+
+End Namespace

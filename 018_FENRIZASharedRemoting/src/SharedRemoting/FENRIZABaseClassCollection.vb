@@ -1,0 +1,378 @@
+' Stand-in for the product's missing FENRIZA.SharedRemoting library: the base of every
+' business collection. It loads its items from the item class's table, saves them in one
+' transaction, finds and sorts them by field, and raises ItemAdded, ItemRemoved and
+' BaseItemChanged (and, for items of child collections, ChildAdded/ChildChanged/ChildRemoved),
+' passing each on to the object that owns the collection (ParentItem).
+Imports System.Data.Common
+Imports System.Windows.Forms
+
+Namespace FENRIZA.SharedRemoting
+
+    Public Interface IPTGBaseClassCollection
+        Inherits IEnumerable, IDisposable
+
+        Event BaseItemChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs)
+        Event ItemAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
+        Event ItemRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs)
+        Event ChildChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs)
+        Event ChildAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
+        Event ChildRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs)
+
+        ReadOnly Property Count As Integer
+        ReadOnly Property InnerList As IList
+        Property ParentItem As FENRIZABaseClassItem
+        Function GetTableName() As String
+        Function GetSingleItemType() As Type
+        Function GetFieldTypeByName(ByVal pFieldName As String) As Type
+        Function CreateNewSingleItem(Optional ByVal pAddToCollection As Boolean = True) As FENRIZABaseClassItem
+        Function GetFENRIZABaseItemByID(ByVal pID As Integer) As FENRIZABaseClassItem
+        Function GetItemByFieldValue(ByVal pFieldName As String, ByVal pValue As Object, Optional ByVal pFilter As FENRIZAFilterValue = Nothing) As FENRIZABaseClassItem
+        Function GetDataTableWithSpecificFields(ByVal pFields As IEnumerable(Of String)) As DataTable
+        Function Sort(ByVal pFieldName As String) As String
+        Sub LoadSingleItem(ByVal pID As Integer)
+        Sub Refresh()
+        Sub Save()
+    End Interface
+
+    ''' <summary>Collections that build their own auto-complete list for lookup boxes.</summary>
+    Public Interface IAutoCompleteSupport
+        Function GetAutoCompleteData(ByVal pDisplayMember As String, ByVal pFilter As FENRIZAFilterValue) As AutoCompleteStringCollection
+    End Interface
+
+    ''' <summary>What an item tells the collection that holds it.</summary>
+    Friend Interface ICollectionEvents
+        Sub OnItemChanged(ByVal e As BaseItemChangedEventArgs)
+        Sub OnChildChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs)
+        Sub OnChildAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
+        Sub OnChildRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs)
+        Sub RemoveItem(ByVal pItem As FENRIZABaseClassItem, ByVal pDeleteOnSave As Boolean)
+    End Interface
+
+    ''' <summary>What every collection holds whatever its item type: its owner and its database.</summary>
+    Public MustInherit Class FENRIZABaseClassCollection
+        Private _DataBase As FENRIZADataBase
+
+        Public Property ParentItem As FENRIZABaseClassItem
+
+        Public Property _DB As FENRIZADataBase
+            Get
+                If _DataBase IsNot Nothing Then Return _DataBase
+                If ParentItem IsNot Nothing Then Return ParentItem._DB
+                Return FENRIZADataBase.Current
+            End Get
+            Set(ByVal value As FENRIZADataBase)
+                _DataBase = value
+            End Set
+        End Property
+    End Class
+
+    Public Class FENRIZABaseClassCollection(Of T As {FENRIZABaseClassItem, New})
+        Inherits FENRIZABaseClassCollection
+        Implements IPTGBaseClassCollection, IEnumerable(Of T), ICollectionEvents
+
+        Public Event BaseItemChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Implements IPTGBaseClassCollection.BaseItemChanged
+        Public Event ItemAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Implements IPTGBaseClassCollection.ItemAdded
+        Public Event ItemRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs) Implements IPTGBaseClassCollection.ItemRemoved
+        Public Event ChildChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Implements IPTGBaseClassCollection.ChildChanged
+        Public Event ChildAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Implements IPTGBaseClassCollection.ChildAdded
+        Public Event ChildRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs) Implements IPTGBaseClassCollection.ChildRemoved
+
+        Protected ReadOnly _Items As New List(Of T)
+        ''' <summary>Stored items taken out of the collection; Save deletes their rows.</summary>
+        Protected ReadOnly _Removed As New List(Of T)
+        Private ReadOnly _Sequence As New Dictionary(Of T, Integer)
+        Private _NextSequence As Integer
+        Private _SortField As String = ""
+        Private _LastSQL As String
+        Private _LastParams As DbParameter()
+
+        Private Property ParentItem1 As FENRIZABaseClassItem Implements IPTGBaseClassCollection.ParentItem
+            Get
+                Return ParentItem
+            End Get
+            Set(ByVal value As FENRIZABaseClassItem)
+                ParentItem = value
+            End Set
+        End Property
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            ParentItem = pParentItem
+        End Sub
+
+#Region "List"
+        Public ReadOnly Property Count As Integer Implements IPTGBaseClassCollection.Count
+            Get
+                Return _Items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal pIndex As Integer) As T
+            Get
+                Return _Items(pIndex)
+            End Get
+        End Property
+
+        Public ReadOnly Property InnerList As IList Implements IPTGBaseClassCollection.InnerList
+            Get
+                Return _Items
+            End Get
+        End Property
+
+        Public Overridable Sub Add(ByVal pItem As T)
+            AddSilent(pItem)
+            Dim lArgs As New ItemAddedEventArgs(pItem)
+            RaiseEvent ItemAdded(Me, lArgs)
+            If ParentItem IsNot Nothing Then ParentItem.OnChildAdded(Me, lArgs)
+        End Sub
+
+        Private Sub AddSilent(ByVal pItem As T)
+            pItem.ParentCollection = Me
+            _Items.Add(pItem)
+            _Sequence(pItem) = _NextSequence
+            _NextSequence += 1
+        End Sub
+
+        ''' <summary>Takes the item out; a stored item's row is deleted when the collection is saved.</summary>
+        Public Overridable Sub Remove(ByVal pItem As T)
+            RemoveItem(pItem, True)
+        End Sub
+
+        Private Sub RemoveItem(ByVal pItem As FENRIZABaseClassItem, ByVal pDeleteOnSave As Boolean) Implements ICollectionEvents.RemoveItem
+            Dim lItem As T = TryCast(pItem, T)
+            If lItem Is Nothing OrElse Not _Items.Remove(lItem) Then Exit Sub
+            _Sequence.Remove(lItem)
+            If pDeleteOnSave AndAlso Not lItem.IsNew Then
+                lItem.IsDeleted = True
+                _Removed.Add(lItem)
+            End If
+            Dim lArgs As New ItemRemovedEventArgs(lItem)
+            RaiseEvent ItemRemoved(Me, lArgs)
+            If ParentItem IsNot Nothing Then ParentItem.OnChildRemoved(Me, lArgs)
+        End Sub
+
+        Public Sub Clear()
+            _Items.Clear()
+            _Sequence.Clear()
+            _Removed.Clear()
+        End Sub
+
+        Public Function Contains(ByVal pItem As T) As Boolean
+            Return _Items.Contains(pItem)
+        End Function
+
+        Public Function IndexOf(ByVal pItem As T) As Integer
+            Return _Items.IndexOf(pItem)
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
+            Return _Items.GetEnumerator
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _Items.GetEnumerator
+        End Function
+#End Region
+
+#Region "Finding"
+        Public Function GetTableName() As String Implements IPTGBaseClassCollection.GetTableName
+            Dim lInfo As Attributes.FENRIZATableInfo = FENRIZABaseClassItem.GetTableInfo(GetType(T))
+            Return If(lInfo Is Nothing, "", lInfo.TableName)
+        End Function
+
+        Public Function GetSingleItemType() As Type Implements IPTGBaseClassCollection.GetSingleItemType
+            Return GetType(T)
+        End Function
+
+        ''' <summary>The type of the item class's property of that name; Nothing if there is none.</summary>
+        Public Function GetFieldTypeByName(ByVal pFieldName As String) As Type Implements IPTGBaseClassCollection.GetFieldTypeByName
+            Dim lProp = GetType(T).GetProperty(pFieldName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+            Return If(lProp Is Nothing, Nothing, lProp.PropertyType)
+        End Function
+
+        Public Function GetByID(ByVal pID As Integer) As T
+            Return _Items.FirstOrDefault(Function(i) i.ID = pID)
+        End Function
+
+        Public Function GetFENRIZABaseItemByID(ByVal pID As Integer) As FENRIZABaseClassItem Implements IPTGBaseClassCollection.GetFENRIZABaseItemByID
+            Return GetByID(pID)
+        End Function
+
+        ''' <summary>The first item whose field has that value (compared as text, ignoring case) and that passes the filter.</summary>
+        Public Function GetItemByFieldValue(ByVal pFieldName As String, ByVal pValue As Object, Optional ByVal pFilter As FENRIZAFilterValue = Nothing) As FENRIZABaseClassItem Implements IPTGBaseClassCollection.GetItemByFieldValue
+            Dim lValue As String = FENRIZALib.Conversion.CStrFromObj(pValue)
+            For Each lItem As T In _Items
+                If Not String.Equals(FENRIZALib.Conversion.CStrFromObj(lItem.FieldByName(pFieldName)), lValue, StringComparison.OrdinalIgnoreCase) Then Continue For
+                If pFilter IsNot Nothing AndAlso Not String.IsNullOrEmpty(pFilter.Field) AndAlso Not pFilter.DoCompare(lItem.FieldByName(pFilter.Field), Nothing) Then Continue For
+                Return lItem
+            Next
+            Return Nothing
+        End Function
+
+        ''' <summary>A table of the items with only the named fields, for grids.</summary>
+        Public Function GetDataTableWithSpecificFields(ByVal pFields As IEnumerable(Of String)) As DataTable Implements IPTGBaseClassCollection.GetDataTableWithSpecificFields
+            Dim lTable As New DataTable(GetTableName())
+            For Each lField As String In pFields
+                If Not lTable.Columns.Contains(lField) Then lTable.Columns.Add(lField, If(Nullable.GetUnderlyingType(If(GetFieldTypeByName(lField), GetType(Object))), If(GetFieldTypeByName(lField), GetType(Object))))
+            Next
+            For Each lItem As T In _Items
+                Dim lRow As DataRow = lTable.NewRow
+                For Each lCol As DataColumn In lTable.Columns
+                    lRow(lCol) = If(lItem.FieldByName(lCol.ColumnName), DBNull.Value)
+                Next
+                lTable.Rows.Add(lRow)
+            Next
+            Return lTable
+        End Function
+
+        ''' <summary>
+        ''' Orders the items by a field's value and returns the field they were ordered by
+        ''' before; an empty name restores the order they were loaded or added in.
+        ''' </summary>
+        Public Function Sort(ByVal pFieldName As String) As String Implements IPTGBaseClassCollection.Sort
+            Dim lPrevious As String = _SortField
+            _SortField = If(pFieldName, "")
+            If _SortField = "" Then
+                _Items.Sort(Function(a, b) _Sequence(a).CompareTo(_Sequence(b)))
+            Else
+                Dim lOrdered = _Items.OrderBy(Function(i) i.FieldByName(_SortField), Comparer(Of Object).Create(AddressOf CompareValues)).ThenBy(Function(i) _Sequence(i)).ToList
+                _Items.Clear()
+                _Items.AddRange(lOrdered)
+            End If
+            Return lPrevious
+        End Function
+
+        Private Shared Function CompareValues(ByVal a As Object, ByVal b As Object) As Integer
+            If a Is Nothing OrElse TypeOf a Is DBNull Then Return If(b Is Nothing OrElse TypeOf b Is DBNull, 0, -1)
+            If b Is Nothing OrElse TypeOf b Is DBNull Then Return 1
+            If a.GetType Is b.GetType AndAlso TypeOf a Is IComparable Then Return CType(a, IComparable).CompareTo(b)
+            Return String.Compare(a.ToString, b.ToString, StringComparison.CurrentCultureIgnoreCase)
+        End Function
+#End Region
+
+#Region "Database"
+        Public Overridable Function CreateNewSingleItem(Optional ByVal pAddToCollection As Boolean = True) As FENRIZABaseClassItem Implements IPTGBaseClassCollection.CreateNewSingleItem
+            Dim lItem As New T
+            lItem._DB = _DB
+            If pAddToCollection Then Add(lItem) Else lItem.ParentCollection = Me
+            Return lItem
+        End Function
+
+        ''' <summary>Replaces the items with the rows a query returns.</summary>
+        Public Overridable Sub LoadBySQL(ByVal pSQL As String, ByVal ParamArray pParams() As DbParameter)
+            _LastSQL = pSQL
+            _LastParams = pParams
+            Dim lDB As FENRIZADataBase = _DB
+            Dim lCmd As DbCommand = lDB.GetCommand(pSQL)
+            If pParams IsNot Nothing Then
+                For Each lParam As DbParameter In pParams
+                    lCmd.Parameters.Add(lDB.Param(lParam.ParameterName, lParam.Value))
+                Next
+            End If
+            Dim lTable As DataTable = lDB.GetDataSet(lCmd, True).Tables(0)
+            Clear()
+            For Each lRow As DataRow In lTable.Rows
+                Dim lItem As New T
+                lItem._DB = lDB
+                lItem.LoadFromRow(lRow)
+                AddSilent(lItem)
+            Next
+            If _SortField <> "" Then Sort(_SortField)
+        End Sub
+
+        Public Sub LoadAll()
+            LoadBySQL("SELECT * FROM " & GetTableName())
+        End Sub
+
+        Public Sub LoadByFieldValue(ByVal pFieldName As String, ByVal pValue As Object)
+            LoadBySQL("SELECT * FROM " & GetTableName() & " WHERE [" & pFieldName & "] = @Value", _DB.Param("@Value", pValue))
+        End Sub
+
+        ''' <summary>Loads the children of ParentItem: the rows whose parent ID column holds its ID.</summary>
+        Public Sub LoadChildren()
+            LoadByFieldValue(ParentItem.IDFieldName, ParentItem.ID)
+        End Sub
+
+        ''' <summary>Runs the last load again.</summary>
+        Public Overridable Sub Refresh() Implements IPTGBaseClassCollection.Refresh
+            If _LastSQL IsNot Nothing Then LoadBySQL(_LastSQL, _LastParams)
+        End Sub
+
+        ''' <summary>Loads one item by its ID and adds it, in place of an item with that ID.</summary>
+        Public Sub LoadSingleItem(ByVal pID As Integer) Implements IPTGBaseClassCollection.LoadSingleItem
+            Dim lItem As New T
+            lItem._DB = _DB
+            If Not lItem.Load(pID) Then Exit Sub
+            Dim lOld As T = GetByID(pID)
+            If lOld IsNot Nothing Then
+                _Items(_Items.IndexOf(lOld)) = lItem
+                _Sequence(lItem) = _Sequence(lOld)
+                _Sequence.Remove(lOld)
+                lItem.ParentCollection = Me
+            Else
+                AddSilent(lItem)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Saves every item in one transaction: removed and deleted items are deleted, new and
+        ''' changed ones stored. A new item of a child collection gets its parent's ID first.
+        ''' </summary>
+        Public Overridable Sub Save() Implements IPTGBaseClassCollection.Save
+            Dim lDB As FENRIZADataBase = _DB
+            lDB.PushTrans(Me.GetType.Name)
+            Try
+                For Each lItem As T In _Removed
+                    lItem.Save()
+                Next
+                _Removed.Clear()
+                For Each lItem As T In _Items.ToList
+                    If ParentItem IsNot Nothing AndAlso lItem.IsNew AndAlso lItem.FieldExists(ParentItem.IDFieldName) AndAlso FENRIZALib.Conversion.CIntFromObj(lItem.FieldByName(ParentItem.IDFieldName)) = 0 Then
+                        lItem.FieldByName(ParentItem.IDFieldName) = ParentItem.ID
+                    End If
+                    lItem.Save()
+                    If lItem.IsDeleted Then RemoveItem(lItem, False)
+                Next
+                lDB.PopTrans()
+            Catch
+                lDB.RollbackTransNow()
+                Throw
+            End Try
+        End Sub
+#End Region
+
+#Region "Events"
+        Private Sub OnItemChanged(ByVal e As BaseItemChangedEventArgs) Implements ICollectionEvents.OnItemChanged
+            RaiseEvent BaseItemChanged(Me, e)
+            If ParentItem IsNot Nothing Then ParentItem.OnChildChanged(Me, e)
+        End Sub
+
+        Private Sub OnChildChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Implements ICollectionEvents.OnChildChanged
+            RaiseEvent ChildChanged(sender, e)
+            If ParentItem IsNot Nothing Then ParentItem.OnChildChanged(sender, e)
+        End Sub
+
+        Private Sub OnChildAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Implements ICollectionEvents.OnChildAdded
+            RaiseEvent ChildAdded(sender, e)
+            If ParentItem IsNot Nothing Then ParentItem.OnChildAdded(sender, e)
+        End Sub
+
+        Private Sub OnChildRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs) Implements ICollectionEvents.OnChildRemoved
+            RaiseEvent ChildRemoved(sender, e)
+            If ParentItem IsNot Nothing Then ParentItem.OnChildRemoved(sender, e)
+        End Sub
+#End Region
+
+        Public Overridable Sub Dispose() Implements IDisposable.Dispose
+            For Each lItem As T In _Items
+                lItem.ParentCollection = Nothing
+            Next
+            Clear()
+            ParentItem = Nothing
+        End Sub
+
+    End Class
+
+End Namespace
