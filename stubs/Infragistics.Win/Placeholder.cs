@@ -1,0 +1,4 @@
+// Stand-in for Infragistics.Win: namespace placeholder.
+namespace Infragistics.Win { internal static class Placeholder { } }
+namespace Infragistics.Win.UltraWinTabs { internal static class Placeholder { } }
+namespace Infragistics.Shared { internal static class Placeholder { } }
