@@ -1,0 +1,806 @@
+// Stand-in for the vendor's C1.Win.C1FlexGrid assembly: the grid control's data, binding, selection and sorting.
+// The drawing, mouse, keyboard and in-place editing are in C1FlexGrid.View.cs.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Data;
+using System.Drawing;
+using System.Globalization;
+using System.Text;
+using System.Windows.Forms;
+
+namespace C1.Win.C1FlexGrid
+{
+    [DefaultEvent("AfterEdit"), DefaultProperty("Rows")]
+    public partial class C1FlexGrid : Control, ISupportInitialize
+    {
+        readonly RowCollection _rows;
+        readonly ColumnCollection _cols;
+        CellStyleCollection _styles;
+        readonly GridTree _tree;
+        readonly GridGlyphs _glyphs = new GridGlyphs();
+        readonly HashSet<Row> _listSel = new HashSet<Row>();
+        int _row = -1, _col = -1, _rowSel = -1, _colSel = -1;
+        int _sortCol = -1;
+        SortFlags _sortOrder;
+        object _dataSource;
+        IList _list;
+        bool _initializing, _redraw = true, _inSetData;
+
+        public C1FlexGrid()
+        {
+            _styles = new CellStyleCollection(this);
+            _tree = new GridTree(this);
+            _rows = new RowCollection(this);
+            _cols = new ColumnCollection(this);
+            _rows.Count = 50;
+            _cols.Count = 10;
+            Rows.DefaultSize = 17;
+            Cols.DefaultSize = 75;
+            InitView();
+        }
+
+        #region Properties that only hold a setting
+        public AllowDraggingEnum AllowDragging { get; set; } = AllowDraggingEnum.Columns;
+        public AllowSortingEnum AllowSorting { get; set; } = AllowSortingEnum.SingleColumn;
+        public AllowMergingEnum AllowMerging { get; set; }
+        public AllowResizingEnum AllowResizing { get; set; } = AllowResizingEnum.Columns;
+        public AllowFreezingEnum AllowFreezing { get; set; }
+        public bool AllowEditing { get; set; } = true;
+        public bool AllowAddNew { get; set; }
+        public bool AllowDelete { get; set; }
+        public bool AllowFiltering { get; set; }
+        public bool AutoGenerateColumns { get; set; } = true;
+        public bool AutoResize { get; set; }
+        public bool AutoClipboard { get; set; }
+        public AutoSearchEnum AutoSearch { get; set; }
+        public bool DoubleBuffer { get; set; } = true;
+        public DrawModeEnum DrawMode { get; set; }
+        public DragModeEnum DragMode { get; set; }
+        public DropModeEnum DropMode { get; set; }
+        public EditFlags EditOptions { get; set; } = EditFlags.All;
+        public bool ExtendLastCol { get { return _extendLastCol; } set { _extendLastCol = value; LayoutChanged(); } }
+        bool _extendLastCol;
+        public FocusRectEnum FocusRect { get; set; } = FocusRectEnum.Light;
+        public HighLightEnum HighLight { get; set; } = HighLightEnum.Always;
+        public KeyActionEnum KeyActionEnter { get; set; } = KeyActionEnum.MoveDown;
+        public KeyActionEnum KeyActionTab { get; set; } = KeyActionEnum.None;
+        public ScrollBars ScrollBars { get { return _scrollBars; } set { _scrollBars = value; LayoutChanged(); } }
+        ScrollBars _scrollBars = ScrollBars.Both;
+        public ScrollFlags ScrollOptions { get; set; }
+        public SelectionModeEnum SelectionMode { get { return _selMode; } set { _selMode = value; _listSel.Clear(); Invalidate(); } }
+        SelectionModeEnum _selMode;
+        public ShowButtonsEnum ShowButtons { get; set; }
+        public bool ShowCellLabels { get; set; }
+        public bool ShowCursor { get; set; }
+        public ShowSortPositionEnum ShowSortPosition { get; set; } = ShowSortPositionEnum.Top;
+        public SubtotalPositionEnum SubtotalPosition { get; set; } = SubtotalPositionEnum.BelowData;
+        public VisualStyle VisualStyle { get; set; }
+        public Image CellButtonImage { get; set; }
+        public string FilterDefinition { get; set; } = "";
+        public CellRangeCollection MergedRanges { get; } = new CellRangeCollection();
+        public string DataMember { get; set; } = "";
+        public Util.BaseControls.BorderStyleEnum BorderStyle { get { return _border; } set { _border = value; Invalidate(); } }
+        Util.BaseControls.BorderStyleEnum _border = Util.BaseControls.BorderStyleEnum.Fixed3D;
+        #endregion
+
+        public RowCollection Rows { get { return _rows; } }
+        public ColumnCollection Cols { get { return _cols; } }
+        public GridTree Tree { get { return _tree; } }
+        public GridGlyphs Glyphs { get { return _glyphs; } }
+        public CellStyleCollection Styles
+        {
+            get { return _styles; }
+            set { if (value != null) { _styles = value; value.Grid = this; Invalidate(); } }
+        }
+
+        /// <summary>The style settings as "Name{Key:Value;}" entries.</summary>
+        public string StyleInfo
+        {
+            get { return _styles.Build(); }
+            set { _styles.Parse(value); Invalidate(); }
+        }
+
+        /// <summary>
+        /// The column layout: "count,fixed,...,Columns:" then an "index{Key:Value;...}" entry for each
+        /// column that sets something, entries separated by tabs.
+        /// </summary>
+        public string ColumnInfo
+        {
+            get
+            {
+                var sb = new StringBuilder();
+                sb.AppendFormat(CultureInfo.InvariantCulture, "{0},{1},0,0,0,{2},Columns:", Cols.Count, Cols.Fixed, Rows.DefaultSize * 5);
+                for (int i = 0; i < Cols.Count; i++)
+                {
+                    var c = Cols[i];
+                    sb.Append(i).Append('{');
+                    if (c.Width >= 0) sb.Append("Width:").Append(c.Width).Append(';');
+                    if (c.Name.Length > 0) sb.Append("Name:\"").Append(c.Name).Append("\";");
+                    if (Rows.Fixed > 0) sb.Append("Caption:\"").Append(c.Caption).Append("\";");
+                    if (!c.Visible) sb.Append("Visible:False;");
+                    if (!c.AllowEditing) sb.Append("AllowEditing:False;");
+                    if (!c.AllowSorting) sb.Append("AllowSorting:False;");
+                    if (!c.AllowDragging) sb.Append("AllowDragging:False;");
+                    if (!c.AllowResizing) sb.Append("AllowResizing:False;");
+                    if (c.Style != null) sb.Append("Style:\"").Append(c.Style.BuildString()).Append("\";");
+                    sb.Append("}\t");
+                }
+                return sb.ToString();
+            }
+            set
+            {
+                if (string.IsNullOrEmpty(value)) return;
+                int colon = value.IndexOf("Columns:", StringComparison.Ordinal);
+                string head = colon < 0 ? value : value.Substring(0, colon);
+                string[] nums = head.Split(',');
+                int count, fixedCols;
+                if (nums.Length > 0 && int.TryParse(nums[0], out count)) Cols.Count = count;
+                if (nums.Length > 1 && int.TryParse(nums[1], out fixedCols)) Cols.Fixed = fixedCols;
+                if (colon < 0) return;
+                string body = value.Substring(colon + 8);
+                int pos = 0;
+                while (pos < body.Length)
+                {
+                    int open = body.IndexOf('{', pos);
+                    if (open < 0) break;
+                    int close = open + 1;
+                    bool quoted = false;
+                    for (; close < body.Length; close++)
+                    {
+                        if (body[close] == '"') quoted = !quoted;
+                        else if (body[close] == '}' && !quoted) break;
+                    }
+                    int index;
+                    if (int.TryParse(body.Substring(pos, open - pos).Trim(), out index) && index < Cols.Count)
+                        ApplyColumnInfo(Cols[index], body.Substring(open + 1, Math.Min(close, body.Length) - open - 1));
+                    pos = close + 1;
+                }
+            }
+        }
+
+        void ApplyColumnInfo(Column c, string info)
+        {
+            int i = 0;
+            while (i < info.Length)
+            {
+                int colon = info.IndexOf(':', i);
+                if (colon < 0) break;
+                string key = info.Substring(i, colon - i).Trim();
+                string val;
+                int end;
+                if (colon + 1 < info.Length && info[colon + 1] == '"')
+                {
+                    end = info.IndexOf('"', colon + 2);
+                    if (end < 0) end = info.Length;
+                    val = info.Substring(colon + 2, end - colon - 2);
+                    end = info.IndexOf(';', end);
+                }
+                else
+                {
+                    end = info.IndexOf(';', colon);
+                    val = info.Substring(colon + 1, (end < 0 ? info.Length : end) - colon - 1);
+                }
+                i = end < 0 ? info.Length : end + 1;
+                bool flag = !string.Equals(val, "False", StringComparison.OrdinalIgnoreCase);
+                int n;
+                switch (key)
+                {
+                    case "Width": if (int.TryParse(val, out n)) c.Width = n; break;
+                    case "Name": c.Name = val; break;
+                    case "Caption": if (Rows.Fixed > 0) SetData(0, c.Index, val); break;
+                    case "Visible": c.Visible = flag; break;
+                    case "AllowEditing": c.AllowEditing = flag; break;
+                    case "AllowSorting": c.AllowSorting = flag; break;
+                    case "AllowDragging": c.AllowDragging = flag; break;
+                    case "AllowResizing": c.AllowResizing = flag; break;
+                    case "AllowMerging": c.AllowMerging = flag; break;
+                    case "DataType": c.StyleNew.ParseString("DataType:" + val); break;
+                    case "Style": c.StyleNew.ParseString(val); break;
+                    case "TextAlignFixed": TextAlignEnum t; if (Enum.TryParse(val, out t)) c.TextAlignFixed = t; break;
+                    default: c.StyleNew.ParseString(key + ":" + val); break;
+                }
+            }
+        }
+
+        #region Cell data
+        public object this[int row, int col] { get { return GetData(row, col); } set { SetData(row, col, value); } }
+        public object this[int row, string colName] { get { return GetData(row, colName); } set { SetData(row, colName, value); } }
+
+        int ColIndex(string colName)
+        {
+            int c = Cols.IndexOf(colName);
+            if (c < 0) throw new ArgumentException("Column '" + colName + "' not found.");
+            return c;
+        }
+
+        public object GetData(int row, string colName) { return GetData(row, ColIndex(colName)); }
+        public object GetData(int row, int col)
+        {
+            Row r = Rows[row];
+            Column c = Cols[col];
+            if (c.Bound != null && r.DataSource != null && row >= Rows.Fixed) return c.Bound.GetValue(r.DataSource);
+            object v;
+            return r.Data.TryGetValue(c, out v) ? v : null;
+        }
+
+        public bool SetData(int row, string colName, object value) { return SetData(row, ColIndex(colName), value, true); }
+        public bool SetData(int row, int col, object value) { return SetData(row, col, value, true); }
+        public bool SetData(int row, string colName, object value, bool coerce) { return SetData(row, ColIndex(colName), value, coerce); }
+        public bool SetData(int row, int col, object value, bool coerce)
+        {
+            Row r = Rows[row];
+            Column c = Cols[col];
+            if (coerce && row >= Rows.Fixed) value = Coerce(value, DataTypeOf(row, col));
+            if (c.Bound != null && r.DataSource != null && row >= Rows.Fixed)
+            {
+                _inSetData = true;
+                try { c.Bound.SetValue(r.DataSource, value ?? DBNull.Value); }
+                finally { _inSetData = false; }
+            }
+            else if (value == null) r.Data.Remove(c);
+            else r.Data[c] = value;
+            Invalidate();
+            OnCellChanged(new RowColEventArgs(row, col));
+            return true;
+        }
+
+        internal Type DataTypeOf(int row, int col)
+        {
+            var s = GetCellStyle(row, col);
+            object v;
+            if (s != null && s.TryOwn("DataType", out v)) return (Type)v;
+            var rs = Rows[row].Style;
+            if (rs != null && rs.TryOwn("DataType", out v)) return (Type)v;
+            if (Cols[col].DataType != null) return Cols[col].DataType;
+            var b = Cols[col].Bound;
+            return b == null ? null : Nullable.GetUnderlyingType(b.PropertyType) ?? b.PropertyType;
+        }
+
+        static object Coerce(object value, Type type)
+        {
+            if (type == null || value == null || value is DBNull || type.IsInstanceOfType(value) || type == typeof(object)) return value;
+            if (value is string && ((string)value).Trim().Length == 0) return type == typeof(string) ? value : null;
+            if (type.IsEnum) return Enum.Parse(type, Convert.ToString(value));
+            return Convert.ChangeType(value, type, CultureInfo.CurrentCulture);
+        }
+
+        /// <summary>The cell's value as the grid shows it: mapped, formatted, never null.</summary>
+        public string GetDataDisplay(int row, string colName) { return GetDataDisplay(row, ColIndex(colName)); }
+        public string GetDataDisplay(int row, int col)
+        {
+            object v = GetData(row, col);
+            if (v == null || v is DBNull) return "";
+            if (row >= Rows.Fixed)
+            {
+                IDictionary map = MapOf(row, col);
+                if (map != null) { object m = map.Contains(v) ? map[v] : null; if (m != null) return Convert.ToString(m); }
+                string fmt = FormatOf(row, col);
+                if (fmt.Length > 0 && v is IFormattable)
+                {
+                    try { return ((IFormattable)v).ToString(fmt, CultureInfo.CurrentCulture); } catch (FormatException) { }
+                }
+            }
+            return Convert.ToString(v, CultureInfo.CurrentCulture);
+        }
+
+        internal IDictionary MapOf(int row, int col)
+        {
+            object v;
+            var s = GetCellStyle(row, col);
+            if (s != null && s.TryOwn("DataMap", out v)) return (IDictionary)v;
+            var rs = Rows[row].Style;
+            if (rs != null && rs.TryOwn("DataMap", out v)) return (IDictionary)v;
+            return Cols[col].DataMap;
+        }
+
+        string FormatOf(int row, int col)
+        {
+            object v;
+            var s = GetCellStyle(row, col);
+            if (s != null && s.TryOwn("Format", out v)) return (string)v;
+            var rs = Rows[row].Style;
+            if (rs != null && rs.TryOwn("Format", out v)) return (string)v;
+            return Cols[col].Format;
+        }
+
+        internal string ComboListOf(int row, int col)
+        {
+            object v;
+            var s = GetCellStyle(row, col);
+            if (s != null && s.TryOwn("ComboList", out v)) return (string)v;
+            var rs = Rows[row].Style;
+            if (rs != null && rs.TryOwn("ComboList", out v)) return (string)v;
+            return Cols[col].ComboList;
+        }
+
+        internal Control EditorOf(int row, int col)
+        {
+            object v;
+            var s = GetCellStyle(row, col);
+            if (s != null && s.TryOwn("Editor", out v)) return (Control)v;
+            var rs = Rows[row].Style;
+            if (rs != null && rs.TryOwn("Editor", out v)) return (Control)v;
+            return Cols[col].Editor;
+        }
+
+        CellExtra Extra(int row, int col, bool create)
+        {
+            Row r = Rows[row];
+            Column c = Cols[col];
+            CellExtra x = null;
+            if (r.Extra != null) r.Extra.TryGetValue(c, out x);
+            if (x == null && create)
+            {
+                if (r.Extra == null) r.Extra = new Dictionary<Column, CellExtra>();
+                r.Extra[c] = x = new CellExtra();
+            }
+            return x;
+        }
+
+        public CellStyle GetCellStyle(int row, int col) { var x = Extra(row, col, false); return x == null ? null : x.Style; }
+        public void SetCellStyle(int row, int col, CellStyle style) { Extra(row, col, true).Style = style; Invalidate(); }
+        public void SetCellStyle(int row, int col, string styleName) { SetCellStyle(row, col, Styles[styleName]); }
+        public CellStyle GetCellStyleDisplay(int row, int col) { return DisplayStyle(row, col); }
+        public Image GetCellImage(int row, int col) { var x = Extra(row, col, false); return x == null ? null : x.Image; }
+        public void SetCellImage(int row, int col, Image image) { Extra(row, col, true).Image = image; Invalidate(); }
+        public CheckEnum GetCellCheck(int row, int col)
+        {
+            var x = Extra(row, col, false);
+            if (x != null && x.Check != CheckEnum.None) return x.Check;
+            object v = GetData(row, col);
+            if (v is bool) return (bool)v ? CheckEnum.Checked : CheckEnum.Unchecked;
+            return CheckEnum.None;
+        }
+        public void SetCellCheck(int row, int col, CheckEnum check)
+        {
+            if (GetData(row, col) is bool || DataTypeOf(row, col) == typeof(bool))
+                SetData(row, col, check == CheckEnum.Checked || check == CheckEnum.TSChecked);
+            else Extra(row, col, true).Check = check;
+            Invalidate();
+        }
+        internal object GetUserData(int row, int col) { var x = Extra(row, col, false); return x == null ? null : x.UserData; }
+        internal void SetUserData(int row, int col, object value) { Extra(row, col, true).UserData = value; }
+        public object GetUserData(int row, int col, bool dummy) { return GetUserData(row, col); }
+
+        internal void ClearCell(int row, int col, ClearFlags flags)
+        {
+            if ((flags & ClearFlags.Content) != 0 && !(Cols[col].Bound != null && Rows[row].DataSource != null)) Rows[row].Data.Remove(Cols[col]);
+            var x = Extra(row, col, false);
+            if (x != null)
+            {
+                if ((flags & ClearFlags.Style) != 0) x.Style = null;
+                if ((flags & ClearFlags.UserData) != 0) x.UserData = null;
+            }
+            Invalidate();
+        }
+
+        public void Clear() { Clear(ClearFlags.All); }
+        public void Clear(ClearFlags flags) { Clear(flags, 0, 0, Rows.Count - 1, Cols.Count - 1); }
+        public void Clear(ClearFlags flags, CellRange rg) { Clear(flags, rg.TopRow, rg.LeftCol, rg.BottomRow, rg.RightCol); }
+        public void Clear(ClearFlags flags, int row, int col) { Clear(flags, row, col, row, col); }
+        public void Clear(ClearFlags flags, int r1, int c1, int r2, int c2)
+        {
+            for (int r = r1; r <= r2; r++) for (int c = c1; c <= c2; c++) ClearCell(r, c, flags);
+        }
+
+        public CellRange GetCellRange(int row, int col) { return new CellRange(this, row, col, row, col); }
+        public CellRange GetCellRange(int r1, int c1, int r2, int c2) { return new CellRange(this, r1, c1, r2, c2); }
+        public CellRange GetMergedRange(int row, int col) { return GetCellRange(row, col); }
+
+        /// <summary>Adds a row holding the tab-separated values.</summary>
+        public Row AddItem(string item) { return AddItem(item, Rows.Count); }
+        public Row AddItem(string item, int index)
+        {
+            return AddItem((item ?? "").Split('\t'), index, Cols.Fixed > 0 && (item ?? "").StartsWith("\t") ? 0 : 0);
+        }
+        public Row AddItem(object[] items) { return AddItem(items, Rows.Count, Cols.Fixed); }
+        public Row AddItem(object[] items, int rowIndex, int colIndex)
+        {
+            var r = Rows.Insert(rowIndex);
+            for (int i = 0; i < items.Length && colIndex + i < Cols.Count; i++) SetData(rowIndex, colIndex + i, items[i]);
+            return r;
+        }
+        public void RemoveItem() { if (Rows.Count > Rows.Fixed) Rows.Remove(Rows.Count - 1); }
+        public void RemoveItem(int index) { Rows.Remove(index); }
+
+        /// <summary>Looks for a row whose cell holds the text; -1 when there is none.</summary>
+        public int FindRow(string strFind, int rowStart, int col, bool caseSensitive, bool fullMatch, bool wrap)
+        {
+            var cmp = caseSensitive ? StringComparison.Ordinal : StringComparison.OrdinalIgnoreCase;
+            int n = Rows.Count - Rows.Fixed;
+            if (rowStart < Rows.Fixed) rowStart = Rows.Fixed;
+            for (int k = 0; k < n; k++)
+            {
+                int r = rowStart + k;
+                if (r >= Rows.Count) { if (!wrap) break; r = Rows.Fixed + (r - Rows.Count); }
+                string text = Convert.ToString(GetData(r, col));
+                if (fullMatch ? string.Equals(text, strFind, cmp) : text.StartsWith(strFind ?? "", cmp)) return r;
+            }
+            return -1;
+        }
+        public int FindRow(object objFind, int rowStart, int col, bool wrap)
+        {
+            int n = Rows.Count - Rows.Fixed;
+            if (rowStart < Rows.Fixed) rowStart = Rows.Fixed;
+            for (int k = 0; k < n; k++)
+            {
+                int r = rowStart + k;
+                if (r >= Rows.Count) { if (!wrap) break; r = Rows.Fixed + (r - Rows.Count); }
+                if (Equals(GetData(r, col), objFind)) return r;
+            }
+            return -1;
+        }
+        #endregion
+
+        #region Data binding
+        public object DataSource
+        {
+            get { return _dataSource; }
+            set
+            {
+                if (_list is IBindingList) ((IBindingList)_list).ListChanged -= OnListChanged;
+                _dataSource = value;
+                _list = ResolveList(value);
+                if (_list is IBindingList) ((IBindingList)_list).ListChanged += OnListChanged;
+                BindColumns();
+                RefreshRows();
+                if (AutoResize && _list != null) AutoSizeCols();
+            }
+        }
+
+        IList ResolveList(object source)
+        {
+            if (source == null) return null;
+            if (source is DataSet && !string.IsNullOrEmpty(DataMember)) return ((DataSet)source).Tables[DataMember].DefaultView;
+            if (source is DataTable) return ((DataTable)source).DefaultView;
+            if (source is IListSource) return ((IListSource)source).GetList();
+            if (source is IList) return (IList)source;
+            if (source is IEnumerable) { var a = new ArrayList(); foreach (object o in (IEnumerable)source) a.Add(o); return a; }
+            return new ArrayList { source };
+        }
+
+        PropertyDescriptorCollection ItemProperties()
+        {
+            if (_list is ITypedList) return ((ITypedList)_list).GetItemProperties(null);
+            foreach (Type t in _list.GetType().GetInterfaces())
+                if (t.IsGenericType && t.GetGenericTypeDefinition() == typeof(IList<>)) return TypeDescriptor.GetProperties(t.GetGenericArguments()[0]);
+            return _list.Count > 0 ? TypeDescriptor.GetProperties(_list[0]) : new PropertyDescriptorCollection(null);
+        }
+
+        void BindColumns()
+        {
+            foreach (Column c in Cols) c.Bound = null;
+            if (_list == null) return;
+            PropertyDescriptorCollection props = ItemProperties();
+            if (AutoGenerateColumns)
+            {
+                Cols.Count = Cols.Fixed;
+                foreach (PropertyDescriptor pd in props)
+                {
+                    if (!pd.IsBrowsable || typeof(IList).IsAssignableFrom(pd.PropertyType) && pd.PropertyType != typeof(byte[])) continue;
+                    var c = Cols.Make();
+                    Cols.Put(Cols.Count, c);
+                    c.Name = pd.Name;
+                    c.Bound = pd;
+                    if (Rows.Fixed > 0) Rows[0].Data[c] = pd.Name;
+                }
+            }
+            else
+            {
+                foreach (Column c in Cols)
+                {
+                    if (c.Index < Cols.Fixed || c.Name.Length == 0) continue;
+                    c.Bound = props.Find(c.Name, true);
+                    if (c.Bound != null && Rows.Fixed > 0 && !Rows[0].Data.ContainsKey(c)) Rows[0].Data[c] = c.Name;
+                }
+            }
+        }
+
+        /// <summary>Lays the rows out again from the bound list.</summary>
+        void RefreshRows()
+        {
+            if (_list == null) { if (_dataSource == null) { Rows.List.RemoveRange(Rows.Fixed, Math.Max(0, Rows.Count - Rows.Fixed)); StructureChanged(); } return; }
+            Row current = _row >= Rows.Fixed && _row < Rows.Count ? Rows[_row] : null;
+            object currentItem = current == null ? null : current.DataSource;
+            Rows.List.RemoveRange(Rows.Fixed, Math.Max(0, Rows.Count - Rows.Fixed));
+            foreach (object item in _list)
+            {
+                var r = Rows.Make();
+                r.DataSource = item;
+                Rows.List.Add(r);
+            }
+            _listSel.Clear();
+            StructureChanged();
+            if (currentItem != null)
+            {
+                int i = DataIndexOf(currentItem);
+                if (i >= 0) { _row = _rowSel = i + Rows.Fixed; Invalidate(); }
+            }
+        }
+
+        int DataIndexOf(object item)
+        {
+            if (item is DataRowView)
+                for (int i = 0; i < _list.Count; i++) if (_list[i] is DataRowView && ((DataRowView)_list[i]).Row == ((DataRowView)item).Row) return i;
+            return _list.IndexOf(item);
+        }
+
+        internal int DataIndexOf(Row r) { return _list == null || r.DataSource == null ? -1 : DataIndexOf(r.DataSource); }
+
+        void OnListChanged(object sender, ListChangedEventArgs e)
+        {
+            if (e.ListChangedType == ListChangedType.ItemChanged) { Invalidate(); return; }
+            if (_inSetData) { Invalidate(); return; }
+            if (e.ListChangedType == ListChangedType.PropertyDescriptorAdded || e.ListChangedType == ListChangedType.PropertyDescriptorDeleted
+                || e.ListChangedType == ListChangedType.PropertyDescriptorChanged) BindColumns();
+            RefreshRows();
+        }
+
+        internal bool IsNewRowTemplate(Row r) { return false; }
+        #endregion
+
+        #region Selection
+        public int Row { get { return _row; } set { Select(value, _col); } }
+        public int Col { get { return _col; } set { Select(_row, value); } }
+        public int RowSel { get { return _rowSel; } set { Select(_row, _col, value, _colSel); } }
+        public int ColSel { get { return _colSel; } set { Select(_row, _col, _rowSel, value); } }
+        public CellRange CursorCell { get { return new CellRange(this, _row, _col, _row, _col); } }
+        public CellRange Selection
+        {
+            get
+            {
+                var rg = new CellRange(this, _row, _col, _rowSel, _colSel);
+                if (RowModes) { rg.c1 = Cols.Fixed; rg.c2 = Cols.Count - 1; }
+                return rg;
+            }
+        }
+        bool RowModes { get { return _selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.RowRange || _selMode == SelectionModeEnum.ListBox; } }
+
+        public void Select(int row, int col) { Select(row, col, row, col, true); }
+        public void Select(int row, int col, bool show) { Select(row, col, row, col, show); }
+        public void Select(CellRange rg) { Select(rg.r1, rg.c1, rg.r2, rg.c2, true); }
+        public void Select(CellRange rg, bool show) { Select(rg.r1, rg.c1, rg.r2, rg.c2, show); }
+        public void Select(int r1, int c1, int r2, int c2) { Select(r1, c1, r2, c2, true); }
+        public void Select(int r1, int c1, int r2, int c2, bool show)
+        {
+            r1 = Clamp(r1, Rows.Count); r2 = Clamp(r2, Rows.Count); c1 = Clamp(c1, Cols.Count); c2 = Clamp(c2, Cols.Count);
+            if (_selMode == SelectionModeEnum.Cell || _selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.Column) { r2 = r1; c2 = c1; }
+            if (r1 == _row && c1 == _col && r2 == _rowSel && c2 == _colSel) { if (show) ShowCell(r1, c1); return; }
+            if (!FinishEditing()) return;
+            var oldRange = Selection;
+            var newRange = new CellRange(this, r1, c1, r2, c2);
+            bool cursorMoves = r1 != _row || c1 != _col;
+            if (cursorMoves)
+            {
+                var e = new RangeEventArgs(oldRange, newRange);
+                OnBeforeRowColChange(e);
+                if (e.Cancel) return;
+            }
+            var se = new RangeEventArgs(oldRange, newRange);
+            OnBeforeSelChange(se);
+            if (se.Cancel) return;
+            _row = r1; _col = c1; _rowSel = r2; _colSel = c2;
+            if (_selMode == SelectionModeEnum.ListBox && (ModifierKeys & Keys.Control) == 0)
+            {
+                _listSel.Clear();
+                for (int r = Math.Max(Math.Min(r1, r2), Rows.Fixed); r <= Math.Max(r1, r2); r++) _listSel.Add(Rows[r]);
+            }
+            if (show && r1 >= 0 && c1 >= 0) ShowCell(r1, c1);
+            Invalidate();
+            if (cursorMoves)
+            {
+                var e = new RangeEventArgs(oldRange, newRange);
+                OnAfterRowColChange(e);
+                OnRowColChange(EventArgs.Empty);
+                if (_row >= 0 && _col >= 0) OnEnterCell(EventArgs.Empty);
+            }
+            OnAfterSelChange(new RangeEventArgs(oldRange, Selection));
+            OnSelChange(EventArgs.Empty);
+        }
+
+        static int Clamp(int v, int count) { return v < 0 || count == 0 ? -1 : Math.Min(v, count - 1); }
+
+        internal bool IsSelected(RowCol rc)
+        {
+            if (rc is Row)
+            {
+                if (_selMode == SelectionModeEnum.ListBox) return _listSel.Contains((Row)rc);
+                int i = rc.Index;
+                return _row >= 0 && i >= Math.Min(_row, _rowSel) && i <= Math.Max(_row, _rowSel);
+            }
+            int c = rc.Index;
+            return _col >= 0 && c >= Math.Min(_col, _colSel) && c <= Math.Max(_col, _colSel);
+        }
+
+        internal void SetSelected(RowCol rc, bool value)
+        {
+            if (rc is Row && _selMode == SelectionModeEnum.ListBox)
+            {
+                if (value) _listSel.Add((Row)rc); else _listSel.Remove((Row)rc);
+                Invalidate();
+                OnSelChange(EventArgs.Empty);
+            }
+            else if (value) { if (rc is Row) Select(rc.Index, _col); else Select(_row, rc.Index); }
+        }
+        #endregion
+
+        #region Sorting
+        public void Sort(SortFlags order, int col) { Sort(order, col, col); }
+        public void Sort(SortFlags order, int col1, int col2)
+        {
+            if (!FinishEditing()) return;
+            Row current = _row >= 0 && _row < Rows.Count ? Rows[_row] : null;
+            var bl = _list as IBindingList;
+            Column c = Cols[col1];
+            bool desc = (order & SortFlags.Descending) != 0;
+            if (bl != null && bl.SupportsSorting && c.Bound != null && col1 == col2)
+            {
+                bl.ApplySort(c.Bound, desc ? ListSortDirection.Descending : ListSortDirection.Ascending);
+                RefreshRows();
+            }
+            else
+            {
+                int first = Rows.Fixed + Rows.Frozen;
+                var rows = Rows.List.GetRange(first, Math.Max(0, Rows.Count - first));
+                var keys = new Dictionary<Row, object[]>();
+                foreach (Row r in rows)
+                {
+                    var k = new object[col2 - col1 + 1];
+                    for (int i = col1; i <= col2; i++) k[i - col1] = (order & SortFlags.AsDisplayed) != 0 ? GetDataDisplay(r.Index, i) : GetData(r.Index, i);
+                    keys[r] = k;
+                }
+                bool ignoreCase = (order & SortFlags.IgnoreCase) != 0;
+                var sorted = new List<Row>(rows);
+                var pos = new Dictionary<Row, int>();
+                for (int i = 0; i < rows.Count; i++) pos[rows[i]] = i;
+                sorted.Sort((a, b) =>
+                {
+                    object[] ka = keys[a], kb = keys[b];
+                    for (int i = 0; i < ka.Length; i++)
+                    {
+                        int d = CompareValues(ka[i], kb[i], ignoreCase);
+                        if (d != 0) return desc ? -d : d;
+                    }
+                    return pos[a] - pos[b];
+                });
+                Rows.List.RemoveRange(first, rows.Count);
+                Rows.List.AddRange(sorted);
+                StructureChanged();
+            }
+            _sortCol = col1;
+            _sortOrder = order;
+            c.Sort = order;
+            if (current != null && Rows.List.Contains(current)) { _row = _rowSel = Rows.List.IndexOf(current); ShowCell(_row, Math.Max(_col, 0)); }
+            Invalidate();
+        }
+        public void Sort(int rowStart, int count, IComparer comparer)
+        {
+            var rows = Rows.List.GetRange(rowStart, count);
+            rows.Sort((a, b) => comparer.Compare(a, b));
+            Rows.List.RemoveRange(rowStart, count);
+            Rows.List.InsertRange(rowStart, rows);
+            StructureChanged();
+        }
+        public void Sort(IComparer comparer) { Sort(Rows.Fixed, Rows.Count - Rows.Fixed, comparer); }
+
+        static int CompareValues(object a, object b, bool ignoreCase)
+        {
+            bool na = a == null || a is DBNull, nb = b == null || b is DBNull;
+            if (na || nb) return na == nb ? 0 : na ? -1 : 1;
+            if (a.GetType() == b.GetType() && a is IComparable && !(a is string)) return ((IComparable)a).CompareTo(b);
+            return string.Compare(Convert.ToString(a), Convert.ToString(b), ignoreCase ? StringComparison.CurrentCultureIgnoreCase : StringComparison.CurrentCulture);
+        }
+
+        /// <summary>Shows the sort glyph on a column without sorting.</summary>
+        public void ShowSortAt(SortFlags order, int col) { _sortOrder = order; _sortCol = col; Invalidate(); }
+        public int SortColumn { get { return _sortCol; } }
+        #endregion
+
+        #region Subtotals
+        /// <summary>Clear removes the total rows. Otherwise a total row goes after each group of rows alike in the group columns.</summary>
+        public void Subtotal(AggregateEnum function) { if (function == AggregateEnum.Clear) ClearSubtotals(); }
+        public void Subtotal(AggregateEnum function, int level, int groupOn, int totalOn, string caption) { Subtotal(function, level, groupOn, groupOn, totalOn, caption); }
+        public void Subtotal(AggregateEnum function, int level, int groupFrom, int groupTo, int totalOn, string caption)
+        {
+            if (function == AggregateEnum.Clear) { ClearSubtotals(); return; }
+            var style = Styles["Subtotal" + Math.Max(level, 0)] ?? Styles.Add("Subtotal" + Math.Max(level, 0));
+            int start = Rows.Fixed;
+            while (start < Rows.Count)
+            {
+                int end = start;
+                string key = GroupKey(start, groupFrom, groupTo);
+                while (end + 1 < Rows.Count && !IsSubtotal(Rows[end + 1]) && GroupKey(end + 1, groupFrom, groupTo) == key) end++;
+                var values = new List<double>();
+                for (int r = start; r <= end; r++)
+                {
+                    object v = GetData(r, totalOn);
+                    if (v != null && !(v is DBNull)) { double d; if (double.TryParse(Convert.ToString(v), out d)) values.Add(d); }
+                }
+                int at = SubtotalPosition == SubtotalPositionEnum.BelowData ? end + 1 : start;
+                var node = Rows.InsertNode(at, level);
+                node.Row.UserData = SubtotalMark;
+                node.Row.Style = style;
+                node.Row.AllowEditing = false;
+                SetData(at, groupFrom, string.Format(caption ?? "{0}", GetData(SubtotalPosition == SubtotalPositionEnum.BelowData ? start : start + 1, groupFrom)), false);
+                SetData(at, totalOn, Aggregate(function, values), false);
+                start = end + 2;
+            }
+        }
+        static readonly object SubtotalMark = new object();
+        bool IsSubtotal(Row r) { return r.UserData == SubtotalMark; }
+        string GroupKey(int row, int c1, int c2)
+        {
+            var sb = new StringBuilder();
+            for (int c = c1; c <= c2; c++) sb.Append(Convert.ToString(GetData(row, c))).Append('\u0001');
+            return sb.ToString();
+        }
+        static object Aggregate(AggregateEnum f, List<double> v)
+        {
+            double sum = 0, max = double.MinValue, min = double.MaxValue;
+            foreach (double d in v) { sum += d; max = Math.Max(max, d); min = Math.Min(min, d); }
+            switch (f)
+            {
+                case AggregateEnum.Count: return v.Count;
+                case AggregateEnum.Average: return v.Count == 0 ? 0 : sum / v.Count;
+                case AggregateEnum.Max: return v.Count == 0 ? 0 : max;
+                case AggregateEnum.Min: return v.Count == 0 ? 0 : min;
+                default: return sum;
+            }
+        }
+        void ClearSubtotals()
+        {
+            for (int i = Rows.Count - 1; i >= Rows.Fixed; i--) if (IsSubtotal(Rows[i])) Rows.List.RemoveAt(i);
+            StructureChanged();
+        }
+        #endregion
+
+        #region Initialization and redraw
+        public void BeginInit() { _initializing = true; }
+        public void EndInit() { _initializing = false; StructureChanged(); }
+        public bool Redraw { get { return _redraw; } set { _redraw = value; if (value) { LayoutChanged(); Refresh(); } } }
+        public void BeginUpdate() { Redraw = false; }
+        public void EndUpdate() { Redraw = true; }
+        #endregion
+
+        #region Events
+        public event RowColEventHandler BeforeEdit, StartEdit, AfterEdit, LeaveEdit, SetupEditor, CellButtonClick, CellChanged, CellChecked;
+        public event RowColEventHandler BeforeResizeColumn, AfterResizeColumn, BeforeAutosizeColumn, BeforeAddRow, AfterAddRow;
+        public event RowColEventHandler MouseEnterCell, MouseLeaveCell, BeforeDoubleClick;
+        public event ValidateEditEventHandler ValidateEdit;
+        public event RangeEventHandler BeforeRowColChange, AfterRowColChange, BeforeSelChange, AfterSelChange, BeforeScroll, AfterScroll;
+        public event EventHandler RowColChange, SelChange, EnterCell, ChangeEdit, BeforeFilter, AfterFilter, AfterDataRefresh;
+        public event KeyEditEventHandler KeyDownEdit, KeyUpEdit;
+        public event KeyPressEditEventHandler KeyPressEdit;
+        public event SortColEventHandler BeforeSort, AfterSort;
+        public event DragRowColEventHandler BeforeDragColumn, AfterDragColumn, BeforeDragRow, AfterDragRow, StartDrag;
+        public event OwnerDrawCellEventHandler OwnerDrawCell;
+        public event BeforeMouseDownEventHandler BeforeMouseDown;
+        public event GridChangedEventHandler GridChanged;
+
+        protected virtual void OnBeforeEdit(RowColEventArgs e) { BeforeEdit?.Invoke(this, e); }
+        protected virtual void OnStartEdit(RowColEventArgs e) { StartEdit?.Invoke(this, e); }
+        protected virtual void OnAfterEdit(RowColEventArgs e) { AfterEdit?.Invoke(this, e); }
+        protected virtual void OnLeaveEdit(RowColEventArgs e) { LeaveEdit?.Invoke(this, e); }
+        protected virtual void OnSetupEditor(RowColEventArgs e) { SetupEditor?.Invoke(this, e); }
+        protected virtual void OnValidateEdit(ValidateEditEventArgs e) { ValidateEdit?.Invoke(this, e); }
+        protected virtual void OnCellChanged(RowColEventArgs e)
+        {
+            if (_initializing) return;
+            CellChanged?.Invoke(this, e);
+            GridChanged?.Invoke(this, new GridChangedEventArgs(GridChangedTypeEnum.CellChanged, e.Row, e.Col));
+        }
+        protected virtual void OnBeforeRowColChange(RangeEventArgs e) { BeforeRowColChange?.Invoke(this, e); }
+        protected virtual void OnAfterRowColChange(RangeEventArgs e) { AfterRowColChange?.Invoke(this, e); }
+        protected virtual void OnBeforeSelChange(RangeEventArgs e) { BeforeSelChange?.Invoke(this, e); }
+        protected virtual void OnAfterSelChange(RangeEventArgs e) { AfterSelChange?.Invoke(this, e); }
+        protected virtual void OnRowColChange(EventArgs e) { RowColChange?.Invoke(this, e); }
+        protected virtual void OnSelChange(EventArgs e) { SelChange?.Invoke(this, e); }
+        protected virtual void OnEnterCell(EventArgs e) { EnterCell?.Invoke(this, e); }
+        protected virtual void OnBeforeSort(SortColEventArgs e) { BeforeSort?.Invoke(this, e); }
+        protected virtual void OnAfterSort(SortColEventArgs e) { AfterSort?.Invoke(this, e); }
+        protected virtual void OnOwnerDrawCell(OwnerDrawCellEventArgs e) { OwnerDrawCell?.Invoke(this, e); }
+        #endregion
+    }
+}
