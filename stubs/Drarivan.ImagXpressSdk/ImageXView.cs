@@ -14,7 +14,7 @@ namespace Drarivan.ImagXpressSdk
         Width = 1, FitWidth = 1, FitVisibleWidth = 1,
         Height = 2, FitHeight = 2, FitVisibleHeight = 2, FitHeightOnly = 2,
     }
-    /// <summary>BestFit fits the image again when it is set or the view resizes; the others keep the zoom factor.</summary>
+    /// <summary>BestFit fits the image when it is set, when BestFit is chosen and when the view resizes; the others keep the zoom factor.</summary>
     public enum AutoResizeType { None = 0, CropImage = 1, BestFit = 2, ResizeImage = 3 }
     public enum ImageXViewBorderStyle { None = 0, FixedSingle = 1, Fixed3D = 2 }
 
@@ -63,7 +63,7 @@ namespace Drarivan.ImagXpressSdk
         public AutoResizeType AutoResize
         {
             get => _autoResize;
-            set { _autoResize = value; if (value == AutoResizeType.BestFit && _image != null) ZoomToFit(ZoomToFitType.Best); }
+            set { if (value == _autoResize) return; _autoResize = value; if (value == AutoResizeType.BestFit && _image != null) ZoomToFit(ZoomToFitType.Best); }
         }
 
         public ImageXViewBorderStyle BorderStyle
