@@ -27,6 +27,7 @@ namespace Infragistics.Win.Misc
         public bool UseAppStyling { get; set; }
         public bool SupportThemes { get; set; }
         public bool WrapText { get; set; }
+        public bool UseMnemonic { get; set; } = true;
         public DefaultableBoolean UseOsThemes { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
@@ -178,7 +179,8 @@ namespace Infragistics.Win.UltraWinEditors
         public AppearanceBase Appearance { get; set; } = new Appearance();
         public ValueListSortStyle SortStyle { get; set; }
         public bool UseAppStyling { get; set; }
-        public new bool IsInEditMode => Focused;
+        public bool IsInEditMode => Focused;
+        public bool AlwaysInEditMode { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
     }
@@ -208,6 +210,7 @@ namespace Infragistics.Win.UltraWinMaskedEdit
         public AppearanceBase Appearance { get; set; } = new Appearance();
         public object Value { get => Text; set => Text = value?.ToString(); }
         public bool UseAppStyling { get; set; }
+        public string NullText { get; set; }
         public char PromptChar { get => base.PromptChar; set => base.PromptChar = value; }
     }
 }
@@ -269,6 +272,7 @@ namespace Infragistics.Win.UltraWinStatusBar
         public AppearanceBase Appearance { get; set; } = new Appearance();
         public string ToolTipText { get => Label.ToolTipText; set => Label.ToolTipText = value; }
         public bool WrapText { get; set; }
+        public UIElementBorderStyle BorderStyle { get; set; }
     }
 
     public class StatusPanelsCollection : List<UltraStatusPanel>
@@ -324,6 +328,7 @@ namespace Infragistics.Win.UltraWinDataSource
         public object GetCellValue(string key) => Row[key];
         public void SetCellValue(string key, object value) => Row[key] = value ?? DBNull.Value;
         public int Index => Row.Table.Rows.IndexOf(Row);
+        public object Tag { get; set; }
     }
 
     public class UltraDataBand
@@ -331,6 +336,9 @@ namespace Infragistics.Win.UltraWinDataSource
         readonly UltraDataSource _owner;
         internal UltraDataBand(UltraDataSource owner) { _owner = owner; Columns = new ColumnsCollection(owner); }
         public string Key { get; set; } = "Band 0";
+        public bool AllowAdd { get; set; } = true;
+        public bool AllowDelete { get; set; } = true;
+        public bool ReadOnly { get; set; }
         public ColumnsCollection Columns { get; }
         public class ColumnsCollection : List<UltraDataColumn>
         {
@@ -340,7 +348,7 @@ namespace Infragistics.Win.UltraWinDataSource
             public new UltraDataColumn Add(UltraDataColumn c) { base.Add(c); _owner.AddColumn(c); return c; }
             public UltraDataColumn Add(string key) => Add(new UltraDataColumn(key));
             public UltraDataColumn Add(string key, Type type) => Add(new UltraDataColumn(key) { DataType = type });
-            public void AddRange(UltraDataColumn[] cols) { foreach (var c in cols) Add(c); }
+            public void AddRange(object[] cols) { foreach (UltraDataColumn c in cols) Add(c); }
             public new void Clear() { base.Clear(); _owner.Table.Rows.Clear(); _owner.Table.Columns.Clear(); }
         }
     }
@@ -356,6 +364,7 @@ namespace Infragistics.Win.UltraWinDataSource
         public void Clear() => _owner.Table.Rows.Clear();
         public void SetCount(int count) { while (Count > count) _owner.Table.Rows.RemoveAt(Count - 1); while (Count < count) Add(); }
         public void Remove(UltraDataRow row) => _owner.Table.Rows.Remove(row.Row);
+        public void RemoveAt(int index) => _owner.Table.Rows.RemoveAt(index);
         public IEnumerator GetEnumerator() { for (int i = 0; i < Count; i++) yield return this[i]; }
     }
 
@@ -367,6 +376,9 @@ namespace Infragistics.Win.UltraWinDataSource
         public UltraDataSource(IContainer container) : this() { container?.Add(this); }
         public UltraDataBand Band { get; }
         public UltraDataRowsCollection Rows { get; }
+        public bool AllowAdd { get; set; } = true;
+        public bool AllowDelete { get; set; } = true;
+        public bool ReadOnly { get; set; }
         internal void AddColumn(UltraDataColumn c)
         {
             var dc = Table.Columns.Add(c.Key, c.DataType ?? typeof(string));
@@ -398,6 +410,7 @@ namespace Infragistics.Win.UltraWinSpellChecker
         public SpellCheckingMode Mode { get; set; }
         public string DictionaryFile { get; set; }
         public string UserDictionaryFile { get; set; }
+        public string UserDictionary { get; set; }
         public SpellCheckerSettings GetSpellCheckerSettings(Control c) { if (!_settings.TryGetValue(c, out var s)) _settings[c] = s = new SpellCheckerSettings(); return s; }
         public void SetSpellCheckerSettings(Control c, SpellCheckerSettings s) => _settings[c] = s;
         public void SpellCheck(Control c) { }

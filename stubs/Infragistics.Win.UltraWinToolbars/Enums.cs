@@ -1,0 +1,9 @@
+// Stand-in for the vendor assembly Infragistics.Win.UltraWinToolbars: enumerations that the project's files name.
+namespace Infragistics.Win.UltraWinToolbars
+{
+    public enum DockedPosition { Bottom, Floating, Left, Right, Top }
+    public enum GrabHandleStyle { Flat, Hidden, Hide, Near, NoGlyph, None, Separate, Single, Standard, VerticalDots }
+    public enum MiniToolbarAutoShow { Never }
+    public enum ToolDisplayStyle { Default, ImageAndText, ImageOnlyOnToolbars, TextOnlyAlways, TextOnlyInMenus }
+    public enum ToolbarStyle { Office2003, Office2007, WindowsXPCommand }
+}
