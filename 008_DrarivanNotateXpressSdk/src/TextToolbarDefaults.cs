@@ -545,7 +545,7 @@ namespace Drarivan.NotateXpressSdk
 			get
 			{
 				long lParam = 0;
-				BackStyle result = BackStyle.btTransparent;
+				BackStyle result = BackStyle.Transparent;
 				if (this.Connected)
 				{
 					int hr;
@@ -592,14 +592,14 @@ namespace Drarivan.NotateXpressSdk
 			}
 		}
 		/// <summary>
-		/// Hatch style is attribute 38. When disconnected, hsHorizontal is returned.
+		/// Hatch style is attribute 38. When disconnected, Horizontal is returned.
 		/// </summary>
 		public HatchStyle HatchStyle
 		{
 			get
 			{
 				long lParam = 0;
-				HatchStyle result = HatchStyle.hsHorizontal;
+				HatchStyle result = HatchStyle.Horizontal;
 				if (this.Connected)
 				{
 					int hr;
@@ -724,7 +724,7 @@ namespace Drarivan.NotateXpressSdk
 					return (TextJustification)lParam;
 				}
 				ErrorHandler.HandleNotateError(3100);
-				return TextJustification.txLeft;
+				return TextJustification.Left;
 			}
 			set
 			{
