@@ -84,6 +84,33 @@ Namespace FENRIZALib
             Return Date.MinValue
         End Function
 
+        ''' <summary>The DbType for a .NET or SQL type name (Int32, int, String, varchar, ...); String when unknown.</summary>
+        Public Function ConvertStringToDBType(ByVal pTypeName As String) As DbType
+            Select Case If(pTypeName, "").Trim.ToLowerInvariant.Replace("system.", "")
+                Case "int16", "short", "smallint", "tinyint", "byte" : Return DbType.Int16
+                Case "int32", "int", "integer" : Return DbType.Int32
+                Case "int64", "long", "bigint" : Return DbType.Int64
+                Case "decimal", "money", "numeric", "smallmoney" : Return DbType.Decimal
+                Case "double", "float" : Return DbType.Double
+                Case "single", "real" : Return DbType.Single
+                Case "boolean", "bool", "bit" : Return DbType.Boolean
+                Case "date" : Return DbType.Date
+                Case "datetime", "smalldatetime", "datetime2" : Return DbType.DateTime
+                Case "guid", "uniqueidentifier" : Return DbType.Guid
+                Case "byte[]", "varbinary", "binary", "image" : Return DbType.Binary
+                Case Else : Return DbType.String
+            End Select
+        End Function
+
+        ''' <summary>Text read as a value of the type; Nothing when it cannot be.</summary>
+        Public Function StringToTypedObject(ByVal pText As String, ByVal pType As Type) As Object
+            Try
+                Return [Shared].FilterDBNull(pType, If(String.IsNullOrEmpty(pText), Nothing, Convert.ChangeType(pText, If(Nullable.GetUnderlyingType(pType), pType))))
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                Return Nothing
+            End Try
+        End Function
+
         ''' <summary>Names an object for messages: its type name and, for business objects, its ID.</summary>
         Public Function GetObjectName(ByVal pObject As Object) As String
             If pObject Is Nothing Then Return "(Nothing)"

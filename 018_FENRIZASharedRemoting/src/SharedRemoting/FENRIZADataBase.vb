@@ -49,7 +49,7 @@ Namespace FENRIZA.SharedRemoting
         Private ReadOnly _LoadStack As New PTGDBStack
 
         Public ReadOnly Property DBPlatform As PTGDBPlatform
-        Public Property CurrentUser As UserSecurity
+        Public Property CurrentUser As FENRIZALib.FENRIZAUser
         ''' <summary>Seconds a command may run; 0 leaves the driver's default.</summary>
         Public Property CommandTimeout As Integer
         ''' <summary>Counts and times of the commands run.</summary>
@@ -57,7 +57,7 @@ Namespace FENRIZA.SharedRemoting
         ''' <summary>Counts and times of the loads (GetDataSet calls that show as loading).</summary>
         Public ReadOnly Property LoadStats As New PTGDBStats
 
-        Public Sub New(ByVal pConnectionString As String, ByVal pPlatform As PTGDBPlatform, Optional ByVal pUser As UserSecurity = Nothing, Optional ByVal pAsDefault As Boolean = True, Optional ByVal pCommandTimeout As Integer = 0)
+        Public Sub New(ByVal pConnectionString As String, ByVal pPlatform As PTGDBPlatform, Optional ByVal pUser As FENRIZALib.FENRIZAUser = Nothing, Optional ByVal pAsDefault As Boolean = True, Optional ByVal pCommandTimeout As Integer = 0)
             _ConnectionString = pConnectionString
             DBPlatform = pPlatform
             CurrentUser = pUser
@@ -155,12 +155,18 @@ Namespace FENRIZA.SharedRemoting
             Return GetCommand(CStr(pSQLOrCommand))
         End Function
 
+        ''' <summary>A stored procedure command; its parameters are DbParameters or KeyValuePair(Of String, Object) name/value pairs.</summary>
         Private Function ToProcedure(ByVal pName As String, ByVal pParams As IEnumerable) As DbCommand
             Dim lCmd As DbCommand = GetCommand(pName)
             lCmd.CommandType = CommandType.StoredProcedure
             If pParams IsNot Nothing Then
-                For Each lParam As DbParameter In pParams
-                    lCmd.Parameters.Add(CType(CType(lParam, ICloneable).Clone, DbParameter))
+                For Each lParam As Object In pParams
+                    If TypeOf lParam Is KeyValuePair(Of String, Object) Then
+                        Dim lPair = CType(lParam, KeyValuePair(Of String, Object))
+                        lCmd.Parameters.Add(Param(lPair.Key, lPair.Value))
+                    Else
+                        lCmd.Parameters.Add(CType(CType(lParam, ICloneable).Clone, DbParameter))
+                    End If
                 Next
             End If
             Return lCmd
@@ -199,9 +205,9 @@ Namespace FENRIZA.SharedRemoting
             Return Run(ToCommand(pSQLOrCommand), Function(c) c.ExecuteNonQuery)
         End Function
 
-        ''' <summary>Runs a stored procedure; pParams is any list of DbParameter, or Nothing.</summary>
-        Public Function ExecuteProcedure(ByVal pName As String, ByVal pParams As IEnumerable) As Integer
-            Return ExecuteNonQuery(ToProcedure(pName, pParams))
+        ''' <summary>Runs a stored procedure and hands back its rows, already read, as a reader.</summary>
+        Public Function ExecuteProcedure(ByVal pName As String, ByVal ParamArray pParams() As KeyValuePair(Of String, Object)) As IDataReader
+            Return GetDataSet(ToProcedure(pName, pParams), True).Tables(0).CreateDataReader
         End Function
 
         Public Function ExecuteScalarProcedure(ByVal pName As String, ByVal pParams As IEnumerable) As Object

@@ -1,0 +1,99 @@
+' Stand-in for the product's missing FENRIZA.SharedRemoting library: smaller pieces its
+' callers use (progress events, text replacements of screens, insert script generation,
+' reading rows into objects).
+Imports System.Reflection
+Imports System.Text
+
+Namespace FENRIZA.SharedRemoting
+
+    ''' <summary>How far a long task (Name) has come: Progress of ProgressMax; Tag names the step.</summary>
+    Public Class PercentDoneNotificationEventArgs
+        Inherits EventArgs
+        Public Property Name As String
+        Public Property Progress As Integer
+        Public Property ProgressMax As Integer
+        Public Property Tag As Object
+        Public Sub New(ByVal pName As String, ByVal pProgress As Integer, ByVal pProgressMax As Integer, Optional ByVal pTag As Object = Nothing)
+            Name = pName
+            Progress = pProgress
+            ProgressMax = pProgressMax
+            Tag = pTag
+        End Sub
+    End Class
+
+    ''' <summary>A text that replaces, or hides, an element of a screen (kept per form, parent and control).</summary>
+    <Serializable()>
+    Public Class PersistText
+        Public Property FormName As String = ""
+        Public Property ParentName As String = ""
+        Public Property ParentContainerName As String = ""
+        Public Property ControlName As String = ""
+        Public Property ControlType As String = ""
+        Public Property ElementName As String = ""
+        Public Property CurrentText As String = ""
+        Public Property TextReplacement As String = ""
+        Public Property Hidden As Boolean
+    End Class
+
+    ''' <summary>Writes INSERT statements that recreate the rows of a query in another database.</summary>
+    Public Class InsertGenerate
+        Private ReadOnly _Source As DataTable
+        Private ReadOnly _TableName As String
+        Private ReadOnly _Excluded As Microsoft.VisualBasic.Collection
+
+        ''' <summary>A column whose value, when a row with it already exists, skips the row.</summary>
+        Public Property ExistsField As String = ""
+
+        Public Sub New(ByVal pDBType As FENRIZALib.DatabaseSettings.DBTypeEnum, ByVal pSource As DataTable, ByVal pTableName As String, ByVal pExcludedColumns As Microsoft.VisualBasic.Collection)
+            _Source = pSource
+            _TableName = pTableName
+            _Excluded = pExcludedColumns
+        End Sub
+
+        Public Function Generate() As String
+            Dim lColumns = _Source.Columns.Cast(Of DataColumn).Where(Function(c) _Excluded Is Nothing OrElse Not _Excluded.Contains(c.ColumnName)).ToList
+            Dim sb As New StringBuilder
+            For Each lRow As DataRow In _Source.Rows
+                Dim lInsert As String = "INSERT INTO " & _TableName & " (" & String.Join(", ", lColumns.Select(Function(c) "[" & c.ColumnName & "]")) & ") VALUES (" & String.Join(", ", lColumns.Select(Function(c) Literal(lRow(c)))) & ")"
+                If ExistsField <> "" AndAlso _Source.Columns.Contains(ExistsField) Then
+                    sb.AppendLine("IF NOT EXISTS (SELECT 1 FROM " & _TableName & " WHERE [" & ExistsField & "] = " & Literal(lRow(ExistsField)) & ")")
+                    sb.Append("    ")
+                End If
+                sb.AppendLine(lInsert)
+            Next
+            Return sb.ToString
+        End Function
+
+        Private Shared Function Literal(ByVal pValue As Object) As String
+            If pValue Is Nothing OrElse TypeOf pValue Is DBNull Then Return "NULL"
+            If TypeOf pValue Is Boolean Then Return If(CBool(pValue), "1", "0")
+            If TypeOf pValue Is Date Then Return "'" & CDate(pValue).ToString("yyyy-MM-dd HH:mm:ss.fff") & "'"
+            If TypeOf pValue Is Byte() Then Return "0x" & BitConverter.ToString(CType(pValue, Byte())).Replace("-", "")
+            If TypeOf pValue Is String OrElse TypeOf pValue Is Guid OrElse TypeOf pValue Is Char Then Return "N'" & pValue.ToString.Replace("'", "''") & "'"
+            Return Convert.ToString(pValue, Globalization.CultureInfo.InvariantCulture)
+        End Function
+    End Class
+
+    Public NotInheritable Class Utilities
+        ''' <summary>One new TItem a row, its public properties set from the columns of the same name (any case).</summary>
+        Public Shared Function ReaderToCoreObjectCollection(Of TList As {ICollection(Of TItem), New}, TItem As New)(ByVal pReader As IDataReader) As TList
+            Dim lResult As New TList
+            Dim lProps As New Dictionary(Of Integer, PropertyInfo)
+            For i As Integer = 0 To pReader.FieldCount - 1
+                Dim lProp As PropertyInfo = GetType(TItem).GetProperty(pReader.GetName(i), BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+                If lProp IsNot Nothing AndAlso lProp.CanWrite Then lProps(i) = lProp
+            Next
+            Using pReader
+                Do While pReader.Read
+                    Dim lItem As New TItem
+                    For Each lPair In lProps
+                        lPair.Value.SetValue(lItem, FENRIZALib.Shared.FilterDBNull(lPair.Value.PropertyType, pReader.GetValue(lPair.Key)), Nothing)
+                    Next
+                    lResult.Add(lItem)
+                Loop
+            End Using
+            Return lResult
+        End Function
+    End Class
+
+End Namespace
