@@ -15,7 +15,8 @@ namespace Drarivan.NotateXpressSdk
 		Error_ListNotInitialized = 7001,
 		Error_ItemNotFound = 7002,
 		Error_FileOneLayer = 7003,
-		Error_NoWorkerAttached = 7004
+		Error_NoWorkerAttached = 7004,
+		Error_InvalidLayer = 7006
 	}
 
 	internal enum AnnotErrorCodes
@@ -274,6 +275,8 @@ namespace Drarivan.NotateXpressSdk
 				return;
 			if (code == (long)NotateXpressResult.Error_ItemNotFound)
 				throw new ItemNotFoundException();
+			if (code == (long)NotateXpressResult.Error_InvalidLayer)
+				throw new InvalidLayerException();
 			throw new NotateXpressException(code, "NotateXpress error " + code + ".");
 		}
 	}
@@ -291,5 +294,10 @@ namespace Drarivan.NotateXpressSdk
 	public class ItemNotFoundException : NotateXpressException
 	{
 		public ItemNotFoundException() : base((long)NotateXpressResult.Error_ItemNotFound, "The item was not found.") { }
+	}
+
+	public class InvalidLayerException : NotateXpressException
+	{
+		public InvalidLayerException() : base((long)NotateXpressResult.Error_InvalidLayer, "The layer is not valid.") { }
 	}
 }

@@ -5,6 +5,8 @@
  * order. Unlocking always refuses, so the components stay in their evaluation mode.
  * Built with gcc by DrarivanWorker.targets; Mono reaches it through the dllmap in worker.dll.config. */
 #include <dirent.h>
+#include <math.h>
+#include <stdarg.h>
 #include <dlfcn.h>
 #include <stdio.h>
 #include <stdlib.h>
@@ -13,16 +15,34 @@
 #include <unistd.h>
 
 typedef unsigned short wchar;
-typedef struct prop { struct prop *next; char key[64]; double num; char *str; } prop;
-typedef struct obj { prop *props; struct obj *parent; void *notify; void *user; } obj;
+typedef long long ll;
+typedef struct prop { struct prop *next; char key[128]; double num; char *str; } prop;
+/* An object of a worker: a workspace, device, annotation set, layer, element or group. Its
+ * kids are the objects inside it, each under its id. */
+typedef struct obj { prop *props; struct obj *parent, *kids, *next; ll id; void *notify; void *user; } obj;
 static obj global_obj;
 
 static obj *O(void *id) { return id ? (obj *)id : &global_obj; }
 static obj *new_obj(void *parent) { obj *o = calloc(1, sizeof(obj)); o->parent = parent; return o; }
 static void free_obj(obj *o)
 {
-    while (o && o != &global_obj && o->props) { prop *p = o->props; o->props = p->next; free(p->str); free(p); }
-    if (o != &global_obj) free(o);
+    if (!o || o == &global_obj) return;
+    while (o->props) { prop *p = o->props; o->props = p->next; free(p->str); free(p); }
+    while (o->kids) { obj *k = o->kids; o->kids = k->next; free_obj(k); }
+    free(o);
+}
+static obj *kid(obj *o, ll id) { for (obj *k = o ? o->kids : NULL; k; k = k->next) if (k->id == id) return k; return NULL; }
+static obj *add_kid(obj *o, obj *k, ll id)
+{
+    obj **p = &o->kids;
+    while (*p) p = &(*p)->next;
+    k->parent = o; k->id = id; k->next = NULL; *p = k;
+    return k;
+}
+static obj *unlink_kid(obj *o, obj *k)
+{
+    for (obj **p = &o->kids; *p; p = &(*p)->next) if (*p == k) { *p = k->next; k->next = NULL; return k; }
+    return NULL;
 }
 static prop *find(void *id, const char *key, int create)
 {
@@ -33,6 +53,24 @@ static prop *find(void *id, const char *key, int create)
     snprintf(p->key, sizeof p->key, "%s", key);
     p->next = o->props; o->props = p;
     return p;
+}
+static void unset(obj *o, const char *key)
+{
+    for (prop **p = &o->props; *p; p = &(*p)->next) if (!strcmp((*p)->key, key)) { prop *d = *p; *p = d->next; free(d->str); free(d); return; }
+}
+static obj *copy_obj(obj *o)
+{
+    obj *c = new_obj(NULL);
+    for (prop *p = o->props; p; p = p->next) { prop *q = find(c, p->key, 1); q->num = p->num; q->str = p->str ? strdup(p->str) : NULL; }
+    for (obj *k = o->kids; k; k = k->next) add_kid(c, copy_obj(k), k->id);
+    return c;
+}
+/* A key made from a format, for the one call that uses it. */
+static const char *k(const char *fmt, ...)
+{
+    static char b[128];
+    va_list a; va_start(a, fmt); vsnprintf(b, sizeof b, fmt, a); va_end(a);
+    return b;
 }
 static double num(void *id, const char *key, double def) { prop *p = find(id, key, 0); return p ? p->num : def; }
 static void setnum(void *id, const char *key, double v) { find(id, key, 1)->num = v; }
@@ -274,3 +312,452 @@ int WorkerCopyToClipboard(void *id) { return NOT_SUPPORTED; }
 int WorkerCutToClipboard(void *id) { return NOT_SUPPORTED; }
 int WorkerSaveSettings(void *id, const wchar *file) { return NOT_SUPPORTED; }
 int WorkerLoadSettings(void *id, const wchar *file) { return NOT_SUPPORTED; }
+
+/* ---- NotateXpress worker ----
+ * An annotation set holds its layers as kids; a layer holds its elements, in z-order, and under
+ * id -1 a holder of its groups. Attribute numbers are the component's (WorkerConstants.cs):
+ * 9 counts an element's points, 22 marks it selected, 128 sets its type and 129 reads it. */
+#define NX_NOT_FOUND 7002
+#define NX_INVALID_LAYER 7006
+#define A_POINTS 9
+#define A_SELECTED 22
+#define U(...) __VA_ARGS__
+#define NX(n) ((obj *)(n))
+#define LAYER(n, l) kid(NX(n), l)
+#define ITEM(n, l, e) kid(LAYER(n, l), e)
+#define GROUPS(n, l) (LAYER(n, l) ? (kid(LAYER(n, l), -1) ? kid(LAYER(n, l), -1) : add_kid(LAYER(n, l), new_obj(NULL), -1)) : NULL)
+#define GROUP(n, l, g) kid(GROUPS(n, l), g)
+/* F keeps, or hands back, a number or a string of object X under the key that the format makes. */
+#define NSET(F, P, X, ...) int F(ll n U P) { obj *o = X; if (!o) return NX_NOT_FOUND; setnum(o, k(__VA_ARGS__), v); return 0; }
+#define NGET(F, P, X, D, ...) int F(ll n U P) { obj *o = X; if (!o) return NX_NOT_FOUND; *v = num(o, k(__VA_ARGS__), D); return 0; }
+#define SSET(F, P, X, ...) int F(ll n U P) { obj *o = X; if (!o) return NX_NOT_FOUND; setstr(o, k(__VA_ARGS__), v); return 0; }
+#define SGET(F, P, X, ...) int F(ll n U P) { obj *o = X; *v = NULL; if (!o) return NX_NOT_FOUND; *v = strdup(str(o, k(__VA_ARGS__))); return 0; }
+#define NPAIR(N, T, D) NSET(WrkrSet##N, (, T v), NX(n), #N) NGET(WrkrGet##N, (, T *v), NX(n), D, #N)
+#define OK(F, P) int F(ll n U P) { return 0; }
+
+int WrkrCreateANotate(void **n) { *n = new_obj(NULL); return 0; }
+int WrkrDestroyNotate(ll n) { free_obj(NX(n)); return 0; }
+int WrkrSetDesignRun(ll n, void *proc, void *user) { return 0; }
+OK(WrkrSetupContextPtr, ()) OK(WrkrForceAllUpdate, ()) OK(WrkrBrand, (, int bpp))
+int WrkrSetLayersCollectionProc(ll n, void *proc, int user) { NX(n)->notify = proc; return 0; }
+#define EVENT(N) int WrkrSet##N##Event(ll n, int slot, void *proc, int user) { setnum(NX(n), k("event%d", slot), (ll)proc); return 0; }
+EVENT(Runmode) EVENT(GetLayerPassword) EVENT(UserDraw) EVENT(Stamping) EVENT(CurrentLayerChange) EVENT(ItemChanged)
+EVENT(UserGroupCreated) EVENT(UserGroupDestroyed) EVENT(Menu) EVENT(Toolbar) EVENT(LayerRestored) EVENT(Dropped)
+EVENT(MappingInput) EVENT(MappingOutput) EVENT(ToolbarClose) EVENT(ToolbarOpen)
+
+NPAIR(AllowPaint, int, 1) NPAIR(AllowUserGrouping, int, 1) NPAIR(Debug, int, 0) NPAIR(ErrorLevel, int, 0)
+NPAIR(IsRefuseEvents, int, 0) NPAIR(LargeIcons, int, 0) NPAIR(ToolbarActivated, int, 0) NPAIR(ToolbarHeight, int, 0)
+NPAIR(ToolbarWidth, int, 0) NPAIR(Update, int, 1)
+NPAIR(DefaultButtonFont, ll, 0) NPAIR(DefaultNoteFont, ll, 0) NPAIR(DefaultRulerFont, ll, 0) NPAIR(DefaultStampFont, ll, 0) NPAIR(DefaultTextFont, ll, 0)
+NSET(WrkrSetClientWindow, (, int v), NX(n), "ClientWindow") NSET(WrkrSetClientWindowRuntime, (, int v), NX(n), "ClientWindow")
+NSET(WrkrSetPreserveWangLayers, (, int v), NX(n), "PreserveWangLayers") NSET(WrkrSetSaveMapping, (, int v), NX(n), "Mapping")
+NSET(WrkrSetSaveUserData, (, int v), NX(n), "SaveUserData") NSET(WrkrSetLoadUserData, (, int v), NX(n), "LoadUserData")
+NSET(WrkrSetTIFFAnnotationType, (, int v), NX(n), "AnnotationType")
+NGET(WrkrGetToolbarHwnd, (, int *v), NX(n), 0, "ToolbarHwnd")
+SSET(WrkrSetDebugLogFile, (, const char *v), NX(n), "DebugLogFile") SGET(WrkrGetDebugLogFile, (, char **v), NX(n), "DebugLogFile")
+NSET(WrkrSetDefaultAttribute, (, int a, ll v), NX(n), "def%d", a) NGET(WrkrGetDefaultAttribute, (, int a, ll *v), NX(n), 0, "def%d", a)
+SSET(WrkrSetDefaultAttributeString, (, int a, const char *v), NX(n), "def%d", a) SGET(WrkrGetDefaultAttributeString, (, int a, char **v), NX(n), "def%d", a)
+NSET(WrkrSetUseCursorType, (, int a, int v), NX(n), "cursor%d", a) NGET(WrkrGetUseCursorType, (, int a, int *v), NX(n), 0, "cursor%d", a)
+NSET(WrkrSetUseCustomCursorType, (, int a, int b, int v), NX(n), "cursor%d.%d", a, b) NGET(WrkrGetUseCustomCursorType, (, int a, int b, int *v), NX(n), 0, "cursor%d.%d", a, b)
+int WrkrSetImageMappingDimensions(ll n, int w, int h) { setnum(NX(n), "mapw", w); setnum(NX(n), "maph", h); return 0; }
+int WrkrGetImageMappingDimensions(ll n, int *w, int *h) { *w = num(NX(n), "mapw", 0); *h = num(NX(n), "maph", 0); return 0; }
+
+/* Tools: defaults on the annotation set, and a layer's own settings. */
+NSET(WrkrSetToolDefaultAttribute, (, int t, int a, int v), NX(n), "tool%d.%d", t, a) NGET(WrkrGetToolDefaultAttribute, (, int t, int a, ll *v), NX(n), 0, "tool%d.%d", t, a)
+NSET(WrkrSetToolDefaultAttributeBool, (, int t, int a, int v), NX(n), "tool%d.%d", t, a) NGET(WrkrGetToolDefaultAttributeBool, (, int t, int a, int *v), NX(n), 0, "tool%d.%d", t, a)
+SSET(WrkrSetToolDefaultAttributeString, (, int t, int a, const char *v), NX(n), "tool%d.%d", t, a) SGET(WrkrGetToolDefaultAttributeString, (, int t, int a, char **v), NX(n), "tool%d.%d", t, a)
+NSET(WrkrSetToolAttributeLong, (, int l, int t, int a, int v), LAYER(n, l), "tool%d.%d", t, a) NGET(WrkrGetToolAttributeLong, (, int l, int t, int a, ll *v), LAYER(n, l), num(NX(n), k("tool%d.%d", t, a), 0), "tool%d.%d", t, a)
+NSET(WrkrSetToolAttributeBool, (, int l, int t, int a, int v), LAYER(n, l), "tool%d.%d", t, a) NGET(WrkrGetToolAttributeBool, (, int l, int t, int a, int *v), LAYER(n, l), num(NX(n), k("tool%d.%d", t, a), 0), "tool%d.%d", t, a)
+SSET(WrkrSetToolAttributeString, (, int l, int t, int a, const char *v), LAYER(n, l), "tool%d.%d", t, a) SGET(WrkrGetToolAttributeString, (, int l, int t, int a, char **v), LAYER(n, l), "tool%d.%d", t, a)
+NSET(WrkrToolbarSetTool, (, int l, int v), NX(n), "tbtool") NGET(WrkrToolbarGetTool, (, int l, int *v), NX(n), 4096, "tbtool")
+NSET(WrkrToolbarSetEnabled, (, int l, int v), NX(n), "tben") NGET(WrkrToolbarGetEnabled, (, int l, int *v), NX(n), 1, "tben")
+NSET(WrkrToolbarSetVisible, (, int l, int v), NX(n), "tbvis") NGET(WrkrToolbarGetVisible, (, int l, int *v), NX(n), 0, "tbvis")
+NSET(WrkrToolbarSetToolEnabled, (, int l, int t, int v), NX(n), "tben%d", t) NGET(WrkrToolbarGetToolEnabled, (, int l, int t, int *v), NX(n), 1, "tben%d", t)
+NSET(WrkrToolbarSetToolVisible, (, int l, int t, int v), NX(n), "tbvis%d", t) NGET(WrkrToolbarGetToolVisible, (, int l, int t, int *v), NX(n), 1, "tbvis%d", t)
+SSET(WrkrToolbarSetToolTip, (, int t, const char *v), NX(n), "tbtip%d", t) SGET(WrkrToolbarGetToolTip, (, int t, char **v), NX(n), "tbtip%d", t)
+int WrkrToolbarDeleteTool(ll n, int l, int t) { setnum(NX(n), k("tbvis%d", t), 0); return 0; }
+
+/* Menus: an item is kept under its menu, tool and ids. */
+#define MK(m, t) "menu%d.%d", m, t
+#define MI(m, t, a, b, x) "menu%d.%d.%d.%d" x, m, t, a, b
+NSET(WrkrMenuSetEnabled, (, int m, int t, int v), NX(n), MK(m, t)) NGET(WrkrMenuGetEnabled, (, int m, int t, int *v), NX(n), 1, MK(m, t))
+int WrkrMenuAddItem(ll n, int m, int t, int a, int b, const char *text, int u1, int u2)
+{
+    setstr(NX(n), k(MI(m, t, a, b, "")), text);
+    setnum(NX(n), k(MI(m, t, a, b, ".en")), 1); setnum(NX(n), k(MI(m, t, a, b, ".vis")), 1);
+    return 0;
+}
+static int menu_item(ll n, int m, int t, int a, int b) { return find(NX(n), k(MI(m, t, a, b, "")), 0) != NULL; }
+int WrkrMenuChangeItem(ll n, int m, int t, int a, int b, const char *text, int *v) { if ((*v = menu_item(n, m, t, a, b))) setstr(NX(n), k(MI(m, t, a, b, "")), text); return 0; }
+int WrkrMenuDeleteItem(ll n, int m, int t, int a, int b, int *v) { if ((*v = menu_item(n, m, t, a, b))) unset(NX(n), k(MI(m, t, a, b, ""))); return 0; }
+SGET(WrkrMenuGetItem, (, int m, int t, int a, int b, char **v), NX(n), MI(m, t, a, b, ""))
+NGET(WrkrMenuGetItemChecked, (, int m, int t, int a, int b, int *v), NX(n), 0, MI(m, t, a, b, ".chk"))
+NGET(WrkrMenuGetItemEnabled, (, int m, int t, int a, int b, int *v), NX(n), 0, MI(m, t, a, b, ".en"))
+NGET(WrkrMenuGetItemVisible, (, int m, int t, int a, int b, int *v), NX(n), 0, MI(m, t, a, b, ".vis"))
+static int menu_set(ll n, int m, int t, int a, int b, const char *x, int v, int exclusive)
+{
+    if (!menu_item(n, m, t, a, b)) return NX_NOT_FOUND;
+    for (prop *p = exclusive ? NX(n)->props : NULL; p; p = p->next)
+        if (!strncmp(p->key, k(MK(m, t)), strlen(k(MK(m, t)))) && strstr(p->key, x)) p->num = !v;
+    setnum(NX(n), k(MI(m, t, a, b, "%s"), x), v);
+    return 0;
+}
+int WrkrMenuSetItemChecked(ll n, int m, int t, int a, int b, int v, int x) { return menu_set(n, m, t, a, b, ".chk", v, x); }
+int WrkrMenuSetItemEnabled(ll n, int m, int t, int a, int b, int v, int x) { return menu_set(n, m, t, a, b, ".en", v, x); }
+int WrkrMenuSetItemVisible(ll n, int m, int t, int a, int b, int v, int x) { return menu_set(n, m, t, a, b, ".vis", v, x); }
+/* Walks the items of a menu in the order they were added; 0, 0 after the last. */
+static int menu_walk(ll n, int m, int t, int *a, int *b, int first)
+{
+    int at = first ? 0 : num(NX(n), k("menucur%d.%d", m, t), 0), count = 0, x, y;
+    prop *list[256];
+    for (prop *p = NX(n)->props; p && count < 256; p = p->next)
+        if (p->str && sscanf(p->key, "menu%*d.%*d.%d.%d", &x, &y) == 2 && !strncmp(p->key, k("menu%d.%d.", m, t), strlen(k("menu%d.%d.", m, t)))) list[count++] = p;
+    *a = *b = 0;
+    if (at >= count) return 0;
+    sscanf(list[count - 1 - at]->key, "menu%*d.%*d.%d.%d", a, b);
+    setnum(NX(n), k("menucur%d.%d", m, t), at + 1);
+    return 0;
+}
+int WrkrMenuGetFirstItemID(ll n, int m, int t, int *a, int *b) { return menu_walk(n, m, t, a, b, 1); }
+int WrkrMenuGetNextItemID(ll n, int m, int t, int *a, int *b) { return menu_walk(n, m, t, a, b, 0); }
+
+/* User data: key and value pairs of a page, layer, group or element, walked with a cursor. */
+static int ud_add(obj *o, const char *key, const char *v) { if (!o) return NX_NOT_FOUND; setstr(o, k("u:%s", key), v); return 0; }
+static int ud_del(obj *o, const char *key) { if (!o || !find(o, k("u:%s", key), 0)) return NX_NOT_FOUND; unset(o, k("u:%s", key)); return 0; }
+static int ud_find(obj *o, const char *key, char **v)
+{
+    prop *p = o ? find(o, k("u:%s", key), 0) : NULL;
+    *v = p ? strdup(p->str) : NULL;
+    return p ? 0 : NX_NOT_FOUND;
+}
+static int ud_walk(obj *o, int first, char **key, char **v)
+{
+    int at = first || !o ? 0 : num(o, "ucur", 0), i = 0;
+    *key = *v = NULL;
+    for (prop *p = o ? o->props : NULL; p; p = p->next)
+        if (!strncmp(p->key, "u:", 2) && i++ == at) { *key = strdup(p->key + 2); *v = strdup(p->str); setnum(o, "ucur", at + 1); return 0; }
+    return NX_NOT_FOUND;
+}
+#define USERDATA(F, P, X) \
+    int F##Add(ll n U P, const char *key, const char *v) { return ud_add(X, key, v); } \
+    int F##Delete(ll n U P, const char *key) { return ud_del(X, key); } \
+    int F##Find(ll n U P, const char *key, char **v) { return ud_find(X, key, v); } \
+    int F##FindFirst(ll n U P, char **key, char **v) { return ud_walk(X, 1, key, v); } \
+    int F##FindNext(ll n U P, char **key, char **v) { return ud_walk(X, 0, key, v); }
+USERDATA(WrkrPageUserData, (), NX(n))
+USERDATA(WrkrLayerUserData, (, int l), LAYER(n, l))
+USERDATA(WrkrGrpUserData, (, int l, int g), GROUP(n, l, g))
+USERDATA(WrkrPrgItemUserData, (, int l, ll e), ITEM(n, l, e))
+int WrkrElementUserDataAdd(ll n, ll e, const char *key, const char *v) { return ud_add(O((void *)e), key, v); }
+
+/* Layers, in the order they were made; the current one takes new annotations. */
+int WrkrCreateLayer(ll n, int *l)
+{
+    *l = num(NX(n), "lastlayer", 0) + 1;
+    setnum(NX(n), "lastlayer", *l);
+    add_kid(NX(n), new_obj(NULL), *l);
+    setnum(NX(n), "current", *l);
+    return 0;
+}
+int WrkrDeleteLayer(ll n, int l)
+{
+    obj *o = LAYER(n, l);
+    if (!o) return NX_INVALID_LAYER;
+    free_obj(unlink_kid(NX(n), o));
+    if (num(NX(n), "current", 0) == l) setnum(NX(n), "current", NX(n)->kids ? NX(n)->kids->id : 0);
+    return 0;
+}
+int WrkrSelectLayer(ll n, int l) { if (!LAYER(n, l)) return NX_INVALID_LAYER; setnum(NX(n), "current", l); return 0; }
+NGET(WrkrGetCurrentLayer, (, int *v), NX(n), 0, "current")
+/* Walks kids from a cursor kept under key; 0 after the last. */
+static int walk(obj *o, const char *key, int first, int *id, int (*keep)(obj *))
+{
+    obj *c = o ? o->kids : NULL;
+    if (!first) { c = o ? kid(o, num(o, key, 0)) : NULL; c = c ? c->next : NULL; }
+    while (c && (c->id < 0 || (keep && !keep(c)))) c = c->next;
+    *id = c ? c->id : 0;
+    if (o) setnum(o, key, *id);
+    return 0;
+}
+int WrkrGetFirstLayer(ll n, int *l) { return walk(NX(n), "lcur", 1, l, NULL); }
+int WrkrGetNextLayer(ll n, int *l) { return walk(NX(n), "lcur", 0, l, NULL); }
+NSET(WrkrSetLayerAttributeBool, (, int l, int a, int v), LAYER(n, l), "a%d", a) NGET(WrkrGetLayerAttributeBool, (, int l, int a, int *v), LAYER(n, l), 0, "a%d", a)
+SSET(WrkrSetLayerAttributeString, (, int l, int a, const char *v), LAYER(n, l), "a%d", a) SGET(WrkrGetLayerAttributeString, (, int l, int a, char **v), LAYER(n, l), "a%d", a)
+NSET(WrkrSetLayerFont, (, int l, int a, ll v), LAYER(n, l), "font%d", a) NGET(WrkrGetLayerFont, (, int l, int a, ll *v), LAYER(n, l), 0, "font%d", a)
+SSET(WrkrSetPassword, (, int l, const char *v), LAYER(n, l), "password") SGET(WrkrGetPassword, (, int l, char **v), LAYER(n, l), "password")
+int WrkrCopyLayer(ll n, int l)
+{
+    obj *o = LAYER(n, l), *clip = kid(NX(n), -2);
+    if (!o) return NX_INVALID_LAYER;
+    if (clip) free_obj(unlink_kid(NX(n), clip));
+    add_kid(NX(n), copy_obj(o), -2);
+    return 0;
+}
+int WrkrIsLayerPasteAvailable(ll n, int *v) { *v = kid(NX(n), -2) != NULL; return 0; }
+int WrkrPasteLayer(ll n, int *l)
+{
+    obj *clip = kid(NX(n), -2);
+    *l = 0;
+    if (!clip) return NX_NOT_FOUND;
+    WrkrCreateLayer(n, l);
+    free_obj(unlink_kid(NX(n), LAYER(n, *l)));
+    add_kid(NX(n), copy_obj(clip), *l);
+    return 0;
+}
+
+/* Elements: made on their own, then appended to a layer, where they take the layer's next id. */
+int WrkrElementCreate(ll n, ll *e) { *e = (ll)new_obj(NULL); return 0; }
+int WrkrElementDestroy(ll n, ll e) { free_obj(O((void *)e)); return 0; }
+static obj *append(obj *layer, obj *e, ll *id)
+{
+    *id = num(layer, "lastitem", 0) + 1;
+    setnum(layer, "lastitem", *id);
+    return add_kid(layer, e, *id);
+}
+int WrkrElementLayerAppend(ll n, int l, ll e, ll *id)
+{
+    obj *layer = LAYER(n, l);
+    if (!layer) return NX_INVALID_LAYER;
+    append(layer, copy_obj(O((void *)e)), id);
+    return 0;
+}
+static void rect(obj *o, int l, int t, int r, int b) { setnum(o, "l", l); setnum(o, "t", t); setnum(o, "r", r); setnum(o, "b", b); }
+int WrkrElementSetBoundingRect(ll n, ll e, int l, int t, int r, int b) { rect(O((void *)e), l, t, r, b); return 0; }
+int WrkrElementAddPoint(ll n, ll e, int x, int y)
+{
+    obj *o = O((void *)e);
+    int i = num(o, k("a%d", A_POINTS), 0);
+    setnum(o, k("x%d", i), x); setnum(o, k("y%d", i), y); setnum(o, k("a%d", A_POINTS), i + 1);
+    return 0;
+}
+NSET(WrkrElementSetFont, (, ll e, ll v), O((void *)e), "font")
+NSET(WrkrPrgSetElementAttributeBool, (, ll e, int a, int v), O((void *)e), "a%d", a)
+NSET(WrkrPrgSetElementAttributeLong, (, ll e, int a, ll v), O((void *)e), "a%d", a)
+/* The string setter takes no text: it empties the attribute. */
+int WrkrPrgSetElementAttributeString(ll n, ll e, int a, ll v) { setstr(O((void *)e), k("a%d", a), ""); return 0; }
+#define A(a) "a%d", (a) == 129 ? 128 : (a)
+NSET(WrkrSetObjectAttributeBool, (, int l, ll e, int a, int v), ITEM(n, l, e), A(a)) NGET(WrkrGetObjectAttributeBool, (, int l, ll e, int a, int *v), ITEM(n, l, e), 0, A(a))
+NSET(WrkrSetObjectAttributeLong, (, int l, ll e, int a, ll v), ITEM(n, l, e), A(a)) NGET(WrkrGetObjectAttributeLong, (, int l, ll e, int a, ll *v), ITEM(n, l, e), 0, A(a))
+SSET(WrkrSetObjectAttributeString, (, int l, ll e, int a, const char *v), ITEM(n, l, e), A(a)) SGET(WrkrGetObjectAttributeString, (, int l, ll e, int a, char **v), ITEM(n, l, e), A(a))
+int WrkrGetObjectAttributeVariant(ll n, int l, ll e, int a, double *v) { obj *o = ITEM(n, l, e); *v = o ? num(o, k(A(a)), 0) : 0; return o ? 0 : NX_NOT_FOUND; }
+NSET(WrkrPrgSetItemFont, (, int l, ll e, ll v), ITEM(n, l, e), "font") NGET(WrkrPrgGetItemFont, (, int l, ll e, ll *v), ITEM(n, l, e), 0, "font")
+int WrkrPrgSetItemRect(ll n, int l, ll e, int a, int t, int r, int b) { obj *o = ITEM(n, l, e); if (!o) return NX_NOT_FOUND; rect(o, a, t, r, b); return 0; }
+int WrkrPrgGetItemRect(ll n, int l, ll e, int *a, int *t, int *r, int *b)
+{
+    obj *o = ITEM(n, l, e);
+    if (!o) return NX_NOT_FOUND;
+    *a = num(o, "l", 0); *t = num(o, "t", 0); *r = num(o, "r", 0); *b = num(o, "b", 0);
+    return 0;
+}
+NSET(WrkrPrgSetItemPoint, (, int l, ll e, int i, int v), ITEM(n, l, e), "x%d", i)
+int WrkrPrgGetItemPoint(ll n, int l, ll e, int i, int *x, int *y)
+{
+    obj *o = ITEM(n, l, e);
+    if (!o || i >= num(o, k("a%d", A_POINTS), 0)) return NX_NOT_FOUND;
+    *x = num(o, k("x%d", i), 0); *y = num(o, k("y%d", i), 0);
+    return 0;
+}
+/* A ruler measures the line from its first point to its last, or across its rectangle. */
+int WrkrPrgGetRulerLength(ll n, int l, ll e, float *v)
+{
+    obj *o = ITEM(n, l, e);
+    if (!o) return NX_NOT_FOUND;
+    int c = num(o, k("a%d", A_POINTS), 0);
+    double dx = c > 1 ? num(o, k("x%d", c - 1), 0) - num(o, "x0", 0) : num(o, "r", 0) - num(o, "l", 0);
+    double dy = c > 1 ? num(o, k("y%d", c - 1), 0) - num(o, "y0", 0) : num(o, "b", 0) - num(o, "t", 0);
+    *v = sqrt(dx * dx + dy * dy);
+    return 0;
+}
+static int selected(obj *o) { return num(o, k("a%d", A_SELECTED), 0) != 0; }
+int WrkrPrgGetFirstItem(ll n, int l, int *e) { return walk(LAYER(n, l), "icur", 1, e, NULL); }
+int WrkrPrgGetNextItem(ll n, int l, int *e) { return walk(LAYER(n, l), "icur", 0, e, NULL); }
+int WrkrPrgGetFirstSelected(ll n, int l, int *e) { return walk(LAYER(n, l), "scur", 1, e, selected); }
+int WrkrPrgGetNextSelected(ll n, int l, int *e) { return walk(LAYER(n, l), "scur", 0, e, selected); }
+ll WrkrGetIsSelection(ll n, int l, int *v)
+{
+    *v = 0;
+    for (obj *o = LAYER(n, l) ? LAYER(n, l)->kids : NULL; o; o = o->next) if (o->id > 0 && selected(o)) *v = 1;
+    return LAYER(n, l) ? 0 : NX_INVALID_LAYER;
+}
+int WrkrPrgSelectAll(ll n, int l, int v)
+{
+    for (obj *o = LAYER(n, l) ? LAYER(n, l)->kids : NULL; o; o = o->next) if (o->id > 0) setnum(o, k("a%d", A_SELECTED), v);
+    return LAYER(n, l) ? 0 : NX_INVALID_LAYER;
+}
+ll WrkrPrgDeleteItem(ll n, int l, ll e) { obj *o = ITEM(n, l, e); if (!o) return NX_NOT_FOUND; free_obj(unlink_kid(LAYER(n, l), o)); return 0; }
+/* The selected elements of a layer, taken out in z-order. */
+static int take_selected(obj *layer, obj **out, int max)
+{
+    int c = 0;
+    for (obj *o = layer ? layer->kids : NULL, *next; o && c < max; o = next) { next = o->next; if (o->id > 0 && selected(o)) out[c++] = unlink_kid(layer, o); }
+    return c;
+}
+int WrkrDeleteElementSelected(ll n, int l) { obj *s[1024]; int c = take_selected(LAYER(n, l), s, 1024); while (c) free_obj(s[--c]); return LAYER(n, l) ? 0 : NX_INVALID_LAYER; }
+int WrkrCopyElement(ll n, int l)
+{
+    obj *clip = kid(NX(n), -3);
+    if (!LAYER(n, l)) return NX_INVALID_LAYER;
+    if (clip) free_obj(unlink_kid(NX(n), clip));
+    clip = add_kid(NX(n), new_obj(NULL), -3);
+    for (obj *o = LAYER(n, l)->kids; o; o = o->next) if (o->id > 0 && selected(o)) add_kid(clip, copy_obj(o), o->id);
+    return 0;
+}
+int WrkrCutElement(ll n, int l) { int r = WrkrCopyElement(n, l); return r ? r : WrkrDeleteElementSelected(n, l); }
+ll WrkrIsElementPasteAvailable(ll n, int *v) { *v = kid(NX(n), -3) && kid(NX(n), -3)->kids; return 0; }
+int WrkrPasteElement(ll n, int l)
+{
+    ll id;
+    if (!LAYER(n, l)) return NX_INVALID_LAYER;
+    for (obj *o = kid(NX(n), -3) ? kid(NX(n), -3)->kids : NULL; o; o = o->next) append(LAYER(n, l), copy_obj(o), &id);
+    return 0;
+}
+/* Z-order: the first kid is drawn first, at the back. */
+static int restack(obj *layer, int front)
+{
+    obj *s[1024];
+    int c = take_selected(layer, s, 1024);
+    if (!layer) return NX_INVALID_LAYER;
+    for (int i = 0; i < c; i++) {
+        if (front) add_kid(layer, s[i], s[i]->id);
+        else { s[c - 1 - i]->next = layer->kids; layer->kids = s[c - 1 - i]; }
+    }
+    return 0;
+}
+int WrkrBringToFrontElement(ll n, int l) { return restack(LAYER(n, l), 1); }
+int WrkrSendToBackElement(ll n, int l) { return restack(LAYER(n, l), 0); }
+/* Reverses the order of the selected elements among their places: their contents trade places
+ * pairwise, so the list links stay as they are. */
+int WrkrReverse(ll n, int l)
+{
+    obj *s[1024];
+    int c = 0;
+    if (!LAYER(n, l)) return NX_INVALID_LAYER;
+    for (obj *o = LAYER(n, l)->kids; o && c < 1024; o = o->next) if (o->id > 0 && selected(o)) s[c++] = o;
+    for (int i = 0; i < c / 2; i++) {
+        obj t = *s[i], *a = s[i], *b = s[c - 1 - i];
+        a->props = b->props; a->kids = b->kids; a->id = b->id;
+        b->props = t.props; b->kids = t.kids; b->id = t.id;
+    }
+    return 0;
+}
+static int nudge(ll n, int l, ll e, int up)
+{
+    obj *layer = LAYER(n, l), *o = ITEM(n, l, e), **p;
+    if (!o) return NX_NOT_FOUND;
+    if (up && o->next) { obj *nx = o->next; unlink_kid(layer, o); o->next = nx->next; nx->next = o; }
+    else if (!up && layer->kids != o) {
+        for (p = &layer->kids; (*p)->next != o; p = &(*p)->next) ;
+        obj *prev = *p; prev->next = o->next; o->next = prev; *p = o;
+    }
+    return 0;
+}
+int WrkrNudgeUp(ll n, int l, ll e) { return nudge(n, l, e, 1); }
+int WrkrNudgeDn(ll n, int l, ll e) { return nudge(n, l, e, 0); }
+
+/* Groups of a layer: each keeps the ids of its elements as "m<id>". */
+int WrkrGrpCreateGroup(ll n, int l, const char *name, int user, int *g)
+{
+    obj *gs = GROUPS(n, l);
+    *g = 0;
+    if (!gs) return NX_INVALID_LAYER;
+    *g = num(gs, "lastgroup", 0) + 1;
+    setnum(gs, "lastgroup", *g);
+    obj *o = add_kid(gs, new_obj(NULL), *g);
+    setstr(o, "name", name); setnum(o, "userlong", user);
+    return 0;
+}
+int WrkrGrpDestroyGroup(ll n, int l, int g) { obj *o = GROUP(n, l, g); if (!o) return NX_NOT_FOUND; free_obj(unlink_kid(GROUPS(n, l), o)); return 0; }
+int WrkrGrpGetFirstGroupID(ll n, int l, int *g) { return walk(GROUPS(n, l), "gcur", 1, g, NULL); }
+int WrkrGrpGetNextGroupID(ll n, int l, int *g) { return walk(GROUPS(n, l), "gcur", 0, g, NULL); }
+int WrkrGrpAddItem(ll n, int l, int g, ll e) { obj *o = GROUP(n, l, g); if (!o || !ITEM(n, l, e)) return NX_NOT_FOUND; setnum(o, k("m%lld", e), 1); return 0; }
+int WrkrGrpRemoveItem(ll n, int l, int g, ll e) { obj *o = GROUP(n, l, g); if (!o) return NX_NOT_FOUND; unset(o, k("m%lld", e)); return 0; }
+static int member(obj *g, obj *e) { return g && e->id > 0 && find(g, k("m%lld", e->id), 0) != NULL; }
+static obj *walk_group;
+static int in_walk_group(obj *e) { return member(walk_group, e); }
+int WrkrGrpGetFirstItem(ll n, int l, int g, int *e) { walk_group = GROUP(n, l, g); return walk(LAYER(n, l), "mcur", 1, e, in_walk_group); }
+int WrkrGrpGetNextItem(ll n, int l, int g, int *e) { walk_group = GROUP(n, l, g); return walk(LAYER(n, l), "mcur", 0, e, in_walk_group); }
+int WrkrPrgGetItemGroupID(ll n, int l, ll e, int *g)
+{
+    obj *o = ITEM(n, l, e);
+    *g = 0;
+    for (obj *gr = o && GROUPS(n, l) ? GROUPS(n, l)->kids : NULL; gr; gr = gr->next) if (member(gr, o)) { *g = gr->id; break; }
+    return o ? 0 : NX_NOT_FOUND;
+}
+SSET(WrkrGrpSetName, (, int l, int g, const char *v), GROUP(n, l, g), "name") SGET(WrkrGrpGetName, (, int l, int g, char **v), GROUP(n, l, g), "name")
+NSET(WrkrGrpSetUserLong, (, int l, int g, int v), GROUP(n, l, g), "userlong") NGET(WrkrGrpGetUserLong, (, int l, int g, int *v), GROUP(n, l, g), 0, "userlong")
+SSET(WrkrGrpSetUserString, (, int l, int g, const char *v), GROUP(n, l, g), "userstring") SGET(WrkrGrpGetUserString, (, int l, int g, char **v), GROUP(n, l, g), "userstring")
+NSET(WrkrGrpSetYoked, (, int l, int g, int v), GROUP(n, l, g), "yoked") NGET(WrkrGrpGetYoked, (, int l, int g, int *v), GROUP(n, l, g), 0, "yoked")
+/* A group is selected when each of its elements is. */
+int WrkrGrpSetSelected(ll n, int l, int g, int v)
+{
+    obj *gr = GROUP(n, l, g);
+    if (!gr) return NX_NOT_FOUND;
+    for (obj *o = LAYER(n, l)->kids; o; o = o->next) if (member(gr, o)) setnum(o, k("a%d", A_SELECTED), v);
+    return 0;
+}
+int WrkrGrpGetSelected(ll n, int l, int g, int *v)
+{
+    obj *gr = GROUP(n, l, g);
+    int any = 0;
+    *v = 1;
+    if (!gr) return NX_NOT_FOUND;
+    for (obj *o = LAYER(n, l)->kids; o; o = o->next) if (member(gr, o)) { any = 1; *v &= selected(o); }
+    *v &= any;
+    return 0;
+}
+/* The rectangle around a group's elements; setting it moves them by the change of its corner. */
+int WrkrGrpGetRect(ll n, int l, int g, int *a, int *t, int *r, int *b)
+{
+    obj *gr = GROUP(n, l, g);
+    int any = 0;
+    if (!gr) return NX_NOT_FOUND;
+    *a = *t = *r = *b = 0;
+    for (obj *o = LAYER(n, l)->kids; o; o = o->next) if (member(gr, o)) {
+        int ol = num(o, "l", 0), ot = num(o, "t", 0), or_ = num(o, "r", 0), ob = num(o, "b", 0);
+        if (!any || ol < *a) *a = ol;
+        if (!any || ot < *t) *t = ot;
+        if (!any || or_ > *r) *r = or_;
+        if (!any || ob > *b) *b = ob;
+        any = 1;
+    }
+    return 0;
+}
+int WrkrGrpSetRect(ll n, int l, int g, int a, int t, int r, int b)
+{
+    int a0, t0, r0, b0;
+    int rc = WrkrGrpGetRect(n, l, g, &a0, &t0, &r0, &b0);
+    if (rc) return rc;
+    for (obj *o = LAYER(n, l)->kids; o; o = o->next) if (member(GROUP(n, l, g), o))
+        rect(o, num(o, "l", 0) + a - a0, num(o, "t", 0) + t - t0, num(o, "r", 0) + a - a0, num(o, "b", 0) + t - t0);
+    return 0;
+}
+/* Invert flips a group top to bottom and mirror left to right, within its rectangle. */
+static int flip(ll n, int l, int g, int vertical)
+{
+    int a, t, r, b;
+    int rc = WrkrGrpGetRect(n, l, g, &a, &t, &r, &b);
+    if (rc) return rc;
+    for (obj *o = LAYER(n, l)->kids; o; o = o->next) if (member(GROUP(n, l, g), o)) {
+        int c = num(o, k("a%d", A_POINTS), 0);
+        if (vertical) rect(o, num(o, "l", 0), t + b - num(o, "b", 0), num(o, "r", 0), t + b - num(o, "t", 0));
+        else rect(o, a + r - num(o, "r", 0), num(o, "t", 0), a + r - num(o, "l", 0), num(o, "b", 0));
+        for (int i = 0; i < c; i++) {
+            const char *key = vertical ? k("y%d", i) : k("x%d", i);
+            setnum(o, key, (vertical ? t + b : a + r) - num(o, key, 0));
+        }
+    }
+    return 0;
+}
+int WrkrGrpInvert(ll n, int l, int g) { return flip(n, l, g, 1); }
+int WrkrGrpMirror(ll n, int l, int g) { return flip(n, l, g, 0); }
+
+/* Saving annotations to files or streams is not done by this stand-in. */
+int WrkrStoreAnnotation(ll n, const char *file, int a, int b) { return NOT_SUPPORTED; }
+int WrkrRetrieveAnnotation(ll n, const char *file) { return NOT_SUPPORTED; }
+int WrkrSaveStream(ll n, void *out) { return NOT_SUPPORTED; }
+int WrkrLoadStream(ll n, void *in) { return NOT_SUPPORTED; }
+int WrkrSaveLayerStream(ll n, int l, void *out) { return NOT_SUPPORTED; }
+int WrkrLoadLayerStream(ll n, int *l, void *in) { *l = 0; return NOT_SUPPORTED; }
+
+/* ---- gdi32 ---- */
+int DeleteObject(void *h) { return 1; }
