@@ -1,0 +1,67 @@
+' Generated layer of the court's business objects: the columns of tblBondType as properties.
+' The business rules of cBondType, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblBondType")>
+    Public Class cBaseBondType
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property BondTypeID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property DefaultPostDateToIssueDate As Date
+            Get
+                Return CDateFromObj(GetValue("DefaultPostDateToIssueDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("DefaultPostDateToIssueDate", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cBondType
+        Inherits cBaseBondType
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cBondTypes
+        Inherits FENRIZABaseClassCollection(Of cBondType)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
+End Namespace

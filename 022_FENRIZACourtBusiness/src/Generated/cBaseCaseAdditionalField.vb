@@ -1,0 +1,40 @@
+' Generated layer of the court's business objects: the columns of tblCaseAdditionalField as properties.
+' The business rules of cCaseAdditionalField, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblCaseAdditionalField")>
+    Public Class cBaseCaseAdditionalField
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property CaseAdditionalFieldID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cCaseAdditionalField
+        Inherits cBaseCaseAdditionalField
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,60 @@
+' Generated layer of the court's business objects: the columns of tblCaseListPartyTracker as properties.
+' The business rules of cCaseListPartyTracker, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblCaseListPartyTracker")>
+    Public Class cBaseCaseListPartyTracker
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property CaseListPartyTrackerID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property QueryID As Integer
+            Get
+                Return CIntFromObj(GetValue("QueryID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("QueryID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property PartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("PartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PartyID", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cCaseListPartyTracker
+        Inherits cBaseCaseListPartyTracker
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,127 @@
+' Generated layer of the court's business objects: the columns of tblCasePartyEmailAddress as properties.
+' The business rules of cCasePartyEmailAddress, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblCasePartyEmailAddress")>
+    Public Class cBaseCasePartyEmailAddress
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property CasePartyEmailAddressID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property EmailAddress As String
+            Get
+                Return CStrFromObj(GetValue("EmailAddress"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("EmailAddress", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property EMailType As String
+            Get
+                Return CStrFromObj(GetValue("EMailType"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("EMailType", value)
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property ModifyDate As Date
+            Get
+                Return CDateFromObj(GetValue("ModifyDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("ModifyDate", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property ModifiedByDisplayName As String
+            Get
+                Return CStrFromObj(GetValue("ModifiedByDisplayName"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ModifiedByDisplayName", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property ModifiedText As String
+            Get
+                Return CStrFromObj(GetValue("ModifiedText"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ModifiedText", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property PartyEmail As String
+            Get
+                Return CStrFromObj(GetValue("PartyEmail"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("PartyEmail", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property PartyEMailID As Integer
+            Get
+                Return CIntFromObj(GetValue("PartyEMailID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PartyEMailID", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cCasePartyEmailAddress
+        Inherits cBaseCasePartyEmailAddress
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cCasePartyEmailAddresss
+        Inherits FENRIZABaseClassCollection(Of cCasePartyEmailAddress)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
+End Namespace

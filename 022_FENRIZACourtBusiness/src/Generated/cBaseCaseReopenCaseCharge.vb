@@ -1,0 +1,60 @@
+' Generated layer of the court's business objects: the columns of tblCaseReopenCaseCharge as properties.
+' The business rules of cCaseReopenCaseCharge, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblCaseReopenCaseCharge")>
+    Public Class cBaseCaseReopenCaseCharge
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property CaseReopenCaseChargeID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CaseChargeID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseChargeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseChargeID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CaseReopenID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseReopenID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseReopenID", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cCaseReopenCaseCharge
+        Inherits cBaseCaseReopenCaseCharge
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+End Namespace

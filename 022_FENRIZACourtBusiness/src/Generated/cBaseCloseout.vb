@@ -1,0 +1,157 @@
+' Generated layer of the court's business objects: the columns of tblCloseout as properties.
+' The business rules of cCloseout, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblCloseout")>
+    Public Class cBaseCloseout
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property CloseoutID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property CashierReconciledDate As Date
+            Get
+                Return CDateFromObj(GetValue("CashierReconciledDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("CashierReconciledDate", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property CashierReconciled As String
+            Get
+                Return CStrFromObj(GetValue("CashierReconciled"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("CashierReconciled", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property SupervisorReconciled As String
+            Get
+                Return CStrFromObj(GetValue("SupervisorReconciled"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("SupervisorReconciled", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property StartingCash As String
+            Get
+                Return CStrFromObj(GetValue("StartingCash"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("StartingCash", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property EndingCash As String
+            Get
+                Return CStrFromObj(GetValue("EndingCash"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("EndingCash", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property TotalCash As String
+            Get
+                Return CStrFromObj(GetValue("TotalCash"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("TotalCash", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CheckCount As Integer
+            Get
+                Return CIntFromObj(GetValue("CheckCount"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CheckCount", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property TotalChecks As String
+            Get
+                Return CStrFromObj(GetValue("TotalChecks"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("TotalChecks", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CashierByUserID As Integer
+            Get
+                Return CIntFromObj(GetValue("CashierByUserID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CashierByUserID", value)
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property CloseoutDate As Date
+            Get
+                Return CDateFromObj(GetValue("CloseoutDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("CloseoutDate", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cCloseout
+        Inherits cBaseCloseout
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cCloseouts
+        Inherits FENRIZABaseClassCollection(Of cCloseout)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
+End Namespace

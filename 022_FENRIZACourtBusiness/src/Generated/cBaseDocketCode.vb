@@ -1,0 +1,137 @@
+' Generated layer of the court's business objects: the columns of tblDocketCode as properties.
+' The business rules of cDocketCode, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblDocketCode")>
+    Public Class cBaseDocketCode
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property DocketCodeID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DocketText As String
+            Get
+                Return CStrFromObj(GetValue("DocketText"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DocketText", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DocketDateDefault As String
+            Get
+                Return CStrFromObj(GetValue("DocketDateDefault"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DocketDateDefault", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property RADTableName As String
+            Get
+                Return CStrFromObj(GetValue("RADTableName"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("RADTableName", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Category As String
+            Get
+                Return CStrFromObj(GetValue("Category"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Category", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultHideCode As String
+            Get
+                Return CStrFromObj(GetValue("DefaultHideCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultHideCode", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Description As String
+            Get
+                Return CStrFromObj(GetValue("Description"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Description", value)
+            End Set
+        End Property
+
+        <DBColumn("varbinary")>
+        Public Overridable Property DefaultImage As Byte()
+            Get
+                Return CType(GetValue("DefaultImage"), Byte())
+            End Get
+            Set(ByVal value As Byte())
+                SetValue("DefaultImage", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property Active As Boolean
+            Get
+                Return CBoolFromObj(GetValue("Active"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("Active", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cDocketCode
+        Inherits cBaseDocketCode
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cDocketCodes
+        Inherits FENRIZABaseClassCollection(Of cDocketCode)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,130 @@
+' Generated layer of the court's business objects: the columns of tblDocumentTemplate as properties.
+' The business rules of cDocumentTemplate, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblDocumentTemplate")>
+    Public Class cBaseDocumentTemplate
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property DocumentTemplateID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Title As String
+            Get
+                Return CStrFromObj(GetValue("Title"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Title", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property ActionID As Integer
+            Get
+                Return CIntFromObj(GetValue("ActionID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ActionID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Description As String
+            Get
+                Return CStrFromObj(GetValue("Description"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Description", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Type As String
+            Get
+                Return CStrFromObj(GetValue("Type"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Type", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property PromptForCaseEvent As String
+            Get
+                Return CStrFromObj(GetValue("PromptForCaseEvent"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("PromptForCaseEvent", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property FileContent As String
+            Get
+                Return CStrFromObj(GetValue("FileContent"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FileContent", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property UniqueId As String
+            Get
+                Return CStrFromObj(GetValue("UniqueId"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("UniqueId", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property PartyId As String
+            Get
+                Return CStrFromObj(GetValue("PartyId"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("PartyId", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property FieldList As String
+            Get
+                Return CStrFromObj(GetValue("FieldList"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FieldList", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cDocumentTemplate
+        Inherits cBaseDocumentTemplate
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,77 @@
+' Generated layer of the court's business objects: the columns of tblPartyAgency as properties.
+' The business rules of cPartyAgency, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblPartyAgency")>
+    Public Class cBasePartyAgency
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property PartyAgencyID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property PartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("PartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PartyID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property PartyCode As String
+            Get
+                Return CStrFromObj(GetValue("PartyCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("PartyCode", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cPartyAgency
+        Inherits cBasePartyAgency
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cPartyAgencies
+        Inherits FENRIZABaseClassCollection(Of cPartyAgency)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
+End Namespace

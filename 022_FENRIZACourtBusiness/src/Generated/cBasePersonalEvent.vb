@@ -1,0 +1,127 @@
+' Generated layer of the court's business objects: the columns of tblPersonalEvent as properties.
+' The business rules of cPersonalEvent, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblPersonalEvent")>
+    Public Class cBasePersonalEvent
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property PersonalEventID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property EndDateTime As Date
+            Get
+                Return CDateFromObj(GetValue("EndDateTime"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("EndDateTime", value)
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property StartDateTime As Date
+            Get
+                Return CDateFromObj(GetValue("StartDateTime"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("StartDateTime", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Title As String
+            Get
+                Return CStrFromObj(GetValue("Title"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Title", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Description As String
+            Get
+                Return CStrFromObj(GetValue("Description"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Description", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property PartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("PartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PartyID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CreateByUserID As Integer
+            Get
+                Return CIntFromObj(GetValue("CreateByUserID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CreateByUserID", value)
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property CreateDate As Date
+            Get
+                Return CDateFromObj(GetValue("CreateDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("CreateDate", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cPersonalEvent
+        Inherits cBasePersonalEvent
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cPersonalEvents
+        Inherits FENRIZABaseClassCollection(Of cPersonalEvent)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
+End Namespace

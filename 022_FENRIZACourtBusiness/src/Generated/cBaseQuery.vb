@@ -1,0 +1,269 @@
+' Generated layer of the court's business objects: the columns of tblQuery as properties.
+' The business rules of cQuery, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblQuery")>
+    Public Class cBaseQuery
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property QueryID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property Active As Boolean
+            Get
+                Return CBoolFromObj(GetValue("Active"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("Active", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Description As String
+            Get
+                Return CStrFromObj(GetValue("Description"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Description", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property QueryKey As String
+            Get
+                Return CStrFromObj(GetValue("QueryKey"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("QueryKey", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property StorageItemID As Integer
+            Get
+                Return CIntFromObj(GetValue("StorageItemID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("StorageItemID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property AccessRightName As String
+            Get
+                Return CStrFromObj(GetValue("AccessRightName"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("AccessRightName", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property PreserveUserEnteredValues As String
+            Get
+                Return CStrFromObj(GetValue("PreserveUserEnteredValues"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("PreserveUserEnteredValues", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property DocumentTemplateID As Integer
+            Get
+                Return CIntFromObj(GetValue("DocumentTemplateID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("DocumentTemplateID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property QueryText As String
+            Get
+                Return CStrFromObj(GetValue("QueryText"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("QueryText", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DocketCodeID As String
+            Get
+                Return CStrFromObj(GetValue("DocketCodeID"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DocketCodeID", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AutoFinalize As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AutoFinalize"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AutoFinalize", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property SkipRowCount As Integer
+            Get
+                Return CIntFromObj(GetValue("SkipRowCount"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("SkipRowCount", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AutoDocketImage As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AutoDocketImage"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AutoDocketImage", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultExtension As String
+            Get
+                Return CStrFromObj(GetValue("DefaultExtension"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultExtension", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property QueryAutoDocket As String
+            Get
+                Return CStrFromObj(GetValue("QueryAutoDocket"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("QueryAutoDocket", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property QueryType As String
+            Get
+                Return CStrFromObj(GetValue("QueryType"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("QueryType", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DashboardRightName As String
+            Get
+                Return CStrFromObj(GetValue("DashboardRightName"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DashboardRightName", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property RunCaseListID As Integer
+            Get
+                Return CIntFromObj(GetValue("RunCaseListID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("RunCaseListID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property QueryGroup As String
+            Get
+                Return CStrFromObj(GetValue("QueryGroup"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("QueryGroup", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property LongDescription As String
+            Get
+                Return CStrFromObj(GetValue("LongDescription"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("LongDescription", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property DisplayOrder As Integer
+            Get
+                Return CIntFromObj(GetValue("DisplayOrder"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("DisplayOrder", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cQuery
+        Inherits cBaseQuery
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Public Class cBaseQueries
+        Inherits FENRIZABaseClassCollection(Of cQuery)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
+    Partial Public Class cQueries
+        Inherits cBaseQueries
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,80 @@
+' Generated layer of the court's business objects: the columns of tblTemplateHighlightTemplateObject as properties.
+' The business rules of cTemplateHighlightTemplateObject, where it has any, are in its own file.
+Namespace FENRIZA.Court.Business
+
+    <FENRIZATableInfo("tblTemplateHighlightTemplateObject")>
+    Public Class cBaseTemplateHighlightTemplateObject
+        Inherits FENRIZABaseClassItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase)
+            If pGlobals IsNot Nothing Then GlobalClass = pGlobals
+        End Sub
+
+        Public Property TemplateHighlightTemplateObjectID As Integer
+            Get
+                Return ID
+            End Get
+            Set(ByVal value As Integer)
+                ID = value
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property FieldLocationX As String
+            Get
+                Return CStrFromObj(GetValue("FieldLocationX"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FieldLocationX", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property FieldLocationY As String
+            Get
+                Return CStrFromObj(GetValue("FieldLocationY"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FieldLocationY", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property FieldLocationH As String
+            Get
+                Return CStrFromObj(GetValue("FieldLocationH"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FieldLocationH", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property FieldLocationW As String
+            Get
+                Return CStrFromObj(GetValue("FieldLocationW"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FieldLocationW", value)
+            End Set
+        End Property
+
+    End Class
+
+    Partial Public Class cTemplateHighlightTemplateObject
+        Inherits cBaseTemplateHighlightTemplateObject
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,3146 @@
+-- The court database: every table and column that FENRIZA.Court.Business and the given SQL of
+-- the other parts read or write, the views, functions and stored procedures that the code calls
+-- by name, the version rows that the login checks, and the seed data of a first login.
+-- Plain T-SQL, run in one pass (GO separates the batches) on an empty database.
+-- Seed login: user "admin", password "admin" (stored plain: UserGUID 0 means an unencrypted
+-- password, which the login compares as typed).
+
+CREATE TABLE tblAbbreviation (
+    AbbreviationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblActionTask (
+    ActionTaskID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RunQueryID INT NULL
+)
+GO
+
+CREATE TABLE tblAppeal (
+    AppealID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AppealDispositionDate DATETIME NULL,
+    AppealDate DATETIME NULL,
+    AppealType NVARCHAR(255) NULL,
+    AppealCaseNumber NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    CaseID INT NULL,
+    PrimaryCase NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblAppealCase (
+    AppealCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL
+)
+GO
+
+CREATE TABLE tblAppealParty (
+    AppealPartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AppealID INT NULL,
+    PartyID INT NULL,
+    PartyType NVARCHAR(255) NULL,
+    Counter NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblAppealRecordEntry (
+    AppealRecordEntryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AppealID INT NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    EntryType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblAttribute (
+    AttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ObjectType NVARCHAR(255) NULL,
+    FieldName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblBatch (
+    BatchID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CompleteDate DATETIME NULL,
+    CheckOutDate DATETIME NULL,
+    CheckOutByUserID INT NULL,
+    CitationsCount INT NULL,
+    Sequence INT NULL,
+    CreateDate DATETIME NULL,
+    Agency NVARCHAR(255) NULL,
+    CountyBranchID INT NULL,
+    ScanCompleteDate DATETIME NULL,
+    OfficerSworn NVARCHAR(255) NULL,
+    MagistrateSworn NVARCHAR(255) NULL,
+    ECitationBatch NVARCHAR(255) NULL,
+    SwornByDate DATETIME NULL,
+    OfficerID INT NULL,
+    MagistrateSignature VARBINARY(MAX) NULL,
+    OfficerSignature VARBINARY(MAX) NULL
+)
+GO
+
+CREATE TABLE tblBondAction (
+    BondActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PromptForActionDate DATETIME NULL,
+    BondActionDescription NVARCHAR(255) NULL,
+    UndoBondActionDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblBondStatus (
+    BondStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EnumBondStatus NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblBondStatusBondAction (
+    BondStatusBondActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BondActionID INT NULL
+)
+GO
+
+CREATE TABLE tblBondType (
+    BondTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DefaultPostDateToIssueDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCase (
+    CaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeID INT NULL,
+    DefendantIdentifier NVARCHAR(255) NULL,
+    CaseOpenYear INT NULL,
+    CaseSequenceNumber INT NULL,
+    CaseStatus NVARCHAR(255) NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    JudgeID INT NULL,
+    CaseOpenDate DATETIME NULL,
+    DispositionDate DATETIME NULL,
+    DispositionJudgeID INT NULL,
+    DispositionCode NVARCHAR(255) NULL,
+    CaseCloseDate DATETIME NULL,
+    FirstDefendantID INT NULL,
+    CaseTypeID INT NULL,
+    ConsolidatedToCaseID INT NULL,
+    TransferredToCaseID INT NULL,
+    SwornByOfficerID INT NULL,
+    AgencyID INT NULL,
+    JurisdictionID INT NULL,
+    CountyBranchID INT NULL,
+    DivisionID INT NULL,
+    DefendantAttorneyID INT NULL,
+    PlaintiffAttorneyID INT NULL,
+    FirstPlaintiffID INT NULL,
+    UniformCaseNumber NVARCHAR(255) NULL,
+    PurgeDocumentationComplete BIT NULL,
+    PurgeID INT NULL,
+    RetentionDate DATETIME NULL,
+    SentToCollectionDate DATETIME NULL,
+    SentToCollectionAmount DECIMAL(18,2) NULL,
+    GeneralNotes NVARCHAR(MAX) NULL,
+    SentToCollectionAgencyID INT NULL,
+    ActiveProcess NVARCHAR(255) NULL,
+    SAOCaseNumber NVARCHAR(255) NULL,
+    CaseSecurity INT NULL,
+    CaseStyle NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    ModifyDate DATETIME NULL,
+    ModifyByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseAdditionalField (
+    CaseAdditionalFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCaseAlert (
+    CaseAlertID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active BIT NULL,
+    CaseAlertType NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    DeactivationDate DATETIME NULL,
+    DeactivateByUserID INT NULL,
+    ActivationDate DATETIME NULL,
+    FollowUpDate DATETIME NULL,
+    CreateByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseBankruptcy (
+    CaseBankruptcyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BankruptcyFileDate DATETIME NULL,
+    BankruptcyReliefOfStayDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseBond (
+    CaseBondID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BondAmountPaid DECIMAL(18,2) NULL,
+    BondAmount DECIMAL(18,2) NULL,
+    CurrentBondStatus NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    HoldFeeReceiptNumber NVARCHAR(255) NULL,
+    IssuedBondTransactionID INT NULL,
+    DefendantName NVARCHAR(255) NULL,
+    BondNumber NVARCHAR(255) NULL,
+    CaseEventID INT NULL,
+    NonCase NVARCHAR(255) NULL,
+    DepositorName NVARCHAR(255) NULL,
+    NewBond NVARCHAR(255) NULL,
+    BookingNumber NVARCHAR(255) NULL,
+    DateIssued NVARCHAR(255) NULL,
+    Blanket NVARCHAR(255) NULL,
+    BondNumberHashCode NVARCHAR(255) NULL,
+    HashCode NVARCHAR(255) NULL,
+    BondTypeID INT NULL,
+    CaseChargeID INT NULL,
+    CaseProcessActionID INT NULL,
+    DefendantPartyID INT NULL,
+    DepositorPartyID INT NULL,
+    Comment NVARCHAR(MAX) NULL,
+    RelatedCaseBondID INT NULL,
+    PostDate DATETIME NULL,
+    PostTransactionID INT NULL,
+    AssignedToPartyID INT NULL,
+    AssignedToName NVARCHAR(255) NULL,
+    AssignedToAddress1 NVARCHAR(255) NULL,
+    AssignedToAddress2 NVARCHAR(255) NULL,
+    AssignedToCity NVARCHAR(255) NULL,
+    AssignedToState NVARCHAR(255) NULL,
+    AssignedToZip NVARCHAR(255) NULL,
+    DepositorAddress1 NVARCHAR(255) NULL,
+    DepositorAddress2 NVARCHAR(255) NULL,
+    DepositorCity NVARCHAR(255) NULL,
+    DepositorState NVARCHAR(255) NULL,
+    DepositorZip NVARCHAR(255) NULL,
+    InsurancePartyID INT NULL,
+    EventID INT NULL,
+    ForfeitDate DATETIME NULL,
+    ReleasedDate DATETIME NULL,
+    ReleaseCount INT NULL,
+    AssignedTo NVARCHAR(255) NULL,
+    AssignedToCountry NVARCHAR(255) NULL,
+    DepositorCountry NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseBondActionTaken (
+    CaseBondActionTakenID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UndoDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseBondActionTakenTransaction (
+    CaseBondActionTakenTransactionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CheckID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseBondHistory (
+    CaseBondHistoryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ActionDate DATETIME NULL,
+    ClerkLogin NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseCharge (
+    CaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InitialStatuteID INT NULL,
+    CitationID INT NULL,
+    InitialChargeStatus NVARCHAR(255) NULL,
+    ArrestingAgencyID INT NULL,
+    OBTSNumber NVARCHAR(255) NULL,
+    ChargeCount INT NULL,
+    OffenseDate DATETIME NULL,
+    ArrestDate DATETIME NULL,
+    ArrestingCaseNumber NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    CourtActionTakenDescription NVARCHAR(255) NULL,
+    CourtFinalPleaDescription NVARCHAR(255) NULL,
+    ArrestPartyNameID INT NULL,
+    CourtFinalPlea NVARCHAR(255) NULL,
+    InitialSequenceNumber INT NULL,
+    CaseProcessActionID INT NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    ChargePhase NVARCHAR(255) NULL,
+    ProsecutorSequenceNumber INT NULL,
+    RestitutionID INT NULL,
+    RestitutionAmount DECIMAL(18,2) NULL,
+    CourtActionTaken NVARCHAR(255) NULL,
+    DirectFiling NVARCHAR(255) NULL,
+    ProsecutorChargeStatus NVARCHAR(255) NULL,
+    InitialDrugType NVARCHAR(255) NULL,
+    ProsecutorDrugType NVARCHAR(255) NULL,
+    CurrentPhaseStatuteID INT NULL,
+    ChargePoints INT NULL,
+    ProsecutorStatuteID INT NULL,
+    CourtStatuteID INT NULL,
+    CourtChargeStatus NVARCHAR(255) NULL,
+    ProsecutorStatuteDescription NVARCHAR(255) NULL,
+    CourtDecisionDate DATETIME NULL,
+    DispositionPartyNameID INT NULL,
+    SentencingJudgeID INT NULL,
+    CourtDrugType NVARCHAR(255) NULL,
+    StatuteID INT NULL,
+    BookingNumber NVARCHAR(255) NULL,
+    InitialOffenseActivity NVARCHAR(255) NULL,
+    ProsecutorOffenseActivity NVARCHAR(255) NULL,
+    CourtOffenseActivity NVARCHAR(255) NULL,
+    BondAmount DECIMAL(18,2) NULL,
+    InitialStatuteCode NVARCHAR(255) NULL,
+    CurrentPhaseStatuteDescription NVARCHAR(255) NULL,
+    SentenceEffectiveDate DATETIME NULL,
+    ChargeStatus NVARCHAR(255) NULL,
+    ProsecutorFinalDecisionDate DATETIME NULL,
+    SentencingSchoolHours INT NULL,
+    BDISchoolSelected BIT NULL,
+    BDISchoolHours INT NULL,
+    ADISchoolSelected BIT NULL,
+    ADISchoolHours INT NULL,
+    SentenceProvision1 NVARCHAR(255) NULL,
+    SentenceProvision2 NVARCHAR(255) NULL,
+    VictimImpactPanelSelected BIT NULL,
+    DocumentID INT NULL,
+    CompleteByUserID INT NULL,
+    CheckOutByUserID INT NULL,
+    CheckOutDate DATETIME NULL,
+    CitationNumber NVARCHAR(255) NULL,
+    SentenceImposedDate DATETIME NULL,
+    AmendedBondAmount DECIMAL(18,2) NULL,
+    CourtChargeDegree NVARCHAR(255) NULL,
+    ProsecutorChargeDegree NVARCHAR(255) NULL,
+    ProsecutorFinalActionDescription NVARCHAR(255) NULL,
+    CaseOrRelatedBondTypeDescription NVARCHAR(255) NULL,
+    CaseOrRelatedBondAmount DECIMAL(18,2) NULL,
+    CostOfSupervisionRate DECIMAL(18,2) NULL,
+    CommunityServiceHours INT NULL,
+    SentenceNotes NVARCHAR(MAX) NULL,
+    ProbationLengthYears INT NULL,
+    ProbationLengthMonths INT NULL,
+    ProbationLengthDays INT NULL,
+    MaxConfinementYears INT NULL,
+    MaxConfinementMonths INT NULL,
+    MaxConfinementDays INT NULL,
+    MinConfinementYears INT NULL,
+    MinConfinementMonths INT NULL,
+    MinConfinementDays INT NULL,
+    SuspendConfinementYears INT NULL,
+    SuspendConfinementMonths INT NULL,
+    SuspendConfinementDays INT NULL,
+    CreditTimeServedYears INT NULL,
+    CreditTimeServedMonths INT NULL,
+    CreditTimeServedDays INT NULL,
+    DrugTraffickingTermYears INT NULL,
+    DrugTraffickingTermMonths INT NULL,
+    DrugTraffickingTermDays INT NULL,
+    CommunityControlYears INT NULL,
+    CommunityControlMonths INT NULL,
+    CommunityControlDays INT NULL,
+    LicenseSuspendedYears INT NULL,
+    LicenseSuspendedMonths INT NULL,
+    LicenseSuspendedDays INT NULL,
+    LicenseRestrictedYears INT NULL,
+    LicenseRestrictedMonths INT NULL,
+    LicenseRestrictedDays INT NULL,
+    InitialChargeLevel INT NULL,
+    ProsecutorChargeLevel INT NULL,
+    CourtChargeLevel INT NULL,
+    InitialChargeDegree NVARCHAR(255) NULL,
+    FineAmount DECIMAL(18,2) NULL,
+    DispositionJudgeID INT NULL,
+    DocketText NVARCHAR(MAX) NULL,
+    CaseBondAmount DECIMAL(18,2) NULL,
+    CaseBondTypeDescription NVARCHAR(255) NULL,
+    SpecialSentenceProvision7 NVARCHAR(255) NULL,
+    SentenceProvision3 NVARCHAR(255) NULL,
+    SentenceProvision4 NVARCHAR(255) NULL,
+    SentenceProvision5 NVARCHAR(255) NULL,
+    SpecialSentenceProvision1 NVARCHAR(255) NULL,
+    SpecialSentenceProvision2 NVARCHAR(255) NULL,
+    SpecialSentenceProvision3 NVARCHAR(255) NULL,
+    SpecialSentenceProvision4 NVARCHAR(255) NULL,
+    SpecialSentenceProvision5 NVARCHAR(255) NULL,
+    SpecialSentenceProvision6 NVARCHAR(255) NULL,
+    LicenseRestrictedCode NVARCHAR(255) NULL,
+    CountyOfSupervision NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeProbationCondition (
+    CaseChargeProbationConditionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProbationConditionCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeProbationDosage (
+    CaseChargeProbationDosageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InterventionDate DATETIME NULL,
+    InterventionType NVARCHAR(255) NULL,
+    InterventionStatus NVARCHAR(255) NULL,
+    Hours INT NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeProbationSanction (
+    CaseChargeProbationSanctionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProbationOfficerID INT NULL,
+    IncentiveDate DATETIME NULL,
+    SanctionDate DATETIME NULL,
+    Notes NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeRecommendation (
+    CaseChargeRecommendationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCaseChargeSentence (
+    CaseChargeSentenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SentenceImposedDate DATETIME NULL,
+    SentenceEffectiveDate DATETIME NULL,
+    SentencestatusDescription NVARCHAR(255) NULL,
+    SentenceActionDate DATETIME NULL,
+    ADISchoolSelected BIT NULL,
+    BDISchoolSelected BIT NULL,
+    SpecialSentenceProvision1 NVARCHAR(255) NULL,
+    SpecialSentenceProvision2 NVARCHAR(255) NULL,
+    SpecialSentenceProvision3 NVARCHAR(255) NULL,
+    SpecialSentenceProvision4 NVARCHAR(255) NULL,
+    SpecialSentenceProvision5 NVARCHAR(255) NULL,
+    SpecialSentenceProvision6 NVARCHAR(255) NULL,
+    SpecialSentenceProvision7 NVARCHAR(255) NULL,
+    SentenceProvision1 NVARCHAR(255) NULL,
+    SentenceProvision2 NVARCHAR(255) NULL,
+    SentenceProvision3 NVARCHAR(255) NULL,
+    SentenceProvision4 NVARCHAR(255) NULL,
+    SentenceProvision5 NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeSentenceProbationCondition (
+    CaseChargeSentenceProbationConditionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProbationConditionCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeSentenceProvision (
+    CaseChargeSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SentenceProvision NVARCHAR(255) NULL,
+    Sequence INT NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeSentenceSentenceProvision (
+    CaseChargeSentenceSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SentenceProvision NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeSentenceSpecialSentenceProvision (
+    CaseChargeSentenceSpecialSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SpecialSentenceProvision NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeSentenceStatus (
+    CaseChargeSentenceStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SentenceStatusType NVARCHAR(255) NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    TargetCaseChargeID INT NULL,
+    ChargeCount INT NULL,
+    SentenceStatus NVARCHAR(255) NULL,
+    CaseChargeID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseChargeSpecialSentenceProvision (
+    CaseChargeSpecialSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SpecialSentenceProvision NVARCHAR(255) NULL,
+    Sequence INT NULL
+)
+GO
+
+CREATE TABLE tblCaseCompliance (
+    CaseComplianceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseChargeID INT NULL,
+    CaseFeeID INT NULL,
+    Complete BIT NULL,
+    CompleteDate DATETIME NULL,
+    Hold NVARCHAR(255) NULL,
+    ComplianceAction NVARCHAR(255) NULL,
+    DateActionIssued NVARCHAR(255) NULL,
+    DateActionOrdered NVARCHAR(255) NULL,
+    Comment NVARCHAR(MAX) NULL,
+    RequiredBy NVARCHAR(255) NULL,
+    RequiredAmount DECIMAL(18,2) NULL,
+    TCATSD6Action NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    ComplianceTypeID INT NULL,
+    AssignedToPartyID INT NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseComplianceRequiredAmount (
+    CaseComplianceRequiredAmountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ReceivedDate DATETIME NULL,
+    StartDate DATETIME NULL,
+    EndDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseCure (
+    CaseCureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    EntityType NVARCHAR(255) NULL,
+    IntentToCureDate DATETIME NULL,
+    FundsReceived NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseDocket (
+    CaseDocketID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IsSealed BIT NULL,
+    DocketCodeID INT NULL,
+    SourceTableID INT NULL,
+    DocketDate DATETIME NULL,
+    DocketText NVARCHAR(MAX) NULL,
+    CCISSequenceNumber INT NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    HideCode BIT NULL,
+    Highlight NVARCHAR(255) NULL,
+    RedactStatus NVARCHAR(255) NULL,
+    DocketSequenceNumber INT NULL,
+    SourceTableName NVARCHAR(255) NULL,
+    DocketNumber NVARCHAR(255) NULL,
+    HideFromWeb BIT NULL,
+    KeyedStatus NVARCHAR(255) NULL,
+    ExpectedImageCount INT NULL,
+    CaseID INT NULL,
+    ReferenceNumber NVARCHAR(255) NULL,
+    FiledBy NVARCHAR(255) NULL,
+    VORStatus NVARCHAR(255) NULL,
+    ActionRequiredByUserID INT NULL,
+    DisburseFunds NVARCHAR(255) NULL,
+    DisburseGarnishmentFunds NVARCHAR(255) NULL,
+    ActionCompleteDate DATETIME NULL,
+    ScanBatchID INT NULL,
+    AssignedByUserID INT NULL,
+    GarnishmentFlag BIT NULL,
+    LockedByPartyID INT NULL,
+    AdditionalScanBatchID INT NULL,
+    FileDate DATETIME NULL,
+    InsertOrder INT NULL,
+    KeyedByUserID INT NULL,
+    ICPEventID INT NULL,
+    RegistryFlag INT NULL,
+    ModifyDate DATETIME NULL,
+    ModifyByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseEmail (
+    CaseEmailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UID INT NULL,
+    FromAddress NVARCHAR(255) NULL,
+    Subject NVARCHAR(255) NULL,
+    SentDate DATETIME NULL,
+    SentByUserID INT NULL,
+    Body NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblCaseEmailDocument (
+    CaseEmailDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseDocketID INT NULL,
+    DocketNumber NVARCHAR(255) NULL,
+    CaseEmailUID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseEvent (
+    CaseEventID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventID INT NULL,
+    CaseStartDateTime DATETIME NULL,
+    CourtResultDescription NVARCHAR(255) NULL,
+    Remark NVARCHAR(255) NULL,
+    CourtResult NVARCHAR(255) NULL,
+    EventTypeCode NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    CaseEventTypeID INT NULL,
+    AppearanceReason NVARCHAR(255) NULL,
+    InCourtPlea NVARCHAR(255) NULL,
+    CourtResultDate DATETIME NULL,
+    ContinuedToCaseEventID INT NULL,
+    EventTypeDescription NVARCHAR(255) NULL,
+    CaseEventTypeCode NVARCHAR(255) NULL,
+    CaseEventTypeDescription NVARCHAR(255) NULL,
+    Present NVARCHAR(255) NULL,
+    DefendantPresentDate DATETIME NULL,
+    DefAttyPresent NVARCHAR(255) NULL,
+    DefAttyPresentDate DATETIME NULL,
+    PltfAttyPresent NVARCHAR(255) NULL,
+    PltfAttyPresentDate DATETIME NULL,
+    ActualStartDateTime DATETIME NULL,
+    Routing NVARCHAR(255) NULL,
+    CourtAppearanceLookupCodes NVARCHAR(255) NULL,
+    CourtAppearancePartyIDs NVARCHAR(255) NULL,
+    CancelReason NVARCHAR(255) NULL,
+    JACSMotionDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseEvidence (
+    CaseEvidenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EvidenceID INT NULL,
+    CaseID INT NULL,
+    ExhibitDate DATETIME NULL,
+    ExhibitIDDate DATETIME NULL,
+    CaseEventID INT NULL,
+    SubmitByCasePartyID INT NULL,
+    SubmitFor NVARCHAR(255) NULL,
+    Exhibit NVARCHAR(255) NULL,
+    ExhibitID INT NULL,
+    Description NVARCHAR(255) NULL,
+    Comment NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblCaseFee (
+    CaseFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FeeID INT NULL,
+    Assessed BIT NULL,
+    AmountOutstanding DECIMAL(18,2) NULL,
+    TotalFee DECIMAL(18,2) NULL,
+    PaymentPlanID INT NULL,
+    CaseID INT NULL,
+    AmountPaid DECIMAL(18,2) NULL,
+    DueDate DATETIME NULL,
+    CheckPayeePartyID INT NULL,
+    CaseChargeID INT NULL,
+    RestitutionTotalFee DECIMAL(18,2) NULL,
+    RestitutionID INT NULL,
+    RestitutionDetailID INT NULL,
+    RestitutionAmountPaid DECIMAL(18,2) NULL,
+    RestitutionAmountOutstanding DECIMAL(18,2) NULL,
+    WaivedAmount DECIMAL(18,2) NULL,
+    RestitutionPaymentPriority INT NULL,
+    BaseFineAmount DECIMAL(18,2) NULL,
+    DisplayPayeePartyID INT NULL,
+    UseThisDateForCalculatingFeeInstead BIT NULL,
+    FeePaymentPriority INT NULL,
+    InterestRate DECIMAL(18,2) NULL,
+    ConditionOfProbation NVARCHAR(255) NULL,
+    SentenceID INT NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    ModifyDate DATETIME NULL,
+    ModifyByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseFeeDisbursement (
+    CaseFeeDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GLDescription NVARCHAR(255) NULL,
+    DisburseAmount DECIMAL(18,2) NULL,
+    AmountPaid DECIMAL(18,2) NULL,
+    WaivedAmount DECIMAL(18,2) NULL,
+    AmountOutstanding DECIMAL(18,2) NULL,
+    DisbursementPriority INT NULL,
+    FeeDisbursementID INT NULL,
+    Waived BIT NULL,
+    WaivedReason NVARCHAR(255) NULL,
+    WaivedByID INT NULL,
+    WaivedDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseFeeInterest (
+    CaseFeeInterestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCaseFeeInterestDisbursement (
+    CaseFeeInterestDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseFeeDisbursementID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseFeeWaive (
+    CaseFeeWaiveID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    WaiveReasonID INT NULL,
+    WaiveDate DATETIME NULL,
+    WaiveByPartyID INT NULL,
+    UnWaiveDate DATETIME NULL,
+    UnWaiveByPartyID INT NULL,
+    WaiveAmount DECIMAL(18,2) NULL
+)
+GO
+
+CREATE TABLE tblCaseFeeWaiveDisbursement (
+    CaseFeeWaiveDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseFeeDisbursementID INT NULL,
+    AmountWaived_Article5 NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseFileLocation (
+    CaseFileLocationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LocationDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseForeclosure (
+    CaseForeclosureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCaseHoldingAccount (
+    CaseHoldingAccountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MasterGLID INT NULL,
+    AmountToUse NVARCHAR(255) NULL,
+    DisbursementsToDrawFrom NVARCHAR(255) NULL,
+    CaseNumber NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseJudgeAssignmentHistory (
+    CaseJudgeAssignmentHistoryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    JudgeID INT NULL,
+    AssignedDate DATETIME NULL,
+    JudgeDisplayName NVARCHAR(255) NULL,
+    UnassignedDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    ModifiedByDisplayName NVARCHAR(255) NULL,
+    ModifyDate DATETIME NULL,
+    AssignedReason NVARCHAR(255) NULL,
+    AssignedComment NVARCHAR(MAX) NULL,
+    UnassignedReason NVARCHAR(255) NULL,
+    UnassignedComment NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblCaseLien (
+    CaseLienID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SatisfyDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseLienCaseFee (
+    CaseLienCaseFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseFeeID INT NULL,
+    SatisfyDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseListPartyTracker (
+    CaseListPartyTrackerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    QueryID INT NULL,
+    PartyID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseMarriage (
+    CaseMarriageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCaseMotion (
+    CaseMotionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Conditions NVARCHAR(255) NULL,
+    MotionTypeID INT NULL,
+    MotionByID INT NULL,
+    MotionResultID INT NULL,
+    CaseEventID INT NULL,
+    MotionTypeDescription NVARCHAR(255) NULL,
+    MotionByDescription NVARCHAR(255) NULL,
+    MotionResultDescription NVARCHAR(255) NULL,
+    CaseEventICPDescription NVARCHAR(255) NULL,
+    Comment NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblCaseMotionCaseCharge (
+    CaseMotionCaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseChargeID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseNote (
+    CaseNoteID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PrivateNote NVARCHAR(MAX) NULL,
+    NoteText NVARCHAR(MAX) NULL,
+    NoteDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseNoteDocument (
+    CaseNoteDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCaseNotification (
+    CaseNotificationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NotificationSentDate DATETIME NULL,
+    CaseID INT NULL,
+    CasePartyID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyDate DATETIME NULL,
+    NotificationType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseParcel (
+    CaseParcelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCaseParty (
+    CasePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    PartySequence INT NULL,
+    PartyAlertCode NVARCHAR(255) NULL,
+    DeactivateDate DATETIME NULL,
+    CasePartyTypeClass NVARCHAR(255) NULL,
+    CasePartyRelationshipsByCasePartyID INT NULL,
+    DispositionCode NVARCHAR(255) NULL,
+    DispositionDate DATETIME NULL,
+    DispositionJudgeID INT NULL,
+    CaseID INT NULL,
+    PartyCode NVARCHAR(255) NULL,
+    SecurityConciousCasePartyAddressLabel NVARCHAR(255) NULL,
+    OriginalPartyID INT NULL,
+    PartySecurity NVARCHAR(255) NULL,
+    CasePartySubType NVARCHAR(255) NULL,
+    CurrentAddress NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    PrimaryPartyType NVARCHAR(255) NULL,
+    CasePartyTypeDescription NVARCHAR(255) NULL,
+    AnswerDate DATETIME NULL,
+    SatisfiedDate DATETIME NULL,
+    ClaimType NVARCHAR(255) NULL,
+    JudgementAmount DECIMAL(18,2) NULL,
+    ForeclosureSaleDate DATETIME NULL,
+    ForeclosureSaleAmount DECIMAL(18,2) NULL,
+    TitleIssueDate DATETIME NULL,
+    DocStamps NVARCHAR(255) NULL,
+    ClaimDate DATETIME NULL,
+    ClaimAmount DECIMAL(18,2) NULL,
+    ClaimObjected NVARCHAR(255) NULL,
+    ClaimObjectedDate DATETIME NULL,
+    DrivingPrivilegesRestoredDate DATETIME NULL,
+    DrivingPrivilegesRevokedDate DATETIME NULL,
+    VotingPrivilegesRestoredDate DATETIME NULL,
+    VotingPrivilegesRevokedDate DATETIME NULL,
+    ExaminingDoctorAssignedDate DATETIME NULL,
+    ExaminingPsychiatristAssignedDate DATETIME NULL,
+    ExaminingNuetralPartyAssignedDate DATETIME NULL,
+    DisplayPartyNameID INT NULL,
+    PrimaryPartyName NVARCHAR(255) NULL,
+    TabColor NVARCHAR(255) NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    Selected BIT NULL
+)
+GO
+
+CREATE TABLE tblCasePartyAddress (
+    CasePartyAddressID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ModifyDate DATETIME NULL,
+    ModifiedByDisplayName NVARCHAR(255) NULL,
+    CasePartyID INT NULL,
+    PartyAddressID INT NULL
+)
+GO
+
+CREATE TABLE tblCasePartyAlert (
+    CasePartyAlertID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyAlertCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCasePartyAttribute (
+    CasePartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCasePartyEmailAddress (
+    CasePartyEmailAddressID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EmailAddress NVARCHAR(255) NULL,
+    EMailType NVARCHAR(255) NULL,
+    ModifyDate DATETIME NULL,
+    ModifiedByDisplayName NVARCHAR(255) NULL,
+    ModifiedText NVARCHAR(MAX) NULL,
+    PartyEmail NVARCHAR(255) NULL,
+    PartyEMailID INT NULL
+)
+GO
+
+CREATE TABLE tblCasePartyRelationship (
+    CasePartyRelationshipID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DispositionCode NVARCHAR(255) NULL,
+    DispositionDate DATETIME NULL,
+    DispositionJudgeID INT NULL,
+    RelatedCasePartyID INT NULL,
+    RelationshipType NVARCHAR(255) NULL,
+    ModifyDate DATETIME NULL,
+    ModifiedByDisplayName NVARCHAR(255) NULL,
+    CasePartyID INT NULL,
+    AnswerDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCasePartyType (
+    CasePartyTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SpecialUseCode NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    SearchByPartyType NVARCHAR(255) NULL,
+    CourtTypeID INT NULL,
+    CaseTypeID INT NULL,
+    PresentationOrder INT NULL,
+    Active BIT NULL,
+    AllowPrimaryPartyType BIT NULL
+)
+GO
+
+CREATE TABLE tblCasePetition (
+    CasePetitionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PetitionDate DATETIME NULL,
+    PetitionType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCasePetitionAttribute (
+    CasePetitionAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCasePetitionCaseDocket (
+    CasePetitionCaseDocketID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseDocketID INT NULL,
+    CasePetitionID INT NULL
+)
+GO
+
+CREATE TABLE tblCasePetitionCaseProcessAction (
+    CasePetitionCaseProcessActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseProcessActionID INT NULL,
+    CasePetitionID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseProcessAction (
+    CaseProcessActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyJudgeID INT NULL,
+    CaseID INT NULL,
+    OrderDate DATETIME NULL,
+    ExecuteStatusCode NVARCHAR(255) NULL,
+    WarrantNumber NVARCHAR(255) NULL,
+    IssueDate DATETIME NULL,
+    IssuedToPartyID INT NULL,
+    IssuedToPartyAddressID INT NULL,
+    RequestedByPartyID INT NULL,
+    RequestedByAddressID INT NULL,
+    ExecuteDate DATETIME NULL,
+    CaseEventID INT NULL,
+    ExecuteStatusDescription NVARCHAR(255) NULL,
+    Method NVARCHAR(255) NULL,
+    ExecuteAgencyPartyID INT NULL,
+    ExecuteOfficerPartyID INT NULL,
+    ReleaseOptions NVARCHAR(255) NULL,
+    CloneCaseIDsList NVARCHAR(255) NULL,
+    CloneCPAsList NVARCHAR(255) NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseProcessActionCaseCharge (
+    CaseProcessActionCaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BondAmount DECIMAL(18,2) NULL,
+    ReleaseOptionCode NVARCHAR(255) NULL,
+    CaseChargeID INT NULL,
+    ExtraditionRadiusCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseProgram (
+    CaseProgramID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProgramType NVARCHAR(255) NULL,
+    Status NVARCHAR(255) NULL,
+    Complete BIT NULL,
+    CompleteByUserID INT NULL,
+    CompleteDate DATETIME NULL,
+    RequiredBy NVARCHAR(255) NULL,
+    AssignedToPartyID INT NULL,
+    ProgramTypeDescription NVARCHAR(255) NULL,
+    AssignedToPartyDisplayName NVARCHAR(255) NULL,
+    CompletedByDisplayName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCasePsi (
+    CasePsiID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InterviewerPartyID INT NULL,
+    PsiCategory NVARCHAR(255) NULL,
+    InterviewDate DATETIME NULL,
+    Consent NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCasePublication (
+    CasePublicationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCaseRearrest (
+    CaseRearrestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseReopenID INT NULL,
+    RearrestDate DATETIME NULL,
+    RearrestReasonDescription NVARCHAR(255) NULL,
+    RearrestAgencyName NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    RearrestCaseNumber NVARCHAR(255) NULL,
+    RearrestBookingNumber NVARCHAR(255) NULL,
+    RearrestOBTSNumber NVARCHAR(255) NULL,
+    RearrestPartyNameID INT NULL,
+    RearrestAgencyID INT NULL,
+    RearrestReasonCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseRecording (
+    CaseRecordingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InstrumentNumber NVARCHAR(255) NULL,
+    RecordingDate DATETIME NULL,
+    ReRecorded BIT NULL,
+    RecordDocumentType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseRedemption (
+    CaseRedemptionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    FinalizeByUserID INT NULL,
+    FinalizeDate DATETIME NULL,
+    FinalRedemptionAmountDue NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseRedemptionHolderFee (
+    CaseRedemptionHolderFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyType NVARCHAR(255) NULL,
+    FeeType NVARCHAR(255) NULL,
+    FeeAmount DECIMAL(18,2) NULL,
+    Note NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblCaseReopen (
+    CaseReopenID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ReopenReason NVARCHAR(255) NULL,
+    ReopenReasonDescription NVARCHAR(255) NULL,
+    ReopenDate DATETIME NULL,
+    ReopenCloseDate DATETIME NULL,
+    DispositionDate DATETIME NULL,
+    DispositionCode NVARCHAR(255) NULL,
+    ReopenComment NVARCHAR(MAX) NULL,
+    SRSCategory NVARCHAR(255) NULL,
+    DispositionJudgeID INT NULL,
+    ChargeText NVARCHAR(MAX) NULL,
+    PartyText NVARCHAR(MAX) NULL,
+    ReopenReasonCivilDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseReopenCaseCharge (
+    CaseReopenCaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseChargeID INT NULL,
+    CaseReopenID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseReopenCaseParty (
+    CaseReopenCasePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseReopenID INT NULL,
+    CasePartyID INT NULL
+)
+GO
+
+CREATE TABLE tblCaseTask (
+    CaseTaskID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TaskTypeID INT NULL,
+    StartDate DATETIME NULL,
+    DueDate DATETIME NULL,
+    AssignedToPartyID INT NULL,
+    Complete BIT NULL,
+    CompleteDate DATETIME NULL,
+    Amount DECIMAL(18,2) NULL,
+    CompleteByUserID INT NULL,
+    CaseID INT NULL,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    TaskTypeCode NVARCHAR(255) NULL,
+    BondTypeCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseType (
+    CaseTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseTypeWithDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseUCR (
+    CaseUCRID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    JudgeID INT NULL,
+    DivisionID INT NULL,
+    EventDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCheck (
+    CheckID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CheckName NVARCHAR(255) NULL,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL,
+    CheckAccountID INT NULL,
+    CheckNumber NVARCHAR(255) NULL,
+    Status NVARCHAR(255) NULL,
+    CheckAmount DECIMAL(18,2) NULL,
+    NativeCheckNumber NVARCHAR(255) NULL,
+    ReconcileDate DATETIME NULL,
+    VoidDate DATETIME NULL,
+    DisburseImmediately NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    CheckDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    ReIssueCheckID INT NULL,
+    DisapproveReason NVARCHAR(255) NULL,
+    ModifyReason NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    Description NVARCHAR(255) NULL,
+    ReconcileAmount DECIMAL(18,2) NULL,
+    ReconcilePayDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCheckAccount (
+    CheckAccountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active BIT NULL,
+    RightName NVARCHAR(255) NULL,
+    AccountName NVARCHAR(255) NULL,
+    FeeID INT NULL,
+    SequenceID INT NULL,
+    ReconcileAccountNumber NVARCHAR(255) NULL,
+    BankID INT NULL
+)
+GO
+
+CREATE TABLE tblCheckAccountApprovalLevel (
+    CheckAccountApprovalLevelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RightName NVARCHAR(255) NULL,
+    ApprovalLevelID INT NULL
+)
+GO
+
+CREATE TABLE tblCheckDetail (
+    CheckDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TransactionID INT NULL,
+    Valid NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    BondID INT NULL,
+    RestitutionDetailID INT NULL,
+    PONumber NVARCHAR(255) NULL,
+    InvoiceAmount DECIMAL(18,2) NULL,
+    NetAmount DECIMAL(18,2) NULL,
+    Description NVARCHAR(255) NULL,
+    RefundReason NVARCHAR(255) NULL,
+    OriginatingTransactionID INT NULL,
+    CaseDocketID INT NULL,
+    CaseHoldingAccountID INT NULL,
+    PermanentVendorID INT NULL,
+    CheckID INT NULL
+)
+GO
+
+CREATE TABLE tblCheckDetailImage (
+    CheckDetailImageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    CheckDetailID INT NULL
+)
+GO
+
+CREATE TABLE tblCheckRecipient (
+    CheckRecipientID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCitation (
+    CitationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SendToTCATS BIT NULL,
+    TCATSFlag BIT NULL,
+    TCATSDisposition NVARCHAR(255) NULL,
+    CaseDocketID INT NULL,
+    PostedSpeed NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    StatuteID INT NULL,
+    CheckOutByUserID INT NULL,
+    CheckOutDate DATETIME NULL,
+    CompleteDate DATETIME NULL,
+    CompleteByUserID INT NULL,
+    BatchItemNumber NVARCHAR(255) NULL,
+    BatchTotalCount INT NULL,
+    JurisdictionID INT NULL,
+    AgencyID INT NULL,
+    CitationNumber NVARCHAR(255) NULL,
+    Valid NVARCHAR(255) NULL,
+    ECitationSkip BIT NULL,
+    SkipReason NVARCHAR(255) NULL,
+    PageCount INT NULL,
+    DocumentID INT NULL,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL
+)
+GO
+
+CREATE TABLE tblCloseout (
+    CloseoutID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CashierReconciledDate DATETIME NULL,
+    CashierReconciled NVARCHAR(255) NULL,
+    SupervisorReconciled NVARCHAR(255) NULL,
+    StartingCash NVARCHAR(255) NULL,
+    EndingCash NVARCHAR(255) NULL,
+    TotalCash NVARCHAR(255) NULL,
+    CheckCount INT NULL,
+    TotalChecks NVARCHAR(255) NULL,
+    CashierByUserID INT NULL,
+    CloseoutDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCommandMap (
+    CommandMapID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CommandDescription NVARCHAR(255) NULL,
+    CommandName NVARCHAR(255) NULL,
+    CommandCategory NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblComplianceType (
+    ComplianceTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ComplianceTypeCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCounty (
+    CountyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CountyName NVARCHAR(255) NULL,
+    OBTSCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCountyBranch (
+    CountyBranchID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CountyBranchCode NVARCHAR(255) NULL,
+    CountyBranchDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCourtType (
+    CourtTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SequenceNumberID NVARCHAR(255) NULL,
+    TabColorArgb NVARCHAR(255) NULL,
+    CourtTypeDescription NVARCHAR(255) NULL,
+    AutoAssignCaseNumber BIT NULL,
+    DefaultJurisdictionID INT NULL,
+    PurgeSequenceID INT NULL,
+    CourtTypeCode NVARCHAR(255) NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE tblCourtTypeCourtResult (
+    CourtTypeCourtResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtResult NVARCHAR(255) NULL,
+    SwitchToLocation NVARCHAR(255) NULL,
+    CourtResultDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCourtTypeCourtResultReport (
+    CourtTypeCourtResultReportID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    QueryID INT NULL
+)
+GO
+
+CREATE TABLE tblCourtTypeDocketCodeRedact (
+    CourtTypeDocketCodeRedactID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCourtTypeFee (
+    CourtTypeFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FeeID INT NULL,
+    Active BIT NULL,
+    SpecialUseCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCourtTypeJudge (
+    CourtTypeJudgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeID INT NULL,
+    JudgeID INT NULL
+)
+GO
+
+CREATE TABLE tblCourtTypePresentation (
+    CourtTypePresentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    General_HeaderFormat NVARCHAR(255) NULL,
+    NewCase_CaseTypeDetailFormat NVARCHAR(255) NULL,
+    SentencingFormat NVARCHAR(255) NULL,
+    ChargeDetailsFormat NVARCHAR(255) NULL,
+    NewCase_ShowStatusDate DATETIME NULL,
+    General_Events_AppearanceReason NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCourtTypeProcessActionType (
+    CourtTypeProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RequiredSignature VARBINARY(MAX) NULL,
+    CourtTypeID INT NULL,
+    IssueToPartyType NVARCHAR(255) NULL,
+    DefaultProcessActionReasonCode NVARCHAR(255) NULL,
+    InitialStatusCode NVARCHAR(255) NULL,
+    ExecutingAgencyPartyID INT NULL,
+    ExecutingOfficerPartyID INT NULL,
+    BondAmount DECIMAL(18,2) NULL
+)
+GO
+
+CREATE TABLE tblCourtTypeProcessActionTypeStatus (
+    CourtTypeProcessActionTypeStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblCourtTypeQuery (
+    CourtTypeQueryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeID INT NULL
+)
+GO
+
+CREATE TABLE tblDocketCode (
+    DocketCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocketText NVARCHAR(MAX) NULL,
+    DocketDateDefault NVARCHAR(255) NULL,
+    RADTableName NVARCHAR(255) NULL,
+    Category NVARCHAR(255) NULL,
+    DefaultHideCode NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    DefaultImage VARBINARY(MAX) NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE tblDocketGroup (
+    DocketGroupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblDocketGroupDocketCode (
+    DocketGroupDocketCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblDocketOrder (
+    DocketOrderID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblDocument (
+    DocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    DocumentExtension NVARCHAR(255) NULL,
+    DocumentSequence INT NULL,
+    PageSequence INT NULL,
+    ImageAccessType NVARCHAR(255) NULL,
+    FileDate DATETIME NULL,
+    DocumentPath NVARCHAR(255) NULL,
+    OCRed NVARCHAR(255) NULL,
+    DocumentBytes NVARCHAR(255) NULL,
+    FiledByUserID INT NULL,
+    ImageStamped NVARCHAR(255) NULL,
+    ImageToImprint NVARCHAR(255) NULL,
+    AsyncImprintProcessed BIT NULL,
+    PageCount INT NULL,
+    PDFPageCount INT NULL,
+    BatchScanInsertAtRow NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL,
+    HasImage BIT NULL,
+    BatchMode NVARCHAR(255) NULL,
+    HasCurrentImage BIT NULL,
+    HasOriginalImage BIT NULL,
+    OriginalDocumentExtension NVARCHAR(255) NULL,
+    BadImage VARBINARY(MAX) NULL,
+    PreviouslyStamped NVARCHAR(255) NULL,
+    QCByUserID INT NULL,
+    VerifyByUserID INT NULL,
+    QCDate DATETIME NULL,
+    VerifyDate DATETIME NULL,
+    DocumentShare NVARCHAR(255) NULL,
+    OriginalDocumentPath NVARCHAR(255) NULL,
+    ScanBatch_CaseNumber NVARCHAR(255) NULL,
+    MediaFileName NVARCHAR(255) NULL,
+    ExpectedPageCount INT NULL,
+    DocumentImage VARBINARY(MAX) NULL,
+    OriginalDocumentShare NVARCHAR(255) NULL,
+    OriginalDocumentImage VARBINARY(MAX) NULL
+)
+GO
+
+CREATE TABLE tblDocumentEndorsement (
+    DocumentEndorsementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocumentID INT NULL,
+    EndorsementText NVARCHAR(MAX) NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblDocumentSignature (
+    DocumentSignatureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL
+)
+GO
+
+CREATE TABLE tblDocumentTemplate (
+    DocumentTemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Title NVARCHAR(255) NULL,
+    ActionID INT NULL,
+    Description NVARCHAR(255) NULL,
+    Type NVARCHAR(255) NULL,
+    PromptForCaseEvent NVARCHAR(255) NULL,
+    FileContent NVARCHAR(255) NULL,
+    UniqueId NVARCHAR(255) NULL,
+    PartyId NVARCHAR(255) NULL,
+    FieldList NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblDocumentTemplatePrompt (
+    DocumentTemplatePromptID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PromptName NVARCHAR(255) NULL,
+    ActionID INT NULL,
+    DocumentTemplatePromptLinkID INT NULL,
+    PromptType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblDocumentTemplatePromptLink (
+    DocumentTemplatePromptLinkID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocumentTemplatePromptID INT NULL,
+    DocumentTemplateID INT NULL
+)
+GO
+
+CREATE TABLE tblEfile (
+    EfileID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CrossRefNumber NVARCHAR(255) NULL,
+    FACCSubmissionDate DATETIME NULL,
+    PotentialDuplicateCount INT NULL,
+    AcceptedDate DATETIME NULL,
+    CaseID INT NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    FeeAmount DECIMAL(18,2) NULL,
+    PayAmount DECIMAL(18,2) NULL,
+    PayAuthNumber NVARCHAR(255) NULL,
+    PayerName NVARCHAR(255) NULL,
+    PayerAddress1 NVARCHAR(255) NULL,
+    PayerAddress2 NVARCHAR(255) NULL,
+    PayerCity NVARCHAR(255) NULL,
+    PayerState NVARCHAR(255) NULL,
+    PayerZip NVARCHAR(255) NULL,
+    RejectedDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblEfileDocument (
+    EfileDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocketCodeID NVARCHAR(255) NULL,
+    DocketText NVARCHAR(MAX) NULL,
+    SequenceNumber INT NULL,
+    Type NVARCHAR(255) NULL,
+    EFileDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblEFileParcel (
+    EFileParcelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LoanType NVARCHAR(255) NULL,
+    LoanNumber NVARCHAR(255) NULL,
+    AttorneyFileNumber NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblEfileParty (
+    EfilePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    LastOrBusinessName NVARCHAR(255) NULL,
+    FirstName NVARCHAR(255) NULL,
+    MiddleName NVARCHAR(255) NULL,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL,
+    PartyType NVARCHAR(255) NULL,
+    AttorneyID INT NULL,
+    SSN NVARCHAR(255) NULL,
+    DOB DATETIME NULL,
+    EmailAddress NVARCHAR(255) NULL,
+    PhoneNumber NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblEscrowAccount (
+    EscrowAccountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active BIT NULL,
+    AccountName NVARCHAR(255) NULL,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL,
+    EscrowBalance DECIMAL(18,2) NULL,
+    MinEscrowBalance DECIMAL(18,2) NULL
+)
+GO
+
+CREATE TABLE tblEvent (
+    EventID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventTypeCode NVARCHAR(255) NULL,
+    JudgeName NVARCHAR(255) NULL,
+    EventTypeID INT NULL,
+    StartDateTime DATETIME NULL,
+    EndDateTime DATETIME NULL,
+    CourtRoomCode NVARCHAR(255) NULL,
+    PrimaryClerkDisplayName NVARCHAR(255) NULL,
+    SecondaryClerkDisplayName NVARCHAR(255) NULL,
+    Active BIT NULL,
+    CaseToScheduleEventFor NVARCHAR(255) NULL,
+    StartDate DATETIME NULL,
+    EventTypeDescription NVARCHAR(255) NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL,
+    KeyCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblEventType (
+    EventTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventTypeDescription NVARCHAR(255) NULL,
+    EventTypeCode NVARCHAR(255) NULL,
+    Active BIT NULL,
+    EventTypeKey NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblEvidence (
+    EvidenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EvidenceTypeID INT NULL,
+    ReleaseDate DATETIME NULL,
+    RetentionDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblEvidenceType (
+    EvidenceTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblExportType (
+    ExportTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TableName NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblFee (
+    FeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FeeType NVARCHAR(255) NULL,
+    Active BIT NULL,
+    FeeBaseAmount DECIMAL(18,2) NULL,
+    CCOCMandatoryCode NVARCHAR(255) NULL,
+    DisplayOrder INT NULL,
+    FeeCode NVARCHAR(255) NULL,
+    FeeDescription NVARCHAR(255) NULL,
+    FeeShortDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblFeeDisbursement (
+    FeeDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DisbursementCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblFeeGroup (
+    FeeGroupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DefaultBaseFineAmount DECIMAL(18,2) NULL,
+    FeeGroupDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblFeeStatuteChangeSchedule (
+    FeeStatuteChangeScheduleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StartDateTime DATETIME NULL,
+    FeeID INT NULL,
+    CompleteDateTime DATETIME NULL,
+    MachineName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblFHP (
+    FHPID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CitationNumber NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblFieldDefault (
+    FieldDefaultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ComboListValue NVARCHAR(255) NULL,
+    FieldName NVARCHAR(255) NULL,
+    FieldFormat NVARCHAR(255) NULL,
+    DisplayOrder INT NULL,
+    DefaultValue NVARCHAR(255) NULL,
+    LookupGroup NVARCHAR(255) NULL,
+    FieldTableName NVARCHAR(255) NULL,
+    LookupColumns NVARCHAR(255) NULL,
+    LookupSortOrder INT NULL,
+    FieldType NVARCHAR(255) NULL,
+    ToolTipText NVARCHAR(MAX) NULL,
+    GridColumnName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblGLDetail (
+    GLDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    ModifyDate DATETIME NULL,
+    ModifyByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblInterestType (
+    InterestTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    SynchronizeWithJudgmentDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblItemCheckout (
+    ItemCheckoutID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StorageItemID INT NULL,
+    RequestPriority INT NULL,
+    Comment NVARCHAR(MAX) NULL,
+    CheckOutDate DATETIME NULL,
+    CheckOutBy_UserLogin NVARCHAR(255) NULL,
+    CheckOutTo_UserLogin NVARCHAR(255) NULL,
+    RequestTo_UserLogin NVARCHAR(255) NULL,
+    CheckInDate DATETIME NULL,
+    CheckInBy_UserLogin NVARCHAR(255) NULL,
+    ToLocation NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblJailBooking (
+    JailBookingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BookingNumber NVARCHAR(255) NULL,
+    LastName NVARCHAR(255) NULL,
+    FirstName NVARCHAR(255) NULL,
+    UpdateType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblJailBookingCharge (
+    JailBookingChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OffenseDescription NVARCHAR(255) NULL,
+    RefNumber NVARCHAR(255) NULL,
+    WarrantNumber NVARCHAR(255) NULL,
+    BondAmount DECIMAL(18,2) NULL,
+    JailBookingID INT NULL
+)
+GO
+
+CREATE TABLE tblJailBookingDocument (
+    JailBookingDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    Extension NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblJailBookingParty (
+    JailBookingPartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LastName NVARCHAR(255) NULL,
+    FirstName NVARCHAR(255) NULL,
+    MiddleName NVARCHAR(255) NULL,
+    PartyType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblJailBookingPartyImage (
+    JailBookingPartyImageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ImageType NVARCHAR(255) NULL,
+    Extension NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblJudgeDocketHighlight (
+    JudgeDocketHighlightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocketCodeID NVARCHAR(255) NULL,
+    HighlightArgb NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblLookup (
+    LookupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Code NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    LookupKey NVARCHAR(255) NULL,
+    LookupGroup NVARCHAR(255) NULL,
+    Active BIT NULL,
+    DisplayOrder INT NULL,
+    NoteTypeCode NVARCHAR(255) NULL,
+    RequestPriority INT NULL,
+    ICPEnabled BIT NULL,
+    SentenceProvision NVARCHAR(255) NULL,
+    SpecialSentenceProvision NVARCHAR(255) NULL,
+    ProbationConditionCode NVARCHAR(255) NULL,
+    SRSCode NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    ModifyDate DATETIME NULL,
+    ModifyByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblMotionBy (
+    MotionByID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblMotionResult (
+    MotionResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblMotionType (
+    MotionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblNoteType (
+    NoteTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RightKey NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    NoteTypeCode NVARCHAR(255) NULL,
+    RightName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblParty (
+    PartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EscrowAccountID INT NULL,
+    PartyCode NVARCHAR(255) NULL,
+    UserLogin NVARCHAR(255) NULL,
+    PrimaryPartyType NVARCHAR(255) NULL,
+    DOB DATETIME NULL,
+    DriversLicenseNumber NVARCHAR(255) NULL,
+    SSN NVARCHAR(255) NULL,
+    Race NVARCHAR(255) NULL,
+    Active BIT NULL,
+    PasswordDigitRequired BIT NULL,
+    PasswordDuplicateControlCount INT NULL,
+    PasswordExpiredDays INT NULL,
+    PasswordLetterRequired BIT NULL,
+    PasswordMaximumLength INT NULL,
+    PasswordMinimumLength INT NULL,
+    PasswordSpecialCharacterRequired BIT NULL,
+    UserDefaultCheckoutLocation NVARCHAR(255) NULL,
+    BadgeNumber NVARCHAR(255) NULL,
+    PrimaryPartySubType NVARCHAR(255) NULL,
+    PasswordLastModified DATETIME NULL,
+    UserGUID INT NULL,
+    UserPassword NVARCHAR(255) NULL,
+    UserRoleID INT NULL,
+    UserActive BIT NULL,
+    ModifyDate DATETIME NULL,
+    FamilyCode NVARCHAR(255) NULL,
+    InmateID INT NULL,
+    DOD DATETIME NULL,
+    PIACallDate DATETIME NULL,
+    PartyAlertCode NVARCHAR(255) NULL,
+    VisibleInOfficerCalendar NVARCHAR(255) NULL,
+    BondInsurancePartyID INT NULL,
+    Signature VARBINARY(MAX) NULL,
+    MergedToPartyID INT NULL,
+    DefaultParentPartyID INT NULL,
+    CountyBranchID INT NULL,
+    DriversLicenseClass NVARCHAR(255) NULL,
+    DriversLicenseExpirationYear INT NULL,
+    DriversLicenseState NVARCHAR(255) NULL,
+    Gender NVARCHAR(255) NULL,
+    Height NVARCHAR(255) NULL,
+    Weight NVARCHAR(255) NULL,
+    EyeColor NVARCHAR(255) NULL,
+    HairColor NVARCHAR(255) NULL,
+    PasswordOld1 NVARCHAR(255) NULL,
+    PasswordOld2 NVARCHAR(255) NULL,
+    PasswordOld3 NVARCHAR(255) NULL,
+    LastLoginDate DATETIME NULL,
+    LoginCount INT NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    ModifyByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblPartyAddress (
+    PartyAddressID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL,
+    ModifyDate DATETIME NULL,
+    CreateDate DATETIME NULL,
+    AddressType NVARCHAR(255) NULL,
+    CreateByUserID INT NULL,
+    CreatedWithinCaseID INT NULL,
+    Country NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    Active BIT NULL,
+    Confidential BIT NULL,
+    CourtTypesUsingthisPartyAddress NVARCHAR(255) NULL,
+    PrimaryCitationAddress NVARCHAR(255) NULL,
+    UseForCitation BIT NULL
+)
+GO
+
+CREATE TABLE tblPartyAgency (
+    PartyAgencyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    PartyCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPartyAttribute (
+    PartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblPartyAvailability (
+    PartyAvailabilityID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    StartDateTime DATETIME NULL,
+    EndDateTime DATETIME NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblPartyEMail (
+    PartyEMailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EMailAddress NVARCHAR(255) NULL,
+    EMailType NVARCHAR(255) NULL,
+    ModifyDate DATETIME NULL,
+    ModifiedByDisplayName NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    Active BIT NULL,
+    CreateDate DATETIME NULL,
+    UnsubscribeDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblPartyEmployment (
+    PartyEmploymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ActivityType NVARCHAR(255) NULL,
+    ProgramType NVARCHAR(255) NULL,
+    StartDate DATETIME NULL,
+    EndDate DATETIME NULL,
+    AddressFormat NVARCHAR(255) NULL,
+    Phone NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPartyImage (
+    PartyImageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    CaseID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblPartyJudge (
+    PartyJudgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE tblPartyMarriage (
+    PartyMarriageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblPartyName (
+    PartyNameID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LastOrBusinessName NVARCHAR(255) NULL,
+    FirstName NVARCHAR(255) NULL,
+    MiddleName NVARCHAR(255) NULL,
+    SuffixName NVARCHAR(255) NULL,
+    PartyNameType NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    ModifyDate DATETIME NULL,
+    ModifiedByDisplayName NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    PrefixName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPartyNotification (
+    PartyNotificationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NotificationSeverity NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    NotificationTitle NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    CaseID INT NULL,
+    CreateByUserID INT NULL,
+    NotificationMessage NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblPartyOfficer (
+    PartyOfficerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BadgeNumber NVARCHAR(255) NULL,
+    AgencyID INT NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE tblPartyPhone (
+    PartyPhoneID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PhoneNumber NVARCHAR(255) NULL,
+    PhoneType NVARCHAR(255) NULL,
+    ModifyDate DATETIME NULL,
+    ModifiedByDisplayName NVARCHAR(255) NULL,
+    OptIn NVARCHAR(255) NULL,
+    OptOutDate DATETIME NULL,
+    PartyID INT NULL
+)
+GO
+
+CREATE TABLE tblPartyPrescription (
+    PartyPrescriptionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StartDateTime DATETIME NULL,
+    Notes NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblPartyRelationship (
+    PartyRelationshipID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RelatedPartyID INT NULL,
+    RelationshipType NVARCHAR(255) NULL,
+    RelationshipComment NVARCHAR(MAX) NULL,
+    CreateDate DATETIME NULL,
+    ModifyDate DATETIME NULL,
+    PartyID INT NULL
+)
+GO
+
+CREATE TABLE tblPartyResult (
+    PartyResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblPartyTest (
+    PartyTestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RequestedByPartyID INT NULL,
+    TestType NVARCHAR(255) NULL,
+    Result NVARCHAR(255) NULL,
+    TestDate DATETIME NULL,
+    ControlName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPayment (
+    PaymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentAmount DECIMAL(18,2) NULL,
+    CaseHoldingAccountID INT NULL,
+    VoidOnly NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    CheckID INT NULL,
+    PaymentTypeClass NVARCHAR(255) NULL,
+    EscrowAccountID INT NULL,
+    CaseBondID INT NULL,
+    CheckAmount DECIMAL(18,2) NULL,
+    CheckNumber NVARCHAR(255) NULL,
+    ReferenceNumber NVARCHAR(255) NULL,
+    VoidDate DATETIME NULL,
+    PaymentTypeID INT NULL,
+    RealPaymentID INT NULL,
+    PaymentCategory NVARCHAR(255) NULL,
+    CashierDate DATETIME NULL,
+    RAR_DetailID INT NULL
+)
+GO
+
+CREATE TABLE tblPaymentPlan (
+    PaymentPlanID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TotalAmount DECIMAL(18,2) NULL,
+    Status NVARCHAR(255) NULL,
+    ReferenceNumber NVARCHAR(255) NULL,
+    PaymentPlanTypeID INT NULL,
+    PartyID INT NULL,
+    AmountPaid DECIMAL(18,2) NULL,
+    InterestRate DECIMAL(18,2) NULL,
+    PerDiem NVARCHAR(255) NULL,
+    DisplayPayeePartyID INT NULL,
+    CheckPayeePartyID INT NULL,
+    CurrentStatus NVARCHAR(255) NULL,
+    CaseLienID INT NULL,
+    CaseID INT NULL,
+    TermAmount DECIMAL(18,2) NULL
+)
+GO
+
+CREATE TABLE tblPaymentPlanAction (
+    PaymentPlanActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    UndoDescription NVARCHAR(255) NULL,
+    AccessibleName NVARCHAR(255) NULL,
+    Visible NVARCHAR(255) NULL,
+    PromptForDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblPaymentPlanCase (
+    PaymentPlanCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    PaymentPlanID INT NULL
+)
+GO
+
+CREATE TABLE tblPaymentPlanCaseFee (
+    PaymentPlanCaseFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AmountOutstanding DECIMAL(18,2) NULL,
+    CaseFeeID INT NULL,
+    TotalAmount DECIMAL(18,2) NULL,
+    Percentage DECIMAL(18,2) NULL,
+    ControlName NVARCHAR(255) NULL,
+    ReferenceNumber NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    AmountPaid DECIMAL(18,2) NULL
+)
+GO
+
+CREATE TABLE tblPaymentPlanSchedule (
+    PaymentPlanScheduleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AmountDue NVARCHAR(255) NULL,
+    PaymentDueDate DATETIME NULL,
+    PaidAmount DECIMAL(18,2) NULL,
+    PaymentPlanID INT NULL,
+    BaseDueDate DATETIME NULL,
+    InterestRate DECIMAL(18,2) NULL,
+    PerDiem NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPaymentPlanScheduleForecast (
+    PaymentPlanScheduleForecastID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblPaymentPlanStatus (
+    PaymentPlanStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPaymentPlanType (
+    PaymentPlanTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ControlName NVARCHAR(255) NULL,
+    DefaultType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPaymentProvider (
+    PaymentProviderID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProviderType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPaymentType (
+    PaymentTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentCategory NVARCHAR(255) NULL,
+    PaymentProviderID INT NULL,
+    ControlName NVARCHAR(255) NULL,
+    PaymentTypeDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPersonalEvent (
+    PersonalEventID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EndDateTime DATETIME NULL,
+    StartDateTime DATETIME NULL,
+    Title NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblPersonalEventPartyLink (
+    PersonalEventPartyLinkID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CreateDate DATETIME NULL,
+    ModifyDate DATETIME NULL,
+    EditorPartyID INT NULL,
+    EditingPartyID INT NULL
+)
+GO
+
+CREATE TABLE tblProcessActionType (
+    ProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FinalizeStatus NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblProsecutorFinalAction (
+    ProsecutorFinalActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    Active BIT NULL,
+    ProsecutorCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblPurge (
+    PurgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PurgeByPartyID INT NULL,
+    PurgeDate DATETIME NULL,
+    CubicFeet NVARCHAR(255) NULL,
+    Comment NVARCHAR(MAX) NULL,
+    ItemsMovedToTempLocation NVARCHAR(255) NULL,
+    CourtTypeID INT NULL,
+    QueryID INT NULL,
+    CaseID INT NULL,
+    FieldTableName NVARCHAR(255) NULL,
+    FieldName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblQuery (
+    QueryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active BIT NULL,
+    Description NVARCHAR(255) NULL,
+    QueryKey NVARCHAR(255) NULL,
+    StorageItemID INT NULL,
+    AccessRightName NVARCHAR(255) NULL,
+    PreserveUserEnteredValues NVARCHAR(255) NULL,
+    DocumentTemplateID INT NULL,
+    QueryText NVARCHAR(MAX) NULL,
+    DocketCodeID NVARCHAR(255) NULL,
+    AutoFinalize BIT NULL,
+    SkipRowCount INT NULL,
+    AutoDocketImage BIT NULL,
+    DefaultExtension NVARCHAR(255) NULL,
+    QueryAutoDocket NVARCHAR(255) NULL,
+    QueryType NVARCHAR(255) NULL,
+    DashboardRightName NVARCHAR(255) NULL,
+    RunCaseListID INT NULL,
+    QueryGroup NVARCHAR(255) NULL,
+    LongDescription NVARCHAR(255) NULL,
+    DisplayOrder INT NULL
+)
+GO
+
+CREATE TABLE tblQueryField (
+    QueryFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldType NVARCHAR(255) NULL,
+    FieldName NVARCHAR(255) NULL,
+    FieldValue NVARCHAR(255) NULL,
+    FieldDBType NVARCHAR(255) NULL,
+    MultiPrintQueryFieldID INT NULL,
+    FieldValueSet NVARCHAR(255) NULL,
+    SignatureRequired BIT NULL,
+    ObjectFieldName NVARCHAR(255) NULL,
+    ComboListValue NVARCHAR(255) NULL,
+    FieldSystemType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblQuerySave (
+    QuerySaveID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SignatureDescription NVARCHAR(255) NULL,
+    ExpectedSignature VARBINARY(MAX) NULL,
+    SignedDate DATETIME NULL,
+    PartyID INT NULL,
+    EnteredValue NVARCHAR(255) NULL,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    QueryFieldID INT NULL,
+    QueryID INT NULL
+)
+GO
+
+CREATE TABLE tblQuerySaveHeader (
+    QuerySaveHeaderID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    FinalizeStatus NVARCHAR(255) NULL,
+    QueryID INT NULL,
+    CreateDate DATETIME NULL,
+    EventID INT NULL,
+    ClerkPartyID INT NULL,
+    DocumentExtension NVARCHAR(255) NULL,
+    DocumentSequence INT NULL,
+    PageSequence INT NULL,
+    FinalizeByUserID INT NULL,
+    FinalizeDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblQueueJudgeWarrant (
+    QueueJudgeWarrantID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    CreateByUserID INT NULL,
+    SignatureComplete BIT NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblRecordDocument (
+    RecordDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseDocketID INT NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    CaseDocketDate DATETIME NULL,
+    CaseDocketSequence INT NULL,
+    DocumentRecord_DocumentExtension NVARCHAR(255) NULL,
+    DocumentID INT NULL
+)
+GO
+
+CREATE TABLE tblRecurrence (
+    RecurrenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    ExcludeHolidays BIT NULL,
+    ExcludeWeekends BIT NULL,
+    StartDate DATETIME NULL,
+    EndDate DATETIME NULL,
+    EndNumber NVARCHAR(255) NULL,
+    PaymentAmount DECIMAL(18,2) NULL,
+    NumberWeeks NVARCHAR(255) NULL,
+    Weekdays NVARCHAR(255) NULL,
+    NumberMonths INT NULL,
+    DayOfMonth NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblRelatedCase (
+    RelatedCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ChildCaseID INT NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    ParentCaseID INT NULL
+)
+GO
+
+CREATE TABLE tblRelatedCaseBond (
+    RelatedCaseBondID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseChargeID INT NULL,
+    CaseID INT NULL,
+    CaseBondID INT NULL,
+    CaseNumber NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblRemoteSignature (
+    RemoteSignatureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SignatureCode NVARCHAR(255) NULL,
+    Complete BIT NULL,
+    Signature VARBINARY(MAX) NULL,
+    CaseID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblRestitution (
+    RestitutionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblRestitutionDetail (
+    RestitutionDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RestitutionAmount DECIMAL(18,2) NULL,
+    AmountPaid DECIMAL(18,2) NULL,
+    AmountOutstanding DECIMAL(18,2) NULL,
+    RestitutionType NVARCHAR(255) NULL,
+    VictimDisplayName NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    BadCheckNumber NVARCHAR(255) NULL,
+    BadCheckDate DATETIME NULL,
+    BadCheckAmount DECIMAL(18,2) NULL,
+    PaymentPriority INT NULL
+)
+GO
+
+CREATE TABLE tblRight (
+    RightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RightCategory NVARCHAR(255) NULL,
+    RightDescription NVARCHAR(255) NULL,
+    RightName NVARCHAR(255) NULL,
+    RightType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblRole (
+    RoleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RoleName NVARCHAR(255) NULL,
+    RoleDescription NVARCHAR(255) NULL,
+    Active BIT NULL,
+    RoleType NVARCHAR(255) NULL,
+    WebTimeout INT NULL
+)
+GO
+
+CREATE TABLE tblScanBatch (
+    ScanBatchID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CheckedOutByUserID INT NULL,
+    ScanBatchTypeID INT NULL,
+    CourtTypeID INT NULL,
+    CheckedOutDate DATETIME NULL,
+    BadImageCount INT NULL,
+    FinalizeByUserID INT NULL,
+    FinalizeDate DATETIME NULL,
+    FileDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ImprintImage VARBINARY(MAX) NULL
+)
+GO
+
+CREATE TABLE tblScanBatchQueue (
+    ScanBatchQueueID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblScanBatchQueueType (
+    ScanBatchQueueTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    VerifyImageCount INT NULL,
+    ShowCaseFileLocation BIT NULL,
+    RightName NVARCHAR(255) NULL,
+    ScanBatchQueueTypeKey NVARCHAR(255) NULL,
+    ScanBatchTypeID INT NULL,
+    Sequence INT NULL
+)
+GO
+
+CREATE TABLE tblScanBatchType (
+    ScanBatchTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RightName NVARCHAR(255) NULL,
+    ScanBatchTypeCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblSentenceTemplate (
+    SentenceTemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblSetting (
+    SettingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SettingValue NVARCHAR(255) NULL,
+    SettingKey NVARCHAR(255) NULL,
+    SettingCategory NVARCHAR(255) NULL,
+    SettingGroup NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblStatute (
+    StatuteID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserDefinedCode NVARCHAR(255) NULL,
+    StatuteShortDescription NVARCHAR(255) NULL,
+    DefaultCourtTypeID INT NULL,
+    StatuteNumber NVARCHAR(255) NULL,
+    MinBondAmount DECIMAL(18,2) NULL,
+    AllowedOffenseActivity NVARCHAR(255) NULL,
+    AllowedDrugType NVARCHAR(255) NULL,
+    ViolationCode NVARCHAR(255) NULL,
+    DefaultCourtTypeCode NVARCHAR(255) NULL,
+    MinFineAmount DECIMAL(18,2) NULL,
+    DefaultCaseTypeID INT NULL,
+    CaseTypeID INT NULL,
+    StatuteDescription NVARCHAR(255) NULL,
+    StatuteCode NVARCHAR(255) NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE tblStatuteFee (
+    StatuteFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FeeID INT NULL,
+    ReducedFeeID INT NULL,
+    ReducedWaivedReason NVARCHAR(255) NULL,
+    DismissedWaivedReason NVARCHAR(255) NULL,
+    DismissalFeeID INT NULL
+)
+GO
+
+CREATE TABLE tblStorageContainer (
+    StorageContainerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    MaxNumberStorageItems NVARCHAR(255) NULL,
+    AcceptsStorageItems NVARCHAR(255) NULL,
+    ContainerType NVARCHAR(255) NULL,
+    StorageLocationID INT NULL
+)
+GO
+
+CREATE TABLE tblStorageItem (
+    StorageItemID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    EvidenceID INT NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    StorageDescription NVARCHAR(255) NULL,
+    CurrentLocation NVARCHAR(255) NULL,
+    GroupType NVARCHAR(255) NULL,
+    GroupName NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    StorageItemTypeID INT NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    Location NVARCHAR(255) NULL,
+    ExhibitID INT NULL
+)
+GO
+
+CREATE TABLE tblStorageItemType (
+    StorageItemTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ItemMaintenanceRightName NVARCHAR(255) NULL,
+    ApplicationKey NVARCHAR(255) NULL,
+    PurgeTempStorageLocationID INT NULL,
+    Description NVARCHAR(255) NULL,
+    ItemAccessRightName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblStorageLocation (
+    StorageLocationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    AcceptsContainers NVARCHAR(255) NULL,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblStorageSpecialCheckoutRight (
+    StorageSpecialCheckoutRightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RightID INT NULL,
+    StorageType NVARCHAR(255) NULL,
+    StorageID INT NULL
+)
+GO
+
+CREATE TABLE tblSupremeCourtReport (
+    SupremeCourtReportID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblTaskType (
+    TaskTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TaskTypeCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblTemplate (
+    TemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ControlName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblTemplateHighlight (
+    TemplateHighlightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HighlightDescription NVARCHAR(255) NULL,
+    HighlightCode NVARCHAR(255) NULL,
+    DefaultZoomFactor NVARCHAR(255) NULL,
+    DefaultScrollX NVARCHAR(255) NULL,
+    DefaultScrollY NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblTemplateHighlightTemplateObject (
+    TemplateHighlightTemplateObjectID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldLocationX NVARCHAR(255) NULL,
+    FieldLocationY NVARCHAR(255) NULL,
+    FieldLocationH NVARCHAR(255) NULL,
+    FieldLocationW NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblTemplateObject (
+    TemplateObjectID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FontName NVARCHAR(255) NULL,
+    FontSize NVARCHAR(255) NULL,
+    FontStyle NVARCHAR(255) NULL,
+    IsRequired BIT NULL,
+    FieldName NVARCHAR(255) NULL,
+    DefaultValue NVARCHAR(255) NULL,
+    FieldType NVARCHAR(255) NULL,
+    FieldTableNameDotFieldName NVARCHAR(255) NULL,
+    DisplayFilter NVARCHAR(255) NULL,
+    FieldTableName NVARCHAR(255) NULL,
+    DisplayValueField NVARCHAR(255) NULL,
+    DisplayDescriptionField NVARCHAR(255) NULL,
+    LookupClass NVARCHAR(255) NULL,
+    DisplayClass NVARCHAR(255) NULL,
+    RestrictionMaxDate DATETIME NULL,
+    RestrictionMinDate DATETIME NULL,
+    ObjectType NVARCHAR(255) NULL,
+    FieldReadOnly NVARCHAR(255) NULL,
+    RightName NVARCHAR(255) NULL,
+    LookupValueField NVARCHAR(255) NULL,
+    DataFormat NVARCHAR(255) NULL,
+    FieldVisible NVARCHAR(255) NULL,
+    FontNameQuestion NVARCHAR(255) NULL,
+    FontSizeQuestion NVARCHAR(255) NULL,
+    FontStyleQuestion NVARCHAR(255) NULL,
+    RowSequence INT NULL,
+    UniqueOn NVARCHAR(255) NULL,
+    ColumnSequence INT NULL,
+    ToolTipText NVARCHAR(MAX) NULL,
+    ComboListValue NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblTransaction (
+    TransactionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentLocation NVARCHAR(255) NULL,
+    RefundReason NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL,
+    ReceiptNumber NVARCHAR(255) NULL,
+    Comment NVARCHAR(MAX) NULL,
+    CashierDate DATETIME NULL,
+    Status NVARCHAR(255) NULL,
+    PaymentPlanID INT NULL,
+    TransactionName NVARCHAR(255) NULL,
+    VoidDate DATETIME NULL,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL,
+    VoidByUserID INT NULL,
+    CreateByUserID INT NULL,
+    ModifyDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    TransactionStatus INT NULL,
+    CashierByUserID INT NULL,
+    TotalAmount DECIMAL(18,2) NULL
+)
+GO
+
+CREATE TABLE tblTransactionDetail (
+    TransactionDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    RemovedFromReceiptDate DATETIME NULL,
+    RemovedFromReceiptPartyID INT NULL,
+    FeeID INT NULL,
+    CaseFeeID INT NULL,
+    FeeBaseAmount DECIMAL(18,2) NULL,
+    TotalFee DECIMAL(18,2) NULL,
+    AmountOutstanding DECIMAL(18,2) NULL,
+    AmountPaid DECIMAL(18,2) NULL,
+    AllocationAmount DECIMAL(18,2) NULL,
+    DoNotModify NVARCHAR(255) NULL,
+    EscrowAccountID INT NULL,
+    VoidDate DATETIME NULL,
+    VoidByUserID INT NULL,
+    RAR_DetailID INT NULL,
+    TransactionID INT NULL,
+    TransactionPaymentID INT NULL,
+    EntryType NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblTransactionPayment (
+    TransactionPaymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Balance DECIMAL(18,2) NULL,
+    ReferenceNumber NVARCHAR(255) NULL,
+    PaymentTypeID INT NULL,
+    PaymentAmount DECIMAL(18,2) NULL,
+    Change NVARCHAR(255) NULL,
+    Refund NVARCHAR(255) NULL,
+    Overage NVARCHAR(255) NULL,
+    CaseBondID INT NULL,
+    RestitutionID INT NULL,
+    SignatureDescription NVARCHAR(255) NULL,
+    ExpectedSignature VARBINARY(MAX) NULL,
+    CardName NVARCHAR(255) NULL,
+    EscrowAccountID INT NULL,
+    VoidDate DATETIME NULL,
+    TransactionID INT NULL,
+    CheckPartyID INT NULL,
+    CheckName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblUserPreference (
+    UserPreferenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserID INT NULL,
+    ElementName NVARCHAR(255) NULL,
+    ElementType NVARCHAR(255) NULL,
+    ElementValue NVARCHAR(MAX) NULL
+)
+GO
+
+CREATE TABLE tblWaiveReason (
+    WaiveReasonID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active BIT NULL,
+    Description NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblZipCode (
+    ZipCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    CreateByUserID INT NULL,
+    ModifyByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyDate DATETIME NULL
+)
+GO
+-- Tables that only the given SQL names (no business class of their own).
+CREATE TABLE tblRoleRight (
+    RoleRightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RoleID INT NULL,
+    RightID INT NULL,
+    RightPermission INT NULL
+)
+GO
+
+CREATE TABLE tblPartyTracker (
+    PartyTrackerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    MachineName NVARCHAR(255) NULL,
+    Location NVARCHAR(255) NULL,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    LastUpdate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblLoginHistory (
+    LoginHistoryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    LoginUserID INT NULL,
+    LoginDate DATETIME NULL,
+    MachineName NVARCHAR(255) NULL,
+    ApplicationName NVARCHAR(255) NULL,
+    Successful BIT NULL
+)
+GO
+
+CREATE TABLE tblUserActiveCase (
+    UserActiveCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    CaseID INT NULL,
+    MachineName NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseViewHistory (
+    CaseViewHistoryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    LoginHistoryID INT NULL,
+    SourceTableName NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCourtTypeEventType (
+    CourtTypeEventTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeID INT NULL,
+    EventTypeID INT NULL
+)
+GO
+
+CREATE TABLE tblNotificationType (
+    NotificationTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NotificationType NVARCHAR(255) NULL,
+    QueryID INT NULL,
+    ReportID INT NULL,
+    PrinterName NVARCHAR(255) NULL,
+    ExportShare NVARCHAR(255) NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCourtRoom (
+    CourtRoomID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtRoomCode NVARCHAR(255) NULL,
+    CourtRoomDescription NVARCHAR(255) NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE tblJudge (
+    JudgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE OfficerSchedule (
+    OfficerScheduleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    [Date] NVARCHAR(50) NULL,
+    [Start Time] NVARCHAR(50) NULL,
+    [End Time] NVARCHAR(50) NULL
+)
+GO
+
+CREATE TABLE MLParty (
+    MLPartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    AttorneyFileNumber NVARCHAR(255) NULL,
+    [Type] NVARCHAR(255) NULL,
+    LastOrBusinessName NVARCHAR(255) NULL,
+    FirstName NVARCHAR(255) NULL,
+    MiddleName NVARCHAR(255) NULL,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblErrorLog (
+    ErrorLogID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ErrorType NVARCHAR(50) NULL,
+    ErrorText NVARCHAR(MAX) NULL,
+    ErrorSource NVARCHAR(255) NULL,
+    MachineName NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+-- A charge with its statute's description, by the phase the charge is in.
+CREATE VIEW view_CaseCharge AS
+SELECT cc.*, COALESCE(sc.StatuteDescription, sp.StatuteDescription, si.StatuteDescription) AS StatuteDescription
+FROM tblCaseCharge cc
+LEFT OUTER JOIN tblStatute sc ON sc.StatuteID = cc.CourtStatuteID
+LEFT OUTER JOIN tblStatute sp ON sp.StatuteID = cc.ProsecutorStatuteID
+LEFT OUTER JOIN tblStatute si ON si.StatuteID = cc.InitialStatuteID
+GO
+
+-- "Last, First Middle" of a party's newest name; a business name alone.
+CREATE FUNCTION dbo.fnGetDisplayNameByPartyID (@PartyID INT)
+RETURNS NVARCHAR(800)
+AS
+BEGIN
+    DECLARE @Name NVARCHAR(800)
+    SELECT TOP 1 @Name = CASE WHEN ISNULL(FirstName, '') = '' THEN LastOrBusinessName
+        ELSE ISNULL(LastOrBusinessName, '') + ', ' + FirstName + CASE WHEN ISNULL(MiddleName, '') = '' THEN '' ELSE ' ' + MiddleName END END
+    FROM tblPartyName WHERE PartyID = @PartyID ORDER BY PartyNameID DESC
+    RETURN ISNULL(@Name, '')
+END
+GO
+
+-- The date part of a date and time given as text.
+CREATE FUNCTION dbo.fnToShortDateTime (@Value NVARCHAR(50))
+RETURNS DATETIME
+AS
+BEGIN
+    RETURN CAST(CONVERT(VARCHAR(10), CAST(@Value AS DATETIME), 112) AS DATETIME)
+END
+GO
+
+-- Adds (ID 0) or changes a party's availability and returns its ID; 0 when the time overlaps
+-- another availability of the party.
+CREATE PROCEDURE win_AddEditPartyAvailability_2_7
+    @PartyAvailabilityID INT, @PartyID INT, @StartDateTime DATETIME, @EndDateTime DATETIME, @UserID INT
+AS
+BEGIN
+    IF EXISTS (SELECT 1 FROM tblPartyAvailability WHERE PartyID = @PartyID AND PartyAvailabilityID <> @PartyAvailabilityID
+               AND StartDateTime < @EndDateTime AND EndDateTime > @StartDateTime)
+    BEGIN
+        SELECT 0
+        RETURN
+    END
+    IF @PartyAvailabilityID = 0
+    BEGIN
+        INSERT INTO tblPartyAvailability (PartyID, StartDateTime, EndDateTime, CreateByUserID, CreateDate, ModifyByUserID, ModifyDate)
+        VALUES (@PartyID, @StartDateTime, @EndDateTime, @UserID, GETDATE(), @UserID, GETDATE())
+        SELECT CAST(SCOPE_IDENTITY() AS INT)
+    END
+    ELSE
+    BEGIN
+        UPDATE tblPartyAvailability SET StartDateTime = @StartDateTime, EndDateTime = @EndDateTime, ModifyByUserID = @UserID, ModifyDate = GETDATE()
+        WHERE PartyAvailabilityID = @PartyAvailabilityID
+        SELECT @PartyAvailabilityID
+    END
+END
+GO
+
+-- One member of a case's mailing list.
+CREATE PROCEDURE win_spInsertMailListParty_2_7
+    @CaseID INT, @AttorneyFileNumber NVARCHAR(255), @Type NVARCHAR(255), @LastOrBusinessName NVARCHAR(255),
+    @FirstName NVARCHAR(255), @MiddleName NVARCHAR(255), @Address1 NVARCHAR(255), @Address2 NVARCHAR(255),
+    @City NVARCHAR(255), @State NVARCHAR(255), @Zip NVARCHAR(255), @CreateByUserID INT
+AS
+BEGIN
+    INSERT INTO MLParty (CaseID, AttorneyFileNumber, [Type], LastOrBusinessName, FirstName, MiddleName, Address1, Address2, City, State, Zip, CreateByUserID, CreateDate)
+    VALUES (@CaseID, @AttorneyFileNumber, @Type, @LastOrBusinessName, @FirstName, @MiddleName, @Address1, @Address2, @City, @State, @Zip, @CreateByUserID, GETDATE())
+END
+GO
+
+-- The jail booking charge of a case's charge (same booking number) with its bond amount.
+CREATE PROCEDURE win_GetJailbookingChargeWithBondAmountByCaseIDAndCaseChargeID_2_5
+    @CaseID INT, @CaseChargeID INT
+AS
+BEGIN
+    SELECT TOP 1 jbc.*
+    FROM tblJailBookingCharge jbc
+    INNER JOIN tblJailBooking jb ON jb.JailBookingID = jbc.JailBookingID
+    INNER JOIN tblCaseCharge cc ON cc.BookingNumber = jb.BookingNumber
+    WHERE cc.CaseID = @CaseID AND cc.CaseChargeID = @CaseChargeID AND ISNULL(jbc.BondAmount, 0) > 0
+    ORDER BY jbc.JailBookingChargeID DESC
+END
+GO
+
+-- The other cases where the party stands with the same party type.
+CREATE PROCEDURE win_RelatedCasesContainingPartyAndPartyTypeExists_2_7
+    @CaseID INT, @PartyID INT, @CasePartyType NVARCHAR(255)
+AS
+BEGIN
+    SELECT 0 AS [Select], c.CaseID, c.CaseNumber, cp.CasePartyID, cp.CasePartyType
+    FROM tblCaseParty cp INNER JOIN tblCase c ON c.CaseID = cp.CaseID
+    WHERE cp.PartyID = @PartyID AND cp.CasePartyType = @CasePartyType AND cp.CaseID <> @CaseID
+    ORDER BY c.CaseNumber
+END
+GO
+
+-- Fees whose scheduled statute change has not been applied yet.
+CREATE PROCEDURE win_GetFeesToRecalculatePerCurrentStatute_2_6
+AS
+BEGIN
+    SELECT f.* FROM tblFee f
+    WHERE EXISTS (SELECT 1 FROM tblFeeStatuteChangeSchedule s WHERE s.FeeID = f.FeeID AND s.CompleteDateTime IS NULL AND s.StartDateTime <= GETDATE())
+END
+GO
+
+-- How many open case fees of a fee a statute change would recalculate.
+CREATE PROCEDURE win_GetCaseFeeCountForFeeIDPerStatuteChanged_2_6
+    @FEEID INT
+AS
+BEGIN
+    SELECT COUNT(*) FROM tblCaseFee WHERE FeeID = @FEEID AND ISNULL(AmountOutstanding, 0) > 0
+END
+GO
+
+-- Active users a case note can be shared with.
+CREATE PROCEDURE win_GetUsersForCaseNoteSharing_2_7
+AS
+BEGIN
+    SELECT p.PartyID, dbo.fnGetDisplayNameByPartyID(p.PartyID) AS DisplayName, p.UserRoleID, p.UserLogin
+    FROM tblParty p
+    WHERE ISNULL(p.UserLogin, '') <> '' AND ISNULL(p.UserActive, 0) = 1
+    ORDER BY DisplayName
+END
+GO
+
+-- A case of the defendant, with a citation of the same offense date written by the same officer.
+CREATE PROCEDURE win_FindCaseForSimilarCitation_2_7
+    @DefendantID INT, @OffenseDate DATETIME, @OfficerBadgeNumber NVARCHAR(255)
+AS
+BEGIN
+    SELECT TOP 1 c.CaseID
+    FROM tblCase c
+    INNER JOIN tblCaseParty cp ON cp.CaseID = c.CaseID AND cp.PartyID = @DefendantID
+    INNER JOIN tblCaseCharge cc ON cc.CaseID = c.CaseID
+    INNER JOIN tblCaseParty ocp ON ocp.CaseID = c.CaseID
+    INNER JOIN tblParty o ON o.PartyID = ocp.PartyID AND o.BadgeNumber = @OfficerBadgeNumber
+    WHERE CAST(CONVERT(VARCHAR(10), cc.OffenseDate, 112) AS DATETIME) = CAST(CONVERT(VARCHAR(10), @OffenseDate, 112) AS DATETIME)
+    ORDER BY c.CaseID DESC
+END
+GO
+
+-- Agencies (parties of a type) for the citation search.
+CREATE PROCEDURE win_GetAgenciesForCitationSearch_2_5
+    @PartyType NVARCHAR(50)
+AS
+BEGIN
+    SELECT p.PartyID, p.PartyCode, dbo.fnGetDisplayNameByPartyID(p.PartyID) AS DisplayName
+    FROM tblParty p WHERE p.PrimaryPartyType = @PartyType AND ISNULL(p.Active, 1) = 1
+    ORDER BY p.PartyCode
+END
+GO
+
+CREATE PROCEDURE win_GetCountyBranchesForCitationSearch_2_5
+AS
+BEGIN
+    SELECT CountyBranchID, CountyBranchCode, CountyBranchDescription FROM tblCountyBranch ORDER BY CountyBranchCode
+END
+GO
+
+-- Activates a web registration: the party's login becomes active.
+CREATE PROCEDURE Web_ActivateRegistration
+    @PartyID INT
+AS
+BEGIN
+    UPDATE tblParty SET UserActive = 1, Active = 1, ModifyDate = GETDATE() WHERE PartyID = @PartyID
+END
+GO
+
+-- Rejects an attorney's web registration: the party's login stays inactive.
+CREATE PROCEDURE Win_RejectAttorneyRegistration
+    @PartyID INT
+AS
+BEGIN
+    UPDATE tblParty SET UserActive = 0, ModifyDate = GETDATE() WHERE PartyID = @PartyID
+END
+GO
+
+CREATE PROCEDURE InsertErrorLog
+    @ErrorType NVARCHAR(50), @ErrorText NVARCHAR(MAX), @ErrorSource NVARCHAR(255) = NULL, @MachineName NVARCHAR(255) = NULL, @PartyID INT = NULL
+AS
+BEGIN
+    INSERT INTO tblErrorLog (ErrorType, ErrorText, ErrorSource, MachineName, PartyID, CreateDate)
+    VALUES (@ErrorType, @ErrorText, @ErrorSource, @MachineName, @PartyID, GETDATE())
+END
+GO
+
+-- Seed: the versions the login checks, one court type, one administrator.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DBVersion', '2.7.0.0')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'AppMinVersion', '0.0.0.0')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'EncryptPassword', 'False')
+INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active) VALUES ('CT', 'Court', 1)
+INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('Administrator', 'Administrator', 1)
+INSERT INTO tblParty (PartyCode, PrimaryPartyType, UserLogin, UserPassword, UserGUID, UserRoleID, UserActive, Active, CreateDate)
+VALUES ('ADMIN', 'USER', 'admin', 'admin', 0, 1, 1, 1, GETDATE())
+INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate) VALUES (1, 'Primary', 'Administrator', '', GETDATE())
+GO
+
+-- The rights the program asks for by name, all granted to the administrator's role.
+INSERT INTO tblRight (RightName, RightDescription) VALUES
+    ('AcceptPendingCase', 'AcceptPendingCase'),
+    ('AccessCaseType_', 'AccessCaseType_'),
+    ('AccessCourtType_', 'AccessCourtType_'),
+    ('AccessEventType_', 'AccessEventType_'),
+    ('AddFeeToAllCases', 'AddFeeToAllCases'),
+    ('AddRemoveCaseFees', 'AddRemoveCaseFees'),
+    ('AddSpecialEvent', 'AddSpecialEvent'),
+    ('AdministerUITextReplacements', 'AdministerUITextReplacements'),
+    ('Admin_tblZipCode', 'Admin_tblZipCode'),
+    ('AllowChargeResequence', 'AllowChargeResequence'),
+    ('AllowCheckSendToCollections', 'AllowCheckSendToCollections'),
+    ('AllowEditPartyCalendars', 'AllowEditPartyCalendars'),
+    ('AllowLinkEditPartyCalendars', 'AllowLinkEditPartyCalendars'),
+    ('AllowRelateCasesToolOption', 'AllowRelateCasesToolOption'),
+    ('AllowScheduleAboveMaxCaseLoad', 'AllowScheduleAboveMaxCaseLoad'),
+    ('AllowViewConfidentialCase', 'AllowViewConfidentialCase'),
+    ('AllowViewConfidentialParty', 'AllowViewConfidentialParty'),
+    ('AllowViewExpungedCase', 'AllowViewExpungedCase'),
+    ('AllowViewExpungedParty', 'AllowViewExpungedParty'),
+    ('AllowViewSealedCase', 'AllowViewSealedCase'),
+    ('AllowViewSealedParty', 'AllowViewSealedParty'),
+    ('AllowWeaponsLicenseGetLicenseNumber', 'AllowWeaponsLicenseGetLicenseNumber'),
+    ('AllowWeaponsLicensePrintSubmission', 'AllowWeaponsLicensePrintSubmission'),
+    ('AllowWeaponsLicenseReprintSubmission', 'AllowWeaponsLicenseReprintSubmission'),
+    ('AppealCase', 'AppealCase'),
+    ('ApplyBondToFees', 'ApplyBondToFees'),
+    ('ApplySealWithName', 'ApplySealWithName'),
+    ('ApplySignatureCurrentUser', 'ApplySignatureCurrentUser'),
+    ('ApplySignatureDateTime', 'ApplySignatureDateTime'),
+    ('ApplySignatureDefendant', 'ApplySignatureDefendant'),
+    ('ApplySignatureJudge', 'ApplySignatureJudge'),
+    ('ApplySignatureMagistrate', 'ApplySignatureMagistrate'),
+    ('ApplySignatureOfficer', 'ApplySignatureOfficer'),
+    ('ApplySignaturePlaintiff', 'ApplySignaturePlaintiff'),
+    ('ApplySignaturePrompt', 'ApplySignaturePrompt'),
+    ('ApplySignatureSelectParty', 'ApplySignatureSelectParty'),
+    ('ApproveChecks', 'ApproveChecks'),
+    ('AssessedCaseFeeEffectiveDateReadOnly', 'AssessedCaseFeeEffectiveDateReadOnly'),
+    ('AssignBondsToNewCaseByBookingNumber', 'AssignBondsToNewCaseByBookingNumber'),
+    ('AssignHomeLocation_Casefile', 'AssignHomeLocation_Casefile'),
+    ('AssignHomeLocation_Evidence', 'AssignHomeLocation_Evidence'),
+    ('AssignPartiesToCompliances', 'AssignPartiesToCompliances'),
+    ('AssignStartingCheckNumber', 'AssignStartingCheckNumber'),
+    ('AutoDisposeCase', 'AutoDisposeCase'),
+    ('AutoPostTransactionsInList', 'AutoPostTransactionsInList'),
+    ('BondForfeitureRealization', 'BondForfeitureRealization'),
+    ('BondManagement', 'BondManagement'),
+    ('BypassSwearInMagistrate', 'BypassSwearInMagistrate'),
+    ('BypassSwearInOfficer', 'BypassSwearInOfficer'),
+    ('CaseDocketDeleteImage', 'CaseDocketDeleteImage'),
+    ('CaseFileAccess', 'CaseFileAccess'),
+    ('CaseListPartyTrackerUnlock', 'CaseListPartyTrackerUnlock'),
+    ('CasePartyAlertManagement', 'CasePartyAlertManagement'),
+    ('CashierAccess', 'CashierAccess'),
+    ('ChangeCourtTypeAndCaseTypeOnChildCase', 'ChangeCourtTypeAndCaseTypeOnChildCase'),
+    ('ChangePartyType', 'ChangePartyType'),
+    ('ChangeResponsibleParty', 'ChangeResponsibleParty'),
+    ('ChecksAccess', 'ChecksAccess'),
+    ('CompleteMarriageHistory', 'CompleteMarriageHistory'),
+    ('ConfidentialCase', 'ConfidentialCase'),
+    ('CopyClosedCase', 'CopyClosedCase'),
+    ('CopyDriversLicense', 'CopyDriversLicense'),
+    ('CopyEvidenceFromPrevious', 'CopyEvidenceFromPrevious'),
+    ('CreateAgencyChecks', 'CreateAgencyChecks'),
+    ('CreatePaymentPlan', 'CreatePaymentPlan'),
+    ('CreatePendingCase', 'CreatePendingCase'),
+    ('DeleteCase', 'DeleteCase'),
+    ('DeleteCaseAlert', 'DeleteCaseAlert'),
+    ('DeleteCaseCharge', 'DeleteCaseCharge'),
+    ('DeleteCaseCompliance', 'DeleteCaseCompliance'),
+    ('DeleteCaseDocket', 'DeleteCaseDocket'),
+    ('DeleteUnassessedFees', 'DeleteUnassessedFees'),
+    ('DisapproveChecks', 'DisapproveChecks'),
+    ('DisburseBondRelease', 'DisburseBondRelease'),
+    ('EditCaseJudgeAssignmentHistory', 'EditCaseJudgeAssignmentHistory'),
+    ('EditCaseNumberAllFields', 'EditCaseNumberAllFields'),
+    ('EditCaseParty_', 'EditCaseParty_'),
+    ('EditCaseParty_ATT', 'EditCaseParty_ATT'),
+    ('EditCaseParty_DefaultPlaintiff', 'EditCaseParty_DefaultPlaintiff'),
+    ('EditCaseParty_JDG', 'EditCaseParty_JDG'),
+    ('EditCaseStyle', 'EditCaseStyle'),
+    ('EditCaseStyleText', 'EditCaseStyleText'),
+    ('EditChargeIdentifierFields_Court', 'EditChargeIdentifierFields_Court'),
+    ('EditChargeIdentifierFields_Initial', 'EditChargeIdentifierFields_Initial'),
+    ('EditChargeIdentifierFields_Prosecutor', 'EditChargeIdentifierFields_Prosecutor'),
+    ('EditClosedFile', 'EditClosedFile'),
+    ('EditEFileRejectReason', 'EditEFileRejectReason'),
+    ('EditFinalizedRedemptionAmount', 'EditFinalizedRedemptionAmount'),
+    ('EditPaymentPlanSchedule', 'EditPaymentPlanSchedule'),
+    ('EditPendingCheck', 'EditPendingCheck'),
+    ('EditSpecialRights', 'EditSpecialRights'),
+    ('EditTransactionWithoutSupervisorOverride', 'EditTransactionWithoutSupervisorOverride'),
+    ('EvidenceAccess', 'EvidenceAccess'),
+    ('ExportImagesFromCaseList', 'ExportImagesFromCaseList'),
+    ('ExpungeCase', 'ExpungeCase'),
+    ('FinalizePurge', 'FinalizePurge'),
+    ('FinalizeRedemptionAmountDue', 'FinalizeRedemptionAmountDue'),
+    ('FinalizeReport', 'FinalizeReport'),
+    ('FinanceCloseoutAccess', 'FinanceCloseoutAccess'),
+    ('HideCase', 'HideCase'),
+    ('ICPMuniModifyCharge', 'ICPMuniModifyCharge'),
+    ('ImportExportPayments', 'ImportExportPayments'),
+    ('ManageOwnSignature', 'ManageOwnSignature'),
+    ('ManagePartySignature', 'ManagePartySignature'),
+    ('ManageSignatures', 'ManageSignatures'),
+    ('MergeParties', 'MergeParties'),
+    ('ModifyOrReissueChecks', 'ModifyOrReissueChecks'),
+    ('ModifyTransaction', 'ModifyTransaction'),
+    ('MoveBatch', 'MoveBatch'),
+    ('MoveToNextqueue', 'MoveToNextqueue'),
+    ('OpenOrCloseAccountingDate', 'OpenOrCloseAccountingDate'),
+    ('PaymentPlan_SendToCollections', 'PaymentPlan_SendToCollections'),
+    ('PostIssuedBonds', 'PostIssuedBonds'),
+    ('PrintChecks', 'PrintChecks'),
+    ('ProsecutorRecommendation', 'ProsecutorRecommendation'),
+    ('PublicTerminalUser', 'PublicTerminalUser'),
+    ('RegistryAllowCommentEdit', 'RegistryAllowCommentEdit'),
+    ('RequestManagement', 'RequestManagement'),
+    ('RetentionManagement', 'RetentionManagement'),
+    ('Run_IFAS_AP_Export', 'Run_IFAS_AP_Export'),
+    ('SealCase', 'SealCase'),
+    ('SealCaseDocket', 'SealCaseDocket'),
+    ('SelectDefaultConsolidationDocketDate', 'SelectDefaultConsolidationDocketDate'),
+    ('SelectItemsForChildCase', 'SelectItemsForChildCase'),
+    ('SendToRedaction', 'SendToRedaction'),
+    ('SendToTCATS', 'SendToTCATS'),
+    ('ShowCreatedInCaseDockets', 'ShowCreatedInCaseDockets'),
+    ('SplitChecks', 'SplitChecks'),
+    ('StorageMaintenance', 'StorageMaintenance'),
+    ('SupervisorOverride', 'SupervisorOverride'),
+    ('TransactionAddREGISTRYorGARNISHMENTPayment', 'TransactionAddREGISTRYorGARNISHMENTPayment'),
+    ('TransactionAddRemoveCase', 'TransactionAddRemoveCase'),
+    ('TransactionAddRemoveHoldAcntPayment', 'TransactionAddRemoveHoldAcntPayment'),
+    ('TransactionAddRemoveNonCaseFee', 'TransactionAddRemoveNonCaseFee'),
+    ('TransactionAddRemovePayment', 'TransactionAddRemovePayment'),
+    ('TransactionCreate', 'TransactionCreate'),
+    ('TransactionDeleteUnposted', 'TransactionDeleteUnposted'),
+    ('TransactionEditNonCaseFee', 'TransactionEditNonCaseFee'),
+    ('TransactionOpen', 'TransactionOpen'),
+    ('TransactionPost', 'TransactionPost'),
+    ('TransactionSaveUnposted', 'TransactionSaveUnposted'),
+    ('TransferClosedCase', 'TransferClosedCase'),
+    ('UnassessFees', 'UnassessFees'),
+    ('UnlockReadOnlyCase', 'UnlockReadOnlyCase'),
+    ('UnsealCaseDocket', 'UnsealCaseDocket'),
+    ('UpdateCaseFees', 'UpdateCaseFees'),
+    ('UpdateFeesPerStatuteChange', 'UpdateFeesPerStatuteChange'),
+    ('UpdateOtherCasePartyAddresses', 'UpdateOtherCasePartyAddresses'),
+    ('ViewAuditHistory', 'ViewAuditHistory'),
+    ('ViewCaseAlways', 'ViewCaseAlways'),
+    ('ViewCaseMarkedHideFromWeb', 'ViewCaseMarkedHideFromWeb'),
+    ('ViewCaseOnlyWhenCaseParty', 'ViewCaseOnlyWhenCaseParty'),
+    ('ViewCashierCloseoutPaymentsReceived', 'ViewCashierCloseoutPaymentsReceived'),
+    ('ViewChecksInfrmChecks', 'ViewChecksInfrmChecks'),
+    ('ViewConfidentialAddress', 'ViewConfidentialAddress'),
+    ('ViewEditCourtNote', 'ViewEditCourtNote'),
+    ('ViewEditJudgeNote', 'ViewEditJudgeNote'),
+    ('ViewEditPrivateNote', 'ViewEditPrivateNote'),
+    ('ViewEditProsecutorNote ', 'ViewEditProsecutorNote '),
+    ('ViewEditUserInfo', 'ViewEditUserInfo'),
+    ('ViewOriginalImages', 'ViewOriginalImages'),
+    ('ViewOtherActiveCaseUsers', 'ViewOtherActiveCaseUsers'),
+    ('ViewSealedCaseDocket', 'ViewSealedCaseDocket'),
+    ('ViewSealedCaseDocketText', 'ViewSealedCaseDocketText'),
+    ('ViewVORStatusColumn', 'ViewVORStatusColumn'),
+    ('WaiveFees', 'WaiveFees')
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight
+GO

@@ -1,0 +1,184 @@
+' A party (person, business, agency, judge or user) with its names, addresses, phones and
+' e-mail addresses; cPartyUser is a party that logs in.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cParty
+        Private _PartyNames As cPartyNames
+        Private _PartyAddresses As cPartyAddresses
+        Private _PartyPhones As cPartyPhones
+        Private _PartyEMails As cPartyEMails
+
+        <ForeignKeyTable("tblPartyName")>
+        Public ReadOnly Property PartyNames As cPartyNames
+            Get
+                Return ChildList(_PartyNames, Me)
+            End Get
+        End Property
+
+        <ForeignKeyTable("tblPartyAddress")>
+        Public ReadOnly Property PartyAddresses As cPartyAddresses
+            Get
+                Return ChildList(_PartyAddresses, Me)
+            End Get
+        End Property
+
+        <ForeignKeyTable("tblPartyPhone")>
+        Public ReadOnly Property PartyPhones As cPartyPhones
+            Get
+                Return ChildList(_PartyPhones, Me)
+            End Get
+        End Property
+
+        <ForeignKeyTable("tblPartyEMail")>
+        Public ReadOnly Property PartyEMails As cPartyEMails
+            Get
+                Return ChildList(_PartyEMails, Me)
+            End Get
+        End Property
+
+        ''' <summary>The party's newest name.</summary>
+        Public ReadOnly Property PrimaryPartyName As cPartyName
+            Get
+                Return PartyNames.OrderByDescending(Function(n) n.PartyNameID).FirstOrDefault
+            End Get
+        End Property
+
+        ''' <summary>"Last, First Middle" of the newest name; a business name alone.</summary>
+        Public ReadOnly Property DisplayName As String
+            Get
+                Dim lName As cPartyName = PrimaryPartyName
+                If lName Is Nothing Then Return ""
+                If lName.FirstName.Trim = "" Then Return lName.LastOrBusinessName.Trim
+                Return (lName.LastOrBusinessName.Trim & ", " & lName.FirstName.Trim & " " & lName.MiddleName.Trim).Trim
+            End Get
+        End Property
+
+        ''' <summary>"First Middle Last" of the newest name.</summary>
+        Public ReadOnly Property ProperName As String
+            Get
+                Dim lName As cPartyName = PrimaryPartyName
+                If lName Is Nothing Then Return ""
+                Return String.Join(" ", New String() {lName.FirstName, lName.MiddleName, lName.LastOrBusinessName}.Where(Function(s) s.Trim <> "").Select(Function(s) s.Trim))
+            End Get
+        End Property
+
+        ''' <summary>The newest active address.</summary>
+        Public ReadOnly Property CurrentAddress As cPartyAddress
+            Get
+                Return PartyAddresses.Where(Function(a) a.Active).OrderByDescending(Function(a) a.PartyAddressID).FirstOrDefault
+            End Get
+        End Property
+
+        Public Overrides Function ToString() As String
+            Return DisplayName
+        End Function
+
+        ''' <summary>The display name of a party by its ID, read from the database.</summary>
+        Public Shared Function GetPartyDisplayName(ByVal pPartyID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String
+            Return CStrFromObj(Scalar(DB(pDB), "SELECT dbo.fnGetDisplayNameByPartyID(@PartyID)", "@PartyID", pPartyID))
+        End Function
+
+#Region "Password"
+        ''' <summary>True when the password is older than the days the party's policy allows (0: never expires).</summary>
+        Public Function IsPasswordExpired() As Boolean
+            If PasswordExpiredDays <= 0 Then Return False
+            If PasswordLastModified = Date.MinValue Then Return True
+            Return PasswordLastModified.AddDays(PasswordExpiredDays) < _DB.GetCurrentDateTime
+        End Function
+
+        ''' <summary>Shifts the current password into the history of old ones before it is replaced.</summary>
+        Public Sub PushCurrentPasswordToOld()
+            PasswordOld3 = PasswordOld2
+            PasswordOld2 = PasswordOld1
+            PasswordOld1 = UserPassword
+        End Sub
+
+        ''' <summary>Whether pPassword may become the new password under the party's policy; the reason when not.</summary>
+        Public Function IsNewPasswordValid(ByVal pPassword As String, ByRef pMessage As String) As Boolean
+            pMessage = ""
+            If PasswordMinimumLength > 0 AndAlso pPassword.Length < PasswordMinimumLength Then
+                pMessage = "The password must be at least " & PasswordMinimumLength & " characters long."
+            ElseIf PasswordMaximumLength > 0 AndAlso pPassword.Length > PasswordMaximumLength Then
+                pMessage = "The password may be at most " & PasswordMaximumLength & " characters long."
+            ElseIf PasswordDigitRequired AndAlso Not pPassword.Any(AddressOf Char.IsDigit) Then
+                pMessage = "The password must contain a digit."
+            ElseIf PasswordLetterRequired AndAlso Not pPassword.Any(AddressOf Char.IsLetter) Then
+                pMessage = "The password must contain a letter."
+            ElseIf PasswordSpecialCharacterRequired AndAlso pPassword.All(AddressOf Char.IsLetterOrDigit) Then
+                pMessage = "The password must contain a character that is neither a letter nor a digit."
+            ElseIf New String() {UserPassword, PasswordOld1, PasswordOld2, PasswordOld3}.Take(Math.Max(PasswordDuplicateControlCount, 0)).Contains(pPassword) Then
+                pMessage = "The password was used before."
+            End If
+            Return pMessage = ""
+        End Function
+#End Region
+
+    End Class
+
+    ''' <summary>A party that logs in: a row of tblParty with a UserLogin.</summary>
+    Public Class cPartyUser
+        Inherits cParty
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+        ''' <summary>Whether a typed password fits the stored one: as typed when pUserGUID is 0, else as its salted hash.</summary>
+        Public Shared Function PasswordMatches(ByVal pTyped As String, ByVal pStored As String, ByVal pUserGUID As Integer) As Boolean
+            If pUserGUID = 0 Then Return pTyped = pStored
+            Return EncryptPassword(pTyped, pUserGUID, True) = pStored
+        End Function
+
+        ''' <summary>
+        ''' The salted SHA-256 hash of a password (Base64). pUserGUID is the salt: a new random one
+        ''' is drawn into it unless pKeepSalt is set.
+        ''' </summary>
+        Public Shared Function EncryptPassword(ByVal pPassword As String, ByRef pUserGUID As Integer, Optional ByVal pKeepSalt As Boolean = False) As String
+            If Not pKeepSalt Then pUserGUID = New Random().Next(1, Integer.MaxValue)
+            Using lSha As Security.Cryptography.SHA256 = Security.Cryptography.SHA256.Create()
+                Return Convert.ToBase64String(lSha.ComputeHash(Text.Encoding.UTF8.GetBytes(pPassword & pUserGUID.ToString)))
+            End Using
+        End Function
+    End Class
+
+    ''' <summary>The users of the program, found by ID or login.</summary>
+    Public Class cPartyUsers
+        Inherits FENRIZABaseClassCollection(Of cPartyUser)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+        End Sub
+
+        ''' <summary>Loads the parties that have a login.</summary>
+        Public Sub LoadAll()
+            LoadBySQL("SELECT * FROM tblParty WHERE ISNULL(UserLogin, '') <> '' ORDER BY UserLogin")
+        End Sub
+
+        ''' <summary>The user with that PartyID; Nothing if there is none.</summary>
+        Default Public Overloads ReadOnly Property Item(ByVal pPartyID As Integer) As cPartyUser
+            Get
+                Return GetByID(pPartyID)
+            End Get
+        End Property
+
+        Public Function GetByPartyID(ByVal pPartyID As Integer) As cPartyUser
+            Return GetByID(pPartyID)
+        End Function
+
+        Public Overloads Function Contains(ByVal pPartyID As Integer) As Boolean
+            Return GetByID(pPartyID) IsNot Nothing
+        End Function
+
+        ''' <summary>The user with that login, compared without case; Nothing if there is none.</summary>
+        Public Function GetByUserLogin(ByVal pUserLogin As String) As cPartyUser
+            Return Me.FirstOrDefault(Function(p) String.Equals(p.UserLogin, If(pUserLogin, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+End Namespace
