@@ -16,6 +16,16 @@ Namespace FENRIZALib
             Delete = 5
         End Enum
 
+        ''' <summary>Which cases a role may see.</summary>
+        Public Enum PermissionEnum_CaseAccess
+            NotSet = -2
+            None = -1
+            PublicDefendant = 0
+            [Private] = 1
+            PrivateMCRemoved = 2
+            Sealed = 3
+        End Enum
+
         Public Property RightID As Integer
         Public Property RoleID As Integer
         Public Property RightName As String = ""
@@ -28,6 +38,24 @@ Namespace FENRIZALib
         Public ReadOnly Property CanExecute As Boolean
             Get
                 Return RightPermission <> PermissionEnum.NoAccess
+            End Get
+        End Property
+
+        Public ReadOnly Property CanUpdate As Boolean
+            Get
+                Return RightPermission >= PermissionEnum.Update
+            End Get
+        End Property
+
+        Public ReadOnly Property CanAdd As Boolean
+            Get
+                Return RightPermission >= PermissionEnum.Add
+            End Get
+        End Property
+
+        Public ReadOnly Property CanDelete As Boolean
+            Get
+                Return RightPermission >= PermissionEnum.Delete
             End Get
         End Property
 

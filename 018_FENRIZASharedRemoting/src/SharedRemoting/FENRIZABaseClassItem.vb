@@ -384,6 +384,23 @@ Namespace FENRIZA.SharedRemoting
             Next
         End Sub
 
+        Private _ValidationParser As FENRIZALib.FENRIZAParser
+
+        ''' <summary>The parser that checks this object's validation rules.</summary>
+        Public ReadOnly Property ValidationParser As FENRIZALib.FENRIZAParser
+            Get
+                If _ValidationParser Is Nothing Then _ValidationParser = New FENRIZALib.FENRIZAParser(False, False) With {.OwnerObject = Me}
+                Return _ValidationParser
+            End Get
+        End Property
+
+        ''' <summary>Names this object for the parser: table and ID.</summary>
+        Public ReadOnly Property ParserKey As String
+            Get
+                Return GetTableName() & ":" & ID
+            End Get
+        End Property
+
         Public Function ToBaseItem() As FENRIZABaseClassItem
             Return Me
         End Function

@@ -33,6 +33,32 @@ Namespace FENRIZA.SharedRemoting
         Public Property CurrentText As String = ""
         Public Property TextReplacement As String = ""
         Public Property Hidden As Boolean
+
+        ''' <summary>The name to look the control up by.</summary>
+        Public ReadOnly Property FindControlName As String
+            Get
+                Return ControlName
+            End Get
+        End Property
+
+        ''' <summary>The container itself when it has that name, and every control of that name within it.</summary>
+        Public Shared Function FindControl(ByVal pContainer As System.Windows.Forms.Control, ByVal pName As String) As List(Of System.Windows.Forms.Control)
+            Dim lResult As New List(Of System.Windows.Forms.Control)
+            If pContainer Is Nothing OrElse String.IsNullOrEmpty(pName) Then Return lResult
+            If String.Equals(pContainer.Name, pName, StringComparison.OrdinalIgnoreCase) Then lResult.Add(pContainer)
+            lResult.AddRange(pContainer.Controls.Find(pName, True))
+            Return lResult
+        End Function
+
+        ''' <summary>A control's name, or its type's name when the name is empty or only digits.</summary>
+        Public Shared Function GetControlName(ByVal pControl As System.Windows.Forms.Control) As String
+            If pControl Is Nothing Then Return ""
+            Return If(StripNumbersFromText(pControl.Name) = "", pControl.GetType.Name, pControl.Name)
+        End Function
+
+        Public Shared Function StripNumbersFromText(ByVal pText As String) As String
+            Return New String(If(pText, "").Where(Function(c) Not Char.IsDigit(c)).ToArray)
+        End Function
     End Class
 
     ''' <summary>Writes INSERT statements that recreate the rows of a query in another database.</summary>
