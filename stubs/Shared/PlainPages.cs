@@ -34,12 +34,10 @@ internal static class PlainPages
 
     public static byte[] ToPdf(IEnumerable<string> lines)
     {
-        if (GlobalFontSettings.FontResolver == null)
-            try { GlobalFontSettings.FontResolver = new FileFontResolver(); } catch (InvalidOperationException) { }
         using (var doc = new PdfDocument())
         using (var ms = new MemoryStream())
         {
-            var font = new XFont("Mono", 9);
+            var font = MonoFont(9);
             foreach (var page in Paginate(lines))
             {
                 var p = doc.AddPage();
@@ -50,6 +48,14 @@ internal static class PlainPages
             doc.Save(ms, false);
             return ms.ToArray();
         }
+    }
+
+    /// <summary>A monospace font for PDF pages; the first call sets the font resolver.</summary>
+    public static XFont MonoFont(double size)
+    {
+        if (GlobalFontSettings.FontResolver == null)
+            try { GlobalFontSettings.FontResolver = new FileFontResolver(); } catch (InvalidOperationException) { }
+        return new XFont("Mono", size);
     }
 
     /// <summary>Prints the pages from..to (1-based, 0 for all) on the named printer, or the default one.</summary>
