@@ -68,7 +68,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cBondActions
-        Inherits FENRIZABaseClassCollection(Of cBondAction)
+        Inherits cGlobalList(Of cBondAction)
 
         Public Sub New()
         End Sub

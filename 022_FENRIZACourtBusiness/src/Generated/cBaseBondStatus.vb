@@ -48,7 +48,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cBondStatuses
-        Inherits FENRIZABaseClassCollection(Of cBondStatus)
+        Inherits cGlobalList(Of cBondStatus)
 
         Public Sub New()
         End Sub

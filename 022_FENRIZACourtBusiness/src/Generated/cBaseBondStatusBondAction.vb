@@ -23,6 +23,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AllowAction As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowAction"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowAction", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property BondActionID As Integer
             Get
@@ -30,6 +40,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("BondActionID", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowUndoAction As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowUndoAction"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowUndoAction", value)
             End Set
         End Property
 

@@ -48,7 +48,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cBondTypes
-        Inherits FENRIZABaseClassCollection(Of cBondType)
+        Inherits cGlobalList(Of cBondType)
 
         Public Sub New()
         End Sub

@@ -253,6 +253,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultTransactionParty As String
+            Get
+                Return CStrFromObj(GetValue("DefaultTransactionParty"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultTransactionParty", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultTransactionOnBehalfOfParty As String
+            Get
+                Return CStrFromObj(GetValue("DefaultTransactionOnBehalfOfParty"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultTransactionOnBehalfOfParty", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property FirstPlaintiffID As Integer
             Get
@@ -420,6 +440,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("ModifyByUserID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CourtDocketManagerID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtDocketManagerID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtDocketManagerID", value)
             End Set
         End Property
 

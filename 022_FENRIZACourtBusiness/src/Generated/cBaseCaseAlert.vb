@@ -103,6 +103,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseAlert

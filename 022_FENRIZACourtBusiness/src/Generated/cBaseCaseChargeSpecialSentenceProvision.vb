@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseChargeID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseChargeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseChargeID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseChargeSpecialSentenceProvision

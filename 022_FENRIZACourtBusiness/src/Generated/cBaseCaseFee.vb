@@ -223,6 +223,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property UseThisFineAmountForCalculatingFeeInstead As Boolean
+            Get
+                Return CBoolFromObj(GetValue("UseThisFineAmountForCalculatingFeeInstead"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("UseThisFineAmountForCalculatingFeeInstead", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property FeePaymentPriority As Integer
             Get

@@ -94,6 +94,16 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("bit")>
+        Public Overridable Property AllowEditInCaseFeesGrid As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowEditInCaseFeesGrid"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowEditInCaseFeesGrid", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
         Public Overridable Property Waived As Boolean
             Get
                 Return CBoolFromObj(GetValue("Waived"))
@@ -130,6 +140,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Date)
                 SetValue("WaivedDate", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CaseFeeID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseFeeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseFeeID", value)
             End Set
         End Property
 

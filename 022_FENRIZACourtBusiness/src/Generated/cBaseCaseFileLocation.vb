@@ -48,7 +48,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCaseFileLocations
-        Inherits FENRIZABaseClassCollection(Of cCaseFileLocation)
+        Inherits cGlobalList(Of cCaseFileLocation)
 
         Public Sub New()
         End Sub

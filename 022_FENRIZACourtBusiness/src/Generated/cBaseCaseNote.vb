@@ -93,6 +93,36 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CaseDocketID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseDocketID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseDocketID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CourtTypePresentationID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypePresentationID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypePresentationID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseNote

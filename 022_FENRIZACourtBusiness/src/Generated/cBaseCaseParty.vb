@@ -43,16 +43,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PartyAlertCode As String
-            Get
-                Return CStrFromObj(GetValue("PartyAlertCode"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("PartyAlertCode", value)
-            End Set
-        End Property
-
         <DBColumn("datetime")>
         Public Overridable Property DeactivateDate As Date
             Get
@@ -60,26 +50,6 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Date)
                 SetValue("DeactivateDate", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
-        Public Overridable Property CasePartyTypeClass As String
-            Get
-                Return CStrFromObj(GetValue("CasePartyTypeClass"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("CasePartyTypeClass", value)
-            End Set
-        End Property
-
-        <DBColumn("int")>
-        Public Overridable Property CasePartyRelationshipsByCasePartyID As Integer
-            Get
-                Return CIntFromObj(GetValue("CasePartyRelationshipsByCasePartyID"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("CasePartyRelationshipsByCasePartyID", value)
             End Set
         End Property
 
@@ -123,26 +93,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PartyCode As String
-            Get
-                Return CStrFromObj(GetValue("PartyCode"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("PartyCode", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
-        Public Overridable Property SecurityConciousCasePartyAddressLabel As String
-            Get
-                Return CStrFromObj(GetValue("SecurityConciousCasePartyAddressLabel"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("SecurityConciousCasePartyAddressLabel", value)
-            End Set
-        End Property
-
         <DBColumn("int")>
         Public Overridable Property OriginalPartyID As Integer
             Get
@@ -173,16 +123,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property CurrentAddress As String
-            Get
-                Return CStrFromObj(GetValue("CurrentAddress"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("CurrentAddress", value)
-            End Set
-        End Property
-
         <DBColumn("datetime")>
         Public Overridable Property CreateDate As Date
             Get
@@ -193,23 +133,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PrimaryPartyType As String
+        <DBColumn("bit")>
+        Public Overridable Property AllowDisposition As Boolean
             Get
-                Return CStrFromObj(GetValue("PrimaryPartyType"))
+                Return CBoolFromObj(GetValue("AllowDisposition"))
             End Get
-            Set(ByVal value As String)
-                SetValue("PrimaryPartyType", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
-        Public Overridable Property CasePartyTypeDescription As String
-            Get
-                Return CStrFromObj(GetValue("CasePartyTypeDescription"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("CasePartyTypeDescription", value)
+            Set(ByVal value As Boolean)
+                SetValue("AllowDisposition", value)
             End Set
         End Property
 
@@ -414,42 +344,42 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property PrimaryPartyName As String
+        Public Overridable Property CasePartyType As String
             Get
-                Return CStrFromObj(GetValue("PrimaryPartyName"))
+                Return CStrFromObj(GetValue("CasePartyType"))
             End Get
             Set(ByVal value As String)
-                SetValue("PrimaryPartyName", value)
+                SetValue("CasePartyType", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property TabColor As String
+        <DBColumn("datetime")>
+        Public Overridable Property ModifyDate As Date
             Get
-                Return CStrFromObj(GetValue("TabColor"))
+                Return CDateFromObj(GetValue("ModifyDate"))
             End Get
-            Set(ByVal value As String)
-                SetValue("TabColor", value)
+            Set(ByVal value As Date)
+                SetValue("ModifyDate", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property CaseNumber As String
+        <DBColumn("int")>
+        Public Overridable Property ModifyByUserID As Integer
             Get
-                Return CStrFromObj(GetValue("CaseNumber"))
+                Return CIntFromObj(GetValue("ModifyByUserID"))
             End Get
-            Set(ByVal value As String)
-                SetValue("CaseNumber", value)
+            Set(ByVal value As Integer)
+                SetValue("ModifyByUserID", value)
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property Selected As Boolean
+        <DBColumn("int")>
+        Public Overridable Property CreateByUserID As Integer
             Get
-                Return CBoolFromObj(GetValue("Selected"))
+                Return CIntFromObj(GetValue("CreateByUserID"))
             End Get
-            Set(ByVal value As Boolean)
-                SetValue("Selected", value)
+            Set(ByVal value As Integer)
+                SetValue("CreateByUserID", value)
             End Set
         End Property
 

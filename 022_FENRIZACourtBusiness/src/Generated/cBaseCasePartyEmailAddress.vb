@@ -93,6 +93,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CasePartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("CasePartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CasePartyID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCasePartyEmailAddress

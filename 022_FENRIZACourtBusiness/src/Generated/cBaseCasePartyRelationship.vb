@@ -113,6 +113,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AllowMerging As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowMerging"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowMerging", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowEditing As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowEditing"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowEditing", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCasePartyRelationship

@@ -63,6 +63,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AllowERecord As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowERecord"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowERecord", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property CaseTypeID As Integer
             Get
@@ -70,6 +80,46 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("CaseTypeID", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowAttorney As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowAttorney"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowAttorney", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ShowDOB_General As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowDOB_General"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowDOB_General", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ShowDOD_General As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowDOD_General"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowDOD_General", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ShowGender_General As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowGender_General"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowGender_General", value)
             End Set
         End Property
 
@@ -94,12 +144,132 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("bit")>
+        Public Overridable Property AllowPartySeal As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowPartySeal"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowPartySeal", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowPartyExpunge As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowPartyExpunge"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowPartyExpunge", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowConfidentialParty As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowConfidentialParty"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowConfidentialParty", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
         Public Overridable Property AllowPrimaryPartyType As Boolean
             Get
                 Return CBoolFromObj(GetValue("AllowPrimaryPartyType"))
             End Get
             Set(ByVal value As Boolean)
                 SetValue("AllowPrimaryPartyType", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowDeactivate As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowDeactivate"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowDeactivate", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowChangeParty As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowChangeParty"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowChangeParty", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowPartyHistory As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowPartyHistory"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowPartyHistory", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property RespondingParty As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RespondingParty"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RespondingParty", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property FilingParty As Boolean
+            Get
+                Return CBoolFromObj(GetValue("FilingParty"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("FilingParty", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property CasePartyTypeCode As String
+            Get
+                Return CStrFromObj(GetValue("CasePartyTypeCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("CasePartyTypeCode", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ShowActiveProcessAlert As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowActiveProcessAlert"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowActiveProcessAlert", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ShowCasePartyAttributes As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowCasePartyAttributes"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowCasePartyAttributes", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property DisposeRelatedParties As Boolean
+            Get
+                Return CBoolFromObj(GetValue("DisposeRelatedParties"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("DisposeRelatedParties", value)
             End Set
         End Property
 
@@ -118,7 +288,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCasePartyTypes
-        Inherits FENRIZABaseClassCollection(Of cCasePartyType)
+        Inherits cGlobalList(Of cCasePartyType)
 
         Public Sub New()
         End Sub

@@ -63,6 +63,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseProcessActionID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseProcessActionID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseProcessActionID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseProcessActionCaseCharge

@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CourtTypeID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypeID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseType
@@ -48,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCaseTypes
-        Inherits FENRIZABaseClassCollection(Of cCaseType)
+        Inherits cGlobalList(Of cCaseType)
 
         Public Sub New()
         End Sub

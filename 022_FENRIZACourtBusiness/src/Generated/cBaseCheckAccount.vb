@@ -63,6 +63,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property RequirePrintApproval As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequirePrintApproval"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequirePrintApproval", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property SequenceID As Integer
             Get
@@ -108,7 +118,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCheckAccounts
-        Inherits FENRIZABaseClassCollection(Of cCheckAccount)
+        Inherits cGlobalList(Of cCheckAccount)
 
         Public Sub New()
         End Sub

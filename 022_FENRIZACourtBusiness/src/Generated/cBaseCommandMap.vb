@@ -24,6 +24,16 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
+        Public Overridable Property DefaultShortCut As String
+            Get
+                Return CStrFromObj(GetValue("DefaultShortCut"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultShortCut", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
         Public Overridable Property CommandDescription As String
             Get
                 Return CStrFromObj(GetValue("CommandDescription"))
@@ -68,7 +78,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Public Class cBaseCommandMaps
-        Inherits FENRIZABaseClassCollection(Of cCommandMap)
+        Inherits cGlobalList(Of cCommandMap)
 
         Public Sub New()
         End Sub

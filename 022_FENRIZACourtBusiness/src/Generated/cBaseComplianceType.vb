@@ -48,7 +48,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cComplianceTypes
-        Inherits FENRIZABaseClassCollection(Of cComplianceType)
+        Inherits cGlobalList(Of cComplianceType)
 
         Public Sub New()
         End Sub

@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCounties
-        Inherits FENRIZABaseClassCollection(Of cCounty)
+        Inherits cGlobalList(Of cCounty)
 
         Public Sub New()
         End Sub

@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCountyBranches
-        Inherits FENRIZABaseClassCollection(Of cCountyBranch)
+        Inherits cGlobalList(Of cCountyBranch)
 
         Public Sub New()
         End Sub

@@ -43,6 +43,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AllowEditForConsolidatedCase As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowEditForConsolidatedCase"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowEditForConsolidatedCase", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowEditForTransferredCase As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowEditForTransferredCase"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowEditForTransferredCase", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property CourtTypeDescription As String
             Get
@@ -50,6 +70,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("CourtTypeDescription", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property UseBranch As Boolean
+            Get
+                Return CBoolFromObj(GetValue("UseBranch"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("UseBranch", value)
             End Set
         End Property
 
@@ -70,6 +100,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("DefaultJurisdictionID", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AutoDispositions As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AutoDispositions"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AutoDispositions", value)
             End Set
         End Property
 
@@ -118,7 +158,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCourtTypes
-        Inherits FENRIZABaseClassCollection(Of cCourtType)
+        Inherits cGlobalList(Of cCourtType)
 
         Public Sub New()
         End Sub

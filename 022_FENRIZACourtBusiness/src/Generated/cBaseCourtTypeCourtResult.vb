@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property ShowPleaForm As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowPleaForm"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowPleaForm", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property CourtResultDescription As String
             Get

@@ -53,6 +53,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AutoAssess As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AutoAssess"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AutoAssess", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCourtTypeFee
@@ -68,7 +78,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCourtTypeFees
-        Inherits FENRIZABaseClassCollection(Of cCourtTypeFee)
+        Inherits cGlobalList(Of cCourtTypeFee)
 
         Public Sub New()
         End Sub

@@ -98,7 +98,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCourtTypePresentations
-        Inherits FENRIZABaseClassCollection(Of cCourtTypePresentation)
+        Inherits cGlobalList(Of cCourtTypePresentation)
 
         Public Sub New()
         End Sub

@@ -118,7 +118,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCourtTypeProcessActionTypes
-        Inherits FENRIZABaseClassCollection(Of cCourtTypeProcessActionType)
+        Inherits cGlobalList(Of cCourtTypeProcessActionType)
 
         Public Sub New()
         End Sub

@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property QueryID As Integer
+            Get
+                Return CIntFromObj(GetValue("QueryID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("QueryID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCourtTypeQuery

@@ -74,6 +74,16 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
+        Public Overridable Property DefaultHideFromWeb As String
+            Get
+                Return CStrFromObj(GetValue("DefaultHideFromWeb"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultHideFromWeb", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
         Public Overridable Property Description As String
             Get
                 Return CStrFromObj(GetValue("Description"))
@@ -103,6 +113,36 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property PromptDialogue As Boolean
+            Get
+                Return CBoolFromObj(GetValue("PromptDialogue"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("PromptDialogue", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AutoDocket As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AutoDocket"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AutoDocket", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CourtTypeID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypeID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cDocketCode
@@ -118,7 +158,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cDocketCodes
-        Inherits FENRIZABaseClassCollection(Of cDocketCode)
+        Inherits cGlobalList(Of cDocketCode)
 
         Public Sub New()
         End Sub

@@ -423,6 +423,76 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseDocketID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseDocketID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseDocketID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CaseNoteID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseNoteID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseNoteID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CheckID As Integer
+            Get
+                Return CIntFromObj(GetValue("CheckID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CheckID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property EfileDocumentID As Integer
+            Get
+                Return CIntFromObj(GetValue("EfileDocumentID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("EfileDocumentID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property IndexEntryID As Integer
+            Get
+                Return CIntFromObj(GetValue("IndexEntryID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("IndexEntryID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property TransactionID As Integer
+            Get
+                Return CIntFromObj(GetValue("TransactionID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("TransactionID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property TransactionPaymentID As Integer
+            Get
+                Return CIntFromObj(GetValue("TransactionPaymentID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("TransactionPaymentID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cDocument

@@ -63,12 +63,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PromptForCaseEvent As String
+        <DBColumn("bit")>
+        Public Overridable Property PromptForCaseEvent As Boolean
             Get
-                Return CStrFromObj(GetValue("PromptForCaseEvent"))
+                Return CBoolFromObj(GetValue("PromptForCaseEvent"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("PromptForCaseEvent", value)
             End Set
         End Property

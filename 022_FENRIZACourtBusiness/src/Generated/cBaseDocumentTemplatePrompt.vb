@@ -23,12 +23,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PromptName As String
+        <DBColumn("bit")>
+        Public Overridable Property PromptName As Boolean
             Get
-                Return CStrFromObj(GetValue("PromptName"))
+                Return CBoolFromObj(GetValue("PromptName"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("PromptName", value)
             End Set
         End Property
@@ -53,12 +53,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PromptType As String
+        <DBColumn("bit")>
+        Public Overridable Property PromptType As Boolean
             Get
-                Return CStrFromObj(GetValue("PromptType"))
+                Return CBoolFromObj(GetValue("PromptType"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("PromptType", value)
             End Set
         End Property

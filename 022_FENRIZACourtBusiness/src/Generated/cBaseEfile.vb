@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property FilingPartyId As Boolean
+            Get
+                Return CBoolFromObj(GetValue("FilingPartyId"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("FilingPartyId", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property PotentialDuplicateCount As Integer
             Get

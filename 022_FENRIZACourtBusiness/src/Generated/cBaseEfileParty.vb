@@ -173,6 +173,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property EfileID As Integer
+            Get
+                Return CIntFromObj(GetValue("EfileID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("EfileID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cEfileParty

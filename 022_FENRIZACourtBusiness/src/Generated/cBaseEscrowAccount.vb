@@ -128,7 +128,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cEscrowAccounts
-        Inherits FENRIZABaseClassCollection(Of cEscrowAccount)
+        Inherits cGlobalList(Of cEscrowAccount)
 
         Public Sub New()
         End Sub

@@ -78,7 +78,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cEventTypes
-        Inherits FENRIZABaseClassCollection(Of cEventType)
+        Inherits cGlobalList(Of cEventType)
 
         Public Sub New()
         End Sub

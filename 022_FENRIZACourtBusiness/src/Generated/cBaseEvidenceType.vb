@@ -38,7 +38,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cEvidenceTypes
-        Inherits FENRIZABaseClassCollection(Of cEvidenceType)
+        Inherits cGlobalList(Of cEvidenceType)
 
         Public Sub New()
         End Sub

@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AutoAssess As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AutoAssess"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AutoAssess", value)
+            End Set
+        End Property
+
         <DBColumn("decimal")>
         Public Overridable Property FeeBaseAmount As Decimal
             Get
@@ -60,6 +70,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("CCOCMandatoryCode", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowMultiple As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowMultiple"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowMultiple", value)
             End Set
         End Property
 
@@ -103,6 +123,46 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseMasterFinancialID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseMasterFinancialID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseMasterFinancialID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CourtTypeID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypeID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CourtTypePresentationID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypePresentationID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypePresentationID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property FeeGroupID As Integer
+            Get
+                Return CIntFromObj(GetValue("FeeGroupID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("FeeGroupID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cFee
@@ -118,7 +178,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Public Class cBaseFees
-        Inherits FENRIZABaseClassCollection(Of cFee)
+        Inherits cGlobalList(Of cFee)
 
         Public Sub New()
         End Sub

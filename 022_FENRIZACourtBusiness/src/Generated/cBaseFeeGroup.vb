@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cFeeGroups
-        Inherits FENRIZABaseClassCollection(Of cFeeGroup)
+        Inherits cGlobalList(Of cFeeGroup)
 
         Public Sub New()
         End Sub

@@ -78,7 +78,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cFeeStatuteChangeSchedules
-        Inherits FENRIZABaseClassCollection(Of cFeeStatuteChangeSchedule)
+        Inherits cGlobalList(Of cFeeStatuteChangeSchedule)
 
         Public Sub New()
         End Sub

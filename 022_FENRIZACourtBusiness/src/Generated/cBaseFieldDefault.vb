@@ -143,6 +143,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property ExportTypeID As Integer
+            Get
+                Return CIntFromObj(GetValue("ExportTypeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ExportTypeID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cFieldDefault
@@ -158,7 +168,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cFieldDefaults
-        Inherits FENRIZABaseClassCollection(Of cFieldDefault)
+        Inherits cGlobalList(Of cFieldDefault)
 
         Public Sub New()
         End Sub

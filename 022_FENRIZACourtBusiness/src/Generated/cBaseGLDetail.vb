@@ -63,6 +63,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property TransactionDetailID As Integer
+            Get
+                Return CIntFromObj(GetValue("TransactionDetailID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("TransactionDetailID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cGLDetail

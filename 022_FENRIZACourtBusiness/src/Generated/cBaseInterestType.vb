@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cInterestTypes
-        Inherits FENRIZABaseClassCollection(Of cInterestType)
+        Inherits cGlobalList(Of cInterestType)
 
         Public Sub New()
         End Sub

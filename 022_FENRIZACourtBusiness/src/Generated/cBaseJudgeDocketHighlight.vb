@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cJudgeDocketHighlights
-        Inherits FENRIZABaseClassCollection(Of cJudgeDocketHighlight)
+        Inherits cGlobalList(Of cJudgeDocketHighlight)
 
         Public Sub New()
         End Sub

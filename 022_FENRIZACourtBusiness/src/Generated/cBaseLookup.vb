@@ -113,6 +113,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AllowUndoAction As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowUndoAction"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowUndoAction", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property SentenceProvision As String
             Get
@@ -193,6 +203,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property RecordID As Integer
+            Get
+                Return CIntFromObj(GetValue("RecordID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("RecordID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cLookup
@@ -208,7 +228,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cLookups
-        Inherits FENRIZABaseClassCollection(Of cLookup)
+        Inherits cGlobalList(Of cLookup)
 
         Public Sub New()
         End Sub

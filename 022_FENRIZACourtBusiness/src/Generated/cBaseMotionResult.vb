@@ -48,7 +48,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cMotionResults
-        Inherits FENRIZABaseClassCollection(Of cMotionResult)
+        Inherits cGlobalList(Of cMotionResult)
 
         Public Sub New()
         End Sub

@@ -373,6 +373,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultParentParty As String
+            Get
+                Return CStrFromObj(GetValue("DefaultParentParty"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultParentParty", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property CountyBranchID As Integer
             Get
@@ -380,6 +390,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("CountyBranchID", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ShowInBatchScan As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowInBatchScan"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowInBatchScan", value)
             End Set
         End Property
 
@@ -540,6 +560,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("ModifyByUserID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CourtTypePresentationID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypePresentationID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypePresentationID", value)
             End Set
         End Property
 

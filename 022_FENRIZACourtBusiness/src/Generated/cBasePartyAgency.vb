@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cPartyAgencies
-        Inherits FENRIZABaseClassCollection(Of cPartyAgency)
+        Inherits cGlobalList(Of cPartyAgency)
 
         Public Sub New()
         End Sub

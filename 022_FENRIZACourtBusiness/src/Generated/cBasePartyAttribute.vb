@@ -23,6 +23,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property PartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("PartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PartyID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cPartyAttribute

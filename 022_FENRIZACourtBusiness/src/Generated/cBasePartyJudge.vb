@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cPartyJudges
-        Inherits FENRIZABaseClassCollection(Of cPartyJudge)
+        Inherits cGlobalList(Of cPartyJudge)
 
         Public Sub New()
         End Sub

@@ -68,7 +68,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cPartyOfficers
-        Inherits FENRIZABaseClassCollection(Of cPartyOfficer)
+        Inherits cGlobalList(Of cPartyOfficer)
 
         Public Sub New()
         End Sub

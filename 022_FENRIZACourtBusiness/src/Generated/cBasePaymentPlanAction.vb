@@ -88,7 +88,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cPaymentPlanActions
-        Inherits FENRIZABaseClassCollection(Of cPaymentPlanAction)
+        Inherits cGlobalList(Of cPaymentPlanAction)
 
         Public Sub New()
         End Sub

@@ -23,6 +23,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AllowAddCase As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowAddCase"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowAddCase", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property ControlName As String
             Get
@@ -58,7 +68,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cPaymentPlanTypes
-        Inherits FENRIZABaseClassCollection(Of cPaymentPlanType)
+        Inherits cGlobalList(Of cPaymentPlanType)
 
         Public Sub New()
         End Sub

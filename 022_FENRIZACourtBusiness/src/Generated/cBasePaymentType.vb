@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property EnableNSF As Boolean
+            Get
+                Return CBoolFromObj(GetValue("EnableNSF"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("EnableNSF", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property PaymentProviderID As Integer
             Get
@@ -78,7 +88,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cPaymentTypes
-        Inherits FENRIZABaseClassCollection(Of cPaymentType)
+        Inherits cGlobalList(Of cPaymentType)
 
         Public Sub New()
         End Sub

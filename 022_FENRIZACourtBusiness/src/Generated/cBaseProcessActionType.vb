@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property PrintOnFinalize As Boolean
+            Get
+                Return CBoolFromObj(GetValue("PrintOnFinalize"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("PrintOnFinalize", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cProcessActionType
@@ -48,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cProcessActionTypes
-        Inherits FENRIZABaseClassCollection(Of cProcessActionType)
+        Inherits cGlobalList(Of cProcessActionType)
 
         Public Sub New()
         End Sub

@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AllowCourtPhase As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowCourtPhase"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowCourtPhase", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property ProsecutorCode As String
             Get
@@ -68,7 +78,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Public Class cBaseProsecutorFinalActions
-        Inherits FENRIZABaseClassCollection(Of cProsecutorFinalAction)
+        Inherits cGlobalList(Of cProsecutorFinalAction)
 
         Public Sub New()
         End Sub

@@ -133,6 +133,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultDelimiter As String
+            Get
+                Return CStrFromObj(GetValue("DefaultDelimiter"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultDelimiter", value)
+            End Set
+        End Property
+
         <DBColumn("bit")>
         Public Overridable Property AutoDocketImage As Boolean
             Get
@@ -144,12 +154,62 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
+        Public Overridable Property DefaultDirectory As String
+            Get
+                Return CStrFromObj(GetValue("DefaultDirectory"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultDirectory", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultProcessedDirectory As String
+            Get
+                Return CStrFromObj(GetValue("DefaultProcessedDirectory"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultProcessedDirectory", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
         Public Overridable Property DefaultExtension As String
             Get
                 Return CStrFromObj(GetValue("DefaultExtension"))
             End Get
             Set(ByVal value As String)
                 SetValue("DefaultExtension", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultFilter As String
+            Get
+                Return CStrFromObj(GetValue("DefaultFilter"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultFilter", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property RequireUserInput As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequireUserInput"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequireUserInput", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property UseSearchGrid As Boolean
+            Get
+                Return CBoolFromObj(GetValue("UseSearchGrid"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("UseSearchGrid", value)
             End Set
         End Property
 
@@ -183,6 +243,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultTextQualifier As String
+            Get
+                Return CStrFromObj(GetValue("DefaultTextQualifier"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DefaultTextQualifier", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property RunCaseListID As Integer
             Get
@@ -200,6 +270,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("QueryGroup", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property HideOnMainMenu As Boolean
+            Get
+                Return CBoolFromObj(GetValue("HideOnMainMenu"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("HideOnMainMenu", value)
             End Set
         End Property
 
@@ -238,7 +318,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Public Class cBaseQueries
-        Inherits FENRIZABaseClassCollection(Of cQuery)
+        Inherits cGlobalList(Of cQuery)
 
         Public Sub New()
         End Sub

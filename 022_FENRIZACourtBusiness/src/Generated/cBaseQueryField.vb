@@ -84,6 +84,16 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("bit")>
+        Public Overridable Property AutoDocketSource As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AutoDocketSource"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AutoDocketSource", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
         Public Overridable Property SignatureRequired As Boolean
             Get
                 Return CBoolFromObj(GetValue("SignatureRequired"))

@@ -113,6 +113,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property QuerySaveHeaderID As Integer
+            Get
+                Return CIntFromObj(GetValue("QuerySaveHeaderID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("QuerySaveHeaderID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cQuerySave

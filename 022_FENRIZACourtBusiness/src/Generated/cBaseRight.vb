@@ -63,6 +63,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property PartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("PartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PartyID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cRight
@@ -78,7 +88,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cRights
-        Inherits FENRIZABaseClassCollection(Of cRight)
+        Inherits cGlobalList(Of cRight)
 
         Public Sub New()
         End Sub

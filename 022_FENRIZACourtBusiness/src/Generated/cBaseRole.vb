@@ -88,7 +88,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cRoles
-        Inherits FENRIZABaseClassCollection(Of cRole)
+        Inherits cGlobalList(Of cRole)
 
         Public Sub New()
         End Sub

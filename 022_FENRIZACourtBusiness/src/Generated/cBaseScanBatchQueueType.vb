@@ -23,6 +23,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property ShowImageControl As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowImageControl"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowImageControl", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property VerifyImageCount As Integer
             Get
@@ -30,6 +40,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("VerifyImageCount", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowMultiUser As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowMultiUser"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowMultiUser", value)
             End Set
         End Property
 
@@ -98,7 +118,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cScanBatchQueueTypes
-        Inherits FENRIZABaseClassCollection(Of cScanBatchQueueType)
+        Inherits cGlobalList(Of cScanBatchQueueType)
 
         Public Sub New()
         End Sub

@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cScanBatchTypes
-        Inherits FENRIZABaseClassCollection(Of cScanBatchType)
+        Inherits cGlobalList(Of cScanBatchType)
 
         Public Sub New()
         End Sub

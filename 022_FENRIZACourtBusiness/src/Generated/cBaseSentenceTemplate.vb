@@ -38,7 +38,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cSentenceTemplates
-        Inherits FENRIZABaseClassCollection(Of cSentenceTemplate)
+        Inherits cGlobalList(Of cSentenceTemplate)
 
         Public Sub New()
         End Sub

@@ -103,6 +103,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property RequireSpeeds As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequireSpeeds"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequireSpeeds", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property DefaultCourtTypeCode As String
             Get
@@ -188,7 +198,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cStatutes
-        Inherits FENRIZABaseClassCollection(Of cStatute)
+        Inherits cGlobalList(Of cStatute)
 
         Public Sub New()
         End Sub

@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property AutoAssess As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AutoAssess"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AutoAssess", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property ReducedFeeID As Integer
             Get

@@ -153,6 +153,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property StorageContainerID As Integer
+            Get
+                Return CIntFromObj(GetValue("StorageContainerID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("StorageContainerID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cStorageItem

@@ -23,6 +23,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property RequireToLocationToCheckOut As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequireToLocationToCheckOut"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequireToLocationToCheckOut", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property RequirePartyToCheckOut As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequirePartyToCheckOut"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequirePartyToCheckOut", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property ItemMaintenanceRightName As String
             Get
@@ -30,6 +50,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("ItemMaintenanceRightName", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AllowTransfer As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowTransfer"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowTransfer", value)
             End Set
         End Property
 
@@ -88,7 +118,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cStorageItemTypes
-        Inherits FENRIZABaseClassCollection(Of cStorageItemType)
+        Inherits cGlobalList(Of cStorageItemType)
 
         Public Sub New()
         End Sub

@@ -108,7 +108,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cStorageLocations
-        Inherits FENRIZABaseClassCollection(Of cStorageLocation)
+        Inherits cGlobalList(Of cStorageLocation)
 
         Public Sub New()
         End Sub

@@ -48,7 +48,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cTaskTypes
-        Inherits FENRIZABaseClassCollection(Of cTaskType)
+        Inherits cGlobalList(Of cTaskType)
 
         Public Sub New()
         End Sub

@@ -48,7 +48,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cTemplates
-        Inherits FENRIZABaseClassCollection(Of cTemplate)
+        Inherits cGlobalList(Of cTemplate)
 
         Public Sub New()
         End Sub

@@ -323,6 +323,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property TemplateID As Integer
+            Get
+                Return CIntFromObj(GetValue("TemplateID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("TemplateID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cTemplateObject

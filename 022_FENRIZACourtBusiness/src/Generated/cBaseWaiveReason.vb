@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cWaiveReasons
-        Inherits FENRIZABaseClassCollection(Of cWaiveReason)
+        Inherits cGlobalList(Of cWaiveReason)
 
         Public Sub New()
         End Sub

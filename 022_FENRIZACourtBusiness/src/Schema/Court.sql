@@ -96,7 +96,9 @@ GO
 
 CREATE TABLE tblBondStatusBondAction (
     BondStatusBondActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    BondActionID INT NULL
+    AllowAction BIT NULL,
+    BondActionID INT NULL,
+    AllowUndoAction BIT NULL
 )
 GO
 
@@ -131,6 +133,8 @@ CREATE TABLE tblCase (
     DivisionID INT NULL,
     DefendantAttorneyID INT NULL,
     PlaintiffAttorneyID INT NULL,
+    DefaultTransactionParty NVARCHAR(255) NULL,
+    DefaultTransactionOnBehalfOfParty NVARCHAR(255) NULL,
     FirstPlaintiffID INT NULL,
     UniformCaseNumber NVARCHAR(255) NULL,
     PurgeDocumentationComplete BIT NULL,
@@ -147,7 +151,8 @@ CREATE TABLE tblCase (
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
-    ModifyByUserID INT NULL
+    ModifyByUserID INT NULL,
+    CourtDocketManagerID INT NULL
 )
 GO
 
@@ -165,7 +170,8 @@ CREATE TABLE tblCaseAlert (
     DeactivateByUserID INT NULL,
     ActivationDate DATETIME NULL,
     FollowUpDate DATETIME NULL,
-    CreateByUserID INT NULL
+    CreateByUserID INT NULL,
+    CaseID INT NULL
 )
 GO
 
@@ -371,7 +377,8 @@ GO
 
 CREATE TABLE tblCaseChargeProbationCondition (
     CaseChargeProbationConditionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ProbationConditionCode NVARCHAR(255) NULL
+    ProbationConditionCode NVARCHAR(255) NULL,
+    CaseChargeID INT NULL
 )
 GO
 
@@ -430,7 +437,8 @@ GO
 CREATE TABLE tblCaseChargeSentenceProvision (
     CaseChargeSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SentenceProvision NVARCHAR(255) NULL,
-    Sequence INT NULL
+    Sequence INT NULL,
+    CaseChargeID INT NULL
 )
 GO
 
@@ -461,7 +469,8 @@ GO
 CREATE TABLE tblCaseChargeSpecialSentenceProvision (
     CaseChargeSpecialSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SpecialSentenceProvision NVARCHAR(255) NULL,
-    Sequence INT NULL
+    Sequence INT NULL,
+    CaseChargeID INT NULL
 )
 GO
 
@@ -635,6 +644,7 @@ CREATE TABLE tblCaseFee (
     BaseFineAmount DECIMAL(18,2) NULL,
     DisplayPayeePartyID INT NULL,
     UseThisDateForCalculatingFeeInstead BIT NULL,
+    UseThisFineAmountForCalculatingFeeInstead BIT NULL,
     FeePaymentPriority INT NULL,
     InterestRate DECIMAL(18,2) NULL,
     ConditionOfProbation NVARCHAR(255) NULL,
@@ -655,10 +665,12 @@ CREATE TABLE tblCaseFeeDisbursement (
     AmountOutstanding DECIMAL(18,2) NULL,
     DisbursementPriority INT NULL,
     FeeDisbursementID INT NULL,
+    AllowEditInCaseFeesGrid BIT NULL,
     Waived BIT NULL,
     WaivedReason NVARCHAR(255) NULL,
     WaivedByID INT NULL,
-    WaivedDate DATETIME NULL
+    WaivedDate DATETIME NULL,
+    CaseFeeID INT NULL
 )
 GO
 
@@ -707,7 +719,8 @@ CREATE TABLE tblCaseHoldingAccount (
     MasterGLID INT NULL,
     AmountToUse NVARCHAR(255) NULL,
     DisbursementsToDrawFrom NVARCHAR(255) NULL,
-    CaseNumber NVARCHAR(255) NULL
+    CaseNumber NVARCHAR(255) NULL,
+    CaseID INT NULL
 )
 GO
 
@@ -764,7 +777,8 @@ CREATE TABLE tblCaseMotion (
     MotionByDescription NVARCHAR(255) NULL,
     MotionResultDescription NVARCHAR(255) NULL,
     CaseEventICPDescription NVARCHAR(255) NULL,
-    Comment NVARCHAR(MAX) NULL
+    Comment NVARCHAR(MAX) NULL,
+    CaseID INT NULL
 )
 GO
 
@@ -782,7 +796,10 @@ CREATE TABLE tblCaseNote (
     CreateByUserID INT NULL,
     CreateDate DATETIME NULL,
     ModifyByUserID INT NULL,
-    ModifyDate DATETIME NULL
+    ModifyDate DATETIME NULL,
+    CaseID INT NULL,
+    CaseDocketID INT NULL,
+    CourtTypePresentationID INT NULL
 )
 GO
 
@@ -811,23 +828,16 @@ CREATE TABLE tblCaseParty (
     CasePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
     PartySequence INT NULL,
-    PartyAlertCode NVARCHAR(255) NULL,
     DeactivateDate DATETIME NULL,
-    CasePartyTypeClass NVARCHAR(255) NULL,
-    CasePartyRelationshipsByCasePartyID INT NULL,
     DispositionCode NVARCHAR(255) NULL,
     DispositionDate DATETIME NULL,
     DispositionJudgeID INT NULL,
     CaseID INT NULL,
-    PartyCode NVARCHAR(255) NULL,
-    SecurityConciousCasePartyAddressLabel NVARCHAR(255) NULL,
     OriginalPartyID INT NULL,
     PartySecurity NVARCHAR(255) NULL,
     CasePartySubType NVARCHAR(255) NULL,
-    CurrentAddress NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
-    PrimaryPartyType NVARCHAR(255) NULL,
-    CasePartyTypeDescription NVARCHAR(255) NULL,
+    AllowDisposition BIT NULL,
     AnswerDate DATETIME NULL,
     SatisfiedDate DATETIME NULL,
     ClaimType NVARCHAR(255) NULL,
@@ -848,10 +858,10 @@ CREATE TABLE tblCaseParty (
     ExaminingPsychiatristAssignedDate DATETIME NULL,
     ExaminingNuetralPartyAssignedDate DATETIME NULL,
     DisplayPartyNameID INT NULL,
-    PrimaryPartyName NVARCHAR(255) NULL,
-    TabColor NVARCHAR(255) NULL,
-    CaseNumber NVARCHAR(255) NULL,
-    Selected BIT NULL
+    CasePartyType NVARCHAR(255) NULL,
+    ModifyDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    CreateByUserID INT NULL
 )
 GO
 
@@ -871,7 +881,8 @@ CREATE TABLE tblCasePartyAlert (
 GO
 
 CREATE TABLE tblCasePartyAttribute (
-    CasePartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CasePartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CasePartyID INT NULL
 )
 GO
 
@@ -883,7 +894,8 @@ CREATE TABLE tblCasePartyEmailAddress (
     ModifiedByDisplayName NVARCHAR(255) NULL,
     ModifiedText NVARCHAR(MAX) NULL,
     PartyEmail NVARCHAR(255) NULL,
-    PartyEMailID INT NULL
+    PartyEMailID INT NULL,
+    CasePartyID INT NULL
 )
 GO
 
@@ -897,7 +909,9 @@ CREATE TABLE tblCasePartyRelationship (
     ModifyDate DATETIME NULL,
     ModifiedByDisplayName NVARCHAR(255) NULL,
     CasePartyID INT NULL,
-    AnswerDate DATETIME NULL
+    AnswerDate DATETIME NULL,
+    AllowMerging BIT NULL,
+    AllowEditing BIT NULL
 )
 GO
 
@@ -907,10 +921,27 @@ CREATE TABLE tblCasePartyType (
     Description NVARCHAR(255) NULL,
     SearchByPartyType NVARCHAR(255) NULL,
     CourtTypeID INT NULL,
+    AllowERecord BIT NULL,
     CaseTypeID INT NULL,
+    AllowAttorney BIT NULL,
+    ShowDOB_General BIT NULL,
+    ShowDOD_General BIT NULL,
+    ShowGender_General BIT NULL,
     PresentationOrder INT NULL,
     Active BIT NULL,
-    AllowPrimaryPartyType BIT NULL
+    AllowPartySeal BIT NULL,
+    AllowPartyExpunge BIT NULL,
+    AllowConfidentialParty BIT NULL,
+    AllowPrimaryPartyType BIT NULL,
+    AllowDeactivate BIT NULL,
+    AllowChangeParty BIT NULL,
+    AllowPartyHistory BIT NULL,
+    RespondingParty BIT NULL,
+    FilingParty BIT NULL,
+    CasePartyTypeCode NVARCHAR(255) NULL,
+    ShowActiveProcessAlert BIT NULL,
+    ShowCasePartyAttributes BIT NULL,
+    DisposeRelatedParties BIT NULL
 )
 GO
 
@@ -971,7 +1002,8 @@ CREATE TABLE tblCaseProcessActionCaseCharge (
     BondAmount DECIMAL(18,2) NULL,
     ReleaseOptionCode NVARCHAR(255) NULL,
     CaseChargeID INT NULL,
-    ExtraditionRadiusCode NVARCHAR(255) NULL
+    ExtraditionRadiusCode NVARCHAR(255) NULL,
+    CaseProcessActionID INT NULL
 )
 GO
 
@@ -1098,7 +1130,8 @@ GO
 
 CREATE TABLE tblCaseType (
     CaseTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseTypeWithDescription NVARCHAR(255) NULL
+    CaseTypeWithDescription NVARCHAR(255) NULL,
+    CourtTypeID INT NULL
 )
 GO
 
@@ -1145,6 +1178,7 @@ CREATE TABLE tblCheckAccount (
     RightName NVARCHAR(255) NULL,
     AccountName NVARCHAR(255) NULL,
     FeeID INT NULL,
+    RequirePrintApproval BIT NULL,
     SequenceID INT NULL,
     ReconcileAccountNumber NVARCHAR(255) NULL,
     BankID INT NULL
@@ -1236,6 +1270,7 @@ GO
 
 CREATE TABLE tblCommandMap (
     CommandMapID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DefaultShortCut NVARCHAR(255) NULL,
     CommandDescription NVARCHAR(255) NULL,
     CommandName NVARCHAR(255) NULL,
     CommandCategory NVARCHAR(255) NULL
@@ -1266,9 +1301,13 @@ CREATE TABLE tblCourtType (
     CourtTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SequenceNumberID NVARCHAR(255) NULL,
     TabColorArgb NVARCHAR(255) NULL,
+    AllowEditForConsolidatedCase BIT NULL,
+    AllowEditForTransferredCase BIT NULL,
     CourtTypeDescription NVARCHAR(255) NULL,
+    UseBranch BIT NULL,
     AutoAssignCaseNumber BIT NULL,
     DefaultJurisdictionID INT NULL,
+    AutoDispositions BIT NULL,
     PurgeSequenceID INT NULL,
     CourtTypeCode NVARCHAR(255) NULL,
     Active BIT NULL
@@ -1279,6 +1318,7 @@ CREATE TABLE tblCourtTypeCourtResult (
     CourtTypeCourtResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtResult NVARCHAR(255) NULL,
     SwitchToLocation NVARCHAR(255) NULL,
+    ShowPleaForm BIT NULL,
     CourtResultDescription NVARCHAR(255) NULL
 )
 GO
@@ -1298,7 +1338,8 @@ CREATE TABLE tblCourtTypeFee (
     CourtTypeFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FeeID INT NULL,
     Active BIT NULL,
-    SpecialUseCode NVARCHAR(255) NULL
+    SpecialUseCode NVARCHAR(255) NULL,
+    AutoAssess BIT NULL
 )
 GO
 
@@ -1340,7 +1381,8 @@ GO
 
 CREATE TABLE tblCourtTypeQuery (
     CourtTypeQueryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CourtTypeID INT NULL
+    CourtTypeID INT NULL,
+    QueryID INT NULL
 )
 GO
 
@@ -1351,9 +1393,13 @@ CREATE TABLE tblDocketCode (
     RADTableName NVARCHAR(255) NULL,
     Category NVARCHAR(255) NULL,
     DefaultHideCode NVARCHAR(255) NULL,
+    DefaultHideFromWeb NVARCHAR(255) NULL,
     Description NVARCHAR(255) NULL,
     DefaultImage VARBINARY(MAX) NULL,
-    Active BIT NULL
+    Active BIT NULL,
+    PromptDialogue BIT NULL,
+    AutoDocket BIT NULL,
+    CourtTypeID INT NULL
 )
 GO
 
@@ -1413,7 +1459,14 @@ CREATE TABLE tblDocument (
     ExpectedPageCount INT NULL,
     DocumentImage VARBINARY(MAX) NULL,
     OriginalDocumentShare NVARCHAR(255) NULL,
-    OriginalDocumentImage VARBINARY(MAX) NULL
+    OriginalDocumentImage VARBINARY(MAX) NULL,
+    CaseDocketID INT NULL,
+    CaseNoteID INT NULL,
+    CheckID INT NULL,
+    EfileDocumentID INT NULL,
+    IndexEntryID INT NULL,
+    TransactionID INT NULL,
+    TransactionPaymentID INT NULL
 )
 GO
 
@@ -1438,7 +1491,7 @@ CREATE TABLE tblDocumentTemplate (
     ActionID INT NULL,
     Description NVARCHAR(255) NULL,
     Type NVARCHAR(255) NULL,
-    PromptForCaseEvent NVARCHAR(255) NULL,
+    PromptForCaseEvent BIT NULL,
     FileContent NVARCHAR(255) NULL,
     UniqueId NVARCHAR(255) NULL,
     PartyId NVARCHAR(255) NULL,
@@ -1448,10 +1501,10 @@ GO
 
 CREATE TABLE tblDocumentTemplatePrompt (
     DocumentTemplatePromptID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    PromptName NVARCHAR(255) NULL,
+    PromptName BIT NULL,
     ActionID INT NULL,
     DocumentTemplatePromptLinkID INT NULL,
-    PromptType NVARCHAR(255) NULL
+    PromptType BIT NULL
 )
 GO
 
@@ -1466,6 +1519,7 @@ CREATE TABLE tblEfile (
     EfileID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CrossRefNumber NVARCHAR(255) NULL,
     FACCSubmissionDate DATETIME NULL,
+    FilingPartyId BIT NULL,
     PotentialDuplicateCount INT NULL,
     AcceptedDate DATETIME NULL,
     CaseID INT NULL,
@@ -1489,7 +1543,8 @@ CREATE TABLE tblEfileDocument (
     DocketText NVARCHAR(MAX) NULL,
     SequenceNumber INT NULL,
     Type NVARCHAR(255) NULL,
-    EFileDescription NVARCHAR(255) NULL
+    EFileDescription NVARCHAR(255) NULL,
+    EfileID INT NULL
 )
 GO
 
@@ -1517,7 +1572,8 @@ CREATE TABLE tblEfileParty (
     SSN NVARCHAR(255) NULL,
     DOB DATETIME NULL,
     EmailAddress NVARCHAR(255) NULL,
-    PhoneNumber NVARCHAR(255) NULL
+    PhoneNumber NVARCHAR(255) NULL,
+    EfileID INT NULL
 )
 GO
 
@@ -1590,12 +1646,18 @@ CREATE TABLE tblFee (
     FeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FeeType NVARCHAR(255) NULL,
     Active BIT NULL,
+    AutoAssess BIT NULL,
     FeeBaseAmount DECIMAL(18,2) NULL,
     CCOCMandatoryCode NVARCHAR(255) NULL,
+    AllowMultiple BIT NULL,
     DisplayOrder INT NULL,
     FeeCode NVARCHAR(255) NULL,
     FeeDescription NVARCHAR(255) NULL,
-    FeeShortDescription NVARCHAR(255) NULL
+    FeeShortDescription NVARCHAR(255) NULL,
+    CaseMasterFinancialID INT NULL,
+    CourtTypeID INT NULL,
+    CourtTypePresentationID INT NULL,
+    FeeGroupID INT NULL
 )
 GO
 
@@ -1640,7 +1702,8 @@ CREATE TABLE tblFieldDefault (
     LookupSortOrder INT NULL,
     FieldType NVARCHAR(255) NULL,
     ToolTipText NVARCHAR(MAX) NULL,
-    GridColumnName NVARCHAR(255) NULL
+    GridColumnName NVARCHAR(255) NULL,
+    ExportTypeID INT NULL
 )
 GO
 
@@ -1649,7 +1712,8 @@ CREATE TABLE tblGLDetail (
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
-    ModifyByUserID INT NULL
+    ModifyByUserID INT NULL,
+    TransactionDetailID INT NULL
 )
 GO
 
@@ -1735,6 +1799,7 @@ CREATE TABLE tblLookup (
     NoteTypeCode NVARCHAR(255) NULL,
     RequestPriority INT NULL,
     ICPEnabled BIT NULL,
+    AllowUndoAction BIT NULL,
     SentenceProvision NVARCHAR(255) NULL,
     SpecialSentenceProvision NVARCHAR(255) NULL,
     ProbationConditionCode NVARCHAR(255) NULL,
@@ -1742,7 +1807,8 @@ CREATE TABLE tblLookup (
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
-    ModifyByUserID INT NULL
+    ModifyByUserID INT NULL,
+    RecordID INT NULL
 )
 GO
 
@@ -1810,7 +1876,9 @@ CREATE TABLE tblParty (
     Signature VARBINARY(MAX) NULL,
     MergedToPartyID INT NULL,
     DefaultParentPartyID INT NULL,
+    DefaultParentParty NVARCHAR(255) NULL,
     CountyBranchID INT NULL,
+    ShowInBatchScan BIT NULL,
     DriversLicenseClass NVARCHAR(255) NULL,
     DriversLicenseExpirationYear INT NULL,
     DriversLicenseState NVARCHAR(255) NULL,
@@ -1826,7 +1894,8 @@ CREATE TABLE tblParty (
     LoginCount INT NULL,
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
-    ModifyByUserID INT NULL
+    ModifyByUserID INT NULL,
+    CourtTypePresentationID INT NULL
 )
 GO
 
@@ -1860,7 +1929,8 @@ CREATE TABLE tblPartyAgency (
 GO
 
 CREATE TABLE tblPartyAttribute (
-    PartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    PartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL
 )
 GO
 
@@ -1931,7 +2001,8 @@ CREATE TABLE tblPartyName (
     ModifyDate DATETIME NULL,
     ModifiedByDisplayName NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
-    PrefixName NVARCHAR(255) NULL
+    PrefixName NVARCHAR(255) NULL,
+    PartyJudgeID INT NULL
 )
 GO
 
@@ -2096,6 +2167,7 @@ GO
 
 CREATE TABLE tblPaymentPlanType (
     PaymentPlanTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AllowAddCase BIT NULL,
     ControlName NVARCHAR(255) NULL,
     DefaultType NVARCHAR(255) NULL
 )
@@ -2110,6 +2182,7 @@ GO
 CREATE TABLE tblPaymentType (
     PaymentTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PaymentCategory NVARCHAR(255) NULL,
+    EnableNSF BIT NULL,
     PaymentProviderID INT NULL,
     ControlName NVARCHAR(255) NULL,
     PaymentTypeDescription NVARCHAR(255) NULL
@@ -2139,7 +2212,8 @@ GO
 
 CREATE TABLE tblProcessActionType (
     ProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    FinalizeStatus NVARCHAR(255) NULL
+    FinalizeStatus NVARCHAR(255) NULL,
+    PrintOnFinalize BIT NULL
 )
 GO
 
@@ -2147,6 +2221,7 @@ CREATE TABLE tblProsecutorFinalAction (
     ProsecutorFinalActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
     Active BIT NULL,
+    AllowCourtPhase BIT NULL,
     ProsecutorCode NVARCHAR(255) NULL
 )
 GO
@@ -2179,13 +2254,21 @@ CREATE TABLE tblQuery (
     DocketCodeID NVARCHAR(255) NULL,
     AutoFinalize BIT NULL,
     SkipRowCount INT NULL,
+    DefaultDelimiter NVARCHAR(255) NULL,
     AutoDocketImage BIT NULL,
+    DefaultDirectory NVARCHAR(255) NULL,
+    DefaultProcessedDirectory NVARCHAR(255) NULL,
     DefaultExtension NVARCHAR(255) NULL,
+    DefaultFilter NVARCHAR(255) NULL,
+    RequireUserInput BIT NULL,
+    UseSearchGrid BIT NULL,
     QueryAutoDocket NVARCHAR(255) NULL,
     QueryType NVARCHAR(255) NULL,
     DashboardRightName NVARCHAR(255) NULL,
+    DefaultTextQualifier NVARCHAR(255) NULL,
     RunCaseListID INT NULL,
     QueryGroup NVARCHAR(255) NULL,
+    HideOnMainMenu BIT NULL,
     LongDescription NVARCHAR(255) NULL,
     DisplayOrder INT NULL
 )
@@ -2199,6 +2282,7 @@ CREATE TABLE tblQueryField (
     FieldDBType NVARCHAR(255) NULL,
     MultiPrintQueryFieldID INT NULL,
     FieldValueSet NVARCHAR(255) NULL,
+    AutoDocketSource BIT NULL,
     SignatureRequired BIT NULL,
     ObjectFieldName NVARCHAR(255) NULL,
     ComboListValue NVARCHAR(255) NULL,
@@ -2216,7 +2300,8 @@ CREATE TABLE tblQuerySave (
     SourceTableName NVARCHAR(255) NULL,
     SourceTableID INT NULL,
     QueryFieldID INT NULL,
-    QueryID INT NULL
+    QueryID INT NULL,
+    QuerySaveHeaderID INT NULL
 )
 GO
 
@@ -2329,7 +2414,8 @@ CREATE TABLE tblRight (
     RightCategory NVARCHAR(255) NULL,
     RightDescription NVARCHAR(255) NULL,
     RightName NVARCHAR(255) NULL,
-    RightType NVARCHAR(255) NULL
+    RightType NVARCHAR(255) NULL,
+    PartyID INT NULL
 )
 GO
 
@@ -2366,7 +2452,9 @@ GO
 
 CREATE TABLE tblScanBatchQueueType (
     ScanBatchQueueTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ShowImageControl BIT NULL,
     VerifyImageCount INT NULL,
+    AllowMultiUser BIT NULL,
     ShowCaseFileLocation BIT NULL,
     RightName NVARCHAR(255) NULL,
     ScanBatchQueueTypeKey NVARCHAR(255) NULL,
@@ -2406,6 +2494,7 @@ CREATE TABLE tblStatute (
     AllowedOffenseActivity NVARCHAR(255) NULL,
     AllowedDrugType NVARCHAR(255) NULL,
     ViolationCode NVARCHAR(255) NULL,
+    RequireSpeeds BIT NULL,
     DefaultCourtTypeCode NVARCHAR(255) NULL,
     MinFineAmount DECIMAL(18,2) NULL,
     DefaultCaseTypeID INT NULL,
@@ -2419,6 +2508,7 @@ GO
 CREATE TABLE tblStatuteFee (
     StatuteFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FeeID INT NULL,
+    AutoAssess BIT NULL,
     ReducedFeeID INT NULL,
     ReducedWaivedReason NVARCHAR(255) NULL,
     DismissedWaivedReason NVARCHAR(255) NULL,
@@ -2450,13 +2540,17 @@ CREATE TABLE tblStorageItem (
     CreateByUserID INT NULL,
     CreateDate DATETIME NULL,
     Location NVARCHAR(255) NULL,
-    ExhibitID INT NULL
+    ExhibitID INT NULL,
+    StorageContainerID INT NULL
 )
 GO
 
 CREATE TABLE tblStorageItemType (
     StorageItemTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RequireToLocationToCheckOut BIT NULL,
+    RequirePartyToCheckOut BIT NULL,
     ItemMaintenanceRightName NVARCHAR(255) NULL,
+    AllowTransfer BIT NULL,
     ApplicationKey NVARCHAR(255) NULL,
     PurgeTempStorageLocationID INT NULL,
     Description NVARCHAR(255) NULL,
@@ -2507,7 +2601,8 @@ CREATE TABLE tblTemplateHighlight (
     HighlightCode NVARCHAR(255) NULL,
     DefaultZoomFactor NVARCHAR(255) NULL,
     DefaultScrollX NVARCHAR(255) NULL,
-    DefaultScrollY NVARCHAR(255) NULL
+    DefaultScrollY NVARCHAR(255) NULL,
+    TemplateID INT NULL
 )
 GO
 
@@ -2551,7 +2646,8 @@ CREATE TABLE tblTemplateObject (
     UniqueOn NVARCHAR(255) NULL,
     ColumnSequence INT NULL,
     ToolTipText NVARCHAR(MAX) NULL,
-    ComboListValue NVARCHAR(255) NULL
+    ComboListValue NVARCHAR(255) NULL,
+    TemplateID INT NULL
 )
 GO
 

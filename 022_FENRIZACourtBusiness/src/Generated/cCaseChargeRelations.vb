@@ -1,0 +1,78 @@
+' Generated: the child collections (loaded by CaseChargeID) and the referenced objects of cCaseCharge.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseCharge
+        Private _CaseBonds As cCaseBonds
+
+        <ForeignKeyTable("tblCaseBond")>
+        Public ReadOnly Property CaseBonds As cCaseBonds
+            Get
+                Return ChildList(_CaseBonds, Me)
+            End Get
+        End Property
+
+        Private _CaseChargeProbationConditions As cCaseChargeProbationConditions
+
+        <ForeignKeyTable("tblCaseChargeProbationCondition")>
+        Public ReadOnly Property CaseChargeProbationConditions As cCaseChargeProbationConditions
+            Get
+                Return ChildList(_CaseChargeProbationConditions, Me)
+            End Get
+        End Property
+
+        Private _CaseChargeSentenceProvisions As cCaseChargeSentenceProvisions
+
+        <ForeignKeyTable("tblCaseChargeSentenceProvision")>
+        Public ReadOnly Property CaseChargeSentenceProvisions As cCaseChargeSentenceProvisions
+            Get
+                Return ChildList(_CaseChargeSentenceProvisions, Me)
+            End Get
+        End Property
+
+        Private _CaseChargeSentenceStatuses As cCaseChargeSentenceStatuses
+
+        <ForeignKeyTable("tblCaseChargeSentenceStatus")>
+        Public ReadOnly Property CaseChargeSentenceStatuses As cCaseChargeSentenceStatuses
+            Get
+                Return ChildList(_CaseChargeSentenceStatuses, Me)
+            End Get
+        End Property
+
+        Private _CaseChargeSpecialSentenceProvisions As cCaseChargeSpecialSentenceProvisions
+
+        <ForeignKeyTable("tblCaseChargeSpecialSentenceProvision")>
+        Public ReadOnly Property CaseChargeSpecialSentenceProvisions As cCaseChargeSpecialSentenceProvisions
+            Get
+                Return ChildList(_CaseChargeSpecialSentenceProvisions, Me)
+            End Get
+        End Property
+
+        Private _Citation As cCitation
+
+        ''' <summary>The cCitation of CitationID, loaded on first use.</summary>
+        Public ReadOnly Property Citation As cCitation
+            Get
+                If _Citation Is Nothing OrElse _Citation.ID <> CitationID Then
+                    _Citation = New cCitation(_DB)
+                    If CitationID <= 0 OrElse Not _Citation.Load(CitationID) Then _Citation = Nothing
+                End If
+                Return _Citation
+            End Get
+        End Property
+
+        Private _Restitution As cRestitution
+
+        ''' <summary>The cRestitution of RestitutionID, loaded on first use.</summary>
+        Public ReadOnly Property Restitution As cRestitution
+            Get
+                If _Restitution Is Nothing OrElse _Restitution.ID <> RestitutionID Then
+                    _Restitution = New cRestitution(_DB)
+                    If RestitutionID <= 0 OrElse Not _Restitution.Load(RestitutionID) Then _Restitution = Nothing
+                End If
+                Return _Restitution
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

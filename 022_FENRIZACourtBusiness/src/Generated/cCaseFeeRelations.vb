@@ -1,0 +1,49 @@
+' Generated: the child collections (loaded by CaseFeeID) and the referenced objects of cCaseFee.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseFee
+        Private _CaseFeeDisbursements As cCaseFeeDisbursements
+
+        <ForeignKeyTable("tblCaseFeeDisbursement")>
+        Public ReadOnly Property CaseFeeDisbursements As cCaseFeeDisbursements
+            Get
+                Return ChildList(_CaseFeeDisbursements, Me)
+            End Get
+        End Property
+
+        ''' <summary>The cFee of FeeID, from the global list.</summary>
+        Public ReadOnly Property Fee As cFee
+            Get
+                Return CType(GlobalClass, cGlobal).Fees.GetByID(FeeID)
+            End Get
+        End Property
+
+        Private _Restitution As cRestitution
+
+        ''' <summary>The cRestitution of RestitutionID, loaded on first use.</summary>
+        Public ReadOnly Property Restitution As cRestitution
+            Get
+                If _Restitution Is Nothing OrElse _Restitution.ID <> RestitutionID Then
+                    _Restitution = New cRestitution(_DB)
+                    If RestitutionID <= 0 OrElse Not _Restitution.Load(RestitutionID) Then _Restitution = Nothing
+                End If
+                Return _Restitution
+            End Get
+        End Property
+
+        Private _RestitutionDetail As cRestitutionDetail
+
+        ''' <summary>The cRestitutionDetail of RestitutionDetailID, loaded on first use.</summary>
+        Public ReadOnly Property RestitutionDetail As cRestitutionDetail
+            Get
+                If _RestitutionDetail Is Nothing OrElse _RestitutionDetail.ID <> RestitutionDetailID Then
+                    _RestitutionDetail = New cRestitutionDetail(_DB)
+                    If RestitutionDetailID <= 0 OrElse Not _RestitutionDetail.Load(RestitutionDetailID) Then _RestitutionDetail = Nothing
+                End If
+                Return _RestitutionDetail
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

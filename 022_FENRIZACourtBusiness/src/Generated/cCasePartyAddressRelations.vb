@@ -1,0 +1,20 @@
+' Generated: the child collections (loaded by CasePartyAddressID) and the referenced objects of cCasePartyAddress.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCasePartyAddress
+        Private _PartyAddress As cPartyAddress
+
+        ''' <summary>The cPartyAddress of PartyAddressID, loaded on first use.</summary>
+        Public ReadOnly Property PartyAddress As cPartyAddress
+            Get
+                If _PartyAddress Is Nothing OrElse _PartyAddress.ID <> PartyAddressID Then
+                    _PartyAddress = New cPartyAddress(_DB)
+                    If PartyAddressID <= 0 OrElse Not _PartyAddress.Load(PartyAddressID) Then _PartyAddress = Nothing
+                End If
+                Return _PartyAddress
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,47 @@
+' Generated: the child collections (loaded by CasePartyID) and the referenced objects of cCaseParty.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseParty
+        Private _CasePartyAddresses As cCasePartyAddresses
+
+        <ForeignKeyTable("tblCasePartyAddress")>
+        Public ReadOnly Property CasePartyAddresses As cCasePartyAddresses
+            Get
+                Return ChildList(_CasePartyAddresses, Me)
+            End Get
+        End Property
+
+        Private _CasePartyAttributes As cCasePartyAttributes
+
+        <ForeignKeyTable("tblCasePartyAttribute")>
+        Public ReadOnly Property CasePartyAttributes As cCasePartyAttributes
+            Get
+                Return ChildList(_CasePartyAttributes, Me)
+            End Get
+        End Property
+
+        Private _CasePartyEmailAddresss As cCasePartyEmailAddresss
+
+        <ForeignKeyTable("tblCasePartyEmailAddress")>
+        Public ReadOnly Property CasePartyEmailAddresss As cCasePartyEmailAddresss
+            Get
+                Return ChildList(_CasePartyEmailAddresss, Me)
+            End Get
+        End Property
+
+        Private _Party As cParty
+
+        ''' <summary>The cParty of PartyID, loaded on first use.</summary>
+        Public ReadOnly Property Party As cParty
+            Get
+                If _Party Is Nothing OrElse _Party.ID <> PartyID Then
+                    _Party = New cParty(_DB)
+                    If PartyID <= 0 OrElse Not _Party.Load(PartyID) Then _Party = Nothing
+                End If
+                Return _Party
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

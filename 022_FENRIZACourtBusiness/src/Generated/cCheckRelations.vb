@@ -1,0 +1,23 @@
+' Generated: the child collections (loaded by CheckID) and the referenced objects of cCheck.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCheck
+        ''' <summary>The cCheckAccount of CheckAccountID, from the global list.</summary>
+        Public ReadOnly Property CheckAccount As cCheckAccount
+            Get
+                Return CType(GlobalClass, cGlobal).CheckAccounts.GetByID(CheckAccountID)
+            End Get
+        End Property
+
+        Private _Documents As cDocuments
+
+        <ForeignKeyTable("tblDocument")>
+        Public ReadOnly Property Documents As cDocuments
+            Get
+                Return ChildList(_Documents, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,52 @@
+' Generated: the child collections (loaded by CourtTypeID) and the referenced objects of cCourtType.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCourtType
+        Private _CasePartyTypes As cCasePartyTypes
+
+        <ForeignKeyTable("tblCasePartyType")>
+        Public ReadOnly Property CasePartyTypes As cCasePartyTypes
+            Get
+                Return ChildList(_CasePartyTypes, Me)
+            End Get
+        End Property
+
+        Private _CaseTypes As cCaseTypes
+
+        <ForeignKeyTable("tblCaseType")>
+        Public ReadOnly Property CaseTypes As cCaseTypes
+            Get
+                Return ChildList(_CaseTypes, Me)
+            End Get
+        End Property
+
+        Private _CourtTypeQueries As cCourtTypeQueries
+
+        <ForeignKeyTable("tblCourtTypeQuery")>
+        Public ReadOnly Property CourtTypeQueries As cCourtTypeQueries
+            Get
+                Return ChildList(_CourtTypeQueries, Me)
+            End Get
+        End Property
+
+        Private _DocketCodes As cDocketCodes
+
+        <ForeignKeyTable("tblDocketCode")>
+        Public ReadOnly Property DocketCodes As cDocketCodes
+            Get
+                Return ChildList(_DocketCodes, Me)
+            End Get
+        End Property
+
+        Private _Fees As cFees
+
+        <ForeignKeyTable("tblFee")>
+        Public ReadOnly Property Fees As cFees
+            Get
+                Return ChildList(_Fees, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

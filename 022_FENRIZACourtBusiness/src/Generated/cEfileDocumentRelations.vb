@@ -1,0 +1,16 @@
+' Generated: the child collections (loaded by EfileDocumentID) and the referenced objects of cEfileDocument.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cEfileDocument
+        Private _Documents As cDocuments
+
+        <ForeignKeyTable("tblDocument")>
+        Public ReadOnly Property Documents As cDocuments
+            Get
+                Return ChildList(_Documents, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

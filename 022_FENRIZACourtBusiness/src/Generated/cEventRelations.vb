@@ -1,0 +1,23 @@
+' Generated: the child collections (loaded by EventID) and the referenced objects of cEvent.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cEvent
+        Private _CaseEvents As cCaseEvents
+
+        <ForeignKeyTable("tblCaseEvent")>
+        Public ReadOnly Property CaseEvents As cCaseEvents
+            Get
+                Return ChildList(_CaseEvents, Me)
+            End Get
+        End Property
+
+        ''' <summary>The cEventType of EventTypeID, from the global list.</summary>
+        Public ReadOnly Property EventType As cEventType
+            Get
+                Return CType(GlobalClass, cGlobal).EventTypes.GetByID(EventTypeID)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

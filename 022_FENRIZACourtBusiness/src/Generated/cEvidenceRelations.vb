@@ -1,0 +1,16 @@
+' Generated: the child collections (loaded by EvidenceID) and the referenced objects of cEvidence.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cEvidence
+        Private _StorageItems As cStorageItems
+
+        <ForeignKeyTable("tblStorageItem")>
+        Public ReadOnly Property StorageItems As cStorageItems
+            Get
+                Return ChildList(_StorageItems, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

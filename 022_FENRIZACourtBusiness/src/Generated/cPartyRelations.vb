@@ -1,0 +1,34 @@
+' Generated: the child collections (loaded by PartyID) and the referenced objects of cParty.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cParty
+        Private _PartyAttributes As cPartyAttributes
+
+        <ForeignKeyTable("tblPartyAttribute")>
+        Public ReadOnly Property PartyAttributes As cPartyAttributes
+            Get
+                Return ChildList(_PartyAttributes, Me)
+            End Get
+        End Property
+
+        Private _PartyRelationships As cPartyRelationships
+
+        <ForeignKeyTable("tblPartyRelationship")>
+        Public ReadOnly Property PartyRelationships As cPartyRelationships
+            Get
+                Return ChildList(_PartyRelationships, Me)
+            End Get
+        End Property
+
+        Private _Rights As cRights
+
+        <ForeignKeyTable("tblRight")>
+        Public ReadOnly Property Rights As cRights
+            Get
+                Return ChildList(_Rights, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

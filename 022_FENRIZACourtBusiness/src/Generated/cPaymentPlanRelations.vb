@@ -1,0 +1,41 @@
+' Generated: the child collections (loaded by PaymentPlanID) and the referenced objects of cPaymentPlan.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cPaymentPlan
+        Private _CaseFees As cCaseFees
+
+        <ForeignKeyTable("tblCaseFee")>
+        Public ReadOnly Property CaseFees As cCaseFees
+            Get
+                Return ChildList(_CaseFees, Me)
+            End Get
+        End Property
+
+        Private _PaymentPlanSchedules As cPaymentPlanSchedules
+
+        <ForeignKeyTable("tblPaymentPlanSchedule")>
+        Public ReadOnly Property PaymentPlanSchedules As cPaymentPlanSchedules
+            Get
+                Return ChildList(_PaymentPlanSchedules, Me)
+            End Get
+        End Property
+
+        ''' <summary>The cPaymentPlanType of PaymentPlanTypeID, from the global list.</summary>
+        Public ReadOnly Property PaymentPlanType As cPaymentPlanType
+            Get
+                Return CType(GlobalClass, cGlobal).PaymentPlanTypes.GetByID(PaymentPlanTypeID)
+            End Get
+        End Property
+
+        Private _Transactions As cTransactions
+
+        <ForeignKeyTable("tblTransaction")>
+        Public ReadOnly Property Transactions As cTransactions
+            Get
+                Return ChildList(_Transactions, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

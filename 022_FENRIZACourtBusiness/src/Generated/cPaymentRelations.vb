@@ -1,0 +1,27 @@
+' Generated: the child collections (loaded by PaymentID) and the referenced objects of cPayment.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cPayment
+        Private _CaseBond As cCaseBond
+
+        ''' <summary>The cCaseBond of CaseBondID, loaded on first use.</summary>
+        Public ReadOnly Property CaseBond As cCaseBond
+            Get
+                If _CaseBond Is Nothing OrElse _CaseBond.ID <> CaseBondID Then
+                    _CaseBond = New cCaseBond(_DB)
+                    If CaseBondID <= 0 OrElse Not _CaseBond.Load(CaseBondID) Then _CaseBond = Nothing
+                End If
+                Return _CaseBond
+            End Get
+        End Property
+
+        ''' <summary>The cPaymentType of PaymentTypeID, from the global list.</summary>
+        Public ReadOnly Property PaymentType As cPaymentType
+            Get
+                Return CType(GlobalClass, cGlobal).PaymentTypes.GetByID(PaymentTypeID)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,16 @@
+' Generated: the child collections (loaded by QueryID) and the referenced objects of cQuery.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cQuery
+        Private _CourtTypeQueries As cCourtTypeQueries
+
+        <ForeignKeyTable("tblCourtTypeQuery")>
+        Public ReadOnly Property CourtTypeQueries As cCourtTypeQueries
+            Get
+                Return ChildList(_CourtTypeQueries, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,23 @@
+' Generated: the child collections (loaded by ScanBatchID) and the referenced objects of cScanBatch.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cScanBatch
+        Private _CaseDockets As cCaseDockets
+
+        <ForeignKeyTable("tblCaseDocket")>
+        Public ReadOnly Property CaseDockets As cCaseDockets
+            Get
+                Return ChildList(_CaseDockets, Me)
+            End Get
+        End Property
+
+        ''' <summary>The cScanBatchType of ScanBatchTypeID, from the global list.</summary>
+        Public ReadOnly Property ScanBatchType As cScanBatchType
+            Get
+                Return CType(GlobalClass, cGlobal).ScanBatchTypes.GetByID(ScanBatchTypeID)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,16 @@
+' Generated: the child collections (loaded by ScanBatchTypeID) and the referenced objects of cScanBatchType.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cScanBatchType
+        Private _ScanBatchQueueTypes As cScanBatchQueueTypes
+
+        <ForeignKeyTable("tblScanBatchQueueType")>
+        Public ReadOnly Property ScanBatchQueueTypes As cScanBatchQueueTypes
+            Get
+                Return ChildList(_ScanBatchQueueTypes, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,16 @@
+' Generated: the child collections (loaded by StorageContainerID) and the referenced objects of cStorageContainer.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cStorageContainer
+        Private _StorageItems As cStorageItems
+
+        <ForeignKeyTable("tblStorageItem")>
+        Public ReadOnly Property StorageItems As cStorageItems
+            Get
+                Return ChildList(_StorageItems, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

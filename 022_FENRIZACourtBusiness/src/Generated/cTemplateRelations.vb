@@ -1,0 +1,25 @@
+' Generated: the child collections (loaded by TemplateID) and the referenced objects of cTemplate.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cTemplate
+        Private _TemplateHighlights As cTemplateHighlights
+
+        <ForeignKeyTable("tblTemplateHighlight")>
+        Public ReadOnly Property TemplateHighlights As cTemplateHighlights
+            Get
+                Return ChildList(_TemplateHighlights, Me)
+            End Get
+        End Property
+
+        Private _TemplateObjects As cTemplateObjects
+
+        <ForeignKeyTable("tblTemplateObject")>
+        Public ReadOnly Property TemplateObjects As cTemplateObjects
+            Get
+                Return ChildList(_TemplateObjects, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,36 @@
+' Generated: the child collections (loaded by TransactionDetailID) and the referenced objects of cTransactionDetail.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cTransactionDetail
+        Private _CaseFee As cCaseFee
+
+        ''' <summary>The cCaseFee of CaseFeeID, loaded on first use.</summary>
+        Public ReadOnly Property CaseFee As cCaseFee
+            Get
+                If _CaseFee Is Nothing OrElse _CaseFee.ID <> CaseFeeID Then
+                    _CaseFee = New cCaseFee(_DB)
+                    If CaseFeeID <= 0 OrElse Not _CaseFee.Load(CaseFeeID) Then _CaseFee = Nothing
+                End If
+                Return _CaseFee
+            End Get
+        End Property
+
+        ''' <summary>The cFee of FeeID, from the global list.</summary>
+        Public ReadOnly Property Fee As cFee
+            Get
+                Return CType(GlobalClass, cGlobal).Fees.GetByID(FeeID)
+            End Get
+        End Property
+
+        Private _GLDetails As cGLDetails
+
+        <ForeignKeyTable("tblGLDetail")>
+        Public ReadOnly Property GLDetails As cGLDetails
+            Get
+                Return ChildList(_GLDetails, Me)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,23 @@
+' Generated: the child collections (loaded by TransactionPaymentID) and the referenced objects of cTransactionPayment.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cTransactionPayment
+        Private _Documents As cDocuments
+
+        <ForeignKeyTable("tblDocument")>
+        Public ReadOnly Property Documents As cDocuments
+            Get
+                Return ChildList(_Documents, Me)
+            End Get
+        End Property
+
+        ''' <summary>The cPaymentType of PaymentTypeID, from the global list.</summary>
+        Public ReadOnly Property PaymentType As cPaymentType
+            Get
+                Return CType(GlobalClass, cGlobal).PaymentTypes.GetByID(PaymentTypeID)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

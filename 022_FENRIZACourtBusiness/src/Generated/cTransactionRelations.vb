@@ -1,0 +1,29 @@
+' Generated: the child collections (loaded by TransactionID) and the referenced objects of cTransaction.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cTransaction
+        Private _Documents As cDocuments
+
+        <ForeignKeyTable("tblDocument")>
+        Public ReadOnly Property Documents As cDocuments
+            Get
+                Return ChildList(_Documents, Me)
+            End Get
+        End Property
+
+        Private _PaymentPlan As cPaymentPlan
+
+        ''' <summary>The cPaymentPlan of PaymentPlanID, loaded on first use.</summary>
+        Public ReadOnly Property PaymentPlan As cPaymentPlan
+            Get
+                If _PaymentPlan Is Nothing OrElse _PaymentPlan.ID <> PaymentPlanID Then
+                    _PaymentPlan = New cPaymentPlan(_DB)
+                    If PaymentPlanID <= 0 OrElse Not _PaymentPlan.Load(PaymentPlanID) Then _PaymentPlan = Nothing
+                End If
+                Return _PaymentPlan
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

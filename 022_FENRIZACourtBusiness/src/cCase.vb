@@ -1,0 +1,163 @@
+' A court case: its number, court type, parties, charges, dockets, fees and events, and the
+' look-ups by case number and ID that the screens make without loading a case.
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCase
+
+#Region "Parties"
+        ''' <summary>The first (lowest sequence) defendant of the case; Nothing if it has none.</summary>
+        Public ReadOnly Property FirstDefendant As cCaseParty
+            Get
+                Return FirstPartyOfType("DEF")
+            End Get
+        End Property
+
+        Public ReadOnly Property FirstPlaintiff As cCaseParty
+            Get
+                Return FirstPartyOfType("PLTF")
+            End Get
+        End Property
+
+        Private Function FirstPartyOfType(ByVal pCasePartyType As String) As cCaseParty
+            Return CaseParties.Where(Function(p) String.Equals(p.CasePartyType, pCasePartyType, StringComparison.OrdinalIgnoreCase) AndAlso Not p.IsDeleted).OrderBy(Function(p) p.PartySequence).ThenBy(Function(p) p.CasePartyID).FirstOrDefault
+        End Function
+
+        Public ReadOnly Property FirstDefendantName As String
+            Get
+                Dim lParty As cCaseParty = FirstDefendant
+                Return If(lParty Is Nothing, "", lParty.DisplayName)
+            End Get
+        End Property
+
+        Public ReadOnly Property IsClosed As Boolean
+            Get
+                Return CaseCloseDate <> Date.MinValue AndAlso CaseCloseDate <= Date.Now
+            End Get
+        End Property
+
+        Public Overrides Function ToString() As String
+            Return CaseNumber
+        End Function
+#End Region
+
+#Region "Look-ups without a loaded case"
+        ''' <summary>The case number of a case; "" when there is no such case.</summary>
+        Public Shared Function CaseNumberFromCaseID(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String
+            Return CStrFromObj(Scalar(DB(pDB), "SELECT CaseNumber FROM tblCase WHERE CaseID = @CaseID", "@CaseID", pCaseID)).Trim
+        End Function
+
+        ''' <summary>The ID of the case with that number (compared without surrounding blanks); 0 when there is none.</summary>
+        Public Shared Function CaseIDByCaseNumber(ByVal pCaseNumber As String, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 CaseID FROM tblCase WHERE CaseNumber = @CaseNumber ORDER BY CaseID", "@CaseNumber", If(pCaseNumber, "").Trim))
+        End Function
+
+        ''' <summary>The case a citation number was filed in; 0 when none.</summary>
+        Public Shared Function CaseIDByCitationNumber(ByVal pCitationNumber As String, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 CaseID FROM tblCitation WHERE CitationNumber = @CitationNumber AND ISNULL(CaseID, 0) > 0 ORDER BY CitationID DESC", "@CitationNumber", If(pCitationNumber, "").Trim))
+        End Function
+
+        ''' <summary>The cases with a charge of that booking number.</summary>
+        Public Shared Function CaseIDsByBookingNumber(ByVal pBookingNumber As String, Optional ByVal pDB As FENRIZADataBase = Nothing) As List(Of Integer)
+            Return Table(DB(pDB), "SELECT DISTINCT CaseID FROM tblCaseCharge WHERE BookingNumber = @BookingNumber", "@BookingNumber", If(pBookingNumber, "").Trim).Rows.Cast(Of DataRow).Select(Function(r) CIntFromObj(r(0))).ToList
+        End Function
+
+        ''' <summary>How many other cases (not pExceptCaseID) already carry the case number.</summary>
+        Public Shared Function CaseNumberCount(ByVal pCaseNumber As String, ByVal pExceptCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT COUNT(*) FROM tblCase WHERE CaseNumber = @CaseNumber AND CaseID <> @CaseID", "@CaseNumber", If(pCaseNumber, "").Trim, "@CaseID", pExceptCaseID))
+        End Function
+
+        Public Shared Function CaseStatusByCaseNumber(ByVal pCaseNumber As String, Optional ByVal pDB As FENRIZADataBase = Nothing) As String
+            Return CStrFromObj(Scalar(DB(pDB), "SELECT TOP 1 CaseStatus FROM tblCase WHERE CaseNumber = @CaseNumber ORDER BY CaseID", "@CaseNumber", If(pCaseNumber, "").Trim))
+        End Function
+
+        Public Shared Function CourtTypeIDByCaseID(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT CourtTypeID FROM tblCase WHERE CaseID = @CaseID", "@CaseID", pCaseID))
+        End Function
+
+        Public Shared Function CaseTypeIDByCaseID(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT CaseTypeID FROM tblCase WHERE CaseID = @CaseID", "@CaseID", pCaseID))
+        End Function
+
+        ''' <summary>The display name of the case's first defendant; "" when it has none.</summary>
+        Public Shared Function FirstDefendantNameFromCaseID(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String
+            Return CStrFromObj(Scalar(DB(pDB), "SELECT TOP 1 dbo.fnGetDisplayNameByPartyID(PartyID) FROM tblCaseParty WHERE CaseID = @CaseID AND CasePartyType = 'DEF' ORDER BY PartySequence, CasePartyID", "@CaseID", pCaseID))
+        End Function
+
+        ''' <summary>Whether the party stands in the case in any role.</summary>
+        Public Shared Function IsPartyIDInvolvedInCase(ByVal pCaseID As Integer, ByVal pPartyID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Boolean
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT COUNT(*) FROM tblCaseParty WHERE CaseID = @CaseID AND PartyID = @PartyID", "@CaseID", pCaseID, "@PartyID", pPartyID)) > 0
+        End Function
+
+        ''' <summary>The numbers of the party's other cases (as defendant) with an active process, comma separated; "" when none.</summary>
+        Public Shared Function CaseNumbersWithActiveProcessForFirstDefendantID(ByVal pPartyID As Integer, ByVal pExceptCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String
+            Dim lTable As DataTable = Table(DB(pDB), "SELECT DISTINCT c.CaseNumber FROM tblCase c INNER JOIN tblCaseParty cp ON cp.CaseID = c.CaseID WHERE cp.PartyID = @PartyID AND cp.CasePartyType = 'DEF' AND c.CaseID <> @CaseID AND ISNULL(c.ActiveProcess, '') <> '' ORDER BY c.CaseNumber", "@PartyID", pPartyID, "@CaseID", pExceptCaseID)
+            Return String.Join(", ", lTable.Rows.Cast(Of DataRow).Select(Function(r) CStrFromObj(r(0)).Trim))
+        End Function
+
+        ''' <summary>
+        ''' The case of that open year and sequence number, in one of the court types (IDs, comma
+        ''' separated), whose defendant identifier is pDefendantIdentifier; 0 when none.
+        ''' </summary>
+        Public Shared Function GetCaseId(ByVal pCaseOpenYear As Integer, ByVal pCaseSequenceNumber As Integer, ByVal pCourtTypeIDs As String, ByVal pDefendantIdentifier As String, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Dim lIDs As List(Of Integer) = If(pCourtTypeIDs, "").Split(","c).Select(Function(s) CIntFromObj(s.Trim)).Where(Function(i) i > 0).ToList
+            If lIDs.Count = 0 Then Return 0
+            Dim lArgs As New List(Of Object) From {"@Year", pCaseOpenYear, "@Seq", pCaseSequenceNumber, "@Ident", If(pDefendantIdentifier, "").Trim}
+            For i As Integer = 0 To lIDs.Count - 1
+                lArgs.Add("@ct" & i)
+                lArgs.Add(lIDs(i))
+            Next
+            Dim lIn As String = String.Join(", ", lIDs.Select(Function(v, i) "@ct" & i))
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 CaseID FROM tblCase WHERE CaseOpenYear = @Year AND CaseSequenceNumber = @Seq AND ISNULL(DefendantIdentifier, '') = @Ident AND CourtTypeID IN (" & lIn & ") ORDER BY CaseID", lArgs.ToArray))
+        End Function
+
+        ''' <summary>
+        ''' Whether the user may open the case. A sealed case needs pCanViewSealed, an expunged one
+        ''' pCanViewExpunged; a confidential one is open to the parties of the case only. pMessage
+        ''' says why not.
+        ''' </summary>
+        Public Shared Function UserCanAccessCase(ByVal pCaseID As Integer, ByVal pUser As FENRIZALib.FENRIZAUser, ByVal pCanViewSealed As Boolean, ByVal pCanViewExpunged As Boolean, ByRef pMessage As String, Optional ByVal pDB As FENRIZADataBase = Nothing) As Boolean
+            pMessage = ""
+            Dim lTable As DataTable = Table(DB(pDB), "SELECT CaseNumber, ISNULL(CaseSecurity, 0) AS CaseSecurity FROM tblCase WHERE CaseID = @CaseID", "@CaseID", pCaseID)
+            If lTable.Rows.Count = 0 Then
+                pMessage = "The case does not exist."
+                Return False
+            End If
+            Dim lNumber As String = CStrFromObj(lTable.Rows(0)("CaseNumber")).Trim
+            Select Case CType(CIntFromObj(lTable.Rows(0)("CaseSecurity")), Global.CourtConstants.CaseSecurity)
+                Case Global.CourtConstants.CaseSecurity.Sealed
+                    If Not pCanViewSealed Then pMessage = "Case " & lNumber & " is sealed."
+                Case Global.CourtConstants.CaseSecurity.Expunged
+                    If Not pCanViewExpunged Then pMessage = "Case " & lNumber & " is expunged."
+                Case Global.CourtConstants.CaseSecurity.Confidential
+                    If pUser Is Nothing OrElse Not IsPartyIDInvolvedInCase(pCaseID, pUser.PartyID, pDB) Then pMessage = "Case " & lNumber & " is confidential."
+            End Select
+            Return pMessage = ""
+        End Function
+#End Region
+
+#Region "Docket sequence"
+        ''' <summary>
+        ''' Gives the docket the next sequence number among the case's dockets of the same day
+        ''' (one more than the highest of the others), stores it when the docket is saved
+        ''' already (pCaseDocketID above 0), and returns it.
+        ''' </summary>
+        Public Shared Function SetGetNextDocketSequenceNumber(ByVal pCaseID As Integer, ByVal pDocketDate As Date, ByVal pCaseDocketID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Dim lDB As FENRIZADataBase = DB(pDB)
+            lDB.PushTrans("SetGetNextDocketSequenceNumber")
+            Try
+                Dim lNext As Integer = CIntFromObj(Scalar(lDB, "SELECT ISNULL(MAX(DocketSequenceNumber), 0) + 1 FROM tblCaseDocket WHERE CaseID = @CaseID AND DocketDate >= @Day AND DocketDate < @NextDay AND CaseDocketID <> @CaseDocketID",
+                                                          "@CaseID", pCaseID, "@Day", pDocketDate.Date, "@NextDay", pDocketDate.Date.AddDays(1), "@CaseDocketID", pCaseDocketID))
+                If pCaseDocketID > 0 Then lDB.ExecuteNonQuery(Command(lDB, "UPDATE tblCaseDocket SET DocketSequenceNumber = @Seq WHERE CaseDocketID = @CaseDocketID", "@Seq", lNext, "@CaseDocketID", pCaseDocketID))
+                lDB.PopTrans()
+                Return lNext
+            Catch
+                lDB.RollbackTransNow()
+                Throw
+            End Try
+        End Function
+#End Region
+
+    End Class
+
+End Namespace
