@@ -385,6 +385,11 @@ namespace C1.Win.C1FlexGrid
             for (int r = r1; r <= r2; r++) for (int c = c1; c <= c2; c++) ClearCell(r, c, flags);
         }
 
+        public bool ShowSort { get; set; } = true;
+        public void Invalidate(int row, int col) { Invalidate(GetCellRect(row, col)); }
+        public void Invalidate(int r1, int c1, int r2, int c2) { Invalidate(); }
+        public void Invalidate(CellRange rg) { Invalidate(); }
+
         public CellRange GetCellRange(int row, int col) { return new CellRange(this, row, col, row, col); }
         public CellRange GetCellRange(int r1, int c1, int r2, int c2) { return new CellRange(this, r1, c1, r2, c2); }
         public CellRange GetMergedRange(int row, int col) { return GetCellRange(row, col); }
@@ -546,6 +551,8 @@ namespace C1.Win.C1FlexGrid
         public int Col { get { return _col; } set { Select(_row, value); } }
         public int RowSel { get { return _rowSel; } set { Select(_row, _col, value, _colSel); } }
         public int ColSel { get { return _colSel; } set { Select(_row, _col, _rowSel, value); } }
+        /// <summary>The selected cells' text, tab between columns and new line between rows.</summary>
+        public string Clip { get { return Selection.Clip; } set { var rg = Selection; rg.Clip = value; } }
         public CellRange CursorCell { get { return new CellRange(this, _row, _col, _row, _col); } }
         public CellRange Selection
         {
@@ -556,7 +563,7 @@ namespace C1.Win.C1FlexGrid
                 return rg;
             }
         }
-        bool RowModes { get { return _selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.RowRange || _selMode == SelectionModeEnum.ListBox; } }
+        bool RowModes { get { return _selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.ByRow || _selMode == SelectionModeEnum.RowRange || _selMode == SelectionModeEnum.ListBox; } }
 
         public void Select(int row, int col) { Select(row, col, row, col, true); }
         public void Select(int row, int col, bool show) { Select(row, col, row, col, show); }
@@ -566,7 +573,7 @@ namespace C1.Win.C1FlexGrid
         public void Select(int r1, int c1, int r2, int c2, bool show)
         {
             r1 = Clamp(r1, Rows.Count); r2 = Clamp(r2, Rows.Count); c1 = Clamp(c1, Cols.Count); c2 = Clamp(c2, Cols.Count);
-            if (_selMode == SelectionModeEnum.Cell || _selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.Column) { r2 = r1; c2 = c1; }
+            if (_selMode == SelectionModeEnum.Cell || _selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.ByRow || _selMode == SelectionModeEnum.Column) { r2 = r1; c2 = c1; }
             if (r1 == _row && c1 == _col && r2 == _rowSel && c2 == _colSel) { if (show) ShowCell(r1, c1); return; }
             if (!FinishEditing()) return;
             var oldRange = Selection;
@@ -767,14 +774,16 @@ namespace C1.Win.C1FlexGrid
         #region Events
         public event RowColEventHandler BeforeEdit, StartEdit, AfterEdit, LeaveEdit, SetupEditor, CellButtonClick, CellChanged, CellChecked;
         public event RowColEventHandler BeforeResizeColumn, AfterResizeColumn, BeforeAutosizeColumn, BeforeAddRow, AfterAddRow;
-        public event RowColEventHandler MouseEnterCell, MouseLeaveCell, BeforeDoubleClick;
+        public event RowColEventHandler MouseEnterCell, MouseLeaveCell;
+        public event BeforeMouseDownEventHandler BeforeDoubleClick;
+        public event DragEventHandler StartDrag;
         public event ValidateEditEventHandler ValidateEdit;
         public event RangeEventHandler BeforeRowColChange, AfterRowColChange, BeforeSelChange, AfterSelChange, BeforeScroll, AfterScroll;
         public event EventHandler RowColChange, SelChange, EnterCell, ChangeEdit, BeforeFilter, AfterFilter, AfterDataRefresh;
         public event KeyEditEventHandler KeyDownEdit, KeyUpEdit;
         public event KeyPressEditEventHandler KeyPressEdit;
         public event SortColEventHandler BeforeSort, AfterSort;
-        public event DragRowColEventHandler BeforeDragColumn, AfterDragColumn, BeforeDragRow, AfterDragRow, StartDrag;
+        public event DragRowColEventHandler BeforeDragColumn, AfterDragColumn, BeforeDragRow, AfterDragRow;
         public event OwnerDrawCellEventHandler OwnerDrawCell;
         public event BeforeMouseDownEventHandler BeforeMouseDown;
         public event GridChangedEventHandler GridChanged;

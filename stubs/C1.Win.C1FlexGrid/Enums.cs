@@ -9,7 +9,7 @@ namespace C1.Win.C1FlexGrid
     public enum AllowResizingEnum { None, Columns, Rows, Both }
     public enum AllowFreezingEnum { None, Columns, Rows, Both }
     public enum AllowFiltering { Default, None, ByValue, ByCondition, Custom }
-    public enum SelectionModeEnum { Default, Cell, CellRange, Row, RowRange, Column, ColumnRange, ListBox, MultiRange }
+    public enum SelectionModeEnum { Default, Cell, CellRange, Row, RowRange, Column, ColumnRange, ListBox, MultiRange, ByRow }
     public enum KeyActionEnum { None, MoveDown, MoveAcross, MoveAcrossOut, EditCell }
     public enum FocusRectEnum { None, Light, Heavy, Solid, Raised, Inset }
     public enum HighLightEnum { Never, Always, WithFocus }

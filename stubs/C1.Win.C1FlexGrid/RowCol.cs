@@ -11,7 +11,7 @@ namespace C1.Win.C1FlexGrid
     /// <summary>What rows and columns share.</summary>
     public abstract class RowCol
     {
-        internal C1FlexGrid Grid;
+        public C1FlexGrid Grid { get; internal set; }
         internal IList Owner;
         internal CellStyle _style;
         bool _visible = true;
@@ -70,6 +70,7 @@ namespace C1.Win.C1FlexGrid
         }
 
         internal void Changed() { if (Grid != null) Grid.LayoutChanged(); }
+        public void Invalidate() { if (Grid != null) Grid.Invalidate(); }
     }
 
     public class Row : RowCol
@@ -89,6 +90,8 @@ namespace C1.Win.C1FlexGrid
         public bool IsNode { get { return _node != null; } set { if (value && _node == null) _node = new Node(this, 0); if (!value) _node = null; Changed(); } }
         public Node Node { get { return _node; } }
         public string Caption { get { return Convert.ToString(this[0]); } set { this[0] = value; } }
+
+        public void Move(int indexNew) { Grid.Rows.Move(Index, indexNew); }
 
         public object this[int col]
         {
@@ -126,12 +129,23 @@ namespace C1.Win.C1FlexGrid
         public AllowFiltering AllowFiltering { get; set; }
         public TextAlignEnum TextAlignFixed { get; set; } = TextAlignEnum.LeftCenter;
         public bool AllowNull { get; set; } = true;
+        /// <summary>The column's filter; the active one is the filter that currently hides rows.</summary>
+        public IC1ColumnFilter Filter { get; set; }
+        public IC1ColumnFilter ActiveFilter { get { return Filter != null && Filter.IsActive ? Filter : null; } }
+        public void Move(int indexNew) { Grid.Cols.Move(Index, indexNew); }
 
         public object this[int row]
         {
             get { return Grid.GetData(row, Index); }
             set { Grid.SetData(row, Index, value); }
         }
+    }
+
+    public interface IC1ColumnFilter
+    {
+        bool IsActive { get; }
+        void Reset();
+        bool Apply(object value);
     }
 
     internal class CellExtra
@@ -201,6 +215,13 @@ namespace C1.Win.C1FlexGrid
             Put(Math.Min(indexNew, List.Count), item);
             Grid.StructureChanged();
         }
+        public void MoveRange(int index, int count, int indexNew)
+        {
+            var items = List.GetRange(index, count);
+            List.RemoveRange(index, count);
+            List.InsertRange(Math.Min(indexNew, List.Count), items);
+            Grid.StructureChanged();
+        }
         public bool Contains(T item) { return List.Contains(item); }
         public int IndexOf(T item) { return List.IndexOf(item); }
         public IEnumerator GetEnumerator() { return List.GetEnumerator(); }
@@ -209,6 +230,7 @@ namespace C1.Win.C1FlexGrid
     public class RowCollection : RowColCollection<Row>
     {
         internal RowCollection(C1FlexGrid grid) : base(grid) { }
+        internal RowCollection(C1FlexGrid grid, IEnumerable<Row> rows) : base(grid) { List.AddRange(rows); }
 
         public Node AddNode(int level) { return InsertNode(Count, level); }
         public Node InsertNode(int index, int level)
@@ -218,20 +240,16 @@ namespace C1.Win.C1FlexGrid
             Grid.LayoutChanged();
             return r._node;
         }
-        /// <summary>The rows that the user has selected (ListBox mode) or that the selection covers.</summary>
-        public RowCollectionSelected Selected { get { return new RowCollectionSelected(Grid); } }
-    }
-
-    public class RowCollectionSelected : IEnumerable
-    {
-        readonly List<Row> _rows = new List<Row>();
-        internal RowCollectionSelected(C1FlexGrid grid)
+        /// <summary>The rows that the user has selected (ListBox mode) or that the selection covers, as a list apart from the grid's.</summary>
+        public RowCollection Selected
         {
-            foreach (Row r in grid.Rows) if (grid.IsSelected(r)) _rows.Add(r);
+            get
+            {
+                var rows = new List<Row>();
+                foreach (Row r in List) if (Grid.IsSelected(r)) rows.Add(r);
+                return new RowCollection(Grid, rows);
+            }
         }
-        public int Count { get { return _rows.Count; } }
-        public Row this[int index] { get { return _rows[index]; } }
-        public IEnumerator GetEnumerator() { return _rows.GetEnumerator(); }
     }
 
     public class ColumnCollection : RowColCollection<Column>

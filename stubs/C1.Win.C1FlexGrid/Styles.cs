@@ -71,6 +71,8 @@ namespace C1.Win.C1FlexGrid
         public bool WordWrap { get { return Get("WordWrap", false); } set { Set("WordWrap", value); } }
         public StringTrimming Trimming { get { return Get("Trimming", StringTrimming.None); } set { Set("Trimming", value); } }
         public Margins Margins { get { return Get("Margins", new Margins(2, 2, 1, 1)); } set { Set("Margins", value); } }
+        public int ImageSpacing { get { return Get("ImageSpacing", 2); } set { Set("ImageSpacing", value); } }
+        public ImageAlignEnum BackgroundImageLayout { get { return Get("BackgroundImageLayout", ImageAlignEnum.Tile); } set { Set("BackgroundImageLayout", value); } }
         public Image BackgroundImage { get { return Get<Image>("BackgroundImage", null); } set { Set("BackgroundImage", value); } }
         public object UserData { get { return Get<object>("UserData", null); } set { Set("UserData", value); } }
         public CellBorder Border { get { return new CellBorder(this); } }
@@ -175,6 +177,8 @@ namespace C1.Win.C1FlexGrid
             AddBuiltIn("Search", hl);
             AddBuiltIn("Frozen", normal);
             AddBuiltIn("NewRow", normal);
+            AddBuiltIn("SelectedColumnHeader", fixedStyle);
+            AddBuiltIn("SelectedRowHeader", fixedStyle);
             var empty = AddBuiltIn("EmptyArea", normal);
             empty.Values["BackColor"] = SystemColors.AppWorkspace;
             AddBuiltIn("Subtotal0", normal);
@@ -203,6 +207,8 @@ namespace C1.Win.C1FlexGrid
         public CellStyle Frozen { get { return this["Frozen"]; } }
         public CellStyle NewRow { get { return this["NewRow"]; } }
         public CellStyle EmptyArea { get { return this["EmptyArea"]; } }
+        public CellStyle SelectedColumnHeader { get { return this["SelectedColumnHeader"]; } }
+        public CellStyle SelectedRowHeader { get { return this["SelectedRowHeader"]; } }
 
         public CellStyle Add(string name) { return Add(name, (CellStyle)null); }
         public CellStyle Add(string name, string basedOn) { return Add(name, this[basedOn]); }
