@@ -293,7 +293,9 @@ namespace DrarivanTwainBridge
         private void SendAndReceiveEmptyData(SendData transferData)
         {
             SendData(transferData, _communication, _cancel.Token);
-            Receive();
+            // The reply is read as data so that an error reply is rethrown here, as for calls
+            // with a value.
+            GetResponseData<object>();
         }
 
         private void SendEmpty([CallerMemberName] string method = null)

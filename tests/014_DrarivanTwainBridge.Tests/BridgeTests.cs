@@ -115,5 +115,25 @@ namespace DrarivanTwainBridge.Tests
         {
             Assert.Single(Scan(new[] { "page1.tif", "page2.tif" }, true));
         }
-    }
+    
+
+        [Fact]
+        public void DeviceErrorInTheHelperReachesTheCallerAndTheHelperGoesOn()
+        {
+            Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", Path.GetTempPath());
+            try
+            {
+                using (var device = TwainDeviceAccess.GetTwainDevice(true))
+                {
+                    var sources = new DataSourceCollection(device);
+                    Assert.Throws<DrarivanTwainBridgeException>(() => sources.Current = 5);
+                    Assert.Equal(0, sources.Current);
+                }
+            }
+            finally
+            {
+                Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", null);
+            }
+        }
+}
 }
