@@ -2,6 +2,7 @@
 namespace Infragistics.Win
 {
     public enum Alpha { Opaque, Transparent, UseAlphaLevel }
+    public enum ButtonDisplayStyle { Default, Always, OnCellActivate, OnMouseEnter }
     public enum DefaultableBoolean { Default, False, True }
     public enum DropDownListAlignment { Left }
     public enum DropDownStyle { Default, DropDown, DropDownList }
@@ -48,6 +49,7 @@ namespace Infragistics.Win.UltraWinStatusBar
 }
 namespace Infragistics.Win.UltraWinTabs
 {
+    public enum TabCloseButtonLocation { HeaderArea, None, Tab }
     public enum TabLayoutStyle { SingleRowOverlapped }
     public enum TabOrientation { LeftTop, TopLeft }
     public enum TabSizing { Fixed }
