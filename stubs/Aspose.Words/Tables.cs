@@ -40,6 +40,12 @@ namespace Aspose.Words.Tables
 
         public NodeCollection<Cell> Cells => Children<Cell>(NodeType.Cell, false);
         public RowFormat RowFormat => new RowFormat((W.TableRow)E);
+
+        /// <summary>A row holds at least one cell with a paragraph.</summary>
+        public void EnsureMinimum()
+        {
+            if (!E.Elements<W.TableCell>().Any()) E.AppendChild(new W.TableCell(new W.Paragraph()));
+        }
     }
 
     public class RowFormat

@@ -38,6 +38,7 @@ namespace TXTextControl
     public class TextControl : RichTextBox
     {
         private readonly List<TextFrame> _frames = new List<TextFrame>();
+        private byte[] _docx;
         private EditMode _editMode = EditMode.Edit;
         private StatusBar _statusBar;
         private int _lastPage = 1;
@@ -108,6 +109,7 @@ namespace TXTextControl
         public void ResetContents()
         {
             _frames.Clear();
+            _docx = null;
             Clear();
         }
 
@@ -134,7 +136,8 @@ namespace TXTextControl
                     break;
                 case BinaryStreamType.WordprocessingML:
                     using (var doc = WordprocessingDocument.Open(new MemoryStream(binaryData), false))
-                        Text = string.Join("\n", doc.MainDocumentPart.Document.Body.Descendants<W.Paragraph>().Select(p => p.InnerText));
+                        Text = string.Join("\n", doc.MainDocumentPart.Document.Body.Descendants<W.Paragraph>().Select(ParagraphText));
+                    _docx = binaryData;
                     break;
                 default:
                     if (head == "{\\rtf") Rtf = Encoding.UTF8.GetString(binaryData);
@@ -158,17 +161,50 @@ namespace TXTextControl
                     binaryData = PlainPages.ToPdf(base.Lines);
                     break;
                 case BinaryStreamType.WordprocessingML:
-                    var ms = new MemoryStream();
-                    using (var doc = WordprocessingDocument.Create(ms, DocumentFormat.OpenXml.WordprocessingDocumentType.Document))
-                        doc.AddMainDocumentPart().Document = new W.Document(new W.Body(base.Lines.Select(l =>
-                            new W.Paragraph(new W.Run(new W.Text(l) { Space = DocumentFormat.OpenXml.SpaceProcessingModeValues.Preserve })))));
-                    binaryData = ms.ToArray();
+                    binaryData = SaveDocx();
                     break;
                 default:
                     binaryData = Encoding.UTF8.GetBytes(Rtf);
                     break;
             }
         }
+
+        /// <summary>
+        /// A loaded .docx keeps its package: when the text still has one line a paragraph, only the
+        /// paragraphs whose text changed are rewritten, so tables, fields and formatting elsewhere stay.
+        /// Otherwise the text is written as plain paragraphs.
+        /// </summary>
+        private byte[] SaveDocx()
+        {
+            var ms = new MemoryStream();
+            var lines = base.Lines;
+            if (_docx != null)
+            {
+                ms.Write(_docx, 0, _docx.Length);
+                bool kept;
+                using (var doc = WordprocessingDocument.Open(ms, true))
+                {
+                    var paragraphs = doc.MainDocumentPart.Document.Body.Descendants<W.Paragraph>().ToList();
+                    if (kept = paragraphs.Count == lines.Length)
+                        for (int i = 0; i < lines.Length; i++)
+                        {
+                            if (ParagraphText(paragraphs[i]) == lines[i]) continue;
+                            var format = paragraphs[i].Descendants<W.RunProperties>().FirstOrDefault()?.CloneNode(true);
+                            foreach (var c in paragraphs[i].ChildElements.Where(c => !(c is W.ParagraphProperties)).ToList()) c.Remove();
+                            paragraphs[i].AppendChild(NewRun(lines[i])).RunProperties = (W.RunProperties)format;
+                        }
+                }
+                if (kept) return ms.ToArray();
+                ms = new MemoryStream();
+            }
+            using (var doc = WordprocessingDocument.Create(ms, DocumentFormat.OpenXml.WordprocessingDocumentType.Document))
+                doc.AddMainDocumentPart().Document = new W.Document(new W.Body(lines.Select(l => new W.Paragraph(NewRun(l)))));
+            return ms.ToArray();
+        }
+
+        private static W.Run NewRun(string text) => new W.Run(new W.Text(text) { Space = DocumentFormat.OpenXml.SpaceProcessingModeValues.Preserve });
+
+        private static string ParagraphText(W.Paragraph p) => string.Concat(p.Descendants<W.Text>().Select(t => t.Text));
 
         public void Print(string docName) => PlainPages.Print(base.Lines, null, 1, 0, 0);
 
