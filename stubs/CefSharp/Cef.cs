@@ -8,10 +8,10 @@ using System.IO;
 
 namespace CefSharp
 {
-    public enum LogSeverity { Default = 0, Verbose = 1, Info = 2, Warning = 3, Error = 4, Fatal = 5, Disable = 99 }
-    public enum KeyType { RawKeyDown = 0, KeyDown = 1, KeyUp = 2, Char = 3 }
+    public enum LogSeverity { Default = 0, Disable = 99 }
+    public enum KeyType { RawKeyDown = 0 }
     [Flags] public enum CefEventFlags { None = 0, ShiftDown = 2, ControlDown = 4, AltDown = 8 }
-    public enum CefMenuCommand { NotFound = -1, Back = 100, Forward = 101, Reload = 102, Copy = 111, SelectAll = 114, Print = 131 }
+    public enum CefMenuCommand { NotFound = -1 }
 
     public interface IBrowser { void ShowDevTools(); }
     public interface IFrame { string Url { get; } }

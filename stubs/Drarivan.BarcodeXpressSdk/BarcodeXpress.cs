@@ -1,7 +1,7 @@
 // Stand-in for the barcode toolkit's BarcodeXpress .NET assembly. Reading is handed on to ZXing.Net:
-// it reads the 1D and 2D symbologies ZXing knows (Code 39 and the others named below) from a Bitmap or
-// from a packed 24/32 bpp DIB, within the reader's Area (an empty area means the whole image).
-// It does not report confidence, skew or other symbologies. UnlockRuntime refuses every code: evaluation mode stays.
+// it reads Code 39, or with UnknownBarcode every symbology ZXing knows, from a Bitmap or from a packed
+// 24/32 bpp DIB, within the reader's Area (an empty area means the whole image). It reports the value only:
+// no confidence, skew or position. UnlockRuntime refuses every code: evaluation mode stays.
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -13,7 +13,7 @@ using ZXing;
 namespace Drarivan.BarcodeXpressSdk
 {
     /// <summary>UnknownBarcode in the list asks for every symbology the reader knows.</summary>
-    public enum BarcodeType { UnknownBarcode = 0, Code39Barcode, Code128Barcode, Code93Barcode, CodabarBarcode, Interleaved2of5Barcode, EAN13Barcode, EAN8Barcode, UPCABarcode, UPCEBarcode, PDF417Barcode, DataMatrixBarcode, QRCodeBarcode }
+    public enum BarcodeType { UnknownBarcode = 0, Code39Barcode = 1 }
 
     public class Licensing
     {
@@ -23,21 +23,10 @@ namespace Drarivan.BarcodeXpressSdk
     public class Result
     {
         public string BarcodeValue { get; internal set; }
-        public BarcodeType BarcodeType { get; internal set; }
-        public Rectangle Area { get; internal set; }
     }
 
     public class Reader
     {
-        private static readonly Dictionary<BarcodeType, BarcodeFormat> Formats = new Dictionary<BarcodeType, BarcodeFormat>
-        {
-            [BarcodeType.Code39Barcode] = BarcodeFormat.CODE_39, [BarcodeType.Code128Barcode] = BarcodeFormat.CODE_128,
-            [BarcodeType.Code93Barcode] = BarcodeFormat.CODE_93, [BarcodeType.CodabarBarcode] = BarcodeFormat.CODABAR,
-            [BarcodeType.Interleaved2of5Barcode] = BarcodeFormat.ITF, [BarcodeType.EAN13Barcode] = BarcodeFormat.EAN_13,
-            [BarcodeType.EAN8Barcode] = BarcodeFormat.EAN_8, [BarcodeType.UPCABarcode] = BarcodeFormat.UPC_A,
-            [BarcodeType.UPCEBarcode] = BarcodeFormat.UPC_E, [BarcodeType.PDF417Barcode] = BarcodeFormat.PDF_417,
-            [BarcodeType.DataMatrixBarcode] = BarcodeFormat.DATA_MATRIX, [BarcodeType.QRCodeBarcode] = BarcodeFormat.QR_CODE,
-        };
 
         public BarcodeType[] BarcodeTypes { get; set; } = { BarcodeType.UnknownBarcode };
         public Rectangle Area { get; set; }
@@ -73,22 +62,10 @@ namespace Drarivan.BarcodeXpressSdk
                 var reader = new BarcodeReader { AutoRotate = true };
                 reader.Options.TryHarder = true;
                 if (!types.Contains(BarcodeType.UnknownBarcode))
-                    reader.Options.PossibleFormats = types.Where(Formats.ContainsKey).Select(t => Formats[t]).ToList();
+                    reader.Options.PossibleFormats = new List<BarcodeFormat> { BarcodeFormat.CODE_39 };
                 var found = reader.DecodeMultiple(part) ?? new ZXing.Result[0];
-                return found.Select(r => new Result
-                {
-                    BarcodeValue = r.Text,
-                    BarcodeType = Formats.FirstOrDefault(f => f.Value == r.BarcodeFormat).Key,
-                    Area = Bounds(r, area.Location),
-                }).ToArray();
+                return found.Select(r => new Result { BarcodeValue = r.Text }).ToArray();
             }
-        }
-
-        private static Rectangle Bounds(ZXing.Result r, Point offset)
-        {
-            if (r.ResultPoints == null || r.ResultPoints.Length == 0) return Rectangle.Empty;
-            int l = (int)r.ResultPoints.Min(p => p.X), t = (int)r.ResultPoints.Min(p => p.Y);
-            return new Rectangle(l + offset.X, t + offset.Y, (int)r.ResultPoints.Max(p => p.X) - l, (int)r.ResultPoints.Max(p => p.Y) - t);
         }
     }
 

@@ -13,15 +13,14 @@ using System.Runtime.InteropServices;
 namespace Drarivan.ImagXpressSdk
 {
     public enum LicenseEditionType { Imaging = 0, DotNetEdition = 1, ImagXpressStandard = 2, ImagXpressProfessional = 3, Professional = 3, DocumentImagingProfessional = 4 }
-    public enum ImageXFormat { Unknown = 0, Bmp = 1, Tiff = 2, Jpeg = 3, Png = 4, Gif = 5, Pdf = 6 }
-    public enum Compression { Unknown = 0, NoCompression = 1, Rle = 2, Group3 = 3, Group4 = 4, CcittGroup3 = 3, CcittGroup4 = 4, Lzw = 5, Jpeg = 7, Deflate = 8 }
-    public enum ColorSpace { Unknown = 0, BlackWhite = 1, Gray = 2, Rgb = 3 }
+    public enum ImageXFormat { Tiff = 2, Pdf = 6 }
+    public enum Compression { NoCompression = 1, Group4 = 4, CcittGroup4 = 4, Lzw = 5 }
+    public enum ColorSpace { Unknown = 0, BlackWhite = 1 }
 
     public class Licensing
     {
         public LicenseEditionType LicenseEditionChoice { get; set; }
         /// <summary>No unlock code is known to the stand-in: every code is refused and evaluation mode stays.</summary>
-        public bool EvaluationMode => true;
         public void UnlockRuntime(int key1, int key2, int key3, int key4) { }
     }
 
@@ -71,16 +70,14 @@ namespace Drarivan.ImagXpressSdk
         internal Bitmap Bitmap;
         internal event EventHandler Changed;
 
-        internal ImageX(Bitmap bitmap, int bitsPerPixel, int pageCount = 1, int page = 1)
+        internal ImageX(Bitmap bitmap, int bitsPerPixel, int pageCount = 1)
         {
-            Bitmap = bitmap; BitsPerPixel = bitsPerPixel; PageCount = pageCount; Page = page;
+            Bitmap = bitmap; BitsPerPixel = bitsPerPixel; PageCount = pageCount;
         }
 
         public int BitsPerPixel { get; private set; }
         public int PageCount { get; }
-        public int Page { get; }
         public ImageXData ImageXData => new ImageXData(this);
-        public bool IsDisposed => Bitmap == null;
 
         internal void Replace(Bitmap bitmap, int bitsPerPixel)
         {
@@ -118,7 +115,7 @@ namespace Drarivan.ImagXpressSdk
                 int pages = img.RawFormat.Equals(ImageFormat.Tiff) ? img.GetFrameCount(FrameDimension.Page) : 1;
                 if (pageNumber < 1 || pageNumber > pages) throw new ImageXException($"Page {pageNumber} is not in the image ({pages} pages).");
                 if (pages > 1) img.SelectActiveFrame(FrameDimension.Page, pageNumber - 1);
-                return new ImageX(Pixels.Copy(img), DepthOf(img), pages, pageNumber);
+                return new ImageX(Pixels.Copy(img), DepthOf(img), pages);
             }
         }
 
@@ -145,7 +142,7 @@ namespace Drarivan.ImagXpressSdk
             return depth == 0 ? 24 : depth;
         }
 
-        public ImageX Copy() => new ImageX(Pixels.Copy(Bitmap), BitsPerPixel, PageCount, Page);
+        public ImageX Copy() => new ImageX(Pixels.Copy(Bitmap), BitsPerPixel, PageCount);
 
         public Bitmap ToBitmap(bool useDataInPlace) => Pixels.Copy(Bitmap);
 
@@ -171,23 +168,16 @@ namespace Drarivan.ImagXpressSdk
         public void SaveStream(Stream stream, SaveOptions options)
         {
             if (Bitmap == null) throw new ImageXException("The image is disposed.");
-            switch (options.Format)
-            {
-                case ImageXFormat.Bmp: Bitmap.Save(stream, ImageFormat.Bmp); return;
-                case ImageXFormat.Jpeg: Bitmap.Save(stream, ImageFormat.Jpeg); return;
-                case ImageXFormat.Png: Bitmap.Save(stream, ImageFormat.Png); return;
-                case ImageXFormat.Gif: Bitmap.Save(stream, ImageFormat.Gif); return;
-                case ImageXFormat.Pdf: SavePdf(stream); return;
-            }
+            if (options.Format == ImageXFormat.Pdf) { SavePdf(stream); return; }
             var c = options.Tiff.Compression;
-            bool bilevel = BitsPerPixel == 1 || options.Tiff.ColorSpace == ColorSpace.BlackWhite || c == Compression.Group3 || c == Compression.Group4;
+            bool bilevel = BitsPerPixel == 1 || options.Tiff.ColorSpace == ColorSpace.BlackWhite || c == Compression.Group4;
             if (!bilevel) { Bitmap.Save(stream, ImageFormat.Tiff); return; }
             using (var mono = Pixels.ToBilevel(Bitmap))
             {
                 var codec = ImageCodecInfo.GetImageEncoders().First(e => e.FormatID == ImageFormat.Tiff.Guid);
                 var ep = new EncoderParameters(1);
                 ep.Param[0] = new EncoderParameter(System.Drawing.Imaging.Encoder.Compression,
-                    (long)(c == Compression.Group3 ? EncoderValue.CompressionCCITT3 : c == Compression.Group4 ? EncoderValue.CompressionCCITT4 : EncoderValue.CompressionNone));
+                    (long)(c == Compression.Group4 ? EncoderValue.CompressionCCITT4 : EncoderValue.CompressionNone));
                 var buffer = new MemoryStream();
                 try { mono.Save(buffer, codec, ep); }
                 catch (Exception ex) when (ex is NotImplementedException || ex is ExternalException || ex is ArgumentException)

@@ -11,12 +11,12 @@ namespace Drarivan.ImagXpressSdk
     public enum ZoomToFitType
     {
         Best = 0, BestFit = 0, FitBest = 0, ScaleToBest = 0, FitHeightAndWidth = 0,
-        Width = 1, FitWidth = 1, FitVisibleWidth = 1,
-        Height = 2, FitHeight = 2, FitVisibleHeight = 2, FitHeightOnly = 2,
+        Width = 1, FitVisibleWidth = 1,
+        Height = 2, FitVisibleHeight = 2, FitHeightOnly = 2,
     }
     /// <summary>BestFit fits the image when it is set, when BestFit is chosen and when the view resizes; the others keep the zoom factor.</summary>
-    public enum AutoResizeType { None = 0, CropImage = 1, BestFit = 2, ResizeImage = 3 }
-    public enum ImageXViewBorderStyle { None = 0, FixedSingle = 1, Fixed3D = 2 }
+    public enum AutoResizeType { None = 0, CropImage = 1, BestFit = 2 }
+    public enum ImageXViewBorderStyle { None = 0, Fixed3D = 2 }
 
     public class ImageXView : ScrollableControl
     {
@@ -123,7 +123,7 @@ namespace Drarivan.ImagXpressSdk
                     e.Graphics.DrawRectangle(pen, tl.X, tl.Y, (int)(r.Width * _zoom), (int)(r.Height * _zoom));
             }
             if (_border != ImageXViewBorderStyle.None)
-                ControlPaint.DrawBorder3D(e.Graphics, ClientRectangle, _border == ImageXViewBorderStyle.Fixed3D ? Border3DStyle.Sunken : Border3DStyle.Flat);
+                ControlPaint.DrawBorder3D(e.Graphics, ClientRectangle, Border3DStyle.Sunken);
             base.OnPaint(e);
         }
     }

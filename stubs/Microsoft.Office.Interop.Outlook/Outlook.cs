@@ -12,8 +12,8 @@ using System.Windows.Forms;
 namespace Microsoft.Office.Interop.Outlook
 {
     public enum OlItemType { olMailItem = 0 }
-    public enum OlBodyFormat { olFormatUnspecified = 0, olFormatPlain = 1, olFormatHTML = 2, olFormatRichText = 3 }
-    public enum OlInspectorClose { olSave = 0, olDiscard = 1, olPromptForSave = 2 }
+    public enum OlBodyFormat { olFormatUnspecified = 0, olFormatPlain = 1 }
+    public enum OlInspectorClose { olDiscard = 1 }
 
     public class Application
     {
@@ -46,17 +46,15 @@ namespace Microsoft.Office.Interop.Outlook
         public string BCC { get; set; }
         public string Subject { get; set; }
         public string Body { get; set; }
-        public string HTMLBody { get; set; }
         public OlBodyFormat BodyFormat { get; set; }
         public string SenderEmailAddress => "";
-        public bool Sent { get; private set; }
         public Attachments Attachments { get; } = new Attachments();
 
         public void Close(OlInspectorClose saveMode) { }
 
         public void Send()
         {
-            using (var m = new MailMessage { From = new MailAddress(Environment.UserName + "@localhost"), Subject = Subject ?? "", Body = BodyFormat == OlBodyFormat.olFormatHTML ? HTMLBody : Body ?? "", IsBodyHtml = BodyFormat == OlBodyFormat.olFormatHTML })
+            using (var m = new MailMessage { From = new MailAddress(Environment.UserName + "@localhost"), Subject = Subject ?? "", Body = Body ?? "" })
             {
                 foreach (var (list, text) in new[] { (m.To, To), (m.CC, CC), (m.Bcc, BCC) })
                     foreach (var a in (text ?? "").Split(new[] { ';', ',' }, StringSplitOptions.RemoveEmptyEntries).Select(s => s.Trim()).Where(s => s.Length > 0)) list.Add(a);
@@ -64,7 +62,6 @@ namespace Microsoft.Office.Interop.Outlook
                 Directory.CreateDirectory(Outbox);
                 new SmtpClient { DeliveryMethod = SmtpDeliveryMethod.SpecifiedPickupDirectory, PickupDirectoryLocation = Outbox }.Send(m);
             }
-            Sent = true;
         }
 
         /// <summary>Shows the draft and, unless modal is False, returns when the window closes.</summary>
@@ -81,12 +78,12 @@ namespace Microsoft.Office.Interop.Outlook
             }
             var to = Field("To", To); var cc = Field("Cc", CC); var subject = Field("Subject", Subject);
             Field("Attached", string.Join("; ", Attachments.Select(Path.GetFileName))).ReadOnly = true;
-            var body = new TextBox { Multiline = true, Dock = DockStyle.Fill, ScrollBars = ScrollBars.Vertical, Text = BodyFormat == OlBodyFormat.olFormatHTML ? HTMLBody : Body };
+            var body = new TextBox { Multiline = true, Dock = DockStyle.Fill, ScrollBars = ScrollBars.Vertical, Text = Body };
             var send = new Button { Text = "Send", Dock = DockStyle.Bottom };
             send.Click += (s, e) =>
             {
                 To = to.Text; CC = cc.Text; Subject = subject.Text;
-                if (BodyFormat == OlBodyFormat.olFormatHTML) HTMLBody = body.Text; else Body = body.Text;
+                Body = body.Text;
                 try { Send(); form.Close(); } catch (Exception ex) when (ex is FormatException || ex is SmtpException || ex is IOException) { MessageBox.Show(form, ex.Message, "Not sent"); }
             };
             form.Controls.Add(body); form.Controls.Add(grid); form.Controls.Add(send);

@@ -20,8 +20,8 @@ using W = DocumentFormat.OpenXml.Wordprocessing;
 
 namespace Microsoft.Office.Interop.Word
 {
-    public enum WdProtectionType { wdNoProtection = -1, wdAllowOnlyRevisions = 0, wdAllowOnlyComments = 1, wdAllowOnlyFormFields = 2, wdAllowOnlyReading = 3 }
-    public enum WdStatistic { wdStatisticWords = 0, wdStatisticLines = 1, wdStatisticPages = 2, wdStatisticCharacters = 3, wdStatisticParagraphs = 4 }
+    public enum WdProtectionType { wdNoProtection = -1, wdAllowOnlyFormFields = 2, wdAllowOnlyReading = 3 }
+    public enum WdStatistic { wdStatisticPages = 2 }
     public enum WdOrientation { wdOrientPortrait = 0, wdOrientLandscape = 1 }
     public enum WdPaperSize { wdPaperLetter = 2, wdPaperLegal = 4, wdPaperA4 = 7 }
 
@@ -144,9 +144,7 @@ namespace Microsoft.Office.Interop.Word
             {
                 var p = Settings.GetFirstChild<W.DocumentProtection>();
                 if (p?.Enforcement?.Value != true || p.Edit?.Value == null) return WdProtectionType.wdNoProtection;
-                var edit = p.Edit.Value;
-                return edit == W.DocumentProtectionValues.Forms ? WdProtectionType.wdAllowOnlyFormFields : edit == W.DocumentProtectionValues.Comments ? WdProtectionType.wdAllowOnlyComments
-                    : edit == W.DocumentProtectionValues.TrackedChanges ? WdProtectionType.wdAllowOnlyRevisions : WdProtectionType.wdAllowOnlyReading;
+                return p.Edit.Value == W.DocumentProtectionValues.Forms ? WdProtectionType.wdAllowOnlyFormFields : WdProtectionType.wdAllowOnlyReading;
             }
         }
 
@@ -154,8 +152,7 @@ namespace Microsoft.Office.Interop.Word
         {
             Settings.RemoveAllChildren<W.DocumentProtection>();
             if (Type == WdProtectionType.wdNoProtection) return;
-            var edit = Type == WdProtectionType.wdAllowOnlyFormFields ? W.DocumentProtectionValues.Forms : Type == WdProtectionType.wdAllowOnlyComments ? W.DocumentProtectionValues.Comments
-                : Type == WdProtectionType.wdAllowOnlyRevisions ? W.DocumentProtectionValues.TrackedChanges : W.DocumentProtectionValues.ReadOnly;
+            var edit = Type == WdProtectionType.wdAllowOnlyFormFields ? W.DocumentProtectionValues.Forms : W.DocumentProtectionValues.ReadOnly;
             Settings.PrependChild(new W.DocumentProtection { Edit = edit, Enforcement = true });
         }
 
@@ -191,17 +188,11 @@ namespace Microsoft.Office.Interop.Word
             _app.Documents.List.Remove(this);
         }
 
+        /// <summary>The page count: the one saved in the package, else the page breaks + 1.</summary>
         public int ComputeStatistics(WdStatistic Statistic, object IncludeFootnotesAndEndnotes = null)
         {
-            switch (Statistic)
-            {
-                case WdStatistic.wdStatisticPages:
-                    int saved = Package.ExtendedFilePropertiesPart?.Properties?.Pages?.Text is string s && int.TryParse(s, out int n) ? n : 0;
-                    return saved > 0 ? saved : 1 + Body.Descendants<W.Break>().Count(b => b.Type?.Value == W.BreakValues.Page);
-                case WdStatistic.wdStatisticParagraphs: return Body.Descendants<W.Paragraph>().Count();
-                case WdStatistic.wdStatisticCharacters: return Text.Replace("\r", "").Length;
-                default: return Text.Split(new[] { ' ', '\r', '\t' }, StringSplitOptions.RemoveEmptyEntries).Length;
-            }
+            int saved = Package.ExtendedFilePropertiesPart?.Properties?.Pages?.Text is string s && int.TryParse(s, out int n) ? n : 0;
+            return saved > 0 ? saved : 1 + Body.Descendants<W.Break>().Count(b => b.Type?.Value == W.BreakValues.Page);
         }
 
         /// <summary>Prints the document's text on the application's active printer.</summary>
