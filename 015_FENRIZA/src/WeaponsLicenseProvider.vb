@@ -62,7 +62,7 @@ Public Class WeaponsLicenseProvider
             request.ContentType = "application/soap+xml"
 
             ' Write request to stream
-            Dim data As Byte() = New Text.UTF8Encoding().GetBytes(requestString)
+            Dim data As Byte() = New System.Text.UTF8Encoding().GetBytes(requestString)
             ' ContentLength counts UTF-8 bytes, not characters, and must be set before
             ' GetRequestStream.
             request.ContentLength = data.Length
@@ -298,7 +298,7 @@ Public Class WeaponsLicenseProvider
             request.ContentType = "application/soap+xml"
 
             ' Write request to stream
-            Dim data As Byte() = New Text.UTF8Encoding().GetBytes(requestString)
+            Dim data As Byte() = New System.Text.UTF8Encoding().GetBytes(requestString)
             request.ContentLength = data.Length
             Dim newStream As IO.Stream = request.GetRequestStream()
             newStream.Write(data, 0, data.Length)
