@@ -103,6 +103,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property MasterGLID As Integer
+            Get
+                Return CIntFromObj(GetValue("MasterGLID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("MasterGLID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCheckAccount

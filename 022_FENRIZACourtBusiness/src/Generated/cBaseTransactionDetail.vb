@@ -203,6 +203,46 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property Quantity As Integer
+            Get
+                Return CIntFromObj(GetValue("Quantity"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("Quantity", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property MasterGLID As Integer
+            Get
+                Return CIntFromObj(GetValue("MasterGLID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("MasterGLID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CaseBondID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseBondID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseBondID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Comment As String
+            Get
+                Return CStrFromObj(GetValue("Comment"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Comment", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cTransactionDetail
@@ -213,6 +253,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cTransactionDetails
+        Inherits FENRIZABaseClassCollection(Of cTransactionDetail)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

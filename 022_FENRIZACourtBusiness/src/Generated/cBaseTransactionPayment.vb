@@ -193,6 +193,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CloseoutID As Integer
+            Get
+                Return CIntFromObj(GetValue("CloseoutID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CloseoutID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cTransactionPayment
@@ -203,6 +213,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cTransactionPayments
+        Inherits FENRIZABaseClassCollection(Of cTransactionPayment)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

@@ -2,6 +2,19 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cTransactionDetail
+        Private _CaseBond As cCaseBond
+
+        ''' <summary>The cCaseBond of CaseBondID, loaded on first use.</summary>
+        Public ReadOnly Property CaseBond As cCaseBond
+            Get
+                If _CaseBond Is Nothing OrElse _CaseBond.ID <> CaseBondID Then
+                    _CaseBond = New cCaseBond(_DB)
+                    If CaseBondID <= 0 OrElse Not _CaseBond.Load(CaseBondID) Then _CaseBond = Nothing
+                End If
+                Return _CaseBond
+            End Get
+        End Property
+
         Private _CaseFee As cCaseFee
 
         ''' <summary>The cCaseFee of CaseFeeID, loaded on first use.</summary>

@@ -24,6 +24,24 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _TransactionDetails As cTransactionDetails
+
+        <ForeignKeyTable("tblTransactionDetail")>
+        Public ReadOnly Property TransactionDetails As cTransactionDetails
+            Get
+                Return ChildList(_TransactionDetails, Me)
+            End Get
+        End Property
+
+        Private _TransactionPayments As cTransactionPayments
+
+        <ForeignKeyTable("tblTransactionPayment")>
+        Public ReadOnly Property TransactionPayments As cTransactionPayments
+            Get
+                Return ChildList(_TransactionPayments, Me)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -1181,7 +1181,8 @@ CREATE TABLE tblCheckAccount (
     RequirePrintApproval BIT NULL,
     SequenceID INT NULL,
     ReconcileAccountNumber NVARCHAR(255) NULL,
-    BankID INT NULL
+    BankID INT NULL,
+    MasterGLID INT NULL
 )
 GO
 
@@ -2697,7 +2698,11 @@ CREATE TABLE tblTransactionDetail (
     RAR_DetailID INT NULL,
     TransactionID INT NULL,
     TransactionPaymentID INT NULL,
-    EntryType NVARCHAR(255) NULL
+    EntryType NVARCHAR(255) NULL,
+    Quantity INT NULL,
+    MasterGLID INT NULL,
+    CaseBondID INT NULL,
+    Comment NVARCHAR(255) NULL
 )
 GO
 
@@ -2719,7 +2724,8 @@ CREATE TABLE tblTransactionPayment (
     VoidDate DATETIME NULL,
     TransactionID INT NULL,
     CheckPartyID INT NULL,
-    CheckName NVARCHAR(255) NULL
+    CheckName NVARCHAR(255) NULL,
+    CloseoutID INT NULL
 )
 GO
 
@@ -2886,11 +2892,9 @@ CREATE FUNCTION dbo.fnGetDisplayNameByPartyID (@PartyID INT)
 RETURNS NVARCHAR(800)
 AS
 BEGIN
-    DECLARE @Name NVARCHAR(800)
-    SELECT TOP 1 @Name = CASE WHEN ISNULL(FirstName, '') = '' THEN LastOrBusinessName
+    RETURN ISNULL((SELECT TOP 1 CASE WHEN ISNULL(FirstName, '') = '' THEN LastOrBusinessName
         ELSE ISNULL(LastOrBusinessName, '') + ', ' + FirstName + CASE WHEN ISNULL(MiddleName, '') = '' THEN '' ELSE ' ' + MiddleName END END
-    FROM tblPartyName WHERE PartyID = @PartyID ORDER BY PartyNameID DESC
-    RETURN ISNULL(@Name, '')
+        FROM tblPartyName WHERE PartyID = @PartyID ORDER BY PartyNameID DESC), '')
 END
 GO
 
@@ -2899,7 +2903,7 @@ CREATE FUNCTION dbo.fnToShortDateTime (@Value NVARCHAR(50))
 RETURNS DATETIME
 AS
 BEGIN
-    RETURN CAST(CONVERT(VARCHAR(10), CAST(@Value AS DATETIME), 112) AS DATETIME)
+    RETURN CAST(CAST(@Value AS DATE) AS DATETIME)
 END
 GO
 

@@ -1,0 +1,71 @@
+' A fee assessed on a case (or one of its charges): its total, what was paid and waived, and
+' what is outstanding.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseFee
+
+        ''' <summary>The fee's code in the global fee list; "" when the fee is not there.</summary>
+        Public ReadOnly Property FeeCode As String
+            Get
+                Return If(Fee Is Nothing, "", Fee.FeeCode)
+            End Get
+        End Property
+
+        Public ReadOnly Property FeeShortDescription As String
+            Get
+                Return If(Fee Is Nothing, "", Fee.FeeShortDescription)
+            End Get
+        End Property
+
+        ''' <summary>Sets AmountOutstanding to the total less what was paid and waived.</summary>
+        Public Sub Recalculate()
+            AmountOutstanding = TotalFee - AmountPaid - WaivedAmount
+        End Sub
+
+        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding.</summary>
+        Public Sub ApplyPayment(ByVal pAmount As Decimal)
+            AmountPaid += pAmount
+            Recalculate()
+        End Sub
+
+        ''' <summary>The CaseID of a case fee; 0 when there is none.</summary>
+        Public Shared Function GetCaseIDFromCaseFeeID(ByVal pCaseFeeID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT CaseID FROM tblCaseFee WHERE CaseFeeID = @CaseFeeID", "@CaseFeeID", pCaseFeeID))
+        End Function
+
+        Public Overrides Function ToString() As String
+            Return FeeCode & " " & TotalFee.ToString("N2")
+        End Function
+
+    End Class
+
+    Partial Public Class cCaseFees
+
+        ''' <summary>What is outstanding on the assessed fees.</summary>
+        Public Function GetTotalAssessedAmountOutstanding() As Decimal
+            Return Me.Where(Function(f) f.Assessed).Sum(Function(f) f.AmountOutstanding)
+        End Function
+
+        Public Function TotalEffectiveAmountOutstanding() As Decimal
+            Return GetTotalAssessedAmountOutstanding()
+        End Function
+
+    End Class
+
+    Partial Public Class cCase
+
+        Public ReadOnly Property TotalAssessedAmountOutstanding As Decimal
+            Get
+                Return CaseFees.GetTotalAssessedAmountOutstanding
+            End Get
+        End Property
+
+        Public ReadOnly Property TotalAmountOutstanding As Decimal
+            Get
+                Return CaseFees.Sum(Function(f) f.AmountOutstanding)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace
