@@ -22,7 +22,7 @@ namespace C1.Win.C1FlexGrid
         readonly GridGlyphs _glyphs = new GridGlyphs();
         readonly HashSet<Row> _listSel = new HashSet<Row>();
         int _row = -1, _col = -1, _rowSel = -1, _colSel = -1;
-        int _sortCol = -1;
+        Column _sortCol;
         SortFlags _sortOrder;
         object _dataSource;
         IList _list;
@@ -676,7 +676,7 @@ namespace C1.Win.C1FlexGrid
                 Rows.List.AddRange(sorted);
                 StructureChanged();
             }
-            _sortCol = col1;
+            _sortCol = c;
             _sortOrder = order;
             c.Sort = order;
             if (current != null && Rows.List.Contains(current)) { _row = _rowSel = Rows.List.IndexOf(current); ShowCell(_row, Math.Max(_col, 0)); }
@@ -701,8 +701,7 @@ namespace C1.Win.C1FlexGrid
         }
 
         /// <summary>Shows the sort glyph on a column without sorting.</summary>
-        public void ShowSortAt(SortFlags order, int col) { _sortOrder = order; _sortCol = col; Invalidate(); }
-        public int SortColumn { get { return _sortCol; } }
+        public void ShowSortAt(SortFlags order, int col) { _sortOrder = order; _sortCol = col >= 0 && col < Cols.Count ? Cols[col] : null; Invalidate(); }
         #endregion
 
         #region Subtotals
