@@ -58,13 +58,19 @@ Namespace FENRIZALib
         End Function
     End Class
 
+    ''' <summary>The settings file's content (the list class itself would be written as a bare list).</summary>
     <XmlRoot("FENRIZAAppSettings")>
+    Public Class FENRIZAAppSettingsFile
+        Public Property DefaultIndex As Integer
+        <XmlElement("Setting")>
+        Public Property Settings As New List(Of FENRIZAAppSetting)
+    End Class
+
     Public Class FENRIZAAppSettings
         Implements IEnumerable(Of FENRIZAAppSetting)
 
         ''' <summary>The setting chosen at the last login.</summary>
         Public Property DefaultIndex As Integer
-        <XmlElement("Setting")>
         Public Property Settings As New List(Of FENRIZAAppSetting)
 
         Default Public ReadOnly Property Item(ByVal pIndex As Integer) As FENRIZAAppSetting
@@ -120,11 +126,11 @@ Namespace FENRIZALib
                 If Not File.Exists(lPath) Then Continue For
                 Try
                     Using lStream As New FileStream(lPath, FileMode.Open, FileAccess.Read)
-                        Dim lSettings = CType(New XmlSerializer(GetType(FENRIZAAppSettings)).Deserialize(lStream), FENRIZAAppSettings)
-                        For Each lSetting In lSettings.Settings
+                        Dim lFile = CType(New XmlSerializer(GetType(FENRIZAAppSettingsFile)).Deserialize(lStream), FENRIZAAppSettingsFile)
+                        For Each lSetting In lFile.Settings
                             lSetting.AfterRead()
                         Next
-                        Return lSettings
+                        Return New FENRIZAAppSettings With {.DefaultIndex = lFile.DefaultIndex, .Settings = lFile.Settings}
                     End Using
                 Catch ex As InvalidOperationException
                     Return Nothing
@@ -138,7 +144,7 @@ Namespace FENRIZALib
             Dim lPath As String = UserPath(pPath)
             Directory.CreateDirectory(Path.GetDirectoryName(lPath))
             Using lStream As New FileStream(lPath, FileMode.Create, FileAccess.Write)
-                Call New XmlSerializer(GetType(FENRIZAAppSettings)).Serialize(lStream, pSettings)
+                Call New XmlSerializer(GetType(FENRIZAAppSettingsFile)).Serialize(lStream, New FENRIZAAppSettingsFile With {.DefaultIndex = pSettings.DefaultIndex, .Settings = pSettings.Settings})
             End Using
         End Sub
     End Class
