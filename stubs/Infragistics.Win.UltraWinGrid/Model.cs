@@ -15,6 +15,9 @@ namespace Infragistics.Win.UltraWinGrid
     {
         public AppearanceBase ActiveCellAppearance { get; set; } = new Appearance();
         public AppearanceBase ActiveRowAppearance { get; set; } = new Appearance();
+        public AppearanceBase ActiveRowCellAppearance { get; set; } = new Appearance();
+        public AppearanceBase HotTrackRowCellAppearance { get; set; } = new Appearance();
+        public RowEditTemplateUIType RowEditTemplateUIType { get; set; }
         public AppearanceBase CardAreaAppearance { get; set; } = new Appearance();
         public AppearanceBase CardCaptionAppearance { get; set; } = new Appearance();
         public AppearanceBase CellAppearance { get; set; } = new Appearance();
@@ -406,6 +409,8 @@ namespace Infragistics.Win.UltraWinGrid
         public object EditorComponent { get; set; }
         public SortComparisonType SortComparisonType { get; set; }
         public bool IsVisibleInLayout => !Hidden;
+        public bool IsChaptered => Property != null && typeof(IList).IsAssignableFrom(Property.PropertyType);
+        public DefaultableBoolean HiddenWhenGroupBy { get; set; }
         public SortIndicator SortIndicator
         {
             get => _sort;

@@ -482,6 +482,7 @@ namespace Infragistics.Win.UltraWinGrid
             return null;
         }
 
+        public void DataBind() => Rebind();
         public void UpdateData() { View.EndEdit(); if (_list != null) foreach (var o in _list) (o as IEditableObject)?.EndEdit(); }
         public bool PerformAction(UltraGridAction action) => PerformAction(action, false, false);
         public bool PerformAction(UltraGridAction action, bool shift, bool control)
@@ -524,6 +525,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridPrintDocument(IContainer container) { container?.Add(this); }
         public UltraGridBase Grid { get; set; }
         public bool FitWidthToPages { get; set; }
+        public string SettingsKey { get; set; }
         public int FitWidthToPagesCount { get; set; }
         protected override void OnPrintPage(PrintPageEventArgs e)
         {
@@ -554,6 +556,7 @@ namespace Infragistics.Win.UltraWinGrid
         sealed class ColumnItem { public UltraGridColumn Column; public override string ToString() => Column.Header.Caption ?? Column.Key; }
         public UltraGridBase SourceGrid { get => _grid; set { _grid = value; Fill(); } }
         public UltraGridBand CurrentBand { get; set; }
+        public UltraGridLayout DisplayLayout { get; } = new UltraGridLayout();
         public ColumnDisplayOrder ColumnDisplayOrder { get; set; }
         public ColumnChooserStyle Style { get; set; }
         public bool MultipleBandSupport { get; set; }

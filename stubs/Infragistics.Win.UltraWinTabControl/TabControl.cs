@@ -44,6 +44,7 @@ namespace Infragistics.Win.UltraWinTabControl
         public AppearanceBase ClientAreaAppearance { get; set; } = new Appearance();
         public DefaultableInteger FixedWidth { get; set; }
         public UltraTabControl TabControl => Owner;
+        public void Dispose() => TabPage?.Dispose();
         public override string ToString() => Text;
     }
 

@@ -133,6 +133,7 @@ namespace Infragistics.Win.UltraWinToolbars
     public class StateButtonTool : ButtonTool
     {
         public StateButtonTool(string key) : base(key) { }
+        public StateButtonTool(string key, string optionSetKey) : base(key) { OptionSetKey = optionSetKey; }
         bool _checked;
         public bool Checked
         {
@@ -513,7 +514,7 @@ namespace Infragistics.Win.UltraWinToolbars
         readonly List<UltraToolbarsDockArea> _areas = new List<UltraToolbarsDockArea>();
         readonly Dictionary<Control, string> _contextMenus = new Dictionary<Control, string>();
         int _initializing;
-        ContainerControl _container;
+        Control _container;
 
         public UltraToolbarsManager() { Tools = new RootToolsCollection(this); Toolbars = new ToolbarsCollection(this); }
         public UltraToolbarsManager(IContainer container) : this() { container?.Add(this); }
@@ -550,7 +551,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public bool Visible { get => _visible; set { _visible = value; foreach (var a in _areas) a.Visible = value; } }
 
         /// <summary>The form or user control whose dock areas show the toolbars.</summary>
-        public ContainerControl DockWithinContainer
+        public Control DockWithinContainer
         {
             get => _container;
             set { _container = value; if (value != null) value.HandleCreated += (s, e) => Rebuild(); Rebuild(); }

@@ -300,6 +300,8 @@ namespace Infragistics.Win.UltraWinStatusBar
         public AppearanceBase Appearance { get; set; } = new Appearance();
         public AppearanceBase PanelAppearance { get; set; } = new Appearance();
         public UIElementMargins PanelsMargins { get; set; }
+        UIElementMargins _padding = new UIElementMargins(0, 0, 0, 0);
+        public new UIElementMargins Padding { get => _padding; set { _padding = value; base.Padding = value.Padding; } }
         public UIElementBorderStyle BorderStyle { get; set; }
         public bool UseAppStyling { get; set; }
         public void BeginInit() { }
