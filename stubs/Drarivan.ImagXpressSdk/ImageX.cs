@@ -1,6 +1,5 @@
 // Stand-in for the imaging toolkit's ImagXpress .NET assembly (workspace, licensing, ImageX, save options).
-// PDF output is written with PDFsharp.
-// Images are decoded, held and encoded with System.Drawing; one ImageX is one page of a file.
+// Images are decoded, held and encoded with System.Drawing (PDF output with PDFsharp); one ImageX is one page of a file.
 // The licence stays in force: UnlockRuntime refuses every code, so the workspace stays in evaluation mode.
 using System;
 using System.ComponentModel;
