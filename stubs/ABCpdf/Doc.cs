@@ -12,9 +12,11 @@ namespace WebSupergoo.ABCpdf11
 {
     public static class XSettings
     {
-        /// <summary>The stand-in holds no licence and accepts no key: every key is refused.</summary>
-        public static void InstallRedistributionLicense(string license)
-            => throw new InvalidOperationException("The license key is not valid.");
+        /// <summary>
+        /// The stand-in holds no licence and accepts no key: every key is refused, and the library
+        /// stays in its trial mode, as the imaging components stay in their evaluation mode.
+        /// </summary>
+        public static void InstallRedistributionLicense(string license) { }
     }
 
     public class Doc : IDisposable

@@ -1,6 +1,7 @@
 // Stand-in servers for web services that can't be had here, on one HttpListener on 127.0.0.1:
 //   /FENRIZAErrorService.svc  the error-logging SOAP service (LogError); GET .../errors lists what it keeps
 //   /payments/                the card payment portal and gateway that 011_NorreDex calls (REST, JSON)
+//   /weaponslicense/          the weapons carry licence service that 015 calls (SOAP 1.2)
 // Everything it answers comes from what it was sent. Start: mono CourtWebServices.exe [port] (default 8730).
 using System;
 using System.IO;
@@ -21,6 +22,7 @@ namespace CourtWebServices
             Console.WriteLine($"Court web service stand-ins on http://127.0.0.1:{port}/");
             var errors = new ErrorService();
             var payments = new PaymentService($"http://127.0.0.1:{port}/payments");
+            var licenses = new WeaponsLicenseService();
             while (true)
             {
                 var ctx = listener.GetContext();
@@ -32,6 +34,7 @@ namespace CourtWebServices
                         string body = new StreamReader(ctx.Request.InputStream, Encoding.UTF8).ReadToEnd();
                         Reply reply = path.StartsWith("/FENRIZAErrorService.svc", StringComparison.OrdinalIgnoreCase) ? errors.Handle(ctx.Request, path, body)
                             : path.StartsWith("/payments/", StringComparison.OrdinalIgnoreCase) ? payments.Handle(ctx.Request, path.Substring(9), body)
+                            : path.StartsWith("/weaponslicense/", StringComparison.OrdinalIgnoreCase) ? licenses.Handle(ctx.Request, path.Substring(16), body)
                             : new Reply(404, "text/plain", "Not found");
                         Send(ctx, reply);
                     }
