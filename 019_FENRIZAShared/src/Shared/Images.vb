@@ -1,0 +1,249 @@
+' Stand-in for the product's missing FENRIZA.Shared library: TIFF pages and compression, and
+' PDF pages (PDFsharp to build and split documents, PdfPig to read the images of scanned
+' pages). No PDF renderer, Ghostscript or OCR engine is to be had here: a page is turned into
+' an image by taking the scanned image it holds (a page with none gives a blank page of its
+' size), PDF/A conversion and OCR hand the PDF back as it is.
+Imports System.Drawing
+Imports System.Drawing.Imaging
+Imports System.IO
+Imports PdfSharp.Drawing
+Imports PdfSharp.Pdf
+Imports PdfSharp.Pdf.IO
+
+Namespace FENRIZA.Shared.ImageConversion
+
+    Public NotInheritable Class Tiff
+        Public Shared Function PageCount(ByVal pFile As String) As Integer
+            Using lStream As New FileStream(pFile, FileMode.Open, FileAccess.Read)
+                Return Global.FENRIZALib.TiffUtilities.PageCount(lStream)
+            End Using
+        End Function
+
+        ''' <summary>Each page of a (multi-page) image file as its own image.</summary>
+        Public Shared Function GetSinglePages(ByVal pFile As String) As List(Of Image)
+            Using lStream As New MemoryStream(File.ReadAllBytes(pFile))
+                Return Pages(lStream).Select(Function(b) CType(b, Image)).ToList
+            End Using
+        End Function
+
+        ''' <summary>Each page as a TIFF of its own, black and white unless pRetainFormat keeps it as it is.</summary>
+        Public Shared Function GetSinglePagesFromStream(ByVal pStream As Stream, ByVal pRetainFormat As Boolean) As List(Of Byte())
+            Dim lResult As New List(Of Byte())
+            For Each lPageOf As Bitmap In Pages(pStream)
+                Using lPage As Bitmap = lPageOf, lMs As New MemoryStream
+                    lPage.Save(lMs, ImageFormat.Tiff)
+                    Using lOut As MemoryStream = Global.FENRIZALib.TiffUtilities.SaveSourceStreamAsStreamWithCompression_AsyncSafe(lMs, pRetainFormat)
+                        lResult.Add(lOut.ToArray)
+                    End Using
+                End Using
+            Next
+            Return lResult
+        End Function
+
+        Friend Shared Function Pages(ByVal pStream As Stream) As List(Of Bitmap)
+            pStream.Position = 0
+            Dim lResult As New List(Of Bitmap)
+            Using lImage As Image = Image.FromStream(pStream)
+                For i As Integer = 0 To lImage.GetFrameCount(FrameDimension.Page) - 1
+                    lImage.SelectActiveFrame(FrameDimension.Page, i)
+                    lResult.Add(New Bitmap(lImage))
+                Next
+            End Using
+            Return lResult
+        End Function
+
+        Public Shared Function IsTifStreamPixelFormatBlackAndWhite(ByVal pStream As Stream) As Boolean
+            pStream.Position = 0
+            Using lImage As Image = Image.FromStream(pStream)
+                Return lImage.PixelFormat = PixelFormat.Format1bppIndexed
+            End Using
+        End Function
+    End Class
+
+End Namespace
+
+Namespace FENRIZA.Shared.ImageManipulation
+
+    Public NotInheritable Class ImageHelper
+        ''' <summary>The TIFF stored again: black and white (CCITT 4) unless pRetainFormat keeps its colours.</summary>
+        Public Shared Function CompressTiffToStream(ByVal pStream As Stream, ByVal pRetainFormat As Boolean) As MemoryStream
+            If Not pRetainFormat Then Return Global.FENRIZALib.TiffUtilities.SaveSourceStreamAsStreamWithCompression_AsyncSafe(pStream, False)
+            Dim lPages As List(Of Bitmap) = ImageConversion.Tiff.Pages(pStream)
+            Dim lOut As New MemoryStream
+            Dim lCodec As ImageCodecInfo = ImageCodecInfo.GetImageEncoders.First(Function(c) c.FormatID = ImageFormat.Tiff.Guid)
+            Using lParams As New EncoderParameters(1)
+                lParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, CLng(EncoderValue.MultiFrame))
+                lPages(0).Save(lOut, lCodec, lParams)
+                lParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, CLng(EncoderValue.FrameDimensionPage))
+                For i As Integer = 1 To lPages.Count - 1
+                    lPages(0).SaveAdd(lPages(i), lParams)
+                Next
+                lParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, CLng(EncoderValue.Flush))
+                lPages(0).SaveAdd(lParams)
+            End Using
+            lPages.ForEach(Sub(p) p.Dispose())
+            lOut.Position = 0
+            Return lOut
+        End Function
+
+        Public Shared Function CompressTiff(ByVal pStream As Stream, ByVal pRetainFormat As Boolean) As Byte()
+            Using lOut As MemoryStream = CompressTiffToStream(pStream, pRetainFormat)
+                Return lOut.ToArray
+            End Using
+        End Function
+    End Class
+
+    Public NotInheritable Class PDFHelper
+
+        Private Shared Function Open(ByVal pPdf As Byte(), ByVal pMode As PdfDocumentOpenMode) As PdfDocument
+            Return PdfReader.Open(New MemoryStream(pPdf), pMode)
+        End Function
+
+        Private Shared Function ToBytes(ByVal pDocument As PdfDocument) As Byte()
+            Using lMs As New MemoryStream
+                pDocument.Save(lMs, False)
+                Return lMs.ToArray
+            End Using
+        End Function
+
+        ''' <summary>A PDF of the one page (1-based) of the document.</summary>
+        Public Shared Function GetPageFromPDF(ByVal pPdf As Byte(), ByVal pPageNumber As Integer) As Byte()
+            Using lSource = Open(pPdf, PdfDocumentOpenMode.Import), lTarget As New PdfDocument
+                lTarget.AddPage(lSource.Pages(pPageNumber - 1))
+                Return ToBytes(lTarget)
+            End Using
+        End Function
+
+        ''' <summary>A page (1-based) of a PDF as an image: the scanned image it holds, else a blank page of its size.</summary>
+        Private Shared Function PageImage(ByVal pPdf As Byte(), ByVal pPageNumber As Integer) As Bitmap
+            Using lDoc = UglyToad.PdfPig.PdfDocument.Open(pPdf)
+                Dim lPage = lDoc.GetPage(pPageNumber)
+                For Each lImage In lPage.GetImages
+                    Dim lPng As Byte() = Nothing
+                    If lImage.TryGetPng(lPng) Then Return New Bitmap(New MemoryStream(lPng))
+                    Try
+                        Return New Bitmap(New MemoryStream(lImage.RawBytes.ToArray))
+                    Catch ex As ArgumentException
+                    End Try
+                Next
+                Dim lBlank As New Bitmap(CInt(lPage.Width * 200 / 72), CInt(lPage.Height * 200 / 72))
+                lBlank.SetResolution(200, 200)
+                Using g As Graphics = Graphics.FromImage(lBlank)
+                    g.Clear(Color.White)
+                End Using
+                Return lBlank
+            End Using
+        End Function
+
+        ''' <summary>The page (1-based) of the PDF as a TIFF.</summary>
+        Public Shared Function ConvertPDFPageToTif(ByVal pPdf As Byte(), ByVal pPageNumber As Integer) As MemoryStream
+            Using lImage As Bitmap = PageImage(pPdf, pPageNumber)
+                Dim lOut As New MemoryStream
+                lImage.Save(lOut, ImageFormat.Tiff)
+                lOut.Position = 0
+                Return lOut
+            End Using
+        End Function
+
+        ''' <summary>Writes each page as a TIFF file beside pInputFile (a temporary file when empty) and lists the files.</summary>
+        Public Shared Function ConvertPdfToTiff(ByVal pPdf As Byte(), ByRef pInputFile As String) As List(Of String)
+            If String.IsNullOrEmpty(pInputFile) Then pInputFile = Path.GetTempFileName
+            Dim lFiles As New List(Of String)
+            Using lDoc = UglyToad.PdfPig.PdfDocument.Open(pPdf)
+                For i As Integer = 1 To lDoc.NumberOfPages
+                    Dim lFile As String = Path.ChangeExtension(pInputFile, Nothing) & "_" & i & ".tif"
+                    Using lImage As Bitmap = PageImage(pPdf, i)
+                        lImage.Save(lFile, ImageFormat.Tiff)
+                    End Using
+                    lFiles.Add(lFile)
+                Next
+            End Using
+            Return lFiles
+        End Function
+
+        Public Shared Function ConvertPdfBytesToTiff(ByVal pPdf As Byte(), ByRef pInputFile As String) As List(Of String)
+            Return ConvertPdfToTiff(pPdf, pInputFile)
+        End Function
+
+        ''' <summary>Puts the page's image through pAction and replaces the page (1-based) with the result.</summary>
+        Public Shared Function ActionOnImagesInPDF(ByVal pPdf As Byte(), ByVal pPageNumber As Integer, ByVal pAction As Func(Of Bitmap, Bitmap)) As Byte()
+            Using lImage As Bitmap = PageImage(pPdf, pPageNumber), lResult As Bitmap = pAction(lImage), lMs As New MemoryStream
+                lResult.Save(lMs, ImageFormat.Png)
+                Return ReplacePage(pPdf, lMs.ToArray, pPageNumber, 1)
+            End Using
+        End Function
+
+        ''' <summary>Replaces pCount pages from pPageNumber (1-based) of the document with the pages of an image.</summary>
+        Public Shared Sub ReplacePageInPdfDoc(ByVal pDoc As WebSupergoo.ABCpdf11.Doc, ByVal pImage As Byte(), ByVal pPageNumber As Integer, ByVal pCount As Integer)
+            pDoc.Read(ReplacePage(pDoc.GetData, pImage, pPageNumber, pCount))
+        End Sub
+
+        Private Shared Function ReplacePage(ByVal pPdf As Byte(), ByVal pImage As Byte(), ByVal pPageNumber As Integer, ByVal pCount As Integer) As Byte()
+            Using lSource = Open(pPdf, PdfDocumentOpenMode.Import), lTarget As New PdfDocument
+                For i As Integer = 0 To pPageNumber - 2
+                    lTarget.AddPage(lSource.Pages(i))
+                Next
+                Using lImages As New MemoryStream(pImage)
+                    For Each lPageOf As Bitmap In ImageConversion.Tiff.Pages(lImages)
+                        Using lPage As Bitmap = lPageOf, lMs As New MemoryStream
+                            lPage.Save(lMs, ImageFormat.Png)
+                            Using lXImage As XImage = XImage.FromStream(lMs)
+                                Dim lPdfPage As PdfPage = lTarget.AddPage
+                                lPdfPage.Width = XUnit.FromPoint(lXImage.PointWidth)
+                                lPdfPage.Height = XUnit.FromPoint(lXImage.PointHeight)
+                                Using g As XGraphics = XGraphics.FromPdfPage(lPdfPage)
+                                    g.DrawImage(lXImage, 0, 0, lXImage.PointWidth, lXImage.PointHeight)
+                                End Using
+                            End Using
+                        End Using
+                    Next
+                End Using
+                For i As Integer = pPageNumber - 1 + pCount To lSource.PageCount - 1
+                    lTarget.AddPage(lSource.Pages(i))
+                Next
+                Return ToBytes(lTarget)
+            End Using
+        End Function
+
+        ''' <summary>Whether the PDF cannot be read back page by page.</summary>
+        Public Shared Function PDFHasErrors(ByVal pDoc As WebSupergoo.ABCpdf11.Doc) As Boolean
+            Try
+                Using lDoc = UglyToad.PdfPig.PdfDocument.Open(pDoc.GetData)
+                    For i As Integer = 1 To lDoc.NumberOfPages
+                        lDoc.GetPage(i)
+                    Next
+                End Using
+                Return False
+            Catch ex As Exception
+                Return True
+            End Try
+        End Function
+
+        ''' <summary>PDF/A conversion (with OCR when asked) needs Ghostscript, which is not here: the PDF is handed back as it is.</summary>
+        Public Shared Function UseGhostscriptToPDFA(ByVal pPdf As Byte(), ByVal pOcr As Boolean, Optional ByVal pReserved As Object = Nothing, Optional ByVal pFlag1 As Boolean = False, Optional ByVal pFlag2 As Boolean = False) As Byte()
+            Return pPdf
+        End Function
+
+        Public Shared Function PDFToPDFA(ByVal pPdf As Byte(), ByVal pOcr As Boolean, ByVal pFlag As Boolean) As Byte()
+            Return UseGhostscriptToPDFA(pPdf, pOcr)
+        End Function
+
+        Public Shared Sub SavePDFToFile(ByVal pDoc As WebSupergoo.ABCpdf11.Doc, ByVal pFile As String)
+            pDoc.Save(pFile)
+        End Sub
+
+        Public Shared Sub SavePDFAToFile(ByVal pDoc As WebSupergoo.ABCpdf11.Doc, ByVal pFile As String)
+            File.WriteAllBytes(pFile, PDFToPDFA(pDoc.GetData, False, False))
+        End Sub
+
+    End Class
+
+    ''' <summary>Text recognition needs an OCR engine, which is not here: the PDF stays as it is.</summary>
+    Public NotInheritable Class OCR
+        ''' <summary>Returns the file to use from here on: the same file, unrecognised.</summary>
+        Public Shared Function PDFAppeal(ByVal pPdfFile As String, ByVal pStartPage As Integer) As String
+            Return pPdfFile
+        End Function
+    End Class
+
+End Namespace
