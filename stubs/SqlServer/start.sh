@@ -1,0 +1,40 @@
+#!/bin/bash
+# Stand-in for SQL Server: starts PostgreSQL in a folder of its own and the TDS server in front of it.
+# Usage: stubs/SqlServer/start.sh [schema.sql [Database]]
+#   Settings (environment): SQLSTANDIN_PORT (1433), SQLSTANDIN_PGPORT (54330), SQLSTANDIN_DATA (/tmp/sqlstandin),
+#   SQLSTANDIN_USER (sa), SQLSTANDIN_PASSWORD (CourtStandIn1).
+set -e
+HERE=$(cd "$(dirname "$0")" && pwd)
+PORT=${SQLSTANDIN_PORT:-1433}
+PGPORT=${SQLSTANDIN_PGPORT:-54330}
+DATA=${SQLSTANDIN_DATA:-/tmp/sqlstandin}
+DB=${2:-Court}
+BIN=$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -1)
+as_pg() { if [ "$(id -u)" = 0 ]; then runuser -u postgres -- "$@"; else "$@"; fi; }
+
+mkdir -p "$DATA"
+[ "$(id -u)" = 0 ] && chown postgres "$DATA"
+if [ ! -f "$DATA/pg/PG_VERSION" ]; then
+  as_pg "$BIN/initdb" -D "$DATA/pg" -U postgres --auth=trust -E UTF8 --locale=C.UTF-8 >/dev/null
+fi
+if ! as_pg "$BIN/pg_isready" -q -h 127.0.0.1 -p "$PGPORT"; then
+  as_pg "$BIN/pg_ctl" -D "$DATA/pg" -l "$DATA/pg/postgresql.log" -w \
+    -o "-p $PGPORT -k $DATA -c listen_addresses=127.0.0.1" start >/dev/null
+fi
+
+OUT="$DATA/bin"
+dotnet build "$HERE/SqlServer.csproj" -v q -clp:ErrorsOnly -nologo -o "$OUT" >/dev/null
+ARGS=(--port "$PORT" --pg "Host=127.0.0.1;Port=$PGPORT;Username=postgres" --database "$DB"
+      --user "${SQLSTANDIN_USER:-sa}" --password "${SQLSTANDIN_PASSWORD:-CourtStandIn1}")
+if [ -n "$1" ]; then dotnet "$OUT/SqlServer.dll" "${ARGS[@]}" --load "$1"; fi
+
+if ! (exec 3<>/dev/tcp/127.0.0.1/"$PORT") 2>/dev/null; then
+  nohup dotnet "$OUT/SqlServer.dll" "${ARGS[@]}" >"$DATA/sqlserver.log" 2>&1 &
+  echo $! >"$DATA/sqlserver.pid"
+  for i in $(seq 1 60); do
+    (exec 3<>/dev/tcp/127.0.0.1/"$PORT") 2>/dev/null && break
+    sleep 0.5
+  done
+fi
+(exec 3<>/dev/tcp/127.0.0.1/"$PORT") 2>/dev/null || { echo "SQL Server stand-in did not start; see $DATA/sqlserver.log" >&2; exit 1; }
+echo "SQL Server stand-in on 127.0.0.1:$PORT (database $DB), PostgreSQL on 127.0.0.1:$PGPORT"
