@@ -446,11 +446,12 @@ namespace C1.Win.C1FlexGrid
             set
             {
                 if (_list is IBindingList) ((IBindingList)_list).ListChanged -= OnListChanged;
+                bool wasBound = _list != null;
                 _dataSource = value;
                 _list = ResolveList(value);
                 if (_list is IBindingList) ((IBindingList)_list).ListChanged += OnListChanged;
                 BindColumns();
-                RefreshRows();
+                if (_list != null || wasBound) RefreshRows();
                 if (AutoResize && _list != null) AutoSizeCols();
             }
         }
@@ -506,22 +507,32 @@ namespace C1.Win.C1FlexGrid
         /// <summary>Lays the rows out again from the bound list.</summary>
         void RefreshRows()
         {
-            if (_list == null) { if (_dataSource == null) { Rows.List.RemoveRange(Rows.Fixed, Math.Max(0, Rows.Count - Rows.Fixed)); StructureChanged(); } return; }
+            int oldRow = _row, oldCol = _col;
+            var oldRange = Selection;
             Row current = _row >= Rows.Fixed && _row < Rows.Count ? Rows[_row] : null;
             object currentItem = current == null ? null : current.DataSource;
             Rows.List.RemoveRange(Rows.Fixed, Math.Max(0, Rows.Count - Rows.Fixed));
-            foreach (object item in _list)
-            {
-                var r = Rows.Make();
-                r.DataSource = item;
-                Rows.List.Add(r);
-            }
+            if (_list != null)
+                foreach (object item in _list)
+                {
+                    var r = Rows.Make();
+                    r.DataSource = item;
+                    Rows.List.Add(r);
+                }
             _listSel.Clear();
             StructureChanged();
-            if (currentItem != null)
+            if (currentItem != null && _list != null)
             {
                 int i = DataIndexOf(currentItem);
                 if (i >= 0) { _row = _rowSel = i + Rows.Fixed; Invalidate(); }
+            }
+            // the cursor follows the data, and the grid tells so as when the user moves it
+            if (_row != oldRow || _col != oldCol)
+            {
+                OnAfterRowColChange(new RangeEventArgs(oldRange, Selection));
+                OnRowColChange(EventArgs.Empty);
+                OnAfterSelChange(new RangeEventArgs(oldRange, Selection));
+                OnSelChange(EventArgs.Empty);
             }
         }
 
@@ -544,6 +555,35 @@ namespace C1.Win.C1FlexGrid
         }
 
         internal bool IsNewRowTemplate(Row r) { return false; }
+
+        /// <summary>The user asked for a new row: it is added (to the bound list too), announced, and edited.</summary>
+        void AddNewRow(int col)
+        {
+            if (!FinishEditing()) return;
+            int index = Rows.Count;
+            var bl = _list as IBindingList;
+            if (bl != null && bl.AllowNew)
+            {
+                object item = bl.AddNew();
+                if (item is IEditableObject) ((IEditableObject)item).EndEdit();
+                if (Rows.Count == index) RefreshRows();
+            }
+            else if (_list == null) Rows.Add();
+            else return;
+            if (Rows.Count <= index) return;
+            var be = new RowColEventArgs(index, col);
+            BeforeAddRow?.Invoke(this, be);
+            if (be.Cancel)
+            {
+                if (Rows[index].DataSource is DataRowView) ((DataRowView)Rows[index].DataSource).Delete();
+                else if (Rows[index].DataSource != null) _list.Remove(Rows[index].DataSource);
+                else Rows.Remove(index);
+                return;
+            }
+            Select(index, col);
+            AfterAddRow?.Invoke(this, new RowColEventArgs(index, col));
+            if (index < Rows.Count && CanEdit(index, col) && !IsCheckCell(index, col)) StartEditing(index, col);
+        }
         #endregion
 
         #region Selection
