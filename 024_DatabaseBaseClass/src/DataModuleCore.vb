@@ -2,9 +2,12 @@ Namespace Database
 
     ''' <summary>
     ''' Base of the citation scan transmitter's data modules: each command opens its own
-    ''' connection to SQL Server and closes it when the command is disposed.
+    ''' connection to SQL Server and closes it when the command is disposed, so a module holds
+    ''' nothing to release itself.
     ''' </summary>
     Public MustInherit Class DataModuleCore
+        Implements IDisposable
+
         Private ReadOnly _connectionString As String
 
         Protected Sub New(ByVal connectionString As String)
@@ -20,6 +23,9 @@ Namespace Database
         Protected Function NewSqlCommand(ByVal sql As String) As DataCommand
             Return New DataCommand(_connectionString, sql, CommandType.Text)
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public Class DataCommand
@@ -139,7 +145,12 @@ Namespace Database
         End Function
 
         Public Function ReadString(ByVal column As String) As String
-            Return If(Value(column)?.ToString(), String.Empty)
+            Return ReadString(column, String.Empty)
+        End Function
+
+        ''' <summary>The text of the column, or nullValue when it is NULL.</summary>
+        Public Function ReadString(ByVal column As String, ByVal nullValue As String) As String
+            Return If(Value(column)?.ToString(), nullValue)
         End Function
 
         Public Function ReadInt32(ByVal column As String) As Integer
