@@ -123,3 +123,15 @@ Namespace FENRIZA.SharedRemoting
     End Class
 
 End Namespace
+
+Namespace FENRIZA.SharedRemoting
+
+    ''' <summary>How a new image goes into a document: added to it, in place of one page, or of all.</summary>
+    Public Enum ReplaceModes
+        None = 0
+        Add = 1
+        ReplacePage = 2
+        ReplaceAll = 3
+    End Enum
+
+End Namespace

@@ -52,6 +52,13 @@ Namespace FENRIZA.Shared.ImageConversion
             Return lResult
         End Function
 
+        ''' <summary>Each page of an image, given as bytes, as a TIFF of its own (kept as it is).</summary>
+        Public Shared Function ToSinglePages(ByVal pImage As Byte()) As List(Of Byte())
+            Using lStream As New MemoryStream(pImage)
+                Return GetSinglePagesFromStream(lStream, True)
+            End Using
+        End Function
+
         Public Shared Function IsTifStreamPixelFormatBlackAndWhite(ByVal pStream As Stream) As Boolean
             pStream.Position = 0
             Using lImage As Image = Image.FromStream(pStream)
@@ -60,9 +67,29 @@ Namespace FENRIZA.Shared.ImageConversion
         End Function
     End Class
 
+    Public NotInheritable Class ByteArray
+        Public Shared Function ReadFile(ByVal pFile As String) As Byte()
+            Return File.ReadAllBytes(pFile)
+        End Function
+    End Class
+
 End Namespace
 
 Namespace FENRIZA.Shared.ImageManipulation
+
+    ''' <summary>A page of a PDF (1-based) and how far to turn it (degrees, clockwise).</summary>
+    Public Class PDFOperation
+        Public Property Page As Integer
+        Public Property Rotation As Integer
+    End Class
+
+    ''' <summary>The image that AddImageToPdf puts on a page.</summary>
+    Public Class PDFImageData
+        Public Property Data As Byte()
+        Public Sub SetData(ByVal pData As Byte())
+            Data = pData
+        End Sub
+    End Class
 
     Public NotInheritable Class ImageHelper
         ''' <summary>The TIFF stored again: black and white (CCITT 4) unless pRetainFormat keeps its colours.</summary>
@@ -84,6 +111,22 @@ Namespace FENRIZA.Shared.ImageManipulation
             lPages.ForEach(Sub(p) p.Dispose())
             lOut.Position = 0
             Return lOut
+        End Function
+
+        ''' <summary>The image as PNG bytes with its white pixels made transparent.</summary>
+        Public Shared Function ConvertImageWhiteToTransparent(ByVal pImage As Image) As Byte()
+            Using lBitmap As New Bitmap(pImage)
+                lBitmap.MakeTransparent(Color.White)
+                Return ConvertImageToByteArray(lBitmap)
+            End Using
+        End Function
+
+        ''' <summary>The image as PNG bytes.</summary>
+        Public Shared Function ConvertImageToByteArray(ByVal pImage As Image) As Byte()
+            Using lMs As New MemoryStream
+                pImage.Save(lMs, ImageFormat.Png)
+                Return lMs.ToArray
+            End Using
         End Function
 
         Public Shared Function CompressTiff(ByVal pStream As Stream, ByVal pRetainFormat As Boolean) As Byte()
@@ -203,6 +246,50 @@ Namespace FENRIZA.Shared.ImageManipulation
                 Next
                 Return ToBytes(lTarget)
             End Using
+        End Function
+
+        ''' <summary>The given pages of the PDF, in the given order, each turned by its Rotation.</summary>
+        Public Shared Function GetPDFInCertainOrder(ByVal pPdf As Byte(), ByVal pOperations As List(Of PDFOperation), ByVal pKeepRotation As Boolean) As Byte()
+            Using lSource = Open(pPdf, PdfDocumentOpenMode.Import), lTarget As New PdfDocument
+                For Each lOperation In pOperations
+                    Dim lPage As PdfPage = lTarget.AddPage(lSource.Pages(lOperation.Page - 1))
+                    lPage.Rotate = ((If(pKeepRotation, lPage.Rotate, 0) + lOperation.Rotation) Mod 360 + 360) Mod 360
+                Next
+                Return ToBytes(lTarget)
+            End Using
+        End Function
+
+        ''' <summary>Each page of the PDF as a PDF of its own.</summary>
+        Public Shared Function SplitPDFPages(ByVal pPdf As Byte()) As List(Of Byte())
+            Using lSource = Open(pPdf, PdfDocumentOpenMode.Import)
+                Return Enumerable.Range(1, lSource.PageCount).Select(Function(i) GetPageFromPDF(pPdf, i)).ToList
+            End Using
+        End Function
+
+        ''' <summary>Adds one page (1-based) of a PDF at the end of the document.</summary>
+        Public Shared Sub AddDocPageToPdf(ByVal pDoc As WebSupergoo.ABCpdf11.Doc, ByVal pPdf As Byte(), ByVal pPageNumber As Integer)
+            Using lPage As New WebSupergoo.ABCpdf11.Doc
+                lPage.Read(GetPageFromPDF(pPdf, pPageNumber))
+                pDoc.Append(lPage)
+            End Using
+        End Sub
+
+        ''' <summary>Adds the pages of the image that pSetImage gives at the end of the document.</summary>
+        Public Shared Sub AddImageToPdf(ByVal pDoc As WebSupergoo.ABCpdf11.Doc, ByVal pSetImage As Action(Of PDFImageData), ByVal pFrame As Integer)
+            Dim lImage As New PDFImageData
+            pSetImage(lImage)
+            Dim lEmpty As Byte()
+            Using lBlank As New PdfDocument
+                lEmpty = ToBytes(lBlank)
+            End Using
+            Using lPages As New WebSupergoo.ABCpdf11.Doc
+                lPages.Read(ReplacePage(lEmpty, lImage.Data, 1, 0))
+                pDoc.Append(lPages)
+            End Using
+        End Sub
+
+        Public Shared Function GetPDFBytes(ByVal pDoc As WebSupergoo.ABCpdf11.Doc, Optional ByVal pFlag1 As Boolean = True, Optional ByVal pFlag2 As Boolean = False, Optional ByVal pFlag3 As Boolean = False, Optional ByVal pFlag4 As Boolean = False) As Byte()
+            Return pDoc.GetData
         End Function
 
         ''' <summary>Whether the PDF cannot be read back page by page.</summary>

@@ -130,6 +130,13 @@ Namespace FENRIZA.Shared.WinForms
             End Set
         End Property
 
+        ''' <summary>The border wanted around the client area (Windows Forms gives the MDI client no way to change it, so it is only kept).</summary>
+        Public Property BorderStyle As BorderStyle = BorderStyle.Fixed3D
+
+        Public Sub Refresh()
+            MdiClient?.Invalidate()
+        End Sub
+
         ''' <summary>The form's MDI client; Nothing when it is not an MDI container.</summary>
         Public ReadOnly Property MdiClient As MdiClient
             Get
