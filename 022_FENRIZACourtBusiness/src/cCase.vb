@@ -81,7 +81,8 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The display name of the case's first defendant; "" when it has none.</summary>
         Public Shared Function FirstDefendantNameFromCaseID(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String
-            Return CStrFromObj(Scalar(DB(pDB), "SELECT TOP 1 dbo.fnGetDisplayNameByPartyID(PartyID) FROM tblCaseParty WHERE CaseID = @CaseID AND CasePartyType = 'DEF' ORDER BY PartySequence, CasePartyID", "@CaseID", pCaseID))
+            Dim lPartyID As Integer = CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 PartyID FROM tblCaseParty WHERE CaseID = @CaseID AND CasePartyType = 'DEF' ORDER BY PartySequence, CasePartyID", "@CaseID", pCaseID))
+            Return If(lPartyID > 0, cParty.GetPartyDisplayName(lPartyID, pDB), "")
         End Function
 
         ''' <summary>Whether the party stands in the case in any role.</summary>

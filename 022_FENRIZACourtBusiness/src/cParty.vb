@@ -75,7 +75,8 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The display name of a party by its ID, read from the database.</summary>
         Public Shared Function GetPartyDisplayName(ByVal pPartyID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String
-            Return CStrFromObj(Scalar(DB(pDB), "SELECT dbo.fnGetDisplayNameByPartyID(@PartyID)", "@PartyID", pPartyID))
+            Dim lParty As New cParty(DB(pDB))
+            Return If(lParty.Load(pPartyID), lParty.DisplayName, "")
         End Function
 
 #Region "Password"

@@ -1,0 +1,173 @@
+' Tests of the court's business library against the SQL Server stand-in with the schema of
+' 022_FENRIZACourtBusiness/src/Schema/Court.sql loaded. The connection string is the
+' environment's COURT_TEST_DB, else the stand-in's default database on 127.0.0.1:1433.
+Imports FENRIZA.Court.Business
+
+Public Class CourtDatabaseFixture
+    Implements IDisposable
+
+    Public ReadOnly DataLayer As CourtDataLayer
+
+    Public Sub New()
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+        DataLayer = New CourtDataLayer(True, lConnection, False, 0)
+        DataLayer.LoginUser("admin", "admin", True, False, False)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DataLayer.Dispose()
+    End Sub
+End Class
+
+Public Class BusinessTests
+    Implements IClassFixture(Of CourtDatabaseFixture)
+
+    Private ReadOnly _DL As CourtDataLayer
+
+    Public Sub New(ByVal pFixture As CourtDatabaseFixture)
+        _DL = pFixture.DataLayer
+    End Sub
+
+    Private Function NewCase() As cCase
+        Dim lCase As New cCase(_DL.DataBase, _DL.Globals)
+        lCase.CaseNumber = "T-" & Guid.NewGuid.ToString("N").Substring(0, 12)
+        lCase.CourtTypeID = 1
+        lCase.Save()
+        Return lCase
+    End Function
+
+    <Fact>
+    Public Sub LoginChecksThePasswordAsStored()
+        Assert.Equal("admin", _DL.LoginUser("admin", "admin", False, False, False).UserLogin)
+        Assert.Null(_DL.LoginUser("admin", "wrong", False, False, False))
+        Assert.Null(_DL.LoginUser("nobody", "admin", False, False, False))
+        Dim lGuid As Integer = 0
+        Dim lHash As String = cPartyUser.EncryptPassword("secret", lGuid)
+        Assert.NotEqual(0, lGuid)
+        Assert.True(cPartyUser.PasswordMatches("secret", lHash, lGuid))
+        Assert.False(cPartyUser.PasswordMatches("secret", lHash, lGuid + 1))
+    End Sub
+
+    <Fact>
+    Public Sub CaseNumberAndIDLookups()
+        Dim lCase As cCase = NewCase()
+        Assert.True(lCase.CaseID > 0)
+        Assert.Equal(lCase.CaseID, cCase.CaseIDByCaseNumber(" " & lCase.CaseNumber & " "))
+        Assert.Equal(lCase.CaseNumber, cCase.CaseNumberFromCaseID(lCase.CaseID))
+        Assert.Equal(0, cCase.CaseIDByCaseNumber("no such case"))
+        Assert.Equal("", cCase.CaseNumberFromCaseID(-1))
+        Assert.Equal(0, cCase.CaseNumberCount(lCase.CaseNumber, lCase.CaseID))
+        Assert.Equal(1, cCase.CaseNumberCount(lCase.CaseNumber, 0))
+    End Sub
+
+    <Fact>
+    Public Sub SealedAndConfidentialCasesNeedTheirRight()
+        Dim lCase As cCase = NewCase()
+        Dim lMessage As String = ""
+        Assert.True(cCase.UserCanAccessCase(lCase.CaseID, _DL.CurrentUser, False, False, lMessage))
+        lCase.CaseSecurity = CourtConstants.CaseSecurity.Sealed
+        lCase.Save()
+        Assert.False(cCase.UserCanAccessCase(lCase.CaseID, _DL.CurrentUser, False, True, lMessage))
+        Assert.Contains("sealed", lMessage)
+        Assert.True(cCase.UserCanAccessCase(lCase.CaseID, _DL.CurrentUser, True, False, lMessage))
+        lCase.CaseSecurity = CourtConstants.CaseSecurity.Confidential
+        lCase.Save()
+        Assert.False(cCase.UserCanAccessCase(lCase.CaseID, _DL.CurrentUser, True, True, lMessage))
+        Dim lParty As New cCaseParty(_DL.DataBase, _DL.Globals) With {.CaseID = lCase.CaseID, .PartyID = _DL.CurrentUser.PartyID, .CasePartyType = "ATT"}
+        lParty.Save()
+        Assert.True(cCase.UserCanAccessCase(lCase.CaseID, _DL.CurrentUser, False, False, lMessage))
+        Assert.False(cCase.UserCanAccessCase(-1, _DL.CurrentUser, True, True, lMessage))
+    End Sub
+
+    <Fact>
+    Public Sub DocketSequenceNumbersCountPerCaseAndDay()
+        Dim lCase As cCase = NewCase()
+        Dim lDay As New Date(2024, 3, 5, 9, 30, 0)
+        Dim lFirst As New cCaseDocket(_DL.DataBase) With {.CaseID = lCase.CaseID, .DocketDate = lDay, .DocketText = "first"}
+        lFirst.Save()
+        Assert.Equal(1, cCase.SetGetNextDocketSequenceNumber(lCase.CaseID, lDay, lFirst.CaseDocketID))
+        Dim lSecond As New cCaseDocket(_DL.DataBase) With {.CaseID = lCase.CaseID, .DocketDate = lDay.AddHours(5), .DocketText = "second"}
+        lSecond.Save()
+        Assert.Equal(2, cCase.SetGetNextDocketSequenceNumber(lCase.CaseID, lSecond.DocketDate, lSecond.CaseDocketID))
+        ' Asking again for a docket that has its number keeps it: the docket itself is not counted.
+        Assert.Equal(2, cCase.SetGetNextDocketSequenceNumber(lCase.CaseID, lSecond.DocketDate, lSecond.CaseDocketID))
+        Assert.Equal(1, cCase.SetGetNextDocketSequenceNumber(lCase.CaseID, lDay.AddDays(1), 0))
+        Dim lReload As New cCaseDocket(_DL.DataBase)
+        Assert.True(lReload.Load(lSecond.CaseDocketID))
+        Assert.Equal(2, lReload.DocketSequenceNumber)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentsAndReversalsApplyToTheCaseFee()
+        Dim lCase As cCase = NewCase()
+        Dim lFee As New cCaseFee(_DL.DataBase) With {.CaseID = lCase.CaseID, .TotalFee = 100D, .WaivedAmount = 10D, .Assessed = True}
+        lFee.Recalculate()
+        lFee.Save()
+        Assert.Equal(90D, lFee.AmountOutstanding)
+
+        Dim lPay As New cTransaction(_DL.DataBase, _DL.Globals)
+        lPay.AddPayment(0, 60D, "cash")
+        lPay.AddCaseFeeDetail(50D, lFee, eEntryType.Normal, Nothing)
+        Assert.Equal(10D, lPay.Balance)
+        lPay.SaveTransaction(False)
+        Assert.Equal(lPay.TransactionID.ToString, lPay.ReceiptNumber)
+        Assert.Equal(lPay.TransactionID, cTransaction.GetTransactionIDFromReceiptNumber(lPay.ReceiptNumber))
+
+        Dim lBack As New cTransaction(_DL.DataBase, _DL.Globals)
+        lBack.AddCaseFeeDetail(20D, lFee, eEntryType.Reverse, Nothing)
+        Assert.Equal(-20D, lBack.TotalAppliedToCaseFee(lFee.CaseFeeID))
+        lBack.SaveTransaction(False, eTransactionStatus.Saved)
+        Dim lStored As New cCaseFee(_DL.DataBase)
+        lStored.Load(lFee.CaseFeeID)
+        Assert.Equal(50D, lStored.AmountPaid)
+        Assert.Equal(40D, lStored.AmountOutstanding)
+        lBack.SaveTransaction(False)
+        lStored.Load(lFee.CaseFeeID)
+        Assert.Equal(30D, lStored.AmountPaid)
+        Assert.Equal(60D, lStored.AmountOutstanding)
+        Dim lReloaded As New cCase(_DL.DataBase, _DL.Globals)
+        lReloaded.Load(lCase.CaseID)
+        Assert.Equal(60D, lReloaded.TotalAssessedAmountOutstanding)
+    End Sub
+
+    <Fact>
+    Public Sub ChangesAreTrackedThroughASave()
+        Dim lCase As cCase = NewCase()
+        Dim lLoaded As New cCase(_DL.DataBase, _DL.Globals)
+        Assert.True(lLoaded.Load(lCase.CaseID))
+        Assert.False(lLoaded.IsDirty)
+        lLoaded.CaseStatus = "OPEN"
+        Assert.True(lLoaded.IsDirty)
+        Assert.Equal({"CaseStatus"}, lLoaded.GetDirtyFields)
+        Dim lParty As New cCaseParty(_DL.DataBase) With {.PartyID = _DL.CurrentUser.PartyID, .CasePartyType = "DEF"}
+        lLoaded.CaseParties.Add(lParty)
+        lLoaded.Save()
+        Assert.False(lLoaded.IsDirty)
+        Assert.Equal(lCase.CaseID, lParty.CaseID)
+        Dim lAgain As New cCase(_DL.DataBase, _DL.Globals)
+        lAgain.Load(lCase.CaseID)
+        Assert.Equal("OPEN", lAgain.CaseStatus)
+        Assert.Equal(lParty.CasePartyID, lAgain.FirstDefendant.CasePartyID)
+        Assert.Equal("Administrator", cCase.FirstDefendantNameFromCaseID(lCase.CaseID))
+        Assert.True(cCase.IsPartyIDInvolvedInCase(lCase.CaseID, _DL.CurrentUser.PartyID))
+    End Sub
+
+    <Fact>
+    Public Sub LookupsAreFoundByGroupAndCode()
+        Dim lGroup As String = "G" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        For Each lPair In {({"B", "Bravo"}), ({"A", "Alpha"})}
+            Dim lLookup As New cLookup(_DL.DataBase) With {.LookupGroup = lGroup, .Code = lPair(0), .Description = lPair(1), .Active = True}
+            lLookup.Save()
+        Next
+        _DL.Globals.ClearGlobals("tblLookup")
+        Dim lLookups As cLookups = _DL.Globals.Lookups
+        Assert.Equal("Alpha", lLookups.GetByCode(" a ", lGroup).Description)
+        Assert.Equal("B", lLookups.GetCodeFromDescription("bravo", lGroup))
+        Assert.Equal("Z", lLookups.GetDescriptionForCode("Z", lGroup))
+        Assert.Equal({"Alpha", "Bravo"}, lLookups.GetComboList(lGroup).Select(Function(l) l.Description).ToArray)
+        Assert.Equal(2, lLookups.GetLookups(lGroup).Count)
+        Assert.False(lLookups.LookupGroupExists(lGroup & "x"))
+    End Sub
+
+End Class
