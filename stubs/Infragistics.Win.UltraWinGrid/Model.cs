@@ -260,8 +260,14 @@ namespace Infragistics.Win.UltraWinGrid
         public void Remove(string key) { var c = Find(key); if (c != null) Remove(c); }
         public void ClearUnbound() { _list.RemoveAll(c => c.IsUnbound); _band.Grid?.BuildView(); }
         internal void Clear() => _list.Clear();
-        public IEnumerator<UltraGridColumn> GetEnumerator() => _list.GetEnumerator();
+        public ColumnEnumerator GetEnumerator() => new ColumnEnumerator(_list);
+        IEnumerator<UltraGridColumn> IEnumerable<UltraGridColumn>.GetEnumerator() => _list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => _list.GetEnumerator();
+    }
+
+    public class ColumnEnumerator : Infragistics.Shared.TypedEnumerator<UltraGridColumn>
+    {
+        public ColumnEnumerator(IEnumerable<UltraGridColumn> items) : base(items) { }
     }
 
     public class SortedColumnsCollection : IEnumerable<UltraGridColumn>, IEnumerable

@@ -353,9 +353,12 @@ namespace Infragistics.Win.UltraWinToolbars
         public void RemoveAt(int index) { _list.RemoveAt(index); Changed(); }
         public void Clear() { _list.Clear(); Changed(); }
         void Changed() { if (_toolbar != null) _manager()?.Rebuild(); }
-        public IEnumerator<ToolBase> GetEnumerator() => _list.GetEnumerator();
+        public ToolEnumerator GetEnumerator() => new ToolEnumerator(_list);
+        IEnumerator<ToolBase> IEnumerable<ToolBase>.GetEnumerator() => _list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => _list.GetEnumerator();
     }
+
+    public class ToolEnumerator : Infragistics.Shared.TypedEnumerator<ToolBase> { public ToolEnumerator(IEnumerable<ToolBase> items) : base(items) { } }
 
     public class RootToolsCollection : ToolsCollection
     {
@@ -454,8 +457,10 @@ namespace Infragistics.Win.UltraWinToolbars
         public void AddRange(UltraToolbar[] toolbars) { foreach (var t in toolbars) { t.Manager = _manager; _list.Add(t); } _manager.Rebuild(); }
         public void Remove(UltraToolbar t) { _list.Remove(t); _manager.Rebuild(); }
         public void Clear() { _list.Clear(); _manager.Rebuild(); }
-        public IEnumerator<UltraToolbar> GetEnumerator() => _list.GetEnumerator();
+        public ToolbarEnumerator GetEnumerator() => new ToolbarEnumerator(_list);
+        IEnumerator<UltraToolbar> IEnumerable<UltraToolbar>.GetEnumerator() => _list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => _list.GetEnumerator();
+        public class ToolbarEnumerator : Infragistics.Shared.TypedEnumerator<UltraToolbar> { public ToolbarEnumerator(IEnumerable<UltraToolbar> items) : base(items) { } }
     }
 
     public class MiniToolbarSettings

@@ -1,0 +1,5 @@
+// Stand-in for the vendor assembly Infragistics.Win.UltraWinTabbedMdi: enumerations that the project's files name.
+namespace Infragistics.Win.UltraWinTabbedMdi
+{
+    public enum ViewStyle { FreeForm, Office2003, Office2007, Office2010, OutlookExpress, SingleBand, Standard, VisualStudio2005 }
+}

@@ -1,0 +1,192 @@
+// Stand-in for the vendor assembly Infragistics.Win.UltraWinTabbedMdi: shows the MDI children of a
+// form as tabs on a strip above the MDI client; clicking a tab activates its form.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+
+namespace Infragistics.Win.UltraWinTabbedMdi
+{
+    public class MdiTabSettings
+    {
+        public AppearanceBase TabAppearance { get; set; } = new Appearance();
+        public AppearanceBase SelectedTabAppearance { get; set; } = new Appearance();
+        public AppearanceBase ActiveTabAppearance { get; set; } = new Appearance();
+        public AppearanceBase HotTrackTabAppearance { get; set; } = new Appearance();
+        public DefaultableBoolean HotTrack { get; set; }
+        public DefaultableBoolean AllowClose { get; set; }
+    }
+
+    public class MdiTabGroupSettings
+    {
+        public int TabHeight { get; set; }
+        public int MaxTabWidth { get; set; }
+        public Infragistics.Win.UltraWinTabs.TabSizing TabSizing { get; set; }
+    }
+
+    public class MdiTab
+    {
+        internal ToolStripButton Button;
+        internal MdiTab(Form form, MdiTabGroup group) { Form = form; TabGroup = group; Key = form.Name; }
+        public Form Form { get; }
+        public string Key { get; set; }
+        public string Text => Form.Text;
+        public string TextResolved => Form.Text;
+        public object Tag { get; set; }
+        public MdiTabSettings Settings { get; } = new MdiTabSettings();
+        public MdiTabGroup TabGroup { get; }
+        public bool IsSelected => TabGroup.SelectedTab == this;
+        public void Close() => Form.Close();
+        public void Activate() => Form.Activate();
+        public void EnsureTabInView() { }
+    }
+
+    public class MdiTabsBaseCollection : IEnumerable<MdiTab>, IEnumerable
+    {
+        internal readonly List<MdiTab> List = new List<MdiTab>();
+        public int Count => List.Count;
+        public MdiTab this[int index] => List[index];
+        public MdiTab this[string key] => List.FirstOrDefault(t => t.Key == key);
+        public int IndexOf(MdiTab t) => List.IndexOf(t);
+        public MdiTabEnumerator GetEnumerator() => new MdiTabEnumerator(List);
+        IEnumerator<MdiTab> IEnumerable<MdiTab>.GetEnumerator() => List.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => List.GetEnumerator();
+        public class MdiTabEnumerator : Infragistics.Shared.TypedEnumerator<MdiTab> { public MdiTabEnumerator(IEnumerable<MdiTab> items) : base(items) { } }
+    }
+
+    public class MdiTabGroup
+    {
+        internal MdiTabGroup(UltraTabbedMdiManager m) { Manager = m; }
+        internal UltraTabbedMdiManager Manager { get; }
+        public MdiTabsBaseCollection Tabs { get; } = new MdiTabsBaseCollection();
+        public MdiTab SelectedTab { get => Manager.ActiveTab; set => value?.Form.Activate(); }
+        public string Key { get; set; }
+    }
+
+    public class MdiTabGroupsCollection : IEnumerable<MdiTabGroup>, IEnumerable
+    {
+        internal readonly List<MdiTabGroup> List = new List<MdiTabGroup>();
+        public int Count => List.Count;
+        public MdiTabGroup this[int index] => List[index];
+        public MdiTabGroupEnumerator GetEnumerator() => new MdiTabGroupEnumerator(List);
+        IEnumerator<MdiTabGroup> IEnumerable<MdiTabGroup>.GetEnumerator() => List.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => List.GetEnumerator();
+        public class MdiTabGroupEnumerator : Infragistics.Shared.TypedEnumerator<MdiTabGroup> { public MdiTabGroupEnumerator(IEnumerable<MdiTabGroup> items) : base(items) { } }
+    }
+
+    public class MdiTabEventArgs : EventArgs { public MdiTabEventArgs(MdiTab tab) { Tab = tab; } public MdiTab Tab { get; } }
+    public class CancelableMdiTabEventArgs : CancelEventArgs { public CancelableMdiTabEventArgs(MdiTab tab) { Tab = tab; } public MdiTab Tab { get; } }
+    public class MdiTabContextMenuEventArgs : CancelEventArgs
+    {
+        public MdiTabContextMenuEventArgs(MdiTab tab, ContextMenu menu) { Tab = tab; ContextMenu = menu; }
+        public MdiTab Tab { get; }
+        public ContextMenu ContextMenu { get; }
+        public MdiTabContextMenu ContextMenuType { get; set; }
+    }
+    public enum MdiTabContextMenu { Default, Reposition }
+    public delegate void MdiTabEventHandler(object sender, MdiTabEventArgs e);
+    public delegate void CancelableMdiTabEventHandler(object sender, CancelableMdiTabEventArgs e);
+    public delegate void MdiTabContextMenuEventHandler(object sender, MdiTabContextMenuEventArgs e);
+
+    /// <summary>Keeps one tab per MDI child of its MdiParent.</summary>
+    public class UltraTabbedMdiManager : Component, ISupportInitialize
+    {
+        Form _parent;
+        readonly ToolStrip _strip = new ToolStrip { Dock = DockStyle.Top, GripStyle = ToolStripGripStyle.Hidden, RenderMode = ToolStripRenderMode.System, CanOverflow = true };
+        MdiTab _active;
+
+        public UltraTabbedMdiManager() { TabGroups.List.Add(new MdiTabGroup(this)); }
+        public UltraTabbedMdiManager(IContainer container) : this() { container?.Add(this); }
+        public MdiTabGroupsCollection TabGroups { get; } = new MdiTabGroupsCollection();
+        public MdiTabSettings TabSettings { get; } = new MdiTabSettings();
+        public MdiTabGroupSettings TabGroupSettings { get; } = new MdiTabGroupSettings();
+        public ViewStyle ViewStyle { get; set; }
+        public Size ImageSize { get; set; }
+        public string SettingsKey { get; set; }
+        public bool Enabled { get; set; } = true;
+        public MdiTab ActiveTab => _active;
+        public event MdiTabEventHandler TabActivated;
+        public event MdiTabEventHandler TabDisplayed;
+        public event MdiTabEventHandler TabClosed;
+        public event CancelableMdiTabEventHandler TabClosing;
+        public event CancelableMdiTabEventHandler TabSelecting;
+        public event MdiTabContextMenuEventHandler InitializeContextMenu;
+
+        public Form MdiParent
+        {
+            get => _parent;
+            set
+            {
+                if (_parent != null) _parent.MdiChildActivate -= OnChildActivate;
+                _parent = value;
+                if (value == null) return;
+                value.MdiChildActivate += OnChildActivate;
+                value.Controls.Add(_strip);
+                var client = value.Controls.OfType<MdiClient>().FirstOrDefault();
+                value.Controls.SetChildIndex(_strip, 0);
+                if (client != null) value.Controls.SetChildIndex(client, 0);
+            }
+        }
+
+        public MdiTab TabFromKey(string key) => TabGroups.SelectMany(g => g.Tabs).FirstOrDefault(t => string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase));
+        public MdiTab TabFromForm(Form f) => TabGroups.SelectMany(g => g.Tabs).FirstOrDefault(t => t.Form == f);
+        public void BeginInit() { }
+        public void EndInit() { }
+
+        void OnChildActivate(object sender, EventArgs e)
+        {
+            var f = _parent.ActiveMdiChild;
+            if (f == null) return;
+            var tab = TabFromForm(f);
+            if (tab == null)
+            {
+                var group = TabGroups[0];
+                tab = new MdiTab(f, group);
+                group.Tabs.List.Add(tab);
+                f.WindowState = FormWindowState.Maximized;
+                f.FormClosing += (s, a) => { if (a.Cancel) return; var c = new CancelableMdiTabEventArgs(tab); TabClosing?.Invoke(this, c); a.Cancel = c.Cancel; };
+                f.FormClosed += (s, a) => Remove(tab);
+                f.TextChanged += (s, a) => { if (tab.Button != null) tab.Button.Text = f.Text; };
+                AddButton(tab);
+                TabDisplayed?.Invoke(this, new MdiTabEventArgs(tab));
+            }
+            _active = tab;
+            foreach (var t in TabGroups[0].Tabs) if (t.Button != null) t.Button.Checked = t == tab;
+            TabActivated?.Invoke(this, new MdiTabEventArgs(tab));
+        }
+
+        void AddButton(MdiTab tab)
+        {
+            var b = new ToolStripButton(tab.Form.Text) { Tag = tab };
+            b.MouseUp += (s, e) =>
+            {
+                if (e.Button == MouseButtons.Right)
+                {
+                    var menu = new ContextMenu();
+                    menu.MenuItems.Add("Close", (o, a) => tab.Close());
+                    var c = new MdiTabContextMenuEventArgs(tab, menu);
+                    InitializeContextMenu?.Invoke(this, c);
+                    if (!c.Cancel) menu.Show(_strip, _strip.PointToClient(Control.MousePosition));
+                    return;
+                }
+                if (tab == _active) return;
+                var sel = new CancelableMdiTabEventArgs(tab);
+                TabSelecting?.Invoke(this, sel);
+                if (!sel.Cancel) tab.Form.Activate();
+            };
+            tab.Button = b;
+            _strip.Items.Add(b);
+        }
+
+        void Remove(MdiTab tab)
+        {
+            tab.TabGroup.Tabs.List.Remove(tab);
+            if (tab.Button != null) { _strip.Items.Remove(tab.Button); tab.Button.Dispose(); }
+            if (_active == tab) _active = null;
+            TabClosed?.Invoke(this, new MdiTabEventArgs(tab));
+        }
+    }
+}
