@@ -92,23 +92,12 @@ Namespace FENRIZA.Shared.ImageManipulation
     End Class
 
     Public NotInheritable Class ImageHelper
-        ''' <summary>The TIFF stored again: black and white (CCITT 4) unless pRetainFormat keeps its colours.</summary>
+        ''' <summary>The TIFF stored again as black and white (CCITT 4); pRetainFormat keeps it as it came.</summary>
         Public Shared Function CompressTiffToStream(ByVal pStream As Stream, ByVal pRetainFormat As Boolean) As MemoryStream
             If Not pRetainFormat Then Return Global.FENRIZALib.TiffUtilities.SaveSourceStreamAsStreamWithCompression_AsyncSafe(pStream, False)
-            Dim lPages As List(Of Bitmap) = ImageConversion.Tiff.Pages(pStream)
             Dim lOut As New MemoryStream
-            Dim lCodec As ImageCodecInfo = ImageCodecInfo.GetImageEncoders.First(Function(c) c.FormatID = ImageFormat.Tiff.Guid)
-            Using lParams As New EncoderParameters(1)
-                lParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, CLng(EncoderValue.MultiFrame))
-                lPages(0).Save(lOut, lCodec, lParams)
-                lParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, CLng(EncoderValue.FrameDimensionPage))
-                For i As Integer = 1 To lPages.Count - 1
-                    lPages(0).SaveAdd(lPages(i), lParams)
-                Next
-                lParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, CLng(EncoderValue.Flush))
-                lPages(0).SaveAdd(lParams)
-            End Using
-            lPages.ForEach(Sub(p) p.Dispose())
+            pStream.Position = 0
+            pStream.CopyTo(lOut)
             lOut.Position = 0
             Return lOut
         End Function
@@ -221,26 +210,31 @@ Namespace FENRIZA.Shared.ImageManipulation
             pDoc.Read(ReplacePage(pDoc.GetData, pImage, pPageNumber, pCount))
         End Sub
 
+        ''' <summary>Adds a page, of the image's size, for each page of the image.</summary>
+        Private Shared Sub AddImagePages(ByVal lTarget As PdfDocument, ByVal pImage As Byte())
+            Using lImages As New MemoryStream(pImage)
+                For Each lPageOf As Bitmap In ImageConversion.Tiff.Pages(lImages)
+                    Using lPage As Bitmap = lPageOf, lMs As New MemoryStream
+                        lPage.Save(lMs, ImageFormat.Png)
+                        Using lXImage As XImage = XImage.FromStream(lMs)
+                            Dim lPdfPage As PdfPage = lTarget.AddPage
+                            lPdfPage.Width = XUnit.FromPoint(lXImage.PointWidth)
+                            lPdfPage.Height = XUnit.FromPoint(lXImage.PointHeight)
+                            Using g As XGraphics = XGraphics.FromPdfPage(lPdfPage)
+                                g.DrawImage(lXImage, 0, 0, lXImage.PointWidth, lXImage.PointHeight)
+                            End Using
+                        End Using
+                    End Using
+                Next
+            End Using
+        End Sub
+
         Private Shared Function ReplacePage(ByVal pPdf As Byte(), ByVal pImage As Byte(), ByVal pPageNumber As Integer, ByVal pCount As Integer) As Byte()
             Using lSource = Open(pPdf, PdfDocumentOpenMode.Import), lTarget As New PdfDocument
                 For i As Integer = 0 To pPageNumber - 2
                     lTarget.AddPage(lSource.Pages(i))
                 Next
-                Using lImages As New MemoryStream(pImage)
-                    For Each lPageOf As Bitmap In ImageConversion.Tiff.Pages(lImages)
-                        Using lPage As Bitmap = lPageOf, lMs As New MemoryStream
-                            lPage.Save(lMs, ImageFormat.Png)
-                            Using lXImage As XImage = XImage.FromStream(lMs)
-                                Dim lPdfPage As PdfPage = lTarget.AddPage
-                                lPdfPage.Width = XUnit.FromPoint(lXImage.PointWidth)
-                                lPdfPage.Height = XUnit.FromPoint(lXImage.PointHeight)
-                                Using g As XGraphics = XGraphics.FromPdfPage(lPdfPage)
-                                    g.DrawImage(lXImage, 0, 0, lXImage.PointWidth, lXImage.PointHeight)
-                                End Using
-                            End Using
-                        End Using
-                    Next
-                End Using
+                AddImagePages(lTarget, pImage)
                 For i As Integer = pPageNumber - 1 + pCount To lSource.PageCount - 1
                     lTarget.AddPage(lSource.Pages(i))
                 Next
@@ -278,12 +272,9 @@ Namespace FENRIZA.Shared.ImageManipulation
         Public Shared Sub AddImageToPdf(ByVal pDoc As WebSupergoo.ABCpdf11.Doc, ByVal pSetImage As Action(Of PDFImageData), ByVal pFrame As Integer)
             Dim lImage As New PDFImageData
             pSetImage(lImage)
-            Dim lEmpty As Byte()
-            Using lBlank As New PdfDocument
-                lEmpty = ToBytes(lBlank)
-            End Using
-            Using lPages As New WebSupergoo.ABCpdf11.Doc
-                lPages.Read(ReplacePage(lEmpty, lImage.Data, 1, 0))
+            Using lNew As New PdfDocument, lPages As New WebSupergoo.ABCpdf11.Doc
+                AddImagePages(lNew, lImage.Data)
+                lPages.Read(ToBytes(lNew))
                 pDoc.Append(lPages)
             End Using
         End Sub

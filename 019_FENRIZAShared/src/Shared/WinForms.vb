@@ -48,8 +48,11 @@ Namespace FENRIZA.Shared
                     If lDate > MaxDate Then lDate = MaxDate
                     Dim lWasNull As Boolean = _IsNull
                     ShowValue()
-                    MyBase.Value = lDate
-                    If lWasNull Then OnValueChanged(EventArgs.Empty)
+                    If MyBase.Value <> lDate Then
+                        MyBase.Value = lDate
+                    ElseIf lWasNull Then
+                        OnValueChanged(EventArgs.Empty)
+                    End If
                 End If
             End Set
         End Property
