@@ -429,7 +429,7 @@ Public NotInheritable Class bCitation
 
         ' Digits are kept as they are. Letters become their two-digit position (A = "01", Z =
         ' "26"), and any other character, such as a dash, becomes "00". Empty input returns 0.
-        Dim sb As New Text.StringBuilder
+        Dim sb As New System.Text.StringBuilder
         For i As Integer = 0 To chars.Length - 1
             If IsNumeric(chars.Substring(i, 1)) Then
                 sb.Append(chars(i))

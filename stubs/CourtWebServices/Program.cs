@@ -2,6 +2,7 @@
 //   /FENRIZAErrorService.svc  the error-logging SOAP service (LogError); GET .../errors lists what it keeps
 //   /payments/                the card payment portal and gateway that 011_NorreDex calls (REST, JSON)
 //   /weaponslicense/          the weapons carry licence service that 015 calls (SOAP 1.2)
+//   /wsImage.asmx             the image web service of the citation scan transmitter (SOAP 1.1)
 // Everything it answers comes from what it was sent. Start: mono CourtWebServices.exe [port] (default 8730).
 using System;
 using System.IO;
@@ -23,6 +24,7 @@ namespace CourtWebServices
             var errors = new ErrorService();
             var payments = new PaymentService($"http://127.0.0.1:{port}/payments");
             var licenses = new WeaponsLicenseService();
+            var images = new ImageService();
             while (true)
             {
                 var ctx = listener.GetContext();
@@ -35,6 +37,7 @@ namespace CourtWebServices
                         Reply reply = path.StartsWith("/FENRIZAErrorService.svc", StringComparison.OrdinalIgnoreCase) ? errors.Handle(ctx.Request, path, body)
                             : path.StartsWith("/payments/", StringComparison.OrdinalIgnoreCase) ? payments.Handle(ctx.Request, path.Substring(9), body)
                             : path.StartsWith("/weaponslicense/", StringComparison.OrdinalIgnoreCase) ? licenses.Handle(ctx.Request, path.Substring(16), body)
+                            : path.StartsWith("/wsImage.asmx", StringComparison.OrdinalIgnoreCase) ? images.Handle(ctx.Request, body)
                             : new Reply(404, "text/plain", "Not found");
                         Send(ctx, reply);
                     }
@@ -50,6 +53,7 @@ namespace CourtWebServices
         {
             byte[] bytes = Encoding.UTF8.GetBytes(reply.Body);
             ctx.Response.StatusCode = reply.Status;
+            ctx.Response.KeepAlive = false;
             ctx.Response.ContentType = reply.ContentType;
             ctx.Response.ContentLength64 = bytes.Length;
             ctx.Response.OutputStream.Write(bytes, 0, bytes.Length);

@@ -1,0 +1,137 @@
+-- The citation scan transmitter's tables and stored procedures (016's data classes call them by
+-- name), run after the court's schema 022_FENRIZACourtBusiness/src/Schema/Court.sql.
+
+ALTER TABLE tblBatch ADD CreatedBy NVARCHAR(255) NULL
+GO
+ALTER TABLE tblBatch ADD IgnoreCheckDigit BIT NULL
+GO
+-- ECitationBatch is a flag that the data classes read and write as a bit.
+ALTER TABLE tblBatch DROP COLUMN ECitationBatch
+GO
+ALTER TABLE tblBatch ADD ECitationBatch BIT NULL
+GO
+ALTER TABLE tblCitation ADD CheckDigit NVARCHAR(10) NULL
+GO
+ALTER TABLE tblCitation ADD BatchID INT NULL
+GO
+ALTER TABLE tblCitation ADD OfficerID INT NULL
+GO
+ALTER TABLE tblCitation ADD TemplateID INT NULL
+GO
+ALTER TABLE tblCitation ADD TemplateHighlightID INT NULL
+GO
+
+-- A batch's columns as dBatch reads them; a batch is sworn once its signature is stored.
+CREATE PROCEDURE dbo.GetBatchByID @batchId INT
+AS
+BEGIN
+    SELECT BatchID, Agency, CreatedBy, CreateDate, Sequence, ScanCompleteDate, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit,
+        CAST(CASE WHEN OfficerSignature IS NULL THEN 0 ELSE 1 END AS BIT) AS OfficerSworn,
+        CAST(CASE WHEN MagistrateSignature IS NULL THEN 0 ELSE 1 END AS BIT) AS MagistrateSworn
+    FROM tblBatch WHERE BatchID = @batchId
+END
+GO
+
+-- A new batch numbered on from the agency's other batches of the day.
+CREATE PROCEDURE dbo.CreateBatchEx3 @agency NVARCHAR(255), @createby NVARCHAR(255), @CountyBranchID INT, @OfficerID INT, @ECitationBatch BIT, @IgnoreCheckDigit BIT
+AS
+BEGIN
+    DECLARE @sequence INT
+    SELECT @sequence = COUNT(*) + 1 FROM tblBatch WHERE Agency = @agency AND CAST(CreateDate AS DATE) = CAST(GETDATE() AS DATE)
+    INSERT INTO tblBatch (Agency, CreatedBy, CreateDate, Sequence, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit)
+    VALUES (@agency, @createby, GETDATE(), @sequence, @CountyBranchID, @OfficerID, @ECitationBatch, @IgnoreCheckDigit)
+    DECLARE @batchId INT
+    SET @batchId = SCOPE_IDENTITY()
+    EXEC dbo.GetBatchByID @batchId
+END
+GO
+
+-- Batches of an agency (all when blank) created between the two dates, of one officer when one is
+-- given; @sworn 1: neither has sworn, 2: the magistrate has not, 3: both have.
+CREATE PROCEDURE dbo.GetBatchesByAgencyEx2 @agency NVARCHAR(255), @fromDate DATETIME, @toDate DATETIME, @officerid INT, @sworn INT
+AS
+BEGIN
+    SELECT BatchID, Agency, CreatedBy, CreateDate, Sequence, ScanCompleteDate, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit,
+        CAST(CASE WHEN OfficerSignature IS NULL THEN 0 ELSE 1 END AS BIT) AS OfficerSworn,
+        CAST(CASE WHEN MagistrateSignature IS NULL THEN 0 ELSE 1 END AS BIT) AS MagistrateSworn
+    FROM tblBatch
+    WHERE (@agency = '' OR Agency = @agency)
+        AND CreateDate >= CAST(@fromDate AS DATE) AND CreateDate < DATEADD(day, 1, CAST(@toDate AS DATE))
+        AND (@officerid = 0 OR OfficerID = @officerid)
+        AND (@sworn = 0
+            OR (@sworn = 1 AND OfficerSignature IS NULL AND MagistrateSignature IS NULL)
+            OR (@sworn = 2 AND OfficerSignature IS NOT NULL AND MagistrateSignature IS NULL)
+            OR (@sworn = 3 AND OfficerSignature IS NOT NULL AND MagistrateSignature IS NOT NULL))
+    ORDER BY CreateDate
+END
+GO
+
+CREATE PROCEDURE dbo.CreateCitationFromBatchEx @citationNumber NVARCHAR(255), @checkDigit NVARCHAR(10), @agency NVARCHAR(255), @batchId INT, @officerID INT,
+    @templateID INT, @templateHighlightID INT, @citationID INT OUTPUT, @casedocketID INT OUTPUT, @startpagesequence INT OUTPUT
+AS
+BEGIN
+    INSERT INTO tblCitation (CitationNumber, CheckDigit, BatchID, OfficerID, TemplateID, TemplateHighlightID, ECitationSkip)
+    VALUES (@citationNumber, @checkDigit, @batchId, @officerID, @templateID, @templateHighlightID, 0)
+    SET @citationID = SCOPE_IDENTITY()
+    SET @casedocketID = 0
+    SET @startpagesequence = 1
+END
+GO
+
+CREATE PROCEDURE dbo.CheckCitation @citationNumber NVARCHAR(255), @checkDigit NVARCHAR(10)
+AS
+BEGIN
+    SELECT CitationID, CAST(CASE WHEN DocumentID IS NULL THEN 0 ELSE 1 END AS BIT) AS documentExists
+    FROM tblCitation WHERE CitationNumber = @citationNumber AND ISNULL(CheckDigit, '') = @checkDigit
+END
+GO
+
+CREATE PROCEDURE dbo.CitationsByBatchID @batchId INT
+AS
+BEGIN
+    SELECT c.CitationID, c.CitationNumber, c.CheckDigit, cs.CaseNumber, CAST(NULL AS NVARCHAR(255)) AS Defendant, CAST(NULL AS NVARCHAR(255)) AS Charge,
+        CAST(NULL AS DATETIME) AS ViolationDate, CAST(NULL AS NVARCHAR(255)) AS Statute, 0 AS MinAgeRequired, CAST(NULL AS DATETIME) AS DOB,
+        CAST(NULL AS NVARCHAR(255)) AS Jurisdiction, CAST(NULL AS NVARCHAR(255)) AS ViolationLocation, CAST(NULL AS NVARCHAR(255)) AS Officer,
+        c.ECitationSkip, c.SkipReason, ISNULL(c.TemplateID, 0) AS TemplateID, ISNULL(c.TemplateHighlightID, 0) AS TemplateHighlightID,
+        CAST(0 AS BIT) AS CompanionCitation, CAST(0 AS BIT) AS Crash
+    FROM tblCitation c LEFT JOIN tblCase cs ON cs.CaseID = c.CaseID
+    WHERE c.BatchID = @batchId ORDER BY c.CitationID
+END
+GO
+
+CREATE PROCEDURE dbo.GetCountyBranches
+AS
+BEGIN
+    SELECT CountyBranchID, CountyBranchCode, CountyBranchDescription FROM tblCountyBranch ORDER BY CountyBranchCode
+END
+GO
+
+CREATE PROCEDURE dbo.GetPartiesByPartyType @partyType NVARCHAR(255)
+AS
+BEGIN
+    SELECT p.PartyID, p.PartyCode, ISNULL(n.LastOrBusinessName, p.PartyCode) AS DisplayName, p.UserLogin, p.BadgeNumber
+    FROM tblParty p LEFT JOIN tblPartyName n ON n.PartyID = p.PartyID AND n.PartyNameType = 'Primary'
+    WHERE p.PrimaryPartyType = @partyType AND ISNULL(p.Active, 1) = 1 ORDER BY p.PartyCode
+END
+GO
+
+CREATE PROCEDURE dbo.CreateDocument
+AS
+BEGIN
+    INSERT INTO tblDocument (CreateDate) VALUES (GETDATE())
+    SELECT CAST(SCOPE_IDENTITY() AS INT) AS DocumentID
+END
+GO
+
+CREATE PROCEDURE dbo.GetCitationImage @citationId INT
+AS
+BEGIN
+    SELECT DocumentID, SourceTableID, SourceTableName, DocumentShare, DocumentPath, DocumentExtension, DocumentImage, DocumentSequence, PageSequence, ModifyByUserID, ModifyDate
+    FROM tblDocument WHERE SourceTableName = 'tblCitation' AND SourceTableID = @citationId ORDER BY PageSequence
+END
+GO
+
+-- Where the image web service answers (the stand-in of stubs/CourtWebServices on this machine),
+-- for the settings group of the FENRIZAAppSettings.config that the program starts with.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('BAY', 'CST', 'ImageWebServiceEndPoint', 'http://127.0.0.1:8730/wsImage.asmx')
+GO
