@@ -115,6 +115,17 @@ Namespace FENRIZA.SharedRemoting
             End Get
         End Property
 
+        ''' <summary>The items, typed.</summary>
+        Public ReadOnly Property Items As List(Of T)
+            Get
+                Return _Items
+            End Get
+        End Property
+
+        Public Function ToIPTGBaseCollection() As IPTGBaseClassCollection
+            Return Me
+        End Function
+
         Public ReadOnly Property InnerList As IList Implements IPTGBaseClassCollection.InnerList
             Get
                 Return _Items
@@ -259,6 +270,47 @@ Namespace FENRIZA.SharedRemoting
             If pAddToCollection Then Add(lItem) Else lItem.ParentCollection = Me
             Return lItem
         End Function
+
+        ''' <summary>A new item, added to the collection.</summary>
+        Public Overridable Function CreateNew() As T
+            Return CType(CreateNewSingleItem(True), T)
+        End Function
+
+        ''' <summary>Replaces the items with the rows a query (text) returns; True when there are any.</summary>
+        Public Overridable Function Load(ByVal pSQL As String) As Boolean
+            LoadBySQL(pSQL)
+            Return _Items.Count > 0
+        End Function
+
+        ''' <summary>The item class's columns (its ID and DBColumn properties) as "a, b, c", for a SELECT.</summary>
+        Public Function GetCSVListofDBFields() As String
+            Dim lItem As New T
+            Dim lNames As New List(Of String) From {lItem.IDFieldName}
+            For Each lProp In GetType(T).GetProperties
+                If Attribute.IsDefined(lProp, GetType(Attributes.DBColumn), True) AndAlso Not lNames.Contains(lProp.Name, StringComparer.OrdinalIgnoreCase) Then lNames.Add(lProp.Name)
+            Next
+            Return String.Join(", ", lNames)
+        End Function
+
+        ''' <summary>A view of the items' columns, filtered (DataView RowFilter syntax) and sorted by a field.</summary>
+        Public Function GetDataViewSorted(ByVal pSortField As String, ByVal pRowFilter As String, ByVal pDescending As Boolean) As DataView
+            Dim lFields As New List(Of String) From {New T().IDFieldName}
+            lFields.AddRange(GetCSVListofDBFields.Split(","c).Select(Function(f) f.Trim).Where(Function(f) Not lFields.Contains(f)))
+            For Each lItem As T In _Items
+                For Each lName As String In lItem.GetFieldNames
+                    If Not lFields.Contains(lName, StringComparer.OrdinalIgnoreCase) Then lFields.Add(lName)
+                Next
+            Next
+            Dim lTable As DataTable = GetDataTableWithSpecificFields(lFields)
+            Return New DataView(lTable, pRowFilter, If(String.IsNullOrEmpty(pSortField), "", pSortField & If(pDescending, " DESC", " ASC")), DataViewRowState.CurrentRows)
+        End Function
+
+        ''' <summary>Deletes every item: now when pDeleteNow is True, else when the collection is saved.</summary>
+        Public Sub DeleteAllItemsInCollection(ByVal pDeleteNow As Boolean)
+            For Each lItem As T In _Items.ToList
+                lItem.Delete(pDeleteNow)
+            Next
+        End Sub
 
         ''' <summary>Replaces the items with the rows a query returns.</summary>
         Public Overridable Sub LoadBySQL(ByVal pSQL As String, ByVal ParamArray pParams() As DbParameter)

@@ -53,6 +53,11 @@ Namespace FENRIZA.SharedRemoting
         Private _Loading As Boolean
 
         Public Property IsDeleted As Boolean
+        ''' <summary>While True, changed values neither mark the object dirty nor raise the change events.</summary>
+        Public Property SuppressDirty As Boolean
+        ''' <summary>While True, changed values do not mark the object dirty, but the changed columns are still listed (and saved).</summary>
+        Public Property SuppressDirtyButAllowFieldChangedCollectionToBeModified As Boolean
+        Public ReadOnly Property IsDisposed As Boolean
         Public Property EnableAutoDocket As Boolean = True
         ''' <summary>Cases that received an automatic docket entry when this object was saved.</summary>
         Public ReadOnly Property AutoDocketCaseIDs As New List(Of Integer)
@@ -152,7 +157,7 @@ Namespace FENRIZA.SharedRemoting
                 If IsDeleted Then
                     DeleteRow(lDB)
                 Else
-                    If lWasNew OrElse IsDirty Then SaveRow(lDB, lWasNew)
+                    If lWasNew OrElse HasChanges Then SaveRow(lDB, lWasNew)
                     For Each lChild As IPTGBaseClassCollection In GetChildCollections()
                         lChild.Save()
                     Next
@@ -232,8 +237,9 @@ Namespace FENRIZA.SharedRemoting
             Dim lOld As Object = GetValue(pFieldName)
             If _Fields.ContainsKey(pFieldName) AndAlso Object.Equals(lOld, pValue) Then Exit Sub
             _Fields(pFieldName) = pValue
-            If _Loading Then Exit Sub
+            If _Loading OrElse SuppressDirty Then Exit Sub
             _DirtyFields.Add(pFieldName)
+            If SuppressDirtyButAllowFieldChangedCollectionToBeModified Then Exit Sub
             _IsDirty = True
             OnValueChanged(FindProperty(pFieldName)?.Name, pFieldName)
         End Sub
@@ -279,6 +285,23 @@ Namespace FENRIZA.SharedRemoting
             End Set
         End Property
 
+        ''' <summary>The names of the columns the object holds a value for.</summary>
+        Public Function GetFieldNames() As String()
+            Return _Fields.Keys.ToArray
+        End Function
+
+        ''' <summary>Forgets every value: the object is new and clean again.</summary>
+        Public Overridable Sub Clear()
+            _Fields.Clear()
+            IsDeleted = False
+            MarkClean()
+        End Sub
+
+        ''' <summary>Reads the object's row again, dropping unsaved changes.</summary>
+        Public Overridable Sub Refresh()
+            If Not IsNew Then Load(ID)
+        End Sub
+
         Public Function FieldExists(ByVal pFieldName As String) As Boolean Implements IPTGBaseClassItem.FieldExists
             Return _Fields.ContainsKey(pFieldName) OrElse FindProperty(pFieldName) IsNot Nothing
         End Function
@@ -307,6 +330,13 @@ Namespace FENRIZA.SharedRemoting
         Public Sub MarkClean()
             IsDirty = False
         End Sub
+
+        ''' <summary>Whether a save is due: the object changed, or changed columns are listed.</summary>
+        Private ReadOnly Property HasChanges As Boolean
+            Get
+                Return _IsDirty OrElse _DirtyFields.Count > 0
+            End Get
+        End Property
 #End Region
 
 #Region "Parents and children"
@@ -426,6 +456,7 @@ Namespace FENRIZA.SharedRemoting
 #End Region
 
         Public Overridable Sub Dispose() Implements IDisposable.Dispose
+            _IsDisposed = True
             _ParentCollection = Nothing
             GC.SuppressFinalize(Me)
         End Sub
