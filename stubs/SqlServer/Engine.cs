@@ -152,19 +152,38 @@ sealed class Engine
         vars ??= new(StringComparer.OrdinalIgnoreCase);
         try
         {
-            if (IsCreateProc(t)) { StoreProc(t); Sink.Done(null); return; }
+            if (IsCreate(t, "PROC") || IsCreate(t, "PROCEDURE")) { StoreProc(t); Sink.Done(null); return; }
+            if (IsCreate(t, "FUNCTION")) { CreateFunction(t); Sink.Done(null); return; }
             Exec(Parser.Parse(t), vars);
         }
         catch (ReturnSignal) { }
         catch (SqlError e) { Sink.Message(e.Number, e.Class, e.Message); }
     }
 
-    static bool IsCreateProc(List<Tok> t)
+    static bool IsCreate(List<Tok> t, string what)
     {
         int i = 0;
         if (t[0].Is("CREATE") || t[0].Is("ALTER")) i = 1; else return false;
         if (i + 1 < t.Count && t[i].Is("OR") && t[i + 1].Is("ALTER")) i += 2;
-        return i < t.Count && (t[i].Is("PROC") || t[i].Is("PROCEDURE"));
+        return i < t.Count && t[i].Is(what);
+    }
+
+    /// <summary>A scalar function of one RETURN becomes a PostgreSQL SQL function.</summary>
+    void CreateFunction(List<Tok> t)
+    {
+        int i = t.FindIndex(x => x.Is("FUNCTION")) + 1;
+        var name = t[i++].S; while (i + 1 < t.Count && t[i].IsOp(".")) { name = t[i + 1].S; i += 2; }
+        int close = Lexer.Close(t, i);
+        var ps = Lexer.Split(t, i + 1, close).Where(p => p.Count > 1).ToList();
+        int j = close + 2; var ret = Translator.Type(t, ref j, false);
+        int ret0 = t.FindIndex(j, x => x.Is("RETURN"));
+        int end = t.FindLastIndex(x => x.Is("END"));
+        if (ret0 < 0 || end < ret0) throw new SqlError(102, $"The SQL Server stand-in makes functions of one RETURN only ('{name}').", 15);
+        var types = ps.Select(p => { int k = p[1].Is("AS") ? 2 : 1; return string.Join(" ", Translator.Type(p, ref k, false)); }).ToList();
+        var tr = new Translator(v => { int k = ps.FindIndex(p => p[0].S.Equals(v, StringComparison.OrdinalIgnoreCase)); if (k < 0) throw Undeclared(v); return "$" + (k + 1); });
+        var expr = tr.Translate(t.GetRange(ret0 + 1, end - ret0 - 1));
+        string retType = string.Join(" ", ret);
+        Pg($"CREATE OR REPLACE FUNCTION {name}({string.Join(", ", types)}) RETURNS {retType} LANGUAGE sql STABLE AS $tds$ SELECT CAST(({expr}) AS {retType}) $tds$");
     }
 
     void Exec(Node n, Dictionary<string, Var> vars)
@@ -302,7 +321,7 @@ sealed class Engine
     {
         int i = 1; while (!(t[i].Is("PROC") || t[i].Is("PROCEDURE"))) i++;
         i++;
-        var name = new List<Tok>(); while (i < t.Count && (t[i].IsName || t[i].IsOp("."))) name.Add(t[i++]);
+        var name = new List<Tok> { t[i++] }; while (i + 1 < t.Count && t[i].IsOp(".")) { name.Add(t[i + 1]); i += 2; }
         int asAt = i, depth = 0;
         for (; asAt < t.Count; asAt++) { if (t[asAt].IsOp("(")) depth++; else if (t[asAt].IsOp(")")) depth--; else if (depth == 0 && t[asAt].Is("AS")) break; }
         var ps = t.GetRange(i, asAt - i);
@@ -472,6 +491,7 @@ sealed class Engine
     {
         if (pg == "?column?") return "";
         if (tr.Aliases.TryGetValue(pg, out var a)) return a;
+        if (tr.Calls.Contains(pg) || pg is "coalesce" or "tds_isnull") return "";
         if (SchemaNames.TryGetValue(pg, out var s)) return s;
         return tr.Names.TryGetValue(pg, out var n) ? n : pg;
     }

@@ -14,7 +14,7 @@ sealed class Settings
     public string Pg = "Host=127.0.0.1;Port=54330;Username=postgres";
     public string Database = "Court", User = "sa", Password = "CourtStandIn1";
     public string? Load;
-    public string PgFor(string database) => new NpgsqlConnectionStringBuilder(Pg) { Database = database.ToLowerInvariant(), Timezone = "UTC" }.ConnectionString;
+    public string PgFor(string database) => new NpgsqlConnectionStringBuilder(Pg) { Database = database.Equals("master", StringComparison.OrdinalIgnoreCase) ? "postgres" : database.ToLowerInvariant(), Timezone = "UTC" }.ConnectionString;
 }
 
 static class Program
@@ -32,6 +32,7 @@ static class Program
                 case "--password": cfg.Password = args[i + 1]; break;
                 case "--load": cfg.Load = args[i + 1]; break;
             }
+        if (cfg.Load != null) Drop(cfg);
         Setup(cfg);
         if (cfg.Load != null) return Load(cfg);
         var listener = new TcpListener(IPAddress.Loopback, cfg.Port);
@@ -57,6 +58,13 @@ static class Program
             if (exists == null) new NpgsqlCommand($"CREATE DATABASE \"{cfg.Database.ToLowerInvariant()}\" TEMPLATE template1", c).ExecuteNonQuery();
         }
         using (var c = new NpgsqlConnection(cfg.PgFor(cfg.Database))) { c.Open(); new NpgsqlCommand(sql, c).ExecuteNonQuery(); }
+    }
+
+    /// <summary>A script is loaded into a new database: the old one goes first.</summary>
+    static void Drop(Settings cfg)
+    {
+        using var c = new NpgsqlConnection(cfg.PgFor("postgres")); c.Open();
+        new NpgsqlCommand($"DROP DATABASE IF EXISTS \"{cfg.Database.ToLowerInvariant()}\" WITH (FORCE)", c).ExecuteNonQuery();
     }
 
     /// <summary>Runs a T-SQL script, batch by batch between GO lines, through the stand-in's own engine.</summary>

@@ -104,6 +104,7 @@ sealed class Translator
     readonly Func<string, string> bind;
     public readonly Dictionary<string, string> Names = new(StringComparer.OrdinalIgnoreCase);
     public readonly Dictionary<string, string> Aliases = new(StringComparer.OrdinalIgnoreCase);
+    public readonly HashSet<string> Calls = new(StringComparer.OrdinalIgnoreCase);
     public Translator(Func<string, string> bind) { this.bind = bind; }
 
     public string Translate(List<Tok> stmt)
@@ -130,13 +131,23 @@ sealed class Translator
             if (k.Is("COLLATE") && i + 1 < t.Count) { i++; continue; }
             if (k.Is("LIKE")) { o.Add(new Tok(K.Word, "ILIKE")); continue; }
             if (k.Is("INTO") && i + 1 < t.Count && t[i + 1].S.StartsWith('#') && o.Count > 0 && !o[0].Is("INSERT")) { o.Add(k); o.Add(new Tok(K.Word, "TEMP")); continue; }
+            if (k.Is("master") && i + 1 < t.Count && t[i + 1].IsOp(".")) { i++; continue; }
+            if ((k.Is("sysdatabases") || (k.Is("sys") && i + 2 < t.Count && t[i + 2].Is("databases"))) && !call)
+            {
+                if (k.Is("sys")) i += 2;
+                o.AddRange(W("(SELECT datname::text AS name FROM pg_database WHERE NOT datistemplate AND datname <> 'postgres') sysdatabases")); continue;
+            }
+            if (k.Is("CASE")) Calls.Add("case");
             if (k.K != K.Word || !call) { o.Add(k); continue; }
+            Calls.Add(k.S);
             int close = Lexer.Close(t, i + 1);
             var args = Lexer.Split(t, i + 2, close).Select(Rewrite).ToList();
             string f = k.S.ToUpperInvariant();
             List<Tok>? r = null;
             switch (f)
             {
+                case "ISNULL" when args.Count == 2 && args[1].Count == 1 && args[1][0].K is K.Str or K.Num:
+                    r = Call("tds_isnull", new() { args[0], new() { new Tok(K.Str, args[1][0].S) } }); break;
                 case "ISNULL": r = Call("COALESCE", args); break;
                 case "DATEADD" when args.Count == 3: r = Call("dateadd", new() { Part(args[0]), args[1], Date(args[2]) }); break;
                 case "DATEDIFF" when args.Count == 3: r = Call("datediff", new() { Part(args[0]), Date(args[1]), Date(args[2]) }); break;

@@ -73,3 +73,23 @@ CREATE OR REPLACE FUNCTION month(timestamp) RETURNS integer LANGUAGE sql IMMUTAB
 CREATE OR REPLACE FUNCTION day(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(day from $1)::int';
 -- The spelling of the names that the schema script gave, for the column names of results.
 CREATE TABLE IF NOT EXISTS tds_names (name citext PRIMARY KEY);
+-- T-SQL's ISNULL(x, literal): the literal takes x's type, as T-SQL converts it ('' is 0 for a number, 1 is true for a bit).
+CREATE OR REPLACE FUNCTION tds_isnull(anyelement, text) RETURNS anyelement LANGUAGE plpgsql IMMUTABLE AS $$
+DECLARE r ALIAS FOR $0;
+BEGIN
+  IF $1 IS NOT NULL THEN RETURN $1; END IF;
+  IF $2 IS NULL THEN RETURN NULL; END IF;
+  IF pg_typeof($1) = 'boolean'::regtype THEN r := $2 NOT IN ('0', '', 'false', 'False');
+  ELSIF $2 = '' AND pg_typeof($1) IN ('integer'::regtype, 'bigint'::regtype, 'smallint'::regtype, 'numeric'::regtype, 'double precision'::regtype, 'real'::regtype) THEN r := 0;
+  ELSIF $2 = '' AND pg_typeof($1) IN ('timestamp without time zone'::regtype, 'date'::regtype) THEN r := '1900-01-01';
+  ELSE r := $2; END IF;
+  RETURN r;
+END $$;
+-- A number compared with a text column: T-SQL converts; here the number becomes text.
+DO $$ DECLARE t text; BEGIN
+  FOREACH t IN ARRAY ARRAY['integer', 'bigint', 'smallint', 'numeric'] LOOP
+    IF NOT EXISTS (SELECT 1 FROM pg_cast WHERE castsource = t::regtype AND casttarget = 'citext'::regtype) THEN
+      EXECUTE format('CREATE CAST (%s AS citext) WITH INOUT AS IMPLICIT', t);
+    END IF;
+  END LOOP;
+END $$;
