@@ -92,6 +92,16 @@ Public Class BusinessObjectTests
         lPart.Name = "Bolt"
         Assert.False(lPart.IsDirty)
         Assert.Empty(lRaised)
+        lPart.SuppressDirty = True
+        lPart.Name = "Nut"
+        Assert.False(lPart.IsDirty)
+        Assert.Empty(lPart.GetDirtyFields)
+        lPart.SuppressDirty = False
+        lPart.SuppressDirtyButAllowFieldChangedCollectionToBeModified = True
+        lPart.Name = "Washer"
+        Assert.False(lPart.IsDirty)
+        Assert.Equal({"Name"}, lPart.GetDirtyFields)
+        Assert.Empty(lRaised)
     End Sub
 
     <Fact>
