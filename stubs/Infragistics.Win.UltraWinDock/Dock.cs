@@ -70,15 +70,31 @@ namespace Infragistics.Win.UltraWinDock
         }
     }
 
-    public class DockAreaPane : DockablePaneBase
+    public class PanesCollection : List<DockablePaneBase>
+    {
+        public DockablePaneBase this[string key] => Find(p => p.Key == key);
+        public bool Contains(string key) => this[key] != null;
+    }
+
+    public class DockableGroupPane : DockablePaneBase
+    {
+        public ChildPaneStyle ChildPaneStyle { get; set; }
+        public PanesCollection Panes { get; } = new PanesCollection();
+    }
+
+    public class DockAreaPane : DockableGroupPane
     {
         public DockAreaPane() { }
         public DockAreaPane(DockedLocation location, Guid id) { DockedLocation = location; Key = id.ToString(); }
         public DockedLocation DockedLocation { get; set; }
-        public ChildPaneStyle ChildPaneStyle { get; set; }
         public Point FloatingLocation { get; set; }
-        public DockAreaPane DockedBefore { get; set; }
-        public List<DockablePaneBase> Panes { get; } = new List<DockablePaneBase>();
+        public Guid DockedBefore { get; set; }
+    }
+
+    public class ControlPanesCollection : List<DockableControlPane>
+    {
+        public DockableControlPane this[string key] => Find(p => p.Key == key);
+        public bool Contains(string key) => this[key] != null;
     }
 
     public class InitializePaneEventArgs : EventArgs { public InitializePaneEventArgs(DockableControlPane pane) { Pane = pane; } public DockableControlPane Pane { get; } }
@@ -99,7 +115,7 @@ namespace Infragistics.Win.UltraWinDock
         public UltraDockManager() { DockAreas = new DockAreasCollection(this); }
         public UltraDockManager(IContainer container) : this() { container?.Add(this); }
         public DockAreasCollection DockAreas { get; }
-        public List<DockableControlPane> ControlPanes => DockAreas.SelectMany(a => a.Panes).OfType<DockableControlPane>().ToList();
+        public ControlPanesCollection ControlPanes { get { var c = new ControlPanesCollection(); c.AddRange(DockAreas.SelectMany(a => a.Panes).OfType<DockableControlPane>()); return c; } }
         public Control HostControl { get; set; }
         public string SettingsKey { get; set; }
         public SaveSettingsFormat SaveSettingsFormat { get; set; }

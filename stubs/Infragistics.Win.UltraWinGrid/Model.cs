@@ -326,9 +326,13 @@ namespace Infragistics.Win.UltraWinGrid
     {
         internal Action Changed;
         public string Key { get; set; }
-        public List<FilterCondition> FilterConditions { get; } = new List<FilterCondition>();
+        public FilterConditionsCollection FilterConditions { get; } = new FilterConditionsCollection();
         public FilterLogicalOperator LogicalOperator { get; set; }
         public void ClearFilterConditions() { FilterConditions.Clear(); Changed?.Invoke(); }
+    }
+    public class FilterConditionsCollection : List<FilterCondition>
+    {
+        public FilterCondition Add(FilterComparisionOperator op, object value) { var c = new FilterCondition(op, value); Add(c); return c; }
     }
     public enum FilterLogicalOperator { And, Or }
 
@@ -351,6 +355,7 @@ namespace Infragistics.Win.UltraWinGrid
         public string Caption { get => _caption; set { _caption = value; Changed?.Invoke(); } }
         public AppearanceBase Appearance { get; set; } = new Appearance();
         public string ToolTipText { get; set; }
+        public UltraGridGroup Group { get; set; }
         public bool Fixed { get; set; }
         public bool Enabled { get; set; } = true;
     }
@@ -361,7 +366,6 @@ namespace Infragistics.Win.UltraWinGrid
         internal ColumnHeader(UltraGridColumn c) { Column = c; }
         public UltraGridColumn Column { get; }
         public UltraGridBand Band => Column.Band;
-        public UltraGridGroup Group { get; set; }
         public int VisiblePosition { get => _position; set { _position = value; Changed?.Invoke(); } }
         public SortIndicator SortIndicator { get => Column.SortIndicator; set => Column.SortIndicator = value; }
     }

@@ -47,6 +47,7 @@ namespace Infragistics.Win.UltraWinListView
         object _value;
         readonly Dictionary<string, UltraListViewSubItem> _subItems = new Dictionary<string, UltraListViewSubItem>();
         public UltraListViewItem() { }
+        public UltraListViewItem(string key) { Key = key; }
         public UltraListViewItem(object value, object[] subItemValues) { _value = value; Pending = subItemValues; }
         internal object[] Pending;
         internal UltraListView Owner { get; set; }
@@ -70,6 +71,7 @@ namespace Infragistics.Win.UltraWinListView
             public UltraListViewSubItem this[UltraListViewSubItemColumn column] => this[column.Key];
         }
         public void Activate() { if (Owner != null) Owner.ActiveItem = this; }
+        public void Dispose() { }
         public void BringIntoView() => View?.EnsureVisible();
         public override string ToString() => Text;
     }

@@ -20,6 +20,7 @@ namespace Infragistics.Win.UltraWinSchedule
         public string Description { get; set; }
         public string Location { get; set; }
         public bool AllDayEvent { get; set; }
+        public bool Locked { get; set; }
         public object Tag { get; set; }
         public AppearanceBase Appearance { get; set; } = new Appearance();
         public override string ToString() => AllDayEvent ? Subject : StartDateTime.ToShortTimeString() + "-" + EndDateTime.ToShortTimeString() + "  " + Subject;
@@ -182,6 +183,9 @@ namespace Infragistics.Win.UltraWinSchedule
         public event CancelableAppointmentsEventHandler BeforeAppointmentsMoved;
         public event BeforeAppointmentResizedEventHandler BeforeAppointmentResized;
         public int TimeSlotInterval { get; set; }
+        public bool AllowColumnResizing { get; set; }
+        public bool AutoAppointmentDialog { get; set; }
+        public bool ShowClickToAddIndicator { get; set; }
         internal override void Reload()
         {
             _list.Items.Clear();

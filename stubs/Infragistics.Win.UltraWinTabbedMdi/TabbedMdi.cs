@@ -27,8 +27,9 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         public Infragistics.Win.UltraWinTabs.TabSizing TabSizing { get; set; }
     }
 
-    public class MdiTab
+    public class MdiTab : IDisposable
     {
+        public void Dispose() { }
         internal ToolStripButton Button;
         internal MdiTab(Form form, MdiTabGroup group) { Form = form; TabGroup = group; Key = form.Name; }
         public Form Form { get; }

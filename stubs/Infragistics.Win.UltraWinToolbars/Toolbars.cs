@@ -33,6 +33,8 @@ namespace Infragistics.Win.UltraWinToolbars
         public bool Visible { get => _visible; set { _visible = value; Update(); } }
         public string ToolTipText { get => _toolTip; set { _toolTip = value; Update(); } }
         public string Category { get; set; } = "";
+        public string AccessibleDescription { get; set; }
+        public string ToolTipTitle { get; set; }
         public string CustomizerCaption { get; set; }
         public string DescriptionOnMenu { get; set; }
         public ToolDisplayStyle DisplayStyle { get; set; }
@@ -85,6 +87,10 @@ namespace Infragistics.Win.UltraWinToolbars
         public UltraToolbar OwningToolbar { get; internal set; }
         public ToolBase Clone() => (ToolBase)MemberwiseClone();
         public void PerformClick() => Manager?.OnToolClick(this);
+        public ToolBase UnderlyingTool => this;
+        public bool Disposed { get; private set; }
+        public void Dispose() { Disposed = true; foreach (var i in Items.ToArray()) i.Dispose(); }
+        public void BringIntoView() { }
 
         // The Windows Forms items that show this root tool.
         internal readonly List<ToolStripItem> Items = new List<ToolStripItem>();
@@ -211,6 +217,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public int Value { get => ((ProgressBarTool)Root)._value; set { var r = (ProgressBarTool)Root; r._value = value; foreach (var i in r.Items.OfType<ToolStripProgressBar>()) i.Value = Math.Max(i.Minimum, Math.Min(i.Maximum, value)); } }
         public int MaxValue { get => ((ProgressBarTool)Root)._max; set { var r = (ProgressBarTool)Root; r._max = value; foreach (var i in r.Items.OfType<ToolStripProgressBar>()) i.Maximum = value; } }
         public int MinValue { get; set; }
+        public int Maximum { get => MaxValue; set => MaxValue = value; }
         internal override ToolStripItem CreateItem(bool onMenu) => new ToolStripProgressBar { Maximum = MaxValue, Value = Math.Min(Value, MaxValue) };
         internal override void UpdateItem(ToolStripItem item) { base.UpdateItem(item); item.Text = null; }
     }
@@ -332,6 +339,8 @@ namespace Infragistics.Win.UltraWinToolbars
         public ToolBase this[string key] => _list.FirstOrDefault(t => string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase)) ?? throw new KeyNotFoundException("No tool with the key " + key);
         public bool Exists(string key) => _list.Any(t => string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase));
         public bool Contains(ToolBase tool) => _list.Contains(tool);
+        public bool Contains(string key) => Exists(key);
+        public void Dispose() { foreach (var t in _list.ToList()) t.Dispose(); _list.Clear(); }
         public int IndexOf(string key) => _list.FindIndex(t => string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase));
         public int IndexOf(ToolBase tool) => _list.IndexOf(tool);
         void Own(ToolBase t) { t.Manager = _manager() ?? t.Manager; if (_toolbar != null) t.OwningToolbar = _toolbar; }
@@ -457,6 +466,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public void AddRange(UltraToolbar[] toolbars) { foreach (var t in toolbars) { t.Manager = _manager; _list.Add(t); } _manager.Rebuild(); }
         public void Remove(UltraToolbar t) { _list.Remove(t); _manager.Rebuild(); }
         public void Clear() { _list.Clear(); _manager.Rebuild(); }
+        public void Dispose() { _list.Clear(); _manager.Rebuild(); }
         public ToolbarEnumerator GetEnumerator() => new ToolbarEnumerator(_list);
         IEnumerator<UltraToolbar> IEnumerable<UltraToolbar>.GetEnumerator() => _list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => _list.GetEnumerator();
@@ -498,6 +508,8 @@ namespace Infragistics.Win.UltraWinToolbars
     {
         public bool ShowQuickCustomizeMenu { get; set; }
         public bool ShowToolbarList { get; set; } = true;
+        public bool ShowCustomizeMenuItem { get; set; } = true;
+        public bool ShowToolbarMenuItems { get; set; } = true;
     }
 
     public class ToolKeyEventArgs : KeyEventArgs

@@ -20,6 +20,15 @@ namespace Infragistics.Win.UltraWinTree
         public int Width { get; set; }
         public bool Visible { get; set; } = true;
         public ColumnAutoSizeMode AutoSizeMode { get; set; }
+        public UltraTreeNodeColumnLayoutInfo LayoutInfo { get; } = new UltraTreeNodeColumnLayoutInfo();
+    }
+
+    public enum NodeLayoutLabelPosition { Default, None, Top, Left, WithinNodeArea }
+    public class UltraTreeNodeColumnLayoutInfo
+    {
+        public Size PreferredCellSize { get; set; }
+        public Size PreferredLabelSize { get; set; }
+        public NodeLayoutLabelPosition LabelPosition { get; set; }
     }
 
     public class UltraTreeColumnSet
@@ -94,11 +103,14 @@ namespace Infragistics.Win.UltraWinTree
         UltraTreeNodeColumn ColumnOf(string key) => ColumnSet?.Columns.FirstOrDefault(c => c.Key == key) ?? _cells.Keys.FirstOrDefault(c => c.Key == key) ?? new UltraTreeNodeColumn { Key = key };
         public UltraTreeNodeCell this[UltraTreeNodeColumn column] => Cells[column];
         public CellsAccessor Cells => new CellsAccessor(this);
+        public void SetCellValue(UltraTreeNodeColumn column, object value) => Cells[column].Value = value;
+        public object GetCellValue(UltraTreeNodeColumn column) => Cells[column].Value;
 
         public class CellsAccessor
         {
             readonly UltraTreeNode _n;
             internal CellsAccessor(UltraTreeNode n) { _n = n; }
+            public int Count => _n._cells.Count;
             public UltraTreeNodeCell this[UltraTreeNodeColumn column] { get { if (!_n._cells.TryGetValue(column, out var c)) _n._cells[column] = c = new UltraTreeNodeCell(_n, column); return c; } }
             public UltraTreeNodeCell this[string key] => this[_n.ColumnOf(key)];
             public UltraTreeNodeCell this[int index] => this[_n.ColumnSet?.Columns.ElementAtOrDefault(index) ?? _n._cells.Keys.ElementAtOrDefault(index) ?? new UltraTreeNodeColumn { Key = index.ToString() }];
@@ -130,11 +142,13 @@ namespace Infragistics.Win.UltraWinTree
         public void Remove(UltraTreeNode node) => _nodes.Remove(node.TreeNode);
         public void RemoveAt(int index) => _nodes.RemoveAt(index);
         public void Clear() => _nodes.Clear();
-        public Infragistics.Shared.TypedEnumerator<UltraTreeNode> GetEnumerator() => new Infragistics.Shared.TypedEnumerator<UltraTreeNode>(this.AsEnumerable());
+        public NodeEnumerator GetEnumerator() => new NodeEnumerator(AsEnumerable());
         IEnumerable<UltraTreeNode> AsEnumerable() => _nodes.Cast<TreeNode>().Select(n => (UltraTreeNode)n.Tag);
         IEnumerator<UltraTreeNode> IEnumerable<UltraTreeNode>.GetEnumerator() => AsEnumerable().GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => AsEnumerable().GetEnumerator();
     }
+
+    public class NodeEnumerator : Infragistics.Shared.TypedEnumerator<UltraTreeNode> { public NodeEnumerator(IEnumerable<UltraTreeNode> items) : base(items) { } }
 
     public class SelectedNodesCollection : List<UltraTreeNode> { }
 

@@ -143,6 +143,10 @@ namespace Infragistics.Win.Misc.CommonControls
     public class AnimationControl : Control
     {
         public AnimationType AnimationType { get; set; }
+        public AnimationType AnimationSource { get; set; }
+        public bool AutoCenter { get; set; }
+        public bool AutoPlay { get; set; }
+        public UIElementBorderStyle BorderStyle { get; set; }
         public int AnimationSpeed { get; set; }
         public bool AnimationEnabled { get; set; }
         public bool Animating { get; private set; }
@@ -398,6 +402,7 @@ namespace Infragistics.Win.UltraWinSpellChecker
     public class SpellCheckerSettings
     {
         public bool CheckAsYouType { get; set; }
+        public bool Enabled { get; set; } = true;
         public SpellCheckingMode SpellCheckingMode { get; set; }
         public bool AllowCaseInsensitiveSuggestions { get; set; }
     }
