@@ -41,6 +41,12 @@ Namespace FENRIZALib
             End Get
         End Property
 
+        Public ReadOnly Property CanAccess As Boolean
+            Get
+                Return RightPermission >= PermissionEnum.ReadOnly
+            End Get
+        End Property
+
         Public ReadOnly Property CanUpdate As Boolean
             Get
                 Return RightPermission >= PermissionEnum.Update

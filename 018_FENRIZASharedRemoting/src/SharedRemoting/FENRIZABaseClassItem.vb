@@ -47,6 +47,7 @@ Namespace FENRIZA.SharedRemoting
 
         Protected ReadOnly _Fields As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         Protected ReadOnly _DirtyFields As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+        Private ReadOnly _OriginalValues As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         Private _DataBase As FENRIZADataBase
         Private _ParentCollection As IPTGBaseClassCollection
         Private _IsDirty As Boolean
@@ -236,6 +237,7 @@ Namespace FENRIZA.SharedRemoting
             If TypeOf pValue Is DBNull Then pValue = Nothing
             Dim lOld As Object = GetValue(pFieldName)
             If _Fields.ContainsKey(pFieldName) AndAlso Object.Equals(lOld, pValue) Then Exit Sub
+            If Not _Loading AndAlso Not _OriginalValues.ContainsKey(pFieldName) Then _OriginalValues(pFieldName) = lOld
             _Fields(pFieldName) = pValue
             If _Loading OrElse SuppressDirty Then Exit Sub
             _DirtyFields.Add(pFieldName)
@@ -285,6 +287,13 @@ Namespace FENRIZA.SharedRemoting
             End Set
         End Property
 
+        ''' <summary>A column's value as it was loaded or last saved, before the changes since.</summary>
+        Public Function GetFieldOriginalValue(ByVal pFieldName As String) As Object
+            Dim lValue As Object = Nothing
+            If _OriginalValues.TryGetValue(pFieldName, lValue) Then Return lValue
+            Return GetValue(pFieldName)
+        End Function
+
         ''' <summary>The names of the columns the object holds a value for.</summary>
         Public Function GetFieldNames() As String()
             Return _Fields.Keys.ToArray
@@ -319,7 +328,10 @@ Namespace FENRIZA.SharedRemoting
             End Get
             Set(ByVal value As Boolean)
                 _IsDirty = value
-                If Not value Then _DirtyFields.Clear()
+                If Not value Then
+                    _DirtyFields.Clear()
+                    _OriginalValues.Clear()
+                End If
             End Set
         End Property
 

@@ -98,6 +98,12 @@ Namespace FENRIZA.SharedRemoting
             Return lConn
         End Function
 
+        ''' <summary>A new, closed connection to the database, for callers that run their own commands.</summary>
+        Public Function GetConnection() As IDbConnection
+            CheckPlatform()
+            Return New SqlConnection(_ConnectionString)
+        End Function
+
         Public Sub ClearConnectionPools()
             SqlConnection.ClearAllPools()
         End Sub
@@ -248,10 +254,13 @@ Namespace FENRIZA.SharedRemoting
 #End Region
 
 #Region "Transactions and loads"
+        ''' <summary>While False, PushTrans only counts and opens no database transaction.</summary>
+        Public Property EnableTransactionHandling As Boolean = True
+
         ''' <summary>Opens a transaction, or joins the one open; pName shows who holds it.</summary>
         Public Sub PushTrans(ByVal pName As String)
             SyncLock _Lock
-                If _TransStack.Count = 0 Then
+                If _TransStack.Count = 0 AndAlso EnableTransactionHandling Then
                     _Connection = OpenConnection()
                     _Transaction = _Connection.BeginTransaction
                 End If
@@ -265,7 +274,7 @@ Namespace FENRIZA.SharedRemoting
             SyncLock _Lock
                 If _TransStack.Count = 0 Then Exit Sub
                 _TransStack.Pop()
-                If _TransStack.Count = 0 Then
+                If _TransStack.Count = 0 AndAlso _Transaction IsNot Nothing Then
                     Try
                         _Transaction.Commit()
                     Finally
@@ -284,7 +293,7 @@ Namespace FENRIZA.SharedRemoting
                 lNames = _TransStack.ToString
                 _TransStack.Clear()
                 Try
-                    _Transaction.Rollback()
+                    _Transaction?.Rollback()
                 Catch ex As InvalidOperationException
                     ' already rolled back by the server
                 Finally
