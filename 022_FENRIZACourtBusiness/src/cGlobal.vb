@@ -80,6 +80,20 @@ Namespace FENRIZA.Court.Business
             ClearGlobals("")
         End Sub
 
+        ''' <summary>The settings of the data layer's settings group.</summary>
+        Public ReadOnly Property Settings As cSettings
+            Get
+                Dim lList As IPTGBaseClassCollection = Nothing
+                If Not _Lists.TryGetValue(GetType(cSettings), lList) Then
+                    Dim lSettings As New cSettings(Database, Me)
+                    lSettings.LoadAll()
+                    lList = lSettings
+                    _Lists(GetType(cSettings)) = lList
+                End If
+                Return CType(lList, cSettings)
+            End Get
+        End Property
+
         Public ReadOnly Property Lookups As cLookups
             Get
                 Return GetGlobalCollection(Of cLookups)()
@@ -155,6 +169,24 @@ Namespace FENRIZA.Court.Business
         Public ReadOnly Property PartyOfficers As cPartyOfficers
             Get
                 Return GetGlobalCollection(Of cPartyOfficers)()
+            End Get
+        End Property
+
+        Public ReadOnly Property PartyAttorneys As cPartyAttorneys
+            Get
+                Return GetGlobalCollection(Of cPartyAttorneys)()
+            End Get
+        End Property
+
+        Public ReadOnly Property PartyJudges_Active As List(Of cPartyJudge)
+            Get
+                Return PartyJudges.ActiveParties
+            End Get
+        End Property
+
+        Public ReadOnly Property PartyOfficers_Active As List(Of cPartyOfficer)
+            Get
+                Return PartyOfficers.ActiveParties
             End Get
         End Property
 

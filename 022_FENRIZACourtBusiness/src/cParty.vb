@@ -145,41 +145,85 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
-    ''' <summary>The users of the program, found by ID or login.</summary>
-    Public Class cPartyUsers
-        Inherits FENRIZABaseClassCollection(Of cPartyUser)
+    ''' <summary>Parties of one primary party type (users, judges, officers, agencies, attorneys), found by ID or login.</summary>
+    Public Class cPartyList(Of T As {cParty, New})
+        Inherits cGlobalList(Of T)
 
-        Public Sub New()
+        Private ReadOnly _PrimaryPartyType As String
+
+        Public Sub New(ByVal pPrimaryPartyType As String)
+            _PrimaryPartyType = pPrimaryPartyType
         End Sub
 
-        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
-            _DB = pDataBase
+        ''' <summary>Loads the parties of the type (users: the parties that have a login).</summary>
+        Public Shadows Sub LoadAll()
+            If _PrimaryPartyType = "" Then
+                LoadBySQL("SELECT * FROM tblParty WHERE ISNULL(UserLogin, '') <> '' ORDER BY UserLogin")
+            Else
+                LoadBySQL("SELECT * FROM tblParty WHERE PrimaryPartyType = @PrimaryPartyType ORDER BY PartyCode", _DB.Param("@PrimaryPartyType", _PrimaryPartyType))
+            End If
         End Sub
 
-        ''' <summary>Loads the parties that have a login.</summary>
-        Public Sub LoadAll()
-            LoadBySQL("SELECT * FROM tblParty WHERE ISNULL(UserLogin, '') <> '' ORDER BY UserLogin")
-        End Sub
-
-        ''' <summary>The user with that PartyID; Nothing if there is none.</summary>
-        Default Public Overloads ReadOnly Property Item(ByVal pPartyID As Integer) As cPartyUser
-            Get
-                Return GetByID(pPartyID)
-            End Get
-        End Property
-
-        Public Function GetByPartyID(ByVal pPartyID As Integer) As cPartyUser
+        Public Function GetByPartyID(ByVal pPartyID As Integer) As T
             Return GetByID(pPartyID)
         End Function
 
-        Public Overloads Function Contains(ByVal pPartyID As Integer) As Boolean
-            Return GetByID(pPartyID) IsNot Nothing
-        End Function
-
-        ''' <summary>The user with that login, compared without case; Nothing if there is none.</summary>
-        Public Function GetByUserLogin(ByVal pUserLogin As String) As cPartyUser
+        ''' <summary>The party with that login, compared without case; Nothing if there is none.</summary>
+        Public Function GetByUserLogin(ByVal pUserLogin As String) As T
             Return Me.FirstOrDefault(Function(p) String.Equals(p.UserLogin, If(pUserLogin, "").Trim, StringComparison.OrdinalIgnoreCase))
         End Function
+
+        ''' <summary>The active parties of the list.</summary>
+        Public Function ActiveParties() As List(Of T)
+            Return Me.Where(Function(p) p.Active).ToList
+        End Function
+    End Class
+
+    Public Class cPartyUsers
+        Inherits cPartyList(Of cPartyUser)
+        Public Sub New()
+            MyBase.New("")
+        End Sub
+    End Class
+
+    Public Class cPartyJudge
+        Inherits cParty
+    End Class
+
+    Public Class cPartyJudges
+        Inherits cPartyList(Of cPartyJudge)
+        Public Sub New()
+            MyBase.New("JDG")
+        End Sub
+    End Class
+
+    Public Class cPartyOfficer
+        Inherits cParty
+    End Class
+
+    Public Class cPartyOfficers
+        Inherits cPartyList(Of cPartyOfficer)
+        Public Sub New()
+            MyBase.New("OFF")
+        End Sub
+    End Class
+
+    Public Class cPartyAgency
+        Inherits cParty
+    End Class
+
+    Public Class cPartyAgencies
+        Inherits cPartyList(Of cPartyAgency)
+        Public Sub New()
+            MyBase.New("AGCY")
+        End Sub
+    End Class
+
+    Public Class cPartyAttorneys
+        Inherits cPartyList(Of cParty)
+        Public Sub New()
+            MyBase.New("ATT")
+        End Sub
     End Class
 
 End Namespace

@@ -123,16 +123,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("int")>
-        Public Overridable Property PartyJudgeID As Integer
-            Get
-                Return CIntFromObj(GetValue("PartyJudgeID"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("PartyJudgeID", value)
-            End Set
-        End Property
-
     End Class
 
     Partial Public Class cPartyName

@@ -1922,13 +1922,6 @@ CREATE TABLE tblPartyAddress (
 )
 GO
 
-CREATE TABLE tblPartyAgency (
-    PartyAgencyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    PartyID INT NULL,
-    PartyCode NVARCHAR(255) NULL
-)
-GO
-
 CREATE TABLE tblPartyAttribute (
     PartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL
@@ -1979,13 +1972,6 @@ CREATE TABLE tblPartyImage (
 )
 GO
 
-CREATE TABLE tblPartyJudge (
-    PartyJudgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    PartyID INT NULL,
-    Active BIT NULL
-)
-GO
-
 CREATE TABLE tblPartyMarriage (
     PartyMarriageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
 )
@@ -2002,8 +1988,7 @@ CREATE TABLE tblPartyName (
     ModifyDate DATETIME NULL,
     ModifiedByDisplayName NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
-    PrefixName NVARCHAR(255) NULL,
-    PartyJudgeID INT NULL
+    PrefixName NVARCHAR(255) NULL
 )
 GO
 
@@ -2016,14 +2001,6 @@ CREATE TABLE tblPartyNotification (
     CaseID INT NULL,
     CreateByUserID INT NULL,
     NotificationMessage NVARCHAR(MAX) NULL
-)
-GO
-
-CREATE TABLE tblPartyOfficer (
-    PartyOfficerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    BadgeNumber NVARCHAR(255) NULL,
-    AgencyID INT NULL,
-    Active BIT NULL
 )
 GO
 
