@@ -149,6 +149,13 @@ Namespace FENRIZALib
 
     End Class
 
+    Public NotInheritable Class Numbers
+        ''' <summary>True for text of digits only (no sign, point or spaces).</summary>
+        Public Shared Function IsPureNumeric(ByVal pText As String) As Boolean
+            Return Not String.IsNullOrEmpty(pText) AndAlso pText.All(Function(c) c >= "0"c AndAlso c <= "9"c)
+        End Function
+    End Class
+
     Public Module StringUtils
 
         ''' <summary>The value as text; pDefault for Nothing and DBNull.</summary>
