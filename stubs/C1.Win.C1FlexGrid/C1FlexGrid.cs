@@ -253,9 +253,7 @@ namespace C1.Win.C1FlexGrid
             if (s != null && s.TryOwn("DataType", out v)) return (Type)v;
             var rs = Rows[row].Style;
             if (rs != null && rs.TryOwn("DataType", out v)) return (Type)v;
-            if (Cols[col].DataType != null) return Cols[col].DataType;
-            var b = Cols[col].Bound;
-            return b == null ? null : Nullable.GetUnderlyingType(b.PropertyType) ?? b.PropertyType;
+            return Cols[col].DataType;
         }
 
         static object Coerce(object value, Type type)
@@ -470,8 +468,9 @@ namespace C1.Win.C1FlexGrid
         PropertyDescriptorCollection ItemProperties()
         {
             if (_list is ITypedList) return ((ITypedList)_list).GetItemProperties(null);
-            foreach (Type t in _list.GetType().GetInterfaces())
-                if (t.IsGenericType && t.GetGenericTypeDefinition() == typeof(IList<>)) return TypeDescriptor.GetProperties(t.GetGenericArguments()[0]);
+            foreach (Type t in (_dataSource ?? _list).GetType().GetInterfaces())
+                if (t.IsGenericType && t.GetGenericTypeDefinition() == typeof(IEnumerable<>) && t.GetGenericArguments()[0] != typeof(object))
+                    return TypeDescriptor.GetProperties(t.GetGenericArguments()[0]);
             return _list.Count > 0 ? TypeDescriptor.GetProperties(_list[0]) : new PropertyDescriptorCollection(null);
         }
 
@@ -600,6 +599,7 @@ namespace C1.Win.C1FlexGrid
             {
                 var rg = new CellRange(this, _row, _col, _rowSel, _colSel);
                 if (RowModes) { rg.c1 = Cols.Fixed; rg.c2 = Cols.Count - 1; }
+                rg.Normalize();
                 return rg;
             }
         }

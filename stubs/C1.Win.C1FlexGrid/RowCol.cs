@@ -51,7 +51,16 @@ namespace C1.Win.C1FlexGrid
         public CellStyle StyleDisplay { get { return _style ?? Grid.Styles.Normal; } }
 
         T StyleGet<T>(string key, T fallback) { object v; return _style != null && _style.TryOwn(key, out v) ? (T)v : fallback; }
-        public Type DataType { get { return StyleGet<Type>("DataType", null); } set { StyleNew.DataType = value; } }
+        public Type DataType
+        {
+            get
+            {
+                var t = StyleGet<Type>("DataType", null);
+                var b = (this as Column)?.Bound;
+                return t ?? (b == null ? null : Nullable.GetUnderlyingType(b.PropertyType) ?? b.PropertyType);
+            }
+            set { StyleNew.DataType = value; }
+        }
         public string Format { get { return StyleGet("Format", ""); } set { StyleNew.Format = value; } }
         public string EditMask { get { return StyleGet("EditMask", ""); } set { StyleNew.EditMask = value; } }
         public string ComboList { get { return StyleGet("ComboList", ""); } set { StyleNew.ComboList = value; } }
