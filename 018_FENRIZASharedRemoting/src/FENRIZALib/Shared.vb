@@ -116,9 +116,13 @@ Namespace FENRIZALib
         ''' <summary>A short code (base 36) that stays the same for the same place in the code an exception came from.</summary>
         Public Shared Function GetExceptionErrorCode(ByVal pException As Exception) As String
             If pException Is Nothing Then Return ""
-            Dim lText As String = pException.GetType.FullName & If(pException.StackTrace, "")
+            Return GetB36Code(pException.GetType.FullName & If(pException.StackTrace, ""))
+        End Function
+
+        ''' <summary>A short code (base 36 of a hash) that is the same for the same text.</summary>
+        Public Shared Function GetB36Code(ByVal pText As String) As String
             Dim lHash As UInteger = 2166136261UI
-            For Each lChar As Char In lText
+            For Each lChar As Char In If(pText, "")
                 lHash = CUInt((CULng(lHash Xor CUInt(AscW(lChar))) * 16777619UL) And &HFFFFFFFFUL)
             Next
             Return ErrorReportNumber.ToBase36(lHash)
