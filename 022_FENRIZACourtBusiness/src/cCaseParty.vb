@@ -3,6 +3,34 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseParty
 
+        Public Enum CasePartyTypeClassification
+            NotSet = 0
+            DefendantPartyType = 1
+            PlaintiffAttorney = 2
+            DefendantAttorney = 3
+        End Enum
+
+        ''' <summary>How a screen classed the party for the moment (not stored).</summary>
+        Public Property MemoryCasePartyTypeClassification As CasePartyTypeClassification = CasePartyTypeClassification.NotSet
+
+        Public ReadOnly Property IsSealed As Boolean
+            Get
+                Return PartySecurity = Global.CourtConstants.CaseSecurity.Sealed
+            End Get
+        End Property
+
+        Public ReadOnly Property IsExpunged As Boolean
+            Get
+                Return PartySecurity = Global.CourtConstants.CaseSecurity.Expunged
+            End Get
+        End Property
+
+        Public ReadOnly Property IsConfidential As Boolean
+            Get
+                Return PartySecurity = Global.CourtConstants.CaseSecurity.Confidential
+            End Get
+        End Property
+
         ''' <summary>The party type of CasePartyType in the global list; Nothing if it is not there.</summary>
         Public ReadOnly Property CasePartyTypeClass As cCasePartyType
             Get

@@ -193,16 +193,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ChargePhase As String
-            Get
-                Return CStrFromObj(GetValue("ChargePhase"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("ChargePhase", value)
-            End Set
-        End Property
-
         <DBColumn("int")>
         Public Overridable Property ProsecutorSequenceNumber As Integer
             Get
@@ -280,16 +270,6 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("ProsecutorDrugType", value)
-            End Set
-        End Property
-
-        <DBColumn("int")>
-        Public Overridable Property CurrentPhaseStatuteID As Integer
-            Get
-                Return CIntFromObj(GetValue("CurrentPhaseStatuteID"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("CurrentPhaseStatuteID", value)
             End Set
         End Property
 
@@ -1200,6 +1180,26 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("CountyOfSupervision", value)
+            End Set
+        End Property
+
+        <DBColumn("decimal")>
+        Public Overridable Property SetBondAmount As Decimal
+            Get
+                Return CDecFromObj(GetValue("SetBondAmount"))
+            End Get
+            Set(ByVal value As Decimal)
+                SetValue("SetBondAmount", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property ProsecutorFinalAction As String
+            Get
+                Return CStrFromObj(GetValue("ProsecutorFinalAction"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ProsecutorFinalAction", value)
             End Set
         End Property
 

@@ -103,12 +103,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PartySecurity As String
+        <DBColumn("int")>
+        Public Overridable Property PartySecurity As Integer
             Get
-                Return CStrFromObj(GetValue("PartySecurity"))
+                Return CIntFromObj(GetValue("PartySecurity"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("PartySecurity", value)
             End Set
         End Property
@@ -350,6 +350,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("CasePartyType", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property ParentCasePartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("ParentCasePartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ParentCasePartyID", value)
             End Set
         End Property
 

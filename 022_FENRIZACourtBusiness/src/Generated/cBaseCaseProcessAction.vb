@@ -233,6 +233,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("decimal")>
+        Public Overridable Property SetBondAmount As Decimal
+            Get
+                Return CDecFromObj(GetValue("SetBondAmount"))
+            End Get
+            Set(ByVal value As Decimal)
+                SetValue("SetBondAmount", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseProcessAction

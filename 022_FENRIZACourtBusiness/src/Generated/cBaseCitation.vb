@@ -253,6 +253,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property BatchID As Integer
+            Get
+                Return CIntFromObj(GetValue("BatchID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("BatchID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property BatchSummaryID As Integer
+            Get
+                Return CIntFromObj(GetValue("BatchSummaryID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("BatchSummaryID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCitation
@@ -263,6 +283,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cCitations
+        Inherits FENRIZABaseClassCollection(Of cCitation)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

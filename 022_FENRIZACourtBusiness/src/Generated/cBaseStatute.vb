@@ -183,6 +183,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property CitationRequired As Boolean
+            Get
+                Return CBoolFromObj(GetValue("CitationRequired"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("CitationRequired", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property CaseEventRequired As Boolean
+            Get
+                Return CBoolFromObj(GetValue("CaseEventRequired"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("CaseEventRequired", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cStatute

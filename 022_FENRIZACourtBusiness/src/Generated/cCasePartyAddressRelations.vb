@@ -15,6 +15,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cCasePartyAddresses that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCasePartyAddresses As cCasePartyAddresses
+            Get
+                Return TryCast(ParentCollection, cCasePartyAddresses)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -15,6 +15,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cCaseProcessActionCaseCharges that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCaseProcessActionCaseCharges As cCaseProcessActionCaseCharges
+            Get
+                Return TryCast(ParentCollection, cCaseProcessActionCaseCharges)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

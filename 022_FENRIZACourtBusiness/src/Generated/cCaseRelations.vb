@@ -144,6 +144,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _Citations As cCitations
+
+        <ForeignKeyTable("tblCitation")>
+        Public ReadOnly Property Citations As cCitations
+            Get
+                Return ChildList(_Citations, Me)
+            End Get
+        End Property
+
         ''' <summary>The cCourtType of CourtTypeID, from the global list.</summary>
         Public ReadOnly Property CourtType As cCourtType
             Get
@@ -175,6 +184,13 @@ Namespace FENRIZA.Court.Business
         Public ReadOnly Property StorageItems As cStorageItems
             Get
                 Return ChildList(_StorageItems, Me)
+            End Get
+        End Property
+
+        ''' <summary>The cCases that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCases As cCases
+            Get
+                Return TryCast(ParentCollection, cCases)
             End Get
         End Property
 

@@ -18,6 +18,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cChecks that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentChecks As cChecks
+            Get
+                Return TryCast(ParentCollection, cChecks)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

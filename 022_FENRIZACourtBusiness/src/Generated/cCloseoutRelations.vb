@@ -11,6 +11,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cCloseouts that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCloseouts As cCloseouts
+            Get
+                Return TryCast(ParentCollection, cCloseouts)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -29,6 +29,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cCourtTypePresentations that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCourtTypePresentations As cCourtTypePresentations
+            Get
+                Return TryCast(ParentCollection, cCourtTypePresentations)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

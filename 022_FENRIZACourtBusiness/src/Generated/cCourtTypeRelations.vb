@@ -47,6 +47,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cCourtTypes that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCourtTypes As cCourtTypes
+            Get
+                Return TryCast(ParentCollection, cCourtTypes)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -11,6 +11,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cEfileDocuments that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentEfileDocuments As cEfileDocuments
+            Get
+                Return TryCast(ParentCollection, cEfileDocuments)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -18,6 +18,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cEvents that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentEvents As cEvents
+            Get
+                Return TryCast(ParentCollection, cEvents)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

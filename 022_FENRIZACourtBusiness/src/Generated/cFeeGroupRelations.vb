@@ -11,6 +11,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cFeeGroups that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentFeeGroups As cFeeGroups
+            Get
+                Return TryCast(ParentCollection, cFeeGroups)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

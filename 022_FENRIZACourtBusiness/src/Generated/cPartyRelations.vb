@@ -29,6 +29,20 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cParties that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentParties As cParties
+            Get
+                Return TryCast(ParentCollection, cParties)
+            End Get
+        End Property
+
+        ''' <summary>The cPartys that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentPartys As cPartys
+            Get
+                Return TryCast(ParentCollection, cPartys)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

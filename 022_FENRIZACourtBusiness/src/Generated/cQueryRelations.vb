@@ -11,6 +11,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cQueries that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentQueries As cQueries
+            Get
+                Return TryCast(ParentCollection, cQueries)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

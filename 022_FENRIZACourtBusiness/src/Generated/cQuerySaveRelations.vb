@@ -15,6 +15,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cQuerySaves that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentQuerySaves As cQuerySaves
+            Get
+                Return TryCast(ParentCollection, cQuerySaves)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

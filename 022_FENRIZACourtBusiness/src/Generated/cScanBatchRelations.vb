@@ -18,6 +18,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cScanBatches that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentScanBatches As cScanBatches
+            Get
+                Return TryCast(ParentCollection, cScanBatches)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -11,6 +11,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cScanBatchTypes that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentScanBatchTypes As cScanBatchTypes
+            Get
+                Return TryCast(ParentCollection, cScanBatchTypes)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

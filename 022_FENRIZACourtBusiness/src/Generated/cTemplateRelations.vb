@@ -20,6 +20,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cTemplates that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentTemplates As cTemplates
+            Get
+                Return TryCast(ParentCollection, cTemplates)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

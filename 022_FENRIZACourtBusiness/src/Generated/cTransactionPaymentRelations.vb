@@ -18,6 +18,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cTransactionPayments that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentTransactionPayments As cTransactionPayments
+            Get
+                Return TryCast(ParentCollection, cTransactionPayments)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -42,6 +42,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cTransactions that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentTransactions As cTransactions
+            Get
+                Return TryCast(ParentCollection, cTransactions)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

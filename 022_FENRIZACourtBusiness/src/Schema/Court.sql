@@ -271,7 +271,6 @@ CREATE TABLE tblCaseCharge (
     InitialSequenceNumber INT NULL,
     CaseProcessActionID INT NULL,
     CaseNumber NVARCHAR(255) NULL,
-    ChargePhase NVARCHAR(255) NULL,
     ProsecutorSequenceNumber INT NULL,
     RestitutionID INT NULL,
     RestitutionAmount DECIMAL(18,2) NULL,
@@ -280,7 +279,6 @@ CREATE TABLE tblCaseCharge (
     ProsecutorChargeStatus NVARCHAR(255) NULL,
     InitialDrugType NVARCHAR(255) NULL,
     ProsecutorDrugType NVARCHAR(255) NULL,
-    CurrentPhaseStatuteID INT NULL,
     ChargePoints INT NULL,
     ProsecutorStatuteID INT NULL,
     CourtStatuteID INT NULL,
@@ -371,7 +369,9 @@ CREATE TABLE tblCaseCharge (
     SpecialSentenceProvision5 NVARCHAR(255) NULL,
     SpecialSentenceProvision6 NVARCHAR(255) NULL,
     LicenseRestrictedCode NVARCHAR(255) NULL,
-    CountyOfSupervision NVARCHAR(255) NULL
+    CountyOfSupervision NVARCHAR(255) NULL,
+    SetBondAmount DECIMAL(18,2) NULL,
+    ProsecutorFinalAction NVARCHAR(255) NULL
 )
 GO
 
@@ -834,7 +834,7 @@ CREATE TABLE tblCaseParty (
     DispositionJudgeID INT NULL,
     CaseID INT NULL,
     OriginalPartyID INT NULL,
-    PartySecurity NVARCHAR(255) NULL,
+    PartySecurity INT NULL,
     CasePartySubType NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
     AllowDisposition BIT NULL,
@@ -859,6 +859,7 @@ CREATE TABLE tblCaseParty (
     ExaminingNuetralPartyAssignedDate DATETIME NULL,
     DisplayPartyNameID INT NULL,
     CasePartyType NVARCHAR(255) NULL,
+    ParentCasePartyID INT NULL,
     ModifyDate DATETIME NULL,
     ModifyByUserID INT NULL,
     CreateByUserID INT NULL
@@ -993,7 +994,8 @@ CREATE TABLE tblCaseProcessAction (
     CloneCaseIDsList NVARCHAR(255) NULL,
     CloneCPAsList NVARCHAR(255) NULL,
     CreateByUserID INT NULL,
-    CreateDate DATETIME NULL
+    CreateDate DATETIME NULL,
+    SetBondAmount DECIMAL(18,2) NULL
 )
 GO
 
@@ -1250,7 +1252,9 @@ CREATE TABLE tblCitation (
     PageCount INT NULL,
     DocumentID INT NULL,
     SourceTableName NVARCHAR(255) NULL,
-    SourceTableID INT NULL
+    SourceTableID INT NULL,
+    BatchID INT NULL,
+    BatchSummaryID INT NULL
 )
 GO
 
@@ -2479,7 +2483,9 @@ CREATE TABLE tblStatute (
     CaseTypeID INT NULL,
     StatuteDescription NVARCHAR(255) NULL,
     StatuteCode NVARCHAR(255) NULL,
-    Active BIT NULL
+    Active BIT NULL,
+    CitationRequired BIT NULL,
+    CaseEventRequired BIT NULL
 )
 GO
 
@@ -2490,7 +2496,8 @@ CREATE TABLE tblStatuteFee (
     ReducedFeeID INT NULL,
     ReducedWaivedReason NVARCHAR(255) NULL,
     DismissedWaivedReason NVARCHAR(255) NULL,
-    DismissalFeeID INT NULL
+    DismissalFeeID INT NULL,
+    StatuteID INT NULL
 )
 GO
 

@@ -1,0 +1,14 @@
+' Generated: the child collections (loaded by CourtTypeCourtResultID) and the referenced objects of cCourtTypeCourtResult.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCourtTypeCourtResult
+        ''' <summary>The cCourtTypeCourtResults that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCourtTypeCourtResults As cCourtTypeCourtResults
+            Get
+                Return TryCast(ParentCollection, cCourtTypeCourtResults)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

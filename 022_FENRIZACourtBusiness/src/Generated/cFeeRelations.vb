@@ -1,0 +1,14 @@
+' Generated: the child collections (loaded by FeeID) and the referenced objects of cFee.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cFee
+        ''' <summary>The cFees that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentFees As cFees
+            Get
+                Return TryCast(ParentCollection, cFees)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace
