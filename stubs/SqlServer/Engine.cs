@@ -503,7 +503,8 @@ sealed class Engine
             "42P01" => 208, "42703" => 207, "23505" => 2627, "23503" => 547, "23502" => 515, "22012" => 8134, "22P02" => 245,
             "42601" => 102, "42883" => 195, "22001" => 8152, "22003" => 8115, "42P07" => 2714, "40P01" => 1205, _ => 50000
         };
-        string name = System.Text.RegularExpressions.Regex.Match(e.MessageText, "\"(.*?)\"").Groups[1].Value;
+        string name = System.Text.RegularExpressions.Regex.Match(e.MessageText, "(?:column|relation) \"?([^\" ]+)").Groups[1].Value;
+        name = name[(name.LastIndexOf('.') + 1)..];
         name = tr.Names.GetValueOrDefault(name) ?? SchemaNames.GetValueOrDefault(name) ?? name;
         string msg = n == 208 ? $"Invalid object name '{name}'." : n == 207 ? $"Invalid column name '{name}'." : e.MessageText;
         return new SqlError(n, msg);

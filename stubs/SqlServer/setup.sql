@@ -25,14 +25,10 @@ CREATE OR REPLACE FUNCTION round(double precision, integer) RETURNS double preci
 CREATE OR REPLACE FUNCTION isnumeric(text) RETURNS integer LANGUAGE sql IMMUTABLE AS
   $$SELECT CASE WHEN $1 ~ '^\s*[-+]?(\d+\.?\d*|\.\d+)\s*$' THEN 1 ELSE 0 END$$;
 -- A T-SQL date argument: a date, a string or a number of days since 1900-01-01.
-CREATE OR REPLACE FUNCTION tds_date(anyelement) RETURNS timestamp LANGUAGE plpgsql IMMUTABLE AS $$
-BEGIN
-  IF $1 IS NULL THEN RETURN NULL; END IF;
-  IF pg_typeof($1) IN ('integer'::regtype, 'bigint'::regtype, 'smallint'::regtype, 'numeric'::regtype, 'double precision'::regtype) THEN
-    RETURN timestamp '1900-01-01' + $1::text::float8 * interval '1 day';
-  END IF;
-  RETURN $1::text::timestamp;
-END $$;
+DROP FUNCTION IF EXISTS tds_date(anyelement);
+CREATE OR REPLACE FUNCTION tds_date(timestamp) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT $1';
+CREATE OR REPLACE FUNCTION tds_date(text) RETURNS timestamp LANGUAGE sql STABLE AS 'SELECT $1::timestamp';
+CREATE OR REPLACE FUNCTION tds_date(double precision) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$SELECT timestamp '1900-01-01' + $1 * interval '1 day'$$;
 CREATE OR REPLACE FUNCTION tds_datepart_name(text) RETURNS text LANGUAGE sql IMMUTABLE AS $$
   SELECT CASE lower($1) WHEN 'yy' THEN 'year' WHEN 'yyyy' THEN 'year' WHEN 'qq' THEN 'quarter' WHEN 'q' THEN 'quarter'
     WHEN 'mm' THEN 'month' WHEN 'm' THEN 'month' WHEN 'dd' THEN 'day' WHEN 'd' THEN 'day' WHEN 'dy' THEN 'doy' WHEN 'y' THEN 'doy'
