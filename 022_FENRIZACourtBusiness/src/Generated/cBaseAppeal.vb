@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("AppealDispositionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("AppealDispositionDate", value)
+                SetValue("AppealDispositionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("AppealDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("AppealDate", value)
+                SetValue("AppealDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

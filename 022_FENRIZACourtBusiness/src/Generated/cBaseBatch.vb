@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CompleteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CompleteDate", value)
+                SetValue("CompleteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CheckOutDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CheckOutDate", value)
+                SetValue("CheckOutDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -109,7 +109,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ScanCompleteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ScanCompleteDate", value)
+                SetValue("ScanCompleteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -149,7 +149,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SwornByDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SwornByDate", value)
+                SetValue("SwornByDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -180,6 +180,26 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Byte())
                 SetValue("OfficerSignature", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property IgnoreCheckDigit As Boolean
+            Get
+                Return CBoolFromObj(GetValue("IgnoreCheckDigit"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("IgnoreCheckDigit", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property CreateBy As String
+            Get
+                Return CStrFromObj(GetValue("CreateBy"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("CreateBy", value)
             End Set
         End Property
 

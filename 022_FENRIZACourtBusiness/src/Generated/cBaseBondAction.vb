@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PromptForActionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PromptForActionDate", value)
+                SetValue("PromptForActionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DefaultPostDateToIssueDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DefaultPostDateToIssueDate", value)
+                SetValue("DefaultPostDateToIssueDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CaseOpenDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CaseOpenDate", value)
+                SetValue("CaseOpenDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -109,7 +109,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DispositionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DispositionDate", value)
+                SetValue("DispositionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -139,7 +139,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CaseCloseDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CaseCloseDate", value)
+                SetValue("CaseCloseDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -319,7 +319,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("RetentionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("RetentionDate", value)
+                SetValue("RetentionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -329,7 +329,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SentToCollectionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SentToCollectionDate", value)
+                SetValue("SentToCollectionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -409,7 +409,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -429,7 +429,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

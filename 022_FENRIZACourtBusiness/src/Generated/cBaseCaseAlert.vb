@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DeactivationDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DeactivationDate", value)
+                SetValue("DeactivationDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ActivationDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ActivationDate", value)
+                SetValue("ActivationDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -89,7 +89,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("FollowUpDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("FollowUpDate", value)
+                SetValue("FollowUpDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

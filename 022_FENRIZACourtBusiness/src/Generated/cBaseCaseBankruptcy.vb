@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("BankruptcyFileDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("BankruptcyFileDate", value)
+                SetValue("BankruptcyFileDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("BankruptcyReliefOfStayDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("BankruptcyReliefOfStayDate", value)
+                SetValue("BankruptcyReliefOfStayDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

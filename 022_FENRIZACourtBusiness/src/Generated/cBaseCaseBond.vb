@@ -269,7 +269,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PostDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PostDate", value)
+                SetValue("PostDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -429,7 +429,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ForfeitDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ForfeitDate", value)
+                SetValue("ForfeitDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -439,7 +439,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ReleasedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ReleasedDate", value)
+                SetValue("ReleasedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("UndoDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("UndoDate", value)
+                SetValue("UndoDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ActionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ActionDate", value)
+                SetValue("ActionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

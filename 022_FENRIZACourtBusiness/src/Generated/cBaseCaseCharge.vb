@@ -89,7 +89,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("OffenseDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("OffenseDate", value)
+                SetValue("OffenseDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ArrestDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ArrestDate", value)
+                SetValue("ArrestDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -329,7 +329,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CourtDecisionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CourtDecisionDate", value)
+                SetValue("CourtDecisionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -449,7 +449,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SentenceEffectiveDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SentenceEffectiveDate", value)
+                SetValue("SentenceEffectiveDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -469,7 +469,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ProsecutorFinalDecisionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ProsecutorFinalDecisionDate", value)
+                SetValue("ProsecutorFinalDecisionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -589,7 +589,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CheckOutDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CheckOutDate", value)
+                SetValue("CheckOutDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -609,7 +609,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SentenceImposedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SentenceImposedDate", value)
+                SetValue("SentenceImposedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("InterventionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("InterventionDate", value)
+                SetValue("InterventionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("IncentiveDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("IncentiveDate", value)
+                SetValue("IncentiveDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SanctionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SanctionDate", value)
+                SetValue("SanctionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SentenceImposedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SentenceImposedDate", value)
+                SetValue("SentenceImposedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SentenceEffectiveDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SentenceEffectiveDate", value)
+                SetValue("SentenceEffectiveDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SentenceActionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SentenceActionDate", value)
+                SetValue("SentenceActionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

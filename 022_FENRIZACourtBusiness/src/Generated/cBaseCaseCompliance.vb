@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CompleteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CompleteDate", value)
+                SetValue("CompleteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -189,7 +189,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ReceivedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ReceivedDate", value)
+                SetValue("ReceivedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("StartDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("StartDate", value)
+                SetValue("StartDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("EndDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("EndDate", value)
+                SetValue("EndDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

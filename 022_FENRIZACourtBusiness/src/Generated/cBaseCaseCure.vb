@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("IntentToCureDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("IntentToCureDate", value)
+                SetValue("IntentToCureDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

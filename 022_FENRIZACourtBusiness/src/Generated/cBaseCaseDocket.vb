@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DocketDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DocketDate", value)
+                SetValue("DocketDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -269,7 +269,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ActionCompleteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ActionCompleteDate", value)
+                SetValue("ActionCompleteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -329,7 +329,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("FileDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("FileDate", value)
+                SetValue("FileDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -379,7 +379,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

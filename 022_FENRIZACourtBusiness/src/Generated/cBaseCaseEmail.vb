@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SentDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SentDate", value)
+                SetValue("SentDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

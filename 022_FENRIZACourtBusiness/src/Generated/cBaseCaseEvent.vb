@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CaseStartDateTime"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CaseStartDateTime", value)
+                SetValue("CaseStartDateTime", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -129,7 +129,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CourtResultDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CourtResultDate", value)
+                SetValue("CourtResultDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -189,7 +189,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DefendantPresentDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DefendantPresentDate", value)
+                SetValue("DefendantPresentDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -209,7 +209,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DefAttyPresentDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DefAttyPresentDate", value)
+                SetValue("DefAttyPresentDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -229,7 +229,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PltfAttyPresentDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PltfAttyPresentDate", value)
+                SetValue("PltfAttyPresentDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -239,7 +239,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ActualStartDateTime"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ActualStartDateTime", value)
+                SetValue("ActualStartDateTime", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ExhibitDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ExhibitDate", value)
+                SetValue("ExhibitDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ExhibitIDDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ExhibitIDDate", value)
+                SetValue("ExhibitIDDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DueDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DueDate", value)
+                SetValue("DueDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -279,7 +279,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -299,7 +299,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -139,7 +139,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("WaivedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("WaivedDate", value)
+                SetValue("WaivedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("WaiveDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("WaiveDate", value)
+                SetValue("WaiveDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("UnWaiveDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("UnWaiveDate", value)
+                SetValue("UnWaiveDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("AssignedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("AssignedDate", value)
+                SetValue("AssignedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("UnassignedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("UnassignedDate", value)
+                SetValue("UnassignedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SatisfyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SatisfyDate", value)
+                SetValue("SatisfyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

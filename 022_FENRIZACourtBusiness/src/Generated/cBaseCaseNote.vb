@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("NoteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("NoteDate", value)
+                SetValue("NoteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -89,7 +89,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

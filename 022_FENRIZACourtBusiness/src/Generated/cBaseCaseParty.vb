@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DeactivateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DeactivateDate", value)
+                SetValue("DeactivateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DispositionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DispositionDate", value)
+                SetValue("DispositionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -129,7 +129,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -149,7 +149,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("AnswerDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("AnswerDate", value)
+                SetValue("AnswerDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -159,7 +159,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SatisfiedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SatisfiedDate", value)
+                SetValue("SatisfiedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -189,7 +189,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ForeclosureSaleDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ForeclosureSaleDate", value)
+                SetValue("ForeclosureSaleDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -209,7 +209,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("TitleIssueDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("TitleIssueDate", value)
+                SetValue("TitleIssueDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -229,7 +229,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ClaimDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ClaimDate", value)
+                SetValue("ClaimDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -259,7 +259,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ClaimObjectedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ClaimObjectedDate", value)
+                SetValue("ClaimObjectedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -269,7 +269,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DrivingPrivilegesRestoredDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DrivingPrivilegesRestoredDate", value)
+                SetValue("DrivingPrivilegesRestoredDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -279,7 +279,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DrivingPrivilegesRevokedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DrivingPrivilegesRevokedDate", value)
+                SetValue("DrivingPrivilegesRevokedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -289,7 +289,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VotingPrivilegesRestoredDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VotingPrivilegesRestoredDate", value)
+                SetValue("VotingPrivilegesRestoredDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -299,7 +299,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VotingPrivilegesRevokedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VotingPrivilegesRevokedDate", value)
+                SetValue("VotingPrivilegesRevokedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -309,7 +309,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ExaminingDoctorAssignedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ExaminingDoctorAssignedDate", value)
+                SetValue("ExaminingDoctorAssignedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -319,7 +319,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ExaminingPsychiatristAssignedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ExaminingPsychiatristAssignedDate", value)
+                SetValue("ExaminingPsychiatristAssignedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -329,7 +329,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ExaminingNuetralPartyAssignedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ExaminingNuetralPartyAssignedDate", value)
+                SetValue("ExaminingNuetralPartyAssignedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -369,7 +369,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

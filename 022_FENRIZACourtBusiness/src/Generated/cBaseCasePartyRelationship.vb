@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DispositionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DispositionDate", value)
+                SetValue("DispositionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -109,7 +109,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("AnswerDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("AnswerDate", value)
+                SetValue("AnswerDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

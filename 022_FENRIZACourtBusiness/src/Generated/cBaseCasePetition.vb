@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PetitionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PetitionDate", value)
+                SetValue("PetitionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("OrderDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("OrderDate", value)
+                SetValue("OrderDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("IssueDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("IssueDate", value)
+                SetValue("IssueDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -129,7 +129,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ExecuteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ExecuteDate", value)
+                SetValue("ExecuteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -229,7 +229,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

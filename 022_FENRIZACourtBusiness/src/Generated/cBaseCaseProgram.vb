@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CompleteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CompleteDate", value)
+                SetValue("CompleteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("InterviewDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("InterviewDate", value)
+                SetValue("InterviewDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("RearrestDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("RearrestDate", value)
+                SetValue("RearrestDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

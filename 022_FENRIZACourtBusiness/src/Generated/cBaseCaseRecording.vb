@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("RecordingDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("RecordingDate", value)
+                SetValue("RecordingDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("FinalizeDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("FinalizeDate", value)
+                SetValue("FinalizeDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ReopenDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ReopenDate", value)
+                SetValue("ReopenDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ReopenCloseDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ReopenCloseDate", value)
+                SetValue("ReopenCloseDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DispositionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DispositionDate", value)
+                SetValue("DispositionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("StartDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("StartDate", value)
+                SetValue("StartDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DueDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DueDate", value)
+                SetValue("DueDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CompleteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CompleteDate", value)
+                SetValue("CompleteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("EventDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("EventDate", value)
+                SetValue("EventDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

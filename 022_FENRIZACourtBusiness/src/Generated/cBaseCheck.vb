@@ -139,7 +139,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ReconcileDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ReconcileDate", value)
+                SetValue("ReconcileDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -149,7 +149,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VoidDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VoidDate", value)
+                SetValue("VoidDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -169,7 +169,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -179,7 +179,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CheckDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CheckDate", value)
+                SetValue("CheckDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -259,7 +259,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ReconcilePayDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ReconcilePayDate", value)
+                SetValue("ReconcilePayDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

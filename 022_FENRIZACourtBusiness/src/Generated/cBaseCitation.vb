@@ -109,7 +109,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CheckOutDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CheckOutDate", value)
+                SetValue("CheckOutDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -119,7 +119,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CompleteDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CompleteDate", value)
+                SetValue("CompleteDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -250,6 +250,56 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("SourceTableID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property TemplateID As Integer
+            Get
+                Return CIntFromObj(GetValue("TemplateID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("TemplateID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property TemplateHighlightID As Integer
+            Get
+                Return CIntFromObj(GetValue("TemplateHighlightID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("TemplateHighlightID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property CheckDigit As String
+            Get
+                Return CStrFromObj(GetValue("CheckDigit"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("CheckDigit", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property OfficerID As Integer
+            Get
+                Return CIntFromObj(GetValue("OfficerID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("OfficerID", value)
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property ViolationDate As Date
+            Get
+                Return CDateFromObj(GetValue("ViolationDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("ViolationDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

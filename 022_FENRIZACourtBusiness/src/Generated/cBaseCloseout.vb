@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CashierReconciledDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CashierReconciledDate", value)
+                SetValue("CashierReconciledDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -119,7 +119,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CloseoutDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CloseoutDate", value)
+                SetValue("CloseoutDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("NewCase_ShowStatusDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("NewCase_ShowStatusDate", value)
+                SetValue("NewCase_ShowStatusDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -89,7 +89,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("FileDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("FileDate", value)
+                SetValue("FileDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -199,7 +199,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -229,7 +229,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -329,7 +329,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("QCDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("QCDate", value)
+                SetValue("QCDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -339,7 +339,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VerifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VerifyDate", value)
+                SetValue("VerifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("FACCSubmissionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("FACCSubmissionDate", value)
+                SetValue("FACCSubmissionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("AcceptedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("AcceptedDate", value)
+                SetValue("AcceptedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -189,7 +189,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("RejectedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("RejectedDate", value)
+                SetValue("RejectedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -149,7 +149,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DOB"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DOB", value)
+                SetValue("DOB", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

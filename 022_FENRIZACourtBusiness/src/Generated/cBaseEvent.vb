@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("StartDateTime"))
             End Get
             Set(ByVal value As Date)
-                SetValue("StartDateTime", value)
+                SetValue("StartDateTime", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("EndDateTime"))
             End Get
             Set(ByVal value As Date)
-                SetValue("EndDateTime", value)
+                SetValue("EndDateTime", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -129,7 +129,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("StartDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("StartDate", value)
+                SetValue("StartDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -159,7 +159,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -179,7 +179,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

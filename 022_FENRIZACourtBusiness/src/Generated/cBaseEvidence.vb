@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ReleaseDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ReleaseDate", value)
+                SetValue("ReleaseDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("RetentionDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("RetentionDate", value)
+                SetValue("RetentionDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SynchronizeWithJudgmentDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SynchronizeWithJudgmentDate", value)
+                SetValue("SynchronizeWithJudgmentDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CheckOutDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CheckOutDate", value)
+                SetValue("CheckOutDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CheckInDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CheckInDate", value)
+                SetValue("CheckInDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

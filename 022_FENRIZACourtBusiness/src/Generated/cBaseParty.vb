@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DOB"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DOB", value)
+                SetValue("DOB", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -219,7 +219,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PasswordLastModified"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PasswordLastModified", value)
+                SetValue("PasswordLastModified", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -269,7 +269,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -299,7 +299,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("DOD"))
             End Get
             Set(ByVal value As Date)
-                SetValue("DOD", value)
+                SetValue("DOD", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -309,7 +309,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PIACallDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PIACallDate", value)
+                SetValue("PIACallDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -519,7 +519,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("LastLoginDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("LastLoginDate", value)
+                SetValue("LastLoginDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -539,7 +539,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("OptOutDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("OptOutDate", value)
+                SetValue("OptOutDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("StartDateTime"))
             End Get
             Set(ByVal value As Date)
-                SetValue("StartDateTime", value)
+                SetValue("StartDateTime", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

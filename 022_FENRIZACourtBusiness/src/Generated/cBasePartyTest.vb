@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("TestDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("TestDate", value)
+                SetValue("TestDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -139,7 +139,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VoidDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VoidDate", value)
+                SetValue("VoidDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -179,7 +179,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CashierDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CashierDate", value)
+                SetValue("CashierDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

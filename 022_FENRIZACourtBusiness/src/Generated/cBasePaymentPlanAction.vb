@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PromptForDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PromptForDate", value)
+                SetValue("PromptForDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PaymentDueDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PaymentDueDate", value)
+                SetValue("PaymentDueDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("BaseDueDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("BaseDueDate", value)
+                SetValue("BaseDueDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

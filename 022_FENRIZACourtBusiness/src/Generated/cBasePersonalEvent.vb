@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("EndDateTime"))
             End Get
             Set(ByVal value As Date)
-                SetValue("EndDateTime", value)
+                SetValue("EndDateTime", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("StartDateTime"))
             End Get
             Set(ByVal value As Date)
-                SetValue("StartDateTime", value)
+                SetValue("StartDateTime", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -89,7 +89,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

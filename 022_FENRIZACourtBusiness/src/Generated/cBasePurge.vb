@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("PurgeDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("PurgeDate", value)
+                SetValue("PurgeDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

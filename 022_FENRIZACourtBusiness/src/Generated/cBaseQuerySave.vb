@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("SignedDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("SignedDate", value)
+                SetValue("SignedDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -149,7 +149,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("FinalizeDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("FinalizeDate", value)
+                SetValue("FinalizeDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CaseDocketDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CaseDocketDate", value)
+                SetValue("CaseDocketDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -69,7 +69,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("StartDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("StartDate", value)
+                SetValue("StartDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("EndDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("EndDate", value)
+                SetValue("EndDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

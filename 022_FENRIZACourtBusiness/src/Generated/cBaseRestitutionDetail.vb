@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("BadCheckDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("BadCheckDate", value)
+                SetValue("BadCheckDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -59,7 +59,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CheckedOutDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CheckedOutDate", value)
+                SetValue("CheckedOutDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -89,7 +89,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("FinalizeDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("FinalizeDate", value)
+                SetValue("FinalizeDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("FileDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("FileDate", value)
+                SetValue("FileDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -119,7 +119,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -169,7 +169,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("RestrictionMaxDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("RestrictionMaxDate", value)
+                SetValue("RestrictionMaxDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -179,7 +179,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("RestrictionMinDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("RestrictionMinDate", value)
+                SetValue("RestrictionMinDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -49,7 +49,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CreateDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CreateDate", value)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -79,7 +79,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CashierDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("CashierDate", value)
+                SetValue("CashierDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -119,7 +119,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VoidDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VoidDate", value)
+                SetValue("VoidDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -199,7 +199,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ModifyDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ModifyDate", value)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("RemovedFromReceiptDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("RemovedFromReceiptDate", value)
+                SetValue("RemovedFromReceiptDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -149,7 +149,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VoidDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VoidDate", value)
+                SetValue("VoidDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -159,7 +159,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VoidDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VoidDate", value)
+                SetValue("VoidDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

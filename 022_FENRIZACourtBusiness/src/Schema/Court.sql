@@ -76,7 +76,9 @@ CREATE TABLE tblBatch (
     SwornByDate DATETIME NULL,
     OfficerID INT NULL,
     MagistrateSignature VARBINARY(MAX) NULL,
-    OfficerSignature VARBINARY(MAX) NULL
+    OfficerSignature VARBINARY(MAX) NULL,
+    IgnoreCheckDigit BIT NULL,
+    CreateBy NVARCHAR(255) NULL
 )
 GO
 
@@ -1253,6 +1255,11 @@ CREATE TABLE tblCitation (
     DocumentID INT NULL,
     SourceTableName NVARCHAR(255) NULL,
     SourceTableID INT NULL,
+    TemplateID INT NULL,
+    TemplateHighlightID INT NULL,
+    CheckDigit NVARCHAR(255) NULL,
+    OfficerID INT NULL,
+    ViolationDate DATETIME NULL,
     BatchID INT NULL,
     BatchSummaryID INT NULL
 )
