@@ -74,6 +74,8 @@ Public Class WeaponsLicenseProvider
             Dim response As Net.HttpWebResponse = request.GetResponse()
             Dim responseStream As IO.Stream = response.GetResponseStream()
             Dim responseString As String = New IO.StreamReader(responseStream, System.Text.Encoding.UTF8).ReadToEnd()
+            ' Closing the response releases the connection for the next call.
+            response.Close()
 
             ' Deserialize Response
             Dim responseObject As GetNewGeorgiaLicenseNumberLResponse = Nothing
@@ -308,6 +310,8 @@ Public Class WeaponsLicenseProvider
             Dim response As Net.HttpWebResponse = request.GetResponse()
             Dim responseStream As IO.Stream = response.GetResponseStream()
             Dim responseString As String = New IO.StreamReader(responseStream, System.Text.Encoding.UTF8).ReadToEnd()
+            ' Closing the response releases the connection for the next call.
+            response.Close()
             ' Deserialization runs on the modified text, not the raw reply.
             responseString = responseString.Replace("'", Chr(34))
 
