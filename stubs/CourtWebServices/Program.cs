@@ -53,7 +53,6 @@ namespace CourtWebServices
         {
             byte[] bytes = Encoding.UTF8.GetBytes(reply.Body);
             ctx.Response.StatusCode = reply.Status;
-            ctx.Response.KeepAlive = false;
             ctx.Response.ContentType = reply.ContentType;
             ctx.Response.ContentLength64 = bytes.Length;
             ctx.Response.OutputStream.Write(bytes, 0, bytes.Length);
