@@ -17,7 +17,16 @@ namespace C1.Win.C1FlexGrid
         bool _visible = true;
         internal int _size = -1;
 
-        public int Index { get { return Owner == null ? -1 : Owner.IndexOf(this); } }
+        internal int _index = -1;
+        public int Index
+        {
+            get
+            {
+                if (Owner == null) return -1;
+                if (_index >= 0 && _index < Owner.Count && Owner[_index] == this) return _index;
+                return _index = Owner.IndexOf(this);
+            }
+        }
         public bool Visible { get { return _visible; } set { _visible = value; Changed(); } }
         public bool IsVisible { get { return _visible && Grid != null; } }
         public bool AllowEditing { get; set; } = true;
