@@ -17,24 +17,30 @@ mkdir -p "$DATA"
 if [ ! -f "$DATA/pg/PG_VERSION" ]; then
   as_pg "$BIN/initdb" -D "$DATA/pg" -U postgres --auth=trust -E UTF8 --locale=C.UTF-8 >/dev/null
 fi
-if ! as_pg "$BIN/pg_isready" -q -h 127.0.0.1 -p "$PGPORT"; then
+if ! as_pg "$BIN/pg_ctl" -D "$DATA/pg" status >/dev/null; then
   as_pg "$BIN/pg_ctl" -D "$DATA/pg" -l "$DATA/pg/postgresql.log" -w \
     -o "-p $PGPORT -k $DATA -c listen_addresses=127.0.0.1" start >/dev/null
 fi
 
+# (re)start the TDS server of this folder: the running one goes first
+if [ -f "$DATA/sqlserver.pid" ] && kill -0 "$(cat "$DATA/sqlserver.pid")" 2>/dev/null; then
+  kill "$(cat "$DATA/sqlserver.pid")"; sleep 0.5
+fi
 OUT="$DATA/bin"
 dotnet build "$HERE/SqlServer.csproj" -v q -clp:ErrorsOnly -nologo -o "$OUT" >/dev/null
 ARGS=(--port "$PORT" --pg "Host=127.0.0.1;Port=$PGPORT;Username=postgres" --database "$DB"
       --user "${SQLSTANDIN_USER:-sa}" --password "${SQLSTANDIN_PASSWORD:-CourtStandIn1}")
 if [ -n "$1" ]; then dotnet "$OUT/SqlServer.dll" "${ARGS[@]}" --load "$1"; fi
 
-if ! (exec 3<>/dev/tcp/127.0.0.1/"$PORT") 2>/dev/null; then
-  nohup dotnet "$OUT/SqlServer.dll" "${ARGS[@]}" >"$DATA/sqlserver.log" 2>&1 &
-  echo $! >"$DATA/sqlserver.pid"
-  for i in $(seq 1 60); do
-    (exec 3<>/dev/tcp/127.0.0.1/"$PORT") 2>/dev/null && break
-    sleep 0.5
-  done
+nohup dotnet "$OUT/SqlServer.dll" "${ARGS[@]}" >"$DATA/sqlserver.log" 2>&1 &
+PID=$!
+echo $PID >"$DATA/sqlserver.pid"
+for i in $(seq 1 60); do
+  grep -q "listening" "$DATA/sqlserver.log" 2>/dev/null && break
+  kill -0 $PID 2>/dev/null || break
+  sleep 0.5
+done
+if ! kill -0 $PID 2>/dev/null || ! (exec 3<>/dev/tcp/127.0.0.1/"$PORT") 2>/dev/null; then
+  echo "SQL Server stand-in did not start; see $DATA/sqlserver.log" >&2; cat "$DATA/sqlserver.log" >&2; exit 1
 fi
-(exec 3<>/dev/tcp/127.0.0.1/"$PORT") 2>/dev/null || { echo "SQL Server stand-in did not start; see $DATA/sqlserver.log" >&2; exit 1; }
 echo "SQL Server stand-in on 127.0.0.1:$PORT (database $DB), PostgreSQL on 127.0.0.1:$PGPORT"
