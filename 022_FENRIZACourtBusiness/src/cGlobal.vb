@@ -427,6 +427,56 @@ Namespace FENRIZA.Court.Business
         End Function
 #End Region
 
+#Region "Helpers"
+        ''' <summary>Whether scanning runs through the 32-bit scanning helper (set from the workstation's settings).</summary>
+        Public Shared Property Force32BitScanning As Boolean
+
+        ''' <summary>Shows a business-layer exception through CourtException's display, if the program set one.</summary>
+        Public Sub ShowCourtException(ByVal pTitle As String, ByVal pMessageType As CourtException.MessageType, ByVal pException As CourtException)
+            If pException IsNot Nothing Then pException.Display(pTitle, pMessageType)
+        End Sub
+
+        ''' <summary>The type of that full name in any loaded assembly; Nothing if there is none.</summary>
+        Public Shared Function GetTypeByFullName(ByVal pFullName As String) As Type
+            If String.IsNullOrEmpty(pFullName) Then Return Nothing
+            Return AppDomain.CurrentDomain.GetAssemblies.Select(Function(a) a.GetType(pFullName, False, True)).FirstOrDefault(Function(t) t IsNot Nothing)
+        End Function
+
+        ''' <summary>A new object of the type of that full name, made with the arguments; Nothing if there is no such type.</summary>
+        Public Shared Function CreateInstance(ByVal pFullName As String, ByVal pArgs() As Object) As Object
+            Dim lType As Type = GetTypeByFullName(pFullName)
+            Return If(lType Is Nothing, Nothing, Activator.CreateInstance(lType, pArgs))
+        End Function
+
+        ''' <summary>Makes the folder and the folders above it when they are missing.</summary>
+        Public Shared Sub MakeDirectories(ByVal pPath As String)
+            If Not String.IsNullOrEmpty(pPath) Then IO.Directory.CreateDirectory(pPath)
+        End Sub
+
+        ''' <summary>"case number - first defendant" of a case; "" for none.</summary>
+        Public Shared Function GetCaseString(ByVal pCase As cCase) As String
+            If pCase Is Nothing Then Return ""
+            Dim lName As String = pCase.FirstDefendantName
+            Return pCase.CaseNumber.Trim & If(lName = "", "", " - " & lName)
+        End Function
+
+        ''' <summary>
+        ''' Draws a curly bracket of pHeight downward from pLocation, pWidth wide, its point
+        ''' to the right when pPointRight, else to the left.
+        ''' </summary>
+        Public Shared Sub CurlyBracket(ByVal pGraphics As Drawing.Graphics, ByVal pLocation As Drawing.PointF, ByVal pWidth As Single, ByVal pHeight As Single, ByVal pPointRight As Boolean)
+            Dim x0 As Single = pLocation.X, y0 As Single = pLocation.Y
+            Dim half As Single = pWidth / 2, quarter As Single = pHeight / 4
+            Dim xOut As Single = If(pPointRight, x0, x0 + pWidth), xMid As Single = x0 + half, xTip As Single = If(pPointRight, x0 + pWidth, x0)
+            Using lPen As New Drawing.Pen(Drawing.Color.Black)
+                pGraphics.DrawBezier(lPen, xOut, y0, xMid, y0, xMid, y0 + quarter, xMid, y0 + quarter)
+                pGraphics.DrawBezier(lPen, xMid, y0 + quarter, xMid, y0 + 2 * quarter, xTip, y0 + 2 * quarter, xTip, y0 + 2 * quarter)
+                pGraphics.DrawBezier(lPen, xTip, y0 + 2 * quarter, xMid, y0 + 2 * quarter, xMid, y0 + 3 * quarter, xMid, y0 + 3 * quarter)
+                pGraphics.DrawBezier(lPen, xMid, y0 + 3 * quarter, xMid, y0 + pHeight, xOut, y0 + pHeight, xOut, y0 + pHeight)
+            End Using
+        End Sub
+#End Region
+
 #Region "Signed-in party"
         ''' <summary>The party of the signed-in user; Nothing before a login.</summary>
         Public ReadOnly Property LoggedInParty As cParty

@@ -23,7 +23,11 @@ Namespace FENRIZA.Court.Business
         <ForeignKeyTable("tblDocument")>
         Public ReadOnly Property Documents As cDocuments
             Get
-                Return ChildList(_Documents, Me)
+                If _Documents Is Nothing Then
+                    _Documents = New cDocuments(Me)
+                    If Not IsNew Then _Documents.LoadBySourceTableIDSourceTableName(ID, GetTableName())
+                End If
+                Return _Documents
             End Get
         End Property
 

@@ -1471,14 +1471,7 @@ CREATE TABLE tblDocument (
     ExpectedPageCount INT NULL,
     DocumentImage VARBINARY(MAX) NULL,
     OriginalDocumentShare NVARCHAR(255) NULL,
-    OriginalDocumentImage VARBINARY(MAX) NULL,
-    CaseDocketID INT NULL,
-    CaseNoteID INT NULL,
-    CheckID INT NULL,
-    EfileDocumentID INT NULL,
-    IndexEntryID INT NULL,
-    TransactionID INT NULL,
-    TransactionPaymentID INT NULL
+    OriginalDocumentImage VARBINARY(MAX) NULL
 )
 GO
 
