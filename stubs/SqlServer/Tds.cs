@@ -33,6 +33,7 @@ sealed class TdsSession : ISink
     NpgsqlConnection? pg;
     bool inProc, failed, rows;
     long tranId;
+    byte packetId = 1;
 
     public TdsSession(TcpClient c, Settings cfg) { net = c.GetStream(); this.cfg = cfg; w = new BinaryWriter(o, Encoding.Unicode); }
 
@@ -85,17 +86,21 @@ sealed class TdsSession : ISink
         return (type, status, msg.ToArray());
     }
 
-    void Flush()
+    /// <summary>Sends what is written as packets; only the final flush ends the message, the others send full packets.</summary>
+    void Flush(bool final = true)
     {
-        var all = o.ToArray(); o.SetLength(0);
-        int pos = 0; byte id = 1;
-        do
+        var all = o.ToArray();
+        int pos = 0;
+        while (final ? pos < all.Length || pos == 0 : all.Length - pos > PacketSize - 8)
         {
             int n = Math.Min(PacketSize - 8, all.Length - pos);
-            var h = new byte[8]; h[0] = 0x04; h[1] = (byte)(pos + n >= all.Length ? 1 : 0);
-            BinaryPrimitives.WriteUInt16BigEndian(h.AsSpan(2), (ushort)(n + 8)); h[6] = id++;
+            var h = new byte[8]; h[0] = 0x04; h[1] = (byte)(final && pos + n >= all.Length ? 1 : 0);
+            BinaryPrimitives.WriteUInt16BigEndian(h.AsSpan(2), (ushort)(n + 8)); h[6] = packetId++;
             net.Write(h); net.Write(all, pos, n); pos += n;
-        } while (pos < all.Length);
+            if (n == 0) break;
+        }
+        o.SetLength(0); o.Write(all, pos, all.Length - pos);
+        if (final) packetId = 1;
         net.Flush();
     }
 
@@ -331,7 +336,7 @@ sealed class TdsSession : ISink
         {
             w.Write((byte)0xD1);
             for (int c = 0; c < cols.Count; c++) WriteValue(types[c], r[c]);
-            if (o.Length > 1 << 20) Flush();
+            if (o.Length > 1 << 20) Flush(false);
         }
     }
 
