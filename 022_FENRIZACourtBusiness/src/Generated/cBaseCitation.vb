@@ -304,6 +304,26 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("int")>
+        Public Overridable Property ActualSpeed As Integer
+            Get
+                Return CIntFromObj(GetValue("ActualSpeed"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ActualSpeed", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property InitialStatuteID As Integer
+            Get
+                Return CIntFromObj(GetValue("InitialStatuteID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("InitialStatuteID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
         Public Overridable Property BatchID As Integer
             Get
                 Return CIntFromObj(GetValue("BatchID"))

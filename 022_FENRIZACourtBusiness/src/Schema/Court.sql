@@ -1260,6 +1260,8 @@ CREATE TABLE tblCitation (
     CheckDigit NVARCHAR(255) NULL,
     OfficerID INT NULL,
     ViolationDate DATETIME NULL,
+    ActualSpeed INT NULL,
+    InitialStatuteID INT NULL,
     BatchID INT NULL,
     BatchSummaryID INT NULL
 )

@@ -1,0 +1,80 @@
+' A traffic or civil citation: scanned in a batch, entered (checked out to one user at a time),
+' then assigned to a case and one of its charges.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCitation
+        Private _Documents As cDocuments
+
+        ''' <summary>The arresting case number typed with the citation before it is stored on the charge.</summary>
+        Public Property MemoryArrestingCaseNumber As String = ""
+
+        ''' <summary>The charge the citation was assigned with, until the charge stores the link.</summary>
+        Public Property ParentCaseCharge As cCaseCharge
+
+        ''' <summary>The scanned pages of the citation.</summary>
+        <ForeignKeyTable("tblDocument")>
+        Public ReadOnly Property Documents As cDocuments
+            Get
+                If _Documents Is Nothing Then
+                    _Documents = New cDocuments(Me)
+                    If Not IsNew Then _Documents.LoadBySourceTableIDSourceTableName(ID, GetTableName())
+                End If
+                Return _Documents
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Puts the citation into the case in place of pReplaced (when given) and links it to the
+        ''' charge.
+        ''' </summary>
+        Public Sub AssignCitationToCase(ByVal pCase As cCase, ByVal pReplaced As cCitation, ByVal pCharge As cCaseCharge)
+            If pCase IsNot Nothing Then
+                CaseID = pCase.CaseID
+                If pReplaced IsNot Nothing AndAlso pReplaced IsNot Me AndAlso pCase.Citations.Contains(pReplaced) Then pCase.Citations.Remove(pReplaced)
+                If Not pCase.Citations.Contains(Me) Then pCase.Citations.Add(Me)
+            End If
+            ParentCaseCharge = pCharge
+            If pCharge IsNot Nothing AndAlso CitationID > 0 Then pCharge.SetCitation(Me)
+        End Sub
+
+        ''' <summary>Whether another citation (not pExceptCitationID) has the number.</summary>
+        Public Shared Function CitationExists(ByVal pCitationNumber As String, ByVal pExceptCitationID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Boolean
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT COUNT(*) FROM tblCitation WHERE CitationNumber = @CitationNumber AND CitationID <> @CitationID", "@CitationNumber", If(pCitationNumber, "").Trim, "@CitationID", pExceptCitationID)) > 0
+        End Function
+
+    End Class
+
+    Partial Public Class cCitations
+
+        Private Shared Function LoadOne(ByVal pSQL As String, ByVal ParamArray pNamesAndValues() As Object) As cCitation
+            Dim lDB As FENRIZADataBase = DB()
+            Dim lCitation As New cCitation(lDB, TryCast(FENRIZABaseClassItem.GlobalClass, cGlobal))
+            Dim lTable As DataTable = Table(lDB, pSQL, pNamesAndValues)
+            If lTable.Rows.Count > 0 Then lCitation.LoadFromRow(lTable.Rows(0))
+            Return lCitation
+        End Function
+
+        ''' <summary>The citation of that number; a new one (CitationID 0) when there is none.</summary>
+        Public Shared Function GetCitationByCitationNumber(ByVal pCitationNumber As String) As cCitation
+            Return LoadOne("SELECT TOP 1 * FROM tblCitation WHERE CitationNumber = @CitationNumber ORDER BY CitationID DESC", "@CitationNumber", If(pCitationNumber, "").Trim)
+        End Function
+
+        ''' <summary>
+        ''' The next citation to enter: scanned (it has a document), not complete, in no case, and
+        ''' checked out to nobody else than the user; by batch and place in the batch. A new one
+        ''' (CitationID 0) when there is none.
+        ''' </summary>
+        Public Shared Function GetNextCitation(ByVal pUserID As Integer) As cCitation
+            Return LoadOne("SELECT TOP 1 * FROM tblCitation WHERE ISNULL(DocumentID, 0) > 0 AND CompleteDate IS NULL AND ISNULL(CaseID, 0) = 0 AND (ISNULL(CheckOutByUserID, 0) = 0 OR CheckOutByUserID = @UserID) ORDER BY BatchID, BatchItemNumber, CitationID", "@UserID", pUserID)
+        End Function
+
+        ''' <summary>The citations not complete yet.</summary>
+        Public Shared Function GetIncompleteCitations() As cCitations
+            Dim lResult As New cCitations(DB())
+            lResult.LoadBySQL("SELECT * FROM tblCitation WHERE CompleteDate IS NULL ORDER BY BatchID, BatchItemNumber, CitationID")
+            Return lResult
+        End Function
+
+    End Class
+
+End Namespace
