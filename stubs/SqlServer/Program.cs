@@ -1,6 +1,6 @@
 // Stand-in for SQL Server: a TDS server on 127.0.0.1 that hands the court system's T-SQL on to PostgreSQL.
 // Usage: SqlServer [--port 1433] [--pg "Host=127.0.0.1;Port=54330;Username=postgres"] [--database Court]
-//                  [--user sa] [--password CourtStandIn1] [--load script.sql]
+//                  [--user sa] [--password CourtStandIn1] [--load script.sql ...]
 using System.Net;
 using System.Net.Sockets;
 using System.Text.RegularExpressions;
@@ -13,7 +13,7 @@ sealed class Settings
     public int Port = 1433;
     public string Pg = "Host=127.0.0.1;Port=54330;Username=postgres";
     public string Database = "Court", User = "sa", Password = "CourtStandIn1";
-    public string? Load;
+    public List<string> Load = new();
     public string PgFor(string database) => new NpgsqlConnectionStringBuilder(Pg) { Database = database.Equals("master", StringComparison.OrdinalIgnoreCase) ? "postgres" : database.ToLowerInvariant(), Timezone = "UTC" }.ConnectionString;
 }
 
@@ -30,11 +30,11 @@ static class Program
                 case "--database": cfg.Database = args[i + 1]; break;
                 case "--user": cfg.User = args[i + 1]; break;
                 case "--password": cfg.Password = args[i + 1]; break;
-                case "--load": cfg.Load = args[i + 1]; break;
+                case "--load": cfg.Load.Add(args[i + 1]); break;
             }
-        if (cfg.Load != null) Drop(cfg);
+        if (cfg.Load.Count > 0) Drop(cfg);
         Setup(cfg);
-        if (cfg.Load != null) return Load(cfg);
+        if (cfg.Load.Count > 0) return cfg.Load.Sum(f => Load(cfg, f)) == 0 ? 0 : 1;
         var listener = new TcpListener(IPAddress.Loopback, cfg.Port);
         listener.Start();
         Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{cfg.Port}, handing on to PostgreSQL ({cfg.Pg})");
@@ -67,20 +67,20 @@ static class Program
         new NpgsqlCommand($"DROP DATABASE IF EXISTS \"{cfg.Database.ToLowerInvariant()}\" WITH (FORCE)", c).ExecuteNonQuery();
     }
 
-    /// <summary>Runs a T-SQL script, batch by batch between GO lines, through the stand-in's own engine.</summary>
-    static int Load(Settings cfg)
+    /// <summary>Runs a T-SQL script, batch by batch between GO lines, through the stand-in's own engine; gives the number of errors.</summary>
+    static int Load(Settings cfg, string file)
     {
         var sink = new ConsoleSink();
         using var pg = new NpgsqlConnection(cfg.PgFor(cfg.Database)); pg.Open();
         var engine = new Engine(pg, sink);
-        var batches = Regex.Split(File.ReadAllText(cfg.Load!), @"^\s*GO\s*(?:--.*)?$", RegexOptions.Multiline | RegexOptions.IgnoreCase);
+        var batches = Regex.Split(File.ReadAllText(file), @"^\s*GO\s*(?:--.*)?$", RegexOptions.Multiline | RegexOptions.IgnoreCase);
         for (int b = 0; b < batches.Length; b++)
         {
             sink.Batch = b + 1;
             engine.RunBatch(batches[b]);
         }
-        Console.WriteLine($"Loaded {cfg.Load}: {batches.Length} batches, {sink.Errors} errors");
-        return sink.Errors == 0 ? 0 : 1;
+        Console.Error.WriteLine($"Loaded {file}: {batches.Length} batches, {sink.Errors} errors");
+        return sink.Errors;
     }
 
     sealed class ConsoleSink : ISink

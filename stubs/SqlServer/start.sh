@@ -1,14 +1,14 @@
 #!/bin/bash
 # Stand-in for SQL Server: starts PostgreSQL in a folder of its own and the TDS server in front of it.
-# Usage: stubs/SqlServer/start.sh [schema.sql [Database]]
+# Usage: stubs/SqlServer/start.sh [script.sql ...]   (the scripts are loaded, in order, into a new database)
 #   Settings (environment): SQLSTANDIN_PORT (1433), SQLSTANDIN_PGPORT (54330), SQLSTANDIN_DATA (/tmp/sqlstandin),
-#   SQLSTANDIN_USER (sa), SQLSTANDIN_PASSWORD (CourtStandIn1).
+#   SQLSTANDIN_DATABASE (Court), SQLSTANDIN_USER (sa), SQLSTANDIN_PASSWORD (CourtStandIn1).
 set -e
 HERE=$(cd "$(dirname "$0")" && pwd)
 PORT=${SQLSTANDIN_PORT:-1433}
 PGPORT=${SQLSTANDIN_PGPORT:-54330}
 DATA=${SQLSTANDIN_DATA:-/tmp/sqlstandin}
-DB=${2:-Court}
+DB=${SQLSTANDIN_DATABASE:-Court}
 BIN=$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -1)
 as_pg() { if [ "$(id -u)" = 0 ]; then runuser -u postgres -- "$@"; else "$@"; fi; }
 
@@ -30,7 +30,10 @@ OUT="$DATA/bin"
 dotnet build "$HERE/SqlServer.csproj" -v q -clp:ErrorsOnly -nologo -o "$OUT" >/dev/null
 ARGS=(--port "$PORT" --pg "Host=127.0.0.1;Port=$PGPORT;Username=postgres" --database "$DB"
       --user "${SQLSTANDIN_USER:-sa}" --password "${SQLSTANDIN_PASSWORD:-CourtStandIn1}")
-if [ -n "$1" ]; then dotnet "$OUT/SqlServer.dll" "${ARGS[@]}" --load "$1"; fi
+LOADS=(); for f in "$@"; do LOADS+=(--load "$f"); done
+if [ $# -gt 0 ]; then
+  dotnet "$OUT/SqlServer.dll" "${ARGS[@]}" "${LOADS[@]}" || echo "SQL Server stand-in: the scripts loaded with errors (above)" >&2
+fi
 
 nohup dotnet "$OUT/SqlServer.dll" "${ARGS[@]}" >"$DATA/sqlserver.log" 2>&1 &
 PID=$!
