@@ -1,4 +1,3 @@
-Imports CitationScanTransmitter.Core
 Imports CitationScanTransmitterInternal.Business
 Imports FENRIZA.SharedRemoting
 Imports FENRIZA.Court.Business

@@ -181,7 +181,7 @@ Public Class Scan
             End If
 
             twainDevice.ShowUserInterface = False
-            twainDevice.TransferMode = DrarivanTwainBridge.TransferMode.Native
+            twainDevice.TransferMode = DrarivanTwainBridge.TransferMode.TwsxNative
             twainDevice.SetAlignment()
 
             Dim FeederName As String = String.Empty
@@ -300,11 +300,11 @@ Public Class Scan
                             Dim ScanColor As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapPixelType)
                             Select Case TwainSetting(i)
                                 Case "24-bit Color"
-                                    ScanColor.Value = DrarivanTwainBridge.TwainPixelType.RGB
+                                    ScanColor.Value = DrarivanTwainBridge.CapabilityConstants.TwptRgb
                                 Case "Black and White"
-                                    ScanColor.Value = DrarivanTwainBridge.TwainPixelType.BlackWhite
+                                    ScanColor.Value = DrarivanTwainBridge.CapabilityConstants.TwptBw
                                 Case "Grayscale"
-                                    ScanColor.Value = DrarivanTwainBridge.TwainPixelType.Gray
+                                    ScanColor.Value = DrarivanTwainBridge.CapabilityConstants.TwptGray
                             End Select
 
                             twainDevice.SetCapability(ScanColor)
@@ -316,9 +316,9 @@ Public Class Scan
                             ' Any text other than "Letter", including an empty field, selects
                             ' legal size.
                             If TwainSetting(i) = "Letter" Then
-                                PaperSize.Value = DrarivanTwainBridge.TwainSupportedSize.UsLetter
+                                PaperSize.Value = DrarivanTwainBridge.SupportedSizes.TwssUSLetter
                             Else
-                                PaperSize.Value = DrarivanTwainBridge.TwainSupportedSize.UsLegal
+                                PaperSize.Value = DrarivanTwainBridge.SupportedSizes.TwssUSLegal
                             End If
                             twainDevice.SetCapability(PaperSize)
                         End If
@@ -385,7 +385,7 @@ Public Class Scan
         capability = DrarivanTwainBridge.Capability.IcapPixelType
         If twainDevice.IsCapabilitySupported(capability) Then
             Dim ScanColor As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapPixelType)
-            ScanColor.Value = DrarivanTwainBridge.TwainPixelType.BlackWhite
+            ScanColor.Value = DrarivanTwainBridge.CapabilityConstants.TwptBw
             twainDevice.SetCapability(ScanColor)
         End If
 

@@ -154,7 +154,7 @@ Public Class frmMain
     ''' The index can arrive after the citation list has changed, so it is checked against the
     ''' current bounds before use. Any index outside the list is ignored.
     ''' </summary>
-    Private Sub BarCodeFound_Raised(ByVal number As String, ByVal index As Integer, ByVal e As System.EventArgs) Handles ImageViewer1.FoundBarcode
+    Private Sub BarCodeFound_Raised(ByVal number As String, ByVal index As Integer, ByVal e As System.EventArgs)
         If Not _batch Is Nothing AndAlso Not _batch.Citations Is Nothing AndAlso index >= 0 AndAlso index < _batch.Citations.Count Then
             Dim citation As cCitation = _batch.Citations(index)
             If Not citation Is Nothing Then
@@ -195,7 +195,7 @@ Public Class frmMain
     ''' only while the batch is not uploaded and the current citation is not yet valid, so a number
     ''' that is already valid is never overwritten.
     ''' </summary>
-    Private Sub BarCodeFound_Raised(ByVal code As String, ByVal e As System.EventArgs)
+    Private Sub BarCodeFound_Raised(ByVal code As String, ByVal e As System.EventArgs) Handles ImageViewer1.FoundBarcode
         If Not _batch Is Nothing AndAlso Not _citation Is Nothing Then
             If _batch.ScanCompleteDate <= Date.MinValue Then
                 If Not _citation.Valid Then

@@ -1,7 +1,6 @@
 Imports C1.Win.C1FlexGrid
 Imports CitationScanTransmitter.Core
 Imports CitationScanTransmitterInternal.Business
-Imports FENRIZA.Court.Business
 Imports CSTGlobal
 
 
