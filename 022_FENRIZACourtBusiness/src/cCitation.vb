@@ -3,6 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCitation
+        Implements IImageClass
         Private _Documents As cDocuments
 
         ''' <summary>The arresting case number typed with the citation before it is stored on the charge.</summary>
@@ -13,7 +14,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The scanned pages of the citation.</summary>
         <ForeignKeyTable("tblDocument")>
-        Public ReadOnly Property Documents As cDocuments
+        Public ReadOnly Property Documents As cDocuments Implements IImageClass.Documents
             Get
                 If _Documents Is Nothing Then
                     _Documents = New cDocuments(Me)
@@ -22,6 +23,22 @@ Namespace FENRIZA.Court.Business
                 Return _Documents
             End Get
         End Property
+
+        Public ReadOnly Property DocumentCount As Integer Implements IImageClass.DocumentCount
+            Get
+                Return Documents.Count
+            End Get
+        End Property
+
+        Public ReadOnly Property ClassID As Integer Implements IImageClass.ClassID
+            Get
+                Return ID
+            End Get
+        End Property
+
+        Public Function ClassGetTableName() As String Implements IImageClass.ClassGetTableName
+            Return GetTableName()
+        End Function
 
         ''' <summary>
         ''' Puts the citation into the case in place of pReplaced (when given) and links it to the

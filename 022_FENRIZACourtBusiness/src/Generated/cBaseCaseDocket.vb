@@ -103,12 +103,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property HideCode As Boolean
+        <DBColumn("int")>
+        Public Overridable Property HideCode As Integer
             Get
-                Return CBoolFromObj(GetValue("HideCode"))
+                Return CIntFromObj(GetValue("HideCode"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As Integer)
                 SetValue("HideCode", value)
             End Set
         End Property
@@ -293,12 +293,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property GarnishmentFlag As Boolean
+        <DBColumn("int")>
+        Public Overridable Property GarnishmentFlag As Integer
             Get
-                Return CBoolFromObj(GetValue("GarnishmentFlag"))
+                Return CIntFromObj(GetValue("GarnishmentFlag"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As Integer)
                 SetValue("GarnishmentFlag", value)
             End Set
         End Property

@@ -2,6 +2,24 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseDocket
+        Implements IImageClass
+
+        Public ReadOnly Property DocumentCount As Integer Implements IImageClass.DocumentCount
+            Get
+                Return Documents.Count
+            End Get
+        End Property
+
+        Public ReadOnly Property ClassID As Integer Implements IImageClass.ClassID
+            Get
+                Return ID
+            End Get
+        End Property
+
+        Public Function ClassGetTableName() As String Implements IImageClass.ClassGetTableName
+            Return GetTableName()
+        End Function
+
         Private _CaseNotes As cCaseNotes
 
         <ForeignKeyTable("tblCaseNote")>
@@ -21,7 +39,7 @@ Namespace FENRIZA.Court.Business
         Private _Documents As cDocuments
 
         <ForeignKeyTable("tblDocument")>
-        Public ReadOnly Property Documents As cDocuments
+        Public ReadOnly Property Documents As cDocuments Implements IImageClass.Documents
             Get
                 If _Documents Is Nothing Then
                     _Documents = New cDocuments(Me)
