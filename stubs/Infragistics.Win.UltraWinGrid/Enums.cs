@@ -4,11 +4,11 @@ namespace Infragistics.Win.UltraWinGrid
     public enum Activation { ActivateOnly, AllowEdit, Disabled, NoEdit }
     public enum AllowAddNew { Default, No, Yes }
     public enum AllowColMoving { Default, NotAllowed, WithinBand }
-    public enum AllowColSizing { Default, Free, None, Synchronized }
+    public enum AllowColSizing { Default, None, Free, Synchronized }
     public enum AllowGroupBy { Default, No, Yes }
     [System.Flags] public enum AllowMultiCellOperation { Copy = 1, CopyWithHeaders = 2, Cut = 4 }
     public enum AllowRowSummaries { False, True }
-    public enum AutoFitStyle { ExtendLastColumn, ResizeAllColumns }
+    public enum AutoFitStyle { None, ExtendLastColumn, ResizeAllColumns }
     public enum ButtonDisplayStyle { Default, Always, OnCellActivate, OnMouseEnter }
     public enum CellClickAction { Default, CellSelect, Edit, EditAndSelectText, RowSelect }
     public enum ColumnAutoSizeMode { AllNodes, AllRowsInBand }
@@ -19,18 +19,18 @@ namespace Infragistics.Win.UltraWinGrid
     public enum FilterUIType { HeaderIcons }
     public enum HeaderClickAction { Default, Select, SortMulti, SortSingle }
     public enum LoadStyle { LoadOnDemand }
-    public enum PerformAutoSizeType { AllRowsInBand, None, VisibleRows }
+    public enum PerformAutoSizeType { None, AllRowsInBand, VisibleRows }
     [System.Flags] public enum PropertyCategories { All = 1, ColumnSizes = 2 }
-    public enum RowConnectorStyle { Dashed, None, Solid }
+    public enum RowConnectorStyle { None, Dashed, Solid }
     public enum RowEditTemplateUIType { Default }
     public enum RowLayoutSizing { None }
     public enum RowSizing { AutoFree }
     public enum ScrollBounds { ScrollToFill, ScrollToLastItem }
     public enum ScrollStyle { Immediate }
-    public enum SelectType { Default, Extended, None, Single }
+    public enum SelectType { Default, None, Extended, Single }
     public enum ShowExpansionIndicator { Never }
     public enum SiblingRow { First, Last, Next, Previous }
-    public enum SortIndicator { Ascending, Descending, Disabled, None }
+    public enum SortIndicator { None, Ascending, Descending, Disabled }
     [System.Flags] public enum SummaryDisplayAreas { None = 0 }
     public enum TabNavigation { NextControl, NextControlOnLastCell }
     public enum TipStyle { Show }

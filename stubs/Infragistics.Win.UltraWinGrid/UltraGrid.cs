@@ -43,7 +43,9 @@ namespace Infragistics.Win.UltraWinGrid
             View.VirtualMode = true;
             View.SelectionMode = DataGridViewSelectionMode.FullRowSelect;
             View.BackgroundColor = SystemColors.Window;
-            View.EditMode = DataGridViewEditMode.EditOnEnter;
+            View.Resize += (s, e) => AutoFit();
+            View.VisibleChanged += (s, e) => { if (View.Visible && _pendingResize.Count > 0 && View.IsHandleCreated) View.BeginInvoke(new Action(ResizePending)); };
+            View.HandleCreated += (s, e) => { if (_pendingResize.Count > 0) View.BeginInvoke(new Action(ResizePending)); };
             Controls.Add(View);
             View.CellValueNeeded += (s, e) => { var r = ViewRow(e.RowIndex); var c = ColumnOf(e.ColumnIndex); if (r != null && c != null) e.Value = r.Cells[c].Value; };
             View.CellValuePushed += (s, e) => { var r = ViewRow(e.RowIndex); var c = ColumnOf(e.ColumnIndex); if (r != null && c != null) r.Unbound[c.Key] = e.Value; };
@@ -231,7 +233,6 @@ namespace Infragistics.Win.UltraWinGrid
                     v.Tag = c;
                     v.Name = c.Key;
                     if (c.Property != null) v.DataPropertyName = c.Property.Name;
-                    v.SortMode = c.Property != null && _list is IBindingList b && b.SupportsSorting ? DataGridViewColumnSortMode.Programmatic : DataGridViewColumnSortMode.NotSortable;
                     View.Columns.Add(v);
                     ApplyColumn(c, v);
                 }
@@ -253,7 +254,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (c.NullText != null) v.DefaultCellStyle.NullValue = c.NullText;
             v.ReadOnly = c.CellActivation != Activation.AllowEdit || ResolveUpdate() == DefaultableBoolean.False;
             v.ToolTipText = c.Header.ToolTipText;
-            v.HeaderCell.SortGlyphDirection = c.SortIndicator == SortIndicator.Ascending ? SortOrder.Ascending : c.SortIndicator == SortIndicator.Descending ? SortOrder.Descending : SortOrder.None;
+            SetGlyph(c, v);
             var pos = c.Header.VisiblePosition;
             if (pos >= 0 && pos < View.Columns.Count && v.DisplayIndex != pos) try { v.DisplayIndex = pos; } catch (InvalidOperationException) { }
         }
@@ -288,6 +289,7 @@ namespace Infragistics.Win.UltraWinGrid
             View.SelectionMode = click == CellClickAction.CellSelect || click == CellClickAction.Edit || click == CellClickAction.EditAndSelectText
                 ? DataGridViewSelectionMode.CellSelect : DataGridViewSelectionMode.FullRowSelect;
             View.ReadOnly = ResolveUpdate() == DefaultableBoolean.False;
+            View.EditMode = click == CellClickAction.Edit || click == CellClickAction.EditAndSelectText ? DataGridViewEditMode.EditOnEnter : DataGridViewEditMode.EditOnKeystrokeOrF2;
             View.RowHeadersVisible = o.RowSelectors != DefaultableBoolean.False;
             View.ColumnHeadersVisible = DisplayLayout.Bands[0].ColHeadersVisible;
             View.AllowUserToResizeColumns = o.AllowColSizing != AllowColSizing.None;
@@ -297,16 +299,27 @@ namespace Infragistics.Win.UltraWinGrid
             AutoFit();
         }
 
+        // ResizeAllColumns fills the width with all columns; ExtendLastColumn widens the last one to the edge.
         void AutoFit()
         {
             var fit = DisplayLayout.AutoFitStyle;
             View.AutoSizeColumnsMode = fit == AutoFitStyle.ResizeAllColumns ? DataGridViewAutoSizeColumnsMode.Fill : DataGridViewAutoSizeColumnsMode.None;
-            if (fit == AutoFitStyle.ExtendLastColumn)
-            {
-                var last = View.Columns.GetLastColumn(DataGridViewElementStates.Visible, DataGridViewElementStates.None);
-                foreach (DataGridViewColumn c in View.Columns) c.AutoSizeMode = c == last ? DataGridViewAutoSizeColumnMode.Fill : DataGridViewAutoSizeColumnMode.NotSet;
-                if (last != null) last.MinimumWidth = Math.Max(last.MinimumWidth, Math.Min(last.Width, 60));
-            }
+            if (fit != AutoFitStyle.ExtendLastColumn || _building) return;
+            var last = View.Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).OrderBy(c => c.DisplayIndex).LastOrDefault();
+            if (last == null) return;
+            var others = View.Columns.Cast<DataGridViewColumn>().Where(c => c.Visible && c != last).Sum(c => c.Width);
+            var room = View.ClientSize.Width - others - (View.RowHeadersVisible ? View.RowHeadersWidth : 0) - SystemInformation.VerticalScrollBarWidth - 2;
+            var want = Math.Max(last.Tag is UltraGridColumn uc && uc.Width > 0 ? uc.Width : 60, room);
+            if (want != last.Width) { _building = true; last.Width = want; _building = false; }
+        }
+
+        // A sort glyph shows only on a sorted column; the others take no sort mode, so none is drawn.
+        static void SetGlyph(UltraGridColumn c, DataGridViewColumn v)
+        {
+            var order = c.SortIndicator == SortIndicator.Ascending ? SortOrder.Ascending : c.SortIndicator == SortIndicator.Descending ? SortOrder.Descending : SortOrder.None;
+            if (order != SortOrder.None) v.SortMode = DataGridViewColumnSortMode.Programmatic;
+            v.HeaderCell.SortGlyphDirection = order;
+            if (order == SortOrder.None) v.SortMode = DataGridViewColumnSortMode.NotSortable;
         }
 
         void OnCellFormatting(object sender, DataGridViewCellFormattingEventArgs e)
@@ -344,15 +357,13 @@ namespace Infragistics.Win.UltraWinGrid
             var cell = ActiveCell;
             if (row != _lastActiveRow)
             {
-                if (row != null) BeforeRowActivate?.Invoke(this, new RowEventArgs(row));
                 _lastActiveRow = row;
-                AfterRowActivate?.Invoke(this, EventArgs.Empty);
+                if (row != null) { BeforeRowActivate?.Invoke(this, new RowEventArgs(row)); AfterRowActivate?.Invoke(this, EventArgs.Empty); }
             }
             if (cell != _lastActiveCell)
             {
-                if (cell != null) BeforeCellActivate?.Invoke(this, new CancelableCellEventArgs(cell));
                 _lastActiveCell = cell;
-                AfterCellActivate?.Invoke(this, EventArgs.Empty);
+                if (cell != null) { BeforeCellActivate?.Invoke(this, new CancelableCellEventArgs(cell)); AfterCellActivate?.Invoke(this, EventArgs.Empty); }
             }
         }
 
@@ -375,6 +386,9 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (band.Index != 0 || _init > 0) return;
             var active = ActiveRow;
+            _building = true;
+            try
+            {
             if (_list is System.Data.DataView dv)
                 dv.Sort = string.Join(", ", band.SortedColumns.Where(c => c.Property != null).Select(c => "[" + c.Key + "]" + (c.SortIndicator == SortIndicator.Descending ? " DESC" : "")));
             else if (_list is IBindingList b && b.SupportsSorting)
@@ -383,9 +397,10 @@ namespace Infragistics.Win.UltraWinGrid
                 if (c != null) b.ApplySort(c.Property, c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending);
                 else b.RemoveSort();
             }
-            foreach (DataGridViewColumn v in View.Columns)
-                if (v.Tag is UltraGridColumn c && v.SortMode != DataGridViewColumnSortMode.NotSortable)
-                    v.HeaderCell.SortGlyphDirection = c.SortIndicator == SortIndicator.Ascending ? SortOrder.Ascending : c.SortIndicator == SortIndicator.Descending ? SortOrder.Descending : SortOrder.None;
+            foreach (DataGridViewColumn v in View.Columns) if (v.Tag is UltraGridColumn c) SetGlyph(c, v);
+            }
+            finally { _building = false; }
+            // The active row stays active where the sort moved it.
             if (active != null) ActiveRow = active;
         }
 
@@ -461,14 +476,32 @@ namespace Infragistics.Win.UltraWinGrid
         }
         internal List<UltraGridCell> SelectedCellList() => View.SelectedCells.Cast<DataGridViewCell>().Select(c => CellAt(c.RowIndex, c.ColumnIndex)).Where(c => c != null).ToList();
 
+        readonly List<UltraGridColumn> _pendingResize = new List<UltraGridColumn>();
+
+        /// <summary>Sizes a column to its header and cells; before the view is shown, once it is.</summary>
         internal void AutoResize(UltraGridColumn c)
         {
             var v = ViewColumn(c);
-            if (v == null || !IsHandleCreated && Parent == null) { if (v == null) return; }
-            var w = v.GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCells, true);
-            if (w > 0) { v.Width = w; _building = true; c.Width = w; _building = false; }
+            if (v == null) return;
+            if (!View.IsHandleCreated || !View.Visible) { if (!_pendingResize.Contains(c)) _pendingResize.Add(c); return; }
+            var w = PreferredWidth(c);
+            if (w > 0) { _building = true; v.Width = w; c.Width = w; _building = false; AutoFit(); }
         }
-        internal int PreferredWidth(UltraGridColumn c) => ViewColumn(c)?.GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCells, true) ?? c.Width;
+
+        void ResizePending()
+        {
+            var cols = _pendingResize.ToList();
+            _pendingResize.Clear();
+            foreach (var c in cols) AutoResize(c);
+        }
+        // The widest of the header and the shown texts of the first rows.
+        internal int PreferredWidth(UltraGridColumn c)
+        {
+            var font = View.DefaultCellStyle.Font ?? Font;
+            var w = TextRenderer.MeasureText(c.Header.Caption ?? c.Key, View.ColumnHeadersDefaultCellStyle.Font ?? font).Width + 24;
+            foreach (var r in Rows.Take(500)) w = Math.Max(w, TextRenderer.MeasureText(r.Cells[c].Text, font).Width + 12);
+            return w;
+        }
 
         internal object ContextFromPoint(Point p, Type type)
         {

@@ -14,8 +14,8 @@ namespace Infragistics.Win
     public enum SaveSettingsFormat { Xml }
     public enum TextTrimming { EllipsisCharacter }
     public enum ToolTipDisplayStyle { Office2007 }
-    public enum ToolTipImage { Default, Error, Info, None, Warning }
-    public enum UIElementBorderStyle { CustomSolid, Dotted, Etched, InsetSoft, None, Raised, RaisedFirmlyAskew, Rounded1, Rounded1Etched, Rounded2, Rounded4, Rounded4Thick, Solid }
+    public enum ToolTipImage { Default, None, Error, Info, Warning }
+    public enum UIElementBorderStyle { Default, None, CustomSolid, Dotted, Etched, InsetSoft, Raised, RaisedFirmlyAskew, Rounded1, Rounded1Etched, Rounded2, Rounded4, Rounded4Thick, Solid }
     public enum VAlign { Default, Bottom, Middle, Top }
     public enum ValueListDisplayStyle { DisplayTextAndPicture }
     public enum ValueListSortStyle { Ascending }
@@ -49,7 +49,7 @@ namespace Infragistics.Win.UltraWinStatusBar
 }
 namespace Infragistics.Win.UltraWinTabs
 {
-    public enum TabCloseButtonLocation { HeaderArea, None, Tab }
+    public enum TabCloseButtonLocation { None, HeaderArea, Tab }
     public enum TabLayoutStyle { SingleRowOverlapped }
     public enum TabOrientation { LeftTop, TopLeft }
     public enum TabSizing { Fixed }
