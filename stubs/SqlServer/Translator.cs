@@ -112,7 +112,7 @@ sealed class Translator
         var t = Rewrite(stmt);
         bool ddl = t.Count > 1 && (t[0].Is("CREATE") || t[0].Is("ALTER")) && (t[1].Is("TABLE") || t[1].Is("VIEW") || t[1].Is("INDEX") || t[1].Is("UNIQUE") || t[1].Is("CLUSTERED") || t[1].Is("NONCLUSTERED"));
         if (ddl) t = Ddl(t);
-        return Render(t);
+        return Render(Nulls(t));
     }
 
     static List<Tok> W(string s) => Lexer.Lex(s);
@@ -176,6 +176,27 @@ sealed class Translator
             o.AddRange(r);
             i = close;
         }
+        return o;
+    }
+
+    /// <summary>SQL Server sorts NULL below every value: ORDER BY items get NULLS FIRST, or NULLS LAST when DESC.</summary>
+    static List<Tok> Nulls(List<Tok> t)
+    {
+        var o = new List<Tok>(); var open = new Stack<int>(); int depth = 0;
+        void End() { if (o[^1].Is("NULLS") || o[^2].Is("NULLS")) return; o.AddRange(W(o[^1].Is("DESC") ? "NULLS LAST" : "NULLS FIRST")); }
+        for (int i = 0; i < t.Count; i++)
+        {
+            var k = t[i];
+            if (open.Count > 0 && open.Peek() == depth && (k.IsOp(",") || k.IsOp(")") || k.IsOp(";") || k.Is("OFFSET") || k.Is("FOR") || k.Is("UNION") || k.Is("EXCEPT") || k.Is("INTERSECT")))
+            {
+                End();
+                if (!k.IsOp(",")) open.Pop();
+            }
+            if (k.IsOp("(")) depth++; else if (k.IsOp(")")) depth--;
+            o.Add(k);
+            if (k.Is("BY") && i > 0 && t[i - 1].Is("ORDER")) open.Push(depth);
+        }
+        if (open.Count > 0 && open.Peek() == depth) End();
         return o;
     }
 
