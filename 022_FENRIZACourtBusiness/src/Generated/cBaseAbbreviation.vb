@@ -23,6 +23,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property Substitution As String
+            Get
+                Return CStrFromObj(GetValue("Substitution"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Substitution", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cAbbreviation

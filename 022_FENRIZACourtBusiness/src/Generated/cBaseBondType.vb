@@ -33,6 +33,66 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property RequireDepositorInfoToPost As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequireDepositorInfoToPost"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequireDepositorInfoToPost", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property RequireDefendantParty As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequireDefendantParty"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequireDefendantParty", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property DefaultIssueDate As Boolean
+            Get
+                Return CBoolFromObj(GetValue("DefaultIssueDate"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("DefaultIssueDate", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property RequireChargeLink As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequireChargeLink"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequireChargeLink", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property SuretyBondBehavior As Boolean
+            Get
+                Return CBoolFromObj(GetValue("SuretyBondBehavior"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("SuretyBondBehavior", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property BondTypeCode As String
+            Get
+                Return CStrFromObj(GetValue("BondTypeCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("BondTypeCode", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cBondType

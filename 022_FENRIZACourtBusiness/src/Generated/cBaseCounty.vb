@@ -43,6 +43,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property BookingNumberLengthMax As Integer
+            Get
+                Return CIntFromObj(GetValue("BookingNumberLengthMax"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("BookingNumberLengthMax", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property BookingNumberLengthMin As Integer
+            Get
+                Return CIntFromObj(GetValue("BookingNumberLengthMin"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("BookingNumberLengthMin", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCounty

@@ -23,6 +23,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property DocketGroupID As Integer
+            Get
+                Return CIntFromObj(GetValue("DocketGroupID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("DocketGroupID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property DocketCodeID As Integer
+            Get
+                Return CIntFromObj(GetValue("DocketCodeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("DocketCodeID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cDocketGroupDocketCode
@@ -33,6 +53,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cDocketGroupDocketCodes
+        Inherits FENRIZABaseClassCollection(Of cDocketGroupDocketCode)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

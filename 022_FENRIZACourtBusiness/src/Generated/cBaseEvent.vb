@@ -193,6 +193,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property EventCountMax As Integer
+            Get
+                Return CIntFromObj(GetValue("EventCountMax"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("EventCountMax", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cEvent

@@ -33,6 +33,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property Section As String
+            Get
+                Return CStrFromObj(GetValue("Section"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Section", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property SubSection As String
+            Get
+                Return CStrFromObj(GetValue("SubSection"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("SubSection", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cFHP

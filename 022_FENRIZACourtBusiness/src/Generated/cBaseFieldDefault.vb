@@ -143,6 +143,76 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property LookupTable As String
+            Get
+                Return CStrFromObj(GetValue("LookupTable"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("LookupTable", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property LookupDisplayField As String
+            Get
+                Return CStrFromObj(GetValue("LookupDisplayField"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("LookupDisplayField", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property LookupDescriptionField As String
+            Get
+                Return CStrFromObj(GetValue("LookupDescriptionField"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("LookupDescriptionField", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property LookupCaption As String
+            Get
+                Return CStrFromObj(GetValue("LookupCaption"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("LookupCaption", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property LookupGroupField As String
+            Get
+                Return CStrFromObj(GetValue("LookupGroupField"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("LookupGroupField", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property LookupRequired As Boolean
+            Get
+                Return CBoolFromObj(GetValue("LookupRequired"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("LookupRequired", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property LookupAllowNull As Boolean
+            Get
+                Return CBoolFromObj(GetValue("LookupAllowNull"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("LookupAllowNull", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property ExportTypeID As Integer
             Get

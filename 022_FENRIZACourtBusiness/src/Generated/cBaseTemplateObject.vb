@@ -323,6 +323,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property FieldQuestion As String
+            Get
+                Return CStrFromObj(GetValue("FieldQuestion"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FieldQuestion", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property TemplateID As Integer
             Get

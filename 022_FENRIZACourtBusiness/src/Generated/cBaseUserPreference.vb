@@ -54,12 +54,12 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property ElementValue As String
+        Public Overridable Property ElementData As String
             Get
-                Return CStrFromObj(GetValue("ElementValue"))
+                Return CStrFromObj(GetValue("ElementData"))
             End Get
             Set(ByVal value As String)
-                SetValue("ElementValue", value)
+                SetValue("ElementData", value)
             End Set
         End Property
 

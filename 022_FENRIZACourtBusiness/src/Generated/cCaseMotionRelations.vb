@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseMotion
+        Private _CaseMotionCaseCharges As cCaseMotionCaseCharges
+
+        <ForeignKeyTable("tblCaseMotionCaseCharge")>
+        Public ReadOnly Property CaseMotionCaseCharges As cCaseMotionCaseCharges
+            Get
+                Return ChildList(_CaseMotionCaseCharges, Me)
+            End Get
+        End Property
+
         ''' <summary>The cCaseMotions that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentCaseMotions As cCaseMotions
             Get

@@ -6,7 +6,8 @@
 -- password, which the login compares as typed).
 
 CREATE TABLE tblAbbreviation (
-    AbbreviationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    AbbreviationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Substitution NVARCHAR(255) NULL
 )
 GO
 
@@ -106,7 +107,13 @@ GO
 
 CREATE TABLE tblBondType (
     BondTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DefaultPostDateToIssueDate DATETIME NULL
+    DefaultPostDateToIssueDate DATETIME NULL,
+    RequireDepositorInfoToPost BIT NULL,
+    RequireDefendantParty BIT NULL,
+    DefaultIssueDate BIT NULL,
+    RequireChargeLink BIT NULL,
+    SuretyBondBehavior BIT NULL,
+    BondTypeCode NVARCHAR(255) NULL
 )
 GO
 
@@ -786,7 +793,8 @@ GO
 
 CREATE TABLE tblCaseMotionCaseCharge (
     CaseMotionCaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseChargeID INT NULL
+    CaseChargeID INT NULL,
+    CaseMotionID INT NULL
 )
 GO
 
@@ -1300,7 +1308,9 @@ GO
 CREATE TABLE tblCounty (
     CountyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CountyName NVARCHAR(255) NULL,
-    OBTSCode NVARCHAR(255) NULL
+    OBTSCode NVARCHAR(255) NULL,
+    BookingNumberLengthMax INT NULL,
+    BookingNumberLengthMin INT NULL
 )
 GO
 
@@ -1423,7 +1433,9 @@ CREATE TABLE tblDocketGroup (
 GO
 
 CREATE TABLE tblDocketGroupDocketCode (
-    DocketGroupDocketCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    DocketGroupDocketCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocketGroupID INT NULL,
+    DocketCodeID INT NULL
 )
 GO
 
@@ -1616,7 +1628,8 @@ CREATE TABLE tblEvent (
     CreateDate DATETIME NULL,
     ModifyByUserID INT NULL,
     ModifyDate DATETIME NULL,
-    KeyCode NVARCHAR(255) NULL
+    KeyCode NVARCHAR(255) NULL,
+    EventCountMax INT NULL
 )
 GO
 
@@ -1692,7 +1705,9 @@ GO
 
 CREATE TABLE tblFHP (
     FHPID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CitationNumber NVARCHAR(255) NULL
+    CitationNumber NVARCHAR(255) NULL,
+    Section NVARCHAR(255) NULL,
+    SubSection NVARCHAR(255) NULL
 )
 GO
 
@@ -1710,6 +1725,13 @@ CREATE TABLE tblFieldDefault (
     FieldType NVARCHAR(255) NULL,
     ToolTipText NVARCHAR(MAX) NULL,
     GridColumnName NVARCHAR(255) NULL,
+    LookupTable NVARCHAR(255) NULL,
+    LookupDisplayField NVARCHAR(255) NULL,
+    LookupDescriptionField NVARCHAR(255) NULL,
+    LookupCaption NVARCHAR(255) NULL,
+    LookupGroupField NVARCHAR(255) NULL,
+    LookupRequired BIT NULL,
+    LookupAllowNull BIT NULL,
     ExportTypeID INT NULL
 )
 GO
@@ -2634,6 +2656,7 @@ CREATE TABLE tblTemplateObject (
     ColumnSequence INT NULL,
     ToolTipText NVARCHAR(MAX) NULL,
     ComboListValue NVARCHAR(255) NULL,
+    FieldQuestion NVARCHAR(255) NULL,
     TemplateID INT NULL
 )
 GO
@@ -2720,7 +2743,7 @@ CREATE TABLE tblUserPreference (
     UserID INT NULL,
     ElementName NVARCHAR(255) NULL,
     ElementType NVARCHAR(255) NULL,
-    ElementValue NVARCHAR(MAX) NULL
+    ElementData NVARCHAR(MAX) NULL
 )
 GO
 

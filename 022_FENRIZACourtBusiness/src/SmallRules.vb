@@ -1,0 +1,60 @@
+' Small computed members of the code-table objects.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cFieldDefault
+        ''' <summary>Whether the field is picked from a lookup table.</summary>
+        Public ReadOnly Property SupportsLookup As Boolean
+            Get
+                Return Not String.IsNullOrEmpty(LookupTable)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCountyBranch
+        Public ReadOnly Property CountyBranchDisplay As String
+            Get
+                Return CountyBranchCode & If(String.IsNullOrEmpty(CountyBranchDescription), "", " - " & CountyBranchDescription)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cQuerySaveHeader
+        Public Property eFinalizeStatus As enumFinalizeStatus
+            Get
+                Return CType(CIntFromObj(FinalizeStatus), enumFinalizeStatus)
+            End Get
+            Set(ByVal value As enumFinalizeStatus)
+                FinalizeStatus = CInt(value).ToString
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cPartyName
+        Public Enum enumPartyNameType
+            Person = 0
+            Business = 1
+        End Enum
+    End Class
+
+    Partial Public Class cCaseEvent
+        Private _ParentEvent As cEvent
+
+        ''' <summary>The court event (hearing) the case is scheduled on.</summary>
+        Public ReadOnly Property ParentEvent As cEvent
+            Get
+                If _ParentEvent Is Nothing OrElse _ParentEvent.EventID <> EventID Then
+                    _ParentEvent = New cEvent(_DB)
+                    If EventID <= 0 OrElse Not _ParentEvent.Load(EventID) Then _ParentEvent = Nothing
+                End If
+                Return _ParentEvent
+            End Get
+        End Property
+
+        Public ReadOnly Property ParentEventStartDateTime As Date
+            Get
+                Return If(ParentEvent Is Nothing, Date.MinValue, ParentEvent.StartDateTime)
+            End Get
+        End Property
+    End Class
+
+End Namespace
