@@ -1,31 +1,17 @@
 -- The citation scan transmitter's tables and stored procedures (016's data classes call them by
 -- name), run after the court's schema 022_FENRIZACourtBusiness/src/Schema/Court.sql.
 
-ALTER TABLE tblBatch ADD CreatedBy NVARCHAR(255) NULL
-GO
-ALTER TABLE tblBatch ADD IgnoreCheckDigit BIT NULL
-GO
 -- ECitationBatch is a flag that the data classes read and write as a bit.
 ALTER TABLE tblBatch DROP COLUMN ECitationBatch
 GO
 ALTER TABLE tblBatch ADD ECitationBatch BIT NULL
-GO
-ALTER TABLE tblCitation ADD CheckDigit NVARCHAR(10) NULL
-GO
-ALTER TABLE tblCitation ADD BatchID INT NULL
-GO
-ALTER TABLE tblCitation ADD OfficerID INT NULL
-GO
-ALTER TABLE tblCitation ADD TemplateID INT NULL
-GO
-ALTER TABLE tblCitation ADD TemplateHighlightID INT NULL
 GO
 
 -- A batch's columns as dBatch reads them; a batch is sworn once its signature is stored.
 CREATE PROCEDURE dbo.GetBatchByID @batchId INT
 AS
 BEGIN
-    SELECT BatchID, Agency, CreatedBy, CreateDate, Sequence, ScanCompleteDate, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit,
+    SELECT BatchID, Agency, CreateBy AS CreatedBy, CreateDate, Sequence, ScanCompleteDate, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit,
         CAST(CASE WHEN OfficerSignature IS NULL THEN 0 ELSE 1 END AS BIT) AS OfficerSworn,
         CAST(CASE WHEN MagistrateSignature IS NULL THEN 0 ELSE 1 END AS BIT) AS MagistrateSworn
     FROM tblBatch WHERE BatchID = @batchId
@@ -38,7 +24,7 @@ AS
 BEGIN
     DECLARE @sequence INT
     SELECT @sequence = COUNT(*) + 1 FROM tblBatch WHERE Agency = @agency AND CAST(CreateDate AS DATE) = CAST(GETDATE() AS DATE)
-    INSERT INTO tblBatch (Agency, CreatedBy, CreateDate, Sequence, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit)
+    INSERT INTO tblBatch (Agency, CreateBy, CreateDate, Sequence, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit)
     VALUES (@agency, @createby, GETDATE(), @sequence, @CountyBranchID, @OfficerID, @ECitationBatch, @IgnoreCheckDigit)
     DECLARE @batchId INT
     SET @batchId = SCOPE_IDENTITY()
@@ -51,7 +37,7 @@ GO
 CREATE PROCEDURE dbo.GetBatchesByAgencyEx2 @agency NVARCHAR(255), @fromDate DATETIME, @toDate DATETIME, @officerid INT, @sworn INT
 AS
 BEGIN
-    SELECT BatchID, Agency, CreatedBy, CreateDate, Sequence, ScanCompleteDate, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit,
+    SELECT BatchID, Agency, CreateBy AS CreatedBy, CreateDate, Sequence, ScanCompleteDate, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit,
         CAST(CASE WHEN OfficerSignature IS NULL THEN 0 ELSE 1 END AS BIT) AS OfficerSworn,
         CAST(CASE WHEN MagistrateSignature IS NULL THEN 0 ELSE 1 END AS BIT) AS MagistrateSworn
     FROM tblBatch
@@ -134,4 +120,12 @@ GO
 -- Where the image web service answers (the stand-in of stubs/CourtWebServices on this machine),
 -- for the settings group of the FENRIZAAppSettings.config that the program starts with.
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('BAY', 'CST', 'ImageWebServiceEndPoint', 'http://127.0.0.1:8730/wsImage.asmx')
+GO
+
+-- A branch, an agency and an officer that a batch can be created for.
+INSERT INTO tblCountyBranch (CountyBranchCode, CountyBranchDescription) VALUES ('MAIN', 'Main Courthouse')
+INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES ('SO', 'AGCY', 1, GETDATE())
+INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, CreateDate) VALUES (SCOPE_IDENTITY(), 'Primary', 'Sheriff''s Office', GETDATE())
+INSERT INTO tblParty (PartyCode, PrimaryPartyType, BadgeNumber, Active, CreateDate) VALUES ('OFF1', 'OFF', '1001', 1, GETDATE())
+INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, CreateDate) VALUES (SCOPE_IDENTITY(), 'Primary', 'Deputy Smith', GETDATE())
 GO
