@@ -140,7 +140,8 @@ sealed class Engine
     {
         this.pg = pg; Sink = sink;
         if (NamesLoaded.TryAdd(pg.Database, true))
-            foreach (var r in Query("SELECT name::text FROM tds_names", new())) SchemaNames[(string)r[0]!] = (string)r[0]!;
+            try { foreach (var r in Query("SELECT name::text FROM tds_names", new())) SchemaNames[(string)r[0]!] = (string)r[0]!; }
+            catch (SqlError) { } // a database without the stand-in's setup (master)
     }
 
     // ---- batches ----
