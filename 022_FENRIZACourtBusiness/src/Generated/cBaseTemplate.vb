@@ -33,6 +33,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property TemplateKey As String
+            Get
+                Return CStrFromObj(GetValue("TemplateKey"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("TemplateKey", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property TemplateDescription As String
+            Get
+                Return CStrFromObj(GetValue("TemplateDescription"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("TemplateDescription", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cTemplate

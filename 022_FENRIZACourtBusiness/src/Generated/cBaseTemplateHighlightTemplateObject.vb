@@ -63,6 +63,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property TemplateHighlightID As Integer
+            Get
+                Return CIntFromObj(GetValue("TemplateHighlightID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("TemplateHighlightID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property TemplateObjectID As Integer
+            Get
+                Return CIntFromObj(GetValue("TemplateObjectID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("TemplateObjectID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cTemplateHighlightTemplateObject
@@ -73,6 +93,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cTemplateHighlightTemplateObjects
+        Inherits FENRIZABaseClassCollection(Of cTemplateHighlightTemplateObject)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

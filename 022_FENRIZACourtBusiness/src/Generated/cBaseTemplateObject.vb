@@ -333,6 +333,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property IsLookupButtonLookup As Boolean
+            Get
+                Return CBoolFromObj(GetValue("IsLookupButtonLookup"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("IsLookupButtonLookup", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property TemplateID As Integer
             Get

@@ -2600,7 +2600,9 @@ GO
 
 CREATE TABLE tblTemplate (
     TemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ControlName NVARCHAR(255) NULL
+    ControlName NVARCHAR(255) NULL,
+    TemplateKey NVARCHAR(255) NULL,
+    TemplateDescription NVARCHAR(255) NULL
 )
 GO
 
@@ -2620,7 +2622,9 @@ CREATE TABLE tblTemplateHighlightTemplateObject (
     FieldLocationX NVARCHAR(255) NULL,
     FieldLocationY NVARCHAR(255) NULL,
     FieldLocationH NVARCHAR(255) NULL,
-    FieldLocationW NVARCHAR(255) NULL
+    FieldLocationW NVARCHAR(255) NULL,
+    TemplateHighlightID INT NULL,
+    TemplateObjectID INT NULL
 )
 GO
 
@@ -2657,6 +2661,7 @@ CREATE TABLE tblTemplateObject (
     ToolTipText NVARCHAR(MAX) NULL,
     ComboListValue NVARCHAR(255) NULL,
     FieldQuestion NVARCHAR(255) NULL,
+    IsLookupButtonLookup BIT NULL,
     TemplateID INT NULL
 )
 GO
