@@ -7,10 +7,10 @@ set -e
 HERE=$(cd "$(dirname "$0")" && pwd)
 PORT=${SQLSTANDIN_PORT:-1433}
 PGPORT=${SQLSTANDIN_PGPORT:-54330}
-DATA=${SQLSTANDIN_DATA:-/tmp/sqlstandin}
+DATA=$(realpath -m "${SQLSTANDIN_DATA:-/tmp/sqlstandin}")
 DB=${SQLSTANDIN_DATABASE:-Court}
 BIN=$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -1)
-as_pg() { if [ "$(id -u)" = 0 ]; then runuser -u postgres -- "$@"; else "$@"; fi; }
+as_pg() { if [ "$(id -u)" = 0 ]; then (cd / && runuser -u postgres -- "$@"); else "$@"; fi; }
 
 mkdir -p "$DATA"
 [ "$(id -u)" = 0 ] && chown postgres "$DATA"
