@@ -303,6 +303,86 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property ProgramControl As String
+            Get
+                Return CStrFromObj(GetValue("ProgramControl"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ProgramControl", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Printer As String
+            Get
+                Return CStrFromObj(GetValue("Printer"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Printer", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property WordForm As String
+            Get
+                Return CStrFromObj(GetValue("WordForm"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("WordForm", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ExportFieldNames As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ExportFieldNames"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ExportFieldNames", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property DelayPrintingUntilAfterPost As Boolean
+            Get
+                Return CBoolFromObj(GetValue("DelayPrintingUntilAfterPost"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("DelayPrintingUntilAfterPost", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property TruncateOnImport As Boolean
+            Get
+                Return CBoolFromObj(GetValue("TruncateOnImport"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("TruncateOnImport", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property RefreshAfterListAction As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RefreshAfterListAction"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RefreshAfterListAction", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property WordAllowEditing As Boolean
+            Get
+                Return CBoolFromObj(GetValue("WordAllowEditing"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("WordAllowEditing", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cQuery

@@ -73,12 +73,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FieldValueSet As String
+        <DBColumn("bit")>
+        Public Overridable Property FieldValueSet As Boolean
             Get
-                Return CStrFromObj(GetValue("FieldValueSet"))
+                Return CBoolFromObj(GetValue("FieldValueSet"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("FieldValueSet", value)
             End Set
         End Property
@@ -133,6 +133,96 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property QueryID As Integer
+            Get
+                Return CIntFromObj(GetValue("QueryID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("QueryID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property FieldQuestion As String
+            Get
+                Return CStrFromObj(GetValue("FieldQuestion"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FieldQuestion", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property Required As Boolean
+            Get
+                Return CBoolFromObj(GetValue("Required"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("Required", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property FieldObject As String
+            Get
+                Return CStrFromObj(GetValue("FieldObject"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("FieldObject", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property SourceObject As String
+            Get
+                Return CStrFromObj(GetValue("SourceObject"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("SourceObject", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property MultiPrintOption As Integer
+            Get
+                Return CIntFromObj(GetValue("MultiPrintOption"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("MultiPrintOption", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property MultiPrintGlobalProperty As String
+            Get
+                Return CStrFromObj(GetValue("MultiPrintGlobalProperty"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("MultiPrintGlobalProperty", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property MultiPrintConditionalCompare As String
+            Get
+                Return CStrFromObj(GetValue("MultiPrintConditionalCompare"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("MultiPrintConditionalCompare", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property MultiPrintDisplayField As String
+            Get
+                Return CStrFromObj(GetValue("MultiPrintDisplayField"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("MultiPrintDisplayField", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cQueryField
@@ -143,6 +233,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cQueryFields
+        Inherits FENRIZABaseClassCollection(Of cQueryField)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

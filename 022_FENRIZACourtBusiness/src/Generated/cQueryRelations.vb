@@ -11,6 +11,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _QueryFields As cQueryFields
+
+        <ForeignKeyTable("tblQueryField")>
+        Public ReadOnly Property QueryFields As cQueryFields
+            Get
+                Return ChildList(_QueryFields, Me)
+            End Get
+        End Property
+
         ''' <summary>The cQueries that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentQueries As cQueries
             Get

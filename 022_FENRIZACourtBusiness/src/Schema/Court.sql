@@ -2276,7 +2276,15 @@ CREATE TABLE tblQuery (
     QueryGroup NVARCHAR(255) NULL,
     HideOnMainMenu BIT NULL,
     LongDescription NVARCHAR(255) NULL,
-    DisplayOrder INT NULL
+    DisplayOrder INT NULL,
+    ProgramControl NVARCHAR(255) NULL,
+    Printer NVARCHAR(255) NULL,
+    WordForm NVARCHAR(255) NULL,
+    ExportFieldNames BIT NULL,
+    DelayPrintingUntilAfterPost BIT NULL,
+    TruncateOnImport BIT NULL,
+    RefreshAfterListAction BIT NULL,
+    WordAllowEditing BIT NULL
 )
 GO
 
@@ -2287,12 +2295,21 @@ CREATE TABLE tblQueryField (
     FieldValue NVARCHAR(255) NULL,
     FieldDBType NVARCHAR(255) NULL,
     MultiPrintQueryFieldID INT NULL,
-    FieldValueSet NVARCHAR(255) NULL,
+    FieldValueSet BIT NULL,
     AutoDocketSource BIT NULL,
     SignatureRequired BIT NULL,
     ObjectFieldName NVARCHAR(255) NULL,
     ComboListValue NVARCHAR(255) NULL,
-    FieldSystemType NVARCHAR(255) NULL
+    FieldSystemType NVARCHAR(255) NULL,
+    QueryID INT NULL,
+    FieldQuestion NVARCHAR(255) NULL,
+    Required BIT NULL,
+    FieldObject NVARCHAR(255) NULL,
+    SourceObject NVARCHAR(255) NULL,
+    MultiPrintOption INT NULL,
+    MultiPrintGlobalProperty NVARCHAR(255) NULL,
+    MultiPrintConditionalCompare NVARCHAR(255) NULL,
+    MultiPrintDisplayField NVARCHAR(255) NULL
 )
 GO
 
