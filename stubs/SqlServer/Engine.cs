@@ -251,6 +251,7 @@ sealed class Engine
             case "SELECT":
                 {
                     int j = 1; while (j < t.Count && (t[j].Is("DISTINCT") || t[j].Is("ALL"))) j++;
+                    if (j + 1 < t.Count && t[j].Is("TOP")) j = t[j + 1].IsOp("(") ? Lexer.Close(t, j + 1) + 1 : j + 2;
                     if (j + 1 < t.Count && t[j].K == K.Var && t[j + 1].IsOp("=")) { SelectInto(t, j, vars); return; }
                     break;
                 }
@@ -444,12 +445,12 @@ sealed class Engine
                 if (r.FieldCount > 0)
                 {
                     var cols = new List<Col>();
-                    for (int c = 0; c < r.FieldCount; c++) cols.Add(new Col(ColumnName(r.GetName(c), tr), r.GetFieldType(c), 0));
+                    for (int c = 0; c < r.FieldCount; c++) cols.Add(new Col(ColumnName(r.GetName(c), tr), r.GetFieldType(c) == typeof(DateOnly) ? typeof(DateTime) : r.GetFieldType(c), 0));
                     while (r.Read())
                     {
                         var row = new object?[r.FieldCount];
                         for (int c = 0; c < row.Length; c++)
-                            row[c] = r.IsDBNull(c) ? null : cols[c].Type == typeof(DateTime) || cols[c].Type == typeof(decimal) || cols[c].Type == typeof(Guid) || cols[c].Type == typeof(byte[]) || cols[c].Type.IsPrimitive ? r.GetValue(c) : r.GetValue(c).ToString();
+                            row[c] = r.IsDBNull(c) ? null : r.GetValue(c) is DateOnly d ? d.ToDateTime(TimeOnly.MinValue) : cols[c].Type == typeof(DateTime) || cols[c].Type == typeof(decimal) || cols[c].Type == typeof(Guid) || cols[c].Type == typeof(byte[]) || cols[c].Type.IsPrimitive ? r.GetValue(c) : r.GetValue(c).ToString();
                         result.Add(row);
                     }
                     rowCount = result.Count;
