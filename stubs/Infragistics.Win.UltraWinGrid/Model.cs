@@ -190,10 +190,15 @@ namespace Infragistics.Win.UltraWinGrid
         internal BandsCollection(UltraGridLayout layout) { _layout = layout; }
         public int Count => _list.Count;
         /// <summary>The band at that index; band 0 is made empty when the grid has none yet.</summary>
-        public UltraGridBand this[int index] { get { if (index == 0 && _list.Count == 0) Add(new UltraGridBand("Band 0", -1)); return _list[index]; } }
+        public UltraGridBand this[int index] { get { if (index == 0 && _list.Count == 0) Add(new UltraGridBand("Band 0", -1) { Auto = true }); return _list[index]; } }
         public UltraGridBand this[string key] => _list.FirstOrDefault(b => b.Key == key);
         public bool Exists(string key) => _list.Any(b => b.Key == key);
-        public void Add(UltraGridBand band) { band.Layout = _layout; band.Index = _list.Count; _list.Add(band); }
+        public void Add(UltraGridBand band)
+        {
+            // A designer band takes the place of an empty band 0 made on first use.
+            if (_list.Count == 1 && _list[0].Auto && _list[0].Columns.Count == 0) _list.Clear();
+            band.Layout = _layout; band.Index = _list.Count; _list.Add(band);
+        }
         internal void Clear() => _list.Clear();
         public IEnumerator<UltraGridBand> GetEnumerator() => _list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => _list.GetEnumerator();
@@ -203,6 +208,7 @@ namespace Infragistics.Win.UltraWinGrid
     {
         public UltraGridBand(string key, int parentIndex) { Key = key; Columns = new ColumnsCollection(this); SortedColumns = new SortedColumnsCollection(this); }
         public string Key { get; set; }
+        internal bool Auto;
         public int Index { get; internal set; }
         public UltraGridLayout Layout { get; internal set; }
         public ColumnsCollection Columns { get; }

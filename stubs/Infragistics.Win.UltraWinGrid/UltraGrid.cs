@@ -259,7 +259,9 @@ namespace Infragistics.Win.UltraWinGrid
             if (pos >= 0 && pos < View.Columns.Count && v.DisplayIndex != pos) try { v.DisplayIndex = pos; } catch (InvalidOperationException) { }
         }
 
-        DefaultableBoolean ResolveUpdate() { var b = DisplayLayout.Bands[0].Override.AllowUpdate; return b != DefaultableBoolean.Default ? b : DisplayLayout.Override.AllowUpdate; }
+        // Band 0 when there is one, else the layout's own settings stand.
+        UltraGridOverride Band0Override => DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0].Override : new UltraGridOverride();
+        DefaultableBoolean ResolveUpdate() { var b = Band0Override.AllowUpdate; return b != DefaultableBoolean.Default ? b : DisplayLayout.Override.AllowUpdate; }
 
         internal void SyncColumn(UltraGridColumn c)
         {
@@ -274,7 +276,8 @@ namespace Infragistics.Win.UltraWinGrid
         internal void ApplyLayout()
         {
             var o = DisplayLayout.Override;
-            var bo = DisplayLayout.Bands[0].Override;
+            if (_init > 0) return;
+            var bo = Band0Override;
             DisplayLayout.Appearance.ApplyTo(View.DefaultCellStyle, Font);
             if (!DisplayLayout.Appearance.BackColor.IsEmpty && DisplayLayout.Appearance.BackColor.A == 255) View.BackgroundColor = DisplayLayout.Appearance.BackColor;
             o.CellAppearance.ApplyTo(View.DefaultCellStyle, Font);
@@ -291,7 +294,7 @@ namespace Infragistics.Win.UltraWinGrid
             View.ReadOnly = ResolveUpdate() == DefaultableBoolean.False;
             View.EditMode = click == CellClickAction.Edit || click == CellClickAction.EditAndSelectText ? DataGridViewEditMode.EditOnEnter : DataGridViewEditMode.EditOnKeystrokeOrF2;
             View.RowHeadersVisible = o.RowSelectors != DefaultableBoolean.False;
-            View.ColumnHeadersVisible = DisplayLayout.Bands[0].ColHeadersVisible;
+            View.ColumnHeadersVisible = DisplayLayout.Bands.Count == 0 || DisplayLayout.Bands[0].ColHeadersVisible;
             View.AllowUserToResizeColumns = o.AllowColSizing != AllowColSizing.None;
             View.AllowUserToOrderColumns = o.AllowColMoving != AllowColMoving.NotAllowed;
             View.DefaultCellStyle.WrapMode = o.CellMultiLine == DefaultableBoolean.True ? DataGridViewTriState.True : DataGridViewTriState.False;

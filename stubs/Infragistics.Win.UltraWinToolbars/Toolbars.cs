@@ -571,7 +571,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public Control DockWithinContainer
         {
             get => _container;
-            set { _container = value; if (value != null) value.HandleCreated += (s, e) => Rebuild(); Rebuild(); }
+            set { _container = value; if (value != null) { value.HandleCreated += (s, e) => Rebuild(); Rebuild(); } }
         }
 
         public event ToolClickEventHandler ToolClick;
@@ -617,7 +617,7 @@ namespace Infragistics.Win.UltraWinToolbars
                 top.ToolbarsManager = this;
                 return;
             }
-            foreach (var a in _areas) a.Fill(Toolbars.Where(t => t.DockedPosition == a.DockedPosition || (t.DockedPosition == DockedPosition.Floating && a.DockedPosition == DockedPosition.Top))
+            foreach (var a in _areas.Where(x => !x.IsDisposed && !x.Disposing).ToList()) a.Fill(Toolbars.Where(t => t.DockedPosition == a.DockedPosition || (t.DockedPosition == DockedPosition.Floating && a.DockedPosition == DockedPosition.Top))
                                                      .OrderBy(t => t.DockedRow).ThenBy(t => t.DockedColumn).ToList());
         }
 

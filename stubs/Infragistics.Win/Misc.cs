@@ -54,7 +54,22 @@ namespace Infragistics.Win.Misc
 
         protected override void OnLayout(LayoutEventArgs e) { _toggle.Location = new Point(Width - _toggle.Width - 4, 0); base.OnLayout(e); }
 
-        public UltraExpandableGroupBoxPanel Panel { get; } = new UltraExpandableGroupBoxPanel();
+        // The designer makes its own panel and adds it: that one becomes the content panel.
+        protected override void OnControlAdded(ControlEventArgs e)
+        {
+            base.OnControlAdded(e);
+            if (e.Control is UltraExpandableGroupBoxPanel p && p != Panel)
+            {
+                var old = Panel;
+                Panel = p;
+                p.Visible = _expanded;
+                Controls.Remove(old);
+                old.Dispose();
+                _toggle.BringToFront();
+            }
+        }
+
+        public UltraExpandableGroupBoxPanel Panel { get; private set; } = new UltraExpandableGroupBoxPanel();
         public AppearanceBase ButtonAppearance { get; set; } = new Appearance();
         public int RestoreExtent { get; set; }
         public Size ExpandedSize { get => _expanded ? Size : _expandedSize; set { _expandedSize = value; if (_expanded) Size = value; } }
