@@ -960,9 +960,9 @@ Public Class FENRIZAClassAssigner
             If pFrmLookup IsNot Nothing Then
                 With CType(ctrl, FENRIZATranslatedTextBox)
                     pFrmLookup.LookupControl.MyAutoCompleteSource = .AutoCompleteCustomSource
-                    pFrmLookup.LookupControl.MyAutoCompleteSourceDisplayFieldName = .FENRIZADisplayField
+                    pFrmLookup.LookupControl.MyAutoCompleteSourceDisplayFieldName = .FENRIZADisplayMember
                     pFrmLookup.LookupControl.MyAutoCompleteDisplayClass = .FENRIZADisplayClass
-                    pFrmLookup.LookupControl.MyAutoCompleteValueFieldName = .FENRIZALookupValueField
+                    pFrmLookup.LookupControl.MyAutoCompleteValueFieldName = .FENRIZAValueMember
                 End With
             End If
 
@@ -975,9 +975,9 @@ Public Class FENRIZAClassAssigner
             If pFrmLookup IsNot Nothing AndAlso TypeOf ctrl Is FENRIZATranslatedTextBox Then
                 With CType(ctrl, FENRIZATranslatedTextBox)
                     pFrmLookup.LookupControl.MyAutoCompleteSource = .AutoCompleteCustomSource
-                    pFrmLookup.LookupControl.MyAutoCompleteSourceDisplayFieldName = .FENRIZADisplayField
+                    pFrmLookup.LookupControl.MyAutoCompleteSourceDisplayFieldName = .FENRIZADisplayMember
                     pFrmLookup.LookupControl.MyAutoCompleteDisplayClass = .FENRIZADisplayClass
-                    pFrmLookup.LookupControl.MyAutoCompleteValueFieldName = .FENRIZALookupValueField
+                    pFrmLookup.LookupControl.MyAutoCompleteValueFieldName = .FENRIZAValueMember
                 End With
             End If
 

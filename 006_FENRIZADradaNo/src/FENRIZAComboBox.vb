@@ -39,7 +39,9 @@ Partial Public MustInherit Class FENRIZAComboBox
 
     'Used for assigning base class object to the current item.  Particularly useful
     'when a "lookup" List is in a SingleUC that covers a different class.
-    Public MustOverride Property FENRIZALookupValueField As String Implements IPTGDisplayFieldSupport.FENRIZALookupValueField
+    Public MustOverride Property FENRIZAValueMember As String Implements IPTGDisplayFieldSupport.FENRIZALookupValueField
+
+    Public MustOverride Property FENRIZADisplayMember As String
 
 
     'Used for associating a lookup List in a SingleUC with a Base Class.
@@ -450,7 +452,7 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
     Public Overridable Sub GetFENRIZADataSource(pClassObject As FENRIZA.SharedRemoting.IPTGBaseClassCollection, Optional pCourtCode As String = "")
         Dim _mDataSource As New ArrayList
         For Each xItem As FENRIZA.SharedRemoting.FENRIZABaseClassItem In pClassObject
-            Dim xArgs As New CheckFilterEventArgs(xItem.FieldByName(FENRIZALookupValueField), CStr(xItem.FieldByName(FENRIZADisplayField)))
+            Dim xArgs As New CheckFilterEventArgs(xItem.FieldByName(FENRIZAValueMember), CStr(xItem.FieldByName(FENRIZADisplayMember)))
             If Me.FENRIZAFilter.Field IsNot Nothing AndAlso Me.FENRIZAFilter.Field <> "" Then
                 If xItem.FieldExists(Me.FENRIZAFilter.Field) Then
                     xArgs.Include = FENRIZAFilter.DoCompare(xItem.FieldByName(_ListFilter.Field), Nothing)

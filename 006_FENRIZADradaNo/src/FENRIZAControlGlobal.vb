@@ -9,7 +9,7 @@ Public Module FENRIZAControlGlobal
     ''' </summary>
     Public Sub ShowError(ByVal e As Exception, ByVal psExtraText As String, ByVal psReportID As String, _
                          ByVal toAddresses As String, ByVal ccAddresses As String, Optional ByVal messageText As String = "", _
-                         Optional ByVal pbUseOutlook As Boolean = False, Optional errorInfo As FENRIZALib.cErrorInfo = Nothing)
+                         Optional ByVal pbUseOutlook As Boolean = False, Optional errorInfo As cErrorInfo = Nothing)
 
         Try
 

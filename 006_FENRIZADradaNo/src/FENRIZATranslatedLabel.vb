@@ -88,7 +88,16 @@ Partial Public MustInherit Class FENRIZATranslatedLabel
 
     Public MustOverride Property FENRIZADisplayClass() As String Implements IPTGDisplayFieldSupport.FENRIZADisplayClass
 
-    Public MustOverride Property FENRIZALookupValueField() As String Implements IPTGDisplayFieldSupport.FENRIZALookupValueField
+    Public MustOverride Property FENRIZAValueMember() As String Implements IPTGDisplayFieldSupport.FENRIZALookupValueField
+
+    Public Property FENRIZADisplayField() As String
+        Get
+            Return _DisplayField
+        End Get
+        Set(ByVal value As String)
+            _DisplayField = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Returns "" when there is no collection or no lookup field name, and InvalidItemText when
@@ -96,8 +105,8 @@ Partial Public MustInherit Class FENRIZATranslatedLabel
     ''' </summary>
     Public Function DoConversion() As String
         Dim coll As IPTGBaseClassCollection = GetFENRIZADisplayClassObject()
-        If coll IsNot Nothing AndAlso Me.FENRIZALookupValueField IsNot Nothing Then
-            Dim itm As FENRIZABaseClassItem = coll.GetItemByFieldValue(Me.FENRIZALookupValueField, Me.Value, Me.FENRIZAFilter)
+        If coll IsNot Nothing AndAlso Me.FENRIZAValueMember IsNot Nothing Then
+            Dim itm As FENRIZABaseClassItem = coll.GetItemByFieldValue(Me.FENRIZAValueMember, Me.Value, Me.FENRIZAFilter)
             If itm Is Nothing Then
                 Return Me.InvalidItemText
             Else

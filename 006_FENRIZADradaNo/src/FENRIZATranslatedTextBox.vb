@@ -23,7 +23,9 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
 
     Public MustOverride Property FENRIZADisplayClass() As String Implements IPTGDisplayFieldSupport.FENRIZADisplayClass
 
-    Public MustOverride Property FENRIZALookupValueField() As String Implements IPTGDisplayFieldSupport.FENRIZALookupValueField
+    Public MustOverride Property FENRIZAValueMember() As String Implements IPTGDisplayFieldSupport.FENRIZALookupValueField
+
+    Public MustOverride Property FENRIZADisplayMember() As String
 
     ' <summary>
     ' Mean to be over ridden for the parent class to provide the Global Class
@@ -347,11 +349,11 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
     Public Function DoConversion(Optional ByVal bShowDescription As Boolean = True) As String
         Dim classObject As FENRIZA.SharedRemoting.IPTGBaseClassCollection = GetFENRIZADisplayClassObject()
         If classObject IsNot Nothing Then
-            Dim item As FENRIZA.SharedRemoting.FENRIZABaseClassItem = classObject.GetItemByFieldValue(FENRIZALookupValueField, Value, FENRIZAFilter)
+            Dim item As FENRIZA.SharedRemoting.FENRIZABaseClassItem = classObject.GetItemByFieldValue(FENRIZAValueMember, Value, FENRIZAFilter)
             If item Is Nothing Then
                 Return InvalidItemText
             Else
-                Dim displayText As String = FENRIZALib.StringUtils.GetString(item.FieldByName(FENRIZADisplayField), "")
+                Dim displayText As String = FENRIZALib.StringUtils.GetString(item.FieldByName(FENRIZADisplayMember), "")
                 ' A description is appended only when the display text is non-empty, for
                 ' example "AB - Alpha".
                 If bShowDescription AndAlso FENRIZADescriptionField <> "" AndAlso displayText <> "" Then
@@ -368,9 +370,9 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
     Protected Function GetBaseType() As Type
         Dim classObject As FENRIZA.SharedRemoting.IPTGBaseClassCollection = GetFENRIZADisplayClassObject()
         If classObject IsNot Nothing Then
-            Dim item As FENRIZA.SharedRemoting.FENRIZABaseClassItem = classObject.GetItemByFieldValue(FENRIZALookupValueField, Value, FENRIZAFilter)
+            Dim item As FENRIZA.SharedRemoting.FENRIZABaseClassItem = classObject.GetItemByFieldValue(FENRIZAValueMember, Value, FENRIZAFilter)
             If item IsNot Nothing Then
-                Dim displayValue As Object = item.FieldByName(FENRIZADisplayField)
+                Dim displayValue As Object = item.FieldByName(FENRIZADisplayMember)
                 If displayValue IsNot Nothing Then
                     Return displayValue.GetType()
                 End If
@@ -639,14 +641,14 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
         If tdisplayValue.ToString.Trim.Length > 0 AndAlso controlClassObject IsNot Nothing Then
             ' Matches on the display field with no filter, whereas DoConversion applies
             ' FENRIZAFilter, so a filtered-out item can still be picked here.
-            p = controlClassObject.GetItemByFieldValue(FENRIZADisplayField, tdisplayValue, Nothing)
-            If p IsNot Nothing AndAlso Me.FENRIZALookupValueField IsNot Nothing Then
+            p = controlClassObject.GetItemByFieldValue(FENRIZADisplayMember, tdisplayValue, Nothing)
+            If p IsNot Nothing AndAlso Me.FENRIZAValueMember IsNot Nothing Then
                 Dim pPage As FENRIZABaseSingleUC = ParentUCSingleItem()
-                Return p.FieldByName(FENRIZALookupValueField)
+                Return p.FieldByName(FENRIZAValueMember)
             End If
             ' Reached only when no match was returned, so it throws whenever the value field
             ' is unset and text and a class object exist.
-            If Me.FENRIZALookupValueField Is Nothing Then
+            If Me.FENRIZAValueMember Is Nothing Then
                 Throw New ArgumentNullException("FENRIZAValueMember is not set for Control " & Me.Name & " on " & Utilities.GetControlHeirarchy(Me), "Translated Text Box Incorrectly Set up")
             End If
         End If

@@ -242,7 +242,7 @@ Public Class FENRIZAColumnCollection
     Event PropertyChanged(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs) Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
 
     Private _DefaultSortField As String
-    Private _SortDirection As ComponentModel.ListSortDirection = System.ComponentModel.ListSortDirection.Ascending
+    Private _SortDirection As System.ComponentModel.ListSortDirection = System.ComponentModel.ListSortDirection.Ascending
 
     Private _FormCaption As String = "Lookup Value"
     <System.ComponentModel.Description("Text to display on lookup form caption.")> _
@@ -266,12 +266,12 @@ Public Class FENRIZAColumnCollection
     End Property
 
     <System.ComponentModel.Description("Starting Sort Direction")> _
-    <System.ComponentModel.DefaultValue(ComponentModel.ListSortDirection.Ascending)> _
-    Public Property SortDirection() As ComponentModel.ListSortDirection
+    <System.ComponentModel.DefaultValue(System.ComponentModel.ListSortDirection.Ascending)> _
+    Public Property SortDirection() As System.ComponentModel.ListSortDirection
         Get
             Return _SortDirection
         End Get
-        Set(ByVal value As ComponentModel.ListSortDirection)
+        Set(ByVal value As System.ComponentModel.ListSortDirection)
             _SortDirection = value
         End Set
     End Property
@@ -364,7 +364,7 @@ Public Class FENRIZAColumnInfo
     ''' </summary>
     Private _Width As Integer = -1
     <Description("Width of the column in pixels, use -1 for default")> _
-    <ComponentModel.DefaultValue(-1)> _
+    <System.ComponentModel.DefaultValue(-1)> _
     <Category("Display")> _
     Public Property Width() As Integer
         Get
@@ -484,7 +484,7 @@ Public Class FENRIZAColumnInfo
     Private _DataFormat As String = ""
     <Description("Data Format, for numerics and dates, such as 0.00 for money and ie M/d/yyyy HH:mm:ss for date and time")> _
     <Category("Display")> _
-    <ComponentModel.DefaultValue("")> _
+    <System.ComponentModel.DefaultValue("")> _
     Public Property DataFormat() As String
         Get
             Return _DataFormat

@@ -57,4 +57,8 @@ Public Module Utilities
         End If
     End Sub
 
+    Public Function CreateSolidBrush(ByVal pColor As Color) As SolidBrush
+        Return New SolidBrush(pColor)
+    End Function
+
 End Module

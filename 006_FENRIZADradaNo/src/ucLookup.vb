@@ -141,7 +141,7 @@ Public Class ucLookup
       End Set
    End Property
 
-   <ComponentModel.Description("Field to return when item selected")> _
+   <System.ComponentModel.Description("Field to return when item selected")> _
       Public Property ValueFieldName() As String
       Get
          Return Me._ValueFieldName
@@ -153,7 +153,7 @@ Public Class ucLookup
    End Property
    Private _ValueFieldName As String = String.Empty
 
-   <ComponentModel.Description("Data Source used for data")> _
+   <System.ComponentModel.Description("Data Source used for data")> _
    Public Property DataSource() As Object
       Get
          Return Me._DataSource
@@ -192,9 +192,9 @@ Public Class ucLookup
 
 #End Region
 #Region "Properties"
-   <ComponentModel.Description("Show or hide the Search Portion of the lookup"), _
+   <System.ComponentModel.Description("Show or hide the Search Portion of the lookup"), _
    System.ComponentModel.DefaultValue(True), _
-   ComponentModel.Category("FENRIZA")> _
+   System.ComponentModel.Category("FENRIZA")> _
    Public Property ShowSearch() As Boolean
       Get
          Return Me._ShowSearch
@@ -206,8 +206,8 @@ Public Class ucLookup
    End Property
 
    Private _ShowFilter As Boolean = False
-   <ComponentModel.Description("Shows or hides the filter treeview"), _
-   ComponentModel.Category("FENRIZA Lookup"), _
+   <System.ComponentModel.Description("Shows or hides the filter treeview"), _
+   System.ComponentModel.Category("FENRIZA Lookup"), _
    System.ComponentModel.DefaultValueAttribute(False)> _
    Public Property ShowFilter() As Boolean
       Get
@@ -219,8 +219,8 @@ Public Class ucLookup
       End Set
    End Property
    Private _CategoryFilterField As String = String.Empty
-   <ComponentModel.Description("Field to Create a Category Filter Treeview with"), _
-    ComponentModel.Category("FENRIZA Lookup"), _
+   <System.ComponentModel.Description("Field to Create a Category Filter Treeview with"), _
+    System.ComponentModel.Category("FENRIZA Lookup"), _
    System.ComponentModel.DefaultValueAttribute("")> _
    Public Property CategoryFilterField() As String
       Get
@@ -231,7 +231,7 @@ Public Class ucLookup
       End Set
    End Property
 
-   <ComponentModel.Description("Lookup Columns Default")> _
+   <System.ComponentModel.Description("Lookup Columns Default")> _
    Public Property GridColumns() As FENRIZAColumnCollection
       Get
          Return Me._GridColumns
@@ -405,7 +405,7 @@ Public Class ucLookup
       Me.pnlSearch.Visible = Me.ShowSearch
       If _GridColumns.DefaultSortField <> "" Then
          Me.ug.DisplayLayout.Bands(0).SortedColumns.Clear()
-         Me.ug.DisplayLayout.Bands(0).SortedColumns.Add(Me._GridColumns.DefaultSortField, IIf(_GridColumns.SortDirection = ComponentModel.ListSortDirection.Descending, True, False))
+         Me.ug.DisplayLayout.Bands(0).SortedColumns.Add(Me._GridColumns.DefaultSortField, IIf(_GridColumns.SortDirection = System.ComponentModel.ListSortDirection.Descending, True, False))
       End If
       Me.ug.DataBind()
 

@@ -1,0 +1,150 @@
+' Tests of the Windows Forms base (FENRIZA.DradaNo): the class assigner's binding, the settings and
+' lookup screens filled from the test's data, and the role editor saving a right (the SQL Server
+' stand-in on 127.0.0.1:1433, or COURT_TEST_DB).
+Imports FENRIZA.Court.Business
+Imports FENRIZA.SharedRemoting
+Imports FENRIZALib
+
+Public Class DradaNoTests
+
+    Private Class LookupEditor
+        Inherits FENRIZABaseSingleUC
+        Friend WithEvents Assigner As New FENRIZAClassAssigner
+        Friend ReadOnly txtCode As New TextBox With {.Name = "txtCode"}
+        Friend ReadOnly txtOther As New TextBox With {.Name = "txtOther", .Top = 30}
+        Public Sub New()
+            Controls.Add(txtCode)
+            Controls.Add(txtOther)
+            Assigner.SetFENRIZAClassProperty(txtCode, "ClassObject")
+            Assigner.SetFENRIZAClassField(txtCode, "Code")
+        End Sub
+    End Class
+
+    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+        Return CType(pParent.Controls.Find(pName, True).Single, T)
+    End Function
+
+    <Fact>
+    Public Sub AssignerBindsAFieldAndWritesTheEditBack()
+        Dim lItem As New cLookup With {.Code = "FTA", .Description = "Failure to appear"}
+        Using lForm As New Form, lEditor As New LookupEditor
+            lForm.Controls.Add(lEditor)
+            lForm.Show()
+            lEditor.ClassObject = lItem
+            Assert.Equal("FTA", lEditor.txtCode.Text)
+
+            lEditor.txtCode.Focus()
+            lEditor.txtCode.Text = "FTP"
+            lEditor.txtOther.Focus()
+            lForm.ValidateChildren()
+            Assert.Equal("FTP", lItem.Code)
+            Assert.Same(lEditor.Assigner.GetClassInfoForComponent(lEditor.txtCode), lEditor.GetClassInfoForControl(lEditor.txtCode))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseSettingsShowAConnectionAndSaveTheEdit()
+        Dim lSettings As New FENRIZAAppSettings
+        lSettings.Add(New FENRIZAAppSetting With {.FriendlyName = "Live", .SettingsGroup = "COUNTY",
+                      .UrlOrConnectionString = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=pw"})
+        Using lForm As New frmFENRIZAAppSettingsEditor With {.FenrizaAppSettingsClass = lSettings}
+            lForm.Show()
+            Dim lServer = Find(Of ComboBox)(lForm, "cboServer")
+            Assert.Equal("127.0.0.1,1433", lServer.Text)
+            Assert.Equal("Court", Find(Of ComboBox)(lForm, "cboDatabase").Text)
+            Assert.Equal("sa", Find(Of TextBox)(lForm, "txtUsername").Text)
+
+            lServer.Text = "127.0.0.1,1444"
+            Find(Of TextBox)(lForm, "txtUsername").Text = "clerk"
+        End Using
+
+        Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString("N"), "Court.xml")
+        FENRIZAAppSettings.Save(lPath, lSettings)
+        Dim lRead As New DatabaseSettings(FENRIZAAppSettings.Open(lPath)(0).UrlOrConnectionString)
+        Assert.Equal("127.0.0.1,1444", lRead.sServer)
+        Assert.Equal("Court", lRead.sDatabase)
+        Assert.Equal("clerk", lRead.sUser)
+        Assert.Equal("pw", lRead.sPassword)
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseSettingsWithoutSettingsAreDisabled()
+        Using lForm As New Form, lCtl As New ctlDBSettings
+            lForm.Controls.Add(lCtl)
+            lForm.Show()
+            lCtl.DBSettings = New DatabaseSettings("Data Source=db1;Integrated Security=SSPI")
+            Assert.False(Find(Of TextBox)(lCtl, "txtUsername").Enabled)
+            lCtl.DBSettings = Nothing
+            Assert.False(lCtl.Enabled)
+            Assert.Equal("N/A", Find(Of ComboBox)(lCtl, "cboServer").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GenericGridShowsTheRowsInTheDateFormat()
+        Dim lTable As New DataTable
+        lTable.Columns.Add("CaseNumber", GetType(String))
+        lTable.Columns.Add("Filed", GetType(DateTime))
+        lTable.Rows.Add("24-CR-1", New DateTime(2024, 3, 5))
+        lTable.Rows.Add("24-CR-2", New DateTime(2024, 4, 6))
+        Using lForm As New frmGenericGrid With {.DataSource = lTable, .DateFormat = "yyyy-MM-dd"}
+            lForm.Show()
+            Dim lGrid = Find(Of Infragistics.Win.UltraWinGrid.UltraGrid)(lForm, "ugGeneric")
+            Assert.Equal(2, lGrid.Rows.Count)
+            Assert.Equal("yyyy-MM-dd", lGrid.DisplayLayout.Bands(0).Columns("Filed").Format)
+            Assert.Equal("", If(lGrid.DisplayLayout.Bands(0).Columns("CaseNumber").Format, ""))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LookupHandsBackTheChosenRowsValue()
+        Dim lTable As New DataTable
+        lTable.Columns.Add("Code", GetType(String))
+        lTable.Columns.Add("Description", GetType(String))
+        lTable.Rows.Add("FTA", "Failure to appear")
+        lTable.Rows.Add("DUI", "Driving under the influence")
+        Using lForm As New frmLookup With {.DataSource = lTable, .ValueFieldName = "Code"}
+            lForm.Show()
+            Dim lLookup = Find(Of ucLookup)(lForm, "LookupControl")
+            Dim lGrid = Find(Of Infragistics.Win.UltraWinGrid.UltraGrid)(lLookup, "ug")
+            Assert.Equal(2, lGrid.Rows.Count)
+            lGrid.ActiveRow = lGrid.Rows(1)
+            lLookup.PushChosen()
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Assert.Equal("DUI", lForm.SelectedValue)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RoleEditorSavesTheRightThatIsClicked()
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+        Dim lDB As New FENRIZADataBase(lConnection, FENRIZADataBase.PTGDBPlatform.MSSQL, Nothing, False)
+        Dim lName As String = "Role" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim lRoleID As Integer = CInt(lDB.ExecuteScalar("INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('" & lName & "', 'Counter clerks', 1); SELECT CAST(SCOPE_IDENTITY() AS int)"))
+        Dim lRightID As Integer = CInt(lDB.ExecuteScalar("INSERT INTO tblRight (RightName, RightDescription, RightCategory, RightType) VALUES ('" & lName & "Fees', 'Waive fees', 'Cashier', 'form'); SELECT CAST(SCOPE_IDENTITY() AS int)"))
+        lDB.ExecuteNonQuery("INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) VALUES (" & lRoleID & ", " & lRightID & ", 1)")
+        Dim lSecurity As New UserSecurity(lDB)
+
+        Using lForm As New Form With {.Size = New Drawing.Size(900, 700)}, lEditor As New ctlRoleEditor With {.Dock = DockStyle.Fill}
+            lForm.Controls.Add(lEditor)
+            lForm.Show()
+            lEditor.Display(lSecurity)
+            Dim lRoles = Find(Of Infragistics.Win.UltraWinListView.UltraListView)(lEditor, "ulvRoleList")
+            lRoles.SelectedItems.Add(lRoles.Items.Cast(Of Infragistics.Win.UltraWinListView.UltraListViewItem).Single(Function(i) CType(i.Tag, cRoleStats).RoleID = lRoleID))
+            Application.DoEvents()
+
+            Dim lTree = CType(lEditor.Controls.Find("RightsTree", True).First(Function(c) TypeOf c Is Infragistics.Win.UltraWinTree.UltraTree), Infragistics.Win.UltraWinTree.UltraTree)
+            Dim lNode = lTree.Nodes(0).Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Single(Function(n) CType(n.Tag, FENRIZARight).RightID = lRightID)
+            lNode.Selected = True
+            Application.DoEvents()
+            Assert.True(Find(Of RadioButton)(lEditor, "radReadOnly").Checked)
+
+            Find(Of RadioButton)(lEditor, "radUpdate").PerformClick()
+            Assert.Equal(FENRIZARight.PermissionEnum.Update, lSecurity.LoadRoleRights(lRoleID, 0, 0)(lName & "Fees").RightPermission)
+            Find(Of RadioButton)(lEditor, "radDeny").PerformClick()
+            Assert.Equal(0, CInt(lDB.ExecuteScalar("SELECT COUNT(*) FROM tblRoleRight WHERE RoleID = " & lRoleID)))
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,98 @@
+' Tests of the court's controls (FENRIZA.GalsaLix): the date box reading typed dates, and the
+' translated text box showing and taking codes from a lookup list that the test fills.
+Imports FENRIZA.Court.Business
+
+Public Class CourtDateBoxTests
+
+    ''' <summary>Types into the box and moves the focus on, as a user tabbing out would.</summary>
+    Private Shared Sub TypeAndLeave(ByVal pForm As Form, ByVal pBox As CourtDateBox, ByVal pText As String)
+        pBox.TextBox.Focus()
+        pBox.TextBox.Text = pText
+        pForm.Controls.OfType(Of TextBox).Single.Focus()
+        pForm.ValidateChildren()
+    End Sub
+
+    Private Shared Function NewForm(ByVal pBox As CourtDateBox) As Form
+        Dim lForm As New Form
+        lForm.Controls.Add(pBox)
+        lForm.Controls.Add(New TextBox With {.Top = 40})
+        lForm.Show()
+        Return lForm
+    End Function
+
+    <Fact>
+    Public Sub TypedDateBecomesTheValue()
+        Using lBox As New CourtDateBox, lForm As Form = NewForm(lBox)
+            Dim lChanges As Integer = 0
+            AddHandler lBox.ValueChanged, Sub() lChanges += 1
+            TypeAndLeave(lForm, lBox, "03/05/2024")
+            Assert.Equal(New Date(2024, 3, 5), lBox.Value)
+            Assert.Equal("03/05/2024", lBox.TextValue)
+            Assert.Equal(1, lChanges)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TextThatIsNoDateIsRejected()
+        Using lBox As New CourtDateBox, lForm As Form = NewForm(lBox)
+            lBox.Value = New Date(2024, 3, 5)
+            TypeAndLeave(lForm, lBox, "45/45/2024")
+            Assert.Equal(Date.MinValue, lBox.Value)
+            Assert.Contains("Invalid Date", CType(lBox.TextBox, FENRIZA.DradaNo.FENRIZATextBox).ErrorTxt)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DatesOutsideTheRangeAreClampedAndListenersMayCancel()
+        Using lBox As New CourtDateBox With {.MinDate = New Date(2000, 1, 1)}, lForm As Form = NewForm(lBox)
+            TypeAndLeave(lForm, lBox, "05/03/1999")
+            Assert.Equal(New Date(2000, 1, 1), lBox.Value)
+
+            AddHandler lBox.BeforeValueChanged, Sub(s, e) e.Cancel = True
+            TypeAndLeave(lForm, lBox, "06/07/2010")
+            Assert.Equal(New Date(2000, 1, 1), lBox.Value)
+        End Using
+    End Sub
+
+End Class
+
+Public Class CourtTranslatedTextBoxTests
+
+    Private Shared Function Lookups() As cLookups
+        Dim lList As New cLookups
+        lList.Add(New cLookup With {.LookupID = 7, .Code = "FTA", .Description = "Failure to appear"})
+        lList.Add(New cLookup With {.LookupID = 8, .Code = "DUI", .Description = "Driving under the influence"})
+        Return lList
+    End Function
+
+    <Fact>
+    Public Sub ShowsTheCodeOfItsValueAndTakesATypedCode()
+        Using lForm As New Form, lBox As New CourtTranslatedTextBox With {.FENRIZADisplayMember = "Code", .FENRIZAValueMember = "LookupID", .ShowMessageBoxOnError = False}
+            Dim lOther As New TextBox With {.Top = 40}
+            lForm.Controls.Add(lBox)
+            lForm.Controls.Add(lOther)
+            lForm.Show()
+            lBox.DisplayClassObject = Lookups()
+            Assert.Contains("DUI", lBox.GetAutocompleteData.Cast(Of String))
+
+            lBox.Value = 7
+            Assert.Equal("FTA", lBox.Text)
+
+            Dim lProposed As Object = Nothing
+            AddHandler lBox.ValidateTranslation, Sub(s, e) lProposed = e.Value
+            lBox.Focus()
+            lBox.Text = "DUI"
+            lOther.Focus()
+            lForm.ValidateChildren()
+            Assert.Equal("8", CStr(lProposed))
+            Assert.Equal("8", CStr(lBox.Value))
+
+            lBox.Focus()
+            lBox.Text = "XYZ"
+            lOther.Focus()
+            lForm.ValidateChildren()
+            Assert.Equal("8", CStr(lBox.Value))
+        End Using
+    End Sub
+
+End Class
