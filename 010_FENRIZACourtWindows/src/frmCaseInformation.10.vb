@@ -44,9 +44,6 @@ Partial Public Class frmCaseInformation
         End If
     End Sub
 #Region "CourtFinalPleaStyle"
-    Private Property CourtFinalPleaEditEnabled As Boolean
-    Private Property CaseChargeIDColumnNameForFinalPlea As String
-    Private Property CourtFinalPleaColumnName As String
 
     ''' <summary>
     ''' Final plea editing is turned on only when both the final plea column and the case charge ID

@@ -24,7 +24,6 @@ Partial Public Class frmCaseInformation : Inherits FENRIZA.DradaNo.FENRIZAForm
 
 
     Private _ucGeneral As Dictionary(Of String, ucGeneralScreen) = New Dictionary(Of String, ucGeneralScreen)
-    Private _showImageViewer As Boolean = False
 
     'Value used to store a ucCitationVerificaiton screen
 
@@ -88,7 +87,6 @@ Partial Public Class frmCaseInformation : Inherits FENRIZA.DradaNo.FENRIZAForm
     Private WithEvents _ucProbationParentCaseInfo As ucProbationParentCaseInfo = Nothing
     Private WithEvents _ucProbationPSI As ucProbationPSI = Nothing
     Private WithEvents _ucCasePartiesHistory As ucCasePartiesHistory = Nothing
-    Private Property _inCourtWindows As List(Of frmMain) = New List(Of frmMain)
 
     Private _loadingCase As Boolean = False
     Private _doRefresh As Boolean = False
@@ -99,7 +97,6 @@ Partial Public Class frmCaseInformation : Inherits FENRIZA.DradaNo.FENRIZAForm
     Private _formClosing As Boolean = False
 
     Private heightadded As Boolean = False
-    Private Property LastButtonClicked As String = String.Empty
 
     Private _warrantListFromDate As DateTime = DateTime.Now
     Private _warrantListToDate As DateTime = DateTime.Now

@@ -33,7 +33,6 @@ Partial Public Class frmCaseInformation
 
 #Region "Properties"
 
-	Private _ucGeneral As New Dictionary(Of String, ucGeneralScreen)
 	Private WithEvents _generalScreen As ucGeneralScreen
 	Private WithEvents _ucCaseDocketGridControl As ucCaseDocketGridControl
 	Private WithEvents _ucCaseDocketGrid As ucCaseDocketGrid
@@ -41,44 +40,17 @@ Partial Public Class frmCaseInformation
 	Private WithEvents _ucRegistry As ucRegistry
 	Private WithEvents _ucGarnishment As ucGarnishment
 
-	Private _query As New cQuery(Nothing, Nothing)
 
-	Private _reportsToPrint As New List(Of cQuerySaveHeader)
-	Private _batchPrintOptions As New ValidReportsPerSelectedCaseForBatchPrintButton
 
-	Private mCasesToSkip As New List(Of cCase)
 
-	Private ttbCourtAttorneyEditor As New FENRIZAIndTranslatedTextBox
 
-	Private _chosenEvents As New List(Of cEvent)
 
-	Private CourtFinalPleaEditEnabled As Boolean = False
-	Private CaseChargeIDColumnNameForFinalPlea As String = String.Empty
-	Private CourtFinalPleaColumnName As String = String.Empty
 
-	Private _selectedCaseIds As New List(Of Integer)
 
-	Private _fgListEditableColNames As New List(Of String)(New String() {"CourtResult",
-	"Present",
-	"DefPresent",
-	"DefAttyPresent",
-	"PltfAttyPresent",
-	"Plea",
-	"CourtFinalPlea",
-	"DefendingAttorney",
-	"ProsecutingAttorney",
-	"Routing",
-	"Remark",
-	"Complete",
-	"tblCaseTask.Complete"})
 
-	Private _ListOfSelectedCases As New List(Of cCase)
 
 	'Bypass DS issue for search screen
-	Private mCurrentListCases As New ListDictionary
 
-	Private _TCATSError As String = String.Empty
-	Private _OBTSError As String = String.Empty
 
 	Private _FlashTimerText As String = String.Empty
 
@@ -88,17 +60,11 @@ Partial Public Class frmCaseInformation
 	Private WithEvents _ucCivilDisposition As ucCivilDisposition
 	Private WithEvents _ucNotes As ucNotes
 
-	Private WithEvents _inCourtWindows As New List(Of frmMain)
 
 #Region "Set Name"
 	Private WithEvents _ucDivorce As ucDivorce = Nothing
 	Private WithEvents _ucForeclosure As ucForeclosure = Nothing
 	Private WithEvents _ucPetitions As ucPetitions = Nothing
-	''' <summary>
-	''' The event starts unsignaled. Each Set releases a single waiting thread and then resets by
-	''' itself.
-	''' </summary>
-	Private _autoResetEvent As New AutoResetEvent(False)
 	Private WithEvents _ucMarriage As ucMarriage = Nothing
 	Private WithEvents _ucForeclosureParcel As ucForeclosureParcel = Nothing
 	Private WithEvents _ucForeclosureRedemption As ucForeclosureRedemption = Nothing
@@ -107,29 +73,10 @@ Partial Public Class frmCaseInformation
 	Private WithEvents _ucCaseEmails As ucCaseEmails = Nothing
 	Private WithEvents _ucNotifications As ucNotifications = Nothing
 	Private WithEvents _ucCasePrograms As ucCasePrograms = Nothing
-	Public Property RedactionNeeded() As Boolean
-		Get
-			Return _redactionneeded
-		End Get
-		Set(ByVal value As Boolean)
-			_redactionneeded = value
-			' The redaction banner shows only while the sealed banner's panel is hidden, so a
-			' sealed case hides it even when redaction is needed.
-			utbRedactionNeeded.Visible = _redactionneeded And pnl_utbCaseSealed.Visible = False
-		End Set
-	End Property
 	Friend Property CaseAlertsForm() As cCaseAlert
 
 
-	Private LastButtonClicked As String = String.Empty
 
-	''' <summary>
-	''' Both dates start at the moment the form is created, time of day included, so the initial
-	''' range covers that instant only.
-	''' </summary>
-	Private _warrantListFromDate As Date = Now
-	Private _warrantListToDate As Date = Now
-	Private SkipAffadavit As Boolean = False
 
 #End Region
 

@@ -11,9 +11,7 @@ Partial Class frmCaseInformation
     Friend WithEvents pnlImageControl As System.Windows.Forms.Panel
     Friend WithEvents pnlData As Panel
     Friend WithEvents pnlCaseMotions As Panel
-    Friend WithEvents MdiClientController1 As FENRIZA.Shared.WinForms.MdiClientController
     Friend WithEvents pnlCasePartiesHistory As Panel
-    Friend WithEvents MdiClientController2 As FENRIZA.Shared.WinForms.MdiClientController
     Friend WithEvents pnlMarriage As Panel
     Friend WithEvents pnlGarnishment As Panel
     Friend WithEvents pnlHolder As Panel

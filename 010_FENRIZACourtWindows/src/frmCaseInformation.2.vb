@@ -7,7 +7,6 @@ Partial Public Class frmCaseInformation
 
 #Region "Properties And Variables"
 
-    Public Property CaseObject As cCase
 #End Region
 
 #Region "Methods"

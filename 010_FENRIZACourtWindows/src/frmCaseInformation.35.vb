@@ -210,7 +210,6 @@ Partial Public Class frmCaseInformation
             DisplayCaseInformationTab()
     End Sub
 
-    Private Property SkipAffadavit As Boolean
 
 
     Private Sub _case_SchoolElectionChanged(sender As Object, e As EventArgs) Handles _case.SchoolElectionChanged

@@ -53,7 +53,7 @@ Partial Public Class frmCaseInformation
     ''' <summary>
     ''' Windows opened from this case are kept here so they can be disposed together with this form.
     ''' </summary>
-    Private Property _inCourtWindows() As List(Of FENRIZA.Court.InCourt.frmMain)
+    Private Property _inCourtWindows() As List(Of FENRIZA.Court.InCourt.frmMain) = New List(Of FENRIZA.Court.InCourt.frmMain)
 
 #End Region
 

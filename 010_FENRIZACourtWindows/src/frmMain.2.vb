@@ -20,7 +20,6 @@ Partial Public Class frmMain
 
   Private _preferredScanBatchTypeID As Integer = -1
 
-  Public Property SkipTab As Boolean = False
 
   Private _updatingFees As Boolean = False
 

@@ -10,7 +10,6 @@ Partial Class frmMain
     Friend WithEvents tsslSaveIndicator As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ttslDebug As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents noteIcon As System.Windows.Forms.NotifyIcon
-    Friend WithEvents MdiClientController1 As FENRIZA.Shared.WinForms.MdiClientController
     Friend WithEvents tmrStatuteChange As System.Windows.Forms.Timer
     Friend WithEvents utmMain As System.Windows.Forms.ToolStrip
     Friend WithEvents mnuFile As System.Windows.Forms.ToolStripDropDownButton

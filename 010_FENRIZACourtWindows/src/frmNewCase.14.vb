@@ -22,7 +22,7 @@ Partial Public Class frmNewCase
 	''' Members take implicit values 0 to 7 in declaration order, so inserting or reordering entries
 	''' renumbers every later tab.
 	''' </summary>
-	Private Enum eTab
+	Friend Enum eTab
 		CaseInfo
 		Foreclosure
 		Charges

@@ -111,7 +111,6 @@ Partial Public Class frmNewCase
     ''' <summary>
     ''' Public so the caller can set it after construction. It defaults to False.
     ''' </summary>
-    Public DelayAssigningCaseNumber As Boolean = False
 
     Private _caseEventRequiredSpeed As Integer = 0
     Private _caseEventRequiredSerious As Integer = 0

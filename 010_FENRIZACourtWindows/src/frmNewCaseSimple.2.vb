@@ -12,8 +12,6 @@ Partial Public Class frmNewCaseSimple
 
 #Region "Controls"
 
-    Friend WithEvents MdiClientController1 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController2 As FENRIZA.Shared.WinForms.MdiClientController
 
 #End Region
 #Region "Member Variables"

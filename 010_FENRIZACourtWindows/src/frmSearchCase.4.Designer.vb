@@ -12,7 +12,6 @@ Partial Class frmSearchCase
     Friend WithEvents lblWarrantNumber As System.Windows.Forms.Label
     Friend WithEvents lblWarrantNumberOr As System.Windows.Forms.Label
     Friend WithEvents GridPagingTrackerControl1 As FENRIZA.Court.CourtControls.GridPagingTrackerControl
-    Friend WithEvents MdiClientController1 As FENRIZA.Shared.WinForms.MdiClientController
     Friend WithEvents chkSearchSealedExpunged As System.Windows.Forms.CheckBox
     Friend WithEvents CaseNumberSplitPanel As System.Windows.Forms.Panel
     Friend WithEvents CaseNumberSingleTextBox As System.Windows.Forms.TextBox

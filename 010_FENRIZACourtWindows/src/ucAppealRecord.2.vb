@@ -349,11 +349,6 @@ Partial Public Class ucAppealRecord
     End Sub
 
 
-    Private Enum enumViewMode
-        None
-        Case_View
-        Entry
-    End Enum
 
 #End Region
 

@@ -26,12 +26,7 @@ Partial Public Class ucBondManagement
     Public Delegate Sub CaseBondDeletedEventHandler(ByVal sender As Object, ByVal e As CaseBondsDeletedEventArgs)
     Public Delegate Sub CaseBondsAddedEventHandler(ByVal sender As Object, ByVal e As CaseBondsAddedEventArgs)
 
-    Private Property NewCaseBonds As List(Of cCaseBond)
-    Private Property CurrentCaseBond As cCaseBond
-    Private Property BondNumber As String
 
-    Private Property CaseBonds As List(Of cCaseBond)
-    Private Property CaseCharges As List(Of cCaseCharge)
 
     Public Overloads Sub DeleteBond(ByVal bShowConfirm As Boolean)
         If CurrentCaseBond Is Nothing Then Exit Sub

@@ -6,7 +6,6 @@ Partial Class ucCaseDocketGridControl
     Friend WithEvents pnlGridControl As System.Windows.Forms.Panel
     Friend WithEvents pnlData As System.Windows.Forms.Panel
     Friend WithEvents pnlGridControl_Fill_Panel As System.Windows.Forms.Panel
-    Friend WithEvents MdiClientController1 As FENRIZA.Shared.WinForms.MdiClientController
     Friend WithEvents splImageControl As System.Windows.Forms.Splitter
     Friend WithEvents pnlHolder As System.Windows.Forms.Panel
     Friend WithEvents utmDockets As System.Windows.Forms.ToolStrip

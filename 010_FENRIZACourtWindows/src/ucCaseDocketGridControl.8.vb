@@ -13,7 +13,6 @@ Imports Infragistics.Win.UltraWinToolbars
 Partial Public Class ucCaseDocketGridControl
     Inherits DradaNo.FENRIZABaseCollectionUC
 
-    Public Property CasePetitionID As Integer
 
     Public Delegate Sub PasteImagesEventHandler(sender As cCaseDocket, DocumentSequence As Integer)
     Public Delegate Sub CopyImagesEventHandler(pCaseDocketID As Integer, DocumentSequence As Integer)
@@ -71,5 +70,4 @@ Partial Public Class ucCaseDocketGridControl
         End If
     End Sub
 
-    Public Property DocketSelection() As cCaseDocket
 End Class

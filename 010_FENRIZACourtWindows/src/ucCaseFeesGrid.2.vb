@@ -11,7 +11,6 @@ Partial Public Class ucCaseFeesGrid
     Public WithEvents ugbFeeDisbursements As Infragistics.Win.Misc.UltraGroupBox
     Public WithEvents ugbFees As Infragistics.Win.Misc.UltraGroupBox
 
-    Property frmShowReport As frmShowReport = Nothing
 
     Public Sub New(ByVal pcCase As cCase)
         ' The base collection is the case's fee collection, so pcCase must not be Nothing.

@@ -97,7 +97,6 @@ Imports TrafficFeeCode = CourtConstants.cModFees.TrafficFeeCode
 
     Private Const customFeesQueryKey As String = "CustomFeesReport"
 
-    Public Property CaseFees() As FENRIZA.Court.Business.cCaseFees
 
     Private frmShowReport As frmShowReport
     Private customQueryReport As IReport

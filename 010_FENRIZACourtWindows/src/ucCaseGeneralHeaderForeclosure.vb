@@ -1,4 +1,3 @@
-<System.ComponentModel.ToolboxItem(False)>
 Public Class ucCaseGeneralHeaderForeclosure
     Inherits DradaNo.FENRIZABaseSingleUC
     Implements IGeneralHeader

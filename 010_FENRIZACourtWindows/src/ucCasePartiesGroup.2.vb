@@ -214,14 +214,6 @@ Partial Public Class ucCasePartiesGroup
         Me.ParentHasDetails = hasdetails
     End Sub
 
-    Private Property ParentHasDetails() As Boolean
-        Get
-            Return _ParentHasDetails
-        End Get
-        Set(ByVal value As Boolean)
-            _ParentHasDetails = value
-        End Set
-    End Property
 
     Private Sub SetCase()
         If Not CaseParties Is Nothing Then

@@ -19,7 +19,6 @@ Partial Public Class ucRecieptCase
 
     Private WithEvents _CaseMasterFinancial As cCaseMasterFinancial
     Private WithEvents _Case As cCase
-    Private WithEvents EventFlashTimer As System.Windows.Forms.Timer
 
 #End Region
 
