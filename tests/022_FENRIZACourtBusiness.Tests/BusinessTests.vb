@@ -170,4 +170,21 @@ Public Class BusinessTests
         Assert.False(lLookups.LookupGroupExists(lGroup & "x"))
     End Sub
 
+    <Fact>
+    Public Sub StoredQueriesRunWithTheirFieldsAndReplacements()
+        Dim lCase As cCase = NewCase()
+        Dim lQuery As New cQuery(_DL.DataBase, _DL.Globals) With {.QueryKey = "T" & lCase.CaseID, .QueryText = "SELECT CaseNumber FROM tblCase WHERE CaseID = @CaseID @EXTRA"}
+        lQuery.QueryFields.Add(New cQueryField(_DL.DataBase) With {.FieldName = "CaseID", .SourceObject = "cCase"})
+        lQuery.Save()
+        Dim lLoaded As New cQuery(_DL.DataBase, _DL.Globals)
+        lLoaded.Load(lQuery.QueryID)
+        lLoaded.LoadQueryFieldsFromItem(lCase)
+        Assert.Equal(lCase.CaseID.ToString, lLoaded.GetQueryField("@CaseID").FieldValue)
+        lLoaded.AddTextReplacement(New cQueryReplace("@EXTRA", "AND CaseNumber LIKE 'T-%'", True))
+        Assert.Equal(lCase.CaseNumber, lLoaded.RunQuery(Nothing, Nothing).Tables(0).Rows(0)(0))
+        Assert.Contains("@EXTRA", lLoaded.GetQueryText)
+        lLoaded.ClearQueryFieldValues()
+        Assert.Equal("", lLoaded.QueryFields(0).FieldValue)
+    End Sub
+
 End Class
