@@ -80,7 +80,6 @@ namespace C1.Win.C1FlexGrid
         public Image CellButtonImage { get; set; }
         public string FilterDefinition { get; set; } = "";
         public CellRangeCollection MergedRanges { get; } = new CellRangeCollection();
-        public string DataMember { get; set; } = "";
         public Util.BaseControls.BorderStyleEnum BorderStyle { get { return _border; } set { _border = value; Invalidate(); } }
         Util.BaseControls.BorderStyleEnum _border = Util.BaseControls.BorderStyleEnum.Fixed3D;
         #endregion
@@ -227,7 +226,6 @@ namespace C1.Win.C1FlexGrid
 
         public bool SetData(int row, string colName, object value) { return SetData(row, ColIndex(colName), value, true); }
         public bool SetData(int row, int col, object value) { return SetData(row, col, value, true); }
-        public bool SetData(int row, string colName, object value, bool coerce) { return SetData(row, ColIndex(colName), value, coerce); }
         public bool SetData(int row, int col, object value, bool coerce)
         {
             Row r = Rows[row];
@@ -265,7 +263,6 @@ namespace C1.Win.C1FlexGrid
         }
 
         /// <summary>The cell's value as the grid shows it: mapped, formatted, never null.</summary>
-        public string GetDataDisplay(int row, string colName) { return GetDataDisplay(row, ColIndex(colName)); }
         public string GetDataDisplay(int row, int col)
         {
             object v = GetData(row, col);
@@ -340,7 +337,6 @@ namespace C1.Win.C1FlexGrid
         public CellStyle GetCellStyle(int row, int col) { var x = Extra(row, col, false); return x == null ? null : x.Style; }
         public void SetCellStyle(int row, int col, CellStyle style) { Extra(row, col, true).Style = style; Invalidate(); }
         public void SetCellStyle(int row, int col, string styleName) { SetCellStyle(row, col, Styles[styleName]); }
-        public CellStyle GetCellStyleDisplay(int row, int col) { return DisplayStyle(row, col); }
         public Image GetCellImage(int row, int col) { var x = Extra(row, col, false); return x == null ? null : x.Image; }
         public void SetCellImage(int row, int col, Image image) { Extra(row, col, true).Image = image; Invalidate(); }
         public CheckEnum GetCellCheck(int row, int col)
@@ -358,9 +354,6 @@ namespace C1.Win.C1FlexGrid
             else Extra(row, col, true).Check = check;
             Invalidate();
         }
-        internal object GetUserData(int row, int col) { var x = Extra(row, col, false); return x == null ? null : x.UserData; }
-        internal void SetUserData(int row, int col, object value) { Extra(row, col, true).UserData = value; }
-        public object GetUserData(int row, int col, bool dummy) { return GetUserData(row, col); }
 
         internal void ClearCell(int row, int col, ClearFlags flags)
         {
@@ -376,8 +369,6 @@ namespace C1.Win.C1FlexGrid
 
         public void Clear() { Clear(ClearFlags.All); }
         public void Clear(ClearFlags flags) { Clear(flags, 0, 0, Rows.Count - 1, Cols.Count - 1); }
-        public void Clear(ClearFlags flags, CellRange rg) { Clear(flags, rg.TopRow, rg.LeftCol, rg.BottomRow, rg.RightCol); }
-        public void Clear(ClearFlags flags, int row, int col) { Clear(flags, row, col, row, col); }
         public void Clear(ClearFlags flags, int r1, int c1, int r2, int c2)
         {
             for (int r = r1; r <= r2; r++) for (int c = c1; c <= c2; c++) ClearCell(r, c, flags);
@@ -386,7 +377,6 @@ namespace C1.Win.C1FlexGrid
         public bool ShowSort { get; set; } = true;
         public void Invalidate(int row, int col) { Invalidate(GetCellRect(row, col)); }
         public void Invalidate(int r1, int c1, int r2, int c2) { Invalidate(); }
-        public void Invalidate(CellRange rg) { Invalidate(); }
 
         public CellRange GetCellRange(int row, int col) { return new CellRange(this, row, col, row, col); }
         public CellRange GetCellRange(int r1, int c1, int r2, int c2) { return new CellRange(this, r1, c1, r2, c2); }
@@ -398,14 +388,12 @@ namespace C1.Win.C1FlexGrid
         {
             return AddItem((item ?? "").Split('\t'), index, Cols.Fixed > 0 && (item ?? "").StartsWith("\t") ? 0 : 0);
         }
-        public Row AddItem(object[] items) { return AddItem(items, Rows.Count, Cols.Fixed); }
         public Row AddItem(object[] items, int rowIndex, int colIndex)
         {
             var r = Rows.Insert(rowIndex);
             for (int i = 0; i < items.Length && colIndex + i < Cols.Count; i++) SetData(rowIndex, colIndex + i, items[i]);
             return r;
         }
-        public void RemoveItem() { if (Rows.Count > Rows.Fixed) Rows.Remove(Rows.Count - 1); }
         public void RemoveItem(int index) { Rows.Remove(index); }
 
         /// <summary>Looks for a row whose cell holds the text; -1 when there is none.</summary>
@@ -420,18 +408,6 @@ namespace C1.Win.C1FlexGrid
                 if (r >= Rows.Count) { if (!wrap) break; r = Rows.Fixed + (r - Rows.Count); }
                 string text = Convert.ToString(GetData(r, col));
                 if (fullMatch ? string.Equals(text, strFind, cmp) : text.StartsWith(strFind ?? "", cmp)) return r;
-            }
-            return -1;
-        }
-        public int FindRow(object objFind, int rowStart, int col, bool wrap)
-        {
-            int n = Rows.Count - Rows.Fixed;
-            if (rowStart < Rows.Fixed) rowStart = Rows.Fixed;
-            for (int k = 0; k < n; k++)
-            {
-                int r = rowStart + k;
-                if (r >= Rows.Count) { if (!wrap) break; r = Rows.Fixed + (r - Rows.Count); }
-                if (Equals(GetData(r, col), objFind)) return r;
             }
             return -1;
         }
@@ -457,7 +433,6 @@ namespace C1.Win.C1FlexGrid
         IList ResolveList(object source)
         {
             if (source == null) return null;
-            if (source is DataSet && !string.IsNullOrEmpty(DataMember)) return ((DataSet)source).Tables[DataMember].DefaultView;
             if (source is DataTable) return ((DataTable)source).DefaultView;
             if (source is IListSource) return ((IListSource)source).GetList();
             if (source is IList) return (IList)source;
@@ -542,7 +517,6 @@ namespace C1.Win.C1FlexGrid
             return _list.IndexOf(item);
         }
 
-        internal int DataIndexOf(Row r) { return _list == null || r.DataSource == null ? -1 : DataIndexOf(r.DataSource); }
 
         void OnListChanged(object sender, ListChangedEventArgs e)
         {
@@ -552,8 +526,6 @@ namespace C1.Win.C1FlexGrid
                 || e.ListChangedType == ListChangedType.PropertyDescriptorChanged) BindColumns();
             RefreshRows();
         }
-
-        internal bool IsNewRowTemplate(Row r) { return false; }
 
         /// <summary>The user asked for a new row: it is added (to the bound list too), announced, and edited.</summary>
         void AddNewRow(int col)
@@ -608,9 +580,8 @@ namespace C1.Win.C1FlexGrid
         public void Select(int row, int col) { Select(row, col, row, col, true); }
         public void Select(int row, int col, bool show) { Select(row, col, row, col, show); }
         public void Select(CellRange rg) { Select(rg.r1, rg.c1, rg.r2, rg.c2, true); }
-        public void Select(CellRange rg, bool show) { Select(rg.r1, rg.c1, rg.r2, rg.c2, show); }
         public void Select(int r1, int c1, int r2, int c2) { Select(r1, c1, r2, c2, true); }
-        public void Select(int r1, int c1, int r2, int c2, bool show)
+        void Select(int r1, int c1, int r2, int c2, bool show)
         {
             r1 = Clamp(r1, Rows.Count); r2 = Clamp(r2, Rows.Count); c1 = Clamp(c1, Cols.Count); c2 = Clamp(c2, Cols.Count);
             if (_selMode == SelectionModeEnum.Cell || _selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.ByRow || _selMode == SelectionModeEnum.Column) { r2 = r1; c2 = c1; }
@@ -722,16 +693,6 @@ namespace C1.Win.C1FlexGrid
             if (current != null && Rows.List.Contains(current)) { _row = _rowSel = Rows.List.IndexOf(current); ShowCell(_row, Math.Max(_col, 0)); }
             Invalidate();
         }
-        public void Sort(int rowStart, int count, IComparer comparer)
-        {
-            var rows = Rows.List.GetRange(rowStart, count);
-            rows.Sort((a, b) => comparer.Compare(a, b));
-            Rows.List.RemoveRange(rowStart, count);
-            Rows.List.InsertRange(rowStart, rows);
-            StructureChanged();
-        }
-        public void Sort(IComparer comparer) { Sort(Rows.Fixed, Rows.Count - Rows.Fixed, comparer); }
-
         static int CompareValues(object a, object b, bool ignoreCase)
         {
             bool na = a == null || a is DBNull, nb = b == null || b is DBNull;
@@ -747,7 +708,6 @@ namespace C1.Win.C1FlexGrid
         #region Subtotals
         /// <summary>Clear removes the total rows. Otherwise a total row goes after each group of rows alike in the group columns.</summary>
         public void Subtotal(AggregateEnum function) { if (function == AggregateEnum.Clear) ClearSubtotals(); }
-        public void Subtotal(AggregateEnum function, int level, int groupOn, int totalOn, string caption) { Subtotal(function, level, groupOn, groupOn, totalOn, caption); }
         public void Subtotal(AggregateEnum function, int level, int groupFrom, int groupTo, int totalOn, string caption)
         {
             if (function == AggregateEnum.Clear) { ClearSubtotals(); return; }
@@ -817,12 +777,11 @@ namespace C1.Win.C1FlexGrid
         public event BeforeMouseDownEventHandler BeforeDoubleClick;
         public event DragEventHandler StartDrag;
         public event ValidateEditEventHandler ValidateEdit;
-        public event RangeEventHandler BeforeRowColChange, AfterRowColChange, BeforeSelChange, AfterSelChange, BeforeScroll, AfterScroll;
-        public event EventHandler RowColChange, SelChange, EnterCell, ChangeEdit, BeforeFilter, AfterFilter, AfterDataRefresh;
-        public event KeyEditEventHandler KeyDownEdit, KeyUpEdit;
-        public event KeyPressEditEventHandler KeyPressEdit;
+        public event RangeEventHandler BeforeRowColChange, AfterRowColChange, BeforeSelChange, AfterSelChange, AfterScroll;
+        public event EventHandler RowColChange, SelChange, EnterCell, ChangeEdit, BeforeFilter, AfterFilter;
+        public event KeyEditEventHandler KeyDownEdit;
         public event SortColEventHandler BeforeSort, AfterSort;
-        public event DragRowColEventHandler BeforeDragColumn, AfterDragColumn, BeforeDragRow, AfterDragRow;
+        public event DragRowColEventHandler BeforeDragColumn, AfterDragColumn, AfterDragRow;
         public event OwnerDrawCellEventHandler OwnerDrawCell;
         public event BeforeMouseDownEventHandler BeforeMouseDown;
         public event GridChangedEventHandler GridChanged;
@@ -837,7 +796,7 @@ namespace C1.Win.C1FlexGrid
         {
             if (_initializing) return;
             CellChanged?.Invoke(this, e);
-            GridChanged?.Invoke(this, new GridChangedEventArgs(GridChangedTypeEnum.CellChanged, e.Row, e.Col));
+            GridChanged?.Invoke(this, new GridChangedEventArgs());
         }
         protected virtual void OnBeforeRowColChange(RangeEventArgs e) { BeforeRowColChange?.Invoke(this, e); }
         protected virtual void OnAfterRowColChange(RangeEventArgs e) { AfterRowColChange?.Invoke(this, e); }

@@ -11,7 +11,6 @@ namespace C1.Win.C1FlexGrid
     public delegate void RowColEventHandler(object sender, RowColEventArgs e);
     public delegate void RangeEventHandler(object sender, RangeEventArgs e);
     public delegate void KeyEditEventHandler(object sender, KeyEditEventArgs e);
-    public delegate void KeyPressEditEventHandler(object sender, KeyPressEditEventArgs e);
     public delegate void SortColEventHandler(object sender, SortColEventArgs e);
     public delegate void DragRowColEventHandler(object sender, DragRowColEventArgs e);
     public delegate void OwnerDrawCellEventHandler(object sender, OwnerDrawCellEventArgs e);
@@ -42,13 +41,6 @@ namespace C1.Win.C1FlexGrid
         public int Col { get; }
     }
 
-    public class KeyPressEditEventArgs : KeyPressEventArgs
-    {
-        public KeyPressEditEventArgs(int row, int col, char keyChar) : base(keyChar) { Row = row; Col = col; }
-        public int Row { get; }
-        public int Col { get; }
-    }
-
     public class SortColEventArgs : EventArgs
     {
         public SortColEventArgs(int col, SortFlags order) { Col = col; Order = order; }
@@ -67,7 +59,7 @@ namespace C1.Win.C1FlexGrid
         public bool Cancel { get; set; }
     }
 
-    [Flags] public enum DrawCellFlags { Background = 1, Border = 2, Content = 4, All = 7 }
+    [Flags] internal enum DrawCellFlags { Background = 1, Border = 2, Content = 4, All = 7 }
 
     public class OwnerDrawCellEventArgs : EventArgs
     {
@@ -84,7 +76,7 @@ namespace C1.Win.C1FlexGrid
         public bool Handled { get; set; }
         internal DrawCellFlags Drawn;
         public void DrawCell() { DrawCell(DrawCellFlags.All); }
-        public void DrawCell(DrawCellFlags flags)
+        void DrawCell(DrawCellFlags flags)
         {
             _grid.PaintCell(Graphics, Row, Col, Bounds, Style, Text, Image, flags & ~Drawn);
             Drawn |= flags;
@@ -110,16 +102,9 @@ namespace C1.Win.C1FlexGrid
         public bool Cancel { get; set; }
     }
 
-    public enum GridChangedTypeEnum { CellChanged, RowAdded, RowRemoved, RowMoved, ColAdded, ColRemoved, ColMoved, GridChanged, StyleChanged, LayoutChanged }
-
     public class GridChangedEventArgs : EventArgs
     {
-        public GridChangedEventArgs(GridChangedTypeEnum type, int row, int col) { GridChangedType = type; r1 = r2 = row; c1 = c2 = col; }
-        public GridChangedTypeEnum GridChangedType { get; }
-        public int r1 { get; }
-        public int c1 { get; }
-        public int r2 { get; }
-        public int c2 { get; }
+        internal GridChangedEventArgs() { }
     }
 
     /// <summary>What a control must offer to serve as a cell editor of the grid.</summary>
@@ -160,18 +145,6 @@ namespace C1.Win.C1FlexGrid
             }
         }
 
-        public MultiColumnDictionary(string items, int keyColumn, bool autoKeys)
-        {
-            _display = keyColumn == 0 ? 1 : 0;
-            int n = 0;
-            foreach (string line in (items ?? "").Split('|'))
-            {
-                string[] cols = line.Split('\t');
-                if (autoKeys) { _keys.Add(n++); _columns.Add(cols); _display = 0; }
-                else { _keys.Add(cols[Math.Min(keyColumn, cols.Length - 1)]); _columns.Add(cols); }
-            }
-        }
-
         static object Field(object item, string name)
         {
             if (item is DataRowView) return ((DataRowView)item)[name];
@@ -185,13 +158,6 @@ namespace C1.Win.C1FlexGrid
             for (int i = 0; i < _keys.Count; i++)
                 if (Equals(_keys[i], key) || (key != null && _keys[i] != null && Convert.ToString(_keys[i]) == Convert.ToString(key))) return i;
             return -1;
-        }
-
-        /// <summary>The text of one of an item's display columns.</summary>
-        public string GetColumnValue(object key, int col)
-        {
-            int i = Find(key);
-            return i < 0 || col < 0 || col >= _columns[i].Length ? null : _columns[i][col];
         }
 
         internal string ListText(int i) { return string.Join(" - ", _columns[i]); }

@@ -55,8 +55,6 @@ namespace C1.Win.C1FlexGrid
                 return _style;
             }
         }
-        public CellStyle StyleFixed { get { return _style; } set { _style = value; Changed(); } }
-        public CellStyle StyleFixedNew { get { return StyleNew; } }
         public CellStyle StyleDisplay { get { return _style ?? Grid.Styles.Normal; } }
 
         T StyleGet<T>(string key, T fallback) { object v; return _style != null && _style.TryOwn(key, out v) ? (T)v : fallback; }
@@ -71,14 +69,10 @@ namespace C1.Win.C1FlexGrid
             set { StyleNew.DataType = value; }
         }
         public string Format { get { return StyleGet("Format", ""); } set { StyleNew.Format = value; } }
-        public string EditMask { get { return StyleGet("EditMask", ""); } set { StyleNew.EditMask = value; } }
         public string ComboList { get { return StyleGet("ComboList", ""); } set { StyleNew.ComboList = value; } }
         public IDictionary DataMap { get { return StyleGet<IDictionary>("DataMap", null); } set { StyleNew.DataMap = value; } }
         public Control Editor { get { return StyleGet<Control>("Editor", null); } set { StyleNew.Editor = value; } }
         public TextAlignEnum TextAlign { get { return StyleGet("TextAlign", TextAlignEnum.GeneralCenter); } set { StyleNew.TextAlign = value; } }
-        public ImageAlignEnum ImageAlign { get { return StyleGet("ImageAlign", ImageAlignEnum.LeftCenter); } set { StyleNew.ImageAlign = value; } }
-        public IDictionary ImageMap { get; set; }
-        public bool ImageAndText { get; set; } = true;
 
         public void Clear(ClearFlags flags)
         {
@@ -103,11 +97,8 @@ namespace C1.Win.C1FlexGrid
         public int Top { get { return Grid == null ? 0 : Grid.RowTop(Index); } }
         public int Bottom { get { return Top + HeightDisplay; } }
         public object DataSource { get { return _dataSource; } set { _dataSource = value; } }
-        public int DataIndex { get { return Grid == null ? -1 : Grid.DataIndexOf(this); } }
-        public bool IsNew { get { return Grid != null && Grid.IsNewRowTemplate(this); } }
         public bool IsNode { get { return _node != null; } set { if (value && _node == null) _node = new Node(this, 0); if (!value) _node = null; Changed(); } }
         public Node Node { get { return _node; } }
-        public string Caption { get { return Convert.ToString(this[0]); } set { this[0] = value; } }
 
         public void Move(int indexNew) { Grid.Rows.Move(Index, indexNew); }
 
@@ -141,15 +132,11 @@ namespace C1.Win.C1FlexGrid
         }
         public int Width { get { return _size; } set { _size = value; Changed(); } }
         public int WidthDisplay { get { return Grid == null ? _size : Grid.ColWidth(this); } set { Width = value; } }
-        public int Left { get { return Grid == null ? 0 : Grid.ColLeft(Index); } }
-        public int Right { get { return Left + WidthDisplay; } }
         public SortFlags Sort { get; set; }
         public AllowFiltering AllowFiltering { get; set; }
         public TextAlignEnum TextAlignFixed { get; set; } = TextAlignEnum.LeftCenter;
-        public bool AllowNull { get; set; } = true;
-        /// <summary>The column's filter; the active one is the filter that currently hides rows.</summary>
-        public IC1ColumnFilter Filter { get; set; }
-        public IC1ColumnFilter ActiveFilter { get { return Filter != null && Filter.IsActive ? Filter : null; } }
+        /// <summary>The filter that hides rows by this column: none, since the grid offers no filter editor.</summary>
+        public IC1ColumnFilter ActiveFilter { get { return null; } }
         public void Move(int indexNew) { Grid.Cols.Move(Index, indexNew); }
 
         public object this[int row]
@@ -161,8 +148,6 @@ namespace C1.Win.C1FlexGrid
 
     public interface IC1ColumnFilter
     {
-        bool IsActive { get; }
-        void Reset();
         bool Apply(object value);
     }
 
@@ -224,7 +209,6 @@ namespace C1.Win.C1FlexGrid
         public void Remove(int index) { Take(index); Grid.StructureChanged(); }
         public void Remove(T item) { int i = List.IndexOf(item); if (i >= 0) Remove(i); }
         public void RemoveRange(int index, int count) { for (int i = 0; i < count; i++) Take(index); Grid.StructureChanged(); }
-        public void InsertRange(int index, int count) { for (int i = 0; i < count; i++) Put(index, Make()); Grid.StructureChanged(); }
         public void Move(int indexOld, int indexNew)
         {
             if (indexOld == indexNew) return;
@@ -241,7 +225,6 @@ namespace C1.Win.C1FlexGrid
             Grid.StructureChanged();
         }
         public bool Contains(T item) { return List.Contains(item); }
-        public int IndexOf(T item) { return List.IndexOf(item); }
         public IEnumerator GetEnumerator() { return List.GetEnumerator(); }
     }
 
@@ -250,7 +233,6 @@ namespace C1.Win.C1FlexGrid
         internal RowCollection(C1FlexGrid grid) : base(grid) { }
         internal RowCollection(C1FlexGrid grid, IEnumerable<Row> rows) : base(grid) { List.AddRange(rows); }
 
-        public Node AddNode(int level) { return InsertNode(Count, level); }
         public Node InsertNode(int index, int level)
         {
             var r = Insert(index);
@@ -301,10 +283,7 @@ namespace C1.Win.C1FlexGrid
 
         public Row Row { get { return _row; } }
         public int Level { get { return _level; } set { _level = value; _row.Changed(); } }
-        public object Data { get { return _row.Grid.GetData(_row.Index, _row.Grid.Tree.Column); } set { _row.Grid.SetData(_row.Index, _row.Grid.Tree.Column, value); } }
         public object Key { get { return _row.UserData; } set { _row.UserData = value; } }
-        public Image Image { get { return _row.Grid.GetCellImage(_row.Index, _row.Grid.Tree.Column); } set { _row.Grid.SetCellImage(_row.Index, _row.Grid.Tree.Column, value); } }
-        public CheckEnum Checked { get { return _row.Grid.GetCellCheck(_row.Index, _row.Grid.Tree.Column); } set { _row.Grid.SetCellCheck(_row.Index, _row.Grid.Tree.Column, value); } }
 
         public bool Collapsed
         {
@@ -331,34 +310,6 @@ namespace C1.Win.C1FlexGrid
         }
         public bool Expanded { get { return !Collapsed; } set { Collapsed = !value; } }
 
-        public Node Parent
-        {
-            get
-            {
-                for (int i = _row.Index - 1; i >= 0; i--)
-                {
-                    var n = _row.Grid.Rows[i].Node;
-                    if (n != null && n.Level < _level) return n;
-                }
-                return null;
-            }
-        }
-        public int Children { get { return Nodes.Length; } }
-        public Node[] Nodes
-        {
-            get
-            {
-                var list = new List<Node>();
-                for (int i = _row.Index + 1; i < _row.Grid.Rows.Count; i++)
-                {
-                    var n = _row.Grid.Rows[i].Node;
-                    if (n == null) continue;
-                    if (n.Level <= _level) break;
-                    if (n.Level == _level + 1) list.Add(n);
-                }
-                return list.ToArray();
-            }
-        }
         /// <summary>The node's row and every row below it that belongs to it.</summary>
         public CellRange GetCellRange()
         {
@@ -371,18 +322,6 @@ namespace C1.Win.C1FlexGrid
             }
             return _row.Grid.GetCellRange(_row.Index, 0, last, _row.Grid.Cols.Count - 1);
         }
-        public Node AddNode(object data)
-        {
-            var range = GetCellRange();
-            var n = _row.Grid.Rows.InsertNode(range.r2 + 1, _level + 1);
-            n.Data = data;
-            return n;
-        }
-        public void RemoveNode()
-        {
-            var range = GetCellRange();
-            _row.Grid.Rows.RemoveRange(range.r1, range.r2 - range.r1 + 1);
-        }
     }
 
     /// <summary>How the outline tree is shown.</summary>
@@ -393,17 +332,8 @@ namespace C1.Win.C1FlexGrid
         internal GridTree(C1FlexGrid grid) { _grid = grid; }
         public int Column { get { return _column; } set { _column = value; _grid.Invalidate(); } }
         public TreeStyleFlags Style { get; set; }
-        public int Indent { get; set; } = 12;
+        internal int Indent = 12;
         public Color LineColor { get; set; } = SystemColors.ControlDark;
-        public int MaximumLevel
-        {
-            get { int m = 0; foreach (Row r in _grid.Rows) if (r.Node != null) m = Math.Max(m, r.Node.Level); return m; }
-        }
-        /// <summary>Expands nodes up to a level and collapses the ones below it.</summary>
-        public void Show(int level)
-        {
-            foreach (Row r in _grid.Rows) if (r.Node != null) r.Node.Collapsed = r.Node.Level >= level;
-        }
     }
 
     /// <summary>A block of cells: r1,c1 is where the selection started, r2,c2 where it ends.</summary>
@@ -433,12 +363,6 @@ namespace C1.Win.C1FlexGrid
         {
             for (int r = TopRow; r <= BottomRow; r++) for (int c = LeftCol; c <= RightCol; c++) act(r, c);
         }
-        public object Data
-        {
-            get { return IsValid ? Grid.GetData(r1, c1) : null; }
-            set { var g = Grid; Each((r, c) => g.SetData(r, c, value)); }
-        }
-        public string DataDisplay { get { return IsValid ? Grid.GetDataDisplay(r1, c1) : ""; } }
         public CellStyle Style
         {
             get { return IsValid ? Grid.GetCellStyle(r1, c1) : null; }
@@ -458,21 +382,6 @@ namespace C1.Win.C1FlexGrid
             }
         }
         public CellStyle StyleDisplay { get { return Style ?? Grid.Styles.Normal; } }
-        public Image Image
-        {
-            get { return IsValid ? Grid.GetCellImage(r1, c1) : null; }
-            set { var g = Grid; Each((r, c) => g.SetCellImage(r, c, value)); }
-        }
-        public CheckEnum Checkbox
-        {
-            get { return IsValid ? Grid.GetCellCheck(r1, c1) : CheckEnum.None; }
-            set { var g = Grid; Each((r, c) => g.SetCellCheck(r, c, value)); }
-        }
-        public object UserData
-        {
-            get { return IsValid ? Grid.GetUserData(r1, c1) : null; }
-            set { var g = Grid; Each((r, c) => g.SetUserData(r, c, value)); }
-        }
         /// <summary>The cells' display text, tab between columns and new line between rows.</summary>
         public string Clip
         {
@@ -502,8 +411,6 @@ namespace C1.Win.C1FlexGrid
     public class CellRangeCollection : CollectionBase
     {
         public int Add(CellRange range) { return List.Add(range); }
-        public CellRange this[int index] { get { return (CellRange)List[index]; } }
-        public bool Contains(int row, int col) { foreach (CellRange r in List) if (r.Contains(row, col)) return true; return false; }
     }
 
     /// <summary>What lies under a point of the grid.</summary>

@@ -70,22 +70,10 @@ namespace C1.Win.C1FlexGrid
         public DisplayEnum Display { get { return Get("Display", DisplayEnum.Stack); } set { Set("Display", value); } }
         public bool WordWrap { get { return Get("WordWrap", false); } set { Set("WordWrap", value); } }
         public StringTrimming Trimming { get { return Get("Trimming", StringTrimming.None); } set { Set("Trimming", value); } }
-        public Margins Margins { get { return Get("Margins", new Margins(2, 2, 1, 1)); } set { Set("Margins", value); } }
         public int ImageSpacing { get { return Get("ImageSpacing", 2); } set { Set("ImageSpacing", value); } }
         public ImageAlignEnum BackgroundImageLayout { get { return Get("BackgroundImageLayout", ImageAlignEnum.Tile); } set { Set("BackgroundImageLayout", value); } }
         public Image BackgroundImage { get { return Get<Image>("BackgroundImage", null); } set { Set("BackgroundImage", value); } }
-        public object UserData { get { return Get<object>("UserData", null); } set { Set("UserData", value); } }
         public CellBorder Border { get { return new CellBorder(this); } }
-
-        /// <summary>Takes every setting that the other style defines itself.</summary>
-        public void MergeWith(CellStyle sourceStyle)
-        {
-            if (sourceStyle == null) return;
-            foreach (var kv in sourceStyle.Values) Values[kv.Key] = kv.Value;
-            if (Owner != null && Owner.Grid != null) Owner.Grid.Invalidate();
-        }
-
-        public void Clear() { Values.Clear(); if (Owner != null && Owner.Grid != null) Owner.Grid.Invalidate(); }
 
         /// <summary>The style's own settings as "Key:Value;" pairs.</summary>
         public string BuildString()
@@ -97,7 +85,6 @@ namespace C1.Win.C1FlexGrid
                 string text = v is Type ? ((Type)v).FullName
                     : v is Color ? TypeDescriptor.GetConverter(typeof(Color)).ConvertToInvariantString(v)
                     : v is Font ? TypeDescriptor.GetConverter(typeof(Font)).ConvertToInvariantString(v)
-                    : v is Margins ? string.Format("{0},{1},{2},{3}", ((Margins)v).Left, ((Margins)v).Top, ((Margins)v).Right, ((Margins)v).Bottom)
                     : Convert.ToString(v, CultureInfo.InvariantCulture);
                 if (v is IDictionary || v is Control || v is Image) continue;
                 sb.Append(kv.Key).Append(':').Append(text).Append(';');
@@ -135,10 +122,6 @@ namespace C1.Win.C1FlexGrid
                 case "Display": Values[key] = Enum.Parse(typeof(DisplayEnum), val); break;
                 case "Trimming": Values[key] = Enum.Parse(typeof(StringTrimming), val); break;
                 case "WordWrap": Values[key] = bool.Parse(val); break;
-                case "Margins":
-                    string[] m = val.Split(',');
-                    if (m.Length == 4) Values[key] = new Margins(int.Parse(m[0]), int.Parse(m[2]), int.Parse(m[1]), int.Parse(m[3]));
-                    break;
                 case "Border":
                     // Style,Width,Color,Direction
                     string[] b = val.Split(',');
@@ -153,7 +136,7 @@ namespace C1.Win.C1FlexGrid
     }
 
     /// <summary>The grid's styles by name: the built-in ones and those the program adds.</summary>
-    public class CellStyleCollection : IEnumerable
+    public class CellStyleCollection
     {
         internal C1FlexGrid Grid;
         readonly List<CellStyle> _list = new List<CellStyle>();
@@ -192,7 +175,6 @@ namespace C1.Win.C1FlexGrid
             return s;
         }
 
-        public int Count { get { return _list.Count; } }
         public CellStyle this[int index] { get { return _list[index]; } }
         public CellStyle this[string name] { get { return _list.Find(s => string.Equals(s.Name, name, StringComparison.OrdinalIgnoreCase)); } }
         public CellStyle this[CellStyleEnum style] { get { return this[style.ToString()]; } }
@@ -203,16 +185,11 @@ namespace C1.Win.C1FlexGrid
         public CellStyle Highlight { get { return this["Highlight"]; } }
         public CellStyle Focus { get { return this["Focus"]; } }
         public CellStyle Editor { get { return this["Editor"]; } }
-        public CellStyle Search { get { return this["Search"]; } }
-        public CellStyle Frozen { get { return this["Frozen"]; } }
-        public CellStyle NewRow { get { return this["NewRow"]; } }
         public CellStyle EmptyArea { get { return this["EmptyArea"]; } }
-        public CellStyle SelectedColumnHeader { get { return this["SelectedColumnHeader"]; } }
         public CellStyle SelectedRowHeader { get { return this["SelectedRowHeader"]; } }
 
         public CellStyle Add(string name) { return Add(name, (CellStyle)null); }
         public CellStyle Add(string name, string basedOn) { return Add(name, this[basedOn]); }
-        public CellStyle Add(string name, CellStyleEnum basedOn) { return Add(name, this[basedOn]); }
         public CellStyle Add(string name, CellStyle basedOn)
         {
             var existing = this[name];
@@ -223,9 +200,6 @@ namespace C1.Win.C1FlexGrid
         }
 
         public bool Contains(string name) { return this[name] != null; }
-        public void Remove(string name) { var s = this[name]; if (s != null && !s.BuiltIn) _list.Remove(s); }
-        public void Remove(CellStyle style) { if (style != null && !style.BuiltIn) _list.Remove(style); }
-        public IEnumerator GetEnumerator() { return _list.GetEnumerator(); }
 
         /// <summary>"Name{Key:Value;...}" entries, as a designer's StyleInfo holds them.</summary>
         internal void Parse(string info)
