@@ -165,6 +165,11 @@ Partial Public Class ucCaseDocketGrid2
 
     Public Event ShowRecordAction As ShowRecordActionEventHandler
     Public Event ContextMenuRequested As ContextMenuRequestedEventHandler
+
+    Public Delegate Sub SelectedCaseDocketChangedEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub ShowRecordActionEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub ContextMenuRequestedEventHandler(ByVal sender As Object, ByVal e As FENRIZA.DradaNo.Events.ContextMenuRequestedEventArgs)
+    Public Delegate Sub DoubleClickEventHandler(ByVal sender As Object, ByVal e As EventArgs)
 #End Region
 
 End Class
