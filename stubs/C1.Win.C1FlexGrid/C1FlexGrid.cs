@@ -420,11 +420,13 @@ namespace C1.Win.C1FlexGrid
             set
             {
                 if (_list is IBindingList) ((IBindingList)_list).ListChanged -= OnListChanged;
+                UnhookCurrency();
                 bool wasBound = _list != null;
                 _dataSource = value;
                 _list = ResolveList(value);
                 if (_list is IBindingList) ((IBindingList)_list).ListChanged += OnListChanged;
                 BindColumns();
+                HookCurrency();
                 if (_list != null || wasBound) RefreshRows();
                 if (AutoResize && _list != null) AutoSizeCols();
             }
@@ -500,6 +502,8 @@ namespace C1.Win.C1FlexGrid
                 int i = DataIndexOf(currentItem);
                 if (i >= 0) { _row = _rowSel = i + Rows.Fixed; Invalidate(); }
             }
+            if (currentItem == null && _cm != null && _cm.Position >= 0 && _cm.Position + Rows.Fixed < Rows.Count) _row = _rowSel = _cm.Position + Rows.Fixed;
+            SyncCurrency();
             // the cursor follows the data, and the grid tells so as when the user moves it
             if (_row != oldRow || _col != oldCol)
             {
@@ -508,6 +512,45 @@ namespace C1.Win.C1FlexGrid
                 OnAfterSelChange(new RangeEventArgs(oldRange, Selection));
                 OnSelChange(EventArgs.Empty);
             }
+        }
+
+        // the grid's row and the binding's current item follow each other
+        CurrencyManager _cm;
+        bool _syncing;
+
+        void HookCurrency()
+        {
+            if (_dataSource == null || _cm != null) return;
+            if (_dataSource is ICurrencyManagerProvider) _cm = ((ICurrencyManagerProvider)_dataSource).CurrencyManager;
+            else if (BindingContext != null && (_dataSource is IList || _dataSource is IListSource))
+                try { _cm = BindingContext[_dataSource] as CurrencyManager; } catch (ArgumentException) { }
+            if (_cm != null) _cm.PositionChanged += OnPositionChanged;
+        }
+
+        void UnhookCurrency()
+        {
+            if (_cm != null) _cm.PositionChanged -= OnPositionChanged;
+            _cm = null;
+        }
+
+        void OnPositionChanged(object sender, EventArgs e)
+        {
+            if (_syncing || _cm == null || _cm.Position < 0) return;
+            int row = _cm.Position + Rows.Fixed;
+            if (row < Rows.Count && row != _row) Select(row, Math.Max(_col, Cols.Fixed));
+        }
+
+        void SyncCurrency()
+        {
+            if (_cm == null || _row < Rows.Fixed || _row - Rows.Fixed >= _cm.Count || _cm.Position == _row - Rows.Fixed) return;
+            _syncing = true;
+            try { _cm.Position = _row - Rows.Fixed; } finally { _syncing = false; }
+        }
+
+        protected override void OnBindingContextChanged(EventArgs e)
+        {
+            base.OnBindingContextChanged(e);
+            if (_cm == null && _dataSource != null) { HookCurrency(); SyncCurrency(); }
         }
 
         int DataIndexOf(object item)
@@ -609,6 +652,7 @@ namespace C1.Win.C1FlexGrid
             Invalidate();
             if (cursorMoves)
             {
+                SyncCurrency();
                 var e = new RangeEventArgs(oldRange, newRange);
                 OnAfterRowColChange(e);
                 OnRowColChange(EventArgs.Empty);
