@@ -153,6 +153,46 @@ Namespace FENRIZALib
 
     End Class
 
+    ''' <summary>
+    ''' The helpers that files importing FENRIZALib call without a class name. They are kept
+    ''' apart from [Shared], whose CBoolFromObj would otherwise clash with Conversion's.
+    ''' </summary>
+    <HideModuleName()>
+    Public Module SharedFunctions
+        Public Property FieldByName(ByVal pObject As Object, ByVal pName As String) As Object
+            Get
+                Return [Shared].FieldByName(pObject, pName)
+            End Get
+            Set(ByVal value As Object)
+                [Shared].FieldByName(pObject, pName) = value
+            End Set
+        End Property
+
+        Public Function GetString(ByVal pValue As Object, Optional ByVal pDefault As String = "") As String
+            Return StringUtils.GetString(pValue, pDefault)
+        End Function
+
+        Public Function GetTextWithin(ByVal pText As String, ByVal pStart As String, ByVal pEnd As String) As String()
+            Return StringUtils.GetTextWithin(pText, pStart, pEnd)
+        End Function
+
+        Public Function FilterDBNull(ByVal pType As Object, ByVal pValue As Object) As Object
+            Return [Shared].FilterDBNull(pType, pValue)
+        End Function
+
+        Public Function DeserializeXMLToObject(ByVal pXML As String, ByVal pType As Type) As Object
+            Return [Shared].DeserializeXMLToObject(pXML, pType)
+        End Function
+
+        Public Function IsPlainInteger(ByVal pText As String) As Boolean
+            Return [Shared].IsPlainInteger(pText)
+        End Function
+
+        Public Function GetFirstInArray(ByVal pArray As IEnumerable) As Object
+            Return [Shared].GetFirstInArray(pArray)
+        End Function
+    End Module
+
     Public NotInheritable Class Numbers
         ''' <summary>True for text of digits only (no sign, point or spaces).</summary>
         Public Shared Function IsPureNumeric(ByVal pText As String) As Boolean
@@ -160,17 +200,17 @@ Namespace FENRIZALib
         End Function
     End Class
 
-    Public Module StringUtils
+    Public NotInheritable Class StringUtils
 
         ''' <summary>The value as text; pDefault for Nothing and DBNull.</summary>
-        Public Function GetString(ByVal pValue As Object, Optional ByVal pDefault As String = "") As String
+        Public Shared Function GetString(ByVal pValue As Object, Optional ByVal pDefault As String = "") As String
             If pValue Is Nothing OrElse TypeOf pValue Is DBNull Then Return pDefault
             If TypeOf pValue Is Byte() Then Return Encoding.Default.GetString(CType(pValue, Byte()))
             Return pValue.ToString
         End Function
 
         ''' <summary>A byte count as B, KB, MB or GB.</summary>
-        Public Function FormatBytes(ByVal pBytes As Long) As String
+        Public Shared Function FormatBytes(ByVal pBytes As Long) As String
             Dim lUnits As String() = {"B", "KB", "MB", "GB", "TB"}
             Dim lValue As Double = pBytes
             Dim i As Integer = 0
@@ -182,7 +222,7 @@ Namespace FENRIZALib
         End Function
 
         ''' <summary>Every text found between pStart and the next pEnd.</summary>
-        Public Function GetTextWithin(ByVal pText As String, ByVal pStart As String, ByVal pEnd As String) As String()
+        Public Shared Function GetTextWithin(ByVal pText As String, ByVal pStart As String, ByVal pEnd As String) As String()
             Dim lResult As New List(Of String)
             Dim lPos As Integer = 0
             Do
@@ -198,11 +238,11 @@ Namespace FENRIZALib
         End Function
 
         ''' <summary>Doubles single quotes for a SQL string literal.</summary>
-        Public Function EscapeSQL(ByVal pText As String) As String
+        Public Shared Function EscapeSQL(ByVal pText As String) As String
             Return If(pText, "").Replace("'", "''")
         End Function
 
-    End Module
+    End Class
 
     Public NotInheritable Class ErrorUtils
 
