@@ -459,7 +459,7 @@ namespace Infragistics.Win.UltraWinGrid
         public object ListObject { get; }
         public CellsCollection Cells => _cells ?? (_cells = new CellsCollection(this));
         public int Index => Grid.Rows.IndexOf(this);
-        public int ListIndex => Grid.List?.IndexOf(ListObject) ?? -1;
+        public int ListIndex => Grid.SourceIndexOf(ListObject);
         public int VisibleIndex => Index;
         public AppearanceBase Appearance { get; set; } = new Appearance();
         public AppearanceBase CellAppearance { get; set; } = new Appearance();
@@ -612,7 +612,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow[] GetFilteredInNonGroupByRows() => this.ToArray();
         public UltraGridRow[] GetFilteredOutNonGroupByRows() => new UltraGridRow[0];
         public IEnumerable<UltraGridRow> GetRowEnumerator(GridRowType rowTypes, UltraGridBand band, UltraGridBand lowestBand) => this;
-        public void Refresh(RefreshRow action) { foreach (var r in this.ToList()) _grid.RefreshRow(r, action == RefreshRow.FireInitializeRow); }
+        public void Refresh(RefreshRow action) { if (action == RefreshRow.ReloadData) { _grid.Rebind(); return; } foreach (var r in this.ToList()) _grid.RefreshRow(r, action == RefreshRow.FireInitializeRow); }
         public void ExpandAll(bool recursive) { }
         public void CollapseAll(bool recursive) { }
         public UltraGridRow[] All => this.ToArray();

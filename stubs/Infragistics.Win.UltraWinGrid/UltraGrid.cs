@@ -116,6 +116,9 @@ namespace Infragistics.Win.UltraWinGrid
         public ImageList ImageList { get; set; }
         public bool ExitEditModeOnLeave { get; set; } = true;
         internal IList List => _list;
+        List<object> _source;
+        IList _sourceList;
+        internal int SourceIndexOf(object item) => _source != null ? _source.IndexOf(item) : _list?.IndexOf(item) ?? -1;
 
         public event InitializeLayoutEventHandler InitializeLayout;
         public event InitializeRowEventHandler InitializeRow;
@@ -151,8 +154,23 @@ namespace Infragistics.Win.UltraWinGrid
             if (_list is IBindingList old) old.ListChanged -= OnListChanged;
             _rows.Clear();
             _lastActiveRow = null; _lastActiveCell = null;
-            _list = _dataSource == null ? null : ListBindingHelper.GetList(_dataSource, _dataMember) as IList;
-            if (_list == null && _dataSource is IEnumerable e && !(_dataSource is string)) _list = e.Cast<object>().ToList();
+            // A data set without a member shows its first table.
+            var member = _dataMember == "" && _dataSource is System.Data.DataSet set && set.Tables.Count > 0 ? set.Tables[0].TableName : _dataMember;
+            var source = _dataSource == null ? null : ListBindingHelper.GetList(_dataSource, member);
+            _list = source as IBindingList;
+            _source = null;
+            if (_list == null && source is IEnumerable e && !(source is string))
+            {
+                // A list that cannot sort or tell of changes is shown through a typed copy, which the grid sorts.
+                var itemType = source.GetType().GetInterfaces().Concat(new[] { source.GetType() })
+                    .FirstOrDefault(i => i.IsGenericType && i.GetGenericTypeDefinition() == typeof(IEnumerable<>))?.GetGenericArguments()[0];
+                var items = e.Cast<object>().ToList();
+                if (itemType == null || itemType == typeof(object)) itemType = items.FirstOrDefault()?.GetType() ?? typeof(object);
+                _list = (IList)Activator.CreateInstance(typeof(List<>).MakeGenericType(itemType));
+                foreach (var i in items) _list.Add(i);
+                _source = items;
+                _sourceList = source as IList;
+            }
             var band = DisplayLayout.Bands[0];
             foreach (var c in band.Columns) c.Property = null;
             if (_list != null)
@@ -177,7 +195,17 @@ namespace Infragistics.Win.UltraWinGrid
         void FireInitializeRows()
         {
             if (InitializeRow == null || _list == null) return;
-            foreach (var r in Rows.ToList()) InitializeRow(this, new InitializeRowEventArgs(r, false));
+            foreach (var r in Rows.ToList()) FireInitializeRow(r, false);
+        }
+
+        readonly HashSet<UltraGridRow> _inInitialize = new HashSet<UltraGridRow>();
+
+        // A handler that sets the row's own cells does not raise the event for that row again.
+        void FireInitializeRow(UltraGridRow r, bool reInitialize)
+        {
+            if (InitializeRow == null || !_inInitialize.Add(r)) return;
+            try { InitializeRow(this, new InitializeRowEventArgs(r, reInitialize)); }
+            finally { _inInitialize.Remove(r); }
         }
 
         void OnListChanged(object sender, ListChangedEventArgs e)
@@ -191,7 +219,7 @@ namespace Infragistics.Win.UltraWinGrid
                     break;
                 case ListChangedType.ItemAdded:
                 case ListChangedType.ItemChanged:
-                    if (e.NewIndex >= 0 && e.NewIndex < _list.Count) InitializeRow?.Invoke(this, new InitializeRowEventArgs(RowFor(_list[e.NewIndex]), e.ListChangedType == ListChangedType.ItemChanged));
+                    if (e.NewIndex >= 0 && e.NewIndex < _list.Count) FireInitializeRow(RowFor(_list[e.NewIndex]), e.ListChangedType == ListChangedType.ItemChanged);
                     break;
                 case ListChangedType.PropertyDescriptorAdded:
                 case ListChangedType.PropertyDescriptorDeleted:
@@ -375,7 +403,7 @@ namespace Infragistics.Win.UltraWinGrid
             var c = ColumnOf(viewIndex);
             var action = DisplayLayout.Override.HeaderClickAction;
             if (c == null || c.Property == null || action == HeaderClickAction.Select) return;
-            if (!(_list is IBindingList b) || !b.SupportsSorting) return;
+            if (_list is IBindingList b && !b.SupportsSorting) return;
             var desc = c.SortIndicator == SortIndicator.Ascending;
             c.Band.SortedColumns.SetOnly(c);
             foreach (var other in c.Band.Columns) other.SetSort(SortIndicator.None);
@@ -400,6 +428,28 @@ namespace Infragistics.Win.UltraWinGrid
                 if (c != null) b.ApplySort(c.Property, c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending);
                 else b.RemoveSort();
             }
+            else if (_source != null)
+            {
+                // The grid's own copy: ordered by the sorted columns, then shown again.
+                IEnumerable<object> ordered = _source;
+                var cols = band.SortedColumns.Where(c => c.Property != null).ToList();
+                if (cols.Count > 0)
+                {
+                    var cmp = Comparer<object>.Create((x, y) => x == null ? (y == null ? 0 : -1) : y == null ? 1 : x is IComparable cx && x.GetType() == y.GetType() ? cx.CompareTo(y) : string.Compare(x.ToString(), y.ToString(), StringComparison.CurrentCulture));
+                    IOrderedEnumerable<object> o = null;
+                    foreach (var c in cols)
+                    {
+                        Func<object, object> key = x => { var v = c.Property.GetValue(x); return v == DBNull.Value ? null : v; };
+                        var d = c.SortIndicator == SortIndicator.Descending;
+                        o = o == null ? (d ? ordered.OrderByDescending(key, cmp) : ordered.OrderBy(key, cmp)) : (d ? o.ThenByDescending(key, cmp) : o.ThenBy(key, cmp));
+                    }
+                    ordered = o.ToList();
+                }
+                _list.Clear();
+                foreach (var i in ordered) _list.Add(i);
+                View.DataSource = null;
+                View.DataSource = _list;
+            }
             foreach (DataGridViewColumn v in View.Columns) if (v.Tag is UltraGridColumn c) SetGlyph(c, v);
             }
             finally { _building = false; }
@@ -420,7 +470,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal void RefreshRow(UltraGridRow r, bool fireInitialize)
         {
-            if (fireInitialize) InitializeRow?.Invoke(this, new InitializeRowEventArgs(r, true));
+            if (fireInitialize) FireInitializeRow(r, true);
             var i = r.Index;
             if (i >= 0 && i < View.RowCount) View.InvalidateRow(i);
         }
@@ -432,7 +482,8 @@ namespace Infragistics.Win.UltraWinGrid
             var e = new BeforeRowsDeletedEventArgs(new[] { r }, false);
             BeforeRowsDeleted?.Invoke(this, e);
             if (e.Cancel) return;
-            _list.RemoveAt(i);
+            _list.Remove(r.ListObject);
+            if (_source != null) { _source.Remove(r.ListObject); if (_sourceList != null && !_sourceList.IsFixedSize && !_sourceList.IsReadOnly) _sourceList.Remove(r.ListObject); View.DataSource = null; View.DataSource = _list; }
             _rows.Remove(r.ListObject);
             AfterRowsDeleted?.Invoke(this, EventArgs.Empty);
         }

@@ -37,6 +37,7 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         public string Text => Form.Text;
         public string TextResolved => Form.Text;
         public object Tag { get; set; }
+        public string ToolTip { get => Button?.ToolTipText; set { if (Button != null) Button.ToolTipText = value; } }
         public MdiTabSettings Settings { get; } = new MdiTabSettings();
         public MdiTabGroup TabGroup { get; }
         public bool IsSelected => TabGroup.SelectedTab == this;
