@@ -579,7 +579,16 @@ namespace C1.Win.C1FlexGrid
             if (bl != null && bl.AllowNew)
             {
                 object item = bl.AddNew();
-                if (item is IEditableObject) ((IEditableObject)item).EndEdit();
+                var editable = item as IEditableObject;
+                if (editable != null)
+                    try { editable.EndEdit(); }
+                    catch (Exception ex) when (ex is DataException || ex is ArgumentException || ex is InvalidOperationException)
+                    {
+                        // the list refuses an empty item (a required field, say): no row is added
+                        editable.CancelEdit();
+                        System.Media.SystemSounds.Beep.Play();
+                        return;
+                    }
                 if (Rows.Count == index) RefreshRows();
             }
             else if (_list == null) Rows.Add();
