@@ -15,6 +15,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cAppealPartys that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentAppealPartys As cAppealPartys
+            Get
+                Return TryCast(ParentCollection, cAppealPartys)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -2,6 +2,24 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cAppeal
+        Private _AppealPartys As cAppealPartys
+
+        <ForeignKeyTable("tblAppealParty")>
+        Public ReadOnly Property AppealPartys As cAppealPartys
+            Get
+                Return ChildList(_AppealPartys, Me)
+            End Get
+        End Property
+
+        Private _AppealRecordEntries As cAppealRecordEntries
+
+        <ForeignKeyTable("tblAppealRecordEntry")>
+        Public ReadOnly Property AppealRecordEntries As cAppealRecordEntries
+            Get
+                Return ChildList(_AppealRecordEntries, Me)
+            End Get
+        End Property
+
         ''' <summary>The cAppeals that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentAppeals As cAppeals
             Get

@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseBondActionTakenID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseBondActionTakenID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseBondActionTakenID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseBondActionTakenTransaction
@@ -43,6 +53,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cCaseBondActionTakenTransactions
+        Inherits FENRIZABaseClassCollection(Of cCaseBondActionTakenTransaction)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

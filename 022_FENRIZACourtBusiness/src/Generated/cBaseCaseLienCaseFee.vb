@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseLienID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseLienID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseLienID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseLienCaseFee
@@ -53,6 +63,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cCaseLienCaseFees
+        Inherits FENRIZABaseClassCollection(Of cCaseLienCaseFee)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

@@ -143,6 +143,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseReopen
@@ -153,6 +163,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cCaseReopens
+        Inherits FENRIZABaseClassCollection(Of cCaseReopen)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

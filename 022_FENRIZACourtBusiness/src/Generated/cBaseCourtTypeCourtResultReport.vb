@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CourtTypeCourtResultID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypeCourtResultID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypeCourtResultID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCourtTypeCourtResultReport
@@ -43,6 +53,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cCourtTypeCourtResultReports
+        Inherits FENRIZABaseClassCollection(Of cCourtTypeCourtResultReport)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

@@ -103,6 +103,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property PaymentPlanID As Integer
+            Get
+                Return CIntFromObj(GetValue("PaymentPlanID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PaymentPlanID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cPaymentPlanCaseFee
@@ -113,6 +123,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cPaymentPlanCaseFees
+        Inherits FENRIZABaseClassCollection(Of cPaymentPlanCaseFee)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

@@ -73,6 +73,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property PartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("PartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PartyID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cQueueJudgeWarrant
@@ -83,6 +93,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cQueueJudgeWarrants
+        Inherits FENRIZABaseClassCollection(Of cQueueJudgeWarrant)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

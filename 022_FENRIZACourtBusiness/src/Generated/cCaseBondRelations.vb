@@ -35,6 +35,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _RelatedCaseBonds As cRelatedCaseBonds
+
+        <ForeignKeyTable("tblRelatedCaseBond")>
+        Public ReadOnly Property RelatedCaseBonds As cRelatedCaseBonds
+            Get
+                Return ChildList(_RelatedCaseBonds, Me)
+            End Get
+        End Property
+
         ''' <summary>The cCaseBonds that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentCaseBonds As cCaseBonds
             Get

@@ -20,6 +20,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CaseChargeRecommendations As cCaseChargeRecommendations
+
+        <ForeignKeyTable("tblCaseChargeRecommendation")>
+        Public ReadOnly Property CaseChargeRecommendations As cCaseChargeRecommendations
+            Get
+                Return ChildList(_CaseChargeRecommendations, Me)
+            End Get
+        End Property
+
         Private _CaseChargeSentenceProvisions As cCaseChargeSentenceProvisions
 
         <ForeignKeyTable("tblCaseChargeSentenceProvision")>

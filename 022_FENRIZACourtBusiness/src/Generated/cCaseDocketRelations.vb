@@ -29,10 +29,27 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CasePetitionCaseDockets As cCasePetitionCaseDockets
+
+        <ForeignKeyTable("tblCasePetitionCaseDocket")>
+        Public ReadOnly Property CasePetitionCaseDockets As cCasePetitionCaseDockets
+            Get
+                Return ChildList(_CasePetitionCaseDockets, Me)
+            End Get
+        End Property
+
         ''' <summary>The cDocketCode of DocketCodeID, from the global list.</summary>
         Public ReadOnly Property DocketCode As cDocketCode
             Get
                 Return CType(GlobalClass, cGlobal).DocketCodes.GetByID(DocketCodeID)
+            End Get
+        End Property
+
+        ''' <summary>The cDocketCode of DocketCodeID, from the global list.</summary>
+        Public ReadOnly Property DocketCodeObject As cDocketCode
+            Get
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                Return If(lGlobals Is Nothing, Nothing, lGlobals.DocketCodes.GetByID(DocketCodeID))
             End Get
         End Property
 

@@ -11,6 +11,24 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CaseFeeInterests As cCaseFeeInterests
+
+        <ForeignKeyTable("tblCaseFeeInterest")>
+        Public ReadOnly Property CaseFeeInterests As cCaseFeeInterests
+            Get
+                Return ChildList(_CaseFeeInterests, Me)
+            End Get
+        End Property
+
+        Private _CaseFeeWaives As cCaseFeeWaives
+
+        <ForeignKeyTable("tblCaseFeeWaive")>
+        Public ReadOnly Property CaseFeeWaives As cCaseFeeWaives
+            Get
+                Return ChildList(_CaseFeeWaives, Me)
+            End Get
+        End Property
+
         ''' <summary>The cFee of FeeID, from the global list.</summary>
         Public ReadOnly Property Fee As cFee
             Get

@@ -20,6 +20,15 @@ Namespace FENRIZA.Court.Business
             Return GetTableName()
         End Function
 
+        Private _CaseNoteDocuments As cCaseNoteDocuments
+
+        <ForeignKeyTable("tblCaseNoteDocument")>
+        Public ReadOnly Property CaseNoteDocuments As cCaseNoteDocuments
+            Get
+                Return ChildList(_CaseNoteDocuments, Me)
+            End Get
+        End Property
+
         Private _Documents As cDocuments
 
         <ForeignKeyTable("tblDocument")>

@@ -11,6 +11,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CasePartyAlerts As cCasePartyAlerts
+
+        <ForeignKeyTable("tblCasePartyAlert")>
+        Public ReadOnly Property CasePartyAlerts As cCasePartyAlerts
+            Get
+                Return ChildList(_CasePartyAlerts, Me)
+            End Get
+        End Property
+
         Private _CasePartyAttributes As cCasePartyAttributes
 
         <ForeignKeyTable("tblCasePartyAttribute")>

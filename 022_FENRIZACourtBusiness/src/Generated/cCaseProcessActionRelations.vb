@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseProcessAction
+        Private _CasePetitionCaseProcessActions As cCasePetitionCaseProcessActions
+
+        <ForeignKeyTable("tblCasePetitionCaseProcessAction")>
+        Public ReadOnly Property CasePetitionCaseProcessActions As cCasePetitionCaseProcessActions
+            Get
+                Return ChildList(_CasePetitionCaseProcessActions, Me)
+            End Get
+        End Property
+
         Private _CaseProcessActionCaseCharges As cCaseProcessActionCaseCharges
 
         <ForeignKeyTable("tblCaseProcessActionCaseCharge")>

@@ -11,6 +11,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CaseAdditionalFields As cCaseAdditionalFields
+
+        <ForeignKeyTable("tblCaseAdditionalField")>
+        Public ReadOnly Property CaseAdditionalFields As cCaseAdditionalFields
+            Get
+                Return ChildList(_CaseAdditionalFields, Me)
+            End Get
+        End Property
+
         Private _CaseAlerts As cCaseAlerts
 
         <ForeignKeyTable("tblCaseAlert")>
@@ -56,6 +65,24 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CaseEmailDocuments As cCaseEmailDocuments
+
+        <ForeignKeyTable("tblCaseEmailDocument")>
+        Public ReadOnly Property CaseEmailDocuments As cCaseEmailDocuments
+            Get
+                Return ChildList(_CaseEmailDocuments, Me)
+            End Get
+        End Property
+
+        Private _CaseEmails As cCaseEmails
+
+        <ForeignKeyTable("tblCaseEmail")>
+        Public ReadOnly Property CaseEmails As cCaseEmails
+            Get
+                Return ChildList(_CaseEmails, Me)
+            End Get
+        End Property
+
         Private _CaseEvents As cCaseEvents
 
         <ForeignKeyTable("tblCaseEvent")>
@@ -92,6 +119,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CaseMarriages As cCaseMarriages
+
+        <ForeignKeyTable("tblCaseMarriage")>
+        Public ReadOnly Property CaseMarriages As cCaseMarriages
+            Get
+                Return ChildList(_CaseMarriages, Me)
+            End Get
+        End Property
+
         Private _CaseMotions As cCaseMotions
 
         <ForeignKeyTable("tblCaseMotion")>
@@ -107,6 +143,24 @@ Namespace FENRIZA.Court.Business
         Public ReadOnly Property CaseNotes As cCaseNotes
             Get
                 Return ChildList(_CaseNotes, Me)
+            End Get
+        End Property
+
+        Private _CaseNotifications As cCaseNotifications
+
+        <ForeignKeyTable("tblCaseNotification")>
+        Public ReadOnly Property CaseNotifications As cCaseNotifications
+            Get
+                Return ChildList(_CaseNotifications, Me)
+            End Get
+        End Property
+
+        Private _CaseParcels As cCaseParcels
+
+        <ForeignKeyTable("tblCaseParcel")>
+        Public ReadOnly Property CaseParcels As cCaseParcels
+            Get
+                Return ChildList(_CaseParcels, Me)
             End Get
         End Property
 
@@ -128,6 +182,24 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CaseRearrests As cCaseRearrests
+
+        <ForeignKeyTable("tblCaseRearrest")>
+        Public ReadOnly Property CaseRearrests As cCaseRearrests
+            Get
+                Return ChildList(_CaseRearrests, Me)
+            End Get
+        End Property
+
+        Private _CaseReopens As cCaseReopens
+
+        <ForeignKeyTable("tblCaseReopen")>
+        Public ReadOnly Property CaseReopens As cCaseReopens
+            Get
+                Return ChildList(_CaseReopens, Me)
+            End Get
+        End Property
+
         Private _CaseTasks As cCaseTasks
 
         <ForeignKeyTable("tblCaseTask")>
@@ -144,6 +216,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CaseUCRs As cCaseUCRs
+
+        <ForeignKeyTable("tblCaseUCR")>
+        Public ReadOnly Property CaseUCRs As cCaseUCRs
+            Get
+                Return ChildList(_CaseUCRs, Me)
+            End Get
+        End Property
+
         Private _Citations As cCitations
 
         <ForeignKeyTable("tblCitation")>
@@ -157,6 +238,14 @@ Namespace FENRIZA.Court.Business
         Public ReadOnly Property CourtType As cCourtType
             Get
                 Return CType(GlobalClass, cGlobal).CourtTypes.GetByID(CourtTypeID)
+            End Get
+        End Property
+
+        ''' <summary>The cPartyJudge of JudgeID, from the global list.</summary>
+        Public ReadOnly Property Judge As cPartyJudge
+            Get
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                Return If(lGlobals Is Nothing, Nothing, lGlobals.PartyJudges.GetByID(JudgeID))
             End Get
         End Property
 
@@ -178,12 +267,30 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _RelatedCaseBonds As cRelatedCaseBonds
+
+        <ForeignKeyTable("tblRelatedCaseBond")>
+        Public ReadOnly Property RelatedCaseBonds As cRelatedCaseBonds
+            Get
+                Return ChildList(_RelatedCaseBonds, Me)
+            End Get
+        End Property
+
         Private _StorageItems As cStorageItems
 
         <ForeignKeyTable("tblStorageItem")>
         Public ReadOnly Property StorageItems As cStorageItems
             Get
                 Return ChildList(_StorageItems, Me)
+            End Get
+        End Property
+
+        Private _SupremeCourtReports As cSupremeCourtReports
+
+        <ForeignKeyTable("tblSupremeCourtReport")>
+        Public ReadOnly Property SupremeCourtReports As cSupremeCourtReports
+            Get
+                Return ChildList(_SupremeCourtReports, Me)
             End Get
         End Property
 

@@ -2,6 +2,22 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCheckDetail
+        Private _CheckDetailImages As cCheckDetailImages
+
+        <ForeignKeyTable("tblCheckDetailImage")>
+        Public ReadOnly Property CheckDetailImages As cCheckDetailImages
+            Get
+                Return ChildList(_CheckDetailImages, Me)
+            End Get
+        End Property
+
+        ''' <summary>The cCheckDetails that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCheckDetails As cCheckDetails
+            Get
+                Return TryCast(ParentCollection, cCheckDetails)
+            End Get
+        End Property
+
         Private _ParentCase As cCase
 
         ''' <summary>The case that holds this object, else the case of CaseID (loaded once).</summary>

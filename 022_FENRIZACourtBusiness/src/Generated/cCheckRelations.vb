@@ -27,6 +27,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CheckDetails As cCheckDetails
+
+        <ForeignKeyTable("tblCheckDetail")>
+        Public ReadOnly Property CheckDetails As cCheckDetails
+            Get
+                Return ChildList(_CheckDetails, Me)
+            End Get
+        End Property
+
         Private _Documents As cDocuments
 
         <ForeignKeyTable("tblDocument")>

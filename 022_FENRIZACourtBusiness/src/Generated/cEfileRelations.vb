@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cEfile
+        Private _EFileParcels As cEFileParcels
+
+        <ForeignKeyTable("tblEFileParcel")>
+        Public ReadOnly Property EFileParcels As cEFileParcels
+            Get
+                Return ChildList(_EFileParcels, Me)
+            End Get
+        End Property
+
         Private _EfileDocuments As cEfileDocuments
 
         <ForeignKeyTable("tblEfileDocument")>

@@ -11,6 +11,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cEvidences that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentEvidences As cEvidences
+            Get
+                Return TryCast(ParentCollection, cEvidences)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cFee
+        Private _FeeDisbursements As cFeeDisbursements
+
+        <ForeignKeyTable("tblFeeDisbursement")>
+        Public ReadOnly Property FeeDisbursements As cFeeDisbursements
+            Get
+                Return ChildList(_FeeDisbursements, Me)
+            End Get
+        End Property
+
         ''' <summary>The cFees that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentFees As cFees
             Get

@@ -2,6 +2,13 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cPartyNotification
+        ''' <summary>The cPartyNotifications that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentPartyNotifications As cPartyNotifications
+            Get
+                Return TryCast(ParentCollection, cPartyNotifications)
+            End Get
+        End Property
+
         Private _ParentCase As cCase
 
         ''' <summary>The case that holds this object, else the case of CaseID (loaded once).</summary>

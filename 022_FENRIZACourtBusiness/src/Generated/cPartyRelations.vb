@@ -11,12 +11,30 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _PartyNotifications As cPartyNotifications
+
+        <ForeignKeyTable("tblPartyNotification")>
+        Public ReadOnly Property PartyNotifications As cPartyNotifications
+            Get
+                Return ChildList(_PartyNotifications, Me)
+            End Get
+        End Property
+
         Private _PartyRelationships As cPartyRelationships
 
         <ForeignKeyTable("tblPartyRelationship")>
         Public ReadOnly Property PartyRelationships As cPartyRelationships
             Get
                 Return ChildList(_PartyRelationships, Me)
+            End Get
+        End Property
+
+        Private _QueueJudgeWarrants As cQueueJudgeWarrants
+
+        <ForeignKeyTable("tblQueueJudgeWarrant")>
+        Public ReadOnly Property QueueJudgeWarrants As cQueueJudgeWarrants
+            Get
+                Return ChildList(_QueueJudgeWarrants, Me)
             End Get
         End Property
 

@@ -11,6 +11,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _PaymentPlanCaseFees As cPaymentPlanCaseFees
+
+        <ForeignKeyTable("tblPaymentPlanCaseFee")>
+        Public ReadOnly Property PaymentPlanCaseFees As cPaymentPlanCaseFees
+            Get
+                Return ChildList(_PaymentPlanCaseFees, Me)
+            End Get
+        End Property
+
         Private _PaymentPlanSchedules As cPaymentPlanSchedules
 
         <ForeignKeyTable("tblPaymentPlanSchedule")>

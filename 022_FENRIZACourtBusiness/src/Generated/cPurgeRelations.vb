@@ -11,6 +11,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _Evidences As cEvidences
+
+        <ForeignKeyTable("tblEvidence")>
+        Public ReadOnly Property Evidences As cEvidences
+            Get
+                Return ChildList(_Evidences, Me)
+            End Get
+        End Property
+
         ''' <summary>The cPurges that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentPurges As cPurges
             Get

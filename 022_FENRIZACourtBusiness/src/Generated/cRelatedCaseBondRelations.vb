@@ -15,6 +15,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cRelatedCaseBonds that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentRelatedCaseBonds As cRelatedCaseBonds
+            Get
+                Return TryCast(ParentCollection, cRelatedCaseBonds)
+            End Get
+        End Property
+
         Private _ParentCase As cCase
 
         ''' <summary>The case that holds this object, else the case of CaseID (loaded once).</summary>

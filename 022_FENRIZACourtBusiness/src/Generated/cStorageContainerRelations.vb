@@ -11,6 +11,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cStorageContainers that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentStorageContainers As cStorageContainers
+            Get
+                Return TryCast(ParentCollection, cStorageContainers)
+            End Get
+        End Property
+
     End Class
 
 End Namespace

@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cStorageLocation
+        Private _StorageContainers As cStorageContainers
+
+        <ForeignKeyTable("tblStorageContainer")>
+        Public ReadOnly Property StorageContainers As cStorageContainers
+            Get
+                Return ChildList(_StorageContainers, Me)
+            End Get
+        End Property
+
         ''' <summary>The cStorageLocations that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentStorageLocations As cStorageLocations
             Get

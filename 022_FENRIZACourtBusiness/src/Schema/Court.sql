@@ -13,7 +13,8 @@ GO
 
 CREATE TABLE tblActionTask (
     ActionTaskID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    RunQueryID INT NULL
+    RunQueryID INT NULL,
+    ActionID INT NULL
 )
 GO
 
@@ -166,7 +167,8 @@ CREATE TABLE tblCase (
 GO
 
 CREATE TABLE tblCaseAdditionalField (
-    CaseAdditionalFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CaseAdditionalFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL
 )
 GO
 
@@ -250,7 +252,8 @@ GO
 
 CREATE TABLE tblCaseBondActionTakenTransaction (
     CaseBondActionTakenTransactionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CheckID INT NULL
+    CheckID INT NULL,
+    CaseBondActionTakenID INT NULL
 )
 GO
 
@@ -410,7 +413,8 @@ CREATE TABLE tblCaseChargeProbationSanction (
 GO
 
 CREATE TABLE tblCaseChargeRecommendation (
-    CaseChargeRecommendationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CaseChargeRecommendationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseChargeID INT NULL
 )
 GO
 
@@ -571,7 +575,8 @@ CREATE TABLE tblCaseEmail (
     Subject NVARCHAR(255) NULL,
     SentDate DATETIME NULL,
     SentByUserID INT NULL,
-    Body NVARCHAR(MAX) NULL
+    Body NVARCHAR(MAX) NULL,
+    CaseID INT NULL
 )
 GO
 
@@ -579,7 +584,8 @@ CREATE TABLE tblCaseEmailDocument (
     CaseEmailDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseDocketID INT NULL,
     DocketNumber NVARCHAR(255) NULL,
-    CaseEmailUID INT NULL
+    CaseEmailUID INT NULL,
+    CaseID INT NULL
 )
 GO
 
@@ -684,13 +690,15 @@ CREATE TABLE tblCaseFeeDisbursement (
 GO
 
 CREATE TABLE tblCaseFeeInterest (
-    CaseFeeInterestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CaseFeeInterestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseFeeID INT NULL
 )
 GO
 
 CREATE TABLE tblCaseFeeInterestDisbursement (
     CaseFeeInterestDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseFeeDisbursementID INT NULL
+    CaseFeeDisbursementID INT NULL,
+    CaseFeeInterestID INT NULL
 )
 GO
 
@@ -701,14 +709,16 @@ CREATE TABLE tblCaseFeeWaive (
     WaiveByPartyID INT NULL,
     UnWaiveDate DATETIME NULL,
     UnWaiveByPartyID INT NULL,
-    WaiveAmount DECIMAL(18,2) NULL
+    WaiveAmount DECIMAL(18,2) NULL,
+    CaseFeeID INT NULL
 )
 GO
 
 CREATE TABLE tblCaseFeeWaiveDisbursement (
     CaseFeeWaiveDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseFeeDisbursementID INT NULL,
-    AmountWaived_Article5 NVARCHAR(255) NULL
+    AmountWaived_Article5 NVARCHAR(255) NULL,
+    CaseFeeWaiveID INT NULL
 )
 GO
 
@@ -759,7 +769,8 @@ GO
 CREATE TABLE tblCaseLienCaseFee (
     CaseLienCaseFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseFeeID INT NULL,
-    SatisfyDate DATETIME NULL
+    SatisfyDate DATETIME NULL,
+    CaseLienID INT NULL
 )
 GO
 
@@ -771,7 +782,8 @@ CREATE TABLE tblCaseListPartyTracker (
 GO
 
 CREATE TABLE tblCaseMarriage (
-    CaseMarriageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CaseMarriageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL
 )
 GO
 
@@ -814,7 +826,8 @@ CREATE TABLE tblCaseNote (
 GO
 
 CREATE TABLE tblCaseNoteDocument (
-    CaseNoteDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CaseNoteDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseNoteID INT NULL
 )
 GO
 
@@ -830,7 +843,8 @@ CREATE TABLE tblCaseNotification (
 GO
 
 CREATE TABLE tblCaseParcel (
-    CaseParcelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CaseParcelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL
 )
 GO
 
@@ -887,7 +901,8 @@ GO
 
 CREATE TABLE tblCasePartyAlert (
     CasePartyAlertID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    PartyAlertCode NVARCHAR(255) NULL
+    PartyAlertCode NVARCHAR(255) NULL,
+    CasePartyID INT NULL
 )
 GO
 
@@ -964,7 +979,8 @@ CREATE TABLE tblCasePetition (
 GO
 
 CREATE TABLE tblCasePetitionAttribute (
-    CasePetitionAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CasePetitionAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CasePetitionID INT NULL
 )
 GO
 
@@ -1104,7 +1120,8 @@ CREATE TABLE tblCaseReopen (
     DispositionJudgeID INT NULL,
     ChargeText NVARCHAR(MAX) NULL,
     PartyText NVARCHAR(MAX) NULL,
-    ReopenReasonCivilDescription NVARCHAR(255) NULL
+    ReopenReasonCivilDescription NVARCHAR(255) NULL,
+    CaseID INT NULL
 )
 GO
 
@@ -1151,7 +1168,8 @@ CREATE TABLE tblCaseUCR (
     CaseUCRID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     JudgeID INT NULL,
     DivisionID INT NULL,
-    EventDate DATETIME NULL
+    EventDate DATETIME NULL,
+    CaseID INT NULL
 )
 GO
 
@@ -1349,7 +1367,8 @@ GO
 
 CREATE TABLE tblCourtTypeCourtResultReport (
     CourtTypeCourtResultReportID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    QueryID INT NULL
+    QueryID INT NULL,
+    CourtTypeCourtResultID INT NULL
 )
 GO
 
@@ -1500,7 +1519,8 @@ GO
 
 CREATE TABLE tblDocumentSignature (
     DocumentSignatureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    PartyID INT NULL
+    PartyID INT NULL,
+    DocumentID INT NULL
 )
 GO
 
@@ -1571,7 +1591,8 @@ CREATE TABLE tblEFileParcel (
     EFileParcelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     LoanType NVARCHAR(255) NULL,
     LoanNumber NVARCHAR(255) NULL,
-    AttorneyFileNumber NVARCHAR(255) NULL
+    AttorneyFileNumber NVARCHAR(255) NULL,
+    EfileID INT NULL
 )
 GO
 
@@ -1646,7 +1667,8 @@ CREATE TABLE tblEvidence (
     EvidenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EvidenceTypeID INT NULL,
     ReleaseDate DATETIME NULL,
-    RetentionDate DATETIME NULL
+    RetentionDate DATETIME NULL,
+    PurgeID INT NULL
 )
 GO
 
@@ -1683,7 +1705,8 @@ GO
 
 CREATE TABLE tblFeeDisbursement (
     FeeDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DisbursementCode NVARCHAR(255) NULL
+    DisbursementCode NVARCHAR(255) NULL,
+    FeeID INT NULL
 )
 GO
 
@@ -2144,7 +2167,8 @@ CREATE TABLE tblPaymentPlanCaseFee (
     ControlName NVARCHAR(255) NULL,
     ReferenceNumber NVARCHAR(255) NULL,
     CaseID INT NULL,
-    AmountPaid DECIMAL(18,2) NULL
+    AmountPaid DECIMAL(18,2) NULL,
+    PaymentPlanID INT NULL
 )
 GO
 
@@ -2352,7 +2376,8 @@ CREATE TABLE tblQueueJudgeWarrant (
     CreateByUserID INT NULL,
     SignatureComplete BIT NULL,
     ModifyByUserID INT NULL,
-    ModifyDate DATETIME NULL
+    ModifyDate DATETIME NULL,
+    PartyID INT NULL
 )
 GO
 
@@ -2605,7 +2630,8 @@ CREATE TABLE tblStorageSpecialCheckoutRight (
 GO
 
 CREATE TABLE tblSupremeCourtReport (
-    SupremeCourtReportID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    SupremeCourtReportID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL
 )
 GO
 
