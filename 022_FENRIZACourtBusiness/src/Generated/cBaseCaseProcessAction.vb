@@ -63,6 +63,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property ProcessActionTypeID As Integer
+            Get
+                Return CIntFromObj(GetValue("ProcessActionTypeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ProcessActionTypeID", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property WarrantNumber As String
             Get
@@ -150,6 +160,26 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("ExecuteStatusDescription", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property ProcessActionTypeDescription As String
+            Get
+                Return CStrFromObj(GetValue("ProcessActionTypeDescription"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ProcessActionTypeDescription", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property ProcessActionReasonCode As String
+            Get
+                Return CStrFromObj(GetValue("ProcessActionReasonCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ProcessActionReasonCode", value)
             End Set
         End Property
 

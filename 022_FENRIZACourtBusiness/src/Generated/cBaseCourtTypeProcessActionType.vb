@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property ProcessActionTypeID As Integer
+            Get
+                Return CIntFromObj(GetValue("ProcessActionTypeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ProcessActionTypeID", value)
+            End Set
+        End Property
+
         <DBColumn("nvarchar")>
         Public Overridable Property IssueToPartyType As String
             Get

@@ -24,6 +24,26 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
+        Public Overridable Property ProcessActionTypeCode As String
+            Get
+                Return CStrFromObj(GetValue("ProcessActionTypeCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ProcessActionTypeCode", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property ProcessActionTypeDescription As String
+            Get
+                Return CStrFromObj(GetValue("ProcessActionTypeDescription"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ProcessActionTypeDescription", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
         Public Overridable Property FinalizeStatus As String
             Get
                 Return CStrFromObj(GetValue("FinalizeStatus"))

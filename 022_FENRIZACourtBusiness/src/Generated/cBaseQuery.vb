@@ -293,6 +293,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property ProcessActionTypeCode As String
+            Get
+                Return CStrFromObj(GetValue("ProcessActionTypeCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ProcessActionTypeCode", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property DisplayOrder As Integer
             Get

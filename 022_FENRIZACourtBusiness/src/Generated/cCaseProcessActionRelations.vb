@@ -20,6 +20,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The cProcessActionType of ProcessActionTypeID, from the global list.</summary>
+        Public ReadOnly Property ProcessActionType As cProcessActionType
+            Get
+                Return CType(GlobalClass, cGlobal).ProcessActionTypes.GetByID(ProcessActionTypeID)
+            End Get
+        End Property
+
         ''' <summary>The cCaseProcessActions that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentCaseProcessActions As cCaseProcessActions
             Get

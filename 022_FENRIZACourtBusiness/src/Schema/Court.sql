@@ -1004,6 +1004,7 @@ CREATE TABLE tblCaseProcessAction (
     CaseID INT NULL,
     OrderDate DATETIME NULL,
     ExecuteStatusCode NVARCHAR(255) NULL,
+    ProcessActionTypeID INT NULL,
     WarrantNumber NVARCHAR(255) NULL,
     IssueDate DATETIME NULL,
     IssuedToPartyID INT NULL,
@@ -1013,6 +1014,8 @@ CREATE TABLE tblCaseProcessAction (
     ExecuteDate DATETIME NULL,
     CaseEventID INT NULL,
     ExecuteStatusDescription NVARCHAR(255) NULL,
+    ProcessActionTypeDescription NVARCHAR(255) NULL,
+    ProcessActionReasonCode NVARCHAR(255) NULL,
     Method NVARCHAR(255) NULL,
     ExecuteAgencyPartyID INT NULL,
     ExecuteOfficerPartyID INT NULL,
@@ -1360,6 +1363,7 @@ CREATE TABLE tblCourtTypeCourtResult (
     CourtTypeCourtResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtResult NVARCHAR(255) NULL,
     SwitchToLocation NVARCHAR(255) NULL,
+    ProcessSelectedCourtResult NVARCHAR(255) NULL,
     ShowPleaForm BIT NULL,
     CourtResultDescription NVARCHAR(255) NULL
 )
@@ -1408,6 +1412,7 @@ CREATE TABLE tblCourtTypeProcessActionType (
     CourtTypeProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RequiredSignature VARBINARY(MAX) NULL,
     CourtTypeID INT NULL,
+    ProcessActionTypeID INT NULL,
     IssueToPartyType NVARCHAR(255) NULL,
     DefaultProcessActionReasonCode NVARCHAR(255) NULL,
     InitialStatusCode NVARCHAR(255) NULL,
@@ -2242,6 +2247,8 @@ GO
 
 CREATE TABLE tblProcessActionType (
     ProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProcessActionTypeCode NVARCHAR(255) NULL,
+    ProcessActionTypeDescription NVARCHAR(255) NULL,
     FinalizeStatus NVARCHAR(255) NULL,
     PrintOnFinalize BIT NULL
 )
@@ -2300,6 +2307,7 @@ CREATE TABLE tblQuery (
     QueryGroup NVARCHAR(255) NULL,
     HideOnMainMenu BIT NULL,
     LongDescription NVARCHAR(255) NULL,
+    ProcessActionTypeCode NVARCHAR(255) NULL,
     DisplayOrder INT NULL,
     ProgramControl NVARCHAR(255) NULL,
     Printer NVARCHAR(255) NULL,
