@@ -41,6 +41,53 @@ Namespace FENRIZA.Court.Business
         End Function
 #End Region
 
+#Region "Screens"
+        ''' <summary>Whether the screens show the case without letting it be changed.</summary>
+        Public Property IsReadOnly As Boolean
+
+        ''' <summary>The record whose documents the case screen shows.</summary>
+        Public Property SelectedImageClass As IImageClass
+
+        ''' <summary>The addresses an e-mail about the case goes to, separated by semicolons.</summary>
+        Public Property EmailRecipients As String = ""
+
+        Public ReadOnly Property FirstDefendantCaseParty As cCaseParty
+            Get
+                Return FirstDefendant
+            End Get
+        End Property
+
+        ''' <summary>The presentation (which tabs and fields show) of the case's court type.</summary>
+        Public ReadOnly Property CourtTypePresentation As cCourtTypePresentation
+            Get
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                If lGlobals Is Nothing OrElse CourtType Is Nothing Then Return Nothing
+                Return lGlobals.CourtTypePresentations.GetByID(CourtType.CourtTypePresentationID)
+            End Get
+        End Property
+
+        ''' <summary>Puts the case on a court event (hearing); the new case event is returned.</summary>
+        Public Function ScheduleCaseEvent(ByVal pEvent As cEvent) As cCaseEvent
+            Dim lCaseEvent As New cCaseEvent(_DB) With {.EventID = pEvent.EventID, .CaseID = CaseID}
+            CaseEvents.Add(lCaseEvent)
+            Return lCaseEvent
+        End Function
+
+        ''' <summary>
+        ''' The first defendant letter after pIdentifier ("" starts at A) that no case of the same
+        ''' year, sequence and court type carries yet.
+        ''' </summary>
+        Public Function GetNextAvailableCaseNumberLetter(ByVal pIdentifier As String) As String
+            Dim lUsed As New HashSet(Of String)(Table(_DB, "SELECT DISTINCT ISNULL(DefendantIdentifier, '') FROM tblCase WHERE CaseOpenYear = @Year AND CaseSequenceNumber = @Seq AND CourtTypeID = @CourtTypeID",
+                                                          "@Year", CaseOpenYear, "@Seq", CaseSequenceNumber, "@CourtTypeID", CourtTypeID).Rows.Cast(Of DataRow).Select(Function(r) CStrFromObj(r(0)).Trim.ToUpper))
+            Dim lLetter As Char = If(String.IsNullOrEmpty(pIdentifier), "@"c, Char.ToUpper(pIdentifier.Trim()(0)))
+            Do
+                lLetter = ChrW(AscW(lLetter) + 1)
+            Loop While lLetter <= "Z"c AndAlso lUsed.Contains(lLetter.ToString)
+            Return If(lLetter > "Z"c, "", lLetter.ToString)
+        End Function
+#End Region
+
 #Region "Look-ups without a loaded case"
         ''' <summary>The case number of a case; "" when there is no such case.</summary>
         Public Shared Function CaseNumberFromCaseID(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String

@@ -40,6 +40,79 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+#Region "Attorneys and security"
+        ''' <summary>The name a screen shows for the party before it is stored.</summary>
+        Public Property MemoryDisplayName As String = ""
+
+        ''' <summary>The attorneys of the party in the case (case parties whose parent is this one), primary first.</summary>
+        Public ReadOnly Property Attorneys As List(Of cCaseParty)
+            Get
+                Dim lParties As cCaseParties = ParentCaseParties
+                If lParties Is Nothing OrElse CasePartyID = 0 Then Return New List(Of cCaseParty)
+                Return lParties.Where(Function(p) p.ParentCasePartyID = CasePartyID AndAlso Not p.IsDeleted).OrderBy(Function(p) p.PartySequence).ThenBy(Function(p) p.CasePartyID).ToList
+            End Get
+        End Property
+
+        Public Function GetAttorneyByPartyID(ByVal pPartyID As Integer) As cCaseParty
+            Return Attorneys.FirstOrDefault(Function(a) a.PartyID = pPartyID)
+        End Function
+
+        ''' <summary>Adds the party as this party's attorney in the case (type ATT), last in order.</summary>
+        Public Function AddAttorney(ByVal pPartyID As Integer) As cCaseParty
+            Dim lAttorney As cCaseParty = GetAttorneyByPartyID(pPartyID)
+            If lAttorney IsNot Nothing Then Return lAttorney
+            lAttorney = New cCaseParty(_DB) With {.PartyID = pPartyID, .CasePartyType = "ATT", .CaseID = CaseID}
+            Return AddAttorney(lAttorney)
+        End Function
+
+        Public Function AddAttorney(ByVal pAttorney As cCaseParty) As cCaseParty
+            pAttorney.ParentCasePartyID = CasePartyID
+            pAttorney.PartySequence = Attorneys.Count + 1
+            If ParentCaseParties IsNot Nothing AndAlso Not ParentCaseParties.Contains(pAttorney) Then ParentCaseParties.Add(pAttorney)
+            Return pAttorney
+        End Function
+
+        ''' <summary>Puts the attorney first; the others keep their order behind it.</summary>
+        Public Sub MakeAttorneyPrimaryAttorney(ByVal pAttorney As cCaseParty)
+            Dim lOrder As New List(Of cCaseParty) From {pAttorney}
+            lOrder.AddRange(Attorneys.Where(Function(a) a IsNot pAttorney))
+            For i As Integer = 0 To lOrder.Count - 1
+                lOrder(i).PartySequence = i + 1
+            Next
+        End Sub
+
+        ''' <summary>Takes all attorneys of the party out of the case (deleted when the case is saved).</summary>
+        Public Sub ClearAllAttorneys()
+            For Each lAttorney As cCaseParty In Attorneys
+                ParentCaseParties.Remove(lAttorney)
+            Next
+        End Sub
+
+        Public Sub Seal(Optional ByVal pDocket As Object = Nothing)
+            PartySecurity = Global.CourtConstants.CaseSecurity.Sealed
+        End Sub
+
+        Public Sub Expunge(Optional ByVal pDocket As Object = Nothing)
+            PartySecurity = Global.CourtConstants.CaseSecurity.Expunged
+        End Sub
+
+        Public Sub SetConfidential(Optional ByVal pDocket As Object = Nothing)
+            PartySecurity = Global.CourtConstants.CaseSecurity.Confidential
+        End Sub
+
+        Public Sub UnSeal()
+            If IsSealed Then PartySecurity = Global.CourtConstants.CaseSecurity.Normal
+        End Sub
+
+        Public Sub UnExpunge()
+            If IsExpunged Then PartySecurity = Global.CourtConstants.CaseSecurity.Normal
+        End Sub
+
+        Public Sub UnSetConfidential()
+            If IsConfidential Then PartySecurity = Global.CourtConstants.CaseSecurity.Normal
+        End Sub
+#End Region
+
         Public ReadOnly Property IsADefendant As Boolean
             Get
                 Return String.Equals(CasePartyType, "DEF", StringComparison.OrdinalIgnoreCase)

@@ -143,6 +143,46 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CourtTypePresentationID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypePresentationID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypePresentationID", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property UseDefendantExtension As Boolean
+            Get
+                Return CBoolFromObj(GetValue("UseDefendantExtension"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("UseDefendantExtension", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property AssignReferenceNumbers As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AssignReferenceNumbers"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AssignReferenceNumbers", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property RegistryCheckAccountID As Integer
+            Get
+                Return CIntFromObj(GetValue("RegistryCheckAccountID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("RegistryCheckAccountID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCourtType

@@ -1355,7 +1355,11 @@ CREATE TABLE tblCourtType (
     AutoDispositions BIT NULL,
     PurgeSequenceID INT NULL,
     CourtTypeCode NVARCHAR(255) NULL,
-    Active BIT NULL
+    Active BIT NULL,
+    CourtTypePresentationID INT NULL,
+    UseDefendantExtension BIT NULL,
+    AssignReferenceNumbers BIT NULL,
+    RegistryCheckAccountID INT NULL
 )
 GO
 
