@@ -373,6 +373,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property VORRequired As Boolean
+            Get
+                Return CBoolFromObj(GetValue("VORRequired"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("VORRequired", value)
+            End Set
+        End Property
+
         <DBColumn("datetime")>
         Public Overridable Property ModifyDate As Date
             Get

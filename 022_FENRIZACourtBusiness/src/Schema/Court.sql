@@ -563,6 +563,7 @@ CREATE TABLE tblCaseDocket (
     KeyedByUserID INT NULL,
     ICPEventID INT NULL,
     RegistryFlag INT NULL,
+    VORRequired BIT NULL,
     ModifyDate DATETIME NULL,
     ModifyByUserID INT NULL
 )
