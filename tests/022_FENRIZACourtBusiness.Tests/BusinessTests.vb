@@ -187,4 +187,26 @@ Public Class BusinessTests
         Assert.Equal("", lLoaded.QueryFields(0).FieldValue)
     End Sub
 
+    <Fact>
+    Public Sub PaymentPlanForecastsCoverTheBalance()
+        Dim lPlan As New cPaymentPlan(_DL.DataBase, _DL.Globals)
+        lPlan.PaymentPlanCaseFees.Add(New cPaymentPlanCaseFee(_DL.DataBase) With {.CaseID = 1, .AmountOutstanding = 60D, .AmountPaid = 5D})
+        lPlan.PaymentPlanCaseFees.Add(New cPaymentPlanCaseFee(_DL.DataBase) With {.CaseID = 2, .AmountOutstanding = 40D})
+        lPlan.SetTotalAmountDue()
+        lPlan.SetTotalAmountPaid()
+        Assert.Equal(100D, lPlan.TotalAmount)
+        Assert.Equal(5D, lPlan.AmountPaid)
+        Dim lStart As New Date(2025, 1, 31)
+        Dim lByMonths As cPaymentPlanForecast = lPlan.ForecastPayments(3, 0D, lStart, Nothing)
+        Assert.Equal({33.34D, 33.34D, 33.32D}, lByMonths.Select(Function(f) f.PaymentAmount).ToArray)
+        Assert.Equal(New Date(2025, 2, 28), lByMonths(1).DueDate)
+        Dim lByAmount As cPaymentPlanForecast = lPlan.ForecastPayments(0, 25D, lStart, {2})
+        Assert.Equal({25D, 15D}, lByAmount.Select(Function(f) f.PaymentAmount).ToArray)
+        lPlan.InterestRate = 12D
+        Assert.True(lPlan.ForecastPayments(0, 1D, lStart, Nothing).PaymentTooLowError)
+        Dim lWithInterest As cPaymentPlanForecast = lPlan.ForecastPayments(2, 0D, lStart, Nothing)
+        Assert.Equal(100D + lWithInterest.Sum(Function(f) f.Interest), lWithInterest.TotalAmountDue)
+        Assert.Equal(0D, lWithInterest.Last.Balance)
+    End Sub
+
 End Class

@@ -2,6 +2,13 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cAppealCase
+        ''' <summary>The cAppealCases that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentAppealCases As cAppealCases
+            Get
+                Return TryCast(ParentCollection, cAppealCases)
+            End Get
+        End Property
+
         Private _ParentCase As cCase
 
         ''' <summary>The case that holds this object, else the case of CaseID (loaded once).</summary>

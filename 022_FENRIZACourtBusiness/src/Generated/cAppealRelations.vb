@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cAppeal
+        Private _AppealCases As cAppealCases
+
+        <ForeignKeyTable("tblAppealCase")>
+        Public ReadOnly Property AppealCases As cAppealCases
+            Get
+                Return ChildList(_AppealCases, Me)
+            End Get
+        End Property
+
         Private _AppealPartys As cAppealPartys
 
         <ForeignKeyTable("tblAppealParty")>

@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property AppealID As Integer
+            Get
+                Return CIntFromObj(GetValue("AppealID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("AppealID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cAppealCase
@@ -43,6 +53,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cAppealCases
+        Inherits FENRIZABaseClassCollection(Of cAppealCase)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

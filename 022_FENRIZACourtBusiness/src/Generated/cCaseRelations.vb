@@ -249,6 +249,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _PaymentPlanCases As cPaymentPlanCases
+
+        <ForeignKeyTable("tblPaymentPlanCase")>
+        Public ReadOnly Property PaymentPlanCases As cPaymentPlanCases
+            Get
+                Return ChildList(_PaymentPlanCases, Me)
+            End Get
+        End Property
+
         Private _PaymentPlans As cPaymentPlans
 
         <ForeignKeyTable("tblPaymentPlan")>

@@ -2,6 +2,13 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cPaymentPlanCase
+        ''' <summary>The cPaymentPlanCases that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentPaymentPlanCases As cPaymentPlanCases
+            Get
+                Return TryCast(ParentCollection, cPaymentPlanCases)
+            End Get
+        End Property
+
         Private _ParentCase As cCase
 
         ''' <summary>The case that holds this object, else the case of CaseID (loaded once).</summary>

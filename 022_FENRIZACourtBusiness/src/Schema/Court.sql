@@ -32,7 +32,8 @@ GO
 
 CREATE TABLE tblAppealCase (
     AppealCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseID INT NULL
+    CaseID INT NULL,
+    AppealID INT NULL
 )
 GO
 
@@ -2191,11 +2192,6 @@ CREATE TABLE tblPaymentPlanSchedule (
     BaseDueDate DATETIME NULL,
     InterestRate DECIMAL(18,2) NULL,
     PerDiem NVARCHAR(255) NULL
-)
-GO
-
-CREATE TABLE tblPaymentPlanScheduleForecast (
-    PaymentPlanScheduleForecastID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
 )
 GO
 
