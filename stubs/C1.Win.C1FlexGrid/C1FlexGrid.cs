@@ -50,7 +50,8 @@ namespace C1.Win.C1FlexGrid
         public bool AllowEditing { get; set; } = true;
         public bool AllowAddNew { get; set; }
         public bool AllowDelete { get; set; }
-        public bool AllowFiltering { get; set; }
+        public bool AllowFiltering { get { return _allowFiltering; } set { _allowFiltering = value; Invalidate(); } }
+        bool _allowFiltering;
         public bool AutoGenerateColumns { get; set; } = true;
         public bool AutoResize { get; set; }
         public bool AutoClipboard { get; set; }
@@ -78,7 +79,6 @@ namespace C1.Win.C1FlexGrid
         public SubtotalPositionEnum SubtotalPosition { get; set; } = SubtotalPositionEnum.BelowData;
         public VisualStyle VisualStyle { get; set; }
         public Image CellButtonImage { get; set; }
-        public string FilterDefinition { get; set; } = "";
         public CellRangeCollection MergedRanges { get; } = new CellRangeCollection();
         public Util.BaseControls.BorderStyleEnum BorderStyle { get { return _border; } set { _border = value; Invalidate(); } }
         Util.BaseControls.BorderStyleEnum _border = Util.BaseControls.BorderStyleEnum.Fixed3D;
@@ -496,6 +496,7 @@ namespace C1.Win.C1FlexGrid
                     Rows.List.Add(r);
                 }
             _listSel.Clear();
+            foreach (Column c in Cols) if (c.Filter != null) { ApplyFilters(); break; }
             StructureChanged();
             if (currentItem != null && _list != null)
             {
@@ -831,7 +832,8 @@ namespace C1.Win.C1FlexGrid
         public event DragEventHandler StartDrag;
         public event ValidateEditEventHandler ValidateEdit;
         public event RangeEventHandler BeforeRowColChange, AfterRowColChange, BeforeSelChange, AfterSelChange, AfterScroll;
-        public event EventHandler RowColChange, SelChange, EnterCell, ChangeEdit, BeforeFilter, AfterFilter;
+        public event EventHandler RowColChange, SelChange, EnterCell, ChangeEdit, AfterFilter;
+        public event CancelEventHandler BeforeFilter;
         public event KeyEditEventHandler KeyDownEdit;
         public event SortColEventHandler BeforeSort, AfterSort;
         public event DragRowColEventHandler BeforeDragColumn, AfterDragColumn, AfterDragRow;

@@ -14,7 +14,7 @@ namespace C1.Win.C1FlexGrid
         public C1FlexGrid Grid { get; internal set; }
         internal IList Owner;
         internal CellStyle _style;
-        bool _visible = true;
+        internal bool _visible = true;
         internal int _size = -1;
 
         internal int _index = -1;
@@ -135,8 +135,9 @@ namespace C1.Win.C1FlexGrid
         public SortFlags Sort { get; set; }
         public AllowFiltering AllowFiltering { get; set; }
         public TextAlignEnum TextAlignFixed { get; set; } = TextAlignEnum.LeftCenter;
-        /// <summary>The filter that hides rows by this column: none, since the grid offers no filter editor.</summary>
-        public IC1ColumnFilter ActiveFilter { get { return null; } }
+        internal ValueFilter Filter;
+        /// <summary>The filter that hides rows by this column, or null.</summary>
+        public IC1ColumnFilter ActiveFilter { get { return Filter; } }
         public void Move(int indexNew) { Grid.Cols.Move(Index, indexNew); }
 
         public object this[int row]
@@ -300,12 +301,13 @@ namespace C1.Win.C1FlexGrid
                     var r = grid.Rows[i];
                     int lvl = r.Node != null ? r.Node.Level : int.MaxValue;
                     if (r.Node != null && lvl <= _level) break;
-                    if (hideAll) { r.Visible = false; continue; }
-                    if (lvl > hiddenBelowLevel) { r.Visible = false; continue; }
+                    if (hideAll) { r._visible = false; continue; }
+                    if (lvl > hiddenBelowLevel) { r._visible = false; continue; }
                     hiddenBelowLevel = int.MaxValue;
-                    r.Visible = true;
+                    r._visible = true;
                     if (r.Node != null && r.Node.Collapsed) hiddenBelowLevel = lvl;
                 }
+                grid.LayoutChanged();
             }
         }
         public bool Expanded { get { return !Collapsed; } set { Collapsed = !value; } }
