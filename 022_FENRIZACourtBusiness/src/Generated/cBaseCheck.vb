@@ -103,12 +103,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property Status As String
+        <DBColumn("int")>
+        Public Overridable Property Status As Integer
             Get
-                Return CStrFromObj(GetValue("Status"))
+                Return CIntFromObj(GetValue("Status"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("Status", value)
             End Set
         End Property

@@ -43,6 +43,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CheckAccountID As Integer
+            Get
+                Return CIntFromObj(GetValue("CheckAccountID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CheckAccountID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property ApprovalLevel As Integer
+            Get
+                Return CIntFromObj(GetValue("ApprovalLevel"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ApprovalLevel", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCheckAccountApprovalLevel

@@ -1188,7 +1188,7 @@ CREATE TABLE tblCheck (
     Zip NVARCHAR(255) NULL,
     CheckAccountID INT NULL,
     CheckNumber NVARCHAR(255) NULL,
-    Status NVARCHAR(255) NULL,
+    Status INT NULL,
     CheckAmount DECIMAL(18,2) NULL,
     NativeCheckNumber NVARCHAR(255) NULL,
     ReconcileDate DATETIME NULL,
@@ -1224,7 +1224,9 @@ GO
 CREATE TABLE tblCheckAccountApprovalLevel (
     CheckAccountApprovalLevelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RightName NVARCHAR(255) NULL,
-    ApprovalLevelID INT NULL
+    ApprovalLevelID INT NULL,
+    CheckAccountID INT NULL,
+    ApprovalLevel INT NULL
 )
 GO
 
