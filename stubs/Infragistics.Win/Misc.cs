@@ -39,7 +39,7 @@ namespace Infragistics.Win.Misc
     /// <summary>A group box with a caption button that folds its panel away.</summary>
     public class UltraExpandableGroupBox : UltraGroupBox
     {
-        readonly Button _toggle = new Button { FlatStyle = FlatStyle.Flat, Size = new Size(18, 16), Text = "−", TabStop = false };
+        readonly Button _toggle = new Button { FlatStyle = FlatStyle.Flat, Size = new Size(18, 16), TabStop = false };
         bool _expanded = true;
         Size _expandedSize;
 
@@ -49,10 +49,25 @@ namespace Infragistics.Win.Misc
             Controls.Add(Panel);
             Controls.Add(_toggle);
             _toggle.Click += (s, e) => Expanded = !Expanded;
+            _toggle.Paint += (s, e) =>
+            {
+                // A minus when open, a plus when folded.
+                int cx = _toggle.Width / 2, cy = _toggle.Height / 2;
+                e.Graphics.DrawLine(Pens.Black, cx - 4, cy, cx + 4, cy);
+                if (!_expanded) e.Graphics.DrawLine(Pens.Black, cx, cy - 4, cx, cy + 4);
+            };
             _toggle.BringToFront();
         }
 
-        protected override void OnLayout(LayoutEventArgs e) { _toggle.Location = new Point(Width - _toggle.Width - 4, 0); base.OnLayout(e); }
+        // The panel fills the box below its caption.
+        protected override void OnLayout(LayoutEventArgs e)
+        {
+            _toggle.Location = new Point(Width - _toggle.Width - 4, 0);
+            Panel.Dock = DockStyle.None;
+            var top = Math.Max(_toggle.Height, Font.Height) + 2;
+            Panel.Bounds = new Rectangle(3, top, Math.Max(0, Width - 6), Math.Max(0, Height - top - 3));
+            base.OnLayout(e);
+        }
 
         // The designer makes its own panel and adds it: that one becomes the content panel.
         protected override void OnControlAdded(ControlEventArgs e)
@@ -89,7 +104,7 @@ namespace Infragistics.Win.Misc
                 if (!value) { _expandedSize = Size; Height = _toggle.Height + 4; }
                 else if (!_expandedSize.IsEmpty) Size = _expandedSize;
                 Panel.Visible = value;
-                _toggle.Text = value ? "−" : "+";
+                _toggle.Invalidate();
                 ExpandedStateChanged?.Invoke(this, EventArgs.Empty);
             }
         }
