@@ -1,5 +1,5 @@
-' Small objects the screens build from business data: an item of a combo box, and a term of a
-' sentence (years, months, days...) being entered in court.
+' Small objects the screens build from business data: an item of a combo box, a term of a
+' sentence (years, months, days...) being entered in court, a user of the dashboard.
 Namespace FENRIZA.Court.Business
 
     ''' <summary>A text shown in a combo box with the value it stands for.</summary>
@@ -55,6 +55,12 @@ Namespace FENRIZA.Court.Business
         Public Sub New(ByVal pTermType As eTermType)
             TermType = pTermType
         End Sub
+    End Class
+
+    ''' <summary>A user with a case list query open (a row of the dashboard's user list).</summary>
+    Public Class UserResult
+        Public Property UserLogin As String = ""
+        Public Property QueryID As Integer
     End Class
 
 End Namespace
