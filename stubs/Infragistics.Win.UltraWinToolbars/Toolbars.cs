@@ -238,8 +238,9 @@ namespace Infragistics.Win.UltraWinToolbars
             var c = Control;
             if (c == null) return new ToolStripLabel();
             var w = InstanceProps.Width > 0 ? InstanceProps.Width : SharedProps.Width;
-            if (w > 0) c.Width = w;
-            return new ToolStripControlHost(c) { AutoSize = false, Size = c.Size };
+            var h = new ToolStripControlHost(c) { AutoSize = false };
+            h.Size = new Size(w > 0 ? w : c.Width, c.Height);
+            return h;
         }
         internal override void UpdateItem(ToolStripItem item) { if (item is ToolStripControlHost) { item.Visible = SharedProps.Visible && InstanceProps.Visible; item.Enabled = SharedProps.Enabled; } else base.UpdateItem(item); }
     }
@@ -668,7 +669,12 @@ namespace Infragistics.Win.UltraWinToolbars
             SuspendLayout();
             var old = Controls.OfType<ToolStrip>().ToList();
             Controls.Clear();
-            foreach (var s in old) { foreach (var h in s.Items.OfType<ToolStripControlHost>().ToList()) s.Items.Remove(h); s.Dispose(); }
+            foreach (var s in old)
+            {
+                // Hosted form controls are taken out first, so that disposing the strip leaves them alive.
+                foreach (var h in s.Items.OfType<ToolStripControlHost>().ToList()) { var c = h.Control; s.Items.Remove(h); c.Parent?.Controls.Remove(c); }
+                s.Dispose();
+            }
             var vertical = Dock == DockStyle.Left || Dock == DockStyle.Right;
             // Docked controls stack from the last added, so add the toolbars in reverse order.
             for (int i = toolbars.Count - 1; i >= 0; i--)
