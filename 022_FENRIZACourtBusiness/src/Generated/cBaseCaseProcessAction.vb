@@ -154,26 +154,6 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property ExecuteStatusDescription As String
-            Get
-                Return CStrFromObj(GetValue("ExecuteStatusDescription"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("ExecuteStatusDescription", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
-        Public Overridable Property ProcessActionTypeDescription As String
-            Get
-                Return CStrFromObj(GetValue("ProcessActionTypeDescription"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("ProcessActionTypeDescription", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
         Public Overridable Property ProcessActionReasonCode As String
             Get
                 Return CStrFromObj(GetValue("ProcessActionReasonCode"))
@@ -223,26 +203,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property CloneCaseIDsList As String
-            Get
-                Return CStrFromObj(GetValue("CloneCaseIDsList"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("CloneCaseIDsList", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
-        Public Overridable Property CloneCPAsList As String
-            Get
-                Return CStrFromObj(GetValue("CloneCPAsList"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("CloneCPAsList", value)
-            End Set
-        End Property
-
         <DBColumn("int")>
         Public Overridable Property CreateByUserID As Integer
             Get
@@ -270,6 +230,16 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Decimal)
                 SetValue("SetBondAmount", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property StatusCaseDocketID As Integer
+            Get
+                Return CIntFromObj(GetValue("StatusCaseDocketID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("StatusCaseDocketID", value)
             End Set
         End Property
 

@@ -1015,18 +1015,15 @@ CREATE TABLE tblCaseProcessAction (
     RequestedByAddressID INT NULL,
     ExecuteDate DATETIME NULL,
     CaseEventID INT NULL,
-    ExecuteStatusDescription NVARCHAR(255) NULL,
-    ProcessActionTypeDescription NVARCHAR(255) NULL,
     ProcessActionReasonCode NVARCHAR(255) NULL,
     Method NVARCHAR(255) NULL,
     ExecuteAgencyPartyID INT NULL,
     ExecuteOfficerPartyID INT NULL,
     ReleaseOptions NVARCHAR(255) NULL,
-    CloneCaseIDsList NVARCHAR(255) NULL,
-    CloneCPAsList NVARCHAR(255) NULL,
     CreateByUserID INT NULL,
     CreateDate DATETIME NULL,
-    SetBondAmount DECIMAL(18,2) NULL
+    SetBondAmount DECIMAL(18,2) NULL,
+    StatusCaseDocketID INT NULL
 )
 GO
 
