@@ -104,12 +104,20 @@ namespace C1.Win.C1FlexGrid
             }
         }
 
+        /// <summary>A colour by name, as "r, g, b" or as "r g b".</summary>
+        static Color ParseColor(string val)
+        {
+            string[] rgb = val.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries);
+            if (rgb.Length == 3 && !val.Contains(",")) return Color.FromArgb(int.Parse(rgb[0]), int.Parse(rgb[1]), int.Parse(rgb[2]));
+            return (Color)TypeDescriptor.GetConverter(typeof(Color)).ConvertFromInvariantString(val);
+        }
+
         void SetFromString(string key, string val)
         {
             switch (key)
             {
                 case "BackColor": case "ForeColor": case "Border.Color":
-                    Values[key] = (Color)TypeDescriptor.GetConverter(typeof(Color)).ConvertFromInvariantString(val); break;
+                    Values[key] = ParseColor(val); break;
                 case "Font":
                     Values[key] = (Font)TypeDescriptor.GetConverter(typeof(Font)).ConvertFromInvariantString(val); break;
                 case "DataType":
@@ -122,12 +130,16 @@ namespace C1.Win.C1FlexGrid
                 case "Trimming": Values[key] = Enum.Parse(typeof(StringTrimming), val); break;
                 case "WordWrap": Values[key] = bool.Parse(val); break;
                 case "Border":
-                    // Style,Width,Color,Direction
-                    string[] b = val.Split(',');
-                    if (b.Length > 0) Values["Border.Style"] = Enum.Parse(typeof(BorderStyleEnum), b[0]);
-                    if (b.Length > 1) Values["Border.Width"] = int.Parse(b[1]);
-                    if (b.Length > 2) Values["Border.Color"] = (Color)TypeDescriptor.GetConverter(typeof(Color)).ConvertFromInvariantString(b[2]);
-                    if (b.Length > 3) Values["Border.Direction"] = Enum.Parse(typeof(BorderDirEnum), b[3]);
+                    // style, width, colour and direction, each known by its form
+                    foreach (string part in val.Split(','))
+                    {
+                        string p = part.Trim();
+                        BorderStyleEnum bs; BorderDirEnum bd; int w;
+                        if (int.TryParse(p, out w)) Values["Border.Width"] = w;
+                        else if (Enum.TryParse(p, out bs)) Values["Border.Style"] = bs;
+                        else if (Enum.TryParse(p, out bd)) Values["Border.Direction"] = bd;
+                        else try { Values["Border.Color"] = ParseColor(p); } catch (Exception) { }
+                    }
                     break;
                 case "Format": case "EditMask": case "ComboList": Values[key] = val; break;
             }
