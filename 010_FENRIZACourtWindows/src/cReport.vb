@@ -1067,7 +1067,7 @@ Public Class cReport
                         If Not qsh Is Nothing Then
                             searchform.QuerySaves = qsh.QuerySaves
                         End If
-                        If searchform.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                        If searchform.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
                             Application.UseWaitCursor = False
                             UserCancelledDuringRunReport = True
                             'Remove querysave if present
@@ -1741,7 +1741,7 @@ Public Class cReport
             If (Not autofinalize) Then
                 If Not pbFinalizeIncompleteSignatures Then
                     If Not QuerySaveHeader.QuerySaves.IsComplete Then
-                        If MessageBox.Show("Not all signatures are complete.  Do you still wish to continue?", "Confirm Action", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                        If MessageBox.Show("Not all signatures are complete.  Do you still wish to continue?", "Confirm Action", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                             Return False
                         Else
                             ' The ByRef flag tells the caller the user accepted incomplete

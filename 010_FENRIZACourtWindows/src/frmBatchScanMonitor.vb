@@ -272,7 +272,7 @@ Public Class frmBatchScanMonitor
             e.Cancel = True
             Exit Sub
           Else
-            If MessageBox.Show("Are you sure you wish undo the checkout on this batch?.", "Confirm Action", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show("Are you sure you wish undo the checkout on this batch?.", "Confirm Action", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
 
               If Not CheckRights(Batch.ToBaseItem(), "Uncheckout ScanBatch", "ScanBatchUndoCheckOut") Then
                 e.Cancel = True
@@ -478,7 +478,7 @@ Public Class frmBatchScanMonitor
         End If
 
         Using f As New frmChangeBatchType()
-          If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+          If f.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Batch.ChangeBatchType(f.NewBatchType, f.NewQueueType)
             LoadBatches(LastSQL, LastSQLDT)
           End If
@@ -605,7 +605,7 @@ Public Class frmBatchScanMonitor
         End If
 
 
-        If MessageBox.Show(String.Format("Are you sure you wish to delete batch {0}?", Batch.ScanBatchID), "Confirm Delete Batch", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes AndAlso CheckRightsIfExists(Batch, "Delete Batch", "DeleteBatch") Then
+        If MessageBox.Show(String.Format("Are you sure you wish to delete batch {0}?", Batch.ScanBatchID), "Confirm Delete Batch", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes AndAlso CheckRightsIfExists(Batch, "Delete Batch", "DeleteBatch") Then
 
           ' The batch is checked out before Delete, then removed from the loaded collection. Save
           ' runs afterwards, followed by a reload from the last queries.
@@ -919,8 +919,8 @@ Public Class frmBatchScanMonitor
       Try
         ' DoEvents lets the wait cursor appear before the work starts. Finally restores the cursor
         ' and layout, even after the early Exit Sub calls.
-        Windows.Forms.Application.UseWaitCursor = True
-        Windows.Forms.Application.DoEvents()
+        System.Windows.Forms.Application.UseWaitCursor = True
+        System.Windows.Forms.Application.DoEvents()
 
         Me.fg.SuspendLayout()
         ClearGrid()
@@ -972,8 +972,8 @@ Public Class frmBatchScanMonitor
 
       Finally
         Me.fg.ResumeLayout()
-        Windows.Forms.Application.UseWaitCursor = False
-        Windows.Forms.Application.DoEvents()
+        System.Windows.Forms.Application.UseWaitCursor = False
+        System.Windows.Forms.Application.DoEvents()
       End Try
     End If
 

@@ -62,7 +62,7 @@ Partial Public Class frmCaseInformation
 
     Private Sub ConsolidateCase()
         Using lConsolidateCases As New frmConsolidateCases(_case)
-            If lConsolidateCases.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If lConsolidateCases.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 Refresh()
                 CourtGlobal.HandleToMainForm.OpenSingleCase(lConsolidateCases.TargetCaseID)
             End If
@@ -385,7 +385,7 @@ Partial Public Class frmCaseInformation
             End If
             Application.UseWaitCursor = True
             Using relatedCase As New frmCaseHistory(lcase)
-                If relatedCase.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If relatedCase.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     CourtGlobal.HandleToMainForm.OpenSingleCase(relatedCase.SelectedCase)
                 End If
             End Using
@@ -396,7 +396,7 @@ Partial Public Class frmCaseInformation
 
     Private Sub ShowRelatedCases()
         Using relatedCase As New frmRelatedCase(_relatedCases, CaseObject.CaseNumber)
-            If relatedCase.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If relatedCase.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 CourtGlobal.HandleToMainForm.OpenSingleCase(relatedCase.SelectedCase)
             End If
         End Using
@@ -413,9 +413,9 @@ Partial Public Class frmCaseInformation
         Else
             ' A dialog result other than OK or Cancel shows no message.
             Select Case New frmExportOptions(fgList, _query).ShowDialog
-                Case Windows.Forms.DialogResult.OK
+                Case System.Windows.Forms.DialogResult.OK
                     MessageBox.Show("Export Complete", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Case Windows.Forms.DialogResult.Cancel
+                Case System.Windows.Forms.DialogResult.Cancel
                     MessageBox.Show("Export Canceled", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Select
         End If
@@ -466,7 +466,7 @@ Partial Public Class frmCaseInformation
             AddHandler flyoutForm.FormClosing, AddressOf HandleFlyoutClosing
 
             flyoutForm.pnlButtons.Visible = False
-            flyoutForm.FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable
+            flyoutForm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
             flyoutForm.Icon = Nothing
 
             flyoutForm.MainContainer.Controls.Add(ugbImageControl)

@@ -93,7 +93,7 @@ Public Class frmCopyCase
 
     Private Sub frmCopyCase_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         ' Clears the application-wide wait cursor once the dialog is visible.
-        Windows.Forms.Application.UseWaitCursor = False
+        System.Windows.Forms.Application.UseWaitCursor = False
     End Sub
 
     Private Sub frmCopyCase_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
@@ -193,7 +193,7 @@ Public Class frmCopyCase
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
         _courtType = Nothing
         _judge = Nothing
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
 
@@ -238,7 +238,7 @@ Public Class frmCopyCase
                         Exit Sub
                     End If
 
-                    Windows.Forms.Application.UseWaitCursor = True
+                    System.Windows.Forms.Application.UseWaitCursor = True
                     If SuppressAutoDocketsCheckBox.Checked Then
                         Globals.EnableAutoDocketing = False
                         Globals.AutoDocketing = False
@@ -250,19 +250,19 @@ Public Class frmCopyCase
                     ' the wait cursor is off while that dialog is up. A dialog result other than
                     ' OK or Cancel goes on with sequence and year left at zero.
                     If (_courtType IsNot Nothing AndAlso Not _courtType.AutoAssignCaseNumber) Then
-                        Windows.Forms.Application.UseWaitCursor = False
+                        System.Windows.Forms.Application.UseWaitCursor = False
                         Using f As frmEditCaseNumber = New frmEditCaseNumber(_courtType.CourtTypeID, _case.CountyBranchID, _case.CaseOpenYear, _case.CaseTypeID, _case.CaseID)
                             Dim dr As DialogResult = f.ShowDialog()
-                            If dr = Windows.Forms.DialogResult.OK Then
+                            If dr = System.Windows.Forms.DialogResult.OK Then
                                 newCaseSeqNum = f.TempCase.CaseSequenceNumber
                                 newCaseOpenYear = f.TempCase.CaseOpenYear
-                            ElseIf dr = Windows.Forms.DialogResult.Cancel Then
+                            ElseIf dr = System.Windows.Forms.DialogResult.Cancel Then
                                 btnOk.Enabled = True
                                 btnCancel.Enabled = True
                                 Exit Sub
                             End If
                         End Using
-                        Windows.Forms.Application.UseWaitCursor = True
+                        System.Windows.Forms.Application.UseWaitCursor = True
                     End If
 
                     Dim newCountyBranchID As Integer = 0
@@ -277,15 +277,15 @@ Public Class frmCopyCase
                 ' Also reached when _case is Nothing, since _newCase is then never assigned. In
                 ' either case the dialog result becomes Cancel.
                 If (_newCase Is Nothing) Then
-                    Windows.Forms.Application.UseWaitCursor = False
+                    System.Windows.Forms.Application.UseWaitCursor = False
                     Call DisplayCourtException("Case Copying Error", "Case already belongs to this Court Type, cannot complete copying.", Business.CourtException.MessageType.Warning)
-                    Me.DialogResult = Windows.Forms.DialogResult.Cancel
+                    Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
                 End If
             Catch ex As Exception
                 ShowError(ex, "")
                 btnCancel.Enabled = True
             Finally
-                Windows.Forms.Application.UseWaitCursor = False
+                System.Windows.Forms.Application.UseWaitCursor = False
                 If SuppressAutoDocketsCheckBox.Checked Then
                     Globals.EnableAutoDocketing = oldEnable
                     Globals.AutoDocketing = oldAuto
@@ -383,7 +383,7 @@ Public Class frmCopyCase
                 Using frm As New frmMapCasePartyTypes(caseMapping, (From x In casePartyTypes
                                                                     Where x.Active
                                                                     Order By x.CasePartyType Select partyTypeName = x.CasePartyType).ToList)
-                    If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                         result = True
                         Me.CasePartyTypeMapping = frm.Mapping
                     Else
@@ -432,7 +432,7 @@ Public Class frmCopyCase
             ' CopyCase runs synchronously from btnOk_Click on the UI thread, so DoEvents is what
             ' lets the bar and icons repaint between steps. OK and Cancel are disabled beforehand,
             ' so pumped clicks on them cannot start a second copy.
-            Windows.Forms.Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
         End If
     End Sub
 

@@ -59,7 +59,7 @@ Partial Public Class frmMain
                 Dim CurrentCase As cCase = CaseInfo.CaseObject
                 Select Case CurrentCase.CaseSecurity
                     Case CourtConstants.CaseSecurity.Normal
-                        If MessageBox.Show("Are you sure you want to Hide From Web Case # " & CurrentCase.CaseNumber & " ?", "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                        If MessageBox.Show("Are you sure you want to Hide From Web Case # " & CurrentCase.CaseNumber & " ?", "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                             CurrentCase.HideCaseFromWeb()
                             ' The caption always names the action the next click will take.
                             Me.btnHideFromWeb.Text = "Un-Hide From Web"
@@ -72,7 +72,7 @@ Partial Public Class frmMain
                         MessageBox.Show("Case# " & CurrentCase.CaseNumber & " is currently expunged and must be un-expunged before it can be hidden from web.", "Cannot Hide From Web Case", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Function
                     Case CourtConstants.CaseSecurity.HideFromWeb
-                        If MessageBox.Show("Are you sure you want to un-Hide From Web case# " & CurrentCase.CaseNumber & "?", "Un-Hide From Web Case", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                        If MessageBox.Show("Are you sure you want to un-Hide From Web case# " & CurrentCase.CaseNumber & "?", "Un-Hide From Web Case", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                             CurrentCase.UnHideCaseFromWeb()
                             Me.btnHideFromWeb.Text = "Hide From Web"
                             bReturn = True

@@ -70,7 +70,7 @@ Public Class frmMergeParty
         ' merge still running in the dialog. Any error from the rollback is ignored so the form
         ' can still close.
         If btnCancel.Enabled = False Then
-            If MessageBox.Show("Merging is not Complete, are you sure you wish to cancel the party merge operation?", "Cancel Party Merge in Progress?", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
+            If MessageBox.Show("Merging is not Complete, are you sure you wish to cancel the party merge operation?", "Cancel Party Merge in Progress?", MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.No Then
                 e.Cancel = True
                 Return
             End If
@@ -126,7 +126,7 @@ Public Class frmMergeParty
         If sb.Length > 0 Then
             Using loForm As New frmOverride(PartyTo.ToBaseItem, "Merging Party With Primary Party Types is not Recommended. Override Required: " & vbNewLine & sb.ToString)
                 ' Cancelling the override returns before any merge starts.
-                If loForm.ShowDialog <> Windows.Forms.DialogResult.OK Then Return
+                If loForm.ShowDialog <> System.Windows.Forms.DialogResult.OK Then Return
             End Using
 
             sb = New Text.StringBuilder
@@ -135,7 +135,7 @@ Public Class frmMergeParty
         End If
 
         If MessageBox.Show("Are you sure you wish to merge these parties to " & _
-                           PartyTo.PINWithName & "?", "Confirm Party Merge", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then Return
+                           PartyTo.PINWithName & "?", "Confirm Party Merge", MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.No Then Return
 
         Me.DoMerge()
         MergeComplete = True
@@ -211,7 +211,7 @@ Public Class frmMergeParty
         If lParty.MergedToPartyID <> 0 Then
             If MessageBox.Show("The Party " & lParty.PINWithName & _
                                " has already been merged to PIN# " & lParty.MergedToPartyID.ToString & ".  Are you sure you want to merge it to another party?", "Confirm Merge", _
-                               MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
+                               MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.No Then
                 CourtGlobal.Globals.CloseGlobalParty(lParty)
                 Return
             End If

@@ -145,7 +145,7 @@ Public Class ucCaseAlerts
 
         Using dlg As New frmAddCaseAlert()
 
-            If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 'Add alert
                 Dim alert = _case.CaseAlerts.CreateNew()
                 alert.Save()
@@ -181,7 +181,7 @@ Public Class ucCaseAlerts
 
             ' Cancel, or closing the box, leaves the alert untouched.
             Select Case dr
-                Case Windows.Forms.DialogResult.Yes
+                Case System.Windows.Forms.DialogResult.Yes
                     'Deactivate alert
                     alert.DeactivationDate = CourtGlobal.DataLayer.DataBase.GetCurrentDateTime
                     alert.DeactivateByUserID = CurrentUser.PartyID
@@ -189,7 +189,7 @@ Public Class ucCaseAlerts
                     alert.Save()
                     LoadCaseAlerts()
 
-                Case Windows.Forms.DialogResult.No
+                Case System.Windows.Forms.DialogResult.No
                     'Delete alert
                     alert.Delete(True)
                     LoadCaseAlerts()

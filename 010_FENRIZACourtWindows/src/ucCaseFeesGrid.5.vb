@@ -275,7 +275,7 @@ Partial Public Class ucCaseFeesGrid
                         Exit Sub
                     Else
                         Dim frm As New frmOverride(caseFee.ToBaseItem(), "Recalculate fee disbursements")
-                        If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                             ' The total fee is kept before the disbursements are rebuilt and
                             ' restored afterwards, so recalculating never changes the fee amount.
                             Dim feeAmount As Decimal = caseFee.TotalFee
@@ -317,7 +317,7 @@ Partial Public Class ucCaseFeesGrid
 
     Private Sub AddStatuteFees()
         Using frm As New frmAddStatuteFees(_Case)
-            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 'Add the selectedFees
                 Dim oStatuteFee As cStatuteFee = Nothing
                 Dim oCasefee As cCaseFee = Nothing
@@ -348,7 +348,7 @@ Partial Public Class ucCaseFeesGrid
         ' 0 is passed when no fee is selected.
         If CurrentCaseFee IsNot Nothing Then selFeeID = CurrentCaseFee.CaseFeeID
         Using frm As New frmManageWaives(ParentCase, selFeeID, Nothing, Nothing)
-            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 ' Waive changes are committed on OK and discarded otherwise. The grid is rebound
                 ' and subtotalled either way.
                 frm.WaiveControl.CommitChanges(False)
@@ -456,7 +456,7 @@ Partial Public Class ucCaseFeesGrid
         ' Without the UpdateCaseFees right, nothing happens and no message is shown.
         If CurrentUser.Rights.CanAccess("UpdateCaseFees") Then
             Using frm As New frmAddFees(CaseFees)
-                If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     'Add the selectedFees
                     BindData()
                 End If

@@ -155,7 +155,7 @@ Partial Public Class ucChargeDetails
 			' reset below.
 			If String.Compare(CaseCharge.ProsecutorChargeStatus, "C", True) = 0 Then
 				Using frmC As New frmConsolidateCases(Me.CaseCharge.ParentCase)
-					If frmC.ShowDialog = Windows.Forms.DialogResult.OK Then
+					If frmC.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 						CourtGlobal.HandleToMainForm.OpenSingleCase(frmC.TargetCaseID)
 						Exit Sub
 					End If
@@ -657,7 +657,7 @@ Partial Public Class ucChargeDetails
 				' we should enable an application setting to override this in a pinch
 				' therefore, if they click NO, then we should fill the txtOBTSNumber.Text with the correct original value (CaseCharge.OBTSNumber, reloading the original value)
 				Using frmOverride As New frmOverride(CaseCharge.ToBaseItem, "Edit OBTS Number")
-					If frmOverride.ShowDialog() = Windows.Forms.DialogResult.OK Then
+					If frmOverride.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 						'Operator entered the correct password so we can proceed to saving the change
 						CaseCharge.OBTSNumber = txtOBTSNumber.Text.Trim
 						CaseCharge.Save()

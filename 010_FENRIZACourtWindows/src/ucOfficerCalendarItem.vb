@@ -111,7 +111,7 @@ Public Class ucOfficerCalendarItem
             If tmpDate = DateTime.MinValue Then tmpDate = Date.Now()
             Using dlgCal As New InCourt.frmShowCalendar(tmpDate, "Date")
                 dlgCal.StartPosition = FormStartPosition.CenterScreen
-                If dlgCal.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If dlgCal.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     Me.BaseDate = dlgCal.SelectedDate
                 End If
             End Using

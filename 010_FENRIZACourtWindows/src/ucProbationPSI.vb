@@ -170,7 +170,7 @@ Public Class ucProbationPSI
     Private Sub SetFolder()
         If CasePSI IsNot Nothing Then
             Using openFileDlg As New FolderBrowserDialog
-                If openFileDlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If openFileDlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     If Not String.IsNullOrEmpty(openFileDlg.SelectedPath) Then
                         CasePSI.PSIDocumentsFolder = openFileDlg.SelectedPath
                         CasePSI.Save()
@@ -200,7 +200,7 @@ Public Class ucProbationPSI
                 openFileDlg.Multiselect = False
                 openFileDlg.Filter = "Supported Document Files (tif,pdf,doc,docx)|*.tif;*.pdf;*.tiff;*.doc;*.docx|Tiff files (*.tif)|*.tif" &
                                     ";*.tif|Adobe PDF Files (*.pdf)|*.pdf|Word Documents (*.doc;*.docx)|*.doc;*.docx|All files (*.*)|*.*"
-                If openFileDlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If openFileDlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     If Not String.IsNullOrWhiteSpace(openFileDlg.FileName) Then
                         ' In document mode this field holds a file path, in folder mode a folder
                         ' path.
@@ -481,7 +481,7 @@ Public Class ucProbationPSI
            MessageBox.Show("Are you sure you want to delete this record?",
                            "Confirm Delete",
                            MessageBoxButtons.YesNo,
-            MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+            MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then Exit Sub
         Dim rDelete As Row = fg.Rows(fg.Row)
         Dim pSi As cCasePsi = TryCast(rDelete.UserData, cCasePsi)
         If pSi Is Nothing Then Exit Sub

@@ -489,7 +489,7 @@ Partial Public Class ucRegistry
         If CheckRights(CaseObject.ToBaseItem(), "Release Registry Funds", "RegistryReleaseFunds") Then
             ' The dialog gets the current balance, Deposited minus Used, as the amount available.
             Using frm As New frmRegistryCheck(CaseObject.CaseID, Deposited - Used, False)
-                If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     ' Create parent check
                     Dim oCheck As cCheck = Nothing
                     Dim oTrans As cTransaction = Nothing
@@ -689,7 +689,7 @@ Partial Public Class ucRegistry
                 ' only if the new grid is long enough.
                 Dim gridrowSelected As Integer = fgTrans.Row
                 Using frm As New frmVoidCheck(t, o)
-                    If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                         SetupDisplay()
                         If gridrowSelected < fgTrans.Rows.Count Then
                             fgTrans.Row = gridrowSelected

@@ -329,7 +329,7 @@ Public Class ucValidationEditor
         If cnt Is Nothing Then
             MessageBox.Show("No Item Selected!", "Cannot perform Operation", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
-            If MessageBox.Show("Are you sure you want to delete " & cnt.Tag.ToString & " ?", "ConfirmDelete", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show("Are you sure you want to delete " & cnt.Tag.ToString & " ?", "ConfirmDelete", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                 Dim index As Integer = lvValidations.Items.IndexOf(cnt)
                 lvValidations.Items.RemoveAt(index)
                 cnt = Nothing
