@@ -4,6 +4,38 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseFee
 
+        Public Enum eInterestType
+            eNone = 0
+            eSimple = 1
+            eCompound = 2
+            PaymentPlan = 3
+        End Enum
+
+        Public Enum ePercentageRateType
+            ByDate = 0
+            ByDateRange = 1
+            InterestOnly = 2
+            eCPR_ReadOnly = 3
+        End Enum
+
+        ''' <summary>Set while a screen adds the fee, until it is saved.</summary>
+        Public Property JustAdded As Boolean
+
+        ''' <summary>Whether the screen must ask who the fee's check is paid to (set by the fee screens).</summary>
+        Public Property RequiresCheckPayeeSelected As Boolean
+
+        Public ReadOnly Property CheckPayeePartyDisplayName As String
+            Get
+                Return If(CheckPayeePartyID > 0, cParty.GetPartyDisplayName(CheckPayeePartyID, _DB), "")
+            End Get
+        End Property
+
+        Public ReadOnly Property DisplayPayeePartyDisplayName As String
+            Get
+                Return If(DisplayPayeePartyID > 0, cParty.GetPartyDisplayName(DisplayPayeePartyID, _DB), "")
+            End Get
+        End Property
+
         ''' <summary>The fee's code in the global fee list; "" when the fee is not there.</summary>
         Public ReadOnly Property FeeCode As String
             Get

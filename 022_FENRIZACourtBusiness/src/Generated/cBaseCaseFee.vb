@@ -274,6 +274,36 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("datetime")>
+        Public Overridable Property EffectiveDate As Date
+            Get
+                Return CDateFromObj(GetValue("EffectiveDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("EffectiveDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property InterestType As Integer
+            Get
+                Return CIntFromObj(GetValue("InterestType"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("InterestType", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property DrawdownFee As Boolean
+            Get
+                Return CBoolFromObj(GetValue("DrawdownFee"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("DrawdownFee", value)
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
         Public Overridable Property CreateDate As Date
             Get
                 Return CDateFromObj(GetValue("CreateDate"))
