@@ -24,6 +24,16 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
+        Public Overridable Property Abbreviation As String
+            Get
+                Return CStrFromObj(GetValue("Abbreviation"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Abbreviation", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
         Public Overridable Property Substitution As String
             Get
                 Return CStrFromObj(GetValue("Substitution"))

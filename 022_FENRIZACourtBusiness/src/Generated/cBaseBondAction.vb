@@ -53,6 +53,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property BondAction As String
+            Get
+                Return CStrFromObj(GetValue("BondAction"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("BondAction", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cBondAction

@@ -23,13 +23,33 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property EnumBondStatus As String
+        <DBColumn("int")>
+        Public Overridable Property EnumBondStatus As Integer
             Get
-                Return CStrFromObj(GetValue("EnumBondStatus"))
+                Return CIntFromObj(GetValue("EnumBondStatus"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("EnumBondStatus", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property BondStatus As String
+            Get
+                Return CStrFromObj(GetValue("BondStatus"))
             End Get
             Set(ByVal value As String)
-                SetValue("EnumBondStatus", value)
+                SetValue("BondStatus", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property BondStatusDescription As String
+            Get
+                Return CStrFromObj(GetValue("BondStatusDescription"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("BondStatusDescription", value)
             End Set
         End Property
 

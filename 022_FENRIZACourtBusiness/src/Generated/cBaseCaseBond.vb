@@ -43,16 +43,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property CurrentBondStatus As String
-            Get
-                Return CStrFromObj(GetValue("CurrentBondStatus"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("CurrentBondStatus", value)
-            End Set
-        End Property
-
         <DBColumn("int")>
         Public Overridable Property CaseID As Integer
             Get
@@ -84,16 +74,6 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property DefendantName As String
-            Get
-                Return CStrFromObj(GetValue("DefendantName"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("DefendantName", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
         Public Overridable Property BondNumber As String
             Get
                 Return CStrFromObj(GetValue("BondNumber"))
@@ -120,16 +100,6 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("NonCase", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
-        Public Overridable Property DepositorName As String
-            Get
-                Return CStrFromObj(GetValue("DepositorName"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("DepositorName", value)
             End Set
         End Property
 
@@ -480,6 +450,26 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("DepositorCountry", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CurrentBondStatusID As Integer
+            Get
+                Return CIntFromObj(GetValue("CurrentBondStatusID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CurrentBondStatusID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property InsurerPartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("InsurerPartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("InsurerPartyID", value)
             End Set
         End Property
 

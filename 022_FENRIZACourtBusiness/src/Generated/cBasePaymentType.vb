@@ -73,6 +73,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property PaymentType As String
+            Get
+                Return CStrFromObj(GetValue("PaymentType"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("PaymentType", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cPaymentType

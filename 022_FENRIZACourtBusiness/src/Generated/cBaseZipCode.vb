@@ -83,6 +83,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property ZipCode As String
+            Get
+                Return CStrFromObj(GetValue("ZipCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ZipCode", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cZipCode

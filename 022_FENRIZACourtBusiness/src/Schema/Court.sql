@@ -7,6 +7,7 @@
 
 CREATE TABLE tblAbbreviation (
     AbbreviationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Abbreviation NVARCHAR(255) NULL,
     Substitution NVARCHAR(255) NULL
 )
 GO
@@ -89,13 +90,16 @@ CREATE TABLE tblBondAction (
     BondActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PromptForActionDate DATETIME NULL,
     BondActionDescription NVARCHAR(255) NULL,
-    UndoBondActionDescription NVARCHAR(255) NULL
+    UndoBondActionDescription NVARCHAR(255) NULL,
+    BondAction NVARCHAR(255) NULL
 )
 GO
 
 CREATE TABLE tblBondStatus (
     BondStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    EnumBondStatus NVARCHAR(255) NULL
+    EnumBondStatus INT NULL,
+    BondStatus NVARCHAR(255) NULL,
+    BondStatusDescription NVARCHAR(255) NULL
 )
 GO
 
@@ -198,15 +202,12 @@ CREATE TABLE tblCaseBond (
     CaseBondID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     BondAmountPaid DECIMAL(18,2) NULL,
     BondAmount DECIMAL(18,2) NULL,
-    CurrentBondStatus NVARCHAR(255) NULL,
     CaseID INT NULL,
     HoldFeeReceiptNumber NVARCHAR(255) NULL,
     IssuedBondTransactionID INT NULL,
-    DefendantName NVARCHAR(255) NULL,
     BondNumber NVARCHAR(255) NULL,
     CaseEventID INT NULL,
     NonCase NVARCHAR(255) NULL,
-    DepositorName NVARCHAR(255) NULL,
     NewBond NVARCHAR(255) NULL,
     BookingNumber NVARCHAR(255) NULL,
     DateIssued NVARCHAR(255) NULL,
@@ -241,7 +242,9 @@ CREATE TABLE tblCaseBond (
     ReleaseCount INT NULL,
     AssignedTo NVARCHAR(255) NULL,
     AssignedToCountry NVARCHAR(255) NULL,
-    DepositorCountry NVARCHAR(255) NULL
+    DepositorCountry NVARCHAR(255) NULL,
+    CurrentBondStatusID INT NULL,
+    InsurerPartyID INT NULL
 )
 GO
 
@@ -2223,7 +2226,8 @@ CREATE TABLE tblPaymentType (
     EnableNSF BIT NULL,
     PaymentProviderID INT NULL,
     ControlName NVARCHAR(255) NULL,
-    PaymentTypeDescription NVARCHAR(255) NULL
+    PaymentTypeDescription NVARCHAR(255) NULL,
+    PaymentType NVARCHAR(255) NULL
 )
 GO
 
@@ -2820,7 +2824,8 @@ CREATE TABLE tblZipCode (
     CreateByUserID INT NULL,
     ModifyByUserID INT NULL,
     CreateDate DATETIME NULL,
-    ModifyDate DATETIME NULL
+    ModifyDate DATETIME NULL,
+    ZipCode NVARCHAR(255) NULL
 )
 GO
 -- Tables that only the given SQL names (no business class of their own).
