@@ -79,6 +79,54 @@ Namespace FENRIZA.Court.Business
             Return If(lParty.Load(pPartyID), lParty.DisplayName, "")
         End Function
 
+#Region "Look-ups and signature"
+        Public Shared Function LoadById(ByVal pPartyID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As cParty
+            Dim lParty As New cParty(DB(pDB))
+            Return If(lParty.Load(pPartyID), lParty, Nothing)
+        End Function
+
+        ''' <summary>The party of that type and code; 0 when there is none.</summary>
+        Public Shared Function GetPartyIDByPrimaryPartyTypePartyCode(ByVal pPrimaryPartyType As String, ByVal pPartyCode As String, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 PartyID FROM tblParty WHERE PrimaryPartyType = @PrimaryPartyType AND PartyCode = @PartyCode ORDER BY PartyID", "@PrimaryPartyType", If(pPrimaryPartyType, ""), "@PartyCode", If(pPartyCode, "").Trim))
+        End Function
+
+        ''' <summary>Loads the party of that type and code; False when there is none.</summary>
+        Public Function LoadByPrimaryPartyTypePartyCode(ByVal pPrimaryPartyType As String, ByVal pPartyCode As String) As Boolean
+            Dim lID As Integer = GetPartyIDByPrimaryPartyTypePartyCode(pPrimaryPartyType, pPartyCode, _DB)
+            Return lID > 0 AndAlso Load(lID)
+        End Function
+
+        ''' <summary>Whether the agency has officers (parties of type OFF that belong to it).</summary>
+        Public Shared Function AgencyHasOfficers(ByVal pAgencyID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Boolean
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT COUNT(*) FROM tblParty WHERE PrimaryPartyType = 'OFF' AND AgencyID = @AgencyID", "@AgencyID", pAgencyID)) > 0
+        End Function
+
+        Public Shared Function AgencyContainsOfficer(ByVal pAgencyID As Integer, ByVal pOfficerID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Boolean
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT COUNT(*) FROM tblParty WHERE PrimaryPartyType = 'OFF' AND AgencyID = @AgencyID AND PartyID = @PartyID", "@AgencyID", pAgencyID, "@PartyID", pOfficerID)) > 0
+        End Function
+
+        ''' <summary>The party's stored signature as an image; Nothing when it has none.</summary>
+        Public Function GetSignature() As Drawing.Image
+            Dim lBytes As Byte() = Signature
+            If lBytes Is Nothing OrElse lBytes.Length = 0 Then Return Nothing
+            Return Drawing.Image.FromStream(New IO.MemoryStream(lBytes))
+        End Function
+
+        Public Function GetSignatureAsByteArray() As Byte()
+            Return Signature
+        End Function
+
+        ''' <summary>Stores the image file as the party's signature.</summary>
+        Public Sub ImportSignature(ByVal pFileName As String)
+            Signature = IO.File.ReadAllBytes(pFileName)
+        End Sub
+
+        ''' <summary>Makes the password count as expired at the next login (when the party's passwords expire).</summary>
+        Public Sub ExpirePassword()
+            PasswordLastModified = New Date(1900, 1, 1)
+        End Sub
+#End Region
+
 #Region "Password"
         ''' <summary>True when the password is older than the days the party's policy allows (0: never expires).</summary>
         Public Function IsPasswordExpired() As Boolean

@@ -533,6 +533,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property AgencyID As Integer
+            Get
+                Return CIntFromObj(GetValue("AgencyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("AgencyID", value)
+            End Set
+        End Property
+
         <DBColumn("datetime")>
         Public Overridable Property CreateDate As Date
             Get

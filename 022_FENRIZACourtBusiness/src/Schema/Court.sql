@@ -1960,6 +1960,7 @@ CREATE TABLE tblParty (
     PasswordOld3 NVARCHAR(255) NULL,
     LastLoginDate DATETIME NULL,
     LoginCount INT NULL,
+    AgencyID INT NULL,
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyByUserID INT NULL,
