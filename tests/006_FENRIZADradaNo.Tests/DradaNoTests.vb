@@ -43,6 +43,17 @@ Public Class DradaNoTests
     End Sub
 
     <Fact>
+    Public Sub AFieldTheObjectLacksFailsToLoadByName()
+        Using lForm As New Form, lEditor As New LookupEditor
+            lEditor.Assigner.SetFENRIZAClassField(lEditor.txtCode, "CourtCode")
+            lForm.Controls.Add(lEditor)
+            lForm.Show()
+            Dim lError = Assert.Throws(Of ApplicationException)(Sub() lEditor.ClassObject = New cLookup With {.Code = "FTA"})
+            Assert.StartsWith("Could not Load txtCode (TextBox) to field ClassObject.CourtCode", lError.Message)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DatabaseSettingsShowAConnectionAndSaveTheEdit()
         Dim lSettings As New FENRIZAAppSettings
         lSettings.Add(New FENRIZAAppSetting With {.FriendlyName = "Live", .SettingsGroup = "COUNTY",
@@ -109,6 +120,11 @@ Public Class DradaNoTests
             Dim lGrid = Find(Of Infragistics.Win.UltraWinGrid.UltraGrid)(lLookup, "ug")
             Assert.Equal(2, lGrid.Rows.Count)
             lGrid.ActiveRow = lGrid.Rows(1)
+            lLookup.delDelegateValidateSelection = Function(pLookup, pGrid) False
+            lLookup.PushChosen()
+            Assert.Equal(DialogResult.None, lForm.DialogResult)
+
+            lLookup.delDelegateValidateSelection = Nothing
             lLookup.PushChosen()
             Assert.Equal(DialogResult.OK, lForm.DialogResult)
             Assert.Equal("DUI", lForm.SelectedValue)
@@ -135,7 +151,7 @@ Public Class DradaNoTests
             Application.DoEvents()
 
             Dim lTree = CType(lEditor.Controls.Find("RightsTree", True).First(Function(c) TypeOf c Is Infragistics.Win.UltraWinTree.UltraTree), Infragistics.Win.UltraWinTree.UltraTree)
-            Dim lNode = lTree.Nodes(0).Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Single(Function(n) CType(n.Tag, FENRIZARight).RightID = lRightID)
+            Dim lNode = lTree.Nodes("1_Cashier_catcashier").Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Single(Function(n) CType(n.Tag, FENRIZARight).RightID = lRightID)
             lNode.Selected = True
             Application.DoEvents()
             Assert.True(Find(Of RadioButton)(lEditor, "radReadOnly").Checked)
