@@ -244,15 +244,7 @@ namespace C1.Win.C1FlexGrid
             return true;
         }
 
-        internal Type DataTypeOf(int row, int col)
-        {
-            var s = GetCellStyle(row, col);
-            object v;
-            if (s != null && s.TryOwn("DataType", out v)) return (Type)v;
-            var rs = Rows[row].Style;
-            if (rs != null && rs.TryOwn("DataType", out v)) return (Type)v;
-            return Cols[col].DataType;
-        }
+        internal Type DataTypeOf(int row, int col) { return CellSetting(row, col, "DataType", Cols[col].DataType); }
 
         static object Coerce(object value, Type type)
         {
@@ -280,45 +272,21 @@ namespace C1.Win.C1FlexGrid
             return Convert.ToString(v, CultureInfo.CurrentCulture);
         }
 
-        internal IDictionary MapOf(int row, int col)
+        /// <summary>A setting of the cell's own style, else of its row's style, else the column's.</summary>
+        T CellSetting<T>(int row, int col, string key, T fromColumn)
         {
             object v;
             var s = GetCellStyle(row, col);
-            if (s != null && s.TryOwn("DataMap", out v)) return (IDictionary)v;
+            if (s != null && s.TryOwn(key, out v)) return (T)v;
             var rs = Rows[row].Style;
-            if (rs != null && rs.TryOwn("DataMap", out v)) return (IDictionary)v;
-            return Cols[col].DataMap;
+            if (rs != null && rs.TryOwn(key, out v)) return (T)v;
+            return fromColumn;
         }
 
-        string FormatOf(int row, int col)
-        {
-            object v;
-            var s = GetCellStyle(row, col);
-            if (s != null && s.TryOwn("Format", out v)) return (string)v;
-            var rs = Rows[row].Style;
-            if (rs != null && rs.TryOwn("Format", out v)) return (string)v;
-            return Cols[col].Format;
-        }
-
-        internal string ComboListOf(int row, int col)
-        {
-            object v;
-            var s = GetCellStyle(row, col);
-            if (s != null && s.TryOwn("ComboList", out v)) return (string)v;
-            var rs = Rows[row].Style;
-            if (rs != null && rs.TryOwn("ComboList", out v)) return (string)v;
-            return Cols[col].ComboList;
-        }
-
-        internal Control EditorOf(int row, int col)
-        {
-            object v;
-            var s = GetCellStyle(row, col);
-            if (s != null && s.TryOwn("Editor", out v)) return (Control)v;
-            var rs = Rows[row].Style;
-            if (rs != null && rs.TryOwn("Editor", out v)) return (Control)v;
-            return Cols[col].Editor;
-        }
+        internal IDictionary MapOf(int row, int col) { return CellSetting(row, col, "DataMap", Cols[col].DataMap); }
+        string FormatOf(int row, int col) { return CellSetting(row, col, "Format", Cols[col].Format); }
+        internal string ComboListOf(int row, int col) { return CellSetting(row, col, "ComboList", Cols[col].ComboList); }
+        internal Control EditorOf(int row, int col) { return CellSetting(row, col, "Editor", Cols[col].Editor); }
 
         CellExtra Extra(int row, int col, bool create)
         {
@@ -508,10 +476,10 @@ namespace C1.Win.C1FlexGrid
             // the cursor follows the data, and the grid tells so as when the user moves it
             if (_row != oldRow || _col != oldCol)
             {
-                OnAfterRowColChange(new RangeEventArgs(oldRange, Selection));
-                OnRowColChange(EventArgs.Empty);
-                OnAfterSelChange(new RangeEventArgs(oldRange, Selection));
-                OnSelChange(EventArgs.Empty);
+                AfterRowColChange?.Invoke(this, new RangeEventArgs(oldRange, Selection));
+                RowColChange?.Invoke(this, EventArgs.Empty);
+                AfterSelChange?.Invoke(this, new RangeEventArgs(oldRange, Selection));
+                SelChange?.Invoke(this, EventArgs.Empty);
             }
         }
 
@@ -646,11 +614,11 @@ namespace C1.Win.C1FlexGrid
             if (cursorMoves)
             {
                 var e = new RangeEventArgs(oldRange, newRange);
-                OnBeforeRowColChange(e);
+                BeforeRowColChange?.Invoke(this, e);
                 if (e.Cancel) return;
             }
             var se = new RangeEventArgs(oldRange, newRange);
-            OnBeforeSelChange(se);
+            BeforeSelChange?.Invoke(this, se);
             if (se.Cancel) return;
             _row = r1; _col = c1; _rowSel = r2; _colSel = c2;
             if (_selMode == SelectionModeEnum.ListBox && (ModifierKeys & Keys.Control) == 0)
@@ -664,12 +632,12 @@ namespace C1.Win.C1FlexGrid
             {
                 SyncCurrency();
                 var e = new RangeEventArgs(oldRange, newRange);
-                OnAfterRowColChange(e);
-                OnRowColChange(EventArgs.Empty);
-                if (_row >= 0 && _col >= 0) OnEnterCell(EventArgs.Empty);
+                AfterRowColChange?.Invoke(this, e);
+                RowColChange?.Invoke(this, EventArgs.Empty);
+                if (_row >= 0 && _col >= 0) EnterCell?.Invoke(this, EventArgs.Empty);
             }
-            OnAfterSelChange(new RangeEventArgs(oldRange, Selection));
-            OnSelChange(EventArgs.Empty);
+            AfterSelChange?.Invoke(this, new RangeEventArgs(oldRange, Selection));
+            SelChange?.Invoke(this, EventArgs.Empty);
         }
 
         static int Clamp(int v, int count) { return v < 0 || count == 0 ? -1 : Math.Min(v, count - 1); }
@@ -692,7 +660,7 @@ namespace C1.Win.C1FlexGrid
             {
                 if (value) _listSel.Add((Row)rc); else _listSel.Remove((Row)rc);
                 Invalidate();
-                OnSelChange(EventArgs.Empty);
+                SelChange?.Invoke(this, EventArgs.Empty);
             }
             else if (value) { if (rc is Row) Select(rc.Index, _col); else Select(_row, rc.Index); }
         }
@@ -841,28 +809,12 @@ namespace C1.Win.C1FlexGrid
         public event BeforeMouseDownEventHandler BeforeMouseDown;
         public event GridChangedEventHandler GridChanged;
 
-        protected virtual void OnBeforeEdit(RowColEventArgs e) { BeforeEdit?.Invoke(this, e); }
-        protected virtual void OnStartEdit(RowColEventArgs e) { StartEdit?.Invoke(this, e); }
-        protected virtual void OnAfterEdit(RowColEventArgs e) { AfterEdit?.Invoke(this, e); }
-        protected virtual void OnLeaveEdit(RowColEventArgs e) { LeaveEdit?.Invoke(this, e); }
-        protected virtual void OnSetupEditor(RowColEventArgs e) { SetupEditor?.Invoke(this, e); }
-        protected virtual void OnValidateEdit(ValidateEditEventArgs e) { ValidateEdit?.Invoke(this, e); }
-        protected virtual void OnCellChanged(RowColEventArgs e)
+        void OnCellChanged(RowColEventArgs e)
         {
             if (_initializing) return;
             CellChanged?.Invoke(this, e);
             GridChanged?.Invoke(this, new GridChangedEventArgs());
         }
-        protected virtual void OnBeforeRowColChange(RangeEventArgs e) { BeforeRowColChange?.Invoke(this, e); }
-        protected virtual void OnAfterRowColChange(RangeEventArgs e) { AfterRowColChange?.Invoke(this, e); }
-        protected virtual void OnBeforeSelChange(RangeEventArgs e) { BeforeSelChange?.Invoke(this, e); }
-        protected virtual void OnAfterSelChange(RangeEventArgs e) { AfterSelChange?.Invoke(this, e); }
-        protected virtual void OnRowColChange(EventArgs e) { RowColChange?.Invoke(this, e); }
-        protected virtual void OnSelChange(EventArgs e) { SelChange?.Invoke(this, e); }
-        protected virtual void OnEnterCell(EventArgs e) { EnterCell?.Invoke(this, e); }
-        protected virtual void OnBeforeSort(SortColEventArgs e) { BeforeSort?.Invoke(this, e); }
-        protected virtual void OnAfterSort(SortColEventArgs e) { AfterSort?.Invoke(this, e); }
-        protected virtual void OnOwnerDrawCell(OwnerDrawCellEventArgs e) { OwnerDrawCell?.Invoke(this, e); }
         #endregion
     }
 }
