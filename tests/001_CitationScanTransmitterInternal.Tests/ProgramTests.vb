@@ -8,7 +8,7 @@ Imports CitationScanTransmitterInternal
 Imports CitationScanTransmitterInternal.Business
 Imports Xunit
 
-Public Class ProgramTests
+Partial Public Class ProgramTests
 
     Private Shared ReadOnly ConnectionString As String = If(Environment.GetEnvironmentVariable("COURT_TEST_DB"), "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1")
 
@@ -18,7 +18,7 @@ Public Class ProgramTests
         CSTGlobal.DataLayer.LoginUser("admin", "admin", True, False, False)
     End Sub
 
-    Private Shared Function Page() As Image
+    Friend Shared Function Page() As Image
         Dim bmp As New Bitmap(60, 40)
         Using g As Graphics = Graphics.FromImage(bmp)
             g.Clear(Color.White)
@@ -57,28 +57,6 @@ Public Class ProgramTests
             Assert.True(s.ScanDocument(False, False))
         End Using
         Assert.Equal({New Size(60, 40), New Size(60, 40)}, sizes)
-    End Sub
-
-    <Fact>
-    Public Sub KeyingACitationNumberValidatesIt()
-        Using host As New Form, grid As New CitationGrid
-            grid.Connectionstring = ConnectionString
-            host.Controls.Add(grid)
-            host.Show()
-            grid.StartNewBatch()
-            Dim good As CitationScanTransmitter.Core.cCitation = bCitation.CreateCitation(Page())
-            Dim bad As CitationScanTransmitter.Core.cCitation = bCitation.CreateCitation(Page())
-            grid.AddCitation(good)
-            grid.AddCitation(bad)
-            For Each entry In {Tuple.Create(1, "12345671"), Tuple.Create(2, "12345672")}
-                Assert.True(grid.cg.StartEditing(entry.Item1, 4))
-                grid.cg.Editor.Text = entry.Item2
-                Assert.True(grid.cg.FinishEditing())
-            Next
-            Assert.Equal("12345671", good.CitationNumber)
-            Assert.True(good.Valid)
-            Assert.False(bad.Valid)
-        End Using
     End Sub
 
     <Fact>
