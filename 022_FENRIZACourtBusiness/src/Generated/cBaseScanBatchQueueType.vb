@@ -103,6 +103,46 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property ScanBatchQueueTypeDescription As String
+            Get
+                Return CStrFromObj(GetValue("ScanBatchQueueTypeDescription"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ScanBatchQueueTypeDescription", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property RequireViewEveryImage As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RequireViewEveryImage"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RequireViewEveryImage", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property FinalizeBatch As Boolean
+            Get
+                Return CBoolFromObj(GetValue("FinalizeBatch"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("FinalizeBatch", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CaseNumberFormat As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseNumberFormat"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseNumberFormat", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cScanBatchQueueType

@@ -43,6 +43,36 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property ScanBatchTypeDescription As String
+            Get
+                Return CStrFromObj(GetValue("ScanBatchTypeDescription"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ScanBatchTypeDescription", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property DocketsOnly As Boolean
+            Get
+                Return CBoolFromObj(GetValue("DocketsOnly"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("DocketsOnly", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ScanImagesToDocketsOnlyBatch As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ScanImagesToDocketsOnlyBatch"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ScanImagesToDocketsOnlyBatch", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cScanBatchType

@@ -2,15 +2,6 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cScanBatchType
-        Private _ScanBatchQueueTypes As cScanBatchQueueTypes
-
-        <ForeignKeyTable("tblScanBatchQueueType")>
-        Public ReadOnly Property ScanBatchQueueTypes As cScanBatchQueueTypes
-            Get
-                Return ChildList(_ScanBatchQueueTypes, Me)
-            End Get
-        End Property
-
         ''' <summary>The cScanBatchTypes that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentScanBatchTypes As cScanBatchTypes
             Get

@@ -2510,7 +2510,13 @@ CREATE TABLE tblScanBatch (
 GO
 
 CREATE TABLE tblScanBatchQueue (
-    ScanBatchQueueID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    ScanBatchQueueID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ScanBatchID INT NULL,
+    ScanBatchQueueTypeID INT NULL,
+    StartDate DATETIME NULL,
+    StartByUserID INT NULL,
+    CompleteDate DATETIME NULL,
+    CompleteByUserID INT NULL
 )
 GO
 
@@ -2523,14 +2529,21 @@ CREATE TABLE tblScanBatchQueueType (
     RightName NVARCHAR(255) NULL,
     ScanBatchQueueTypeKey NVARCHAR(255) NULL,
     ScanBatchTypeID INT NULL,
-    Sequence INT NULL
+    Sequence INT NULL,
+    ScanBatchQueueTypeDescription NVARCHAR(255) NULL,
+    RequireViewEveryImage BIT NULL,
+    FinalizeBatch BIT NULL,
+    CaseNumberFormat INT NULL
 )
 GO
 
 CREATE TABLE tblScanBatchType (
     ScanBatchTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RightName NVARCHAR(255) NULL,
-    ScanBatchTypeCode NVARCHAR(255) NULL
+    ScanBatchTypeCode NVARCHAR(255) NULL,
+    ScanBatchTypeDescription NVARCHAR(255) NULL,
+    DocketsOnly BIT NULL,
+    ScanImagesToDocketsOnlyBatch BIT NULL
 )
 GO
 
