@@ -161,6 +161,8 @@ Public Class DradaNoTests
             Find(Of RadioButton)(lEditor, "radDeny").PerformClick()
             Assert.Equal(0, CInt(lDB.ExecuteScalar("SELECT COUNT(*) FROM tblRoleRight WHERE RoleID = " & lRoleID)))
         End Using
+        lSecurity.DeleteRole(lRoleID, 0)
+        lDB.ExecuteNonQuery("DELETE FROM tblRight WHERE RightID = " & lRightID)
     End Sub
 
 End Class
