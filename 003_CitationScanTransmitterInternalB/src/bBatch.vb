@@ -19,12 +19,12 @@ Public NotInheritable Class bBatch
     End Property
 
     ''' <summary>
-    ''' The address of the image web service: the setting CST.ImageWebServiceEndPoint of the
-    ''' data layer's settings group (tblSetting).
+    ''' The address of the image web service: the setting CST.ImageWebServiceEndPoint (tblSetting)
+    ''' of the data layer's settings group, else the one for all groups.
     ''' </summary>
     Public Shared Function ImageServiceUrl() As String
         Using db As New dApplicationSettings(ConnectionString)
-            Return db.GetSettings(CSTModule.Globals.DataLayer.SettingsGroup)("cst.imagewebserviceendpoint")
+            Return If(db.GetSettings(CSTModule.Globals.DataLayer.SettingsGroup)("cst.imagewebserviceendpoint"), db.GetSettings("")("cst.imagewebserviceendpoint"))
         End Using
     End Function
 

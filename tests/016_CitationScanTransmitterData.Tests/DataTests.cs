@@ -90,8 +90,9 @@ public class DataTests
     [Fact]
     public void SettingsAreReadByGroupAsLowerCaseCategoryAndKey()
     {
-        var settings = new dApplicationSettings(Db).GetSettings("BAY");
+        var settings = new dApplicationSettings(Db).GetSettings("");
         Assert.Equal("http://127.0.0.1:8730/wsImage.asmx", settings["cst.imagewebserviceendpoint"]);
-        Assert.Null(new dApplicationSettings(Db).GetSettings("no such group")["cst.imagewebserviceendpoint"]);
+        Assert.Equal("False", settings["cst.cstignorecheckdigitvalue"]);
+        Assert.Null(new dApplicationSettings(Db).GetSettings("BAY")["cst.imagewebserviceendpoint"]);
     }
 }

@@ -118,8 +118,10 @@ END
 GO
 
 -- Where the image web service answers (the stand-in of stubs/CourtWebServices on this machine),
--- for the settings group of the FENRIZAAppSettings.config that the program starts with.
-INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('BAY', 'CST', 'ImageWebServiceEndPoint', 'http://127.0.0.1:8730/wsImage.asmx')
+-- for all settings groups.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'CST', 'ImageWebServiceEndPoint', 'http://127.0.0.1:8730/wsImage.asmx')
+-- The check digit is checked unless a batch is created to ignore it.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'CST', 'CSTIgnoreCheckDigitValue', 'False')
 GO
 
 -- A branch, an agency and an officer that a batch can be created for.
