@@ -751,7 +751,12 @@ namespace C1.Win.C1FlexGrid
                 node.Row.UserData = SubtotalMark;
                 node.Row.Style = style;
                 node.Row.AllowEditing = false;
-                SetData(at, groupFrom, string.Format(caption ?? "{0}", GetData(SubtotalPosition == SubtotalPositionEnum.BelowData ? start : start + 1, groupFrom)), false);
+                // the caption goes in the tree column, or else the first shown column that is neither grouped nor totalled
+                int captionCol = Tree.Column;
+                for (int c = Cols.Fixed; captionCol < 0 && c < Cols.Count; c++)
+                    if (Cols[c].Visible && (c < groupFrom || c > groupTo) && c != totalOn) captionCol = c;
+                if (captionCol >= 0)
+                    SetData(at, captionCol, string.Format(caption ?? "{0}", GetData(SubtotalPosition == SubtotalPositionEnum.BelowData ? start : start + 1, groupFrom)), false);
                 SetData(at, totalOn, Aggregate(function, values), false);
                 start = end + 2;
             }

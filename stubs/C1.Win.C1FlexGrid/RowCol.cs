@@ -330,7 +330,7 @@ namespace C1.Win.C1FlexGrid
     public class GridTree
     {
         readonly C1FlexGrid _grid;
-        int _column;
+        int _column = -1;
         internal GridTree(C1FlexGrid grid) { _grid = grid; }
         public int Column { get { return _column; } set { _column = value; _grid.Invalidate(); } }
         public TreeStyleFlags Style { get; set; }
