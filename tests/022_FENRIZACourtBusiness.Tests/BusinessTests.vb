@@ -209,4 +209,26 @@ Public Class BusinessTests
         Assert.Equal(0D, lWithInterest.Last.Balance)
     End Sub
 
+    <Fact>
+    Public Sub CourtSessionFollowsResultsOfItsCases()
+        Dim lCase As cCase = NewCase()
+        Dim lEvent As New cEvent(_DL.DataBase) With {.StartDateTime = New Date(2025, 4, 1, 9, 0, 0)}
+        lEvent.Save()
+        lCase.ScheduleCaseEvent(lEvent).Save()
+        Dim lSession As New cCourtDocketManager
+        Assert.Equal("0", lSession.GetCommaDelimitedListOfEventIDs)
+        Assert.Equal(lEvent.EventID, lSession.AddEvent(lEvent.EventID, _DL.DataBase, _DL.Globals).EventID)
+        Assert.Equal(lEvent.EventID.ToString, lSession.GetCommaDelimitedListOfEventIDs)
+        lSession.AddCase(lCase)
+        Dim lCaseEvent As cCaseEvent = lCase.CaseEvents(0)
+        Assert.Equal(lCaseEvent.CaseEventID, lSession.GetFirstCaseEventIDForCase(lCase.CaseID))
+        Assert.True(lSession.HasEventForThisDay(New Date(2025, 4, 1)))
+        Dim lChanged As cCaseEvent = Nothing
+        AddHandler lSession.CourtResultChanged, Sub(ce, e) lChanged = ce
+        lCaseEvent.Remark = "late"
+        Assert.Null(lChanged)
+        lCaseEvent.CourtResult = "GUILTY"
+        Assert.Same(lCaseEvent, lChanged)
+    End Sub
+
 End Class
