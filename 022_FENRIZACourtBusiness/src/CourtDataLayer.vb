@@ -26,6 +26,19 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The program's data layer (set by the program when it is made).</summary>
+        Public Shared Property DLShared As CourtDataLayer
+            Get
+                Return _Current
+            End Get
+            Set(ByVal value As CourtDataLayer)
+                _Current = value
+            End Set
+        End Property
+
+        ''' <summary>Where the data layer logs (the program's log).</summary>
+        Public Shared delegateLogMessage As cGlobal.LogMessageDelegate
+
         ''' <summary>The database server's date and time.</summary>
         Public Shared ReadOnly Property CurrentDate As Date
             Get

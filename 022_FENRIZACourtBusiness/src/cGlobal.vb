@@ -427,6 +427,79 @@ Namespace FENRIZA.Court.Business
         End Function
 #End Region
 
+#Region "Delegates the program sets"
+        Public Delegate Sub LogMessageDelegate(ByVal psMessage As String, ByVal pEx As Exception, ByVal pErrorType As Diagnostics.TraceEventType, ByVal pShownToUser As Boolean)
+        Public Delegate Function SelectTemplateDelegate(ByVal pCourtTypeID As Integer, ByVal pStatuteID As Integer) As cSentenceTemplate
+        Public Delegate Function SelectPartyAttorneyDelegate() As Integer
+        Public Delegate Function OverrideDelegate(ByVal pItem As FENRIZABaseClassItem, ByVal pOverrideType As String, ByVal pRight As String) As Boolean
+
+        ''' <summary>Where the business layer logs (the program's log).</summary>
+        Public Shared delegateLogMessage As LogMessageDelegate
+        ''' <summary>Lets the user choose a sentence template of a court type and statute.</summary>
+        Public delSelectTemplate As SelectTemplateDelegate
+        ''' <summary>Lets the user choose an attorney; 0 when none is chosen.</summary>
+        Public delSelectPartyAttorney As SelectPartyAttorneyDelegate
+        Private _OverrideDelegate As OverrideDelegate
+
+        Public Sub SetOverrideDelegate(ByVal pDelegate As OverrideDelegate)
+            _OverrideDelegate = pDelegate
+        End Sub
+
+        ''' <summary>Whether the user may (or a supervisor allows him to) make the change that needs the right; True when no check is set.</summary>
+        Public Function CheckOverride(ByVal pItem As FENRIZABaseClassItem, ByVal pOverrideType As String, ByVal pRight As String) As Boolean
+            Return _OverrideDelegate Is Nothing OrElse _OverrideDelegate(pItem, pOverrideType, pRight)
+        End Function
+
+        Public Shared Sub LogMessage(ByVal pMessage As String, ByVal pEx As Exception, ByVal pErrorType As Diagnostics.TraceEventType)
+            If delegateLogMessage IsNot Nothing Then delegateLogMessage(pMessage, pEx, pErrorType, False)
+        End Sub
+
+        ''' <summary>
+        ''' Whether a lookup group has court-type variants (the group's name followed by a court
+        ''' type's code, e.g. CourtFinalPleaTR).
+        ''' </summary>
+        Public Shared Function IsCourtTypeLookupGroup(ByVal pLookupGroup As String) As Boolean
+            Dim lGlobals As cGlobal = CourtDataLayer.GlobalsShared
+            If lGlobals Is Nothing OrElse String.IsNullOrEmpty(pLookupGroup) Then Return False
+            Dim lCodes As List(Of String) = lGlobals.CourtTypes.Select(Function(c) c.CourtTypeCode).Where(Function(c) Not String.IsNullOrEmpty(c)).ToList
+            Return lCodes.Any(Function(c) lGlobals.Lookups.LookupGroupExists(pLookupGroup & c))
+        End Function
+
+        ''' <summary>
+        ''' The global list of a table for the lookup screens: a lookup group's lookups (the court
+        ''' type's variant of the group when it has one), the parties of a primary party type, else
+        ''' the table's global list.
+        ''' </summary>
+        Public Function GetGlobalFromTableNameForDelegate(ByVal pTableName As String, ByVal pSubType As String, ByVal pLookupGroup As String, ByVal pCourtTypeCode As String) As IPTGBaseClassCollection
+            If String.Equals(pTableName, "tblLookup", StringComparison.OrdinalIgnoreCase) AndAlso Not String.IsNullOrEmpty(pLookupGroup) Then
+                Dim lGroup As String = If(Not String.IsNullOrEmpty(pCourtTypeCode) AndAlso Lookups.LookupGroupExists(pLookupGroup & pCourtTypeCode), pLookupGroup & pCourtTypeCode, pLookupGroup)
+                Return Lookups.GetLookups(lGroup)
+            End If
+            If String.Equals(pTableName, "tblParty", StringComparison.OrdinalIgnoreCase) Then
+                Select Case If(pSubType, "").ToUpper
+                    Case "JDG" : Return PartyJudges
+                    Case "ATT" : Return PartyAttorneys
+                    Case "OFF" : Return PartyOfficers
+                    Case "AGCY" : Return PartyAgencies
+                    Case Else : Return PartyUsers
+                End Select
+            End If
+            Return If(GetGlobalFromTableName(pTableName), LoadGlobalOfTable(pTableName))
+        End Function
+
+        ''' <summary>Loads the global list of the table when cGlobal has one.</summary>
+        Private Function LoadGlobalOfTable(ByVal pTableName As String) As IPTGBaseClassCollection
+            For Each lProp As Reflection.PropertyInfo In Me.GetType.GetProperties
+                If lProp.GetIndexParameters.Length > 0 OrElse Not GetType(IPTGBaseClassCollection).IsAssignableFrom(lProp.PropertyType) Then Continue For
+                If Not lProp.PropertyType.GetMethods.Any(Function(m) m.Name = "LoadAll") Then Continue For
+                Dim lItem As Type = CType(Activator.CreateInstance(lProp.PropertyType), IPTGBaseClassCollection).GetSingleItemType
+                Dim lInfo = FENRIZABaseClassItem.GetTableInfo(lItem)
+                If lInfo IsNot Nothing AndAlso String.Equals(lInfo.TableName, pTableName, StringComparison.OrdinalIgnoreCase) Then Return CType(lProp.GetValue(Me, Nothing), IPTGBaseClassCollection)
+            Next
+            Return Nothing
+        End Function
+#End Region
+
 #Region "Helpers"
         ''' <summary>Whether scanning runs through the 32-bit scanning helper (set from the workstation's settings).</summary>
         Public Shared Property Force32BitScanning As Boolean

@@ -1,0 +1,12 @@
+' What the civil and traffic citation entry (013) calls of the business library and this part
+' did not hold yet.
+Namespace FENRIZA.Court.Business
+
+    ''' <summary>How far the download of a document's file has come, in bytes.</summary>
+    Public Class ProgressUpdateEventArgs
+        Inherits EventArgs
+        Public Property AmountRetrieved As Long
+        Public Property TotalAmount As Long
+    End Class
+
+End Namespace
