@@ -6,16 +6,14 @@ Imports CourtEntities
 ''' <summary>
 ''' Citation details control for Civil Traffic UC.
 ''' </summary>
-Public Class ucCitationGrid
+Partial Public Class ucCitationGrid
     Inherits System.Windows.Forms.UserControl
     Implements FENRIZA.Court.Business.ICitationControl
 
 #Region "Private Variables"
-    Private _ParentCase As CourtEntities.EntryHeader = Nothing
+    Private _ParentCase As Business.cCase = Nothing
     Private _DLNumber As String = String.Empty
-    Private _charge As CourtEntities.EntissueLaw = Nothing
-    'this is need to determine what type of fields will be mandatory
-    Private In_Case As Boolean = False
+    Private _charge As Business.cCaseCharge = Nothing
     Private _ttbAgencyLoaded As Boolean = False
     Private _ttbStateLoaded As Boolean = False
     Private _ittbVehicleColorLoaded As Boolean = False

@@ -1,5 +1,3 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-<Global.System.ComponentModel.ToolboxItem(False)> _
 Partial Class ucCitationGrid
     Inherits System.Windows.Forms.UserControl
 

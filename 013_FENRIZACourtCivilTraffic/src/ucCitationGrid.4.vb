@@ -5,15 +5,15 @@ Imports FENRIZA.DradaNo
 Imports FENRIZA.CourtControls
 
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-<ToolboxItem(False)> Partial Public Class ucCitationGrid
+
+Partial Public Class ucCitationGrid
     Inherits UserControl
     Implements ICitationControl
 
 
 
     Private WithEvents _citation As cCitation
-    Public Property In_Case As Boolean = False Implements ICitationControl.IncaseCitation
+    Public Property In_Case As Boolean = False
 
 
     Public Shared Event NextStep As NextStepEventHandler
@@ -53,7 +53,7 @@ Imports FENRIZA.CourtControls
         End Get
 
     End Property
-    Public Property DLNumber As String Implements ICitationControl.DLNumber
+    Public Property DLNumber As String
         Set(value As String)
             _DLNumber = value
             txtDLNumber.Text = _DLNumber

@@ -4,7 +4,6 @@ Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.CourtControls
 Imports C1.Win.C1FlexGrid
 
-<System.ComponentModel.ToolboxItem(False)> _
 Partial Public Class ucCitationGrid
     Inherits System.Windows.Forms.UserControl
     Implements FENRIZA.Court.Business.ICitationControl
@@ -12,6 +11,7 @@ Partial Public Class ucCitationGrid
     'events for when the serious and fatal injury flags are checked.
     Public Event PromptForEventSerious(ByVal nCaseID As Integer, ByVal e As System.EventArgs)
     Public Event PromptForEventFatal(ByVal nCaseID As Integer, ByVal e As System.EventArgs)
+    Public Event PromptForEventSpeed(ByVal nCaseID As Integer, ByVal e As System.EventArgs)
     ''' <summary>
     ''' This re-raises all three prompts from the current checkbox and speed state, for example
     ''' after the values are filled in.
@@ -21,7 +21,7 @@ Partial Public Class ucCitationGrid
         chkFatalInjury_CheckedChanged(chkFatalInjury, EventArgs.Empty)
         CheckForSpeedPrompt()
     End Sub
-    Private Sub chkSeriousInjury_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chkSeriousInjury_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkSeriousInjury.CheckedChanged
         ' No prompts are raised while loading, filling or disposing, inside a case, or without a
         ' citation.
         If Not _loading AndAlso Not _filling AndAlso Not Me.Disposing AndAlso Not In_Case AndAlso Not Citation Is Nothing Then
@@ -33,7 +33,7 @@ Partial Public Class ucCitationGrid
             End If
         End If
     End Sub
-    Private Sub chkFatalInjury_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chkFatalInjury_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkFatalInjury.CheckedChanged
         If Not _loading AndAlso Not _filling AndAlso Not Me.Disposing AndAlso Not In_Case AndAlso Not Citation Is Nothing Then
             If chkFatalInjury.Checked Then
                 RaiseEvent PromptForEventFatal(Globals.Settings.CitationCaseEventRequired_FatalInjury, EventArgs.Empty)
@@ -66,7 +66,14 @@ Partial Public Class ucCitationGrid
         End If
     End Sub
 
-    Private Sub FocusControl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FocusControl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCitationNumber.Enter, ttbAgency.Enter, ttbJurisdiction.Enter, ttbOfficer.Enter, ttbOfficer2.Enter, ttbState.Enter, dtpViolationDate.Enter, _
+        chkAgressiveDriver.Enter, chkCommercialVehicle.Enter, chkCompanionCitation.Enter, chkConstructionZone.Enter, chkCrash.Enter, chkCriminalCourtRequired.Enter, chkDLSeized.Enter, chkDUILicenseSurrendered.Enter, chkDUIRefused.Enter, _
+        chkDUITemporaryPermitEligible.Enter, chkDirectionE.Enter, chkDirectionN.Enter, chkDirectionS.Enter, chkDirectionW.Enter, chkFatalInjury.Enter, chkHazardousMaterials.Enter, chkInfractionCourtRequired.Enter, chkInjury.Enter, _
+        chkMotorcycle.Enter, chkOfficerDeliveryVerification.Enter, chkOfficerReExam.Enter, chkPropertyDamage.Enter, chkSchoolZone.Enter, chkSeriousInjury.Enter, chkSixteenPassengerVehicle.Enter, chkViolationDUI.Enter, _
+        ittbVehicleColor.Enter, ittbVehicleMake.Enter, ittbVehicleStyle.Enter, luMethodOfArrest.Enter, luViolation.Enter, txtActualSpeed.Enter, txtAdditionalAlcoholLevel.Enter, txtAlcoholLevel.Enter, txtCheckDigit.Enter, txtDLNumber.Enter, _
+        txtDUILicenseNotSurrenderedReason.Enter, txtDUITemporaryPermitNotEligibleReason.Enter, txtDistanceFeet.Enter, txtDistanceMiles.Enter, txtOfNode.Enter, txtOfficer2Information.Enter, txtOfficerInformation.Enter, txtOtherComments.Enter, _
+        txtPostedSpeed.Enter, txtPropertyDamageAmount.Enter, txtRoadType.Enter, txtSpeedMeasurementDevice.Enter, txtVehicleTagExpirationYear.Enter, txtVehicleTagNumber.Enter, txtVehicleTrailerTagNumber.Enter, txtVehicleYear.Enter, _
+        txtViolationLocation.Enter, txtViolationTime.Enter
         If _loading Then Exit Sub
         If Not sender Is Nothing AndAlso Not DirectCast(sender, Control).IsDisposed AndAlso Not DirectCast(sender, Control).Disposing Then
             If TypeOf sender Is TextBox Then
@@ -82,7 +89,7 @@ Partial Public Class ucCitationGrid
 
 #Region "CitationControlMethods"
 
-    Public Function SaveCitation() As Boolean
+    Public Function SaveCitation() As Boolean Implements ICitationControl.SaveCitation
         If Not Citation Is Nothing Then
             ' This saves without validation, and the error text is thrown away.
             Return SaveCitation(False, String.Empty)
@@ -430,7 +437,7 @@ Partial Public Class ucCitationGrid
     End Sub
 
 
-    Private Sub txtViolationTime_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txtViolationTime_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtViolationTime.Validating
         Try
             GetValidTimeFromSomethingRidiculous()
         Catch ex As Exception

@@ -3,7 +3,6 @@ Imports FENRIZA.Court.CourtControls
 Imports FENRIZALib.Conversion
 
 
-<System.ComponentModel.ToolboxItem(False)> _
 Partial Public Class ucCitationGrid
   Inherits Windows.Forms.UserControl
   Implements Business.ICitationControl
@@ -61,7 +60,7 @@ Partial Public Class ucCitationGrid
   End Sub
 #End Region
 #Region "lblCopy_Click"
-  Private Sub lblCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblCopyCitation.Click
+  Private Sub lblCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblCopy.Click
     RaiseEvent CopyFromPreviousCitation(Citation, System.EventArgs.Empty)
   End Sub
 #End Region
@@ -81,7 +80,7 @@ Partial Public Class ucCitationGrid
   End Sub
 #End Region
 #Region "YearTextBox_Validating"
-  Private Sub YearTextBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtVehicleYear.Validating, txtOfNode.Validating
+  Private Sub YearTextBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtVehicleYear.Validating, txtOfNode.Validating, txtVehicleTagExpirationYear.Validating
     If Not Citation Is Nothing Then
       Dim tb As TextBox = TryCast(sender, TextBox)
       If Not tb Is Nothing Then
@@ -174,7 +173,13 @@ Partial Public Class ucCitationGrid
   End Function
 #End Region
 #Region "LeaveControl"
-  Private Sub LeaveControl(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCitationNumber.Leave, ttbRank.Leave, ttbViolation.Leave, ttbAgency.Leave, txtTitle.Leave, luActualSpeed.Leave, txtVehicleMake.Leave, luRuleType.Leave, ucTrafFeet.Leave, ittbCourtType.Leave, chkShowCourtSearch.Leave, txtComplaint.Leave, luViolationDescription.Leave, txtFeet.Leave, ttbOfficer2.Leave, ttbOfficer.Leave, dtViolationDate.Leave, txtCourt.Leave, ttbJurisdiction.Leave, blkStateTraffic.Leave, blkSchoolZone.Leave, blkMunicipalCode.Leave, blkLocalOrdinance.Leave, blkCountyCode.Leave, chkCrash.Leave, chkViolationDUI.Leave, luMethodOfArrest.Leave, ittbVehicleColor.Leave, ittbVehicleMake.Leave, ittbVehicleStyle.Leave, luPostedSpeedRange.Leave, ucPersonName.Leave, txtOfNode.Leave
+  Private Sub LeaveControl(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCitationNumber.Leave, ttbAgency.Leave, ttbOfficer2.Leave, ttbOfficer.Leave, dtpViolationDate.Leave, ttbJurisdiction.Leave, chkCrash.Leave, chkViolationDUI.Leave, luMethodOfArrest.Leave, ittbVehicleColor.Leave, ittbVehicleMake.Leave, ittbVehicleStyle.Leave, txtOfNode.Leave, _
+      chkAgressiveDriver.Leave, chkCommercialVehicle.Leave, chkCompanionCitation.Leave, chkConstructionZone.Leave, chkCriminalCourtRequired.Leave, chkDLSeized.Leave, chkDUILicenseSurrendered.Leave, chkDUIRefused.Leave, chkDUITemporaryPermitEligible.Leave, _
+      chkDirectionE.Leave, chkDirectionN.Leave, chkDirectionS.Leave, chkDirectionW.Leave, chkFatalInjury.Leave, chkHazardousMaterials.Leave, chkInfractionCourtRequired.Leave, chkInjury.Leave, chkMotorcycle.Leave, chkOfficerDeliveryVerification.Leave, _
+      chkOfficerReExam.Leave, chkPropertyDamage.Leave, chkSchoolZone.Leave, chkSeriousInjury.Leave, chkSixteenPassengerVehicle.Leave, luViolation.Leave, ttbState.Leave, txtActualSpeed.Leave, txtAdditionalAlcoholLevel.Leave, txtAlcoholLevel.Leave, _
+      txtCheckDigit.Leave, txtDLNumber.Leave, txtDUILicenseNotSurrenderedReason.Leave, txtDUITemporaryPermitNotEligibleReason.Leave, txtDistanceFeet.Leave, txtDistanceMiles.Leave, txtOfficer2Information.Leave, txtOfficerInformation.Leave, _
+      txtOtherComments.Leave, txtPostedSpeed.Leave, txtPropertyDamageAmount.Leave, txtRoadType.Leave, txtSpeedMeasurementDevice.Leave, txtVehicleTagExpirationYear.Leave, txtVehicleTagNumber.Leave, txtVehicleTrailerTagNumber.Leave, _
+      txtVehicleYear.Leave, txtViolationLocation.Leave, txtViolationTime.Leave
 
     If Not _loading Then
       ' Each control's resting background is restored when it is left. Check boxes use AliceBlue
@@ -388,7 +393,13 @@ Partial Public Class ucCitationGrid
     Return CitationNumberValidationAnswer.ValidNewCitation
   End Function
 #Region "KeyDown"
-  Private Sub KeyDown_Handler(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCitationNumber.KeyDown, ttbViolation.KeyDown, ttbJurisdiction.KeyDown, ttbOfficer2.KeyDown, ttbOfficer.KeyDown, txtVehicleMake.KeyDown, txtTitle.KeyDown, ttbRank.KeyDown, dtViolationDate.KeyDown, ttbAgency.KeyDown, txtOfficerInformation.KeyDown, txtVehicleYear.KeyDown, txtOfNode.KeyDown
+  Private Sub KeyDown_Handler(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCitationNumber.KeyDown, ttbJurisdiction.KeyDown, ttbOfficer2.KeyDown, ttbOfficer.KeyDown, dtpViolationDate.KeyDown, ttbAgency.KeyDown, txtOfficerInformation.KeyDown, txtVehicleYear.KeyDown, txtOfNode.KeyDown, _
+      chkAgressiveDriver.KeyDown, chkCommercialVehicle.KeyDown, chkCompanionCitation.KeyDown, chkConstructionZone.KeyDown, chkCrash.KeyDown, chkCriminalCourtRequired.KeyDown, chkDLSeized.KeyDown, chkDUILicenseSurrendered.KeyDown, chkDUIRefused.KeyDown, _
+      chkDUITemporaryPermitEligible.KeyDown, chkDirectionE.KeyDown, chkDirectionN.KeyDown, chkDirectionS.KeyDown, chkDirectionW.KeyDown, chkFatalInjury.KeyDown, chkHazardousMaterials.KeyDown, chkInfractionCourtRequired.KeyDown, chkInjury.KeyDown, _
+      chkMotorcycle.KeyDown, chkOfficerDeliveryVerification.KeyDown, chkOfficerReExam.KeyDown, chkPropertyDamage.KeyDown, chkSchoolZone.KeyDown, chkSeriousInjury.KeyDown, chkSixteenPassengerVehicle.KeyDown, chkViolationDUI.KeyDown, _
+      ittbVehicleColor.KeyDown, ittbVehicleMake.KeyDown, ittbVehicleStyle.KeyDown, luMethodOfArrest.KeyDown, luViolation.KeyDown, ttbState.KeyDown, txtActualSpeed.KeyDown, txtAdditionalAlcoholLevel.KeyDown, txtAlcoholLevel.KeyDown, txtCheckDigit.KeyDown, _
+      txtDUILicenseNotSurrenderedReason.KeyDown, txtDUITemporaryPermitNotEligibleReason.KeyDown, txtDistanceFeet.KeyDown, txtDistanceMiles.KeyDown, txtOfficer2Information.KeyDown, txtOtherComments.KeyDown, txtPostedSpeed.KeyDown, _
+      txtPropertyDamageAmount.KeyDown, txtRoadType.KeyDown, txtSpeedMeasurementDevice.KeyDown, txtVehicleTagExpirationYear.KeyDown, txtVehicleTagNumber.KeyDown, txtVehicleTrailerTagNumber.KeyDown, txtViolationLocation.KeyDown, txtViolationTime.KeyDown
     If Not _loading Then
       ' In the officer information box, Return and Tab both move on to the next step instead of
       ' moving between fields.
@@ -417,7 +428,7 @@ Partial Public Class ucCitationGrid
   End Sub
 #End Region
 #Region "txtDLNumber ReadOnlyChanged"
-  Private Sub txtDLNumber_ReadOnlyChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub txtDLNumber_ReadOnlyChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDLNumber.ReadOnlyChanged
     ' Any change to ReadOnly is reversed, so the box stays read-only.
     txtDLNumber.ReadOnly = True
   End Sub
@@ -469,8 +480,14 @@ Partial Public Class ucCitationGrid
   End Sub
 #End Region
 
+#Region "GotFocus"
+  Private Sub ucCitationGrid_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    ' Focus given to the grid itself goes on to the citation number, where keying starts.
+    txtCitationNumber.Focus()
+  End Sub
+#End Region
 #Region "LostFocus"
-  Private Sub ucCitationGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+  Private Sub ucCitationGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus, Me.Leave
     ' Changes are saved when focus leaves, but only if the citation is dirty.
     If Not Citation Is Nothing AndAlso Citation.IsDirty Then
       SaveCitation()
@@ -480,7 +497,7 @@ Partial Public Class ucCitationGrid
 
 
 #Region "OfficerChanged"
-  Private Sub OfficerChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub OfficerChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ttbOfficer.ValueChanged
     If Not _loading Then
 
 
@@ -513,7 +530,7 @@ Partial Public Class ucCitationGrid
   End Sub
 #End Region
 #Region "Officer2Changed"
-  Private Sub Officer2Changed(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub Officer2Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles ttbOfficer2.ValueChanged
     If Not _loading Then
 
     If Citation.Officer2ID > 0 Then

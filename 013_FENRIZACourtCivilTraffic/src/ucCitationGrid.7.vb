@@ -9,7 +9,6 @@ Imports FENRIZA.Court.BusinessFunctions
 Imports System.Text.RegularExpressions
 Imports CourtGlobals
 
-<System.ComponentModel.ToolboxItem(False)> _
 Partial Public Class ucCitationGrid
 	Inherits System.Windows.Forms.UserControl
 	Implements ICitationControl
@@ -110,7 +109,7 @@ Partial Public Class ucCitationGrid
 		End If
 	End Sub
 
-	Private Sub dtpViolationDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub dtpViolationDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpViolationDate.ValueChanged
 	End Sub
 
 End Class
