@@ -36,7 +36,7 @@ Namespace FENRIZA.Court.Business
             Get
                 Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
                 If lGlobals Is Nothing Then Return Nothing
-                Return lGlobals.CasePartyTypes.FirstOrDefault(Function(t) String.Equals(t.CasePartyTypeCode, CasePartyType, StringComparison.OrdinalIgnoreCase))
+                Return lGlobals.CasePartyTypes.FirstOrDefault(Function(t) String.Equals(t.CasePartyType, CasePartyType, StringComparison.OrdinalIgnoreCase))
             End Get
         End Property
 

@@ -234,12 +234,12 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property CasePartyTypeCode As String
+        Public Overridable Property CasePartyType As String
             Get
-                Return CStrFromObj(GetValue("CasePartyTypeCode"))
+                Return CStrFromObj(GetValue("CasePartyType"))
             End Get
             Set(ByVal value As String)
-                SetValue("CasePartyTypeCode", value)
+                SetValue("CasePartyType", value)
             End Set
         End Property
 

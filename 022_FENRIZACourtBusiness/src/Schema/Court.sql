@@ -972,7 +972,7 @@ CREATE TABLE tblCasePartyType (
     AllowPartyHistory BIT NULL,
     RespondingParty BIT NULL,
     FilingParty BIT NULL,
-    CasePartyTypeCode NVARCHAR(255) NULL,
+    CasePartyType NVARCHAR(255) NULL,
     ShowActiveProcessAlert BIT NULL,
     ShowCasePartyAttributes BIT NULL,
     DisposeRelatedParties BIT NULL
