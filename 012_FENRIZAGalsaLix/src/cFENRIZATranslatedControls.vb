@@ -163,7 +163,7 @@ Public Class CourtTranslatedTextBox
                 optionalValue = fldDef.LookupGroup
             End If
 
-            _DisplayClassObject = [global].GetGlobalFromTableName(fldDef.LookupTable, optionalValue, "", "")
+            _DisplayClassObject = [global].GetGlobalFromTableNameForDelegate(fldDef.LookupTable, optionalValue, "", "")
         End If
 
         ' If no global or field default is found, the previously cached collection is
