@@ -596,6 +596,7 @@ namespace C1.Win.C1FlexGrid
                 return rg;
             }
         }
+        bool _cursorCleared;
         bool RowModes { get { return _selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.ByRow || _selMode == SelectionModeEnum.RowRange || _selMode == SelectionModeEnum.ListBox; } }
 
         public void Select(int row, int col) { Select(row, col, row, col, true); }
@@ -621,6 +622,7 @@ namespace C1.Win.C1FlexGrid
             BeforeSelChange?.Invoke(this, se);
             if (se.Cancel) return;
             _row = r1; _col = c1; _rowSel = r2; _colSel = c2;
+            _cursorCleared = r1 < 0;
             if (_selMode == SelectionModeEnum.ListBox && (ModifierKeys & Keys.Control) == 0)
             {
                 _listSel.Clear();
