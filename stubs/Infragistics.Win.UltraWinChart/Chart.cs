@@ -107,8 +107,10 @@ namespace Infragistics.UltraChart.Resources.Appearance
 namespace Infragistics.Win.UltraWinChart
 {
     /// <summary>Draws the rows of its data source as columns, or as a pie when ChartType says so.</summary>
-    public class UltraChart : Control
+    public class UltraChart : Control, ISupportInitialize
     {
+        public void BeginInit() { }
+        public void EndInit() { }
         readonly List<(RectangleF Bounds, int Row, int Col, double Value)> _hits = new List<(RectangleF, int, int, double)>();
         object _source;
         public UltraChart()

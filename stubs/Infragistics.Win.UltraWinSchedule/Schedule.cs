@@ -210,13 +210,15 @@ namespace Infragistics.Win.UltraWinSchedule.CalendarCombo
 namespace Infragistics.Win.UltraWinSchedule
 {
     /// <summary>A date box with a drop-down calendar.</summary>
-    public class UltraCalendarCombo : DateTimePicker
+    public class UltraCalendarCombo : DateTimePicker, ISupportInitialize
     {
+        public void BeginInit() { }
+        public void EndInit() { }
         public UltraCalendarCombo() { Format = DateTimePickerFormat.Short; }
         public List<CalendarCombo.DateButton> DateButtons { get; } = new List<CalendarCombo.DateButton>();
         public UltraCalendarInfo CalendarInfo { get; set; }
         public UltraCalendarLook CalendarLook { get; set; }
-        public string NonAutoSizeHeight { get; set; }
+        public int NonAutoSizeHeight { get; set; }
         public AppearanceBase Appearance { get; set; } = new Appearance();
         public new object Value { get => base.Value; set { if (value is DateTime d) base.Value = d; else if (value != null && value != DBNull.Value) base.Value = Convert.ToDateTime(value); } }
         public string NullDateLabel { get; set; }

@@ -438,8 +438,10 @@ namespace Infragistics.Win.UltraWinSpellChecker
     }
 
     /// <summary>Checked spelling against a dictionary file; no dictionary ships here, so every word passes.</summary>
-    public class UltraSpellChecker : Component
+    public class UltraSpellChecker : Component, ISupportInitialize
     {
+        public void BeginInit() { }
+        public void EndInit() { }
         readonly Dictionary<Control, SpellCheckerSettings> _settings = new Dictionary<Control, SpellCheckerSettings>();
         public UltraSpellChecker() { }
         public UltraSpellChecker(IContainer container) { container?.Add(this); }

@@ -1,5 +1,4 @@
-// Stand-in for the vendor assembly Infragistics.Win: the namespace itself and the tab header's element types.
-namespace Infragistics.Win { internal static class Placeholder { } }
+// Stand-in for the vendor assembly Infragistics.Win: the tab header's element types.
 namespace Infragistics.Win.UltraWinTabs
 {
     // Parts of a tab header that a creation filter may reach; this stand-in's tab strips make none.
