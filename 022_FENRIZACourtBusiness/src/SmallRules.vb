@@ -57,4 +57,19 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
+    Partial Public Class cCounty
+        Public ReadOnly Property DisplayName As String
+            Get
+                Return CountyName
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cDocketCodes
+        ''' <summary>The docket code of that code that is (or is not) active.</summary>
+        Public Function GetByDocketCodeActive(ByVal pDocketCode As String, ByVal pActive As Boolean) As cDocketCode
+            Return Me.FirstOrDefault(Function(d) d.Active = pActive AndAlso String.Equals(If(d.DocketCode, "").Trim, If(pDocketCode, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
 End Namespace

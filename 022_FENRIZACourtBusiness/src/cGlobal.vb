@@ -316,6 +316,20 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Public ReadOnly Property Abbreviations As cAbbreviations
+            Get
+                Return GetGlobalCollection(Of cAbbreviations)()
+            End Get
+        End Property
+
+        ''' <summary>The county the court is in: the county whose OBTS code or name is the CountyCode setting, else the first.</summary>
+        Public ReadOnly Property County As cCounty
+            Get
+                Dim lCode As String = Settings.CountyCode
+                Return If(Counties.FirstOrDefault(Function(c) lCode <> "" AndAlso (String.Equals(c.OBTSCode, lCode, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(c.CountyName, lCode, StringComparison.OrdinalIgnoreCase))), Counties.FirstOrDefault)
+            End Get
+        End Property
+
         Public ReadOnly Property CheckAccounts As cCheckAccounts
             Get
                 Return GetGlobalCollection(Of cCheckAccounts)()
@@ -450,8 +464,8 @@ Namespace FENRIZA.Court.Business
             Return _OverrideDelegate Is Nothing OrElse _OverrideDelegate(pItem, pOverrideType, pRight)
         End Function
 
-        Public Shared Sub LogMessage(ByVal pMessage As String, ByVal pEx As Exception, ByVal pErrorType As Diagnostics.TraceEventType)
-            If delegateLogMessage IsNot Nothing Then delegateLogMessage(pMessage, pEx, pErrorType, False)
+        Public Shared Sub LogMessage(ByVal pMessage As String, ByVal pEx As Exception, ByVal pErrorType As Diagnostics.TraceEventType, Optional ByVal pShownToUser As Boolean = False)
+            If delegateLogMessage IsNot Nothing Then delegateLogMessage(pMessage, pEx, pErrorType, pShownToUser)
         End Sub
 
         ''' <summary>

@@ -123,6 +123,10 @@ Namespace FENRIZA.Court.Business
         Public Function GetByDescription(ByVal pValue As String) As cDocketCode
             Return Me.FirstOrDefault(Function(i) String.Equals(If(i.Description, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
         End Function
+
+        Public Function GetByDocketCode(ByVal pValue As String) As cDocketCode
+            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.DocketCode, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
     End Class
 
     Partial Public Class cEfileDocuments

@@ -58,7 +58,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cAbbreviations
-        Inherits FENRIZABaseClassCollection(Of cAbbreviation)
+        Inherits cGlobalList(Of cAbbreviation)
 
         Public Sub New()
         End Sub

@@ -133,6 +133,36 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property DocketCode As String
+            Get
+                Return CStrFromObj(GetValue("DocketCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("DocketCode", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ERecord As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ERecord"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ERecord", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property ERecordWithCertification As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ERecordWithCertification"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ERecordWithCertification", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property CourtTypeID As Integer
             Get

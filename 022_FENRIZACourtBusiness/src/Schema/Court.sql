@@ -1458,6 +1458,9 @@ CREATE TABLE tblDocketCode (
     Active BIT NULL,
     PromptDialogue BIT NULL,
     AutoDocket BIT NULL,
+    DocketCode NVARCHAR(255) NULL,
+    ERecord BIT NULL,
+    ERecordWithCertification BIT NULL,
     CourtTypeID INT NULL
 )
 GO
