@@ -132,7 +132,7 @@ Partial Public Class ucCitationGrid
 
 
         ' The violation date cannot be later than the database's current date and time.
-        dtpViolationDate.MaxDate = CourtGlobals.Database.GetCurrentDateTime
+        dtpViolationDate.MaxDate = CourtGlobals.Globals.Database.GetCurrentDateTime
         _loading = False
 
     End Sub
@@ -164,22 +164,22 @@ Partial Public Class ucCitationGrid
         If Citation IsNot Nothing AndAlso Citation.TemplateID > 0 Then
             ' With no statute, the speed fields keep their current IsRequired setting.
             If Citation.StatuteID > 0 Then
-                Dim statute As cStatute = CourtGlobals.Statutes.GetByStatuteID(Citation.StatuteID)
+                Dim statute As cStatute = CourtGlobals.Globals.Statutes.GetByStatuteID(Citation.StatuteID)
                 If statute IsNot Nothing Then
                     ' Violation codes 574 and 575 make ActualSpeed and PostedSpeed required. Any
                     ' other code makes them not required.
                     Dim vIsRequired As Boolean = If(String.Compare(statute.ViolationCode, "574", True) = 0 OrElse _
                                                          String.Compare(statute.ViolationCode, "575", True) = 0, True, False)
-                    If CourtGlobals.Templates(Citation.TemplateID).TemplateObjects.GetByTableNameFieldName("tblCitation", "ActualSpeed") IsNot Nothing Then
+                    If CourtGlobals.Globals.Templates(Citation.TemplateID).TemplateObjects.GetByTableNameFieldName("tblCitation", "ActualSpeed") IsNot Nothing Then
 
-                        CourtGlobals.Templates(Citation.TemplateID).TemplateObjects.GetByTableNameFieldName("tblCitation", "ActualSpeed").IsRequired = vIsRequired
+                        CourtGlobals.Globals.Templates(Citation.TemplateID).TemplateObjects.GetByTableNameFieldName("tblCitation", "ActualSpeed").IsRequired = vIsRequired
                     End If
-                    If CourtGlobals.Templates(Citation.TemplateID).TemplateObjects.GetByTableNameFieldName("tblCitation", "PostedSpeed") IsNot Nothing Then
-                        CourtGlobals.Templates(Citation.TemplateID).TemplateObjects.GetByTableNameFieldName("tblCitation", "PostedSpeed").IsRequired = vIsRequired
+                    If CourtGlobals.Globals.Templates(Citation.TemplateID).TemplateObjects.GetByTableNameFieldName("tblCitation", "PostedSpeed") IsNot Nothing Then
+                        CourtGlobals.Globals.Templates(Citation.TemplateID).TemplateObjects.GetByTableNameFieldName("tblCitation", "PostedSpeed").IsRequired = vIsRequired
                     End If
                 End If
             End If
-            With CourtGlobals.Templates(Citation.TemplateID).TemplateObjects
+            With CourtGlobals.Globals.Templates(Citation.TemplateID).TemplateObjects
                 Dim ltemplateobject As cTemplateObject = Nothing
                 For Each ctl As Control In Me.pnlCitation.Controls
                     Select Case True

@@ -61,7 +61,7 @@ Partial Public Class ucCitationGrid
 #End Region
 #Region "lblCopy_Click"
   Private Sub lblCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblCopy.Click
-    RaiseEvent CopyFromPreviousCitation(Citation, System.EventArgs.Empty)
+    RaiseEvent CopyFromPreviousCitation(Citation)
   End Sub
 #End Region
 
