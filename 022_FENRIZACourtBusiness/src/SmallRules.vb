@@ -72,4 +72,37 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cCourtType
+        ''' <summary>The right a user needs to work with cases of the court type.</summary>
+        Public ReadOnly Property GetRightName As String
+            Get
+                Return "CourtType" & CourtTypeCode
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCourtTypes
+        Public Function GetByCourtType(ByVal pCourtTypeCode As String) As cCourtType
+            Return Me.FirstOrDefault(Function(c) String.Equals(If(c.CourtTypeCode, "").Trim, If(pCourtTypeCode, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        ''' <summary>The court types the signed-in user may open cases in (inactive ones only with pIncludeInactive).</summary>
+        Public Function GetCollectionByCreatePermissions(Optional ByVal pIncludeInactive As Boolean = False) As List(Of cCourtType)
+            Dim lUser As FENRIZALib.FENRIZAUser = _DB.CurrentUser
+            Return Me.Where(Function(c) (pIncludeInactive OrElse c.Active) AndAlso lUser IsNot Nothing AndAlso lUser.Rights.CanAdd(c.GetRightName)).ToList
+        End Function
+    End Class
+
+    Partial Public Class cParty
+        Private _Rights As FENRIZALib.FENRIZARights
+
+        ''' <summary>The rights of the party's role (loaded once).</summary>
+        Public ReadOnly Property Rights As FENRIZALib.FENRIZARights
+            Get
+                If _Rights Is Nothing OrElse _Rights.RoleID <> UserRoleID Then _Rights = New UserSecurity(_DB).LoadRoleRights(UserRoleID, PartyID, 0)
+                Return _Rights
+            End Get
+        End Property
+    End Class
+
 End Namespace

@@ -464,6 +464,14 @@ Namespace FENRIZA.Court.Business
             Return _OverrideDelegate Is Nothing OrElse _OverrideDelegate(pItem, pOverrideType, pRight)
         End Function
 
+        ''' <summary>Asks for the override (a supervisor's login) that a change needing the right requires; True when granted or no check is set.</summary>
+        Public Function ShowOverrideForm(ByVal pItem As FENRIZABaseClassItem, ByVal pOverrideType As String, ByVal pRight As String) As Boolean
+            Return CheckOverride(pItem, pOverrideType, pRight)
+        End Function
+
+        ''' <summary>Set while the in-court screens print, so that printing is not started twice.</summary>
+        Public Property InCourtPrinting As Boolean
+
         Public Shared Sub LogMessage(ByVal pMessage As String, ByVal pEx As Exception, ByVal pErrorType As Diagnostics.TraceEventType, Optional ByVal pShownToUser As Boolean = False)
             If delegateLogMessage IsNot Nothing Then delegateLogMessage(pMessage, pEx, pErrorType, pShownToUser)
         End Sub

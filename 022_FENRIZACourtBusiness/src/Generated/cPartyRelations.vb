@@ -38,15 +38,6 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Private _Rights As cRights
-
-        <ForeignKeyTable("tblRight")>
-        Public ReadOnly Property Rights As cRights
-            Get
-                Return ChildList(_Rights, Me)
-            End Get
-        End Property
-
         ''' <summary>The cParties that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentParties As cParties
             Get

@@ -3332,5 +3332,8 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('ViewVORStatusColumn', 'ViewVORStatusColumn'),
     ('WaiveFees', 'WaiveFees')
 GO
+-- The right of the seed court type (cCourtType.GetRightName).
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('CourtTypeCT', 'Cases of court type CT')
+GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight
 GO
