@@ -407,7 +407,8 @@ namespace Infragistics.Win.UltraWinGrid
         public string MaskInput { get; set; }
         public Activation CellActivation { get => _activation; set { _activation = value; Sync(); } }
         public ValueList ValueList { get => _valueList; set { _valueList = value; Band?.Grid?.Refresh(); } }
-        public ColumnStyle Style { get; set; }
+        ColumnStyle _style;
+        public ColumnStyle Style { get => _style; set { if (_style == value) return; _style = value; Band?.Grid?.BuildView(); } }
         public AppearanceBase CellAppearance { get; set; } = new Appearance();
         public AppearanceBase CellButtonAppearance { get; set; } = new Appearance();
         public CellClickAction CellClickAction { get; set; }

@@ -74,6 +74,12 @@ namespace Infragistics.Win.UltraWinGrid
             View.CellValueChanged += (s, e) => { var c = CellAt(e.RowIndex, e.ColumnIndex); if (!_building && c != null) { AfterCellUpdate?.Invoke(this, new CellEventArgs(c)); } };
             View.CurrentCellDirtyStateChanged += (s, e) => { var c = ActiveCell; if (c != null && View.IsCurrentCellDirty) CellChange?.Invoke(this, new CellEventArgs(c)); };
             View.RowValidated += (s, e) => { var r = ViewRow(e.RowIndex); if (!_building && r != null) AfterRowUpdate?.Invoke(this, new RowEventArgs(r)); };
+            View.CellBeginEdit += (s, e) =>
+            {
+                // A row or cell set to anything but AllowEdit is not edited.
+                var c = CellAt(e.RowIndex, e.ColumnIndex);
+                if (c != null && (c.Row.Activation != Activation.AllowEdit || (c.Row.Cells.HasCell(c.Column, out var cell) && cell.Activation != Activation.AllowEdit))) e.Cancel = true;
+            };
             View.DataError += (s, e) => { e.ThrowException = false; Error?.Invoke(this, new ErrorEventArgs(e.Exception?.Message)); };
             View.Scroll += (s, e) => { if (e.ScrollOrientation == ScrollOrientation.VerticalScroll) BeforeRowRegionScroll?.Invoke(this, new BeforeRowRegionScrollEventArgs()); };
             View.Sorted += (s, e) => AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0]));
