@@ -39,7 +39,11 @@ Public Class BusinessTests
 
     <Fact>
     Public Sub LoginChecksThePasswordAsStored()
-        Assert.Equal("admin", _DL.LoginUser("admin", "admin", False, False, False).UserLogin)
+        Dim lUser As FENRIZALib.FENRIZAUser = _DL.LoginUser("admin", "admin", False, False, False)
+        Assert.Equal("admin", lUser.UserLogin)
+        Assert.True(lUser.Active AndAlso lUser.Rights.RoleActive)
+        Assert.True(lUser.Rights.CanAdd("CourtTypeCT"))
+        Assert.Equal({"CT"}, _DL.Globals.CourtTypes.GetCollectionByCreatePermissions().Select(Function(c) c.CourtTypeCode).ToArray)
         Assert.Null(_DL.LoginUser("admin", "wrong", False, False, False))
         Assert.Null(_DL.LoginUser("nobody", "admin", False, False, False))
         Dim lGuid As Integer = 0
