@@ -105,4 +105,56 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
+    Partial Public Class cQuerySave
+        Private _BeforePrint As Byte()
+        Private _Substituted As Boolean
+
+        ''' <summary>Stores the image (as PNG) as the signature of the saved field.</summary>
+        Public Sub ImportSignature(ByVal pImage As Drawing.Image)
+            Signature = ImageBytes(pImage)
+        End Sub
+
+        Public Sub ImportSignature(ByVal pStream As IO.Stream)
+            Using lImage As Drawing.Image = Drawing.Image.FromStream(pStream)
+                ImportSignature(lImage)
+            End Using
+        End Sub
+
+        ''' <summary>The signature as an image; Nothing when there is none.</summary>
+        Public Function GetSignatureImage() As Drawing.Image
+            If Signature Is Nothing OrElse Signature.Length = 0 Then Return Nothing
+            Return Drawing.Image.FromStream(New IO.MemoryStream(Signature))
+        End Function
+
+        ''' <summary>Before printing, an unsigned field shows pBlank in place of the signature.</summary>
+        Public Sub PrePrint(ByVal pBlank As Drawing.Image)
+            _Substituted = Signature Is Nothing OrElse Signature.Length = 0
+            If _Substituted Then
+                _BeforePrint = Signature
+                ImportSignature(pBlank)
+            End If
+        End Sub
+
+        ''' <summary>After printing, the blank shown in place of a missing signature is taken away again.</summary>
+        Public Sub PostPrint()
+            If _Substituted Then Signature = _BeforePrint
+            _Substituted = False
+        End Sub
+
+        Friend Shared Function ImageBytes(ByVal pImage As Drawing.Image) As Byte()
+            If pImage Is Nothing Then Return Nothing
+            Using lStream As New IO.MemoryStream
+                pImage.Save(lStream, Drawing.Imaging.ImageFormat.Png)
+                Return lStream.ToArray
+            End Using
+        End Function
+    End Class
+
+    Partial Public Class cParty
+        ''' <summary>Stores the image (as PNG) as the party's signature.</summary>
+        Public Sub ImportSignature(ByVal pImage As Drawing.Image)
+            Signature = cQuerySave.ImageBytes(pImage)
+        End Sub
+    End Class
+
 End Namespace

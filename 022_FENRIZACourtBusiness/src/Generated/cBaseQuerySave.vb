@@ -113,6 +113,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("varbinary")>
+        Public Overridable Property Signature As Byte()
+            Get
+                Return CType(GetValue("Signature"), Byte())
+            End Get
+            Set(ByVal value As Byte())
+                SetValue("Signature", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property QuerySaveHeaderID As Integer
             Get

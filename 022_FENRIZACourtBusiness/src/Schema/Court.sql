@@ -2367,6 +2367,7 @@ CREATE TABLE tblQuerySave (
     SourceTableID INT NULL,
     QueryFieldID INT NULL,
     QueryID INT NULL,
+    Signature VARBINARY(MAX) NULL,
     QuerySaveHeaderID INT NULL
 )
 GO
