@@ -408,7 +408,7 @@ Partial Public Class ImageViewer
 
     Public Sub RedactModePDF()
         Try
-            Dim redactBtn = DirectCast(utmMain.Tools("btnRedact"), ButtonTool)
+            Dim redactBtn = DirectCast(utmMain.Tools("btnRedact"), Infragistics.Win.UltraWinToolbars.ButtonTool)
             ' The caption is the mode flag. "Redact" or "Redact Image" means not yet redacting,
             ' and any other caption means save on this click. Renaming either caption elsewhere
             ' changes which branch runs.

@@ -582,7 +582,7 @@ Partial Public Class ImageViewer
 
         Dim ximg As ImageX = Nothing
         Try
-            Dim savetooptions As New SaveOptions
+            Dim savetooptions As New Drarivan.ImagXpressSdk.SaveOptions
             savetooptions.Format = ImageXFormat.Tiff
             ' Tiff compression depends on whether the source is black and white and on
             ' RetainReceivedImageFormat.

@@ -9,9 +9,9 @@ Public Delegate Sub NextStepEventHandler(ByVal sender As Object, ByVal e As Even
 Public Delegate Sub PreviousStepEventHandler(ByVal sender As Object, ByVal e As EventArgs)
 Public Delegate Sub FocusNextStepEventHandler(ByVal sender As Object, ByVal e As EventArgs)
 Public Delegate Sub SetPreviousCitationEventHandler(ByVal sender As Object, ByVal e As EventArgs)
-''' <summary>The handler writes the statute or template ID into sender.</summary>
+''' <summary>The handler writes the statute ID into sender.</summary>
 Public Delegate Sub GetStatuteIDEventHandler(ByRef sender As Integer, ByVal e As EventArgs)
-Public Delegate Sub GetTemplateIDEventHandler(ByRef sender As Integer, ByVal e As EventArgs)
+Public Delegate Sub GetTemplateIDEventHandler(ByVal sender As Object, ByVal e As EventArgs)
 
 Partial Public Class ucCitationGrid
 
