@@ -157,4 +157,50 @@ Namespace FENRIZA.Court.Business
         End Sub
     End Class
 
+    Partial Public Class cEvent
+        ''' <summary>How many cases are scheduled on the event.</summary>
+        Public ReadOnly Property EventCountScheduled As Integer
+            Get
+                Return If(IsNew, 0, CIntFromObj(Scalar(_DB, "SELECT COUNT(*) FROM tblCaseEvent WHERE EventID = @EventID", "@EventID", EventID)))
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cAppealParty
+        Public Enum enumAppealPartyType
+            Appellant = 0
+            eAppellant = Appellant
+            Appellee = 1
+            eAppellee = Appellee
+            AppellantAttorney = 2
+            eAppellantAttorney = AppellantAttorney
+            AttorneyOfAppellant = AppellantAttorney
+            AppelleeAttorney = 3
+            eAppelleeAttorney = AppelleeAttorney
+            AttorneyOFAppellee = AppelleeAttorney
+        End Enum
+
+        Public Property ePartyType As enumAppealPartyType
+            Get
+                Return CType(CIntFromObj(PartyType), enumAppealPartyType)
+            End Get
+            Set(ByVal value As enumAppealPartyType)
+                PartyType = CInt(value).ToString
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cCaseCompliance
+        Public Enum enumD6Action
+            None = 0
+            Update = 1
+        End Enum
+    End Class
+
+    Partial Public Class cStorageItem
+        Public Shared Function CaseIDFromStorageItemID(ByVal pStorageItemID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT CaseID FROM tblStorageItem WHERE StorageItemID = @ID", "@ID", pStorageItemID))
+        End Function
+    End Class
+
 End Namespace
