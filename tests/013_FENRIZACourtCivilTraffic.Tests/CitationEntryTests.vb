@@ -1,0 +1,163 @@
+' Tests of civil and traffic citation entry against the SQL Server stand-in with the schema of
+' 022_FENRIZACourtBusiness/src/Schema/Court.sql loaded (COURT_TEST_DB, else 127.0.0.1:1433).
+' The citation grid is shown on a form, so these run under Xvfb.
+Public Class CourtDatabaseFixture
+    Implements IDisposable
+
+    Public ReadOnly DataLayer As CourtDataLayer
+
+    Public Sub New()
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+        DataLayer = New CourtDataLayer(True, lConnection, False, 0)
+        DataLayer.LoginUser("admin", "admin", True, False, False)
+        CourtGlobals.Globals = DataLayer.Globals
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DataLayer.Dispose()
+    End Sub
+End Class
+
+Public Class CitationEntryTests
+    Implements IClassFixture(Of CourtDatabaseFixture)
+
+    Private ReadOnly _DL As CourtDataLayer
+
+    Public Sub New(ByVal pFixture As CourtDatabaseFixture)
+        _DL = pFixture.DataLayer
+    End Sub
+
+    ''' <summary>The grid on a shown form, bound to a new citation.</summary>
+    Private Function ShowGrid(ByVal pCitation As cCitation) As ucCitationGrid
+        Dim lForm As New Form With {.ShowInTaskbar = False}
+        Dim lGrid As New ucCitationGrid(pCitation)
+        lForm.Controls.Add(lGrid)
+        lForm.Show()
+        Application.DoEvents()
+        Return lGrid
+    End Function
+
+    ''' <summary>Closes the message box that the grid shows, once it is up.</summary>
+    Private Shared Function CloseMessageBoxes() As Timer
+        Dim lTimer As New Timer With {.Interval = 200}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                        If f.Modal Then f.Close()
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Return lTimer
+    End Function
+
+    <Fact>
+    Public Sub CitationKeyedInTheGridIsSavedAsACaseWithItsCharge()
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals)
+        Dim lGrid As ucCitationGrid = ShowGrid(lCitation)
+        Dim lNumber As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
+        lGrid.txtCitationNumber.Text = lNumber
+        lGrid.txtViolationLocation.Text = "MAIN ST AND 5TH"
+        lGrid.txtActualSpeed.Text = "80"
+        lGrid.txtPostedSpeed.Text = "55"
+        lGrid.chkCrash.Checked = True
+        lGrid.txtVehicleTagNumber.Text = "ABC123"
+        Assert.True(lGrid.SaveCitation())
+        Assert.True(lCitation.CitationID > 0)
+
+        Dim lStatute As New cStatute(_DL.DataBase, _DL.Globals) With {.StatuteCode = "316.183", .DefaultCourtTypeCode = "CT", .Active = True}
+        lStatute.Save()
+        Dim lCharge As New cCaseCharge(_DL.DataBase, _DL.Globals) With {.InitialStatuteID = lStatute.StatuteID}
+        Dim lParty As New cParty(_DL.DataBase, _DL.Globals)
+        lParty.Save()
+        Dim lCase As cCase = bCitation.SaveCitationAndCreateCase(lCharge, lParty, lCitation, _DL.Globals.LoggedInParty.PartyID, _DL.Globals, 0, New List(Of cPartyInfo), New List(Of cCaseCharge))
+
+        Assert.NotNull(lCase)
+        Dim lStored As cCitation = cCitations.GetCitationByCitationNumber(lNumber)
+        Assert.Equal(lCase.CaseID, lStored.CaseID)
+        Assert.Equal("MAIN ST AND 5TH", lStored.ViolationLocation)
+        Assert.Equal(80, lStored.ActualSpeed)
+        Assert.True(lStored.Crash)
+        Assert.Contains(lCase.CaseCharges.Items, Function(c) c.CitationID = lStored.CitationID AndAlso c.InitialStatuteID = lStatute.StatuteID)
+    End Sub
+
+    <Fact>
+    Public Sub BatchSearchFindsTheAgencysScannedBatchesOnly()
+        Dim lAgency As String = "AG" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim lBatch As New cBatch(_DL.DataBase, _DL.Globals) With {.Agency = lAgency, .CreateDate = Date.Today, .ScanCompleteDate = Date.Now}
+        lBatch.Save()
+        Dim lUnscanned As New cBatch(_DL.DataBase, _DL.Globals) With {.Agency = lAgency, .CreateDate = Date.Today}
+        lUnscanned.Save()
+
+        Dim lFound As cBatchs = bCitation.GetBatchesForAgency(lAgency, Date.Today.AddDays(-1), Date.Today)
+        Assert.Equal({lBatch.BatchID}, lFound.Items.Select(Function(b) b.BatchID).ToArray)
+        Assert.Empty(bCitation.GetBatchesForAgency("OTHER" & lAgency, Date.Today.AddDays(-1), Date.Today).Items)
+    End Sub
+
+    <Fact>
+    Public Sub TagYearValidationRefusesABadYearAndCompletesAShortOne()
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals)
+        Dim lGrid As ucCitationGrid = ShowGrid(lCitation)
+        Using lCloser As Timer = CloseMessageBoxes()
+            lGrid.txtVehicleTagExpirationYear.Text = "2999"
+            lGrid.ValidateChildren()
+            Assert.Equal("", lGrid.txtVehicleTagExpirationYear.Text)
+            Assert.Equal(0, lCitation.VehicleTagExpirationYear)
+
+            lGrid.txtVehicleTagExpirationYear.Text = "7"
+            lGrid.ValidateChildren()
+            Assert.Equal("2007", lGrid.txtVehicleTagExpirationYear.Text)
+            Assert.Equal(2007, lCitation.VehicleTagExpirationYear)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InjuryBoxesAskForTheirCaseEventsAndClearThem()
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals)
+        Dim lGrid As ucCitationGrid = ShowGrid(lCitation)
+        Dim lFatal As New List(Of Integer)
+        Dim lSerious As New List(Of Integer)
+        AddHandler lGrid.PromptForEventFatal, Sub(n, e) lFatal.Add(n)
+        AddHandler lGrid.PromptForEventSerious, Sub(n, e) lSerious.Add(n)
+
+        lGrid.chkFatalInjury.Checked = True
+        lGrid.chkSeriousInjury.Checked = True
+        lGrid.chkFatalInjury.Checked = False
+        Assert.Equal({_DL.Globals.Settings.CitationCaseEventRequired_FatalInjury, 0}, lFatal.ToArray)
+        Assert.Equal({_DL.Globals.Settings.CitationCaseEventRequired_SeriousInjury}, lSerious.ToArray)
+
+        ' Inside a case the boxes ask for nothing.
+        lGrid.In_Case = True
+        lGrid.chkSeriousInjury.Checked = False
+        Assert.Single(lSerious)
+    End Sub
+
+    <Fact>
+    Public Sub FieldsLightUpOnEnteringAndRestOnLeaving()
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals)
+        Dim lGrid As ucCitationGrid = ShowGrid(lCitation)
+        Dim lHighlighted As New List(Of String)
+        AddHandler CType(lGrid, ICitationControl).HighlightField, Sub(f, e) lHighlighted.Add(f)
+        Dim lForm As Form = lGrid.FindForm
+
+        lForm.ActiveControl = lGrid.txtActualSpeed
+        Assert.Equal(Color.LemonChiffon, lGrid.txtActualSpeed.BackColor)
+        lForm.ActiveControl = lGrid.chkFatalInjury
+        Assert.Equal(Color.White, lGrid.txtActualSpeed.BackColor)
+        Assert.Equal(Color.LemonChiffon, lGrid.chkFatalInjury.BackColor)
+        lForm.ActiveControl = lGrid.txtViolationLocation
+        Assert.Equal(Color.AliceBlue, lGrid.chkFatalInjury.BackColor)
+        Assert.Equal({"tblCitation.ActualSpeed", "tblCitation.FatalInjury", "tblCitation.ViolationLocation"}, lHighlighted.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub ViolationTimeIsReadAsTyped()
+        Dim lGrid As ucCitationGrid = ShowGrid(New cCitation(_DL.DataBase, _DL.Globals))
+        lGrid.txtViolationTime.Text = "130p"
+        lGrid.ValidateChildren()
+        Assert.Equal("1:30 PM", lGrid.txtViolationTime.Text)
+        lGrid.txtViolationTime.Text = "1745"
+        lGrid.ValidateChildren()
+        Assert.Equal("5:45 PM", lGrid.txtViolationTime.Text)
+    End Sub
+
+End Class
