@@ -55,7 +55,7 @@ namespace Infragistics.Win.UltraWinDock
         public DockableControlPane(string key, string text, Control control) { Key = key; Text = text; Control = control; }
         public Control Control { get; set; }
         public Rectangle OriginalControlBounds { get; set; }
-        public int FlyoutSize { get; set; }
+        public Size FlyoutSize { get; set; }
         public override bool Closed
         {
             get => _closed;

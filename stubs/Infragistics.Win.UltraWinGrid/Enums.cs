@@ -5,7 +5,6 @@ namespace Infragistics.Win.UltraWinGrid
     public enum AllowAddNew { Default, No, Yes }
     public enum AllowColMoving { Default, NotAllowed, WithinBand }
     public enum AllowColSizing { Default, None, Free, Synchronized }
-    public enum AllowGroupBy { Default, No, Yes }
     [System.Flags] public enum AllowMultiCellOperation { Copy = 1, CopyWithHeaders = 2, Cut = 4 }
     public enum AllowRowSummaries { False, True }
     public enum AutoFitStyle { None, ExtendLastColumn, ResizeAllColumns }

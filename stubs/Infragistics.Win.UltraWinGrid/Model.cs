@@ -39,7 +39,7 @@ namespace Infragistics.Win.UltraWinGrid
         public AllowColMoving AllowColMoving { get; set; }
         public AllowColSizing AllowColSizing { get; set; }
         public DefaultableBoolean AllowDelete { get; set; }
-        public AllowGroupBy AllowGroupBy { get; set; }
+        public DefaultableBoolean AllowGroupBy { get; set; }
         public AllowMultiCellOperation AllowMultiCellOperations { get; set; }
         public DefaultableBoolean AllowRowFiltering { get; set; }
         public RowLayoutSizing AllowRowLayoutCellSizing { get; set; }
@@ -108,7 +108,7 @@ namespace Infragistics.Win.UltraWinGrid
         public AppearanceBase SplitterBarHorizontalAppearance { get; set; } = new Appearance();
         public AutoFitStyle AutoFitStyle { get; set; }
         public UIElementBorderStyle BorderStyle { get; set; }
-        public bool CaptionVisible { get; set; }
+        public DefaultableBoolean CaptionVisible { get; set; }
         public DefaultableBoolean ColumnChooserEnabled { get; set; }
         public int InterBandSpacing { get; set; }
         public LoadStyle LoadStyle { get; set; }

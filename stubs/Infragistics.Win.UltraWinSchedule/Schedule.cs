@@ -151,7 +151,7 @@ namespace Infragistics.Win.UltraWinSchedule
     public class UltraMonthViewSingle : UltraMonthViewMulti
     {
         public UltraMonthViewSingle() { MonthDimensions = new Size(1, 1); }
-        public bool ShowClickToAddIndicator { get; set; }
+        public DefaultableBoolean ShowClickToAddIndicator { get; set; }
         public bool AutoAppointmentDialog { get; set; }
     }
 
@@ -183,9 +183,9 @@ namespace Infragistics.Win.UltraWinSchedule
         public event CancelableAppointmentsEventHandler BeforeAppointmentsMoved;
         public event BeforeAppointmentResizedEventHandler BeforeAppointmentResized;
         public int TimeSlotInterval { get; set; }
-        public bool AllowColumnResizing { get; set; }
+        public DefaultableBoolean AllowColumnResizing { get; set; }
         public bool AutoAppointmentDialog { get; set; }
-        public bool ShowClickToAddIndicator { get; set; }
+        public DefaultableBoolean ShowClickToAddIndicator { get; set; }
         internal override void Reload()
         {
             _list.Items.Clear();

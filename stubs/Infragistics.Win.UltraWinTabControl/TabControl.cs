@@ -147,7 +147,7 @@ namespace Infragistics.Win.UltraWinTabControl
         public DefaultableInteger InterTabSpacing { get; set; }
         public int MinTabWidth { get; set; }
         public int MaxTabWidth { get; set; }
-        public bool UseMnemonics { get; set; }
+        public DefaultableBoolean UseMnemonics { get; set; }
         public bool ShowTabListButton { get; set; }
         public bool MultiRow { get; set; }
         public ImageList ImageList { get; set; }

@@ -543,7 +543,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public MiniToolbarSettings MiniToolbar { get; } = new MiniToolbarSettings();
         public PopupMenuSettings MenuSettings { get; } = new PopupMenuSettings();
         public ToolbarStyle Style { get; set; }
-        public bool DesignerFlags { get; set; }
+        public int DesignerFlags { get; set; }
         public int ShowFullMenusDelay { get; set; }
         public bool MdiMergeable { get; set; }
         public bool LockToolbars { get; set; }

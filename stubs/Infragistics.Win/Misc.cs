@@ -176,7 +176,7 @@ namespace Infragistics.Win.Misc.CommonControls
         public AnimationType AnimationSource { get; set; }
         public bool AutoCenter { get; set; }
         public bool AutoPlay { get; set; }
-        public UIElementBorderStyle BorderStyle { get; set; }
+        public BorderStyle BorderStyle { get; set; }
         public int AnimationSpeed { get; set; }
         public bool AnimationEnabled { get; set; }
         public bool Animating { get; private set; }
@@ -352,7 +352,7 @@ namespace Infragistics.Win.UltraWinDataSource
         public string Key { get; set; }
         public Type DataType { get; set; } = typeof(string);
         public object DefaultValue { get; set; }
-        public bool ReadOnly { get; set; }
+        public DefaultableBoolean ReadOnly { get; set; }
     }
 
     public class UltraDataRow
@@ -372,9 +372,9 @@ namespace Infragistics.Win.UltraWinDataSource
         readonly UltraDataSource _owner;
         internal UltraDataBand(UltraDataSource owner) { _owner = owner; Columns = new ColumnsCollection(owner); }
         public string Key { get; set; } = "Band 0";
-        public bool AllowAdd { get; set; } = true;
-        public bool AllowDelete { get; set; } = true;
-        public bool ReadOnly { get; set; }
+        public DefaultableBoolean AllowAdd { get; set; }
+        public DefaultableBoolean AllowDelete { get; set; }
+        public DefaultableBoolean ReadOnly { get; set; }
         public ColumnsCollection Columns { get; }
         public class ColumnsCollection : List<UltraDataColumn>
         {
