@@ -19,7 +19,7 @@ Public NotInheritable Class Print
 
         ' Nothing prints unless the user confirms the dialog. Cancelling still disposes both
         ' the dialog and the text document.
-        Using oPrint As TextPrint = New TextPrint(BatchPrintText(batch))
+        Using oPrint As TextPrint = New TextPrint(bCitation.BatchPrintText(batch))
             Using oPrintDialog As PrintDialog = New PrintDialog
                 If oPrintDialog.ShowDialog = DialogResult.OK Then
                     oPrint.PrinterSettings = oPrintDialog.PrinterSettings
