@@ -1338,7 +1338,8 @@ CREATE TABLE tblCounty (
     CountyName NVARCHAR(255) NULL,
     OBTSCode NVARCHAR(255) NULL,
     BookingNumberLengthMax INT NULL,
-    BookingNumberLengthMin INT NULL
+    BookingNumberLengthMin INT NULL,
+    DisplayOrder INT NULL
 )
 GO
 
@@ -1441,7 +1442,8 @@ GO
 CREATE TABLE tblCourtTypeQuery (
     CourtTypeQueryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
-    QueryID INT NULL
+    QueryID INT NULL,
+    DisplayOrder INT NULL
 )
 GO
 
@@ -1718,7 +1720,8 @@ CREATE TABLE tblFee (
     CaseMasterFinancialID INT NULL,
     CourtTypeID INT NULL,
     CourtTypePresentationID INT NULL,
-    FeeGroupID INT NULL
+    FeeGroupID INT NULL,
+    ICPEnabled BIT NULL
 )
 GO
 
@@ -1774,7 +1777,8 @@ CREATE TABLE tblFieldDefault (
     LookupGroupField NVARCHAR(255) NULL,
     LookupRequired BIT NULL,
     LookupAllowNull BIT NULL,
-    ExportTypeID INT NULL
+    ExportTypeID INT NULL,
+    LookupValueField NVARCHAR(255) NULL
 )
 GO
 
@@ -2552,7 +2556,9 @@ CREATE TABLE tblScanBatchType (
 GO
 
 CREATE TABLE tblSentenceTemplate (
-    SentenceTemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    SentenceTemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TemplateName NVARCHAR(255) NULL,
+    DisplayOrder INT NULL
 )
 GO
 
@@ -2738,7 +2744,8 @@ CREATE TABLE tblTemplateObject (
     ComboListValue NVARCHAR(255) NULL,
     FieldQuestion NVARCHAR(255) NULL,
     IsLookupButtonLookup BIT NULL,
-    TemplateID INT NULL
+    TemplateID INT NULL,
+    RowStyle NVARCHAR(255) NULL
 )
 GO
 
@@ -2844,6 +2851,13 @@ CREATE TABLE tblZipCode (
     CreateDate DATETIME NULL,
     ModifyDate DATETIME NULL,
     ZipCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblHoliday (
+    HolidayID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HolidayDate DATETIME NULL,
+    Description NVARCHAR(255) NULL
 )
 GO
 -- Tables that only the given SQL names (no business class of their own).
