@@ -336,7 +336,7 @@ Public Class FENRIZAIndTranslatedTextBox
     End Function
 
     <EditorBrowsable(False)>
-    Public Property FENRIZASelectedObject() As Object
+    Public Property FENRIZASelectedObject() As Object Implements FENRIZA.DradaNo.IPTGIndependantObjectSupport.FENRIZASelectedObject
         Get
             Return Me._SelectedObject
         End Get

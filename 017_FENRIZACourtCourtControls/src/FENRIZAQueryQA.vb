@@ -222,7 +222,7 @@ Public Class FENRIZAQueryQA
                 _FieldSystemType = Nothing
                 Me._BaseQueryField = value
                 If Not value Is Nothing Then
-                    _FieldSystemType = value.FieldSystemType
+                    _FieldSystemType = Type.GetType(value.FieldSystemType)
                 End If
             End Set
         End Property

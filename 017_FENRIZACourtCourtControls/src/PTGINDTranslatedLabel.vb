@@ -126,7 +126,7 @@ Public Class PTGINDTranslatedLabel
         End If
         Return True
     End Function
-    Public Sub Init() Implements DradaNo.IPTGIndependantObjectSupport.Init
+    Public Sub Init()
         ' Without a selected object, Value keeps its current content.
         If FENRIZASelectedObject Is Nothing Then Exit Sub
         Value = FieldByName(FENRIZASelectedObject, FENRIZAValueFieldName)
@@ -134,7 +134,7 @@ Public Class PTGINDTranslatedLabel
 
     'Handle Expanding this into the auto databind for you semi automatically
     'Assuming someone set the SourceObject property (which is the default property for a custom databind type like this)
-    Public Sub HandleAutoBinding(ByVal sender As Object, ByVal e As PropertyChangedEventArgs) Implements DradaNo.IPTGIndependantObjectSupport.HandleAutoBinding
+    Public Sub HandleAutoBinding(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
         ' Property names are compared without regard to case. Changes to any other property are
         ' ignored.
         If e.PropertyName.ToLower = FENRIZAValueFieldName.ToLower Then
@@ -154,7 +154,7 @@ Public Class PTGINDTranslatedLabel
     <Editor(GetType(FENRIZA.GalsaLix.FENRIZASingleClassFieldSelectorWithGlobals), GetType(System.Drawing.Design.UITypeEditor))> _
     <System.ComponentModel.Category("FENRIZA Ind TransText")> _
     <System.ComponentModel.DefaultValue("")> _
-    Public Property FENRIZALookupDisplayField() As String Implements IPTGDisplayFieldSupport.FENRIZALookupDisplayField
+    Public Property FENRIZALookupDisplayField() As String
         Get
             Return _FENRIZALookupDisplayField
         End Get
@@ -292,7 +292,7 @@ Public Class PTGINDTranslatedLabel
     Protected _AllowNull As Boolean = True
     Protected _NULLText As String = ""
 
-    Public Property FENRIZADisplayClass() As String Implements DradaNo.IPTGIndependantObjectSupport.FENRIZADisplayClass
+    Public Property FENRIZADisplayClass() As String Implements DradaNo.IPTGDisplayFieldSupport.FENRIZADisplayClass
         Get
             Return _DisplayClass
         End Get
@@ -317,7 +317,7 @@ Public Class PTGINDTranslatedLabel
     ''' matches Value under FENRIZAFilter. Otherwise it returns the matched item's
     ''' FENRIZADisplayField.
     ''' </summary>
-    Public Function DoConversion() As String Implements DradaNo.IPTGDisplayFieldSupport.DoConversion
+    Public Function DoConversion() As String
         Dim dataclass As IPTGBaseClassCollection = GetFENRIZADisplayClassObject()
         If dataclass IsNot Nothing Then
             Dim item As FENRIZABaseClassItem = dataclass.GetItemByFieldValue(FENRIZALookupValueField, Value, FENRIZAFilter)
@@ -330,7 +330,7 @@ Public Class PTGINDTranslatedLabel
         Return "{Loading...}"
     End Function
 
-    Public Function GetFENRIZADisplayClassObject() As IPTGBaseClassCollection Implements DradaNo.IPTGDisplayFieldSupport.GetFENRIZADisplayClassObject
+    Public Function GetFENRIZADisplayClassObject() As IPTGBaseClassCollection
         Return FENRIZADisplayClassObject
     End Function
 #End Region

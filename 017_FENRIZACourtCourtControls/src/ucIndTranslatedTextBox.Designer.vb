@@ -22,7 +22,7 @@ Partial Class ucIndTranslatedTextBox
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.fenrizaTextBox = New FENRIZA.DradaNo.FENRIZAIndTranslatedTextBox()
+        Me.fenrizaTextBox = New FENRIZAIndTranslatedTextBox()
         Me.SuspendLayout()
         '
         'fenrizaTextBox
@@ -58,6 +58,6 @@ Partial Class ucIndTranslatedTextBox
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents fenrizaTextBox As FENRIZA.DradaNo.FENRIZAIndTranslatedTextBox
+    Friend WithEvents fenrizaTextBox As FENRIZAIndTranslatedTextBox
 
 End Class

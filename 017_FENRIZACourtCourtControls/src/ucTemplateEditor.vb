@@ -185,7 +185,7 @@ Public Class ucTemplateEditor
         Dim Props As System.ComponentModel.PropertyDescriptorCollection = System.ComponentModel.TypeDescriptor.GetProperties(tObject.GetType())
         For Each p As System.ComponentModel.PropertyDescriptor In Props
             ' Apply the property filter
-            Dim att As ComponentModel.BrowsableAttribute = CType(p.Attributes(GetType(ComponentModel.BrowsableAttribute)), ComponentModel.BrowsableAttribute)
+            Dim att As System.ComponentModel.BrowsableAttribute = CType(p.Attributes(GetType(System.ComponentModel.BrowsableAttribute)), System.ComponentModel.BrowsableAttribute)
             ' Properties marked Browsable(False) are left out of the field list.
             If Not att Is Nothing _
                   And Not att.Browsable Then
