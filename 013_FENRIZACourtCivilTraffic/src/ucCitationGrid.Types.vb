@@ -84,14 +84,13 @@ Partial Public Class ucCitationGrid
                 txtCitationNumber.Text = Citation.CitationNumber
                 txtCheckDigit.Text = Citation.CheckDigit
             End If
-            If pcitation IsNot Nothing AndAlso Citation IsNot Nothing Then
-                Citation.AgencyID = pcitation.AgencyID
-                Citation.VehicleState = pcitation.VehicleState
-                Citation.VehicleColor = pcitation.VehicleColor
-                Citation.VehicleMake = pcitation.VehicleMake
-                Citation.VehicleStyle = pcitation.VehicleStyle
-            End If
             InitializeTranslatedTextBoxes()
+            ' The lookup boxes write what they show back into the grid's citation.
+            ttbAgency.Value = c.AgencyID
+            ttbState.Value = c.VehicleState
+            ittbVehicleColor.Value = c.VehicleColor
+            ittbVehicleMake.Value = c.VehicleMake
+            ittbVehicleStyle.Value = c.VehicleStyle
             dtpViolationDate.Value = c.ViolationDate
             txtViolationTime.Text = If(c.ViolationTime > Date.MinValue, c.ViolationTime.ToShortTimeString, String.Empty)
             txtActualSpeed.Text = NumberText(c.ActualSpeed)
