@@ -323,6 +323,36 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property ViolationLocation As String
+            Get
+                Return CStrFromObj(GetValue("ViolationLocation"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ViolationLocation", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property CompanionCitation As Boolean
+            Get
+                Return CBoolFromObj(GetValue("CompanionCitation"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("CompanionCitation", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Overridable Property Crash As Boolean
+            Get
+                Return CBoolFromObj(GetValue("Crash"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("Crash", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property BatchID As Integer
             Get

@@ -203,6 +203,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property MinAgeRequired As Integer
+            Get
+                Return CIntFromObj(GetValue("MinAgeRequired"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("MinAgeRequired", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cStatute
