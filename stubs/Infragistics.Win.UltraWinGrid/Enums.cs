@@ -14,7 +14,6 @@ namespace Infragistics.Win.UltraWinGrid
     public enum ColumnChooserStyle { Default, AllColumnsWithCheckBoxes }
     public enum ColumnSizingArea { EntireColumn }
     public enum ColumnStyle { Default, Button, CheckBox, DateTime, DropDownList }
-    public enum FilterComparisionOperator { StartsWith }
     public enum FilterUIType { HeaderIcons }
     public enum HeaderClickAction { Default, Select, SortMulti, SortSingle }
     public enum LoadStyle { LoadOnDemand }

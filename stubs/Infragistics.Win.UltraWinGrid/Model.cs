@@ -206,7 +206,7 @@ namespace Infragistics.Win.UltraWinGrid
 
     public class UltraGridBand
     {
-        public UltraGridBand(string key, int parentIndex) { Key = key; Columns = new ColumnsCollection(this); SortedColumns = new SortedColumnsCollection(this); }
+        public UltraGridBand(string key, int parentIndex) { Key = key; Columns = new ColumnsCollection(this); SortedColumns = new SortedColumnsCollection(this); ColumnFilters = new ColumnFiltersCollection(this); }
         public string Key { get; set; }
         internal bool Auto;
         public int Index { get; internal set; }
@@ -215,7 +215,7 @@ namespace Infragistics.Win.UltraWinGrid
         public SortedColumnsCollection SortedColumns { get; }
         public UltraGridOverride Override { get; } = new UltraGridOverride();
         public GroupsCollection Groups { get; } = new GroupsCollection();
-        public ColumnFiltersCollection ColumnFilters { get; } = new ColumnFiltersCollection();
+        public ColumnFiltersCollection ColumnFilters { get; }
         public BandHeader Header { get; } = new BandHeader();
         public UltraGridBand ParentBand { get; internal set; }
         public bool Hidden { get; set; }
@@ -321,34 +321,103 @@ namespace Infragistics.Win.UltraWinGrid
         public bool Exists(string key) => this[key] != null;
     }
 
+    public enum FilterComparisionOperator { Equals, NotEquals, LessThan, LessThanOrEqualTo, GreaterThan, GreaterThanOrEqualTo, Like, Match, NotLike, DoesNotMatch, StartsWith, DoesNotStartWith, EndsWith, DoesNotEndWith, Contains, DoesNotContain }
+
+    /// <summary>One test of a cell's value against a compare value.</summary>
     public class FilterCondition
     {
         public FilterCondition(FilterComparisionOperator op, object value) { ComparisionOperator = op; CompareValue = value; }
         public FilterComparisionOperator ComparisionOperator { get; }
         public object CompareValue { get; }
+
+        internal bool Passes(object value, string text)
+        {
+            var cv = CompareValue == DBNull.Value ? null : CompareValue;
+            var t = text ?? "";
+            var ct = cv?.ToString() ?? "";
+            int Compare()
+            {
+                if (value == null || value == DBNull.Value) return cv == null ? 0 : -1;
+                if (cv == null) return 1;
+                if (value is string) return string.Compare(t, ct, StringComparison.CurrentCultureIgnoreCase);
+                try { return value is IComparable c ? c.CompareTo(Convert.ChangeType(cv, value.GetType())) : string.Compare(t, ct, StringComparison.CurrentCultureIgnoreCase); }
+                catch (Exception e) when (e is FormatException || e is InvalidCastException || e is OverflowException) { return string.Compare(t, ct, StringComparison.CurrentCultureIgnoreCase); }
+            }
+            bool Like() => Microsoft.VisualBasic.CompilerServices.LikeOperator.LikeString(t, ct, Microsoft.VisualBasic.CompareMethod.Text);
+            bool Match() => System.Text.RegularExpressions.Regex.IsMatch(t, ct, System.Text.RegularExpressions.RegexOptions.IgnoreCase);
+            switch (ComparisionOperator)
+            {
+                case FilterComparisionOperator.Equals: return Compare() == 0;
+                case FilterComparisionOperator.NotEquals: return Compare() != 0;
+                case FilterComparisionOperator.LessThan: return Compare() < 0;
+                case FilterComparisionOperator.LessThanOrEqualTo: return Compare() <= 0;
+                case FilterComparisionOperator.GreaterThan: return Compare() > 0;
+                case FilterComparisionOperator.GreaterThanOrEqualTo: return Compare() >= 0;
+                case FilterComparisionOperator.Like: return Like();
+                case FilterComparisionOperator.NotLike: return !Like();
+                case FilterComparisionOperator.Match: return Match();
+                case FilterComparisionOperator.DoesNotMatch: return !Match();
+                case FilterComparisionOperator.StartsWith: return t.StartsWith(ct, StringComparison.CurrentCultureIgnoreCase);
+                case FilterComparisionOperator.DoesNotStartWith: return !t.StartsWith(ct, StringComparison.CurrentCultureIgnoreCase);
+                case FilterComparisionOperator.EndsWith: return t.EndsWith(ct, StringComparison.CurrentCultureIgnoreCase);
+                case FilterComparisionOperator.DoesNotEndWith: return !t.EndsWith(ct, StringComparison.CurrentCultureIgnoreCase);
+                case FilterComparisionOperator.Contains: return t.IndexOf(ct, StringComparison.CurrentCultureIgnoreCase) >= 0;
+                default: return t.IndexOf(ct, StringComparison.CurrentCultureIgnoreCase) < 0;
+            }
+        }
     }
 
     public class ColumnFilter
     {
         internal Action Changed;
+        FilterLogicalOperator _op;
+        public ColumnFilter() { FilterConditions = new FilterConditionsCollection(this); }
         public string Key { get; set; }
-        public FilterConditionsCollection FilterConditions { get; } = new FilterConditionsCollection();
-        public FilterLogicalOperator LogicalOperator { get; set; }
+        public FilterConditionsCollection FilterConditions { get; }
+        public FilterLogicalOperator LogicalOperator { get => _op; set { _op = value; Changed?.Invoke(); } }
         public void ClearFilterConditions() { FilterConditions.Clear(); Changed?.Invoke(); }
+        internal bool Passes(object value, string text) =>
+            FilterConditions.Count == 0 || (LogicalOperator == FilterLogicalOperator.Or ? FilterConditions.Any(c => c.Passes(value, text)) : FilterConditions.All(c => c.Passes(value, text)));
     }
+
     public class FilterConditionsCollection : List<FilterCondition>
     {
-        public FilterCondition Add(FilterComparisionOperator op, object value) { var c = new FilterCondition(op, value); Add(c); return c; }
+        readonly ColumnFilter _owner;
+        internal FilterConditionsCollection(ColumnFilter owner) { _owner = owner; }
+        public FilterCondition Add(FilterComparisionOperator op, object value) { var c = new FilterCondition(op, value); Add(c); _owner.Changed?.Invoke(); return c; }
+        /// <summary>A comparison given as another enumeration is taken by its name (Equals, Contains, Like and the like).</summary>
+        public FilterCondition Add(Enum op, object value)
+        {
+            var name = op.ToString();
+            if (!Enum.TryParse(name, true, out FilterComparisionOperator o))
+            {
+                if (name.IndexOf("None", StringComparison.OrdinalIgnoreCase) >= 0) return null;
+                o = name.IndexOf("Equal", StringComparison.OrdinalIgnoreCase) >= 0 ? FilterComparisionOperator.Equals : FilterComparisionOperator.StartsWith;
+            }
+            return Add(o, value);
+        }
     }
     public enum FilterLogicalOperator { And, Or }
 
+    /// <summary>The filters of a band's columns; a row shows when it passes them.</summary>
     public class ColumnFiltersCollection : IEnumerable<ColumnFilter>
     {
         readonly Dictionary<string, ColumnFilter> _filters = new Dictionary<string, ColumnFilter>(StringComparer.OrdinalIgnoreCase);
-        public ColumnFilter this[string key] { get { if (!_filters.TryGetValue(key, out var f)) _filters[key] = f = new ColumnFilter { Key = key }; return f; } }
+        readonly UltraGridBand _band;
+        LogicalOperator _op;
+        internal ColumnFiltersCollection(UltraGridBand band) { _band = band; }
+        public ColumnFilter this[string key] { get { if (!_filters.TryGetValue(key, out var f)) _filters[key] = f = new ColumnFilter { Key = key, Changed = Changed }; return f; } }
         public ColumnFilter this[UltraGridColumn c] => this[c.Key];
-        public LogicalOperator LogicalOperator { get; set; }
-        public void ClearAllFilters() { foreach (var f in _filters.Values) f.FilterConditions.Clear(); }
+        public LogicalOperator LogicalOperator { get => _op; set { _op = value; Changed(); } }
+        public void ClearAllFilters() { foreach (var f in _filters.Values) f.FilterConditions.Clear(); Changed(); }
+        void Changed() => _band.Grid?.ApplyFilters();
+        internal bool Passes(UltraGridRow row)
+        {
+            var active = _filters.Values.Where(f => f.FilterConditions.Count > 0 && row.Band.Columns.Exists(f.Key)).ToList();
+            if (active.Count == 0) return true;
+            bool One(ColumnFilter f) { var cell = row.Cells[f.Key]; return f.Passes(cell.Value, cell.Text); }
+            return LogicalOperator == LogicalOperator.Or ? active.Any(One) : active.All(One);
+        }
         public IEnumerator<ColumnFilter> GetEnumerator() => _filters.Values.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
@@ -475,7 +544,7 @@ namespace Infragistics.Win.UltraWinGrid
         public bool IsGroupByRow => false;
         public bool IsAddRow => false;
         public bool IsTemplateAddRow => false;
-        public bool IsFilteredOut => false;
+        public bool IsFilteredOut { get; internal set; }
         public bool IsFilterRow => false;
         public bool IsSummaryRow => false;
         public bool IsActiveRow => Grid.ActiveRow == this;
@@ -486,7 +555,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow ParentRow => null;
         public RowsCollection ParentCollection => Grid.Rows;
         public bool Hidden { get => _hidden; set { _hidden = value; Grid.SyncRow(this); } }
-        public bool Visible => !_hidden;
+        public bool Visible => !_hidden && !IsFilteredOut;
         public bool Selected { get => Grid.IsSelected(this); set => Grid.Select(this, value); }
         public object GetCellValue(UltraGridColumn column) => Cells[column].Value;
         public object GetCellValue(string key) => Cells[key].Value;
@@ -605,13 +674,13 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow this[int index] => _grid.RowFor(_grid.List[index]);
         public UltraGridBand Band => _grid.DisplayLayout.Bands[0];
         public int IndexOf(UltraGridRow row) => _grid.List?.IndexOf(row.ListObject) ?? -1;
-        public int VisibleRowCount => this.Count(r => !r.Hidden);
-        public int FilteredInRowCount => Count;
-        public int FilteredInNonGroupByRowCount => Count;
+        public int VisibleRowCount => this.Count(r => r.Visible);
+        public int FilteredInRowCount => this.Count(r => !r.IsFilteredOut);
+        public int FilteredInNonGroupByRowCount => FilteredInRowCount;
         public UltraGridRow GetRowWithListIndex(int listIndex) => listIndex >= 0 && listIndex < Count ? this[listIndex] : null;
         public UltraGridRow[] GetAllNonGroupByRows() => this.ToArray();
-        public UltraGridRow[] GetFilteredInNonGroupByRows() => this.ToArray();
-        public UltraGridRow[] GetFilteredOutNonGroupByRows() => new UltraGridRow[0];
+        public UltraGridRow[] GetFilteredInNonGroupByRows() => this.Where(r => !r.IsFilteredOut).ToArray();
+        public UltraGridRow[] GetFilteredOutNonGroupByRows() => this.Where(r => r.IsFilteredOut).ToArray();
         public IEnumerable<UltraGridRow> GetRowEnumerator(GridRowType rowTypes, UltraGridBand band, UltraGridBand lowestBand) => this;
         public void Refresh(RefreshRow action) { if (action == RefreshRow.ReloadData) { _grid.Rebind(); return; } foreach (var r in this.ToList()) _grid.RefreshRow(r, action == RefreshRow.FireInitializeRow); }
         public void ExpandAll(bool recursive) { }

@@ -273,6 +273,7 @@ namespace Infragistics.Win.UltraWinGrid
                 if (_list != null) View.DataSource = _list;
                 ApplyLayout();
                 foreach (var r in _rows.Values.Where(r => r.Hidden).ToList()) SyncRow(r);
+                ApplyFilters();
             }
             finally { _building = false; }
             AutoFit();
@@ -468,10 +469,35 @@ namespace Infragistics.Win.UltraWinGrid
             var i = r.Index;
             if (i < 0 || i >= View.RowCount) return;
             var vr = View.Rows[i];
-            if (vr.Visible == !r.Hidden) return;
-            if (r.Hidden && View.CurrentCell != null && View.CurrentCell.RowIndex == i) View.CurrentCell = null;
-            try { var cm = (CurrencyManager)BindingContext[_list]; cm.SuspendBinding(); vr.Visible = !r.Hidden; cm.ResumeBinding(); }
+            if (vr.Visible == r.Visible) return;
+            if (!r.Visible && View.CurrentCell != null && View.CurrentCell.RowIndex == i) View.CurrentCell = null;
+            // The current row cannot be hidden while bound; binding is held while it changes.
+            var cm = BindingContext?[_list] as CurrencyManager;
+            try { cm?.SuspendBinding(); vr.Visible = r.Visible; }
             catch (InvalidOperationException) { }
+            finally { cm?.ResumeBinding(); }
+        }
+
+        /// <summary>Marks each row that fails band 0's column filters as filtered out and hides it.</summary>
+        internal void ApplyFilters()
+        {
+            if (_list == null || _init > 0 || DisplayLayout.Bands.Count == 0) return;
+            var filters = DisplayLayout.Bands[0].ColumnFilters;
+            var wasBuilding = _building;
+            _building = true;
+            try
+            {
+                var rows = Rows.ToList();
+                foreach (var r in rows) r.IsFilteredOut = !filters.Passes(r);
+                var first = rows.FirstOrDefault(r => r.Visible);
+                // A bound view keeps its current row shown, so with every row out the view lets go of the list.
+                if (first == null) { if (View.DataSource != null) View.DataSource = null; return; }
+                if (View.DataSource == null) View.DataSource = _list;
+                var cm = BindingContext?[_list] as CurrencyManager;
+                if (cm != null && cm.Position >= 0 && cm.Position < rows.Count && !rows[cm.Position].Visible) { View.CurrentCell = null; cm.Position = first.Index; }
+                foreach (var r in rows) SyncRow(r);
+            }
+            finally { _building = wasBuilding; }
         }
 
         internal void RefreshRow(UltraGridRow r, bool fireInitialize)

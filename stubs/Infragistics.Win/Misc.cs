@@ -221,7 +221,7 @@ namespace Infragistics.Win.UltraWinEditors
 
     public class UltraCheckEditor : CheckBox
     {
-        public AppearanceBase Appearance { get; set; } = new Appearance();
+        public new AppearanceBase Appearance { get; set; } = new Appearance();
         public bool UseAppStyling { get; set; }
         public object Value { get => Checked; set => Checked = value is bool b ? b : value != null && value != DBNull.Value && Convert.ToBoolean(value); }
     }
@@ -245,7 +245,6 @@ namespace Infragistics.Win.UltraWinMaskedEdit
         public object Value { get => Text; set => Text = value?.ToString(); }
         public bool UseAppStyling { get; set; }
         public string NullText { get; set; }
-        public char PromptChar { get => base.PromptChar; set => base.PromptChar = value; }
     }
 }
 
