@@ -113,32 +113,32 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property OfficerSworn As String
+        <DBColumn("bit")>
+        Public Overridable Property OfficerSworn As Boolean
             Get
-                Return CStrFromObj(GetValue("OfficerSworn"))
+                Return CBoolFromObj(GetValue("OfficerSworn"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("OfficerSworn", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property MagistrateSworn As String
+        <DBColumn("bit")>
+        Public Overridable Property MagistrateSworn As Boolean
             Get
-                Return CStrFromObj(GetValue("MagistrateSworn"))
+                Return CBoolFromObj(GetValue("MagistrateSworn"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("MagistrateSworn", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ECitationBatch As String
+        <DBColumn("bit")>
+        Public Overridable Property ECitationBatch As Boolean
             Get
-                Return CStrFromObj(GetValue("ECitationBatch"))
+                Return CBoolFromObj(GetValue("ECitationBatch"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("ECitationBatch", value)
             End Set
         End Property

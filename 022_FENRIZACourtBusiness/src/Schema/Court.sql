@@ -74,9 +74,9 @@ CREATE TABLE tblBatch (
     Agency NVARCHAR(255) NULL,
     CountyBranchID INT NULL,
     ScanCompleteDate DATETIME NULL,
-    OfficerSworn NVARCHAR(255) NULL,
-    MagistrateSworn NVARCHAR(255) NULL,
-    ECitationBatch NVARCHAR(255) NULL,
+    OfficerSworn BIT NULL,
+    MagistrateSworn BIT NULL,
+    ECitationBatch BIT NULL,
     SwornByDate DATETIME NULL,
     OfficerID INT NULL,
     MagistrateSignature VARBINARY(MAX) NULL,
@@ -3173,124 +3173,6 @@ AS
 BEGIN
     INSERT INTO tblErrorLog (ErrorType, ErrorText, ErrorSource, MachineName, PartyID, CreateDate)
     VALUES (@ErrorType, @ErrorText, @ErrorSource, @MachineName, @PartyID, GETDATE())
-END
-GO
-
--- The citation scan transmitter's procedures (016_CitationScanTransmitterData).
--- A new batch of the agency, numbered on from the agency's last batch; the batch row comes back.
-CREATE PROCEDURE CreateBatchEx3
-    @agency NVARCHAR(255), @createby NVARCHAR(255), @CountyBranchID INT, @OfficerID INT, @ECitationBatch BIT, @IgnoreCheckDigit BIT
-AS
-BEGIN
-    DECLARE @sequence INT
-    SELECT @sequence = ISNULL(MAX(Sequence), 0) + 1 FROM tblBatch WHERE Agency = @agency
-    INSERT INTO tblBatch (Agency, CreateBy, CreateDate, Sequence, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit, OfficerSworn, MagistrateSworn)
-    VALUES (@agency, @createby, GETDATE(), @sequence, @CountyBranchID, @OfficerID, @ECitationBatch, @IgnoreCheckDigit, 0, 0)
-    SELECT BatchID AS batchid, Agency AS agency, CreateBy AS createdby, CreateDate AS createdate, Sequence AS sequence, ScanCompleteDate,
-        CountyBranchID, OfficerID, ECitationBatch, OfficerSworn, MagistrateSworn, IgnoreCheckDigit
-    FROM tblBatch WHERE BatchID = SCOPE_IDENTITY()
-END
-GO
-
--- The agency's batches made between the dates (all agencies for ' '), of the officer (0: any),
--- sworn by the officer only when @sworn is 1.
-CREATE PROCEDURE GetBatchesByAgencyEx2
-    @agency NVARCHAR(255), @fromDate DATETIME, @toDate DATETIME, @officerid INT, @sworn INT
-AS
-BEGIN
-    SELECT BatchID AS batchid, Agency AS agency, CreateBy AS createdby, CreateDate AS createdate, Sequence AS sequence, ScanCompleteDate,
-        CountyBranchID, OfficerID, ECitationBatch, OfficerSworn, MagistrateSworn, IgnoreCheckDigit
-    FROM tblBatch
-    WHERE (ISNULL(@agency, ' ') = ' ' OR Agency = @agency) AND CreateDate >= @fromDate AND CreateDate < DATEADD(dd, 1, @toDate)
-        AND (@officerid = 0 OR OfficerID = @officerid) AND (@sworn = 0 OR ISNULL(OfficerSworn, 0) = 1)
-    ORDER BY CreateDate, Sequence
-END
-GO
-
--- A scanned citation of the batch; its ID, a docket (none yet) and the first page sequence come back.
-CREATE PROCEDURE CreateCitationFromBatchEx
-    @citationNumber NVARCHAR(255), @checkDigit NVARCHAR(255), @agency NVARCHAR(255), @batchId INT, @officerID INT, @templateID INT, @templateHighlightID INT,
-    @citationID INT OUTPUT, @casedocketID INT OUTPUT, @startpagesequence INT OUTPUT
-AS
-BEGIN
-    DECLARE @agencyID INT
-    SELECT TOP 1 @agencyID = PartyID FROM tblParty WHERE PrimaryPartyType = 'AGCY' AND PartyCode = @agency
-    INSERT INTO tblCitation (CitationNumber, CheckDigit, AgencyID, BatchID, OfficerID, TemplateID, TemplateHighlightID, BatchItemNumber)
-    SELECT @citationNumber, @checkDigit, @agencyID, @batchId, @officerID, @templateID, @templateHighlightID, COUNT(*) + 1 FROM tblCitation WHERE BatchID = @batchId
-    SET @citationID = SCOPE_IDENTITY()
-    SET @casedocketID = 0
-    SET @startpagesequence = 1
-END
-GO
-
--- The citation of that number and check digit, and whether it has a scanned page.
-CREATE PROCEDURE CheckCitation
-    @citationNumber NVARCHAR(255), @checkDigit NVARCHAR(255)
-AS
-BEGIN
-    SELECT c.CitationID AS citationID,
-        CAST(CASE WHEN EXISTS (SELECT 1 FROM tblDocument d WHERE d.SourceTableName = 'tblCitation' AND d.SourceTableID = c.CitationID) THEN 1 ELSE 0 END AS BIT) AS documentExists
-    FROM tblCitation c WHERE c.CitationNumber = @citationNumber AND ISNULL(c.CheckDigit, '') = ISNULL(@checkDigit, '')
-END
-GO
-
--- The citations of a batch with what the transmitter shows of them.
-CREATE PROCEDURE CitationsByBatchID
-    @batchId INT
-AS
-BEGIN
-    SELECT c.CitationID AS citationid, c.CitationNumber AS citationnumber, ISNULL(c.CheckDigit, '') AS checkdigit, ISNULL(cs.CaseNumber, '') AS casenumber,
-        ISNULL((SELECT TOP 1 dbo.fnGetDisplayNameByPartyID(cp.PartyID) FROM tblCaseParty cp WHERE cp.CaseID = c.CaseID AND cp.CasePartyType = 'DEF'), '') AS Defendant,
-        ISNULL(s.StatuteShortDescription, '') AS Charge, c.ViolationDate AS violationdate, ISNULL(s.StatuteNumber, '') AS Statute, ISNULL(s.MinAgeRequired, 0) AS MinAgeRequired,
-        (SELECT TOP 1 p.DOB FROM tblCaseParty cp INNER JOIN tblParty p ON p.PartyID = cp.PartyID WHERE cp.CaseID = c.CaseID AND cp.CasePartyType = 'DEF') AS DOB,
-        ISNULL(CAST(c.JurisdictionID AS NVARCHAR(20)), '') AS Jurisdiction, ISNULL(c.ViolationLocation, '') AS ViolationLocation,
-        ISNULL(dbo.fnGetDisplayNameByPartyID(c.OfficerID), '') AS Officer, ISNULL(c.ECitationSkip, 0) AS ECitationSkip, ISNULL(c.SkipReason, '') AS SkipReason,
-        CAST(ISNULL(c.TemplateID, 0) AS NVARCHAR(20)) AS TemplateID, CAST(ISNULL(c.TemplateHighlightID, 0) AS NVARCHAR(20)) AS TemplateHighlightID,
-        ISNULL(c.CompanionCitation, 0) AS CompanionCitation, ISNULL(c.Crash, 0) AS Crash
-    FROM tblCitation c
-    LEFT OUTER JOIN tblCase cs ON cs.CaseID = c.CaseID
-    LEFT OUTER JOIN tblStatute s ON s.StatuteID = c.StatuteID
-    WHERE c.BatchID = @batchId
-    ORDER BY c.BatchItemNumber, c.CitationID
-END
-GO
-
-CREATE PROCEDURE GetCountyBranches
-AS
-BEGIN
-    SELECT CountyBranchID, CountyBranchCode, CountyBranchDescription FROM tblCountyBranch ORDER BY CountyBranchCode
-END
-GO
-
--- An empty document row; its ID comes back (the transmitter stores the image into it).
-CREATE PROCEDURE CreateDocument
-AS
-BEGIN
-    INSERT INTO tblDocument (CreateDate) VALUES (GETDATE())
-    SELECT CAST(SCOPE_IDENTITY() AS INT)
-END
-GO
-
--- The scanned pages of a citation, in order.
-CREATE PROCEDURE GetCitationImage
-    @citationId INT
-AS
-BEGIN
-    SELECT DocumentID AS documentid, SourceTableID AS sourcetableid, SourceTableName, DocumentShare, DocumentPath, DocumentExtension, DocumentImage,
-        DocumentSequence, PageSequence, ModifyByUserID AS ModifyByUserId, ModifyDate
-    FROM tblDocument WHERE SourceTableName = 'tblCitation' AND SourceTableID = @citationId
-    ORDER BY DocumentSequence, PageSequence
-END
-GO
-
--- The active parties of a primary party type (officers, users...).
-CREATE PROCEDURE GetPartiesByPartyType
-    @partyType NVARCHAR(50)
-AS
-BEGIN
-    SELECT PartyID, PartyCode, dbo.fnGetDisplayNameByPartyID(PartyID) AS DisplayName, ISNULL(UserLogin, '') AS UserLogIn, ISNULL(BadgeNumber, '') AS BadgeNumber
-    FROM tblParty WHERE PrimaryPartyType = @partyType AND ISNULL(Active, 1) = 1
-    ORDER BY PartyCode
 END
 GO
 
