@@ -52,7 +52,6 @@ Partial Public Class frmMain
         Me.utcSentencing.Tabs("Provisions").Visible = Globals.Settings.ICTABProvNotes
     End Sub
 
-    Private Property _eventDate As Date
     Private Property _casesforHeaderUpdate As List(Of cCase)
 
     Private Sub UpdateHeader()

@@ -142,9 +142,6 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btnCaseNotes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCaseNotes.Click
-    End Sub
-
     Private Sub ChargesGrid_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChargesGrid.VisibleChanged
         ' Charge state and selection are refreshed every time the grid becomes visible, so it
         ' never shows data left over from the last time.

@@ -149,45 +149,38 @@ Partial Public Class frmMain
     ''' The converter for the court court decision date
     ''' </summary>
     ''' <remarks></remarks>
-    Public CourtDecisionDateConverter As fenrizaDateConverter = Nothing
+    Public CourtDecisionDateConverter As FENRIZA_Date_String_Converter = Nothing
 
     ''' <summary>
     ''' The converter for the court court final plea entered date
     ''' </summary>
     ''' <remarks></remarks>
-    Public CourtFinalPleaEnteredDateConverter As fenrizaDateConverter = Nothing
+    Public CourtFinalPleaEnteredDateConverter As FENRIZA_Date_String_Converter = Nothing
 
     ''' <summary>
     ''' The converter for the court court sentence imposed date
     ''' </summary>
     ''' <remarks></remarks>
-    Public SentenceImposedDateConverter As fenrizaDateConverter = Nothing
+    Public SentenceImposedDateConverter As FENRIZA_Date_String_Converter = Nothing
 
     ''' <summary>
     ''' The converter for the court court sentence Effective date (Begin Confinement)
     ''' </summary>
     ''' <remarks></remarks>
-    Public SentenceEffectiveDateConverter As fenrizaDateConverter = Nothing
+    Public SentenceEffectiveDateConverter As FENRIZA_Date_String_Converter = Nothing
 
     ''' <summary>
     ''' The converter for the DL Suspension Start Date
     ''' </summary>
     ''' <remarks></remarks>
-    Public DLSuspensionStartDateConverter As fenrizaDateConverter = Nothing
+    Public DLSuspensionStartDateConverter As FENRIZA_Date_String_Converter = Nothing
 
     ''' <summary>
     ''' The converter for the DL Suspension End Date
     ''' </summary>
     ''' <remarks></remarks>
-    Public DLSuspensionEndDateConverter As fenrizaDateConverter = Nothing
+    Public DLSuspensionEndDateConverter As FENRIZA_Date_String_Converter = Nothing
 
-    ''' <summary>
-    ''' Holds the list of cases ID currently being processed in court that we are
-    ''' waiting to do all the papps' was they are released to ensure a date is captured
-    ''' but they can't start another case.
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public StopRecordingCasesList As List(Of Integer) = Nothing
 
     Public Event PrintForm As PrintFormEventHandler
 
@@ -234,7 +227,6 @@ Partial Public Class frmMain
     ''' DateTime.MinValue marks that no event date has been set yet.
     ''' </summary>
     Private _eventDate As Date = DateTime.MinValue
-    Private _casesforHeaderUpdate As List(Of FENRIZA.Court.Business.cFTDRecord) = Nothing
     ''' <summary>
     ''' Created with the form, so it is empty rather than Nothing before any event is chosen.
     ''' </summary>
@@ -251,25 +243,25 @@ Partial Public Class frmMain
     ''' Determines whether the Sentencing page should be reloaded
     ''' </summary>
     ''' <remarks></remarks>
-    Public ForceReloadSentencing As Boolean = False
+    Private _ForceReloadSentencing As Boolean = False
 
     ''' <summary>
     ''' Determines whether the Dockets page should be reloaded
     ''' </summary>
     ''' <remarks></remarks>
-    Public ForceReloadDockets As Boolean = False
+    Private _ForceReloadDockets As Boolean = False
 
     ''' <summary>
     ''' Determines whether the Compliances page should be reloaded
     ''' </summary>
     ''' <remarks></remarks>
-    Public ForceReloadCompliances As Boolean = False
+    Private _ForceReloadCompliances As Boolean = False
 
     ''' <summary>
     ''' Determines whether the Motions page should be reloaded
     ''' </summary>
     ''' <remarks></remarks>
-    Public ForceReloadMotions As Boolean = False
+    Private _ForceReloadMotions As Boolean = False
 
     ''' <summary>
     ''' Boolean to see if we need to resize the Court Status in case a long name

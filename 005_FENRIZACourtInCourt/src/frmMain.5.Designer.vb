@@ -2,39 +2,8 @@ Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents pnlMain As System.Windows.Forms.Panel
-    Friend WithEvents MdiClientController1 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController2 As FENRIZA.Shared.WinForms.MdiClientController
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
-    Friend WithEvents MdiClientController3 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController4 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController5 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController6 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController7 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController8 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController9 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController10 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController11 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController12 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController13 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController14 As FENRIZA.Shared.WinForms.MdiClientController
     Friend WithEvents tmrCourtStatusResizeTimer As System.Windows.Forms.Timer
-    Friend WithEvents MdiClientController15 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController16 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController17 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController18 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController19 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController20 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController21 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController22 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController23 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController24 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController25 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController26 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController27 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController28 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController29 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController30 As FENRIZA.Shared.WinForms.MdiClientController
-    Friend WithEvents MdiClientController31 As FENRIZA.Shared.WinForms.MdiClientController
 
     Friend WithEvents pnlCases As System.Windows.Forms.Panel
     Friend WithEvents pnlSentLeft As System.Windows.Forms.Panel

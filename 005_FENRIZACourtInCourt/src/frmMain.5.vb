@@ -339,7 +339,6 @@ Partial Public Class frmMain
         SetLocationLabelText()
     End Sub
 
-    Private Property _loadingCourtResult As Boolean
     Private Sub InitializeCourtResultFilter()
         Try
             ' The flag is set while the filter buttons are checked in code, and cleared in Finally

@@ -8,7 +8,6 @@ Imports System.ComponentModel
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Property OtherActiveProcessCases As String
     ' non-case specific
     Private Sub _ucCaseInfo_SetActiveProcess(ByVal active As Boolean, ByVal pActiveProcessText As String, ByVal e As EventArgs) Handles _ucCaseInfo.SetActiveProcess
         ' The label shows while a process is active on this case or while other cases report

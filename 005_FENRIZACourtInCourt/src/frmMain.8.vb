@@ -25,7 +25,6 @@ Partial Public Class frmMain
 
 #Region " Declarations "
 
-    Public WithEvents CourtDocketManager As cCourtDocketManager
 
 #End Region ' Declarations
 

@@ -1,10 +1,6 @@
 Partial Public Class ucCaseBond
     Inherits FENRIZA.DradaNo.FENRIZABaseSingleUC
 
-    Public Property CaseBond As FENRIZA.Court.Business.cCaseBond
-    Private Property CaseCharge As FENRIZA.Court.Business.cCaseCharge
-    Public Property DoSameAsDefendantCheck As Boolean
-    Public Property ThisPaymentType As FENRIZA.Court.Business.cTransactionPayment
 
 #Region "Post/Void Bond"
     Private Sub PostBond()

@@ -14,9 +14,9 @@ Partial Public Class ucMuniSentencingDetail_Touch
 #Region "Fields"
 
     Private _loading As Boolean = False
-    Protected ProbationStartDateConverter As cFENRIZADate = Nothing
-    Protected ProbationEndDateConverter As cFENRIZADate = Nothing
-    Protected RequiredByConverter As cFENRIZADate = Nothing
+    Protected ProbationStartDateConverter As FENRIZA_Date_String_Converter = Nothing
+    Protected ProbationEndDateConverter As FENRIZA_Date_String_Converter = Nothing
+    Protected RequiredByConverter As FENRIZA_Date_String_Converter = Nothing
 
     Protected baseTerm As String = String.Empty
 

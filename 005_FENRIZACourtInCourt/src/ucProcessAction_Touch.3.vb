@@ -454,7 +454,6 @@ Partial Public Class ucProcessAction_Touch
 #End Region
 
 #End Region
-  Public Property CaseCount As Integer
 
 #Region "Events"
 
