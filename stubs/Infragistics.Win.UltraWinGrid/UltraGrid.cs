@@ -94,8 +94,6 @@ namespace Infragistics.Win.UltraWinGrid
             View.KeyDown += (s, e) => OnKeyDown(e);
             View.KeyUp += (s, e) => OnKeyUp(e);
             View.KeyPress += (s, e) => OnKeyPress(e);
-            View.Enter += (s, e) => OnEnter(e);
-            View.Leave += (s, e) => OnLeave(e);
             View.GotFocus += (s, e) => OnGotFocus(e);
             View.DragEnter += (s, e) => OnDragEnter(e);
             View.DragOver += (s, e) => OnDragOver(e);
@@ -188,7 +186,7 @@ namespace Infragistics.Win.UltraWinGrid
                         if (!DisplayLayout.Bands.Exists(pd.Name)) DisplayLayout.Bands.Add(new UltraGridBand(pd.Name, 0) { ParentBand = band });
                         continue;
                     }
-                    var col = band.Columns.Find(pd.Name) ?? band.Columns.Attach(new UltraGridColumn(pd.Name) { Header = { Caption = pd.DisplayName } });
+                    var col = band.Columns.Find(pd.Name) ?? band.Columns.Attach(new UltraGridColumn(pd.Name) { Header = { Caption = pd.DisplayName }, Hidden = DisplayLayout.NewColumnLoadStyle == NewColumnLoadStyle.Hide });
                     col.Property = pd;
                 }
                 if (_list is IBindingList bl) bl.ListChanged += OnListChanged;
@@ -627,6 +625,7 @@ namespace Infragistics.Win.UltraWinGrid
         public new void Update() { View.Update(); base.Update(); }
         public new bool Focus() => View.Focus();
         public override bool Focused => View.Focused || base.Focused;
+        protected override void OnGotFocus(EventArgs e) { base.OnGotFocus(e); if (!View.Focused) View.Focus(); }
         protected override void OnFontChanged(EventArgs e) { base.OnFontChanged(e); View.Font = Font; }
         internal Bitmap Snapshot() { var b = new Bitmap(Math.Max(1, View.Width), Math.Max(1, View.Height)); View.DrawToBitmap(b, new Rectangle(Point.Empty, b.Size)); return b; }
     }
