@@ -1,5 +1,5 @@
-' A fee assessed on a case (or one of its charges): its total, what was paid and waived, and
-' what is outstanding.
+' A fee assessed on a case (or one of its charges): its total, what was paid and waived (waives
+' spread over the fee's disbursements and undone again), and what is outstanding.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseFee
@@ -49,6 +49,59 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+#Region "Waives"
+        Private ReadOnly _NewWaives As New List(Of cCaseFeeWaive)
+
+        ''' <summary>The waives that are not undone.</summary>
+        Public ReadOnly Property ActiveCaseFeeWaives As List(Of cCaseFeeWaive)
+            Get
+                Return CaseFeeWaives.Where(Function(w) w.UnWaiveDate = Date.MinValue).ToList
+            End Get
+        End Property
+
+        Public ReadOnly Property HasActiveCaseFeeWaives As Boolean
+            Get
+                Return ActiveCaseFeeWaives.Count > 0
+            End Get
+        End Property
+
+        ''' <summary>Stages a new waive of the fee (dated now, by the signed-in user) until CommitNewWaives.</summary>
+        Public Function AddWaiveRecord(ByVal pStage As Boolean, ByVal pWaiveInterest As Boolean) As cCaseFeeWaive
+            Dim lWaive As New cCaseFeeWaive(_DB) With {.CaseFeeID = CaseFeeID, .WaiveDate = _DB.GetCurrentDateTime, .WaiveInterest = pWaiveInterest,
+                .WaiveByPartyID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)}
+            CaseFeeWaives.Add(lWaive)
+            If pStage Then _NewWaives.Add(lWaive)
+            Return lWaive
+        End Function
+
+        ''' <summary>Takes the staged waives' amounts off what is outstanding and stores the fee with them.</summary>
+        Public Sub CommitNewWaives()
+            For Each lWaive As cCaseFeeWaive In _NewWaives
+                WaivedAmount += lWaive.WaiveAmount
+            Next
+            _NewWaives.Clear()
+            Recalculate()
+            Save()
+        End Sub
+
+        ''' <summary>Undoes a waive: it is dated undone and its amount is outstanding again (stored when pSave).</summary>
+        Public Sub UndoWaiveRecord(ByVal pWaive As cCaseFeeWaive, ByVal pSave As Boolean)
+            If pWaive Is Nothing OrElse pWaive.UnWaiveDate <> Date.MinValue Then Exit Sub
+            pWaive.UnWaiveDate = _DB.GetCurrentDateTime
+            pWaive.UnWaiveByPartyID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
+            WaivedAmount -= pWaive.WaiveAmount
+            For Each lSplit As cCaseFeeWaiveDisbursement In pWaive.CaseFeeWaiveDisbursements
+                Dim lDisbursement As cCaseFeeDisbursement = CaseFeeDisbursements.GetByID(lSplit.CaseFeeDisbursementID)
+                If lDisbursement IsNot Nothing Then
+                    lDisbursement.WaivedAmount -= lSplit.AmountWaived_Article5
+                    lDisbursement.AmountOutstanding += lSplit.AmountWaived_Article5
+                End If
+            Next
+            Recalculate()
+            If pSave Then Save()
+        End Sub
+#End Region
+
         ''' <summary>Sets AmountOutstanding to the total less what was paid and waived.</summary>
         Public Sub Recalculate()
             AmountOutstanding = TotalFee - AmountPaid - WaivedAmount
@@ -68,6 +121,33 @@ Namespace FENRIZA.Court.Business
         Public Overrides Function ToString() As String
             Return FeeCode & " " & TotalFee.ToString("N2")
         End Function
+
+    End Class
+
+    Partial Public Class cCaseFeeWaive
+
+        ''' <summary>What of pAmount can be waived: nothing below zero, nothing above what the fee has outstanding.</summary>
+        Public Function CheckProposedWaiveAmount(ByVal pAmount As Decimal, ByVal pCaseFee As cCaseFee) As Decimal
+            Return Math.Max(0D, Math.Min(pAmount, pCaseFee.AmountOutstanding))
+        End Function
+
+        ''' <summary>
+        ''' Waives pAmount, spread over the fee's disbursements in their priority order, each up to
+        ''' what it has outstanding.
+        ''' </summary>
+        Public Sub SetWaiveAmounts_Article5(ByVal pDisbursements As cCaseFeeDisbursements, ByVal pAmount As Decimal)
+            WaiveAmount = pAmount
+            Dim lLeft As Decimal = pAmount
+            For Each lDisbursement As cCaseFeeDisbursement In pDisbursements.OrderBy(Function(d) d.DisbursementPriority).ThenBy(Function(d) d.CaseFeeDisbursementID)
+                If lLeft <= 0 Then Exit For
+                Dim lPart As Decimal = Math.Min(lLeft, Math.Max(0D, lDisbursement.AmountOutstanding))
+                If lPart <= 0 Then Continue For
+                lDisbursement.WaivedAmount += lPart
+                lDisbursement.AmountOutstanding -= lPart
+                CaseFeeWaiveDisbursements.Add(New cCaseFeeWaiveDisbursement(_DB) With {.CaseFeeDisbursementID = lDisbursement.CaseFeeDisbursementID, .AmountWaived_Article5 = lPart})
+                lLeft -= lPart
+            Next
+        End Sub
 
     End Class
 

@@ -235,4 +235,29 @@ Public Class BusinessTests
         Assert.Same(lCaseEvent, lChanged)
     End Sub
 
+    <Fact>
+    Public Sub WaivesAreSpreadOverDisbursementsAndUndone()
+        Dim lCase As cCase = NewCase()
+        Dim lFee As New cCaseFee(_DL.DataBase) With {.CaseID = lCase.CaseID, .TotalFee = 100D, .Assessed = True}
+        lFee.CaseFeeDisbursements.Add(New cCaseFeeDisbursement(_DL.DataBase) With {.DisbursementPriority = 2, .DisburseAmount = 70D, .AmountOutstanding = 70D})
+        lFee.CaseFeeDisbursements.Add(New cCaseFeeDisbursement(_DL.DataBase) With {.DisbursementPriority = 1, .DisburseAmount = 30D, .AmountOutstanding = 30D})
+        lFee.Recalculate()
+        lFee.Save()
+        Dim lWaive As cCaseFeeWaive = lFee.AddWaiveRecord(True, False)
+        Assert.Equal(100D, lWaive.CheckProposedWaiveAmount(150D, lFee))
+        Assert.Equal(0D, lWaive.CheckProposedWaiveAmount(-5D, lFee))
+        lWaive.SetWaiveAmounts_Article5(lFee.CaseFeeDisbursements, lWaive.CheckProposedWaiveAmount(40D, lFee))
+        lFee.CommitNewWaives()
+        Assert.Equal({30D, 10D}, lWaive.CaseFeeWaiveDisbursements.Select(Function(d) d.AmountWaived_Article5).ToArray)
+        Dim lStored As New cCaseFee(_DL.DataBase)
+        lStored.Load(lFee.CaseFeeID)
+        Assert.Equal(40D, lStored.WaivedAmount)
+        Assert.Equal(60D, lStored.AmountOutstanding)
+        Assert.True(lStored.HasActiveCaseFeeWaives)
+        lStored.UndoWaiveRecord(lStored.ActiveCaseFeeWaives(0), True)
+        Assert.Equal(100D, lStored.AmountOutstanding)
+        Assert.Equal({30D, 70D}, lStored.CaseFeeDisbursements.OrderBy(Function(d) d.DisbursementPriority).Select(Function(d) d.AmountOutstanding).ToArray)
+        Assert.False(lStored.HasActiveCaseFeeWaives)
+    End Sub
+
 End Class

@@ -83,6 +83,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property WaiveInterest As Boolean
+            Get
+                Return CBoolFromObj(GetValue("WaiveInterest"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("WaiveInterest", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property CaseFeeID As Integer
             Get

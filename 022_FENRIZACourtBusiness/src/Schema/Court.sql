@@ -718,6 +718,7 @@ CREATE TABLE tblCaseFeeWaive (
     UnWaiveDate DATETIME NULL,
     UnWaiveByPartyID INT NULL,
     WaiveAmount DECIMAL(18,2) NULL,
+    WaiveInterest BIT NULL,
     CaseFeeID INT NULL
 )
 GO
