@@ -151,7 +151,7 @@ Public Class LookupComboBox
         Set(ByVal value As cLookup)
             Dim lIndex As Integer = If(value Is Nothing, -1, _Items.IndexOf(value))
             If lIndex < 0 AndAlso value IsNot Nothing Then lIndex = IndexOfCode(value.Code)
-            SelectedIndex = lIndex
+            SelectIndex(lIndex)
         End Set
     End Property
 
@@ -163,7 +163,7 @@ Public Class LookupComboBox
             Return If(lLookup Is Nothing, "", If(lLookup.Code, ""))
         End Get
         Set(ByVal value As String)
-            SelectedIndex = IndexOfCode(value)
+            SelectIndex(IndexOfCode(value))
         End Set
     End Property
 
@@ -184,6 +184,12 @@ Public Class LookupComboBox
             Return If(lLookup Is Nothing, "", If(lLookup.Description, ""))
         End Get
     End Property
+
+    ''' <summary>A bound list may keep its first item on the first -1, so no choice is set twice.</summary>
+    Private Sub SelectIndex(ByVal pIndex As Integer)
+        SelectedIndex = pIndex
+        If pIndex < 0 Then SelectedIndex = -1
+    End Sub
 
     Private Function IndexOfCode(ByVal pCode As String) As Integer
         Dim lCode As String = If(pCode, "").Trim
@@ -223,7 +229,7 @@ Public Class LookupComboBox
         DisplayMember = "Description"
         ValueMember = "Code"
         DataSource = _Items
-        SelectedIndex = If(lCode = "", -1, IndexOfCode(lCode))
+        SelectIndex(If(lCode = "", -1, IndexOfCode(lCode)))
     End Sub
 
     ''' <summary>An item's text in the display mode: "ABC", "My value", "ABC - My value" or "My value - ABC".</summary>

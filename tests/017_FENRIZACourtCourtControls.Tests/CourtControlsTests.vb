@@ -1,0 +1,258 @@
+' Tests of the court's shared controls (017) against the SQL Server stand-in with the schema of
+' 022_FENRIZACourtBusiness/src/Schema/Court.sql loaded. The connection string is the
+' environment's COURT_TEST_DB, else the stand-in's default database on 127.0.0.1:1433. Each test
+' makes its own rows under a new name, opens the control or form as the program does and works it
+' the way a user would.
+
+Public Class CourtFixture
+    Implements IDisposable
+
+    Public ReadOnly DataLayer As CourtDataLayer
+
+    Public Sub New()
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+        DataLayer = New CourtDataLayer(True, lConnection, False, 0)
+        DataLayer.LoginUser("admin", "admin", True, False, False)
+        CourtControlsGlobals.Globals = DataLayer.Globals
+    End Sub
+
+    Public ReadOnly Property Globals As cGlobal
+        Get
+            Return DataLayer.Globals
+        End Get
+    End Property
+
+    ''' <summary>A new lookup group with the given codes (code, description, active), saved and in the globals.</summary>
+    Public Function NewLookupGroup(ParamArray pLookups As Object()()) As String
+        Dim lGroup As String = "T017" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        For Each lValues As Object() In pLookups
+            Dim lLookup As New cLookup(Globals.Database, Globals)
+            lLookup.LookupGroup = lGroup
+            lLookup.Code = CStr(lValues(0))
+            lLookup.Description = CStr(lValues(1))
+            lLookup.Active = CBool(lValues(2))
+            lLookup.ICPEnabled = True
+            lLookup.Save()
+        Next
+        Globals.ClearGlobals("tblLookup")
+        Return lGroup
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DataLayer.Dispose()
+    End Sub
+End Class
+
+<CollectionDefinition("Court")>
+Public Class CourtCollection
+    Implements ICollectionFixture(Of CourtFixture)
+End Class
+
+''' <summary>Finds a control of a form by its name, as the designer named it.</summary>
+Public Module FormControls
+    Public Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+        Return CType(pParent.Controls.Find(pName, True).Single, T)
+    End Function
+
+    Public Sub Click(ByVal pParent As Control, ByVal pName As String)
+        Find(Of Button)(pParent, pName).PerformClick()
+    End Sub
+End Module
+
+<Collection("Court")>
+Public Class LookupComboBoxTests
+    Private ReadOnly _F As CourtFixture
+
+    Public Sub New(ByVal pFixture As CourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Shared Function OnForm(ByVal pCombo As LookupComboBox) As Form
+        Dim lForm As New Form
+        lForm.Controls.Add(pCombo)
+        lForm.Show()
+        Return lForm
+    End Function
+
+    <Fact>
+    Public Sub ListsTheGroupAndReturnsTheChosenCode()
+        Dim lGroup As String = _F.NewLookupGroup({"B", "Bravo", True}, {"A", "Alpha", True}, {"C", "Charlie", False})
+        Using lCombo As New LookupComboBox, lForm As Form = OnForm(lCombo)
+            lCombo.DisplayMemberMode = LookupComboBox.eDisplayMemberMode.Description
+            lCombo.LookupGroup = lGroup
+            Assert.Equal({"", "A", "B", "C"}, lCombo.Items.Select(Function(l) l.Code).ToArray)
+            Assert.Equal("", lCombo.SelectedCode)
+
+            lCombo.SelectedIndex = 2
+            Assert.Equal("B", lCombo.SelectedCode)
+            Assert.Equal("B", lCombo.SelectedValue)
+            Assert.Equal("Bravo", lCombo.SelectedDescription)
+            Assert.Equal("Bravo", lCombo.Text)
+
+            lCombo.SelectedValue = "c"
+            Assert.Equal("Charlie", lCombo.SelectedItem.Description)
+            lCombo.SelectedCode = "no such code"
+            Assert.Equal(-1, lCombo.SelectedIndex)
+            Assert.Equal("", lCombo.SelectedCode)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StatusModeAllowedCodesAndDisplayModeShapeTheList()
+        Dim lGroup As String = _F.NewLookupGroup({"B", "Bravo", True}, {"A", "Alpha", True}, {"C", "Charlie", False})
+        Using lCombo As New LookupComboBox, lForm As Form = OnForm(lCombo)
+            lCombo.DisplayStatusMode = LookupComboBox.eDisplayStatusMode.ActiveOnly
+            lCombo.DisplayMemberMode = LookupComboBox.eDisplayMemberMode.CodeDescription
+            lCombo.LookupGroup = lGroup
+            Assert.Equal({"", "A", "B"}, lCombo.Items.Select(Function(l) l.Code).ToArray)
+            lCombo.SelectedCode = "B"
+            Assert.Equal("B - Bravo", lCombo.Text)
+
+            lCombo.AllowedLookupCodes = "b, c"
+            Assert.Equal({"", "B"}, lCombo.Items.Select(Function(l) l.Code).ToArray)
+            Assert.Equal("B", lCombo.SelectedCode)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReadOnlyComboIgnoresKeys()
+        Dim lGroup As String = _F.NewLookupGroup({"A", "Alpha", True}, {"B", "Bravo", True})
+        Using lCombo As New LookupComboBox, lForm As Form = OnForm(lCombo)
+            lCombo.LookupGroup = lGroup
+            lCombo.SelectedCode = "A"
+            lCombo.ReadOnly = True
+            Dim lKey As New KeyEventArgs(Keys.Down)
+            lCombo.GetType.GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lCombo, {lKey})
+            Assert.True(lKey.SuppressKeyPress)
+            Assert.Equal("A", lCombo.SelectedCode)
+        End Using
+    End Sub
+End Class
+
+<Collection("Court")>
+Public Class DueDateCalculatorTests
+    Private ReadOnly _F As CourtFixture
+
+    Public Sub New(ByVal pFixture As CourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Shared Function DueDate(ByVal pForm As frmDueDateCalculator) As Date
+        Return CType(pForm.Controls.Find("pdbDueDate", True).Single, FENRIZA.GalsaLix.CourtDateBox).Value
+    End Function
+
+    <Fact>
+    Public Sub YearsMonthsAndDaysAddUpToTheDueDate()
+        Using lForm As New frmDueDateCalculator(New Date(2023, 1, 31), _F.Globals)
+            lForm.Show()
+            Click(lForm, "btn_Months")
+            Click(lForm, "btn_1")
+            ' One month from January 31st is the last day of February.
+            Assert.Equal(New Date(2023, 2, 28), DueDate(lForm))
+            Click(lForm, "btn_Years")
+            Click(lForm, "btn_1")
+            Click(lForm, "btn_Days")
+            Click(lForm, "btn_1")
+            Click(lForm, "btn_0")
+            Assert.Equal(New Date(2024, 3, 10), DueDate(lForm))
+
+            Click(lForm, "btn_Backspace")
+            Assert.Equal(New Date(2024, 3, 1), DueDate(lForm))
+
+            Click(lForm, "btnOK")
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Assert.Equal(New Date(2024, 3, 1), lForm.DueDate)
+            Assert.Equal(New Date(2023, 1, 31), lForm.EffectiveDate)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NoOffsetClearsTheDueDateAndKeysNeedAField()
+        Using lForm As New frmDueDateCalculator(New Date(2023, 1, 31), _F.Globals)
+            lForm.Show()
+            Click(lForm, "btn_5")
+            Assert.Equal("0", Find(Of TextBox)(lForm, "Days").Text)
+            Assert.Equal(Date.MinValue, DueDate(lForm))
+        End Using
+    End Sub
+End Class
+
+<Collection("Court")>
+Public Class CalculatorTests
+
+    <Fact>
+    Public Sub TypedTermGoesToThePressedUnit()
+        Using lForm As New frmCalculator
+            lForm.Show()
+            Click(lForm.NumPad, "btn_1")
+            Click(lForm.NumPad, "btn_2")
+            Click(lForm.NumPad, "btn_Months")
+            Click(lForm.NumPad, "btn_3")
+            Click(lForm.NumPad, "btn_Days")
+            Assert.Equal(12D, lForm.NumPad.Months)
+            Assert.Equal(3D, lForm.NumPad.Days)
+            Assert.Equal(0D, lForm.NumPad.Years)
+
+            ' A unit pressed with nothing typed keeps its value.
+            Click(lForm.NumPad, "btn_Months")
+            Assert.Equal(12D, lForm.NumPad.Months)
+
+            Click(lForm, "btnDone")
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+        End Using
+    End Sub
+End Class
+
+<Collection("Court")>
+Public Class PopLookupsTests
+    Private ReadOnly _F As CourtFixture
+
+    Public Sub New(ByVal pFixture As CourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Function Lookups(ParamArray pCodes As String()) As cLookups
+        Dim lLookups As New cLookups(_F.Globals.Database, _F.Globals)
+        For i As Integer = 0 To pCodes.Length - 1
+            Dim lLookup As New cLookup(_F.Globals.Database, _F.Globals)
+            lLookup.Code = pCodes(i)
+            lLookup.Description = "Item " & pCodes(i)
+            lLookup.Active = Not pCodes(i).StartsWith("x")
+            lLookup.ICPEnabled = True
+            lLookup.DisplayOrder = i
+            lLookups.Add(lLookup)
+        Next
+        Return lLookups
+    End Function
+
+    Private Shared Function Buttons(ByVal pForm As Form) As List(Of Touch.LookupButton)
+        Return pForm.Controls.Find("pnlButtons", True).Single.Controls.OfType(Of Touch.LookupButton).ToList
+    End Function
+
+    <Fact>
+    Public Sub TappingAnItemPicksItAndCloses()
+        Using lForm As New frmPopLookups("Plea", Lookups("G", "NG", "xOLD"), False)
+            lForm.Show()
+            Dim lButtons = Buttons(lForm)
+            Assert.Equal({"G", "NG"}, lButtons.Select(Function(b) b.Lookup.Code).ToArray)
+            lButtons(1).PerformClick()
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Assert.Equal("NG", lForm.SelectedItems.Single.Code)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MultipleChoicesAreKeptUntilDone()
+        Using lForm As New frmPopLookups("Conditions", Lookups("A", "B", "C"), True)
+            lForm.Show()
+            Dim lButtons = Buttons(lForm)
+            lButtons(0).PerformClick()
+            lButtons(2).PerformClick()
+            Assert.Equal(DialogResult.None, lForm.DialogResult)
+            Click(lForm, "cmdDone")
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Assert.Equal({"A", "C"}, lForm.SelectedItems.Select(Function(l) l.Code).ToArray)
+        End Using
+    End Sub
+End Class
