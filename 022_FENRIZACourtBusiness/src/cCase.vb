@@ -88,6 +88,22 @@ Namespace FENRIZA.Court.Business
         End Function
 #End Region
 
+#Region "Disposition"
+        ''' <summary>Whether every charge of the case is decided (an empty case has none open either).</summary>
+        Public ReadOnly Property AllChargesDisposed As Boolean
+            Get
+                Return CaseCharges.All(Function(c) c.ChargeIsDisposed)
+            End Get
+        End Property
+
+        ''' <summary>Closes the case at pDate (its close date); False when pDate is empty.</summary>
+        Public Function CloseCase(ByVal pDate As Date) As Boolean
+            If pDate = Date.MinValue Then Return False
+            CaseCloseDate = pDate
+            Return True
+        End Function
+#End Region
+
 #Region "Look-ups without a loaded case"
         ''' <summary>The case number of a case; "" when there is no such case.</summary>
         Public Shared Function CaseNumberFromCaseID(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String

@@ -56,6 +56,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>A charge is disposed once the court decided it (a decision date or an action taken).</summary>
+        Public ReadOnly Property ChargeIsDisposed As Boolean
+            Get
+                Return CourtDecisionDate <> Date.MinValue OrElse Not String.IsNullOrWhiteSpace(CourtActionTaken)
+            End Get
+        End Property
+
         ''' <summary>"number - short description" of the current statute; "(Charge Not Filed)" when there is none.</summary>
         Public ReadOnly Property SummaryText As String
             Get
@@ -94,6 +101,11 @@ Namespace FENRIZA.Court.Business
         ''' <summary>The charge of that count; Nothing if there is none.</summary>
         Public Function GetByChargeCount(ByVal pChargeCount As Integer) As cCaseCharge
             Return Me.FirstOrDefault(Function(c) c.ChargeCount = pChargeCount)
+        End Function
+
+        ''' <summary>The date a case of these charges closes on: the latest court decision; empty when none is decided.</summary>
+        Public Function GetDateForCaseClosing() As Date
+            Return If(Count = 0, Date.MinValue, Me.Max(Function(c) c.CourtDecisionDate))
         End Function
 
     End Class

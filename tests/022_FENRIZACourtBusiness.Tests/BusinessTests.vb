@@ -260,4 +260,23 @@ Public Class BusinessTests
         Assert.False(lStored.HasActiveCaseFeeWaives)
     End Sub
 
+    <Fact>
+    Public Sub CaseClosesWhenItsChargesAreDecided()
+        Dim lCase As cCase = NewCase()
+        lCase.CaseCharges.Add(New cCaseCharge(_DL.DataBase) With {.ChargeCount = 1, .CourtDecisionDate = New Date(2025, 2, 3)})
+        lCase.CaseCharges.Add(New cCaseCharge(_DL.DataBase) With {.ChargeCount = 2})
+        lCase.Save()
+        Assert.False(lCase.AllChargesDisposed)
+        lCase.CaseCharges.GetByChargeCount(2).CourtActionTaken = "DISMISSED"
+        Assert.True(lCase.AllChargesDisposed)
+        Assert.Equal(New Date(2025, 2, 3), lCase.CaseCharges.GetDateForCaseClosing)
+        Assert.False(lCase.CloseCase(Date.MinValue))
+        Assert.True(lCase.CloseCase(lCase.CaseCharges.GetDateForCaseClosing))
+        lCase.Save()
+        Dim lReloaded As New cCase(_DL.DataBase, _DL.Globals)
+        lReloaded.Load(lCase.CaseID)
+        Assert.True(lReloaded.IsClosed)
+        Assert.Equal("I", lReloaded.CaseCharges(0).ChargePhase)
+    End Sub
+
 End Class
