@@ -1,5 +1,7 @@
-' Tests of the court's controls (FENRIZA.GalsaLix): the date box reading typed dates, and the
-' translated text box showing and taking codes from a lookup list that the test fills.
+' Tests of the court's controls (FENRIZA.GalsaLix): the date box reading typed dates, the
+' translated text box showing and taking codes from a lookup list that the test fills, and the
+' translated label reading a list of the court's globals (the SQL Server stand-in on
+' 127.0.0.1:1433, or COURT_TEST_DB).
 Imports FENRIZA.Court.Business
 
 Public Class CourtDateBoxTests
@@ -92,6 +94,37 @@ Public Class CourtTranslatedTextBoxTests
             lOther.Focus()
             lForm.ValidateChildren()
             Assert.Equal("8", CStr(lBox.Value))
+        End Using
+    End Sub
+
+End Class
+
+Public Class CourtTranslatedLabelTests
+
+    Private Class CaseHeader
+        Inherits FENRIZA.DradaNo.FENRIZABaseSingleUC
+        Friend ReadOnly lblStatus As New CourtTranslatedLabel With {.FENRIZADisplayClass = "G.Lookups", .FENRIZAValueMember = "LookupID", .FENRIZADisplayField = "Description", .InvalidItemText = "?"}
+        Public Sub New()
+            Controls.Add(lblStatus)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub ShowsTheDescriptionOfItsValueFromTheGlobalList()
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+        Using lLayer As New CourtDataLayer(True, lConnection, False, 0), lHeader As New CaseHeader
+            Dim lCode As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+            Dim lID As Integer = CInt(lLayer.DataBase.ExecuteScalar("INSERT INTO tblLookup (LookupGroup, Code, Description) VALUES ('TESTSTATUS', '" & lCode & "', 'Warrant issued'); SELECT CAST(SCOPE_IDENTITY() AS int)"))
+            Try
+                lHeader.ClassObject = New cLookup(lLayer.DataBase, lLayer.Globals)
+                lHeader.lblStatus.Value = lID
+                Assert.Equal("Warrant issued", lHeader.lblStatus.Text)
+                lHeader.lblStatus.Value = -1
+                Assert.Equal("?", lHeader.lblStatus.Text)
+            Finally
+                lLayer.DataBase.ExecuteNonQuery("DELETE FROM tblLookup WHERE LookupID = " & lID)
+            End Try
         End Using
     End Sub
 
