@@ -102,6 +102,25 @@ Namespace FENRIZA.Court.Business
             CaseCloseDate = pDate
             Return True
         End Function
+        ''' <summary>
+        ''' Reopens the case on pDate for the reason (a code): a reopen record with the charges and
+        ''' parties it concerns (Nothing: none) is stored, and the case is open again. The new
+        ''' reopen's ID comes back.
+        ''' </summary>
+        Public Function ReopenCase(ByVal pDate As Date, ByVal pReason As String, ByVal pCharges As IEnumerable(Of cCaseCharge), ByVal pParties As IEnumerable(Of cCaseParty), ByVal pComment As String) As Integer
+            Dim lReopen As New cCaseReopen(_DB) With {.ReopenDate = If(pDate = Date.MinValue, _DB.GetCurrentDateTime, pDate), .ReopenReason = pReason, .ReopenComment = pComment}
+            For Each lCharge As cCaseCharge In If(pCharges, Enumerable.Empty(Of cCaseCharge))
+                lReopen.CaseReopenCaseCharges.Add(New cCaseReopenCaseCharge(_DB) With {.CaseChargeID = lCharge.CaseChargeID})
+            Next
+            For Each lParty As cCaseParty In If(pParties, Enumerable.Empty(Of cCaseParty))
+                lReopen.CaseReopenCasePartys.Add(New cCaseReopenCaseParty(_DB) With {.CasePartyID = lParty.CasePartyID})
+            Next
+            CaseReopens.Add(lReopen)
+            CaseCloseDate = Nothing
+            Save()
+            Return lReopen.CaseReopenID
+        End Function
+
 #End Region
 
 #Region "Look-ups without a loaded case"
