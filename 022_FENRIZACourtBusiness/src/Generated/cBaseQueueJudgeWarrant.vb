@@ -73,6 +73,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property gID As String
+            Get
+                Return CStrFromObj(GetValue("gID"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("gID", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property PartyID As Integer
             Get

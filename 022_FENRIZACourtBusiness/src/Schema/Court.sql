@@ -2407,6 +2407,7 @@ CREATE TABLE tblQueueJudgeWarrant (
     SignatureComplete BIT NULL,
     ModifyByUserID INT NULL,
     ModifyDate DATETIME NULL,
+    gID NVARCHAR(255) NULL,
     PartyID INT NULL
 )
 GO
