@@ -48,7 +48,7 @@ Public Module CourtGlobals
   End Sub
 
   'ICP backcolor
-  Public Sub SetGridColorsICP(ByRef pFG As C1.Win.C1FlexGrid.C1FlexGrid)
+  <System.Runtime.CompilerServices.Extension()> Public Sub SetGridColorsICP(ByRef pFG As C1.Win.C1FlexGrid.C1FlexGrid)
     Try
       With pFG.Styles
         .Alternate.BackColor = Color.Gainsboro

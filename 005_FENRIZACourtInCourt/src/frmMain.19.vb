@@ -40,20 +40,20 @@ Partial Public Class frmMain
     End Enum
 
     ''' <summary>
-    ''' Numbering starts at 1, so Assessed = 1 and DueDate = 10. Inserting or reordering members
+    ''' Numbering starts at 1, so AssessedFee = 1 and FeeDueDate = 10. Inserting or reordering members
     ''' shifts every value after it.
     ''' </summary>
-    Private Enum eSentencingFeeCols
-        Assessed = 1
-        FeeCode
+    Private Enum SentencingGridColumns
+        AssessedFee = 1
+        Fee
         ChargeCount
-        BaseFineAmount
+        BaseFineAmt
         TotalFee
-        AmountPaid
-        WaivedAmount
-        AmountOutstanding
+        Paid
+        WaiverAmt
+        Due
         EffectiveDate
-        DueDate
+        FeeDueDate
     End Enum
 #End Region
 

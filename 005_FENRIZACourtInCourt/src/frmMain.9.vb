@@ -203,7 +203,7 @@ Partial Public Class frmMain
         Dim activeEvent As Business.cEvent = CourtDocketManager.AllEvents.FirstOrDefault
         Dim activeDate As Date = TodayDate
 
-        For Each tab In _tabButtons
+        For Each tab As CourtControls.Touch.GlassButton In _tabButtons
             CreateUpdateActionForTab(tab, _case, activeEvent, activeDate).Invoke()
         Next
     End Sub

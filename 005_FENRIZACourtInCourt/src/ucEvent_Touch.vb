@@ -3,6 +3,7 @@ Imports FENRIZA.Court.Business
 ''' User control to support the entry and editing of information concerning a case event.
 ''' </summary>
 Partial Public Class ucEvent_Touch
+    Private CaseStartDateTimeConverter As FENRIZA_Date_String_Converter_WithTimeEditor = Nothing
 #Region "Events"
     Public Sub New(ByVal pucEvents As ucEvents)
         MyBase.New()

@@ -5,6 +5,7 @@ Partial Public Class ucProcessAction_Touch
 
     Private WithEvents _processAction As Business.cCaseProcessAction = Nothing
     Private _loadingChargeGrid As Boolean = False
+    Private OrderDateConverter, IssueDateConverter, ExecuteDateConverter As FENRIZA_Date_String_Converter
 
 #Region "Properties"
     Public Property ProcessAction As Business.cCaseProcessAction
@@ -201,8 +202,8 @@ Partial Public Class ucProcessAction_Touch
     End Sub
 
     Private Sub ColorGrids()
-        Global.CourtGlobals.SetGridColorsICP(Me.fgCases)
-        Global.CourtGlobals.SetGridColorsICP(Me.fgCharges)
+        CourtGlobals.SetGridColorsICP(Me.fgCases)
+        CourtGlobals.SetGridColorsICP(Me.fgCharges)
     End Sub
 
     ''' <summary>
