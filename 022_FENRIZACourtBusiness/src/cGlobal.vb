@@ -106,6 +106,12 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Public ReadOnly Property SequenceNumbers As cSequenceNumbers
+            Get
+                Return GetGlobalCollection(Of cSequenceNumbers)()
+            End Get
+        End Property
+
         Public ReadOnly Property CourtTypes As cCourtTypes
             Get
                 Return GetGlobalCollection(Of cCourtTypes)()

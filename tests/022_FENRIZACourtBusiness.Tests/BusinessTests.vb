@@ -285,4 +285,18 @@ Public Class BusinessTests
         Assert.Equal(lReloaded.CaseCharges(0).CaseChargeID, lAgain.CaseReopens(0).CaseReopenCaseCharges.Single.CaseChargeID)
     End Sub
 
+    <Fact>
+    Public Sub CaseNumbersComeFromTheCourtTypeSequence()
+        Dim lCourtType As cCourtType = _DL.Globals.CourtTypes.GetByCourtType("CT")
+        Dim lFirst As New cCase(_DL.DataBase, _DL.Globals) With {.CourtTypeID = lCourtType.CourtTypeID, .CaseOpenDate = New Date(2024, 5, 6)}
+        Dim lSecond As New cCase(_DL.DataBase, _DL.Globals) With {.CourtTypeID = lCourtType.CourtTypeID, .CaseOpenDate = New Date(2024, 5, 7), .DefendantIdentifier = "B"}
+        Dim lNumber1 As String = lCourtType.AssignCaseNumber(lFirst, False)
+        Dim lNumber2 As String = lCourtType.AssignCaseNumber(lSecond, False)
+        Assert.Equal(lFirst.CaseSequenceNumber + 1, lSecond.CaseSequenceNumber)
+        Assert.Equal("2024-CT-" & lFirst.CaseSequenceNumber.ToString("000000"), lNumber1)
+        Assert.Equal("2024-CT-" & lSecond.CaseSequenceNumber.ToString("000000") & "B", lNumber2)
+        Assert.Equal(lNumber1, lCourtType.AssignCaseNumber(lFirst, True))
+        Assert.Equal({"CT"}, _DL.Globals.SequenceNumbers(lCourtType.SequenceNumberID).UsedByCourtTypes.Select(Function(c) c.CourtTypeCode).ToArray)
+    End Sub
+
 End Class

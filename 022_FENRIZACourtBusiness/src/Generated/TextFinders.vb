@@ -325,6 +325,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cSequenceNumbers
+        Public Function GetByDescription(ByVal pValue As String) As cSequenceNumber
+            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.Description, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
     Partial Public Class cStatutes
         Public Function GetByUserDefinedCode(ByVal pValue As String) As cStatute
             Return Me.FirstOrDefault(Function(i) String.Equals(If(i.UserDefinedCode, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))

@@ -183,6 +183,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property CaseNumberFormat As String
+            Get
+                Return CStrFromObj(GetValue("CaseNumberFormat"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("CaseNumberFormat", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property UniformCaseNumberFormat As String
+            Get
+                Return CStrFromObj(GetValue("UniformCaseNumberFormat"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("UniformCaseNumberFormat", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCourtType

@@ -43,16 +43,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("int")>
-        Public Overridable Property SequenceNumber As Integer
-            Get
-                Return CIntFromObj(GetValue("SequenceNumber"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("SequenceNumber", value)
-            End Set
-        End Property
-
         <DBColumn("nvarchar")>
         Public Overridable Property Type As String
             Get

@@ -1371,7 +1371,9 @@ CREATE TABLE tblCourtType (
     CourtTypePresentationID INT NULL,
     UseDefendantExtension BIT NULL,
     AssignReferenceNumbers BIT NULL,
-    RegistryCheckAccountID INT NULL
+    RegistryCheckAccountID INT NULL,
+    CaseNumberFormat NVARCHAR(255) NULL,
+    UniformCaseNumberFormat NVARCHAR(255) NULL
 )
 GO
 
@@ -1606,7 +1608,6 @@ CREATE TABLE tblEfileDocument (
     EfileDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketCodeID NVARCHAR(255) NULL,
     DocketText NVARCHAR(MAX) NULL,
-    SequenceNumber INT NULL,
     Type NVARCHAR(255) NULL,
     EFileDescription NVARCHAR(255) NULL,
     EfileID INT NULL
@@ -2572,6 +2573,14 @@ CREATE TABLE tblSentenceTemplate (
 )
 GO
 
+CREATE TABLE tblSequenceNumber (
+    SequenceNumberID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SequenceNumber INT NULL,
+    RequireFirstSequence BIT NULL,
+    Description NVARCHAR(255) NULL
+)
+GO
+
 CREATE TABLE tblSetting (
     SettingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SettingValue NVARCHAR(255) NULL,
@@ -3178,11 +3187,12 @@ BEGIN
 END
 GO
 
--- Seed: the versions the login checks, one court type, one administrator.
+-- Seed: the versions the login checks, one court type with its case number sequence, one administrator.
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DBVersion', '2.7.0.0')
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'AppMinVersion', '0.0.0.0')
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'EncryptPassword', 'False')
-INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active) VALUES ('CT', 'Court', 1)
+INSERT INTO tblSequenceNumber (SequenceNumber, RequireFirstSequence, Description) VALUES (0, 0, 'Case numbers')
+INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, SequenceNumberID, CaseNumberFormat) VALUES ('CT', 'Court', 1, 1, '{YYYY}-{CT}-{SEQ6}{ID}')
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('Administrator', 'Administrator', 1)
 INSERT INTO tblParty (PartyCode, PrimaryPartyType, UserLogin, UserPassword, UserGUID, UserRoleID, UserActive, Active, CreateDate)
 VALUES ('ADMIN', 'USER', 'admin', 'admin', 0, 1, 1, 1, GETDATE())
