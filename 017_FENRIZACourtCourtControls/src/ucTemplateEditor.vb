@@ -228,9 +228,8 @@ Public Class ucTemplateEditor
     End Sub
 
     Public Sub MoveRowDown(ByVal piRow As Integer)
-        ' Row 0 is the caption row and the last index is Rows.Count - 1. With 5 rows, only rows 1
-        ' and 2 pass this check.
-        If piRow < fgQuestions.Rows.Count - 2 Then
+        ' Row 0 is the caption row and the last index is Rows.Count - 1, which cannot move down.
+        If piRow < fgQuestions.Rows.Count - 1 Then
             SwapRows(piRow, piRow + 1)
         End If
     End Sub

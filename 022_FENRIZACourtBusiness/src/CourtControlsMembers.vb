@@ -125,6 +125,26 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cQueryField
+        ''' <summary>Nothing while no value is stored, as the query grid and the query's text expect of an unanswered field.</summary>
+        Public Overrides Property FieldValue As String
+            Get
+                Dim lValue As Object = GetValue("FieldValue")
+                Return If(lValue Is Nothing OrElse TypeOf lValue Is DBNull, Nothing, CStr(lValue))
+            End Get
+            Set(ByVal value As String)
+                MyBase.FieldValue = value
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cTemplate
+        ''' <summary>A changed, added or removed template object leaves its template with changes to save.</summary>
+        Private Sub TemplateObjectChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Handles MyBase.ChildChanged
+            IsDirty = True
+        End Sub
+    End Class
+
     Partial Public Class cLookup
         ''' <summary>"Code - Description", as the touch buttons and lookup combos show a lookup.</summary>
         Public ReadOnly Property Summary As String

@@ -15,6 +15,8 @@ Public Class CourtFixture
         DataLayer = New CourtDataLayer(True, lConnection, False, 0)
         DataLayer.LoginUser("admin", "admin", True, False, False)
         CourtControlsGlobals.Globals = DataLayer.Globals
+        ' A failure in a form's event reaches the test instead of a message box.
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
     End Sub
 
     Public ReadOnly Property Globals As cGlobal
@@ -253,6 +255,193 @@ Public Class PopLookupsTests
             Click(lForm, "cmdDone")
             Assert.Equal(DialogResult.OK, lForm.DialogResult)
             Assert.Equal({"A", "C"}, lForm.SelectedItems.Select(Function(l) l.Code).ToArray)
+        End Using
+    End Sub
+End Class
+
+<Collection("Court")>
+Public Class ZipCodeTests
+    Private ReadOnly _F As CourtFixture
+
+    Public Sub New(ByVal pFixture As CourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Function NewZipCode(ByVal pZip As String, ByVal pCity As String, ByVal pState As String) As cZipCode
+        Dim lZip As New cZipCode(_F.Globals.Database, _F.Globals)
+        lZip.ZipCode = pZip
+        lZip.City = pCity
+        lZip.State = pState
+        Return lZip
+    End Function
+
+    ''' <summary>Double-clicks a row of the chooser's grid, as the user picks one.</summary>
+    Private Shared Sub DoubleClickRow(ByVal pForm As Form, ByVal pRow As Integer)
+        Dim lView As DataGridView = pForm.Controls.Find("ZipCodesUltraGrid", True).Single.Controls.OfType(Of DataGridView).Single
+        lView.GetType.GetMethod("OnCellDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lView, {New DataGridViewCellEventArgs(0, pRow)})
+    End Sub
+
+    Private Shared Function Grid(ByVal pForm As Form) As Infragistics.Win.UltraWinGrid.UltraGrid
+        Return CType(pForm.Controls.Find("ZipCodesUltraGrid", True).Single, Infragistics.Win.UltraWinGrid.UltraGrid)
+    End Function
+
+    <Fact(Skip:="The grid stand-in shows no rows of an UltraDataSource filled after binding, and its rows forget their Tag")>
+    Public Sub PickingARowOfTheListGivesThatZipCode()
+        Dim lList As New cZipCodes(_F.Globals.Database, _F.Globals)
+        lList.Add(NewZipCode("10001", "Springfield", "IL"))
+        lList.Add(NewZipCode("10001", "Shelbyville", "IL"))
+        Using lForm As New frmZipCodeChooser(lList)
+            lForm.Show()
+            DoubleClickRow(lForm, 1)
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Assert.Equal("Shelbyville", lForm.SelectedZipCode.City)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchListsTheStoredZipCodesAndASingleMatchFillsTheAddress()
+        Dim lZipText As String = CStr(90000 + New Random().Next(9999))
+        Dim lStored As cZipCode = NewZipCode(lZipText, "Ogdenville", "OR")
+        lStored.Save()
+        Using lForm As New frmZipCodeChooser()
+            lForm.Show()
+            Assert.Equal(0, Grid(lForm).Rows.Count)
+            lForm.SearchZipCode = lZipText
+            Click(lForm, "SearchButton")
+            Assert.Equal("Ogdenville", Grid(lForm).Rows.Single.Cells("City").Value)
+        End Using
+
+        Dim lZip As New TextBox With {.Text = lZipText}, lCity As New TextBox, lState As New TextBox
+        CourtControlsGlobals.AutoAssignZipCode(lZip, lCity, lState)
+        Assert.Equal("Ogdenville", lCity.Text)
+        Assert.Equal("OR", lState.Text)
+    End Sub
+End Class
+
+<Collection("Court")>
+Public Class TemplateEditorTests
+    Private ReadOnly _F As CourtFixture
+
+    Public Sub New(ByVal pFixture As CourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Function NewTemplate() As Integer
+        Dim lTemplate As New cTemplate(_F.Globals.Database, _F.Globals)
+        lTemplate.TemplateKey = "T017" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        lTemplate.Save()
+        For Each lQuestion As String In {"First", "Second"}
+            Dim lObject As cTemplateObject = lTemplate.TemplateObjects.CreateNew
+            lObject.FieldQuestion = lQuestion
+            lObject.FieldTableName = "tblCase"
+            lObject.FieldName = "CaseNumber"
+            lObject.ObjectType = ""
+            lObject.FieldReadOnly = False
+            lObject.FieldVisible = True
+            lObject.UniqueOn = False
+            lObject.RowSequence = lTemplate.TemplateObjects.Count
+        Next
+        lTemplate.TemplateObjects.Save()
+        Return lTemplate.ID
+    End Function
+
+    Private Function Stored(ByVal pID As Integer) As String()
+        Dim lTemplate As New cTemplate(_F.Globals.Database, _F.Globals)
+        lTemplate.Load(pID)
+        Return lTemplate.TemplateObjects.OrderBy(Function(o) o.RowSequence).Select(Function(o) o.FieldQuestion).ToArray
+    End Function
+
+    Private Sub Edit(ByVal pID As Integer, ByVal pResult As DialogResult)
+        Dim lTemplate As New cTemplate(_F.Globals.Database, _F.Globals)
+        lTemplate.Load(pID)
+        Using lForm As New frmTemplateEditor(lTemplate)
+            lForm.Show()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lForm, "fgQuestions")
+            Assert.Equal({"First", "Second"}, {CStr(lGrid(1, 0)), CStr(lGrid(2, 0))})
+            lGrid.StartEditing(1, 0)
+            lGrid.Editor.Text = "First, renamed"
+            lGrid.FinishEditing()
+            lGrid.Row = 1
+            Click(lForm, "btnDown")
+            lForm.DialogResult = pResult
+            lForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MovedAndRenamedQuestionsAreSavedOnOK()
+        Dim lID As Integer = NewTemplate()
+        Edit(lID, DialogResult.OK)
+        Assert.Equal({"Second", "First, renamed"}, Stored(lID))
+    End Sub
+
+    <Fact>
+    Public Sub CancelLeavesTheStoredTemplate()
+        Dim lID As Integer = NewTemplate()
+        Edit(lID, DialogResult.Cancel)
+        Assert.Equal({"First", "Second"}, Stored(lID))
+    End Sub
+End Class
+
+<Collection("Court")>
+Public Class QuerySearchTests
+    Private ReadOnly _F As CourtFixture
+
+    Public Sub New(ByVal pFixture As CourtFixture)
+        _F = pFixture
+    End Sub
+
+    <Fact>
+    Public Sub AnswersBecomeTheParametersOfTheChosenQuery()
+        Dim lCaseNumber As String = "T017-" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        Dim lCase As New cCase(_F.Globals.Database, _F.Globals)
+        lCase.CaseNumber = lCaseNumber
+        lCase.CourtTypeID = 1
+        lCase.Save()
+
+        Dim lType As String = "T017" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        Dim lOther As New cQuery(_F.Globals.Database, _F.Globals)
+        lOther.QueryType = lType
+        lOther.Description = "Another query"
+        lOther.Save()
+        Dim lQuery As New cQuery(_F.Globals.Database, _F.Globals)
+        lQuery.QueryType = lType
+        lQuery.Description = "Cases by number"
+        lQuery.Active = True
+        lQuery.QueryText = "SELECT CaseID FROM tblCase WHERE CaseNumber = @CaseNumber OR CaseOpenDate >= @FileDate"
+        lQuery.Save()
+        For Each lField As String() In {New String() {"@CaseNumber", "Case number", "System.String"}, New String() {"@FileDate", "Filed on or after", "System.DateTime"}}
+            Dim lQueryField As cQueryField = lQuery.QueryFields.CreateNew
+            lQueryField.FieldName = lField(0)
+            lQueryField.FieldQuestion = lField(1)
+            lQueryField.FieldSystemType = lField(2)
+        Next
+        lQuery.QueryFields.Save()
+        _F.Globals.ClearGlobals("tblQuery")
+
+        Using lSearch As New ucQuerySearch With {.QueryType = lQuery.QueryType}, lForm As New Form
+            lForm.Controls.Add(lSearch)
+            lForm.Show()
+            lSearch.PopulateGrid()
+            ' The user moves to the query's row in the list of queries of that type.
+            Dim lQueries As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lSearch, "fgQueries")
+            Assert.Equal(3, lQueries.Rows.Count)
+            lQueries.Row = If(lQueries.Row = 1, 2, 1)
+            If lSearch.SelectedQuery.ID <> lQuery.ID Then lQueries.Row = 3 - lQueries.Row
+            Assert.Equal(lQuery.ID, lSearch.SelectedQuery.ID)
+
+            Dim lQA As FENRIZAQueryQA = Find(Of FENRIZAQueryQA)(lSearch, "QAQueryGrid")
+            Assert.Equal({"Case number", "Filed on or after"}, {CStr(lQA(1, 0)), CStr(lQA(2, 0))})
+            Assert.Equal(GetType(Date), lQA.Rows(2).DataType)
+            lQA.StartEditing(1, 1)
+            lQA.Editor.Text = lCaseNumber
+            lQA.FinishEditing()
+
+            Dim lCommand As Data.Common.DbCommand = lSearch.SelectedQuery.RunQuery_ReturnCommand(Nothing, Nothing)
+            Assert.Equal(lCaseNumber, lCommand.Parameters("@CaseNumber").Value)
+            Assert.Equal(DBNull.Value, lCommand.Parameters("@FileDate").Value)
+            Dim lRows As Data.DataTable = lSearch.SelectedQuery.RunQuery(Nothing, Nothing).Tables(0)
+            Assert.Equal(lCase.ID, CInt(lRows.Rows.Cast(Of Data.DataRow).Single()("CaseID")))
         End Using
     End Sub
 End Class
