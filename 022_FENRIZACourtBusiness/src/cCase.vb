@@ -88,6 +88,43 @@ Namespace FENRIZA.Court.Business
         End Function
 #End Region
 
+#Region "New cases"
+        ''' <summary>
+        ''' Makes the case a numbered case: it is opened today (unless it has an open date) and
+        ''' numbered by its court type (unless it has a number), then stored.
+        ''' </summary>
+        Public Sub CreateNewCase()
+            If CaseOpenDate = Date.MinValue Then CaseOpenDate = _DB.GetCurrentDateTime
+            If String.IsNullOrEmpty(CaseNumber) AndAlso CourtType IsNot Nothing Then
+                CaseNumber = CourtType.AssignCaseNumber(Me, False)
+                UniformCaseNumber = CourtType.AssignCaseNumber(Me, True)
+            End If
+            Save()
+        End Sub
+
+        ''' <summary>
+        ''' Files the scanned pages of the case's citations on a docket entry of the case (one per
+        ''' citation that has pages and no docket entry yet).
+        ''' </summary>
+        Public Sub AddCitationImageToCase()
+            Dim lNow As Date = _DB.GetCurrentDateTime
+            For Each lCitation As cCitation In Citations
+                If lCitation.CaseDocketID > 0 OrElse lCitation.Documents.Count = 0 Then Continue For
+                Dim lDocket As New cCaseDocket(_DB) With {.CaseID = CaseID, .DocketDate = lNow, .DocketText = "CITATION " & lCitation.CitationNumber, .SourceTableName = "tblCitation", .SourceTableID = lCitation.CitationID}
+                CaseDockets.Add(lDocket)
+                For Each lPage As cDocument In lCitation.Documents
+                    lDocket.Documents.Add(New cDocument(_DB) With {.DocumentImage = lPage.DocumentImage, .DocumentShare = lPage.DocumentShare, .DocumentPath = lPage.DocumentPath,
+                        .DocumentExtension = lPage.DocumentExtension, .DocumentSequence = lPage.DocumentSequence, .PageSequence = lPage.PageSequence, .PageCount = lPage.PageCount})
+                Next
+                lDocket.Save()
+                lDocket.DocketSequenceNumber = SetGetNextDocketSequenceNumber(CaseID, lNow, lDocket.CaseDocketID, _DB)
+                lDocket.MarkClean()
+                lCitation.CaseDocketID = lDocket.CaseDocketID
+                lCitation.Save()
+            Next
+        End Sub
+#End Region
+
 #Region "Disposition"
         ''' <summary>Whether every charge of the case is decided (an empty case has none open either).</summary>
         Public ReadOnly Property AllChargesDisposed As Boolean

@@ -188,7 +188,7 @@ Public Class BusinessTests
         Assert.Equal(lCase.CaseNumber, lLoaded.RunQuery(Nothing, Nothing).Tables(0).Rows(0)(0))
         Assert.Contains("@EXTRA", lLoaded.GetQueryText)
         lLoaded.ClearQueryFieldValues()
-        Assert.Equal("", lLoaded.QueryFields(0).FieldValue)
+        Assert.Null(lLoaded.QueryFields(0).FieldValue)
     End Sub
 
     <Fact>
@@ -297,6 +297,28 @@ Public Class BusinessTests
         Assert.Equal("2024-CT-" & lSecond.CaseSequenceNumber.ToString("000000") & "B", lNumber2)
         Assert.Equal(lNumber1, lCourtType.AssignCaseNumber(lFirst, True))
         Assert.Equal({"CT"}, _DL.Globals.SequenceNumbers(lCourtType.SequenceNumberID).UsedByCourtTypes.Select(Function(c) c.CourtTypeCode).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub ScannedCitationBecomesANumberedCaseWithItsImage()
+        Dim lCase As New cCase(_DL.DataBase, _DL.Globals) With {.CourtTypeID = _DL.Globals.CourtTypes.GetByCourtType("CT").CourtTypeID}
+        lCase.Save()
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals) With {.CaseID = lCase.CaseID, .CitationNumber = "C" & lCase.CaseID}
+        lCitation.Save()
+        Dim lPage As New cDocument(_DL.DataBase) With {.SourceTableName = "tblCitation", .SourceTableID = lCitation.CitationID, .DocumentExtension = ".tif", .DocumentSequence = 1, .PageSequence = 1}
+        Assert.True(lPage.SaveImage(New IO.MemoryStream(New Byte() {1, 2, 3}), True, 1, True, "", False, False))
+        Dim lOpened As cCase = _DL.Globals.OpenGlobalCase(lCase.CaseID)
+        lOpened.CreateNewCase()
+        Assert.StartsWith(Date.Today.Year & "-CT-", lOpened.CaseNumber)
+        lOpened.AddCitationImageToCase()
+        _DL.Globals.CloseGlobalCase(lOpened)
+        Dim lStored As New cCitation(_DL.DataBase)
+        lStored.Load(lCitation.CitationID)
+        Dim lDocket As New cCaseDocket(_DL.DataBase)
+        Assert.True(lDocket.Load(lStored.CaseDocketID))
+        Assert.Equal(lCase.CaseID, lDocket.CaseID)
+        Assert.Equal(New Byte() {1, 2, 3}, lDocket.Documents.Single.DocumentImage)
+        Assert.Equal(New Byte() {1, 2, 3}, CType(lDocket.Documents.Single.ImageStream, IO.MemoryStream).ToArray)
     End Sub
 
 End Class

@@ -73,12 +73,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ImageAccessType As String
+        <DBColumn("int")>
+        Public Overridable Property ImageAccessType As Integer
             Get
-                Return CStrFromObj(GetValue("ImageAccessType"))
+                Return CIntFromObj(GetValue("ImageAccessType"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("ImageAccessType", value)
             End Set
         End Property

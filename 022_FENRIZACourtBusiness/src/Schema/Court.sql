@@ -1498,7 +1498,7 @@ CREATE TABLE tblDocument (
     DocumentExtension NVARCHAR(255) NULL,
     DocumentSequence INT NULL,
     PageSequence INT NULL,
-    ImageAccessType NVARCHAR(255) NULL,
+    ImageAccessType INT NULL,
     FileDate DATETIME NULL,
     DocumentPath NVARCHAR(255) NULL,
     OCRed NVARCHAR(255) NULL,
