@@ -455,6 +455,9 @@ Partial Public Module CourtGlobal
         Database.ExecuteScalar(strCmd)
     End Sub
 
+    Private Const WM_SETREDRAW As Integer = &HB
+
+    <System.Runtime.CompilerServices.Extension()>
     Public Sub FreezePainting(ByVal control As Control, ByVal freeze As Boolean)
         Try
             If control Is Nothing OrElse control.IsDisposed OrElse control.Disposing Then Exit Sub

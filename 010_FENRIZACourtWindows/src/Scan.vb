@@ -177,7 +177,7 @@ Public Class Scan
             End If
 
             twainDevice.ShowUserInterface = _showUI
-            twainDevice.TransferMode = If(CourtGlobal.Globals.UserPreferences.UseBufferTransferMethod, DrarivanTwainBridge.TransferMode.Buffered, DrarivanTwainBridge.TransferMode.Native)
+            twainDevice.TransferMode = If(CourtGlobal.Globals.UserPreferences.UseBufferTransferMethod, DrarivanTwainBridge.TransferMode.TwsxMemory, DrarivanTwainBridge.TransferMode.TwsxNative)
             twainDevice.SetAlignment()
 
             Dim sourceName As String
@@ -259,20 +259,20 @@ Public Class Scan
         Try
 
             ' Each capability is set only if the device reports it.
-            If twainDevice.IsCapabilitySupported(DrarivanTwainBridge.Capability.IPixelType) Then
-                Dim pixType As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IPixelType)
+            If twainDevice.IsCapabilitySupported(DrarivanTwainBridge.Capability.IcapPixelType) Then
+                Dim pixType As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapPixelType)
                 pixType.Value = 0   'bit
                 twainDevice.SetCapability(pixType)
             End If
 
-            If twainDevice.IsCapabilitySupported(DrarivanTwainBridge.Capability.IBitDepth) Then
-                Dim bitdepth As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IBitDepth)
+            If twainDevice.IsCapabilitySupported(DrarivanTwainBridge.Capability.IcapBitDepth) Then
+                Dim bitdepth As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapBitDepth)
                 bitdepth.Value = CType(0, Single)
                 twainDevice.SetCapability(bitdepth)
             End If
 
-            If twainDevice.IsCapabilitySupported(DrarivanTwainBridge.Capability.IXResolution) Then
-                Dim xres As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IXResolution)
+            If twainDevice.IsCapabilitySupported(DrarivanTwainBridge.Capability.IcapXResolution) Then
+                Dim xres As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapXResolution)
                 If source.ToUpper.Contains("6130") Then
                     ' Both branches request 300 dpi.
                     xres.Value = CType(300, Single)
@@ -282,8 +282,8 @@ Public Class Scan
                 twainDevice.SetCapability(xres)
             End If
 
-            If twainDevice.IsCapabilitySupported(DrarivanTwainBridge.Capability.IYResolution) Then
-                Dim yres As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IYResolution)
+            If twainDevice.IsCapabilitySupported(DrarivanTwainBridge.Capability.IcapYResolution) Then
+                Dim yres As New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapYResolution)
                 If source.ToUpper.Contains("6130") Then
                     yres.Value = CType(300, Single)
                 Else
@@ -306,11 +306,11 @@ Public Class Scan
         ' The UI flag is saved and restored around the capability call so that call can't leave it
         ' changed.
         Dim origshow As Boolean = twainDevice.ShowUserInterface
-        Dim DUPLEX As DrarivanTwainBridge.AdvancedCapability = DrarivanTwainBridge.AdvancedCapability.DuplexEnabled
+        Dim DUPLEX As DrarivanTwainBridge.AdvancedCapability = DrarivanTwainBridge.AdvancedCapability.CapDuplexEnabled
 
         If twainDevice.IsCapabilitySupported(DUPLEX) Then
             Dim duplexCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-            duplexCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.AdvancedCapability.DuplexEnabled)
+            duplexCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.AdvancedCapability.CapDuplexEnabled)
             duplexCap.Value = CSng(settingvalue)
 
             twainDevice.SetCapability(duplexCap)
@@ -341,10 +341,10 @@ Public Class Scan
             For i As Integer = 0 To values.Length - 1
                 Select Case i
                     Case 0 'Pixel Type/Bit Depth
-                        Dim pixtype As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IPixelType
+                        Dim pixtype As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapPixelType
                         If twainDevice.IsCapabilitySupported(pixtype) Then
                             Dim PixelTypeCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            PixelTypeCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IPixelType)
+                            PixelTypeCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapPixelType)
                             ' An unlisted text leaves the value unset before it is sent.
                             Select Case values(i)
                                 Case "24-bit Color"
@@ -357,10 +357,10 @@ Public Class Scan
                             twainDevice.SetCapability(PixelTypeCap)
                         End If
                     Case 1 'Paper Size
-                        Dim papersize As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.ISupportedSizes
+                        Dim papersize As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapSupportedSizes
                         If twainDevice.IsCapabilitySupported(papersize) Then
                             Dim PaperSizeCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            PaperSizeCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.ISupportedSizes)
+                            PaperSizeCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapSupportedSizes)
                             ' Any text other than "Letter" selects the legal size.
                             If values(i) = "Letter" Then     '8.5x11
                                 PaperSizeCap.Value = CType(3, Single)
@@ -373,35 +373,35 @@ Public Class Scan
                         ' A non-numeric field throws on this conversion and stops the remaining
                         ' fields.
                         Dim resolution As Integer = values(i)
-                        Dim XResCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IXResolution
+                        Dim XResCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapXResolution
                         If twainDevice.IsCapabilitySupported(XResCapability) Then
                             Dim XResolutionCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            XResolutionCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IXResolution)
+                            XResolutionCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapXResolution)
                             XResolutionCap.Value = CType(resolution, Single)
                             twainDevice.SetCapability(XResolutionCap)
                         End If
-                        Dim YResolutionCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IYResolution
+                        Dim YResolutionCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapYResolution
                         If twainDevice.IsCapabilitySupported(YResolutionCapability) Then
                             Dim YResolutionCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            YResolutionCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IYResolution)
+                            YResolutionCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapYResolution)
                             YResolutionCap.Value = CType(resolution, Single)
                             twainDevice.SetCapability(YResolutionCap)
                         End If
                     Case 3 'Brightness
                         Dim max As Integer = values(i)
-                        Dim maxCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IBrightness
+                        Dim maxCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapBrightness
                         If twainDevice.IsCapabilitySupported(maxCapability) Then
                             Dim maxCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            maxCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IBrightness)
+                            maxCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapBrightness)
                             maxCap.Value = CType(max, Single)
                             twainDevice.SetCapability(maxCap)
                         End If
                     Case 4 'Contrast
                         Dim min As Integer = values(i)
-                        Dim minCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IContrast
+                        Dim minCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapContrast
                         If twainDevice.IsCapabilitySupported(minCapability) Then
                             Dim minCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            minCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IContrast)
+                            minCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapContrast)
                             minCap.Value = CType(min, Single)
                             twainDevice.SetCapability(minCap)
                         End If
@@ -409,10 +409,10 @@ Public Class Scan
                     ' device. _scanduplex still holds the ScanDocument argument, which controls
                     ' blank skipping.
                     Case 5 'Duplex
-                        Dim DUPLEX As DrarivanTwainBridge.AdvancedCapability = DrarivanTwainBridge.AdvancedCapability.DuplexEnabled
+                        Dim DUPLEX As DrarivanTwainBridge.AdvancedCapability = DrarivanTwainBridge.AdvancedCapability.CapDuplexEnabled
                         If twainDevice.IsCapabilitySupported(DUPLEX) Then
                             Dim duplexCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            duplexCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.AdvancedCapability.DuplexEnabled)
+                            duplexCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.AdvancedCapability.CapDuplexEnabled)
                             If values(i) = "Duplex" Then
                                 duplexCap.Value = 1
                             Else

@@ -8,7 +8,7 @@ Imports FENRIZA.Utilities
 Imports FENRIZA.Windows
 Imports FENRIZA.Biz
 Imports FENRIZA.Comm.Windows
-Imports CourtGlobal = FENRIZA.Court.Business.CourtGlobal
+Imports CourtGlobal = FENRIZA.Court.Windows.CourtGlobal
 Imports BusinessGlobal = FENRIZA.Court.Business.BusinessGlobal
 Imports CommGlobal = FENRIZA.Comm.Business.CommGlobal
 Imports GalsaLix

@@ -1,7 +1,7 @@
 Imports Microsoft.VisualBasic.FileIO
 Imports System.ComponentModel
 Imports System.Windows.Forms
-Imports FENRIZA.CourtGlobal
+Imports FENRIZA.Court.Windows.CourtGlobal
 
 Imports FENRIZA.Court.Business
 Imports FENRIZA.SharedRemoting

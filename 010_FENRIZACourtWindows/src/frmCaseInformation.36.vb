@@ -18,16 +18,29 @@ Partial Public Class frmCaseInformation
     Public Enum eViewMode
         Detail = 0
         List = 1
+        ' Further names the screen's routines give the detail view, and the docked state.
+        Normal = Detail
+        View = Detail
+        SingleCase = Detail
+        Dock = 2
     End Enum
 
     ''' <summary>
-    ''' There is no member with value 1. Keep the explicit numbers when adding members so the
-    ''' existing values do not shift.
+    ''' Keep the explicit numbers when adding members so the existing values do not shift.
     ''' </summary>
     Public Enum eOpenMode
         SingleCase = 0
+        MultipleCases = 1
         List = 2
         CourtDocket = 3
+        CaseSearch = 4
+        Maintenance = 5
+        None = -1
+        ' The names that the main window and the constructor give the same modes.
+        Detail = SingleCase
+        omEditObject = SingleCase
+        omSelect = List
+        omMultiSelect = List
     End Enum
 
 

@@ -71,7 +71,7 @@ Public Class frmConsolidateMultipleCase_New
         If Me.ConsolidateCaseIDs IsNot Nothing Then
             Dim consolidateCase As FENRIZA.Court.Business.cCase = Nothing
             For Each Id As Integer In Me.ConsolidateCaseIDs
-                consolidateCase = FENRIZA.CourtGlobal.Globals.OpenGlobalCase(Id)
+                consolidateCase = CourtGlobal.Globals.OpenGlobalCase(Id)
                 ' Missing cases and IDs of zero or less are skipped, so this list can be shorter
                 ' than the ID list. A repeated ID is opened and listed once per occurrence.
                 If consolidateCase Is Nothing = False AndAlso _
@@ -87,7 +87,7 @@ Public Class frmConsolidateMultipleCase_New
     Private Sub frmConsolidateMultipleCase_New_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
         If Me.ConsolidationCases IsNot Nothing Then
             For Each pCase As FENRIZA.Court.Business.cCase In Me.ConsolidationCases
-                FENRIZA.CourtGlobal.Globals.CloseGlobalCase(pCase, False)
+                CourtGlobal.Globals.CloseGlobalCase(pCase, False)
             Next
             Me.ConsolidationCases.Clear()
             ' Left as Nothing so a later pass skips closing the cases again.

@@ -23,7 +23,7 @@ Public Class frmLienJudgement
                 btnCancel.BackgroundImage = icpButtonBackImage
             End If
         Else
-            Globals = FENRIZA.Court.CourtGlobal.Globals
+            Globals = CourtGlobal.Globals
         End If
 
         ' Goes through the property so the lien control is created; _caseObject is still Nothing

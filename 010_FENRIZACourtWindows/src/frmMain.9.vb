@@ -398,7 +398,7 @@ Partial Public Class frmMain
             For Each tTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab In tTabGroup.Tabs
                 ' A case open in a mode other than edit mode is treated as having no tab.
                 If TypeOf tTab.Form Is frmCaseInformation AndAlso CType(tTab.Form, frmCaseInformation).CaseID = piCaseID AndAlso _
-                  CType(tTab.Form, frmCaseInformation).OpenMode = frmCaseInformation.eOpenModeEnum.EditMode Then
+                  CType(tTab.Form, frmCaseInformation).OpenMode = frmCaseInformation.eOpenMode.SingleCase Then
                     Return tTab
                 End If
             Next

@@ -1,5 +1,5 @@
 Imports FENRIZA.Core
-Imports FENRIZA.Court.CourtGlobal
+Imports FENRIZA.Court.Windows.CourtGlobal
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Business.Logic
 Imports FENRIZA.SharedRemoting

@@ -282,7 +282,7 @@ Partial Public Class frmNewCaseSimple
 
         'If this is a co-defendant case then copy relevant date from the base case
         If _CodefendentBaseCaseID > 0 Then
-            Dim caseBase As FENRIZA.Court.Business.cCase = FENRIZA.Court.CourtGlobal.Globals.OpenGlobalCase(_CodefendentBaseCaseID)
+            Dim caseBase As FENRIZA.Court.Business.cCase = CourtGlobal.Globals.OpenGlobalCase(_CodefendentBaseCaseID)
             If Not caseBase Is Nothing Then
                 Me.Text = "New Co-Defendant Case"
 

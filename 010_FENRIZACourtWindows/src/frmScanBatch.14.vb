@@ -48,6 +48,37 @@ Partial Public Class frmScanBatch
         CaseLocation
         LockedBy
         PageNumber
+        ' The names that the case, document and docket routines use for the same columns.
+        BaseCourtCaseNumber = CaseNumber
+        CaseYear = CaseNumberYear
+        CaseOpenYear = CaseNumberYear
+        SeqNo = CaseNumberSequence
+        CaseSequenceNumber = CaseNumberSequence
+        Court = CaseNumberCourtType
+        BaseCourtCourtType = CaseNumberCourtType
+        CaseType = CaseNumberCaseType
+        BaseCourtCaseType = CaseNumberCaseType
+        DocumentID = Document
+        DocumentIndicator = Document
+        CaseDocketCode = DocketCode
+        CaseDocketCaseDocket = CaseDocket
+        ScanBatchID = BatchID
+        CaseFileLocation = CaseLocation
+        Index = Icon
+        [Type] = Status
+        Checked = NotVisited
+        ID = Document
+        CaseDocketObject = CaseDocket
+        Text = DocketText
+        Code = DocketCode
+        CaseSequence = CaseNumberSequence
+        CourtType = CaseNumberCourtType
+        ImageExpectedCount = ExpectedImageCount
+        ImageFileCount = ActualImageCount
+        PageSeq = PageNumber
+        ' Columns that this grid does not have: no column index equals them.
+        Accept = -1
+        AmendmentCodeID = -1
 
     End Enum
 

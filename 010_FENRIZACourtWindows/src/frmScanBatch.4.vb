@@ -4,7 +4,7 @@ Imports FENRIZA.Court.Business
 Imports FENRIZALib
 Imports System.IO
 Imports FENRIZA.FENRIZALib.DataUtilities
-Imports DrarivanTwainBridge_Net
+Imports DrarivanTwainBridge
 Imports System.Runtime.InteropServices
 
 Partial Public Class frmScanBatch
@@ -31,28 +31,28 @@ Partial Public Class frmScanBatch
                             row.Visible = True
                         End If
                 End Select
-                row(Col.Index) = ""
+                row(eCol.Index) = ""
                 ' Only page 1 gets the document icon, which marks where a document starts in the
                 ' list.
                 If doc.PageSequence = 1 Then
 
-                    Grid.SetCellImage(row.Index, Col.Index, My.Resources.Document_16)
+                    Grid.SetCellImage(row.Index, eCol.Index, My.Resources.Document_16)
                 Else
-                    Grid.SetCellImage(row.Index, Col.Index, Nothing)
+                    Grid.SetCellImage(row.Index, eCol.Index, Nothing)
                 End If
 
-                If Not doc Is Nothing Then row(Col.ID) = doc.ID.ToString
+                If Not doc Is Nothing Then row(eCol.ID) = doc.ID.ToString
                 SetDocumentStatusImage(row.Index) 'Cleanup grid images instead of building each time
 
-                Grid.SetCellImage(row.Index, Col.Type, My.Resources.Status_Flag_Red)
+                Grid.SetCellImage(row.Index, eCol.Type, My.Resources.Status_Flag_Red)
 
-                Dim cs As cCaseDocket = row.Item(Col.CaseDocketObject)
+                Dim cs As cCaseDocket = row.Item(eCol.CaseDocketObject)
 
                 If Not cs Is Nothing Then
                     If cs.DocketDate > Date.MinValue Then
-                        row(Col.DocketDate) = cs.DocketDate.ToShortDateString
+                        row(eCol.DocketDate) = cs.DocketDate.ToShortDateString
                     Else
-                        row(Col.DocketDate) = ""
+                        row(eCol.DocketDate) = ""
                     End If
 
                     ' Case columns and the case-style button are filled only when the docket is
@@ -68,14 +68,14 @@ Partial Public Class frmScanBatch
                                 btnCaseAlerts.Visible = True
                                 LoadCaseAlerts(c, False)
 
-                                row(Col.CaseNumber) = c.CaseNumber
-                                row(Col.CaseYear) = c.CaseOpenYear
-                                row(Col.CaseSequence) = c.CaseSequenceNumber
-                                row(Col.CourtType) = c.CourtType
+                                row(eCol.CaseNumber) = c.CaseNumber
+                                row(eCol.CaseYear) = c.CaseOpenYear
+                                row(eCol.CaseSequence) = c.CaseSequenceNumber
+                                row(eCol.CourtType) = c.CourtType
                                 If c.CaseTypeID > 0 Then
-                                    row(Col.CaseType) = Globals.CaseTypes.ItemByID(c.CaseTypeID).CaseType
+                                    row(eCol.CaseType) = Globals.CaseTypes.ItemByID(c.CaseTypeID).CaseType
                                 Else
-                                    row(Col.CaseType) = ""
+                                    row(eCol.CaseType) = ""
                                 End If
                                 UpdateCaseFileLocation(c, row)
                             End If
@@ -85,29 +85,29 @@ Partial Public Class frmScanBatch
                                 Globals.CloseGlobalCase(c, False)
                             End If
                         End Try
-                        row(Col.Text) = cs.DocketText.Trim
-                        row(Col.Code) = cs.DocketCode.Trim
+                        row(eCol.Text) = cs.DocketText.Trim
+                        row(eCol.Code) = cs.DocketCode.Trim
                     Else
-                        row(Col.CaseNumber) = String.Empty
-                        row(Col.CaseYear) = String.Empty
-                        row(Col.CaseSequence) = String.Empty
-                        row(Col.CourtType) = String.Empty
-                        row(Col.CaseType) = String.Empty
-                        row(Col.Text) = cs.DocketText.Trim
-                        row(Col.Code) = cs.DocketCode.Trim
+                        row(eCol.CaseNumber) = String.Empty
+                        row(eCol.CaseYear) = String.Empty
+                        row(eCol.CaseSequence) = String.Empty
+                        row(eCol.CourtType) = String.Empty
+                        row(eCol.CaseType) = String.Empty
+                        row(eCol.Text) = cs.DocketText.Trim
+                        row(eCol.Code) = cs.DocketCode.Trim
                         btnCaseStyle.Text = "No Case Selected"
                         btnCaseAlerts.Visible = False
                     End If
-                    row(Col.Code) = cs.DocketCode
-                    row(Col.Text) = cs.DocketText
+                    row(eCol.Code) = cs.DocketCode
+                    row(eCol.Text) = cs.DocketText
 
-                    row(Col.ImageExpectedCount) = cs.ExpectedImageCount
-                    row(Col.ImageFileCount) = cs.Documents(0).Count(1)
-                    row(Col.ScanBatchID) = cs.ScanBatchID
+                    row(eCol.ImageExpectedCount) = cs.ExpectedImageCount
+                    row(eCol.ImageFileCount) = cs.Documents(0).Count(1)
+                    row(eCol.ScanBatchID) = cs.ScanBatchID
 
-                    row(Col.ReferenceNumber) = cs.FormatReferenceNumber
+                    row(eCol.ReferenceNumber) = cs.FormatReferenceNumber
 
-                    row(Col.PageSeq) = doc.PageSequence
+                    row(eCol.PageSeq) = doc.PageSequence
                 End If
                 cs = Nothing
             End If
@@ -164,12 +164,12 @@ Partial Public Class frmScanBatch
 
         ' A reference number of zero or less shows as a blank cell, not as a formatted zero.
         If CaseDocket.ReferenceNumber > 0 Then
-            fg.Rows(row).Item(Col.ReferenceNumber) = CaseDocket.FormatReferenceNumber
-            fg.Invalidate(row, Col.ReferenceNumber)
+            fg.Rows(row).Item(eCol.ReferenceNumber) = CaseDocket.FormatReferenceNumber
+            fg.Invalidate(row, eCol.ReferenceNumber)
 
         Else
-            fg.Rows(row).Item(Col.ReferenceNumber) = ""
-            fg.Invalidate(row, Col.ReferenceNumber)
+            fg.Rows(row).Item(eCol.ReferenceNumber) = ""
+            fg.Invalidate(row, eCol.ReferenceNumber)
         End If
     End Sub
 
@@ -183,7 +183,7 @@ Partial Public Class frmScanBatch
         Dim row As Integer = -1
 
         For index As Integer = 0 To fg.Rows.Count - 1
-            If TryCast(fg.Rows(index).Item(Col.CaseDocketObject), cCaseDocket) Is pcaseDocket Then
+            If TryCast(fg.Rows(index).Item(eCol.CaseDocketObject), cCaseDocket) Is pcaseDocket Then
                 row = index
                 Exit For
             End If
@@ -469,8 +469,8 @@ Partial Public Class frmScanBatch
             If createGridRow Then
                 Dim newRow As Row = Grid.Rows.Add
                 newRow.UserData = newDoc
-                newRow.Item(Col.CaseDocketObject) = CaseDocket
-                newRow.Item(Col.Checked) = True
+                newRow.Item(eCol.CaseDocketObject) = CaseDocket
+                newRow.Item(eCol.Checked) = True
                 newDoc.BatchMode = BatchMode.Add
 
                 SetDocumentStatusImage(newDoc, newRow.Index)
@@ -520,7 +520,7 @@ Partial Public Class frmScanBatch
                 If CurrentQueueType.ViewStyle = eViewStyle.Pages Then
                     For Each r As Row In fg.Rows
 
-                        If CIntFromObj(r.Item(Col.ID)) = newDoc.DocumentID Then
+                        If CIntFromObj(r.Item(eCol.ID)) = newDoc.DocumentID Then
                             rowindex = r.Index
                             Exit For
                         End If
@@ -541,7 +541,7 @@ Partial Public Class frmScanBatch
                     newDoc.DocumentBytes = Nothing
                     newDoc.SaveImage(TiffUtilities.SaveBitmapAsStreamwithCCITT4Compression_AsyncSafe(img), True, 0, True, "", True, True)
 
-                    Grid.Rows(rowindex).Item(Col.CaseDocketObject) = ScanBatch.CaseDockets.ItemByID(CaseDocket.ID)
+                    Grid.Rows(rowindex).Item(eCol.CaseDocketObject) = ScanBatch.CaseDockets.ItemByID(CaseDocket.ID)
 
                     'Required for multiple dockets grouping on 1 case scanbatch can have
 
@@ -549,8 +549,8 @@ Partial Public Class frmScanBatch
                     For Each r As Row In fg.Rows
                         ' Every row of the same docket is pointed at the collection's instance, so
                         ' all of them share one object.
-                        If TypeOf r.Item(Col.CaseDocketObject) Is cCaseDocket AndAlso CType(r.Item(Col.CaseDocketObject), cCaseDocket).ID = CaseDocket.ID Then
-                            r.Item(Col.CaseDocketObject) = ScanBatch.CaseDockets.ItemByID(CaseDocket.ID)
+                        If TypeOf r.Item(eCol.CaseDocketObject) Is cCaseDocket AndAlso CType(r.Item(eCol.CaseDocketObject), cCaseDocket).ID = CaseDocket.ID Then
+                            r.Item(eCol.CaseDocketObject) = ScanBatch.CaseDockets.ItemByID(CaseDocket.ID)
                         End If
                     Next
 
@@ -560,7 +560,7 @@ Partial Public Class frmScanBatch
                     If CurrentQueueType.ViewStyle = eViewStyle.Pages Then _viewer.CurrentDocument = newDoc
                 End If
                 ' A replaced page loses its QC and verify marks and must be checked again.
-                Grid.Rows(rowindex).Item(Col.Checked) = True
+                Grid.Rows(rowindex).Item(eCol.Checked) = True
                 newDoc.QCByUserID = 0
                 newDoc.VerifyByUserID = 0
                 newDoc.QCDate = Nothing

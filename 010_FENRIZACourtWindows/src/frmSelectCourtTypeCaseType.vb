@@ -63,7 +63,7 @@ Public Class frmSelectCourtTypeCaseType
             .FENRIZAValueFieldName = "CourtTypeID"
 
             .SetTranslationFromFieldDefaults()
-            _AllowedCourtTypes = Court.CourtGlobal.Globals.CourtTypes.GetCollectionByCreatePermissions(False)
+            _AllowedCourtTypes = CourtGlobal.Globals.CourtTypes.GetCollectionByCreatePermissions(False)
 
             .FENRIZADisplayClassObject = _AllowedCourtTypes
 
@@ -75,7 +75,7 @@ Public Class frmSelectCourtTypeCaseType
             .FENRIZASelectedObject = CaseFile
             .FENRIZAValueFieldName = "CaseTypeID"
             .SetTranslationFromFieldDefaults()
-            _AllowedCaseTypes = Court.CourtGlobal.Globals.CaseTypes.GetCollectionByCreatePermissions()
+            _AllowedCaseTypes = CourtGlobal.Globals.CaseTypes.GetCollectionByCreatePermissions()
             .FENRIZADisplayClassObject = _AllowedCaseTypes
             .NULLText = "(Not Selected)"
             .Init()
@@ -95,8 +95,8 @@ Public Class frmSelectCourtTypeCaseType
         End If
 
         Dim ID As Integer = _case.CourtTypeID
-        If Court.CourtGlobal.Globals.CourtTypes.Contains(ID) Then
-            [cType] = Court.CourtGlobal.Globals.CourtTypes(ID)
+        If CourtGlobal.Globals.CourtTypes.Contains(ID) Then
+            [cType] = CourtGlobal.Globals.CourtTypes(ID)
         End If
 
         cboCaseType.DropDownStyle = ComboBoxStyle.DropDownList

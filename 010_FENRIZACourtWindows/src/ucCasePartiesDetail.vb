@@ -100,7 +100,7 @@ Public Class ucCasePartiesDetail
                 ' Only with the matching right and a positive original party ID is a separate
                 ' party loaded; otherwise the case party's own Party is used.
                 If Not String.IsNullOrEmpty(strPerm) AndAlso CourtGlobal.CurrentUser.Rights.OnlyCanAccess(strPerm) AndAlso intPartyID > 0 Then
-                    Me._party = New FENRIZA.Court.Business.cParty(FENRIZA.Court.CourtGlobal.Database, FENRIZA.Court.CourtGlobal.Globals)
+                    Me._party = New FENRIZA.Court.Business.cParty(CourtGlobal.Database, CourtGlobal.Globals)
                     Me._party.Load(intPartyID)
                 End If
             End If
@@ -144,7 +144,7 @@ Public Class ucCasePartiesDetail
         Try
             _loading = True
             Me.pnlGroups.SuspendLayout()
-            FENRIZA.Court.CourtGlobal.FreezePainting(Me.pnlGroups, True)
+            CourtGlobal.FreezePainting(Me.pnlGroups, True)
 
             '********************************************************
             'BUILD OUT GROUPS
@@ -327,7 +327,7 @@ Public Class ucCasePartiesDetail
             ' Runs even when loading throws, so painting and layout on the groups panel are always
             ' restored.
             _loading = False
-            FENRIZA.Court.CourtGlobal.FreezePainting(Me.pnlGroups, False)
+            CourtGlobal.FreezePainting(Me.pnlGroups, False)
             Me.pnlGroups.ResumeLayout()
         End Try
     End Sub
@@ -374,7 +374,7 @@ Public Class ucCasePartiesDetail
                             End If
                         Next
                         If cpi Is Nothing Then
-                            cpi = New FENRIZA.Court.Business.cPartyImage(FENRIZA.Court.CourtGlobal.Database, FENRIZA.Court.CourtGlobal.Globals)
+                            cpi = New FENRIZA.Court.Business.cPartyImage(CourtGlobal.Database, CourtGlobal.Globals)
                             cpi.CaseID = Me.CaseParty.CaseID
                             cpi.PartyID = Me.CaseParty.PartyID
                         End If

@@ -141,7 +141,7 @@ Public Class ucCasePartiesHistory
         Me._courttypeids = cCase.GetCommaDelimitedCourtTypesFromUserRights(parties.ParentCase, CourtGlobal.Globals)
 
         'Retrieve Query
-        Dim partyhistoryquery As cQuery = Me.CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CasePartyHistory", "Case.CaseParty")
+        Dim partyhistoryquery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CasePartyHistory", "Case.CaseParty")
         ' When no CasePartyHistory query exists, _querytext stays empty and is still passed to
         ' GetCasePartyHistory.
         If partyhistoryquery IsNot Nothing Then
@@ -428,7 +428,7 @@ Public Class ucCasePartiesHistory
                                                            partyId,
                                                            rStart,
                                                            rEnd,
-                                                           Me.CourtGlobal.DataLayer.Globals,
+                                                           CourtGlobal.DataLayer.Globals,
                                                            Me._totalItemsReturned, False, _connectionString, _courttypeids, _querytext, _lookups)
             End If
 
@@ -479,7 +479,7 @@ Public Class ucCasePartiesHistory
         Dim caseId As Integer = Me.GetSelectedCaseID
         If caseId > 0 Then
             Dim dtTrans As DataTable = Nothing
-            Using tempCase As cCase = New cCase(Me.CourtGlobal.Globals.Database, Me.CourtGlobal.Globals)
+            Using tempCase As cCase = New cCase(CourtGlobal.Globals.Database, CourtGlobal.Globals)
                 dtTrans = tempCase.GetTransactions(caseId)
             End Using
 
@@ -517,15 +517,15 @@ Public Class ucCasePartiesHistory
 
             If caseId > 0 AndAlso transId > 0 Then
 
-                Dim cse As cCase = New cCase(Me.CourtGlobal.DataLayer.DataBase, Me.CourtGlobal.DataLayer.Globals)
+                Dim cse As cCase = New cCase(CourtGlobal.DataLayer.DataBase, CourtGlobal.DataLayer.Globals)
                 If cse.Load(caseId) > 0 Then
                     ' Any exception ends the preview without a message; the Finally still clears
                     ' the wait cursor.
                     Application.UseWaitCursor = True
 
-                    Dim transaction As cTransaction = New cTransaction(Me.CourtGlobal.DataLayer.DataBase, Me.CourtGlobal.DataLayer.Globals)
+                    Dim transaction As cTransaction = New cTransaction(CourtGlobal.DataLayer.DataBase, CourtGlobal.DataLayer.Globals)
                     If transaction.Load(transId) > 0 Then
-                        Dim query As cQuery = Me.CourtGlobal.Globals.Queries.GetQueryByKey("TransactionDetail")
+                        Dim query As cQuery = CourtGlobal.Globals.Queries.GetQueryByKey("TransactionDetail")
 
                         If query IsNot Nothing Then
                             Dim report As IReport = bReport.CreateReport(query, Nothing)
@@ -553,19 +553,19 @@ Public Class ucCasePartiesHistory
             Dim caseId As Integer = Me.GetSelectedCaseID
             Dim transId As Integer = Me.GetSelectedTransactionID
             If caseId > 0 AndAlso transId > 0 Then
-                Dim cse As cCase = New cCase(Me.CourtGlobal.DataLayer.DataBase, Me.CourtGlobal.DataLayer.Globals)
+                Dim cse As cCase = New cCase(CourtGlobal.DataLayer.DataBase, CourtGlobal.DataLayer.Globals)
                 If cse.Load(caseId) > 0 Then
                     Application.UseWaitCursor = True
 
-                    Dim transaction As cTransaction = New cTransaction(Me.CourtGlobal.DataLayer.DataBase, Me.CourtGlobal.DataLayer.Globals)
+                    Dim transaction As cTransaction = New cTransaction(CourtGlobal.DataLayer.DataBase, CourtGlobal.DataLayer.Globals)
                     If transaction.Load(transId) > 0 Then
                         Dim query As cQuery = Nothing
                         ' The receipt query depends on whether the transaction's first document
                         ' has an imported text file document.
                         If transaction.Documents(0).GetImportTextFileDocument IsNot Nothing Then
-                            query = Me.CourtGlobal.Globals.Queries.GetQueryByKey("ReceiptByCaseID")
+                            query = CourtGlobal.Globals.Queries.GetQueryByKey("ReceiptByCaseID")
                         Else
-                            query = Me.CourtGlobal.Globals.Queries.GetQueryByKey("Receipt")
+                            query = CourtGlobal.Globals.Queries.GetQueryByKey("Receipt")
                         End If
                         If query IsNot Nothing Then
                             Dim report As IReport = bReport.CreateReport(query)
@@ -730,7 +730,7 @@ Public Class ucCasePartiesHistory
 
         If Me.SelectedPartyCase > 0 Then
             ' Opens the case whose ID is in column 0 of the selected row.
-            Me.CourtGlobal.HandleToMainForm.OpenSingleCase(Me.SelectedPartyCase)
+            CourtGlobal.HandleToMainForm.OpenSingleCase(Me.SelectedPartyCase)
         End If
     End Sub
 

@@ -1,7 +1,7 @@
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.CivilTraffic
 Imports FENRIZA.Court
-Imports FENRIZA.Court.CourtGlobal
+Imports FENRIZA.Court.Windows.CourtGlobal
 
 <System.ComponentModel.ToolboxItem(False)>
 Partial Public Class ucCitationViewer
@@ -11,6 +11,7 @@ Partial Public Class ucCitationViewer
 
     Private WithEvents _citationControl As ICitationControl = Nothing
     Private _citationGrid As ucCitationGrid = Nothing
+    Private _citationQAGrid As ucCitationQAGrid = Nothing
     Private _imageViewer As ucImage = Nothing
     Private _previousCitation As cCitation = Nothing
     Private _loadingcombo As Boolean = False
@@ -323,9 +324,9 @@ Partial Public Class ucCitationViewer
             'instantite a new citation grid
             Dim stat As cStatute = Nothing
             If pcitation IsNot Nothing AndAlso pcitation.ParentCaseCharge IsNot Nothing Then
-                stat = CourtGlobal.Statutes.GetByStatuteID(pcitation.ParentCaseCharge.CurrentPhaseStatuteID)
+                stat = CourtGlobal.Globals.Statutes.GetByStatuteID(pcitation.ParentCaseCharge.CurrentPhaseStatuteID)
             ElseIf CaseCharge IsNot Nothing Then
-                stat = CourtGlobal.Statutes.GetByStatuteID(CaseCharge.CurrentPhaseStatuteID)
+                stat = CourtGlobal.Globals.Statutes.GetByStatuteID(CaseCharge.CurrentPhaseStatuteID)
             End If
             If stat IsNot Nothing Then
                 'check to see if template is on statute
@@ -333,12 +334,12 @@ Partial Public Class ucCitationViewer
                 ' The citation's stored template is used only if it still exists in Templates, so
                 ' a deleted template falls through to the "UTC" default.
                 If tempID = 0 AndAlso pcitation IsNot Nothing AndAlso pcitation.TemplateID > 0 Then
-                    If CourtGlobal.Templates.Where(Function(x) x.TemplateID = pcitation.TemplateID).FirstOrDefault() IsNot Nothing Then
+                    If CourtGlobal.Globals.Templates.Where(Function(x) x.TemplateID = pcitation.TemplateID).FirstOrDefault() IsNot Nothing Then
                         tempID = pcitation.TemplateID
                     End If
                 End If
-                If tempID = 0 AndAlso CourtGlobal.Templates.GetByTemplateKey("UTC") IsNot Nothing Then
-                    tempID = CourtGlobal.Templates.GetByTemplateKey("UTC").TemplateID
+                If tempID = 0 AndAlso CourtGlobal.Globals.Templates.GetByTemplateKey("UTC") IsNot Nothing Then
+                    tempID = CourtGlobal.Globals.Templates.GetByTemplateKey("UTC").TemplateID
                 End If
                 If tempID > 0 Then
                     ' The resolved template is written back only when the citation had none, so an

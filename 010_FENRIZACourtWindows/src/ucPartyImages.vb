@@ -143,7 +143,7 @@ Public Class ucPartyImages
             ' CurrentParty must not be Nothing here.
             If (Me.OpenedFromCaseID > 0) Then
                 'If there are no images (new), then create an image object to see the add/remove toolbar buttons
-                _current = New cPartyImage(FENRIZA.CourtGlobal.Database, FENRIZA.CourtGlobal.Globals)
+                _current = New cPartyImage(CourtGlobal.Database, CourtGlobal.Globals)
                 _current.PartyID = Me.CurrentParty.PartyID
                 _current.CaseID = Me.OpenedFromCaseID
                 Me.PartyImageControl.CurrentPartyImage = _current

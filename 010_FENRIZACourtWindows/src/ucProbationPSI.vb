@@ -2,7 +2,7 @@ Imports FENRIZA.Court.Business
 Imports FENRIZA.FENRIZALib
 Imports FENRIZA.SharedRemoting
 Imports C1.Win.C1FlexGrid
-Imports FENRIZA.Court.CourtGlobal
+Imports FENRIZA.Court.Windows.CourtGlobal
 
 Public Class ucProbationPSI
     Inherits FENRIZA.DradaNo.FENRIZABaseCollectionUC
