@@ -145,6 +145,81 @@ Namespace FENRIZA.Court.Business
         End Sub
     End Class
 
+    Partial Public Class cCourtType
+        Private _DocketGroups As cDocketGroups
+
+        ''' <summary>The court type's docket groups, which a docket entry names by code.</summary>
+        <ForeignKeyTable("tblDocketGroup")>
+        Public ReadOnly Property DocketGroups As cDocketGroups
+            Get
+                Return ChildList(_DocketGroups, Me)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cDocketGroup
+        <DBColumn("int")>
+        Public Overridable Property CourtTypeID As Integer
+            Get
+                Return CIntFromObj(GetValue("CourtTypeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CourtTypeID", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Code As String
+            Get
+                Return CStrFromObj(GetValue("Code"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Code", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cDocketGroups
+        Inherits FENRIZABaseClassCollection(Of cDocketGroup)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+        Public Function GetByCode(ByVal pCode As String) As cDocketGroup
+            Return Me.FirstOrDefault(Function(g) String.Equals(If(g.Code, "").Trim, If(pCode, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cDocketGroupDocketCode
+        <DBColumn("int")>
+        Public Overridable Property Sequence As Integer
+            Get
+                Return CIntFromObj(GetValue("Sequence"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("Sequence", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cDocketGroupDocketCodes
+        ''' <summary>The group's docket code that comes first; Nothing for an empty group.</summary>
+        Public Function GetFirstInSequence() As cDocketGroupDocketCode
+            Return Me.OrderBy(Function(d) d.Sequence).FirstOrDefault
+        End Function
+    End Class
+
+    Partial Public Class cAbbreviations
+        ''' <summary>True when the abbreviation is on the list, in any case.</summary>
+        Public Function ContainsKey(ByVal pAbbreviation As String) As Boolean
+            Return Me.Any(Function(a) String.Equals(If(a.Abbreviation, "").Trim, If(pAbbreviation, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
     Partial Public Class cLookup
         ''' <summary>"Code - Description", as the touch buttons and lookup combos show a lookup.</summary>
         Public ReadOnly Property Summary As String
