@@ -24,7 +24,7 @@ Namespace FENRIZA.Court.Business
                 Return CType(CIntFromObj(FinalizeStatus), enumFinalizeStatus)
             End Get
             Set(ByVal value As enumFinalizeStatus)
-                FinalizeStatus = CInt(value).ToString
+                FinalizeStatus = CInt(value)
             End Set
         End Property
     End Class

@@ -57,7 +57,7 @@ Namespace FENRIZA.Court.Business
         Private Function NewDetail(ByVal pAmount As Decimal, ByVal pEntryType As eEntryType, ByVal pCaseBond As cCaseBond, ByVal pMasterGLID As Integer) As cTransactionDetail
             Dim lDetail As New cTransactionDetail(_DB)
             lDetail.AmountPaid = pAmount
-            lDetail.EntryType = CInt(pEntryType).ToString
+            lDetail.EntryType = CInt(pEntryType)
             lDetail.MasterGLID = pMasterGLID
             If pCaseBond IsNot Nothing Then lDetail.CaseBondID = pCaseBond.CaseBondID
             TransactionDetails.Add(lDetail)
@@ -146,7 +146,7 @@ Namespace FENRIZA.Court.Business
                 Return CType(CIntFromObj(EntryType), eEntryType)
             End Get
             Set(ByVal value As eEntryType)
-                EntryType = CInt(value).ToString
+                EntryType = CInt(value)
             End Set
         End Property
 

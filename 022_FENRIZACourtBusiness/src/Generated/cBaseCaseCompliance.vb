@@ -133,12 +133,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property TCATSD6Action As String
+        <DBColumn("int")>
+        Public Overridable Property TCATSD6Action As Integer
             Get
-                Return CStrFromObj(GetValue("TCATSD6Action"))
+                Return CIntFromObj(GetValue("TCATSD6Action"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("TCATSD6Action", value)
             End Set
         End Property

@@ -123,12 +123,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property RedactStatus As String
+        <DBColumn("int")>
+        Public Overridable Property RedactStatus As Integer
             Get
-                Return CStrFromObj(GetValue("RedactStatus"))
+                Return CIntFromObj(GetValue("RedactStatus"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("RedactStatus", value)
             End Set
         End Property

@@ -243,12 +243,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property BatchMode As String
+        <DBColumn("int")>
+        Public Overridable Property BatchMode As Integer
             Get
-                Return CStrFromObj(GetValue("BatchMode"))
+                Return CIntFromObj(GetValue("BatchMode"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("BatchMode", value)
             End Set
         End Property

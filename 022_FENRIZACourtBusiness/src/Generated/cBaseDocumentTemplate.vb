@@ -53,12 +53,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property Type As String
+        <DBColumn("int")>
+        Public Overridable Property Type As Integer
             Get
-                Return CStrFromObj(GetValue("Type"))
+                Return CIntFromObj(GetValue("Type"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("Type", value)
             End Set
         End Property

@@ -23,12 +23,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FeeType As String
+        <DBColumn("int")>
+        Public Overridable Property FeeType As Integer
             Get
-                Return CStrFromObj(GetValue("FeeType"))
+                Return CIntFromObj(GetValue("FeeType"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("FeeType", value)
             End Set
         End Property

@@ -43,12 +43,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FinalizeStatus As String
+        <DBColumn("int")>
+        Public Overridable Property FinalizeStatus As Integer
             Get
-                Return CStrFromObj(GetValue("FinalizeStatus"))
+                Return CIntFromObj(GetValue("FinalizeStatus"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("FinalizeStatus", value)
             End Set
         End Property

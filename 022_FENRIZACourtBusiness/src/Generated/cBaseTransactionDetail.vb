@@ -193,12 +193,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property EntryType As String
+        <DBColumn("int")>
+        Public Overridable Property EntryType As Integer
             Get
-                Return CStrFromObj(GetValue("EntryType"))
+                Return CIntFromObj(GetValue("EntryType"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("EntryType", value)
             End Set
         End Property

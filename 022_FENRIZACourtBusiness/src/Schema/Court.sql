@@ -52,7 +52,7 @@ CREATE TABLE tblAppealRecordEntry (
     AppealID INT NULL,
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
-    EntryType NVARCHAR(255) NULL
+    EntryType INT NULL
 )
 GO
 
@@ -504,7 +504,7 @@ CREATE TABLE tblCaseCompliance (
     Comment NVARCHAR(MAX) NULL,
     RequiredBy NVARCHAR(255) NULL,
     RequiredAmount DECIMAL(18,2) NULL,
-    TCATSD6Action NVARCHAR(255) NULL,
+    TCATSD6Action INT NULL,
     CaseID INT NULL,
     ComplianceTypeID INT NULL,
     AssignedToPartyID INT NULL,
@@ -542,7 +542,7 @@ CREATE TABLE tblCaseDocket (
     CreateDate DATETIME NULL,
     HideCode INT NULL,
     Highlight NVARCHAR(255) NULL,
-    RedactStatus NVARCHAR(255) NULL,
+    RedactStatus INT NULL,
     DocketSequenceNumber INT NULL,
     SourceTableName NVARCHAR(255) NULL,
     DocketNumber NVARCHAR(255) NULL,
@@ -1110,7 +1110,7 @@ GO
 CREATE TABLE tblCaseRedemptionHolderFee (
     CaseRedemptionHolderFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyType NVARCHAR(255) NULL,
-    FeeType NVARCHAR(255) NULL,
+    FeeType INT NULL,
     FeeAmount DECIMAL(18,2) NULL,
     Note NVARCHAR(MAX) NULL
 )
@@ -1515,7 +1515,7 @@ CREATE TABLE tblDocument (
     ModifyByUserID INT NULL,
     ModifyDate DATETIME NULL,
     HasImage BIT NULL,
-    BatchMode NVARCHAR(255) NULL,
+    BatchMode INT NULL,
     HasCurrentImage BIT NULL,
     HasOriginalImage BIT NULL,
     OriginalDocumentExtension NVARCHAR(255) NULL,
@@ -1557,7 +1557,7 @@ CREATE TABLE tblDocumentTemplate (
     Title NVARCHAR(255) NULL,
     ActionID INT NULL,
     Description NVARCHAR(255) NULL,
-    Type NVARCHAR(255) NULL,
+    Type INT NULL,
     PromptForCaseEvent BIT NULL,
     FileContent NVARCHAR(255) NULL,
     UniqueId NVARCHAR(255) NULL,
@@ -1608,7 +1608,7 @@ CREATE TABLE tblEfileDocument (
     EfileDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketCodeID NVARCHAR(255) NULL,
     DocketText NVARCHAR(MAX) NULL,
-    Type NVARCHAR(255) NULL,
+    Type INT NULL,
     EFileDescription NVARCHAR(255) NULL,
     EfileID INT NULL
 )
@@ -1713,7 +1713,7 @@ GO
 
 CREATE TABLE tblFee (
     FeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    FeeType NVARCHAR(255) NULL,
+    FeeType INT NULL,
     Active BIT NULL,
     AutoAssess BIT NULL,
     FeeBaseAmount DECIMAL(18,2) NULL,
@@ -2271,7 +2271,7 @@ CREATE TABLE tblProcessActionType (
     ProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ProcessActionTypeCode NVARCHAR(255) NULL,
     ProcessActionTypeDescription NVARCHAR(255) NULL,
-    FinalizeStatus NVARCHAR(255) NULL,
+    FinalizeStatus INT NULL,
     PrintOnFinalize BIT NULL
 )
 GO
@@ -2388,7 +2388,7 @@ CREATE TABLE tblQuerySaveHeader (
     CaseID INT NULL,
     SourceTableName NVARCHAR(255) NULL,
     SourceTableID INT NULL,
-    FinalizeStatus NVARCHAR(255) NULL,
+    FinalizeStatus INT NULL,
     QueryID INT NULL,
     CreateDate DATETIME NULL,
     EventID INT NULL,
@@ -2815,7 +2815,7 @@ CREATE TABLE tblTransactionDetail (
     RAR_DetailID INT NULL,
     TransactionID INT NULL,
     TransactionPaymentID INT NULL,
-    EntryType NVARCHAR(255) NULL,
+    EntryType INT NULL,
     Quantity INT NULL,
     MasterGLID INT NULL,
     CaseBondID INT NULL,
