@@ -457,7 +457,6 @@ Partial Public Module CourtGlobal
 
     Private Const WM_SETREDRAW As Integer = &HB
 
-    <System.Runtime.CompilerServices.Extension()>
     Public Sub FreezePainting(ByVal control As Control, ByVal freeze As Boolean)
         Try
             If control Is Nothing OrElse control.IsDisposed OrElse control.Disposing Then Exit Sub

@@ -370,7 +370,7 @@ Partial Public Class frmAdmin
     ''' <summary>
     ''' This handler is not wired with Handles, and it only changes the editor for tblUser.
     ''' </summary>
-    Private Sub fg_SetupEditor(sender As Object, e As RowColEventArgs)
+    Private Sub fg_SetupEditor(sender As Object, e As RowColEventArgs) Handles fg.SetupEditor
         If String.Compare(_sTable, "tbluser", True) = 0 AndAlso TypeOf fg.Editor Is TextBox Then
             Dim tb As TextBox = CType(fg.Editor, TextBox)
             If tb IsNot Nothing Then

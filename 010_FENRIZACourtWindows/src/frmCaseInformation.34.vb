@@ -257,7 +257,7 @@ Partial Public Class frmCaseInformation
 
     End Sub
 
-    Private Sub fgList_RowColChange(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fgList_RowColChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fgList.RowColChange
 
         If Not fgList.IsDisposed Then
             Try

@@ -36,7 +36,7 @@ Public Class frmContinue
         Return retValue
     End Function
 
-    Public Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
 

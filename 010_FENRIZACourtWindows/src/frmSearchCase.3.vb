@@ -19,7 +19,7 @@ Partial Public Class frmSearchCase
     ' #Region "Variables"
     ' #End Region
 
-    Private Sub frmSearchCase_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmSearchCase_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         Select Case e.KeyData
             Case CourtGlobal.CourtKeys.CancelOperation
@@ -92,7 +92,7 @@ Partial Public Class frmSearchCase
         End Select
 
     End Sub
-    Private Sub frmSearchCase_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmSearchCase_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         Select Case e.KeyData
             Case Keys.Enter
                 If ug.Focused Then
@@ -123,7 +123,7 @@ Partial Public Class frmSearchCase
         End Select
     End Sub
 
-    Private Sub frmSearchCase_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmSearchCase_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' _bLoading covers only the court type and case type bindings. It is cleared before the
         ' party type combo is bound.

@@ -569,7 +569,7 @@ Public Class ucCaseDocketGrid
         Catch ex As Exception
             CourtGlobal.ShowError(ex)
         Finally
-            Me.fgDockets.FreezePainting(False)
+            FreezePainting(Me.fgDockets, False)
         End Try
     End Sub
 
@@ -769,13 +769,13 @@ Public Class ucCaseDocketGrid
             'show the created stamp column when chosen by rights or by setting
             fgDockets.Cols("CreatedStamp").Visible = AllowAddNew AndAlso (CourtGlobal.Globals.Settings.ShowCreatedInCaseDockets OrElse CourtGlobal.CurrentUser.Rights.OnlyCanAccess("ShowCreatedInCaseDockets"))
 
-            fgDockets.FreezePainting(True)
+            FreezePainting(fgDockets, True)
             fgDockets.SuspendLayout()
 
             LoadCaseDocketsIntoGrid()
 
             fgDockets.ResumeLayout()
-            fgDockets.FreezePainting(False)
+            FreezePainting(fgDockets, False)
 
             AutoSizeFGDockets()
             If fgDockets.Rows.Fixed > 0 Then
@@ -790,7 +790,7 @@ Public Class ucCaseDocketGrid
         Catch ex As Exception
             CourtGlobal.ShowError(ex)
         Finally
-            fgDockets.FreezePainting(False)
+            FreezePainting(fgDockets, False)
         End Try
         mbLoading = False
     End Sub
@@ -1106,7 +1106,7 @@ Public Class ucCaseDocketGrid
     Public Sub ReSort()
         If Not fgDockets Is Nothing AndAlso Not fgDockets.IsDisposed AndAlso AllowResort AndAlso Not CaseDockets Is Nothing Then
             Dim lsSortString As New StringBuilder()
-            fgDockets.FreezePainting(True) ' sure to set this false before we exit
+            FreezePainting(fgDockets, True) ' sure to set this false before we exit
             If AllowAddNew Then
                 lsSortString.Append("InsertOrder DESC, ")
                 ' _SortColumn is used as a column index to fetch the column Name, so the enum
@@ -1268,7 +1268,7 @@ Public Class ucCaseDocketGrid
     ''' </summary>
     Private Sub fgDockets_ChangeEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgDockets.ChangeEdit
         Try
-            fgDockets.FreezePainting(True)
+            FreezePainting(fgDockets, True)
             Using lg As Drawing.Graphics = fgDockets.CreateGraphics
                 Try
 
@@ -1288,7 +1288,7 @@ Public Class ucCaseDocketGrid
         Catch ex As Exception
             CourtGlobal.ShowError(ex)
         Finally
-            fgDockets.FreezePainting(False)
+            FreezePainting(fgDockets, False)
         End Try
     End Sub
 

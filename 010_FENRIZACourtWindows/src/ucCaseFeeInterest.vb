@@ -320,7 +320,7 @@ Public Class ucCaseFeeInterest
 
 #Region "Form Events"
 #Region "fgDISB"
-    Private Sub fgDISB_BeforeEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fgDISB_BeforeEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgDISB.BeforeEdit
         If BugoffDISB() Then Exit Sub
 
         e.Cancel = True

@@ -250,7 +250,7 @@ Partial Class ucCaseFeesGrid
 
 #End Region
 
-    Private Sub fgTransactions_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub fgTransactions_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles fgTransactions.MouseClick
 
         Try
             Dim mouseRow As Integer = Me.fgTransactions.MouseRow

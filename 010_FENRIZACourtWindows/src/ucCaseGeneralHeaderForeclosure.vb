@@ -29,9 +29,9 @@ Public Class ucCaseGeneralHeaderForeclosure
 
 #End Region
 
-    Private Sub luCaseStatus_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub luCaseStatus_SelectedIndexChanged(sender As Object, e As EventArgs) Handles luCaseStatus.SelectedIndexChanged
     End Sub
-    Private Sub luCaseStatus_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub luCaseStatus_SelectedValueChanged(sender As Object, e As EventArgs) Handles luCaseStatus.SelectedValueChanged
         If _loading Then
             Exit Sub
         End If

@@ -210,7 +210,7 @@ Partial Public Class ucEfileReview
     Private Sub ucEfileReview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
-    Private Sub fgDocs_ValidateEdit(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub fgDocs_ValidateEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgDocs.ValidateEdit
         Dim docketCode As String = fgDocs.Editor.Text
         Dim efDoc As cEfileDocument = Nothing
         If fgDocs.Row >= fgDocs.Rows.Fixed AndAlso fgDocs.Row < fgDocs.Rows.Count Then

@@ -363,7 +363,7 @@ Public Class ucForeclosureCure
     End Sub
 
     Public Sub fgCureParties_CellButtonClick(ByVal sender As Object, _
-                                                ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+                                                ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgCureParties.CellButtonClick
         'If the control is disposing or disposed then do nothing
         If fgCureParties.IsDisposed OrElse fgCureParties.Disposing Then
             Exit Sub

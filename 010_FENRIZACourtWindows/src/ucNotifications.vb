@@ -473,7 +473,7 @@ Public Class ucNotifications
         End If
     End Sub
 
-    Private Sub fgNotification_BeforeEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fgNotification_BeforeEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgNotification.BeforeEdit
 
         If Not Me.fgNotification Is Nothing AndAlso Not Me.fgNotification.IsDisposed AndAlso Not Me.fgNotification.Disposing AndAlso e.Row >= Me.fgNotification.Rows.Fixed AndAlso e.Row < Me.fgNotification.Rows.Count Then
             ' For data rows, every column except Comments is refused for editing.

@@ -463,7 +463,7 @@ Partial Public Class ucRecieptCase
         End If
     End Sub
 
-    Private Sub FlashTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FlashTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles FlashTimer.Tick
         If Me.lblMissingFees.ForeColor = Color.Red Then
             Me.lblMissingFees.ForeColor = Color.Black
         Else
