@@ -266,9 +266,8 @@ Partial Public Class frmMain
 
                     Try
 
-                        Using frm As New frmCaseHistory(Case_)
-                            frm.ShowDialog()
-                        End Using
+                        ' The host (010) opens the case's history, as for the Case History menu.
+                        RaiseEvent ShowCaseHistory(Me, EventArgs.Empty, Case_)
 
 
                     Catch ex As Exception
