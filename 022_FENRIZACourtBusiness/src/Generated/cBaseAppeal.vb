@@ -83,12 +83,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PrimaryCase As String
+        <DBColumn("bit")>
+        Public Overridable Property PrimaryCase As Boolean
             Get
-                Return CStrFromObj(GetValue("PrimaryCase"))
+                Return CBoolFromObj(GetValue("PrimaryCase"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("PrimaryCase", value)
             End Set
         End Property

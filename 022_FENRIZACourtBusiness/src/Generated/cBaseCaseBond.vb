@@ -93,22 +93,22 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property NonCase As String
+        <DBColumn("bit")>
+        Public Overridable Property NonCase As Boolean
             Get
-                Return CStrFromObj(GetValue("NonCase"))
+                Return CBoolFromObj(GetValue("NonCase"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("NonCase", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property NewBond As String
+        <DBColumn("bit")>
+        Public Overridable Property NewBond As Boolean
             Get
-                Return CStrFromObj(GetValue("NewBond"))
+                Return CBoolFromObj(GetValue("NewBond"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("NewBond", value)
             End Set
         End Property

@@ -233,12 +233,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DirectFiling As String
+        <DBColumn("bit")>
+        Public Overridable Property DirectFiling As Boolean
             Get
-                Return CStrFromObj(GetValue("DirectFiling"))
+                Return CBoolFromObj(GetValue("DirectFiling"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("DirectFiling", value)
             End Set
         End Property

@@ -63,12 +63,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property Hold As String
+        <DBColumn("bit")>
+        Public Overridable Property Hold As Boolean
             Get
-                Return CStrFromObj(GetValue("Hold"))
+                Return CBoolFromObj(GetValue("Hold"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("Hold", value)
             End Set
         End Property

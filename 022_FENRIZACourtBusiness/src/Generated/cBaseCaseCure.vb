@@ -53,12 +53,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FundsReceived As String
+        <DBColumn("bit")>
+        Public Overridable Property FundsReceived As Boolean
             Get
-                Return CStrFromObj(GetValue("FundsReceived"))
+                Return CBoolFromObj(GetValue("FundsReceived"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("FundsReceived", value)
             End Set
         End Property

@@ -113,12 +113,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property Highlight As String
+        <DBColumn("bit")>
+        Public Overridable Property Highlight As Boolean
             Get
-                Return CStrFromObj(GetValue("Highlight"))
+                Return CBoolFromObj(GetValue("Highlight"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("Highlight", value)
             End Set
         End Property
@@ -243,22 +243,22 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DisburseFunds As String
+        <DBColumn("bit")>
+        Public Overridable Property DisburseFunds As Boolean
             Get
-                Return CStrFromObj(GetValue("DisburseFunds"))
+                Return CBoolFromObj(GetValue("DisburseFunds"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("DisburseFunds", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DisburseGarnishmentFunds As String
+        <DBColumn("bit")>
+        Public Overridable Property DisburseGarnishmentFunds As Boolean
             Get
-                Return CStrFromObj(GetValue("DisburseGarnishmentFunds"))
+                Return CBoolFromObj(GetValue("DisburseGarnishmentFunds"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("DisburseGarnishmentFunds", value)
             End Set
         End Property

@@ -173,12 +173,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property Present As String
+        <DBColumn("bit")>
+        Public Overridable Property Present As Boolean
             Get
-                Return CStrFromObj(GetValue("Present"))
+                Return CBoolFromObj(GetValue("Present"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("Present", value)
             End Set
         End Property
@@ -193,12 +193,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DefAttyPresent As String
+        <DBColumn("bit")>
+        Public Overridable Property DefAttyPresent As Boolean
             Get
-                Return CStrFromObj(GetValue("DefAttyPresent"))
+                Return CBoolFromObj(GetValue("DefAttyPresent"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("DefAttyPresent", value)
             End Set
         End Property
@@ -213,12 +213,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PltfAttyPresent As String
+        <DBColumn("bit")>
+        Public Overridable Property PltfAttyPresent As Boolean
             Get
-                Return CStrFromObj(GetValue("PltfAttyPresent"))
+                Return CBoolFromObj(GetValue("PltfAttyPresent"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("PltfAttyPresent", value)
             End Set
         End Property

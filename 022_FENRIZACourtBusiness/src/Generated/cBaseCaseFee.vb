@@ -253,12 +253,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ConditionOfProbation As String
+        <DBColumn("bit")>
+        Public Overridable Property ConditionOfProbation As Boolean
             Get
-                Return CStrFromObj(GetValue("ConditionOfProbation"))
+                Return CBoolFromObj(GetValue("ConditionOfProbation"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("ConditionOfProbation", value)
             End Set
         End Property

@@ -43,12 +43,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property SearchByPartyType As String
+        <DBColumn("bit")>
+        Public Overridable Property SearchByPartyType As Boolean
             Get
-                Return CStrFromObj(GetValue("SearchByPartyType"))
+                Return CBoolFromObj(GetValue("SearchByPartyType"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("SearchByPartyType", value)
             End Set
         End Property

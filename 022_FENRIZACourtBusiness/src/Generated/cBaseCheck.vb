@@ -153,12 +153,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DisburseImmediately As String
+        <DBColumn("bit")>
+        Public Overridable Property DisburseImmediately As Boolean
             Get
-                Return CStrFromObj(GetValue("DisburseImmediately"))
+                Return CBoolFromObj(GetValue("DisburseImmediately"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("DisburseImmediately", value)
             End Set
         End Property

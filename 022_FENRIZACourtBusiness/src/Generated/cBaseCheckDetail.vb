@@ -33,12 +33,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property Valid As String
+        <DBColumn("bit")>
+        Public Overridable Property Valid As Boolean
             Get
-                Return CStrFromObj(GetValue("Valid"))
+                Return CBoolFromObj(GetValue("Valid"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("Valid", value)
             End Set
         End Property

@@ -33,22 +33,22 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property CashierReconciled As String
+        <DBColumn("bit")>
+        Public Overridable Property CashierReconciled As Boolean
             Get
-                Return CStrFromObj(GetValue("CashierReconciled"))
+                Return CBoolFromObj(GetValue("CashierReconciled"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("CashierReconciled", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property SupervisorReconciled As String
+        <DBColumn("bit")>
+        Public Overridable Property SupervisorReconciled As Boolean
             Get
-                Return CStrFromObj(GetValue("SupervisorReconciled"))
+                Return CBoolFromObj(GetValue("SupervisorReconciled"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("SupervisorReconciled", value)
             End Set
         End Property

@@ -103,12 +103,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property OCRed As String
+        <DBColumn("bit")>
+        Public Overridable Property OCRed As Boolean
             Get
-                Return CStrFromObj(GetValue("OCRed"))
+                Return CBoolFromObj(GetValue("OCRed"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("OCRed", value)
             End Set
         End Property
@@ -133,12 +133,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ImageStamped As String
+        <DBColumn("bit")>
+        Public Overridable Property ImageStamped As Boolean
             Get
-                Return CStrFromObj(GetValue("ImageStamped"))
+                Return CBoolFromObj(GetValue("ImageStamped"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("ImageStamped", value)
             End Set
         End Property
@@ -293,12 +293,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PreviouslyStamped As String
+        <DBColumn("bit")>
+        Public Overridable Property PreviouslyStamped As Boolean
             Get
-                Return CStrFromObj(GetValue("PreviouslyStamped"))
+                Return CBoolFromObj(GetValue("PreviouslyStamped"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("PreviouslyStamped", value)
             End Set
         End Property

@@ -323,12 +323,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property VisibleInOfficerCalendar As String
+        <DBColumn("bit")>
+        Public Overridable Property VisibleInOfficerCalendar As Boolean
             Get
-                Return CStrFromObj(GetValue("VisibleInOfficerCalendar"))
+                Return CBoolFromObj(GetValue("VisibleInOfficerCalendar"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("VisibleInOfficerCalendar", value)
             End Set
         End Property

@@ -173,12 +173,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PrimaryCitationAddress As String
+        <DBColumn("bit")>
+        Public Overridable Property PrimaryCitationAddress As Boolean
             Get
-                Return CStrFromObj(GetValue("PrimaryCitationAddress"))
+                Return CBoolFromObj(GetValue("PrimaryCitationAddress"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("PrimaryCitationAddress", value)
             End Set
         End Property

@@ -43,12 +43,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property VoidOnly As String
+        <DBColumn("bit")>
+        Public Overridable Property VoidOnly As Boolean
             Get
-                Return CStrFromObj(GetValue("VoidOnly"))
+                Return CBoolFromObj(GetValue("VoidOnly"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("VoidOnly", value)
             End Set
         End Property

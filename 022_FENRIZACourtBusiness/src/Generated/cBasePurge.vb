@@ -63,12 +63,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ItemsMovedToTempLocation As String
+        <DBColumn("bit")>
+        Public Overridable Property ItemsMovedToTempLocation As Boolean
             Get
-                Return CStrFromObj(GetValue("ItemsMovedToTempLocation"))
+                Return CBoolFromObj(GetValue("ItemsMovedToTempLocation"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("ItemsMovedToTempLocation", value)
             End Set
         End Property

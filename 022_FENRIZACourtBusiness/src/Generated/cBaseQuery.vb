@@ -73,12 +73,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PreserveUserEnteredValues As String
+        <DBColumn("bit")>
+        Public Overridable Property PreserveUserEnteredValues As Boolean
             Get
-                Return CStrFromObj(GetValue("PreserveUserEnteredValues"))
+                Return CBoolFromObj(GetValue("PreserveUserEnteredValues"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("PreserveUserEnteredValues", value)
             End Set
         End Property

@@ -43,12 +43,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property AcceptsStorageItems As String
+        <DBColumn("bit")>
+        Public Overridable Property AcceptsStorageItems As Boolean
             Get
-                Return CStrFromObj(GetValue("AcceptsStorageItems"))
+                Return CBoolFromObj(GetValue("AcceptsStorageItems"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("AcceptsStorageItems", value)
             End Set
         End Property

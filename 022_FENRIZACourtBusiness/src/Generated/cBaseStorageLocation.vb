@@ -33,12 +33,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property AcceptsContainers As String
+        <DBColumn("bit")>
+        Public Overridable Property AcceptsContainers As Boolean
             Get
-                Return CStrFromObj(GetValue("AcceptsContainers"))
+                Return CBoolFromObj(GetValue("AcceptsContainers"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("AcceptsContainers", value)
             End Set
         End Property

@@ -193,12 +193,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FieldReadOnly As String
+        <DBColumn("bit")>
+        Public Overridable Property FieldReadOnly As Boolean
             Get
-                Return CStrFromObj(GetValue("FieldReadOnly"))
+                Return CBoolFromObj(GetValue("FieldReadOnly"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("FieldReadOnly", value)
             End Set
         End Property
@@ -233,12 +233,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FieldVisible As String
+        <DBColumn("bit")>
+        Public Overridable Property FieldVisible As Boolean
             Get
-                Return CStrFromObj(GetValue("FieldVisible"))
+                Return CBoolFromObj(GetValue("FieldVisible"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("FieldVisible", value)
             End Set
         End Property
@@ -283,12 +283,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property UniqueOn As String
+        <DBColumn("bit")>
+        Public Overridable Property UniqueOn As Boolean
             Get
-                Return CStrFromObj(GetValue("UniqueOn"))
+                Return CBoolFromObj(GetValue("UniqueOn"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("UniqueOn", value)
             End Set
         End Property

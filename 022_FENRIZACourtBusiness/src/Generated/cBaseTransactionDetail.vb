@@ -123,12 +123,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DoNotModify As String
+        <DBColumn("bit")>
+        Public Overridable Property DoNotModify As Boolean
             Get
-                Return CStrFromObj(GetValue("DoNotModify"))
+                Return CBoolFromObj(GetValue("DoNotModify"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("DoNotModify", value)
             End Set
         End Property

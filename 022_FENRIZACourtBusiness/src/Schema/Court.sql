@@ -27,7 +27,7 @@ CREATE TABLE tblAppeal (
     AppealCaseNumber NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
     CaseID INT NULL,
-    PrimaryCase NVARCHAR(255) NULL
+    PrimaryCase BIT NULL
 )
 GO
 
@@ -207,8 +207,8 @@ CREATE TABLE tblCaseBond (
     IssuedBondTransactionID INT NULL,
     BondNumber NVARCHAR(255) NULL,
     CaseEventID INT NULL,
-    NonCase NVARCHAR(255) NULL,
-    NewBond NVARCHAR(255) NULL,
+    NonCase BIT NULL,
+    NewBond BIT NULL,
     BookingNumber NVARCHAR(255) NULL,
     DateIssued NVARCHAR(255) NULL,
     Blanket NVARCHAR(255) NULL,
@@ -291,7 +291,7 @@ CREATE TABLE tblCaseCharge (
     RestitutionID INT NULL,
     RestitutionAmount DECIMAL(18,2) NULL,
     CourtActionTaken NVARCHAR(255) NULL,
-    DirectFiling NVARCHAR(255) NULL,
+    DirectFiling BIT NULL,
     ProsecutorChargeStatus NVARCHAR(255) NULL,
     InitialDrugType NVARCHAR(255) NULL,
     ProsecutorDrugType NVARCHAR(255) NULL,
@@ -497,7 +497,7 @@ CREATE TABLE tblCaseCompliance (
     CaseFeeID INT NULL,
     Complete BIT NULL,
     CompleteDate DATETIME NULL,
-    Hold NVARCHAR(255) NULL,
+    Hold BIT NULL,
     ComplianceAction NVARCHAR(255) NULL,
     DateActionIssued NVARCHAR(255) NULL,
     DateActionOrdered NVARCHAR(255) NULL,
@@ -526,7 +526,7 @@ CREATE TABLE tblCaseCure (
     PartyID INT NULL,
     EntityType NVARCHAR(255) NULL,
     IntentToCureDate DATETIME NULL,
-    FundsReceived NVARCHAR(255) NULL
+    FundsReceived BIT NULL
 )
 GO
 
@@ -541,7 +541,7 @@ CREATE TABLE tblCaseDocket (
     CreateByUserID INT NULL,
     CreateDate DATETIME NULL,
     HideCode INT NULL,
-    Highlight NVARCHAR(255) NULL,
+    Highlight BIT NULL,
     RedactStatus INT NULL,
     DocketSequenceNumber INT NULL,
     SourceTableName NVARCHAR(255) NULL,
@@ -554,8 +554,8 @@ CREATE TABLE tblCaseDocket (
     FiledBy NVARCHAR(255) NULL,
     VORStatus NVARCHAR(255) NULL,
     ActionRequiredByUserID INT NULL,
-    DisburseFunds NVARCHAR(255) NULL,
-    DisburseGarnishmentFunds NVARCHAR(255) NULL,
+    DisburseFunds BIT NULL,
+    DisburseGarnishmentFunds BIT NULL,
     ActionCompleteDate DATETIME NULL,
     ScanBatchID INT NULL,
     AssignedByUserID INT NULL,
@@ -611,11 +611,11 @@ CREATE TABLE tblCaseEvent (
     EventTypeDescription NVARCHAR(255) NULL,
     CaseEventTypeCode NVARCHAR(255) NULL,
     CaseEventTypeDescription NVARCHAR(255) NULL,
-    Present NVARCHAR(255) NULL,
+    Present BIT NULL,
     DefendantPresentDate DATETIME NULL,
-    DefAttyPresent NVARCHAR(255) NULL,
+    DefAttyPresent BIT NULL,
     DefAttyPresentDate DATETIME NULL,
-    PltfAttyPresent NVARCHAR(255) NULL,
+    PltfAttyPresent BIT NULL,
     PltfAttyPresentDate DATETIME NULL,
     ActualStartDateTime DATETIME NULL,
     Routing NVARCHAR(255) NULL,
@@ -667,7 +667,7 @@ CREATE TABLE tblCaseFee (
     UseThisFineAmountForCalculatingFeeInstead BIT NULL,
     FeePaymentPriority INT NULL,
     InterestRate DECIMAL(18,2) NULL,
-    ConditionOfProbation NVARCHAR(255) NULL,
+    ConditionOfProbation BIT NULL,
     SentenceID INT NULL,
     EffectiveDate DATETIME NULL,
     InterestType INT NULL,
@@ -954,7 +954,7 @@ CREATE TABLE tblCasePartyType (
     CasePartyTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SpecialUseCode NVARCHAR(255) NULL,
     Description NVARCHAR(255) NULL,
-    SearchByPartyType NVARCHAR(255) NULL,
+    SearchByPartyType BIT NULL,
     CourtTypeID INT NULL,
     AllowERecord BIT NULL,
     CaseTypeID INT NULL,
@@ -1197,7 +1197,7 @@ CREATE TABLE tblCheck (
     NativeCheckNumber NVARCHAR(255) NULL,
     ReconcileDate DATETIME NULL,
     VoidDate DATETIME NULL,
-    DisburseImmediately NVARCHAR(255) NULL,
+    DisburseImmediately BIT NULL,
     CreateDate DATETIME NULL,
     CheckDate DATETIME NULL,
     ModifyByUserID INT NULL,
@@ -1237,7 +1237,7 @@ GO
 CREATE TABLE tblCheckDetail (
     CheckDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     TransactionID INT NULL,
-    Valid NVARCHAR(255) NULL,
+    Valid BIT NULL,
     CaseID INT NULL,
     BondID INT NULL,
     RestitutionDetailID INT NULL,
@@ -1285,7 +1285,7 @@ CREATE TABLE tblCitation (
     JurisdictionID INT NULL,
     AgencyID INT NULL,
     CitationNumber NVARCHAR(255) NULL,
-    Valid NVARCHAR(255) NULL,
+    Valid BIT NULL,
     ECitationSkip BIT NULL,
     SkipReason NVARCHAR(255) NULL,
     PageCount INT NULL,
@@ -1310,8 +1310,8 @@ GO
 CREATE TABLE tblCloseout (
     CloseoutID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CashierReconciledDate DATETIME NULL,
-    CashierReconciled NVARCHAR(255) NULL,
-    SupervisorReconciled NVARCHAR(255) NULL,
+    CashierReconciled BIT NULL,
+    SupervisorReconciled BIT NULL,
     StartingCash NVARCHAR(255) NULL,
     EndingCash NVARCHAR(255) NULL,
     TotalCash NVARCHAR(255) NULL,
@@ -1475,14 +1475,17 @@ CREATE TABLE tblDocketCode (
 GO
 
 CREATE TABLE tblDocketGroup (
-    DocketGroupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    DocketGroupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeID INT NULL,
+    Code NVARCHAR(255) NULL
 )
 GO
 
 CREATE TABLE tblDocketGroupDocketCode (
     DocketGroupDocketCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketGroupID INT NULL,
-    DocketCodeID INT NULL
+    DocketCodeID INT NULL,
+    Sequence INT NULL
 )
 GO
 
@@ -1501,10 +1504,10 @@ CREATE TABLE tblDocument (
     ImageAccessType INT NULL,
     FileDate DATETIME NULL,
     DocumentPath NVARCHAR(255) NULL,
-    OCRed NVARCHAR(255) NULL,
+    OCRed BIT NULL,
     DocumentBytes NVARCHAR(255) NULL,
     FiledByUserID INT NULL,
-    ImageStamped NVARCHAR(255) NULL,
+    ImageStamped BIT NULL,
     ImageToImprint NVARCHAR(255) NULL,
     AsyncImprintProcessed BIT NULL,
     PageCount INT NULL,
@@ -1520,7 +1523,7 @@ CREATE TABLE tblDocument (
     HasOriginalImage BIT NULL,
     OriginalDocumentExtension NVARCHAR(255) NULL,
     BadImage VARBINARY(MAX) NULL,
-    PreviouslyStamped NVARCHAR(255) NULL,
+    PreviouslyStamped BIT NULL,
     QCByUserID INT NULL,
     VerifyByUserID INT NULL,
     QCDate DATETIME NULL,
@@ -1953,7 +1956,7 @@ CREATE TABLE tblParty (
     DOD DATETIME NULL,
     PIACallDate DATETIME NULL,
     PartyAlertCode NVARCHAR(255) NULL,
-    VisibleInOfficerCalendar NVARCHAR(255) NULL,
+    VisibleInOfficerCalendar BIT NULL,
     BondInsurancePartyID INT NULL,
     Signature VARBINARY(MAX) NULL,
     MergedToPartyID INT NULL,
@@ -1999,7 +2002,7 @@ CREATE TABLE tblPartyAddress (
     Active BIT NULL,
     Confidential BIT NULL,
     CourtTypesUsingthisPartyAddress NVARCHAR(255) NULL,
-    PrimaryCitationAddress NVARCHAR(255) NULL,
+    PrimaryCitationAddress BIT NULL,
     UseForCitation BIT NULL
 )
 GO
@@ -2135,7 +2138,7 @@ CREATE TABLE tblPayment (
     PaymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PaymentAmount DECIMAL(18,2) NULL,
     CaseHoldingAccountID INT NULL,
-    VoidOnly NVARCHAR(255) NULL,
+    VoidOnly BIT NULL,
     CaseID INT NULL,
     CheckID INT NULL,
     PaymentTypeClass NVARCHAR(255) NULL,
@@ -2291,7 +2294,7 @@ CREATE TABLE tblPurge (
     PurgeDate DATETIME NULL,
     CubicFeet NVARCHAR(255) NULL,
     Comment NVARCHAR(MAX) NULL,
-    ItemsMovedToTempLocation NVARCHAR(255) NULL,
+    ItemsMovedToTempLocation BIT NULL,
     CourtTypeID INT NULL,
     QueryID INT NULL,
     CaseID INT NULL,
@@ -2307,7 +2310,7 @@ CREATE TABLE tblQuery (
     QueryKey NVARCHAR(255) NULL,
     StorageItemID INT NULL,
     AccessRightName NVARCHAR(255) NULL,
-    PreserveUserEnteredValues NVARCHAR(255) NULL,
+    PreserveUserEnteredValues BIT NULL,
     DocumentTemplateID INT NULL,
     QueryText NVARCHAR(MAX) NULL,
     DocketCodeID NVARCHAR(255) NULL,
@@ -2630,7 +2633,7 @@ CREATE TABLE tblStorageContainer (
     StorageContainerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
     MaxNumberStorageItems NVARCHAR(255) NULL,
-    AcceptsStorageItems NVARCHAR(255) NULL,
+    AcceptsStorageItems BIT NULL,
     ContainerType NVARCHAR(255) NULL,
     StorageLocationID INT NULL
 )
@@ -2671,7 +2674,7 @@ GO
 CREATE TABLE tblStorageLocation (
     StorageLocationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
-    AcceptsContainers NVARCHAR(255) NULL,
+    AcceptsContainers BIT NULL,
     Address1 NVARCHAR(255) NULL,
     Address2 NVARCHAR(255) NULL,
     City NVARCHAR(255) NULL,
@@ -2749,16 +2752,16 @@ CREATE TABLE tblTemplateObject (
     RestrictionMaxDate DATETIME NULL,
     RestrictionMinDate DATETIME NULL,
     ObjectType NVARCHAR(255) NULL,
-    FieldReadOnly NVARCHAR(255) NULL,
+    FieldReadOnly BIT NULL,
     RightName NVARCHAR(255) NULL,
     LookupValueField NVARCHAR(255) NULL,
     DataFormat NVARCHAR(255) NULL,
-    FieldVisible NVARCHAR(255) NULL,
+    FieldVisible BIT NULL,
     FontNameQuestion NVARCHAR(255) NULL,
     FontSizeQuestion NVARCHAR(255) NULL,
     FontStyleQuestion NVARCHAR(255) NULL,
     RowSequence INT NULL,
-    UniqueOn NVARCHAR(255) NULL,
+    UniqueOn BIT NULL,
     ColumnSequence INT NULL,
     ToolTipText NVARCHAR(MAX) NULL,
     ComboListValue NVARCHAR(255) NULL,
@@ -2808,7 +2811,7 @@ CREATE TABLE tblTransactionDetail (
     AmountOutstanding DECIMAL(18,2) NULL,
     AmountPaid DECIMAL(18,2) NULL,
     AllocationAmount DECIMAL(18,2) NULL,
-    DoNotModify NVARCHAR(255) NULL,
+    DoNotModify BIT NULL,
     EscrowAccountID INT NULL,
     VoidDate DATETIME NULL,
     VoidByUserID INT NULL,
