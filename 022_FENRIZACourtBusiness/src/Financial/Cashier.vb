@@ -607,7 +607,7 @@ Namespace FENRIZA.Court.Business
         End Function
 
         Private Function CountOfCategory(ByVal pCategory As String) As Integer
-            Return GlobalPayments.Count(Function(p) p.VoidDate = Date.MinValue AndAlso String.Equals(p.PaymentCategory, pCategory, StringComparison.OrdinalIgnoreCase))
+            Return GlobalPayments.Where(Function(p) p.VoidDate = Date.MinValue AndAlso String.Equals(p.PaymentCategory, pCategory, StringComparison.OrdinalIgnoreCase)).Count()
         End Function
 
         Public Function NumberCreditCardPayments() As Integer
