@@ -14,3 +14,8 @@ ALTER TABLE tblEventType ADD CourtDocketListKey NVARCHAR(255) NULL;
 ALTER TABLE tblEventType ADD EventDateRangeRequirement INT NULL;
 ALTER TABLE tblEventType ADD ScheduleBeforeRequirement BIT NULL;
 ALTER TABLE tblCaseEvent ADD NoticeMailedTo NVARCHAR(MAX) NULL;
+ALTER TABLE tblRecurrence ADD RecurrenceType INT NULL;
+ALTER TABLE tblRecurrence ADD RecurrenceEndType INT NULL;
+ALTER TABLE tblRecurrence ADD RecurrenceMonthType INT NULL;
+ALTER TABLE tblRecurrence ADD RecurrenceMonthDay INT NULL;
+ALTER TABLE tblRecurrence ADD RecurrenceMonthDayType INT NULL;
