@@ -307,6 +307,9 @@ Partial Public Class frmAdmin
 			sbLine.Append(ControlChars.Lf)
 			sb.Append(sbLine.ToString)
 		Next
+		' Written where LoadLayout reads it.
+		IO.Directory.CreateDirectory(Globals.AppDataFolder & "UserData\")
+		IO.File.WriteAllText(Globals.AppDataFolder & "UserData\" & CurrentUser.UserLogin & "_FrmAdmin_" & sFGName & ".xml", sb.ToString)
 
 	End Sub
 
