@@ -155,8 +155,9 @@ Partial Public Class ucCitationGrid
         End Try
     End Sub
 
-    Private Shared Function NumberText(ByVal pValue As Decimal) As String
-        Return If(pValue = 0, String.Empty, pValue.ToString)
+    Private Shared Function NumberText(ByVal pValue As Object) As String
+        Dim lValue As Decimal = CDecFromObj(pValue)
+        Return If(lValue = 0, String.Empty, lValue.ToString)
     End Function
 
 End Class

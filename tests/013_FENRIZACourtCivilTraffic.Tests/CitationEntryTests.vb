@@ -137,14 +137,13 @@ Public Class CitationEntryTests
         Dim lGrid As ucCitationGrid = ShowGrid(lCitation)
         Dim lHighlighted As New List(Of String)
         AddHandler CType(lGrid, ICitationControl).HighlightField, Sub(f, e) lHighlighted.Add(f)
-        Dim lForm As Form = lGrid.FindForm
 
-        lForm.ActiveControl = lGrid.txtActualSpeed
+        lGrid.txtActualSpeed.Focus()
         Assert.Equal(Color.LemonChiffon, lGrid.txtActualSpeed.BackColor)
-        lForm.ActiveControl = lGrid.chkFatalInjury
+        lGrid.chkFatalInjury.Focus()
         Assert.Equal(Color.White, lGrid.txtActualSpeed.BackColor)
         Assert.Equal(Color.LemonChiffon, lGrid.chkFatalInjury.BackColor)
-        lForm.ActiveControl = lGrid.txtViolationLocation
+        lGrid.txtViolationLocation.Focus()
         Assert.Equal(Color.AliceBlue, lGrid.chkFatalInjury.BackColor)
         Assert.Equal({"tblCitation.ActualSpeed", "tblCitation.FatalInjury", "tblCitation.ViolationLocation"}, lHighlighted.ToArray)
     End Sub
