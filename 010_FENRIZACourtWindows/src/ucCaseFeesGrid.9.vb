@@ -296,14 +296,14 @@ Partial Class ucCaseFeesGrid
         End Try
     End Sub
 
-    Private Sub fg_MouseEnterCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fg_MouseEnterCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgTransactions.MouseEnterCell
         ' Columns 7 and above (Status through Payment) show the hand cursor on data rows only.
         If e.Col >= 7 AndAlso e.Row > 0 Then
             Me.fgTransactions.Cursor = Cursors.Hand
         End If
     End Sub
 
-    Private Sub fg_MouseLeaveCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fg_MouseLeaveCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgTransactions.MouseLeaveCell
         ' Only the hand cursor set on entry is reset, so other cursors are left alone.
         If Me.fgTransactions.Cursor = Cursors.Hand Then
             Me.fgTransactions.Cursor = Cursors.Default
