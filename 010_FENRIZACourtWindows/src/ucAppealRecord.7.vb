@@ -206,4 +206,20 @@ Partial Public Class ucAppealRecord
 
     End Sub
 
+    ''' <summary>
+    ''' The entry chosen in the grid becomes the selected entry and its first page is shown.
+    ''' </summary>
+    Private Sub fgEntry_AfterSelChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles fgEntry.AfterSelChange
+        If loading OrElse fgEntry.Row < fgEntry.Rows.Fixed Then Exit Sub
+        CurrentSelectedEntry = TryCast(fgEntry.Rows(fgEntry.Row).UserData, cIndexEntry)
+        CurrentSelectedEntryPageNumber = 1
+    End Sub
+
+    ''' <summary>
+    ''' The control's shortcuts work while the entry grid has focus, so the grid's keys are handed on.
+    ''' </summary>
+    Private Sub fgEntry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgEntry.KeyDown
+        ucAppealRecord_KeyDown(sender, e)
+    End Sub
+
 End Class
