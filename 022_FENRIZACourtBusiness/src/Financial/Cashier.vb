@@ -243,6 +243,18 @@ Namespace FENRIZA.Court.Business
             Return Me.Sum(Function(f) f.EffectiveAmountOutstanding)
         End Function
 
+        Public Function ContainsCaseFeeID(ByVal pCaseFeeID As Integer) As Boolean
+            Return Me.Any(Function(f) f.CaseFeeID = pCaseFeeID)
+        End Function
+
+        Public Function ItemByIndex(ByVal pIndex As Integer) As cFeeThumbnail
+            Return Me(pIndex)
+        End Function
+
+        Public Sub Dispose()
+            Clear()
+        End Sub
+
     End Class
 
     ''' <summary>
@@ -281,7 +293,6 @@ Namespace FENRIZA.Court.Business
         Public Property ImportPartialPaymentFeeAdded As Boolean
         Public Property AmountAppliedToInterestFees As Decimal
         Public Property NeedsToShowInterestFields As Boolean
-        Public Property CashierRestituionAloneInAffect As Boolean
         Public Property ReduceFine As Boolean
         Public Property ReduceFineVisible As Boolean
         Public Property TrafficSchool As Boolean
@@ -393,6 +404,34 @@ Namespace FENRIZA.Court.Business
             Return lStart - lLeft
         End Function
 
+        Public ReadOnly Property DefendantName As String
+            Get
+                Return If([Case] Is Nothing OrElse CaseID <= 0, "", [Case].FirstDefendantName)
+            End Get
+        End Property
+
+        ''' <summary>The bond payments that pay on the case.</summary>
+        Public ReadOnly Property BondPayments As New List(Of cPayment)
+
+        Public Function TotalApplied() As Decimal
+            Return TotalPaidOnCase()
+        End Function
+
+        ''' <summary>
+        ''' Whether the fees hold the bond's payment fee: the fee whose code is the code of the
+        ''' bond's type.
+        ''' </summary>
+        Public Function ContainsBondPaymentFee(ByVal pGlobals As cGlobal, ByVal pCaseBond As cCaseBond) As Boolean
+            Dim lType As cBondType = If(pCaseBond Is Nothing, Nothing, pGlobals.BondTypes.GetByID(pCaseBond.BondTypeID))
+            If lType Is Nothing OrElse String.IsNullOrEmpty(lType.BondTypeCode) Then Return False
+            Return Fees.Any(Function(f) String.Equals(f.FeeCode, lType.BondTypeCode, StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        ''' <summary>Whether the receipt pays only restitution on the case (the cashier-restitution-alone setting).</summary>
+        Public Function CashierRestituionAloneInAffect(Optional ByVal pGlobals As cGlobal = Nothing) As Boolean
+            Return Fees.Count > 0 AndAlso Fees.All(Function(f) f.CaseFee IsNot Nothing AndAlso f.CaseFee.RestitutionID > 0)
+        End Function
+
         Public Sub Refresh()
             RaiseEvent Update()
             RaiseEvent UpdateCaseItems()
@@ -411,7 +450,8 @@ Namespace FENRIZA.Court.Business
     ''' refund when the cashier applies them so.
     ''' </summary>
     Public Class cMasterFinancial
-        Implements IEnumerable(Of cCaseMasterFinancial), IDisposable
+        Inherits ObjectModel.Collection(Of cCaseMasterFinancial)
+        Implements IDisposable
 
         Public Event Refactor()
         Public Event Update()
@@ -420,7 +460,6 @@ Namespace FENRIZA.Court.Business
         Public Event UpdateProgress(ByVal pAmount As Integer)
         Public Event RestartProgress(ByVal pMessage As String, ByVal pMaxValue As Integer, ByVal pMinValue As Integer)
 
-        Private ReadOnly _Cases As New List(Of cCaseMasterFinancial)
         Private ReadOnly _Globals As cGlobal
         Private _Applied, _Tendered, _Change, _Overage, _Refund As Decimal
 
@@ -441,23 +480,18 @@ Namespace FENRIZA.Court.Business
         ''' <summary>Which cases were not paid what may be paid on them, after ApplyPayments.</summary>
         Public Property ProblemMessage As String = ""
 
-        Default Public ReadOnly Property Item(ByVal pCaseID As Integer) As cCaseMasterFinancial
+        ''' <summary>The entry of a case (by CaseID, not position); Nothing when the case is not on the receipt.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pCaseID As Integer) As cCaseMasterFinancial
             Get
-                Return _Cases.FirstOrDefault(Function(c) c.CaseID = pCaseID)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _Cases.Count
+                Return Items.FirstOrDefault(Function(c) c.CaseID = pCaseID)
             End Get
         End Property
 
         Public Function ContainsKey(ByVal pCaseID As Integer) As Boolean
-            Return _Cases.Any(Function(c) c.CaseID = pCaseID)
+            Return Items.Any(Function(c) c.CaseID = pCaseID)
         End Function
 
-        Public Function Contains(ByVal pCaseID As Integer) As Boolean
+        Public Overloads Function Contains(ByVal pCaseID As Integer) As Boolean
             Return ContainsKey(pCaseID)
         End Function
 
@@ -468,7 +502,7 @@ Namespace FENRIZA.Court.Business
 
         Public Function AddItem(ByVal pItem As cCaseMasterFinancial) As cCaseMasterFinancial
             If ContainsKey(pItem.CaseID) Then RemoveCase(pItem.CaseID)
-            If pItem.CaseID = -1 Then _Cases.Insert(0, pItem) Else _Cases.Add(pItem)
+            If pItem.CaseID = -1 Then Insert(0, pItem) Else Add(pItem)
             AddHandler pItem.FeeRemoved, AddressOf OnFeeRemoved
             RaiseEvent Refactor()
             Return pItem
@@ -478,7 +512,7 @@ Namespace FENRIZA.Court.Business
             Dim lItem As cCaseMasterFinancial = Item(pCaseID)
             If lItem Is Nothing Then Exit Sub
             RemoveHandler lItem.FeeRemoved, AddressOf OnFeeRemoved
-            _Cases.Remove(lItem)
+            Remove(lItem)
             RaiseEvent Refactor()
         End Sub
 
@@ -488,7 +522,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Takes the cases off the receipt but the non-case entry.</summary>
         Public Sub CloseCases()
-            For Each lItem As cCaseMasterFinancial In _Cases.Where(Function(c) c.CaseID <> -1).ToList
+            For Each lItem As cCaseMasterFinancial In Items.Where(Function(c) c.CaseID <> -1).ToList
                 RemoveCase(lItem.CaseID)
             Next
         End Sub
@@ -511,7 +545,7 @@ Namespace FENRIZA.Court.Business
             _Tendered = GlobalPayments.Where(AddressOf Applies).Sum(Function(p) p.PaymentAmount)
             Dim lLeft As Decimal = _Tendered
             Dim lProblems As New Text.StringBuilder
-            For Each lItem As cCaseMasterFinancial In _Cases
+            For Each lItem As cCaseMasterFinancial In Items
                 lLeft -= lItem.ApplyAmount(lLeft)
                 If lItem.CaseID > 0 AndAlso lItem.TotalPaidOnCase < lItem.MaxAmountCanPayOnCase AndAlso _Tendered > 0 Then
                     lProblems.AppendLine(String.Format("Case {0}: {1:N2} of {2:N2} applied.", lItem.CaseNumber, lItem.TotalPaidOnCase, lItem.MaxAmountCanPayOnCase))
@@ -537,19 +571,19 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>What the receipt's cases may be paid in all (the requirement setting does not narrow it here).</summary>
         Public Function AmountToPay(Optional ByVal pRequirement As Object = Nothing, Optional ByVal pGlobals As cGlobal = Nothing) As Decimal
-            Return _Cases.Sum(Function(c) c.MaxAmountCanPayOnCase)
+            Return Items.Sum(Function(c) c.MaxAmountCanPayOnCase)
         End Function
 
         Public Function TotalFees() As Decimal
-            Return _Cases.Sum(Function(c) c.TotalFees)
+            Return Items.Sum(Function(c) c.TotalFees)
         End Function
 
         Public Function TotalPreviousPaid() As Decimal
-            Return _Cases.Sum(Function(c) c.TotalPreviousPaid)
+            Return Items.Sum(Function(c) c.TotalPreviousPaid)
         End Function
 
         Public Function TotalAmountOutstanding(Optional ByVal pGlobals As cGlobal = Nothing) As Decimal
-            Return _Cases.Sum(Function(c) c.TotalOutstanding)
+            Return Items.Sum(Function(c) c.TotalOutstanding)
         End Function
 
         Public Function TotalNonCaseFees() As Decimal
@@ -567,7 +601,7 @@ Namespace FENRIZA.Court.Business
         End Function
 
         Public Function TotalCaseApplied() As Decimal
-            Return _Cases.Where(Function(c) c.CaseID > 0).Sum(Function(c) c.TotalPaidOnCase)
+            Return Items.Where(Function(c) c.CaseID > 0).Sum(Function(c) c.TotalPaidOnCase)
         End Function
 
         Public Function TotalPayApplied() As Decimal
@@ -576,7 +610,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>What remains to be paid of what may be paid on the receipt.</summary>
         Public Function TotalBalance(Optional ByVal pGlobals As cGlobal = Nothing) As Decimal
-            Return _Cases.Sum(Function(c) c.MaxAmountCanPayOnCase - c.TotalPaidOnCase)
+            Return Items.Sum(Function(c) c.MaxAmountCanPayOnCase - c.TotalPaidOnCase)
         End Function
 
         Public Function TotalChange() As Decimal
@@ -618,7 +652,7 @@ Namespace FENRIZA.Court.Business
             Return CountOfCategory("ECHECK")
         End Function
 
-        Public Sub SetEscrowAccountIDsOnNonCaseFees(ByVal pEscrowAccountID As Integer)
+        Public Sub SetEscrowAccountIDsOnNonCaseFees(ByVal pEscrowAccountID As Integer, Optional ByVal pGlobals As cGlobal = Nothing)
             If Not ContainsKey(-1) Then Exit Sub
             For Each lFee As cFeeThumbnail In Item(-1).Fees
                 lFee.EscrowAccountID = pEscrowAccountID
@@ -645,23 +679,37 @@ Namespace FENRIZA.Court.Business
             ApplyPayments(_Globals, True)
         End Sub
 
+        ''' <summary>Takes a payment that was given its stored record (RealPaymentID) onto the receipt.</summary>
+        Public Sub AssignPayment(ByVal pPayment As cPayment)
+            If Not GlobalPayments.Contains(pPayment) Then GlobalPayments.Add(pPayment)
+            ApplyPayments(_Globals, True)
+        End Sub
+
+        ''' <summary>A voided payment: the non-case fees it brought on (RelatedParentObjectID) leave the receipt.</summary>
+        Public Sub RemoveRelatedFeesByPayment(ByVal pPayment As cPayment)
+            Dim lID As Integer = If(pPayment.PaymentID > 0, pPayment.PaymentID, pPayment.RealPaymentID)
+            If ContainsKey(-1) AndAlso lID > 0 Then
+                For Each lFee As cFeeThumbnail In Item(-1).Fees.Where(Function(f) f.RelatedParentObjectID = lID).ToList
+                    Item(-1).RemoveNonCaseFee(lFee)
+                Next
+            End If
+            ApplyPayments(_Globals, True)
+        End Sub
+
+        ''' <summary>A payment whose void is undone applies again.</summary>
+        Public Sub AddRelatedFeesPerPayment(ByVal pPayment As cPayment, Optional ByVal pGlobals As cGlobal = Nothing)
+            ApplyPayments(If(pGlobals, _Globals), True)
+        End Sub
+
         Public Sub DisposePaymentPlan()
             PaymentPlan = Nothing
         End Sub
 
-        Public Function GetEnumerator() As IEnumerator(Of cCaseMasterFinancial) Implements IEnumerable(Of cCaseMasterFinancial).GetEnumerator
-            Return _Cases.ToList.GetEnumerator
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
-        End Function
-
         Public Sub Dispose() Implements IDisposable.Dispose
-            For Each lItem As cCaseMasterFinancial In _Cases
+            For Each lItem As cCaseMasterFinancial In Items
                 RemoveHandler lItem.FeeRemoved, AddressOf OnFeeRemoved
             Next
-            _Cases.Clear()
+            Clear()
             PaymentPlan = Nothing
         End Sub
 
@@ -708,6 +756,11 @@ Namespace FENRIZA.Court.Business
         Public Sub New(ByVal pGlobals As cGlobal, ByVal pTransactionID As Integer)
             If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
         End Sub
+
+        Public Function AddItem(ByVal pPayment As cPayment) As cPayment
+            Add(pPayment)
+            Return pPayment
+        End Function
 
         ''' <summary>Disposes the payments (before the list is cleared).</summary>
         Public Sub DisposePayments()

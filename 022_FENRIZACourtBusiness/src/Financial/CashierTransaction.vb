@@ -1,0 +1,218 @@
+' What the cashier does with a transaction beyond taking payments: the receipt's cases, who it
+' is paid on behalf of, its lock while a cashier edits it, and posting the cashier's receipt
+' figures (cMasterFinancial) as its details and payments.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cTransaction
+
+        Public Event UpdateMessage(ByVal pMessage As String)
+        Public Event UpdateProgress(ByVal pAmount As Integer)
+        Public Event RestartProgress(ByVal pMessage As String, ByVal pMaxValue As Integer, ByVal pMinValue As Integer)
+
+        ''' <summary>A new transaction in the payer's name and address; stored now when pSave.</summary>
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, ByVal pGlobals As cGlobal, ByVal pName As String, ByVal pAddress1 As String, ByVal pAddress2 As String, ByVal pCity As String, ByVal pState As String, ByVal pZip As String, ByVal pUserID As Integer, ByVal pSave As Boolean)
+            Me.New(pDataBase, pGlobals)
+            TransactionName = pName
+            Address1 = pAddress1
+            Address2 = pAddress2
+            City = pCity
+            State = pState
+            Zip = pZip
+            CashierByUserID = pUserID
+            eStatus = eTransactionStatus.Saved
+            If pSave Then Save()
+        End Sub
+
+        <DBColumn("int")>
+        Public Overridable Property OBOCasePartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("OBOCasePartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("OBOCasePartyID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property EscrowAccountID As Integer
+            Get
+                Return CIntFromObj(GetValue("EscrowAccountID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("EscrowAccountID", value)
+            End Set
+        End Property
+
+        <DBColumn("decimal")>
+        Public Overridable Property RefundAmount As Decimal
+            Get
+                Return CDecFromObj(GetValue("RefundAmount"))
+            End Get
+            Set(ByVal value As Decimal)
+                SetValue("RefundAmount", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property LockByUserID As Integer
+            Get
+                Return CIntFromObj(GetValue("LockByUserID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("LockByUserID", value)
+            End Set
+        End Property
+
+        Private _TransactionCases As cTransactionCases
+
+        <ForeignKeyTable("tblTransactionCase")>
+        Public ReadOnly Property TransactionCases As cTransactionCases
+            Get
+                Return ChildList(_TransactionCases, Me)
+            End Get
+        End Property
+
+        Public Sub SetPaymentPlan(ByVal pPaymentPlan As cPaymentPlan)
+            PaymentPlanID = If(pPaymentPlan Is Nothing, 0, pPaymentPlan.PaymentPlanID)
+        End Sub
+
+        ''' <summary>The date the transaction was taken at the cashier; MinValue while it is not.</summary>
+        Public ReadOnly Property ReCashierDate As Date
+            Get
+                Return CashierDate
+            End Get
+        End Property
+
+        Public Function HasCreditCardPayment() As Boolean
+            Return TransactionPayments.Any(Function(p) p.VoidDate = Date.MinValue AndAlso p.PaymentType IsNot Nothing AndAlso String.Equals(p.PaymentType.PaymentCategory, "CREDIT", StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        ''' <summary>
+        ''' Locks the stored transaction to the signed-in user; False (and LockByUserID telling
+        ''' who) when another user holds it.
+        ''' </summary>
+        Public Function LockTransaction() As Boolean
+            Dim lUserID As Integer = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
+            Dim lRows As Integer = _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblTransaction SET LockByUserID = @UserID WHERE TransactionID = @ID AND (LockByUserID IS NULL OR LockByUserID = 0 OR LockByUserID = @UserID)", "@UserID", lUserID, "@ID", TransactionID))
+            SuppressDirty = True
+            LockByUserID = CIntFromObj(Scalar(_DB, "SELECT LockByUserID FROM tblTransaction WHERE TransactionID = @ID", "@ID", TransactionID))
+            SuppressDirty = False
+            Return lRows > 0
+        End Function
+
+        Public Sub UnLockTransaction()
+            _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblTransaction SET LockByUserID = NULL WHERE TransactionID = @ID", "@ID", TransactionID))
+            SuppressDirty = True
+            LockByUserID = 0
+            SuppressDirty = False
+        End Sub
+
+        ''' <summary>The pending (saved, not completed) transaction of a case; 0 when none.</summary>
+        Public Shared Function CheckForExistingPendingTransaction(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 t.TransactionID FROM tblTransaction t JOIN tblTransactionCase tc ON tc.TransactionID = t.TransactionID WHERE tc.CaseID = @CaseID AND t.TransactionStatus = @Saved AND t.VoidDate IS NULL ORDER BY t.TransactionID DESC",
+                "@CaseID", pCaseID, "@Saved", CInt(eTransactionStatus.Saved)))
+        End Function
+
+        ''' <summary>The case a (bond) payment of the transaction was applied to; 0 when none.</summary>
+        Public Function GetCaseIDByTransactionPaymentID(ByVal pTransactionPaymentID As Integer) As Integer
+            Dim lDetail As cTransactionDetail = TransactionDetails.FirstOrDefault(Function(d) d.TransactionPaymentID = pTransactionPaymentID AndAlso d.CaseID > 0)
+            If lDetail IsNot Nothing Then Return lDetail.CaseID
+            Dim lPayment As cTransactionPayment = TransactionPayments.GetByID(pTransactionPaymentID)
+            If lPayment Is Nothing OrElse lPayment.CaseBondID <= 0 Then Return 0
+            Return CIntFromObj(Scalar(_DB, "SELECT CaseID FROM tblCaseBond WHERE CaseBondID = @ID", "@ID", lPayment.CaseBondID))
+        End Function
+
+        ''' <summary>The cases whose fees the transaction pays (those a voided payment takes back from).</summary>
+        Public Function GetCaseIDsAffectedByVoidPayment(ByVal pPayment As cTransactionPayment) As List(Of Integer)
+            Return TransactionDetails.Where(Function(d) d.CaseID > 0 AndAlso d.VoidDate = Date.MinValue AndAlso (d.TransactionPaymentID = 0 OrElse d.TransactionPaymentID = pPayment.TransactionPaymentID)).Select(Function(d) d.CaseID).Distinct.ToList
+        End Function
+
+        ''' <summary>
+        ''' Takes the cashier's receipt into the transaction without storing it: a receipt case per
+        ''' case paid, a detail per fee with what the payments apply to it, and the payments
+        ''' that are new (pReplace first drops the details and payments not stored yet).
+        ''' </summary>
+        Public Sub LoadFromMasterFinancial(ByVal pMF As cMasterFinancial, ByVal pReplace As Boolean)
+            If pReplace Then
+                For Each lDetail As cTransactionDetail In TransactionDetails.Where(Function(d) d.IsNew).ToList
+                    TransactionDetails.Remove(lDetail)
+                Next
+                For Each lPayment As cTransactionPayment In TransactionPayments.Where(Function(p) p.IsNew).ToList
+                    TransactionPayments.Remove(lPayment)
+                Next
+            End If
+            pMF.ApplyPayments(CType(GlobalClass, cGlobal), False)
+            RaiseEvent RestartProgress("Creating Transaction...", pMF.Count, 0)
+            For Each lEntry As cCaseMasterFinancial In pMF
+                RaiseEvent UpdateMessage(If(lEntry.CaseID > 0, "Case " & lEntry.CaseNumber, "Non-case fees"))
+                If lEntry.CaseID > 0 AndAlso Not TransactionCases.Any(Function(c) c.CaseID = lEntry.CaseID) Then
+                    TransactionCases.Add(New cTransactionCase(_DB) With {.CaseID = lEntry.CaseID, .Amount = lEntry.TotalPaidOnCase})
+                End If
+                For Each lFee As cFeeThumbnail In lEntry.Fees.Where(Function(f) f.AmountApplied <> 0 AndAlso f.TransactionDetailID = 0)
+                    Dim lDetail As cTransactionDetail
+                    If lFee.CaseFee IsNot Nothing Then
+                        lDetail = AddCaseFeeDetail(lFee.AmountApplied, lFee.CaseFee, eEntryType.Normal, Nothing, 0, "", If(lFee.EscrowAccountID > 0, lFee.EscrowAccountID, EscrowAccountID))
+                    Else
+                        lDetail = AddFeeDetail(lFee.Fee, 1, lFee.AmountApplied, eEntryType.Normal, Nothing)
+                        lDetail.Quantity = lFee.Quantity
+                        lDetail.FeeBaseAmount = lFee.FeeBaseAmount
+                        lDetail.TotalFee = lFee.EffectiveTotalFee
+                        lDetail.EscrowAccountID = If(lFee.EscrowAccountID > 0, lFee.EscrowAccountID, EscrowAccountID)
+                    End If
+                    If lFee.AllocationAmount >= 0 Then lDetail.AllocationAmount = lFee.AllocationAmount
+                Next
+                RaiseEvent UpdateProgress(1)
+            Next
+            For Each lPayment As cPayment In pMF.GlobalPayments.Where(Function(p) p.RealPaymentID = 0 OrElse Not TransactionPayments.Any(Function(t) t.TransactionPaymentID = p.RealPaymentID))
+                If CStrFromObj(lPayment.VoidOnly) <> "" OrElse lPayment.VoidDate <> Date.MinValue Then Continue For
+                Dim lNew As cTransactionPayment = AddPayment(lPayment.PaymentTypeID, lPayment.PaymentAmount, lPayment.ReferenceNumber)
+                lNew.Change = lPayment.Change
+                lNew.Refund = lPayment.Refund
+                lNew.Overage = lPayment.Overage
+                lNew.CaseBondID = lPayment.CaseBondID
+                lNew.EscrowAccountID = If(lPayment.EscrowAccountID > 0, lPayment.EscrowAccountID, EscrowAccountID)
+            Next
+            RefundAmount = pMF.TotalRefund
+            OBOCasePartyID = pMF.OBOCasePartyID
+        End Sub
+
+        ''' <summary>Posts the cashier's receipt: takes it in (LoadFromMasterFinancial) and completes the transaction.</summary>
+        Public Sub PostCMF(ByVal pMF As cMasterFinancial)
+            LoadFromMasterFinancial(pMF, True)
+            RaiseEvent UpdateMessage("Saving the transaction...")
+            SaveTransaction(False)
+        End Sub
+
+    End Class
+
+    Partial Public Class cTransactionPayment
+
+        ''' <summary>Voids the payment on pVoidDate by the user (pNSF: the check came back) and stores it.</summary>
+        Public Sub VoidPayment(ByVal pVoidDate As Date, ByVal pVoidByUserID As Integer, ByVal pNSF As Boolean)
+            VoidDate = If(pVoidDate = Date.MinValue, _DB.GetCurrentDateTime, pVoidDate)
+            VoidByUserID = pVoidByUserID
+            If pNSF Then ReferenceNumber = (ReferenceNumber & " NSF").Trim
+            Save()
+        End Sub
+
+        ''' <summary>Undoes a void and stores the payment.</summary>
+        Public Sub UNDOVoid()
+            VoidDate = Date.MinValue
+            VoidByUserID = 0
+            If ReferenceNumber.EndsWith(" NSF") Then ReferenceNumber = ReferenceNumber.Substring(0, ReferenceNumber.Length - 4)
+            Save()
+        End Sub
+
+        <DBColumn("int")>
+        Public Overridable Property VoidByUserID As Integer
+            Get
+                Return CIntFromObj(GetValue("VoidByUserID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("VoidByUserID", value)
+            End Set
+        End Property
+
+    End Class
+
+End Namespace

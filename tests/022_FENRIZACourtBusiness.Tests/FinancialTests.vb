@@ -1,0 +1,75 @@
+' Tests of the money side of the business library: how a cashier's receipt spreads its
+' payments over the non-case fees and the cases' fees.
+Imports FENRIZA.Court.Business
+
+Public Class FinancialTests
+    Implements IClassFixture(Of CourtDatabaseFixture)
+
+    Private ReadOnly _DL As CourtDataLayer
+
+    Public Sub New(ByVal pFixture As CourtDatabaseFixture)
+        _DL = pFixture.DataLayer
+    End Sub
+
+    Private Function Payment(ByVal pAmount As Decimal, ByVal pCategory As String) As cPayment
+        Return New cPayment(_DL.DataBase) With {.PaymentAmount = pAmount, .PaymentCategory = pCategory}
+    End Function
+
+    <Fact>
+    Public Sub ReceiptPaysNonCaseFeesThenCasesWithChangeOverageAndRefund()
+        Dim lCase As New cCase(_DL.DataBase, _DL.Globals) With {.CaseNumber = "F-" & Guid.NewGuid.ToString("N").Substring(0, 12), .CourtTypeID = 1}
+        lCase.Save()
+        Dim lFine As New cCaseFee(_DL.DataBase) With {.CaseID = lCase.CaseID, .TotalFee = 100D, .Assessed = True}
+        lFine.Recalculate()
+        lFine.Save()
+        Dim lCost As New cCaseFee(_DL.DataBase) With {.CaseID = lCase.CaseID, .TotalFee = 50D, .AmountPaid = 20D, .Assessed = True}
+        lCost.Recalculate()
+        lCost.Save()
+        Dim lCase2 As New cCase(_DL.DataBase, _DL.Globals)
+        lCase2.Load(lCase.CaseID)
+
+        Dim lMF As New cMasterFinancial(_DL.Globals)
+        lMF.AddCase(New cCase(_DL.DataBase, _DL.Globals) With {.CaseID = -1})
+        Dim lCopies As New cFeeThumbnail(New cFee(_DL.DataBase) With {.FeeBaseAmount = 5D}, -1D, True)
+        lCopies.ChangeQuantity(3)
+        lMF(-1).Fees.AddItem(lCopies)
+        lMF(-1).MaxAmountCanPayOnCase = lMF(-1).Fees.TotalAmountOustanding
+        Dim lEntry As cCaseMasterFinancial = lMF.AddCase(lCase2)
+        Assert.Equal(130D, lEntry.MaxAmountCanPayOnCase)
+        Assert.Equal(165D, lMF.TotalFees)
+        Assert.Equal(20D, lMF.TotalPreviousPaid)
+
+        ' 160 tendered: 15 on the copies, 130 on the case; 15 left is change out of the cash.
+        lMF.AddPayment(Payment(100D, "CASH"))
+        lMF.AddPayment(Payment(60D, "CHECK"))
+        Assert.Equal(15D, lMF(-1).TotalPaidOnCase)
+        Assert.Equal(130D, lMF.TotalCaseApplied)
+        Assert.Equal(100D, lEntry.Fees.Single(Function(f) f.CaseFeeID = lFine.CaseFeeID).AmountApplied)
+        Assert.Equal(15D, lMF.TotalChange)
+        Assert.Equal(0D, lMF.TotalOverage)
+        Assert.Equal(0D, lMF.TotalBalance)
+
+        ' The cashier takes only 50 on the case, the cost first: what a check leaves is overage,
+        ' or a refund when the cashier applies it so.
+        lMF.GlobalPayments.Clear()
+        lEntry.MaxAmountCanPayOnCaseFromUser(50D)
+        lEntry.Fees.Single(Function(f) f.CaseFeeID = lCost.CaseFeeID).AllocationAmount = 30D
+        lMF.AddPayment(Payment(100D, "CHECK"))
+        Assert.Equal(20D, lEntry.Fees.Single(Function(f) f.CaseFeeID = lFine.CaseFeeID).AmountApplied)
+        Assert.Equal(30D, lEntry.Fees.Single(Function(f) f.CaseFeeID = lCost.CaseFeeID).AmountApplied)
+        Assert.Equal(0D, lMF.TotalChange)
+        Assert.Equal(35D, lMF.TotalOverage)
+        lMF.ApplyOverageAsRefund = True
+        lMF.ApplyPayments(_DL.Globals, True)
+        Assert.Equal(35D, lMF.TotalRefund)
+        Assert.Equal(0D, lMF.TotalOverage)
+
+        ' Too little tendered: the case is reported short.
+        lMF.GlobalPayments.Clear()
+        lMF.AddPayment(Payment(40D, "CASH"))
+        Assert.Equal(25D, lMF.TotalCaseApplied)
+        Assert.Equal(25D, lMF.TotalBalance)
+        Assert.Contains(lCase.CaseNumber, lMF.ProblemMessage)
+    End Sub
+
+End Class
