@@ -70,6 +70,7 @@ Namespace FENRIZA.Court.Business
     Public NotInheritable Class SpecialUseCodes
         Public Const AppliedOverageFee As String = "OVERAGE"
         Public Const AppliedRefundFee As String = "REFUND"
+        Public Const NSFFee As String = "NSF"
     End Class
 
     ''' <summary>

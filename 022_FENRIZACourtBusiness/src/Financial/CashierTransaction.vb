@@ -187,19 +187,18 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cTransactionPayment
 
-        ''' <summary>Voids the payment on pVoidDate by the user (pNSF: the check came back) and stores it.</summary>
+        ''' <summary>Voids the payment on pVoidDate by the user and stores it; pNSF (the check came back) raises AddNSFCharge for the cashier to charge the NSF fee.</summary>
         Public Sub VoidPayment(ByVal pVoidDate As Date, ByVal pVoidByUserID As Integer, ByVal pNSF As Boolean)
             VoidDate = If(pVoidDate = Date.MinValue, _DB.GetCurrentDateTime, pVoidDate)
             VoidByUserID = pVoidByUserID
-            If pNSF Then ReferenceNumber = (ReferenceNumber & " NSF").Trim
             Save()
+            If pNSF Then RaiseNSFCharge()
         End Sub
 
         ''' <summary>Undoes a void and stores the payment.</summary>
         Public Sub UNDOVoid()
             VoidDate = Date.MinValue
             VoidByUserID = 0
-            If ReferenceNumber.EndsWith(" NSF") Then ReferenceNumber = ReferenceNumber.Substring(0, ReferenceNumber.Length - 4)
             Save()
         End Sub
 
