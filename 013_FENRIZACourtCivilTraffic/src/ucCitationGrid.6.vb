@@ -408,8 +408,9 @@ Partial Public Class ucCitationGrid
         RaiseEvent FocusNextStep(sender, EventArgs.Empty)
       ElseIf e.KeyCode = Windows.Forms.Keys.Return Then
         e.Handled = True
-        ' In every other box, Return behaves like Tab.
-        SendKeys.Send("{TAB}")
+        ' In every other box, Return behaves like Tab: focus moves to the next field in tab
+        ' order (a Tab sent as a key does not move focus under Mono).
+        Me.SelectNextControl(CType(sender, Control), True, True, True, True)
       ElseIf TypeOf sender Is FENRIZAIndTranslatedTextBox AndAlso e.KeyCode = CourtControls.CourtControlsGlobals.GetKeybindByName("DoLookup") Then
         e.Handled = True
         Dim ttb As FENRIZAIndTranslatedTextBox = CType(sender, FENRIZAIndTranslatedTextBox)

@@ -146,6 +146,12 @@ Public Class CitationEntryTests
         lGrid.txtViolationLocation.Focus()
         Assert.Equal(Color.AliceBlue, lGrid.chkFatalInjury.BackColor)
         Assert.Equal({"tblCitation.ActualSpeed", "tblCitation.FatalInjury", "tblCitation.ViolationLocation"}, lHighlighted.ToArray)
+
+        ' Return in a field moves on to the next one, as Tab does.
+        lGrid.txtDistanceFeet.Focus()
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lGrid.txtDistanceFeet, {New KeyEventArgs(Keys.Return)})
+        Assert.True(lGrid.txtDistanceMiles.Focused)
+        Assert.Equal(Color.White, lGrid.txtDistanceFeet.BackColor)
     End Sub
 
     <Fact>
