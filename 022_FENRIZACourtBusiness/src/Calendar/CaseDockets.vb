@@ -358,6 +358,7 @@ Namespace FENRIZA.Court.Business
         ''' <summary>A new docket of that date with the docket code and text, in the day's next sequence.</summary>
         Public Function AddCaseDocket(ByVal pDocketDate As Date, ByVal pDocketCodeID As Integer, ByVal pDocketText As String) As cCaseDocket
             Dim lDocket As cCaseDocket = CreateNew()
+            If ParentCase IsNot Nothing Then lDocket.CaseID = ParentCase.CaseID
             lDocket.DocketDate = pDocketDate
             lDocket.DocketCodeID = pDocketCodeID
             lDocket.DocketText = pDocketText

@@ -14,3 +14,9 @@ ALTER TABLE tblCaseProcessAction ADD ModifyDate DATETIME NULL
 GO
 ALTER TABLE tblCourtTypeProcessActionType ADD WarrantSequenceNumberID INT NULL
 GO
+ALTER TABLE tblQueueJudgeWarrant ADD CaseDocketID INT NULL
+GO
+ALTER TABLE tblQueueJudgeWarrant ADD CaseProcessActionID INT NULL
+GO
+ALTER TABLE tblQueueJudgeWarrant ADD QueryID INT NULL
+GO
