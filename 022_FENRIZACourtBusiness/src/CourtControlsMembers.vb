@@ -220,6 +220,58 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cTemplate
+        <DBColumn("nvarchar")>
+        Public Overridable Property TemplateGroup As String
+            Get
+                Return CStrFromObj(GetValue("TemplateGroup"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("TemplateGroup", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property CreateByUserID As Integer
+            Get
+                Return CIntFromObj(GetValue("CreateByUserID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CreateByUserID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Overridable Property ModifyByUserID As Integer
+            Get
+                Return CIntFromObj(GetValue("ModifyByUserID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ModifyByUserID", value)
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property CreateDate As Date
+            Get
+                Return CDateFromObj(GetValue("CreateDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Overridable Property ModifyDate As Date
+            Get
+                Return CDateFromObj(GetValue("ModifyDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+    End Class
+
     Partial Public Class cLookup
         ''' <summary>"Code - Description", as the touch buttons and lookup combos show a lookup.</summary>
         Public ReadOnly Property Summary As String

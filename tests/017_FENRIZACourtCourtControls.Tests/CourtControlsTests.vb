@@ -356,6 +356,12 @@ Public Class TemplateEditorTests
         lTemplate.Load(pID)
         Using lForm As New frmTemplateEditor(lTemplate)
             lForm.Show()
+            ' The editor binds its template's fields a moment after it shows.
+            Dim lUntil As Date = Date.Now.AddMilliseconds(400)
+            Do While Date.Now < lUntil
+                Application.DoEvents()
+            Loop
+            Assert.Equal(lTemplate.TemplateKey, Find(Of TextBox)(lForm, "txtTemplateKey").Text)
             Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lForm, "fgQuestions")
             Assert.Equal({"First", "Second"}, {CStr(lGrid(1, 0)), CStr(lGrid(2, 0))})
             lGrid.StartEditing(1, 0)
