@@ -5,4 +5,5 @@ Public Enum eVoidType
     NONE
     VOID 'VOID is VOID but NSF is VOID with a returned check return after the fact (after receipting).  The rtr invoice is rebilled to  "Traffic Loss"
     NSF
+    CANCELED
 End Enum

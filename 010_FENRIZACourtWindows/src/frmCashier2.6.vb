@@ -480,7 +480,7 @@ Partial Public Class frmCashier2
             Dim lPaymentPlanID As Integer = 0
             Using oOpenTransaction As New frmOpenReceipt
                 If oOpenTransaction.ShowDialog = DialogResult.OK Then
-                    If oOpenTransaction.RecordType = frmOpenReceipt.RecordTypes.Transaction Then
+                    If oOpenTransaction.RecordType = frmOpenReceipt.eRecordType.Transaction Then
                         lTransactionID = oOpenTransaction.TransactionID
                     Else
                         lPaymentPlanID = oOpenTransaction.PaymentPlanID

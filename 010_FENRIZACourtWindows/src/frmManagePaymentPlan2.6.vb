@@ -70,6 +70,7 @@ Partial Public Class frmManagePaymentPlan2
         None
         Edit
         [New]
+        Undefined = None
     End Enum
 
 #End Region

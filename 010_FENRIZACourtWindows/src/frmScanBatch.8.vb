@@ -572,7 +572,7 @@ Partial Public Class frmScanBatch
                         End If
 
                         ' now that we have changed the value, lets see if we need to alter the rest of the batches.
-                        If CurrentQueueType.EditDocketInfo AndAlso ViewStyle = frmScanBatch.DocumentMode.DocumentsOnly Then
+                        If CurrentQueueType.EditDocketInfo AndAlso ViewStyle = eViewStyle.Document Then
                             'Validate EditModeInfo
                             'Find First row of current batch
                             Dim FirstBatchRow As Integer = -1
@@ -682,7 +682,7 @@ Partial Public Class frmScanBatch
 
                         'Update the docket info in the grid. and cascade down if its multiple docket info
                         If (Not CurrentQueueType Is Nothing) AndAlso CurrentQueueType.EditDocketInfo AndAlso _
-                           ViewStyle = frmScanBatch.DocumentMode.DocumentsOnly Then
+                           ViewStyle = eViewStyle.Document Then
                             'Validate EditModeInfo
                             'Find First row of current batch
                             Dim FirstBatchRow As Integer = -1

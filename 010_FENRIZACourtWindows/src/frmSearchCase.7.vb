@@ -22,6 +22,8 @@ Partial Public Class frmSearchCase
     Public Enum eSearchMode
         Standard = 0
         Workspace = 1
+        ' The standard search, where Enter closes the form with the case found.
+        eSearchWithoutSelecting = Standard
     End Enum
 
 #End Region

@@ -191,7 +191,7 @@ Public Class frmSignature
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         If MySystem.TabletPC Then
-            _signature = New Bitmap(Surface.Width - 2, Surface.Height - 2, Imaging.PixelFormat.Format32bppArgb)
+            _signature = New Bitmap(Surface.Width - 2, Surface.Height - 2, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Using g As Graphics = Graphics.FromImage(_signature)
                 ' Surface.Location is relative to pnlSignature, so 12 is added to move toward form
                 ' client coordinates. CopyFromScreen reads real screen pixels, so anything

@@ -6,6 +6,13 @@ Imports TXTextControl
 Partial Public Class frmWordEditor
     Dim _loading As Boolean
     Public _template As cDocumentTemplate
+
+    ''' <summary>The ID of the template this editor has open.</summary>
+    Public ReadOnly Property TemplateId As Integer
+        Get
+            Return _template.ID
+        End Get
+    End Property
     Public Sub New(template As cDocumentTemplate)
 
 

@@ -26,6 +26,7 @@ Partial Class ucCaseFeesGrid
         ChargeDescription = 16
         FeeCategory = 17
         DisburseTo = 18
+        Description = FeeDescription
     End Enum
 
     Private Enum eTransCol As Integer

@@ -25,7 +25,7 @@ Partial Class ucCasePartiesHistory
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ucCasePartiesHistory))
         Me.MainSplitContainer = New System.Windows.Forms.SplitContainer()
         Me.PartiesC1FlexGrid = New C1.Win.C1FlexGrid.C1FlexGrid()
-        Me.PartyCasesBusyIndicator = New FENRIZA.DradaNo.FENRIZABusyIndicator()
+        Me.PartyCasesBusyIndicator = New FENRIZABusyIndicator()
         Me.PartyCasesUltraGroupBox = New Infragistics.Win.Misc.UltraGroupBox()
         Me.PartyCasesC1FlexGrid = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.MainGridPagingTrackerControl = New FENRIZA.Court.CourtControls.GridPagingTrackerControl()
@@ -210,7 +210,7 @@ End Sub
     Friend WithEvents PartiesC1FlexGrid As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents PartyCasesUltraGroupBox As Infragistics.Win.Misc.UltraGroupBox
     Friend WithEvents PartyCasesC1FlexGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents PartyCasesBusyIndicator As FENRIZA.DradaNo.FENRIZABusyIndicator
+    Friend WithEvents PartyCasesBusyIndicator As FENRIZABusyIndicator
     Friend WithEvents MainGridPagingTrackerControl As FENRIZA.Court.CourtControls.GridPagingTrackerControl
     Friend WithEvents PartySplitContainer As System.Windows.Forms.SplitContainer
     Friend WithEvents TransactionsC1FlexGrid As C1.Win.C1FlexGrid.C1FlexGrid

@@ -291,9 +291,9 @@ Partial Public Class ucCitationViewer
                     Dim thl As cTemplateHighlight = Nothing
 
                     If CurrentCitation IsNot Nothing Then
-                        thl = Templates.GetByID(CurrentCitation.TemplateID).TemplateHighlights.GetByID(TemplateHighlightID)
+                        thl = Globals.Templates.GetByID(CurrentCitation.TemplateID).TemplateHighlights.GetByID(TemplateHighlightID)
                     Else
-                        thl = Templates.GetByID(_templateID).TemplateHighlights.GetByID(TemplateHighlightID)
+                        thl = Globals.Templates.GetByID(_templateID).TemplateHighlights.GetByID(TemplateHighlightID)
                     End If
 
                     Dim thlto As cTemplateHighlightTemplateObject = Nothing
@@ -347,7 +347,7 @@ Partial Public Class ucCitationViewer
                     If pcitation IsNot Nothing AndAlso pcitation.TemplateID = 0 Then
                         pcitation.TemplateID = tempID
                     End If
-                    Dim template As cTemplate = CourtGlobal.Templates(tempID)
+                    Dim template As cTemplate = CourtGlobal.Globals.Templates(tempID)
 
                     If template IsNot Nothing Then
                         _templateID = template.TemplateID
@@ -601,7 +601,7 @@ Partial Public Class ucCitationViewer
         ' After the editor returns OK, the combo is reloaded from the citation's template so new
         ' or renamed highlights appear.
         If frm.ShowDialog = DialogResult.OK Then
-            LoadTemplateHighlightComboBox(Templates(CurrentCitation.TemplateID))
+            LoadTemplateHighlightComboBox(Globals.Templates(CurrentCitation.TemplateID))
         End If
 
     End Sub

@@ -354,7 +354,7 @@ Public Class ucRequestManagement
                 ' The handler is detached before the case is closed, so the closed case no longer
                 ' raises ChildChanged into this panel.
                 RemoveHandler _globalCases(caseid).ChildChanged, AddressOf HandleChildChanged
-                Me.Globals.CloseGlobalCase(_globalCases(caseid), False)
+                CourtGlobal.Globals.CloseGlobalCase(_globalCases(caseid), False)
                 _globalCases.Remove(caseid)
             End If
         End If
