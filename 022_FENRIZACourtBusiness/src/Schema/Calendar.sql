@@ -20,3 +20,17 @@ ALTER TABLE tblQueueJudgeWarrant ADD CaseProcessActionID INT NULL
 GO
 ALTER TABLE tblQueueJudgeWarrant ADD QueryID INT NULL
 GO
+ALTER TABLE tblDocketCode ADD RightName NVARCHAR(255) NULL
+GO
+ALTER TABLE tblDocketCode ADD DocketCodeGroup NVARCHAR(255) NULL
+GO
+ALTER TABLE tblDocketCode ADD RecordingDocTypeCode NVARCHAR(255) NULL
+GO
+ALTER TABLE tblDocketCode ADD TemplateKey NVARCHAR(255) NULL
+GO
+ALTER TABLE tblDocketCode ADD ShortDescription NVARCHAR(255) NULL
+GO
+ALTER TABLE tblDocketCode ADD DontSendToRedaction BIT NULL
+GO
+ALTER TABLE tblDocketCode ADD AssignReferenceNumbers BIT NULL
+GO
