@@ -34,3 +34,7 @@ ALTER TABLE tblDocketCode ADD DontSendToRedaction BIT NULL
 GO
 ALTER TABLE tblDocketCode ADD AssignReferenceNumbers BIT NULL
 GO
+ALTER TABLE tblCaseCompliance ADD RequiredUnits NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseComplianceRequiredAmount ADD CaseComplianceID INT NULL
+GO
