@@ -105,6 +105,8 @@ Namespace FENRIZA.Court.Business
             CaseID = pCaseFee.CaseID
             FeeBaseAmount = pCaseFee.TotalFee
             PaymentPlanID = pCaseFee.PaymentPlanID
+            InterestAccrued = pCaseFee.InterestAccrued
+            InterestPaid = pCaseFee.InterestPaid
             Fee = pCaseFee.Fee
         End Sub
 

@@ -9,3 +9,9 @@ ALTER TABLE tblTransaction ADD LockByUserID INT NULL
 GO
 ALTER TABLE tblTransactionPayment ADD VoidByUserID INT NULL
 GO
+ALTER TABLE tblCaseFee ADD InterestAccrued DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseFee ADD InterestPaid DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseFee ADD InterestAccruedDate DATETIME NULL
+GO
