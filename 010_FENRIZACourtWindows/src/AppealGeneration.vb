@@ -2261,7 +2261,7 @@ Public Class AppealGeneration
     ''' Path.GetExtension keeps the dot, so values such as ".tif", ".pdf" or ".jpg" are what match
     ''' here, compared in lower case.
     ''' </summary>
-    Private Function IsGoodExtensionForAppealRecord(fileName As String) As Boolean
+    Friend Shared Function IsGoodExtensionForAppealRecord(fileName As String) As Boolean
         Dim retVal As Boolean = True
         Dim extension = Path.GetExtension(fileName).ToLower()
         Select Case extension

@@ -222,4 +222,72 @@ Partial Public Class ucAppealRecord
         ucAppealRecord_KeyDown(sender, e)
     End Sub
 
+    ''' <summary>
+    ''' Shows the record document at the current index in the case view, with its docket entry's
+    ''' date, case number and text, which also start the new index entry. Nothing clears the view.
+    ''' </summary>
+    Private Sub LoadDocument(ByVal recordDocument As cRecordDocument, ByVal caseDocket As cCaseDocket)
+        IXMain.Image?.Dispose()
+        IXMain.Image = Nothing
+        If recordDocument Is Nothing Then
+            lblDocketDate.Text = String.Empty
+            lblDocketEntryCaseNumber.Text = String.Empty
+            txtDocketText.Text = "None Selected"
+        Else
+            Try
+                Dim docStream As IO.Stream = GetBaseDocuments(recordDocument).GetByDocumentID(recordDocument.DocumentID).ImageStream
+                If docStream IsNot Nothing Then IXMain.Image = Drarivan.ImagXpressSdk.ImageX.FromStream(IX, docStream)
+            Catch ex As Drarivan.ImagXpressSdk.ImageXException
+                MessageBox.Show("The image for this document may be corrupt.", "Possible Corrupt Image", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End Try
+            lblDocketDate.Text = recordDocument.CaseDocketDate.ToShortDateString
+            lblDocketEntryCaseNumber.Text = recordDocument.CaseNumber
+            If caseDocket IsNot Nothing Then
+                txtDocketText.Text = caseDocket.DocketText
+            Else
+                txtDocketText.Text = GetListCase(recordDocument.CaseNumber).CaseEvidences.GetByEvidenceID(recordDocument.CaseDocketID).GetAppealEntryText
+            End If
+            dtpNewEntryDate.Value = recordDocument.CaseDocketDate
+            txtNewEntryText.Text = txtDocketText.Text
+            lblNewEntryCaseNumber.Text = recordDocument.CaseNumber
+        End If
+        SetStatusLabelText()
+        SetPositionLabelText()
+    End Sub
+
+    ''' <summary>
+    ''' A merged record loads the documents of every listed case.
+    ''' </summary>
+    Private Sub LoadDocuments()
+        For Each listCase As cCase In listCases.ToList()
+            LoadDocuments(listCase)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Numbers the record's pages again; each entry whose pages change is redrawn through
+    ''' StartEndPageChanged.
+    ''' </summary>
+    Private Sub Repaginate()
+        If TheRecord IsNot Nothing Then TheRecord.Paginate()
+    End Sub
+
+    ''' <summary>
+    ''' Skips the selected entry in the record, or includes it again, and numbers the pages anew.
+    ''' </summary>
+    Private Sub HideEntry()
+        If fgEntry.IsDisposed OrElse fgEntry.Disposing OrElse CurrentSelectedEntry Is Nothing Then Exit Sub
+        CurrentSelectedEntry.Hide = Not CurrentSelectedEntry.Hide
+        RefreshRow(fgEntry.Rows(CurrentSelectedEntry.Index + 1), CurrentSelectedEntry)
+        Repaginate()
+    End Sub
+
+    Private Sub SaveRecord()
+        If Appeal IsNot Nothing Then Appeal.SaveRecord()
+    End Sub
+
+    Private Function IsGoodExtensionForAppealRecord(ByVal fileName As String) As Boolean
+        Return AppealGeneration.IsGoodExtensionForAppealRecord(fileName)
+    End Function
+
 End Class
