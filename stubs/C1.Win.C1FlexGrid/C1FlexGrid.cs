@@ -349,6 +349,7 @@ namespace C1.Win.C1FlexGrid
         public CellRange GetCellRange(int row, int col) { return new CellRange(this, row, col, row, col); }
         public CellRange GetCellRange(int r1, int c1, int r2, int c2) { return new CellRange(this, r1, c1, r2, c2); }
         public CellRange GetMergedRange(int row, int col) { return GetCellRange(row, col); }
+        public virtual CellRange GetMergedRange(int row, int col, bool clip) { return GetMergedRange(row, col); }
 
         /// <summary>Adds a row holding the tab-separated values.</summary>
         public Row AddItem(string item) { return AddItem(item, Rows.Count); }

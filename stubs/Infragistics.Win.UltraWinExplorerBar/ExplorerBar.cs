@@ -16,7 +16,11 @@ namespace Infragistics.Win.UltraWinExplorerBar
         public object Tag { get; set; }
         public string ToolTipText { get => Node.ToolTipText; set => Node.ToolTipText = value; }
         public bool Visible { get; set; } = true;
-        public bool Active => Node.TreeView?.SelectedNode == Node;
+        public bool Active
+        {
+            get => Node.TreeView?.SelectedNode == Node;
+            set { if (value && Node.TreeView != null) Node.TreeView.SelectedNode = Node; }
+        }
         public AppearanceBase Appearance { get; set; } = new Appearance();
     }
 
