@@ -1,5 +1,4 @@
-' What the cashier does with a transaction beyond taking payments: the receipt's cases, who it
-' is paid on behalf of, its lock while a cashier edits it, and posting the cashier's receipt
+' What the cashier does with a transaction beyond taking payments: who it is paid on behalf of, its lock while a cashier edits it, and posting the cashier's receipt
 ' figures (cMasterFinancial) as its details and payments.
 Namespace FENRIZA.Court.Business
 
@@ -63,15 +62,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        Private _TransactionCases As cTransactionCases
-
-        <ForeignKeyTable("tblTransactionCase")>
-        Public ReadOnly Property TransactionCases As cTransactionCases
-            Get
-                Return ChildList(_TransactionCases, Me)
-            End Get
-        End Property
-
         Public Sub SetPaymentPlan(ByVal pPaymentPlan As cPaymentPlan)
             PaymentPlanID = If(pPaymentPlan Is Nothing, 0, pPaymentPlan.PaymentPlanID)
         End Sub
@@ -109,7 +99,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The pending (saved, not completed) transaction of a case; 0 when none.</summary>
         Public Shared Function CheckForExistingPendingTransaction(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
-            Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 t.TransactionID FROM tblTransaction t JOIN tblTransactionCase tc ON tc.TransactionID = t.TransactionID WHERE tc.CaseID = @CaseID AND t.TransactionStatus = @Saved AND t.VoidDate IS NULL ORDER BY t.TransactionID DESC",
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 t.TransactionID FROM tblTransaction t JOIN tblTransactionDetail d ON d.TransactionID = t.TransactionID WHERE d.CaseID = @CaseID AND t.TransactionStatus = @Saved AND t.VoidDate IS NULL ORDER BY t.TransactionID DESC",
                 "@CaseID", pCaseID, "@Saved", CInt(eTransactionStatus.Saved)))
         End Function
 
@@ -128,9 +118,8 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>
-        ''' Takes the cashier's receipt into the transaction without storing it: a receipt case per
-        ''' case paid, a detail per fee with what the payments apply to it, and the payments
-        ''' that are new (pReplace first drops the details and payments not stored yet).
+        ''' Takes the cashier's receipt into the transaction without storing it: a detail per fee
+        ''' with what the payments apply to it, and the payments that are new (pReplace first drops the details and payments not stored yet).
         ''' </summary>
         Public Sub LoadFromMasterFinancial(ByVal pMF As cMasterFinancial, ByVal pReplace As Boolean)
             If pReplace Then
@@ -145,9 +134,6 @@ Namespace FENRIZA.Court.Business
             RaiseEvent RestartProgress("Creating Transaction...", pMF.Count, 0)
             For Each lEntry As cCaseMasterFinancial In pMF
                 RaiseEvent UpdateMessage(If(lEntry.CaseID > 0, "Case " & lEntry.CaseNumber, "Non-case fees"))
-                If lEntry.CaseID > 0 AndAlso Not TransactionCases.Any(Function(c) c.CaseID = lEntry.CaseID) Then
-                    TransactionCases.Add(New cTransactionCase(_DB) With {.CaseID = lEntry.CaseID, .Amount = lEntry.TotalPaidOnCase})
-                End If
                 For Each lFee As cFeeThumbnail In lEntry.Fees.Where(Function(f) f.AmountApplied <> 0 AndAlso f.TransactionDetailID = 0)
                     Dim lDetail As cTransactionDetail
                     If lFee.CaseFee IsNot Nothing Then
