@@ -150,6 +150,11 @@ Public Class BusinessObjectTests
         Assert.Equal("abc", String.Concat(lOwner.Parts.Select(Function(w) w.Name)))
         lOwner.Parts.Sort(lBefore)
         Assert.Equal("bca", String.Concat(lOwner.Parts.Select(Function(w) w.Name)))
+        For Each lPart As cWidget In lOwner.Parts
+            lPart.FieldByName("Rank") = If(lPart.Name = "b", 2, 1)
+        Next
+        lOwner.Parts.Sort("Rank,Name DESC")
+        Assert.Equal("cab", String.Concat(lOwner.Parts.Select(Function(w) w.Name)))
         Dim lFilter As New FENRIZAFilterValue With {.Field = "Name", .Value = "C", .CaseInsensitive = True}
         Assert.Equal("c", CType(lOwner.Parts.GetItemByFieldValue("Name", "C", lFilter), cWidget).Name)
         lFilter.CaseInsensitive = False

@@ -239,8 +239,8 @@ Namespace FENRIZA.SharedRemoting
         End Function
 
         ''' <summary>
-        ''' Orders the items by a field's value and returns the field they were ordered by
-        ''' before; an empty name restores the order they were loaded or added in.
+        ''' Orders the items by fields' values, written as "A, B DESC" (each ASC or DESC), and returns
+        ''' what they were ordered by before; an empty list restores the order they were loaded or added in.
         ''' </summary>
         Public Function Sort(ByVal pFieldName As String) As String Implements IPTGBaseClassCollection.Sort
             Dim lPrevious As String = _SortField
@@ -248,9 +248,21 @@ Namespace FENRIZA.SharedRemoting
             If _SortField = "" Then
                 _Items.Sort(Function(a, b) _Sequence(a).CompareTo(_Sequence(b)))
             Else
-                Dim lOrdered = _Items.OrderBy(Function(i) i.FieldByName(_SortField), Comparer(Of Object).Create(AddressOf CompareValues)).ThenBy(Function(i) _Sequence(i)).ToList
+                Dim lOrdered As IOrderedEnumerable(Of T) = _Items.OrderBy(Function(i) 0)
+                For Each lPart As String In _SortField.Split(","c)
+                    Dim lWords() As String = lPart.Trim.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                    Dim lField As String = lWords(0)
+                    Dim lComparer = Comparer(Of Object).Create(AddressOf CompareValues)
+                    If lWords.Length > 1 AndAlso lWords(1).Equals("DESC", StringComparison.OrdinalIgnoreCase) Then
+                        lOrdered = lOrdered.ThenByDescending(Function(i) i.FieldByName(lField), lComparer)
+                    Else
+                        lOrdered = lOrdered.ThenBy(Function(i) i.FieldByName(lField), lComparer)
+                    End If
+                Next
+                lOrdered = lOrdered.ThenBy(Function(i) _Sequence(i))
+                Dim lList As List(Of T) = lOrdered.ToList
                 _Items.Clear()
-                _Items.AddRange(lOrdered)
+                _Items.AddRange(lList)
             End If
             Return lPrevious
         End Function
