@@ -38,3 +38,41 @@ ALTER TABLE tblCaseCompliance ADD RequiredUnits NVARCHAR(255) NULL
 GO
 ALTER TABLE tblCaseComplianceRequiredAmount ADD CaseComplianceID INT NULL
 GO
+ALTER TABLE tblScanBatchQueueType ADD ScanImages BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD AddImages BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD RemoveImages BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD RescanImages BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD RedactImages BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD EditDockets BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD CreateDockets BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD EditDocketInfo BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD AssignReferenceNumbers BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD AllowPrintDocketLabel BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD AutoPrintDocketLabel BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD AutoDisplayCaseSearch BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD ShowReferenceNumberField BIT NULL
+GO
+ALTER TABLE tblScanBatchQueueType ADD ViewStyle INT NULL
+GO
+ALTER TABLE tblScanBatch ADD DefaultDocumentCount INT NULL
+GO
+ALTER TABLE tblScanBatch ADD ExpectedPageCount INT NULL
+GO
+ALTER TABLE tblScanBatch ADD StampOnlyQueueTypeID INT NULL
+GO
+ALTER TABLE tblScanBatch ADD DefaultDocketCodeID INT NULL
+GO
+ALTER TABLE tblScanBatch ADD Comments NVARCHAR(255) NULL
+GO
