@@ -76,3 +76,23 @@ ALTER TABLE tblScanBatch ADD DefaultDocketCodeID INT NULL
 GO
 ALTER TABLE tblScanBatch ADD Comments NVARCHAR(255) NULL
 GO
+ALTER TABLE tblCourtTypeProcessActionType ADD ChargeExtraditionRadius NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCourtTypeProcessActionType ADD ChargeReleaseOptions NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCourtTypeProcessActionType ADD Method NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCourtTypeProcessActionType ADD ReleaseOptions NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCourtTypeProcessActionType ADD ScanDocketCodes NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCourtTypeProcessActionType ADD CourtTypeDefault BIT NULL
+GO
+ALTER TABLE tblCaseEmail ADD ToAddresses NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblCaseEmail ADD CreateDate DATETIME NULL
+GO
+ALTER TABLE tblCaseDocumentService ADD CaseDocketID INT NULL
+GO
+ALTER TABLE tblCaseDocumentService ADD EmailAddress NVARCHAR(255) NULL
+GO
