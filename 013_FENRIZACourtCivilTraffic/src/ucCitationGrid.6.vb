@@ -161,7 +161,8 @@ Partial Public Class ucCitationGrid
           End If
 
         Case Else
-          If yearvalue = 0 Then
+          ' Any other length passes only as a zero; other text is not a year.
+          If Integer.TryParse(pText.Trim, yearvalue) AndAlso yearvalue = 0 Then
             Return True
           Else
             Return False

@@ -103,6 +103,10 @@ Public Class CitationEntryTests
             Assert.Equal("", lGrid.txtVehicleTagExpirationYear.Text)
             Assert.Equal(0, lCitation.VehicleTagExpirationYear)
 
+            lGrid.txtVehicleTagExpirationYear.Text = "abc"
+            lGrid.ValidateChildren()
+            Assert.Equal("", lGrid.txtVehicleTagExpirationYear.Text)
+
             lGrid.txtVehicleTagExpirationYear.Text = "7"
             lGrid.ValidateChildren()
             Assert.Equal("2007", lGrid.txtVehicleTagExpirationYear.Text)
