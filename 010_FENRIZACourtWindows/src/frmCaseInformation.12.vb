@@ -90,7 +90,7 @@ Partial Public Class frmCaseInformation
                         ' The multi-print counters are reset before a new court result is applied.
                         _casesHandled = 0                          '5246  Reset for multi-print
                         _reportsToPrint.Clear()
-                        ClearPrintVariables()                      ' #5173  clear print variables on court result so old data isn't there
+                        Printing.ClearPrintVariables()                      ' #5173  clear print variables on court result so old data isn't there
 
                         Dim courtResult As String = fgList.Rows(e.Row)(str).ToString.Trim
                         Dim rowsSelect As New List(Of Row)

@@ -70,7 +70,7 @@ Partial Public Class frmCaseInformation
 	Private WithEvents _ucForeclosureRedemption As ucForeclosureRedemption = Nothing
 	Private WithEvents _ucForeclosureCure As ucForeclosureCure = Nothing
 
-	Private WithEvents _ucCaseEmails As ucCaseEmails = Nothing
+	Friend WithEvents _ucCaseEmails As ucCaseEmails = Nothing
 	Private WithEvents _ucNotifications As ucNotifications = Nothing
 	Private WithEvents _ucCasePrograms As ucCasePrograms = Nothing
 	Friend Property CaseAlertsForm() As cCaseAlert

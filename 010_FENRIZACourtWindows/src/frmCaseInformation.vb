@@ -43,8 +43,9 @@ Partial Public Class frmCaseInformation
 #Region " Events "
 
 	''' <summary>
-	''' These Private events can be raised and handled only inside this class. RaiseEvent on one
-	''' with no handler attached does nothing, so raising it needs no null check.
+	''' These two Private events are raised and handled only inside this class. RaiseEvent on one
+	''' with no handler attached does nothing, so raising it needs no null check. The others are
+	''' handled by the main window, the cashier and the charge controls.
 	''' </summary>
 	Private Event SelectionChanged As SelectionChangedEventHandler
 	Private Event ShowReleaseDialog As ShowReleaseDialogEventHandler
@@ -52,17 +53,17 @@ Partial Public Class frmCaseInformation
 	''' Event to call CashierMe function by sending Me
 	''' </summary>
 	''' <remarks></remarks>
-	Private Shared Event CashierMe As CashierMeEventHandler
+	Public Shared Event CashierMe As CashierMeEventHandler
 	''' <summary>
 	''' Occurs when called from ucSingleCaseDocketGridControl when copy doc button is clicked
 	''' </summary>
 	''' <remarks></remarks>
-	Private Event CopyFromThisCaseDocket As CopyFromThisCaseDocketEventHandler
-	Private Event PasteToThisCaseDocket As PasteToThisCaseDocketEventHandler
-	Private Event PasteToThisCaseNote As PasteToThisCaseNoteEventHandler
-	Private Event AddAttachment As AddAttachmentEventHandler
-	Private Event ClearAttachments As ClearAttachmentsEventHandler
-	Private Event SendEmail As SendEmailEventHandler
+	Public Event CopyFromThisCaseDocket As CopyFromThisCaseDocketEventHandler
+	Public Event PasteToThisCaseDocket As PasteToThisCaseDocketEventHandler
+	Public Event PasteToThisCaseNote As PasteToThisCaseNoteEventHandler
+	Public Event AddAttachment As AddAttachmentEventHandler
+	Public Event ClearAttachments As ClearAttachmentsEventHandler
+	Public Event SendEmail As SendEmailEventHandler
 
 #End Region
 
@@ -90,7 +91,7 @@ Partial Public Class frmCaseInformation
 	''' <summary>
 	''' Event is triggered to focus a citation field on a child form
 	''' </summary>
-	Private Shared Event FocusCitationField As FocusCitationFieldEventHandler
+	Public Shared Event FocusCitationField As FocusCitationFieldEventHandler
 
 #End Region
 

@@ -558,6 +558,17 @@ Partial Public Class frmMain
 
     End Sub
 
+    ''' <summary>
+    ''' The logged-in user's rights, as the menu permissions read them.
+    ''' </summary>
+    Private Function CanAccess(ByVal psRightName As String) As Boolean
+        Return CourtGlobal.CurrentUser.Rights.CanAccess(psRightName)
+    End Function
+
+    Private Function OnlyCanAccess(ByVal psRightName As String) As Boolean
+        Return CourtGlobal.CurrentUser.Rights.OnlyCanAccess(psRightName)
+    End Function
+
     Private Sub SetMenuPermissions()
 
         btnSeal.Visible = CanAccess("SealCase")

@@ -107,7 +107,7 @@ Partial Public Class frmMain
                     ' against a case form. An empty one opens a standalone report tab instead.
                     If query.ProgramControl.Length > 0 Then
 
-                        ClearPrintVariables()
+                        Printing.ClearPrintVariables()
                         ' These flags stay set for the whole print run and are reset after the
                         ' branch, before the query is disposed.
                         Globals.InCourtPrinting = True
@@ -118,9 +118,9 @@ Partial Public Class frmMain
                         ' leaves printerName empty.
                         Select Case query.Printer
                             Case "Label"
-                                printerName = GetPrinterName(Printers.LabelPrinter, 1)
+                                printerName = Printing.GetPrinterName(Printing.Printers.Label, 1)
                             Case "Check"
-                                printerName = GetPrinterName(Printers.CheckPrinter, 1)
+                                printerName = Printing.GetPrinterName(Printing.Printers.Check, 1)
                         End Select
 
                         If form IsNot Nothing Then
@@ -171,7 +171,7 @@ Partial Public Class frmMain
                                                             'Add case to the queue of Word Forms
                                                             wordForms.AddSingleTemplates(formTemplates, query, Nothing, currentCase, currentEvent)
                                                         Else
-                                                            singleQuery = Print(query, Nothing, currentCase, currentEvent, Nothing, "", 1, False, True, False, Nothing)
+                                                            singleQuery = Printing.Print(query, Nothing, currentCase, currentEvent, Nothing, "", 1, False, True, False, Nothing)
                                                         End If
                                                         ' With Word forms, singleQuery is never assigned, so
                                                         ' only the Print path collects results for the
@@ -221,7 +221,7 @@ Partial Public Class frmMain
                                     Next
                                     caseIDs.Dispose()
                                     caseIDs = Nothing
-                                    ClearPrintVariables()
+                                    Printing.ClearPrintVariables()
                                 End If
                             End If
                         Else
@@ -265,7 +265,7 @@ Partial Public Class frmMain
                 OpenList(arr(2), False)
             Case "newcase"
                 Dim arr() As String = e.ClickedItem.Name.Split("_"c)
-                AddNewCase(False, arr(2))
+                AddNewCase(False, CInt(arr(2)))
             Case "searchcase"
                 Dim arr() As String = e.ClickedItem.Name.Split("_"c)
                 ShowSearch(arr(2))
@@ -396,13 +396,13 @@ Partial Public Class frmMain
             Case "Hide From Web", btnHideFromWeb.Name
                 HideFromWebActiveCase()
             Case "setlabelprinter", btnSetLabelPrinter.Name
-                SetPrinter(Printers.LabelPrinter, 1)
+                Printing.SetPrinter(Printing.Printers.Label, 1)
                 ShowPrintersInMenuItems()
             Case "setcheckprinter", btnSetCheckPrinter.Name
-                SetPrinter(Printers.CheckPrinter, 1)
+                Printing.SetPrinter(Printing.Printers.Check, 1)
                 ShowPrintersInMenuItems()
             Case "clearprinters", btnClearPrinters.Name
-                ClearPrinters()
+                Printing.ClearPrinters()
                 ShowPrintersInMenuItems()
             ' For example, "btn1280".Substring(3) gives "1280", which SizeWindow receives as 1280.
             Case "1280", "1024", "800", "640", btn1280.Name, btn1024.Name, btn800.Name, btn640.Name

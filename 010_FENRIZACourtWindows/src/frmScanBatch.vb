@@ -124,7 +124,7 @@ Partial Public Class frmScanBatch
 	''' This event is Shared, so its handlers belong to the type, not to one form. A handler
 	''' added from one frmScanBatch stays attached for every instance until it is removed.
 	''' </summary>
-	Private Shared Event OpenSingleCase As OpenSingleCaseEventHandler
+	Public Shared Event OpenSingleCase As OpenSingleCaseEventHandler
 	Private _allowContinuousScanStamping As Boolean
 	Private _assignDateThread As System.Threading.Thread
 	Private _StartInsertingAtSequence, _StartInsertingAtRow As Integer

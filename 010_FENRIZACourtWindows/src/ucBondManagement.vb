@@ -76,7 +76,7 @@ Partial Public Class ucBondManagement
     ''' Handlers on this field follow whichever case is assigned, so it must be set before its
     ''' events are expected.
     ''' </summary>
-    Private WithEvents _Case As cCase
+    Friend WithEvents _Case As cCase
 
     Private ScanDocket As cCaseDocket
     Private LastHandleDisplayed As Integer

@@ -429,7 +429,7 @@ Partial Public Class ucCaseDocketGridControl
             If _DocPrinter Is Nothing Then _DocPrinter = New System.Drawing.Printing.PrintDocument
             ' Falls back to the first correspondence printer. If that name is also empty,
             ' nothing prints.
-            If _DocPrinter.PrinterSettings.PrinterName.Length = 0 Then _DocPrinter.PrinterSettings.PrinterName = GetPrinterName(Printers.Correspondence, 1)
+            If _DocPrinter.PrinterSettings.PrinterName.Length = 0 Then _DocPrinter.PrinterSettings.PrinterName = Printing.GetPrinterName(Printing.Printers.Form, 1)
             If _DocPrinter.PrinterSettings.PrinterName = "" Then Return
             _DocPrinter.DefaultPageSettings.PrinterResolution = _DocPrinter.PrinterSettings.PrinterResolutions(0)
             _DocPrinter.DocumentName = "DocketImage " & ParentCase.ToString & "/" & CaseDocketGrid.GetActiveCaseDocket.ToString
@@ -464,7 +464,7 @@ Partial Public Class ucCaseDocketGridControl
             ' with pTotalPages 0 sets ToPage 3 and prints only page 3.
             m_PrintPageNumber = PageNumber
             If _DocPrinter Is Nothing Then _DocPrinter = New System.Drawing.Printing.PrintDocument
-            If _DocPrinter.PrinterSettings.PrinterName.Length = 0 Then _DocPrinter.PrinterSettings.PrinterName = GetPrinterName(Printers.Correspondence, 1)
+            If _DocPrinter.PrinterSettings.PrinterName.Length = 0 Then _DocPrinter.PrinterSettings.PrinterName = Printing.GetPrinterName(Printing.Printers.Form, 1)
             If _DocPrinter.PrinterSettings.PrinterName = "" Then Return
             _DocPrinter.DefaultPageSettings.Margins.Left = 0
             _DocPrinter.DefaultPageSettings.Margins.Right = 0

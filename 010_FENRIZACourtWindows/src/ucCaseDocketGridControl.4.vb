@@ -52,7 +52,7 @@ Partial Public Class ucCaseDocketGridControl
                     ' is the report number, e.g. "mnu_rpt_12" prints report 12. With fewer parts
                     ' the index throws, and the outer Catch reports the error.
                     Dim reports() As String = e.ClickedItem.Name.Split("_"c)
-                    ClearPrintVariables()
+                    Printing.ClearPrintVariables()
                     Me.PrintReport(CInt(reports(2)))
                     Exit Sub
 
