@@ -96,3 +96,7 @@ ALTER TABLE tblCaseDocumentService ADD CaseDocketID INT NULL
 GO
 ALTER TABLE tblCaseDocumentService ADD EmailAddress NVARCHAR(255) NULL
 GO
+ALTER TABLE tblAppeal ADD AppealDisposition NVARCHAR(255) NULL
+GO
+ALTER TABLE tblAppeal ADD HigherTribunal NVARCHAR(255) NULL
+GO
