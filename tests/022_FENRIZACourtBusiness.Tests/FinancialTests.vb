@@ -72,4 +72,36 @@ Public Class FinancialTests
         Assert.Contains(lCase.CaseNumber, lMF.ProblemMessage)
     End Sub
 
+    Private Function NewPaymentType(ByVal pCategory As String) As cPaymentType
+        Dim lType As New cPaymentType(_DL.DataBase) With {.PaymentType = pCategory & Guid.NewGuid.ToString("N").Substring(0, 6), .PaymentCategory = pCategory}
+        lType.Save()
+        Return lType
+    End Function
+
+    <Fact>
+    Public Sub CloseoutCountsTheCashiersOpenPaymentsAgainstTheDrawer()
+        Dim lCash As cPaymentType = NewPaymentType("CASH")
+        Dim lCheck As cPaymentType = NewPaymentType("CHECK")
+        Dim lCashier As Integer = New Random().Next(100000, 900000)
+        Dim lTrans As New cTransaction(_DL.DataBase, _DL.Globals)
+        lTrans.AddPayment(lCash.PaymentTypeID, 50D, "").Change = "7.50"
+        lTrans.AddPayment(lCheck.PaymentTypeID, 30D, "101")
+        lTrans.AddPayment(lCheck.PaymentTypeID, 20D, "102").VoidDate = Date.Today
+        lTrans.AddPayment(lCheck.PaymentTypeID, 40D, "103").CloseoutID = 999999
+        lTrans.SaveTransaction(False)
+        lTrans.CashierByUserID = lCashier
+        lTrans.Save()
+
+        Dim lCloseout As New cCloseout(_DL.DataBase) With {.CashierByUserID = lCashier, .CloseoutDate = Date.Today, .StartingCash = "100", .EndingCash = "145", .TotalChecks = "30"}
+        lCloseout.LoadUnreconciledPayments()
+        Assert.Equal(3, lCloseout.TransactionPayments.Count)
+        lCloseout.SetSystemPayments()
+        lCloseout.UpdateOverShort()
+        Assert.Equal(42.5D, lCloseout.SystemCash)
+        Assert.Equal(30D, lCloseout.SystemChecks)
+        Assert.Equal(2.5D, lCloseout.CashOverShort)
+        Assert.Equal(0D, lCloseout.ChecksOverShort)
+        Assert.Equal(0D, lCloseout.GetPaymentAmountsByPaymentCategory("OTHER"))
+    End Sub
+
 End Class

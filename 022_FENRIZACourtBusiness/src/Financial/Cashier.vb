@@ -562,12 +562,13 @@ Namespace FENRIZA.Court.Business
             _Refund = 0D
             If ApplyChangeAsRefund Then _Refund += _Change : _Change = 0D
             If ApplyOverageAsRefund Then _Refund += _Overage : _Overage = 0D
+            ' The change is given from the last cash payment, overage and refund go with the last payment.
             Dim lLast As cPayment = GlobalPayments.LastOrDefault(AddressOf Applies)
+            Dim lLastCash As cPayment = GlobalPayments.LastOrDefault(Function(p) Applies(p) AndAlso String.Equals(p.PaymentCategory, "CASH", StringComparison.OrdinalIgnoreCase))
             For Each lPayment As cPayment In GlobalPayments
-                Dim lIsLast As Boolean = lPayment Is lLast
-                lPayment.Change = If(lIsLast, _Change, 0D).ToString("0.00")
-                lPayment.Overage = If(lIsLast, _Overage, 0D).ToString("0.00")
-                lPayment.Refund = If(lIsLast, _Refund, 0D).ToString("0.00")
+                lPayment.Change = If(lPayment Is lLastCash, _Change, 0D).ToString("0.00")
+                lPayment.Overage = If(lPayment Is lLast, _Overage, 0D).ToString("0.00")
+                lPayment.Refund = If(lPayment Is lLast, _Refund, 0D).ToString("0.00")
             Next
             If pRaiseEvents Then RaiseEvent Update()
         End Sub

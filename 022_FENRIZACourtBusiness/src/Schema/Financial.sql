@@ -15,3 +15,15 @@ ALTER TABLE tblCaseFee ADD InterestPaid DECIMAL(18,2) NULL
 GO
 ALTER TABLE tblCaseFee ADD InterestAccruedDate DATETIME NULL
 GO
+ALTER TABLE tblCloseout ADD SystemCash DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCloseout ADD SystemChecks DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCloseout ADD CashOverShort DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCloseout ADD ChecksOverShort DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCloseout ADD PaymentLocation NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCloseout ADD CloseoutSequence INT NULL
+GO
