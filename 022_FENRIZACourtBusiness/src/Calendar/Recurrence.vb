@@ -52,7 +52,6 @@ Namespace FENRIZA.Court.Business
             Saturday = 10
         End Enum
 
-        <Attributes.DBColumn("int")>
         Public Property enumRecurrenceType As eRecurrenceType
             Get
                 Return CType(CIntFromObj(GetValue("RecurrenceType")), eRecurrenceType)
@@ -62,7 +61,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <Attributes.DBColumn("int")>
         Public Property enumRecurrenceEndType As eRecurrenceEndType
             Get
                 Return CType(CIntFromObj(GetValue("RecurrenceEndType")), eRecurrenceEndType)
@@ -72,7 +70,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <Attributes.DBColumn("int")>
         Public Property enumRecurrenceMonthType As eRecurrenceMonthType
             Get
                 Return CType(CIntFromObj(GetValue("RecurrenceMonthType")), eRecurrenceMonthType)
@@ -82,7 +79,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <Attributes.DBColumn("int")>
         Public Property enumRecurrenceMonthDay As eRecurrenceMonthDay
             Get
                 Return CType(CIntFromObj(GetValue("RecurrenceMonthDay")), eRecurrenceMonthDay)
@@ -92,7 +88,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <Attributes.DBColumn("int")>
         Public Property enumRecurrenceMonthDayType As eRecurrenceMonthDayType
             Get
                 Return CType(CIntFromObj(GetValue("RecurrenceMonthDayType")), eRecurrenceMonthDayType)

@@ -100,3 +100,9 @@ ALTER TABLE tblAppeal ADD AppealDisposition NVARCHAR(255) NULL
 GO
 ALTER TABLE tblAppeal ADD HigherTribunal NVARCHAR(255) NULL
 GO
+ALTER TABLE tblTemplate ADD DefaultTemplate BIT NULL
+GO
+ALTER TABLE tblDocumentTemplate ADD DocketCodeId INT NULL
+GO
+ALTER TABLE tblDocumentTemplatePrompt ADD SelectionType INT NULL
+GO
