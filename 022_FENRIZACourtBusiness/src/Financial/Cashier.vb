@@ -93,7 +93,12 @@ Namespace FENRIZA.Court.Business
             Fee = pFee
             _Fixed = pAmount
             AllowMultiple = pAllowMultiple OrElse (pFee IsNot Nothing AndAlso pFee.AllowMultiple)
-            If pFee IsNot Nothing Then FeeBaseAmount = pFee.FeeBaseAmount
+            If pFee IsNot Nothing Then
+                ' A fee being added to the receipt brings its temps: the base amount and quantity taken.
+                FeeBaseAmount = If(pFee.TempFeeBaseAmount <> 0, pFee.TempFeeBaseAmount, pFee.FeeBaseAmount)
+                Quantity = Math.Max(1, pFee.TempQuantity)
+                AllowFeeBaseOverride = pFee.AllowFeeBaseOverride
+            End If
             _NextNonCaseKey -= 1
             CaseFeeID = _NextNonCaseKey
             CaseID = -1

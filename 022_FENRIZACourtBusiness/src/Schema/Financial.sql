@@ -27,3 +27,13 @@ ALTER TABLE tblCloseout ADD PaymentLocation NVARCHAR(255) NULL
 GO
 ALTER TABLE tblCloseout ADD CloseoutSequence INT NULL
 GO
+ALTER TABLE tblFee ADD AllowFeeBaseOverride BIT NULL
+GO
+ALTER TABLE tblFee ADD AllowPaymentPriorToDisposition BIT NULL
+GO
+ALTER TABLE tblPaymentType ADD CashierAlone BIT NULL
+GO
+ALTER TABLE tblPaymentType ADD UseCashDrawer BIT NULL
+GO
+ALTER TABLE tblPaymentType ADD ForApplicationUseOnly BIT NULL
+GO
