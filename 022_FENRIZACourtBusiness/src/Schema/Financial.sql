@@ -37,3 +37,11 @@ ALTER TABLE tblPaymentType ADD UseCashDrawer BIT NULL
 GO
 ALTER TABLE tblPaymentType ADD ForApplicationUseOnly BIT NULL
 GO
+ALTER TABLE tblPaymentPlan ADD SentToCollections BIT NULL
+GO
+ALTER TABLE tblPaymentPlan ADD SentToCollectionsDate DATETIME NULL
+GO
+ALTER TABLE tblPaymentPlan ADD SentToCollectionsAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblPaymentPlan ADD ServiceFeeAmount DECIMAL(18,2) NULL
+GO
