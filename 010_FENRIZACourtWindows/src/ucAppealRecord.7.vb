@@ -290,4 +290,170 @@ Partial Public Class ucAppealRecord
         Return AppealGeneration.IsGoodExtensionForAppealRecord(fileName)
     End Function
 
+    ''' <summary>
+    ''' Only the include and auto-number boxes, the date and the text of an index entry row can be
+    ''' edited, and nothing while the control is read-only.
+    ''' </summary>
+    Private Sub fgEntry_BeforeEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgEntry.BeforeEdit
+        Dim entry As cIndexEntry = If(e.Row >= fgEntry.Rows.Fixed, TryCast(fgEntry.Rows(e.Row).UserData, cIndexEntry), Nothing)
+        If Me.ReadOnly OrElse entry Is Nothing OrElse (entry.EntryType <> cIndexEntry.enumRecordEntryType.Header AndAlso entry.EntryType <> cIndexEntry.enumRecordEntryType.HeaderExtra) Then
+            e.Cancel = True
+            Exit Sub
+        End If
+        Select Case e.Col
+            Case enumfgCol.SkipEntry, enumfgCol.AutoNumber, enumfgCol.Date, enumfgCol.Text
+            Case Else
+                e.Cancel = True
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The edited cell is written to its entry the way the toggle-all boxes do it, and the pages
+    ''' are numbered again when skipping or numbering changed.
+    ''' </summary>
+    Private Sub fgEntry_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgEntry.AfterEdit
+        Dim entry As cIndexEntry = TryCast(fgEntry.Rows(e.Row).UserData, cIndexEntry)
+        If entry Is Nothing Then Exit Sub
+        Dim value As Object = fgEntry.Rows(e.Row).Item(e.Col)
+        Select Case e.Col
+            Case enumfgCol.SkipEntry
+                entry.Hide = Not CBoolFromObj(value)
+            Case enumfgCol.AutoNumber
+                entry.RenumberPages = CBoolFromObj(value)
+                If Not entry.RenumberPages Then
+                    entry.StartPage = -1
+                    entry.EndPage = -1
+                End If
+            Case enumfgCol.Date
+                entry.DateText = CStrFromObj(value)
+            Case enumfgCol.Text
+                entry.Text = CStrFromObj(value)
+        End Select
+        RefreshRow(fgEntry.Rows(e.Row), entry)
+        If e.Col = enumfgCol.SkipEntry OrElse e.Col = enumfgCol.AutoNumber Then Repaginate()
+    End Sub
+
+    ''' <summary>
+    ''' Moves the selected block of entries one row up (toward the start of the record).
+    ''' </summary>
+    Private Sub MoveEntryUp()
+        Dim rows As List(Of C1.Win.C1FlexGrid.Row) = SelectedEntryRows()
+        If rows.Count = 0 OrElse rows(0).Index - 1 < fgEntry.Rows.Fixed Then Exit Sub
+        MoveSelectedRows(rows(0).Index - 1, rows)
+        ReindexAfterDrag(rows)
+        Repaginate()
+    End Sub
+
+    ''' <summary>
+    ''' Moves the selected block of entries one row down (toward the end of the record).
+    ''' </summary>
+    Private Sub MoveEntryDown()
+        Dim rows As List(Of C1.Win.C1FlexGrid.Row) = SelectedEntryRows()
+        If rows.Count = 0 OrElse rows.Last.Index + 1 >= fgEntry.Rows.Count Then Exit Sub
+        MoveSelectedRows(rows(0).Index + 1, rows)
+        ReindexAfterDrag(rows)
+        Repaginate()
+    End Sub
+
+    Private Function SelectedEntryRows() As List(Of C1.Win.C1FlexGrid.Row)
+        If fgEntry.IsDisposed OrElse fgEntry.Disposing OrElse fgEntry.Row < fgEntry.Rows.Fixed Then Return New List(Of C1.Win.C1FlexGrid.Row)
+        Return (From lrow As C1.Win.C1FlexGrid.Row In fgEntry.Rows.Cast(Of C1.Win.C1FlexGrid.Row)() Where lrow.Index >= Math.Max(fgEntry.Selection.TopRow, fgEntry.Rows.Fixed) AndAlso lrow.Index <= fgEntry.Selection.BottomRow).ToList
+    End Function
+
+    ''' <summary>
+    ''' The selected entry's pages are added to the entry above it, and the emptied entry is
+    ''' removed from the record.
+    ''' </summary>
+    Private Sub MergeEntryWithPreviousEntry()
+        If CurrentSelectedEntry Is Nothing OrElse fgEntry.Row - 1 < fgEntry.Rows.Fixed Then Exit Sub
+        Dim entry As cIndexEntry = CurrentSelectedEntry
+        Dim previous As cIndexEntry = TryCast(fgEntry.Rows(fgEntry.Row - 1).UserData, cIndexEntry)
+        If previous Is Nothing Then Exit Sub
+        For page As Integer = 1 To entry.Documents.Count
+            previous.Documents.AddAnItem(entry.Documents.GetByPageNumber(page), True)
+        Next
+        TheRecord.DeleteItem(entry.Index)
+        RefreshRow(fgEntry.Rows(previous.Index + 1), previous)
+        Repaginate()
+    End Sub
+
+    ''' <summary>
+    ''' The pages of the selected entry from the page shown onward become a new entry for the same
+    ''' docket, placed right after it.
+    ''' </summary>
+    Private Sub SplitEntry()
+        Dim entry As cIndexEntry = CurrentSelectedEntry
+        If entry Is Nothing OrElse CurrentSelectedEntryPageNumber <= 1 OrElse CurrentSelectedEntryPageNumber > entry.Documents.Count Then Exit Sub
+        Dim newEntry As New cIndexEntry(entry.EntryType, TheRecord.UseArabicNumbersForVolumes)
+        With newEntry
+            .CaseNumber = entry.CaseNumber
+            .CaseDocketID = entry.CaseDocketID
+            .CaseDocketDate = entry.CaseDocketDate
+            .CaseDocketSequence = entry.CaseDocketSequence
+            .CaseDocketText = entry.CaseDocketText
+            .ItemDate = entry.ItemDate
+            .DateText = entry.DateText
+            .Text = entry.Text
+        End With
+        For page As Integer = CurrentSelectedEntryPageNumber To entry.Documents.Count
+            newEntry.Documents.AddAnItem(entry.Documents.GetByPageNumber(page), True)
+        Next
+        For page As Integer = entry.Documents.Count To CurrentSelectedEntryPageNumber Step -1
+            entry.RemovePageNumber(page)
+        Next
+        TheRecord.AddIndexEntry(newEntry, False, entry.IsEvidenceEntry)
+        Dim rows As List(Of C1.Win.C1FlexGrid.Row) = fgEntry.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) r.UserData Is newEntry).ToList
+        Dim entryRow As C1.Win.C1FlexGrid.Row = fgEntry.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().FirstOrDefault(Function(r) r.UserData Is entry)
+        If rows.Count = 1 AndAlso entryRow IsNot Nothing Then
+            MoveSelectedRows(If(rows(0).Index > entryRow.Index, entryRow.Index + 1, entryRow.Index), rows)
+            ReindexAfterDrag(rows)
+        End If
+        If entryRow IsNot Nothing Then RefreshRow(entryRow, entry)
+        CurrentSelectedEntryPageNumber = 1
+        Repaginate()
+    End Sub
+
+    ''' <summary>
+    ''' After a saved record is filled back into the grid, the documents its entries already hold
+    ''' are marked used, so that CreateBaseEntries does not list them a second time.
+    ''' </summary>
+    Private Sub MarkImagesAsUsed()
+        Dim usedIDs As New HashSet(Of Integer)
+        For x As Integer = fgEntry.Rows.Fixed To fgEntry.Rows.Count - 1
+            Dim entry As cIndexEntry = TryCast(fgEntry.Rows(x).UserData, cIndexEntry)
+            If entry Is Nothing Then Continue For
+            For page As Integer = 1 To entry.Documents.Count
+                usedIDs.Add(entry.Documents.GetByPageNumber(page).DocumentID)
+            Next
+        Next
+        For i As Integer = 0 To MainDocuments.Count - 1
+            If usedIDs.Contains(MainDocuments(i).DocumentID) Then MainDocuments(i).Used = True
+        Next
+        For i As Integer = 0 To MainDocuments.Evidences.Count - 1
+            If usedIDs.Contains(MainDocuments.Evidences(i).DocumentID) Then MainDocuments.Evidences(i).Used = True
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Adds the documents of one piece of evidence, like LoadDocuments does for a docket: images
+    ''' go to the evidence list, and a PDF is split into one page each among the case's documents.
+    ''' </summary>
+    Private Sub FillEvidence(ByVal pcase As cCase, ByVal doOK As Boolean, ByVal pCaseEvidence As cCaseEvidence, ByVal docsCase As Dictionary(Of String, cRecordDocument), ByVal evidenceCase As Dictionary(Of Integer, cRecordDocument))
+        Dim lDocuments As cDocuments = pCaseEvidence.Evidence.Documents
+        For x As Integer = 0 To lDocuments.Count - 1
+            Dim doc As cDocument = lDocuments.Items(x)
+            If CourtGlobal.Globals.Settings.MultiAppealIndexType = 2 Then
+                doOK = doc.AppealID = Appeal.AppealID OrElse doc.AppealID = 0
+            End If
+            If Not doOK Then Continue For
+            If doc.eDocumentExtension = eImageType.PDF Then
+                AddPDFToList(pCaseEvidence.ExhibitDate, 0, pcase, doc, docsCase, True)
+            ElseIf Not evidences.ContainsKey(doc.DocumentID.ToString) Then
+                Dim de As New cRecordDocument(doc, pCaseEvidence.ExhibitDate, pcase.CaseNumber, 0, True, 0)
+                evidences.Add(doc.DocumentID.ToString, de)
+                evidenceCase.Add(doc.DocumentID, de)
+            End If
+        Next
+    End Sub
+
 End Class
