@@ -5,6 +5,14 @@ Public Enum PDFZoomToFitType
     FitWidth
     FitHeight
     FitBest
+    ' The names the case screen's and citation entry's viewers use for the same fits.
+    Width = FitWidth
+    FitVisibleWidth = FitWidth
+    Height = FitHeight
+    FitVisibleHeight = FitHeight
+    Best = FitBest
+    Auto = FitBest
+    FullPage = FitBest
 End Enum
 
 ''' <summary>An annotation read back from the PDF viewer: its page, place and image.</summary>

@@ -33,6 +33,8 @@ Partial Public Class DocketEntryTextBox
     Public Enum DocketEntryText
         DocketCode
         DocketText
+        ' The in-court docket entry fills in the docket text as DocketText does.
+        Docket = DocketText
     End Enum
 
     Public Delegate Sub AddThisDocketFromGroupEventHandler(ByVal sender As FENRIZA.Court.Business.cDocketGroupDocketCode, _

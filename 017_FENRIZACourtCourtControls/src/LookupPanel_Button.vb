@@ -125,6 +125,13 @@ Public Class LookupPanel_Button
         SpecialSentenceProvisions
         ProbationConditions
         SentenceStatus
+        ' How the in-court screens combine several picks; kept with the button.
+        SingleButton
+        MarkAll
+        MarkNone
+        Comma
+        Bar
+        AddWhenPlus
     End Enum
 
     <Browsable(True), _

@@ -6,11 +6,26 @@ Namespace Touch
     Public Enum eICPSelectType
       [Single]
       Multiple
+      ' How the in-court screens pick the button's lookup; kept with the button, not acted on here.
+      ICPCombo
+      Name
+      Comma
+      Group
+      Begin
+      CaseEventType
+      Combo
+      Filtered
+      None
     End Enum
     Public Enum eDisplayMemberMode
       [Code]
       [Description]
       CodeDescription
+      ' Text shows the description, ID and UserDefinedCode the code; DontShow sets no text.
+      Text = Description
+      ID = Code
+      UserDefinedCode = Code
+      DontShow
     End Enum
 
     Public Event ItemSelected(ByVal sender As Object, ByVal e As System.EventArgs)

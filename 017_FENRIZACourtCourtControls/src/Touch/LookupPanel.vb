@@ -26,6 +26,10 @@ Public Class LookupPanel
     [Default] = 0
     MultipleSelections = 1
     MultipleSelectionsWithList = 2
+    ' Single selections, laid out as the in-court screens name them.
+    ButtonsAndText = 3
+    Horizontal = 4
+    NoTitle = 5
   End Enum
 #End Region
 

@@ -7,6 +7,16 @@ Public Class ucNumberPad
         CommunityService
         CourtCosts
         Numbers
+        ' The in-court screens' names: days and term dialogs enter a term, hours and fees community
+        ' service, money costs and fines, the rest a plain number.
+        Days = TermLength
+        TermDialog = TermLength
+        HoursOnly = CommunityService
+        FeesAndHours = CommunityService
+        Money = CourtCosts
+        [Date] = Numbers
+        All = Numbers
+        WithNegativeMinus = Numbers
     End Enum
     Dim _displayMode As NumberPadDisplayMode = NumberPadDisplayMode.TermLength
     Private _years As Decimal
