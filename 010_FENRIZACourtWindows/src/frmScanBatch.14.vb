@@ -21,6 +21,11 @@ Partial Public Class frmScanBatch
     Private Enum eViewStyle
         Document
         Docket
+        ' Every page has its own row in these views; in Pages only a document's first page shows.
+        Image = Document
+        TabControl = Document
+        Table = Document
+        Pages = Docket
     End Enum
 
     ''' <summary>

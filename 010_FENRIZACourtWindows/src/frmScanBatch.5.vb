@@ -53,7 +53,7 @@ Partial Public Class frmScanBatch
       newRow.Item(12) = CaseDocket
       newRow.Item(2) = True
       RefreshInsertRow(newRow)
-      If CurrentQueueType.ViewStyle = eScanBatchQueueTypeViewStyle.ListView Then
+      If CurrentQueueType.ViewStyle = cScanBatchQueueType.eViewStyle.Document Then
         newRow.Visible = True
       Else
         ' Outside list view, only the first page row of a document is shown.
@@ -155,7 +155,7 @@ Partial Public Class frmScanBatch
       newRow.Item(2) = True
 
       RefreshRowImage(newRow.Index, False, "", "", "", True)
-      If CurrentQueueType.ViewStyle = eScanBatchQueueTypeViewStyle.ListView Then
+      If CurrentQueueType.ViewStyle = cScanBatchQueueType.eViewStyle.Document Then
         newRow.Visible = True
         ' Setting -1 first makes the next assignment a real row change, even when newRow.Index
         ' equals the current row.
@@ -212,7 +212,7 @@ Partial Public Class frmScanBatch
   Private Function GetCurrentDocument() As cDocument
     Dim result As cDocument
     If CurrentQueueType IsNot Nothing Then
-      If CurrentQueueType.ViewStyle = eScanBatchQueueTypeViewStyle.ListView Then
+      If CurrentQueueType.ViewStyle = cScanBatchQueueType.eViewStyle.Document Then
         ' In list view each row carries its document. Otherwise the page is chosen by the
         ' viewer's page number within document sequence 1.
         result = CType(Grid.Rows(fg.Row).UserData, Business.cDocument)

@@ -36,7 +36,7 @@ Partial Public Class frmScanBatch
 
         If Not CurrentQueueType Is Nothing Then
             Select Case CurrentQueueType.ViewStyle
-                Case eScanBatchQueueTypeViewStyle.Documents
+                Case cScanBatchQueueType.eViewStyle.Document
                     If Not pDocument Is Nothing Then
                         If pDocument.BadImage Then
                             Grid.SetCellImage(i, 1, My.Resources.Status_Flag_Black)
@@ -54,7 +54,7 @@ Partial Public Class frmScanBatch
                         End If
                         Grid.Invalidate(i, 1)
                     End If
-                Case eScanBatchQueueTypeViewStyle.Dockets
+                Case cScanBatchQueueType.eViewStyle.Docket
                     ' In the Dockets view a BatchMode of -1 shows red, a value at or past Sequence
                     ' shows the folder icon, and anything else shows the edit icon.
                     If CaseDocket.BatchMode = -1 Then
@@ -238,9 +238,9 @@ Partial Public Class frmScanBatch
         End If
 
         Select Case CurrentQueueType.ViewStyle
-            Case eScanBatchQueueTypeViewStyle.Documents
+            Case cScanBatchQueueType.eViewStyle.Document
                 r.Visible = True
-            Case eScanBatchQueueTypeViewStyle.Dockets
+            Case cScanBatchQueueType.eViewStyle.Docket
                 If gotDocument Then
                     ' In the Dockets view only the first page of each docket is shown. Later pages
                     ' are hidden but still record their page number.
