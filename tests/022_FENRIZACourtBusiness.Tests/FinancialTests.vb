@@ -104,4 +104,34 @@ Public Class FinancialTests
         Assert.Equal(0D, lCloseout.GetPaymentAmountsByPaymentCategory("OTHER"))
     End Sub
 
+    <Fact>
+    Public Sub PaymentPlanAsksEachCaseItsShareOfWhatIsDue()
+        Dim lPlan As New cPaymentPlan(_DL.DataBase, _DL.Globals)
+        lPlan.PaymentPlanSchedules.Add(New cPaymentPlanSchedule(_DL.DataBase) With {.PaymentDueDate = Date.Today.AddMonths(-1), .AmountDue = "50", .PaidAmount = 10D})
+        lPlan.PaymentPlanSchedules.Add(New cPaymentPlanSchedule(_DL.DataBase) With {.PaymentDueDate = Date.Today.AddMonths(1), .AmountDue = "50"})
+        lPlan.Save()
+        Dim lCaseIDs As New List(Of Integer)
+        For Each lAmount As Decimal In {300D, 100D}
+            Dim lCase As New cCase(_DL.DataBase, _DL.Globals) With {.CaseNumber = "P-" & Guid.NewGuid.ToString("N").Substring(0, 12), .CourtTypeID = 1}
+            lCase.Save()
+            Dim lFee As New cCaseFee(_DL.DataBase) With {.CaseID = lCase.CaseID, .TotalFee = lAmount, .Assessed = True, .PaymentPlanID = lPlan.PaymentPlanID}
+            lFee.Recalculate()
+            lFee.Save()
+            lCaseIDs.Add(lCase.CaseID)
+        Next
+
+        ' 40 is due and unpaid: three quarters of it falls on the case that owes three quarters.
+        Assert.Equal(30D, lPlan.AmountToPay(lCaseIDs(0), 0D, Nothing))
+        Assert.Equal(15D, lPlan.AmountToPay(lCaseIDs(1), 5D, Nothing))
+        Dim lFirst As cPaymentPlanSchedule = lPlan.PaymentPlanSchedules.OrderBy(Function(s) s.PaymentDueDate).First
+        ' The first installment paid: nothing is due yet, so the next installment is asked.
+        lFirst.PaidAmount = 50D
+        Assert.Equal(37.5D, lPlan.AmountToPay(lCaseIDs(0), 0D, Nothing))
+        lFirst.PaidAmount = 10D
+
+        lPlan.TakeBalanceAndApplyToRemainingSchedules(lFirst)
+        Assert.Equal(10D, CDec(lFirst.AmountDue))
+        Assert.Equal(90D, CDec(lPlan.PaymentPlanSchedules.OrderBy(Function(s) s.PaymentDueDate).Last.AmountDue))
+    End Sub
+
 End Class

@@ -89,9 +89,11 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        ''' <summary>What the plan's case fees have outstanding, interest included.</summary>
+        ''' <summary>What the plan's stored case fees (of the case, or all when 0) have outstanding, interest included.</summary>
         Private Function Outstanding(ByVal pCaseID As Integer) As Decimal
-            Return CaseFees.Where(Function(f) f.Assessed AndAlso (pCaseID = 0 OrElse f.CaseID = pCaseID)).Sum(Function(f) f.EffectiveAmountOutstanding)
+            Dim lFees As New cCaseFees(_DB)
+            lFees.LoadBySQL("SELECT * FROM tblCaseFee WHERE PaymentPlanID = @ID", _DB.Param("@ID", PaymentPlanID))
+            Return lFees.Where(Function(f) f.Assessed AndAlso (pCaseID = 0 OrElse f.CaseID = pCaseID)).Sum(Function(f) f.EffectiveAmountOutstanding)
         End Function
 
         ''' <summary>
