@@ -488,8 +488,9 @@ namespace Infragistics.Win.UltraWinGrid
                 var rows = Rows.ToList();
                 foreach (var r in rows) r.IsFilteredOut = !filters.Passes(r);
                 var first = rows.FirstOrDefault(r => r.Visible);
-                // A bound view keeps its current row shown, so with every row out the view lets go of the list.
-                if (first == null) { if (View.DataSource != null) View.DataSource = null; return; }
+                // A bound view keeps its current row shown, so with every row out the view lets go of the list;
+                // an empty list stays bound, so that rows added to it show.
+                if (first == null && rows.Count > 0) { if (View.DataSource != null) View.DataSource = null; return; }
                 if (View.DataSource == null) View.DataSource = _list;
                 var cm = BindingContext?[_list] as CurrencyManager;
                 if (cm != null && cm.Position >= 0 && cm.Position < rows.Count && !rows[cm.Position].Visible) { View.CurrentCell = null; cm.Position = first.Index; }

@@ -393,9 +393,12 @@ namespace Infragistics.Win.UltraWinDataSource
         readonly UltraDataSource _owner;
         internal UltraDataRowsCollection(UltraDataSource owner) { _owner = owner; }
         public int Count => _owner.Table.Rows.Count;
-        public UltraDataRow this[int index] => new UltraDataRow(_owner.Table.Rows[index]);
-        public UltraDataRow Add() { var r = _owner.Table.NewRow(); _owner.Table.Rows.Add(r); return new UltraDataRow(r); }
-        public UltraDataRow Add(object[] values) { var r = _owner.Table.Rows.Add(values); return new UltraDataRow(r); }
+        // One row object for each table row, so that what is set on it (its Tag) stays.
+        readonly System.Runtime.CompilerServices.ConditionalWeakTable<DataRow, UltraDataRow> _wrappers = new System.Runtime.CompilerServices.ConditionalWeakTable<DataRow, UltraDataRow>();
+        UltraDataRow Wrap(DataRow r) => _wrappers.GetValue(r, x => new UltraDataRow(x));
+        public UltraDataRow this[int index] => Wrap(_owner.Table.Rows[index]);
+        public UltraDataRow Add() { var r = _owner.Table.NewRow(); _owner.Table.Rows.Add(r); return Wrap(r); }
+        public UltraDataRow Add(object[] values) { var r = _owner.Table.Rows.Add(values); return Wrap(r); }
         public void Clear() => _owner.Table.Rows.Clear();
         public void SetCount(int count) { while (Count > count) _owner.Table.Rows.RemoveAt(Count - 1); while (Count < count) Add(); }
         public void Remove(UltraDataRow row) => _owner.Table.Rows.Remove(row.Row);

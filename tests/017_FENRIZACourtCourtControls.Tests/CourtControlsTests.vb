@@ -285,7 +285,7 @@ Public Class ZipCodeTests
         Return CType(pForm.Controls.Find("ZipCodesUltraGrid", True).Single, Infragistics.Win.UltraWinGrid.UltraGrid)
     End Function
 
-    <Fact(Skip:="The grid stand-in shows no rows of an UltraDataSource filled after binding, and its rows forget their Tag")>
+    <Fact>
     Public Sub PickingARowOfTheListGivesThatZipCode()
         Dim lList As New cZipCodes(_F.Globals.Database, _F.Globals)
         lList.Add(NewZipCode("10001", "Springfield", "IL"))
