@@ -3,6 +3,9 @@
 ' environment's COURT_TEST_DB, else the stand-in's default database on 127.0.0.1:1433.
 Imports FENRIZA.Court.Business
 
+' The business layer keeps its database and globals in shared fields; the test classes take turns.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class CourtDatabaseFixture
     Implements IDisposable
 
@@ -319,6 +322,35 @@ Public Class BusinessTests
         Assert.Equal(lCase.CaseID, lDocket.CaseID)
         Assert.Equal(New Byte() {1, 2, 3}, lDocket.Documents.Single.DocumentImage)
         Assert.Equal(New Byte() {1, 2, 3}, CType(lDocket.Documents.Single.ImageStream, IO.MemoryStream).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub GlobalsCheckPartiesAccountingDatesAndDivisions()
+        Dim lCase As cCase = NewCase()
+        Dim lParty As New cParty(_DL.DataBase, _DL.Globals) With {.PartyCode = "ROE" & lCase.CaseID}
+        lParty.Save()
+        Assert.Equal("", _DL.Globals.CanAddPartyToCase(lCase, lParty, "DEF"))
+        Dim lDefendant As cCaseParty = lCase.CaseParties.CreateNew
+        lDefendant.PartyID = lParty.ID
+        lDefendant.CasePartyType = "DEF"
+        Assert.Contains("already", _DL.Globals.CanAddPartyToCase(lCase, lParty, "DEF"))
+        Dim lDay As Date = New Date(2031, 1, 1).AddDays(lCase.CaseID Mod 3000)
+        Assert.True(_DL.Globals.AccountingDateIsOpen(lDay))
+        Dim lClosed As New cAccountingDate(_DL.DataBase) With {.AccountingDate = lDay, .CloseDate = lDay.AddHours(18), .CloseByID = 1}
+        lClosed.Save()
+        Assert.False(_DL.Globals.AccountingDateIsOpen(lDay.AddHours(9)))
+        Assert.True(_DL.Globals.AccountingDateIsOpen(lDay.AddDays(1)))
+        Dim lDivision As New cDivision(_DL.DataBase) With {.DivisionName = "North", .CourtTypeID = 1}
+        lDivision.Save()
+        Dim lJudge As New cPartyJudge With {._DB = _DL.DataBase, .PartyCode = "J" & lCase.CaseID, .PrimaryPartyType = "JDG"}
+        lJudge.Save()
+        Dim lSeat As New cDivisionJudge(_DL.DataBase) With {.DivisionID = lDivision.ID, .JudgeID = lJudge.ID}
+        lSeat.Save()
+        Assert.Equal({"North"}, lJudge.Divisions.Select(Function(d) d.DivisionName).ToArray)
+        Dim lCourtType As New cCourtType(_DL.DataBase)
+        lCourtType.Load(1)
+        Assert.Contains(lCourtType.Divisions.Cast(Of cDivision), Function(d) d.ID = lDivision.ID)
+        Assert.Equal("2024-CT-1", _DL.Globals.FormatCaseNumber(" 2024-ct-1 "))
     End Sub
 
 End Class

@@ -41,6 +41,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cAutoDispositions
+        Public Function GetByCourtTypeID(ByVal pValue As Integer) As cAutoDisposition
+            Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cCaseAdditionalFields
         Public Function GetByCaseID(ByVal pValue As Integer) As cCaseAdditionalField
             Return Me.FirstOrDefault(Function(i) i.CaseID = pValue)
@@ -169,6 +175,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cCaseDocumentServices
+        Public Function GetByCaseEmailID(ByVal pValue As Integer) As cCaseDocumentService
+            Return Me.FirstOrDefault(Function(i) i.CaseEmailID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cCaseEmailDocuments
         Public Function GetByCaseDocketID(ByVal pValue As Integer) As cCaseEmailDocument
             Return Me.FirstOrDefault(Function(i) i.CaseDocketID = pValue)
@@ -186,6 +198,16 @@ Namespace FENRIZA.Court.Business
 
         Public Function GetByCaseID(ByVal pValue As Integer) As cCaseEmail
             Return Me.FirstOrDefault(Function(i) i.CaseID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cCaseEventCaseParties
+        Public Function GetByCasePartyID(ByVal pValue As Integer) As cCaseEventCaseParty
+            Return Me.FirstOrDefault(Function(i) i.CasePartyID = pValue)
+        End Function
+
+        Public Function GetByCaseEventID(ByVal pValue As Integer) As cCaseEventCaseParty
+            Return Me.FirstOrDefault(Function(i) i.CaseEventID = pValue)
         End Function
     End Class
 
@@ -270,6 +292,12 @@ Namespace FENRIZA.Court.Business
 
         Public Function GetByCaseChargeID(ByVal pValue As Integer) As cCaseFee
             Return Me.FirstOrDefault(Function(i) i.CaseChargeID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cCaseFileTrails
+        Public Function GetByCaseID(ByVal pValue As Integer) As cCaseFileTrail
+            Return Me.FirstOrDefault(Function(i) i.CaseID = pValue)
         End Function
     End Class
 
@@ -485,6 +513,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cCheckApprovals
+        Public Function GetByCheckID(ByVal pValue As Integer) As cCheckApproval
+            Return Me.FirstOrDefault(Function(i) i.CheckID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cCheckDetails
         Public Function GetByTransactionID(ByVal pValue As Integer) As cCheckDetail
             Return Me.FirstOrDefault(Function(i) i.TransactionID = pValue)
@@ -514,6 +548,12 @@ Namespace FENRIZA.Court.Business
 
         Public Function GetByPartyID(ByVal pValue As Integer) As cCheck
             Return Me.FirstOrDefault(Function(i) i.PartyID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cChildContainers
+        Public Function GetBySubContainerID(ByVal pValue As Integer) As cChildContainer
+            Return Me.FirstOrDefault(Function(i) i.SubContainerID = pValue)
         End Function
     End Class
 
@@ -573,6 +613,12 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCourtTypes
         Public Function GetByCourtTypeID(ByVal pValue As Integer) As cCourtType
+            Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cDivisions
+        Public Function GetByCourtTypeID(ByVal pValue As Integer) As cDivision
             Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
         End Function
     End Class
@@ -688,6 +734,18 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cJudgeDocketHighlights
         Public Function GetByDocketCodeID(ByVal pValue As Integer) As cJudgeDocketHighlight
             Return Me.FirstOrDefault(Function(i) i.DocketCodeID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cMasterGLs
+        Public Function GetByCheckAccountID(ByVal pValue As Integer) As cMasterGL
+            Return Me.FirstOrDefault(Function(i) i.CheckAccountID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cPackageCaseDockets
+        Public Function GetByCaseDocketID(ByVal pValue As Integer) As cPackageCaseDocket
+            Return Me.FirstOrDefault(Function(i) i.CaseDocketID = pValue)
         End Function
     End Class
 
@@ -867,6 +925,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cQueryActions
+        Public Function GetByQueryID(ByVal pValue As Integer) As cQueryAction
+            Return Me.FirstOrDefault(Function(i) i.QueryID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cQueryFields
         Public Function GetByQueryFieldID(ByVal pValue As Integer) As cQueryField
             Return Me.FirstOrDefault(Function(i) i.QueryFieldID = pValue)
@@ -945,6 +1009,16 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cRelatedFees
+        Public Function GetByFeeID(ByVal pValue As Integer) As cRelatedFee
+            Return Me.FirstOrDefault(Function(i) i.FeeID = pValue)
+        End Function
+
+        Public Function GetByCourtTypeID(ByVal pValue As Integer) As cRelatedFee
+            Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cRights
         Public Function GetByPartyID(ByVal pValue As Integer) As cRight
             Return Me.FirstOrDefault(Function(i) i.PartyID = pValue)
@@ -970,6 +1044,12 @@ Namespace FENRIZA.Court.Business
 
         Public Function GetByCourtTypeID(ByVal pValue As Integer) As cScanBatch
             Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cSplitCheckDetails
+        Public Function GetByCheckID(ByVal pValue As Integer) As cSplitCheckDetail
+            Return Me.FirstOrDefault(Function(i) i.CheckID = pValue)
         End Function
     End Class
 
@@ -1034,6 +1114,16 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cTemplates
         Public Function GetByTemplateID(ByVal pValue As Integer) As cTemplate
             Return Me.FirstOrDefault(Function(i) i.TemplateID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cTransactionCases
+        Public Function GetByCaseID(ByVal pValue As Integer) As cTransactionCase
+            Return Me.FirstOrDefault(Function(i) i.CaseID = pValue)
+        End Function
+
+        Public Function GetByTransactionID(ByVal pValue As Integer) As cTransactionCase
+            Return Me.FirstOrDefault(Function(i) i.TransactionID = pValue)
         End Function
     End Class
 

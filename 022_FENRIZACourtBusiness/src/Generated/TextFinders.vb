@@ -7,6 +7,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cAutoDispositions
+        Public Function GetByFieldName(ByVal pValue As String) As cAutoDisposition
+            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.FieldName, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
     Partial Public Class cBondActions
         Public Function GetByBondAction(ByVal pValue As String) As cBondAction
             Return Me.FirstOrDefault(Function(i) String.Equals(If(i.BondAction, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
@@ -59,15 +65,15 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
-    Partial Public Class cCheckAccountApprovalLevels
-        Public Function GetByRightName(ByVal pValue As String) As cCheckAccountApprovalLevel
+    Partial Public Class cCheckAccounts
+        Public Function GetByRightName(ByVal pValue As String) As cCheckAccount
             Return Me.FirstOrDefault(Function(i) String.Equals(If(i.RightName, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
         End Function
     End Class
 
-    Partial Public Class cCheckAccounts
-        Public Function GetByRightName(ByVal pValue As String) As cCheckAccount
-            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.RightName, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
+    Partial Public Class cCheckApprovals
+        Public Function GetByStatus(ByVal pValue As String) As cCheckApproval
+            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.Status, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
         End Function
     End Class
 
@@ -248,6 +254,12 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cPaymentTypes
         Public Function GetByPaymentType(ByVal pValue As String) As cPaymentType
             Return Me.FirstOrDefault(Function(i) String.Equals(If(i.PaymentType, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cPersistTexts
+        Public Function GetByElementName(ByVal pValue As String) As cPersistText
+            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.ElementName, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
         End Function
     End Class
 

@@ -53,6 +53,26 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("decimal")>
+        Public Overridable Property ReceivedAmount As Decimal
+            Get
+                Return CDecFromObj(GetValue("ReceivedAmount"))
+            End Get
+            Set(ByVal value As Decimal)
+                SetValue("ReceivedAmount", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property Comment As String
+            Get
+                Return CStrFromObj(GetValue("Comment"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Comment", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseComplianceRequiredAmount

@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property OptOutFromCase As String
+            Get
+                Return CStrFromObj(GetValue("OptOutFromCase"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("OptOutFromCase", value)
+            End Set
+        End Property
+
         <DBColumn("datetime")>
         Public Overridable Property ModifyDate As Date
             Get

@@ -123,6 +123,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property Style As String
+            Get
+                Return CStrFromObj(GetValue("Style"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Style", value)
+            End Set
+        End Property
+
         <DBColumn("bit")>
         Public Overridable Property AllowEditing As Boolean
             Get

@@ -23,16 +23,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property RightName As String
-            Get
-                Return CStrFromObj(GetValue("RightName"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("RightName", value)
-            End Set
-        End Property
-
         <DBColumn("int")>
         Public Overridable Property ApprovalLevelID As Integer
             Get

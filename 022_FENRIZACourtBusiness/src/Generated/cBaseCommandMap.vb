@@ -24,6 +24,16 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
+        Public Overridable Property ShortCut As String
+            Get
+                Return CStrFromObj(GetValue("ShortCut"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ShortCut", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
         Public Overridable Property DefaultShortCut As String
             Get
                 Return CStrFromObj(GetValue("DefaultShortCut"))

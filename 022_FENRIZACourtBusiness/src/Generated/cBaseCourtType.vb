@@ -103,16 +103,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property AutoDispositions As Boolean
-            Get
-                Return CBoolFromObj(GetValue("AutoDispositions"))
-            End Get
-            Set(ByVal value As Boolean)
-                SetValue("AutoDispositions", value)
-            End Set
-        End Property
-
         <DBColumn("int")>
         Public Overridable Property PurgeSequenceID As Integer
             Get

@@ -43,16 +43,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ProcessSelectedCourtResult As String
-            Get
-                Return CStrFromObj(GetValue("ProcessSelectedCourtResult"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("ProcessSelectedCourtResult", value)
-            End Set
-        End Property
-
         <DBColumn("bit")>
         Public Overridable Property ShowPleaForm As Boolean
             Get

@@ -43,6 +43,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("bit")>
+        Public Overridable Property ShowInCourt As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ShowInCourt"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ShowInCourt", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCourtTypeQuery

@@ -34,6 +34,26 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
+        Public Overridable Property Dosage As String
+            Get
+                Return CStrFromObj(GetValue("Dosage"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Dosage", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
+        Public Overridable Property NumberOfRefills As String
+            Get
+                Return CStrFromObj(GetValue("NumberOfRefills"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("NumberOfRefills", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
         Public Overridable Property Notes As String
             Get
                 Return CStrFromObj(GetValue("Notes"))

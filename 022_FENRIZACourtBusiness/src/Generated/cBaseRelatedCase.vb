@@ -33,6 +33,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property Relation As String
+            Get
+                Return CStrFromObj(GetValue("Relation"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Relation", value)
+            End Set
+        End Property
+
         <DBColumn("datetime")>
         Public Overridable Property CreateDate As Date
             Get

@@ -23,6 +23,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property ElementData As String
+            Get
+                Return CStrFromObj(GetValue("ElementData"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ElementData", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property UserID As Integer
             Get
@@ -44,22 +54,22 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
+        Public Overridable Property NeedsAudit As String
+            Get
+                Return CStrFromObj(GetValue("NeedsAudit"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("NeedsAudit", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar")>
         Public Overridable Property ElementType As String
             Get
                 Return CStrFromObj(GetValue("ElementType"))
             End Get
             Set(ByVal value As String)
                 SetValue("ElementType", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
-        Public Overridable Property ElementData As String
-            Get
-                Return CStrFromObj(GetValue("ElementData"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("ElementData", value)
             End Set
         End Property
 

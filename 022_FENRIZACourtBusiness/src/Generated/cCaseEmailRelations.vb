@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseEmail
+        Private _CaseDocumentServices As cCaseDocumentServices
+
+        <ForeignKeyTable("tblCaseDocumentService")>
+        Public ReadOnly Property CaseDocumentServices As cCaseDocumentServices
+            Get
+                Return ChildList(_CaseDocumentServices, Me)
+            End Get
+        End Property
+
         ''' <summary>The cCaseEmails that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentCaseEmails As cCaseEmails
             Get

@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseEvent
+        Private _CaseEventCaseParties As cCaseEventCaseParties
+
+        <ForeignKeyTable("tblCaseEventCaseParty")>
+        Public ReadOnly Property CaseEventCaseParties As cCaseEventCaseParties
+            Get
+                Return ChildList(_CaseEventCaseParties, Me)
+            End Get
+        End Property
+
         ''' <summary>The cCaseEvents that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentCaseEvents As cCaseEvents
             Get

@@ -110,6 +110,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _CaseFileTrails As cCaseFileTrails
+
+        <ForeignKeyTable("tblCaseFileTrail")>
+        Public ReadOnly Property CaseFileTrails As cCaseFileTrails
+            Get
+                Return ChildList(_CaseFileTrails, Me)
+            End Get
+        End Property
+
         Private _CaseHoldingAccounts As cCaseHoldingAccounts
 
         <ForeignKeyTable("tblCaseHoldingAccount")>

@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCourtType
+        Private _AutoDispositions As cAutoDispositions
+
+        <ForeignKeyTable("tblAutoDisposition")>
+        Public ReadOnly Property AutoDispositions As cAutoDispositions
+            Get
+                Return ChildList(_AutoDispositions, Me)
+            End Get
+        End Property
+
         Private _CasePartyTypes As cCasePartyTypes
 
         <ForeignKeyTable("tblCasePartyType")>

@@ -11,6 +11,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _QueryActions As cQueryActions
+
+        <ForeignKeyTable("tblQueryAction")>
+        Public ReadOnly Property QueryActions As cQueryActions
+            Get
+                Return ChildList(_QueryActions, Me)
+            End Get
+        End Property
+
         Private _QueryFields As cQueryFields
 
         <ForeignKeyTable("tblQueryField")>

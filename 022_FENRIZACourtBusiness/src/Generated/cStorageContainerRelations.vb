@@ -2,6 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cStorageContainer
+        Private _ChildContainers As cChildContainers
+
+        <ForeignKeyTable("tblChildContainer")>
+        Public ReadOnly Property ChildContainers As cChildContainers
+            Get
+                Return ChildList(_ChildContainers, Me)
+            End Get
+        End Property
+
         Private _StorageItems As cStorageItems
 
         <ForeignKeyTable("tblStorageItem")>

@@ -11,6 +11,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        Private _StorageItemGroups As cStorageItemGroups
+
+        <ForeignKeyTable("tblStorageItemGroup")>
+        Public ReadOnly Property StorageItemGroups As cStorageItemGroups
+            Get
+                Return ChildList(_StorageItemGroups, Me)
+            End Get
+        End Property
+
         ''' <summary>The cStorageItemType of StorageItemTypeID, from the global list.</summary>
         Public ReadOnly Property StorageItemType As cStorageItemType
             Get

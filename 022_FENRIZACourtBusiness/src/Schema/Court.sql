@@ -12,6 +12,14 @@ CREATE TABLE tblAbbreviation (
 )
 GO
 
+CREATE TABLE tblAccountingDate (
+    AccountingDateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CloseByID INT NULL,
+    CloseDate DATETIME NULL,
+    AccountingDate DATETIME NULL
+)
+GO
+
 CREATE TABLE tblActionTask (
     ActionTaskID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RunQueryID INT NULL,
@@ -27,7 +35,9 @@ CREATE TABLE tblAppeal (
     AppealCaseNumber NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
     CaseID INT NULL,
-    PrimaryCase BIT NULL
+    PrimaryCase BIT NULL,
+    AppealDisposition NVARCHAR(255) NULL,
+    HigherTribunal NVARCHAR(255) NULL
 )
 GO
 
@@ -56,10 +66,41 @@ CREATE TABLE tblAppealRecordEntry (
 )
 GO
 
+CREATE TABLE tblApprovalLevel (
+    ApprovalLevelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ApprovalLevelText NVARCHAR(MAX) NULL,
+    ApprovalLevel INT NULL,
+    ApprovalLevelDescription NVARCHAR(255) NULL
+)
+GO
+
 CREATE TABLE tblAttribute (
     AttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ObjectType NVARCHAR(255) NULL,
     FieldName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblAudit (
+    AuditID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SourceTable NVARCHAR(255) NULL,
+    SourceTableID INT NULL,
+    FieldName NVARCHAR(255) NULL,
+    OldValue NVARCHAR(MAX) NULL,
+    NewValue NVARCHAR(MAX) NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblAutoDisposition (
+    AutoDispositionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldValue NVARCHAR(255) NULL,
+    AutoDispositionType NVARCHAR(255) NULL,
+    CourtTypeID INT NULL,
+    FieldName NVARCHAR(255) NULL,
+    ConditionalCompare NVARCHAR(255) NULL,
+    Sequence INT NULL
 )
 GO
 
@@ -120,6 +161,14 @@ CREATE TABLE tblBondType (
     RequireChargeLink BIT NULL,
     SuretyBondBehavior BIT NULL,
     BondTypeCode NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblBreach (
+    BreachID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BreachText NVARCHAR(MAX) NULL,
+    BreachCode NVARCHAR(255) NULL,
+    Active BIT NULL
 )
 GO
 
@@ -509,7 +558,8 @@ CREATE TABLE tblCaseCompliance (
     ComplianceTypeID INT NULL,
     AssignedToPartyID INT NULL,
     CreateByUserID INT NULL,
-    CreateDate DATETIME NULL
+    CreateDate DATETIME NULL,
+    RequiredUnits NVARCHAR(255) NULL
 )
 GO
 
@@ -517,7 +567,10 @@ CREATE TABLE tblCaseComplianceRequiredAmount (
     CaseComplianceRequiredAmountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ReceivedDate DATETIME NULL,
     StartDate DATETIME NULL,
-    EndDate DATETIME NULL
+    EndDate DATETIME NULL,
+    ReceivedAmount DECIMAL(18,2) NULL,
+    Comment NVARCHAR(MAX) NULL,
+    CaseComplianceID INT NULL
 )
 GO
 
@@ -569,7 +622,22 @@ CREATE TABLE tblCaseDocket (
     RegistryFlag INT NULL,
     VORRequired BIT NULL,
     ModifyDate DATETIME NULL,
-    ModifyByUserID INT NULL
+    ModifyByUserID INT NULL,
+    DocketIcon INT NULL,
+    ActionTaken INT NULL,
+    ActionFinalized BIT NULL,
+    ActionFinalizedByUserID INT NULL,
+    ActionFinalizedDate DATETIME NULL,
+    DocumentActionDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblCaseDocumentService (
+    CaseDocumentServiceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseEmailDocumentID INT NULL,
+    CaseEmailID INT NULL,
+    CaseDocketID INT NULL,
+    EmailAddress NVARCHAR(255) NULL
 )
 GO
 
@@ -581,7 +649,9 @@ CREATE TABLE tblCaseEmail (
     SentDate DATETIME NULL,
     SentByUserID INT NULL,
     Body NVARCHAR(MAX) NULL,
-    CaseID INT NULL
+    CaseID INT NULL,
+    ToAddresses NVARCHAR(MAX) NULL,
+    CreateDate DATETIME NULL
 )
 GO
 
@@ -622,7 +692,15 @@ CREATE TABLE tblCaseEvent (
     CourtAppearanceLookupCodes NVARCHAR(255) NULL,
     CourtAppearancePartyIDs NVARCHAR(255) NULL,
     CancelReason NVARCHAR(255) NULL,
-    JACSMotionDescription NVARCHAR(255) NULL
+    JACSMotionDescription NVARCHAR(255) NULL,
+    NoticeMailedTo NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseEventCaseParty (
+    CaseEventCasePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CasePartyID INT NULL,
+    CaseEventID INT NULL
 )
 GO
 
@@ -675,7 +753,10 @@ CREATE TABLE tblCaseFee (
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
-    ModifyByUserID INT NULL
+    ModifyByUserID INT NULL,
+    InterestAccrued DECIMAL(18,2) NULL,
+    InterestPaid DECIMAL(18,2) NULL,
+    InterestAccruedDate DATETIME NULL
 )
 GO
 
@@ -734,6 +815,17 @@ GO
 CREATE TABLE tblCaseFileLocation (
     CaseFileLocationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     LocationDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblCaseFileTrail (
+    CaseFileTrailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CreateDate DATETIME NULL,
+    FromCaseLocation NVARCHAR(255) NULL,
+    ToLocation NVARCHAR(255) NULL,
+    Comment NVARCHAR(MAX) NULL,
+    CaseID INT NULL,
+    CreateByUserID INT NULL
 )
 GO
 
@@ -925,6 +1017,7 @@ CREATE TABLE tblCasePartyEmailAddress (
     CasePartyEmailAddressID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EmailAddress NVARCHAR(255) NULL,
     EMailType NVARCHAR(255) NULL,
+    OptOutFromCase NVARCHAR(255) NULL,
     ModifyDate DATETIME NULL,
     ModifiedByDisplayName NVARCHAR(255) NULL,
     ModifiedText NVARCHAR(MAX) NULL,
@@ -946,6 +1039,7 @@ CREATE TABLE tblCasePartyRelationship (
     CasePartyID INT NULL,
     AnswerDate DATETIME NULL,
     AllowMerging BIT NULL,
+    Style NVARCHAR(255) NULL,
     AllowEditing BIT NULL
 )
 GO
@@ -1030,7 +1124,13 @@ CREATE TABLE tblCaseProcessAction (
     CreateByUserID INT NULL,
     CreateDate DATETIME NULL,
     SetBondAmount DECIMAL(18,2) NULL,
-    StatusCaseDocketID INT NULL
+    StatusCaseDocketID INT NULL,
+    ArrestOBTSNumber NVARCHAR(255) NULL,
+    IssuanceNotes NVARCHAR(MAX) NULL,
+    OriginatingCaseNumber NVARCHAR(255) NULL,
+    ArrestPartyAgencyID INT NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL
 )
 GO
 
@@ -1227,10 +1327,18 @@ GO
 
 CREATE TABLE tblCheckAccountApprovalLevel (
     CheckAccountApprovalLevelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    RightName NVARCHAR(255) NULL,
     ApprovalLevelID INT NULL,
     CheckAccountID INT NULL,
     ApprovalLevel INT NULL
+)
+GO
+
+CREATE TABLE tblCheckApproval (
+    CheckApprovalID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CheckID INT NULL,
+    CheckAccountApprovalLevelID INT NULL,
+    Status NVARCHAR(255) NULL,
+    Comment NVARCHAR(MAX) NULL
 )
 GO
 
@@ -1264,6 +1372,13 @@ GO
 
 CREATE TABLE tblCheckRecipient (
     CheckRecipientID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE tblChildContainer (
+    ChildContainerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StorageContainerID INT NULL,
+    SubContainerID INT NULL
 )
 GO
 
@@ -1318,12 +1433,19 @@ CREATE TABLE tblCloseout (
     CheckCount INT NULL,
     TotalChecks NVARCHAR(255) NULL,
     CashierByUserID INT NULL,
-    CloseoutDate DATETIME NULL
+    CloseoutDate DATETIME NULL,
+    SystemCash DECIMAL(18,2) NULL,
+    SystemChecks DECIMAL(18,2) NULL,
+    CashOverShort DECIMAL(18,2) NULL,
+    ChecksOverShort DECIMAL(18,2) NULL,
+    PaymentLocation NVARCHAR(255) NULL,
+    CloseoutSequence INT NULL
 )
 GO
 
 CREATE TABLE tblCommandMap (
     CommandMapID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ShortCut NVARCHAR(255) NULL,
     DefaultShortCut NVARCHAR(255) NULL,
     CommandDescription NVARCHAR(255) NULL,
     CommandName NVARCHAR(255) NULL,
@@ -1364,7 +1486,6 @@ CREATE TABLE tblCourtType (
     UseBranch BIT NULL,
     AutoAssignCaseNumber BIT NULL,
     DefaultJurisdictionID INT NULL,
-    AutoDispositions BIT NULL,
     PurgeSequenceID INT NULL,
     CourtTypeCode NVARCHAR(255) NULL,
     Active BIT NULL,
@@ -1373,7 +1494,49 @@ CREATE TABLE tblCourtType (
     AssignReferenceNumbers BIT NULL,
     RegistryCheckAccountID INT NULL,
     CaseNumberFormat NVARCHAR(255) NULL,
-    UniformCaseNumberFormat NVARCHAR(255) NULL
+    UniformCaseNumberFormat NVARCHAR(255) NULL,
+    PartialPaymentFeeID INT NULL,
+    MaxDefendantCount INT NULL,
+    MaxPlaintiffCount INT NULL,
+    DefaultPlaintiffPartyID INT NULL,
+    AffidavitFeeID INT NULL,
+    ExtensionFeeID INT NULL,
+    IssueBondsFeeID INT NULL,
+    CollectionFeeID INT NULL,
+    DefaultAgencyID INT NULL,
+    NumberSummonsFeeID INT NULL,
+    NumberPagesLisPendensFeeID INT NULL,
+    NumberDefendantsFeeID INT NULL,
+    GarnishmentCheckAccountID INT NULL,
+    D6LateFeeID INT NULL,
+    RestitutionFeeID INT NULL,
+    FilterStatutes BIT NULL,
+    AllowCodefendants BIT NULL,
+    UseAgencyAsPlaintiff BIT NULL,
+    AllowSchoolElection BIT NULL,
+    WarningCourtTypeStatute BIT NULL,
+    AllowCloseCaseWithUndisposedCharges BIT NULL,
+    AutoAssignCollectionAgency BIT NULL,
+    CloseCaseIfChargesDisposed BIT NULL,
+    NewMenuItem BIT NULL,
+    UseOpenCaseJudge BIT NULL,
+    AllowDisposeCaseBeforeParties BIT NULL,
+    AllowDispsOnCaseReOpenClose BIT NULL,
+    CashierWarningFutureEvent BIT NULL,
+    AddSchoolEvent BIT NULL,
+    AllowCancelNewCase BIT NULL,
+    AllowPaymentsPriorToDisposition BIT NULL,
+    AllowSRSCategoryOnCaseReopen BIT NULL,
+    AutoCashierCase BIT NULL,
+    AutomaticallyAddAffadavitFeeWhenSchoolElected BIT NULL,
+    UpdateOnArrestDateCaseOpenDate BIT NULL,
+    UseArrestNameAsDisplayName BIT NULL,
+    ValidateOBTS BIT NULL,
+    eRecordAllowSingleParty BIT NULL,
+    Category NVARCHAR(255) NULL,
+    FirstDefendantIdentifier NVARCHAR(255) NULL,
+    CaseStyleFormat NVARCHAR(255) NULL,
+    DocketCodeGroup NVARCHAR(255) NULL
 )
 GO
 
@@ -1381,7 +1544,6 @@ CREATE TABLE tblCourtTypeCourtResult (
     CourtTypeCourtResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtResult NVARCHAR(255) NULL,
     SwitchToLocation NVARCHAR(255) NULL,
-    ProcessSelectedCourtResult NVARCHAR(255) NULL,
     ShowPleaForm BIT NULL,
     CourtResultDescription NVARCHAR(255) NULL
 )
@@ -1422,7 +1584,54 @@ CREATE TABLE tblCourtTypePresentation (
     SentencingFormat NVARCHAR(255) NULL,
     ChargeDetailsFormat NVARCHAR(255) NULL,
     NewCase_ShowStatusDate DATETIME NULL,
-    General_Events_AppearanceReason NVARCHAR(255) NULL
+    General_Events_AppearanceReason NVARCHAR(255) NULL,
+    Bonds BIT NULL,
+    CaseAdditionalFields BIT NULL,
+    CaseExports BIT NULL,
+    CivilDisposition BIT NULL,
+    ComplexCase BIT NULL,
+    Divorce BIT NULL,
+    Dockets BIT NULL,
+    Emails BIT NULL,
+    Evidence BIT NULL,
+    Foreclosure BIT NULL,
+    ForeclosureCure BIT NULL,
+    ForeclosureRedemption BIT NULL,
+    Garnishment BIT NULL,
+    General BIT NULL,
+    IsProbationCase BIT NULL,
+    Motions BIT NULL,
+    NewCase_ShowForeclosure BIT NULL,
+    NewCase_ShowOBTS BIT NULL,
+    NewCase_ShowProcessActions BIT NULL,
+    Notifications BIT NULL,
+    PartiesHistory BIT NULL,
+    Petitions BIT NULL,
+    Programs BIT NULL,
+    Registry BIT NULL,
+    SupremeCourtReport BIT NULL,
+    Tasks BIT NULL,
+    UniformCaseReporting BIT NULL,
+    ForeclosureParcel BIT NULL,
+    General_Garnishment BIT NULL,
+    NewCase_LowerTribunal BIT NULL,
+    NewCase_ShowAttorneys BIT NULL,
+    NewCase_ShowCaseFees BIT NULL,
+    NewCase_ShowEvents BIT NULL,
+    ProsecutorRecommendation BIT NULL,
+    General_Registry BIT NULL,
+    LowerTribunal BIT NULL,
+    Marriage BIT NULL,
+    Menu_ReSendToTCATS BIT NULL,
+    General_ActiveProcess BIT NULL,
+    General_Charges BIT NULL,
+    General_Compliances BIT NULL,
+    General_Dockets BIT NULL,
+    General_Events BIT NULL,
+    General_Parties BIT NULL,
+    NewCase_ShowCaseCharges BIT NULL,
+    Charges BIT NULL,
+    GeneralPresentationKey NVARCHAR(255) NULL
 )
 GO
 
@@ -1436,7 +1645,14 @@ CREATE TABLE tblCourtTypeProcessActionType (
     InitialStatusCode NVARCHAR(255) NULL,
     ExecutingAgencyPartyID INT NULL,
     ExecutingOfficerPartyID INT NULL,
-    BondAmount DECIMAL(18,2) NULL
+    BondAmount DECIMAL(18,2) NULL,
+    ChargeExtraditionRadius NVARCHAR(255) NULL,
+    ChargeReleaseOptions NVARCHAR(255) NULL,
+    Method NVARCHAR(255) NULL,
+    ReleaseOptions NVARCHAR(255) NULL,
+    ScanDocketCodes NVARCHAR(255) NULL,
+    CourtTypeDefault BIT NULL,
+    WarrantSequenceNumberID INT NULL
 )
 GO
 
@@ -1449,8 +1665,33 @@ CREATE TABLE tblCourtTypeQuery (
     CourtTypeQueryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
     QueryID INT NULL,
-    DisplayOrder INT NULL,
-    ShowInCourt BIT NULL
+    ShowInCourt BIT NULL,
+    DisplayOrder INT NULL
+)
+GO
+
+CREATE TABLE tblDepartment (
+    DepartmentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DepartmentDescription NVARCHAR(255) NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE tblDivision (
+    DivisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DivisionName NVARCHAR(255) NULL,
+    DivisionCode NVARCHAR(255) NULL,
+    CourtTypeID INT NULL,
+    CaseTypeID INT NULL,
+    Active BIT NULL
+)
+GO
+
+CREATE TABLE tblDivisionJudge (
+    DivisionJudgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseLoadPercent DECIMAL(18,2) NULL,
+    JudgeID INT NULL,
+    DivisionID INT NULL
 )
 GO
 
@@ -1470,7 +1711,21 @@ CREATE TABLE tblDocketCode (
     DocketCode NVARCHAR(255) NULL,
     ERecord BIT NULL,
     ERecordWithCertification BIT NULL,
-    CourtTypeID INT NULL
+    CourtTypeID INT NULL,
+    RightName NVARCHAR(255) NULL,
+    DocketCodeGroup NVARCHAR(255) NULL,
+    RecordingDocTypeCode NVARCHAR(255) NULL,
+    TemplateKey NVARCHAR(255) NULL,
+    ShortDescription NVARCHAR(255) NULL,
+    DontSendToRedaction BIT NULL,
+    AssignReferenceNumbers BIT NULL
+)
+GO
+
+CREATE TABLE tblDocketDocument (
+    DocketDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseDocketID INT NULL,
+    DocumentID INT NULL
 )
 GO
 
@@ -1565,7 +1820,8 @@ CREATE TABLE tblDocumentTemplate (
     FileContent NVARCHAR(255) NULL,
     UniqueId NVARCHAR(255) NULL,
     PartyId NVARCHAR(255) NULL,
-    FieldList NVARCHAR(255) NULL
+    FieldList NVARCHAR(255) NULL,
+    DocketCodeId INT NULL
 )
 GO
 
@@ -1574,7 +1830,8 @@ CREATE TABLE tblDocumentTemplatePrompt (
     PromptName BIT NULL,
     ActionID INT NULL,
     DocumentTemplatePromptLinkID INT NULL,
-    PromptType BIT NULL
+    PromptType BIT NULL,
+    SelectionType INT NULL
 )
 GO
 
@@ -1680,7 +1937,11 @@ CREATE TABLE tblEvent (
     ModifyByUserID INT NULL,
     ModifyDate DATETIME NULL,
     KeyCode NVARCHAR(255) NULL,
-    EventCountMax INT NULL
+    EventCountMax INT NULL,
+    JudgeID INT NULL,
+    PrimaryClerkID INT NULL,
+    SecondaryClerkID INT NULL,
+    Closed BIT NULL
 )
 GO
 
@@ -1689,7 +1950,10 @@ CREATE TABLE tblEventType (
     EventTypeDescription NVARCHAR(255) NULL,
     EventTypeCode NVARCHAR(255) NULL,
     Active BIT NULL,
-    EventTypeKey NVARCHAR(255) NULL
+    EventTypeKey NVARCHAR(255) NULL,
+    CourtDocketListKey NVARCHAR(255) NULL,
+    EventDateRangeRequirement INT NULL,
+    ScheduleBeforeRequirement BIT NULL
 )
 GO
 
@@ -1730,7 +1994,9 @@ CREATE TABLE tblFee (
     CourtTypeID INT NULL,
     CourtTypePresentationID INT NULL,
     FeeGroupID INT NULL,
-    ICPEnabled BIT NULL
+    ICPEnabled BIT NULL,
+    AllowFeeBaseOverride BIT NULL,
+    AllowPaymentPriorToDisposition BIT NULL
 )
 GO
 
@@ -1897,6 +2163,16 @@ CREATE TABLE tblLookup (
 )
 GO
 
+CREATE TABLE tblMasterGL (
+    MasterGLID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AgencyID INT NULL,
+    CheckAccountID INT NULL,
+    GLCode NVARCHAR(255) NULL,
+    MasterGLDescription NVARCHAR(255) NULL,
+    Active BIT NULL
+)
+GO
+
 CREATE TABLE tblMotionBy (
     MotionByID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL
@@ -1921,6 +2197,42 @@ CREATE TABLE tblNoteType (
     Description NVARCHAR(255) NULL,
     NoteTypeCode NVARCHAR(255) NULL,
     RightName NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblOverride (
+    OverrideID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SourceTableID INT NULL,
+    SourceTableName NVARCHAR(255) NULL,
+    OverrideByUserID INT NULL,
+    LoginHistoryID INT NULL,
+    OverrideType NVARCHAR(255) NULL,
+    OverrideReason NVARCHAR(255) NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblPackage (
+    PackageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    Subject NVARCHAR(255) NULL,
+    Comments NVARCHAR(MAX) NULL,
+    ToPartyID INT NULL,
+    Status NVARCHAR(255) NULL,
+    StatusDate DATETIME NULL,
+    CreateByUserID INT NULL,
+    FromPartyID INT NULL,
+    CreateDate DATETIME NULL
+)
+GO
+
+CREATE TABLE tblPackageCaseDocket (
+    PackageCaseDocketID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseDocketID INT NULL,
+    PackageID INT NULL,
+    Sign BIT NULL,
+    Reject BIT NULL,
+    Review BIT NULL
 )
 GO
 
@@ -2104,6 +2416,8 @@ GO
 CREATE TABLE tblPartyPrescription (
     PartyPrescriptionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StartDateTime DATETIME NULL,
+    Dosage NVARCHAR(255) NULL,
+    NumberOfRefills NVARCHAR(255) NULL,
     Notes NVARCHAR(MAX) NULL
 )
 GO
@@ -2120,7 +2434,19 @@ CREATE TABLE tblPartyRelationship (
 GO
 
 CREATE TABLE tblPartyResult (
-    PartyResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    PartyResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PIN NVARCHAR(255) NULL,
+    LastOrBusinessName NVARCHAR(255) NULL,
+    FirstName NVARCHAR(255) NULL,
+    MiddleName NVARCHAR(255) NULL,
+    NameType NVARCHAR(255) NULL,
+    DOB DATETIME NULL,
+    SSN NVARCHAR(255) NULL,
+    Gender NVARCHAR(255) NULL,
+    Address NVARCHAR(255) NULL,
+    DL NVARCHAR(255) NULL,
+    Phone NVARCHAR(255) NULL,
+    PartyType NVARCHAR(255) NULL
 )
 GO
 
@@ -2245,7 +2571,23 @@ CREATE TABLE tblPaymentType (
     PaymentProviderID INT NULL,
     ControlName NVARCHAR(255) NULL,
     PaymentTypeDescription NVARCHAR(255) NULL,
-    PaymentType NVARCHAR(255) NULL
+    PaymentType NVARCHAR(255) NULL,
+    CashierAlone BIT NULL,
+    UseCashDrawer BIT NULL,
+    ForApplicationUseOnly BIT NULL
+)
+GO
+
+CREATE TABLE tblPersistText (
+    PersistTextID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TextReplacement NVARCHAR(255) NULL,
+    ToPersistText NVARCHAR(MAX) NULL,
+    FormName NVARCHAR(255) NULL,
+    ControlName NVARCHAR(255) NULL,
+    ControlType NVARCHAR(255) NULL,
+    ElementName NVARCHAR(255) NULL,
+    Hidden BIT NULL,
+    ParentName NVARCHAR(255) NULL
 )
 GO
 
@@ -2345,6 +2687,13 @@ CREATE TABLE tblQuery (
 )
 GO
 
+CREATE TABLE tblQueryAction (
+    QueryActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    QueryID INT NULL,
+    ActionName NVARCHAR(255) NULL
+)
+GO
+
 CREATE TABLE tblQueryField (
     QueryFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FieldType NVARCHAR(255) NULL,
@@ -2412,7 +2761,10 @@ CREATE TABLE tblQueueJudgeWarrant (
     ModifyByUserID INT NULL,
     ModifyDate DATETIME NULL,
     gID NVARCHAR(255) NULL,
-    PartyID INT NULL
+    PartyID INT NULL,
+    CaseDocketID INT NULL,
+    CaseProcessActionID INT NULL,
+    QueryID INT NULL
 )
 GO
 
@@ -2447,6 +2799,7 @@ GO
 CREATE TABLE tblRelatedCase (
     RelatedCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ChildCaseID INT NULL,
+    Relation NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ParentCaseID INT NULL
@@ -2459,6 +2812,14 @@ CREATE TABLE tblRelatedCaseBond (
     CaseID INT NULL,
     CaseBondID INT NULL,
     CaseNumber NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblRelatedFee (
+    RelatedFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ServiceFeeID INT NULL,
+    FeeID INT NULL,
+    CourtTypeID INT NULL
 )
 GO
 
@@ -2524,7 +2885,12 @@ CREATE TABLE tblScanBatch (
     FileDate DATETIME NULL,
     CreateByUserID INT NULL,
     CreateDate DATETIME NULL,
-    ImprintImage VARBINARY(MAX) NULL
+    ImprintImage VARBINARY(MAX) NULL,
+    DefaultDocumentCount INT NULL,
+    ExpectedPageCount INT NULL,
+    StampOnlyQueueTypeID INT NULL,
+    DefaultDocketCodeID INT NULL,
+    Comments NVARCHAR(255) NULL
 )
 GO
 
@@ -2552,7 +2918,21 @@ CREATE TABLE tblScanBatchQueueType (
     ScanBatchQueueTypeDescription NVARCHAR(255) NULL,
     RequireViewEveryImage BIT NULL,
     FinalizeBatch BIT NULL,
-    CaseNumberFormat INT NULL
+    CaseNumberFormat INT NULL,
+    ScanImages BIT NULL,
+    AddImages BIT NULL,
+    RemoveImages BIT NULL,
+    RescanImages BIT NULL,
+    RedactImages BIT NULL,
+    EditDockets BIT NULL,
+    CreateDockets BIT NULL,
+    EditDocketInfo BIT NULL,
+    AssignReferenceNumbers BIT NULL,
+    AllowPrintDocketLabel BIT NULL,
+    AutoPrintDocketLabel BIT NULL,
+    AutoDisplayCaseSearch BIT NULL,
+    ShowReferenceNumberField BIT NULL,
+    ViewStyle INT NULL
 )
 GO
 
@@ -2576,6 +2956,13 @@ CREATE TABLE tblSentenceTemplate (
 )
 GO
 
+CREATE TABLE tblSentencingPresentation (
+    SentencingPresentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SentencingPresentationCode NVARCHAR(255) NULL,
+    SentencingPresentationDescription NVARCHAR(255) NULL
+)
+GO
+
 CREATE TABLE tblSequenceNumber (
     SequenceNumberID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SequenceNumber INT NULL,
@@ -2590,6 +2977,14 @@ CREATE TABLE tblSetting (
     SettingKey NVARCHAR(255) NULL,
     SettingCategory NVARCHAR(255) NULL,
     SettingGroup NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblSplitCheckDetail (
+    SplitCheckDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InvoiceAmount DECIMAL(18,2) NULL,
+    UsedAmount DECIMAL(18,2) NULL,
+    CheckID INT NULL
 )
 GO
 
@@ -2658,6 +3053,13 @@ CREATE TABLE tblStorageItem (
 )
 GO
 
+CREATE TABLE tblStorageItemGroup (
+    StorageItemGroupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MemberStorageItemID INT NULL,
+    StorageItemID INT NULL
+)
+GO
+
 CREATE TABLE tblStorageItemType (
     StorageItemTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RequireToLocationToCheckOut BIT NULL,
@@ -2707,7 +3109,13 @@ CREATE TABLE tblTemplate (
     TemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ControlName NVARCHAR(255) NULL,
     TemplateKey NVARCHAR(255) NULL,
-    TemplateDescription NVARCHAR(255) NULL
+    TemplateDescription NVARCHAR(255) NULL,
+    TemplateGroup NVARCHAR(255) NULL,
+    CreateByUserID INT NULL,
+    ModifyByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyDate DATETIME NULL,
+    DefaultTemplate BIT NULL
 )
 GO
 
@@ -2795,7 +3203,19 @@ CREATE TABLE tblTransaction (
     ModifyByUserID INT NULL,
     TransactionStatus INT NULL,
     CashierByUserID INT NULL,
-    TotalAmount DECIMAL(18,2) NULL
+    TotalAmount DECIMAL(18,2) NULL,
+    OBOCasePartyID INT NULL,
+    EscrowAccountID INT NULL,
+    RefundAmount DECIMAL(18,2) NULL,
+    LockByUserID INT NULL
+)
+GO
+
+CREATE TABLE tblTransactionCase (
+    TransactionCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    TransactionID INT NULL,
+    Amount DECIMAL(18,2) NULL
 )
 GO
 
@@ -2845,16 +3265,18 @@ CREATE TABLE tblTransactionPayment (
     TransactionID INT NULL,
     CheckPartyID INT NULL,
     CheckName NVARCHAR(255) NULL,
-    CloseoutID INT NULL
+    CloseoutID INT NULL,
+    VoidByUserID INT NULL
 )
 GO
 
 CREATE TABLE tblUserPreference (
     UserPreferenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ElementData NVARCHAR(MAX) NULL,
     UserID INT NULL,
     ElementName NVARCHAR(255) NULL,
-    ElementType NVARCHAR(255) NULL,
-    ElementData NVARCHAR(MAX) NULL
+    NeedsAudit NVARCHAR(255) NULL,
+    ElementType NVARCHAR(255) NULL
 )
 GO
 
