@@ -45,3 +45,39 @@ ALTER TABLE tblPaymentPlan ADD SentToCollectionsAmount DECIMAL(18,2) NULL
 GO
 ALTER TABLE tblPaymentPlan ADD ServiceFeeAmount DECIMAL(18,2) NULL
 GO
+ALTER TABLE tblBondType ADD Description NVARCHAR(255) NULL
+GO
+ALTER TABLE tblBondType ADD SequenceNumberID INT NULL
+GO
+ALTER TABLE tblBondType ADD HoldFeeID INT NULL
+GO
+ALTER TABLE tblBondType ADD PaymentTypeID INT NULL
+GO
+ALTER TABLE tblBondType ADD PostDocketCodeID INT NULL
+GO
+ALTER TABLE tblBondType ADD RequireCourtEvent BIT NULL
+GO
+ALTER TABLE tblBondType ADD RequireDefendantInfoToPost BIT NULL
+GO
+ALTER TABLE tblBondType ADD RequireDepositorParty BIT NULL
+GO
+ALTER TABLE tblBondType ADD RequireIssuedDate BIT NULL
+GO
+ALTER TABLE tblBondType ADD RequirePayFeesOnRelease BIT NULL
+GO
+ALTER TABLE tblBondType ADD RequireChargesDisposedToRelease BIT NULL
+GO
+ALTER TABLE tblBondType ADD PropmptForReceiptOnRelease BIT NULL
+GO
+ALTER TABLE tblBondType ADD ShowInsuranceInfo BIT NULL
+GO
+ALTER TABLE tblBondType ADD UseForFeesFines BIT NULL
+GO
+ALTER TABLE tblBondType ADD WarnIfBookingNumberNotFound BIT NULL
+GO
+ALTER TABLE tblBondType ADD ShowOriginalCase BIT NULL
+GO
+ALTER TABLE tblBondType ADD SavePayEstreatureTransaction BIT NULL
+GO
+ALTER TABLE tblCaseBond ADD PaymentTypeID INT NULL
+GO
