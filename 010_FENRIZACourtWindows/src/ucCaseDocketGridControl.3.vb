@@ -582,7 +582,7 @@ Partial Public Class ucCaseDocketGridControl
 
     End Sub
 
-    Private Sub utmDockets_BeforeToolbarListDropdown(sender As Object, e As BeforeToolbarListDropdownEventArgs) Handles utmDockets.BeforeToolbarListDropdown
+    Private Sub utmDockets_BeforeToolbarListDropdown(sender As Object, e As BeforeToolbarListDropdownEventArgs)
         e.ShowCustomizeMenuItem = False
         e.ShowToolbarMenuItems = False
         If btnSendDocuments IsNot Nothing Then

@@ -63,7 +63,7 @@ Partial Public Class ucCaseDocketGridControl
         End If
     End Sub
 
-    Private Sub utmDockets_ToolValueChanged(sender As Object, e As ToolEventArgs) Handles utmDockets.ToolValueChanged
+    Private Sub utmDockets_ToolValueChanged(sender As Object, e As ToolEventArgs)
         ' Load adds the combo items and sets SelectedIndex while _Loading is True. Without this
         ' guard that setup would reload the grid a second time.
         If _Loading Then Exit Sub

@@ -250,7 +250,7 @@ Partial Public Class ucCaseDocketGridControl
         End If
     End Sub
 
-    Private Sub utmDockets_ToolKeyDown(sender As Object, e As ToolKeyEventArgs) Handles utmDockets.ToolKeyDown
+    Private Sub utmDockets_ToolKeyDown(sender As Object, e As ToolKeyEventArgs)
         Select Case e.Tool.Key.ToLower
             Case "findnext"
                 If e.KeyData = CourtKeys.DocketFindNext Then
