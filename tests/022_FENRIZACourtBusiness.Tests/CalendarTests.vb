@@ -148,6 +148,29 @@ Public Class CalendarTests
     End Sub
 
     <Fact>
+    Public Sub ARecurringComplianceIsCopiedOnEachDateOfItsPattern()
+        Dim lCase As cCase = NewCase()
+        Dim lCompliance As cCaseCompliance = lCase.CaseCompliances.CreateNew
+        lCompliance.CaseID = lCase.CaseID
+        lCompliance.RequiredBy = New Date(2026, 3, 2).ToShortDateString
+        lCompliance.RequiredAmount = 50D
+        lCompliance.Save()
+        Dim lPattern As cRecurrence = Pattern(cRecurrence.eRecurrenceType.Weekly, New Date(2026, 3, 2))
+        lPattern.NumberWeeks = "1"
+        lPattern.Weekdays = cRecurrence.IntegerFromWeekdays({False, True, False, False, False, False, False}).ToString
+        lPattern.EndNumber = "3"
+        lPattern.SourceTableName = lCompliance.GetTableName
+        lPattern.SourceTableID = lCompliance.ID
+        lPattern.Save()
+
+        Dim lCopies As List(Of cCaseCompliance) = lCompliance.CreateRecurringCompliances()
+        Assert.Equal({New Date(2026, 3, 9), New Date(2026, 3, 16)}, lCopies.Select(Function(c) CDate(c.RequiredBy)).ToArray)
+        Assert.All(lCopies, Sub(c) Assert.Equal(50D, c.RequiredAmount))
+        Assert.Equal(3, lCase.CaseCompliances.Count)
+        Assert.Equal(50D, lCompliance.RequiredBalance)
+    End Sub
+
+    <Fact>
     Public Sub TheInCourtQueryMapsGridColumnsToItsFields()
         Using lManager As New cCourtDocketManager With {.ICPQuery = "SELECT c.CaseID AS [Case ID], ce.CourtResult AS Result, c.CaseNumber FROM tblCase c JOIN tblCaseEvent ce ON ce.CaseID = c.CaseID"}
             Assert.Equal("CaseID", lManager.MappedFieldName("case id"))

@@ -54,46 +54,96 @@ Namespace FENRIZA.Court.Business
 
         Public Property enumRecurrenceType As eRecurrenceType
             Get
-                Return CType(CIntFromObj(GetValue("RecurrenceType")), eRecurrenceType)
+                Return CType(RecurrenceType, eRecurrenceType)
             End Get
             Set(ByVal value As eRecurrenceType)
-                SetValue("RecurrenceType", CInt(value))
+                RecurrenceType = CInt(value)
             End Set
         End Property
 
         Public Property enumRecurrenceEndType As eRecurrenceEndType
             Get
-                Return CType(CIntFromObj(GetValue("RecurrenceEndType")), eRecurrenceEndType)
+                Return CType(RecurrenceEndType, eRecurrenceEndType)
             End Get
             Set(ByVal value As eRecurrenceEndType)
-                SetValue("RecurrenceEndType", CInt(value))
+                RecurrenceEndType = CInt(value)
             End Set
         End Property
 
         Public Property enumRecurrenceMonthType As eRecurrenceMonthType
             Get
-                Return CType(CIntFromObj(GetValue("RecurrenceMonthType")), eRecurrenceMonthType)
+                Return CType(RecurrenceMonthType, eRecurrenceMonthType)
             End Get
             Set(ByVal value As eRecurrenceMonthType)
-                SetValue("RecurrenceMonthType", CInt(value))
+                RecurrenceMonthType = CInt(value)
             End Set
         End Property
 
         Public Property enumRecurrenceMonthDay As eRecurrenceMonthDay
             Get
-                Return CType(CIntFromObj(GetValue("RecurrenceMonthDay")), eRecurrenceMonthDay)
+                Return CType(RecurrenceMonthDay, eRecurrenceMonthDay)
             End Get
             Set(ByVal value As eRecurrenceMonthDay)
-                SetValue("RecurrenceMonthDay", CInt(value))
+                RecurrenceMonthDay = CInt(value)
             End Set
         End Property
 
         Public Property enumRecurrenceMonthDayType As eRecurrenceMonthDayType
             Get
-                Return CType(CIntFromObj(GetValue("RecurrenceMonthDayType")), eRecurrenceMonthDayType)
+                Return CType(RecurrenceMonthDayType, eRecurrenceMonthDayType)
             End Get
             Set(ByVal value As eRecurrenceMonthDayType)
-                SetValue("RecurrenceMonthDayType", CInt(value))
+                RecurrenceMonthDayType = CInt(value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Property RecurrenceType As Integer
+            Get
+                Return CIntFromObj(GetValue("RecurrenceType"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("RecurrenceType", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Property RecurrenceEndType As Integer
+            Get
+                Return CIntFromObj(GetValue("RecurrenceEndType"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("RecurrenceEndType", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Property RecurrenceMonthType As Integer
+            Get
+                Return CIntFromObj(GetValue("RecurrenceMonthType"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("RecurrenceMonthType", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Property RecurrenceMonthDay As Integer
+            Get
+                Return CIntFromObj(GetValue("RecurrenceMonthDay"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("RecurrenceMonthDay", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Property RecurrenceMonthDayType As Integer
+            Get
+                Return CIntFromObj(GetValue("RecurrenceMonthDayType"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("RecurrenceMonthDayType", value)
             End Set
         End Property
 

@@ -74,12 +74,22 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cDocumentTemplatePrompt
 
+        <DBColumn("int")>
+        Public Property SelectionType As Integer
+            Get
+                Return CIntFromObj(GetValue("SelectionType"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("SelectionType", value)
+            End Set
+        End Property
+
         Public Property SelectionTypeEnum As DocumentTemplatePromptSelectionType
             Get
-                Return CType(CIntFromObj(GetValue("SelectionType")), DocumentTemplatePromptSelectionType)
+                Return CType(SelectionType, DocumentTemplatePromptSelectionType)
             End Get
             Set(ByVal value As DocumentTemplatePromptSelectionType)
-                SetValue("SelectionType", CInt(value))
+                SelectionType = CInt(value)
             End Set
         End Property
 

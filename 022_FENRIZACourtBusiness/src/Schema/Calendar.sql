@@ -1,2 +1,12 @@
 -- Columns of the calendar, docket, event and document members (022_FENRIZACourtBusiness/src/Calendar) not yet
 -- in Court.sql, to be merged into it. One statement a batch.
+ALTER TABLE tblRecurrence ADD RecurrenceType INT NULL
+GO
+ALTER TABLE tblRecurrence ADD RecurrenceEndType INT NULL
+GO
+ALTER TABLE tblRecurrence ADD RecurrenceMonthType INT NULL
+GO
+ALTER TABLE tblRecurrence ADD RecurrenceMonthDay INT NULL
+GO
+ALTER TABLE tblRecurrence ADD RecurrenceMonthDayType INT NULL
+GO
