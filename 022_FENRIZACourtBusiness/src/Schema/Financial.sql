@@ -81,3 +81,13 @@ ALTER TABLE tblBondType ADD SavePayEstreatureTransaction BIT NULL
 GO
 ALTER TABLE tblCaseBond ADD PaymentTypeID INT NULL
 GO
+ALTER TABLE tblCaseBond ADD RevokeDate DATETIME NULL
+GO
+ALTER TABLE tblCaseBond ADD SurrenderDate DATETIME NULL
+GO
+ALTER TABLE tblCaseBond ADD JudgmentDate DATETIME NULL
+GO
+ALTER TABLE tblCaseBond ADD ForfeitBondFeeID INT NULL
+GO
+ALTER TABLE tblCaseBond ADD ForfeitTransactionID INT NULL
+GO
