@@ -353,4 +353,19 @@ Public Class BusinessTests
         Assert.Equal("2024-CT-1", _DL.Globals.FormatCaseNumber(" 2024-ct-1 "))
     End Sub
 
+    <Fact>
+    Public Sub ValidationReportsRequiredFieldsOfTheFieldDefaults()
+        Dim lDefault As New cFieldDefault(_DL.DataBase) With {.FieldTableName = "tblCaseParty", .FieldName = "CasePartyType", .LookupRequired = True, .LookupCaption = "Party type"}
+        lDefault.Save()
+        _DL.Globals.ClearGlobals("tblFieldDefault")
+        Dim lCase As cCase = NewCase()
+        Dim lParty As cCaseParty = lCase.CaseParties.CreateNew
+        Dim lProblems As List(Of cValidation) = lCase.CaseParties.Validate(Nothing)
+        Assert.Equal("Party type is required.", lProblems.Single.Validations.Single.Message)
+        lParty.CasePartyType = "DEF"
+        Assert.Empty(lCase.CaseParties.Validate(Nothing))
+        lDefault.Delete()
+        _DL.Globals.ClearGlobals("tblFieldDefault")
+    End Sub
+
 End Class
