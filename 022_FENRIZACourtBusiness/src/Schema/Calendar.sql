@@ -10,3 +10,15 @@ ALTER TABLE tblRecurrence ADD RecurrenceMonthDay INT NULL
 GO
 ALTER TABLE tblRecurrence ADD RecurrenceMonthDayType INT NULL
 GO
+ALTER TABLE tblCaseDocket ADD QueryID INT NULL
+GO
+ALTER TABLE tblStorageItemType ADD CheckinRightName NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStorageItemType ADD CheckoutRightName NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStorageItemType ADD TransferRightName NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStorageItemType ADD SetHomeLocRightName NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStorageItemType ADD CheckCourtTypeAccess BIT NULL
+GO
