@@ -22,3 +22,17 @@ ALTER TABLE tblStorageItemType ADD SetHomeLocRightName NVARCHAR(255) NULL
 GO
 ALTER TABLE tblStorageItemType ADD CheckCourtTypeAccess BIT NULL
 GO
+ALTER TABLE tblDocument ADD eRecordID INT NULL
+GO
+ALTER TABLE tblDocument ADD RedactStatus INT NULL
+GO
+ALTER TABLE tblDocument ADD AppealID INT NULL
+GO
+ALTER TABLE tblDocument ADD ImportFilePartyID INT NULL
+GO
+ALTER TABLE tblDocument ADD ImageType NVARCHAR(255) NULL
+GO
+ALTER TABLE tblDocument ADD DocumentDescription NVARCHAR(255) NULL
+GO
+ALTER TABLE tblDocument ADD ImportFileDelimeter NVARCHAR(255) NULL
+GO
