@@ -1,4 +1,5 @@
-' What the cashier does with a transaction beyond taking payments: who it is paid on behalf of, its lock while a cashier edits it, and posting the cashier's receipt
+' What the cashier does with a transaction beyond taking payments: the receipt's cases, who it
+' is paid on behalf of, its lock while a cashier edits it, and posting the cashier's receipt
 ' figures (cMasterFinancial) as its details and payments.
 Namespace FENRIZA.Court.Business
 
@@ -62,6 +63,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        Private _TransactionCases As cTransactionCases
+
+        ''' <summary>The cases the receipt pays on, with what it pays on each.</summary>
+        <ForeignKeyTable("tblTransactionCase")>
+        Public ReadOnly Property TransactionCases As cTransactionCases
+            Get
+                Return ChildList(_TransactionCases, Me)
+            End Get
+        End Property
+
         Public Sub SetPaymentPlan(ByVal pPaymentPlan As cPaymentPlan)
             PaymentPlanID = If(pPaymentPlan Is Nothing, 0, pPaymentPlan.PaymentPlanID)
         End Sub
@@ -118,8 +129,9 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>
-        ''' Takes the cashier's receipt into the transaction without storing it: a detail per fee
-        ''' with what the payments apply to it, and the payments that are new (pReplace first drops the details and payments not stored yet).
+        ''' Takes the cashier's receipt into the transaction without storing it: a receipt case per
+        ''' case paid, a detail per fee with what the payments apply to it, and the payments that
+        ''' are new (pReplace first drops the details and payments not stored yet).
         ''' </summary>
         Public Sub LoadFromMasterFinancial(ByVal pMF As cMasterFinancial, ByVal pReplace As Boolean)
             If pReplace Then
@@ -134,6 +146,14 @@ Namespace FENRIZA.Court.Business
             RaiseEvent RestartProgress("Creating Transaction...", pMF.Count, 0)
             For Each lEntry As cCaseMasterFinancial In pMF
                 RaiseEvent UpdateMessage(If(lEntry.CaseID > 0, "Case " & lEntry.CaseNumber, "Non-case fees"))
+                If lEntry.CaseID > 0 Then
+                    Dim lCase As cTransactionCase = TransactionCases.FirstOrDefault(Function(c) c.CaseID = lEntry.CaseID)
+                    If lCase Is Nothing Then
+                        lCase = New cTransactionCase(_DB) With {.CaseID = lEntry.CaseID}
+                        TransactionCases.Add(lCase)
+                    End If
+                    lCase.Amount += lEntry.Fees.Where(Function(f) f.TransactionDetailID = 0).Sum(Function(f) f.AmountApplied)
+                End If
                 For Each lFee As cFeeThumbnail In lEntry.Fees.Where(Function(f) f.AmountApplied <> 0 AndAlso f.TransactionDetailID = 0)
                     Dim lDetail As cTransactionDetail
                     If lFee.CaseFee IsNot Nothing Then

@@ -157,17 +157,75 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cAccountingDate
+
+        Public ReadOnly Property Closed As Boolean
+            Get
+                Return CloseDate <> Date.MinValue
+            End Get
+        End Property
+
+        Public ReadOnly Property Open As Boolean
+            Get
+                Return Not Closed
+            End Get
+        End Property
+
+        ''' <summary>Closes the accounting day now, by the signed-in user, and stores it.</summary>
+        Public Sub CloseDay()
+            CloseDate = _DB.GetCurrentDateTime
+            CloseByID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
+            Save()
+        End Sub
+
+        ''' <summary>Opens the accounting day again and stores it.</summary>
+        Public Sub OpenDay()
+            CloseDate = Date.MinValue
+            CloseByID = 0
+            Save()
+        End Sub
+
+    End Class
+
     Partial Public Class cCloseouts
+
+        Private _AccountingDate As cAccountingDate
+
+        ''' <summary>The accounting day of the closeouts loaded (its row made when the day has none).</summary>
+        Public ReadOnly Property AccountingDate As cAccountingDate
+            Get
+                If _AccountingDate Is Nothing Then _AccountingDate = AccountingDayOf(If(_Day = Date.MinValue, _DB.GetCurrentDateTime, _Day))
+                Return _AccountingDate
+            End Get
+        End Property
+
+        Private _Day As Date
+
+        Private Function AccountingDayOf(ByVal pDay As Date) As cAccountingDate
+            Dim lDay As New cAccountingDate(_DB)
+            Dim lID As Integer = CIntFromObj(Scalar(_DB, "SELECT TOP 1 AccountingDateID FROM tblAccountingDate WHERE AccountingDate >= @Day AND AccountingDate < @NextDay", "@Day", pDay.Date, "@NextDay", pDay.Date.AddDays(1)))
+            If lID > 0 AndAlso lDay.Load(lID) Then Return lDay
+            lDay.AccountingDate = pDay.Date
+            lDay.Save()
+            Return lDay
+        End Function
+
+        Private Sub SetDay(ByVal pDay As Date)
+            If _Day <> pDay.Date Then _AccountingDate = Nothing
+            _Day = pDay.Date
+        End Sub
 
         Private Sub LoadWhere(ByVal pWhere As String, ByVal ParamArray pParams() As Common.DbParameter)
             LoadBySQL("SELECT * FROM tblCloseout WHERE " & pWhere, pParams)
         End Sub
 
         Public Sub LoadByCloseoutDate(ByVal pDate As Date)
+            SetDay(pDate)
             LoadWhere("CloseoutDate >= @Day AND CloseoutDate < @NextDay", _DB.Param("@Day", pDate.Date), _DB.Param("@NextDay", pDate.Date.AddDays(1)))
         End Sub
 
         Public Sub LoadByCashierByUserIDCloseoutDate(ByVal pUserID As Integer, ByVal pDate As Date)
+            SetDay(pDate)
             LoadWhere("CashierByUserID = @UserID AND CloseoutDate >= @Day AND CloseoutDate < @NextDay", _DB.Param("@UserID", pUserID), _DB.Param("@Day", pDate.Date), _DB.Param("@NextDay", pDate.Date.AddDays(1)))
         End Sub
 
