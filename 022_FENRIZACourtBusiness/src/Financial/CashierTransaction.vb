@@ -182,11 +182,68 @@ Namespace FENRIZA.Court.Business
             OBOCasePartyID = pMF.OBOCasePartyID
         End Sub
 
+        ''' <summary>Whether the accounting day of the transaction's cashier date is closed.</summary>
+        Public Function AccountingDateIsClosed() As Boolean
+            If CashierDate = Date.MinValue Then Return False
+            Return CIntFromObj(Scalar(_DB, "SELECT COUNT(*) FROM tblAccountingDate WHERE AccountingDate >= @Day AND AccountingDate < @NextDay AND CloseDate IS NOT NULL", "@Day", CashierDate.Date, "@NextDay", CashierDate.Date.AddDays(1))) > 0
+        End Function
+
+        ''' <summary>
+        ''' Reverses the receipt on pDate by the user: its details are voided and what they paid is
+        ''' taken back from the case fees, its payments are voided. Nothing is done, and the
+        ''' reasons come back, when a check that is not void was written from it or its
+        ''' accounting day is closed. pSave stores the details and payments.
+        ''' </summary>
+        Public Function ReverseTransaction(ByVal pDate As Date, ByVal pUserID As Integer, ByVal pSave As Boolean) As Text.StringBuilder
+            Dim lReasons As New Text.StringBuilder
+            Dim lChecks As DataTable = Table(_DB, "SELECT DISTINCT c.CheckNumber FROM tblCheckDetail d JOIN tblCheck c ON c.CheckID = d.CheckID WHERE (d.TransactionID = @ID OR d.OriginatingTransactionID = @ID) AND c.VoidDate IS NULL AND c.Status <> @Void",
+                "@ID", TransactionID, "@Void", CInt(eCheckStatus.Void))
+            For Each lRow As DataRow In lChecks.Rows
+                lReasons.AppendLine("Check " & CStrFromObj(lRow(0)) & " was written from this receipt; void the check first.")
+            Next
+            If pDate.Date <> CashierDate.Date AndAlso AccountingDateIsClosed() Then lReasons.AppendLine("The accounting date of this receipt is closed.")
+            If lReasons.Length > 0 Then Return lReasons
+            Dim lDate As Date = If(pDate = Date.MinValue, _DB.GetCurrentDateTime, pDate)
+            For Each lDetail As cTransactionDetail In TransactionDetails.Where(Function(d) d.VoidDate = Date.MinValue).ToList
+                lDetail.ReverseEntries(lDate, pUserID, CashierDate, Nothing)
+            Next
+            For Each lPayment As cTransactionPayment In TransactionPayments.Where(Function(p) p.VoidDate = Date.MinValue)
+                lPayment.VoidDate = lDate
+                lPayment.VoidByUserID = pUserID
+            Next
+            If pSave Then
+                TransactionDetails.Save()
+                TransactionPayments.Save()
+            End If
+            Return lReasons
+        End Function
+
         ''' <summary>Posts the cashier's receipt: takes it in (LoadFromMasterFinancial) and completes the transaction.</summary>
         Public Sub PostCMF(ByVal pMF As cMasterFinancial)
             LoadFromMasterFinancial(pMF, True)
             RaiseEvent UpdateMessage("Saving the transaction...")
             SaveTransaction(False)
+        End Sub
+
+    End Class
+
+    Partial Public Class cTransactionDetail
+
+        ''' <summary>
+        ''' Voids the entry on pDate by the user and takes what it applied back from its case fee
+        ''' (stored at once); a voided entry is left as it is.
+        ''' </summary>
+        Public Sub ReverseEntries(ByVal pDate As Date, ByVal pUserID As Integer, ByVal pGLDate As Date, ByVal pTag As Object)
+            If VoidDate <> Date.MinValue Then Exit Sub
+            VoidDate = If(pDate = Date.MinValue, _DB.GetCurrentDateTime, pDate)
+            VoidByUserID = pUserID
+            If CaseFeeID > 0 AndAlso Not IsNew Then
+                Dim lCaseFee As New cCaseFee(_DB)
+                If lCaseFee.Load(CaseFeeID) Then
+                    lCaseFee.ApplyPayment(-SignedAmount)
+                    lCaseFee.Save()
+                End If
+            End If
         End Sub
 
     End Class
