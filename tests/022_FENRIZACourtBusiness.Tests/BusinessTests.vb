@@ -368,4 +368,30 @@ Public Class BusinessTests
         _DL.Globals.ClearGlobals("tblFieldDefault")
     End Sub
 
+    <Fact>
+    Public Sub ListActionRunsItsTaskQueriesForEachCase()
+        Dim lCase1 As cCase = NewCase(), lCase2 As cCase = NewCase()
+        Dim lQuery As New cQuery(_DL.DataBase, _DL.Globals) With {.QueryKey = "A" & lCase1.CaseID, .QueryText = "UPDATE tblCase SET CaseStyle = @Style WHERE CaseID = @CaseID"}
+        lQuery.QueryFields.Add(New cQueryField(_DL.DataBase) With {.FieldName = "CaseID", .SourceObject = "cCase"})
+        lQuery.QueryFields.Add(New cQueryField(_DL.DataBase) With {.FieldName = "Style"})
+        lQuery.Save()
+        Dim lAction As New cAction(_DL.DataBase) With {.ActionKey = "SetStyle", .Description = "Set style"}
+        lAction.Save()
+        Dim lTask As New cActionTask(_DL.DataBase) With {.ActionID = lAction.ID, .RunQueryID = lQuery.ID}
+        lTask.Save()
+        _DL.Globals.ClearGlobals("tblQuery")
+        Dim lList As New List(Of cActionListInfo)
+        For Each lOne As cCase In {lCase1, lCase2}
+            lList.Add(New cActionListInfo(lOne, New List(Of cActionColumnInfo) From {New cActionColumnInfo("Style", "", "Style", 0, "Styled " & lOne.CaseID)}))
+        Next
+        Dim lLoaded As New cAction(_DL.DataBase)
+        lLoaded.Load(lAction.ID)
+        Assert.Equal(2, lLoaded.PerformActionMultiCases(lList))
+        For Each lOne As cCase In {lCase1, lCase2}
+            Dim lStored As New cCase(_DL.DataBase)
+            lStored.Load(lOne.CaseID)
+            Assert.Equal("Styled " & lOne.CaseID, lStored.CaseStyle)
+        Next
+    End Sub
+
 End Class

@@ -20,6 +20,13 @@ CREATE TABLE tblAccountingDate (
 )
 GO
 
+CREATE TABLE tblAction (
+    ActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    ActionKey NVARCHAR(255) NULL
+)
+GO
+
 CREATE TABLE tblActionTask (
     ActionTaskID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RunQueryID INT NULL,
@@ -160,7 +167,24 @@ CREATE TABLE tblBondType (
     DefaultIssueDate BIT NULL,
     RequireChargeLink BIT NULL,
     SuretyBondBehavior BIT NULL,
-    BondTypeCode NVARCHAR(255) NULL
+    BondTypeCode NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    SequenceNumberID INT NULL,
+    HoldFeeID INT NULL,
+    PaymentTypeID INT NULL,
+    PostDocketCodeID INT NULL,
+    RequireCourtEvent BIT NULL,
+    RequireDefendantInfoToPost BIT NULL,
+    RequireDepositorParty BIT NULL,
+    RequireIssuedDate BIT NULL,
+    RequirePayFeesOnRelease BIT NULL,
+    RequireChargesDisposedToRelease BIT NULL,
+    PropmptForReceiptOnRelease BIT NULL,
+    ShowInsuranceInfo BIT NULL,
+    UseForFeesFines BIT NULL,
+    WarnIfBookingNumberNotFound BIT NULL,
+    ShowOriginalCase BIT NULL,
+    SavePayEstreatureTransaction BIT NULL
 )
 GO
 
@@ -293,7 +317,13 @@ CREATE TABLE tblCaseBond (
     AssignedToCountry NVARCHAR(255) NULL,
     DepositorCountry NVARCHAR(255) NULL,
     CurrentBondStatusID INT NULL,
-    InsurerPartyID INT NULL
+    InsurerPartyID INT NULL,
+    PaymentTypeID INT NULL,
+    RevokeDate DATETIME NULL,
+    SurrenderDate DATETIME NULL,
+    JudgmentDate DATETIME NULL,
+    ForfeitBondFeeID INT NULL,
+    ForfeitTransactionID INT NULL
 )
 GO
 
@@ -628,7 +658,8 @@ CREATE TABLE tblCaseDocket (
     ActionFinalized BIT NULL,
     ActionFinalizedByUserID INT NULL,
     ActionFinalizedDate DATETIME NULL,
-    DocumentActionDate DATETIME NULL
+    DocumentActionDate DATETIME NULL,
+    QueryID INT NULL
 )
 GO
 
@@ -650,7 +681,7 @@ CREATE TABLE tblCaseEmail (
     SentByUserID INT NULL,
     Body NVARCHAR(MAX) NULL,
     CaseID INT NULL,
-    ToAddresses NVARCHAR(MAX) NULL,
+    ToAddresses NVARCHAR(255) NULL,
     CreateDate DATETIME NULL
 )
 GO
@@ -1126,7 +1157,7 @@ CREATE TABLE tblCaseProcessAction (
     SetBondAmount DECIMAL(18,2) NULL,
     StatusCaseDocketID INT NULL,
     ArrestOBTSNumber NVARCHAR(255) NULL,
-    IssuanceNotes NVARCHAR(MAX) NULL,
+    IssuanceNotes NVARCHAR(255) NULL,
     OriginatingCaseNumber NVARCHAR(255) NULL,
     ArrestPartyAgencyID INT NULL,
     ModifyByUserID INT NULL,
@@ -1418,7 +1449,57 @@ CREATE TABLE tblCitation (
     CompanionCitation BIT NULL,
     Crash BIT NULL,
     BatchID INT NULL,
-    BatchSummaryID INT NULL
+    BatchSummaryID INT NULL,
+    AggressiveDriver BIT NULL,
+    CommercialVehicle BIT NULL,
+    ConstructionZone BIT NULL,
+    CriminalCourtAppearanceRequired BIT NULL,
+    DLSeized BIT NULL,
+    DUILicenseSurrendered BIT NULL,
+    DUIRefused BIT NULL,
+    DUITemporaryPermitEligible BIT NULL,
+    DirectionE BIT NULL,
+    DirectionN BIT NULL,
+    DirectionS BIT NULL,
+    DirectionW BIT NULL,
+    FatalInjury BIT NULL,
+    HazardousMaterials BIT NULL,
+    InfractionCourtAppearanceRequired BIT NULL,
+    Injury BIT NULL,
+    Motorcycle BIT NULL,
+    OfficerDeliveryVerification BIT NULL,
+    OfficerReExam BIT NULL,
+    PropertyDamage BIT NULL,
+    SchoolZone BIT NULL,
+    SeriousInjury BIT NULL,
+    SixteenPassengerVehicle BIT NULL,
+    ViolationDUI BIT NULL,
+    AdditionalAlcoholLevel DECIMAL(18,2) NULL,
+    AlcoholLevel DECIMAL(18,2) NULL,
+    PropertyDamageAmount DECIMAL(18,2) NULL,
+    DistanceFeet INT NULL,
+    DistanceMiles INT NULL,
+    OfNode INT NULL,
+    Officer2ID INT NULL,
+    FHPID INT NULL,
+    MethodOfArrest INT NULL,
+    VehicleTagExpirationYear INT NULL,
+    VehicleYear INT NULL,
+    DUILicenseNotSurrenderedReason NVARCHAR(255) NULL,
+    DUITemporaryPermitNotEligibleReason NVARCHAR(255) NULL,
+    Officer2Information NVARCHAR(255) NULL,
+    OfficerInformation NVARCHAR(255) NULL,
+    OtherComments NVARCHAR(255) NULL,
+    RoadType NVARCHAR(255) NULL,
+    SpeedMeasuringDevice NVARCHAR(255) NULL,
+    VehicleColor NVARCHAR(255) NULL,
+    VehicleMake NVARCHAR(255) NULL,
+    VehicleState NVARCHAR(255) NULL,
+    VehicleStyle NVARCHAR(255) NULL,
+    VehicleTagNumber NVARCHAR(255) NULL,
+    VehicleTrailerTagNumber NVARCHAR(255) NULL,
+    Status NVARCHAR(255) NULL,
+    ViolationTime DATETIME NULL
 )
 GO
 
@@ -1790,7 +1871,14 @@ CREATE TABLE tblDocument (
     ExpectedPageCount INT NULL,
     DocumentImage VARBINARY(MAX) NULL,
     OriginalDocumentShare NVARCHAR(255) NULL,
-    OriginalDocumentImage VARBINARY(MAX) NULL
+    OriginalDocumentImage VARBINARY(MAX) NULL,
+    eRecordID INT NULL,
+    RedactStatus INT NULL,
+    AppealID INT NULL,
+    ImportFilePartyID INT NULL,
+    ImageType NVARCHAR(255) NULL,
+    DocumentDescription NVARCHAR(255) NULL,
+    ImportFileDelimeter NVARCHAR(255) NULL
 )
 GO
 
@@ -2028,7 +2116,23 @@ CREATE TABLE tblFHP (
     FHPID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CitationNumber NVARCHAR(255) NULL,
     Section NVARCHAR(255) NULL,
-    SubSection NVARCHAR(255) NULL
+    SubSection NVARCHAR(255) NULL,
+    DriverFirstName NVARCHAR(255) NULL,
+    DriverMiddleName NVARCHAR(255) NULL,
+    DriverLastName NVARCHAR(255) NULL,
+    DriverSuffix NVARCHAR(255) NULL,
+    StreetAddress NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    StateofDriversAddress NVARCHAR(255) NULL,
+    ZipCode NVARCHAR(255) NULL,
+    BirthDate NVARCHAR(255) NULL,
+    Sex NVARCHAR(255) NULL,
+    Height NVARCHAR(255) NULL,
+    DriverLicenseState NVARCHAR(255) NULL,
+    DriverLicenseNumber NVARCHAR(255) NULL,
+    DriverLicenseClass NVARCHAR(255) NULL,
+    DriverLicenseExpireYear NVARCHAR(255) NULL,
+    Telephone NVARCHAR(255) NULL
 )
 GO
 
@@ -2054,7 +2158,9 @@ CREATE TABLE tblFieldDefault (
     LookupRequired BIT NULL,
     LookupAllowNull BIT NULL,
     ExportTypeID INT NULL,
-    LookupValueField NVARCHAR(255) NULL
+    LookupValueField NVARCHAR(255) NULL,
+    FieldVisible BIT NULL,
+    IsRequired BIT NULL
 )
 GO
 
@@ -2497,7 +2603,11 @@ CREATE TABLE tblPaymentPlan (
     CurrentStatus NVARCHAR(255) NULL,
     CaseLienID INT NULL,
     CaseID INT NULL,
-    TermAmount DECIMAL(18,2) NULL
+    TermAmount DECIMAL(18,2) NULL,
+    SentToCollections BIT NULL,
+    SentToCollectionsDate DATETIME NULL,
+    SentToCollectionsAmount DECIMAL(18,2) NULL,
+    ServiceFeeAmount DECIMAL(18,2) NULL
 )
 GO
 
@@ -2792,7 +2902,12 @@ CREATE TABLE tblRecurrence (
     NumberWeeks NVARCHAR(255) NULL,
     Weekdays NVARCHAR(255) NULL,
     NumberMonths INT NULL,
-    DayOfMonth NVARCHAR(255) NULL
+    DayOfMonth NVARCHAR(255) NULL,
+    RecurrenceType INT NULL,
+    RecurrenceEndType INT NULL,
+    RecurrenceMonthType INT NULL,
+    RecurrenceMonthDay INT NULL,
+    RecurrenceMonthDayType INT NULL
 )
 GO
 
@@ -2932,7 +3047,7 @@ CREATE TABLE tblScanBatchQueueType (
     AutoPrintDocketLabel BIT NULL,
     AutoDisplayCaseSearch BIT NULL,
     ShowReferenceNumberField BIT NULL,
-    ViewStyle INT NULL
+    ViewStyle NVARCHAR(255) NULL
 )
 GO
 
@@ -3069,7 +3184,12 @@ CREATE TABLE tblStorageItemType (
     ApplicationKey NVARCHAR(255) NULL,
     PurgeTempStorageLocationID INT NULL,
     Description NVARCHAR(255) NULL,
-    ItemAccessRightName NVARCHAR(255) NULL
+    ItemAccessRightName NVARCHAR(255) NULL,
+    CheckinRightName NVARCHAR(255) NULL,
+    CheckoutRightName NVARCHAR(255) NULL,
+    TransferRightName NVARCHAR(255) NULL,
+    SetHomeLocRightName NVARCHAR(255) NULL,
+    CheckCourtTypeAccess BIT NULL
 )
 GO
 
