@@ -23,7 +23,7 @@ namespace Infragistics.Win.Misc
         public GroupBoxBorderStyle BorderStyle { get; set; }
         public UIElementBorderStyle HeaderBorderStyle { get; set; }
         public GroupBoxCaptionAlignment CaptionAlignment { get; set; }
-        public Padding ContentPadding { get => Padding; set => Padding = value; }
+        public GroupBoxPadding ContentPadding => new GroupBoxPadding(this);
         public bool UseAppStyling { get; set; }
         public bool SupportThemes { get; set; }
         public bool WrapText { get; set; }
@@ -31,6 +31,17 @@ namespace Infragistics.Win.Misc
         public DefaultableBoolean UseOsThemes { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
+    }
+
+    /// <summary>The group box's content padding, each side set on its Padding.</summary>
+    public class GroupBoxPadding
+    {
+        readonly Control _box;
+        public GroupBoxPadding(Control box) { _box = box; }
+        public int Left { get => _box.Padding.Left; set => _box.Padding = new Padding(value, Top, Right, Bottom); }
+        public int Top { get => _box.Padding.Top; set => _box.Padding = new Padding(Left, value, Right, Bottom); }
+        public int Right { get => _box.Padding.Right; set => _box.Padding = new Padding(Left, Top, value, Bottom); }
+        public int Bottom { get => _box.Padding.Bottom; set => _box.Padding = new Padding(Left, Top, Right, value); }
     }
 
     /// <summary>The content panel of an expandable group box.</summary>

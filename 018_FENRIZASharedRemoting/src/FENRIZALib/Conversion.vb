@@ -111,6 +111,12 @@ Namespace FENRIZALib
             End Try
         End Function
 
+        ''' <summary>The text as the type of that name (a System type such as "Int32" or "DateTime", or a full name).</summary>
+        Public Function StringToTypedObject(ByVal pTypeName As String, ByVal pText As String) As Object
+            Dim lType As Type = If(Type.GetType(pTypeName, False, True), Type.GetType("System." & pTypeName, False, True))
+            Return If(lType Is Nothing, pText, StringToTypedObject(pText, lType))
+        End Function
+
         ''' <summary>Names an object for messages: its type name and, for business objects, its ID.</summary>
         Public Function GetObjectName(ByVal pObject As Object) As String
             If pObject Is Nothing Then Return "(Nothing)"

@@ -174,6 +174,24 @@ Namespace FENRIZA.SharedRemoting
             Return _Items.Contains(pItem)
         End Function
 
+        ''' <summary>Whether an item of that ID is in the collection.</summary>
+        Public Function Contains(ByVal pID As Integer) As Boolean
+            Return _Items.Any(Function(i) i.ID = pID)
+        End Function
+
+        ''' <summary>Takes out the item of that ID, as Remove(item) does.</summary>
+        Public Sub Remove(ByVal pID As Integer)
+            Dim lItem As T = _Items.FirstOrDefault(Function(i) i.ID = pID)
+            If lItem IsNot Nothing Then Remove(lItem)
+        End Sub
+
+        ''' <summary>How many items fit the condition.</summary>
+        Public ReadOnly Property Count(ByVal pWhere As Func(Of T, Boolean)) As Integer
+            Get
+                Return Enumerable.Count(_Items, pWhere)
+            End Get
+        End Property
+
         Public Function IndexOf(ByVal pItem As T) As Integer
             Return _Items.IndexOf(pItem)
         End Function
