@@ -134,4 +134,43 @@ Public Class FinancialTests
         Assert.Equal(90D, CDec(lPlan.PaymentPlanSchedules.OrderBy(Function(s) s.PaymentDueDate).Last.AmountDue))
     End Sub
 
+    <Fact>
+    Public Sub SplitCheckWritesAShareOfWhatIsUsedToEachPayee()
+        Dim lCheck As New cCheck(_DL.DataBase) With {.CheckName = "Depositor", .Status = eCheckStatus.Pending}
+        Dim lBond As cCheckDetail = lCheck.AddDetail(0, 0, 0, 60D, "bond refund", 0)
+        Dim lFees As cCheckDetail = lCheck.AddDetail(0, 0, 0, 40D, "fees", 0)
+        lCheck.Save()
+        Dim lMessage As String = ""
+        Assert.True(lCheck.IsSplitable(lMessage))
+
+        Dim lSplit As New cSplitCheck(lCheck)
+        lSplit.Details(0).UsedAmount = 60D
+        lSplit.Details(1).UsedAmount = 10D
+        Dim lFirst As cSplitInfo = lSplit.CreateSplit
+        Assert.Equal(70D, lFirst.SplitAmount)
+        lFirst.SplitAmount = 50D
+        Dim lSecond As cSplitInfo = lSplit.CreateSplit
+        Assert.Equal(20D, lSecond.SplitAmount)
+        Assert.Equal(0D, lSecond.AmountAvailable)
+        Assert.False(lSecond.IsValid)
+        For Each lShare As cSplitInfo In lSplit.Splits
+            lShare.CheckName = "Payee " & lShare.Index
+            lShare.Address1 = "1 Main"
+            lShare.City = "Town"
+            lShare.State = "ST"
+            lShare.Zip = "00000"
+            Assert.True(lShare.IsValid)
+        Next
+
+        cCheck.SplitChecks({lSplit})
+        Assert.Equal(30D, lCheck.CheckAmount)
+        Assert.Equal(0D, lBond.InvoiceAmount)
+        Assert.Equal(30D, lFees.InvoiceAmount)
+        Dim lNew As New cChecks(_DL.DataBase)
+        lNew.LoadBySQL("SELECT * FROM tblCheck WHERE CheckID > @ID ORDER BY CheckID", _DL.DataBase.Param("@ID", lCheck.CheckID))
+        Dim lSecondCheck As cCheck = lNew.Single(Function(c) c.CheckName = "Payee 1")
+        Assert.Equal(20D, lSecondCheck.CheckAmount)
+        Assert.Equal({10D, 10D}, lSecondCheck.CheckDetails.Select(Function(d) d.InvoiceAmount).ToArray)
+    End Sub
+
 End Class
