@@ -394,4 +394,24 @@ Public Class BusinessTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub CasePartyAddressAndFieldTypes()
+        Dim lCase As cCase = NewCase()
+        Dim lParty As New cParty(_DL.DataBase, _DL.Globals) With {.PartyCode = "A" & lCase.CaseID}
+        lParty.Save()
+        Dim lAddress As New cPartyAddress(_DL.DataBase) With {.PartyID = lParty.ID, .Address1 = "1 Main St", .City = "Springfield", .State = "IL", .Zip = "62701"}
+        lAddress.Save()
+        Dim lCaseParty As New cCaseParty(_DL.DataBase, _DL.Globals) With {.CaseID = lCase.CaseID, .PartyID = lParty.ID, .CasePartyType = "DEF"}
+        lCaseParty.Save()
+        Assert.Null(lCaseParty.CasePartyAddress)
+        Dim lLink As New cCasePartyAddress(_DL.DataBase) With {.CasePartyID = lCaseParty.ID, .PartyAddressID = lAddress.ID}
+        lLink.Save()
+        Dim lStored As New cCaseParty(_DL.DataBase, _DL.Globals)
+        lStored.Load(lCaseParty.ID)
+        Assert.Equal("1 Main St", lStored.CasePartyAddress.Address1)
+        Assert.Equal("Springfield, IL 62701", lStored.CasePartyAddress.CityStateZip)
+        Assert.Equal(GetType(Date), New cFieldDefault With {.FieldType = "DateTime"}.GetFieldTypeDataType)
+        Assert.Equal(GetType(String), New cFieldDefault With {.FieldType = ""}.GetFieldTypeDataType)
+    End Sub
+
 End Class

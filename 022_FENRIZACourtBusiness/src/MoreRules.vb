@@ -1,0 +1,128 @@
+' Further small members the screens use: fee kinds, note kinds and who may change a note, a field
+' default's data type, a case party's address, a redemption's finalization, the charge grid's
+' running number, and whether parties carry family IDs.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cBaseFee
+        ''' <summary>What a fee is for (tblFee.FeeType).</summary>
+        Public Enum FeeTypes
+            CaseFee = 0
+            Fine = 1
+            Restitution = 2
+            Bond = 3
+            Arrest = 4
+            Drawdown = 5
+            PaymentAgreement = 6
+            PaymentPlan = 7
+            Voucher = 8
+            CaseInfraction = 9
+            ChargeInfraction = 10
+            ChargeSetFine = 11
+            Fine_Variable_Count = 12
+            Flat_Amount = 13
+            Percent = 14
+            TrafficSchool = 15
+        End Enum
+    End Class
+
+    Partial Public Class cFee
+        ''' <summary>How a fee's amount is figured; Restitution has the value of FeeTypes.Restitution.</summary>
+        Public Enum eFeeTypes
+            Monetary = 0
+            Count = 16
+            Rate = 17
+            Restitution = FeeTypes.Restitution
+            Other = 18
+        End Enum
+    End Class
+
+    Partial Public Class cBaseCaseNote
+        ''' <summary>Who may read a note.</summary>
+        Public Enum NoteTypeEnum
+            NotePublic = 0
+            NotePrivate = 1
+            NoteJudge = 2
+            NoteCourt = 3
+        End Enum
+    End Class
+
+    Partial Public Class cCaseNote
+        ''' <summary>A new note, or one the logged-in user wrote, may be changed.</summary>
+        Public ReadOnly Property LoggedInUserCanUpdate As Boolean
+            Get
+                Dim lUser As FENRIZALib.FENRIZAUser = If(CourtDataLayer.DLShared Is Nothing, Nothing, CourtDataLayer.DLShared.CurrentUser)
+                Return IsNew OrElse (lUser IsNot Nothing AndAlso CreateByUserID = lUser.PartyID)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cFieldDefault
+        ''' <summary>The .NET type of the field's FieldType (Date, Integer, Decimal/Money, Boolean; else String).</summary>
+        Public Function GetFieldTypeDataType() As Type
+            Select Case If(FieldType, "").Trim.ToLowerInvariant
+                Case "date", "datetime", "time", "smalldatetime" : Return GetType(Date)
+                Case "integer", "int", "number", "long", "smallint" : Return GetType(Integer)
+                Case "decimal", "money", "currency", "double", "float", "amount" : Return GetType(Decimal)
+                Case "boolean", "bit", "bool", "checkbox", "yesno" : Return GetType(Boolean)
+                Case Else : Return GetType(String)
+            End Select
+        End Function
+    End Class
+
+    Partial Public Class cCaseParty
+        ''' <summary>The address the case uses for the party (its first case party address), if any.</summary>
+        Public ReadOnly Property CasePartyAddress As cCasePartyAddress
+            Get
+                Return CasePartyAddresses.Cast(Of cCasePartyAddress).FirstOrDefault(Function(a) Not a.IsDeleted)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCasePartyAddress
+        Public ReadOnly Property Address1 As String
+            Get
+                Return If(PartyAddress Is Nothing, "", PartyAddress.Address1)
+            End Get
+        End Property
+
+        Public ReadOnly Property Address2 As String
+            Get
+                Return If(PartyAddress Is Nothing, "", PartyAddress.Address2)
+            End Get
+        End Property
+
+        ''' <summary>"City, ST 12345" of the address.</summary>
+        Public ReadOnly Property CityStateZip As String
+            Get
+                If PartyAddress Is Nothing Then Return ""
+                Return (If(PartyAddress.City, "") & If(String.IsNullOrEmpty(PartyAddress.City) OrElse String.IsNullOrEmpty(PartyAddress.State), " ", ", ") & If(PartyAddress.State, "") & " " & If(PartyAddress.Zip, "")).Trim
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCaseRedemption
+        ''' <summary>A redemption is finalized once it has a finalize date.</summary>
+        Public ReadOnly Property IsFinalized As Boolean
+            Get
+                Return FinalizeDate > Date.MinValue
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCaseCharge
+        ''' <summary>The charge's row number in the charge grid while it is shown (not stored).</summary>
+        Public Property TempChargeCount As Integer
+    End Class
+
+    Partial Public Class cParty
+        ''' <summary>Parties carry a family ID when the setting FamilyIDActive is True.</summary>
+        Public Shared ReadOnly Property FamilyIDActive As Boolean
+            Get
+                Dim lGlobals As cGlobal = CourtDataLayer.GlobalsShared
+                If lGlobals Is Nothing Then Return False
+                Return CBoolFromObj(lGlobals.Settings.GetSettingValue("FamilyIDActive"))
+            End Get
+        End Property
+    End Class
+
+End Namespace
