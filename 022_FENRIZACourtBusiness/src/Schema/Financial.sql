@@ -91,3 +91,5 @@ ALTER TABLE tblCaseBond ADD ForfeitBondFeeID INT NULL
 GO
 ALTER TABLE tblCaseBond ADD ForfeitTransactionID INT NULL
 GO
+ALTER TABLE tblCaseFeeDisbursement ADD FeeDisbursementType INT NULL
+GO
