@@ -20,9 +20,18 @@ Namespace FENRIZA.Court.Business
             OnValueChanged(e.PropertyName, e.PropertyName)
         End Sub
 
-        ''' <summary>The case's court type; before there is a case, the default court type of the citation's statute.</summary>
-        Public ReadOnly Property CourtType As cCourtType
+        Private _CourtType As cCourtType
+
+        ''' <summary>
+        ''' The court type the entry gave the citation; else the case's, and before there is a case
+        ''' the default court type of the citation's statute.
+        ''' </summary>
+        Public Property CourtType As cCourtType
+            Set(ByVal value As cCourtType)
+                _CourtType = value
+            End Set
             Get
+                If _CourtType IsNot Nothing Then Return _CourtType
                 If CaseID > 0 AndAlso ParentCase IsNot Nothing Then Return ParentCase.CourtType
                 Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
                 Dim lStatute As cStatute = If(lGlobals Is Nothing, Nothing, lGlobals.Statutes.GetByID(If(InitialStatuteID > 0, InitialStatuteID, StatuteID)))
@@ -48,6 +57,11 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCitations
 
+        ''' <summary>The citations' numbers.</summary>
+        Public Shared Widening Operator CType(ByVal pCitations As cCitations) As List(Of String)
+            Return pCitations.Select(Function(c) c.CitationNumber).ToList
+        End Operator
+
         Public Sub AddItem(ByVal pCitation As cCitation)
             Add(pCitation)
         End Sub
@@ -61,6 +75,18 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cBatch
+
+        ''' <summary>Who made the batch.</summary>
+        <DBColumn("int")>
+        Public Property CreateByUserID As Integer
+            Get
+                Return CIntFromObj(GetValue("CreateByUserID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CreateByUserID", value)
+            End Set
+        End Property
+
         ''' <summary>The count of citations not complete, kept by the batch search; -1 until it is counted.</summary>
         Public Property CitationsCountNotComplete As Integer = -1
     End Class
@@ -141,6 +167,17 @@ Namespace FENRIZA.Court.Business
         ''' <summary>Set while a screen shows the charge without letting it be changed.</summary>
         Public Property BaseObjectReadOnly As Boolean
 
+        ''' <summary>
+        ''' Gives the case the fees that the charge's statute brings and it does not hold yet for
+        ''' this charge (the other settings are the citation entry's and change nothing here).
+        ''' </summary>
+        Public Sub UpdateCaseFees(ByVal pShowMessages As Boolean, ByVal pReason As String)
+            If ParentCase Is Nothing OrElse CurrentPhaseStatute Is Nothing Then Exit Sub
+            For Each lStatuteFee As cStatuteFee In CurrentPhaseStatute.StatuteFees
+                If Not ParentCase.CaseFees.Any(Function(f) f.FeeID = lStatuteFee.FeeID AndAlso f.CaseChargeID = CaseChargeID) Then ParentCase.CaseFees.AddCaseFee(lStatuteFee.FeeID, Me)
+            Next
+        End Sub
+
         ''' <summary>A new citation of the charge's case and statute.</summary>
         Public Function CreateCitationForCharge() As cCitation
             Dim lCitation As New cCitation(_DB, TryCast(GlobalClass, cGlobal))
@@ -149,6 +186,56 @@ Namespace FENRIZA.Court.Business
             lCitation.StatuteID = CurrentPhaseStatuteID
             Return lCitation
         End Function
+
+    End Class
+
+    Partial Public Class cEventTypes
+        ''' <summary>The global event types of those IDs.</summary>
+        Public Shared Widening Operator CType(ByVal pEventTypeIDs As List(Of Integer)) As cEventTypes
+            Dim lTypes As New cEventTypes()
+            Dim lGlobals As cGlobal = TryCast(FENRIZABaseClassItem.GlobalClass, cGlobal)
+            If lGlobals IsNot Nothing Then lTypes.Items.AddRange(lGlobals.EventTypes.Where(Function(t) pEventTypeIDs.Contains(t.EventTypeID)))
+            Return lTypes
+        End Operator
+    End Class
+
+    Partial Public Class cTemplateHighlight
+        ''' <summary>A new highlight of the template, with a place for each of its objects.</summary>
+        Public Sub Initialize(ByVal pTemplate As cTemplate)
+            TemplateID = pTemplate.TemplateID
+            HighlightDescription = "New Template"
+            For Each lObject As cTemplateObject In pTemplate.TemplateObjects
+                TemplateHighlightTemplateObjects.CreateNew().TemplateObjectID = lObject.TemplateObjectID
+            Next
+        End Sub
+    End Class
+
+    Partial Public Class cDocuments
+
+        ''' <summary>The pages of one document (its sequence).</summary>
+        Public Overloads ReadOnly Property Count(ByVal pDocumentSequence As Integer) As Integer
+            Get
+                Return Items.Where(Function(d) d.DocumentSequence = pDocumentSequence).Count
+            End Get
+        End Property
+
+        ''' <summary>The scanned pages filed under the citation.</summary>
+        Public Shared Function LoadDocumentsForCitation(ByVal pCitationID As Integer) As cDocuments
+            Dim lDocuments As New cDocuments()
+            lDocuments._DB = DB()
+            lDocuments.LoadBySourceTableIDSourceTableName(pCitationID, "tblCitation")
+            Return lDocuments
+        End Function
+
+        ''' <summary>Takes the page out of its document; the pages after it move up one.</summary>
+        Public Sub DeletePage(ByVal pDocumentSequence As Integer, ByVal pPageSequence As Integer)
+            Dim lPage As cDocument = GetByDocumentSequencePageSequence(pDocumentSequence, pPageSequence)
+            If lPage Is Nothing Then Exit Sub
+            Remove(lPage)
+            For Each lDocument As cDocument In Items.Where(Function(d) d.DocumentSequence = pDocumentSequence AndAlso d.PageSequence > pPageSequence)
+                lDocument.PageSequence -= 1
+            Next
+        End Sub
 
     End Class
 

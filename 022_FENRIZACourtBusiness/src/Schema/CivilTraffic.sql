@@ -80,3 +80,4 @@ ALTER TABLE tblCourtType ADD
     CCISExportType NVARCHAR(255) NULL,
     UCNCourtType NVARCHAR(255) NULL,
     DefaultJudgeID INT NULL
+ALTER TABLE tblBatch ADD CreateByUserID INT NULL
