@@ -2,6 +2,30 @@
 ' screens show them: what each is, its home path, its special checkout rights and their edits.
 Namespace FENRIZA.Court.Business
 
+    ''' <summary>An item's part in a group of stored items.</summary>
+    Public Enum enumGroupType
+        None = 0
+        NotInGroup = 1
+        Group = 2
+        GroupMember = 3
+        MainItem = 4
+    End Enum
+
+    Partial Public Class cStorageItem
+
+        ''' <summary>The item's part in a group, stored by name in GroupType; an item with none is in no group.</summary>
+        Public Property eGroupType As enumGroupType
+            Get
+                Dim lType As enumGroupType
+                Return If([Enum].TryParse(If(GroupType, ""), True, lType), lType, If(String.IsNullOrEmpty(GroupType), enumGroupType.NotInGroup, enumGroupType.None))
+            End Get
+            Set(ByVal value As enumGroupType)
+                GroupType = value.ToString
+            End Set
+        End Property
+
+    End Class
+
     Public Enum enumStorageDisplayType
         Location = 0
         Container = 1
@@ -67,7 +91,7 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Private ReadOnly Property IStorage_StorageDescription As String Implements IStorage.StorageDescription
+        Public ReadOnly Property StorageDescription As String Implements IStorage.StorageDescription
             Get
                 Return If(Description, "")
             End Get
@@ -111,7 +135,7 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Private ReadOnly Property IStorage_StorageDescription As String Implements IStorage.StorageDescription
+        Public ReadOnly Property StorageDescription As String Implements IStorage.StorageDescription
             Get
                 Return If(Description, "")
             End Get
@@ -185,7 +209,33 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cStorageLocation
+        <DBColumn("bit")>
+        Public Property Active As Boolean
+            Get
+                Return CBoolFromObj(GetValue("Active"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("Active", value)
+            End Set
+        End Property
+
+    End Class
+
     Partial Public Class cStorageContainer
+
+        ''' <summary>How many items the container holds.</summary>
+        Public ReadOnly Property CurrentNumberStorageItems As Integer
+            Get
+                Return If(IsNew, 0, StorageItems.Count)
+            End Get
+        End Property
+
+        Public ReadOnly Property ItemCount As Integer
+            Get
+                Return CurrentNumberStorageItems
+            End Get
+        End Property
 
         ''' <summary>The container's place: its location's description.</summary>
         Public ReadOnly Property HomePath As String

@@ -36,3 +36,5 @@ ALTER TABLE tblDocument ADD DocumentDescription NVARCHAR(255) NULL
 GO
 ALTER TABLE tblDocument ADD ImportFileDelimeter NVARCHAR(255) NULL
 GO
+ALTER TABLE tblStorageLocation ADD Active BIT NULL
+GO
