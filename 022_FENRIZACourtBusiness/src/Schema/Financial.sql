@@ -93,3 +93,5 @@ ALTER TABLE tblCaseBond ADD ForfeitTransactionID INT NULL
 GO
 ALTER TABLE tblCaseFeeDisbursement ADD FeeDisbursementType INT NULL
 GO
+ALTER TABLE tblCheck ADD VoidByUserID INT NULL
+GO
