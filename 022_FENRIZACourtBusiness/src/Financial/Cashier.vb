@@ -299,7 +299,8 @@ Namespace FENRIZA.Court.Business
         Public Property UseBonds As Boolean
         Public Property BondAmountAvailable As Decimal
         Public Property ImportPartialPaymentFeeAdded As Boolean
-        Public Property AmountAppliedToInterestFees As Decimal
+        ''' <summary>What the receipt applies to the interest of the case's fees, by CaseFeeID.</summary>
+        Public Property AmountAppliedToInterestFees As New SortedList(Of Integer, Decimal)
         Public Property NeedsToShowInterestFields As Boolean
         Public Property ReduceFine As Boolean
         Public Property ReduceFineVisible As Boolean
@@ -485,8 +486,12 @@ Namespace FENRIZA.Court.Business
         Public Property IsReadOnly As Boolean
         Public Property ApplyOverageAsRefund As Boolean
         Public Property ApplyChangeAsRefund As Boolean
+        Private _Problems As String = ""
+
         ''' <summary>Which cases were not paid what may be paid on them, after ApplyPayments.</summary>
-        Public Property ProblemMessage As String = ""
+        Public Function ProblemMessage(Optional ByVal pGlobals As cGlobal = Nothing) As String
+            Return _Problems
+        End Function
 
         ''' <summary>The entry of a case (by CaseID, not position); Nothing when the case is not on the receipt.</summary>
         Default Public Shadows ReadOnly Property Item(ByVal pCaseID As Integer) As cCaseMasterFinancial
@@ -560,7 +565,7 @@ Namespace FENRIZA.Court.Business
                 End If
             Next
             _Applied = _Tendered - lLeft
-            ProblemMessage = lProblems.ToString
+            _Problems = lProblems.ToString
             Dim lCash As Decimal = GlobalPayments.Where(Function(p) Applies(p) AndAlso String.Equals(p.PaymentCategory, "CASH", StringComparison.OrdinalIgnoreCase)).Sum(Function(p) p.PaymentAmount)
             _Change = Math.Min(lLeft, lCash)
             _Overage = lLeft - _Change
