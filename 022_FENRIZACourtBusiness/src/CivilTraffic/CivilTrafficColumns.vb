@@ -730,16 +730,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("int")>
-        Public Property DefaultJudgeID As Integer
-            Get
-                Return CIntFromObj(GetValue("DefaultJudgeID"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("DefaultJudgeID", value)
-            End Set
-        End Property
-
     End Class
 
 End Namespace

@@ -275,9 +275,11 @@ Namespace FENRIZA.Court.Business
             Next
         End Sub
 
-        ''' <summary>Gives the case its court type's default judge when it has none.</summary>
+        ''' <summary>Gives a case without a judge the first judge who sits for its court type.</summary>
         Public Sub AssignJudge()
-            If JudgeID = 0 AndAlso CourtType IsNot Nothing Then JudgeID = CourtType.DefaultJudgeID
+            If JudgeID <> 0 OrElse CourtType Is Nothing Then Exit Sub
+            Dim lJudge As cPartyJudge = CourtType.Judges.FirstOrDefault
+            If lJudge IsNot Nothing Then JudgeID = lJudge.PartyID
         End Sub
 
     End Class

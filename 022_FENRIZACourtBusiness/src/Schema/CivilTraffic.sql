@@ -78,6 +78,23 @@ ALTER TABLE tblStatute ADD
 
 ALTER TABLE tblCourtType ADD
     CCISExportType NVARCHAR(255) NULL,
-    UCNCourtType NVARCHAR(255) NULL,
-    DefaultJudgeID INT NULL
+    UCNCourtType NVARCHAR(255) NULL
 ALTER TABLE tblBatch ADD CreateByUserID INT NULL
+
+CREATE TABLE tblJurisdiction (
+    JurisdictionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    JurisdictionCode NVARCHAR(255) NULL,
+    JurisdictionDescription NVARCHAR(255) NULL
+)
+
+CREATE TABLE tblPartyAgencyJurisdiction (
+    PartyAgencyJurisdictionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    JurisdictionID INT NULL
+)
+
+CREATE TABLE tblServiceSetting (
+    ServiceSettingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SettingName NVARCHAR(255) NULL,
+    SettingValue NVARCHAR(MAX) NULL
+)
