@@ -10,7 +10,8 @@ Public Class frmMapCasePartyTypes
     Public Sub New(ByVal pMapping As SortedList(Of String, String), ByVal pNewTypes As List(Of String))
         InitializeComponent()
         _mapping = New SortedList(Of String, String)(pMapping)
-        tlpMap.RowCount = _mapping.Count
+        ' One auto-sized row a party type, and a last row that takes the space left.
+        tlpMap.RowCount = _mapping.Count + 1
         For Each lPair As KeyValuePair(Of String, String) In _mapping
             Dim lCombo As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 200}
             lCombo.Items.AddRange(pNewTypes.ToArray)
@@ -18,7 +19,9 @@ Public Class frmMapCasePartyTypes
             tlpMap.Controls.Add(New Label With {.Text = lPair.Key, .AutoSize = True, .Anchor = AnchorStyles.Left})
             tlpMap.Controls.Add(lCombo)
             _combos.Add(lPair.Key, lCombo)
+            tlpMap.RowStyles.Add(New RowStyle(SizeType.AutoSize))
         Next
+        tlpMap.RowStyles.Add(New RowStyle(SizeType.Percent, 100))
     End Sub
 
     ''' <summary>Each of the case's party types with the new court type's party type chosen for it.</summary>
