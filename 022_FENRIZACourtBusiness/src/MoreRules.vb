@@ -125,4 +125,57 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
+    Partial Public Class cCaseParty
+        Private _CasePartyRelationshipsByCasePartyID As cCasePartyRelationships
+        ''' <summary>The party's relationships on the case (tblCasePartyRelationship by CasePartyID).</summary>
+        Public ReadOnly Property CasePartyRelationshipsByCasePartyID As cCasePartyRelationships
+            Get
+                Return ChildList(_CasePartyRelationshipsByCasePartyID, Me)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cDocument
+        Private _DocumentEndorsements As cEndorsements
+        ''' <summary>The endorsements stamped on the document (tblDocumentEndorsement by DocumentID).</summary>
+        Public ReadOnly Property DocumentEndorsements As cEndorsements
+            Get
+                Return ChildList(_DocumentEndorsements, Me)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCaseCharge
+        Private _CaseChargeSentences As cCaseChargeSentences
+        Public ReadOnly Property CaseChargeSentences As cCaseChargeSentences
+            Get
+                Return ChildList(_CaseChargeSentences, Me)
+            End Get
+        End Property
+
+        ''' <summary>The charge's latest sentence (by imposed date, then entry); Nothing before sentencing.</summary>
+        Public ReadOnly Property CurrentSentencing As cCaseChargeSentence
+            Get
+                Return CaseChargeSentences.Cast(Of cCaseChargeSentence).Where(Function(s) Not s.IsDeleted).OrderByDescending(Function(s) s.SentenceImposedDate).ThenByDescending(Function(s) s.ID).FirstOrDefault
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cQuerySaveHeaders
+        ''' <summary>Loads the saved answers of a query for one row of a table.</summary>
+        Public Sub LoadBySourceTableNameSourceTableIDQueryID(ByVal pSourceTableName As String, ByVal pSourceTableID As Integer, ByVal pQueryID As Integer)
+            Dim lDB As FENRIZADataBase = DB(_DB)
+            LoadBySQL("SELECT * FROM tblQuerySaveHeader WHERE SourceTableName = @SourceTableName AND SourceTableID = @SourceTableID AND QueryID = @QueryID ORDER BY QuerySaveHeaderID", lDB.Param("@SourceTableName", If(pSourceTableName, "")), lDB.Param("@SourceTableID", pSourceTableID), lDB.Param("@QueryID", pQueryID))
+        End Sub
+    End Class
+
+    Partial Public Class cQuerySaves
+        ''' <summary>Complete when every answer that expects a signature is signed.</summary>
+        Public ReadOnly Property IsComplete As Boolean
+            Get
+                Return Me.Where(Function(q) Not q.IsDeleted AndAlso q.ExpectedSignature IsNot Nothing AndAlso q.ExpectedSignature.Length > 0).All(Function(q) q.SignedDate > Date.MinValue OrElse (q.Signature IsNot Nothing AndAlso q.Signature.Length > 0))
+            End Get
+        End Property
+    End Class
+
 End Namespace

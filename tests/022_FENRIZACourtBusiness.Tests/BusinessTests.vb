@@ -414,4 +414,36 @@ Public Class BusinessTests
         Assert.Equal(GetType(String), New cFieldDefault With {.FieldType = ""}.GetFieldTypeDataType)
     End Sub
 
+    <Fact>
+    Public Sub ChargeSentencesRelationshipsAndQuerySaves()
+        Dim lCase As cCase = NewCase()
+        Dim lCharge As New cCaseCharge(_DL.DataBase, _DL.Globals) With {.CaseID = lCase.CaseID}
+        lCharge.Save()
+        Assert.Null(lCharge.CurrentSentencing)
+        For Each lDay In {New Date(2024, 3, 1), New Date(2024, 5, 1), New Date(2024, 4, 1)}
+            Dim lSentence As New cCaseChargeSentence(_DL.DataBase) With {.CaseChargeID = lCharge.ID, .SentenceImposedDate = lDay}
+            lSentence.Save()
+        Next
+        Dim lStored As New cCaseCharge(_DL.DataBase, _DL.Globals)
+        lStored.Load(lCharge.ID)
+        Assert.Equal(New Date(2024, 5, 1), lStored.CurrentSentencing.SentenceImposedDate)
+        Dim lParty As New cCaseParty(_DL.DataBase, _DL.Globals) With {.CaseID = lCase.CaseID, .CasePartyType = "DEF"}
+        lParty.Save()
+        Dim lRelation As New cCasePartyRelationship(_DL.DataBase) With {.CasePartyID = lParty.ID, .RelationshipType = "ATT"}
+        lRelation.Save()
+        Dim lParty2 As New cCaseParty(_DL.DataBase, _DL.Globals)
+        lParty2.Load(lParty.ID)
+        Assert.Equal("ATT", lParty2.CasePartyRelationshipsByCasePartyID.Cast(Of cCasePartyRelationship).Single.RelationshipType)
+        Dim lHeader As New cQuerySaveHeader(_DL.DataBase) With {.SourceTableName = "tblCase", .SourceTableID = lCase.CaseID, .QueryID = 7}
+        lHeader.Save()
+        Dim lSave As New cQuerySave(_DL.DataBase) With {.QuerySaveHeaderID = lHeader.ID, .ExpectedSignature = New Byte() {1}}
+        lSave.Save()
+        Dim lHeaders As New cQuerySaveHeaders(_DL.DataBase)
+        lHeaders.LoadBySourceTableNameSourceTableIDQueryID("tblCase", lCase.CaseID, 7)
+        Dim lFound As cQuerySaveHeader = lHeaders.Cast(Of cQuerySaveHeader).Single
+        Assert.False(lFound.QuerySaves.IsComplete)
+        lFound.QuerySaves.Cast(Of cQuerySave).Single.SignedDate = Date.Today
+        Assert.True(lFound.QuerySaves.IsComplete)
+    End Sub
+
 End Class

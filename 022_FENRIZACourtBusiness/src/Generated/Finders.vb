@@ -115,6 +115,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cCaseChargeSentences
+        Public Function GetByCaseChargeID(ByVal pValue As Integer) As cCaseChargeSentence
+            Return Me.FirstOrDefault(Function(i) i.CaseChargeID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cCaseChargeSpecialSentenceProvisions
         Public Function GetByCaseChargeID(ByVal pValue As Integer) As cCaseChargeSpecialSentenceProvision
             Return Me.FirstOrDefault(Function(i) i.CaseChargeID = pValue)
@@ -417,6 +423,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cCasePartyRelationships
+        Public Function GetByCasePartyID(ByVal pValue As Integer) As cCasePartyRelationship
+            Return Me.FirstOrDefault(Function(i) i.CasePartyID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cCasePartyTypes
         Public Function GetByCourtTypeID(ByVal pValue As Integer) As cCasePartyType
             Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
@@ -668,6 +680,12 @@ Namespace FENRIZA.Court.Business
 
         Public Function GetByPartyID(ByVal pValue As Integer) As cEfileParty
             Return Me.FirstOrDefault(Function(i) i.PartyID = pValue)
+        End Function
+    End Class
+
+    Partial Public Class cEndorsements
+        Public Function GetByDocumentID(ByVal pValue As Integer) As cEndorsement
+            Return Me.FirstOrDefault(Function(i) i.DocumentID = pValue)
         End Function
     End Class
 

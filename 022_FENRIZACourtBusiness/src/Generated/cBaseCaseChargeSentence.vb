@@ -203,6 +203,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("int")>
+        Public Overridable Property CaseChargeID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseChargeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseChargeID", value)
+            End Set
+        End Property
+
     End Class
 
     Partial Public Class cCaseChargeSentence
@@ -213,6 +223,23 @@ Namespace FENRIZA.Court.Business
 
         Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
             MyBase.New(pDataBase, pGlobals)
+        End Sub
+
+    End Class
+
+    Partial Public Class cCaseChargeSentences
+        Inherits FENRIZABaseClassCollection(Of cCaseChargeSentence)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
         End Sub
 
     End Class

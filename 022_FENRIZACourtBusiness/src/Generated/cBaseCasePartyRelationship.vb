@@ -157,4 +157,21 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cCasePartyRelationships
+        Inherits FENRIZABaseClassCollection(Of cCasePartyRelationship)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
 End Namespace

@@ -77,4 +77,21 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cEndorsements
+        Inherits FENRIZABaseClassCollection(Of cEndorsement)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+        Public Sub New(ByVal pParentItem As FENRIZABaseClassItem)
+            MyBase.New(pParentItem)
+        End Sub
+
+    End Class
+
 End Namespace

@@ -130,7 +130,8 @@ CREATE TABLE tblBatch (
     MagistrateSignature VARBINARY(MAX) NULL,
     OfficerSignature VARBINARY(MAX) NULL,
     IgnoreCheckDigit BIT NULL,
-    CreateBy NVARCHAR(255) NULL
+    CreateBy NVARCHAR(255) NULL,
+    CreateByUserID INT NULL
 )
 GO
 
@@ -520,7 +521,8 @@ CREATE TABLE tblCaseChargeSentence (
     SentenceProvision2 NVARCHAR(255) NULL,
     SentenceProvision3 NVARCHAR(255) NULL,
     SentenceProvision4 NVARCHAR(255) NULL,
-    SentenceProvision5 NVARCHAR(255) NULL
+    SentenceProvision5 NVARCHAR(255) NULL,
+    CaseChargeID INT NULL
 )
 GO
 
@@ -805,7 +807,8 @@ CREATE TABLE tblCaseFeeDisbursement (
     WaivedReason NVARCHAR(255) NULL,
     WaivedByID INT NULL,
     WaivedDate DATETIME NULL,
-    CaseFeeID INT NULL
+    CaseFeeID INT NULL,
+    FeeDisbursementType INT NULL
 )
 GO
 
@@ -1617,7 +1620,10 @@ CREATE TABLE tblCourtType (
     Category NVARCHAR(255) NULL,
     FirstDefendantIdentifier NVARCHAR(255) NULL,
     CaseStyleFormat NVARCHAR(255) NULL,
-    DocketCodeGroup NVARCHAR(255) NULL
+    DocketCodeGroup NVARCHAR(255) NULL,
+    CCISExportType NVARCHAR(255) NULL,
+    UCNCourtType NVARCHAR(255) NULL,
+    DefaultJudgeID INT NULL
 )
 GO
 
@@ -3123,7 +3129,8 @@ CREATE TABLE tblStatute (
     Active BIT NULL,
     CitationRequired BIT NULL,
     CaseEventRequired BIT NULL,
-    MinAgeRequired INT NULL
+    MinAgeRequired INT NULL,
+    TemplateID INT NULL
 )
 GO
 
