@@ -95,3 +95,7 @@ ALTER TABLE tblCaseFeeDisbursement ADD FeeDisbursementType INT NULL
 GO
 ALTER TABLE tblCheck ADD VoidByUserID INT NULL
 GO
+ALTER TABLE tblCaseHoldingAccount ADD TotalAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseHoldingAccount ADD AmountInPendingChecks DECIMAL(18,2) NULL
+GO
