@@ -173,4 +173,23 @@ Public Class FinancialTests
         Assert.Equal({10D, 10D}, lSecondCheck.CheckDetails.Select(Function(d) d.InvoiceAmount).ToArray)
     End Sub
 
+    <Fact>
+    Public Sub PostingABondTakesItsMoneyInOnAReceipt()
+        Dim lCase As New cCase(_DL.DataBase, _DL.Globals) With {.CaseNumber = "B-" & Guid.NewGuid.ToString("N").Substring(0, 12), .CourtTypeID = 1}
+        lCase.Save()
+        Dim lBond As New cCaseBond(_DL.DataBase, _DL.Globals) With {.CaseID = lCase.CaseID, .BondNumber = "BN-" & lCase.CaseID}
+        lBond.Save()
+        Assert.Contains("no amount", lBond.PostBond(Date.Today, True, False, Nothing))
+        Assert.Null(lBond.PostTransaction)
+
+        lBond.BondAmount = 500D
+        Assert.Equal("", lBond.PostBond(Date.Today, True, False, Nothing))
+        Dim lReceipt As cTransaction = lBond.PostTransaction
+        Assert.Equal(Date.Today, lBond.PostDate.Date)
+        Assert.Equal(500D, lReceipt.TransactionPayments.Single.PaymentAmount)
+        Assert.Equal(lBond.CaseBondID, lReceipt.TransactionPayments.Single.CaseBondID)
+        Assert.Equal(lCase.CaseID, lReceipt.TransactionDetails.Single.CaseID)
+        Assert.Contains("already posted", lBond.CanPost.ToString)
+    End Sub
+
 End Class
