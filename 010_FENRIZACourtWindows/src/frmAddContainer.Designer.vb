@@ -29,7 +29,7 @@ Partial Class frmAddContainer
         'tlpFields
         '
         Me.tlpFields.ColumnCount = 2
-        Me.tlpFields.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 110.0!))
+        Me.tlpFields.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
         Me.tlpFields.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.tlpFields.Controls.Add(New System.Windows.Forms.Label With {.Text = "Description:", .AutoSize = True}, 0, 0)
         Me.tlpFields.Controls.Add(Me.txtDescription, 1, 0)

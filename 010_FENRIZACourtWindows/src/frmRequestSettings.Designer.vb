@@ -31,18 +31,18 @@ Partial Class frmRequestSettings
         '
         'nudFrequency
         '
-        Me.nudFrequency.Location = New System.Drawing.Point(220, 13)
+        Me.nudFrequency.Location = New System.Drawing.Point(244, 13)
         Me.nudFrequency.Maximum = New Decimal(New Integer() {3600, 0, 0, 0})
         Me.nudFrequency.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.nudFrequency.Name = "nudFrequency"
-        Me.nudFrequency.Size = New System.Drawing.Size(60, 20)
+        Me.nudFrequency.Size = New System.Drawing.Size(56, 20)
         Me.nudFrequency.TabIndex = 0
         Me.nudFrequency.Value = New Decimal(New Integer() {30, 0, 0, 0})
         '
         'btnOK
         '
         Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.btnOK.Location = New System.Drawing.Point(124, 48)
+        Me.btnOK.Location = New System.Drawing.Point(144, 48)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 1
@@ -51,7 +51,7 @@ Partial Class frmRequestSettings
         'btnCancel
         '
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnCancel.Location = New System.Drawing.Point(205, 48)
+        Me.btnCancel.Location = New System.Drawing.Point(225, 48)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 2
@@ -61,7 +61,7 @@ Partial Class frmRequestSettings
         '
         Me.AcceptButton = Me.btnOK
         Me.CancelButton = Me.btnCancel
-        Me.ClientSize = New System.Drawing.Size(292, 82)
+        Me.ClientSize = New System.Drawing.Size(310, 82)
         Me.Controls.Add(Me.lblFrequency)
         Me.Controls.Add(Me.nudFrequency)
         Me.Controls.Add(Me.btnOK)
