@@ -54,6 +54,45 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cCaseReopen
+
+        ''' <summary>The rearrest that led to the reopening; Nothing when there was none.</summary>
+        Public ReadOnly Property Rearrest As cCaseRearrest
+            Get
+                If IsNew Then Return Nothing
+                If ParentCase IsNot Nothing Then Return ParentCase.CaseRearrests.FirstOrDefault(Function(r) r.CaseReopenID = CaseReopenID)
+                Dim lRearrests As New cCaseRearrests(_DB)
+                lRearrests.LoadBySQL("SELECT * FROM tblCaseRearrest WHERE CaseReopenID = @ID", _DB.Param("@ID", CaseReopenID))
+                Return lRearrests.FirstOrDefault
+            End Get
+        End Property
+
+        ''' <summary>The reopening concerns exactly the charges given (links are added and removed, then stored).</summary>
+        Public Sub EditCaseCharges(ByVal pCharges As List(Of cCaseCharge))
+            Dim lIDs As List(Of Integer) = pCharges.Select(Function(c) c.CaseChargeID).ToList
+            For Each lLink As cCaseReopenCaseCharge In CaseReopenCaseCharges.ToList
+                If Not lIDs.Contains(lLink.CaseChargeID) Then CaseReopenCaseCharges.Remove(lLink)
+            Next
+            For Each lID As Integer In lIDs.Distinct
+                If Not CaseReopenCaseCharges.Any(Function(l) l.CaseChargeID = lID) Then CaseReopenCaseCharges.Add(New cCaseReopenCaseCharge(_DB) With {.CaseReopenID = CaseReopenID, .CaseChargeID = lID})
+            Next
+            CaseReopenCaseCharges.Save()
+        End Sub
+
+        ''' <summary>The reopening concerns exactly the case parties given.</summary>
+        Public Sub EditCaseParties(ByVal pParties As List(Of cCaseParty))
+            Dim lIDs As List(Of Integer) = pParties.Select(Function(p) p.CasePartyID).ToList
+            For Each lLink As cCaseReopenCaseParty In CaseReopenCasePartys.ToList
+                If Not lIDs.Contains(lLink.CasePartyID) Then CaseReopenCasePartys.Remove(lLink)
+            Next
+            For Each lID As Integer In lIDs.Distinct
+                If Not CaseReopenCasePartys.Any(Function(l) l.CasePartyID = lID) Then CaseReopenCasePartys.Add(New cCaseReopenCaseParty(_DB) With {.CaseReopenID = CaseReopenID, .CasePartyID = lID})
+            Next
+            CaseReopenCasePartys.Save()
+        End Sub
+
+    End Class
+
     Partial Public Class cQueueJudgeWarrant
 
         <DBColumn("int")>
