@@ -192,4 +192,43 @@ Public Class FinancialTests
         Assert.Contains("already posted", lBond.CanPost.ToString)
     End Sub
 
+    <Fact>
+    Public Sub ReleasingACashBondPaysTheChosenFeesAndWritesTheChecks()
+        Dim lCase As New cCase(_DL.DataBase, _DL.Globals) With {.CaseNumber = "R-" & Guid.NewGuid.ToString("N").Substring(0, 12), .CourtTypeID = 1}
+        lCase.Save()
+        Dim lFine As New cCaseFee(_DL.DataBase) With {.CaseID = lCase.CaseID, .TotalFee = 120D, .Assessed = True}
+        lFine.Recalculate()
+        lFine.Save()
+        Dim lBond As New cCaseBond(_DL.DataBase, _DL.Globals) With {.CaseID = lCase.CaseID, .BondNumber = "RB-" & lCase.CaseID, .BondAmount = 500D}
+        lBond.Save()
+        lBond.PostBond(Date.Today, True, False, Nothing)
+        lCase = New cCase(_DL.DataBase, _DL.Globals)
+        lCase.Load(lBond.CaseID)
+
+        ' As the release screen does: the bond pays the case's fees, the rest goes to checks.
+        Dim lMF As New cMasterFinancial(_DL.Globals)
+        lMF.AddCase(lCase)
+        lMF.GlobalPayments.AddItem(New cPayment(lBond, 500D, -1))
+        lMF.ApplyPayments(_DL.Globals, True)
+        Dim lManager As New cDisbursementManager(False, False)
+        lManager.AddCaseFee(lCase, True)
+        lManager.CopyFromMasterFinancial(lMF)
+        Assert.Equal(120D, lManager.FeeAmounts.Single)
+        Assert.Equal(380D, lManager.AmountToRefundToDepositor)
+        Dim lVictim As New cCheckRecipient("Victim", 0D)
+        lManager.AddCheckRecipient(lVictim, 0D)
+        lManager.SplitDepositorAmount(80D, lVictim)
+        Assert.Equal(300D, lManager.AmountToRefundToDepositor)
+
+        Dim lReceipt As cTransaction = lBond.Release(Date.Today, lManager, Nothing, Nothing, lMF)
+        Assert.Equal(120D, lReceipt.TransactionPayments.Single.PaymentAmount)
+        Dim lStored As New cCaseFee(_DL.DataBase)
+        lStored.Load(lFine.CaseFeeID)
+        Assert.Equal(0D, lStored.AmountOutstanding)
+        Assert.Equal({80D, 300D}, lBond.Checks.Select(Function(c) c.CheckAmount).ToArray)
+        Assert.Equal(Date.Today, lBond.ReleasedDate.Date)
+        Assert.Equal(0D, lBond.BondAmountAvailable)
+        Assert.Contains("already released", lBond.CanRelease(Nothing, False).ToString)
+    End Sub
+
 End Class
