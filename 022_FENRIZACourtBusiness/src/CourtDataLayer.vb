@@ -245,7 +245,7 @@ Namespace FENRIZA.Court.Business
             Return If(lInfo Is Nothing, "", lInfo.TableName.ToLower)
         End Function
 
-        Private Shared Function ItemTypeOf(ByVal pType As Type) As Type
+        Friend Shared Function ItemTypeOf(ByVal pType As Type) As Type
             Dim lBase As Type = pType
             Do While lBase IsNot Nothing AndAlso Not (lBase.IsGenericType AndAlso lBase.GetGenericTypeDefinition Is GetType(FENRIZABaseClassCollection(Of )))
                 lBase = lBase.BaseType

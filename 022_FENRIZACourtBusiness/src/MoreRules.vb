@@ -178,4 +178,21 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
+    Partial Public Class cGlobal
+        Public ReadOnly Property IcpPresentations As cIcpPresentations
+            Get
+                Return GetGlobalCollection(Of cIcpPresentations)()
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCase
+        ''' <summary>The in-court presentation of the case's court type (its e-mail defaults); Nothing when it has none.</summary>
+        Public Function GetICPPresentation() As cIcpPresentation
+            Dim lGlobals As cGlobal = If(GlobalClass, CourtDataLayer.GlobalsShared)
+            If lGlobals Is Nothing OrElse CourtTypeID <= 0 Then Return Nothing
+            Return lGlobals.IcpPresentations.Cast(Of cIcpPresentation).FirstOrDefault(Function(p) p.CourtTypeID = CourtTypeID)
+        End Function
+    End Class
+
 End Namespace

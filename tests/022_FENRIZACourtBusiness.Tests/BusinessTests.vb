@@ -446,4 +446,28 @@ Public Class BusinessTests
         Assert.True(lFound.QuerySaves.IsComplete)
     End Sub
 
+    <Fact>
+    Public Sub CaseFindsItsChildrenAndKnowsItsDisposition()
+        Dim lCase As cCase = NewCase()
+        Dim lCharge As New cCaseCharge(_DL.DataBase, _DL.Globals) With {.CaseID = lCase.CaseID}
+        lCharge.Save()
+        Dim lOpened As New cCase(_DL.DataBase, _DL.Globals)
+        lOpened.Load(lCase.CaseID)
+        Assert.Same(lOpened.CaseCharges.Cast(Of cCaseCharge).Single, lOpened.GetChild("cCaseCharge", lCharge.ID, False))
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals) With {.CitationNumber = "G" & lCase.CaseID}
+        lCitation.Save()
+        Assert.Equal(lCitation.ID, lOpened.GetChild("cCitation", lCitation.ID, True).ID)
+        Assert.Null(lOpened.GetChild("cCitation", lCitation.ID, False))
+        Assert.True(lOpened.AllPartiesThatCanBeDisposedAreDisposed)
+        Dim lParty As cCaseParty = lOpened.CaseParties.CreateNew
+        lParty.AllowDisposition = True
+        Assert.False(lOpened.AllPartiesThatCanBeDisposedAreDisposed)
+        lParty.DispositionCode = "DISM"
+        lParty.DispositionDate = Date.Today
+        Assert.True(lOpened.AllPartiesThatCanBeDisposedAreDisposed)
+        Assert.False(lOpened.DispositionFieldsAreSet)
+        lOpened.DispositionCode = "DISM" : lOpened.DispositionDate = Date.Today : lOpened.DispositionJudgeID = 1
+        Assert.True(lOpened.DispositionFieldsAreSet)
+    End Sub
+
 End Class

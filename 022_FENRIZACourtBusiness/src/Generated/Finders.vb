@@ -749,6 +749,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cIcpPresentations
+        Public Function GetByCourtTypeID(ByVal pValue As Integer) As cIcpPresentation
+            Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cJudgeDocketHighlights
         Public Function GetByDocketCodeID(ByVal pValue As Integer) As cJudgeDocketHighlight
             Return Me.FirstOrDefault(Function(i) i.DocketCodeID = pValue)

@@ -874,7 +874,9 @@ CREATE TABLE tblCaseHoldingAccount (
     AmountToUse NVARCHAR(255) NULL,
     DisbursementsToDrawFrom NVARCHAR(255) NULL,
     CaseNumber NVARCHAR(255) NULL,
-    CaseID INT NULL
+    CaseID INT NULL,
+    TotalAmount DECIMAL(18,2) NULL,
+    AmountInPendingChecks DECIMAL(18,2) NULL
 )
 GO
 
@@ -1341,7 +1343,8 @@ CREATE TABLE tblCheck (
     PartyID INT NULL,
     Description NVARCHAR(255) NULL,
     ReconcileAmount DECIMAL(18,2) NULL,
-    ReconcilePayDate DATETIME NULL
+    ReconcilePayDate DATETIME NULL,
+    VoidByUserID INT NULL
 )
 GO
 
@@ -1477,9 +1480,9 @@ CREATE TABLE tblCitation (
     SeriousInjury BIT NULL,
     SixteenPassengerVehicle BIT NULL,
     ViolationDUI BIT NULL,
-    AdditionalAlcoholLevel DECIMAL(18,2) NULL,
-    AlcoholLevel DECIMAL(18,2) NULL,
-    PropertyDamageAmount DECIMAL(18,2) NULL,
+    AdditionalAlcoholLevel DECIMAL(18,4) NULL,
+    AlcoholLevel DECIMAL(18,4) NULL,
+    PropertyDamageAmount DECIMAL(18,4) NULL,
     DistanceFeet INT NULL,
     DistanceMiles INT NULL,
     OfNode INT NULL,
@@ -1622,8 +1625,7 @@ CREATE TABLE tblCourtType (
     CaseStyleFormat NVARCHAR(255) NULL,
     DocketCodeGroup NVARCHAR(255) NULL,
     CCISExportType NVARCHAR(255) NULL,
-    UCNCourtType NVARCHAR(255) NULL,
-    DefaultJudgeID INT NULL
+    UCNCourtType NVARCHAR(255) NULL
 )
 GO
 
@@ -2177,6 +2179,17 @@ CREATE TABLE tblGLDetail (
     ModifyDate DATETIME NULL,
     ModifyByUserID INT NULL,
     TransactionDetailID INT NULL
+)
+GO
+
+CREATE TABLE tblIcpPresentation (
+    IcpPresentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IncludePartyEmails BIT NULL,
+    CourtTypeID INT NULL,
+    IcpPresentationCode NVARCHAR(255) NULL,
+    EmailSubjectDefault NVARCHAR(MAX) NULL,
+    EMailBodyDefault NVARCHAR(MAX) NULL,
+    EmailDefaultAdresses NVARCHAR(255) NULL
 )
 GO
 
@@ -3208,7 +3221,8 @@ CREATE TABLE tblStorageLocation (
     Address2 NVARCHAR(255) NULL,
     City NVARCHAR(255) NULL,
     State NVARCHAR(255) NULL,
-    Zip NVARCHAR(255) NULL
+    Zip NVARCHAR(255) NULL,
+    Active BIT NULL
 )
 GO
 
@@ -3426,10 +3440,31 @@ CREATE TABLE tblZipCode (
 )
 GO
 
+CREATE TABLE tblCourtTypeEventType (
+    CourtTypeEventTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeID INT NULL,
+    EventTypeID INT NULL
+)
+GO
+
 CREATE TABLE tblHoliday (
     HolidayID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     HolidayDate DATETIME NULL,
     Description NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblJurisdiction (
+    JurisdictionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    JurisdictionCode NVARCHAR(255) NULL,
+    JurisdictionDescription NVARCHAR(255) NULL
+)
+GO
+
+CREATE TABLE tblServiceSetting (
+    ServiceSettingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SettingName NVARCHAR(255) NULL,
+    SettingValue NVARCHAR(255) NULL
 )
 GO
 -- Tables that only the given SQL names (no business class of their own).
