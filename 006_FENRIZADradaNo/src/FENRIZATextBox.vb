@@ -127,6 +127,11 @@ Partial Public Class FENRIZATextBox
         ALPHA
         NUMERIC
         DATE_
+        ' Other names of NUMERIC that screens' amount boxes use.
+        cNumbers = NUMERIC
+        Currency = NUMERIC
+        fenrizaCurrency = NUMERIC
+        Amount = NUMERIC
     End Enum
 
 

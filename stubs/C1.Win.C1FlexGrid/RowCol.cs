@@ -138,6 +138,7 @@ namespace C1.Win.C1FlexGrid
         internal ValueFilter Filter;
         /// <summary>The filter that hides rows by this column, or null.</summary>
         public IC1ColumnFilter ActiveFilter { get { return Filter; } }
+        public object Tag { get; set; }
         public void Move(int indexNew) { Grid.Cols.Move(Index, indexNew); }
 
         public object this[int row]

@@ -260,12 +260,24 @@ Public Class SettingsAndRightsTests
         Assert.False(lError)
         lParser.Text = "[Count] > 2 AND [Name] = 'Bolt'"
         Assert.Equal(True, lParser.Eval(False, "", Nothing))
-        lParser.Text = "[Size]"
+        lParser.Text = "[Size] [Weight] [Name]"
         lParser.Run(lError, True)
         Assert.True(lError)
+        Assert.Equal(2, lParser.ErrorCount)
         Dim lDate As Boolean
         Assert.Equal(New Date(2024, 1, 31), [Shared].ParseDateString("013124", lDate))
         [Shared].ParseDateString("13/45/24", lDate)
         Assert.True(lDate)
+    End Sub
+
+    <Fact>
+    Public Sub AnErrorReportNumberReadsBackItsLoginAndTime()
+        Dim lNumber As New ErrorReportNumber(4711)
+        Dim lRead As New ErrorReportNumber(lNumber.ToBase36String.ToLower)
+        Assert.Equal(4711, lRead.LoginHistoryID)
+        Assert.Equal(lNumber.ReportTime, lRead.ReportTime)
+        Assert.Equal(lNumber.LongValue, lRead.LongValue)
+        Assert.InRange(lRead.ReportTime, Date.Now.AddMinutes(-1), Date.Now)
+        Assert.Throws(Of FormatException)(Function() New ErrorReportNumber("12-34"))
     End Sub
 End Class

@@ -17,6 +17,8 @@ Namespace FENRIZALib
         Public Property OwnerObject As Object
         ''' <summary>The key of the object last checked with this parser (set by its owner).</summary>
         Public Property LastKey As String = ""
+        ''' <summary>How many names the last Run or Eval could not read.</summary>
+        Public ReadOnly Property ErrorCount As Integer
 
         ''' <param name="pStrict">A name the object does not have is an error, else it reads as empty.</param>
         ''' <param name="pKeepUnknown">A name the object does not have stays in the text as written.</param>
@@ -50,6 +52,7 @@ Namespace FENRIZALib
                                                                       Dim lFound As Boolean
                                                                       Dim lValue As Object = GetPathValue(OwnerObject, m.Groups(1).Value, lFound)
                                                                       If Not lFound Then
+                                                                          _ErrorCount += 1
                                                                           If _Strict Then lError = True
                                                                           If _KeepUnknown Then Return m.Value
                                                                       End If
@@ -70,6 +73,7 @@ Namespace FENRIZALib
         ''' <summary>Text with each [Name] replaced by the owner's value; pError is set when a name cannot be read.</summary>
         Public Function Run(Optional ByRef pError As Boolean = False, Optional ByVal pTrim As Boolean = True) As String
             pError = False
+            _ErrorCount = 0
             Try
                 Dim lResult As String = Fill(pError, False)
                 Return If(pTrim, lResult.Trim, lResult)
@@ -85,6 +89,7 @@ Namespace FENRIZALib
         ''' </summary>
         Public Function Eval(ByVal pThrow As Boolean, ByRef pErrorMessage As String, ByVal pDefault As Object) As Object
             pErrorMessage = ""
+            _ErrorCount = 0
             Dim lText As String = If(Text, "").Trim
             Try
                 Dim lFound As Boolean

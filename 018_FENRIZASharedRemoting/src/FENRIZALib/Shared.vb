@@ -276,25 +276,47 @@ Namespace FENRIZALib
 
     End Class
 
-    ''' <summary>The number of an error report: the login it happened in, and the moment, in base 36.</summary>
+    ''' <summary>
+    ''' The number of an error report: the login it happened in (high 32 bits) and the second it
+    ''' happened at, counted from 2000 (low 32 bits), in one value written in base 36.
+    ''' </summary>
     Public Class ErrorReportNumber
-        Private ReadOnly _LoginHistoryID As Integer
-        Private ReadOnly _Time As Date
+        Private Const Digits As String = "0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ"
+        Private Shared ReadOnly _Epoch As New Date(2000, 1, 1)
+
+        Public ReadOnly Property LoginHistoryID As Integer
+        Public ReadOnly Property ReportTime As Date
 
         Public Sub New(ByVal pLoginHistoryID As Integer)
             _LoginHistoryID = pLoginHistoryID
-            _Time = Date.Now
+            _ReportTime = _Epoch.AddSeconds(Math.Floor((Date.Now - _Epoch).TotalSeconds))
         End Sub
 
+        ''' <summary>Reads a number that ToBase36String wrote.</summary>
+        Public Sub New(ByVal pBase36 As String)
+            Dim lValue As Long = 0
+            For Each lChar As Char In pBase36.ToUpperInvariant
+                If Digits.IndexOf(lChar) < 0 Then Throw New FormatException(pBase36 & " is not a base 36 number.")
+                lValue = lValue * 36 + Digits.IndexOf(lChar)
+            Next
+            _LoginHistoryID = CInt(lValue >> 32)
+            _ReportTime = _Epoch.AddSeconds(lValue And &HFFFFFFFFL)
+        End Sub
+
+        Public ReadOnly Property LongValue As Long
+            Get
+                Return (CLng(Math.Max(LoginHistoryID, 0)) << 32) Or CLng((ReportTime - _Epoch).TotalSeconds)
+            End Get
+        End Property
+
         Public Function ToBase36String() As String
-            Return ToBase36(CULng(Math.Max(_LoginHistoryID, 0))) & "." & ToBase36(CULng(_Time.Ticks \ TimeSpan.TicksPerSecond Mod 60466176L)).PadLeft(5, "0"c)
+            Return ToBase36(CULng(LongValue))
         End Function
 
         Public Shared Function ToBase36(ByVal pValue As ULong) As String
-            Const lDigits As String = "0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ"
             Dim sb As New StringBuilder
             Do
-                sb.Insert(0, lDigits(CInt(pValue Mod 36UL)))
+                sb.Insert(0, Digits(CInt(pValue Mod 36UL)))
                 pValue \= 36UL
             Loop While pValue > 0
             Return sb.ToString

@@ -43,7 +43,9 @@ Namespace FENRIZA.SharedRemoting
         Public Event ChildRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs)
         ''' <summary>A new object of a child collection was saved for the first time.</summary>
         Public Event NewChildSaved(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
-        Public Event SaveBegin(ByVal sender As Object, ByVal e As BaseClassSaveBeginEventArgs)
+        Public Event BaseClassSaveBegin(ByVal sender As Object, ByVal e As BaseClassSaveBeginEventArgs)
+        ''' <summary>How far a long task of the object (a copy, transfer or merge) has come.</summary>
+        Public Event PercentDoneNotification(ByVal sender As Object, ByVal e As PercentDoneNotificationEventArgs)
 
         Protected ReadOnly _Fields As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         Protected ReadOnly _DirtyFields As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
@@ -149,7 +151,7 @@ Namespace FENRIZA.SharedRemoting
         ''' </summary>
         Public Overridable Sub Save() Implements IPTGBaseClassItem.Save
             Dim lArgs As New BaseClassSaveBeginEventArgs(Me)
-            RaiseEvent SaveBegin(Me, lArgs)
+            RaiseEvent BaseClassSaveBegin(Me, lArgs)
             If lArgs.Cancel Then Exit Sub
             Dim lDB As FENRIZADataBase = _DB
             Dim lWasNew As Boolean = IsNew
@@ -418,7 +420,7 @@ Namespace FENRIZA.SharedRemoting
         End Function
 
         ''' <summary>Copies the column values, all but the ID and pIgnoreFields, to another object.</summary>
-        Public Sub CopyTo(ByVal pTarget As FENRIZABaseClassItem, Optional ByVal pIgnoreFields As IEnumerable(Of String) = Nothing)
+        Public Sub CopyTo(ByVal pTarget As FENRIZABaseClassItem, ByVal ParamArray pIgnoreFields() As String)
             Dim lIgnore As New HashSet(Of String)(If(pIgnoreFields, {}), StringComparer.OrdinalIgnoreCase)
             lIgnore.Add(IDFieldName)
             For Each lName As String In _Fields.Keys.ToList
@@ -464,6 +466,10 @@ Namespace FENRIZA.SharedRemoting
 
         Friend Sub OnNewChildSaved(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
             RaiseEvent NewChildSaved(sender, e)
+        End Sub
+
+        Protected Sub OnPercentDoneNotification(ByVal e As PercentDoneNotificationEventArgs)
+            RaiseEvent PercentDoneNotification(Me, e)
         End Sub
 #End Region
 

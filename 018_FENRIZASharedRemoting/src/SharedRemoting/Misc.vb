@@ -13,6 +13,14 @@ Namespace FENRIZA.SharedRemoting
         Public Property Progress As Integer
         Public Property ProgressMax As Integer
         Public Property Tag As Object
+        ''' <summary>What the step does, in words.</summary>
+        Public Property Message As String = ""
+        ''' <summary>Progress of ProgressMax in percent, as "40%".</summary>
+        Public ReadOnly Property ProgressPercentString As String
+            Get
+                Return If(ProgressMax <= 0, "", (Progress / ProgressMax).ToString("0%"))
+            End Get
+        End Property
         Public Sub New(ByVal pName As String, ByVal pProgress As Integer, ByVal pProgressMax As Integer, Optional ByVal pTag As Object = Nothing)
             Name = pName
             Progress = pProgress

@@ -112,6 +112,10 @@ Namespace FENRIZA.Shared.WinForms
 
         Private _ParentForm As Form
         Private _DoubleBuffer As Boolean
+        Private WithEvents _Client As MdiClient
+
+        ''' <summary>The MDI client area (the form's background behind its child windows) is painted.</summary>
+        Public Event Paint As PaintEventHandler
 
         Public Property ParentForm As Form
             Get
@@ -151,7 +155,12 @@ Namespace FENRIZA.Shared.WinForms
         Private Sub Apply()
             Dim lClient As MdiClient = MdiClient
             If lClient Is Nothing Then Exit Sub
+            _Client = lClient
             GetType(Control).GetProperty("DoubleBuffered", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lClient, _DoubleBuffer, Nothing)
+        End Sub
+
+        Private Sub _Client_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles _Client.Paint
+            RaiseEvent Paint(Me, e)
         End Sub
     End Class
 
