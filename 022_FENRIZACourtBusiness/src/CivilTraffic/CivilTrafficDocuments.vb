@@ -1,6 +1,7 @@
 ' What the image viewer of the citation entry (013) and the case screens (010) call of a document
 ' page: a media file fetched to a local file with its progress (and cancelled), the original image
-' kept before a change and put back, a page drawn as a bitmap for printing, the viewed PDF page.
+' kept before a change and put back, the filing stamp printed on a page in the background, a page
+' drawn as a bitmap for printing, the viewed PDF page.
 Imports System.Drawing
 Imports System.IO
 
@@ -74,6 +75,61 @@ Namespace FENRIZA.Court.Business
             Save()
             Return True
         End Function
+
+        Private _ImprintTask As Threading.Tasks.Task(Of Byte())
+        Private _BeforeImprint As Byte()
+
+        ''' <summary>
+        ''' Starts stamping the page in the background with its filing date (pDateText, else the
+        ''' file date) and "Page n of pTotalPages"; ImprintFinished tells when it is done.
+        ''' </summary>
+        Public Sub StampImageAsync(ByVal pTotalPages As String, ByVal pReprint As Boolean, ByVal pDateText As String)
+            Dim lImage As MemoryStream = ImageStream
+            If lImage Is Nothing Then Exit Sub
+            Dim lBytes As Byte() = lImage.ToArray
+            Dim lText As String = "FILED " & If(String.IsNullOrEmpty(pDateText), If(FileDate = Date.MinValue, CreateDate, FileDate).ToString("MM/dd/yyyy"), pDateText) & "   Page " & PageSequence & " of " & pTotalPages
+            _BeforeImprint = DocumentImage
+            _ImprintTask = Threading.Tasks.Task.Run(Function() Imprint(lBytes, lText))
+        End Sub
+
+        Private Shared Function Imprint(ByVal pImage As Byte(), ByVal pText As String) As Byte()
+            Using lSource As Image = Image.FromStream(New MemoryStream(pImage)), lPage As New Bitmap(lSource.Width, lSource.Height)
+                Using lGraphics As Graphics = Graphics.FromImage(lPage), lFont As New Font(FontFamily.GenericSansSerif, Math.Max(8.0F, lSource.Height / 80.0F))
+                    lGraphics.DrawImage(lSource, 0, 0, lSource.Width, lSource.Height)
+                    lGraphics.DrawString(pText, lFont, Brushes.Black, 10, 10)
+                End Using
+                Using lOut As New MemoryStream
+                    lPage.Save(lOut, Imaging.ImageFormat.Tiff)
+                    Return lOut.ToArray
+                End Using
+            End Using
+        End Function
+
+        ''' <summary>Whether the stamp started by StampImageAsync is done; a stamped image then becomes the page's.</summary>
+        Public ReadOnly Property ImprintFinished As Boolean
+            Get
+                If _ImprintTask Is Nothing OrElse Not _ImprintTask.IsCompleted Then Return False
+                If AsyncImprintSuccessful AndAlso Not ImageStamped Then
+                    DocumentImage = _ImprintTask.Result
+                    ImageStamped = True
+                    DisposeOfImageStream()
+                End If
+                Return True
+            End Get
+        End Property
+
+        Public ReadOnly Property AsyncImprintSuccessful As Boolean
+            Get
+                Return _ImprintTask IsNot Nothing AndAlso _ImprintTask.Status = Threading.Tasks.TaskStatus.RanToCompletion
+            End Get
+        End Property
+
+        ''' <summary>Puts back the image the page had before the stamp.</summary>
+        Public Sub RollBackImprint()
+            If _BeforeImprint IsNot Nothing Then DocumentImage = _BeforeImprint
+            ImageStamped = False
+            DisposeOfImageStream()
+        End Sub
 
         ''' <summary>The page (1 for the first frame of the image) drawn at that size.</summary>
         Public Function GetBitMap(ByVal pPageNumber As Integer, ByVal pWidth As Integer, ByVal pHeight As Integer, ByVal pKeepAspect As Boolean) As Bitmap
