@@ -99,3 +99,21 @@ ALTER TABLE tblCaseHoldingAccount ADD TotalAmount DECIMAL(18,2) NULL
 GO
 ALTER TABLE tblCaseHoldingAccount ADD AmountInPendingChecks DECIMAL(18,2) NULL
 GO
+ALTER TABLE tblCaseBond ADD DefendantAddress1 NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBond ADD DefendantAddress2 NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBond ADD DefendantCity NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBond ADD DefendantState NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBond ADD DefendantZip NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBond ADD DefendantCountry NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBond ADD BondAmountReleased DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseBond ADD MotionToSetAsideAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseBond ADD MotionToSetAsideDate DATETIME NULL
+GO
