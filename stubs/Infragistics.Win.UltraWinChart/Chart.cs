@@ -127,8 +127,8 @@ namespace Infragistics.Win.UltraWinChart
         public BorderAppearance Border { get; } = new BorderAppearance();
         public TitleAppearance TitleTop { get; } = new TitleAppearance();
         public TitleAppearance TitleBottom { get; } = new TitleAppearance();
-        public PieChartAppearance PieChart { get; } = new PieChartAppearance();
-        public ColumnChartAppearance ColumnChart { get; } = new ColumnChartAppearance();
+        public PieChartAppearance PieChart { get; set; } = new PieChartAppearance();
+        public ColumnChartAppearance ColumnChart { get; set; } = new ColumnChartAppearance();
         public ChartType ChartType { get; set; } = ChartType.ColumnChart;
         public string EmptyChartText { get; set; } = "";
         public object DataSource { get => _source; set { _source = value; Invalidate(); } }

@@ -132,6 +132,11 @@ Namespace FENRIZA.SharedRemoting
             End Get
         End Property
 
+        ''' <summary>A new item, added to the collection.</summary>
+        Public Function Add() As T
+            Return CreateNew()
+        End Function
+
         Public Overridable Sub Add(ByVal pItem As T)
             AddSilent(pItem)
             Dim lArgs As New ItemAddedEventArgs(pItem)
@@ -168,6 +173,12 @@ Namespace FENRIZA.SharedRemoting
             _Items.Clear()
             _Sequence.Clear()
             _Removed.Clear()
+        End Sub
+
+        ''' <summary>Empties the collection; pDisposeItems disposes the items too.</summary>
+        Public Sub Clear(ByVal pDisposeItems As Boolean)
+            If pDisposeItems Then _Items.ForEach(Sub(i) i.Dispose())
+            Clear()
         End Sub
 
         Public Function Contains(ByVal pItem As T) As Boolean
@@ -307,6 +318,12 @@ Namespace FENRIZA.SharedRemoting
         End Function
 
         ''' <summary>Replaces the items with the rows a query (text) returns; True when there are any.</summary>
+        ''' <summary>Loads the children of ParentItem, or every row when there is no parent; True when there are any.</summary>
+        Public Function Load() As Boolean
+            If ParentItem IsNot Nothing Then LoadChildren() Else LoadAll()
+            Return _Items.Count > 0
+        End Function
+
         Public Overridable Function Load(ByVal pSQL As String) As Boolean
             LoadBySQL(pSQL)
             Return _Items.Count > 0
@@ -336,7 +353,7 @@ Namespace FENRIZA.SharedRemoting
         End Function
 
         ''' <summary>Deletes every item: now when pDeleteNow is True, else when the collection is saved.</summary>
-        Public Sub DeleteAllItemsInCollection(ByVal pDeleteNow As Boolean)
+        Public Sub DeleteAllItemsInCollection(Optional ByVal pDeleteNow As Boolean = False)
             For Each lItem As T In _Items.ToList
                 lItem.Delete(pDeleteNow)
             Next
