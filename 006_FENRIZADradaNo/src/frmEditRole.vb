@@ -9,6 +9,9 @@ Public Class frmEditRole
     Public BaseRole as Integer
     Public ReloadRights as Boolean = False
     Private m_SecurityObject As UserSecurity
+    ' Kept as loaded, since the dialog does not show them.
+    Private m_RoleType As String = ""
+    Private m_WebTimeout As Integer
 
     Public Sub New(pSecurity As UserSecurity, pInitialRole as Integer)
 
@@ -20,6 +23,7 @@ Public Class frmEditRole
     End Sub
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        BaseRole = m_SecurityObject.ModifyRole(BaseRole, txtRoleName.Text.Trim, txtRoleDescription.Text.Trim, chkRoleActive.Checked, m_RoleType, m_WebTimeout)
         DialogResult = System.Windows.Forms.DialogResult.OK
         Close()
     End Sub
@@ -38,6 +42,8 @@ Public Class frmEditRole
             txtRoleName.Text = dt.Rows(0)("RoleName").ToString()
             chkRoleActive.Checked = FENRIZALib.Conversion.CBoolFromObj(dt.Rows(0)("Active"))
             txtRoleDescription.Text = dt.Rows(0)("RoleDescription").ToString()
+            m_RoleType = FENRIZALib.Conversion.CStrFromObj(dt.Rows(0)("RoleType"))
+            m_WebTimeout = FENRIZALib.Conversion.CIntFromObj(dt.Rows(0)("WebTimeout"))
             ' Role IDs 1 and 2 are the built-in roles: their name stays fixed and no rights can be
             ' copied into them.
             If BaseRole > 0 AndAlso BaseRole < 3 Then

@@ -165,4 +165,25 @@ Public Class DradaNoTests
         lDB.ExecuteNonQuery("DELETE FROM tblRight WHERE RightID = " & lRightID)
     End Sub
 
+    <Fact>
+    Public Sub OKOnTheRoleDialogSavesItsNameAndDescription()
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+        Dim lDB As New FENRIZADataBase(lConnection, FENRIZADataBase.PTGDBPlatform.MSSQL, Nothing, False)
+        Dim lSecurity As New UserSecurity(lDB)
+        Dim lRoleID As Integer = lSecurity.ModifyRole(0, "Role" & Guid.NewGuid.ToString("N").Substring(0, 8), "Counter clerks", True, "WEB", 30)
+        Using lDialog As New frmEditRole(lSecurity, lRoleID)
+            lDialog.Show()
+            Find(Of TextBox)(lDialog, "txtRoleName").Text = "Night clerks " & lRoleID
+            Find(Of TextBox)(lDialog, "txtRoleDescription").Text = "Evening counter"
+            Find(Of Button)(lDialog, "OK_Button").PerformClick()
+        End Using
+        Dim lRow As DataRow = lDB.GetDataSet("SELECT * FROM tblRole WHERE RoleID = " & lRoleID, False).Tables(0).Rows(0)
+        Assert.Equal("Night clerks " & lRoleID, lRow("RoleName"))
+        Assert.Equal("Evening counter", lRow("RoleDescription"))
+        Assert.Equal("WEB", lRow("RoleType"))
+        Assert.Equal(30, lRow("WebTimeout"))
+        lSecurity.DeleteRole(lRoleID, 0)
+    End Sub
+
 End Class
