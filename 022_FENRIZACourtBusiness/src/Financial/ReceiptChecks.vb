@@ -5,6 +5,19 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cTransaction
 
+        ''' <summary>Raised for each check a receipt changes (voids), for the check screens to show it anew.</summary>
+        Public Shared Event CheckChanged(ByVal sender As cCheck)
+
+        ''' <summary>Reads the receipt's images again.</summary>
+        Public Sub ReloadDocuments()
+            Documents.Refresh()
+        End Sub
+
+        ''' <summary>Completes a receipt that was only saved, on pDate (the server's now when MinValue).</summary>
+        Public Sub Post(ByVal pDate As Date)
+            SaveTransaction(False, eTransactionStatus.Completed, pDate)
+        End Sub
+
         Private Function ChecksOfThisReceipt() As cChecks
             Dim lChecks As New cChecks(_DB)
             lChecks.LoadBySQL("SELECT * FROM tblCheck WHERE VoidDate IS NULL AND Status <> @Void AND CheckID IN (SELECT CheckID FROM tblCheckDetail WHERE TransactionID = @ID OR OriginatingTransactionID = @ID)",
@@ -36,6 +49,7 @@ Namespace FENRIZA.Court.Business
                     lCheck.VoidDate = _DB.GetCurrentDateTime
                     lCheck.VoidByUserID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
                     lCheck.Save()
+                    RaiseEvent CheckChanged(lCheck)
                 End If
             Next
             Return lMessage
