@@ -70,4 +70,51 @@ Namespace FENRIZA.Court.Business
         Public Property RedactionNeeded As Boolean
     End Class
 
+    Partial Public Class cCase
+
+        ' What the e-mail screen sends about the case (subject, the dockets' descriptions, attachments).
+        Public Property EmailSubject As String = ""
+        Public Property EmailDocketDescriptions As String = ""
+        Public Property EmailAttachmentCount As String = ""
+
+        ''' <summary>The auto disposition the screens chose for the case ("" none).</summary>
+        Public Property AutoDispositionType As String = ""
+
+        ''' <summary>An open case of a court type with auto dispositions can be disposed automatically.</summary>
+        Public ReadOnly Property CanAutoDispose As Boolean
+            Get
+                Return Not IsClosed AndAlso CourtType IsNot Nothing AndAlso CourtType.AutoDispositions.Count > 0
+            End Get
+        End Property
+
+        Private _CaseForeclosures As cCaseForeclosures
+        Public ReadOnly Property CaseForeclosures As cCaseForeclosures
+            Get
+                Return ChildList(_CaseForeclosures, Me)
+            End Get
+        End Property
+
+        ''' <summary>The case's first foreclosure record; Nothing when it has none.</summary>
+        Public ReadOnly Property FirstCaseForeclosure As cCaseForeclosure
+            Get
+                Return CaseForeclosures.Cast(Of cCaseForeclosure).FirstOrDefault(Function(f) Not f.IsDeleted)
+            End Get
+        End Property
+
+        Public Event CaseOpenDateChanged(ByVal sender As Object, ByVal e As EventArgs)
+
+        ''' <summary>The date the case was opened; a change raises CaseOpenDateChanged.</summary>
+        Public Overrides Property CaseOpenDate As Date
+            Get
+                Return MyBase.CaseOpenDate
+            End Get
+            Set(ByVal value As Date)
+                If value = MyBase.CaseOpenDate Then Exit Property
+                MyBase.CaseOpenDate = value
+                RaiseEvent CaseOpenDateChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+    End Class
+
 End Namespace

@@ -470,4 +470,23 @@ Public Class BusinessTests
         Assert.True(lOpened.DispositionFieldsAreSet)
     End Sub
 
+    <Fact>
+    Public Sub OpenDateChangeIsAnnouncedAndForeclosuresLoadByCase()
+        Dim lCase As cCase = NewCase()
+        Dim lForeclosure As New cCaseForeclosure(_DL.DataBase) With {.CaseID = lCase.CaseID, .LoanNumber = "L-1", .WrittenBid = 1500D}
+        lForeclosure.Save()
+        Dim lOpened As New cCase(_DL.DataBase, _DL.Globals)
+        lOpened.Load(lCase.CaseID)
+        Assert.Equal("L-1", lOpened.FirstCaseForeclosure.LoanNumber)
+        Dim lRaised As Integer = 0
+        AddHandler lOpened.CaseOpenDateChanged, Sub(s, e) lRaised += 1
+        lOpened.CaseOpenDate = New Date(2024, 2, 3)
+        lOpened.CaseOpenDate = New Date(2024, 2, 3)
+        Assert.Equal(1, lRaised)
+        lOpened.Save()
+        Dim lStored As New cCase(_DL.DataBase)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal(New Date(2024, 2, 3), lStored.CaseOpenDate)
+    End Sub
+
 End Class

@@ -307,6 +307,12 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cCaseForeclosures
+        Public Function GetByCaseID(ByVal pValue As Integer) As cCaseForeclosure
+            Return Me.FirstOrDefault(Function(i) i.CaseID = pValue)
+        End Function
+    End Class
+
     Partial Public Class cCaseHoldingAccounts
         Public Function GetByCaseID(ByVal pValue As Integer) As cCaseHoldingAccount
             Return Me.FirstOrDefault(Function(i) i.CaseID = pValue)

@@ -324,7 +324,16 @@ CREATE TABLE tblCaseBond (
     SurrenderDate DATETIME NULL,
     JudgmentDate DATETIME NULL,
     ForfeitBondFeeID INT NULL,
-    ForfeitTransactionID INT NULL
+    ForfeitTransactionID INT NULL,
+    DefendantAddress1 NVARCHAR(255) NULL,
+    DefendantAddress2 NVARCHAR(255) NULL,
+    DefendantCity NVARCHAR(255) NULL,
+    DefendantState NVARCHAR(255) NULL,
+    DefendantZip NVARCHAR(255) NULL,
+    DefendantCountry NVARCHAR(255) NULL,
+    BondAmountReleased DECIMAL(18,2) NULL,
+    MotionToSetAsideAmount DECIMAL(18,2) NULL,
+    MotionToSetAsideDate DATETIME NULL
 )
 GO
 
@@ -864,7 +873,15 @@ CREATE TABLE tblCaseFileTrail (
 GO
 
 CREATE TABLE tblCaseForeclosure (
-    CaseForeclosureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CaseForeclosureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    AttorneyFileNumber NVARCHAR(255) NULL,
+    LoanNumber NVARCHAR(255) NULL,
+    LoanType NVARCHAR(255) NULL,
+    WrittenBid DECIMAL(18,2) NULL,
+    Deficiency DECIMAL(18,2) NULL,
+    BreachDescription NVARCHAR(MAX) NULL,
+    PublisherPartyID INT NULL
 )
 GO
 
@@ -1480,9 +1497,9 @@ CREATE TABLE tblCitation (
     SeriousInjury BIT NULL,
     SixteenPassengerVehicle BIT NULL,
     ViolationDUI BIT NULL,
-    AdditionalAlcoholLevel DECIMAL(18,4) NULL,
-    AlcoholLevel DECIMAL(18,4) NULL,
-    PropertyDamageAmount DECIMAL(18,4) NULL,
+    AdditionalAlcoholLevel DECIMAL(18,2) NULL,
+    AlcoholLevel DECIMAL(18,2) NULL,
+    PropertyDamageAmount DECIMAL(18,2) NULL,
     DistanceFeet INT NULL,
     DistanceMiles INT NULL,
     OfNode INT NULL,
@@ -2260,7 +2277,8 @@ GO
 CREATE TABLE tblJudgeDocketHighlight (
     JudgeDocketHighlightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketCodeID NVARCHAR(255) NULL,
-    HighlightArgb NVARCHAR(255) NULL
+    HighlightArgb NVARCHAR(255) NULL,
+    JudgeID INT NULL
 )
 GO
 
@@ -2746,7 +2764,10 @@ CREATE TABLE tblProcessActionType (
     ProcessActionTypeCode NVARCHAR(255) NULL,
     ProcessActionTypeDescription NVARCHAR(255) NULL,
     FinalizeStatus INT NULL,
-    PrintOnFinalize BIT NULL
+    PrintOnFinalize BIT NULL,
+    EnableMultiCase BIT NULL,
+    RequireCaseEvent BIT NULL,
+    ActiveProcess BIT NULL
 )
 GO
 
@@ -3076,7 +3097,9 @@ CREATE TABLE tblScanBatchType (
     ScanBatchTypeCode NVARCHAR(255) NULL,
     ScanBatchTypeDescription NVARCHAR(255) NULL,
     DocketsOnly BIT NULL,
-    ScanImagesToDocketsOnlyBatch BIT NULL
+    ScanImagesToDocketsOnlyBatch BIT NULL,
+    DocketCodeGroup NVARCHAR(255) NULL,
+    EnableTimeStamp BIT NULL
 )
 GO
 
@@ -3437,13 +3460,6 @@ CREATE TABLE tblZipCode (
     CreateDate DATETIME NULL,
     ModifyDate DATETIME NULL,
     ZipCode NVARCHAR(255) NULL
-)
-GO
-
-CREATE TABLE tblCourtTypeEventType (
-    CourtTypeEventTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CourtTypeID INT NULL,
-    EventTypeID INT NULL
 )
 GO
 

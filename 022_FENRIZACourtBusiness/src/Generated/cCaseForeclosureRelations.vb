@@ -1,0 +1,29 @@
+' Generated: the child collections (loaded by CaseForeclosureID) and the referenced objects of cCaseForeclosure.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseForeclosure
+        ''' <summary>The cCaseForeclosures that holds this object; Nothing if it is in none.</summary>
+        Public ReadOnly Property ParentCaseForeclosures As cCaseForeclosures
+            Get
+                Return TryCast(ParentCollection, cCaseForeclosures)
+            End Get
+        End Property
+
+        Private _ParentCase As cCase
+
+        ''' <summary>The case that holds this object, else the case of CaseID (loaded once).</summary>
+        Public ReadOnly Property ParentCase As cCase
+            Get
+                Dim lCase As cCase = GetParentOfType(Of cCase)()
+                If lCase IsNot Nothing Then Return lCase
+                If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
+                    _ParentCase = New cCase(_DB)
+                    If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
+                End If
+                Return _ParentCase
+            End Get
+        End Property
+
+    End Class
+
+End Namespace
