@@ -231,4 +231,15 @@ Public Class FinancialTests
         Assert.Contains("already released", lBond.CanRelease(Nothing, False).ToString)
     End Sub
 
+    <Fact>
+    Public Sub PayoffAddsEachDaysInterestSinceItWasLastAccrued()
+        Dim lFees As New cCaseFees(_DL.DataBase)
+        lFees.Add(New cCaseFee(_DL.DataBase) With {.TotalFee = 1000D, .AmountOutstanding = 1000D, .Assessed = True, .InterestType = 1, .InterestRate = 10D,
+            .InterestAccrued = 5D, .InterestAccruedDate = Date.Today.AddDays(-10)})
+        lFees.Add(New cCaseFee(_DL.DataBase) With {.TotalFee = 50D, .AmountOutstanding = 50D, .Assessed = True})
+        Assert.Equal(0.274D, lFees.CurrentPerdiemRate)
+        Assert.Equal(1057.74D, lFees.Payoffamount(Date.Today))
+        Assert.Equal(1055D, lFees.Payoffamount(Date.Today.AddDays(-20)))
+    End Sub
+
 End Class

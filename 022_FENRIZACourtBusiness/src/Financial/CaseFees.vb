@@ -50,6 +50,21 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The interest a day on what is outstanding: the fee's yearly rate (percent) over 365 days; 0 without interest.</summary>
+        Public ReadOnly Property PerdiemRate As Decimal
+            Get
+                If InterestType = 0 OrElse InterestRate <= 0 OrElse AmountOutstanding <= 0 Then Return 0D
+                Return Math.Round(AmountOutstanding * InterestRate / 100D / 365D, 4)
+            End Get
+        End Property
+
+        ''' <summary>The day interest runs from: when it was last accrued, else the fee's effective date.</summary>
+        Public ReadOnly Property InterestFrom As Date
+            Get
+                Return If(InterestAccruedDate <> Date.MinValue, InterestAccruedDate, If(EffectiveDate <> Date.MinValue, EffectiveDate, Date.Today)).Date
+            End Get
+        End Property
+
         ''' <summary>What a screen has counted paid on the fee before it is stored.</summary>
         Public Property TempAmountPaid As Decimal
 
@@ -201,6 +216,29 @@ Namespace FENRIZA.Court.Business
                 Return Assessed.Any(Function(f) f.EffectiveDate = Date.MinValue)
             End Get
         End Property
+
+        ''' <summary>The highest fee payment priority of the fees (0 without fees).</summary>
+        Public Function MaxFeePaymentPriority() As Integer
+            Return Me.Select(Function(f) f.FeePaymentPriority).DefaultIfEmpty(0).Max
+        End Function
+
+        Public Function MinFeePaymentPriority() As Integer
+            Return Me.Select(Function(f) f.FeePaymentPriority).DefaultIfEmpty(0).Min
+        End Function
+
+        Public Sub RemoveAt(ByVal pIndex As Integer)
+            Remove(Me(pIndex))
+        End Sub
+
+        ''' <summary>The interest the fees accrue a day now.</summary>
+        Public Function CurrentPerdiemRate() As Decimal
+            Return Me.Sum(Function(f) f.PerdiemRate)
+        End Function
+
+        ''' <summary>What pays the fees off on pDate: what is outstanding with its interest, and the interest of each day after it was last accrued.</summary>
+        Public Function Payoffamount(ByVal pDate As Date) As Decimal
+            Return Me.Where(Function(f) f.Assessed).Sum(Function(f) f.EffectiveAmountOutstanding + Math.Round(f.PerdiemRate * Math.Max(0, (pDate.Date - f.InterestFrom).Days), 2))
+        End Function
 
         ''' <summary>Whether a lien not yet satisfied holds the case fee.</summary>
         Public Function CaseFeeHasLien(ByVal pCaseFeeID As Integer) As Boolean
