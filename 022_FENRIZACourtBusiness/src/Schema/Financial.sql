@@ -117,3 +117,11 @@ ALTER TABLE tblCaseBond ADD MotionToSetAsideAmount DECIMAL(18,2) NULL
 GO
 ALTER TABLE tblCaseBond ADD MotionToSetAsideDate DATETIME NULL
 GO
+ALTER TABLE tblCaseFeeInterest ADD InterestTypeID INT NULL
+GO
+ALTER TABLE tblCaseFeeInterest ADD PercentageRate DECIMAL(18,6) NULL
+GO
+ALTER TABLE tblCaseFeeInterest ADD InterestStartDate DATETIME NULL
+GO
+ALTER TABLE tblCaseFeeInterest ADD Suspend BIT NULL
+GO
