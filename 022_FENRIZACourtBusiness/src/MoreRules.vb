@@ -195,4 +195,49 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cCaseParty
+        ''' <summary>
+        ''' The right a user needs to see the party: to view sealed, expunged or confidential
+        ''' parties by its security, else the right to the case's court type ("" when unknown).
+        ''' </summary>
+        Public ReadOnly Property PartySecurityRight As String
+            Get
+                Select Case PartySecurity
+                    Case Global.CourtConstants.CaseSecurity.Sealed : Return "AllowViewSealedParty"
+                    Case Global.CourtConstants.CaseSecurity.Expunged : Return "AllowViewExpungedParty"
+                    Case Global.CourtConstants.CaseSecurity.Confidential : Return "AllowViewConfidentialParty"
+                End Select
+                Dim lCase As cCase = ParentCase
+                If lCase Is Nothing OrElse lCase.CourtType Is Nothing Then Return ""
+                Return lCase.CourtType.GetRightName
+            End Get
+        End Property
+
+        ''' <summary>The description of the party's case party type (its code when the type is unknown).</summary>
+        Public ReadOnly Property CasePartyTypeDescription As String
+            Get
+                Dim lType As cCasePartyType = CasePartyTypeClass
+                Return If(lType Is Nothing OrElse String.IsNullOrEmpty(lType.Description), If(CasePartyType, ""), lType.Description)
+            End Get
+        End Property
+
+        ''' <summary>The party's case address for a label, or "Confidential" when the party is not public.</summary>
+        Public ReadOnly Property SecurityConciousCasePartyAddressLabel As String
+            Get
+                If PartySecurity <> Global.CourtConstants.CaseSecurity.Normal Then Return "Confidential"
+                Dim lAddress As cCasePartyAddress = CasePartyAddress
+                If lAddress Is Nothing Then Return ""
+                Return String.Join(vbCrLf, {lAddress.Address1, lAddress.Address2, lAddress.CityStateZip}.Where(Function(s) Not String.IsNullOrEmpty(s)))
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cPartyAddress
+        ''' <summary>Whether a case party other than pCasePartyID uses the address.</summary>
+        Public Function PartyAddressUsedByOtherCases(ByVal pCasePartyID As Integer) As Boolean
+            If IsNew Then Return False
+            Return CIntFromObj(Scalar(DB(_DB), "SELECT COUNT(*) FROM tblCasePartyAddress WHERE PartyAddressID = @PartyAddressID AND CasePartyID <> @CasePartyID", "@PartyAddressID", ID, "@CasePartyID", pCasePartyID)) > 0
+        End Function
+    End Class
+
 End Namespace

@@ -489,4 +489,19 @@ Public Class BusinessTests
         Assert.Equal(New Date(2024, 2, 3), lStored.CaseOpenDate)
     End Sub
 
+    <Fact>
+    Public Sub PartySecurityNamesTheRightToSeeTheParty()
+        Dim lCase As cCase = NewCase()
+        Dim lOpened As New cCase(_DL.DataBase, _DL.Globals)
+        lOpened.Load(lCase.CaseID)
+        Dim lParty As cCaseParty = lOpened.CaseParties.CreateNew
+        lParty.CasePartyType = "DEF"
+        Assert.Equal("CourtTypeCT", lParty.PartySecurityRight)
+        Assert.True(_DL.CurrentUser.Rights.CanAccess(lParty.PartySecurityRight))
+        lParty.PartySecurity = CourtConstants.CaseSecurity.Sealed
+        Assert.Equal("AllowViewSealedParty", lParty.PartySecurityRight)
+        Assert.Equal("Confidential", lParty.SecurityConciousCasePartyAddressLabel)
+        Assert.Equal("DEF", lParty.CasePartyTypeDescription)
+    End Sub
+
 End Class
