@@ -658,11 +658,11 @@ Namespace FENRIZA.Court.Business
             Return GlobalPayments.Where(Function(p) p.VoidDate = Date.MinValue AndAlso String.Equals(p.PaymentCategory, pCategory, StringComparison.OrdinalIgnoreCase)).Count()
         End Function
 
-        Public Function NumberCreditCardPayments() As Integer
+        Public Function NumberCreditCardPayments(Optional ByVal pGlobals As cGlobal = Nothing) As Integer
             Return CountOfCategory("CREDIT")
         End Function
 
-        Public Function NumberECHECKPayments() As Integer
+        Public Function NumberECHECKPayments(Optional ByVal pGlobals As cGlobal = Nothing) As Integer
             Return CountOfCategory("ECHECK")
         End Function
 
