@@ -34,3 +34,13 @@ GO
 -- Which bond type's status a bond action belongs to.
 ALTER TABLE tblBondStatusBondAction ADD BondTypeBondStatusID INT NULL
 GO
+
+-- The statuses each bond type has, and the code that undoes a bond action.
+CREATE TABLE tblBondTypeBondStatus (
+    BondTypeBondStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BondTypeID INT NULL,
+    BondStatusID INT NULL
+)
+GO
+ALTER TABLE tblBondAction ADD UndoBondAction NVARCHAR(255) NULL
+GO
