@@ -240,4 +240,65 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cPartyName
+        ''' <summary>A name's kind (tblPartyName.PartyNameType, lookup group PartyNameType); 0 is the preferred name.</summary>
+        Public Enum NameTypeEnum
+            Individual = 0
+            Business = 1
+            NonStandardInput = 2
+        End Enum
+    End Class
+
+    Partial Public Class cPartyNames
+        ''' <summary>The party's name of a kind (the newest when there are several); Nothing when it has none.</summary>
+        Public Function GetByPartyNameType(ByVal pPartyNameType As Integer) As cPartyName
+            Return Me.Where(Function(n) n.PartyNameType = pPartyNameType AndAlso Not n.IsDeleted).OrderByDescending(Function(n) n.PartyNameID).FirstOrDefault
+        End Function
+    End Class
+
+    Partial Public Class cQueryField
+        ''' <summary>How a field of a multi-print query takes its values: one run for all, or one each.</summary>
+        Public Enum eMultiPrintBehavior
+            All = 0
+            [Each] = 1
+        End Enum
+    End Class
+
+    Partial Public Class cQueryAction
+        ''' <summary>The list action the query offers (tblAction by ActionName as its key); Nothing when unknown.</summary>
+        Public ReadOnly Property Action As cAction
+            Get
+                If String.IsNullOrEmpty(ActionName) Then Return Nothing
+                Dim lTable As DataTable = Table(DB(_DB), "SELECT ActionID FROM tblAction WHERE ActionKey = @ActionKey", "@ActionKey", ActionName)
+                If lTable.Rows.Count = 0 Then Return Nothing
+                Dim lAction As New cAction(DB(_DB))
+                Return If(lAction.Load(CIntFromObj(lTable.Rows(0)(0))), lAction, Nothing)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cSettings
+        ''' <summary>What a pending transaction needs paid before it may be posted (setting PendingTransactionPaymentRequirement).</summary>
+        Public Enum enumPendingTransactionPaymentRequirement
+            _1_NoPayments = 1
+            _2_AtLeastAmountDue = 2
+            _3_AnyPayment = 3
+            _4_MustEqualAmountDue = 4
+        End Enum
+    End Class
+
+    Partial Public Class cPaymentPlanCaseFee
+        ''' <summary>
+        ''' The plan takes its Percentage of the case fee's outstanding amount: TotalAmount becomes
+        ''' that share (to the cent) and AmountOutstanding what of it is not paid yet.
+        ''' </summary>
+        Public Sub UpdateAmountFromPercentage()
+            If CaseFeeID <= 0 Then Exit Sub
+            Dim lFee As New cCaseFee(DB(_DB))
+            If Not lFee.Load(CaseFeeID) Then Exit Sub
+            TotalAmount = Math.Round(lFee.AmountOutstanding * Percentage / 100D, 2, MidpointRounding.AwayFromZero)
+            AmountOutstanding = Math.Max(0D, TotalAmount - AmountPaid)
+        End Sub
+    End Class
+
 End Namespace

@@ -217,12 +217,6 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
-    Partial Public Class cPartyNames
-        Public Function GetByPartyNameType(ByVal pValue As String) As cPartyName
-            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.PartyNameType, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
-        End Function
-    End Class
-
     Partial Public Class cPartyPhones
         Public Function GetByPhoneNumber(ByVal pValue As String) As cPartyPhone
             Return Me.FirstOrDefault(Function(i) String.Equals(If(i.PhoneNumber, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))

@@ -156,7 +156,8 @@ CREATE TABLE tblBondStatusBondAction (
     BondStatusBondActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AllowAction BIT NULL,
     BondActionID INT NULL,
-    AllowUndoAction BIT NULL
+    AllowUndoAction BIT NULL,
+    BondTypeBondStatusID INT NULL
 )
 GO
 
@@ -823,7 +824,11 @@ GO
 
 CREATE TABLE tblCaseFeeInterest (
     CaseFeeInterestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseFeeID INT NULL
+    CaseFeeID INT NULL,
+    InterestTypeID INT NULL,
+    PercentageRate DECIMAL(18,6) NULL,
+    InterestStartDate DATETIME NULL,
+    Suspend BIT NULL
 )
 GO
 
@@ -2206,7 +2211,8 @@ CREATE TABLE tblIcpPresentation (
     IcpPresentationCode NVARCHAR(255) NULL,
     EmailSubjectDefault NVARCHAR(MAX) NULL,
     EMailBodyDefault NVARCHAR(MAX) NULL,
-    EmailDefaultAdresses NVARCHAR(255) NULL
+    EmailDefaultAdresses NVARCHAR(255) NULL,
+    EventTypeID INT NULL
 )
 GO
 
@@ -2523,12 +2529,12 @@ CREATE TABLE tblPartyName (
     FirstName NVARCHAR(255) NULL,
     MiddleName NVARCHAR(255) NULL,
     SuffixName NVARCHAR(255) NULL,
-    PartyNameType NVARCHAR(255) NULL,
     PartyID INT NULL,
     ModifyDate DATETIME NULL,
     ModifiedByDisplayName NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
-    PrefixName NVARCHAR(255) NULL
+    PrefixName NVARCHAR(255) NULL,
+    PartyNameType INT NULL
 )
 GO
 
@@ -3799,7 +3805,7 @@ INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, SequenceN
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('Administrator', 'Administrator', 1)
 INSERT INTO tblParty (PartyCode, PrimaryPartyType, UserLogin, UserPassword, UserGUID, UserRoleID, UserActive, Active, CreateDate)
 VALUES ('ADMIN', 'USER', 'admin', 'admin', 0, 1, 1, 1, GETDATE())
-INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate) VALUES (1, 'Primary', 'Administrator', '', GETDATE())
+INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate) VALUES (1, 0, 'Administrator', '', GETDATE())
 GO
 
 -- The rights the program asks for by name, all granted to the administrator's role.
