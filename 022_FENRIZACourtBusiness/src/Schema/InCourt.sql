@@ -1,8 +1,4 @@
--- The in-court window's presentations: a presentation may be for one event type of its court type
--- (NULL: any), and sets the quick links and sentencing tabs the window shows.
-ALTER TABLE tblIcpPresentation ADD EventTypeID INT NULL
-GO
-
+-- The quick links and sentencing tabs that an in-court presentation (tblIcpPresentation) shows.
 CREATE TABLE tblIcpPresentationQuickLink (
     IcpPresentationQuickLinkID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     IcpPresentationID INT NULL,
@@ -29,10 +25,6 @@ INSERT INTO tblIcpPresentationQuickLink (IcpPresentationID, ControlName, Caption
     (0, 'Sentencing', '', 4, 1), (0, 'Fees', '', 5, 1), (0, 'Dockets', '', 6, 1), (0, 'Motions', '', 7, 1),
     (0, 'Compliances', '', 8, 1), (0, 'Events', '', 9, 1), (0, 'Forms', '', 10, 1), (0, 'Summary', '', 11, 1),
     (0, 'MuniSentencing', '', 12, 1)
-GO
-
--- Which bond type's status a bond action belongs to.
-ALTER TABLE tblBondStatusBondAction ADD BondTypeBondStatusID INT NULL
 GO
 
 -- The statuses each bond type has, and the code that undoes a bond action.
