@@ -109,8 +109,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     ''' <summary>
-    ''' Orders items by the fields of SortString, written as "A, B DESC" (each ASC or DESC). It also
-    ''' stands for its SortString where a collection sorts by field names.
+    ''' Orders items by the fields of SortString, written as "A, B DESC" (each ASC or DESC).
     ''' </summary>
     Public Class GenericSorter(Of T)
         Implements IComparer(Of T)
@@ -133,10 +132,6 @@ Namespace FENRIZA.Court.Business
             Dim lValue As Object = If(lItem IsNot Nothing, lItem.FieldByName(pField), TypeDescriptor.GetProperties(pItem).Find(pField, True)?.GetValue(pItem))
             Return If(TypeOf lValue Is DBNull, Nothing, lValue)
         End Function
-
-        Public Shared Widening Operator CType(ByVal pSorter As GenericSorter(Of T)) As String
-            Return pSorter.SortString
-        End Operator
     End Class
 
     Partial Public Class cCaseCharge
