@@ -95,8 +95,10 @@ GO
 CREATE PROCEDURE dbo.GetPartiesByPartyType @partyType NVARCHAR(255)
 AS
 BEGIN
-    SELECT p.PartyID, p.PartyCode, ISNULL(n.LastOrBusinessName, p.PartyCode) AS DisplayName, p.UserLogin, p.BadgeNumber
-    FROM tblParty p LEFT JOIN tblPartyName n ON n.PartyID = p.PartyID AND n.PartyNameType = 'Primary'
+    SELECT p.PartyID, p.PartyCode,
+        ISNULL((SELECT TOP 1 n.LastOrBusinessName FROM tblPartyName n WHERE n.PartyID = p.PartyID ORDER BY n.PartyNameID DESC), p.PartyCode) AS DisplayName,
+        p.UserLogin, p.BadgeNumber
+    FROM tblParty p
     WHERE p.PrimaryPartyType = @partyType AND ISNULL(p.Active, 1) = 1 ORDER BY p.PartyCode
 END
 GO
@@ -127,7 +129,7 @@ GO
 -- A branch, an agency and an officer that a batch can be created for.
 INSERT INTO tblCountyBranch (CountyBranchCode, CountyBranchDescription) VALUES ('MAIN', 'Main Courthouse')
 INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES ('SO', 'AGCY', 1, GETDATE())
-INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, CreateDate) VALUES (SCOPE_IDENTITY(), 'Primary', 'Sheriff''s Office', GETDATE())
+INSERT INTO tblPartyName (PartyID, LastOrBusinessName, CreateDate) VALUES (SCOPE_IDENTITY(), 'Sheriff''s Office', GETDATE())
 INSERT INTO tblParty (PartyCode, PrimaryPartyType, BadgeNumber, Active, CreateDate) VALUES ('OFF1', 'OFF', '1001', 1, GETDATE())
-INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, CreateDate) VALUES (SCOPE_IDENTITY(), 'Primary', 'Deputy Smith', GETDATE())
+INSERT INTO tblPartyName (PartyID, LastOrBusinessName, CreateDate) VALUES (SCOPE_IDENTITY(), 'Deputy Smith', GETDATE())
 GO
