@@ -241,7 +241,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cPartyName
-        ''' <summary>A name's kind (tblPartyName.PartyNameType, lookup group PartyNameType); 0 is the preferred name.</summary>
+        ''' <summary>A name's kind: the code of lookup group PartyNameType in tblPartyName.PartyNameType; 0 is the preferred name.</summary>
         Public Enum NameTypeEnum
             Individual = 0
             Business = 1
@@ -252,7 +252,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cPartyNames
         ''' <summary>The party's name of a kind (the newest when there are several); Nothing when it has none.</summary>
         Public Function GetByPartyNameType(ByVal pPartyNameType As Integer) As cPartyName
-            Return Me.Where(Function(n) n.PartyNameType = pPartyNameType AndAlso Not n.IsDeleted).OrderByDescending(Function(n) n.PartyNameID).FirstOrDefault
+            Return Me.Where(Function(n) String.Equals(If(n.PartyNameType, "").Trim, CStr(pPartyNameType)) AndAlso Not n.IsDeleted).OrderByDescending(Function(n) n.PartyNameID).FirstOrDefault
         End Function
     End Class
 

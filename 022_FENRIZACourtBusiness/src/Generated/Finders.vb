@@ -756,6 +756,10 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cIcpPresentations
+        Public Function GetByEventTypeID(ByVal pValue As Integer) As cIcpPresentation
+            Return Me.FirstOrDefault(Function(i) i.EventTypeID = pValue)
+        End Function
+
         Public Function GetByCourtTypeID(ByVal pValue As Integer) As cIcpPresentation
             Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
         End Function

@@ -34,6 +34,16 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("int")>
+        Public Overridable Property EventTypeID As Integer
+            Get
+                Return CIntFromObj(GetValue("EventTypeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("EventTypeID", value)
+            End Set
+        End Property
+
+        <DBColumn("int")>
         Public Overridable Property CourtTypeID As Integer
             Get
                 Return CIntFromObj(GetValue("CourtTypeID"))

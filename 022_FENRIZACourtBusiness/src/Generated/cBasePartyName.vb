@@ -63,6 +63,16 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        <DBColumn("nvarchar")>
+        Public Overridable Property PartyNameType As String
+            Get
+                Return CStrFromObj(GetValue("PartyNameType"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("PartyNameType", value)
+            End Set
+        End Property
+
         <DBColumn("int")>
         Public Overridable Property PartyID As Integer
             Get
@@ -110,16 +120,6 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As String)
                 SetValue("PrefixName", value)
-            End Set
-        End Property
-
-        <DBColumn("int")>
-        Public Overridable Property PartyNameType As Integer
-            Get
-                Return CIntFromObj(GetValue("PartyNameType"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("PartyNameType", value)
             End Set
         End Property
 

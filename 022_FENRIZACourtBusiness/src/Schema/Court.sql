@@ -169,24 +169,7 @@ CREATE TABLE tblBondType (
     DefaultIssueDate BIT NULL,
     RequireChargeLink BIT NULL,
     SuretyBondBehavior BIT NULL,
-    BondTypeCode NVARCHAR(255) NULL,
-    Description NVARCHAR(255) NULL,
-    SequenceNumberID INT NULL,
-    HoldFeeID INT NULL,
-    PaymentTypeID INT NULL,
-    PostDocketCodeID INT NULL,
-    RequireCourtEvent BIT NULL,
-    RequireDefendantInfoToPost BIT NULL,
-    RequireDepositorParty BIT NULL,
-    RequireIssuedDate BIT NULL,
-    RequirePayFeesOnRelease BIT NULL,
-    RequireChargesDisposedToRelease BIT NULL,
-    PropmptForReceiptOnRelease BIT NULL,
-    ShowInsuranceInfo BIT NULL,
-    UseForFeesFines BIT NULL,
-    WarnIfBookingNumberNotFound BIT NULL,
-    ShowOriginalCase BIT NULL,
-    SavePayEstreatureTransaction BIT NULL
+    BondTypeCode NVARCHAR(255) NULL
 )
 GO
 
@@ -319,22 +302,7 @@ CREATE TABLE tblCaseBond (
     AssignedToCountry NVARCHAR(255) NULL,
     DepositorCountry NVARCHAR(255) NULL,
     CurrentBondStatusID INT NULL,
-    InsurerPartyID INT NULL,
-    PaymentTypeID INT NULL,
-    RevokeDate DATETIME NULL,
-    SurrenderDate DATETIME NULL,
-    JudgmentDate DATETIME NULL,
-    ForfeitBondFeeID INT NULL,
-    ForfeitTransactionID INT NULL,
-    DefendantAddress1 NVARCHAR(255) NULL,
-    DefendantAddress2 NVARCHAR(255) NULL,
-    DefendantCity NVARCHAR(255) NULL,
-    DefendantState NVARCHAR(255) NULL,
-    DefendantZip NVARCHAR(255) NULL,
-    DefendantCountry NVARCHAR(255) NULL,
-    BondAmountReleased DECIMAL(18,2) NULL,
-    MotionToSetAsideAmount DECIMAL(18,2) NULL,
-    MotionToSetAsideDate DATETIME NULL
+    InsurerPartyID INT NULL
 )
 GO
 
@@ -796,10 +764,7 @@ CREATE TABLE tblCaseFee (
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
-    ModifyByUserID INT NULL,
-    InterestAccrued DECIMAL(18,2) NULL,
-    InterestPaid DECIMAL(18,2) NULL,
-    InterestAccruedDate DATETIME NULL
+    ModifyByUserID INT NULL
 )
 GO
 
@@ -817,18 +782,13 @@ CREATE TABLE tblCaseFeeDisbursement (
     WaivedReason NVARCHAR(255) NULL,
     WaivedByID INT NULL,
     WaivedDate DATETIME NULL,
-    CaseFeeID INT NULL,
-    FeeDisbursementType INT NULL
+    CaseFeeID INT NULL
 )
 GO
 
 CREATE TABLE tblCaseFeeInterest (
     CaseFeeInterestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseFeeID INT NULL,
-    InterestTypeID INT NULL,
-    PercentageRate DECIMAL(18,6) NULL,
-    InterestStartDate DATETIME NULL,
-    Suspend BIT NULL
+    CaseFeeID INT NULL
 )
 GO
 
@@ -896,9 +856,7 @@ CREATE TABLE tblCaseHoldingAccount (
     AmountToUse NVARCHAR(255) NULL,
     DisbursementsToDrawFrom NVARCHAR(255) NULL,
     CaseNumber NVARCHAR(255) NULL,
-    CaseID INT NULL,
-    TotalAmount DECIMAL(18,2) NULL,
-    AmountInPendingChecks DECIMAL(18,2) NULL
+    CaseID INT NULL
 )
 GO
 
@@ -1365,8 +1323,7 @@ CREATE TABLE tblCheck (
     PartyID INT NULL,
     Description NVARCHAR(255) NULL,
     ReconcileAmount DECIMAL(18,2) NULL,
-    ReconcilePayDate DATETIME NULL,
-    VoidByUserID INT NULL
+    ReconcilePayDate DATETIME NULL
 )
 GO
 
@@ -1542,13 +1499,7 @@ CREATE TABLE tblCloseout (
     CheckCount INT NULL,
     TotalChecks NVARCHAR(255) NULL,
     CashierByUserID INT NULL,
-    CloseoutDate DATETIME NULL,
-    SystemCash DECIMAL(18,2) NULL,
-    SystemChecks DECIMAL(18,2) NULL,
-    CashOverShort DECIMAL(18,2) NULL,
-    ChecksOverShort DECIMAL(18,2) NULL,
-    PaymentLocation NVARCHAR(255) NULL,
-    CloseoutSequence INT NULL
+    CloseoutDate DATETIME NULL
 )
 GO
 
@@ -2112,9 +2063,7 @@ CREATE TABLE tblFee (
     CourtTypeID INT NULL,
     CourtTypePresentationID INT NULL,
     FeeGroupID INT NULL,
-    ICPEnabled BIT NULL,
-    AllowFeeBaseOverride BIT NULL,
-    AllowPaymentPriorToDisposition BIT NULL
+    ICPEnabled BIT NULL
 )
 GO
 
@@ -2207,12 +2156,12 @@ GO
 CREATE TABLE tblIcpPresentation (
     IcpPresentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     IncludePartyEmails BIT NULL,
+    EventTypeID INT NULL,
     CourtTypeID INT NULL,
     IcpPresentationCode NVARCHAR(255) NULL,
     EmailSubjectDefault NVARCHAR(MAX) NULL,
     EMailBodyDefault NVARCHAR(MAX) NULL,
-    EmailDefaultAdresses NVARCHAR(255) NULL,
-    EventTypeID INT NULL
+    EmailDefaultAdresses NVARCHAR(255) NULL
 )
 GO
 
@@ -2283,8 +2232,7 @@ GO
 CREATE TABLE tblJudgeDocketHighlight (
     JudgeDocketHighlightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketCodeID NVARCHAR(255) NULL,
-    HighlightArgb NVARCHAR(255) NULL,
-    JudgeID INT NULL
+    HighlightArgb NVARCHAR(255) NULL
 )
 GO
 
@@ -2529,12 +2477,12 @@ CREATE TABLE tblPartyName (
     FirstName NVARCHAR(255) NULL,
     MiddleName NVARCHAR(255) NULL,
     SuffixName NVARCHAR(255) NULL,
+    PartyNameType NVARCHAR(255) NULL,
     PartyID INT NULL,
     ModifyDate DATETIME NULL,
     ModifiedByDisplayName NVARCHAR(255) NULL,
     CreateDate DATETIME NULL,
-    PrefixName NVARCHAR(255) NULL,
-    PartyNameType INT NULL
+    PrefixName NVARCHAR(255) NULL
 )
 GO
 
@@ -2646,11 +2594,7 @@ CREATE TABLE tblPaymentPlan (
     CurrentStatus NVARCHAR(255) NULL,
     CaseLienID INT NULL,
     CaseID INT NULL,
-    TermAmount DECIMAL(18,2) NULL,
-    SentToCollections BIT NULL,
-    SentToCollectionsDate DATETIME NULL,
-    SentToCollectionsAmount DECIMAL(18,2) NULL,
-    ServiceFeeAmount DECIMAL(18,2) NULL
+    TermAmount DECIMAL(18,2) NULL
 )
 GO
 
@@ -2724,10 +2668,7 @@ CREATE TABLE tblPaymentType (
     PaymentProviderID INT NULL,
     ControlName NVARCHAR(255) NULL,
     PaymentTypeDescription NVARCHAR(255) NULL,
-    PaymentType NVARCHAR(255) NULL,
-    CashierAlone BIT NULL,
-    UseCashDrawer BIT NULL,
-    ForApplicationUseOnly BIT NULL
+    PaymentType NVARCHAR(255) NULL
 )
 GO
 
@@ -2770,10 +2711,7 @@ CREATE TABLE tblProcessActionType (
     ProcessActionTypeCode NVARCHAR(255) NULL,
     ProcessActionTypeDescription NVARCHAR(255) NULL,
     FinalizeStatus INT NULL,
-    PrintOnFinalize BIT NULL,
-    EnableMultiCase BIT NULL,
-    RequireCaseEvent BIT NULL,
-    ActiveProcess BIT NULL
+    PrintOnFinalize BIT NULL
 )
 GO
 
@@ -3103,9 +3041,7 @@ CREATE TABLE tblScanBatchType (
     ScanBatchTypeCode NVARCHAR(255) NULL,
     ScanBatchTypeDescription NVARCHAR(255) NULL,
     DocketsOnly BIT NULL,
-    ScanImagesToDocketsOnlyBatch BIT NULL,
-    DocketCodeGroup NVARCHAR(255) NULL,
-    EnableTimeStamp BIT NULL
+    ScanImagesToDocketsOnlyBatch BIT NULL
 )
 GO
 
@@ -3280,11 +3216,6 @@ CREATE TABLE tblTemplate (
     ControlName NVARCHAR(255) NULL,
     TemplateKey NVARCHAR(255) NULL,
     TemplateDescription NVARCHAR(255) NULL,
-    TemplateGroup NVARCHAR(255) NULL,
-    CreateByUserID INT NULL,
-    ModifyByUserID INT NULL,
-    CreateDate DATETIME NULL,
-    ModifyDate DATETIME NULL,
     DefaultTemplate BIT NULL
 )
 GO
@@ -3373,11 +3304,7 @@ CREATE TABLE tblTransaction (
     ModifyByUserID INT NULL,
     TransactionStatus INT NULL,
     CashierByUserID INT NULL,
-    TotalAmount DECIMAL(18,2) NULL,
-    OBOCasePartyID INT NULL,
-    EscrowAccountID INT NULL,
-    RefundAmount DECIMAL(18,2) NULL,
-    LockByUserID INT NULL
+    TotalAmount DECIMAL(18,2) NULL
 )
 GO
 
@@ -3435,8 +3362,7 @@ CREATE TABLE tblTransactionPayment (
     TransactionID INT NULL,
     CheckPartyID INT NULL,
     CheckName NVARCHAR(255) NULL,
-    CloseoutID INT NULL,
-    VoidByUserID INT NULL
+    CloseoutID INT NULL
 )
 GO
 
@@ -3805,7 +3731,7 @@ INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, SequenceN
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('Administrator', 'Administrator', 1)
 INSERT INTO tblParty (PartyCode, PrimaryPartyType, UserLogin, UserPassword, UserGUID, UserRoleID, UserActive, Active, CreateDate)
 VALUES ('ADMIN', 'USER', 'admin', 'admin', 0, 1, 1, 1, GETDATE())
-INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate) VALUES (1, 0, 'Administrator', '', GETDATE())
+INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate) VALUES (1, '0', 'Administrator', '', GETDATE())
 GO
 
 -- The rights the program asks for by name, all granted to the administrator's role.
