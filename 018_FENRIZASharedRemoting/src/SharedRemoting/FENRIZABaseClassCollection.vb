@@ -45,6 +45,7 @@ Namespace FENRIZA.SharedRemoting
         Sub OnChildChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs)
         Sub OnChildAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
         Sub OnChildRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs)
+        Sub OnNewChildSaved(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
         Sub RemoveItem(ByVal pItem As FENRIZABaseClassItem, ByVal pDeleteOnSave As Boolean)
     End Interface
 
@@ -76,6 +77,8 @@ Namespace FENRIZA.SharedRemoting
         Public Event ChildChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Implements IPTGBaseClassCollection.ChildChanged
         Public Event ChildAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Implements IPTGBaseClassCollection.ChildAdded
         Public Event ChildRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs) Implements IPTGBaseClassCollection.ChildRemoved
+        ''' <summary>A new item of this collection was saved for the first time.</summary>
+        Public Event NewChildSaved(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
 
         Protected ReadOnly _Items As New List(Of T)
         ''' <summary>Stored items taken out of the collection; Save deletes their rows.</summary>
@@ -451,6 +454,11 @@ Namespace FENRIZA.SharedRemoting
         Private Sub OnChildChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Implements ICollectionEvents.OnChildChanged
             RaiseEvent ChildChanged(sender, e)
             If ParentItem IsNot Nothing Then ParentItem.OnChildChanged(sender, e)
+        End Sub
+
+        Private Sub OnNewChildSaved(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Implements ICollectionEvents.OnNewChildSaved
+            RaiseEvent NewChildSaved(sender, e)
+            If ParentItem IsNot Nothing Then ParentItem.OnNewChildSaved(sender, e)
         End Sub
 
         Private Sub OnChildAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Implements ICollectionEvents.OnChildAdded

@@ -171,9 +171,7 @@ Namespace FENRIZA.SharedRemoting
                 Throw
             End Try
             MarkClean()
-            If lWasNew AndAlso Not IsDeleted AndAlso _ParentCollection IsNot Nothing AndAlso _ParentCollection.ParentItem IsNot Nothing Then
-                _ParentCollection.ParentItem.OnNewChildSaved(Me, New ItemAddedEventArgs(Me))
-            End If
+            If lWasNew AndAlso Not IsDeleted AndAlso Owner IsNot Nothing Then Owner.OnNewChildSaved(Me, New ItemAddedEventArgs(Me))
         End Sub
 
         Private Sub SaveRow(ByVal pDB As FENRIZADataBase, ByVal pIsNew As Boolean)
