@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZALib library: the shared helpers its callers use
+' The product's FENRIZALib library, written from its callers: the shared helpers its callers use
 ' (FENRIZALib.Shared / FENRIZALib.[Shared], FENRIZALib.StringUtils, FENRIZALib.ErrorUtils and
 ' the like).
 Imports System.IO

@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZALib library: the TIFF helpers that stamp filed
+' The product's FENRIZALib library, written from its callers: the TIFF helpers that stamp filed
 ' documents (filed date, page numbers) and store pages as compressed TIFF.
 Imports System.Drawing
 Imports System.Drawing.Imaging

@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZALib library: a program or database version
+' The product's FENRIZALib library, written from its callers: a program or database version
 ' (Major.Minor.Revision.DBRevision).
 Namespace FENRIZALib
 

@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZA.SharedRemoting library: the attributes that
+' The product's FENRIZA.SharedRemoting library, written from its callers: the attributes that
 ' business classes carry and the screens read back by reflection.
 Namespace FENRIZA.SharedRemoting.Attributes
 

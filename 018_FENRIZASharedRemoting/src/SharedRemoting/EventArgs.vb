@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZA.SharedRemoting library: the arguments of the
+' The product's FENRIZA.SharedRemoting library, written from its callers: the arguments of the
 ' business objects' change events.
 Namespace FENRIZA.SharedRemoting
 

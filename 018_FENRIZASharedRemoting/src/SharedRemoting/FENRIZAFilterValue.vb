@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZA.SharedRemoting library: the filter that lookup
+' The product's FENRIZA.SharedRemoting library, written from its callers: the filter that lookup
 ' controls apply to a collection's items (Field, Value and how they compare). It is kept
 ' as XML in templates, so it serializes with XmlSerializer.
 Imports System.ComponentModel

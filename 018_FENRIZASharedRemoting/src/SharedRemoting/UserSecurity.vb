@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZA.SharedRemoting library: the administration of
+' The product's FENRIZA.SharedRemoting library, written from its callers: the administration of
 ' roles and their rights (tblRole, tblRight, tblRoleRight.RightPermission), whose members are
 ' counted by tblParty.UserRoleID.
 Imports System.Data.Common

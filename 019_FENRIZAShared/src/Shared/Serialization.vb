@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZA.Shared library: XML serialization of messages
+' The product's FENRIZA.Shared library, written from its callers: XML serialization of messages
 ' and settings as UTF-8 text.
 Imports System.IO
 Imports System.Text

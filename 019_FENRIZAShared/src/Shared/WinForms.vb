@@ -1,4 +1,4 @@
-' Stand-in for the product's missing FENRIZA.Shared library: Windows Forms pieces (a date
+' The product's FENRIZA.Shared library, written from its callers: Windows Forms pieces (a date
 ' picker that can be empty, the MDI client helper), and FieldByName/GetFirstInArray for code
 ' in FENRIZA.* namespaces that writes [Shared].FieldByName (the same as FENRIZALib.Shared).
 Imports System.Reflection
