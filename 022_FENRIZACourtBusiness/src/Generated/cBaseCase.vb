@@ -69,7 +69,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("CaseStatus"))
             End Get
             Set(ByVal value As String)
+                If value = CaseStatus Then Exit Property
                 SetValue("CaseStatus", value)
+                RaiseEvent CaseStatusChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -79,7 +81,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("CaseNumber"))
             End Get
             Set(ByVal value As String)
+                If value = CaseNumber Then Exit Property
                 SetValue("CaseNumber", value)
+                RaiseEvent CaseNumberChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -89,7 +93,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("JudgeID"))
             End Get
             Set(ByVal value As Integer)
+                If value = JudgeID Then Exit Property
                 SetValue("JudgeID", value)
+                RaiseEvent JudgeIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -129,7 +135,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("DispositionCode"))
             End Get
             Set(ByVal value As String)
+                If value = DispositionCode Then Exit Property
                 SetValue("DispositionCode", value)
+                RaiseEvent DispositionCodeChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -139,7 +147,9 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CaseCloseDate"))
             End Get
             Set(ByVal value As Date)
+                If value = CaseCloseDate Then Exit Property
                 SetValue("CaseCloseDate", If(value = Date.MinValue, Nothing, CObj(value)))
+                RaiseEvent CaseCloseDateChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -149,7 +159,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("FirstDefendantID"))
             End Get
             Set(ByVal value As Integer)
+                If value = FirstDefendantID Then Exit Property
                 SetValue("FirstDefendantID", value)
+                RaiseEvent FirstDefendantIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -159,7 +171,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("CaseTypeID"))
             End Get
             Set(ByVal value As Integer)
+                If value = CaseTypeID Then Exit Property
                 SetValue("CaseTypeID", value)
+                RaiseEvent CaseTypeIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -199,7 +213,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("AgencyID"))
             End Get
             Set(ByVal value As Integer)
+                If value = AgencyID Then Exit Property
                 SetValue("AgencyID", value)
+                RaiseEvent AgencyIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -229,7 +245,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("DivisionID"))
             End Get
             Set(ByVal value As Integer)
+                If value = DivisionID Then Exit Property
                 SetValue("DivisionID", value)
+                RaiseEvent DivisionIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -239,7 +257,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("DefendantAttorneyID"))
             End Get
             Set(ByVal value As Integer)
+                If value = DefendantAttorneyID Then Exit Property
                 SetValue("DefendantAttorneyID", value)
+                RaiseEvent DefendantAttorneyIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -249,7 +269,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("PlaintiffAttorneyID"))
             End Get
             Set(ByVal value As Integer)
+                If value = PlaintiffAttorneyID Then Exit Property
                 SetValue("PlaintiffAttorneyID", value)
+                RaiseEvent PlaintiffAttorneyIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -279,7 +301,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("FirstPlaintiffID"))
             End Get
             Set(ByVal value As Integer)
+                If value = FirstPlaintiffID Then Exit Property
                 SetValue("FirstPlaintiffID", value)
+                RaiseEvent FirstPlaintiffIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -369,7 +393,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("ActiveProcess"))
             End Get
             Set(ByVal value As String)
+                If value = ActiveProcess Then Exit Property
                 SetValue("ActiveProcess", value)
+                RaiseEvent ActiveProcessChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -389,7 +415,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("CaseSecurity"))
             End Get
             Set(ByVal value As Integer)
+                If value = CaseSecurity Then Exit Property
                 SetValue("CaseSecurity", value)
+                RaiseEvent CaseSecurityChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -399,7 +427,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("CaseStyle"))
             End Get
             Set(ByVal value As String)
+                If value = CaseStyle Then Exit Property
                 SetValue("CaseStyle", value)
+                RaiseEvent CaseStyleChanged(Me, EventArgs.Empty)
             End Set
         End Property
 

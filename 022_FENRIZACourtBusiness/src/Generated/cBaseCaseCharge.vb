@@ -99,7 +99,9 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ArrestDate"))
             End Get
             Set(ByVal value As Date)
+                If value = ArrestDate Then Exit Property
                 SetValue("ArrestDate", If(value = Date.MinValue, Nothing, CObj(value)))
+                RaiseEvent ArrestDateChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -159,7 +161,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("CourtFinalPlea"))
             End Get
             Set(ByVal value As String)
+                If value = CourtFinalPlea Then Exit Property
                 SetValue("CourtFinalPlea", value)
+                RaiseEvent CourtFinalPleaChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -229,7 +233,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("CourtActionTaken"))
             End Get
             Set(ByVal value As String)
+                If value = CourtActionTaken Then Exit Property
                 SetValue("CourtActionTaken", value)
+                RaiseEvent CourtActionTakenChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -289,7 +295,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("ProsecutorStatuteID"))
             End Get
             Set(ByVal value As Integer)
+                If value = ProsecutorStatuteID Then Exit Property
                 SetValue("ProsecutorStatuteID", value)
+                RaiseEvent ProsecutorStatuteIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -299,7 +307,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("CourtStatuteID"))
             End Get
             Set(ByVal value As Integer)
+                If value = CourtStatuteID Then Exit Property
                 SetValue("CourtStatuteID", value)
+                RaiseEvent CourtStatuteIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -309,7 +319,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("CourtChargeStatus"))
             End Get
             Set(ByVal value As String)
+                If value = CourtChargeStatus Then Exit Property
                 SetValue("CourtChargeStatus", value)
+                RaiseEvent CourtChargeStatusChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -329,7 +341,9 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("CourtDecisionDate"))
             End Get
             Set(ByVal value As Date)
+                If value = CourtDecisionDate Then Exit Property
                 SetValue("CourtDecisionDate", If(value = Date.MinValue, Nothing, CObj(value)))
+                RaiseEvent CourtDecisionDateChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -339,7 +353,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("DispositionPartyNameID"))
             End Get
             Set(ByVal value As Integer)
+                If value = DispositionPartyNameID Then Exit Property
                 SetValue("DispositionPartyNameID", value)
+                RaiseEvent DispositionPartyNameIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -1199,7 +1215,9 @@ Namespace FENRIZA.Court.Business
                 Return CStrFromObj(GetValue("ProsecutorFinalAction"))
             End Get
             Set(ByVal value As String)
+                If value = ProsecutorFinalAction Then Exit Property
                 SetValue("ProsecutorFinalAction", value)
+                RaiseEvent ProsecutorFinalActionChanged(Me, EventArgs.Empty)
             End Set
         End Property
 

@@ -19,7 +19,9 @@ Namespace FENRIZA.Court.Business
                 Return ID
             End Get
             Set(ByVal value As Integer)
+                If value = EvidenceID Then Exit Property
                 ID = value
+                RaiseEvent EvidenceIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -29,7 +31,9 @@ Namespace FENRIZA.Court.Business
                 Return CIntFromObj(GetValue("EvidenceTypeID"))
             End Get
             Set(ByVal value As Integer)
+                If value = EvidenceTypeID Then Exit Property
                 SetValue("EvidenceTypeID", value)
+                RaiseEvent EvidenceTypeIDChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
