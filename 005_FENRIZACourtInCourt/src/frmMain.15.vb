@@ -174,7 +174,7 @@ Partial Public Class frmMain
         Dim list As List(Of cCaseCharge) =
             (From x As FENRIZA.Court.Business.cCase In cases
            From y As FENRIZA.Court.Business.cCaseCharge In x.CaseCharges
-           Where ucMuniSentencing.ShouldDisplayCharge(ChargeFilter, y)).ToList
+           Where ucMuniSentencing.ShouldDisplayCharge(ChargeFilter, y) Select y).ToList
 
         ' With equal counts, any new ID not in the current list means the sets differ, so checking
         ' one direction is enough unless IDs repeat.

@@ -132,6 +132,7 @@ Public Class LookupPanel_Button
         Comma
         Bar
         AddWhenPlus
+        Overwrite
     End Enum
 
     <Browsable(True), _

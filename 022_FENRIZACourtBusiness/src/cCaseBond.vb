@@ -36,22 +36,32 @@ Namespace FENRIZA.Court.Business
             Return If(lParty.Load(pPartyID), lParty, Nothing)
         End Function
 
-        Public ReadOnly Property Defendant As cParty
+        ''' <summary>Setting a party sets its ID; Nothing clears it.</summary>
+        Public Property Defendant As cParty
             Get
                 Return PartyOf(DefendantPartyID)
             End Get
+            Set(ByVal value As cParty)
+                DefendantPartyID = If(value Is Nothing, 0, value.PartyID)
+            End Set
         End Property
 
-        Public ReadOnly Property Depositor As cParty
+        Public Property Depositor As cParty
             Get
                 Return PartyOf(DepositorPartyID)
             End Get
+            Set(ByVal value As cParty)
+                DepositorPartyID = If(value Is Nothing, 0, value.PartyID)
+            End Set
         End Property
 
-        Public ReadOnly Property Insurer As cParty
+        Public Property Insurer As cParty
             Get
                 Return PartyOf(InsurerPartyID)
             End Get
+            Set(ByVal value As cParty)
+                InsurerPartyID = If(value Is Nothing, 0, value.PartyID)
+            End Set
         End Property
 
         Public Shared Function CaseIDFromCaseBondID(ByVal pCaseBondID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer

@@ -3,7 +3,7 @@
 ' and actions taken that the screens follow.
 Namespace FENRIZA.Court.Business
 
-    Public Class cCourtDocketManager
+    Partial Public Class cCourtDocketManager
         Implements IDisposable
 
         Public Event CourtResultChanged(ByVal pCaseEvent As cCaseEvent, ByVal e As EventArgs)
@@ -17,7 +17,7 @@ Namespace FENRIZA.Court.Business
         Public ReadOnly Property AllEvents As New List(Of cEvent)
         Public ReadOnly Property Cases As New List(Of cCase)
         ''' <summary>The cases added during the session (a result that opens a new case).</summary>
-        Public ReadOnly Property NewCaseIds As New List(Of Integer)
+        Public Property NewCaseIds As New List(Of Integer)
         Public ReadOnly Property SelectedCaseEventsIDs As New List(Of Integer)
         Public Property SelectedCaseEventID As Integer
         Public Property SelectedCase As cCase

@@ -450,7 +450,7 @@ Namespace FENRIZA.Court.Business
 #Region "Delegates the program sets"
         Public Delegate Sub LogMessageDelegate(ByVal psMessage As String, ByVal pEx As Exception, ByVal pErrorType As Diagnostics.TraceEventType, ByVal pShownToUser As Boolean)
         Public Delegate Function SelectTemplateDelegate(ByVal pCourtTypeID As Integer, ByVal pStatuteID As Integer) As cSentenceTemplate
-        Public Delegate Function SelectPartyAttorneyDelegate() As Integer
+        Public Delegate Function SelectPartyAttorneyHandler() As Integer
         Public Delegate Function OverrideDelegate(ByVal pItem As FENRIZABaseClassItem, ByVal pOverrideType As String, ByVal pRight As String) As Boolean
 
         ''' <summary>Where the business layer logs (the program's log).</summary>
@@ -458,7 +458,12 @@ Namespace FENRIZA.Court.Business
         ''' <summary>Lets the user choose a sentence template of a court type and statute.</summary>
         Public delSelectTemplate As SelectTemplateDelegate
         ''' <summary>Lets the user choose an attorney; 0 when none is chosen.</summary>
-        Public delSelectPartyAttorney As SelectPartyAttorneyDelegate
+        Public delSelectPartyAttorney As SelectPartyAttorneyHandler
+
+        ''' <summary>The attorney the user chooses through the program's dialog; 0 when none.</summary>
+        Public Function SelectPartyAttorneyDelegate() As Integer
+            Return If(delSelectPartyAttorney Is Nothing, 0, delSelectPartyAttorney())
+        End Function
         Private _OverrideDelegate As OverrideDelegate
 
         Public Sub SetOverrideDelegate(ByVal pDelegate As OverrideDelegate)

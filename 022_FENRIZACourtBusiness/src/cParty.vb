@@ -267,7 +267,7 @@ Namespace FENRIZA.Court.Business
         End Sub
     End Class
 
-    Public Class cPartyAttorneys
+    Partial Public Class cPartyAttorneys
         Inherits cPartyList(Of cParty)
         Public Sub New()
             MyBase.New("ATT")

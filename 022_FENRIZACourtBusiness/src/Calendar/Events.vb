@@ -5,16 +5,6 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cEvent
 
         <Attributes.DBColumn("int")>
-        Public Property JudgeID As Integer
-            Get
-                Return CIntFromObj(GetValue("JudgeID"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("JudgeID", value)
-            End Set
-        End Property
-
-        <Attributes.DBColumn("int")>
         Public Property PrimaryClerkID As Integer
             Get
                 Return CIntFromObj(GetValue("PrimaryClerkID"))

@@ -15,16 +15,6 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("int")>
-        Public Overridable Property SequenceNumberID As Integer
-            Get
-                Return CIntFromObj(GetValue("SequenceNumberID"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("SequenceNumberID", value)
-            End Set
-        End Property
-
-        <DBColumn("int")>
         Public Overridable Property HoldFeeID As Integer
             Get
                 Return CIntFromObj(GetValue("HoldFeeID"))

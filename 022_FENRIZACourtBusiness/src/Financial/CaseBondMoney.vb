@@ -24,10 +24,14 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property DepositorName As String
+        ''' <summary>The depositor party's name; a depositor with no party has the name typed in.</summary>
+        Public Property DepositorName As String
             Get
-                Return If(DepositorPartyID > 0, cParty.GetPartyDisplayName(DepositorPartyID, _DB), "")
+                Return If(DepositorPartyID > 0, cParty.GetPartyDisplayName(DepositorPartyID, _DB), CStrFromObj(GetValue("DepositorName")))
             End Get
+            Set(ByVal value As String)
+                SetValue("DepositorName", value)
+            End Set
         End Property
 
         Public ReadOnly Property DefendantName As String
@@ -164,8 +168,10 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property BondNumberSiblingCount As Integer
+        ''' <summary>How many other bonds carry the bond's number; pRefresh reads them again.</summary>
+        Public ReadOnly Property BondNumberSiblingCount(Optional ByVal pRefresh As Boolean = False) As Integer
             Get
+                If pRefresh Then _Siblings = Nothing
                 Return BondNumberSiblings.Count
             End Get
         End Property

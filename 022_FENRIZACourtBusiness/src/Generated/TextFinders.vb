@@ -294,8 +294,11 @@ Namespace FENRIZA.Court.Business
             Return Me.FirstOrDefault(Function(i) String.Equals(If(i.DocketCodeID, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
         End Function
 
-        Public Function GetByQueryType(ByVal pValue As String) As cQuery
-            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.QueryType, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
+        ''' <summary>The queries of that type, read anew.</summary>
+        Public Function GetByQueryType(ByVal pValue As String) As cQueries
+            Dim lQueries As New cQueries With {._DB = _DB}
+            lQueries.LoadBySQL("SELECT * FROM tblQuery WHERE QueryType = @QueryType ORDER BY Description", _DB.Param("@QueryType", If(pValue, "").Trim))
+            Return lQueries
         End Function
 
         Public Function GetByProcessActionTypeCode(ByVal pValue As String) As cQuery

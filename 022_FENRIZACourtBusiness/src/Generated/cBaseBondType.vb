@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblBondType")>
-    Public Class cBaseBondType
+    Partial Public Class cBaseBondType
         Inherits FENRIZABaseClassItem
 
         Public Sub New()
@@ -23,13 +23,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("datetime")>
-        Public Overridable Property DefaultPostDateToIssueDate As Date
+        <DBColumn("bit")>
+        Public Overridable Property DefaultPostDateToIssueDate As Boolean
             Get
-                Return CDateFromObj(GetValue("DefaultPostDateToIssueDate"))
+                Return CBoolFromObj(GetValue("DefaultPostDateToIssueDate"))
             End Get
-            Set(ByVal value As Date)
-                SetValue("DefaultPostDateToIssueDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            Set(ByVal value As Boolean)
+                SetValue("DefaultPostDateToIssueDate", value)
             End Set
         End Property
 

@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCase")>
-    Public Class cBaseCase
+    Partial Public Class cBaseCase
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

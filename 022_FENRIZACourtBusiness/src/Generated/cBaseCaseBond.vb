@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCaseBond")>
-    Public Class cBaseCaseBond
+    Partial Public Class cBaseCaseBond
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

@@ -83,23 +83,23 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DateActionIssued As String
+        <DBColumn("datetime")>
+        Public Overridable Property DateActionIssued As Date
             Get
-                Return CStrFromObj(GetValue("DateActionIssued"))
+                Return CDateFromObj(GetValue("DateActionIssued"))
             End Get
-            Set(ByVal value As String)
-                SetValue("DateActionIssued", value)
+            Set(ByVal value As Date)
+                SetValue("DateActionIssued", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DateActionOrdered As String
+        <DBColumn("datetime")>
+        Public Overridable Property DateActionOrdered As Date
             Get
-                Return CStrFromObj(GetValue("DateActionOrdered"))
+                Return CDateFromObj(GetValue("DateActionOrdered"))
             End Get
-            Set(ByVal value As String)
-                SetValue("DateActionOrdered", value)
+            Set(ByVal value As Date)
+                SetValue("DateActionOrdered", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -113,13 +113,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property RequiredBy As String
+        <DBColumn("datetime")>
+        Public Overridable Property RequiredBy As Date
             Get
-                Return CStrFromObj(GetValue("RequiredBy"))
+                Return CDateFromObj(GetValue("RequiredBy"))
             End Get
-            Set(ByVal value As String)
-                SetValue("RequiredBy", value)
+            Set(ByVal value As Date)
+                SetValue("RequiredBy", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

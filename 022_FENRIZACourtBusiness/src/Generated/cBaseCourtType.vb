@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCourtType")>
-    Public Class cBaseCourtType
+    Partial Public Class cBaseCourtType
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

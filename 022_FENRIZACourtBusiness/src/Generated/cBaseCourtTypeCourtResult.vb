@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCourtTypeCourtResult")>
-    Public Class cBaseCourtTypeCourtResult
+    Partial Public Class cBaseCourtTypeCourtResult
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblEvent")>
-    Public Class cBaseEvent
+    Partial Public Class cBaseEvent
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

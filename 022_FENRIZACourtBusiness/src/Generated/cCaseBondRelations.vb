@@ -3,16 +3,23 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseBond
         ''' <summary>The cBondType of BondTypeID, from the global list.</summary>
-        Public ReadOnly Property BondType As cBondType
+        Public Property BondType As cBondType
             Get
                 Return CType(GlobalClass, cGlobal).BondTypes.GetByID(BondTypeID)
             End Get
+            Set(ByVal value As cBondType)
+                BondTypeID = If(value Is Nothing, 0, value.BondTypeID)
+            End Set
         End Property
 
         Private _CaseCharge As cCaseCharge
 
         ''' <summary>The cCaseCharge of CaseChargeID, loaded on first use.</summary>
-        Public ReadOnly Property CaseCharge As cCaseCharge
+        Public Property CaseCharge As cCaseCharge
+            Set(ByVal value As cCaseCharge)
+                _CaseCharge = value
+                CaseChargeID = If(value Is Nothing, 0, value.CaseChargeID)
+            End Set
             Get
                 If _CaseCharge Is Nothing OrElse _CaseCharge.ID <> CaseChargeID Then
                     _CaseCharge = New cCaseCharge(_DB)

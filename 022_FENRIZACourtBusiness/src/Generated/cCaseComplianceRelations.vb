@@ -2,11 +2,15 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseCompliance
-        ''' <summary>The cComplianceType of ComplianceTypeID, from the global list.</summary>
-        Public ReadOnly Property ComplianceType As cComplianceType
+        ''' <summary>The compliance's type: a code of the ComplianceType lookups.</summary>
+        <DBColumn("nvarchar", 255)>
+        Public Property ComplianceType As String
             Get
-                Return CType(GlobalClass, cGlobal).ComplianceTypes.GetByID(ComplianceTypeID)
+                Return CStrFromObj(GetValue("ComplianceType"))
             End Get
+            Set(ByVal value As String)
+                SetValue("ComplianceType", value)
+            End Set
         End Property
 
         ''' <summary>The cCaseCompliances that holds this object; Nothing if it is in none.</summary>

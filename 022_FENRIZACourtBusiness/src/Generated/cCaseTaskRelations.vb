@@ -2,10 +2,11 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseTask
-        ''' <summary>The cTaskType of TaskTypeID, from the global list.</summary>
-        Public ReadOnly Property TaskType As cTaskType
+        ''' <summary>The code of the task's type (TaskTypeCode, else the code of TaskTypeID's type).</summary>
+        Public ReadOnly Property TaskType As String
             Get
-                Return CType(GlobalClass, cGlobal).TaskTypes.GetByID(TaskTypeID)
+                If Not String.IsNullOrEmpty(TaskTypeCode) OrElse TaskTypeID <= 0 Then Return If(TaskTypeCode, "")
+                Return If(CType(GlobalClass, cGlobal).TaskTypes.GetByID(TaskTypeID)?.TaskTypeCode, "")
             End Get
         End Property
 

@@ -163,7 +163,7 @@ GO
 
 CREATE TABLE tblBondType (
     BondTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DefaultPostDateToIssueDate DATETIME NULL,
+    DefaultPostDateToIssueDate BIT NULL,
     RequireDepositorInfoToPost BIT NULL,
     RequireDefendantParty BIT NULL,
     DefaultIssueDate BIT NULL,
@@ -558,10 +558,10 @@ CREATE TABLE tblCaseCompliance (
     CompleteDate DATETIME NULL,
     Hold BIT NULL,
     ComplianceAction NVARCHAR(255) NULL,
-    DateActionIssued NVARCHAR(255) NULL,
-    DateActionOrdered NVARCHAR(255) NULL,
+    DateActionIssued DATETIME NULL,
+    DateActionOrdered DATETIME NULL,
     Comment NVARCHAR(MAX) NULL,
-    RequiredBy NVARCHAR(255) NULL,
+    RequiredBy DATETIME NULL,
     RequiredAmount DECIMAL(18,2) NULL,
     TCATSD6Action INT NULL,
     CaseID INT NULL,
