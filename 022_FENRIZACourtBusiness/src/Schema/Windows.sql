@@ -21,3 +21,9 @@ ALTER TABLE tblCase ADD BookingNumber NVARCHAR(255) NULL
 GO
 ALTER TABLE tblCaseFileTrail ADD Volume NVARCHAR(255) NULL
 GO
+ALTER TABLE tblQuerySaveHeader ADD DocumentID INT NULL
+GO
+ALTER TABLE tblCaseType ADD CaseTypeDescription NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCourtTypeQuery ADD SpecialUseCode INT NULL
+GO
