@@ -21,7 +21,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     ''' <summary>One span of time in which a party (an officer) is available: a row of tblPartyAvailability.</summary>
-    Public Class FENRIZAPartyAvailability
+    Partial Public Class FENRIZAPartyAvailability
         Inherits cBasePartyAvailability
         Public Sub New()
         End Sub
