@@ -27,3 +27,5 @@ ALTER TABLE tblCaseType ADD CaseTypeDescription NVARCHAR(255) NULL
 GO
 ALTER TABLE tblCourtTypeQuery ADD SpecialUseCode INT NULL
 GO
+ALTER TABLE tblTransactionPayment ADD Signature VARBINARY(MAX) NULL
+GO

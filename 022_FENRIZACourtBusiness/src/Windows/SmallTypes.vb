@@ -70,3 +70,46 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    ''' <summary>A card payment that the card holder signs in the receipt's preview.</summary>
+    Partial Public Class cTransactionPayment
+        Implements ISignatureObject
+
+        <DBColumn("varbinary")>
+        Public Property Signature As Byte()
+            Get
+                Return TryCast(GetValue("Signature"), Byte())
+            End Get
+            Set(ByVal value As Byte())
+                SetValue("Signature", value)
+            End Set
+        End Property
+
+        ''' <summary>Stores the image (as PNG) as the card holder's signature.</summary>
+        Public Sub ImportSignature(ByVal pImage As Drawing.Image) Implements ISignatureObject.ImportSignature
+            Signature = cQuerySave.ImageBytes(pImage)
+        End Sub
+
+        Private Property SignatureDescriptionOfObject As String Implements ISignatureObject.SignatureDescription
+            Get
+                Return SignatureDescription
+            End Get
+            Set(ByVal value As String)
+                SignatureDescription = value
+            End Set
+        End Property
+
+        Private Property ExpectedSignatureOfObject As String Implements ISignatureObject.ExpectedSignature
+            Get
+                Return CStrFromObj(GetValue("ExpectedSignature"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ExpectedSignature", value)
+            End Set
+        End Property
+
+    End Class
+
+End Namespace
