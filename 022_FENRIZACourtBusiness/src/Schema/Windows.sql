@@ -29,3 +29,39 @@ ALTER TABLE tblCourtTypeQuery ADD SpecialUseCode INT NULL
 GO
 ALTER TABLE tblTransactionPayment ADD Signature VARBINARY(MAX) NULL
 GO
+ALTER TABLE tblEvidence ADD Description NVARCHAR(255) NULL
+GO
+ALTER TABLE tblEvidence ADD Comment NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblEvidence ADD EvidenceSecurity INT NULL
+GO
+ALTER TABLE tblEvidence ADD Biohazard BIT NULL
+GO
+ALTER TABLE tblEvidence ADD Hold BIT NULL
+GO
+ALTER TABLE tblEvidence ADD ReleaseByUserID INT NULL
+GO
+ALTER TABLE tblCaseLien ADD InterestStartDate DATETIME NULL
+GO
+ALTER TABLE tblCaseLien ADD LienDate DATETIME NULL
+GO
+ALTER TABLE tblCaseLien ADD VacatedDate DATETIME NULL
+GO
+ALTER TABLE tblCaseLien ADD LienPercentage DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCasePsi ADD PSIDocumentsFolder NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPaymentPlanType ADD PaymentPlanType NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCitation ADD TCATSLastID INT NULL
+GO
+ALTER TABLE tblAppealParty ADD ParentAppealPartyID INT NULL
+GO
+ALTER TABLE tblAppealCase ADD PrimaryCase BIT NULL
+GO
+ALTER TABLE tblStatute ADD EssentialFacts NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblCheck ADD PrintApproval BIT NULL
+GO
+ALTER TABLE tblCourtTypeCourtResultReport ADD IsProcessAction BIT NULL
+GO
