@@ -18,7 +18,7 @@ Namespace FENRIZA.SharedRemoting
         Event ChildAdded(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
         Event ChildRemoved(ByVal sender As Object, ByVal e As ItemRemovedEventArgs)
 
-        ReadOnly Property Count As Integer
+        Function Count() As Integer
         ReadOnly Property InnerList As IList
         Property ParentItem As FENRIZABaseClassItem
         Function GetTableName() As String
@@ -106,11 +106,9 @@ Namespace FENRIZA.SharedRemoting
         End Sub
 
 #Region "List"
-        Public ReadOnly Property Count As Integer Implements IPTGBaseClassCollection.Count
-            Get
-                Return _Items.Count
-            End Get
-        End Property
+        Public Function Count() As Integer Implements IPTGBaseClassCollection.Count
+            Return _Items.Count
+        End Function
 
         Default Public ReadOnly Property Item(ByVal pIndex As Integer) As T
             Get
@@ -200,11 +198,9 @@ Namespace FENRIZA.SharedRemoting
         End Sub
 
         ''' <summary>How many items fit the condition.</summary>
-        Public ReadOnly Property Count(ByVal pWhere As Func(Of T, Boolean)) As Integer
-            Get
-                Return Enumerable.Count(_Items, pWhere)
-            End Get
-        End Property
+        Public Function Count(ByVal pWhere As Func(Of T, Boolean)) As Integer
+            Return Enumerable.Count(_Items, pWhere)
+        End Function
 
         Public Function IndexOf(ByVal pItem As T) As Integer
             Return _Items.IndexOf(pItem)

@@ -106,7 +106,7 @@ Namespace FENRIZA.Court.Business
         ''' <summary>The size of the page's stored data, in bytes.</summary>
         Public ReadOnly Property DataLength As Long
             Get
-                Return If(DocumentBytes, "").Length
+                Return If(DocumentBytes, New Byte() {}).Length
             End Get
         End Property
 

@@ -213,11 +213,9 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cDocuments
 
         ''' <summary>The pages of one document (its sequence).</summary>
-        Public Overloads ReadOnly Property Count(ByVal pDocumentSequence As Integer) As Integer
-            Get
-                Return Items.Where(Function(d) d.DocumentSequence = pDocumentSequence).Count
-            End Get
-        End Property
+        Public Overloads Function Count(ByVal pDocumentSequence As Integer) As Integer
+            Return Items.Where(Function(d) d.DocumentSequence = pDocumentSequence).Count
+        End Function
 
         ''' <summary>The scanned pages filed under the citation.</summary>
         Public Shared Function LoadDocumentsForCitation(ByVal pCitationID As Integer) As cDocuments

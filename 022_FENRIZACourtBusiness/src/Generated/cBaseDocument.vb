@@ -113,16 +113,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DocumentBytes As String
-            Get
-                Return CStrFromObj(GetValue("DocumentBytes"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("DocumentBytes", value)
-            End Set
-        End Property
-
         <DBColumn("int")>
         Public Overridable Property FiledByUserID As Integer
             Get

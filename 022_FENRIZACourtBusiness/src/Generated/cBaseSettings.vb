@@ -95,9 +95,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property AllowedStatuteCourtTypes As Boolean
+        Public ReadOnly Property AllowedStatuteCourtTypes As String
             Get
-                Return CBoolFromObj(GetSettingValue("AllowedStatuteCourtTypes"))
+                Return CStrFromObj(GetSettingValue("AllowedStatuteCourtTypes"))
             End Get
         End Property
 
@@ -179,9 +179,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property BatchCitationSortOrderField As Boolean
+        Public ReadOnly Property BatchCitationSortOrderField As String
             Get
-                Return CBoolFromObj(GetSettingValue("BatchCitationSortOrderField"))
+                Return CStrFromObj(GetSettingValue("BatchCitationSortOrderField"))
             End Get
         End Property
 
@@ -191,9 +191,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property CSTAgencyName As Boolean
+        Public ReadOnly Property CSTAgencyName As String
             Get
-                Return CBoolFromObj(GetSettingValue("CSTAgencyName"))
+                Return CStrFromObj(GetSettingValue("CSTAgencyName"))
             End Get
         End Property
 
@@ -245,9 +245,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property CSTIgnoreCheckDigitValue As String
+        Public ReadOnly Property CSTIgnoreCheckDigitValue As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("CSTIgnoreCheckDigitValue"))
+                Return CBoolFromObj(GetSettingValue("CSTIgnoreCheckDigitValue"))
             End Get
         End Property
 
@@ -353,9 +353,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property CitationNumberAllowedCharacters As Boolean
+        Public ReadOnly Property CitationNumberAllowedCharacters As String
             Get
-                Return CBoolFromObj(GetSettingValue("CitationNumberAllowedCharacters"))
+                Return CStrFromObj(GetSettingValue("CitationNumberAllowedCharacters"))
             End Get
         End Property
 
@@ -1307,9 +1307,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property VisibleERecord As String
+        Public ReadOnly Property VisibleERecord As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("VisibleERecord"))
+                Return CBoolFromObj(GetSettingValue("VisibleERecord"))
             End Get
         End Property
 

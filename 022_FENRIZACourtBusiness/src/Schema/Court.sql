@@ -1822,7 +1822,6 @@ CREATE TABLE tblDocument (
     FileDate DATETIME NULL,
     DocumentPath NVARCHAR(255) NULL,
     OCRed BIT NULL,
-    DocumentBytes NVARCHAR(255) NULL,
     FiledByUserID INT NULL,
     ImageStamped BIT NULL,
     ImageToImprint NVARCHAR(255) NULL,
