@@ -65,3 +65,29 @@ ALTER TABLE tblCheck ADD PrintApproval BIT NULL
 GO
 ALTER TABLE tblCourtTypeCourtResultReport ADD IsProcessAction BIT NULL
 GO
+
+-- 010's notification types (admin screen, DataAccess): its INSERT names no columns, so the
+-- table is made again with every column it writes, in the order of its VALUES.
+DROP TABLE tblNotificationType
+GO
+CREATE TABLE tblNotificationType (
+    NotificationTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NotificationType NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    Subject NVARCHAR(255) NULL,
+    Message NVARCHAR(MAX) NULL,
+    SendToCasePartyTypes NVARCHAR(255) NULL,
+    QueryID INT NULL,
+    Frequency NVARCHAR(50) NULL,
+    Recurrence NVARCHAR(50) NULL,
+    DailyFrequency NVARCHAR(50) NULL,
+    LastRunDate DATETIME NULL,
+    ReportID INT NULL,
+    ExportShare NVARCHAR(255) NULL,
+    PrinterName NVARCHAR(255) NULL,
+    CreatedByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL
+)
+GO
