@@ -53,7 +53,7 @@ Module PersistUI
         Return Nothing
     End Function
 
-    Public Function PersistLoadControlData(ByVal ptControl As Control, ByVal psOptions As String) As FENRIZA.DradaNo.PersistUICollection
+    Public Function PersistLoadControlData(ByVal ptControl As Control, Optional ByVal psOptions As String = "") As FENRIZA.DradaNo.PersistUICollection
 
         ' The "DO NOT SAVE" tag blocks loading as well as saving.
         If ptControl IsNot Nothing AndAlso FENRIZALib.Conversion.CStrFromObj(ptControl.Tag) = "DO NOT SAVE" Then Return Nothing
@@ -351,7 +351,7 @@ Module PersistUI
         Return Nothing
     End Function
 
-    Public Function GetTextPersistData(formName As String, parentname As String) As List(Of FENRIZA.SharedRemoting.PersistText)
+    Public Function GetTextPersistData(formName As String, Optional parentname As String = "") As List(Of FENRIZA.SharedRemoting.PersistText)
         ' This returns Nothing, not an empty list, when Globals is not set.
         Dim retVal As List(Of FENRIZA.SharedRemoting.PersistText) = Nothing
         If CourtGlobal.Globals IsNot Nothing Then

@@ -1711,7 +1711,7 @@ Public Class ucCharges
         End If
     End Sub
 
-    Protected Overrides Property _ClassObject As FENRIZA.SharedRemoting.IPTGBaseClassCollection
+    Public Overrides Property ClassObject As FENRIZA.SharedRemoting.IPTGBaseClassCollection
         Get
             Return MyBase._ClassObject
         End Get
@@ -1719,7 +1719,7 @@ Public Class ucCharges
             ' The handler moves from the old collection to the new one. Without this, the old
             ' collection would keep refreshing rows and the new one would refresh none.
             If Not MyBase._ClassObject Is Nothing Then RemoveHandler MyBase._ClassObject.BaseItemChanged, AddressOf HandleChildChanged
-            MyBase._ClassObject = value
+            MyBase.ClassObject = value
             If Not MyBase._ClassObject Is Nothing Then AddHandler MyBase._ClassObject.BaseItemChanged, AddressOf HandleChildChanged
         End Set
     End Property

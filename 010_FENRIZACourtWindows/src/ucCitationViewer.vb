@@ -122,7 +122,7 @@ Partial Public Class ucCitationViewer
     ''' TCATS, status, statute and document fields. Populate runs even when there is nothing to
     ''' copy, refreshing the grid.
     ''' </summary>
-    Public Sub HandleCopy(ByVal sender As cCitation, ByVal e As EventArgs) Handles _citationControl.CopyFromPrevious
+    Public Sub HandleCopy(ByVal sender As cCitation, Optional ByVal e As EventArgs = Nothing) Handles _citationControl.CopyFromPrevious
         If _previousCitation IsNot Nothing Then
             Dim exceptions() As String _
                 = {"CaseDocketID", "CitationNumber", "CheckOutDate", _

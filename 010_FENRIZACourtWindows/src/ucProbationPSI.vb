@@ -39,6 +39,7 @@ Public Class ucProbationPSI
 
 #Region " Constructors "
     Public Sub New()
+        MyBase.New(Nothing)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
     End Sub
