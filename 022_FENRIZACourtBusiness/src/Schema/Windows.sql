@@ -91,3 +91,61 @@ CREATE TABLE tblNotificationType (
     ModifyDate DATETIME NULL
 )
 GO
+ALTER TABLE tblCaseRedemption ADD CaseID INT NULL
+GO
+ALTER TABLE tblCaseRedemption ADD RedemptionStartDate DATETIME NULL
+GO
+ALTER TABLE tblCaseRedemption ADD RedemptionEndDate DATETIME NULL
+GO
+ALTER TABLE tblCaseRedemption ADD IntentFiledDate DATETIME NULL
+GO
+ALTER TABLE tblCaseRedemption ADD FundsReceived BIT NULL
+GO
+ALTER TABLE tblCaseRecording ADD CaseID INT NULL
+GO
+ALTER TABLE tblCaseProgram ADD CaseID INT NULL
+GO
+ALTER TABLE tblCasePetition ADD CaseID INT NULL
+GO
+ALTER TABLE tblCaseCure ADD CaseID INT NULL
+GO
+ALTER TABLE tblCaseLien ADD CaseID INT NULL
+GO
+ALTER TABLE tblCaseLien ADD InterestTypeID INT NULL
+GO
+ALTER TABLE tblCaseLien ADD Description NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBankruptcy ADD CaseID INT NULL
+GO
+ALTER TABLE tblRestitutionDetail ADD RestitutionID INT NULL
+GO
+ALTER TABLE tblStatute ADD ChargeLevel NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStatute ADD ChargeDegree NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyMarriage ADD PartyID INT NULL
+GO
+ALTER TABLE tblPartyMarriage ADD MarriageDate DATETIME NULL
+GO
+ALTER TABLE tblJailBooking ADD DateTimeIn DATETIME NULL
+GO
+ALTER TABLE tblComplianceType ADD ComplianceTypeDescription NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseType ADD ManualAssignCaseNumber BIT NULL
+GO
+ALTER TABLE tblCourtTypeFee ADD CourtTypeID INT NULL
+GO
+ALTER TABLE tblCaseFeeDisbursement ADD MasterGLID INT NULL
+GO
+ALTER TABLE tblCase ADD LowerTribunalCaseNumber NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCase ADD Remark NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblCaseCharge ADD OBTSCreditTimeServedHours INT NULL
+GO
+ALTER TABLE tblCaseParty ADD PartyAlertCode NVARCHAR(255) NULL
+GO
+ALTER TABLE tblEfile ADD CourtTypeId INT NULL
+GO
+ALTER TABLE tblPartyEmployment ADD Name NVARCHAR(255) NULL
+GO
