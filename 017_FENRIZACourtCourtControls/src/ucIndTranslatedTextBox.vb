@@ -27,7 +27,7 @@ Public Class ucIndTranslatedTextBox
     ''' <summary>
     ''' Returns a reference to the underlying translated text box.
     ''' </summary>
-    Public ReadOnly Property TextBox As FENRIZAIndTranslatedTextBox
+    Public Overrides ReadOnly Property TextBox As FENRIZAIndTranslatedTextBox
         Get
             ' Exposes the inner box so hosts can set lookup and filter settings that this wrapper
             ' does not pass through.
