@@ -1,5 +1,4 @@
-' The keying job through the citation grid (CitationGrid waits out of 001's build with the
-' business library's gaps; see 001's project file).
+' The keying job through the citation grid.
 Imports System.Drawing
 Imports System.Windows.Forms
 Imports CitationScanTransmitterInternal
