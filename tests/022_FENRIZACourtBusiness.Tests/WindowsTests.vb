@@ -1,0 +1,75 @@
+' Tests of what the main program (010) calls of the business library (022_FENRIZACourtBusiness/src/Windows)
+' against the SQL Server stand-in, through the fixture of BusinessTests.vb.
+Imports FENRIZA.Court.Business
+
+Public Class WindowsTests
+    Implements IClassFixture(Of CourtDatabaseFixture)
+
+    Private ReadOnly _DL As CourtDataLayer
+
+    Public Sub New(ByVal pFixture As CourtDatabaseFixture)
+        _DL = pFixture.DataLayer
+    End Sub
+
+    Private Function NewCase() As cCase
+        Dim lCase As New cCase(_DL.DataBase, _DL.Globals) With {.CaseNumber = "W-" & Guid.NewGuid.ToString("N").Substring(0, 12), .CourtTypeID = 1}
+        lCase.Save()
+        Return lCase
+    End Function
+
+    <Fact>
+    Public Sub ACaseRaisesItsChangeEventsOnlyForRealChanges()
+        Dim lCase As cCase = NewCase()
+        Dim lRaised As New List(Of String)
+        AddHandler lCase.CaseStatusChanged, Sub(s, e) lRaised.Add("status")
+        AddHandler lCase.SchoolElectionChanged, Sub(s, e) lRaised.Add("school")
+        lCase.CaseStatus = "OPEN"
+        lCase.CaseStatus = "OPEN"
+        lCase.SchoolElection = "DS"
+        lCase.Save()
+        Dim lLoaded As New cCase(_DL.DataBase, _DL.Globals)
+        AddHandler lLoaded.CaseStatusChanged, Sub(s, e) lRaised.Add("loaded")
+        lLoaded.Load(lCase.CaseID)
+        Assert.Equal({"status", "school"}, lRaised.ToArray)
+        Assert.Equal("DS", lLoaded.SchoolElection)
+    End Sub
+
+    <Fact>
+    Public Sub ACaseFileIsWhereItsLastMoveTookIt()
+        Dim lFileRoom As New cCaseFileLocation(_DL.DataBase) With {.LocationDescription = "FILE ROOM"}
+        lFileRoom.Save()
+        Dim lJudge As New cCaseFileLocation(_DL.DataBase) With {.LocationDescription = "JUDGE'S CHAMBERS"}
+        lJudge.Save()
+        _DL.Globals.ClearGlobals("tblCaseFileLocation")
+        Dim lCase As cCase = NewCase()
+        Dim lShown As String = Nothing
+        AddHandler lCase.CaseFileLocation_Changed2, Sub(l, e) lShown = l
+        Assert.Null(lCase.CurrentCaseFileLocation)
+        lCase.Tracker_TransferCase(0, lFileRoom.ID, "filed")
+        lCase.Tracker_TransferCase(lFileRoom.ID, lJudge.ID, "to the judge", "2")
+        Assert.Equal("JUDGE'S CHAMBERS", lShown)
+        Assert.Equal(lJudge.ID, lCase.CurrentCaseFileLocationByVolume("2").ID)
+        Assert.Equal(lFileRoom.ID, lCase.CurrentCaseFileLocationByVolume("").ID)
+        Assert.Equal("2", lCase.GetLowestVolumeNumberForCase)
+    End Sub
+
+    <Fact>
+    Public Sub AnOfficersSpansOfAvailabilityDoNotOverlap()
+        Dim lOfficer As New cParty(_DL.DataBase, _DL.Globals) With {.PartyCode = "OFF" & Guid.NewGuid.ToString("N").Substring(0, 8), .BadgeNumber = "1042"}
+        lOfficer.Save()
+        Dim lConnection As String = _DL.DataBase.GetConnectionStringFull
+        Dim lDay As New Date(2031, 5, 6)
+        Assert.True(New FENRIZAPartyAvailability(lDay.AddHours(8), lDay.AddHours(12), 0, lOfficer.ID).Save(lConnection, 1) > 0)
+        Assert.Equal(-1, New FENRIZAPartyAvailability(lDay.AddHours(11), lDay.AddHours(13), 0, lOfficer.ID).Save(lConnection, 1))
+        Assert.True(New FENRIZAPartyAvailability(lDay.AddHours(12), lDay.AddHours(17), 0, lOfficer.ID).Save(lConnection, 1) > 0)
+        Dim lChanged As Boolean = False
+        AddHandler lOfficer.PartyAvailabilityChanged, Sub(s, e) lChanged = True
+        Dim lNode As Windows.Forms.TreeNode = lOfficer.TreeNode
+        lOfficer.ResetDateRangeNodes()
+        Assert.True(lChanged)
+        Assert.Equal(2, lNode.Nodes.Count)
+        Assert.True(lOfficer.PartyAvailability.Contains(lDay.AddHours(9), lDay.AddHours(10)))
+        Assert.False(New cPartyAvailability(lOfficer.ID, lConnection).Contains(lDay.AddHours(7), lDay.AddHours(9)))
+    End Sub
+
+End Class
