@@ -283,22 +283,22 @@ Partial Public Class ucMuniSentencingDetail_Touch
         SentBind.ReadValue()
 
         ' checkboxes
-        SentBind = New Binding("CheckState", CurrentCharge, "ADISchoolSelected", True, DataSourceUpdateMode.OnPropertyChanged, False)
+        SentBind = New Binding("Checked", CurrentCharge, "ADISchoolSelected", True, DataSourceUpdateMode.OnPropertyChanged, False)
         chkADISchool.DataBindings.Add(SentBind)
 
-        SentBind = New Binding("CheckState", CurrentCharge, "BDISchoolSelected", True, DataSourceUpdateMode.OnPropertyChanged, False)
+        SentBind = New Binding("Checked", CurrentCharge, "BDISchoolSelected", True, DataSourceUpdateMode.OnPropertyChanged, False)
         chkBDISchool.DataBindings.Add(SentBind)
 
-        SentBind = New Binding("CheckState", CurrentCharge, "DLReExam", True, DataSourceUpdateMode.OnPropertyChanged, False)
+        SentBind = New Binding("Checked", CurrentCharge, "DLReExam", True, DataSourceUpdateMode.OnPropertyChanged, False)
         chkDLReExam.DataBindings.Add(SentBind)
 
-        SentBind = New Binding("CheckState", CurrentCharge, "IDISchool", True, DataSourceUpdateMode.OnPropertyChanged, False)
+        SentBind = New Binding("Checked", CurrentCharge, "IDISchool", True, DataSourceUpdateMode.OnPropertyChanged, False)
         chkIDISchool.DataBindings.Add(SentBind)
 
-        SentBind = New Binding("CheckState", CurrentCharge, "ChildRestraintSchool", True, DataSourceUpdateMode.OnPropertyChanged, False)
+        SentBind = New Binding("Checked", CurrentCharge, "ChildRestraintSchool", True, DataSourceUpdateMode.OnPropertyChanged, False)
         chkChildRestraintSchool.DataBindings.Add(SentBind)
 
-        SentBind = New Binding("CheckState", CurrentCharge, "VictimImpactPanelSelected", True, DataSourceUpdateMode.OnPropertyChanged, False)
+        SentBind = New Binding("Checked", CurrentCharge, "VictimImpactPanelSelected", True, DataSourceUpdateMode.OnPropertyChanged, False)
         chkVictimImpactPanel.DataBindings.Add(SentBind)
 
         SentBind = Nothing

@@ -19,6 +19,7 @@ Namespace FENRIZA.Court.Business
             "LicenseSuspendedYears", "LicenseSuspendedMonths", "LicenseSuspendedDays", "LicenseSuspendedCode", "DLActionCode",
             "LicenseRestrictedYears", "LicenseRestrictedMonths", "LicenseRestrictedDays", "LicenseRestrictedCode",
             "SentencingSchoolHours", "BDISchoolSelected", "BDISchoolHours", "ADISchoolSelected", "ADISchoolHours", "VictimImpactPanelSelected",
+            "IDISchool", "ChildRestraintSchool", "DLReExam",
             "SentenceProvision1", "SentenceProvision2", "SentenceProvision3", "SentenceProvision4", "SentenceProvision5",
             "SpecialSentenceProvision1", "SpecialSentenceProvision2", "SpecialSentenceProvision3", "SpecialSentenceProvision4",
             "SpecialSentenceProvision5", "SpecialSentenceProvision6", "SpecialSentenceProvision7"}
@@ -146,6 +147,112 @@ Namespace FENRIZA.Court.Business
             Set(ByVal value As Date)
                 SetValue("ModifyDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Property IDISchool As Boolean
+            Get
+                Return CBoolFromObj(GetValue("IDISchool"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("IDISchool", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Property ChildRestraintSchool As Boolean
+            Get
+                Return CBoolFromObj(GetValue("ChildRestraintSchool"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("ChildRestraintSchool", value)
+            End Set
+        End Property
+
+        <DBColumn("bit")>
+        Public Property DLReExam As Boolean
+            Get
+                Return CBoolFromObj(GetValue("DLReExam"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("DLReExam", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar", 255)>
+        Public Property ProsecutorGeneralOffenseCharacter As String
+            Get
+                Return TextColumn("ProsecutorGeneralOffenseCharacter")
+            End Get
+            Set(ByVal value As String)
+                SetValue("ProsecutorGeneralOffenseCharacter", value)
+            End Set
+        End Property
+
+        <DBColumn("nvarchar", 255)>
+        Public Property CourtStatuteModifiedReason As String
+            Get
+                Return TextColumn("CourtStatuteModifiedReason")
+            End Get
+            Set(ByVal value As String)
+                SetValue("CourtStatuteModifiedReason", value)
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Property ProbationStartDate As Date
+            Get
+                Return CDateFromObj(GetValue("ProbationStartDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("ProbationStartDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Property ProbationEndDate As Date
+            Get
+                Return CDateFromObj(GetValue("ProbationEndDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("ProbationEndDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Property DLSuspensionStartDate As Date
+            Get
+                Return CDateFromObj(GetValue("DLSuspensionStartDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("DLSuspensionStartDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Property DLSuspensionEndDate As Date
+            Get
+                Return CDateFromObj(GetValue("DLSuspensionEndDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("DLSuspensionEndDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        <DBColumn("datetime")>
+        Public Property CourtFinalPleaEnteredDate As Date
+            Get
+                Return CDateFromObj(GetValue("CourtFinalPleaEnteredDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("CourtFinalPleaEnteredDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        Public ReadOnly Property InitialStatuteShortDescription As String
+            Get
+                Return If(InitialStatute Is Nothing, "", InitialStatute.StatuteShortDescription)
+            End Get
         End Property
 
         Public ReadOnly Property ProsecutorStatuteCode As String

@@ -62,6 +62,26 @@ ALTER TABLE tblCaseCharge ADD CreateDate DATETIME NULL
 GO
 ALTER TABLE tblCaseCharge ADD ModifyDate DATETIME NULL
 GO
+ALTER TABLE tblCaseCharge ADD IDISchool BIT NULL
+GO
+ALTER TABLE tblCaseCharge ADD ChildRestraintSchool BIT NULL
+GO
+ALTER TABLE tblCaseCharge ADD DLReExam BIT NULL
+GO
+ALTER TABLE tblCaseCharge ADD CourtStatuteModifiedReason NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseCharge ADD ProsecutorGeneralOffenseCharacter NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseCharge ADD ProbationStartDate DATETIME NULL
+GO
+ALTER TABLE tblCaseCharge ADD ProbationEndDate DATETIME NULL
+GO
+ALTER TABLE tblCaseCharge ADD DLSuspensionStartDate DATETIME NULL
+GO
+ALTER TABLE tblCaseCharge ADD DLSuspensionEndDate DATETIME NULL
+GO
+ALTER TABLE tblCaseCharge ADD CourtFinalPleaEnteredDate DATETIME NULL
+GO
 
 -- A sentence template holds the sentence it gives a charge, in the charge's columns.
 ALTER TABLE tblSentenceTemplate ADD CourtActionTaken NVARCHAR(255) NULL
@@ -161,6 +181,12 @@ GO
 ALTER TABLE tblSentenceTemplate ADD ADISchoolHours INT NULL
 GO
 ALTER TABLE tblSentenceTemplate ADD VictimImpactPanelSelected BIT NULL
+GO
+ALTER TABLE tblSentenceTemplate ADD IDISchool BIT NULL
+GO
+ALTER TABLE tblSentenceTemplate ADD ChildRestraintSchool BIT NULL
+GO
+ALTER TABLE tblSentenceTemplate ADD DLReExam BIT NULL
 GO
 ALTER TABLE tblSentenceTemplate ADD SentenceProvision1 NVARCHAR(255) NULL
 GO

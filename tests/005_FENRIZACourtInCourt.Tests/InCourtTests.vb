@@ -1,0 +1,228 @@
+' Tests of the in-court window (005) against the SQL Server stand-in with the schema of
+' 022_FENRIZACourtBusiness/src/Schema loaded (COURT_TEST_DB, else 127.0.0.1:1433). Each test makes
+' its own case and works the window's screens as the program joins them.
+Imports System.Reflection
+
+Public Class InCourtFixture
+    Implements IDisposable
+
+    Public ReadOnly DataLayer As CourtDataLayer
+
+    Public Sub New()
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+        DataLayer = New CourtDataLayer(True, lConnection, False, 0)
+        DataLayer.LoginUser("admin", "admin", True, False, False)
+        CourtGlobals.Globals = DataLayer.Globals
+        FENRIZA.Court.CourtControls.CourtControlsGlobals.Globals = DataLayer.Globals
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+    End Sub
+
+    Public ReadOnly Property G As cGlobal
+        Get
+            Return DataLayer.Globals
+        End Get
+    End Property
+
+    ''' <summary>A stored case of the seeded court type with the given number of charges.</summary>
+    Public Function NewCase(ByVal pCharges As Integer) As cCase
+        Dim lCase As New cCase(G.Database, G) With {.CaseNumber = "ICP-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        lCase.Save()
+        For i As Integer = 1 To pCharges
+            lCase.CaseCharges.CreateNew().ChargeCount = i
+        Next
+        lCase.Save()
+        Return lCase
+    End Function
+
+    Public Function Reloaded(ByVal pCharge As cCaseCharge) As cCaseCharge
+        Dim lCharge As New cCaseCharge(G.Database, G)
+        Assert.True(lCharge.Load(pCharge.CaseChargeID))
+        Return lCharge
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DataLayer.Dispose()
+    End Sub
+End Class
+
+Public Class InCourtTests
+    Implements IClassFixture(Of InCourtFixture)
+
+    Private ReadOnly _F As InCourtFixture
+
+    Public Sub New(ByVal pFixture As InCourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+        Return CType(pParent.Controls.Find(pName, True).Single, T)
+    End Function
+
+    <Fact>
+    Public Sub FineEnteredForAChargeIsSavedOnEveryChargeOfTheCase()
+        Dim lCase As cCase = _F.NewCase(2)
+        Dim lCharges As List(Of cCaseCharge) = lCase.CaseCharges.ToList
+        Using lForm As New Form, lDetail As New ucMuniSentencingDetail_Touch
+            lForm.Controls.Add(lDetail)
+            lForm.Show()
+            lDetail.Charges = lCharges
+            lDetail.CurrentCharge = lCharges(0)
+            Dim lFine As TextBox = Find(Of TextBox)(lDetail, "txtFineAmount")
+            lFine.Text = "125.50"
+            lFine.DataBindings(0).WriteValue()
+        End Using
+        Assert.Equal(125.5D, _F.Reloaded(lCharges(0)).FineAmount)
+        Assert.Equal(125.5D, _F.Reloaded(lCharges(1)).FineAmount)
+    End Sub
+
+    <Fact>
+    Public Sub FeeIsWaivedThroughTheWaiveEditor()
+        Dim lCase As cCase = _F.NewCase(0)
+        Dim lReason As New cWaiveReason(_F.G.Database, _F.G) With {.Description = "Indigent " & lCase.CaseNumber, .Active = True}
+        lReason.Save()
+        _F.G.ClearGlobals("tblWaiveReason")
+        Dim lFee As cCaseFee = lCase.CaseFees.CreateNew()
+        lFee.TotalFee = 80D
+        lFee.Assessed = True
+        lFee.Recalculate()
+        lCase.Save()
+
+        ' The editor is modal: it is filled in and confirmed as soon as it shows.
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lEditor As frmCaseFeeWaiveEditor = Application.OpenForms.OfType(Of frmCaseFeeWaiveEditor).FirstOrDefault
+                                    If lEditor Is Nothing Then Exit Sub
+                                    lTimer.Stop()
+                                    Find(Of TextBox)(lEditor, "tbAmount").Text = "$30"
+                                    Find(Of ComboBox)(lEditor, "cboWaiveReason").SelectedValue = lReason.WaiveReasonID
+                                    Find(Of Button)(lEditor, "btnOk").PerformClick()
+                                End Sub
+        lTimer.Start()
+        Using lMain As New frmMain()
+            GetType(frmMain).GetMethod("ShowWaiveEditorForCaseFee", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lMain, New Object() {"WaivedAmount", lFee})
+        End Using
+        lTimer.Dispose()
+
+        Dim lStored As New cCaseFee(_F.G.Database, _F.G)
+        Assert.True(lStored.Load(lFee.CaseFeeID))
+        Assert.Equal(30D, lStored.WaivedAmount)
+        Assert.Equal(50D, lStored.AmountOutstanding)
+        Dim lWaive As cCaseFeeWaive = lStored.ActiveCaseFeeWaives.Single
+        Assert.Equal(lReason.WaiveReasonID, lWaive.WaiveReasonID)
+        Assert.Equal(30D, lWaive.WaiveAmount)
+    End Sub
+
+    Private Shared Function FindOfType(Of T As Control)(ByVal pParent As Control) As T
+        For Each lChild As Control In pParent.Controls
+            If TypeOf lChild Is T Then Return CType(lChild, T)
+            Dim lFound As T = FindOfType(Of T)(lChild)
+            If lFound IsNot Nothing Then Return lFound
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub WindowOpensOnTheHearingsCaseAndAddsAnEventForIt()
+        Dim lCase As cCase = _F.NewCase(1)
+        Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddHours(9), .EventTypeDescription = "ARRAIGNMENT"}
+        lHearing.Save()
+        lCase.ScheduleCaseEvent(lHearing)
+        lCase.Save()
+        Dim lNext As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddDays(14).AddHours(9), .EventTypeDescription = "TRIAL"}
+        lNext.Save()
+        Dim lDocket As New cCourtDocketManager
+        lDocket.LoadEvents({lHearing})
+        lDocket.AddCase(lCase)
+
+        Using lMain As New frmMain(lDocket)
+            ' The program's handler asks for the hearing and puts the case on it.
+            AddHandler lMain.ShowAddCaseEvent, Sub(c) c.ScheduleCaseEvent(lNext).Save()
+            lMain.Show()
+            Application.DoEvents()
+            Dim lCases As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgCaseInfo")
+            Assert.Contains(Enumerable.Range(0, lCases.Rows.Count).SelectMany(Function(r) Enumerable.Range(0, lCases.Cols.Count).Select(Function(c) CStr(If(lCases(r, c), "")))), Function(t) t = lCase.CaseNumber)
+
+            Find(Of Button)(lMain, "EventsButton").PerformClick()
+            Dim lEvents As ucEvents = FindOfType(Of ucEvents)(lMain)
+            Find(Of Button)(lEvents, "btnAddEvent").PerformClick()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lEvents, "EventsGrid")
+            Assert.Equal(2, lGrid.Rows.Count - lGrid.Rows.Fixed)
+        End Using
+        Dim lStored As New cCase(_F.G.Database, _F.G)
+        Assert.True(lStored.Load(lCase.CaseID))
+        Assert.Contains(lStored.CaseEvents, Function(c) c.EventID = lNext.EventID)
+    End Sub
+
+    <Fact>
+    Public Sub RevokingClearsTheSentenceWhileReinstatingOnlyDocketsIt()
+        Dim lCase As cCase = _F.NewCase(2)
+        Dim lRevoked As cCaseCharge = lCase.CaseCharges(0), lReinstated As cCaseCharge = lCase.CaseCharges(1)
+        For Each lCharge As cCaseCharge In lCase.CaseCharges
+            lCharge.FineAmount = 200D
+            lCharge.ProbationLengthMonths = 6
+            lCharge.ProbationLengthCode = "M"
+            lCharge.Save()
+        Next
+        lRevoked.ClearSentencing(True, False, "REVOKED")
+        lReinstated.ClearSentencing(False, True, "REINSTATED")
+        Assert.Equal(0D, _F.Reloaded(lRevoked).FineAmount)
+        Assert.Equal("", _F.Reloaded(lRevoked).ProbationLengthCode)
+        Assert.Equal(6, _F.Reloaded(lReinstated).ProbationLengthMonths)
+        Assert.Equal(2, lCase.CaseDockets.Where(Function(d) d.DocketText.StartsWith("SENTENCE RE")).Count)
+    End Sub
+
+    <Fact>
+    Public Sub TemplateFillsOnlyEmptyValuesUnlessOverwriting()
+        Dim lCase As cCase = _F.NewCase(1)
+        Dim lCharge As cCaseCharge = lCase.CaseCharges(0)
+        lCharge.FineAmount = 50D
+        Dim lTemplate As New cSentenceTemplate(_F.G.Database, _F.G) With {.TemplateName = "T " & lCase.CaseNumber}
+        lTemplate.FieldByName("FineAmount") = 300D
+        lTemplate.FieldByName("CommunityServiceHours") = 40
+        lTemplate.FieldByName("CourtActionTaken") = "G"
+        lTemplate.Save()
+        Assert.True(lTemplate.Load(lTemplate.SentenceTemplateID))
+
+        lCharge.ApplyTemplate(lTemplate, False, True)
+        Assert.Equal(50D, _F.Reloaded(lCharge).FineAmount)
+        Assert.Equal(40, _F.Reloaded(lCharge).CommunityServiceHours)
+        lCharge.ApplyTemplate(lTemplate, True, False)
+        Assert.Equal(300D, lCharge.FineAmount)
+        Assert.Equal("G", lTemplate.CourtActionTaken)
+    End Sub
+
+    <Fact>
+    Public Sub UndoingTheRecordingPutsBackChangesAndRemovesAdditions()
+        Dim lCase As cCase = _F.NewCase(1)
+        Dim lCharge As cCaseCharge = lCase.CaseCharges(0)
+        lCharge.FineAmount = 10D
+        lCharge.Save()
+        lCase.StartRecording()
+        lCharge.FineAmount = 99D
+        lCharge.Save()
+        lCase.HoldRecordings = True
+        lCharge.CommunityServiceHours = 8
+        lCase.HoldRecordings = False
+        Dim lAdded As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCase.Save()
+        lCase.UndoRecordings()
+        Assert.Equal(10D, _F.Reloaded(lCharge).FineAmount)
+        Assert.Equal(8, _F.Reloaded(lCharge).CommunityServiceHours)
+        Assert.False(New cCaseCharge(_F.G.Database, _F.G).Load(lAdded.CaseChargeID))
+        lCase.FinalizeRecording()
+        Assert.False(lCase.IsRecording)
+    End Sub
+
+    <Fact>
+    Public Sub SentencingTabIsModifiedBySentenceDatesOfTheHearingDayOrToday()
+        Dim lCase As cCase = _F.NewCase(1)
+        Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = New Date(2024, 5, 6, 9, 0, 0)}
+        Dim lTab As New MuniSentencingTab
+        Assert.False(lTab.IsModified(lCase, lHearing, New Date(2024, 5, 7)))
+        lCase.CaseCharges(0).SentenceImposedDate = New Date(2024, 5, 6)
+        Assert.True(lTab.IsModified(lCase, lHearing, New Date(2024, 5, 7)))
+        Assert.False(lTab.IsModified(lCase, Nothing, New Date(2024, 5, 6)))
+    End Sub
+
+End Class
