@@ -146,6 +146,9 @@ unsigned GetPrivateProfileString(const char *section, const char *key, const cha
     return copyout(buf, size, def ? def : "");
 }
 typedef struct { unsigned short arch, reserved; unsigned page; void *min, *max, *mask; unsigned cpus, type, gran; unsigned short level, rev; } SYSTEM_INFO;
+/* user32's GetSystemMetrics, which the signature forms call to ask whether this is a tablet PC:
+ * this machine has one monitor and a three-button mouse, and is no tablet. */
+int GetSystemMetrics(int index) { return index == 19 || index == 80 ? 1 : index == 43 ? 3 : 0; }
 void GetNativeSystemInfo(SYSTEM_INFO *si)
 {
     memset(si, 0, sizeof *si);
