@@ -72,4 +72,35 @@ Public Class WindowsTests
         Assert.False(New cPartyAvailability(lOfficer.ID, lConnection).Contains(lDay.AddHours(7), lDay.AddHours(9)))
     End Sub
 
+    <Fact>
+    Public Sub AnAppealRecordNumbersItsPagesByVolumeAndIsKeptOnItsAppeal()
+        Dim lAppeal As New cAppeal(_DL.DataBase, _DL.Globals) With {.AppealCaseNumber = "A-1"}
+        lAppeal.Save()
+        Dim lRecord As cRecord = lAppeal.TheRecord
+        Dim lFirst As New cIndexEntry(cIndexEntry.enumRecordEntryType.DocumentEntry, False) With {.Text = "Complaint", .CaseDocketID = 7}
+        For i As Integer = 1 To 3
+            lFirst.AddDocument(New cRecordDocument(Nothing, Date.Today, "C-1", 1, False, i))
+        Next
+        lFirst.Documents.GetByPageNumber(2).Hide = True
+        Dim lSecond As New cIndexEntry(cIndexEntry.enumRecordEntryType.Document, False) With {.Text = "Transcript", .AppealRecordEntryID = 42}
+        lSecond.AddDocument(New cRecordDocument(Nothing, Date.Today, "C-1", 2, False, 0))
+        lRecord.AddVolumeEntry(0)
+        lRecord.AddIndexEntry(lFirst, False, False)
+        lRecord.AddIndexEntry(lSecond, False, False)
+        lRecord.AddVolumeEntry(2)
+        Assert.Equal({"", "1-2", "", "3"}, lRecord.IndexEntries.Select(Function(e) e.PageText).ToArray)
+        Assert.Equal({1, 1, 2, 2}, lRecord.IndexEntries.Select(Function(e) e.VolNumber).ToArray)
+        Assert.Equal(-1, lFirst.Documents.GetByPageNumber(2).RecordPageNumber)
+        lAppeal.SaveRecord()
+
+        Dim lLoaded As New cAppeal(_DL.DataBase, _DL.Globals)
+        lLoaded.Load(lAppeal.ID)
+        Dim lDeleted As Integer = 0
+        AddHandler lLoaded.TheRecord.DeleteAppealRecordEntry, Sub(id) lDeleted = id
+        Assert.Equal({"VOLUME I", "Complaint", "VOLUME II", "Transcript"}, lLoaded.TheRecord.IndexEntries.Select(Function(e) e.Text).ToArray)
+        lLoaded.TheRecord.DeleteItem(3)
+        Assert.Equal(42, lDeleted)
+        Assert.Equal(3, lLoaded.TheRecord.IndexEntries.Count)
+    End Sub
+
 End Class
