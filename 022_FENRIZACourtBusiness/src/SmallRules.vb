@@ -87,9 +87,12 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>The court types the signed-in user may open cases in (inactive ones only with pIncludeInactive).</summary>
-        Public Function GetCollectionByCreatePermissions(Optional ByVal pIncludeInactive As Boolean = False) As List(Of cCourtType)
+        Public Function GetCollectionByCreatePermissions(Optional ByVal pIncludeInactive As Boolean = False) As cCourtTypes
             Dim lUser As FENRIZALib.FENRIZAUser = _DB.CurrentUser
-            Return Me.Where(Function(c) (pIncludeInactive OrElse c.Active) AndAlso lUser IsNot Nothing AndAlso lUser.Rights.CanAdd(c.GetRightName)).ToList
+            Dim lParams As System.Data.Common.DbParameter() = Me.Where(Function(c) (pIncludeInactive OrElse c.Active) AndAlso lUser IsNot Nothing AndAlso lUser.Rights.CanAdd(c.GetRightName)).Select(Function(c, i) _DB.Param("@ID" & i, c.CourtTypeID)).ToArray
+            Dim lResult As New cCourtTypes With {._DB = _DB}
+            If lParams.Length > 0 Then lResult.LoadBySQL("SELECT * FROM tblCourtType WHERE CourtTypeID IN (" & String.Join(", ", lParams.Select(Function(p) p.ParameterName)) & ") ORDER BY CourtTypeID", lParams)
+            Return lResult
         End Function
     End Class
 

@@ -55,8 +55,14 @@ Namespace FENRIZA.Court.Business
         End Sub
 
         ''' <summary>Whether another citation (not pExceptCitationID) has the number.</summary>
-        Public Shared Function CitationExists(ByVal pCitationNumber As String, ByVal pExceptCitationID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Boolean
-            Return CIntFromObj(Scalar(DB(pDB), "SELECT COUNT(*) FROM tblCitation WHERE CitationNumber = @CitationNumber AND CitationID <> @CitationID", "@CitationNumber", If(pCitationNumber, "").Trim, "@CitationID", pExceptCitationID)) > 0
+        ''' <summary>The citation of that number other than pExceptCitationID; Nothing when there is none.</summary>
+        Public Shared Function CitationExists(ByVal pCitationNumber As String, ByVal pExceptCitationID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As cCitation
+            Dim lDB As FENRIZADataBase = DB(pDB)
+            Dim lTable As DataTable = Table(lDB, "SELECT * FROM tblCitation WHERE CitationNumber = @CitationNumber AND CitationID <> @CitationID", "@CitationNumber", If(pCitationNumber, "").Trim, "@CitationID", pExceptCitationID)
+            If lTable.Rows.Count = 0 Then Return Nothing
+            Dim lCitation As New cCitation(lDB, TryCast(FENRIZABaseClassItem.GlobalClass, cGlobal))
+            lCitation.LoadFromRow(lTable.Rows(0))
+            Return lCitation
         End Function
 
     End Class

@@ -133,15 +133,8 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ImageToImprint As String
-            Get
-                Return CStrFromObj(GetValue("ImageToImprint"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("ImageToImprint", value)
-            End Set
-        End Property
+        ''' <summary>The image waiting to be stamped (imprinted) before it is stored; not a column.</summary>
+        Public Property ImageToImprint As IO.MemoryStream
 
         <DBColumn("bit")>
         Public Overridable Property AsyncImprintProcessed As Boolean

@@ -113,9 +113,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property AppealsBeginPageCountAfterIndexPages As Integer
+        Public ReadOnly Property AppealsBeginPageCountAfterIndexPages As Boolean
             Get
-                Return CIntFromObj(GetSettingValue("AppealsBeginPageCountAfterIndexPages"))
+                Return CBoolFromObj(GetSettingValue("AppealsBeginPageCountAfterIndexPages"))
             End Get
         End Property
 
@@ -317,21 +317,21 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property CitationCaseEventRequired_FatalInjury As Boolean
+        Public ReadOnly Property CitationCaseEventRequired_FatalInjury As Integer
             Get
-                Return CBoolFromObj(GetSettingValue("CitationCaseEventRequired_FatalInjury"))
+                Return CIntFromObj(GetSettingValue("CitationCaseEventRequired_FatalInjury"))
             End Get
         End Property
 
-        Public ReadOnly Property CitationCaseEventRequired_SeriousInjury As Boolean
+        Public ReadOnly Property CitationCaseEventRequired_SeriousInjury As Integer
             Get
-                Return CBoolFromObj(GetSettingValue("CitationCaseEventRequired_SeriousInjury"))
+                Return CIntFromObj(GetSettingValue("CitationCaseEventRequired_SeriousInjury"))
             End Get
         End Property
 
-        Public ReadOnly Property CitationEntryConsiderJuvenileAge As Boolean
+        Public ReadOnly Property CitationEntryConsiderJuvenileAge As Integer
             Get
-                Return CBoolFromObj(GetSettingValue("CitationEntryConsiderJuvenileAge"))
+                Return CIntFromObj(GetSettingValue("CitationEntryConsiderJuvenileAge"))
             End Get
         End Property
 
@@ -359,9 +359,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property Citation_SpeedDifference_CaseEventRequirement As String
+        Public ReadOnly Property Citation_SpeedDifference_CaseEventRequirement As Integer
             Get
-                Return CStrFromObj(GetSettingValue("Citation_SpeedDifference_CaseEventRequirement"))
+                Return CIntFromObj(GetSettingValue("Citation_SpeedDifference_CaseEventRequirement"))
             End Get
         End Property
 
@@ -431,9 +431,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property DefaultBottomMargin As Integer
+        Public ReadOnly Property DefaultBottomMargin As Decimal
             Get
-                Return CIntFromObj(GetSettingValue("DefaultBottomMargin"))
+                Return CDecFromObj(GetSettingValue("DefaultBottomMargin"))
             End Get
         End Property
 
@@ -473,9 +473,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property DefaultLeftMargin As Integer
+        Public ReadOnly Property DefaultLeftMargin As Decimal
             Get
-                Return CIntFromObj(GetSettingValue("DefaultLeftMargin"))
+                Return CDecFromObj(GetSettingValue("DefaultLeftMargin"))
             End Get
         End Property
 
@@ -509,15 +509,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property DefaultRightMargin As Integer
+        Public ReadOnly Property DefaultRightMargin As Decimal
             Get
-                Return CIntFromObj(GetSettingValue("DefaultRightMargin"))
+                Return CDecFromObj(GetSettingValue("DefaultRightMargin"))
             End Get
         End Property
 
-        Public ReadOnly Property DefaultTopMargin As Integer
+        Public ReadOnly Property DefaultTopMargin As Decimal
             Get
-                Return CIntFromObj(GetSettingValue("DefaultTopMargin"))
+                Return CDecFromObj(GetSettingValue("DefaultTopMargin"))
             End Get
         End Property
 
@@ -965,9 +965,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property PaymentMethod As Boolean
+        Public ReadOnly Property PaymentMethod As Integer
             Get
-                Return CBoolFromObj(GetSettingValue("PaymentMethod"))
+                Return CIntFromObj(GetSettingValue("PaymentMethod"))
             End Get
         End Property
 
@@ -989,9 +989,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property PaymentPlan_DefaultMonths As Boolean
+        Public ReadOnly Property PaymentPlan_DefaultMonths As Integer
             Get
-                Return CBoolFromObj(GetSettingValue("PaymentPlan_DefaultMonths"))
+                Return CIntFromObj(GetSettingValue("PaymentPlan_DefaultMonths"))
             End Get
         End Property
 

@@ -193,12 +193,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property CaseEventRequired As Boolean
+        <DBColumn("int")>
+        Public Overridable Property CaseEventRequired As Integer
             Get
-                Return CBoolFromObj(GetValue("CaseEventRequired"))
+                Return CIntFromObj(GetValue("CaseEventRequired"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As Integer)
                 SetValue("CaseEventRequired", value)
             End Set
         End Property

@@ -23,42 +23,42 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FieldLocationX As String
+        <DBColumn("int")>
+        Public Overridable Property FieldLocationX As Integer
             Get
-                Return CStrFromObj(GetValue("FieldLocationX"))
+                Return CIntFromObj(GetValue("FieldLocationX"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("FieldLocationX", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FieldLocationY As String
+        <DBColumn("int")>
+        Public Overridable Property FieldLocationY As Integer
             Get
-                Return CStrFromObj(GetValue("FieldLocationY"))
+                Return CIntFromObj(GetValue("FieldLocationY"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("FieldLocationY", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FieldLocationH As String
+        <DBColumn("int")>
+        Public Overridable Property FieldLocationH As Integer
             Get
-                Return CStrFromObj(GetValue("FieldLocationH"))
+                Return CIntFromObj(GetValue("FieldLocationH"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("FieldLocationH", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FieldLocationW As String
+        <DBColumn("int")>
+        Public Overridable Property FieldLocationW As Integer
             Get
-                Return CStrFromObj(GetValue("FieldLocationW"))
+                Return CIntFromObj(GetValue("FieldLocationW"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("FieldLocationW", value)
             End Set
         End Property

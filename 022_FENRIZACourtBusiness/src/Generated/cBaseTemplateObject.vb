@@ -33,12 +33,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FontSize As String
+        <DBColumn("int")>
+        Public Overridable Property FontSize As Integer
             Get
-                Return CStrFromObj(GetValue("FontSize"))
+                Return CIntFromObj(GetValue("FontSize"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("FontSize", value)
             End Set
         End Property
@@ -83,14 +83,14 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FieldType As String
+        ''' <summary>The type of the field FieldName in the class of FieldTableName; String when either is unknown.</summary>
+        Public ReadOnly Property FieldType As Type
             Get
-                Return CStrFromObj(GetValue("FieldType"))
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                Dim lClass As Type = If(lGlobals Is Nothing OrElse If(FieldTableName, "") = "", Nothing, lGlobals.DataLayer.GetClassTypeByTableName(FieldTableName))
+                Dim lProp As Reflection.PropertyInfo = If(lClass Is Nothing, Nothing, lClass.GetProperty(If(FieldName, ""), Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase))
+                Return If(lProp Is Nothing, GetType(String), lProp.PropertyType)
             End Get
-            Set(ByVal value As String)
-                SetValue("FieldType", value)
-            End Set
         End Property
 
         <DBColumn("nvarchar")>
@@ -253,12 +253,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FontSizeQuestion As String
+        <DBColumn("int")>
+        Public Overridable Property FontSizeQuestion As Integer
             Get
-                Return CStrFromObj(GetValue("FontSizeQuestion"))
+                Return CIntFromObj(GetValue("FontSizeQuestion"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("FontSizeQuestion", value)
             End Set
         End Property

@@ -1824,7 +1824,6 @@ CREATE TABLE tblDocument (
     OCRed BIT NULL,
     FiledByUserID INT NULL,
     ImageStamped BIT NULL,
-    ImageToImprint NVARCHAR(255) NULL,
     AsyncImprintProcessed BIT NULL,
     PageCount INT NULL,
     PDFPageCount INT NULL,
@@ -3105,7 +3104,7 @@ CREATE TABLE tblStatute (
     StatuteCode NVARCHAR(255) NULL,
     Active BIT NULL,
     CitationRequired BIT NULL,
-    CaseEventRequired BIT NULL,
+    CaseEventRequired INT NULL,
     MinAgeRequired INT NULL,
     TemplateID INT NULL
 )
@@ -3232,10 +3231,10 @@ GO
 
 CREATE TABLE tblTemplateHighlightTemplateObject (
     TemplateHighlightTemplateObjectID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    FieldLocationX NVARCHAR(255) NULL,
-    FieldLocationY NVARCHAR(255) NULL,
-    FieldLocationH NVARCHAR(255) NULL,
-    FieldLocationW NVARCHAR(255) NULL,
+    FieldLocationX INT NULL,
+    FieldLocationY INT NULL,
+    FieldLocationH INT NULL,
+    FieldLocationW INT NULL,
     TemplateHighlightID INT NULL,
     TemplateObjectID INT NULL
 )
@@ -3244,7 +3243,7 @@ GO
 CREATE TABLE tblTemplateObject (
     TemplateObjectID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FontName NVARCHAR(255) NULL,
-    FontSize NVARCHAR(255) NULL,
+    FontSize INT NULL,
     FontStyle NVARCHAR(255) NULL,
     IsRequired BIT NULL,
     FieldName NVARCHAR(255) NULL,
@@ -3266,7 +3265,7 @@ CREATE TABLE tblTemplateObject (
     DataFormat NVARCHAR(255) NULL,
     FieldVisible BIT NULL,
     FontNameQuestion NVARCHAR(255) NULL,
-    FontSizeQuestion NVARCHAR(255) NULL,
+    FontSizeQuestion INT NULL,
     FontStyleQuestion NVARCHAR(255) NULL,
     RowSequence INT NULL,
     UniqueOn BIT NULL,
