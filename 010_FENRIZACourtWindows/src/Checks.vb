@@ -4,7 +4,7 @@ Imports FENRIZA.DradaNo
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Core
 Imports System.Linq.Enumerable
-Imports FENRIZA.FENRIZALib
+Imports FENRIZALib
 Partial Public Class frmChecks
   Inherits FENRIZA.DradaNo.FENRIZAForm
 

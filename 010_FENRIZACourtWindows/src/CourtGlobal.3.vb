@@ -143,7 +143,7 @@ Partial Public Module CourtGlobal
     ''' "Grid: " plus the control name.
     ''' </summary>
     Public Sub PrintFlexGrid(ByRef FlexGrid As C1FlexGrid, psHeaderText As String, pbLandscape As Boolean, pbAlternateRowColors As Boolean)
-        Dim oPrintDoc As Printing.PrintDocument
+        Dim oPrintDoc As System.Drawing.Printing.PrintDocument
         Dim oNormalBackcolor As Color
         Dim oAlternateBackcolor As Color
         Dim sDocName As String

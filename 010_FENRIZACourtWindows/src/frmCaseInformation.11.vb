@@ -68,7 +68,7 @@ Partial Public Class frmCaseInformation
 
         Dim returnResult As DialogResult
         Dim nextCourtEvent As cEvent = Nothing
-        Using frm As New CourtControls.frmNextEvent2(judge, nextCourtEvent, 0, 0, False)
+        Using frm As New frmNextEvent2(judge, nextCourtEvent, 0, 0, False)
             frm.DisplayMode = frmNextEvent2.eDisplayMode.SelectEvents
             returnResult = frm.ShowDialog()
 
@@ -112,7 +112,7 @@ Partial Public Class frmCaseInformation
             End If
 
             If QSHList.Count > 0 Then
-                Dim frmReport As New CourtControls.frmReport(QSHList.ToArray(), tGlobalCases)
+                Dim frmReport As New frmReport(QSHList.ToArray(), tGlobalCases)
                 ' The wait cursor is cleared before the modal report opens, so it does not stay up
                 ' while the report is shown.
                 Application.UseWaitCursor = False

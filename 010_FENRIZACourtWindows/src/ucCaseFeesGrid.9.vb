@@ -26,6 +26,8 @@ Partial Class ucCaseFeesGrid
         ChargeDescription = 16
         FeeCategory = 17
         DisburseTo = 18
+        IndAmount = 19
+        CheckNum = 20
         Description = FeeDescription
     End Enum
 

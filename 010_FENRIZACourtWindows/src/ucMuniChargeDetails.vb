@@ -55,7 +55,7 @@ Partial Public Class ucMuniChargeDetails
     ''' not prompt on its first edit.
     ''' </summary>
     Private Sub SetAllDisposed()
-        Dim courtType As CourtGlobal.CourtTypes
+        Dim courtType As String
         _ChargesDisposedPrevious = False
         If (Not CaseCharge Is Nothing AndAlso Not CaseCharge.ParentCaseCharges Is Nothing AndAlso
                 Not CaseCharge.ParentCaseCharges.ParentCase Is Nothing AndAlso Not CaseCharge.ParentCaseCharges.ParentCase.CourtType Is Nothing) Then
