@@ -151,3 +151,5 @@ ALTER TABLE tblPartyEmployment ADD Name NVARCHAR(255) NULL
 GO
 ALTER TABLE tblAppeal ADD RecordXML NVARCHAR(MAX) NULL
 GO
+CREATE TABLE tblDocumentTemplateVersion (DocumentTemplateVersionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY, DocumentTemplateId INT NULL, Title NVARCHAR(255) NULL, Description NVARCHAR(MAX) NULL, FileContent NVARCHAR(MAX) NULL, FieldList NVARCHAR(MAX) NULL, DocumentType NVARCHAR(50) NULL, CaseId INT NULL, CaseNumber NVARCHAR(255) NULL, PartyId INT NULL, CaseEventId INT NULL, PromptSelection NVARCHAR(MAX) NULL, IsQueued BIT NULL, IsSigned BIT NULL)
+GO
