@@ -230,7 +230,7 @@ Partial Public Module CourtGlobal
     ''' <param name="psMessage">Message to be logged.</param>
     ''' <param name="pEx">Exception that occured, use New Exception for some messages to pass null. Note: If null is passed, we log the Stack instead</param>
     ''' <param name="pErrorType">The type of error that this is.</param>
-    Public Sub LogMessage(ByVal psMessage As String, ByVal pEx As Exception, ByVal pErrorType As Diagnostics.TraceEventType, Optional pShownToUser As Boolean = False)
+    Public Sub LogMessage(ByVal psMessage As String, Optional ByVal pEx As Exception = Nothing, Optional ByVal pErrorType As Diagnostics.TraceEventType = Diagnostics.TraceEventType.Error, Optional pShownToUser As Boolean = False)
         Dim piPartyLoginID As Integer
 
         Dim fullStackTrace As String = Nothing
@@ -457,7 +457,7 @@ Partial Public Module CourtGlobal
 
     Private Const WM_SETREDRAW As Integer = &HB
 
-    Public Sub FreezePainting(ByVal control As Control, ByVal freeze As Boolean)
+    Public Sub FreezePainting(ByVal control As Control, Optional ByVal freeze As Boolean = True)
         Try
             If control Is Nothing OrElse control.IsDisposed OrElse control.Disposing Then Exit Sub
             ' Freezing needs a visible control with a handle. Any other freeze request falls

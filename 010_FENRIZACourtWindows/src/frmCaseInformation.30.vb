@@ -154,7 +154,7 @@ Partial Public Class frmCaseInformation
             ' Clearing SelectedTab first makes reselecting the same key raise SelectedTabChanged
             ' again, which reloads the charges tab.
             utcCase.SelectedTab = Nothing
-            utcCase.SelectedTab = KeyToTab(stab)
+            utcCase.SelectedTab = utcCase.Tabs(stab)
         End If
     End Sub
     ''' <summary>

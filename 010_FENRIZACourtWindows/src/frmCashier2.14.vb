@@ -56,7 +56,7 @@ Partial Public Class frmCashier2
    ''' With no transaction given, the newest transaction with the displayed receipt number is
    ''' loaded. An unparsable label gives receipt number 0.
    ''' </summary>
-   Private Sub CreateReceipt(ByVal pTransaction As Business.cTransaction, pbPrint As Boolean)
+   Private Sub CreateReceipt(ByVal pTransaction As Business.cTransaction, Optional pbPrint As Boolean = True)
 
       If pTransaction Is Nothing Then
          pTransaction = New Business.cTransaction(Globals.Database, Globals)

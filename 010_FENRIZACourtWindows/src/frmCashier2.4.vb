@@ -48,7 +48,7 @@ Partial Public Class frmCashier2
         If lQuery IsNot Nothing Then
             lQuery.LoadQueryFieldsFromItem(_transaction.ToBaseItem, "", True)
             Dim RptStuff As IReport
-            RptStuff = CreateReport(lQuery)
+            RptStuff = bReport.CreateReport(lQuery)
             Dim lForm As New frmReport(RptStuff)
             lForm.MdiParent = CourtGlobal.HandleToMainForm
             lForm.Text = lQuery.Description & vbNewLine & _transaction.ToString

@@ -246,7 +246,7 @@ Partial Public Class ucAppealRecord
             Dim lrow As C1.Win.C1FlexGrid.Row = fgEntry.Rows.Insert(pIndex + 1)
             lrow.AllowMerging = True
             RefreshRow(lrow, pEntry)
-            SetHideButton(pEntry)
+            SetHideButtonColor(pEntry.Hide)
         Catch ex As Exception
             ShowError(ex, "")
         Finally

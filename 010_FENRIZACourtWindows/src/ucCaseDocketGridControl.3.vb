@@ -172,14 +172,14 @@ Partial Public Class ucCaseDocketGridControl
     End Property
 
     Private Sub UpdateCaseDocketsControl(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
-        RefreshControlData()
+        RefreshControl(mcCase)
     End Sub
 
     Private Sub UpdateCaseDocketsControl2(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
         ' Unlike the handler above, this reloads the parent case's dockets before refreshing
         ' and needs ParentCase set.
         Me.ParentCase.CaseDockets.Refresh()
-        RefreshControlData()
+        RefreshControl(mcCase)
     End Sub
 
     Public Property ImageControl() As ucImage

@@ -22,7 +22,7 @@ Public Class ucCaseDockets
     ''' Kept as a short date string. AddCaseDocket parses it back and uses it as the default date of
     ''' a new entry.
     ''' </summary>
-    Public LastEnteredDate As String = CurrentDate.ToShortDateString
+    Public LastEnteredDate As String = CourtDataLayer.CurrentDate.ToShortDateString
     Public Sub New(ByRef pcCase As cCase, _
                     ByRef pcGlobal As cGlobal, _
                     ByRef pParentCaseDockets As ucCaseDocketsControl)

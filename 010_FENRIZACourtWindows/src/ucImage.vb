@@ -402,12 +402,12 @@ Public Class ucImage
         If doc Is Nothing OrElse Not ValidateImageModification(True) Then Exit Sub
         If MessageBox.Show("Delete this page?", "Delete Page", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
         Dim docket As cCaseDocket = TryCast(_imageClass, cCaseDocket)
-        Dim args As New DeletingImageEventArgs
+        Dim lCase As cCase = Nothing
         If docket IsNot Nothing AndAlso docket.CaseID > 0 Then
-            args.ParentCase = New cCase(Nothing, Nothing)
-            args.ParentCase.Load(docket.CaseID)
+            lCase = New cCase(Nothing, Nothing)
+            lCase.Load(docket.CaseID)
         End If
-        RaiseEvent DeletingImage(Me, args)
+        RaiseEvent DeletingImage(Me, New DeletingImageEventArgs(lCase))
         doc.Delete()
         Dim table As String = _imageClass.ClassGetTableName, id As String = _imageClass.ClassID.ToString
         SelectImage(table, id, doc.DocumentSequence, Math.Max(doc.PageSequence - 1, 1))
