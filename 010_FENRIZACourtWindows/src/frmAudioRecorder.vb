@@ -178,7 +178,7 @@ Public Class frmAudioRecorder
         Dim newRow As Row = fg.Rows.Add()
         Dim recPath As String = Path.Combine(r.DocumentShare, r.DocumentPath)
         newRow(0) = Path.GetFileName(recPath)
-        Dim user As cParty = PartyUsers.GetByPartyID(r.CreateByUserID)
+        Dim user As cParty = Globals.PartyUsers.GetByPartyID(r.CreateByUserID)
         newRow(1) = If(user IsNot Nothing, user.DisplayName, String.Empty)
         newRow(2) = r.CreateDate
         newRow(3) = r.DocumentID
@@ -190,7 +190,7 @@ Public Class frmAudioRecorder
     Private Sub LoadHeader()
         lblCaseInfo.Text = _caseEvent.ParentCase.CaseNumber & " - " & _caseEvent.ParentCase.CaseStyle
         lblEventInfo.Text = _caseEvent.Judge.DisplayName & " - " & _caseEvent.EventTypeDescription & " on " & _caseEvent.CaseStartDateTime.ToShortDateString & " (" & _caseEvent.CaseStartDateTime.ToString("hh:mm tt") & ")"
-        Dim rsn As cLookup = Lookups.GetByCodeLookupGroup(_caseEvent.AppearanceReason, "AppearanceReason")
+        Dim rsn As cLookup = Globals.Lookups.GetByCodeLookupGroup(_caseEvent.AppearanceReason, "AppearanceReason")
         lblReason.Text = If(rsn IsNot Nothing, rsn.Description, String.Empty)
 
         ' Update the Form Title Bar

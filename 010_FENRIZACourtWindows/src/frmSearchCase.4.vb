@@ -57,9 +57,9 @@ Partial Public Class frmSearchCase
 
         ' A query stored for the sub type wins. The query for the main search type is the
         ' fallback.
-        Dim Query As cQuery = Queries.GetByQueryKeyQueryType(_searchSubType, "CaseSearch")
+        Dim Query As cQuery = Globals.Queries.GetByQueryKeyQueryType(_searchSubType, "CaseSearch")
         If Query Is Nothing Then
-            Query = Queries.GetByQueryKeyQueryType(_searchType, "CaseSearch")
+            Query = Globals.Queries.GetByQueryKeyQueryType(_searchType, "CaseSearch")
         End If
 
         If Query IsNot Nothing Then
@@ -85,7 +85,7 @@ Partial Public Class frmSearchCase
             ' The list starts with "0" so the IN list is never empty and stays valid SQL. A user
             ' with rights to no type matches only ID 0. Rights for types 2 and 5 give "0,2,5".
             sbCourtTypes.Append("0")
-            For Each ct As cCourtType In Courttypes
+            For Each ct As cCourtType In Globals.CourtTypes
                 If CourtGlobal.Database.CurrentUser.Rights.CanAccess(ct.GetRightName) Then
                     sbCourtTypes.Append("," & ct.CourtTypeID.ToString)
                 End If
@@ -93,7 +93,7 @@ Partial Public Class frmSearchCase
 
             Dim sbCaseTypes As New System.Text.StringBuilder
             sbCaseTypes.Append("0")
-            For Each ct As cCaseType In CaseTypes
+            For Each ct As cCaseType In Globals.CaseTypes
                 If CourtGlobal.Database.CurrentUser.Rights.CanAccess(ct.GetRightName) Then
                     sbCaseTypes.Append("," & ct.CaseTypeID.ToString)
                 End If
@@ -486,8 +486,8 @@ Partial Public Class frmSearchCase
                     Dim sSubditivision As String = String.Empty
                     ' The subdivision is sent as the lookup code for the chosen description. When
                     ' the description is not found the parameter is an empty string.
-                    If Not Lookups.GetByDescription(cboSubdivision.Text.Trim(), "Subdivision") Is Nothing Then
-                        sSubditivision = Lookups.GetByDescription(cboSubdivision.Text.Trim(), "Subdivision").Code.Trim()
+                    If Not Globals.Lookups.GetByDescription(cboSubdivision.Text.Trim(), "Subdivision") Is Nothing Then
+                        sSubditivision = Globals.Lookups.GetByDescription(cboSubdivision.Text.Trim(), "Subdivision").Code.Trim()
                     Else
                         sSubditivision = ""
                     End If

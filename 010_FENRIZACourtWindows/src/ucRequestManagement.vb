@@ -248,7 +248,7 @@ Public Class ucRequestManagement
                                 If Not Groups.ContainsKey(checkoutid) Then
                                     Groups.Add(checkoutid, New List(Of Integer))
                                 End If
-                                For Each ms In membersfound
+                                For Each ms As Integer In membersfound
                                     ' A member already listed for this checkout in an earlier poll
                                     ' is not added twice.
                                     If Not Groups(checkoutid).Contains(ms) Then
