@@ -1,0 +1,111 @@
+' More members that the main program's (010) screens call: a query's program controls, lookups by
+' their state (OBTS) code, a party's active address, a judge's name, an exhibit's presenter,
+' hearing and index text, and a defendant's traffic school elections.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cQuery
+        ''' <summary>Whether the query's ProgramControl (names separated by commas, semicolons or spaces) holds the name, e.g. "NoAdd".</summary>
+        Public Function ProgramControlExists(ByVal pName As String) As Boolean
+            Return If(ProgramControl, "").Split({","c, ";"c, " "c}, StringSplitOptions.RemoveEmptyEntries).Any(Function(c) String.Equals(c.Trim, pName, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cLookup
+        ''' <summary>The code the state's offender-based tracking system (OBTS) reports the lookup with.</summary>
+        <DBColumn("nvarchar")>
+        Public Property OBTSCode As String
+            Get
+                Return CStrFromObj(GetValue("OBTSCode"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("OBTSCode", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cLookups
+        Public Function GetByLookupGroup_OBTSCode(ByVal pLookupGroup As String, ByVal pOBTSCode As String) As cLookup
+            Return Me.FirstOrDefault(Function(l) String.Equals(If(l.LookupGroup, "").Trim, If(pLookupGroup, "").Trim, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(If(l.OBTSCode, "").Trim, If(pOBTSCode, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cPartyAddresses
+        ''' <summary>The party's active address (the newest of them); Nothing when it has none.</summary>
+        Public ReadOnly Property ActivePartyAddress As cPartyAddress
+            Get
+                Return Me.Where(Function(a) Not a.IsDeleted AndAlso a.Active).OrderByDescending(Function(a) If(a.ID > 0, a.ID, Integer.MaxValue)).FirstOrDefault
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cPartyJudges
+        Public Function GetDisplayNameForID(ByVal pJudgeID As Integer) As String
+            Dim lJudge As cPartyJudge = GetByID(pJudgeID)
+            Return If(lJudge Is Nothing, "", lJudge.DisplayName)
+        End Function
+    End Class
+
+    Partial Public Class cCaseEvidence
+        ''' <summary>The case party that submitted the exhibit.</summary>
+        Public Function GetPresenter() As cCaseParty
+            If SubmitByCasePartyID <= 0 OrElse ParentCase Is Nothing Then Return Nothing
+            Return ParentCase.CaseParties.GetByCasePartyID(SubmitByCasePartyID)
+        End Function
+
+        ''' <summary>The hearing the exhibit was entered at.</summary>
+        Public Function GetCaseEvent() As cCaseEvent
+            If CaseEventID <= 0 OrElse ParentCase Is Nothing Then Return Nothing
+            Return ParentCase.CaseEvents.GetByID(CaseEventID)
+        End Function
+
+        ''' <summary>The exhibit's line in an appeal record's index: "EXHIBIT id - description".</summary>
+        Public Function GetAppealEntryText() As String
+            Dim lExhibit As String = String.Join(" ", {CStrFromObj(Exhibit), CStrFromObj(ExhibitID)}.Where(Function(s) s.Trim.Length > 0)).Trim
+            Dim lText As String = If(lExhibit.Length > 0, "EXHIBIT " & lExhibit, "EXHIBIT")
+            If Not String.IsNullOrWhiteSpace(Description) Then lText &= " - " & Description.Trim
+            Return lText
+        End Function
+    End Class
+
+    Partial Public Class cCase
+
+        ''' <summary>Set once the clerk was asked to print the school affidavit of the case.</summary>
+        Public Property PromptedToPrintSchoolAffidavit As Boolean
+
+        ''' <summary>When the school election of the case was made.</summary>
+        <DBColumn("datetime")>
+        Public Property SchoolElectionDate As Date
+            Get
+                Return CDateFromObj(GetValue("SchoolElectionDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("SchoolElectionDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        Private Sub StampSchoolElection() Handles Me.SchoolElectionChanged
+            SchoolElectionDate = If(String.IsNullOrWhiteSpace(SchoolElection), Date.MinValue, Now)
+        End Sub
+
+        ''' <summary>When the case's defendant last elected a traffic school in another case; MinValue when never.</summary>
+        Public Function DateLastElectedTrafficSchool() As Date
+            If FirstDefendantID <= 0 Then Return Date.MinValue
+            Return CDateFromObj(Scalar(_DB, "SELECT MAX(SchoolElectionDate) FROM tblCase WHERE FirstDefendantID = @PartyID AND CaseID <> @CaseID AND SchoolElection IS NOT NULL AND SchoolElection <> ''", "@PartyID", FirstDefendantID, "@CaseID", CaseID))
+        End Function
+
+        ''' <summary>Whether the defendant elected a traffic school in another case within the last year.</summary>
+        Public ReadOnly Property ElectedSchoolInLastYear As Boolean
+            Get
+                Dim lLast As Date = DateLastElectedTrafficSchool()
+                Return lLast > Date.MinValue AndAlso lLast > Date.Today.AddYears(-1)
+            End Get
+        End Property
+
+        ''' <summary>Whether the case's defendant may elect a traffic school: the case has a defendant and is not closed.</summary>
+        Public Function CanElectDrivingSchool(ByVal pShowMessages As Boolean) As Boolean
+            Return FirstDefendantID > 0 AndAlso CaseCloseDate = Date.MinValue
+        End Function
+
+    End Class
+
+End Namespace
