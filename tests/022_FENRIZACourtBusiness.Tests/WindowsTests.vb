@@ -32,6 +32,10 @@ Public Class WindowsTests
         lLoaded.Load(lCase.CaseID)
         Assert.Equal({"status", "school"}, lRaised.ToArray)
         Assert.Equal("DS", lLoaded.SchoolElection)
+        Dim lReopened As cCaseReopen = Nothing
+        AddHandler lLoaded.CaseReopened, Sub(r, e) lReopened = r
+        Dim lID As Integer = lLoaded.ReopenCase(Date.Today, "RO", Nothing, Nothing, "")
+        Assert.Equal(lID, lReopened.CaseReopenID)
     End Sub
 
     <Fact>

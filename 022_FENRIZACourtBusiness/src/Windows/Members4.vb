@@ -101,6 +101,12 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>A reopening of the case, once it is stored, is told as CaseReopened.</summary>
+        Private Sub RaiseCaseReopened(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Handles MyBase.NewChildSaved
+            Dim lReopen As cCaseReopen = TryCast(e.ItemAdded, cCaseReopen)
+            If lReopen IsNot Nothing Then RaiseEvent CaseReopened(lReopen, EventArgs.Empty)
+        End Sub
+
         ''' <summary>Whether the case's defendant may elect a traffic school: the case has a defendant and is not closed.</summary>
         Public Function CanElectDrivingSchool(ByVal pShowMessages As Boolean) As Boolean
             Return FirstDefendantID > 0 AndAlso CaseCloseDate = Date.MinValue
