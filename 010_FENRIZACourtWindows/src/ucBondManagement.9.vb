@@ -384,7 +384,7 @@ Partial Public Class ucBondManagement
         ' value, the result is 0. The bond is then created with BondTypeID 0, which makes the
         ' Delete button visible.
         If bondTypeID = 0 Then
-            Using f As frmLookup = delInitLookupForm("tblCaseBond", "BondTypeID")
+            Using f As frmLookup = StaticInfo.delInitLookupForm("tblCaseBond", "BondTypeID")
                 If f.ShowDialog() = DialogResult.OK Then
                     Integer.TryParse(Convert.ToString(f.SelectedValue), bondTypeID)
                 End If
