@@ -157,3 +157,5 @@ ALTER TABLE tblLookup ADD OBTSCode NVARCHAR(255) NULL
 GO
 ALTER TABLE tblCase ADD SchoolElectionDate DATETIME NULL
 GO
+ALTER TABLE tblCourtTypeProcessActionType ADD FinalizeStatusCode NVARCHAR(255) NULL
+GO
