@@ -159,3 +159,59 @@ ALTER TABLE tblCase ADD SchoolElectionDate DATETIME NULL
 GO
 ALTER TABLE tblCourtTypeProcessActionType ADD FinalizeStatusCode NVARCHAR(255) NULL
 GO
+ALTER TABLE tblCaseType ADD CountyBranchID INT NULL
+GO
+ALTER TABLE tblCaseType ADD AllowDisposeCaseBeforeParties BIT NULL
+GO
+ALTER TABLE tblCasePartyType ADD Required BIT NULL
+GO
+ALTER TABLE tblCaseRedemption ADD Priority INT NULL
+GO
+ALTER TABLE tblCaseRedemption ADD LienAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblComplianceType ADD ShowRequired BIT NULL
+GO
+ALTER TABLE tblFee ADD FeeCategory NVARCHAR(255) NULL
+GO
+ALTER TABLE tblFee ADD AlertForNumberOfPages BIT NULL
+GO
+ALTER TABLE tblFeeDisbursement ADD FeePercentage DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblFeeDisbursement ADD FSReference NVARCHAR(255) NULL
+GO
+ALTER TABLE tblGLDetail ADD DisburseAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblGLDetail ADD CaseBondID INT NULL
+GO
+ALTER TABLE tblMasterGL ADD GLDescription NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyMarriage ADD MarriageEndedDate DATETIME NULL
+GO
+ALTER TABLE tblPartyEmployment ADD EmployerID INT NULL
+GO
+ALTER TABLE tblPartyEmployment ADD Address1 NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCheckAccount ADD ReportID INT NULL
+GO
+ALTER TABLE tblCheckAccountApprovalLevel ADD RightName NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCheckAccountApprovalLevel ADD ApprovalRank INT NULL
+GO
+ALTER TABLE tblEFileParcel ADD RecordingDate DATETIME NULL
+GO
+ALTER TABLE tblEFileParcel ADD DateOfDeedOfTrust DATETIME NULL
+GO
+ALTER TABLE tblEfileDocument ADD SequenceNumber INT NULL
+GO
+ALTER TABLE tblFieldDefault ADD UniqueOn BIT NULL
+GO
+ALTER TABLE tblFieldDefault ADD ValidationConditions NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblCaseFeeDisbursement ADD InactivePerStatuteFeeChange DATETIME NULL
+GO
+ALTER TABLE tblCitation ADD TCATSErrors NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblEvidenceType ADD Code NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyPrescription ADD Name NVARCHAR(255) NULL
+GO
