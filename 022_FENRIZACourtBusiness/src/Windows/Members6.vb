@@ -1,0 +1,165 @@
+' More members that the main program's (010) screens call: a party's check name, phone and
+' addresses, attorneys turned on and off for a case party, lookups as tables, who made or changed
+' a record, reopenings' charges and parties, a court type's fees.
+Namespace FENRIZA.Court.Business
+
+    ''' <summary>How a party's name is written on a check.</summary>
+    Public Enum enumCheckNameFormat
+        FirstMiddleLast = 0
+        FirstLast = 1
+        FirstLastNoMiddle = 2
+        First_Last = 3
+        LFM = 4
+    End Enum
+
+    Partial Public Class cParty
+        ''' <summary>The party's newest name as a check is made out to it; a business's name alone.</summary>
+        Public Function GetFormattedCheckName(ByVal pFormat As enumCheckNameFormat) As String
+            Dim lName As cPartyName = PrimaryPartyName
+            If lName Is Nothing Then Return ""
+            Dim lLast As String = If(lName.LastOrBusinessName, "").Trim, lFirst As String = If(lName.FirstName, "").Trim, lMiddle As String = If(lName.MiddleName, "").Trim
+            If lFirst.Length = 0 Then Return lLast
+            Select Case pFormat
+                Case enumCheckNameFormat.LFM
+                    Return (lLast & ", " & lFirst & " " & lMiddle).Trim
+                Case enumCheckNameFormat.FirstLast
+                    Return String.Join(" ", {lFirst, If(lMiddle.Length > 0, lMiddle.Substring(0, 1) & ".", ""), lLast}.Where(Function(s) s.Length > 0))
+                Case enumCheckNameFormat.FirstLastNoMiddle, enumCheckNameFormat.First_Last
+                    Return lFirst & " " & lLast
+                Case Else
+                    Return String.Join(" ", {lFirst, lMiddle, lLast, If(lName.SuffixName, "").Trim}.Where(Function(s) s.Length > 0))
+            End Select
+        End Function
+
+        ''' <summary>The party's phone number to show (the latest primary, else home, else any phone); empty when none.</summary>
+        Public ReadOnly Property DisplayPhone As String
+            Get
+                Dim lPhone As cPartyPhone = PartyPhones.GetLatestPrimaryPhoneHomePhoneAnyPhone
+                Return If(lPhone Is Nothing, "", If(lPhone.PhoneNumber, "").Trim)
+            End Get
+        End Property
+
+        ''' <summary>The party's newest address of the type (e.g. "MAILING"), active ones first; Nothing when it has none.</summary>
+        Public Function MostRecentAddress(ByVal pAddressType As String) As cPartyAddress
+            Return PartyAddresses.Where(Function(a) Not a.IsDeleted AndAlso String.Equals(If(a.AddressType, "").Trim, If(pAddressType, "").Trim, StringComparison.OrdinalIgnoreCase)).OrderByDescending(Function(a) a.Active).ThenByDescending(Function(a) a.PartyAddressID).FirstOrDefault
+        End Function
+    End Class
+
+    Partial Public Class cPartyPhones
+        Public Function GetLatestPrimaryPhoneHomePhoneAnyPhone() As cPartyPhone
+            Dim lPhones = Me.Where(Function(p) Not p.IsDeleted AndAlso Not String.IsNullOrWhiteSpace(p.PhoneNumber)).OrderByDescending(Function(p) p.PartyPhoneID).ToList
+            Return If(If(lPhones.FirstOrDefault(Function(p) String.Equals(If(p.PhoneType, "").Trim, "PRIMARY", StringComparison.OrdinalIgnoreCase)),
+                         lPhones.FirstOrDefault(Function(p) String.Equals(If(p.PhoneType, "").Trim, "HOME", StringComparison.OrdinalIgnoreCase))), lPhones.FirstOrDefault)
+        End Function
+    End Class
+
+    Partial Public Class cCaseParty
+        ''' <summary>Makes the attorney's case party active again for this party.</summary>
+        Public Sub ActivateAttorney(ByVal pAttorney As cCaseParty)
+            If pAttorney IsNot Nothing Then pAttorney.DeactivateDate = Date.MinValue
+        End Sub
+
+        ''' <summary>Ends the attorney's representation of this party today.</summary>
+        Public Sub DeactivateAttorney(ByVal pAttorney As cCaseParty)
+            If pAttorney IsNot Nothing Then pAttorney.DeactivateDate = Date.Today
+        End Sub
+    End Class
+
+    Partial Public Class cCasePartyRelationships
+        Public Function ContainsRelationship(ByVal pRelatedCasePartyID As Integer) As Boolean
+            Return Me.Any(Function(r) Not r.IsDeleted AndAlso r.RelatedCasePartyID = pRelatedCasePartyID)
+        End Function
+    End Class
+
+    Partial Public Class cCasePartyTypes
+        ''' <summary>The party types as a table (CasePartyTypeID, CasePartyType, Description) for a list.</summary>
+        Public Function GetDataTable() As DataTable
+            Dim lTable As New DataTable("tblCasePartyType")
+            lTable.Columns.Add("CasePartyTypeID", GetType(Integer))
+            lTable.Columns.Add("CasePartyType", GetType(String))
+            lTable.Columns.Add("Description", GetType(String))
+            For Each lType As cCasePartyType In Me.Where(Function(t) Not t.IsDeleted)
+                lTable.Rows.Add(lType.CasePartyTypeID, lType.CasePartyType, lType.Description)
+            Next
+            Return lTable
+        End Function
+    End Class
+
+    Partial Public Class cLookups
+        ''' <summary>The group's lookup whose code or description is the value.</summary>
+        Public Function GetByCodeOrDescription(ByVal pValue As String, ByVal pLookupGroup As String) As cLookup
+            Return If(GetByCode(pValue, pLookupGroup), Me.FirstOrDefault(Function(l) String.Equals(If(l.LookupGroup, "").Trim, If(pLookupGroup, "").Trim, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(If(l.Description, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase)))
+        End Function
+
+        ''' <summary>The group's lookups as a table of Code and Description, in display order.</summary>
+        Public Function GetCodeDescriptionTable(ByVal pLookupGroup As String) As DataTable
+            Return CodeDescriptionTable(pLookupGroup, False)
+        End Function
+
+        Public Function GetActiveCodeDescriptionTable(ByVal pLookupGroup As String) As DataTable
+            Return CodeDescriptionTable(pLookupGroup, True)
+        End Function
+
+        Private Function CodeDescriptionTable(ByVal pLookupGroup As String, ByVal pActiveOnly As Boolean) As DataTable
+            Dim lTable As New DataTable(pLookupGroup)
+            lTable.Columns.Add("Code", GetType(String))
+            lTable.Columns.Add("Description", GetType(String))
+            For Each lLookup As cLookup In Me.Where(Function(l) Not l.IsDeleted AndAlso (l.Active OrElse Not pActiveOnly) AndAlso String.Equals(If(l.LookupGroup, "").Trim, If(pLookupGroup, "").Trim, StringComparison.OrdinalIgnoreCase)).OrderBy(Function(l) l.DisplayOrder).ThenBy(Function(l) l.Description)
+                lTable.Rows.Add(lLookup.Code, lLookup.Description)
+            Next
+            Return lTable
+        End Function
+
+        ''' <summary>Whether the database holds lookups of the group (asked of tblLookup, not of the loaded list).</summary>
+        Public Function LookupGroupExistsSQL(ByVal pLookupGroup As String) As Boolean
+            Return CIntFromObj(Scalar(_DB, "SELECT COUNT(*) FROM tblLookup WHERE LookupGroup = @LookupGroup", "@LookupGroup", If(pLookupGroup, ""))) > 0
+        End Function
+    End Class
+
+    Partial Public Class cGlobal
+        ''' <summary>"name on date" of who made the record (its CreateByUserID and CreateDate).</summary>
+        Public Function CreatedBy(ByVal pItem As FENRIZABaseClassItem) As String
+            Return MadeBy(pItem, "CreateByUserID", "CreateDate")
+        End Function
+
+        ''' <summary>"name on date" of who changed the record last (its ModifyByUserID and ModifyDate).</summary>
+        Public Function ModifiedBy(ByVal pItem As FENRIZABaseClassItem) As String
+            Return MadeBy(pItem, "ModifyByUserID", "ModifyDate")
+        End Function
+
+        Private Function MadeBy(ByVal pItem As FENRIZABaseClassItem, ByVal pUserField As String, ByVal pDateField As String) As String
+            If pItem Is Nothing Then Return ""
+            Dim lUserID As Integer = CIntFromObj(pItem.FieldByName(pUserField))
+            Dim lDate As Date = CDateFromObj(pItem.FieldByName(pDateField))
+            Dim lName As String = If(lUserID > 0, cParty.GetPartyDisplayName(lUserID, Database), "")
+            Return If(lDate > Date.MinValue, (lName & " on " & lDate.ToShortDateString).Trim, lName)
+        End Function
+    End Class
+
+    Partial Public Class cCaseReopenCaseCharges
+        Public ReadOnly Property ParentCaseReopen As cCaseReopen
+            Get
+                Return TryCast(ParentItem, cCaseReopen)
+            End Get
+        End Property
+
+        Public Function GetByCaseReopenIDCaseChargeID(ByVal pCaseReopenID As Integer, ByVal pCaseChargeID As Integer) As cCaseReopenCaseCharge
+            Return Me.FirstOrDefault(Function(c) Not c.IsDeleted AndAlso c.CaseReopenID = pCaseReopenID AndAlso c.CaseChargeID = pCaseChargeID)
+        End Function
+    End Class
+
+    Partial Public Class cCaseReopenCasePartys
+        Public ReadOnly Property ParentCaseReopen As cCaseReopen
+            Get
+                Return TryCast(ParentItem, cCaseReopen)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCourtTypeFees
+        Public Function GetByCourtTypeIDFeeID(ByVal pCourtTypeID As Integer, ByVal pFeeID As Integer) As cCourtTypeFee
+            Return Me.FirstOrDefault(Function(f) Not f.IsDeleted AndAlso f.CourtTypeID = pCourtTypeID AndAlso f.FeeID = pFeeID)
+        End Function
+    End Class
+
+End Namespace
