@@ -10,7 +10,7 @@ Namespace FENRIZA.Court.Business
     Public Interface IImageClass
         ReadOnly Property Documents As cDocuments
         ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments
-        ReadOnly Property DocumentCount As Integer
+        Property DocumentCount As Integer
         ReadOnly Property ClassID As Integer
         Function ClassGetTableName() As String
     End Interface

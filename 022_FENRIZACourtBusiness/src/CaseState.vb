@@ -40,11 +40,12 @@ Namespace FENRIZA.Court.Business
         End Property
 
         ''' <summary>
-        ''' The case's child object of a class (e.g. "cCaseCharge") and ID: from the case's collection
+        ''' The case's child object of a class (e.g. cCaseCharge) and ID: from the case's collection
         ''' of that class, else (with pLoad) read from the database; Nothing when there is none.
         ''' </summary>
-        Public Function GetChild(ByVal pClassName As String, ByVal pID As Integer, Optional ByVal pLoad As Boolean = True) As FENRIZABaseClassItem
-            If String.IsNullOrEmpty(pClassName) OrElse pID <= 0 Then Return Nothing
+        Public Function GetChild(ByVal pType As Type, ByVal pID As Integer, Optional ByVal pLoad As Boolean = True) As FENRIZABaseClassItem
+            If pType Is Nothing OrElse pID <= 0 Then Return Nothing
+            Dim pClassName As String = pType.Name
             If String.Equals(pClassName, Me.GetType.Name, StringComparison.OrdinalIgnoreCase) AndAlso pID = ID Then Return Me
             For Each lProperty As Reflection.PropertyInfo In Me.GetType.GetProperties
                 If lProperty.GetIndexParameters.Length > 0 OrElse Not GetType(IPTGBaseClassCollection).IsAssignableFrom(lProperty.PropertyType) Then Continue For

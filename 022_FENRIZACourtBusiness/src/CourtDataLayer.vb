@@ -13,11 +13,17 @@ Namespace FENRIZA.Court.Business
         Private _Globals As cGlobal
         Private _Security As CourtSecurity
 
-        ''' <summary>The data layer made last: its globals and database serve code that has no reference to it.</summary>
-        Public Shared ReadOnly Property GlobalsShared As cGlobal
+        Private Shared _GlobalsShared As cGlobal
+
+        ''' <summary>The data layer made last: its globals and database serve code that has no reference to it. Globals as set (a report printed for another data layer sets them), else its own.</summary>
+        Public Shared Property GlobalsShared As cGlobal
             Get
+                If _GlobalsShared IsNot Nothing Then Return _GlobalsShared
                 Return If(_Current Is Nothing, Nothing, _Current.Globals)
             End Get
+            Set(ByVal value As cGlobal)
+                _GlobalsShared = value
+            End Set
         End Property
 
         Public Shared ReadOnly Property DataBaseShared As FENRIZADataBase

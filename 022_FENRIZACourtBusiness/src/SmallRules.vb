@@ -129,14 +129,15 @@ Namespace FENRIZA.Court.Business
             Return Drawing.Image.FromStream(New IO.MemoryStream(Signature))
         End Function
 
-        ''' <summary>Before printing, an unsigned field shows pBlank in place of the signature.</summary>
-        Public Sub PrePrint(ByVal pBlank As Drawing.Image)
+        ''' <summary>Before printing, an unsigned field shows pBlank in place of the signature; True when the field is signed.</summary>
+        Public Function PrePrint(ByVal pBlank As Drawing.Image) As Boolean
             _Substituted = Signature Is Nothing OrElse Signature.Length = 0
             If _Substituted Then
                 _BeforePrint = Signature
                 ImportSignature(pBlank)
             End If
-        End Sub
+            Return Not _Substituted
+        End Function
 
         ''' <summary>After printing, the blank shown in place of a missing signature is taken away again.</summary>
         Public Sub PostPrint()
@@ -161,11 +162,15 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cEvent
-        ''' <summary>How many cases are scheduled on the event.</summary>
-        Public ReadOnly Property EventCountScheduled As Integer
+        ''' <summary>How many times the event has been scheduled (kept by the screens that schedule on it).</summary>
+        <DBColumn("int")>
+        Public Property EventCountScheduled As Integer
             Get
-                Return If(IsNew, 0, CIntFromObj(Scalar(_DB, "SELECT COUNT(*) FROM tblCaseEvent WHERE EventID = @EventID", "@EventID", EventID)))
+                Return CIntFromObj(GetValue("EventCountScheduled"))
             End Get
+            Set(ByVal value As Integer)
+                SetValue("EventCountScheduled", value)
+            End Set
         End Property
     End Class
 

@@ -7,13 +7,18 @@ Namespace FENRIZA.Court.Business
         ''' <summary>Set while fees are added by other code, so that statute fees are not added twice.</summary>
         Public Property SuppressAddFees As Boolean
 
-        ''' <summary>"C" when the court's statute is set, else "P" for the prosecutor's, else "I".</summary>
-        Public ReadOnly Property ChargePhase As String
+        ''' <summary>The phase as set ("I", "P", "C" or blank); never set, "C" when the court's statute is set, else "P" for the prosecutor's, else "I".</summary>
+        <DBColumn("nvarchar")>
+        Public Property ChargePhase As String
             Get
+                If GetValue("ChargePhase") IsNot Nothing Then Return CStr(GetValue("ChargePhase"))
                 If CourtStatuteID > 0 Then Return "C"
                 If ProsecutorStatuteID > 0 Then Return "P"
                 Return "I"
             End Get
+            Set(ByVal value As String)
+                SetValue("ChargePhase", value)
+            End Set
         End Property
 
         Public ReadOnly Property CurrentPhaseStatuteID As Integer

@@ -90,7 +90,7 @@ Namespace FENRIZA.Court.Business
         ''' any when pAsOriginal). pPageCount above 0 is stored; pSave stores the row now.
         ''' False, with LastError set, when the image could not be read or stored.
         ''' </summary>
-        Public Function SaveImage(ByVal pStream As IO.Stream, ByVal pAsOriginal As Boolean, ByVal pPageCount As Integer, ByVal pSave As Boolean, ByVal pComment As String, ByVal pAutoSave As Boolean, ByVal pKeepOriginal As Boolean) As Boolean
+        Public Function SaveImage(ByVal pStream As IO.Stream, Optional ByVal pAsOriginal As Boolean = False, Optional ByVal pPageCount As Integer = 0, Optional ByVal pSave As Boolean = True, Optional ByVal pComment As String = "", Optional ByVal pAutoSave As Boolean = True, Optional ByVal pKeepOriginal As Boolean = True) As Boolean
             Try
                 LastError = Nothing
                 Dim lBytes As Byte()

@@ -81,7 +81,7 @@ Namespace FENRIZA.Court.Business
         End Sub
 
         ''' <summary>The settings of the data layer's settings group.</summary>
-        Public ReadOnly Property Settings As cSettings
+        Public Property Settings As cSettings
             Get
                 Dim lList As IPTGBaseClassCollection = Nothing
                 If Not _Lists.TryGetValue(GetType(cSettings), lList) Then
@@ -92,6 +92,9 @@ Namespace FENRIZA.Court.Business
                 End If
                 Return CType(lList, cSettings)
             End Get
+            Set(ByVal value As cSettings)
+                _Lists(GetType(cSettings)) = value
+            End Set
         End Property
 
         Public ReadOnly Property Lookups As cLookups
@@ -548,10 +551,9 @@ Namespace FENRIZA.Court.Business
             Return AppDomain.CurrentDomain.GetAssemblies.Select(Function(a) a.GetType(pFullName, False, True)).FirstOrDefault(Function(t) t IsNot Nothing)
         End Function
 
-        ''' <summary>A new object of the type of that full name, made with the arguments; Nothing if there is no such type.</summary>
-        Public Shared Function CreateInstance(ByVal pFullName As String, ByVal pArgs() As Object) As Object
-            Dim lType As Type = GetTypeByFullName(pFullName)
-            Return If(lType Is Nothing, Nothing, Activator.CreateInstance(lType, pArgs))
+        ''' <summary>A new object of the type, made with the arguments; Nothing for no type.</summary>
+        Public Shared Function CreateInstance(ByVal pType As Type, ByVal pArgs() As Object) As Object
+            Return If(pType Is Nothing, Nothing, Activator.CreateInstance(pType, pArgs))
         End Function
 
         ''' <summary>Makes the folder and the folders above it when they are missing.</summary>

@@ -20,7 +20,7 @@ Namespace FENRIZA.Court.Business
         End Property
 
         ''' <summary>The items as a table of their columns, filtered and sorted (DataView expressions).</summary>
-        Public Function GetDataViewSorted(ByVal pSort As String, ByVal pRowFilter As String) As DataView
+        Public Overloads Function GetDataViewSorted(ByVal pSort As String, ByVal pRowFilter As String) As DataView
             Dim lFields As New List(Of String) From {FENRIZABaseClassItem.GetTableInfo(GetType(T)).GetSingleName & "ID"}
             lFields.AddRange(GetType(T).GetProperties.Where(Function(p) Attribute.IsDefined(p, GetType(DBColumn))).Select(Function(p) p.Name))
             Return New DataView(GetDataTableWithSpecificFields(lFields.Distinct(StringComparer.OrdinalIgnoreCase)), If(pRowFilter, ""), If(pSort, ""), DataViewRowState.CurrentRows)

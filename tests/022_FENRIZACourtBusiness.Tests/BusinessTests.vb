@@ -453,11 +453,11 @@ Public Class BusinessTests
         lCharge.Save()
         Dim lOpened As New cCase(_DL.DataBase, _DL.Globals)
         lOpened.Load(lCase.CaseID)
-        Assert.Same(lOpened.CaseCharges.Cast(Of cCaseCharge).Single, lOpened.GetChild("cCaseCharge", lCharge.ID, False))
+        Assert.Same(lOpened.CaseCharges.Cast(Of cCaseCharge).Single, lOpened.GetChild(GetType(cCaseCharge), lCharge.ID, False))
         Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals) With {.CitationNumber = "G" & lCase.CaseID}
         lCitation.Save()
-        Assert.Equal(lCitation.ID, lOpened.GetChild("cCitation", lCitation.ID, True).ID)
-        Assert.Null(lOpened.GetChild("cCitation", lCitation.ID, False))
+        Assert.Equal(lCitation.ID, lOpened.GetChild(GetType(cCitation), lCitation.ID, True).ID)
+        Assert.Null(lOpened.GetChild(GetType(cCitation), lCitation.ID, False))
         Assert.True(lOpened.AllPartiesThatCanBeDisposedAreDisposed)
         Dim lParty As cCaseParty = lOpened.CaseParties.CreateNew
         lParty.AllowDisposition = True

@@ -91,16 +91,17 @@ Namespace FENRIZA.Court.Business
             Return Parser.Run()
         End Function
 
-        ''' <summary>The docket date the code's default date names on the object (e.g. [OffenseDate]), when it gives one.</summary>
-        Public Sub ParseDate(ByVal pObject As Object, ByRef pDate As Date)
-            If String.IsNullOrEmpty(DocketDateDefault) Then Exit Sub
+        ''' <summary>Sets pDate to the docket date the code's default date names on the object (e.g. [OffenseDate]), when it gives one; hands back the parser's message ("" when none).</summary>
+        Public Function ParseDate(ByVal pObject As Object, ByRef pDate As Date) As String
+            If String.IsNullOrEmpty(DocketDateDefault) Then Return ""
             Parser.Text = DocketDateDefault.Trim.Trim("["c, "]"c)
             Parser.OwnerObject = pObject
             Dim lMessage As String = ""
             Dim lValue As Object = Parser.Eval(False, lMessage, Nothing)
             Dim lDate As Date
             If lValue IsNot Nothing AndAlso Date.TryParse(lValue.ToString, lDate) AndAlso lDate > Date.MinValue Then pDate = lDate
-        End Sub
+            Return lMessage
+        End Function
 
         ''' <summary>The code's entry in the docket code tree: "CODE - description".</summary>
         Public ReadOnly Property TreeViewEntry As String

@@ -259,8 +259,8 @@ Namespace FENRIZA.Court.Business
             Return pQueueType IsNot Nothing AndAlso pQueueType.FinalizeBatch AndAlso pQueueType.CanAllow("FinalizeBatch") AndAlso FinalizeDate = Date.MinValue AndAlso IsDoneWithQueue(pQueueType)
         End Function
 
-        ''' <summary>Completes the batch: its open queue ends, it is marked finalized by the user and checked in.</summary>
-        Public Sub FinalizeBatch()
+        ''' <summary>Completes the batch: its open queue ends, it is marked finalized by the user and checked in; True when done.</summary>
+        Public Function FinalizeBatch() As Boolean
             Dim lNow As Date = _DB.GetCurrentDateTime
             If ActiveQueue IsNot Nothing Then
                 ActiveQueue.CompleteDate = lNow
@@ -271,7 +271,8 @@ Namespace FENRIZA.Court.Business
             CheckedOutByUserID = 0
             CheckedOutDate = Nothing
             Save()
-        End Sub
+            Return True
+        End Function
 
     End Class
 

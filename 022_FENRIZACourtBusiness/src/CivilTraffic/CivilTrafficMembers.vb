@@ -99,9 +99,11 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseCharges
 
-        Public Sub AddCharge(ByVal pCharge As cCaseCharge)
+        Public Function AddCharge(ByVal pCharge As cCaseCharge) As cCaseCharge
+            If pCharge Is Nothing Then Return CreateNew()
             Add(pCharge)
-        End Sub
+            Return pCharge
+        End Function
 
         ''' <summary>How many of the charges are of that statute.</summary>
         Public Function ContainsCharge(ByVal pStatuteID As Integer) As Integer

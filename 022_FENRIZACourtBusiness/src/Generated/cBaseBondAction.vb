@@ -23,13 +23,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("datetime")>
-        Public Overridable Property PromptForActionDate As Date
+        <DBColumn("bit")>
+        Public Overridable Property PromptForActionDate As Boolean
             Get
-                Return CDateFromObj(GetValue("PromptForActionDate"))
+                Return CBoolFromObj(GetValue("PromptForActionDate"))
             End Get
-            Set(ByVal value As Date)
-                SetValue("PromptForActionDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            Set(ByVal value As Boolean)
+                SetValue("PromptForActionDate", value)
             End Set
         End Property
 

@@ -23,12 +23,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("varbinary")>
-        Public Overridable Property RequiredSignature As Byte()
+        <DBColumn("bit")>
+        Public Overridable Property RequiredSignature As Boolean
             Get
-                Return CType(GetValue("RequiredSignature"), Byte())
+                Return CBoolFromObj(GetValue("RequiredSignature"))
             End Get
-            Set(ByVal value As Byte())
+            Set(ByVal value As Boolean)
                 SetValue("RequiredSignature", value)
             End Set
         End Property

@@ -266,12 +266,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("varbinary")>
-        Public Overridable Property BadImage As Byte()
+        <DBColumn("bit")>
+        Public Overridable Property BadImage As Boolean
             Get
-                Return CType(GetValue("BadImage"), Byte())
+                Return CBoolFromObj(GetValue("BadImage"))
             End Get
-            Set(ByVal value As Byte())
+            Set(ByVal value As Boolean)
                 SetValue("BadImage", value)
             End Set
         End Property

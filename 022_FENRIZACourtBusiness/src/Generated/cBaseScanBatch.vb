@@ -123,12 +123,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("varbinary")>
-        Public Overridable Property ImprintImage As Byte()
+        <DBColumn("bit")>
+        Public Overridable Property ImprintImage As Boolean
             Get
-                Return CType(GetValue("ImprintImage"), Byte())
+                Return CBoolFromObj(GetValue("ImprintImage"))
             End Get
-            Set(ByVal value As Byte())
+            Set(ByVal value As Boolean)
                 SetValue("ImprintImage", value)
             End Set
         End Property

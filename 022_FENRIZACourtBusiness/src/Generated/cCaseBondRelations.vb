@@ -61,16 +61,22 @@ Namespace FENRIZA.Court.Business
         Private _ParentCase As cCase
 
         ''' <summary>The case that holds this object, else the case of CaseID (loaded once).</summary>
-        Public ReadOnly Property ParentCase As cCase
+        Private _AssignedParentCase As cCase
+
+        Public Property ParentCase As cCase
             Get
                 Dim lCase As cCase = GetParentOfType(Of cCase)()
                 If lCase IsNot Nothing Then Return lCase
+                If _AssignedParentCase IsNot Nothing Then Return _AssignedParentCase
                 If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
                     _ParentCase = New cCase(_DB)
                     If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
                 End If
                 Return _ParentCase
             End Get
+            Set(ByVal value As cCase)
+                _AssignedParentCase = value
+            End Set
         End Property
 
     End Class

@@ -72,7 +72,7 @@ Namespace FENRIZA.Court.Business
         Private _Restitution As cRestitution
 
         ''' <summary>The cRestitution of RestitutionID, loaded on first use.</summary>
-        Public ReadOnly Property Restitution As cRestitution
+        Public Property Restitution As cRestitution
             Get
                 If _Restitution Is Nothing OrElse _Restitution.ID <> RestitutionID Then
                     _Restitution = New cRestitution(_DB)
@@ -80,6 +80,10 @@ Namespace FENRIZA.Court.Business
                 End If
                 Return _Restitution
             End Get
+            Set(ByVal value As cRestitution)
+                _Restitution = value
+                RestitutionID = If(value Is Nothing, 0, value.RestitutionID)
+            End Set
         End Property
 
         ''' <summary>The cCaseCharges that holds this object; Nothing if it is in none.</summary>

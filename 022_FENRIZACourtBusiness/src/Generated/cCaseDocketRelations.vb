@@ -56,11 +56,14 @@ Namespace FENRIZA.Court.Business
         End Property
 
         ''' <summary>The cDocketCode of DocketCodeID, from the global list.</summary>
-        Public ReadOnly Property DocketCodeObject As cDocketCode
+        Public Property DocketCodeObject As cDocketCode
             Get
                 Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
                 Return If(lGlobals Is Nothing, Nothing, lGlobals.DocketCodes.GetByID(DocketCodeID))
             End Get
+            Set(ByVal value As cDocketCode)
+                DocketCodeID = If(value Is Nothing, 0, value.DocketCodeID)
+            End Set
         End Property
 
         Private _Documents As cDocuments

@@ -4,10 +4,17 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cCaseNote
         Implements IImageClass
 
-        Public ReadOnly Property DocumentCount As Integer Implements IImageClass.DocumentCount
+        Private _DocumentCount As Integer?
+
+        ''' <summary>The page count: as last set (callers keep it as they add pages), else counted; a negative count is counted again.</summary>
+        Public Property DocumentCount As Integer Implements IImageClass.DocumentCount
             Get
-                Return Documents.Count
+                Return If(_DocumentCount, Documents.Count)
             End Get
+            Set(ByVal value As Integer)
+                _DocumentCount = If(value < 0, New Integer?, value)
+                OnValueChanged("DocumentCount", "DocumentCount")
+            End Set
         End Property
 
         Public ReadOnly Property ClassID As Integer Implements IImageClass.ClassID

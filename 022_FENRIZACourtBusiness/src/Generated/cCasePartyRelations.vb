@@ -41,7 +41,7 @@ Namespace FENRIZA.Court.Business
         Private _Party As cParty
 
         ''' <summary>The cParty of PartyID, loaded on first use.</summary>
-        Public ReadOnly Property Party As cParty
+        Public Property Party As cParty
             Get
                 If _Party Is Nothing OrElse _Party.ID <> PartyID Then
                     _Party = New cParty(_DB)
@@ -49,6 +49,10 @@ Namespace FENRIZA.Court.Business
                 End If
                 Return _Party
             End Get
+            Set(ByVal value As cParty)
+                _Party = value
+                PartyID = If(value Is Nothing, 0, value.PartyID)
+            End Set
         End Property
 
         ''' <summary>The cCaseParties that holds this object; Nothing if it is in none.</summary>

@@ -38,11 +38,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>The cPaymentPlanType of PaymentPlanTypeID, from the global list.</summary>
-        Public ReadOnly Property PaymentPlanType As cPaymentPlanType
+        ''' <summary>The name of the plan's type (the cPaymentPlanType's PaymentPlanType).</summary>
+        <DBColumn("nvarchar")>
+        Public Property PaymentPlanType As String
             Get
-                Return CType(GlobalClass, cGlobal).PaymentPlanTypes.GetByID(PaymentPlanTypeID)
+                Return CStrFromObj(GetValue("PaymentPlanType"))
             End Get
+            Set(ByVal value As String)
+                SetValue("PaymentPlanType", value)
+            End Set
         End Property
 
         Private _Transactions As cTransactions

@@ -5,7 +5,7 @@ Namespace FENRIZA.Court.Business
         Private _CaseBond As cCaseBond
 
         ''' <summary>The cCaseBond of CaseBondID, loaded on first use.</summary>
-        Public ReadOnly Property CaseBond As cCaseBond
+        Public Property CaseBond As cCaseBond
             Get
                 If _CaseBond Is Nothing OrElse _CaseBond.ID <> CaseBondID Then
                     _CaseBond = New cCaseBond(_DB)
@@ -13,12 +13,16 @@ Namespace FENRIZA.Court.Business
                 End If
                 Return _CaseBond
             End Get
+            Set(ByVal value As cCaseBond)
+                _CaseBond = value
+                CaseBondID = If(value Is Nothing, 0, value.CaseBondID)
+            End Set
         End Property
 
         Private _CaseFee As cCaseFee
 
         ''' <summary>The cCaseFee of CaseFeeID, loaded on first use.</summary>
-        Public ReadOnly Property CaseFee As cCaseFee
+        Public Property CaseFee As cCaseFee
             Get
                 If _CaseFee Is Nothing OrElse _CaseFee.ID <> CaseFeeID Then
                     _CaseFee = New cCaseFee(_DB)
@@ -26,6 +30,10 @@ Namespace FENRIZA.Court.Business
                 End If
                 Return _CaseFee
             End Get
+            Set(ByVal value As cCaseFee)
+                _CaseFee = value
+                CaseFeeID = If(value Is Nothing, 0, value.CaseFeeID)
+            End Set
         End Property
 
         ''' <summary>The cFee of FeeID, from the global list.</summary>

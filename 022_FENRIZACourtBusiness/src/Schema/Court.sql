@@ -137,7 +137,7 @@ GO
 
 CREATE TABLE tblBondAction (
     BondActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    PromptForActionDate DATETIME NULL,
+    PromptForActionDate BIT NULL,
     BondActionDescription NVARCHAR(255) NULL,
     UndoBondActionDescription NVARCHAR(255) NULL,
     BondAction NVARCHAR(255) NULL
@@ -328,6 +328,7 @@ GO
 
 CREATE TABLE tblCaseCharge (
     CaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ChargePhase NVARCHAR(255) NULL,
     InitialStatuteID INT NULL,
     CitationID INT NULL,
     InitialChargeStatus NVARCHAR(255) NULL,
@@ -1699,7 +1700,7 @@ GO
 
 CREATE TABLE tblCourtTypeProcessActionType (
     CourtTypeProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    RequiredSignature VARBINARY(MAX) NULL,
+    RequiredSignature BIT NULL,
     CourtTypeID INT NULL,
     ProcessActionTypeID INT NULL,
     IssueToPartyType NVARCHAR(255) NULL,
@@ -1837,7 +1838,7 @@ CREATE TABLE tblDocument (
     HasCurrentImage BIT NULL,
     HasOriginalImage BIT NULL,
     OriginalDocumentExtension NVARCHAR(255) NULL,
-    BadImage VARBINARY(MAX) NULL,
+    BadImage BIT NULL,
     PreviouslyStamped BIT NULL,
     QCByUserID INT NULL,
     VerifyByUserID INT NULL,
@@ -1987,6 +1988,7 @@ GO
 
 CREATE TABLE tblEvent (
     EventID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventCountScheduled INT NULL,
     EventTypeCode NVARCHAR(255) NULL,
     JudgeName NVARCHAR(255) NULL,
     EventTypeID INT NULL,
@@ -2579,6 +2581,7 @@ GO
 
 CREATE TABLE tblPaymentPlan (
     PaymentPlanID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentPlanType NVARCHAR(255) NULL,
     TotalAmount DECIMAL(18,2) NULL,
     Status NVARCHAR(255) NULL,
     ReferenceNumber NVARCHAR(255) NULL,
@@ -2982,7 +2985,7 @@ CREATE TABLE tblScanBatch (
     FileDate DATETIME NULL,
     CreateByUserID INT NULL,
     CreateDate DATETIME NULL,
-    ImprintImage VARBINARY(MAX) NULL,
+    ImprintImage BIT NULL,
     DefaultDocumentCount INT NULL,
     ExpectedPageCount INT NULL,
     StampOnlyQueueTypeID INT NULL,

@@ -19,6 +19,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        ''' <summary>Takes the image from a file, as SaveImage takes it from a stream; pSave stores the row now.</summary>
+        Public Function SaveImage(ByVal pFileName As String, Optional ByVal pAsOriginal As Boolean = False, Optional ByVal pSave As Boolean = True) As Boolean
+            Using lFile As IO.FileStream = IO.File.OpenRead(pFileName)
+                Return SaveImage(lFile, pAsOriginal, 0, pSave, "", pSave, True)
+            End Using
+        End Function
+
     End Class
 
 End Namespace
