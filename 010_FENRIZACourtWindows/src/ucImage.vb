@@ -226,7 +226,13 @@ Public Class ucImage
                 ShowMessage("The image could not be read: " & ex.Message)
             End Try
         End If
-        lblPosition.Text = If(doc Is Nothing, "0 of 0", String.Format("Doc {0} Page {1} of {2}", doc.DocumentSequence, _pageIndex + 1, _pages.Count))
+        If doc Is Nothing Then
+            lblPosition.Text = "0 of 0"
+        Else
+            Dim docPages As List(Of cDocument) = _pages.Where(Function(d) d.DocumentSequence = doc.DocumentSequence).ToList
+            lblPosition.Text = If(docPages.Count = 1, String.Format("Document {0}: page {1} of {2}", doc.DocumentSequence, _frame, _frameCount),
+                                  String.Format("Document {0}: page {1} of {2}", doc.DocumentSequence, docPages.IndexOf(doc) + 1, docPages.Count))
+        End If
     End Sub
 
     Private Sub ShowMessage(ByVal psText As String)
@@ -501,7 +507,13 @@ Public Class ucImage
     ''' <summary>Draws the signature and text into the rubber band (else the lower right) of the page, and stores it.</summary>
     Private Sub StampDocument(ByVal pDoc As cDocument, ByVal pSignature As Image, ByVal psText As String)
         If pDoc.ImageStream Is Nothing OrElse Not (pDoc.eDocumentExtension = eImageType.TIF OrElse pDoc.eDocumentExtension = eImageType.Image) Then Exit Sub
-        Using page As Bitmap = ImageX.FromStream(IXXP, pDoc.ImageStream, If(pDoc Is CurrentDocument, _frame, 1)).ToBitmap(False)
+        Dim source As ImageX = ImageX.FromStream(IXXP, pDoc.ImageStream, If(pDoc Is CurrentDocument, _frame, 1))
+        ' A page is stored as one image: a file of several pages would lose the others.
+        If source.PageCount > 1 Then
+            MessageBox.Show("Only a document stored page by page can be stamped or redacted.", "Stamp", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        Using page As Bitmap = source.ToBitmap(False)
             Dim area As Rectangle = IXView.Rubberband.Dimensions
             If Not IXView.Rubberband.Enabled OrElse area.Width < 10 OrElse area.Height < 10 Then area = New Rectangle(page.Width * 55 \ 100, page.Height * 82 \ 100, page.Width * 40 \ 100, page.Height * 12 \ 100)
             Using g As Graphics = Graphics.FromImage(page), f As New Font("Arial", Math.Max(area.Height \ 4, 8), GraphicsUnit.Pixel)
