@@ -215,3 +215,23 @@ ALTER TABLE tblEvidenceType ADD Code NVARCHAR(255) NULL
 GO
 ALTER TABLE tblPartyPrescription ADD Name NVARCHAR(255) NULL
 GO
+ALTER TABLE tblPartyTest ADD PartyID INT NULL
+GO
+ALTER TABLE tblPartyPrescription ADD PartyID INT NULL
+GO
+ALTER TABLE tblPartyEmployment ADD PartyID INT NULL
+GO
+ALTER TABLE tblJailBookingParty ADD JailBookingID INT NULL
+GO
+ALTER TABLE tblJailBookingPartyImage ADD JailBookingID INT NULL
+GO
+ALTER TABLE tblJailBookingPartyImage ADD ImageBlobBytes VARBINARY(MAX) NULL
+GO
+ALTER TABLE tblJailBookingDocument ADD JailBookingID INT NULL
+GO
+ALTER TABLE tblJailBookingDocument ADD ImageBlobBytes VARBINARY(MAX) NULL
+GO
+ALTER TABLE tblCaseRedemptionHolderFee ADD CaseRedemptionID INT NULL
+GO
+ALTER TABLE tblCaseRecording ADD CaseRedemptionID INT NULL
+GO
