@@ -235,3 +235,27 @@ ALTER TABLE tblCaseRedemptionHolderFee ADD CaseRedemptionID INT NULL
 GO
 ALTER TABLE tblCaseRecording ADD CaseRedemptionID INT NULL
 GO
+ALTER TABLE tblCaseLien ADD LienAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseLien ADD CreateDate DATETIME NULL
+GO
+ALTER TABLE tblCaseParcel ADD LegalDescription NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblCaseParcel ADD CountyID INT NULL
+GO
+ALTER TABLE tblCaseFeeDisbursement ADD PaymentPriority INT NULL
+GO
+ALTER TABLE tblCaseEvidence ADD Admitted BIT NULL
+GO
+ALTER TABLE tblCaseEmailDocument ADD DocumentName NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseCharge ADD DoNotDisplay BIT NULL
+GO
+ALTER TABLE tblCaseCharge ADD ProsecutorDefermentType NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseChargeSentence ADD ConfinementTypeCode NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCase ADD ProbationStartDate DATETIME NULL
+GO
+ALTER TABLE tblQuery ADD SpecialUseCode INT NULL
+GO

@@ -163,3 +163,82 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseParty
+        Private Shared Function DateText(ByVal pDate As Date) As String
+            Return If(pDate > Date.MinValue, pDate.ToShortDateString, "")
+        End Function
+
+        Public ReadOnly Property DLRevokedText As String
+            Get
+                Return DateText(DrivingPrivilegesRevokedDate)
+            End Get
+        End Property
+
+        Public ReadOnly Property DLReStoredText As String
+            Get
+                Return DateText(DrivingPrivilegesRestoredDate)
+            End Get
+        End Property
+
+        Public ReadOnly Property VotingRevokedText As String
+            Get
+                Return DateText(VotingPrivilegesRevokedDate)
+            End Get
+        End Property
+
+        Public ReadOnly Property VotingRestoredText As String
+            Get
+                Return DateText(VotingPrivilegesRestoredDate)
+            End Get
+        End Property
+
+        Public ReadOnly Property ExaminingDoctorAssgnedDateText As String
+            Get
+                Return DateText(ExaminingDoctorAssignedDate)
+            End Get
+        End Property
+
+        Public ReadOnly Property ExaminingPsychiatristAssignedDateText As String
+            Get
+                Return DateText(ExaminingPsychiatristAssignedDate)
+            End Get
+        End Property
+
+        Public ReadOnly Property ExaminingNeutralPartyAssignedDateText As String
+            Get
+                Return DateText(ExaminingNuetralPartyAssignedDate)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCaseParties
+        Public ReadOnly Property JudgeCount As Integer
+            Get
+                Return CountByPartyType(If(CaseCourtType?.CasePartyTypeJDG, "JDG"))
+            End Get
+        End Property
+
+        ''' <summary>The case's party of the type that is the party, or was it before a merge (OriginalPartyID).</summary>
+        Public Function GetByPartyIDOrOriginalPartyIDAndCasePartyType(ByVal pPartyID As Integer, ByVal pCasePartyType As String) As cCaseParty
+            Return Me.FirstOrDefault(Function(p) Not p.IsDeleted AndAlso (p.PartyID = pPartyID OrElse p.OriginalPartyID = pPartyID) AndAlso String.Equals(If(p.CasePartyType, "").Trim, If(pCasePartyType, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cCaseMarriages
+        Public ReadOnly Property ParentCase As cCase
+            Get
+                Return TryCast(ParentItem, cCase)
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cCases
+        Public Sub RemoveAt(ByVal pIndex As Integer)
+            Remove(Items(pIndex))
+        End Sub
+    End Class
+
+End Namespace
