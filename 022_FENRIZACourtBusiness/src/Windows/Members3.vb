@@ -141,3 +141,67 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseFee
+        ''' <summary>The fee this one was split from; 0 for a fee of its own.</summary>
+        <DBColumn("int")>
+        Public Property ParentCaseFeeID As Integer
+            Get
+                Return CIntFromObj(GetValue("ParentCaseFeeID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ParentCaseFeeID", value)
+            End Set
+        End Property
+
+        ''' <summary>The check the fee is paid out with (restitution, refunds); 0 when none.</summary>
+        <DBColumn("int")>
+        Public Property CheckID As Integer
+            Get
+                Return CIntFromObj(GetValue("CheckID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CheckID", value)
+            End Set
+        End Property
+
+        Public ReadOnly Property Check As cCheck
+            Get
+                If CheckID <= 0 Then Return Nothing
+                Dim lCheck As New cCheck(_DB)
+                Return If(lCheck.Load(CheckID), lCheck, Nothing)
+            End Get
+        End Property
+
+        ''' <summary>The charge the fee was assessed for.</summary>
+        Public ReadOnly Property CaseCharge As cCaseCharge
+            Get
+                Dim lCase As cCase = TryCast(ParentCollection?.ParentItem, cCase)
+                If CaseChargeID <= 0 OrElse lCase Is Nothing Then Return Nothing
+                Return lCase.CaseCharges.GetByID(CaseChargeID)
+            End Get
+        End Property
+
+        ''' <summary>The count of the charge the fee was assessed for; 0 for a fee of the case.</summary>
+        Public ReadOnly Property Count As Integer
+            Get
+                Return If(CaseCharge Is Nothing, 0, CaseCharge.ChargeCount)
+            End Get
+        End Property
+
+        ''' <summary>The payment plans the fee is on.</summary>
+        Public ReadOnly Property PaymentPlanCaseFeePaymentPlanIDs As List(Of Integer)
+            Get
+                If IsNew Then Return New List(Of Integer)
+                Return Table(_DB, "SELECT DISTINCT PaymentPlanID FROM tblPaymentPlanCaseFee WHERE CaseFeeID = @CaseFeeID AND PaymentPlanID IS NOT NULL", "@CaseFeeID", ID).Rows.Cast(Of DataRow).Select(Function(r) CIntFromObj(r(0))).ToList
+            End Get
+        End Property
+
+        Public Function HasPaymentPlanCaseFees() As Boolean
+            Return PaymentPlanCaseFeePaymentPlanIDs.Count > 0
+        End Function
+    End Class
+
+End Namespace
