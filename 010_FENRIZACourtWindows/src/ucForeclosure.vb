@@ -38,6 +38,7 @@ Public Class ucForeclosure
         _foreclosure.LoanNumber = txtLoanNumber.Text.Trim
         _foreclosure.LoanType = txtLoanType.Text.Trim
         _foreclosure.BreachDescription = txtBreachDescription.Text.Trim
+        _foreclosure.CaseID = _case.CaseID
         _foreclosure.Save()
     End Sub
 

@@ -74,7 +74,8 @@ Public Class ucPetitions
         If _case Is Nothing Then Exit Sub
         Dim p As cCasePetition = _case.CasePetitions.CreateNew()
         p.PetitionDate = Today
-        p.Save()
+        ' Saved through the case's list, which files the new petition under the case.
+        _case.CasePetitions.Save()
         LoadList()
     End Sub
 
