@@ -263,3 +263,17 @@ ALTER TABLE tblCaseFee ADD ParentCaseFeeID INT NULL
 GO
 ALTER TABLE tblCaseFee ADD CheckID INT NULL
 GO
+ALTER TABLE tblCaseCharge ADD ImpoundmentOwner NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseCharge ADD ImpoundmentLienHolder NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseCharge ADD CourtChargeWeapons NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseCharge ADD InitialChargeWeapons NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseCharge ADD ProsecutorChargeWeapons NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseCharge ADD SentenceStatus INT NULL
+GO
+ALTER TABLE tblCaseCharge ADD SentenceStatusChargeCount INT NULL
+GO
