@@ -46,7 +46,7 @@ Partial Public Class ucCaseDocketGridControl
             End If
 
             CaseDocketGrid.Refresh()
-            Refresh()
+            MyBase.Refresh()
         Catch ex As Exception
             ShowError(ex)
         End Try
