@@ -277,3 +277,5 @@ ALTER TABLE tblCaseCharge ADD SentenceStatus INT NULL
 GO
 ALTER TABLE tblCaseCharge ADD SentenceStatusChargeCount INT NULL
 GO
+ALTER TABLE tblCase ADD CaseStyleEdited BIT NULL
+GO

@@ -115,3 +115,76 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCase
+
+        ''' <summary>Set once the case style was typed by hand; a generated style is then no longer put in its place.</summary>
+        <DBColumn("bit")>
+        Public Property CaseStyleEdited As Boolean
+            Get
+                Return CBoolFromObj(GetValue("CaseStyleEdited"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("CaseStyleEdited", value)
+            End Set
+        End Property
+
+        ''' <summary>The case style made from the first plaintiff's and the first defendant's shown names ("P vs. D").</summary>
+        Public Function GetCaseStyle() As String
+            Dim lNames As String() = {If(FirstPlaintiff?.DisplayName, ""), If(FirstDefendant?.DisplayName, "")}.Select(Function(n) n.Trim).Where(Function(n) n.Length > 0).ToArray
+            Return String.Join(" vs. ", lNames)
+        End Function
+
+        ''' <summary>The close date a reopening is given while its screen edits it.</summary>
+        Public Property TempReopenCloseDate As Date
+
+        ''' <summary>Whether the user may change the case (it is not shown read-only).</summary>
+        Public Function CanUpdate() As Boolean
+            Return Not IsReadOnly AndAlso Not BaseObjectReadOnly
+        End Function
+
+        ''' <summary>The first defendant's driver's license number; setting it changes the party's.</summary>
+        Public Property FirstDefendantDLNumber As String
+            Get
+                Return If(FirstDefendant?.Party?.DriversLicenseNumber, "")
+            End Get
+            Set(ByVal value As String)
+                Dim lParty As cParty = FirstDefendant?.Party
+                If lParty Is Nothing Then Exit Property
+                lParty.DriversLicenseNumber = value
+                lParty.Save()
+            End Set
+        End Property
+
+        Public ReadOnly Property ActiveProcessDescription As String
+            Get
+                Return ActiveProcessText
+            End Get
+        End Property
+
+        ''' <summary>Gives every charge of the case the case's open date as its arrest date.</summary>
+        Public Sub UpdateCaseChargesArrestDateToCaseOpenDate()
+            For Each lCharge As cCaseCharge In CaseCharges.Where(Function(c) Not c.IsDeleted)
+                lCharge.ArrestDate = CaseOpenDate
+            Next
+        End Sub
+
+        ''' <summary>Notes that the user has the case open on this machine (tblUserActiveCase).</summary>
+        Public Sub AddUserActiveCase()
+            If IsNew OrElse _DB.CurrentUser Is Nothing Then Exit Sub
+            ClearUserActiveCase()
+            _DB.ExecuteNonQuery(Command(_DB, "INSERT INTO tblUserActiveCase (PartyID, CaseID, MachineName, CreateDate) VALUES (@PartyID, @CaseID, @MachineName, GETDATE())",
+                                        "@PartyID", _DB.CurrentUser.PartyID, "@CaseID", CaseID, "@MachineName", Environment.MachineName))
+        End Sub
+
+        ''' <summary>Notes that the user closed the case.</summary>
+        Public Sub ClearUserActiveCase()
+            If IsNew OrElse _DB.CurrentUser Is Nothing Then Exit Sub
+            _DB.ExecuteNonQuery(Command(_DB, "DELETE FROM tblUserActiveCase WHERE PartyID = @PartyID AND CaseID = @CaseID", "@PartyID", _DB.CurrentUser.PartyID, "@CaseID", CaseID))
+        End Sub
+
+    End Class
+
+End Namespace
