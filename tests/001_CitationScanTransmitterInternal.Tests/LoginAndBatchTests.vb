@@ -47,4 +47,17 @@ Partial Public Class ProgramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnECitationBatchTakesTheOfficersWaitingCitationsAndNeedsOne()
+        Dim officer As Integer = New Random().Next(100000, 999999)
+        Assert.Equal(0, bBatch.CreateBatch("SO", "clerk", 0, officer, True, False).BatchID)
+        Dim cmd As Data.Common.DbCommand = CSTGlobal.Database.GetCommand("INSERT INTO tblCitation (CitationNumber, OfficerID, ECitationSkip) VALUES (@Number, @OfficerID, 0)")
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@Number", "E" & officer))
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@OfficerID", officer))
+        CSTGlobal.Database.ExecuteNonQuery(cmd)
+        Dim batch As CitationScanTransmitter.Core.cBatch = bBatch.CreateBatch("SO", "clerk", 0, officer, True, False)
+        Assert.True(batch.ECitationBatch)
+        Assert.Equal("E" & officer, bBatch.GetCitationsForBatch(batch).Citations.Single().CitationNumber)
+    End Sub
+
 End Class

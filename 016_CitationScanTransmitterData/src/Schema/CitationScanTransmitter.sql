@@ -18,16 +18,22 @@ BEGIN
 END
 GO
 
--- A new batch numbered on from the agency's other batches of the day.
+-- A new batch numbered on from the agency's other batches of the day. An e-citation batch takes
+-- the officer's citations that came in electronically (those in no batch yet); with none, there
+-- is no batch.
 CREATE PROCEDURE dbo.CreateBatchEx3 @agency NVARCHAR(255), @createby NVARCHAR(255), @CountyBranchID INT, @OfficerID INT, @ECitationBatch BIT, @IgnoreCheckDigit BIT
 AS
 BEGIN
+    IF @ECitationBatch = 1 AND NOT EXISTS (SELECT 1 FROM tblCitation WHERE OfficerID = @OfficerID AND BatchID IS NULL)
+        RETURN
     DECLARE @sequence INT
     SELECT @sequence = COUNT(*) + 1 FROM tblBatch WHERE Agency = @agency AND CAST(CreateDate AS DATE) = CAST(GETDATE() AS DATE)
     INSERT INTO tblBatch (Agency, CreateBy, CreateDate, Sequence, CountyBranchID, OfficerID, ECitationBatch, IgnoreCheckDigit)
     VALUES (@agency, @createby, GETDATE(), @sequence, @CountyBranchID, @OfficerID, @ECitationBatch, @IgnoreCheckDigit)
     DECLARE @batchId INT
     SET @batchId = SCOPE_IDENTITY()
+    IF @ECitationBatch = 1
+        UPDATE tblCitation SET BatchID = @batchId WHERE OfficerID = @OfficerID AND BatchID IS NULL
     EXEC dbo.GetBatchByID @batchId
 END
 GO
@@ -76,10 +82,10 @@ CREATE PROCEDURE dbo.CitationsByBatchID @batchId INT
 AS
 BEGIN
     SELECT c.CitationID, c.CitationNumber, c.CheckDigit, cs.CaseNumber, CAST(NULL AS NVARCHAR(255)) AS Defendant, CAST(NULL AS NVARCHAR(255)) AS Charge,
-        CAST(NULL AS DATETIME) AS ViolationDate, CAST(NULL AS NVARCHAR(255)) AS Statute, 0 AS MinAgeRequired, CAST(NULL AS DATETIME) AS DOB,
-        CAST(NULL AS NVARCHAR(255)) AS Jurisdiction, CAST(NULL AS NVARCHAR(255)) AS ViolationLocation, CAST(NULL AS NVARCHAR(255)) AS Officer,
+        c.ViolationDate, CAST(NULL AS NVARCHAR(255)) AS Statute, 0 AS MinAgeRequired, CAST(NULL AS DATETIME) AS DOB,
+        CAST(NULL AS NVARCHAR(255)) AS Jurisdiction, c.ViolationLocation, CAST(NULL AS NVARCHAR(255)) AS Officer,
         c.ECitationSkip, c.SkipReason, ISNULL(c.TemplateID, 0) AS TemplateID, ISNULL(c.TemplateHighlightID, 0) AS TemplateHighlightID,
-        CAST(0 AS BIT) AS CompanionCitation, CAST(0 AS BIT) AS Crash
+        ISNULL(c.CompanionCitation, 0) AS CompanionCitation, ISNULL(c.Crash, 0) AS Crash
     FROM tblCitation c LEFT JOIN tblCase cs ON cs.CaseID = c.CaseID
     WHERE c.BatchID = @batchId ORDER BY c.CitationID
 END
