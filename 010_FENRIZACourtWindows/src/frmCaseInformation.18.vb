@@ -163,7 +163,7 @@ Partial Public Class frmCaseInformation
     ''' </summary>
     Private Sub DisposeOfGrids()
         Try
-            For Each tab In utcCase.Tabs
+            For Each tab As UltraTab In utcCase.Tabs
                 Select Case tab.Key
                     Case "General"
 

@@ -332,7 +332,7 @@ Partial Public Class frmCashier2
                                         lCaseDocket.DocumentCount += 1
                                         lQuery.LoadQueryFieldsFromItem(lCase.ToBaseItem)
                                         reporting.RefillReport()
-                                        _reportStream = reporting.ExportToStream()
+                                        _reportStream = reporting.ExportToStream(IReport.ExportFormatType.PortableDocFormat)
 
                                         ldocument = .Documents(0).CreateNew()
                                         ' The document is saved once empty and again after the

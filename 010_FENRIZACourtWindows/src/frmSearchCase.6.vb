@@ -579,7 +579,7 @@ Partial Public Class frmSearchCase
         Next idx
 
         'Case View to Case Events - don't want to open the cases, just to show them
-        If _searchMode = frmSearchCase.SearchMode.Default Then
+        If _searchMode = frmSearchCase.eSearchMode.Standard Then
             RaiseEvent ShowCases(Me, args)
         Else
             RaiseEvent OpenCases(Me, args)
@@ -602,7 +602,7 @@ Partial Public Class frmSearchCase
     Private Sub btnDone_Click(sender As Object, e As EventArgs) Handles btnDone.Click
         ' In Default mode, rows still selected are sent before closing; in other modes the
         ' selection is dropped.
-        If ug.Selected.Rows.Count > 0 AndAlso _searchMode = frmSearchCase.SearchMode.Default Then
+        If ug.Selected.Rows.Count > 0 AndAlso _searchMode = frmSearchCase.eSearchMode.Standard Then
             AddCaseToList()
         End If
         Me.DialogResult = DialogResult.OK
