@@ -279,3 +279,9 @@ ALTER TABLE tblCaseCharge ADD SentenceStatusChargeCount INT NULL
 GO
 ALTER TABLE tblCase ADD CaseStyleEdited BIT NULL
 GO
+ALTER TABLE tblQuery ADD AppendToImage NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPaymentPlanAction ADD Action NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPaymentPlanAction ADD UndoAction NVARCHAR(255) NULL
+GO

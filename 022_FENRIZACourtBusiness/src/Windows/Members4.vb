@@ -4,10 +4,32 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cQuery
-        ''' <summary>Whether the query's ProgramControl (names separated by commas, semicolons or spaces) holds the name, e.g. "NoAdd".</summary>
-        Public Function ProgramControlExists(ByVal pName As String) As Boolean
-            Return If(ProgramControl, "").Split({","c, ";"c, " "c}, StringSplitOptions.RemoveEmptyEntries).Any(Function(c) String.Equals(c.Trim, pName, StringComparison.OrdinalIgnoreCase))
+        ''' <summary>The query's program controls: entries "Name" or "Name=Value", separated by semicolons, commas or lines.</summary>
+        Private Function ProgramControls() As IEnumerable(Of String())
+            Return If(ProgramControl, "").Split({";"c, ","c, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(c) c.Split({"="c}, 2)).Where(Function(c) c(0).Trim.Length > 0)
         End Function
+
+        ''' <summary>Whether the query has the program control (e.g. "NoAdd").</summary>
+        Public Function ProgramControlExists(ByVal pName As String) As Boolean
+            Return ProgramControls().Any(Function(c) String.Equals(c(0).Trim, pName, StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        ''' <summary>The value of the program control (e.g. "Filter=..."); empty when it has none.</summary>
+        Public Function GetProgramControlValue(ByVal pName As String) As String
+            Dim lControl As String() = ProgramControls().FirstOrDefault(Function(c) String.Equals(c(0).Trim, pName, StringComparison.OrdinalIgnoreCase))
+            Return If(lControl Is Nothing OrElse lControl.Length < 2, "", lControl(1))
+        End Function
+
+        ''' <summary>The tables whose records the query's printed image is appended to (names separated by commas).</summary>
+        <DBColumn("nvarchar")>
+        Public Property AppendToImage As String
+            Get
+                Return CStrFromObj(GetValue("AppendToImage"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("AppendToImage", value)
+            End Set
+        End Property
     End Class
 
     Partial Public Class cLookup
@@ -185,6 +207,80 @@ Namespace FENRIZA.Court.Business
             _DB.ExecuteNonQuery(Command(_DB, "DELETE FROM tblUserActiveCase WHERE PartyID = @PartyID AND CaseID = @CaseID", "@PartyID", _DB.CurrentUser.PartyID, "@CaseID", CaseID))
         End Sub
 
+    End Class
+
+End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cRights
+        Public Function GetByRightCategoryRightDescription(ByVal pRightDescription As String, ByVal pRightCategory As String) As cRight
+            Return Me.FirstOrDefault(Function(r) String.Equals(If(r.RightDescription, "").Trim, If(pRightDescription, "").Trim, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(If(r.RightCategory, "").Trim, If(pRightCategory, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cPaymentPlanAction
+        ''' <summary>The name of the screen's tool that takes the action.</summary>
+        <DBColumn("nvarchar")>
+        Public Property Action As String
+            Get
+                Return CStrFromObj(GetValue("Action"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Action", value)
+            End Set
+        End Property
+
+        ''' <summary>The name of the screen's tool that undoes the action.</summary>
+        <DBColumn("nvarchar")>
+        Public Property UndoAction As String
+            Get
+                Return CStrFromObj(GetValue("UndoAction"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("UndoAction", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cPaymentPlanActions
+        ''' <summary>The action taken, or undone, by the tool of that name.</summary>
+        Public Function GetByAction(ByVal pToolName As String) As cPaymentPlanAction
+            Return Me.FirstOrDefault(Function(a) String.Equals(If(a.Action, "").Trim, If(pToolName, "").Trim, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(If(a.UndoAction, "").Trim, If(pToolName, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cPartyAddress
+        ''' <summary>The address as a label prints it: street lines, then "City, State  Zip".</summary>
+        Public ReadOnly Property DisplayAddressAsLabel As String
+            Get
+                Dim lCity As String = (If(City, "").Trim & If(State, "").Trim.Insert(0, If(If(City, "").Trim.Length > 0 AndAlso If(State, "").Trim.Length > 0, ", ", "")) & "  " & If(Zip, "").Trim).Trim
+                Return String.Join(vbCrLf, {If(Address1, "").Trim, If(Address2, "").Trim, lCity}.Where(Function(l) l.Length > 0))
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cEvidence
+        ''' <summary>The cases the evidence item is filed in.</summary>
+        Public Shared Function GetCaseIDs(ByVal pEvidenceID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As List(Of Integer)
+            Return Table(DB(pDB), "SELECT DISTINCT CaseID FROM tblCaseEvidence WHERE EvidenceID = @EvidenceID AND CaseID IS NOT NULL", "@EvidenceID", pEvidenceID).Rows.Cast(Of DataRow).Select(Function(r) CIntFromObj(r(0))).ToList
+        End Function
+    End Class
+
+    Partial Public Class cCaseNotes
+        ''' <summary>The note of the docket entry; Nothing when it has none.</summary>
+        Public Function GetNote(ByVal pCaseDocketID As Integer) As cCaseNote
+            Return Me.FirstOrDefault(Function(n) Not n.IsDeleted AndAlso n.CaseDocketID = pCaseDocketID)
+        End Function
+    End Class
+
+    Partial Public Class cCaseNote
+        ''' <summary>Whether the logged-in user wrote the note (or nobody is known to have).</summary>
+        Public ReadOnly Property LoggedInUserCanDelete As Boolean
+            Get
+                Return CreateByUserID <= 0 OrElse (_DB.CurrentUser IsNot Nothing AndAlso _DB.CurrentUser.PartyID = CreateByUserID)
+            End Get
+        End Property
     End Class
 
 End Namespace
