@@ -267,7 +267,7 @@ Partial Public Module CourtGlobal
 		Dim lnPartyID As Integer = 0
 
 		Try
-			Using loSearchParty As New frmSearchParty(Nothing)
+			Using loSearchParty As New frmSearchParty()
 				' An empty party type lets the user pick the party code in the search form.
 				loSearchParty.AllowPartyCodeSelection = (psPartyTypeCode = "")
 				loSearchParty.PartyTypeCode = psPartyTypeCode

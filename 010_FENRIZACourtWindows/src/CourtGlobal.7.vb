@@ -266,7 +266,7 @@ Partial Public Module CourtGlobal
        Dim report As IReport = Nothing
        ' WordForm queries are rendered through the Word report type instead of the report engine.
        If query.WordForm = True Then
-           report = New cWordReport(query, Nothing)
+           report = New cWordReport(query)
        Else
            report = New cReport(query)
        End If

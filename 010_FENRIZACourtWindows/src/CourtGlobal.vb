@@ -266,7 +266,7 @@ Partial Public Module CourtGlobal
 
     End Sub
 
-    Public Sub DisplayCourtException(ByVal title As String, ByVal message As String, ByVal msgType As Business.CourtException.MessageType)
+    Public Sub DisplayCourtException(ByVal title As String, ByVal message As String, Optional ByVal msgType As Business.CourtException.MessageType = Business.CourtException.MessageType.Error)
         ' This dialog is always shown modally, whatever the message type.
         Using frm As CourtControls.frmExceptionMessage = New CourtControls.frmExceptionMessage(title, message, msgType)
             Application.UseWaitCursor = False

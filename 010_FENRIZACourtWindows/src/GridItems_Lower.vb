@@ -26,7 +26,7 @@ Public Class GridItems_Lower
 
         Dim totalTime As Integer = 0
 
-        For Each item In Me
+        For Each item As GridItem_Lower In Me
             totalTime += item.TimeToComplete
         Next
 
@@ -37,7 +37,7 @@ Public Class GridItems_Lower
 
         Dim totalCost As Decimal = 0
 
-        For Each item In Me
+        For Each item As GridItem_Lower In Me
             totalCost += item.Cost
         Next
 
@@ -54,7 +54,7 @@ Public Class GridItems_Lower
         Return TotalTimeToComplete() > 0
     End Function
     Public Function ShowOpenDocketColumn() As Boolean
-        For Each item In Me
+        For Each item As GridItem_Lower In Me
             If item.CaseDocketID > 0 Then Return True
         Next
         Return False

@@ -261,7 +261,7 @@ Partial Public Class frmCaseInformation
                                                         If CourtTypeReportID.IsProcessAction Then
                                                             tempWordReport = New cWordReport(tempQuery, cse.CaseDockets.FindAutoDocket(cpa, cpa.ProcessActionType.ProcessActionTypeCode), Nothing, Nothing)
                                                         Else
-                                                            tempWordReport = New cWordReport(tempQuery, Nothing)
+                                                            tempWordReport = New cWordReport(tempQuery)
                                                         End If
 
                                                         tempBasicReport = tempWordReport
@@ -269,7 +269,7 @@ Partial Public Class frmCaseInformation
                                                         If CourtTypeReportID.IsProcessAction Then
                                                             tempReport = New cReport(tempQuery, cse.CaseDockets.FindAutoDocket(cpa, cpa.ProcessActionType.ProcessActionTypeCode), Nothing, Nothing)
                                                         Else
-                                                            tempReport = New cReport(tempQuery, Nothing)
+                                                            tempReport = New cReport(tempQuery)
                                                         End If
 
                                                         tempBasicReport = tempReport

@@ -397,7 +397,7 @@ Partial Public Class frmCashier2
     ''' Nothing.
     ''' </summary>
     Private Function GetCaseFromTransactionCases(ByVal pCaseID As Integer) As cCase
-        For Each lCase In _transactionCases
+        For Each lCase As cCase In _transactionCases
             If Not lCase Is Nothing AndAlso lCase.CaseID = pCaseID Then
                 Return lCase
             End If
@@ -410,7 +410,7 @@ Partial Public Class frmCashier2
     ''' reached.
     ''' </summary>
     Private Function GetCaseFromCaseBondCases(ByVal pCaseID As Integer) As cCase
-        For Each lCase In listCaseBondCases
+        For Each lCase As cCase In listCaseBondCases
             If Not lCase Is Nothing AndAlso lCase.CaseID = pCaseID Then
                 Return lCase
             End If

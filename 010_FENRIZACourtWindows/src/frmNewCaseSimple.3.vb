@@ -481,7 +481,7 @@ Partial Public Class frmNewCaseSimple
     End Sub
 
     Private Sub btnTest_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Using f As New frmSearchParty(Nothing)
+        Using f As New frmSearchParty()
             If f.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 MessageBox.Show(f.Party.DisplayName)
             End If

@@ -164,7 +164,7 @@ Public Class frmPartiesCalendar
 #End Region
 
     Private Sub PartySearchButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PartySearchButton.Click
-        Using frm As New frmSearchParty(Nothing)
+        Using frm As New frmSearchParty()
             If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Me.CurrentParty = frm.Party
                 ' The day view is reloaded before the year markers for the newly chosen party.

@@ -35,7 +35,7 @@ Public Class frmPersonalEventsPartyEditLinks
 
         Dim partyId As Int32 = 0
 
-        Using rSearchPartyForm As New frmSearchParty(Nothing)
+        Using rSearchPartyForm As New frmSearchParty()
             rSearchPartyForm.SelectType = Infragistics.Win.UltraWinGrid.SelectType.[Single]
             If rSearchPartyForm.ShowDialog = System.Windows.Forms.DialogResult.OK AndAlso rSearchPartyForm.SelectedParties.Count > 0 Then
                 partyId = rSearchPartyForm.SelectedParties.Item(0)

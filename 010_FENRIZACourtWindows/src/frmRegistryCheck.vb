@@ -176,7 +176,7 @@ Public Class frmRegistryCheck
     Try
       'This forces the base to prompt for the uber selection
       cboPayee.SelectedIndex = 0
-      Using pSP As New frmSearchParty(Nothing)
+      Using pSP As New frmSearchParty()
         'Set the party properties
         pSP.PartyTypeCode = ""
         If pSP.ShowDialog = System.Windows.Forms.DialogResult.OK Then

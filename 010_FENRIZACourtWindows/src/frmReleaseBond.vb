@@ -947,7 +947,7 @@ Private Sub btnSplitCheck_Click(ByVal sender As System.Object, ByVal e As System
 
         'If they want another check, then get the party
         If nResponse Then
-            Using cForm As New frmSearchParty(Nothing)
+            Using cForm As New frmSearchParty()
                 cForm.Text = "Please choose the party that will receive this check."
                 If cForm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     cResponse = cForm.Party

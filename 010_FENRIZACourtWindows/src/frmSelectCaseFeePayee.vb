@@ -41,7 +41,7 @@ Public Class frmSelectCaseFeePayee
 
     Private Sub SearchParty(ByVal pPayeeMode As Integer)
         Try
-            Using frmFind As New frmSearchParty(Nothing)
+            Using frmFind As New frmSearchParty()
                 With frmFind
                     .PartyTypeCode = ""
                     If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then

@@ -83,7 +83,7 @@ Public Class frmSelectCheckParty
   End Sub
   Private Sub SearchParty()
     Try
-      Using pform As New frmSearchParty(Nothing)
+      Using pform As New frmSearchParty()
         pform.PartyTypeCode = "" 'no filter
         If pform.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
           Dim pparty As cParty = pform.Party

@@ -44,7 +44,7 @@ Public Class frmSelectPaymentPlanPayee
     Private Sub SearchParty(ByVal pPayeeMode As Integer)
         Dim lParty As cParty
         Try
-            Using lForm As New frmSearchParty(Nothing)
+            Using lForm As New frmSearchParty()
                 lForm.PartyTypeCode = "" 'Set the party code as blank so we get any party
                 If lForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     lParty = lForm.Party

@@ -88,7 +88,7 @@ Public Class frmSetAssignedTo
 
     Private Sub btnSearchAssignedToParty_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearchAssignedToParty.Click
         Try
-            Using frm As New frmSearchParty(Nothing)
+            Using frm As New frmSearchParty()
                 If (frm.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
                     Dim oParty As cParty = frm.Party
                     ' Search writes the chosen party straight onto the bond, then refreshes the

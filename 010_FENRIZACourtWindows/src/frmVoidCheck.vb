@@ -353,7 +353,7 @@ Public Class frmVoidCheck
 
     Private Sub btnSearchParty_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearchParty.Click
         AllowEdit()
-        Using f As New frmSearchParty(Nothing)
+        Using f As New frmSearchParty()
             If f.ShowDialog = DialogResult.OK Then
                 Dim p As cParty = f.Party
                 If p IsNot Nothing Then

@@ -248,7 +248,7 @@ Partial Public Class ucCaseBond
                 End If
             End If
 
-            Using oFind As New frmSearchParty(Nothing)
+            Using oFind As New frmSearchParty()
                 oFind.StartPosition = FormStartPosition.CenterParent
 
                 Select Case pePartyType

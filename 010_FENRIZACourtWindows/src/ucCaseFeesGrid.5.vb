@@ -149,7 +149,7 @@ Partial Public Class ucCaseFeesGrid
                    oCaseFee.Check.CheckID > 0 AndAlso _
                    oCaseFee.Check.CheckDate = Nothing AndAlso _
                    oCaseFee.Check.VoidDate = Nothing Then
-                    Using frm As New frmSearchParty(Nothing)
+                    Using frm As New frmSearchParty()
                         If frm.ShowDialog() = DialogResult.OK Then
                             oCaseFee.CheckPayeePartyID = frm.Party.PartyID
                             ' The new payee is saved on the fee first, then pushed to the check,

@@ -974,7 +974,7 @@ Public Class ucCheckItem
             Dim q As cQuery = (From x As cQuery In Globals.Queries Where x.QueryID = Me.Check.CheckAccount.ReportID).FirstOrDefault
 
             If q IsNot Nothing Then
-                Using report As New cReport(q, Nothing)
+                Using report As New cReport(q)
                     report.AddBaseItem(Me.Check.ToBaseItem, False)
                     If report.IsReady Then
                         report.RefillReport(Nothing)

@@ -145,7 +145,7 @@ Public Class ucCodefendantSelection
             e.Cancel = True
             Exit Sub
         End If
-        Dim findParty As New frmSearchParty(Nothing)
+        Dim findParty As New frmSearchParty()
         findParty.PartyTypeCode = "DEF"
         If findParty.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' Zero means not found, since row 0 is the header.

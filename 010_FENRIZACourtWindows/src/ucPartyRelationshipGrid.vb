@@ -85,7 +85,7 @@ Public Class ucPartyRelationshipGrid
 #Region "Party Relationship Maintenance"
     Public Sub AddPartyRelationship()
         Try
-            Using oForm As New frmSearchParty(Nothing)
+            Using oForm As New frmSearchParty()
                 If oForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     ' The relationship is created only after OK, so a cancelled search leaves the
                     ' collection unchanged.
