@@ -211,7 +211,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The numbers of the party's other cases (as defendant) with an active process, comma separated; "" when none.</summary>
         Public Shared Function CaseNumbersWithActiveProcessForFirstDefendantID(ByVal pPartyID As Integer, ByVal pExceptCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As String
-            Dim lTable As DataTable = Table(DB(pDB), "SELECT DISTINCT c.CaseNumber FROM tblCase c INNER JOIN tblCaseParty cp ON cp.CaseID = c.CaseID WHERE cp.PartyID = @PartyID AND cp.CasePartyType = 'DEF' AND c.CaseID <> @CaseID AND ISNULL(c.ActiveProcess, '') <> '' ORDER BY c.CaseNumber", "@PartyID", pPartyID, "@CaseID", pExceptCaseID)
+            Dim lTable As DataTable = Table(DB(pDB), "SELECT DISTINCT c.CaseNumber FROM tblCase c INNER JOIN tblCaseParty cp ON cp.CaseID = c.CaseID WHERE cp.PartyID = @PartyID AND cp.CasePartyType = 'DEF' AND c.CaseID <> @CaseID AND c.ActiveProcess = 1 ORDER BY c.CaseNumber", "@PartyID", pPartyID, "@CaseID", pExceptCaseID)
             Return String.Join(", ", lTable.Rows.Cast(Of DataRow).Select(Function(r) CStrFromObj(r(0)).Trim))
         End Function
 

@@ -24,8 +24,24 @@ Namespace FENRIZA.Court.Business
         Public Property MultiSelectedCases As Boolean
         Public Property CurrentDataSet As DataSet
         Public Property CourtDocketQuery As cQuery
-        ''' <summary>The query of the in-court case list.</summary>
-        Public Property ICPQuery As String = ""
+        Private _ICPQuery As String = ""
+
+        ''' <summary>
+        ''' The query of the in-court case list: the one set, else the court docket's query (the
+        ''' session's, else CourtDocket_System) for the session's events and the user's court types.
+        ''' </summary>
+        Public Property ICPQuery As String
+            Get
+                If _ICPQuery <> "" Then Return _ICPQuery
+                Dim lGlobals As cGlobal = TryCast(FENRIZABaseClassItem.GlobalClass, cGlobal)
+                Dim lQuery As cQuery = If(CourtDocketQuery, lGlobals?.Queries.GetQueryByKey("CourtDocket_System"))
+                If lQuery Is Nothing Then Return ""
+                Return If(lQuery.QueryText, "").Replace("@CourtTypeIDs", lGlobals.CourtTypes.GetCommaDelimitedListOfAccesibleCourtTypeIDs).Replace("@EventIDs", GetCommaDelimitedListOfEventIDs)
+            End Get
+            Set(ByVal value As String)
+                _ICPQuery = If(value, "")
+            End Set
+        End Property
         ''' <summary>The name of the check-in function the case list calls for a case; "" for none.</summary>
         Public Property CheckInFunction As String = ""
         Public Property ShowEditTimesButton As Boolean

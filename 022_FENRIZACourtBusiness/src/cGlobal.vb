@@ -53,13 +53,16 @@ Namespace FENRIZA.Court.Business
         ''' <summary>The global list of that collection class, loaded with all rows of its table on first use.</summary>
         Public Function GetGlobalCollection(Of T As {IPTGBaseClassCollection, New})() As T
             Dim lList As IPTGBaseClassCollection = Nothing
-            If Not _Lists.TryGetValue(GetType(T), lList) Then
-                Dim lNew As Object = New T
-                lNew._DB = Database
-                lNew.LoadAll()
-                lList = CType(lNew, IPTGBaseClassCollection)
-                _Lists(GetType(T)) = lList
-            End If
+            ' The in-court window's screens load in the background too: one list is loaded at a time.
+            SyncLock _Lists
+                If Not _Lists.TryGetValue(GetType(T), lList) Then
+                    Dim lNew As Object = New T
+                    lNew._DB = Database
+                    lNew.LoadAll()
+                    lList = CType(lNew, IPTGBaseClassCollection)
+                    _Lists(GetType(T)) = lList
+                End If
+            End SyncLock
             Return CType(lList, T)
         End Function
 
@@ -70,9 +73,11 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Forgets the loaded lists, all of them or those of one table, so they load anew.</summary>
         Public Sub ClearGlobals(ByVal pTableName As String)
-            For Each lType As Type In _Lists.Keys.ToList
-                If pTableName = "" OrElse String.Equals(_Lists(lType).GetTableName, pTableName, StringComparison.OrdinalIgnoreCase) Then _Lists.Remove(lType)
-            Next
+            SyncLock _Lists
+                For Each lType As Type In _Lists.Keys.ToList
+                    If pTableName = "" OrElse String.Equals(_Lists(lType).GetTableName, pTableName, StringComparison.OrdinalIgnoreCase) Then _Lists.Remove(lType)
+                Next
+            End SyncLock
             If pTableName = "" OrElse String.Equals(pTableName, "tblParty", StringComparison.OrdinalIgnoreCase) Then _LoggedInParty = Nothing
         End Sub
 

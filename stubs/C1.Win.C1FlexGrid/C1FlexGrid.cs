@@ -473,6 +473,8 @@ namespace C1.Win.C1FlexGrid
                 if (i >= 0) { _row = _rowSel = i + Rows.Fixed; Invalidate(); }
             }
             if (currentItem == null && _cm != null && _cm.Position >= 0 && _cm.Position + Rows.Fixed < Rows.Count) _row = _rowSel = _cm.Position + Rows.Fixed;
+            // a cursor past the rows that are left moves to the last of them (none: -1)
+            if (_row >= Rows.Count) _row = _rowSel = Rows.Count > Rows.Fixed ? Rows.Count - 1 : -1;
             SyncCurrency();
             // the cursor follows the data, and the grid tells so as when the user moves it
             if (_row != oldRow || _col != oldCol)

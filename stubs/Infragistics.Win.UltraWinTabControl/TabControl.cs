@@ -79,8 +79,17 @@ namespace Infragistics.Win.UltraWinTabControl
         public void RemoveAt(int index) => Remove(_list[index]);
         public void Clear() { foreach (var t in _list.ToList()) Remove(t); }
         void Attach(UltraTab t) { t.Owner = _owner; _list.Add(t); }
+        internal void MoveToFront(List<UltraTab> tabs) { _list.RemoveAll(tabs.Contains); _list.InsertRange(0, tabs); _owner.TabsChanged(); }
         public IEnumerator<UltraTab> GetEnumerator() => _list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => _list.GetEnumerator();
+    }
+
+    /// <summary>The visible tabs in their order; sorting them puts the tabs in that order.</summary>
+    public class VisibleTabsCollection : List<UltraTab>
+    {
+        readonly UltraTabControl _owner;
+        internal VisibleTabsCollection(UltraTabControl owner, IEnumerable<UltraTab> tabs) : base(tabs) { _owner = owner; }
+        public void Sort(IComparer comparer) { base.Sort((a, b) => comparer.Compare(a, b)); _owner.Tabs.MoveToFront(this); }
     }
 
     public class SelectedTabChangedEventArgs : EventArgs
@@ -119,7 +128,7 @@ namespace Infragistics.Win.UltraWinTabControl
         }
 
         public UltraTabsCollection Tabs { get; }
-        public List<UltraTab> VisibleTabs => Tabs.Where(t => t.Visible).ToList();
+        public VisibleTabsCollection VisibleTabs => new VisibleTabsCollection(this, Tabs.Where(t => t.Visible));
         public UltraTabSharedControlsPage SharedControlsPage
         {
             get => _sharedPage;

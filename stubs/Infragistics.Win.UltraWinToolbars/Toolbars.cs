@@ -238,6 +238,8 @@ namespace Infragistics.Win.UltraWinToolbars
             var c = Control;
             if (c == null) return new ToolStripLabel();
             var w = InstanceProps.Width > 0 ? InstanceProps.Width : SharedProps.Width;
+            // The control keeps its form's binding context when the toolbar moves it into its overflow.
+            c.BindingContext = c.BindingContext ?? new BindingContext();
             var h = new ToolStripControlHost(c) { AutoSize = false };
             h.Size = new Size(w > 0 ? w : c.Width, c.Height);
             return h;

@@ -141,7 +141,12 @@ Public Class InCourtTests
             lMain.Show()
             Application.DoEvents()
             Dim lCases As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgCaseInfo")
-            Assert.Contains(Enumerable.Range(0, lCases.Rows.Count).SelectMany(Function(r) Enumerable.Range(0, lCases.Cols.Count).Select(Function(c) CStr(If(lCases(r, c), "")))), Function(t) t = lCase.CaseNumber)
+            ' The hearing's case is listed; the user picks it.
+            Dim lRow As Integer = Enumerable.Range(lCases.Rows.Fixed, lCases.Rows.Count - lCases.Rows.Fixed).Single(Function(r) CStr(lCases(r, "CaseNumber")) = lCase.CaseNumber)
+            lCases.Rows(lRow).Selected = True
+            lCases.Row = lRow
+            Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(lMain, "utcMain")
+            lTabs.SelectedTab = lTabs.Tabs("Details")
 
             Find(Of Button)(lMain, "EventsButton").PerformClick()
             Dim lEvents As ucEvents = FindOfType(Of ucEvents)(lMain)

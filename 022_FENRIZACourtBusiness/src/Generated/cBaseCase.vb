@@ -387,12 +387,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ActiveProcess As String
+        <DBColumn("bit")>
+        Public Overridable Property ActiveProcess As Boolean
             Get
-                Return CStrFromObj(GetValue("ActiveProcess"))
+                Return CBoolFromObj(GetValue("ActiveProcess"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 If value = ActiveProcess Then Exit Property
                 SetValue("ActiveProcess", value)
                 RaiseEvent ActiveProcessChanged(Me, EventArgs.Empty)

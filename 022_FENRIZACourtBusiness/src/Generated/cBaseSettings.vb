@@ -707,69 +707,69 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property ICTABCommService As String
+        Public ReadOnly Property ICTABCommService As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABCommService"))
+                Return CBoolFromObj(GetSettingValue("ICTABCommService"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABCommunity As String
+        Public ReadOnly Property ICTABCommunity As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABCommunity"))
+                Return CBoolFromObj(GetSettingValue("ICTABCommunity"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABConfineMax As String
+        Public ReadOnly Property ICTABConfineMax As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABConfineMax"))
+                Return CBoolFromObj(GetSettingValue("ICTABConfineMax"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABConfineMin As String
+        Public ReadOnly Property ICTABConfineMin As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABConfineMin"))
+                Return CBoolFromObj(GetSettingValue("ICTABConfineMin"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABCredit As String
+        Public ReadOnly Property ICTABCredit As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABCredit"))
+                Return CBoolFromObj(GetSettingValue("ICTABCredit"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABDLRes As String
+        Public ReadOnly Property ICTABDLRes As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABDLRes"))
+                Return CBoolFromObj(GetSettingValue("ICTABDLRes"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABDLSus As String
+        Public ReadOnly Property ICTABDLSus As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABDLSus"))
+                Return CBoolFromObj(GetSettingValue("ICTABDLSus"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABDrug As String
+        Public ReadOnly Property ICTABDrug As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABDrug"))
+                Return CBoolFromObj(GetSettingValue("ICTABDrug"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABProbation As String
+        Public ReadOnly Property ICTABProbation As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABProbation"))
+                Return CBoolFromObj(GetSettingValue("ICTABProbation"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABProvNotes As String
+        Public ReadOnly Property ICTABProvNotes As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABProvNotes"))
+                Return CBoolFromObj(GetSettingValue("ICTABProvNotes"))
             End Get
         End Property
 
-        Public ReadOnly Property ICTABSuspended As String
+        Public ReadOnly Property ICTABSuspended As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("ICTABSuspended"))
+                Return CBoolFromObj(GetSettingValue("ICTABSuspended"))
             End Get
         End Property
 

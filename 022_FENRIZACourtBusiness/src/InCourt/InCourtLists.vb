@@ -221,4 +221,14 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
+    Partial Public Class cUserPreference
+        ''' <summary>Loads the first row the query returns; False when it returns none.</summary>
+        Public Overloads Function Load(ByVal pSQL As String) As Boolean
+            Dim lTable As DataTable = _DB.GetDataSet(pSQL, True).Tables(0)
+            If lTable.Rows.Count = 0 Then Return False
+            LoadFromRow(lTable.Rows(0))
+            Return True
+        End Function
+    End Class
+
 End Namespace

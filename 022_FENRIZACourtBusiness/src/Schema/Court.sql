@@ -217,7 +217,7 @@ CREATE TABLE tblCase (
     SentToCollectionAmount DECIMAL(18,2) NULL,
     GeneralNotes NVARCHAR(MAX) NULL,
     SentToCollectionAgencyID INT NULL,
-    ActiveProcess NVARCHAR(255) NULL,
+    ActiveProcess BIT NULL,
     SAOCaseNumber NVARCHAR(255) NULL,
     CaseSecurity INT NULL,
     CaseStyle NVARCHAR(255) NULL,

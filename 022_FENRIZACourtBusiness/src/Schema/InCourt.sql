@@ -250,3 +250,23 @@ CREATE TABLE tblCaseFeeCharge (
     CaseChargeID INT NULL
 )
 GO
+
+-- The court docket's query (the list of a session's cases on its events, that the docket screen and
+-- the in-court window show); @EventIDs and @CourtTypeIDs are replaced by lists of IDs.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Court Docket', 'CourtDocket_System', 'CourtDocket',
+    'SELECT ce.CaseEventID, c.CaseID, c.CaseNumber, c.CaseStyle, ce.CaseStartDateTime, ce.EventTypeDescription, ce.CourtResult, ce.Remark FROM tblCaseEvent ce JOIN tblCase c ON c.CaseID = ce.CaseID WHERE ce.EventID IN (@EventIDs) AND c.CourtTypeID IN (@CourtTypeIDs) ORDER BY c.CaseNumber')
+GO
+
+-- The in-court window's sentencing tabs are shown unless a setting turns one off.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABCommService', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABCommunity', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABConfineMax', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABConfineMin', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABCredit', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABDLRes', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABDLSus', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABDrug', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABProbation', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABProvNotes', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABSuspended', 'True')
+GO
