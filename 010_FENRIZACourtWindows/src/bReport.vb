@@ -35,7 +35,7 @@ Public NotInheritable Class bReport
 
         Else
 
-            Return New cReport(pcQuery, pQuerySaveHeader:=pQSH)
+            Return New cReport(pcQuery, Nothing, pquerysaveheader:=pQSH)
 
         End If
 

@@ -549,7 +549,7 @@ Public Class frmSearchParty
                 For Each lid As Int32 In Me.SelectedParties
                     ' The destination is never merged into itself.
                     If destParty.ID <> lid Then
-                        lmerge.AddFromParty(lid, modify:=False)
+                        lmerge.AddFromParty(lid, False)
                     End If
                 Next
                 lmerge.AutoStart = True
