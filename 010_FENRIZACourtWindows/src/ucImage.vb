@@ -133,7 +133,7 @@ Public Class ucImage
         End Get
         Set(value As Boolean)
             _readOnly = value
-            For Each key As String In {"scan", "import", "deletepage"}
+            For Each key As String In {"scan", "import", "deletepage", "redact"}
                 utmMain.Tools(key).SharedProps.Enabled = Not value
             Next
         End Set
@@ -193,7 +193,9 @@ Public Class ucImage
 
     Private Sub ShowPage()
         Dim doc As cDocument = CurrentDocument
+        Dim shown As ImageX = IXView.Image
         IXView.Image = Nothing
+        If shown IsNot Nothing Then shown.Dispose()
         _wordControl.Visible = False
         IXView.Visible = True
         lblMessage.Visible = False
