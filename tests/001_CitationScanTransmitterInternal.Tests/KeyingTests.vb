@@ -29,4 +29,24 @@ Partial Public Class ProgramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub KeyingANumberThatTheCourtHoldsMarksItDuplicate()
+        Dim number As String = "Z" & Guid.NewGuid.ToString("N").Substring(0, 4).ToUpper
+        ' Stored as an upload stores it: the number apart from its check character.
+        Dim cmd As Data.Common.DbCommand = CSTGlobal.Database.GetCommand("INSERT INTO tblCitation (CitationNumber, CheckDigit) VALUES (@Number, 'P')")
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@Number", number))
+        CSTGlobal.Database.ExecuteNonQuery(cmd)
+        Using host As New Form, grid As New CitationGrid
+            grid.Connectionstring = ConnectionString
+            host.Controls.Add(grid)
+            host.Show()
+            grid.StartNewBatch()
+            grid.AddCitation(bCitation.CreateCitation(Page()))
+            Assert.True(grid.cg.StartEditing(1, 4))
+            grid.cg.Editor.Text = number & "P"
+            Assert.True(grid.cg.FinishEditing())
+            Assert.Equal("Duplicate citation already exists", grid.cg.Rows(1)("SkipReason"))
+        End Using
+    End Sub
+
 End Class

@@ -39,10 +39,13 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCitation
 
-        ''' <summary>Whether the court's database behind the connection string holds a citation of that number.</summary>
+        ''' <summary>
+        ''' Whether the court's database behind the connection string holds a citation of that number,
+        ''' stored whole or, as the transmitter stores it, apart from its check digit.
+        ''' </summary>
         Public Shared Function CheckForDuplicateCitationNumber(ByVal pCitationNumber As String, ByVal pConnectionString As String) As Boolean
             Using lDB As New FENRIZADataBase(pConnectionString, FENRIZADataBase.PTGDBPlatform.MSSQL, pAsDefault:=False)
-                Return CIntFromObj(Scalar(lDB, "SELECT COUNT(*) FROM tblCitation WHERE CitationNumber = @CitationNumber", "@CitationNumber", If(pCitationNumber, "").Trim)) > 0
+                Return CIntFromObj(Scalar(lDB, "SELECT COUNT(*) FROM tblCitation WHERE CitationNumber = @CitationNumber OR CONCAT(CitationNumber, CheckDigit) = @CitationNumber", "@CitationNumber", If(pCitationNumber, "").Trim)) > 0
             End Using
         End Function
 
