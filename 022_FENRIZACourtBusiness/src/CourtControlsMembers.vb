@@ -300,11 +300,13 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cFeeGroups
         ''' <summary>The fee groups that hold fees of the court type.</summary>
-        Public Function GetByCourtType(ByVal pCourtType As cCourtType) As List(Of cFeeGroup)
+        Public Function GetByCourtType(ByVal pCourtType As cCourtType) As cFeeGroups
             Dim lGlobals As cGlobal = TryCast(FENRIZABaseClassItem.GlobalClass, cGlobal)
-            If pCourtType Is Nothing OrElse lGlobals Is Nothing Then Return New List(Of cFeeGroup)
-            Dim lGroupIDs = lGlobals.Fees.Where(Function(f) f.CourtTypeID = pCourtType.ID).Select(Function(f) f.FeeGroupID).ToList
-            Return Me.Where(Function(g) lGroupIDs.Contains(g.ID)).ToList
+            Dim lResult As New cFeeGroups With {._DB = _DB}
+            If pCourtType Is Nothing OrElse lGlobals Is Nothing Then Return lResult
+            Dim lParams As System.Data.Common.DbParameter() = lGlobals.Fees.Where(Function(f) f.CourtTypeID = pCourtType.ID).Select(Function(f) f.FeeGroupID).Distinct.Select(Function(id, i) _DB.Param("@ID" & i, id)).ToArray
+            If lParams.Length > 0 Then lResult.LoadBySQL("SELECT * FROM tblFeeGroup WHERE FeeGroupID IN (" & String.Join(", ", lParams.Select(Function(p) p.ParameterName)) & ")", lParams)
+            Return lResult
         End Function
     End Class
 

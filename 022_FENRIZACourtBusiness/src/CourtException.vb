@@ -55,8 +55,8 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Public NotInheritable Class DataLayerVersion
-        ''' <summary>Appended to the program's version where it is shown or logged.</summary>
-        Public Const VersionPostfix As String = " DL2.7"
+        ''' <summary>Appended to the program's version where it is shown or logged (the program adds /TEST in a test setup).</summary>
+        Public Shared VersionPostfix As String = " DL2.7"
     End Class
 
 End Namespace

@@ -15,7 +15,7 @@ Namespace FENRIZA.Court.Business
 
         Private ReadOnly _DataLayer As CourtDataLayer
         Private ReadOnly _Lists As New Dictionary(Of Type, IPTGBaseClassCollection)
-        Private ReadOnly _OpenCases As New Dictionary(Of Integer, OpenCaseInfo)
+        Private ReadOnly _OpenCases As New OpenCaseDictionary
         Private ReadOnly _OpenParties As New Dictionary(Of Integer, cParty)
         Private _LoggedInParty As cParty
 
@@ -610,7 +610,7 @@ Namespace FENRIZA.Court.Business
 #End Region
 
 #Region "Open cases and parties"
-        Public ReadOnly Property OpenCases As Dictionary(Of Integer, OpenCaseInfo)
+        Public ReadOnly Property OpenCases As OpenCaseDictionary
             Get
                 Return _OpenCases
             End Get

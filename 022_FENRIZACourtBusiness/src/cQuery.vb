@@ -54,7 +54,7 @@ Namespace FENRIZA.Court.Business
         End Sub
 
         ''' <summary>
-        ''' Fills the fields whose source object is the item's class (or that have none) from the
+        ''' Fills the fields whose source object is of the item's class (or that have none) from the
         ''' item's value of the field's object field (its name when it has none); pFieldName
         ''' limits it to one field. pSignatureRequired False skips the fields that need a signature.
         ''' </summary>
@@ -63,7 +63,7 @@ Namespace FENRIZA.Court.Business
             For Each lField As cQueryField In QueryFields
                 If pFieldName <> "" AndAlso Not String.Equals(lField.FieldName, pFieldName, StringComparison.OrdinalIgnoreCase) Then Continue For
                 If Not pSignatureRequired AndAlso lField.SignatureRequired Then Continue For
-                If lField.SourceObject <> "" AndAlso Not String.Equals(lField.SourceObject, pItem.GetType.Name, StringComparison.OrdinalIgnoreCase) AndAlso Not String.Equals(lField.SourceObject, pItem.GetTableName, StringComparison.OrdinalIgnoreCase) Then Continue For
+                If lField.SourceObject IsNot Nothing AndAlso lField.SourceObject.GetType IsNot pItem.GetType Then Continue For
                 Dim lName As String = If(lField.ObjectFieldName <> "", lField.ObjectFieldName, lField.FieldName.TrimStart("@"c))
                 If Not pItem.FieldExists(lName) Then Continue For
                 lField.FieldValue = CStrFromObj(pItem.FieldByName(lName))

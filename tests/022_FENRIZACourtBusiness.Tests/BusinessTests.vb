@@ -181,7 +181,7 @@ Public Class BusinessTests
     Public Sub StoredQueriesRunWithTheirFieldsAndReplacements()
         Dim lCase As cCase = NewCase()
         Dim lQuery As New cQuery(_DL.DataBase, _DL.Globals) With {.QueryKey = "T" & lCase.CaseID, .QueryText = "SELECT CaseNumber FROM tblCase WHERE CaseID = @CaseID @EXTRA"}
-        lQuery.QueryFields.Add(New cQueryField(_DL.DataBase) With {.FieldName = "CaseID", .SourceObject = "cCase"})
+        lQuery.QueryFields.Add(New cQueryField(_DL.DataBase) With {.FieldName = "CaseID"})
         lQuery.Save()
         Dim lLoaded As New cQuery(_DL.DataBase, _DL.Globals)
         lLoaded.Load(lQuery.QueryID)
@@ -372,7 +372,7 @@ Public Class BusinessTests
     Public Sub ListActionRunsItsTaskQueriesForEachCase()
         Dim lCase1 As cCase = NewCase(), lCase2 As cCase = NewCase()
         Dim lQuery As New cQuery(_DL.DataBase, _DL.Globals) With {.QueryKey = "A" & lCase1.CaseID, .QueryText = "UPDATE tblCase SET CaseStyle = @Style WHERE CaseID = @CaseID"}
-        lQuery.QueryFields.Add(New cQueryField(_DL.DataBase) With {.FieldName = "CaseID", .SourceObject = "cCase"})
+        lQuery.QueryFields.Add(New cQueryField(_DL.DataBase) With {.FieldName = "CaseID"})
         lQuery.QueryFields.Add(New cQueryField(_DL.DataBase) With {.FieldName = "Style"})
         lQuery.Save()
         Dim lAction As New cAction(_DL.DataBase) With {.ActionKey = "SetStyle", .Description = "Set style"}
@@ -436,7 +436,7 @@ Public Class BusinessTests
         Assert.Equal("ATT", lParty2.CasePartyRelationshipsByCasePartyID.Cast(Of cCasePartyRelationship).Single.RelationshipType)
         Dim lHeader As New cQuerySaveHeader(_DL.DataBase) With {.SourceTableName = "tblCase", .SourceTableID = lCase.CaseID, .QueryID = 7}
         lHeader.Save()
-        Dim lSave As New cQuerySave(_DL.DataBase) With {.QuerySaveHeaderID = lHeader.ID, .ExpectedSignature = New Byte() {1}}
+        Dim lSave As New cQuerySave(_DL.DataBase) With {.QuerySaveHeaderID = lHeader.ID, .ExpectedSignature = "Judge"}
         lSave.Save()
         Dim lHeaders As New cQuerySaveHeaders(_DL.DataBase)
         lHeaders.LoadBySourceTableNameSourceTableIDQueryID("tblCase", lCase.CaseID, 7)

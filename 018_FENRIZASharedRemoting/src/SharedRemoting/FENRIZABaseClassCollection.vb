@@ -127,6 +127,11 @@ Namespace FENRIZA.SharedRemoting
             Return Me
         End Function
 
+        ''' <summary>The items as a Collection(Of T) over the same list, for callers that take one.</summary>
+        Public Shared Widening Operator CType(ByVal pCollection As FENRIZABaseClassCollection(Of T)) As System.Collections.ObjectModel.Collection(Of T)
+            Return New System.Collections.ObjectModel.Collection(Of T)(pCollection._Items)
+        End Operator
+
         Public ReadOnly Property InnerList As IList Implements IPTGBaseClassCollection.InnerList
             Get
                 Return _Items

@@ -240,9 +240,9 @@ Namespace FENRIZA.Court.Business
             Return Me.Where(Function(f) f.Assessed).Sum(Function(f) f.EffectiveAmountOutstanding + Math.Round(f.PerdiemRate * Math.Max(0, (pDate.Date - f.InterestFrom).Days), 2))
         End Function
 
-        ''' <summary>Whether a lien not yet satisfied holds the case fee.</summary>
-        Public Function CaseFeeHasLien(ByVal pCaseFeeID As Integer) As Boolean
-            Return CIntFromObj(Scalar(_DB, "SELECT COUNT(*) FROM tblCaseLienCaseFee WHERE CaseFeeID = @CaseFeeID AND SatisfyDate IS NULL", "@CaseFeeID", pCaseFeeID)) > 0
+        ''' <summary>How many liens not yet satisfied hold the case fee (0: none).</summary>
+        Public Shared Function CaseFeeHasLien(ByVal pCaseFeeID As Integer) As Integer
+            Return CIntFromObj(Scalar(DB(), "SELECT COUNT(*) FROM tblCaseLienCaseFee WHERE CaseFeeID = @CaseFeeID AND SatisfyDate IS NULL", "@CaseFeeID", pCaseFeeID))
         End Function
 
     End Class

@@ -275,26 +275,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DefaultTransactionParty As String
-            Get
-                Return CStrFromObj(GetValue("DefaultTransactionParty"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("DefaultTransactionParty", value)
-            End Set
-        End Property
-
-        <DBColumn("nvarchar")>
-        Public Overridable Property DefaultTransactionOnBehalfOfParty As String
-            Get
-                Return CStrFromObj(GetValue("DefaultTransactionOnBehalfOfParty"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("DefaultTransactionOnBehalfOfParty", value)
-            End Set
-        End Property
-
         <DBColumn("int")>
         Public Overridable Property FirstPlaintiffID As Integer
             Get

@@ -423,13 +423,20 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property AssignedTo As String
+        Private _AssignedTo As cParty
+
+        ''' <summary>The party of AssignedToPartyID (loaded on first use); setting it sets the ID.</summary>
+        Public Property AssignedTo As cParty
             Get
-                Return CStrFromObj(GetValue("AssignedTo"))
+                If _AssignedTo Is Nothing OrElse _AssignedTo.ID <> AssignedToPartyID Then
+                    _AssignedTo = New cParty(_DB)
+                    If AssignedToPartyID <= 0 OrElse Not _AssignedTo.Load(AssignedToPartyID) Then _AssignedTo = Nothing
+                End If
+                Return _AssignedTo
             End Get
-            Set(ByVal value As String)
-                SetValue("AssignedTo", value)
+            Set(ByVal value As cParty)
+                _AssignedTo = value
+                AssignedToPartyID = If(value Is Nothing, 0, value.PartyID)
             End Set
         End Property
 

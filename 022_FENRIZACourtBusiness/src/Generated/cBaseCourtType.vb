@@ -33,12 +33,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property TabColorArgb As String
+        <DBColumn("int")>
+        Public Overridable Property TabColorArgb As Integer
             Get
-                Return CStrFromObj(GetValue("TabColorArgb"))
+                Return CIntFromObj(GetValue("TabColorArgb"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("TabColorArgb", value)
             End Set
         End Property

@@ -63,13 +63,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("datetime")>
-        Public Overridable Property NewCase_ShowStatusDate As Date
+        <DBColumn("bit")>
+        Public Overridable Property NewCase_ShowStatusDate As Boolean
             Get
-                Return CDateFromObj(GetValue("NewCase_ShowStatusDate"))
+                Return CBoolFromObj(GetValue("NewCase_ShowStatusDate"))
             End Get
-            Set(ByVal value As Date)
-                SetValue("NewCase_ShowStatusDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            Set(ByVal value As Boolean)
+                SetValue("NewCase_ShowStatusDate", value)
             End Set
         End Property
 

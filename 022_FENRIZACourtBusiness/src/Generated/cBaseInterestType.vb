@@ -33,13 +33,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("datetime")>
-        Public Overridable Property SynchronizeWithJudgmentDate As Date
+        <DBColumn("bit")>
+        Public Overridable Property SynchronizeWithJudgmentDate As Boolean
             Get
-                Return CDateFromObj(GetValue("SynchronizeWithJudgmentDate"))
+                Return CBoolFromObj(GetValue("SynchronizeWithJudgmentDate"))
             End Get
-            Set(ByVal value As Date)
-                SetValue("SynchronizeWithJudgmentDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            Set(ByVal value As Boolean)
+                SetValue("SynchronizeWithJudgmentDate", value)
             End Set
         End Property
 

@@ -33,15 +33,10 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ToPersistText As String
-            Get
-                Return CStrFromObj(GetValue("ToPersistText"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("ToPersistText", value)
-            End Set
-        End Property
+        ''' <summary>The row as the screens' PersistText.</summary>
+        Public Function ToPersistText() As PersistText
+            Return New PersistText With {.FormName = FormName, .ParentName = ParentName, .ControlName = ControlName, .ControlType = ControlType, .ElementName = ElementName, .TextReplacement = TextReplacement, .Hidden = Hidden}
+        End Function
 
         <DBColumn("nvarchar")>
         Public Overridable Property FormName As String

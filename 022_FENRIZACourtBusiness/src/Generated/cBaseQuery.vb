@@ -213,15 +213,8 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property QueryAutoDocket As String
-            Get
-                Return CStrFromObj(GetValue("QueryAutoDocket"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("QueryAutoDocket", value)
-            End Set
-        End Property
+        ''' <summary>The docket entry that a report of the query files itself under while it runs; not a column.</summary>
+        Public Property QueryAutoDocket As cCaseDocket
 
         <DBColumn("nvarchar")>
         Public Overridable Property QueryType As String

@@ -173,15 +173,8 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property SourceObject As String
-            Get
-                Return CStrFromObj(GetValue("SourceObject"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("SourceObject", value)
-            End Set
-        End Property
+        ''' <summary>The object the field's value is read from while a report runs; not a column.</summary>
+        Public Property SourceObject As FENRIZABaseClassItem
 
         <DBColumn("int")>
         Public Overridable Property MultiPrintOption As Integer

@@ -33,12 +33,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("varbinary")>
-        Public Overridable Property ExpectedSignature As Byte()
+        <DBColumn("nvarchar")>
+        Public Overridable Property ExpectedSignature As String
             Get
-                Return CType(GetValue("ExpectedSignature"), Byte())
+                Return CStrFromObj(GetValue("ExpectedSignature"))
             End Get
-            Set(ByVal value As Byte())
+            Set(ByVal value As String)
                 SetValue("ExpectedSignature", value)
             End Set
         End Property

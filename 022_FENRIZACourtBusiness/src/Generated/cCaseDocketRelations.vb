@@ -48,10 +48,10 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>The cDocketCode of DocketCodeID, from the global list.</summary>
-        Public ReadOnly Property DocketCode As cDocketCode
+        ''' <summary>The code of the cDocketCode of DocketCodeID; "" when there is none.</summary>
+        Public ReadOnly Property DocketCode As String
             Get
-                Return CType(GlobalClass, cGlobal).DocketCodes.GetByID(DocketCodeID)
+                Return If(DocketCodeObject Is Nothing, "", DocketCodeObject.DocketCode)
             End Get
         End Property
 

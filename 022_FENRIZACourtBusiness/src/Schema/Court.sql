@@ -206,8 +206,6 @@ CREATE TABLE tblCase (
     DivisionID INT NULL,
     DefendantAttorneyID INT NULL,
     PlaintiffAttorneyID INT NULL,
-    DefaultTransactionParty NVARCHAR(255) NULL,
-    DefaultTransactionOnBehalfOfParty NVARCHAR(255) NULL,
     FirstPlaintiffID INT NULL,
     UniformCaseNumber NVARCHAR(255) NULL,
     PurgeDocumentationComplete BIT NULL,
@@ -298,7 +296,6 @@ CREATE TABLE tblCaseBond (
     ForfeitDate DATETIME NULL,
     ReleasedDate DATETIME NULL,
     ReleaseCount INT NULL,
-    AssignedTo NVARCHAR(255) NULL,
     AssignedToCountry NVARCHAR(255) NULL,
     DepositorCountry NVARCHAR(255) NULL,
     CurrentBondStatusID INT NULL,
@@ -1540,7 +1537,7 @@ GO
 CREATE TABLE tblCourtType (
     CourtTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SequenceNumberID NVARCHAR(255) NULL,
-    TabColorArgb NVARCHAR(255) NULL,
+    TabColorArgb INT NULL,
     AllowEditForConsolidatedCase BIT NULL,
     AllowEditForTransferredCase BIT NULL,
     CourtTypeDescription NVARCHAR(255) NULL,
@@ -1646,7 +1643,7 @@ CREATE TABLE tblCourtTypePresentation (
     NewCase_CaseTypeDetailFormat NVARCHAR(255) NULL,
     SentencingFormat NVARCHAR(255) NULL,
     ChargeDetailsFormat NVARCHAR(255) NULL,
-    NewCase_ShowStatusDate DATETIME NULL,
+    NewCase_ShowStatusDate BIT NULL,
     General_Events_AppearanceReason NVARCHAR(255) NULL,
     Bonds BIT NULL,
     CaseAdditionalFields BIT NULL,
@@ -2168,7 +2165,7 @@ GO
 CREATE TABLE tblInterestType (
     InterestTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
-    SynchronizeWithJudgmentDate DATETIME NULL
+    SynchronizeWithJudgmentDate BIT NULL
 )
 GO
 
@@ -2676,7 +2673,6 @@ GO
 CREATE TABLE tblPersistText (
     PersistTextID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     TextReplacement NVARCHAR(255) NULL,
-    ToPersistText NVARCHAR(MAX) NULL,
     FormName NVARCHAR(255) NULL,
     ControlName NVARCHAR(255) NULL,
     ControlType NVARCHAR(255) NULL,
@@ -2761,7 +2757,6 @@ CREATE TABLE tblQuery (
     DefaultFilter NVARCHAR(255) NULL,
     RequireUserInput BIT NULL,
     UseSearchGrid BIT NULL,
-    QueryAutoDocket NVARCHAR(255) NULL,
     QueryType NVARCHAR(255) NULL,
     DashboardRightName NVARCHAR(255) NULL,
     DefaultTextQualifier NVARCHAR(255) NULL,
@@ -2806,7 +2801,6 @@ CREATE TABLE tblQueryField (
     FieldQuestion NVARCHAR(255) NULL,
     Required BIT NULL,
     FieldObject NVARCHAR(255) NULL,
-    SourceObject NVARCHAR(255) NULL,
     MultiPrintOption INT NULL,
     MultiPrintGlobalProperty NVARCHAR(255) NULL,
     MultiPrintConditionalCompare NVARCHAR(255) NULL,
@@ -2817,7 +2811,7 @@ GO
 CREATE TABLE tblQuerySave (
     QuerySaveID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SignatureDescription NVARCHAR(255) NULL,
-    ExpectedSignature VARBINARY(MAX) NULL,
+    ExpectedSignature NVARCHAR(255) NULL,
     SignedDate DATETIME NULL,
     PartyID INT NULL,
     EnteredValue NVARCHAR(255) NULL,
@@ -3356,7 +3350,7 @@ CREATE TABLE tblTransactionPayment (
     CaseBondID INT NULL,
     RestitutionID INT NULL,
     SignatureDescription NVARCHAR(255) NULL,
-    ExpectedSignature VARBINARY(MAX) NULL,
+    ExpectedSignature NVARCHAR(255) NULL,
     CardName NVARCHAR(255) NULL,
     EscrowAccountID INT NULL,
     VoidDate DATETIME NULL,
