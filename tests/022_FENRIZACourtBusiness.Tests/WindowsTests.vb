@@ -118,4 +118,18 @@ Public Class WindowsTests
         Assert.Equal({5, 8}, lLoaded.PromptSelections.Single(Function(p) p.DocumentTemplatePromptID = 3).Selections.ToArray)
     End Sub
 
+    <Fact>
+    Public Sub QueriesAndKeyBindingsReadTheirSettings()
+        Dim lQuery As New cQuery With {.ProgramControl = "NoAdd;Filter=Active = 1"}
+        Assert.True(lQuery.ProgramControlExists("noadd"))
+        Assert.False(lQuery.ProgramControlExists("NoDelete"))
+        Assert.Equal("Active = 1", lQuery.GetProgramControlValue("Filter"))
+        Dim lMap As New cCommandMap(_DL.DataBase) With {.CommandName = "DoLookup" & Guid.NewGuid.ToString("N"), .DefaultShortCut = "Control+L"}
+        lMap.Save()
+        Dim lMaps As New cCommandMaps(_DL.DataBase)
+        lMaps.LoadAll()
+        Assert.Equal(Windows.Forms.Keys.Control Or Windows.Forms.Keys.L, lMaps.KeysOf(lMap.CommandName))
+        Assert.Equal(Windows.Forms.Keys.None, lMaps.KeysOf("NoSuchCommand"))
+    End Sub
+
 End Class
