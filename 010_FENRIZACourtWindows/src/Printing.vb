@@ -258,7 +258,7 @@ Public NotInheritable Class Printing
     ''' one when the user cancels during RunReport, because the report's own header is only
     ''' copied back after that point.
     ''' </summary>
-    Public Shared Function Print(ByVal pQuery As cQuery, ByVal Items As FENRIZABaseClassItem(), ByVal pCase As cCase, ByVal pEvent As cEvent,
+    Public Shared Function Print(ByVal pQuery As cQuery, ByVal Items As FENRIZABaseClassItem(), ByVal pCase As cCase, Optional ByVal pEvent As cEvent = Nothing,
         Optional ByVal pDestinationObject As FENRIZABaseClassItem = Nothing, Optional ByVal PrinterName As String = "", Optional ByVal NumberCopies As Short = 1,
         Optional ByVal showFormDialog As Boolean = True, Optional ByVal printWithoutDialog As Boolean = False,
         Optional ByVal capturePDFStream As Boolean = False, Optional ByVal capturePDFEventHandler As cReport.PDFStreamCapturedEventHandler = Nothing) As cQuerySaveHeader
@@ -577,7 +577,7 @@ Public NotInheritable Class Printing
     ''' Runs the report, then either shows it for review or signature (bIsReady) or prints it
     ''' (bAutoFinalize). The wait cursor is always reset on exit.
     ''' </summary>
-    Public Shared Sub Print(pcReport As IReport, pCase As cCase, pEvent As cEvent, Optional ByVal showDialogForm As Boolean = True, Optional ByRef querySaveHeader As cQuerySaveHeader = Nothing, Optional printWithoutDialog As Boolean = False)
+    Public Shared Sub Print(pcReport As IReport, pCase As cCase, Optional pEvent As cEvent = Nothing, Optional ByVal showDialogForm As Boolean = True, Optional ByRef querySaveHeader As cQuerySaveHeader = Nothing, Optional printWithoutDialog As Boolean = False)
         System.Windows.Forms.Application.UseWaitCursor = True
 
         Try
