@@ -140,7 +140,7 @@ Partial Public Class ucCriminalSentencing
 
             ' Only the start date is set here. Both dates are handled in
             ' SetProbationDateVisibilityByFieldDefaults when ClassObject is assigned.
-            Dim mFieldDefault As cFieldDefault = FieldDefaults_GetByFieldNameFieldTableName("ProbationStartDate", "tblCaseCharge")
+            Dim mFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByFieldNameFieldTableName("ProbationStartDate", "tblCaseCharge")
             If mFieldDefault Is Nothing = False Then
                 lblProbationStartDate.Visible = mFieldDefault.FieldVisible
                 Me.cdbProbationStartDate.Visible = mFieldDefault.FieldVisible
