@@ -285,3 +285,9 @@ ALTER TABLE tblPaymentPlanAction ADD Action NVARCHAR(255) NULL
 GO
 ALTER TABLE tblPaymentPlanAction ADD UndoAction NVARCHAR(255) NULL
 GO
+ALTER TABLE tblCaseEmailDocument ADD DocumentPath NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblCaseEmailDocument ADD IsServiceable BIT NULL
+GO
+ALTER TABLE tblCaseDocumentService ADD ToEmailAddress NVARCHAR(255) NULL
+GO
