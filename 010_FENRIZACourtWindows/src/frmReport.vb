@@ -66,7 +66,7 @@ Public Class frmReport
     ''' for that QueryID.
     ''' </summary>
     Public Sub HandleFailedReport(pcReport As IReport, e As EventArgs) Handles _Report.FailedToSetDataSource
-        Dim QH As cQueryHeader = pcReport.Query
+        Dim QH As cQuery = pcReport.Query
         Dim QSH As cQuerySaveHeader = pcReport.QuerySaveHeader
         Dim PA As FENRIZABaseClassItem = Nothing
         Me.crViewer.ReportSource = Nothing

@@ -94,7 +94,7 @@ Partial Public Class ucCaseFeesGrid
 		End If
 		DisposeFrmShowReport()
 		DisposeCustomQueryReport()
-		customQueryReport = New FENRIZA.Court.Business.cReport(lcQuery, Nothing)
+		customQueryReport = New cReport(lcQuery)
 		customQueryReport.AddBaseItem(ParentCase, False)
 		If Not customQueryReport Is Nothing AndAlso customQueryReport.IsReady Then
 			frmShowReport = New frmShowReport(customQueryReport, lcQuery.Description)

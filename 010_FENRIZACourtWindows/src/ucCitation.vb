@@ -155,7 +155,7 @@ Public Class ucCitation
           Exit Sub
         End If
         Dim lqai As PTGQAGrid.QAGridItemInfo = DirectCast(DirectCast(qagCitation.Rows(qagCitation.Row).UserData, PTGQAGrid.QAGridItemInfo), PTGQAGrid.QAGridItemInfo)
-        Dim lPTGT As cFENRIZATemplate = lqai.TemplateObject
+        Dim lPTGT As cTemplateObject = lqai.TemplateObject
       End If
     Catch ex As Exception
       CourtGlobal.ShowError(ex, "")
