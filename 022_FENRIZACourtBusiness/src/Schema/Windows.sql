@@ -291,3 +291,9 @@ ALTER TABLE tblCaseEmailDocument ADD IsServiceable BIT NULL
 GO
 ALTER TABLE tblCaseDocumentService ADD ToEmailAddress NVARCHAR(255) NULL
 GO
+ALTER TABLE tblCasePsi ADD CaseID INT NULL
+GO
+ALTER TABLE tblCaseListPartyTracker ADD CaseID INT NULL
+GO
+ALTER TABLE tblCaseCharge ADD InitialStatuteDescription NVARCHAR(255) NULL
+GO

@@ -1,0 +1,82 @@
+' What the main program's (010) case screen asks of a case: its first reopening, whether it has
+' a change history, its pre-sentence investigations, what its assessed fees have been paid, and
+' its refresh; the case list a party works, and a charge's first statute description.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCase
+
+        ''' <summary>Raised when the case is read from the database again, so that screens show it anew.</summary>
+        Public Event CaseRefreshed(ByVal sender As Object, ByVal e As EventArgs)
+
+        ''' <summary>The case's first reopening; Nothing when it was never reopened.</summary>
+        Public ReadOnly Property OriginalCaseReopen As cCaseReopen
+            Get
+                Return CaseReopens.Where(Function(r) Not r.IsDeleted).OrderBy(Function(r) r.ReopenDate).ThenBy(Function(r) r.CaseReopenID).FirstOrDefault
+            End Get
+        End Property
+
+        ''' <summary>Whether the audit holds changes of the case.</summary>
+        Public ReadOnly Property HasCaseHistory As Boolean
+            Get
+                Return Not IsNew AndAlso CIntFromObj(Scalar(_DB, "SELECT COUNT(*) FROM tblAudit WHERE SourceTable = 'tblCase' AND SourceTableID = @CaseID", "@CaseID", CaseID)) > 0
+            End Get
+        End Property
+
+        ''' <summary>What the case's assessed fees have been paid.</summary>
+        Public ReadOnly Property TotalAssessedAmountPaid As Decimal
+            Get
+                Return CaseFees.Where(Function(f) Not f.IsDeleted AndAlso f.Assessed).Sum(Function(f) f.AmountPaid)
+            End Get
+        End Property
+
+        Private _CasePsis As cCasePsis
+
+        ''' <summary>The case's pre-sentence investigations (tblCasePsi by CaseID).</summary>
+        <ForeignKeyTable("tblCasePsi")>
+        Public ReadOnly Property CasePsis As cCasePsis
+            Get
+                Return ChildList(_CasePsis, Me)
+            End Get
+        End Property
+
+    End Class
+
+    Partial Public Class cCasePsi
+        <DBColumn("int")>
+        Public Property CaseID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseID", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cCaseListPartyTracker
+        ''' <summary>The case of the list that the party works.</summary>
+        <DBColumn("int")>
+        Public Property CaseID As Integer
+            Get
+                Return CIntFromObj(GetValue("CaseID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CaseID", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cBaseCaseCharge
+        ''' <summary>The description of the statute the charge was first filed under.</summary>
+        <DBColumn("nvarchar")>
+        Public Property InitialStatuteDescription As String
+            Get
+                Return CStrFromObj(GetValue("InitialStatuteDescription"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("InitialStatuteDescription", value)
+            End Set
+        End Property
+    End Class
+
+End Namespace
