@@ -9,7 +9,7 @@ Namespace FENRIZA.Court.Business
     ''' <summary>A record that documents are filed under (by its table and ID).</summary>
     Public Interface IImageClass
         ReadOnly Property Documents As cDocuments
-        ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments
+        ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments
         Property DocumentCount As Integer
         ReadOnly Property ClassID As Integer
         Function ClassGetTableName() As String

@@ -81,8 +81,8 @@ Namespace FENRIZA.Court.Business
             If pTableName = "" OrElse String.Equals(pTableName, "tblParty", StringComparison.OrdinalIgnoreCase) Then _LoggedInParty = Nothing
         End Sub
 
-        Public Sub ReloadGlobals()
-            ClearGlobals("")
+        Public Sub ReloadGlobals(Optional ByVal pTableName As String = "")
+            ClearGlobals(pTableName)
         End Sub
 
         ''' <summary>The settings of the data layer's settings group.</summary>

@@ -71,9 +71,19 @@ Namespace FENRIZA.Court.Business
             Next
         End Sub
 
-        ''' <summary>The command of the query: its text with the replacements, each field an @parameter.</summary>
-        Public Function RunQuery_ReturnCommand(ByVal pMultiPrintList As Object, ByVal pCommand As DbCommand) As DbCommand
-            Dim lCmd As DbCommand = If(pCommand, _DB.GetCommand())
+        ''' <summary>
+        ''' The command of the query: its text with the replacements, each field an @parameter. A
+        ''' multi-print run's selected items (by query field ID) fill their fields first.
+        ''' </summary>
+        Public Function RunQuery_ReturnCommand(Optional ByVal pMultiPrintList As Object = Nothing, Optional ByVal pSelectedItems As Object = Nothing) As DbCommand
+            Dim lSelected As IDictionary = TryCast(pSelectedItems, IDictionary)
+            If lSelected IsNot Nothing Then
+                For Each lEntry As DictionaryEntry In lSelected
+                    Dim lField As cQueryField = QueryFields.GetByID(CInt(lEntry.Key))
+                    If lField IsNot Nothing Then LoadQueryFieldsFromItem(TryCast(lEntry.Value, FENRIZABaseClassItem), lField.FieldName)
+                Next
+            End If
+            Dim lCmd As DbCommand = _DB.GetCommand()
             lCmd.CommandText = GetQueryText()
             For Each lField As cQueryField In QueryFields
                 Dim lName As String = "@" & lField.FieldName.TrimStart("@"c)
@@ -84,9 +94,9 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>Runs the query with its fields' values; one-time replacements are dropped afterwards.</summary>
-        Public Function RunQuery(ByVal pMultiPrintList As Object, ByVal pCommand As DbCommand) As DataSet
+        Public Function RunQuery(Optional ByVal pMultiPrintList As Object = Nothing, Optional ByVal pSelectedItems As Object = Nothing) As DataSet
             Try
-                Return _DB.GetDataSet(RunQuery_ReturnCommand(pMultiPrintList, pCommand), True)
+                Return _DB.GetDataSet(RunQuery_ReturnCommand(pMultiPrintList, pSelectedItems), True)
             Finally
                 _Replacements.RemoveAll(Function(r) r.RemoveAfterRun)
             End Try

@@ -58,9 +58,11 @@ Namespace FENRIZA.Court.Business
             Return True
         End Function
 
-        ''' <summary>Checks a batch out to the user in the database; False when another user has it.</summary>
-        Public Shared Function CheckoutBatch(ByVal pScanBatchID As Integer, ByVal pUserID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Boolean
-            Return DB(pDB).ExecuteNonQuery(Command(DB(pDB), "UPDATE tblScanBatch SET CheckedOutByUserID = @UserID, CheckedOutDate = GETDATE() WHERE ScanBatchID = @ID AND (ISNULL(CheckedOutByUserID, 0) = 0 OR CheckedOutByUserID = @UserID)", "@UserID", pUserID, "@ID", pScanBatchID)) > 0
+        ''' <summary>Checks a batch out to the user in the database and hands it back; Nothing when another user has it.</summary>
+        Public Shared Function CheckoutBatch(ByVal pScanBatchID As Integer, ByVal pUserID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As cScanBatch
+            If DB(pDB).ExecuteNonQuery(Command(DB(pDB), "UPDATE tblScanBatch SET CheckedOutByUserID = @UserID, CheckedOutDate = GETDATE() WHERE ScanBatchID = @ID AND (ISNULL(CheckedOutByUserID, 0) = 0 OR CheckedOutByUserID = @UserID)", "@UserID", pUserID, "@ID", pScanBatchID)) = 0 Then Return Nothing
+            Dim lBatch As New cScanBatch(DB(pDB), TryCast(FENRIZABaseClassItem.GlobalClass, cGlobal))
+            Return If(lBatch.Load(pScanBatchID), lBatch, Nothing)
         End Function
 
         ''' <summary>Frees the batch; another user's checkout only when pForce.</summary>
@@ -105,9 +107,12 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cScanBatchQueueTypes
         ''' <summary>The queue type after pCurrent in sequence; the first when pCurrent is Nothing; Nothing after the last.</summary>
         Public Function GetNextQueueTypeInSequence(ByVal pCurrent As cScanBatchQueueType) As cScanBatchQueueType
-            Dim lOrdered = Me.OrderBy(Function(q) q.Sequence).ToList
-            If pCurrent Is Nothing Then Return lOrdered.FirstOrDefault
-            Return lOrdered.FirstOrDefault(Function(q) q.Sequence > pCurrent.Sequence)
+            Return GetNextQueueTypeInSequence(0, If(pCurrent Is Nothing, Integer.MinValue, pCurrent.Sequence))
+        End Function
+
+        ''' <summary>The queue type after the sequence (the batch type's queues are these already).</summary>
+        Public Function GetNextQueueTypeInSequence(ByVal pScanBatchTypeID As Integer, ByVal pSequence As Integer) As cScanBatchQueueType
+            Return Me.OrderBy(Function(q) q.Sequence).FirstOrDefault(Function(q) q.Sequence > pSequence)
         End Function
 
         Public Function GetByScanBatchQueueTypeKey(ByVal pKey As String) As cScanBatchQueueType

@@ -31,22 +31,22 @@ Namespace FENRIZA.Court.Business
         Public Event ReferenceNumberChanged(ByVal sender As Object, ByVal e As EventArgs)
         Public Event BatchModeChanged(ByVal sender As Object, ByVal e As EventArgs)
 
-        Private _BatchMode As Boolean
-
-        ''' <summary>Whether the docket is being worked in a scan batch.</summary>
-        Public Property BatchMode As Boolean
+        ''' <summary>How far the docket came through its scan batch's queues: the sequence of the last queue that took it (-1: flagged).</summary>
+        <Attributes.DBColumn("int")>
+        Public Property BatchMode As Integer
             Get
-                Return _BatchMode
+                Return CIntFromObj(GetValue("BatchMode"))
             End Get
-            Set(ByVal value As Boolean)
-                SetBatchMode(value)
+            Set(ByVal value As Integer)
+                If value = BatchMode AndAlso FieldExists("BatchMode") Then Exit Property
+                SetValue("BatchMode", value)
+                RaiseEvent BatchModeChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
-        Public Sub SetBatchMode(ByVal pValue As Boolean)
-            If _BatchMode = pValue Then Exit Sub
-            _BatchMode = pValue
-            RaiseEvent BatchModeChanged(Me, EventArgs.Empty)
+        ''' <summary>Marks the docket as taken by the scan batch queue (its sequence).</summary>
+        Public Sub SetBatchMode(ByVal pQueueType As cScanBatchQueueType)
+            If pQueueType IsNot Nothing Then BatchMode = pQueueType.Sequence
         End Sub
 
         ''' <summary>Set while the docket is saved alone (its collection's other items untouched).</summary>

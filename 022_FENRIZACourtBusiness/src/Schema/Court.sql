@@ -593,6 +593,7 @@ GO
 
 CREATE TABLE tblCaseDocket (
     CaseDocketID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BatchMode INT NULL,
     IsSealed BIT NULL,
     DocketCodeID INT NULL,
     SourceTableID INT NULL,

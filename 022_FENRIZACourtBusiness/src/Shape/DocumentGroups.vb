@@ -13,7 +13,7 @@ Namespace FENRIZA.Court.Business
     End Enum
 
     Partial Public Class cCaseDocket
-        Public ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
+        Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
                 Return Documents
             End Get
@@ -21,7 +21,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCaseNote
-        Public ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
+        Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
                 Return Documents
             End Get
@@ -29,7 +29,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCheck
-        Public ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
+        Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
                 Return Documents
             End Get
@@ -37,7 +37,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCitation
-        Public ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
+        Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
                 Return Documents
             End Get
@@ -45,7 +45,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cEfileDocument
-        Public ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
+        Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
                 Return Documents
             End Get
@@ -53,7 +53,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cTransaction
-        Public ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
+        Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
                 Return Documents
             End Get
@@ -61,7 +61,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cTransactionPayment
-        Public ReadOnly Property Documents(Optional ByVal pGroup As DocumentTypeGroup = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
+        Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
                 Return Documents
             End Get
