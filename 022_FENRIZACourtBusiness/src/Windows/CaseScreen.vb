@@ -8,6 +8,11 @@ Namespace FENRIZA.Court.Business
         ''' <summary>Raised when the case is read from the database again, so that screens show it anew.</summary>
         Public Event CaseRefreshed(ByVal sender As Object, ByVal e As EventArgs)
 
+        ''' <summary>A change of the first plaintiff or defendant changes the style made from them (MyCaseStyleChanged).</summary>
+        Private Sub RaiseMyCaseStyleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.FirstPlaintiffIDChanged, Me.FirstDefendantIDChanged
+            RaiseEvent MyCaseStyleChanged(Me, EventArgs.Empty)
+        End Sub
+
         ''' <summary>The case's first reopening; Nothing when it was never reopened.</summary>
         Public ReadOnly Property OriginalCaseReopen As cCaseReopen
             Get
