@@ -8,10 +8,13 @@ Partial Public Class ProgramTests
 
     <Fact>
     Public Sub LoggingInPreloadsTheListsAndOpensTheMainWindow()
-        ' The login reads the settings file at its base directory & the file name (under xunit the
-        ' base directory has no closing separator).
-        Dim file As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FENRIZAAppSettings.config")
-        IO.File.WriteAllText(AppDomain.CurrentDomain.BaseDirectory & "FENRIZAAppSettings.config", Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(file), "Data Source=[^<]*", ConnectionString))
+        ' The login reads the settings file at its base directory & the file name. Under xunit the
+        ' base directory has no closing separator, which gives a name that only tests use; a user
+        ' copy of that name, left by another test, would be read first and is removed.
+        Dim settingsPath As String = AppDomain.CurrentDomain.BaseDirectory & "FENRIZAAppSettings.config"
+        Dim beside As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FENRIZAAppSettings.config")
+        IO.File.WriteAllText(settingsPath, Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(beside), "Data Source=[^<]*", ConnectionString))
+        If settingsPath <> beside Then IO.File.Delete(FENRIZALib.FENRIZAAppSettings.UserPath(settingsPath))
         Dim main As frmMain = Nothing
         Using login As New frmLogin, t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
