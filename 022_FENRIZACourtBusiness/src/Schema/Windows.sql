@@ -297,3 +297,9 @@ ALTER TABLE tblCaseListPartyTracker ADD CaseID INT NULL
 GO
 ALTER TABLE tblCaseCharge ADD InitialStatuteDescription NVARCHAR(255) NULL
 GO
+ALTER TABLE tblWaiveReason ADD Code NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyAddress ADD ModifiedByDisplayName NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseFee ADD DepositFee BIT NULL
+GO

@@ -88,3 +88,65 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cBaseQueries
+        Public Function GetByQueryKeyQueryType(ByVal pQueryKey As String, ByVal pQueryType As String) As cQuery
+            Return Me.FirstOrDefault(Function(q) String.Equals(If(q.QueryKey, "").Trim, If(pQueryKey, "").Trim, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(If(q.QueryType, "").Trim, If(pQueryType, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cWaiveReason
+        <DBColumn("nvarchar")>
+        Public Property Code As String
+            Get
+                Return CStrFromObj(GetValue("Code"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("Code", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cWaiveReasons
+        Public Function GetByCode(ByVal pCode As String) As cWaiveReason
+            Return Me.FirstOrDefault(Function(r) String.Equals(If(r.Code, "").Trim, If(pCode, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cPartyAddress
+        <DBColumn("nvarchar")>
+        Public Property ModifiedByDisplayName As String
+            Get
+                Return CStrFromObj(GetValue("ModifiedByDisplayName"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("ModifiedByDisplayName", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cCaseFee
+        ''' <summary>Whether the fee is a deposit (money held for the case rather than owed).</summary>
+        <DBColumn("bit")>
+        Public Property DepositFee As Boolean
+            Get
+                Return CBoolFromObj(GetValue("DepositFee"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("DepositFee", value)
+            End Set
+        End Property
+
+        ''' <summary>The category of the fee (its fee's).</summary>
+        Public ReadOnly Property FeeCategory As String
+            Get
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                Dim lFee As cFee = If(lGlobals Is Nothing OrElse FeeID <= 0, Nothing, lGlobals.Fees.GetByID(FeeID))
+                Return If(lFee Is Nothing, "", lFee.FeeCategory)
+            End Get
+        End Property
+    End Class
+
+End Namespace
