@@ -242,3 +242,23 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseParties
+        ''' <summary>A record of one of the case's parties changed (an address, a name).</summary>
+        Public Event ChildPartyChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs)
+        ''' <summary>A record further down one of the case's parties changed.</summary>
+        Public Event ChildOfChildPartyChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs)
+
+        Private Sub TellChildPartyChanged(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Handles Me.ChildChanged
+            Dim lOwner As Object = TryCast(sender, IPTGBaseClassCollection)?.ParentItem
+            If TypeOf lOwner Is cCaseParty OrElse TypeOf lOwner Is cParty Then
+                RaiseEvent ChildPartyChanged(sender, e)
+            Else
+                RaiseEvent ChildOfChildPartyChanged(sender, e)
+            End If
+        End Sub
+    End Class
+
+End Namespace
