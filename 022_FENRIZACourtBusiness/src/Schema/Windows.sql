@@ -303,3 +303,13 @@ ALTER TABLE tblPartyAddress ADD ModifiedByDisplayName NVARCHAR(255) NULL
 GO
 ALTER TABLE tblCaseFee ADD DepositFee BIT NULL
 GO
+ALTER TABLE tblStatute ADD WeaponsRelated BIT NULL
+GO
+ALTER TABLE tblStatute ADD DrugRelated BIT NULL
+GO
+ALTER TABLE tblStatute ADD StatuteLongDescription NVARCHAR(MAX) NULL
+GO
+ALTER TABLE tblTaskType ADD TaskTypeDescription NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCase ADD OfficerID INT NULL
+GO
