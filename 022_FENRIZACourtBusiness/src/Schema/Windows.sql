@@ -313,3 +313,47 @@ ALTER TABLE tblTaskType ADD TaskTypeDescription NVARCHAR(255) NULL
 GO
 ALTER TABLE tblCase ADD OfficerID INT NULL
 GO
+ALTER TABLE tblInterestType ADD Lien BIT NULL
+GO
+ALTER TABLE tblInterestType ADD InterestType INT NULL
+GO
+ALTER TABLE tblInterestType ADD PercentageRate DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblInterestType ADD PercentageRateType INT NULL
+GO
+ALTER TABLE tblInterestType ADD AllowChoosePercentageRate BIT NULL
+GO
+ALTER TABLE tblItemCheckout ADD RequestDate DATETIME NULL
+GO
+ALTER TABLE tblItemCheckout ADD RequestMadeByPartyID INT NULL
+GO
+ALTER TABLE tblItemCheckout ADD RequestToLocation NVARCHAR(255) NULL
+GO
+ALTER TABLE tblGLDetail ADD TransactionPaymentID INT NULL
+GO
+ALTER TABLE tblGLDetail ADD FeeDisbursementID INT NULL
+GO
+ALTER TABLE tblGLDetail ADD CaseFeeDisbursementID INT NULL
+GO
+ALTER TABLE tblRemoteSignature ADD QuerySaveID INT NULL
+GO
+ALTER TABLE tblRemoteSignature ADD PartyID INT NULL
+GO
+ALTER TABLE tblPartyPhone ADD CreateDate DATETIME NULL
+GO
+ALTER TABLE tblPartyEmployment ADD Address2 NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyEmployment ADD City NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyEmployment ADD State NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyEmployment ADD Zip NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyEmployment ADD Wages NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyEmployment ADD Supervisor NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyEmployment ADD Contact NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPartyEmployment ADD Outcome NVARCHAR(255) NULL
+GO
