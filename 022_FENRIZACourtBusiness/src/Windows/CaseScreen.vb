@@ -85,3 +85,20 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCase
+        ''' <summary>Set while a reopening of the case is being made (its screens then leave the reopen fields alone).</summary>
+        Public Property ReopeningCase As Boolean
+
+        ''' <summary>Set while a closed case is being set back to open.</summary>
+        Public Property SettingClosedCaseBackToOpen As Boolean
+
+        ''' <summary>Marks the case as having an active process (a warrant or summons still out) when one of its process actions has no execute status yet.</summary>
+        Public Sub SetActiveProcessFlag()
+            ActiveProcess = CaseProcessActions.Any(Function(p) Not p.IsDeleted AndAlso p.ActiveProcess)
+        End Sub
+    End Class
+
+End Namespace
