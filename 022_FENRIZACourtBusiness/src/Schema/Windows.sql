@@ -357,3 +357,5 @@ ALTER TABLE tblPartyEmployment ADD Contact NVARCHAR(255) NULL
 GO
 ALTER TABLE tblPartyEmployment ADD Outcome NVARCHAR(255) NULL
 GO
+ALTER TABLE tblPartyMarriage ADD SpouseName NVARCHAR(255) NULL
+GO

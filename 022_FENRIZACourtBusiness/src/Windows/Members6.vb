@@ -262,3 +262,75 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cPartyName
+        ''' <summary>"First Middle Last Suffix" (a business's name alone).</summary>
+        Public ReadOnly Property ProperName As String
+            Get
+                Return String.Join(" ", {FirstName, MiddleName, LastOrBusinessName, SuffixName}.Select(Function(n) If(n, "").Trim).Where(Function(n) n.Length > 0))
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class cPartyMarriage
+        <DBColumn("nvarchar")>
+        Public Property SpouseName As String
+            Get
+                Return CStrFromObj(GetValue("SpouseName"))
+            End Get
+            Set(ByVal value As String)
+                SetValue("SpouseName", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cPartyJudges
+        ''' <summary>The judge whose newest name is that first, last and middle name.</summary>
+        Public Function GetByName(ByVal pFirstName As String, ByVal pLastName As String, ByVal pMiddleName As String) As cPartyJudge
+            Return Me.FirstOrDefault(Function(j) j.PrimaryPartyName IsNot Nothing AndAlso
+                String.Equals(If(j.PrimaryPartyName.FirstName, "").Trim, If(pFirstName, "").Trim, StringComparison.OrdinalIgnoreCase) AndAlso
+                String.Equals(If(j.PrimaryPartyName.LastOrBusinessName, "").Trim, If(pLastName, "").Trim, StringComparison.OrdinalIgnoreCase) AndAlso
+                String.Equals(If(j.PrimaryPartyName.MiddleName, "").Trim, If(pMiddleName, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
+    Partial Public Class cTransactionDetails
+        Public Function ByIndex(ByVal pIndex As Integer) As cTransactionDetail
+            Return Items(pIndex)
+        End Function
+    End Class
+
+    Partial Public Class cCaseCharges
+        Private Function CitationCharges() As List(Of cCaseCharge)
+            Return Me.Where(Function(c) Not c.IsDeleted AndAlso Not String.IsNullOrWhiteSpace(c.CitationNumber)).OrderBy(Function(c) c.ChargeCount).ThenBy(Function(c) c.CaseChargeID).ToList
+        End Function
+
+        ''' <summary>The charge with a citation before pCharge (the last one for Nothing); Nothing at the first.</summary>
+        Public Function GetPreviousCitationCharge(ByVal pCharge As cCaseCharge) As cCaseCharge
+            Dim lCharges As List(Of cCaseCharge) = CitationCharges()
+            If pCharge Is Nothing Then Return lCharges.LastOrDefault
+            Dim lIndex As Integer = lCharges.IndexOf(pCharge)
+            Return If(lIndex > 0, lCharges(lIndex - 1), Nothing)
+        End Function
+
+        ''' <summary>The charge with a citation after pCharge (the first one for Nothing); Nothing at the last.</summary>
+        Public Function GetNextCitationCharge(ByVal pCharge As cCaseCharge) As cCaseCharge
+            Dim lCharges As List(Of cCaseCharge) = CitationCharges()
+            If pCharge Is Nothing Then Return lCharges.FirstOrDefault
+            Dim lIndex As Integer = lCharges.IndexOf(pCharge)
+            Return If(lIndex >= 0 AndAlso lIndex < lCharges.Count - 1, lCharges(lIndex + 1), Nothing)
+        End Function
+    End Class
+
+    Partial Public Class cCaseJudgeAssignmentHistorys
+        ''' <summary>The judge assignments of the case, loaded.</summary>
+        Public Shared Function ForCase(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As cCaseJudgeAssignmentHistorys
+            Dim lHistory As New cCaseJudgeAssignmentHistorys(DB(pDB))
+            lHistory.LoadByFieldValue("CaseID", pCaseID)
+            Return lHistory
+        End Function
+    End Class
+
+End Namespace
