@@ -50,7 +50,7 @@ Namespace FENRIZA.Court.Business
                 If lGlobals IsNot Nothing Then lQuery = lGlobals.Queries.FirstOrDefault(Function(q) q.ID = lTask.RunQueryID)
                 If lQuery Is Nothing Then
                     lQuery = New cQuery(_DB)
-                    If Not lQuery.Load(lTask.RunQueryID) Then Continue For
+                    If lQuery.Load(lTask.RunQueryID) = 0 Then Continue For
                 End If
                 For Each lInfo As cActionListInfo In pCases
                     lQuery.ClearQueryFieldValues()

@@ -295,7 +295,7 @@ Namespace FENRIZA.Court.Business
         Public Sub UpdateAmountFromPercentage()
             If CaseFeeID <= 0 Then Exit Sub
             Dim lFee As New cCaseFee(DB(_DB))
-            If Not lFee.Load(CaseFeeID) Then Exit Sub
+            If lFee.Load(CaseFeeID) = 0 Then Exit Sub
             TotalAmount = Math.Round(lFee.AmountOutstanding * Percentage / 100D, 2, MidpointRounding.AwayFromZero)
             AmountOutstanding = Math.Max(0D, TotalAmount - AmountPaid)
         End Sub

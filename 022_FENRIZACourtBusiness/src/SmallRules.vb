@@ -44,7 +44,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _ParentEvent Is Nothing OrElse _ParentEvent.EventID <> EventID Then
                     _ParentEvent = New cEvent(_DB)
-                    If EventID <= 0 OrElse Not _ParentEvent.Load(EventID) Then _ParentEvent = Nothing
+                    If EventID <= 0 OrElse _ParentEvent.Load(EventID) = 0 Then _ParentEvent = Nothing
                 End If
                 Return _ParentEvent
             End Get

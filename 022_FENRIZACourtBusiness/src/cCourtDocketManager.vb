@@ -96,7 +96,7 @@ Namespace FENRIZA.Court.Business
             Dim lEvent As cEvent = AllEvents.FirstOrDefault(Function(e) e.EventID = pEventID)
             If lEvent Is Nothing Then
                 lEvent = New cEvent(pDataBase, pGlobals)
-                If Not lEvent.Load(pEventID) Then Return Nothing
+                If lEvent.Load(pEventID) = 0 Then Return Nothing
                 AllEvents.Add(lEvent)
             End If
             Return lEvent

@@ -34,7 +34,7 @@ Namespace FENRIZA.Court.Business
         Public Function AssignCaseNumber(ByVal pCase As cCase, ByVal pUniform As Boolean) As String
             If pCase.CaseSequenceNumber <= 0 Then
                 Dim lSequence As New cSequenceNumber(_DB)
-                If Not lSequence.Load(SequenceNumberID) Then Throw New CourtException("Court type " & CourtTypeCode & " has no case number sequence.", CourtException.ExceptionType.Database)
+                If lSequence.Load(SequenceNumberID) = 0 Then Throw New CourtException("Court type " & CourtTypeCode & " has no case number sequence.", CourtException.ExceptionType.Database)
                 pCase.CaseSequenceNumber = lSequence.GetNextSequenceNumber
             End If
             If pCase.CaseOpenYear <= 0 Then pCase.CaseOpenYear = If(pCase.CaseOpenDate = Date.MinValue, _DB.GetCurrentDateTime, pCase.CaseOpenDate).Year

@@ -627,7 +627,7 @@ Namespace FENRIZA.Court.Business
                 Return lInfo.CaseObject
             End If
             Dim lCase As New cCase(Database, Me)
-            If Not lCase.Load(pCaseID) Then Return Nothing
+            If lCase.Load(pCaseID) = 0 Then Return Nothing
             _OpenCases(pCaseID) = New OpenCaseInfo With {.CaseObject = lCase, .ReferenceCount = 1}
             RaiseEvent OpenCasesChanged(Me, EventArgs.Empty)
             Return lCase
@@ -687,7 +687,7 @@ Namespace FENRIZA.Court.Business
             Dim lParty As cParty = Nothing
             If Not _OpenParties.TryGetValue(pPartyID, lParty) Then
                 lParty = New cParty(Database, Me)
-                If Not lParty.Load(pPartyID) Then Return Nothing
+                If lParty.Load(pPartyID) = 0 Then Return Nothing
                 _OpenParties(pPartyID) = lParty
                 RaiseEvent OpenPartiesChanged(Me, EventArgs.Empty)
             End If

@@ -126,7 +126,7 @@ Namespace FENRIZA.Court.Business
         Private Sub ApplyToCaseFees()
             For Each lGroup In TransactionDetails.Where(Function(d) d.CaseFeeID > 0).GroupBy(Function(d) d.CaseFeeID)
                 Dim lCaseFee As New cCaseFee(_DB)
-                If Not lCaseFee.Load(lGroup.Key) Then Continue For
+                If lCaseFee.Load(lGroup.Key) = 0 Then Continue For
                 lCaseFee.ApplyPayment(lGroup.Sum(Function(d) d.SignedAmount))
                 lCaseFee.Save()
             Next

@@ -37,7 +37,7 @@ Public Class InCourtFixture
 
     Public Function Reloaded(ByVal pCharge As cCaseCharge) As cCaseCharge
         Dim lCharge As New cCaseCharge(G.Database, G)
-        Assert.True(lCharge.Load(pCharge.CaseChargeID))
+        Assert.Equal(1, lCharge.Load(pCharge.CaseChargeID))
         Return lCharge
     End Function
 
@@ -105,7 +105,7 @@ Public Class InCourtTests
         lTimer.Dispose()
 
         Dim lStored As New cCaseFee(_F.G.Database, _F.G)
-        Assert.True(lStored.Load(lFee.CaseFeeID))
+        Assert.Equal(1, lStored.Load(lFee.CaseFeeID))
         Assert.Equal(30D, lStored.WaivedAmount)
         Assert.Equal(50D, lStored.AmountOutstanding)
         Dim lWaive As cCaseFeeWaive = lStored.ActiveCaseFeeWaives.Single
@@ -155,7 +155,7 @@ Public Class InCourtTests
             Assert.Equal(2, lGrid.Rows.Count - lGrid.Rows.Fixed)
         End Using
         Dim lStored As New cCase(_F.G.Database, _F.G)
-        Assert.True(lStored.Load(lCase.CaseID))
+        Assert.Equal(1, lStored.Load(lCase.CaseID))
         Assert.Contains(lStored.CaseEvents, Function(c) c.EventID = lNext.EventID)
     End Sub
 
@@ -187,7 +187,7 @@ Public Class InCourtTests
         lTemplate.FieldByName("CommunityServiceHours") = 40
         lTemplate.FieldByName("CourtActionTaken") = "G"
         lTemplate.Save()
-        Assert.True(lTemplate.Load(lTemplate.SentenceTemplateID))
+        Assert.Equal(1, lTemplate.Load(lTemplate.SentenceTemplateID))
 
         lCharge.ApplyTemplate(lTemplate, False, True)
         Assert.Equal(50D, _F.Reloaded(lCharge).FineAmount)
@@ -214,7 +214,7 @@ Public Class InCourtTests
         lCase.UndoRecordings()
         Assert.Equal(10D, _F.Reloaded(lCharge).FineAmount)
         Assert.Equal(8, _F.Reloaded(lCharge).CommunityServiceHours)
-        Assert.False(New cCaseCharge(_F.G.Database, _F.G).Load(lAdded.CaseChargeID))
+        Assert.Equal(0, New cCaseCharge(_F.G.Database, _F.G).Load(lAdded.CaseChargeID))
         lCase.FinalizeRecording()
         Assert.False(lCase.IsRecording)
     End Sub

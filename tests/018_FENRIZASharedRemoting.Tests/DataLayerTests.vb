@@ -57,14 +57,14 @@ Public Class DataLayerTests
         lItem.Save()
 
         Dim lLoaded As New cTestSetting(_DB)
-        Assert.True(lLoaded.Load(lItem.ID))
+        Assert.Equal(1, lLoaded.Load(lItem.ID))
         Assert.Equal("two", lLoaded.SettingValue)
         Dim lList As New FENRIZABaseClassCollection(Of cTestSetting) With {._DB = _DB}
         lList.LoadByFieldValue("SettingKey", lKey)
         Assert.Equal(lItem.ID, lList.Single.ID)
 
         lLoaded.Delete()
-        Assert.False(New cTestSetting(_DB).Load(lItem.ID))
+        Assert.Equal(0, New cTestSetting(_DB).Load(lItem.ID))
     End Sub
 
     <Fact>

@@ -101,7 +101,7 @@ Public Class BusinessTests
         Assert.Equal(2, cCase.SetGetNextDocketSequenceNumber(lCase.CaseID, lSecond.DocketDate, lSecond.CaseDocketID))
         Assert.Equal(1, cCase.SetGetNextDocketSequenceNumber(lCase.CaseID, lDay.AddDays(1), 0))
         Dim lReload As New cCaseDocket(_DL.DataBase)
-        Assert.True(lReload.Load(lSecond.CaseDocketID))
+        Assert.Equal(1, lReload.Load(lSecond.CaseDocketID))
         Assert.Equal(2, lReload.DocketSequenceNumber)
     End Sub
 
@@ -142,7 +142,7 @@ Public Class BusinessTests
     Public Sub ChangesAreTrackedThroughASave()
         Dim lCase As cCase = NewCase()
         Dim lLoaded As New cCase(_DL.DataBase, _DL.Globals)
-        Assert.True(lLoaded.Load(lCase.CaseID))
+        Assert.Equal(1, lLoaded.Load(lCase.CaseID))
         Assert.False(lLoaded.IsDirty)
         lLoaded.CaseStatus = "OPEN"
         Assert.True(lLoaded.IsDirty)
@@ -318,7 +318,7 @@ Public Class BusinessTests
         Dim lStored As New cCitation(_DL.DataBase)
         lStored.Load(lCitation.CitationID)
         Dim lDocket As New cCaseDocket(_DL.DataBase)
-        Assert.True(lDocket.Load(lStored.CaseDocketID))
+        Assert.Equal(1, lDocket.Load(lStored.CaseDocketID))
         Assert.Equal(lCase.CaseID, lDocket.CaseID)
         Assert.Equal(New Byte() {1, 2, 3}, lDocket.Documents.Single.DocumentImage)
         Assert.Equal(New Byte() {1, 2, 3}, CType(lDocket.Documents.Single.ImageStream, IO.MemoryStream).ToArray)

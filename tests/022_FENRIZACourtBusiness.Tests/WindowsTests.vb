@@ -113,7 +113,7 @@ Public Class WindowsTests
         lVersion.SavePromptSelections(New DocumentTemplatePromptSelections From {New DocumentTemplatePromptSelection With {.DocumentTemplatePromptID = 3, .Selections = New List(Of Integer) From {5, 8}}})
         lVersion.UpdateDocumentTemplateVersion("Order", "", New Byte() {1, 2, 3}, "[]", DocumentType.Word.ToString)
         Dim lLoaded As New cDocumentTemplateVersion(_DL.DataBase, _DL.Globals)
-        Assert.True(lLoaded.Load(lVersion.ID))
+        Assert.Equal(1, lLoaded.Load(lVersion.ID))
         Assert.Equal(New Byte() {1, 2, 3}, Convert.FromBase64String(lLoaded.FileContent))
         Assert.Equal({5, 8}, lLoaded.PromptSelections.Single(Function(p) p.DocumentTemplatePromptID = 3).Selections.ToArray)
     End Sub

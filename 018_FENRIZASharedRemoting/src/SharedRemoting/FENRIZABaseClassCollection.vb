@@ -321,16 +321,16 @@ Namespace FENRIZA.SharedRemoting
             Return CType(CreateNewSingleItem(True), T)
         End Function
 
-        ''' <summary>Replaces the items with the rows a query (text) returns; True when there are any.</summary>
-        ''' <summary>Loads the children of ParentItem, or every row when there is no parent; True when there are any.</summary>
-        Public Function Load() As Boolean
+        ''' <summary>Loads the children of ParentItem, or every row when there is no parent; the number of items, as callers compare it with 0.</summary>
+        Public Function Load() As Integer
             If ParentItem IsNot Nothing Then LoadChildren() Else LoadAll()
-            Return _Items.Count > 0
+            Return _Items.Count
         End Function
 
-        Public Overridable Function Load(ByVal pSQL As String) As Boolean
+        ''' <summary>Replaces the items with the rows a query (text) returns; the number of items.</summary>
+        Public Overridable Function Load(ByVal pSQL As String) As Integer
             LoadBySQL(pSQL)
-            Return _Items.Count > 0
+            Return _Items.Count
         End Function
 
         ''' <summary>The item class's columns (its ID and DBColumn properties) as "a, b, c", for a SELECT.</summary>
@@ -407,7 +407,7 @@ Namespace FENRIZA.SharedRemoting
         Public Sub LoadSingleItem(ByVal pID As Integer) Implements IPTGBaseClassCollection.LoadSingleItem
             Dim lItem As New T
             lItem._DB = _DB
-            If Not lItem.Load(pID) Then Exit Sub
+            If lItem.Load(pID) = 0 Then Exit Sub
             Dim lOld As T = GetByID(pID)
             If lOld IsNot Nothing Then
                 _Items(_Items.IndexOf(lOld)) = lItem

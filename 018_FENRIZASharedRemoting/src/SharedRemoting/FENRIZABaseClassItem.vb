@@ -121,15 +121,15 @@ Namespace FENRIZA.SharedRemoting
             End Get
         End Property
 
-        ''' <summary>Loads the row with this ID; False when there is none.</summary>
-        Public Overridable Function Load(ByVal pID As Integer) As Boolean
+        ''' <summary>Loads the row with this ID; the number of rows read (0 when there is none), as callers compare it with 0.</summary>
+        Public Overridable Function Load(ByVal pID As Integer) As Integer
             Dim lDB As FENRIZADataBase = _DB
             Dim lCmd As DbCommand = lDB.GetCommand("SELECT * FROM " & GetTableName() & " WHERE " & IDFieldName & " = @ID")
             lCmd.Parameters.Add(lDB.Param("@ID", pID))
             Dim lTable As DataTable = lDB.GetDataSet(lCmd, True).Tables(0)
-            If lTable.Rows.Count = 0 Then Return False
+            If lTable.Rows.Count = 0 Then Return 0
             LoadFromRow(lTable.Rows(0))
-            Return True
+            Return 1
         End Function
 
         ''' <summary>Takes the values of a row read from the table; the object is clean afterwards.</summary>
@@ -396,7 +396,7 @@ Namespace FENRIZA.SharedRemoting
             Return Nothing
         End Function
 
-        ''' <summary>The child collections of this object that hold items of pItemType.</summary>
+        ''' <summary>The child collections of this object that hold items of pItemType; without pLoad only those already loaded.</summary>
         Public Function GetChildCollection(ByVal pItemType As Type, Optional ByVal pLoad As Boolean = True) As List(Of IPTGBaseClassCollection)
             Dim lResult As New List(Of IPTGBaseClassCollection)
             For Each lProp As PropertyDescriptor In GetChildForeignKeyProperties()

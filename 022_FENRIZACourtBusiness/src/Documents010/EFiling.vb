@@ -81,7 +81,7 @@ Namespace FENRIZA.Court.Business
                 If lID <= 0 Then Return Nothing
                 If _FilingParty Is Nothing OrElse _FilingParty.PartyID <> lID Then
                     _FilingParty = New cParty(_DB)
-                    If Not _FilingParty.Load(lID) Then _FilingParty = Nothing
+                    If _FilingParty.Load(lID) = 0 Then _FilingParty = Nothing
                 End If
                 Return _FilingParty
             End Get

@@ -55,7 +55,7 @@ Namespace FENRIZA.Court.Business
                 "WHERE p.CaseBondID = @BondID AND p.VoidDate IS NULL AND t.TransactionID <> @PostID AND t.CashierDate >= @Released", "@BondID", CaseBondID, "@PostID", PostTransactionID, "@Released", ReleasedDate.Date)
             For Each lRow As DataRow In lReceipts.Rows
                 Dim lTrans As New cTransaction(_DB, TryCast(GlobalClass, cGlobal))
-                If Not lTrans.Load(CIntFromObj(lRow(0))) Then Continue For
+                If lTrans.Load(CIntFromObj(lRow(0))) = 0 Then Continue For
                 lTrans.ReverseTransaction(_DB.GetCurrentDateTime, lUserID, True)
                 lTrans.eStatus = eTransactionStatus.Modified
                 lTrans.Save()

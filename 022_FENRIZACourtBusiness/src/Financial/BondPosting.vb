@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _PostTransaction Is Nothing OrElse _PostTransaction.TransactionID <> PostTransactionID Then
                     _PostTransaction = New cTransaction(_DB, TryCast(GlobalClass, cGlobal))
-                    If PostTransactionID <= 0 OrElse Not _PostTransaction.Load(PostTransactionID) Then _PostTransaction = Nothing
+                    If PostTransactionID <= 0 OrElse _PostTransaction.Load(PostTransactionID) = 0 Then _PostTransaction = Nothing
                 End If
                 Return _PostTransaction
             End Get

@@ -9,7 +9,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _Party Is Nothing OrElse _Party.ID <> PartyID Then
                     _Party = New cParty(_DB)
-                    If PartyID <= 0 OrElse Not _Party.Load(PartyID) Then _Party = Nothing
+                    If PartyID <= 0 OrElse _Party.Load(PartyID) = 0 Then _Party = Nothing
                 End If
                 Return _Party
             End Get

@@ -430,7 +430,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _AssignedTo Is Nothing OrElse _AssignedTo.ID <> AssignedToPartyID Then
                     _AssignedTo = New cParty(_DB)
-                    If AssignedToPartyID <= 0 OrElse Not _AssignedTo.Load(AssignedToPartyID) Then _AssignedTo = Nothing
+                    If AssignedToPartyID <= 0 OrElse _AssignedTo.Load(AssignedToPartyID) = 0 Then _AssignedTo = Nothing
                 End If
                 Return _AssignedTo
             End Get

@@ -23,7 +23,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _CaseCharge Is Nothing OrElse _CaseCharge.ID <> CaseChargeID Then
                     _CaseCharge = New cCaseCharge(_DB)
-                    If CaseChargeID <= 0 OrElse Not _CaseCharge.Load(CaseChargeID) Then _CaseCharge = Nothing
+                    If CaseChargeID <= 0 OrElse _CaseCharge.Load(CaseChargeID) = 0 Then _CaseCharge = Nothing
                 End If
                 Return _CaseCharge
             End Get
@@ -36,7 +36,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _CaseProcessAction Is Nothing OrElse _CaseProcessAction.ID <> CaseProcessActionID Then
                     _CaseProcessAction = New cCaseProcessAction(_DB)
-                    If CaseProcessActionID <= 0 OrElse Not _CaseProcessAction.Load(CaseProcessActionID) Then _CaseProcessAction = Nothing
+                    If CaseProcessActionID <= 0 OrElse _CaseProcessAction.Load(CaseProcessActionID) = 0 Then _CaseProcessAction = Nothing
                 End If
                 Return _CaseProcessAction
             End Get
@@ -70,7 +70,7 @@ Namespace FENRIZA.Court.Business
                 If _AssignedParentCase IsNot Nothing Then Return _AssignedParentCase
                 If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
                     _ParentCase = New cCase(_DB)
-                    If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
+                    If CaseID <= 0 OrElse _ParentCase.Load(CaseID) = 0 Then _ParentCase = Nothing
                 End If
                 Return _ParentCase
             End Get

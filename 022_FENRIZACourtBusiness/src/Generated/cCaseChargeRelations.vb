@@ -63,7 +63,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _Citation Is Nothing OrElse _Citation.ID <> CitationID Then
                     _Citation = New cCitation(_DB)
-                    If CitationID <= 0 OrElse Not _Citation.Load(CitationID) Then _Citation = Nothing
+                    If CitationID <= 0 OrElse _Citation.Load(CitationID) = 0 Then _Citation = Nothing
                 End If
                 Return _Citation
             End Get
@@ -76,7 +76,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _Restitution Is Nothing OrElse _Restitution.ID <> RestitutionID Then
                     _Restitution = New cRestitution(_DB)
-                    If RestitutionID <= 0 OrElse Not _Restitution.Load(RestitutionID) Then _Restitution = Nothing
+                    If RestitutionID <= 0 OrElse _Restitution.Load(RestitutionID) = 0 Then _Restitution = Nothing
                 End If
                 Return _Restitution
             End Get
@@ -102,7 +102,7 @@ Namespace FENRIZA.Court.Business
                 If lCase IsNot Nothing Then Return lCase
                 If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
                     _ParentCase = New cCase(_DB)
-                    If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
+                    If CaseID <= 0 OrElse _ParentCase.Load(CaseID) = 0 Then _ParentCase = Nothing
                 End If
                 Return _ParentCase
             End Get

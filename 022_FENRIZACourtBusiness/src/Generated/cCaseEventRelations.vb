@@ -27,7 +27,7 @@ Namespace FENRIZA.Court.Business
                 If lCase IsNot Nothing Then Return lCase
                 If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
                     _ParentCase = New cCase(_DB)
-                    If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
+                    If CaseID <= 0 OrElse _ParentCase.Load(CaseID) = 0 Then _ParentCase = Nothing
                 End If
                 Return _ParentCase
             End Get

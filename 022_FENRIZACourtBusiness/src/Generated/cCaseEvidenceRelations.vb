@@ -9,7 +9,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _Evidence Is Nothing OrElse _Evidence.ID <> EvidenceID Then
                     _Evidence = New cEvidence(_DB)
-                    If EvidenceID <= 0 OrElse Not _Evidence.Load(EvidenceID) Then _Evidence = Nothing
+                    If EvidenceID <= 0 OrElse _Evidence.Load(EvidenceID) = 0 Then _Evidence = Nothing
                 End If
                 Return _Evidence
             End Get
@@ -31,7 +31,7 @@ Namespace FENRIZA.Court.Business
                 If lCase IsNot Nothing Then Return lCase
                 If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
                     _ParentCase = New cCase(_DB)
-                    If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
+                    If CaseID <= 0 OrElse _ParentCase.Load(CaseID) = 0 Then _ParentCase = Nothing
                 End If
                 Return _ParentCase
             End Get

@@ -43,7 +43,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _Restitution Is Nothing OrElse _Restitution.ID <> RestitutionID Then
                     _Restitution = New cRestitution(_DB)
-                    If RestitutionID <= 0 OrElse Not _Restitution.Load(RestitutionID) Then _Restitution = Nothing
+                    If RestitutionID <= 0 OrElse _Restitution.Load(RestitutionID) = 0 Then _Restitution = Nothing
                 End If
                 Return _Restitution
             End Get
@@ -56,7 +56,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _RestitutionDetail Is Nothing OrElse _RestitutionDetail.ID <> RestitutionDetailID Then
                     _RestitutionDetail = New cRestitutionDetail(_DB)
-                    If RestitutionDetailID <= 0 OrElse Not _RestitutionDetail.Load(RestitutionDetailID) Then _RestitutionDetail = Nothing
+                    If RestitutionDetailID <= 0 OrElse _RestitutionDetail.Load(RestitutionDetailID) = 0 Then _RestitutionDetail = Nothing
                 End If
                 Return _RestitutionDetail
             End Get
@@ -78,7 +78,7 @@ Namespace FENRIZA.Court.Business
                 If lCase IsNot Nothing Then Return lCase
                 If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
                     _ParentCase = New cCase(_DB)
-                    If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
+                    If CaseID <= 0 OrElse _ParentCase.Load(CaseID) = 0 Then _ParentCase = Nothing
                 End If
                 Return _ParentCase
             End Get

@@ -9,7 +9,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _PartyAddress Is Nothing OrElse _PartyAddress.ID <> PartyAddressID Then
                     _PartyAddress = New cPartyAddress(_DB)
-                    If PartyAddressID <= 0 OrElse Not _PartyAddress.Load(PartyAddressID) Then _PartyAddress = Nothing
+                    If PartyAddressID <= 0 OrElse _PartyAddress.Load(PartyAddressID) = 0 Then _PartyAddress = Nothing
                 End If
                 Return _PartyAddress
             End Get

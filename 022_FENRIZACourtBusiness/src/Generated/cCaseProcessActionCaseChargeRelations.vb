@@ -9,7 +9,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _CaseCharge Is Nothing OrElse _CaseCharge.ID <> CaseChargeID Then
                     _CaseCharge = New cCaseCharge(_DB)
-                    If CaseChargeID <= 0 OrElse Not _CaseCharge.Load(CaseChargeID) Then _CaseCharge = Nothing
+                    If CaseChargeID <= 0 OrElse _CaseCharge.Load(CaseChargeID) = 0 Then _CaseCharge = Nothing
                 End If
                 Return _CaseCharge
             End Get

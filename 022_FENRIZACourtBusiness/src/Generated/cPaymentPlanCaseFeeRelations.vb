@@ -9,7 +9,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _CaseFee Is Nothing OrElse _CaseFee.ID <> CaseFeeID Then
                     _CaseFee = New cCaseFee(_DB)
-                    If CaseFeeID <= 0 OrElse Not _CaseFee.Load(CaseFeeID) Then _CaseFee = Nothing
+                    If CaseFeeID <= 0 OrElse _CaseFee.Load(CaseFeeID) = 0 Then _CaseFee = Nothing
                 End If
                 Return _CaseFee
             End Get
@@ -31,7 +31,7 @@ Namespace FENRIZA.Court.Business
                 If lCase IsNot Nothing Then Return lCase
                 If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
                     _ParentCase = New cCase(_DB)
-                    If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
+                    If CaseID <= 0 OrElse _ParentCase.Load(CaseID) = 0 Then _ParentCase = Nothing
                 End If
                 Return _ParentCase
             End Get

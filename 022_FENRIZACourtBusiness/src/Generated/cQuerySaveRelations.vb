@@ -9,7 +9,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _QueryField Is Nothing OrElse _QueryField.ID <> QueryFieldID Then
                     _QueryField = New cQueryField(_DB)
-                    If QueryFieldID <= 0 OrElse Not _QueryField.Load(QueryFieldID) Then _QueryField = Nothing
+                    If QueryFieldID <= 0 OrElse _QueryField.Load(QueryFieldID) = 0 Then _QueryField = Nothing
                 End If
                 Return _QueryField
             End Get

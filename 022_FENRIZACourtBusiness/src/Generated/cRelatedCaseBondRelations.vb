@@ -9,7 +9,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _CaseBond Is Nothing OrElse _CaseBond.ID <> CaseBondID Then
                     _CaseBond = New cCaseBond(_DB)
-                    If CaseBondID <= 0 OrElse Not _CaseBond.Load(CaseBondID) Then _CaseBond = Nothing
+                    If CaseBondID <= 0 OrElse _CaseBond.Load(CaseBondID) = 0 Then _CaseBond = Nothing
                 End If
                 Return _CaseBond
             End Get
@@ -31,7 +31,7 @@ Namespace FENRIZA.Court.Business
                 If lCase IsNot Nothing Then Return lCase
                 If _ParentCase Is Nothing OrElse _ParentCase.CaseID <> CaseID Then
                     _ParentCase = New cCase(_DB)
-                    If CaseID <= 0 OrElse Not _ParentCase.Load(CaseID) Then _ParentCase = Nothing
+                    If CaseID <= 0 OrElse _ParentCase.Load(CaseID) = 0 Then _ParentCase = Nothing
                 End If
                 Return _ParentCase
             End Get

@@ -47,7 +47,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If _PaymentPlan Is Nothing OrElse _PaymentPlan.ID <> PaymentPlanID Then
                     _PaymentPlan = New cPaymentPlan(_DB)
-                    If PaymentPlanID <= 0 OrElse Not _PaymentPlan.Load(PaymentPlanID) Then _PaymentPlan = Nothing
+                    If PaymentPlanID <= 0 OrElse _PaymentPlan.Load(PaymentPlanID) = 0 Then _PaymentPlan = Nothing
                 End If
                 Return _PaymentPlan
             End Get

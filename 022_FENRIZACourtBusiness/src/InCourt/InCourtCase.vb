@@ -177,7 +177,7 @@ Namespace FENRIZA.Court.Business
             Dim lPartyID As Integer
             If Not ShowSearchParty(lPartyID) OrElse lPartyID <= 0 Then Return Nothing
             Dim lParty As New cParty(Database, Me)
-            If Not lParty.Load(lPartyID) Then Return Nothing
+            If lParty.Load(lPartyID) = 0 Then Return Nothing
             If Not String.IsNullOrEmpty(pPartyTypeToExclude) AndAlso String.Equals(lParty.PrimaryPartyType, pPartyTypeToExclude, StringComparison.OrdinalIgnoreCase) Then Return Nothing
             Return lParty
         End Function
