@@ -14,6 +14,21 @@ Namespace FENRIZA.Court.Business
         range
         between_dates
         exists
+        ' The names the check, bond and evidence searches use; each search keeps its own values distinct.
+        EqualString
+        StartsWith = starts_with
+        EndsWith = ends_with
+        GreaterThanEqual = numeric_equal
+        BetweenValues = range
+        Between = between_dates
+        ExactMatch = EqualString
+        EqualTo = equal
+        BetweenInclusive = range
+        BetweenDates = between_dates
+        IsEqualTo = EqualString
+        IsNumericEqualTo = numeric_equal
+        BetweenDateOnly = range
+        NotUsed = none
     End Enum
 
     Partial Public Class cCheck

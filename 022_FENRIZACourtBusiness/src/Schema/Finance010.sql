@@ -1,0 +1,23 @@
+-- Columns and tables of the cashier, fee, bond, check and storage rules that the main program's
+-- (010) screens use (022 Finance010/). Loaded after Court.sql.
+ALTER TABLE tblFee ADD FeePaymentPriority INT NULL
+GO
+ALTER TABLE tblFee ADD AddBasedOnEffectiveDates BIT NULL
+GO
+ALTER TABLE tblFee ADD EffectiveDateCompareField NVARCHAR(255) NULL
+GO
+ALTER TABLE tblFeeDisbursement ADD AgencyID INT NULL
+GO
+ALTER TABLE tblFeeDisbursement ADD JurisdictionID INT NULL
+GO
+ALTER TABLE tblFeeDisbursement ADD FeeBasedOn NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCourtTypeFee ADD InterestType INT NULL
+GO
+CREATE TABLE tblInterestRate (
+    InterestRateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BeginDate DATETIME NULL,
+    EndDate DATETIME NULL,
+    InterestRate DECIMAL(18,6) NULL
+)
+GO
