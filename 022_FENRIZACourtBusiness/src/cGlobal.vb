@@ -198,9 +198,12 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property PartyOfficers_Active As List(Of cPartyOfficer)
+        ''' <summary>The active officers, as a list that the citation entry's officer boxes translate through.</summary>
+        Public ReadOnly Property PartyOfficers_Active As cPartyOfficers
             Get
-                Return PartyOfficers.ActiveParties
+                Dim lActive As New cPartyOfficers With {._DB = DataLayer.DataBase}
+                lActive.LoadBySQL("SELECT * FROM tblParty WHERE PrimaryPartyType = 'OFF' AND Active = 1 ORDER BY PartyCode")
+                Return lActive
             End Get
         End Property
 

@@ -247,6 +247,7 @@ Public Class SettingsAndRightsTests
         Assert.True(lRights.CanUpdate("Cashier"))
         Assert.False(lRights.CanAdd("Cashier"))
         Assert.False(lRights.CanAccess("Unknown"))
+        Assert.True(lRights.CanAccess(""))
         Assert.False(lRights.Exists("Unknown"))
     End Sub
 

@@ -120,7 +120,9 @@ Namespace FENRIZALib
             Return If(lRight Is Nothing, FENRIZARight.PermissionEnum.NoAccess, lRight.RightPermission)
         End Function
 
+        ''' <summary>Whether the right grants at least read access; an item that names no right needs none.</summary>
         Public Function CanAccess(ByVal pRightName As String) As Boolean
+            If String.IsNullOrWhiteSpace(pRightName) Then Return True
             Return Permission(pRightName) >= FENRIZARight.PermissionEnum.ReadOnly
         End Function
 

@@ -127,6 +127,15 @@ Namespace FENRIZA.SharedRemoting
             Return Me
         End Function
 
+        Public Function ToBaseCollection() As IPTGBaseClassCollection
+            Return Me
+        End Function
+
+        ''' <summary>Takes out the item at that place, as Remove does.</summary>
+        Public Sub RemoveAt(ByVal pIndex As Integer)
+            Remove(_Items(pIndex))
+        End Sub
+
         ''' <summary>The items as a Collection(Of T) over the same list, for callers that take one.</summary>
         Public Shared Widening Operator CType(ByVal pCollection As FENRIZABaseClassCollection(Of T)) As System.Collections.ObjectModel.Collection(Of T)
             Return New System.Collections.ObjectModel.Collection(Of T)(pCollection._Items)

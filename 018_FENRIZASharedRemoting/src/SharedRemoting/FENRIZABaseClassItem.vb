@@ -246,6 +246,11 @@ Namespace FENRIZA.SharedRemoting
             OnValueChanged(FindProperty(pFieldName)?.Name, pFieldName)
         End Sub
 
+        ''' <summary>Raises the change events for a property on behalf of a screen.</summary>
+        Public Sub RaiseThePropertyChangedEvent(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
+            OnValueChanged(e.PropertyName, e.PropertyName)
+        End Sub
+
         Protected Overridable Sub OnValueChanged(ByVal pPropertyName As String, ByVal pFieldName As String)
             Dim lName As String = If(pPropertyName, pFieldName)
             RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs(lName))
@@ -400,10 +405,22 @@ Namespace FENRIZA.SharedRemoting
         Public Function GetChildCollection(ByVal pItemType As Type, Optional ByVal pLoad As Boolean = True) As List(Of IPTGBaseClassCollection)
             Dim lResult As New List(Of IPTGBaseClassCollection)
             For Each lProp As PropertyDescriptor In GetChildForeignKeyProperties()
+                If Not pLoad AndAlso Not ChildLoaded(lProp.Name) Then Continue For
                 Dim lColl As IPTGBaseClassCollection = TryCast(lProp.GetValue(Me), IPTGBaseClassCollection)
                 If lColl IsNot Nothing AndAlso pItemType.IsAssignableFrom(lColl.GetSingleItemType) Then lResult.Add(lColl)
             Next
             Return lResult
+        End Function
+
+        ''' <summary>Whether the child collection of that property was loaded (its field _Name is set); True when it keeps no such field.</summary>
+        Private Function ChildLoaded(ByVal pPropertyName As String) As Boolean
+            Dim lType As Type = Me.GetType
+            Do While lType IsNot Nothing
+                Dim lField As FieldInfo = lType.GetField("_" & pPropertyName, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+                If lField IsNot Nothing Then Return lField.GetValue(Me) IsNot Nothing
+                lType = lType.BaseType
+            Loop
+            Return True
         End Function
 
         Protected Function GetChildCollections() As List(Of IPTGBaseClassCollection)

@@ -226,10 +226,6 @@ Namespace FENRIZA.Court.Business
             Return Me.Select(Function(f) f.FeePaymentPriority).DefaultIfEmpty(0).Min
         End Function
 
-        Public Sub RemoveAt(ByVal pIndex As Integer)
-            Remove(Me(pIndex))
-        End Sub
-
         ''' <summary>The interest the fees accrue a day now.</summary>
         Public Function CurrentPerdiemRate() As Decimal
             Return Me.Sum(Function(f) f.PerdiemRate)

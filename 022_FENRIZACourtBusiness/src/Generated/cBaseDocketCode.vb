@@ -113,12 +113,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property PromptDialogue As Boolean
+        <DBColumn("nvarchar")>
+        Public Overridable Property PromptDialogue As String
             Get
-                Return CBoolFromObj(GetValue("PromptDialogue"))
+                Return CStrFromObj(GetValue("PromptDialogue"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As String)
                 SetValue("PromptDialogue", value)
             End Set
         End Property

@@ -283,12 +283,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("int")>
-        Public Overridable Property InmateID As Integer
+        <DBColumn("nvarchar")>
+        Public Overridable Property InmateID As String
             Get
-                Return CIntFromObj(GetValue("InmateID"))
+                Return CStrFromObj(GetValue("InmateID"))
             End Get
-            Set(ByVal value As Integer)
+            Set(ByVal value As String)
                 SetValue("InmateID", value)
             End Set
         End Property

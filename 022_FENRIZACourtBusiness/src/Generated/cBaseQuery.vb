@@ -336,12 +336,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property ExportFieldNames As Boolean
+        <DBColumn("nvarchar")>
+        Public Overridable Property ExportFieldNames As String
             Get
-                Return CBoolFromObj(GetValue("ExportFieldNames"))
+                Return CStrFromObj(GetValue("ExportFieldNames"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As String)
                 SetValue("ExportFieldNames", value)
             End Set
         End Property
