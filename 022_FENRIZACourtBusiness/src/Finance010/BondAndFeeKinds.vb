@@ -6,6 +6,7 @@ Namespace FENRIZA.Court.Business
     Public Enum eBondStatus
         NewBondNotPosted = cCaseBond.eBondStatus.NewBondNotPosted
         FilingPending = cCaseBond.eBondStatus.FilingPending
+        Issued = cCaseBond.eBondStatus.Issued
         eIssued = cCaseBond.eBondStatus.Issued
         Receipted = cCaseBond.eBondStatus.Receipted
         Posted = cCaseBond.eBondStatus.Posted
@@ -19,13 +20,24 @@ Namespace FENRIZA.Court.Business
         PostBond = cCaseBond.eBondStatus.Posted
     End Enum
 
-    ''' <summary>The fee types (tblFee.FeeType) the fee grid names without cBaseFee.</summary>
+    ''' <summary>The fee types (tblFee.FeeType, as cBaseFee.FeeTypes) the fee screens name without cBaseFee.</summary>
     Public Enum FeeTypes
         CaseFee = cBaseFee.FeeTypes.CaseFee
         Fine = cBaseFee.FeeTypes.Fine
+        Restitution = cBaseFee.FeeTypes.Restitution
+        Bond = cBaseFee.FeeTypes.Bond
+        Arrest = cBaseFee.FeeTypes.Arrest
+        Drawdown = cBaseFee.FeeTypes.Drawdown
+        PaymentAgreement = cBaseFee.FeeTypes.PaymentAgreement
+        PaymentPlan = cBaseFee.FeeTypes.PaymentPlan
+        Voucher = cBaseFee.FeeTypes.Voucher
         CaseInfraction = cBaseFee.FeeTypes.CaseInfraction
         ChargeInfraction = cBaseFee.FeeTypes.ChargeInfraction
         ChargeSetFine = cBaseFee.FeeTypes.ChargeSetFine
+        Fine_Variable_Count = cBaseFee.FeeTypes.Fine_Variable_Count
+        Flat_Amount = cBaseFee.FeeTypes.Flat_Amount
+        Percent = cBaseFee.FeeTypes.Percent
+        TrafficSchool = cBaseFee.FeeTypes.TrafficSchool
     End Enum
 
     ''' <summary>The fee types whose fees may be deleted though paid.</summary>
