@@ -21,3 +21,7 @@ CREATE TABLE tblInterestRate (
     InterestRate DECIMAL(18,6) NULL
 )
 GO
+ALTER TABLE tblCheckApproval ADD ApprovalDate DATETIME NULL
+GO
+ALTER TABLE tblCheckApproval ADD PartyID INT NULL
+GO
