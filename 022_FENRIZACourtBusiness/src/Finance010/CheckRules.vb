@@ -87,7 +87,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The first of the account's levels (in pSort order) that has not approved the check; Nothing when all have.</summary>
         Public Function LoadNextCheckAccountApprovalLevel(Optional ByVal pSort As String = "ASC") As cCheckAccountApprovalLevel
-            Dim lApproved As List(Of Integer) = Table(_DB, "SELECT CheckAccountApprovalLevelID FROM tblCheckApproval WHERE CheckID = @CheckID AND Status = 'APPROVED'", "@CheckID", CheckID).
+            Dim lApproved As List(Of Integer) = Table(_DB, "SELECT CheckAccountApprovalLevelID FROM tblCheckApproval WHERE CheckID = @CheckID AND Status = 'ACCEPT'", "@CheckID", CheckID).
                 Rows.Cast(Of DataRow).Select(Function(r) CIntFromObj(r(0))).ToList
             Return LoadRequiredCheckAccountApprovalLevels(pSort).FirstOrDefault(Function(l) Not lApproved.Contains(l.CheckAccountApprovalLevelID))
         End Function
@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The check's approval entries: date, level, user, status, whether it was then ready to print, comment.</summary>
         Public Function LoadPrintApprovalHistory() As DataTable
-            Dim lRows As DataTable = Table(_DB, "SELECT a.ApprovalDate, a.PartyID, a.Status, a.Comment, l.ApprovalLevelText, cal.ApprovalLevel FROM tblCheckApproval a " &
+            Dim lRows As DataTable = Table(_DB, "SELECT a.CreateDate, a.CreateByUserID, a.Status, a.Comment, l.ApprovalLevelText, cal.ApprovalLevel FROM tblCheckApproval a " &
                 "LEFT JOIN tblCheckAccountApprovalLevel cal ON cal.CheckAccountApprovalLevelID = a.CheckAccountApprovalLevelID LEFT JOIN tblApprovalLevel l ON l.ApprovalLevelID = cal.ApprovalLevelID " &
                 "WHERE a.CheckID = @CheckID ORDER BY a.CheckApprovalID", "@CheckID", CheckID)
             Dim lTop As Integer = LoadRequiredCheckAccountApprovalLevels("DESC").Select(Function(l) l.ApprovalLevel).DefaultIfEmpty(0).First
@@ -109,9 +109,9 @@ Namespace FENRIZA.Court.Business
             Next
             For Each lRow As DataRow In lRows.Rows
                 Dim lStatus As String = CStrFromObj(lRow("Status"))
-                Dim lPartyID As Integer = CIntFromObj(lRow("PartyID"))
-                lHistory.Rows.Add(CDateFromObj(lRow("ApprovalDate")).ToString("g"), CStrFromObj(lRow("ApprovalLevelText")), If(lPartyID > 0, cParty.GetPartyDisplayName(lPartyID, _DB), ""),
-                    lStatus, If(String.Equals(lStatus, "APPROVED", StringComparison.OrdinalIgnoreCase) AndAlso CIntFromObj(lRow("ApprovalLevel")) >= lTop, "Yes", "No"), CStrFromObj(lRow("Comment")))
+                Dim lPartyID As Integer = CIntFromObj(lRow("CreateByUserID"))
+                lHistory.Rows.Add(CDateFromObj(lRow("CreateDate")).ToString("g"), CStrFromObj(lRow("ApprovalLevelText")), If(lPartyID > 0, cParty.GetPartyDisplayName(lPartyID, _DB), ""),
+                    lStatus, If(String.Equals(lStatus, "ACCEPT", StringComparison.OrdinalIgnoreCase) AndAlso CIntFromObj(lRow("ApprovalLevel")) >= lTop, "Yes", "No"), CStrFromObj(lRow("Comment")))
             Next
             Return lHistory
         End Function
@@ -144,6 +144,29 @@ Namespace FENRIZA.Court.Business
             Next
         End Sub
 
+    End Class
+
+    ''' <summary>An approval entry is dated and signed by who made it when it is stored.</summary>
+    Partial Public Class cCheckApproval
+        <DBColumn("datetime")>
+        Public Property CreateDate As Date
+            Get
+                Return CDateFromObj(GetValue("CreateDate"))
+            End Get
+            Set(ByVal value As Date)
+                SetValue("CreateDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            End Set
+        End Property
+
+        <DBColumn("int")>
+        Public Property CreateByUserID As Integer
+            Get
+                Return CIntFromObj(GetValue("CreateByUserID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("CreateByUserID", value)
+            End Set
+        End Property
     End Class
 
     Partial Public Class cCheckDetails

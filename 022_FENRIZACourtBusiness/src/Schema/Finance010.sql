@@ -21,7 +21,7 @@ CREATE TABLE tblInterestRate (
     InterestRate DECIMAL(18,6) NULL
 )
 GO
-ALTER TABLE tblCheckApproval ADD ApprovalDate DATETIME NULL
+ALTER TABLE tblCheckApproval ADD CreateDate DATETIME NULL
 GO
-ALTER TABLE tblCheckApproval ADD PartyID INT NULL
+ALTER TABLE tblCheckApproval ADD CreateByUserID INT NULL
 GO
