@@ -221,6 +221,7 @@ Partial Public Class ImageViewer
     ''' documents.
     ''' </summary>
     Private Function GetPageCount() As Integer
+        If Documents Is Nothing Then Return 0
         If Not IsPDF Then
             Return Documents.Count
         Else
