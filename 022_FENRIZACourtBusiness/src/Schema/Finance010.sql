@@ -25,3 +25,5 @@ ALTER TABLE tblCheckApproval ADD CreateDate DATETIME NULL
 GO
 ALTER TABLE tblCheckApproval ADD CreateByUserID INT NULL
 GO
+ALTER TABLE tblTransactionDetail ADD WaivedRelatedFees NVARCHAR(MAX) NULL
+GO
