@@ -334,3 +334,30 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseParties
+        Public Function ContainsCasePartyType(ByVal pCasePartyType As String) As Boolean
+            Return CountByPartyType(pCasePartyType) > 0
+        End Function
+
+        ''' <summary>Whether any party of the case has a confidential address.</summary>
+        Public Shared Function HasConfidentialAddress(ByVal pCaseID As Integer, Optional ByVal pDB As FENRIZADataBase = Nothing) As Boolean
+            Return CIntFromObj(Scalar(DB(pDB), "SELECT COUNT(*) FROM tblPartyAddress a INNER JOIN tblCaseParty cp ON cp.PartyID = a.PartyID WHERE cp.CaseID = @CaseID AND a.Confidential = 1", "@CaseID", pCaseID)) > 0
+        End Function
+    End Class
+
+    Partial Public Class cParty
+        ''' <summary>"F. Last" of the party's newest name; a business's name alone.</summary>
+        Public ReadOnly Property DisplayName_FirstInitialLastName As String
+            Get
+                Dim lName As cPartyName = PrimaryPartyName
+                If lName Is Nothing Then Return ""
+                Dim lFirst As String = If(lName.FirstName, "").Trim
+                Return If(lFirst.Length = 0, If(lName.LastOrBusinessName, "").Trim, lFirst.Substring(0, 1) & ". " & If(lName.LastOrBusinessName, "").Trim)
+            End Get
+        End Property
+    End Class
+
+End Namespace
