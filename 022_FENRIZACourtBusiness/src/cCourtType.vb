@@ -6,11 +6,11 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cSequenceNumber
 
         ''' <summary>The court types that number their cases with this sequence.</summary>
-        Public ReadOnly Property UsedByCourtTypes As List(Of cCourtType)
+        Public ReadOnly Property UsedByCourtTypes As cCourtTypes
             Get
                 Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
-                If lGlobals Is Nothing Then Return New List(Of cCourtType)
-                Return lGlobals.CourtTypes.Where(Function(c) c.SequenceNumberID = SequenceNumberID).ToList
+                If lGlobals Is Nothing Then Return New cCourtTypes
+                Return lGlobals.CourtTypes.Subset(Of cCourtTypes)(lGlobals.CourtTypes.Where(Function(c) c.SequenceNumberID = SequenceNumberID))
             End Get
         End Property
 

@@ -131,6 +131,19 @@ Namespace FENRIZA.SharedRemoting
             Return Me
         End Function
 
+        ''' <summary>A new collection of that kind holding those items; they stay owned by their own collection.</summary>
+        Public Function Subset(Of TC As {FENRIZABaseClassCollection(Of T), New})(ByVal pItems As IEnumerable(Of T)) As TC
+            Dim lResult As New TC
+            lResult._DB = _DB
+            Dim lBase As FENRIZABaseClassCollection(Of T) = lResult
+            For Each lItem As T In pItems
+                lBase._Items.Add(lItem)
+                lBase._Sequence(lItem) = lBase._NextSequence
+                lBase._NextSequence += 1
+            Next
+            Return lResult
+        End Function
+
         ''' <summary>Takes out the item at that place, as Remove does.</summary>
         Public Sub RemoveAt(ByVal pIndex As Integer)
             Remove(_Items(pIndex))

@@ -451,6 +451,11 @@ Namespace FENRIZA.Court.Business
             Return CourtTypePresentation
         End Function
 
+        ''' <summary>The presentation for a case type: the court type's one.</summary>
+        Public Function Presentation(ByVal pCaseTypeID As Integer) As cCourtTypePresentation
+            Return CourtTypePresentation
+        End Function
+
         ''' <summary>The court type's presentation as a list (of one, or none).</summary>
         Public ReadOnly Property CourtTypePresentations As cCourtTypePresentations
             Get
@@ -566,9 +571,9 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCourtTypes
 
-        Public Function GetCodeByID(ByVal pCourtTypeID As Integer) As String
+        Public Function GetCodeByID(ByVal pCourtTypeID As Integer, Optional ByVal pDefault As String = "") As String
             Dim lType As cCourtType = GetByID(pCourtTypeID)
-            Return If(lType Is Nothing, "", lType.CourtTypeCode)
+            Return If(lType Is Nothing, pDefault, lType.CourtTypeCode)
         End Function
 
         Public Function GetDescriptionByID(ByVal pCourtTypeID As Integer) As String

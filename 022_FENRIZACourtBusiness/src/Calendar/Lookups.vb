@@ -91,9 +91,9 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>The batch types the user may work (their right, where they name one).</summary>
-        Public Function GetByPermissions() As List(Of cScanBatchType)
+        Public Function GetByPermissions() As cScanBatchTypes
             Dim lUser As FENRIZALib.FENRIZAUser = _DB.CurrentUser
-            Return Me.Where(Function(t) String.IsNullOrEmpty(t.RightName) OrElse (lUser IsNot Nothing AndAlso lUser.Rights.CanAccess(t.RightName))).ToList
+            Return Subset(Of cScanBatchTypes)(Me.Where(Function(t) String.IsNullOrEmpty(t.RightName) OrElse (lUser IsNot Nothing AndAlso lUser.Rights.CanAccess(t.RightName))))
         End Function
 
     End Class

@@ -173,15 +173,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property WaivedFees As Decimal
-            Get
-                Return If(CaseFee Is Nothing, 0D, CaseFee.WaivedAmount)
-            End Get
-        End Property
+        ''' <summary>The related fees (by case fee ID) that the cashier waives with this one.</summary>
+        Public ReadOnly Property WaivedFees As New List(Of Integer)
 
+        ''' <summary>WaivedFees as the transaction detail keeps them: "1,2,3".</summary>
         Public ReadOnly Property WaivedFeesString As String
             Get
-                Return If(WaivedFees = 0, "", WaivedFees.ToString("N2"))
+                Return String.Join(",", WaivedFees)
             End Get
         End Property
 
@@ -344,10 +342,15 @@ Namespace FENRIZA.Court.Business
             MaxAmountCanPayOnCase = pAmount
         End Sub
 
-        ''' <summary>Sets what may be paid on the case without raising Update.</summary>
-        Public Sub MaxAmountCanPayOnCaseSilent(ByVal pAmount As Decimal)
-            _Max = pAmount
-        End Sub
+        ''' <summary>What may be paid on the case, set without raising Update.</summary>
+        Public Property MaxAmountCanPayOnCaseSilent As Decimal
+            Get
+                Return _Max
+            End Get
+            Set(ByVal value As Decimal)
+                _Max = value
+            End Set
+        End Property
 
         Public Function ContainsFee(ByVal pFeeID As Integer) As Boolean
             Return Fees.Any(Function(f) f.FeeID = pFeeID)
@@ -715,9 +718,12 @@ Namespace FENRIZA.Court.Business
             ApplyPayments(If(pGlobals, _Globals), True)
         End Sub
 
-        Public Sub DisposePaymentPlan()
-            PaymentPlan = Nothing
-        End Sub
+        ''' <summary>Set when the transaction lets go of the case's payment plan: the plan is dropped.</summary>
+        Public WriteOnly Property DisposePaymentPlan As Boolean
+            Set(ByVal value As Boolean)
+                If value Then PaymentPlan = Nothing
+            End Set
+        End Property
 
         Public Sub Dispose() Implements IDisposable.Dispose
             For Each lItem As cCaseMasterFinancial In Items

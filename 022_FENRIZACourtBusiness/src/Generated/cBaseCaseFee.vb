@@ -213,13 +213,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property UseThisDateForCalculatingFeeInstead As Boolean
+        <DBColumn("datetime")>
+        Public Overridable Property UseThisDateForCalculatingFeeInstead As Date
             Get
-                Return CBoolFromObj(GetValue("UseThisDateForCalculatingFeeInstead"))
+                Return CDateFromObj(GetValue("UseThisDateForCalculatingFeeInstead"))
             End Get
-            Set(ByVal value As Boolean)
-                SetValue("UseThisDateForCalculatingFeeInstead", value)
+            Set(ByVal value As Date)
+                SetValue("UseThisDateForCalculatingFeeInstead", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

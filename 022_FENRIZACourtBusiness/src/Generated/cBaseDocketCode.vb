@@ -93,12 +93,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("varbinary")>
-        Public Overridable Property DefaultImage As Byte()
+        <DBColumn("nvarchar")>
+        Public Overridable Property DefaultImage As String
             Get
-                Return CType(GetValue("DefaultImage"), Byte())
+                Return CStrFromObj(GetValue("DefaultImage"))
             End Get
-            Set(ByVal value As Byte())
+            Set(ByVal value As String)
                 SetValue("DefaultImage", value)
             End Set
         End Property

@@ -73,23 +73,25 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property FileContent As String
+        <DBColumn("varbinary")>
+        Public Overridable Property FileContent As Byte()
             Get
-                Return CStrFromObj(GetValue("FileContent"))
+                Return CType(GetValue("FileContent"), Byte())
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Byte())
                 SetValue("FileContent", value)
             End Set
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property UniqueId As String
+        Public Overridable Property UniqueId As Guid
             Get
-                Return CStrFromObj(GetValue("UniqueId"))
+                Dim lID As Guid
+                Guid.TryParse(CStrFromObj(GetValue("UniqueId")), lID)
+                Return lID
             End Get
-            Set(ByVal value As String)
-                SetValue("UniqueId", value)
+            Set(ByVal value As Guid)
+                SetValue("UniqueId", value.ToString)
             End Set
         End Property
 

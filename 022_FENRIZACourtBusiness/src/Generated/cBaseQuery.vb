@@ -326,12 +326,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property WordForm As String
+        <DBColumn("bit")>
+        Public Overridable Property WordForm As Boolean
             Get
-                Return CStrFromObj(GetValue("WordForm"))
+                Return CBoolFromObj(GetValue("WordForm"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("WordForm", value)
             End Set
         End Property
