@@ -284,3 +284,34 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCase
+        ''' <summary>The logins of the users who have the case open (tblUserActiveCase), the current user only with pIncludeMe.</summary>
+        Public Function GetActiveUsersInCase(ByVal pIncludeMe As Boolean) As List(Of String)
+            If IsNew Then Return New List(Of String)
+            Dim lMe As Integer = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
+            Return Table(_DB, "SELECT DISTINCT p.UserLogin FROM tblUserActiveCase u INNER JOIN tblParty p ON p.PartyID = u.PartyID WHERE u.CaseID = @CaseID AND (u.PartyID <> @Me OR @IncludeMe = 1) ORDER BY p.UserLogin",
+                         "@CaseID", CaseID, "@Me", lMe, "@IncludeMe", If(pIncludeMe, 1, 0)).Rows.Cast(Of DataRow).Select(Function(r) CStrFromObj(r(0))).Where(Function(l) l.Length > 0).ToList
+        End Function
+
+        Public Function GetOtherActiveUsersChecker() As CaseOtherActiveUsersChecker
+            Return New CaseOtherActiveUsersChecker(Me)
+        End Function
+    End Class
+
+    ''' <summary>Asks, each time, which other users have a case open (the case screen's timer).</summary>
+    Public Class CaseOtherActiveUsersChecker
+        Private ReadOnly _Case As cCase
+
+        Public Sub New(ByVal pCase As cCase)
+            _Case = pCase
+        End Sub
+
+        Public Function GetOtherActiveCaseUsers() As List(Of String)
+            Return _Case.GetActiveUsersInCase(False)
+        End Function
+    End Class
+
+End Namespace
