@@ -375,3 +375,21 @@ ALTER TABLE tblCase ADD WaiveSpeedyTrial BIT NULL
 GO
 ALTER TABLE tblCase ADD D6ClearanceFormPrinted BIT NULL
 GO
+ALTER TABLE tblCourtTypeCourtResultReport ADD CaseEventUse INT NULL
+GO
+ALTER TABLE tblCourtTypePresentation ADD Probate BIT NULL
+GO
+ALTER TABLE tblCourtTypePresentation ADD PartyImages BIT NULL
+GO
+ALTER TABLE tblCourtTypePresentation ADD EFileParcel BIT NULL
+GO
+ALTER TABLE tblCourtTypePresentation ADD CourtAppearanceOnChargeGrid BIT NULL
+GO
+ALTER TABLE tblCourtTypePresentation ADD Claimants BIT NULL
+GO
+ALTER TABLE tblCourtTypePresentation ADD CaseTypeID INT NULL
+GO
+ALTER TABLE tblCourtTypeDocketCodeRedact ADD DontSendToRedaction BIT NULL
+GO
+ALTER TABLE tblCourtType ADD ShowReferenceNumberOnDockets BIT NULL
+GO
