@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     ''' <summary>A text shown in a combo box with the value it stands for.</summary>
-    Public Class cComboItem
+    Partial Public Class cComboItem
         Public Property Display As String
         Public Property Value As Object
 

@@ -27,3 +27,27 @@ ALTER TABLE tblCheckApproval ADD CreateByUserID INT NULL
 GO
 ALTER TABLE tblTransactionDetail ADD WaivedRelatedFees NVARCHAR(MAX) NULL
 GO
+ALTER TABLE tblCaseBond ADD OriginalCaseNumber NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBond ADD OriginalCharge NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBond ADD PostCaseDocketID INT NULL
+GO
+ALTER TABLE tblCaseBondActionTaken ADD CaseBondID INT NULL
+GO
+ALTER TABLE tblCaseBondActionTaken ADD BondActionID INT NULL
+GO
+ALTER TABLE tblCaseBondActionTaken ADD ActionDate DATETIME NULL
+GO
+ALTER TABLE tblCaseBondActionTaken ADD ClerkLogin NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBondActionTaken ADD UndoClerkLogin NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseBondActionTakenTransaction ADD TransactionID INT NULL
+GO
+ALTER TABLE tblStorageItemGroup ADD MemberDescription NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStorageItemType ADD SwipeFormat NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStorageItemType ADD SwipeQueryKey NVARCHAR(255) NULL
+GO
