@@ -94,3 +94,23 @@ CREATE TABLE tblEFilePartyAddress (
     Zip NVARCHAR(255) NULL
 )
 GO
+ALTER TABLE tblDocument ADD Hidden BIT NULL
+GO
+ALTER TABLE tblCaseDocket ADD DocumentAction INT NULL
+GO
+ALTER TABLE tblCaseDocket ADD VORRequestedEmail NVARCHAR(255) NULL
+GO
+ALTER TABLE tblDocketCode ADD PromptForExpectedPageCount BIT NULL
+GO
+ALTER TABLE tblDocketCode ADD AutoPrintDocketLabel BIT NULL
+GO
+CREATE TABLE tbleRecord (
+    eRecordID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseDocketID INT NULL,
+    DocumentType NVARCHAR(255) NULL,
+    Names NVARCHAR(MAX) NULL,
+    DateSubmitted DATETIME NULL,
+    RecordDate DATETIME NULL,
+    DocumentRequestDate DATETIME NULL
+)
+GO
