@@ -114,3 +114,18 @@ CREATE TABLE tbleRecord (
     DocumentRequestDate DATETIME NULL
 )
 GO
+ALTER TABLE tblEvidence ADD PurgeDocumentationComplete BIT NULL
+GO
+ALTER TABLE tblPurge ADD PurgeDispositionNumber NVARCHAR(255) NULL
+GO
+ALTER TABLE tblPurge ADD SizeAtDisk DECIMAL(18,0) NULL
+GO
+ALTER TABLE tblPurge ADD CreateDate DATETIME NULL
+GO
+CREATE TABLE tblStorageItemTypePurgeDocumentation (
+    StorageItemTypePurgeDocumentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StorageItemTypeID INT NULL,
+    Code NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL
+)
+GO

@@ -45,7 +45,7 @@ Namespace FENRIZA.Court.Business
     End Interface
 
     ''' <summary>An item that retention purges, with the documentation of its purge (a case, an evidence item).</summary>
-    Public Interface IPurgeItem
+    Partial Public Interface IPurgeItem
     End Interface
 
     ''' <summary>A storage item found by a search, with the case number and court type shown beside it.</summary>
