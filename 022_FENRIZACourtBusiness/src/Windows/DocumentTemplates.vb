@@ -74,7 +74,7 @@ Namespace FENRIZA.Court.Business
 
     ''' <summary>A document template filled for a case: the version that is edited, queued, signed and completed.</summary>
     <FENRIZATableInfo("tblDocumentTemplateVersion")>
-    Public Class cDocumentTemplateVersion
+    Partial Public Class cDocumentTemplateVersion
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

@@ -1,0 +1,264 @@
+' The Word forms of the main program (010): a template version's fields read from its document
+' and filled from the record it is made for, kept as JSON, written into the document («Field»
+' marks of the RTF text), and the version queued, signed and completed as a docket's document.
+Imports System.Drawing
+Imports System.Runtime.Serialization.Json
+Imports System.Text
+
+Namespace FENRIZA.Court.Business
+
+    Public NotInheritable Class BaseDocumentTemplate
+
+        Private Shared ReadOnly FieldMark As New RegularExpressions.Regex("«([^«»]+)»|\\'ab(.+?)\\'bb|MERGEFIELD\s+""?([\w\.]+)")
+
+        Private Shared Function Serializer() As DataContractJsonSerializer
+            Return New DataContractJsonSerializer(GetType(DocumentTemplateInformation), New DataContractJsonSerializerSettings With {.UseSimpleDictionaryFormat = True})
+        End Function
+
+        ''' <summary>The fields and lists with their values as JSON (the version's FieldList).</summary>
+        Public Shared Function GetJson(ByVal pData As DocumentTemplateInformation) As String
+            Using lStream As New IO.MemoryStream
+                Serializer.WriteObject(lStream, If(pData, New DocumentTemplateInformation))
+                Return Encoding.UTF8.GetString(lStream.ToArray)
+            End Using
+        End Function
+
+        Public Shared Function FromJson(ByVal pJson As String) As DocumentTemplateInformation
+            If String.IsNullOrWhiteSpace(pJson) Then Return New DocumentTemplateInformation
+            Using lStream As New IO.MemoryStream(Encoding.UTF8.GetBytes(pJson))
+                Return CType(Serializer.ReadObject(lStream), DocumentTemplateInformation)
+            End Using
+        End Function
+
+        ''' <summary>The document's text: the version keeps the file as Base64 (or as text itself).</summary>
+        Friend Shared Function ContentText(ByVal pFileContent As String) As String
+            If String.IsNullOrEmpty(pFileContent) Then Return ""
+            Try
+                Return Encoding.UTF8.GetString(Convert.FromBase64String(pFileContent))
+            Catch ex As FormatException
+                Return pFileContent
+            End Try
+        End Function
+
+        ''' <summary>The fields the document marks («Field»), each once, as the JSON of a version's FieldList.</summary>
+        Public Shared Function GetFieldListFromWord(ByVal pFileContent As String, ByVal pTemplate As Object) As String
+            Dim lData As New DocumentTemplateInformation
+            For Each lMatch As RegularExpressions.Match In FieldMark.Matches(ContentText(pFileContent))
+                Dim lName As String = FieldName(lMatch)
+                If lName.Length = 0 OrElse lData.SingleValues.Any(Function(v) v.Field = lName) Then Continue For
+                lData.SingleValues.Add(New DocumentTemplateFieldAndValue With {.Field = lName, .Display = lName, .Value = "", .TemplateField = New DocumentTemplateField With {.FieldName = lName, .FieldType = FieldTypeOf(lName).ToString}})
+            Next
+            Return GetJson(lData)
+        End Function
+
+        Private Shared Function FieldName(ByVal pMatch As RegularExpressions.Match) As String
+            Return (pMatch.Groups(1).Value & pMatch.Groups(2).Value & pMatch.Groups(3).Value).Trim
+        End Function
+
+        Private Shared Function FieldTypeOf(ByVal pName As String) As FieldType
+            If pName.IndexOf("Date", StringComparison.OrdinalIgnoreCase) >= 0 Then Return FieldType.Date
+            If pName.IndexOf("Amount", StringComparison.OrdinalIgnoreCase) >= 0 Then Return FieldType.Money
+            Return FieldType.Text
+        End Function
+
+        ''' <summary>
+        ''' The version's fields (its FieldList) with the values of the record of type pType and ID
+        ''' pID for those not yet filled: a field "Object.Field" or "Field" takes the record's field
+        ''' of that name.
+        ''' </summary>
+        Public Shared Function GetFields(ByVal pID As Integer, ByVal pTemplate As cDocumentTemplateVersion, ByVal pType As Type) As DocumentTemplateInformation
+            Dim lData As DocumentTemplateInformation = FromJson(pTemplate.FieldList)
+            Dim lItem As FENRIZABaseClassItem = Nothing
+            If pType IsNot Nothing AndAlso GetType(FENRIZABaseClassItem).IsAssignableFrom(pType) AndAlso pID > 0 Then
+                lItem = CType(Activator.CreateInstance(pType), FENRIZABaseClassItem)
+                lItem._DB = pTemplate._DB
+                If Not lItem.Load(pID) Then lItem = Nothing
+            End If
+            If lItem IsNot Nothing Then
+                For Each lValue As DocumentTemplateFieldAndValue In lData.SingleValues.Where(Function(v) String.IsNullOrEmpty(v.Value))
+                    Dim lName As String = RegularExpressions.Regex.Replace(If(lValue.Field, ""), "\.ToString\(.*\)$", "")
+                    lName = lName.Substring(lName.LastIndexOf("."c) + 1)
+                    If lName.Length > 0 AndAlso lItem.FieldExists(lName) Then lValue.Value = CStrFromObj(lItem.FieldByName(lName))
+                Next
+            End If
+            Return lData
+        End Function
+
+        ''' <summary>Gives every prompt of the version's template its (empty) choice, so that the form can ask it.</summary>
+        Public Shared Sub LoadPrompts(ByVal pTemplate As cDocumentTemplateVersion, ByVal pCase As cCase)
+            pTemplate.TemplateCase = If(pTemplate.TemplateCase, pCase)
+            If pTemplate.Prompts Is Nothing Then Exit Sub
+            For Each lPrompt As cDocumentTemplatePrompt In pTemplate.Prompts
+                If pTemplate.PromptSelections.Any(Function(s) s.DocumentTemplatePromptID = lPrompt.ID) Then Continue For
+                pTemplate.PromptSelections.Add(New DocumentTemplatePromptSelection With {.DocumentTemplatePromptID = lPrompt.ID, .Selections = New List(Of Integer), .AllSelections = New List(Of Integer)})
+            Next
+        End Sub
+
+        ''' <summary>The document (RTF, UTF-8) with each «Field» replaced by its value in pJson; pHighlight marks the values.</summary>
+        Public Shared Function GetWordFromTemplate(ByVal pTemplate As cDocumentTemplateVersion, ByVal pCase As cCase, ByVal pFileContent As String, ByVal pJson As String, ByVal pCaseNumber As String, ByVal pHighlight As Boolean) As Byte()
+            Dim lData As DocumentTemplateInformation = FromJson(If(String.IsNullOrWhiteSpace(pJson), pTemplate.FieldList, pJson))
+            Dim lText As String = FieldMark.Replace(ContentText(pFileContent), Function(m)
+                                                                                    Dim lName As String = FieldName(m)
+                                                                                    If lName = "CaseNumber" AndAlso Not String.IsNullOrEmpty(pCaseNumber) Then Return pCaseNumber
+                                                                                    Dim lValue As DocumentTemplateFieldAndValue = lData.SingleValues.FirstOrDefault(Function(v) v.Field = lName)
+                                                                                    If lValue Is Nothing Then Return m.Value
+                                                                                    Dim lEscaped As String = If(lValue.Value, "").Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+                                                                                    Return If(pHighlight, "{\highlight7 " & lEscaped & "}", lEscaped)
+                                                                                End Function)
+            Return Encoding.UTF8.GetBytes(lText)
+        End Function
+
+        ''' <summary>
+        ''' The filled document: a PDF template's own file; a Word template filled (pReturnWord), else
+        ''' its text on PDF pages with the signature, when given, under it.
+        ''' </summary>
+        Public Shared Function GetPDFFromTemplate(ByVal pTemplate As cDocumentTemplateVersion, ByVal pCase As cCase, ByVal pID As Integer, ByVal pFileContent As String, ByVal pFieldList As String, ByVal pHighlight As Boolean, ByVal pFlatten As Boolean, ByVal pReserved As Object, ByVal pDocumentType As DocumentType, ByVal pCaseNumber As String, ByVal pSignature As Bitmap, ByVal pReturnWord As Boolean) As Byte()
+            If pDocumentType = DocumentType.PDF Then Return Convert.FromBase64String(pFileContent)
+            Dim lWord As Byte() = GetWordFromTemplate(pTemplate, pCase, pFileContent, pFieldList, pCaseNumber, pHighlight)
+            If pReturnWord Then Return lWord
+            Dim lText As String
+            Using lRtf As New Global.System.Windows.Forms.RichTextBox
+                Dim lContent As String = Encoding.UTF8.GetString(lWord)
+                If lContent.StartsWith("{\rtf") Then lRtf.Rtf = lContent Else lRtf.Text = lContent
+                lText = lRtf.Text
+            End Using
+            Return PlainPdf.FromText(lText, pSignature)
+        End Function
+
+    End Class
+
+    ''' <summary>Plain text on letter pages as a PDF (PDFsharp), with a font found among the system's fonts.</summary>
+    Friend NotInheritable Class PlainPdf
+        Implements PdfSharp.Fonts.IFontResolver
+
+        Private Shared ReadOnly FontFile As String = {IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Fonts), "arial.ttf"), "/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf"}.
+            Concat(If(IO.Directory.Exists("/usr/share/fonts"), IO.Directory.GetFiles("/usr/share/fonts", "*.ttf", IO.SearchOption.AllDirectories), New String() {})).FirstOrDefault(Function(f) IO.File.Exists(f))
+
+        Public Function ResolveTypeface(ByVal familyName As String, ByVal bold As Boolean, ByVal italic As Boolean) As PdfSharp.Fonts.FontResolverInfo Implements PdfSharp.Fonts.IFontResolver.ResolveTypeface
+            Return New PdfSharp.Fonts.FontResolverInfo("Plain")
+        End Function
+
+        Public Function GetFont(ByVal faceName As String) As Byte() Implements PdfSharp.Fonts.IFontResolver.GetFont
+            Return IO.File.ReadAllBytes(FontFile)
+        End Function
+
+        Public Shared Function FromText(ByVal pText As String, ByVal pSignature As Bitmap) As Byte()
+            If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing AndAlso FontFile IsNot Nothing Then
+                Try
+                    PdfSharp.Fonts.GlobalFontSettings.FontResolver = New PlainPdf
+                Catch ex As InvalidOperationException
+                End Try
+            End If
+            Using lDoc As New PdfSharp.Pdf.PdfDocument
+                Dim lFont As New PdfSharp.Drawing.XFont("Plain", 10)
+                Dim lLines As String() = If(pText, "").Replace(vbCr, "").Split(ControlChars.Lf)
+                Const LinesPerPage As Integer = 60
+                For lStart As Integer = 0 To Math.Max(lLines.Length - 1, 0) Step LinesPerPage
+                    Dim lPage As PdfSharp.Pdf.PdfPage = lDoc.AddPage
+                    Using g As PdfSharp.Drawing.XGraphics = PdfSharp.Drawing.XGraphics.FromPdfPage(lPage)
+                        For i As Integer = lStart To Math.Min(lStart + LinesPerPage, lLines.Length) - 1
+                            g.DrawString(lLines(i), lFont, PdfSharp.Drawing.XBrushes.Black, 54, 54 + (i - lStart) * 12)
+                        Next
+                        If pSignature IsNot Nothing AndAlso lStart + LinesPerPage >= lLines.Length Then
+                            Using lPng As New IO.MemoryStream
+                                pSignature.Save(lPng, Imaging.ImageFormat.Png)
+                                lPng.Position = 0
+                                Using lImage As PdfSharp.Drawing.XImage = PdfSharp.Drawing.XImage.FromStream(lPng)
+                                    g.DrawImage(lImage, 54, 54 + (lLines.Length - lStart + 1) * 12, 180, 60)
+                                End Using
+                            End Using
+                        End If
+                    End Using
+                Next
+                Return cDocuments.ToBytes(lDoc)
+            End Using
+        End Function
+    End Class
+
+    Partial Public Class cDocumentTemplateVersion
+
+        Private _Signatures As cQuerySaves
+
+        ''' <summary>The signatures entered on the version (a query save a signed field, EnteredValue naming the field).</summary>
+        Public ReadOnly Property Signatures As cQuerySaves
+            Get
+                If _Signatures Is Nothing Then LoadSignatures(Nothing)
+                Return _Signatures
+            End Get
+        End Property
+
+        Public Sub LoadSignatures(ByVal pQuery As cQuery)
+            _Signatures = New cQuerySaves(_DB)
+            If IsNew Then Exit Sub
+            _Signatures.LoadBySQL("SELECT * FROM tblQuerySave WHERE SourceTableName = @Table AND SourceTableID = @ID" & If(pQuery Is Nothing, "", " AND QueryID = @QueryID"),
+                                  _DB.Param("@Table", GetTableName), _DB.Param("@ID", ID), _DB.Param("@QueryID", If(pQuery Is Nothing, 0, pQuery.ID)))
+        End Sub
+
+        ''' <summary>Ties the version to the case's hearing of that event; stored.</summary>
+        Public Sub SaveEvent(ByVal pEvent As cEvent)
+            If pEvent Is Nothing Then Exit Sub
+            CaseEventId = CIntFromObj(Scalar(_DB, "SELECT MAX(CaseEventID) FROM tblCaseEvent WHERE CaseID = @CaseID AND EventID = @EventID", "@CaseID", CaseId, "@EventID", pEvent.ID))
+            Save()
+        End Sub
+
+        Public Sub UpdateDocumentTemplateVersionData(ByVal pData As DocumentTemplateInformation, ByVal pSave As Boolean)
+            Data = pData
+            FieldList = BaseDocumentTemplate.GetJson(pData)
+            If pSave Then Save()
+        End Sub
+
+        ''' <summary>Puts the version in the queue of the party that is to sign it; stored.</summary>
+        Public Sub QueueDocumentTemplateVersion(ByVal pToPartyID As Integer, ByVal pQuery As cQuery, ByVal pReserved As Object, ByVal pSave As Boolean)
+            PartyId = pToPartyID
+            IsQueued = True
+            If pSave Then Save()
+        End Sub
+
+        ''' <summary>Records the party's signature of the field pIdentifier, then completes the version as a docket of the code.</summary>
+        Public Sub SignDocumentTemplateVersion(ByVal pPartyID As Integer, ByVal pIdentifier As String, ByVal pQuery As cQuery, ByVal pDocketCodeID As Integer, ByVal pSignature As Bitmap)
+            Dim lSave As cQuerySave = Signatures.CreateNew
+            lSave.SourceTableName = GetTableName()
+            lSave.SourceTableID = ID
+            lSave.PartyID = pPartyID
+            lSave.EnteredValue = pIdentifier
+            lSave.QueryID = If(pQuery Is Nothing, 0, pQuery.ID)
+            lSave.SignedDate = _DB.GetCurrentDateTime
+            If pSignature IsNot Nothing Then
+                Using lPng As New IO.MemoryStream
+                    pSignature.Save(lPng, Imaging.ImageFormat.Png)
+                    lSave.Signature = lPng.ToArray
+                End Using
+            End If
+            lSave.Save()
+            IsSigned = True
+            CompleteDocumentTemplateVersion(pDocketCodeID)
+        End Sub
+
+        ''' <summary>Files the completed document (the version's PDF) as a new docket of the code on the version's case; the version leaves the queue.</summary>
+        Public Sub CompleteDocumentTemplateVersion(ByVal pDocketCodeID As Integer)
+            Dim lCase As cCase = TemplateCase
+            If lCase Is Nothing AndAlso CaseId > 0 Then
+                lCase = New cCase(_DB)
+                If Not lCase.Load(CaseId) Then lCase = Nothing
+            End If
+            If lCase IsNot Nothing AndAlso pDocketCodeID > 0 AndAlso Not String.IsNullOrEmpty(FileContent) Then
+                Dim lDocket As cCaseDocket = lCase.CaseDockets.AddDocketCodeWithParse(pDocketCodeID, _DB.GetCurrentDateTime, lCase)
+                If Not String.IsNullOrWhiteSpace(Title) Then lDocket.DocketText = (If(lDocket.DocketText, "") & " " & Title.Trim).Trim
+                lDocket.Save()
+                Dim lBytes As Byte()
+                Try
+                    lBytes = Convert.FromBase64String(FileContent)
+                Catch ex As FormatException
+                    lBytes = Encoding.UTF8.GetBytes(FileContent)
+                End Try
+                lDocket.Documents.AddPDFStream(New IO.MemoryStream(lBytes), 1, True)
+                lDocket.DocumentCount = lDocket.Documents.Count
+                lDocket.Save()
+            End If
+            IsQueued = False
+            Save()
+        End Sub
+
+    End Class
+
+End Namespace
