@@ -51,3 +51,28 @@ ALTER TABLE tblStorageItemType ADD SwipeFormat NVARCHAR(255) NULL
 GO
 ALTER TABLE tblStorageItemType ADD SwipeQueryKey NVARCHAR(255) NULL
 GO
+ALTER TABLE tblCourtTypeProcessActionTypeStatus ADD CourtTypeProcessActionTypeID INT NULL
+GO
+ALTER TABLE tblCourtTypeProcessActionTypeStatus ADD StatusCode NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCourtTypeDocketCodeRedact ADD CourtTypeID INT NULL
+GO
+ALTER TABLE tblCourtTypeDocketCodeRedact ADD DocketCodeID INT NULL
+GO
+ALTER TABLE tblPaymentPlanStatus ADD Status NVARCHAR(255) NULL
+GO
+CREATE TABLE tblMasterFund (
+    MasterFundID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL
+)
+GO
+CREATE TABLE tblMasterAccount (
+    MasterAccountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    AccountNumber NVARCHAR(255) NULL
+)
+GO
+ALTER TABLE tblMasterGL ADD MasterFundID INT NULL
+GO
+ALTER TABLE tblMasterGL ADD MasterAccountID INT NULL
+GO
