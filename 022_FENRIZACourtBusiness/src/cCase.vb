@@ -171,6 +171,17 @@ Namespace FENRIZA.Court.Business
             Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 CaseID FROM tblCase WHERE CaseNumber = @CaseNumber ORDER BY CaseID", "@CaseNumber", If(pCaseNumber, "").Trim))
         End Function
 
+        ''' <summary>
+        ''' Finds the case of a number typed in parts (sequence, year, court type, and case type when
+        ''' above 0) into pCaseID; False when there is none (a sequence below 1 names none).
+        ''' </summary>
+        Public Shared Function CaseIDByCaseNumber(ByVal pSequence As Integer, ByVal pYear As String, ByVal pCourtTypeID As Integer, ByVal pCaseTypeID As Integer, ByRef pCaseID As Integer) As Boolean
+            If pSequence < 1 Then Return False
+            pCaseID = CIntFromObj(Scalar(DB(), "SELECT TOP 1 CaseID FROM tblCase WHERE CaseSequenceNumber = @Sequence AND CaseOpenYear = @Year AND CourtTypeID = @CourtTypeID AND (@CaseTypeID <= 0 OR CaseTypeID = @CaseTypeID) ORDER BY CaseID",
+                "@Sequence", pSequence, "@Year", CIntFromObj(pYear), "@CourtTypeID", pCourtTypeID, "@CaseTypeID", pCaseTypeID))
+            Return pCaseID > 0
+        End Function
+
         ''' <summary>The case a citation number was filed in; 0 when none.</summary>
         Public Shared Function CaseIDByCitationNumber(ByVal pCitationNumber As String, Optional ByVal pDB As FENRIZADataBase = Nothing) As Integer
             Return CIntFromObj(Scalar(DB(pDB), "SELECT TOP 1 CaseID FROM tblCitation WHERE CitationNumber = @CitationNumber AND ISNULL(CaseID, 0) > 0 ORDER BY CitationID DESC", "@CitationNumber", If(pCitationNumber, "").Trim))

@@ -229,6 +229,11 @@ Namespace FENRIZA.SharedRemoting
             Return Enumerable.Count(_Items, pWhere)
         End Function
 
+        ''' <summary>How many items there are; without pIncludeDeleted, those marked deleted are left out.</summary>
+        Public Function Count(ByVal pIncludeDeleted As Boolean) As Integer
+            Return If(pIncludeDeleted, _Items.Count, Enumerable.Count(_Items, Function(i) Not i.IsDeleted))
+        End Function
+
         Public Function IndexOf(ByVal pItem As T) As Integer
             Return _Items.IndexOf(pItem)
         End Function

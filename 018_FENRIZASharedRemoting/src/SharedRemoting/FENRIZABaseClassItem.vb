@@ -316,6 +316,15 @@ Namespace FENRIZA.SharedRemoting
             If Not IsNew Then Load(ID)
         End Sub
 
+        ''' <summary>Reads the row again; pChildren reads the child collections that were loaded again too.</summary>
+        Public Sub Refresh(ByVal pChildren As Boolean)
+            Refresh()
+            If Not pChildren Then Exit Sub
+            For Each lChild As IPTGBaseClassCollection In GetChildCollections()
+                lChild.Refresh()
+            Next
+        End Sub
+
         Public Function FieldExists(ByVal pFieldName As String) As Boolean Implements IPTGBaseClassItem.FieldExists
             Return _Fields.ContainsKey(pFieldName) OrElse FindProperty(pFieldName) IsNot Nothing
         End Function

@@ -231,11 +231,11 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property ItemCount As Integer
-            Get
-                Return CurrentNumberStorageItems
-            End Get
-        End Property
+        ''' <summary>How many items the container of that ID holds.</summary>
+        Public Shared Function ItemCount(ByVal pStorageContainerID As Integer) As Integer
+            Dim lContainer As New cStorageContainer(DB())
+            Return If(lContainer.Load(pStorageContainerID) > 0, lContainer.CurrentNumberStorageItems, 0)
+        End Function
 
         ''' <summary>The container's place: its location's description.</summary>
         Public ReadOnly Property HomePath As String

@@ -213,15 +213,21 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public Sub ChangeQuantity(ByVal pQuantity As Integer)
+        ''' <summary>Sets the quantity (at least 1); True when it changed. pSilent skips the Refactor event.</summary>
+        Public Function ChangeQuantity(ByVal pQuantity As Integer, Optional ByVal pGlobals As cGlobal = Nothing, Optional ByVal pSilent As Boolean = False) As Boolean
+            If Math.Max(1, pQuantity) = Quantity Then Return False
             Quantity = Math.Max(1, pQuantity)
-            RaiseTheRefactorEvent()
-        End Sub
+            If Not pSilent Then RaiseTheRefactorEvent()
+            Return True
+        End Function
 
-        Public Sub ChangeFeeBaseAmount(ByVal pAmount As Decimal)
+        ''' <summary>Sets the base amount; True when it changed. pSilent skips the Refactor event.</summary>
+        Public Function ChangeFeeBaseAmount(ByVal pAmount As Decimal, Optional ByVal pGlobals As cGlobal = Nothing, Optional ByVal pSilent As Boolean = False) As Boolean
+            If pAmount = FeeBaseAmount Then Return False
             FeeBaseAmount = pAmount
-            RaiseTheRefactorEvent()
-        End Sub
+            If Not pSilent Then RaiseTheRefactorEvent()
+            Return True
+        End Function
 
         Public Sub RaiseTheRefactorEvent()
             RaiseEvent Refactor()
@@ -256,6 +262,11 @@ Namespace FENRIZA.Court.Business
         Public Function ItemByIndex(ByVal pIndex As Integer) As cFeeThumbnail
             Return Me(pIndex)
         End Function
+
+        ''' <summary>Takes out the fee of that case fee ID.</summary>
+        Public Overloads Sub Remove(ByVal pCaseFeeID As Integer)
+            RemoveAll(Function(f) f.CaseFeeID = pCaseFeeID)
+        End Sub
 
         Public Sub Dispose()
             Clear()
@@ -386,7 +397,7 @@ Namespace FENRIZA.Court.Business
             Return Fees.Where(Function(f) f.AllocationAmount >= 0).Sum(Function(f) f.AllocationAmount)
         End Function
 
-        Public Function TotalBalance() As Decimal
+        Public Function TotalBalance(Optional ByVal pGlobals As cGlobal = Nothing) As Decimal
             Return TotalOutstanding() - TotalPaidOnCase()
         End Function
 
@@ -444,9 +455,10 @@ Namespace FENRIZA.Court.Business
             Return Fees.Count > 0 AndAlso Fees.All(Function(f) f.CaseFee IsNot Nothing AndAlso f.CaseFee.RestitutionID > 0)
         End Function
 
-        Public Sub Refresh()
+        ''' <summary>Tells the receipt's screens to show the case's amounts again (the case and pUpdateItems as the receipt passes them).</summary>
+        Public Sub Refresh(Optional ByVal pCase As cCase = Nothing, Optional ByVal pUpdateItems As Boolean = True)
             RaiseEvent Update()
-            RaiseEvent UpdateCaseItems()
+            If pUpdateItems Then RaiseEvent UpdateCaseItems()
         End Sub
 
         Public Sub UpdateControl()

@@ -118,9 +118,10 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>Marks the plan sent to collections today with what it has outstanding, and stores it.</summary>
-        Public Sub SendToCollections()
+        ''' <summary>Marks the plan as sent to collections on pDate (now when none is given).</summary>
+        Public Sub SendToCollections(Optional ByVal pDate As Date = Nothing, Optional ByVal pAutoAssignAgency As Boolean = False)
             SentToCollections = True
-            SentToCollectionsDate = _DB.GetCurrentDateTime
+            SentToCollectionsDate = If(pDate = Date.MinValue, _DB.GetCurrentDateTime, pDate)
             SentToCollectionsAmount = Outstanding(0)
             Save()
         End Sub

@@ -29,6 +29,12 @@ Namespace FENRIZA.Court.Business
             End Function
         End Class
 
+        ''' <summary>Opens the case of that number as OpenGlobalCase(ID) does; Nothing when there is none.</summary>
+        Public Function OpenGlobalCase(ByVal pCaseNumber As String) As cCase
+            Dim lCaseID As Integer = cCase.CaseIDByCaseNumber(pCaseNumber, Database)
+            Return If(lCaseID > 0, OpenGlobalCase(lCaseID), Nothing)
+        End Function
+
         ''' <summary>Shares a case object that is already loaded (a new case once saved): the open one of its ID, else this one.</summary>
         Public Function OpenGlobalCase(ByVal pCase As cCase) As cCase
             Dim lInfo As OpenCaseInfo = Nothing
