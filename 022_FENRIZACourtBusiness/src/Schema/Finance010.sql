@@ -76,3 +76,15 @@ ALTER TABLE tblMasterGL ADD MasterFundID INT NULL
 GO
 ALTER TABLE tblMasterGL ADD MasterAccountID INT NULL
 GO
+ALTER TABLE tblWaiveReason ADD WaiveFee BIT NULL
+GO
+ALTER TABLE tblCaseFeeInterest ADD CaseLienID INT NULL
+GO
+ALTER TABLE tblPaymentPlan ADD CreateDate DATETIME NULL
+GO
+ALTER TABLE tblPaymentPlanType ADD CourtTypeID INT NULL
+GO
+ALTER TABLE tblPaymentPlanType ADD FeeID INT NULL
+GO
+ALTER TABLE tblPaymentPlanAction ADD RightName NVARCHAR(255) NULL
+GO
