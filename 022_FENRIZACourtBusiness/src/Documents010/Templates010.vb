@@ -84,13 +84,12 @@ Namespace FENRIZA.Court.Business
             Return lData
         End Function
 
-        ''' <summary>Gives every prompt of the version's template its (empty) choice, so that the form can ask it.</summary>
+        ''' <summary>Lists the rows of each prompt of the version's template for the case, for the form to choose from.</summary>
         Public Shared Sub LoadPrompts(ByVal pTemplate As cDocumentTemplateVersion, ByVal pCase As cCase)
             pTemplate.TemplateCase = If(pTemplate.TemplateCase, pCase)
             If pTemplate.Prompts Is Nothing Then Exit Sub
             For Each lPrompt As cDocumentTemplatePrompt In pTemplate.Prompts
-                If pTemplate.PromptSelections.Any(Function(s) s.DocumentTemplatePromptID = lPrompt.ID) Then Continue For
-                pTemplate.PromptSelections.Add(New DocumentTemplatePromptSelection With {.DocumentTemplatePromptID = lPrompt.ID, .Selections = New List(Of Integer), .AllSelections = New List(Of Integer)})
+                lPrompt.LoadRows(pCase)
             Next
         End Sub
 
@@ -173,6 +172,56 @@ Namespace FENRIZA.Court.Business
                 Return cDocuments.ToBytes(lDoc)
             End Using
         End Function
+    End Class
+
+    ''' <summary>A row a template prompt offers: the ID of its item and the values shown.</summary>
+    Public Class DocumentTemplatePromptRow
+        Public Property ID As Integer
+        Public Property Values As New List(Of String)
+    End Class
+
+    Partial Public Class cDocumentTemplatePrompt
+
+        ''' <summary>The heads of the rows' values.</summary>
+        Public Property ColumnList As New List(Of String)
+        ''' <summary>The rows LoadRows listed; Nothing before.</summary>
+        Public Property Rows As List(Of DocumentTemplatePromptRow)
+
+        ''' <summary>
+        ''' Lists the prompt's rows for the case: the rows of its query (ActionID names the query),
+        ''' run with the case's values, the first column each row's ID and the others its values.
+        ''' </summary>
+        Public Sub LoadRows(ByVal pCase As cCase)
+            Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+            Dim lQuery As cQuery = If(lGlobals Is Nothing OrElse ActionID <= 0, Nothing, lGlobals.Queries.GetByID(ActionID))
+            If lQuery Is Nothing Then Exit Sub
+            lQuery.ClearQueryFieldValues()
+            If pCase IsNot Nothing Then lQuery.LoadQueryFieldsFromItem(pCase)
+            Dim lTable As DataTable = lQuery.RunQuery.Tables(0)
+            ColumnList = lTable.Columns.Cast(Of DataColumn).Skip(1).Select(Function(c) c.ColumnName).ToList
+            Rows = lTable.Rows.Cast(Of DataRow).Select(Function(r) New DocumentTemplatePromptRow With {.ID = CIntFromObj(r(0)), .Values = r.ItemArray.Skip(1).Select(Function(v) CStrFromObj(v)).ToList}).ToList
+        End Sub
+
+    End Class
+
+    ''' <summary>Puts the items chosen at a template version's prompts into its fields, as lists.</summary>
+    Public NotInheritable Class AsposeWordsProcessor
+
+        ''' <summary>Adds to pData, for each prompt the version has choices of, a list "Prompt n" of the chosen rows' values (joined by ", ").</summary>
+        Public Shared Sub AddPrompts(ByVal pData As DocumentTemplateInformation, ByVal pTemplate As cDocumentTemplateVersion, ByVal pCase As cCase)
+            If pTemplate.Prompts Is Nothing Then Exit Sub
+            For Each lSelection As DocumentTemplatePromptSelection In pTemplate.PromptSelections
+                Dim lPrompt As cDocumentTemplatePrompt = pTemplate.Prompts.GetByID(lSelection.DocumentTemplatePromptID)
+                If lPrompt Is Nothing Then Continue For
+                If lPrompt.Rows Is Nothing Then lPrompt.LoadRows(pCase)
+                Dim lName As String = "Prompt " & lPrompt.ID
+                Dim lChosen As List(Of Integer) = If(lSelection.Selections, New List(Of Integer))
+                pData.Lists.RemoveAll(Function(l) l.Field = lName)
+                pData.Lists.Add(New DocumentTemplateList With {.Field = lName, .Display = lName, .TemplateField = New DocumentTemplateField With {.FieldName = lName, .Prompt = True},
+                    .Values = If(lPrompt.Rows, New List(Of DocumentTemplatePromptRow)).Where(Function(r) lChosen.Contains(r.ID)).Select(Function(r) New DocumentTemplateListValue With {.Id = r.ID, .Value = String.Join(", ", r.Values)}).ToList})
+            Next
+        End Sub
+
     End Class
 
     Partial Public Class cDocumentTemplateVersion
