@@ -102,3 +102,31 @@ Namespace FENRIZA.Court.Business
     End Class
 
 End Namespace
+
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCase
+        ''' <summary>Whether accepting the pending case asks for its next court event first (setting PendingCaseRequireFutureCourtEvent).</summary>
+        Public ReadOnly Property PendingCaseRequireFutureCourtEvent As Boolean
+            Get
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                Return lGlobals IsNot Nothing AndAlso CBoolFromObj(lGlobals.Settings.GetSettingValue("PendingCaseRequireFutureCourtEvent"))
+            End Get
+        End Property
+
+        ''' <summary>Accepts a pending case (filed pending, by e-filing, a booking or a warrant): it becomes OPEN and is stored.</summary>
+        Public Sub AcceptPendingCase()
+            If Not {"PEND", "EFILEP", "BOOKINGP", "WARRANTP"}.Contains(If(CaseStatus, "").Trim.ToUpper) Then Exit Sub
+            CaseStatus = "OPEN"
+            Save()
+        End Sub
+    End Class
+
+    Partial Public Class cValidation
+        ''' <summary>The messages of the validation's findings of that type, one a line; empty when there are none.</summary>
+        Public Function Message(ByVal pType As String) As String
+            Return String.Join(vbCrLf, Validations.Where(Function(v) String.Equals(v.Type, pType, StringComparison.OrdinalIgnoreCase)).Select(Function(v) v.Message))
+        End Function
+    End Class
+
+End Namespace
