@@ -151,12 +151,12 @@ Partial Public Class ucCriminalSentencing
     ''' A missing field default leaves that label and date box as they were.
     ''' </summary>
     Private Sub SetProbationDateVisibilityByFieldDefaults()
-        Dim mFieldDefault As cFieldDefault = FieldDefaults_GetByFieldNameFieldTableName("ProbationStartDate", "tblCaseCharge")
+        Dim mFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByFieldNameFieldTableName("ProbationStartDate", "tblCaseCharge")
         If mFieldDefault Is Nothing = False Then
             lblProbationStartDate.Visible = mFieldDefault.FieldVisible
             Me.cdbProbationStartDate.Visible = mFieldDefault.FieldVisible
         End If
-        mFieldDefault = FieldDefaults_GetByFieldNameFieldTableName("ProbationEndDate", "tblCaseCharge")
+        mFieldDefault = Globals.FieldDefaults_GetByFieldNameFieldTableName("ProbationEndDate", "tblCaseCharge")
         If mFieldDefault Is Nothing = False Then
             lblProbationEndDate.Visible = mFieldDefault.FieldVisible
             Me.cdbProbationEndDate.Visible = mFieldDefault.FieldVisible
@@ -201,7 +201,7 @@ Partial Public Class ucCriminalSentencing
                                                                      StringFromObject(ClassObject.FieldByName("LicenseSuspendedCode")))
 
         'Ticket 24548
-        Dim mFieldDefault As cFieldDefault = FieldDefaults_GetByFieldNameFieldTableName("ProbationStartDate", "tblCaseCharge")
+        Dim mFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByFieldNameFieldTableName("ProbationStartDate", "tblCaseCharge")
         If mFieldDefault Is Nothing = False Then
             lblProbationStartDate.Visible = mFieldDefault.FieldVisible
             Me.cdbProbationStartDate.Visible = mFieldDefault.FieldVisible
