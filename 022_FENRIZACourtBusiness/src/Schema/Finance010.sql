@@ -88,3 +88,5 @@ ALTER TABLE tblPaymentPlanType ADD FeeID INT NULL
 GO
 ALTER TABLE tblPaymentPlanAction ADD RightName NVARCHAR(255) NULL
 GO
+ALTER TABLE tblSentencingPresentation ADD ShowDLSuspensionDateFields BIT NULL
+GO
