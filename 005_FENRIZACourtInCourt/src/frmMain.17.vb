@@ -633,10 +633,10 @@ Partial Public Class frmMain
         ' Preloads the current type so the picker opens with it selected.
         If bond.BondType IsNot Nothing Then
             If (bondType.FirstOrDefault(Function(x)
-                                            Return x.LookupKey = bond.BondType.Code
+                                            Return x.Code = bond.BondType.Code
                                         End Function)) IsNot Nothing Then
                 lookups.Add(bondType.FirstOrDefault(Function(x)
-                                                        Return x.LookupKey = bond.BondType.Code
+                                                        Return x.Code = bond.BondType.Code
                                                     End Function))
             End If
         End If
@@ -647,7 +647,7 @@ Partial Public Class frmMain
         ' and the bond is saved in either case.
         If lookups.Count = 1 Then
             bond.BondType = CourtGlobals.Globals.BondTypes.FirstOrDefault(Function(y)
-                                                                              Return y.Code = lookups(0).LookupKey
+                                                                              Return y.Code = lookups(0).Code
                                                                           End Function)
         Else
             bond.BondType = Nothing
