@@ -90,3 +90,17 @@ ALTER TABLE tblPaymentPlanAction ADD RightName NVARCHAR(255) NULL
 GO
 ALTER TABLE tblSentencingPresentation ADD ShowDLSuspensionDateFields BIT NULL
 GO
+ALTER TABLE tblPaymentPlanAction ADD ExtendPlan BIT NULL
+GO
+CREATE TABLE tblPaymentPlanActionTaken (
+    PaymentPlanActionTakenID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentPlanID INT NULL,
+    PaymentPlanActionID INT NULL,
+    ActionDate DATETIME NULL,
+    UndoDate DATETIME NULL,
+    PriorStatus NVARCHAR(255) NULL,
+    DaysExtended INT NULL
+)
+GO
+ALTER TABLE tblGLDetail ADD CashierDate DATETIME NULL
+GO
