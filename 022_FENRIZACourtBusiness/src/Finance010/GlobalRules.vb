@@ -230,6 +230,43 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cPaymentPlanStatus
+
+        ''' <summary>Whether a plan in this status takes payments.</summary>
+        <DBColumn("bit")>
+        Public Overridable Property AllowPayment As Boolean
+            Get
+                Return CBoolFromObj(GetValue("AllowPayment"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllowPayment", value)
+            End Set
+        End Property
+
+        ''' <summary>The actions a plan in this status may take (tblPaymentPlanStatusAction).</summary>
+        Public ReadOnly Property PaymentPlanStatusActions As cPaymentPlanStatusActions
+            Get
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                Dim lActions As New cPaymentPlanStatusActions
+                If lGlobals Is Nothing OrElse PaymentPlanStatusID <= 0 Then Return lActions
+                Dim lIDs As List(Of Integer) = Table(_DB, "SELECT PaymentPlanActionID FROM tblPaymentPlanStatusAction WHERE PaymentPlanStatusID = @ID", "@ID", PaymentPlanStatusID).
+                    Rows.Cast(Of DataRow).Select(Function(r) CIntFromObj(r(0))).ToList
+                lActions.AddRange(lGlobals.PaymentPlanActions.Where(Function(a) lIDs.Contains(a.PaymentPlanActionID)))
+                Return lActions
+            End Get
+        End Property
+
+    End Class
+
+    Public Class cPaymentPlanStatusActions
+        Inherits List(Of cPaymentPlanAction)
+
+        ''' <summary>The action taken, or undone, by the tool of that name.</summary>
+        Public Function GetByAction(ByVal pToolName As String) As cPaymentPlanAction
+            Return Me.FirstOrDefault(Function(a) String.Equals(If(a.Action, "").Trim, If(pToolName, "").Trim, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(If(a.UndoAction, "").Trim, If(pToolName, "").Trim, StringComparison.OrdinalIgnoreCase))
+        End Function
+    End Class
+
     Public Class cPaymentPlanStatuses
         Inherits FENRIZABaseClassCollection(Of cPaymentPlanStatus)
 

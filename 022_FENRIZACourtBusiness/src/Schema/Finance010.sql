@@ -104,3 +104,11 @@ CREATE TABLE tblPaymentPlanActionTaken (
 GO
 ALTER TABLE tblGLDetail ADD CashierDate DATETIME NULL
 GO
+ALTER TABLE tblPaymentPlanStatus ADD AllowPayment BIT NULL
+GO
+CREATE TABLE tblPaymentPlanStatusAction (
+    PaymentPlanStatusActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentPlanStatusID INT NULL,
+    PaymentPlanActionID INT NULL
+)
+GO
