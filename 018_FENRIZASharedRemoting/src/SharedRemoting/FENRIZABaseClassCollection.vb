@@ -360,6 +360,20 @@ Namespace FENRIZA.SharedRemoting
             Return _Items.Count
         End Function
 
+        ''' <summary>Replaces the items with the rows that the command (a query or a stored procedure, with its parameters) returns; hands back how many.</summary>
+        Public Function Load(ByVal pCommand As DbCommand) As Integer
+            Dim lDB As FENRIZADataBase = _DB
+            Dim lTable As DataTable = lDB.GetDataSet(pCommand, True).Tables(0)
+            Clear()
+            For Each lRow As DataRow In lTable.Rows
+                Dim lItem As New T
+                lItem._DB = lDB
+                lItem.LoadFromRow(lRow)
+                AddSilent(lItem)
+            Next
+            Return _Items.Count
+        End Function
+
         ''' <summary>The item class's columns (its ID and DBColumn properties) as "a, b, c", for a SELECT.</summary>
         Public Function GetCSVListofDBFields() As String
             Dim lItem As New T

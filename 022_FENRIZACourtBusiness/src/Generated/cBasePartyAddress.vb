@@ -163,14 +163,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property CourtTypesUsingthisPartyAddress As String
+        ''' <summary>The codes of the court types of the cases whose parties use this address.</summary>
+        Public ReadOnly Property CourtTypesUsingthisPartyAddress As List(Of String)
             Get
-                Return CStrFromObj(GetValue("CourtTypesUsingthisPartyAddress"))
+                If IsNew Then Return New List(Of String)
+                Return Table(_DB, "SELECT DISTINCT ct.CourtTypeCode FROM tblCasePartyAddress cpa INNER JOIN tblCaseParty cp ON cp.CasePartyID = cpa.CasePartyID INNER JOIN tblCase c ON c.CaseID = cp.CaseID INNER JOIN tblCourtType ct ON ct.CourtTypeID = c.CourtTypeID WHERE cpa.PartyAddressID = @ID", "@ID", ID).Rows.Cast(Of DataRow).Select(Function(r) CStrFromObj(r(0)).Trim).ToList
             End Get
-            Set(ByVal value As String)
-                SetValue("CourtTypesUsingthisPartyAddress", value)
-            End Set
         End Property
 
         <DBColumn("bit")>

@@ -123,14 +123,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property CurrentStatus As String
+        ''' <summary>The payment plan status that the plan's CurrentStatus column names; Nothing when none.</summary>
+        Public ReadOnly Property CurrentStatus As cPaymentPlanStatus
             Get
-                Return CStrFromObj(GetValue("CurrentStatus"))
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                Return If(lGlobals Is Nothing, Nothing, lGlobals.PaymentPlanStatuses.GetByStatus(CStrFromObj(GetValue("CurrentStatus"))))
             End Get
-            Set(ByVal value As String)
-                SetValue("CurrentStatus", value)
-            End Set
         End Property
 
         <DBColumn("int")>

@@ -63,13 +63,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("datetime")>
-        Public Overridable Property PromptForDate As Date
+        <DBColumn("bit")>
+        Public Overridable Property PromptForDate As Boolean
             Get
-                Return CDateFromObj(GetValue("PromptForDate"))
+                Return CBoolFromObj(GetValue("PromptForDate"))
             End Get
-            Set(ByVal value As Date)
-                SetValue("PromptForDate", If(value = Date.MinValue, Nothing, CObj(value)))
+            Set(ByVal value As Boolean)
+                SetValue("PromptForDate", value)
             End Set
         End Property
 

@@ -1,32 +1,35 @@
-' Generated: the child collections (loaded by CourtTypePresentationID) and the referenced objects of cCourtTypePresentation.
+' Generated: the tab flags (CaseNotes, Fees, Parties) and the referenced objects of cCourtTypePresentation.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCourtTypePresentation
-        Private _CaseNotes As cCaseNotes
-
-        <ForeignKeyTable("tblCaseNote")>
-        Public ReadOnly Property CaseNotes As cCaseNotes
+        <DBColumn("bit")>
+        Public Overridable Property CaseNotes As Boolean
             Get
-                Return ChildList(_CaseNotes, Me)
+                Return CBoolFromObj(GetValue("CaseNotes"))
             End Get
+            Set(ByVal value As Boolean)
+                SetValue("CaseNotes", value)
+            End Set
         End Property
 
-        Private _Fees As cFees
-
-        <ForeignKeyTable("tblFee")>
-        Public ReadOnly Property Fees As cFees
+        <DBColumn("bit")>
+        Public Overridable Property Fees As Boolean
             Get
-                Return ChildList(_Fees, Me)
+                Return CBoolFromObj(GetValue("Fees"))
             End Get
+            Set(ByVal value As Boolean)
+                SetValue("Fees", value)
+            End Set
         End Property
 
-        Private _Parties As cParties
-
-        <ForeignKeyTable("tblParty")>
-        Public ReadOnly Property Parties As cParties
+        <DBColumn("bit")>
+        Public Overridable Property Parties As Boolean
             Get
-                Return ChildList(_Parties, Me)
+                Return CBoolFromObj(GetValue("Parties"))
             End Get
+            Set(ByVal value As Boolean)
+                SetValue("Parties", value)
+            End Set
         End Property
 
         ''' <summary>The cCourtTypePresentations that holds this object; Nothing if it is in none.</summary>

@@ -1640,6 +1640,9 @@ GO
 
 CREATE TABLE tblCourtTypePresentation (
     CourtTypePresentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseNotes BIT NULL,
+    Fees BIT NULL,
+    Parties BIT NULL,
     General_HeaderFormat NVARCHAR(255) NULL,
     NewCase_CaseTypeDetailFormat NVARCHAR(255) NULL,
     SentencingFormat NVARCHAR(255) NULL,
@@ -2408,7 +2411,6 @@ CREATE TABLE tblPartyAddress (
     PartyID INT NULL,
     Active BIT NULL,
     Confidential BIT NULL,
-    CourtTypesUsingthisPartyAddress NVARCHAR(255) NULL,
     PrimaryCitationAddress BIT NULL,
     UseForCitation BIT NULL
 )
@@ -2603,7 +2605,7 @@ CREATE TABLE tblPaymentPlanAction (
     UndoDescription NVARCHAR(255) NULL,
     AccessibleName NVARCHAR(255) NULL,
     Visible NVARCHAR(255) NULL,
-    PromptForDate DATETIME NULL
+    PromptForDate BIT NULL
 )
 GO
 
