@@ -81,3 +81,21 @@ ALTER TABLE tblCaseChargeSentenceSpecialSentenceProvision ADD CaseChargeSentence
 GO
 ALTER TABLE tblCaseChargeSentenceProbationCondition ADD CaseChargeSentenceID INT NULL
 GO
+ALTER TABLE tblCaseParcel ADD PropertyAddress1 NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseParcel ADD PropertyAddress2 NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseParcel ADD PropertyCity NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseParcel ADD PropertyState NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseParcel ADD PropertyZip NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseRedemption ADD RedemptionAmountPaid DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseRedemption ADD RefundAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseRedemption ADD ActualRedemptionAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseRedemption ADD EstimatedRedemptionAmountDue DECIMAL(18,2) NULL
+GO
