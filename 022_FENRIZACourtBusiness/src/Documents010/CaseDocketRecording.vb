@@ -242,41 +242,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>
-        ''' Copies the pages of document pFromDocSequence of the docket pFromCaseDocketID into this
-        ''' docket: as a new document, appended to or in place of document pToDocSequence, or before it
-        ''' (pMode: NewDocument, Append, Replace, InsertBefore).
-        ''' </summary>
+        ''' <summary>Pastes pages copied from another docket into this one (see cDocuments.PasteImages) and stores it.</summary>
         Public Sub PasteImages(ByVal pFromCaseDocketID As Integer, ByVal pFromDocSequence As Integer, ByVal pToDocSequence As Integer, ByVal pMode As String)
-            Dim lSource As New cCaseDocket(_DB)
-            If Not lSource.Load(pFromCaseDocketID) Then Exit Sub
-            Dim lPages As List(Of cDocument) = lSource.Documents.Where(Function(d) d.DocumentSequence = pFromDocSequence).OrderBy(Function(d) d.PageSequence).ToList
-            Dim lTarget As Integer = pToDocSequence
-            Select Case pMode
-                Case "NewDocument"
-                    lTarget = Documents.GetNextDocSequence
-                Case "Replace"
-                    For Each lOld As cDocument In Documents.Where(Function(d) d.DocumentSequence = pToDocSequence).ToList
-                        lOld.Delete(True)
-                        Documents.Remove(lOld)
-                    Next
-                Case "InsertBefore"
-                    For Each lLater As cDocument In Documents.Where(Function(d) d.DocumentSequence >= pToDocSequence).ToList
-                        lLater.DocumentSequence += 1
-                        lLater.Save()
-                    Next
-            End Select
-            Dim lNext As Integer = Documents.Where(Function(d) d.DocumentSequence = lTarget).Select(Function(d) d.PageSequence).DefaultIfEmpty(0).Max
-            For Each lPage As cDocument In lPages
-                Dim lCopy As cDocument = Documents.CreateNew
-                lPage.CopyTo(lCopy, "DocumentID", "SourceTableName", "SourceTableID", "DocumentSequence", "PageSequence", "DocumentPath", "eRecordID")
-                lCopy.SourceTableName = GetTableName()
-                lCopy.SourceTableID = ID
-                lCopy.DocumentSequence = lTarget
-                lNext += 1
-                lCopy.PageSequence = lNext
-                lCopy.Save()
-            Next
+            Documents.PasteImages(pFromCaseDocketID, pFromDocSequence, pToDocSequence, pMode)
             DocumentCount = Documents.Count
             Save()
         End Sub

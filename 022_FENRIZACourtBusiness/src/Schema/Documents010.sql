@@ -129,3 +129,9 @@ CREATE TABLE tblStorageItemTypePurgeDocumentation (
     Description NVARCHAR(255) NULL
 )
 GO
+ALTER TABLE tblEfileDocument ADD FileType NVARCHAR(255) NULL
+GO
+ALTER TABLE tblEvidenceType ADD Description NVARCHAR(255) NULL
+GO
+ALTER TABLE tblJailBookingCharge ADD Statute NVARCHAR(255) NULL
+GO
