@@ -99,3 +99,9 @@ ALTER TABLE tblCaseRedemption ADD ActualRedemptionAmount DECIMAL(18,2) NULL
 GO
 ALTER TABLE tblCaseRedemption ADD EstimatedRedemptionAmountDue DECIMAL(18,2) NULL
 GO
+CREATE TABLE tblExportTypeCourtType (
+    ExportTypeCourtTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ExportTypeID INT NULL,
+    CourtTypeID INT NULL
+)
+GO
