@@ -243,7 +243,7 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>The case's defendants in their sequence; pNumber 1 is the first. Nothing when there are fewer.</summary>
-        Public Function GetDefendant(ByVal pNumber As Integer) As cCaseParty
+        Public Function GetDefendant(Optional ByVal pNumber As Integer = 1) As cCaseParty
             Dim lCase As cCase = TryCast(ParentItem, cCase)
             Dim lType As String = If(lCase?.CourtType IsNot Nothing, lCase.CourtType.CasePartyTypeDEF, "DEF")
             Return Me.Where(Function(p) Not p.IsDeleted AndAlso String.Equals(p.CasePartyType, lType, StringComparison.OrdinalIgnoreCase)).OrderBy(Function(p) p.PartySequence).ThenBy(Function(p) p.CasePartyID).ElementAtOrDefault(pNumber - 1)

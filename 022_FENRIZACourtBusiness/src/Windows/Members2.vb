@@ -73,9 +73,9 @@ Namespace FENRIZA.Court.Business
         End Property
 
         ''' <summary>The case's parties other than its judges.</summary>
-        Public Function GetNonJudgeParties() As List(Of cCaseParty)
+        Public Function GetNonJudgeParties() As cCaseParties
             Dim lJudge As String = If(CaseCourtType?.CasePartyTypeJDG, "JDG")
-            Return Me.Where(Function(p) Not p.IsDeleted AndAlso Not String.Equals(If(p.CasePartyType, "").Trim, lJudge, StringComparison.OrdinalIgnoreCase)).ToList
+            Return Subset(Of cCaseParties)(Me.Where(Function(p) Not p.IsDeleted AndAlso Not String.Equals(If(p.CasePartyType, "").Trim, lJudge, StringComparison.OrdinalIgnoreCase)))
         End Function
 
         ''' <summary>Numbers the parties of the type 1, 2, ... in their order, the given party keeping its place.</summary>
