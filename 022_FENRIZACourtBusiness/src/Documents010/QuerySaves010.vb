@@ -1,9 +1,17 @@
 ' A report's saved answers and signatures (query saves) as the main program's (010) report
 ' screens keep them: finalized with the report, checked against the query's fields, filled from a
-' multi-print run's chosen items, signed with a signature image, and found by document or event.
+' multi-print run's chosen items (and which fields are multi-print), signed with a signature
+' image, and found by document or event.
 Imports System.Drawing
 
 Namespace FENRIZA.Court.Business
+
+    Partial Public Class cQueryFields
+        ''' <summary>Whether the field is printed for several items (multi-print): it names a multi-print field, or another field names it.</summary>
+        Public Function HasMultiPrintQueryFieldID(ByVal pQueryFieldID As Integer) As Boolean
+            Return Me.Any(Function(f) f.MultiPrintQueryFieldID = pQueryFieldID OrElse (f.QueryFieldID = pQueryFieldID AndAlso f.MultiPrintQueryFieldID > 0))
+        End Function
+    End Class
 
     Partial Public Class cQuerySaves
         ''' <summary>Stores the answers with the finalized report.</summary>
