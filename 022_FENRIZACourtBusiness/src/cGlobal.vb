@@ -192,9 +192,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property PartyJudges_Active As List(Of cPartyJudge)
+        Public ReadOnly Property PartyJudges_Active As cPartyJudges
             Get
-                Return PartyJudges.ActiveParties
+                Return PartyJudges.Subset(Of cPartyJudges)(PartyJudges.ActiveParties)
             End Get
         End Property
 
