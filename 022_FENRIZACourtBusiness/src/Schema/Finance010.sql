@@ -112,3 +112,9 @@ CREATE TABLE tblPaymentPlanStatusAction (
     PaymentPlanActionID INT NULL
 )
 GO
+CREATE TABLE tblEssentialFact (
+    EssentialFactID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StatuteID INT NULL,
+    Description NVARCHAR(255) NULL
+)
+GO
