@@ -135,3 +135,15 @@ ALTER TABLE tblEvidenceType ADD Description NVARCHAR(255) NULL
 GO
 ALTER TABLE tblJailBookingCharge ADD Statute NVARCHAR(255) NULL
 GO
+ALTER TABLE tblCaseNoteDocument ADD IsUserUploaded BIT NULL
+GO
+ALTER TABLE tblCaseNoteDocument ADD DocumentPath NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseNoteDocument ADD DocumentName NVARCHAR(255) NULL
+GO
+CREATE TABLE tblCaseNoteShare (
+    CaseNoteShareID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseNoteID INT NULL,
+    PartyID INT NULL
+)
+GO
