@@ -192,6 +192,10 @@ Public Class BusinessTests
         Assert.Contains("@EXTRA", lLoaded.GetQueryText)
         lLoaded.ClearQueryFieldValues()
         Assert.Null(lLoaded.QueryFields(0).FieldValue)
+        ' A multi-print run fills each field from the item selected for it.
+        Dim lOther As cCase = NewCase()
+        lLoaded.AddTextReplacement(New cQueryReplace("@EXTRA", "", True))
+        Assert.Equal(lOther.CaseNumber, lLoaded.RunQuery(Nothing, New SortedList(Of Integer, FENRIZABaseClassItem) From {{lLoaded.QueryFields(0).ID, lOther}}).Tables(0).Rows(0)(0))
     End Sub
 
     <Fact>
