@@ -118,3 +118,7 @@ CREATE TABLE tblEssentialFact (
     Description NVARCHAR(255) NULL
 )
 GO
+ALTER TABLE tblCourtType ADD EscrowDepositFeeID INT NULL
+GO
+ALTER TABLE tblCloseout ADD DepartmentID INT NULL
+GO
