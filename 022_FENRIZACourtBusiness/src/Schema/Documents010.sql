@@ -147,3 +147,11 @@ CREATE TABLE tblCaseNoteShare (
     PartyID INT NULL
 )
 GO
+CREATE TABLE tblDocketRefNumber (
+    DocketRefNumberID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    CaseDocketID INT NULL,
+    DocketDate DATETIME NULL,
+    DocketSequenceNumber INT NULL
+)
+GO
