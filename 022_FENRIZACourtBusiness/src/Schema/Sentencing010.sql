@@ -235,3 +235,5 @@ ALTER TABLE tblCaseChargeRecommendation ADD SpecialSentenceProvision6 NVARCHAR(2
 GO
 ALTER TABLE tblCaseChargeRecommendation ADD SpecialSentenceProvision7 NVARCHAR(255) NULL
 GO
+ALTER TABLE tblCourtTypeCourtResult ADD SelectNextEvent BIT NULL
+GO
