@@ -122,3 +122,7 @@ ALTER TABLE tblCourtType ADD EscrowDepositFeeID INT NULL
 GO
 ALTER TABLE tblCloseout ADD DepartmentID INT NULL
 GO
+ALTER TABLE tblCase ADD NeedToDisburseFunds BIT NULL
+GO
+ALTER TABLE tblCase ADD NeedToDisburseGarnishmentFunds BIT NULL
+GO
