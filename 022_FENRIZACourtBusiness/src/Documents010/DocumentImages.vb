@@ -65,7 +65,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If eRecordID <= 0 Then Return Nothing
                 Dim lRecord As New ceRecord(_DB)
-                Return If(lRecord.Load(eRecordID), lRecord, Nothing)
+                Return If(lRecord.Load(eRecordID) > 0, lRecord, Nothing)
             End Get
         End Property
 

@@ -43,7 +43,7 @@ Namespace FENRIZA.Court.Business
         ''' </summary>
         Public Sub PasteImages(ByVal pFromCaseDocketID As Integer, ByVal pFromDocSequence As Integer, ByVal pToDocSequence As Integer, ByVal pMode As String)
             Dim lSource As New cCaseDocket(_DB)
-            If ParentItem Is Nothing OrElse Not lSource.Load(pFromCaseDocketID) Then Exit Sub
+            If ParentItem Is Nothing OrElse lSource.Load(pFromCaseDocketID) = 0 Then Exit Sub
             Dim lPages As List(Of cDocument) = lSource.Documents.Where(Function(d) d.DocumentSequence = pFromDocSequence).OrderBy(Function(d) d.PageSequence).ToList
             Dim lTarget As Integer = pToDocSequence
             Select Case pMode

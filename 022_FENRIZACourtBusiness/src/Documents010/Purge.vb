@@ -308,9 +308,9 @@ Namespace FENRIZA.Court.Business
                 Scalar(_DB, "UPDATE tblEvidence SET PurgeID = @PurgeID WHERE PurgeID IS NULL AND RetentionDate IS NOT NULL AND RetentionDate <= @Today AND EvidenceID IN (SELECT ce.EvidenceID FROM tblCaseEvidence ce INNER JOIN tblCase c ON c.CaseID = ce.CaseID WHERE c.CourtTypeID = @CourtTypeID)",
                        "@PurgeID", PurgeID, "@CourtTypeID", CourtTypeID, "@Today", lToday)
                 Dim lCourtType As cCourtType = New cCourtType(_DB)
-                If String.IsNullOrEmpty(PurgeDispositionNumber) AndAlso lCourtType.Load(CourtTypeID) AndAlso lCourtType.PurgeSequenceID > 0 Then
+                If String.IsNullOrEmpty(PurgeDispositionNumber) AndAlso lCourtType.Load(CourtTypeID) > 0 AndAlso lCourtType.PurgeSequenceID > 0 Then
                     Dim lSequence As New cSequenceNumber(_DB)
-                    If lSequence.Load(lCourtType.PurgeSequenceID) Then PurgeDispositionNumber = lToday.Year & "-" & lSequence.GetNextSequenceNumber.ToString("D4")
+                    If lSequence.Load(lCourtType.PurgeSequenceID) > 0 Then PurgeDispositionNumber = lToday.Year & "-" & lSequence.GetNextSequenceNumber.ToString("D4")
                 End If
             End If
             Save()

@@ -72,7 +72,7 @@ Namespace FENRIZA.Court.Business
             If pType IsNot Nothing AndAlso GetType(FENRIZABaseClassItem).IsAssignableFrom(pType) AndAlso pID > 0 Then
                 lItem = CType(Activator.CreateInstance(pType), FENRIZABaseClassItem)
                 lItem._DB = pTemplate._DB
-                If Not lItem.Load(pID) Then lItem = Nothing
+                If lItem.Load(pID) = 0 Then lItem = Nothing
             End If
             If lItem IsNot Nothing Then
                 For Each lValue As DocumentTemplateFieldAndValue In lData.SingleValues.Where(Function(v) String.IsNullOrEmpty(v.Value))
@@ -288,7 +288,7 @@ Namespace FENRIZA.Court.Business
             Dim lCase As cCase = TemplateCase
             If lCase Is Nothing AndAlso CaseId > 0 Then
                 lCase = New cCase(_DB)
-                If Not lCase.Load(CaseId) Then lCase = Nothing
+                If lCase.Load(CaseId) = 0 Then lCase = Nothing
             End If
             If lCase IsNot Nothing AndAlso pDocketCodeID > 0 AndAlso Not String.IsNullOrEmpty(FileContent) Then
                 Dim lDocket As cCaseDocket = lCase.CaseDockets.AddDocketCodeWithParse(pDocketCodeID, _DB.GetCurrentDateTime, lCase)
