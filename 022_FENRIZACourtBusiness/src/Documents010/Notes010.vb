@@ -125,4 +125,11 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cCaseNotes
+        ''' <summary>The notes the logged-in user may read.</summary>
+        Public Function GetViewableNotes() As List(Of cCaseNote)
+            Return Items.Where(Function(n) Not n.IsDeleted AndAlso n.LoggedInUserCanView).ToList
+        End Function
+    End Class
+
 End Namespace
