@@ -137,15 +137,16 @@ Namespace FENRIZA.Court.Business
             Save()
         End Sub
 
-        ''' <summary>Adds the court type's affidavit fee, assessed when pAssess.</summary>
-        Public Sub AddAffidavitFee(ByVal pAssess As Boolean)
-            If CourtType Is Nothing OrElse CourtType.AffidavitFeeID <= 0 Then Exit Sub
+        ''' <summary>Adds the court type's affidavit fee, assessed when pAssess; Nothing when the court type has none.</summary>
+        Public Function AddAffidavitFee(ByVal pAssess As Boolean) As cCaseFee
+            If CourtType Is Nothing OrElse CourtType.AffidavitFeeID <= 0 Then Return Nothing
             Dim lFee As cCaseFee = CaseFees.AddCaseFee(CourtType.AffidavitFeeID)
-            If lFee Is Nothing Then Exit Sub
+            If lFee Is Nothing Then Return Nothing
             lFee.Assessed = pAssess
             lFee.Recalculate()
             CaseFees.Save()
-        End Sub
+            Return lFee
+        End Function
 
         ''' <summary>Moves the fees (by fee ID) that nothing was paid on to the other case (stored).</summary>
         Public Sub TransferCaseFeesToNewCase(ByVal pCase As cCase, ByVal pFeeIDs As List(Of Integer))

@@ -126,3 +126,10 @@ ALTER TABLE tblCase ADD NeedToDisburseFunds BIT NULL
 GO
 ALTER TABLE tblCase ADD NeedToDisburseGarnishmentFunds BIT NULL
 GO
+CREATE TABLE tblPaymentProviderSetting (
+    PaymentProviderSettingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentProviderID INT NULL,
+    SettingName NVARCHAR(255) NULL,
+    SettingValue NVARCHAR(255) NULL
+)
+GO
