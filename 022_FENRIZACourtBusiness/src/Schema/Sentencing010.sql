@@ -237,3 +237,11 @@ ALTER TABLE tblCaseChargeRecommendation ADD SpecialSentenceProvision7 NVARCHAR(2
 GO
 ALTER TABLE tblCourtTypeCourtResult ADD SelectNextEvent BIT NULL
 GO
+ALTER TABLE tblCaseChargeProbationDosage ADD CaseChargeID INT NULL
+GO
+ALTER TABLE tblCaseChargeProbationSanction ADD CaseChargeID INT NULL
+GO
+ALTER TABLE tblSentencingPresentation ADD Provisions NVARCHAR(255) NULL
+GO
+ALTER TABLE tblSentencingPresentation ADD SpecialProvisions NVARCHAR(255) NULL
+GO
