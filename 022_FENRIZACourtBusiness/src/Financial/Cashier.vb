@@ -64,6 +64,8 @@ Namespace FENRIZA.Court.Business
         PresavedUnsavedChangesToNew
         PresavedUnsavedChangesToViewing
         PromptSavedUnsavedChangesToViewing
+        Close
+        DocImport
     End Enum
 
     ''' <summary>The special use codes of court type fees that the cashier looks for.</summary>
