@@ -287,7 +287,7 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>The JPEG image of each page of a PDF of scanned pages; Nothing when a page has none.</summary>
-        Private Shared Function ScannedPageImages(ByVal pPdf As Byte()) As List(Of Byte())
+        Friend Shared Function ScannedPageImages(ByVal pPdf As Byte()) As List(Of Byte())
             If pPdf Is Nothing Then Return Nothing
             Dim lResult As New List(Of Byte())
             Using lDoc As PdfDocument = PdfReader.Open(New MemoryStream(pPdf), PdfDocumentOpenMode.Import)
