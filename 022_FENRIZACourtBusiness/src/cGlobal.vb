@@ -453,8 +453,8 @@ Namespace FENRIZA.Court.Business
             Return FieldDefaults_GetByFieldNameFieldTableName(pFieldName, pFieldTableName)
         End Function
 
-        Public Function FieldDefaults_GetByTablename(ByVal pFieldTableName As String) As List(Of cFieldDefault)
-            Return FieldDefaults.Where(Function(f) String.Equals(f.FieldTableName, pFieldTableName, StringComparison.OrdinalIgnoreCase)).OrderBy(Function(f) f.DisplayOrder).ToList
+        Public Function FieldDefaults_GetByTablename(ByVal pFieldTableName As String) As cFieldDefaults
+            Return FieldDefaults.Subset(Of cFieldDefaults)(FieldDefaults.Where(Function(f) String.Equals(f.FieldTableName, pFieldTableName, StringComparison.OrdinalIgnoreCase)).OrderBy(Function(f) f.DisplayOrder))
         End Function
 #End Region
 

@@ -144,11 +144,10 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cParty
-        ''' <summary>The newest phone number.</summary>
-        Public ReadOnly Property PrimaryPhone As String
+        ''' <summary>The newest phone number; Nothing when the party has none.</summary>
+        Public ReadOnly Property PrimaryPhone As cPartyPhone
             Get
-                Dim lPhone As cPartyPhone = PartyPhones.OrderByDescending(Function(p) p.PartyPhoneID).FirstOrDefault
-                Return If(lPhone Is Nothing, "", lPhone.PhoneNumber)
+                Return PartyPhones.OrderByDescending(Function(p) p.PartyPhoneID).FirstOrDefault
             End Get
         End Property
     End Class

@@ -83,14 +83,17 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PartyEmail As String
+        Private _PartyEmail As cPartyEMail
+
+        ''' <summary>The party e-mail of PartyEMailID (loaded on first use).</summary>
+        Public ReadOnly Property PartyEmail As cPartyEMail
             Get
-                Return CStrFromObj(GetValue("PartyEmail"))
+                If _PartyEmail Is Nothing OrElse _PartyEmail.ID <> PartyEMailID Then
+                    _PartyEmail = New cPartyEMail(_DB)
+                    If PartyEMailID <= 0 OrElse _PartyEmail.Load(PartyEMailID) = 0 Then _PartyEmail = Nothing
+                End If
+                Return _PartyEmail
             End Get
-            Set(ByVal value As String)
-                SetValue("PartyEmail", value)
-            End Set
         End Property
 
         <DBColumn("int")>

@@ -73,13 +73,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property RequiredBy As String
+        <DBColumn("datetime")>
+        Public Overridable Property RequiredBy As Date
             Get
-                Return CStrFromObj(GetValue("RequiredBy"))
+                Return CDateFromObj(GetValue("RequiredBy"))
             End Get
-            Set(ByVal value As String)
-                SetValue("RequiredBy", value)
+            Set(ByVal value As Date)
+                SetValue("RequiredBy", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

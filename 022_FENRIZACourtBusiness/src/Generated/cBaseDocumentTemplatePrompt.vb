@@ -53,12 +53,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property PromptType As Boolean
+        <DBColumn("nvarchar")>
+        Public Overridable Property PromptType As String
             Get
-                Return CBoolFromObj(GetValue("PromptType"))
+                Return CStrFromObj(GetValue("PromptType"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As String)
                 SetValue("PromptType", value)
             End Set
         End Property

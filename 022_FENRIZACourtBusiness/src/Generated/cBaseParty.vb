@@ -373,14 +373,17 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DefaultParentParty As String
+        Private _DefaultParentParty As cParty
+
+        ''' <summary>The party of DefaultParentPartyID (loaded on first use).</summary>
+        Public ReadOnly Property DefaultParentParty As cParty
             Get
-                Return CStrFromObj(GetValue("DefaultParentParty"))
+                If _DefaultParentParty Is Nothing OrElse _DefaultParentParty.ID <> DefaultParentPartyID Then
+                    _DefaultParentParty = New cParty(_DB)
+                    If DefaultParentPartyID <= 0 OrElse _DefaultParentParty.Load(DefaultParentPartyID) = 0 Then _DefaultParentParty = Nothing
+                End If
+                Return _DefaultParentParty
             End Get
-            Set(ByVal value As String)
-                SetValue("DefaultParentParty", value)
-            End Set
         End Property
 
         <DBColumn("int")>

@@ -73,14 +73,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PaymentTypeClass As String
+        ''' <summary>The cPaymentType of PaymentTypeID, from the global list.</summary>
+        Public ReadOnly Property PaymentTypeClass As cPaymentType
             Get
-                Return CStrFromObj(GetValue("PaymentTypeClass"))
+                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+                Return If(lGlobals Is Nothing, Nothing, lGlobals.PaymentTypes.GetByID(PaymentTypeID))
             End Get
-            Set(ByVal value As String)
-                SetValue("PaymentTypeClass", value)
-            End Set
         End Property
 
         <DBColumn("int")>

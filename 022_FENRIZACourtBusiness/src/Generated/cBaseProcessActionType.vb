@@ -43,12 +43,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("int")>
-        Public Overridable Property FinalizeStatus As Integer
+        <DBColumn("nvarchar")>
+        Public Overridable Property FinalizeStatus As String
             Get
-                Return CIntFromObj(GetValue("FinalizeStatus"))
+                Return CStrFromObj(GetValue("FinalizeStatus"))
             End Get
-            Set(ByVal value As Integer)
+            Set(ByVal value As String)
                 SetValue("FinalizeStatus", value)
             End Set
         End Property

@@ -1036,7 +1036,6 @@ CREATE TABLE tblCasePartyEmailAddress (
     ModifyDate DATETIME NULL,
     ModifiedByDisplayName NVARCHAR(255) NULL,
     ModifiedText NVARCHAR(MAX) NULL,
-    PartyEmail NVARCHAR(255) NULL,
     PartyEMailID INT NULL,
     CasePartyID INT NULL
 )
@@ -1166,7 +1165,7 @@ CREATE TABLE tblCaseProgram (
     Complete BIT NULL,
     CompleteByUserID INT NULL,
     CompleteDate DATETIME NULL,
-    RequiredBy NVARCHAR(255) NULL,
+    RequiredBy DATETIME NULL,
     AssignedToPartyID INT NULL,
     ProgramTypeDescription NVARCHAR(255) NULL,
     AssignedToPartyDisplayName NVARCHAR(255) NULL,
@@ -1899,7 +1898,7 @@ CREATE TABLE tblDocumentTemplatePrompt (
     PromptName BIT NULL,
     ActionID INT NULL,
     DocumentTemplatePromptLinkID INT NULL,
-    PromptType BIT NULL,
+    PromptType NVARCHAR(255) NULL,
     SelectionType INT NULL
 )
 GO
@@ -2371,7 +2370,6 @@ CREATE TABLE tblParty (
     Signature VARBINARY(MAX) NULL,
     MergedToPartyID INT NULL,
     DefaultParentPartyID INT NULL,
-    DefaultParentParty NVARCHAR(255) NULL,
     CountyBranchID INT NULL,
     ShowInBatchScan BIT NULL,
     DriversLicenseClass NVARCHAR(255) NULL,
@@ -2564,7 +2562,6 @@ CREATE TABLE tblPayment (
     VoidOnly BIT NULL,
     CaseID INT NULL,
     CheckID INT NULL,
-    PaymentTypeClass NVARCHAR(255) NULL,
     EscrowAccountID INT NULL,
     CaseBondID INT NULL,
     CheckAmount DECIMAL(18,2) NULL,
@@ -2710,7 +2707,7 @@ CREATE TABLE tblProcessActionType (
     ProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ProcessActionTypeCode NVARCHAR(255) NULL,
     ProcessActionTypeDescription NVARCHAR(255) NULL,
-    FinalizeStatus INT NULL,
+    FinalizeStatus NVARCHAR(255) NULL,
     PrintOnFinalize BIT NULL
 )
 GO
