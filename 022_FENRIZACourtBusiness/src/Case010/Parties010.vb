@@ -5,6 +5,20 @@ Imports System.Net.Mail
 
 Namespace FENRIZA.Court.Business
 
+    ''' <summary>The codes of tblPartyName.PartyNameType, as the party screens name them: 0 the party's own (primary, legal) name (see cPartyName.NameTypeEnum).</summary>
+    Public Enum PartyNameType
+        Primary = 0
+        Name = 0
+    End Enum
+
+    Public Enum PartyNameTypes
+        Legal = 0
+    End Enum
+
+    Public Enum PartyNameTypeEnum
+        NonStandardInput = cPartyName.NameTypeEnum.NonStandardInput
+    End Enum
+
     Partial Public Class cCaseParties
         Private ReadOnly Property PartiesCourtType As cCourtType
             Get

@@ -263,9 +263,9 @@ ALTER TABLE tblCaseFee ADD ParentCaseFeeID INT NULL
 GO
 ALTER TABLE tblCaseFee ADD CheckID INT NULL
 GO
-ALTER TABLE tblCaseCharge ADD ImpoundmentOwner NVARCHAR(255) NULL
+ALTER TABLE tblCaseCharge ADD ImpoundmentOwnerID INT NULL
 GO
-ALTER TABLE tblCaseCharge ADD ImpoundmentLienHolder NVARCHAR(255) NULL
+ALTER TABLE tblCaseCharge ADD ImpoundmentLienHolderID INT NULL
 GO
 ALTER TABLE tblCaseCharge ADD CourtChargeWeapons NVARCHAR(255) NULL
 GO

@@ -3,24 +3,40 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseCharge
-        <DBColumn("nvarchar")>
-        Public Property ImpoundmentOwner As String
+        <DBColumn("int")>
+        Public Property ImpoundmentOwnerID As Integer
             Get
-                Return CStrFromObj(GetValue("ImpoundmentOwner"))
+                Return CIntFromObj(GetValue("ImpoundmentOwnerID"))
             End Get
-            Set(ByVal value As String)
-                SetValue("ImpoundmentOwner", value)
+            Set(ByVal value As Integer)
+                SetValue("ImpoundmentOwnerID", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Property ImpoundmentLienHolder As String
+        Public ReadOnly Property ImpoundmentOwner As cParty
             Get
-                Return CStrFromObj(GetValue("ImpoundmentLienHolder"))
+                If ImpoundmentOwnerID <= 0 Then Return Nothing
+                Dim lParty As New cParty(_DB)
+                Return If(lParty.Load(ImpoundmentOwnerID) > 0, lParty, Nothing)
             End Get
-            Set(ByVal value As String)
-                SetValue("ImpoundmentLienHolder", value)
+        End Property
+
+        <DBColumn("int")>
+        Public Property ImpoundmentLienHolderID As Integer
+            Get
+                Return CIntFromObj(GetValue("ImpoundmentLienHolderID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("ImpoundmentLienHolderID", value)
             End Set
+        End Property
+
+        Public ReadOnly Property ImpoundmentLienHolder As cParty
+            Get
+                If ImpoundmentLienHolderID <= 0 Then Return Nothing
+                Dim lParty As New cParty(_DB)
+                Return If(lParty.Load(ImpoundmentLienHolderID) > 0, lParty, Nothing)
+            End Get
         End Property
 
         <DBColumn("nvarchar")>
