@@ -12,6 +12,7 @@ Public Class CourtDatabaseFixture
         DataLayer = New CourtDataLayer(True, lConnection, False, 0)
         DataLayer.LoginUser("admin", "admin", True, False, False)
         CourtGlobals.Globals = DataLayer.Globals
+        FENRIZA.Court.CourtControls.CourtControlsGlobals.Globals = DataLayer.Globals
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -37,6 +38,13 @@ Public Class CitationEntryTests
         Application.DoEvents()
         Return lGrid
     End Function
+
+    ''' <summary>Types into a field and moves on to the next one, as a user does; leaving validates it.</summary>
+    Private Shared Sub KeyAndLeave(ByVal pField As Control, ByVal pText As String, ByVal pNext As Control)
+        pField.Focus()
+        pField.Text = pText
+        pNext.Focus()
+    End Sub
 
     ''' <summary>Closes the message box that the grid shows, once it is up.</summary>
     Private Shared Function CloseMessageBoxes() As Timer
@@ -98,17 +106,14 @@ Public Class CitationEntryTests
         Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals)
         Dim lGrid As ucCitationGrid = ShowGrid(lCitation)
         Using lCloser As Timer = CloseMessageBoxes()
-            lGrid.txtVehicleTagExpirationYear.Text = "2999"
-            lGrid.ValidateChildren()
+            KeyAndLeave(lGrid.txtVehicleTagExpirationYear, "2999", lGrid.txtVehicleTagNumber)
             Assert.Equal("", lGrid.txtVehicleTagExpirationYear.Text)
             Assert.Equal(0, lCitation.VehicleTagExpirationYear)
 
-            lGrid.txtVehicleTagExpirationYear.Text = "abc"
-            lGrid.ValidateChildren()
+            KeyAndLeave(lGrid.txtVehicleTagExpirationYear, "abc", lGrid.txtVehicleTagNumber)
             Assert.Equal("", lGrid.txtVehicleTagExpirationYear.Text)
 
-            lGrid.txtVehicleTagExpirationYear.Text = "7"
-            lGrid.ValidateChildren()
+            KeyAndLeave(lGrid.txtVehicleTagExpirationYear, "7", lGrid.txtVehicleTagNumber)
             Assert.Equal("2007", lGrid.txtVehicleTagExpirationYear.Text)
             Assert.Equal(2007, lCitation.VehicleTagExpirationYear)
         End Using
@@ -159,13 +164,37 @@ Public Class CitationEntryTests
     End Sub
 
     <Fact>
+    Public Sub PartyKeyedInThePartyGridIsLookedUpAndPicked()
+        Dim lLast As String = "ZQ" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
+        Dim lParty As New cParty(_DL.DataBase, _DL.Globals) With {.Active = True}
+        lParty.PartyNames.CreateNew().LastOrBusinessName = lLast
+        lParty.Save()
+        Dim lForm As New Form With {.ShowInTaskbar = False}
+        Dim lGrid As New ucPartyGrid, lLookup As New ucPartyLookup
+        lForm.Controls.Add(lGrid) : lForm.Controls.Add(lLookup) : lForm.Show()
+        Dim lPicked As cParty = Nothing
+        Dim lPick As ucPartyLookup.PartySelectedEventHandler = Sub(p, e) lPicked = p
+        AddHandler ucPartyLookup.PartySelected, lPick
+        Try
+            lGrid.fgParty.Rows(lGrid.PartyRow.LastName)(1) = lLast
+            Dim lOn As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            GetType(Control).GetMethod("OnClick", lOn).Invoke(lGrid.lblSearchByLastName, {EventArgs.Empty})
+            Dim lResults As Control = lLookup.Controls.Find("fgResults", True)(0)
+            lLookup.SelectParty()
+            GetType(Control).GetMethod("OnKeyDown", lOn).Invoke(lResults, {New KeyEventArgs(Keys.Enter)})
+            Assert.Equal(lParty.PartyID, lPicked.PartyID)
+        Finally
+            RemoveHandler ucPartyLookup.PartySelected, lPick
+            lForm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ViolationTimeIsReadAsTyped()
         Dim lGrid As ucCitationGrid = ShowGrid(New cCitation(_DL.DataBase, _DL.Globals))
-        lGrid.txtViolationTime.Text = "130p"
-        lGrid.ValidateChildren()
+        KeyAndLeave(lGrid.txtViolationTime, "130p", lGrid.txtViolationLocation)
         Assert.Equal("1:30 PM", lGrid.txtViolationTime.Text)
-        lGrid.txtViolationTime.Text = "1745"
-        lGrid.ValidateChildren()
+        KeyAndLeave(lGrid.txtViolationTime, "1745", lGrid.txtViolationLocation)
         Assert.Equal("5:45 PM", lGrid.txtViolationTime.Text)
     End Sub
 

@@ -73,13 +73,13 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("datetime")>
-        Public Overridable Property DOB As Date
+        <DBColumn("nvarchar")>
+        Public Overridable Property DOB As String
             Get
-                Return CDateFromObj(GetValue("DOB"))
+                Return CStrFromObj(GetValue("DOB"))
             End Get
-            Set(ByVal value As Date)
-                SetValue("DOB", If(value = Date.MinValue, Nothing, CObj(value)))
+            Set(ByVal value As String)
+                SetValue("DOB", value)
             End Set
         End Property
 
