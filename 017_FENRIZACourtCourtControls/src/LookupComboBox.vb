@@ -228,6 +228,9 @@ Public Class LookupComboBox
         _Items.Insert(0, lEmpty)
         DisplayMember = "Description"
         ValueMember = "Code"
+        ' A box not yet on a form has no binding context, and its list would stay empty (and a
+        ' code chosen meanwhile out of range) until it is placed: it binds through its own.
+        If BindingContext Is Nothing Then BindingContext = New BindingContext
         DataSource = _Items
         SelectIndex(If(lCode = "", -1, IndexOfCode(lCode)))
     End Sub
