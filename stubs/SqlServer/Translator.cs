@@ -317,7 +317,7 @@ sealed class Translator
     string Render1(Tok k) => k.K switch
     {
         K.Ident => System.Text.RegularExpressions.Regex.IsMatch(k.S, "^[A-Za-z_][A-Za-z0-9_]*$") ? "\"" + k.S.ToLowerInvariant() + "\"" : "\"" + k.S.Replace("\"", "\"\"") + "\"",
-        K.Word when k.S.StartsWith('#') => "\"" + k.S.ToLowerInvariant() + "\"",
+        K.Word when k.S.Contains('#') => "\"" + k.S.ToLowerInvariant() + "\"",
         K.Str => "'" + k.S.Replace("'", "''") + "'",
         K.Bin => "'\\x" + k.S + "'::bytea",
         K.Var => bind(k.S),

@@ -10,6 +10,13 @@ DO $$ BEGIN
     CREATE OPERATOR + (LEFTARG = text, RIGHTARG = text, FUNCTION = tds_textcat);
   END IF;
 END $$;
+-- datetime + n adds n days, as in T-SQL.
+CREATE OR REPLACE FUNCTION tds_adddays(timestamp, integer) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$SELECT $1 + $2 * interval '1 day'$$;
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '+' AND oprleft = 'timestamp'::regtype AND oprright = 'integer'::regtype) THEN
+    CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = integer, FUNCTION = tds_adddays);
+  END IF;
+END $$;
 CREATE OR REPLACE FUNCTION getdate() RETURNS timestamp LANGUAGE sql VOLATILE AS 'SELECT localtimestamp(3)';
 CREATE OR REPLACE FUNCTION getutcdate() RETURNS timestamp LANGUAGE sql VOLATILE AS $$SELECT (now() AT TIME ZONE 'UTC')::timestamp(3)$$;
 CREATE OR REPLACE FUNCTION newid() RETURNS uuid LANGUAGE sql VOLATILE AS 'SELECT gen_random_uuid()';
