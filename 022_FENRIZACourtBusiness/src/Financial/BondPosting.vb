@@ -67,10 +67,11 @@ Namespace FENRIZA.Court.Business
         End Sub
 
         ''' <summary>Posts the bond when nothing keeps it from it; the reasons come back otherwise ("" when posted).</summary>
-        Public Function PostBond(ByVal pPostDate As Date, ByVal pSave As Boolean, ByVal pPrintReceipt As Boolean, ByVal pPaymentType As cPaymentType) As String
+        Public Function PostBond(ByVal pPostDate As Date, ByVal pSave As Boolean, ByVal pPrintReceipt As Boolean, ByVal pPayment As cTransactionPayment) As String
             Dim lReasons As Text.StringBuilder = CanPost()
             If lReasons.Length > 0 Then Return lReasons.ToString
-            Post(pPaymentType, pPostDate)
+            Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+            Post(If(pPayment Is Nothing OrElse lGlobals Is Nothing, Nothing, lGlobals.PaymentTypes.GetByID(pPayment.PaymentTypeID)), pPostDate)
             Return ""
         End Function
 
