@@ -165,7 +165,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     ''' <summary>A party that logs in: a row of tblParty with a UserLogin.</summary>
-    Public Class cPartyUser
+    Partial Public Class cPartyUser
         Inherits cParty
 
         Public Sub New()
@@ -256,7 +256,7 @@ Namespace FENRIZA.Court.Business
         End Sub
     End Class
 
-    Public Class cPartyAgency
+    Partial Public Class cPartyAgency
         Inherits cParty
     End Class
 

@@ -331,14 +331,6 @@ Namespace FENRIZA.Court.Business
                                        "@ReopenID", pCaseReopenID, "@ChargeID", pCaseChargeID))
         End Function
 
-        ''' <summary>The receipts of another case (see GetTransactions(pDB)).</summary>
-        Public Function GetTransactions(ByVal pCaseID As Integer) As DataTable
-            Using lCase As New cCase(_DB)
-                lCase.CaseID = pCaseID
-                Return lCase.GetTransactions(_DB)
-            End Using
-        End Function
-
         ''' <summary>The case's dockets whose docket codes are e-recorded.</summary>
         Public Shared Function GetErecordCaseDockets(ByVal pCaseID As Integer) As List(Of Integer)
             Return Table(DB(), "SELECT d.CaseDocketID FROM tblCaseDocket d INNER JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE d.CaseID = @CaseID AND c.ERecord = 1", "@CaseID", pCaseID).Rows.Cast(Of DataRow).Select(Function(r) CIntFromObj(r(0))).ToList

@@ -46,12 +46,12 @@ Namespace FENRIZA.Court.Business
         Implements Global.CourtConstants.ICasePartyType
 
         Public Enum enumSpecialUseCode
-            eNone = 0
-            eDefendant = 1
-            ePlaintiff = 2
-            eJudge = 3
-            eAttorney = 4
-            eInterpreter = 5
+            eNone = CasePartyTypeSpecialUseEnum.None
+            eDefendant = CasePartyTypeSpecialUseEnum.Defendant
+            ePlaintiff = CasePartyTypeSpecialUseEnum.Plaintiff
+            eJudge = CasePartyTypeSpecialUseEnum.Judge
+            eAttorney = CasePartyTypeSpecialUseEnum.Attorney
+            eInterpreter = CasePartyTypeSpecialUseEnum.Interpreter
         End Enum
 
         Private ReadOnly Property ICasePartyType_Description As String Implements Global.CourtConstants.ICasePartyType.Description

@@ -207,7 +207,7 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
-    Public Class cBaseCaseCompliances
+    Partial Public Class cBaseCaseCompliances
         Inherits FENRIZABaseClassCollection(Of cCaseCompliance)
 
         Public Sub New()

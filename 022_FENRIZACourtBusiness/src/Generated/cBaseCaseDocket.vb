@@ -417,7 +417,7 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
-    Public Class cBaseCaseDockets
+    Partial Public Class cBaseCaseDockets
         Inherits FENRIZABaseClassCollection(Of cCaseDocket)
 
         Public Sub New()

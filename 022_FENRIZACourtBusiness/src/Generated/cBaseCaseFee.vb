@@ -357,7 +357,7 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
-    Public Class cBaseCaseFees
+    Partial Public Class cBaseCaseFees
         Inherits FENRIZABaseClassCollection(Of cCaseFee)
 
         Public Sub New()

@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCaseType")>
-    Public Class cBaseCaseType
+    Partial Public Class cBaseCaseType
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblParty")>
-    Public Class cBaseParty
+    Partial Public Class cBaseParty
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

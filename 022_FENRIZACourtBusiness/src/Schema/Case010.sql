@@ -34,3 +34,5 @@ ALTER TABLE tblCasePartyType ADD AllowRestitution BIT NULL
 GO
 ALTER TABLE tblPartyPhone ADD CreateByUserID INT NULL
 GO
+ALTER TABLE tblPartyTest ADD Summary NVARCHAR(MAX) NULL
+GO
