@@ -438,7 +438,7 @@ ResetButton:
                 If MessageBox.Show(String.Format("Are you sure you want to change the execute status on this active process to {0}-{1}? {2}Selecting 'YES' will finalize the image and apply the 'RECALL' stamp.", caseProcessAction.ExecuteStatusCode, caseProcessAction.ExecuteStatusDescription, Environment.NewLine), "Change Status for Active Process with Non-Finalized Image?", MessageBoxButtons.YesNo) <> DialogResult.Yes Then
                     Return False
                 Else
-                    Using report As IReport = FENRIZA.Court.Business.bReport.CreateReport(Globals.Queries(CType(queryHeader, cBaseQuerySaveHeader).QueryID))
+                    Using report As IReport = bReport.CreateReport(Globals.Queries(CType(queryHeader, cBaseQuerySaveHeader).QueryID))
                         report.QuerySaveHeader = queryHeader
                         report.SetDestinationObject(caseProcessAction.ParentCase)
                         ' Answering Yes finalizes the existing image with the recall stamp before
