@@ -234,7 +234,7 @@ Namespace FENRIZA.Court.Business
         End Sub
     End Class
 
-    Public Class cPartyJudge
+    Partial Public Class cPartyJudge
         Inherits cParty
     End Class
 
