@@ -92,7 +92,7 @@ Public Class FinancialTests
         lTrans.CashierByUserID = lCashier
         lTrans.Save()
 
-        Dim lCloseout As New cCloseout(_DL.DataBase) With {.CashierByUserID = lCashier, .CloseoutDate = Date.Today, .StartingCash = "100", .EndingCash = "145", .TotalChecks = "30"}
+        Dim lCloseout As New cCloseout(_DL.DataBase) With {.CashierByUserID = lCashier, .CloseoutDate = Date.Today, .StartingCash = 100D, .EndingCash = 145D, .TotalChecks = 30D}
         lCloseout.LoadUnreconciledPayments()
         Assert.Equal(3, lCloseout.TransactionPayments.Count)
         lCloseout.SetSystemPayments()

@@ -53,32 +53,32 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property StartingCash As String
+        <DBColumn("decimal")>
+        Public Overridable Property StartingCash As Decimal
             Get
-                Return CStrFromObj(GetValue("StartingCash"))
+                Return CDecFromObj(GetValue("StartingCash"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Decimal)
                 SetValue("StartingCash", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property EndingCash As String
+        <DBColumn("decimal")>
+        Public Overridable Property EndingCash As Decimal
             Get
-                Return CStrFromObj(GetValue("EndingCash"))
+                Return CDecFromObj(GetValue("EndingCash"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Decimal)
                 SetValue("EndingCash", value)
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property TotalCash As String
+        <DBColumn("decimal")>
+        Public Overridable Property TotalCash As Decimal
             Get
-                Return CStrFromObj(GetValue("TotalCash"))
+                Return CDecFromObj(GetValue("TotalCash"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Decimal)
                 SetValue("TotalCash", value)
             End Set
         End Property
@@ -93,12 +93,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property TotalChecks As String
+        <DBColumn("decimal")>
+        Public Overridable Property TotalChecks As Decimal
             Get
-                Return CStrFromObj(GetValue("TotalChecks"))
+                Return CDecFromObj(GetValue("TotalChecks"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Decimal)
                 SetValue("TotalChecks", value)
             End Set
         End Property

@@ -1491,11 +1491,11 @@ CREATE TABLE tblCloseout (
     CashierReconciledDate DATETIME NULL,
     CashierReconciled BIT NULL,
     SupervisorReconciled BIT NULL,
-    StartingCash NVARCHAR(255) NULL,
-    EndingCash NVARCHAR(255) NULL,
-    TotalCash NVARCHAR(255) NULL,
+    StartingCash DECIMAL(18,2) NULL,
+    EndingCash DECIMAL(18,2) NULL,
+    TotalCash DECIMAL(18,2) NULL,
     CheckCount INT NULL,
-    TotalChecks NVARCHAR(255) NULL,
+    TotalChecks DECIMAL(18,2) NULL,
     CashierByUserID INT NULL,
     CloseoutDate DATETIME NULL
 )
