@@ -69,8 +69,8 @@ Partial Public Module CourtGlobal
 
         ' CourtControls, CivilTraffic and InCourt all get the same GlobalsShared object, so a
         ' change made through one is seen by all three.
-        InCourt.CourtGlobals.Globals = CourtDataLayer.GlobalsShared
-        InCourt.CourtGlobals.delGetKeybindByName = New InCourt.CourtGlobals.DelegateTypeGetKeybindByName(AddressOf GetKeybindByName)
+        FENRIZA.Court.InCourt.CourtGlobals.Globals = CourtDataLayer.GlobalsShared
+        FENRIZA.Court.InCourt.CourtGlobals.delGetKeybindByName = New FENRIZA.Court.InCourt.CourtGlobals.DelegateTypeGetKeybindByName(AddressOf GetKeybindByName)
 
         CourtDataLayer.GlobalsShared.SetOverrideDelegate(AddressOf CheckRights)
         CourtDataLayer.GlobalsShared.SetCourtExceoptionDelegate(AddressOf DisplayCourtException)

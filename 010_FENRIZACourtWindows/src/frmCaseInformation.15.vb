@@ -53,6 +53,7 @@ Partial Public Class frmCaseInformation : Inherits FENRIZA.DradaNo.FENRIZAForm
     Private Property CourtFinalPleaEditEnabled As Boolean = False
     Private Property CaseChargeIDColumnNameForFinalPlea As String = String.Empty
     Private Property CourtFinalPleaColumnName As String = String.Empty
+    Private Const CourtFinalPleaCaseIDColumn As String = "CaseID"
 
     Private c1_filterXML As String = String.Empty
 

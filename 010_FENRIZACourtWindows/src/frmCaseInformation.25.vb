@@ -26,7 +26,7 @@ Partial Public Class frmCaseInformation
                     Me.SuspendLayout()
                     ' Every handler is attached before Show, so events raised while the window
                     ' loads still reach this form.
-                    Dim form As New InCourt.frmMain(CourtDocketManager)
+                    Dim form As New FENRIZA.Court.InCourt.frmMain(CourtDocketManager)
                     _inCourtWindows.Add(form)
                     AddHandler form.PrintForm, AddressOf PrintInCourtForm
                     ' PrintForm and PrintInCourtForm share one handler.

@@ -272,12 +272,12 @@ Partial Public Class frmCaseInformation
                 ' The flash timer text and the tab color are updated whatever the answer to
                 ' the prompt was.
                 FlashTimerText = c.ActiveProcessText
-                Globals.HandleToMainForm.UpdateTabColor(Me)
+                CourtGlobal.HandleToMainForm.UpdateTabColor(Me)
             End If
         Catch ex As Exception
             ' Errors are shown to the user and are not rethrown to whoever raised the case
             ' event.
-            Globals.ShowError(New ApplicationException("Error Handling ActiveProcess for Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling ActiveProcess for Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
     End Sub
 
@@ -302,10 +302,10 @@ Partial Public Class frmCaseInformation
         Try
             Dim c As cCase = TryCast(sender, cCase)
             If c IsNot Nothing AndAlso c.CaseID = _case.CaseID Then
-                Globals.HandleToMainForm.UpdateTabColor(Me)
+                CourtGlobal.HandleToMainForm.UpdateTabColor(Me)
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling ActiveProbation for Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling ActiveProbation for Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
     End Sub
 
@@ -377,7 +377,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling FlashCaseSealedAlert on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling FlashCaseSealedAlert on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -406,7 +406,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling FlashCaseExpungedAlert on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling FlashCaseExpungedAlert on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -434,7 +434,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling FlashCaseConfidentialAlert on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling FlashCaseConfidentialAlert on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -463,7 +463,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling PartyDispAlertTimer on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling PartyDispAlertTimer on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -492,7 +492,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling FlashTimerOther on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling FlashTimerOther on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -539,7 +539,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling FlashingActiveProcessCode on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling FlashingActiveProcessCode on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -572,7 +572,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling JuvenileFlashingActiveProcessCode on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling JuvenileFlashingActiveProcessCode on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -605,7 +605,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling JuvenileFlashingActiveProcessCode on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling JuvenileFlashingActiveProcessCode on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -638,7 +638,7 @@ Partial Public Class frmCaseInformation
                 Return True
             End If
         Catch ex As Exception
-            Globals.ShowError(New ApplicationException("Error Handling JuvenileFlashingActiveProcessCode on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
+            CourtGlobal.ShowError(New ApplicationException("Error Handling JuvenileFlashingActiveProcessCode on Case " & CurrentCaseString() & " " & ex.Message, ex), "")
         End Try
 
         Return False
@@ -647,7 +647,7 @@ Partial Public Class frmCaseInformation
 #End Region
     Function AddNewCase(pCodefendantBase As Integer) As Boolean
 
-        Globals.HandleToMainForm.AddNewCase(pCodefendantBase, False, 0)
+        CourtGlobal.HandleToMainForm.AddNewCase(pCodefendantBase, False, 0)
 
     End Function
 

@@ -327,7 +327,7 @@ Partial Public Class frmMain
             Me.Refresh()
 
         Catch ex As Exception
-            Globals.ShowError(ex, "")
+            CourtGlobal.ShowError(ex, "")
         End Try
     End Sub
 
@@ -365,7 +365,7 @@ Partial Public Class frmMain
                 frm.ShowDialog()
             End Using
         Catch ex As Exception
-            Globals.ShowError(ex, "")
+            CourtGlobal.ShowError(ex, "")
         End Try
     End Sub
     Private Sub ShowPrintersInMenuItems()

@@ -2,7 +2,7 @@
 ' and the e-mails sent from a case: the dockets attached to them and their service to each address.
 Namespace FENRIZA.Court.Business
 
-    Partial Public Class cCourtTypeProcessActionType
+    Partial Public Class cBaseCourtTypeProcessActionType
 
         <DBColumn("nvarchar")>
         Public Property ChargeExtraditionRadius As String

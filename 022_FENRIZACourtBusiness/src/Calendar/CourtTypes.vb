@@ -619,7 +619,7 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
-    Partial Public Class cCourtTypePresentation
+    Partial Public Class cBaseCourtTypePresentation
 
         <DBColumn("bit")>
         Public Property Bonds As Boolean

@@ -21,7 +21,7 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
-    Partial Public Class cProcessActionType
+    Partial Public Class cBaseProcessActionType
         <DBColumn("bit")>
         Public Property EnableMultiCase As Boolean
             Get

@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCaseProcessAction")>
-    Public Class cBaseCaseProcessAction
+    Partial Public Class cBaseCaseProcessAction
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

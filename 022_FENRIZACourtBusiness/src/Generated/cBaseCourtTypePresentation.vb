@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCourtTypePresentation")>
-    Public Class cBaseCourtTypePresentation
+    Partial Public Class cBaseCourtTypePresentation
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

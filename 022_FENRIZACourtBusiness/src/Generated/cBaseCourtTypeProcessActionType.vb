@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCourtTypeProcessActionType")>
-    Public Class cBaseCourtTypeProcessActionType
+    Partial Public Class cBaseCourtTypeProcessActionType
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

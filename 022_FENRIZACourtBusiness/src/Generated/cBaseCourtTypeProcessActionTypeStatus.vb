@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCourtTypeProcessActionTypeStatus")>
-    Public Class cBaseCourtTypeProcessActionTypeStatus
+    Partial Public Class cBaseCourtTypeProcessActionTypeStatus
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblFieldDefault")>
-    Public Class cBaseFieldDefault
+    Partial Public Class cBaseFieldDefault
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

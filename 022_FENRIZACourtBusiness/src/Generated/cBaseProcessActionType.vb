@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblProcessActionType")>
-    Public Class cBaseProcessActionType
+    Partial Public Class cBaseProcessActionType
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

@@ -11,6 +11,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+    End Class
+
+    Partial Public Class cBaseCaseProcessAction
         Private _CaseProcessActionCaseCharges As cCaseProcessActionCaseCharges
 
         <ForeignKeyTable("tblCaseProcessActionCaseCharge")>
@@ -19,6 +22,9 @@ Namespace FENRIZA.Court.Business
                 Return ChildList(_CaseProcessActionCaseCharges, Me)
             End Get
         End Property
+    End Class
+
+    Partial Public Class cCaseProcessAction
 
         ''' <summary>The cProcessActionType of ProcessActionTypeID, from the global list.</summary>
         Public ReadOnly Property ProcessActionType As cProcessActionType

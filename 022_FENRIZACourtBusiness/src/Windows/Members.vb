@@ -194,7 +194,7 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
-    Partial Public Class cFieldDefault
+    Partial Public Class cBaseFieldDefault
         ''' <summary>The caption a screen shows for the field.</summary>
         <DBColumn("nvarchar")>
         Public Property FieldQuestion As String
