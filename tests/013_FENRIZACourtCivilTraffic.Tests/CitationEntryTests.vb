@@ -72,10 +72,16 @@ Public Class CitationEntryTests
         Assert.True(lGrid.SaveCitation())
         Assert.True(lCitation.CitationID > 0)
 
-        Dim lStatute As New cStatute(_DL.DataBase, _DL.Globals) With {.StatuteCode = "316.183", .DefaultCourtTypeCode = "CT", .Active = True}
+        ' A statute as the statute screen adds it: to the court's list, with its court type.
+        Dim lStatute As cStatute = _DL.Globals.Statutes.CreateNew()
+        lStatute.StatuteCode = "316.183" : lStatute.DefaultCourtTypeCode = "CT" : lStatute.Active = True
+        lStatute.DefaultCourtTypeID = _DL.Globals.CourtTypes.GetByCourtType("CT").CourtTypeID
         lStatute.Save()
         Dim lCharge As New cCaseCharge(_DL.DataBase, _DL.Globals) With {.InitialStatuteID = lStatute.StatuteID}
         Dim lParty As New cParty(_DL.DataBase, _DL.Globals)
+        With lParty.PartyNames.CreateNew()
+            .LastOrBusinessName = "DOE" : .FirstName = "JOHN" : .PartyNameType = CStr(cPartyName.enumPartyNameType.Person)
+        End With
         lParty.Save()
         Dim lCase As cCase = bCitation.SaveCitationAndCreateCase(lCharge, lParty, lCitation, _DL.Globals.LoggedInParty.PartyID, _DL.Globals, 0, New List(Of cPartyInfo), New List(Of cCaseCharge))
 
