@@ -43,15 +43,8 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DisbursementsToDrawFrom As String
-            Get
-                Return CStrFromObj(GetValue("DisbursementsToDrawFrom"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("DisbursementsToDrawFrom", value)
-            End Set
-        End Property
+        ''' <summary>The case fee disbursements (on the account's GL) that a payment from the account is drawn from; not kept in the table.</summary>
+        Public Overridable Property DisbursementsToDrawFrom As List(Of cCaseFeeDisbursement)
 
         <DBColumn("nvarchar")>
         Public Overridable Property CaseNumber As String

@@ -37,9 +37,9 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>The distinct values of a column of a table, in order; a null counts as "".</summary>
-        Public Function GetDistinctListOfFieldInTable(ByVal pFieldName As String, ByVal pTableName As String) As List(Of String)
+        Public Function GetDistinctListOfFieldInTable(ByVal pFieldName As String, ByVal pTableName As String) As String()
             Dim lTable As DataTable = Table(DataBase, String.Format("SELECT DISTINCT [{0}] FROM [{1}] ORDER BY [{0}]", pFieldName.Replace("]", "]]"), pTableName.Replace("]", "]]")))
-            Return lTable.Rows.Cast(Of DataRow).Select(Function(r) CStrFromObj(r(0))).Distinct.ToList
+            Return lTable.Rows.Cast(Of DataRow).Select(Function(r) CStrFromObj(r(0))).Distinct.ToArray
         End Function
     End Class
 
@@ -99,6 +99,13 @@ Namespace FENRIZA.Court.Business
             Next
             Return True
         End Function
+    End Class
+
+    Partial Public Class cQuerySave
+        ''' <summary>Stores the image bytes as the signature of the saved field.</summary>
+        Public Sub ImportSignature(ByVal pImageBytes As Byte())
+            Signature = pImageBytes
+        End Sub
     End Class
 
     Partial Public Class cPersistText
