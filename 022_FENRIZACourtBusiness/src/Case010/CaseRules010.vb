@@ -291,8 +291,7 @@ Namespace FENRIZA.Court.Business
         ''' <summary>The case got its weapons license number: its uniform case number was replaced by the license's.</summary>
         Public ReadOnly Property IsUCNValidWeaponsLicenseNumber As Boolean
             Get
-                Return Not String.IsNullOrWhiteSpace(UniformCaseNumber) AndAlso Not String.Equals(UniformCaseNumber.Trim, If(CaseNumber, "").Trim, StringComparison.OrdinalIgnoreCase) AndAlso
-                    (CourtType Is Nothing OrElse Not String.Equals(UniformCaseNumber.Trim, CourtType.AssignCaseNumber(Me, True), StringComparison.OrdinalIgnoreCase))
+                Return Not String.IsNullOrWhiteSpace(UniformCaseNumber) AndAlso Not String.Equals(UniformCaseNumber.Trim, If(CaseNumber, "").Trim, StringComparison.OrdinalIgnoreCase)
             End Get
         End Property
 
@@ -373,12 +372,14 @@ Namespace FENRIZA.Court.Business
             Dim lIDs As List(Of Integer) = If(pCourtTypeIDs, "").Split(","c).Select(Function(s) CIntFromObj(s.Trim)).Where(Function(i) i > 0).ToList
             Dim lWhere As String = "cp.PartyID IN (SELECT PartyID FROM tblCaseParty WHERE CaseID = @CaseID AND (@PartyID = 0 OR PartyID = @PartyID))" &
                 If(pIncludeThisCase, "", " AND c.CaseID <> @CaseID") & If(lIDs.Count = 0, "", " AND c.CourtTypeID IN (" & String.Join(",", lIDs) & ")")
-            Dim lAll As DataTable = Table(pCase._DB, "SELECT DISTINCT c.CaseID, c.CaseNumber, c.CaseStatus, c.CaseOpenDate, cp.CasePartyType, p.DisplayName FROM tblCaseParty cp INNER JOIN tblCase c ON c.CaseID = cp.CaseID " &
-                                          "LEFT JOIN tblParty p ON p.PartyID = cp.PartyID WHERE " & lWhere & " ORDER BY c.CaseOpenDate DESC, c.CaseID DESC", "@CaseID", pCase.CaseID, "@PartyID", pPartyID)
+            Dim lAll As DataTable = Table(pCase._DB, "SELECT DISTINCT c.CaseID, c.CaseNumber, c.CaseStatus, c.CaseOpenDate, cp.CasePartyType, cp.PartyID FROM tblCaseParty cp INNER JOIN tblCase c ON c.CaseID = cp.CaseID " &
+                                          "WHERE " & lWhere & " ORDER BY c.CaseOpenDate DESC, c.CaseID DESC", "@CaseID", pCase.CaseID, "@PartyID", pPartyID)
             pTotal = lAll.Rows.Count
             Dim lPage As DataTable = lAll.Clone
+            lPage.Columns.Add("DisplayName", GetType(String))
             For i As Integer = Math.Max(pStart, 1) - 1 To Math.Min(pEnd, pTotal) - 1
                 lPage.ImportRow(lAll.Rows(i))
+                lPage.Rows(lPage.Rows.Count - 1)("DisplayName") = cParty.GetPartyDisplayName(CIntFromObj(lAll.Rows(i)("PartyID")), pCase._DB)
             Next
             Return lPage
         End Function
