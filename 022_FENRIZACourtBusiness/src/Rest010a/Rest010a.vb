@@ -101,6 +101,22 @@ Namespace FENRIZA.Court.Business
         End Function
     End Class
 
+    Partial Public Class cPayment
+        ''' <summary>
+        ''' A payment on a case fee of the amounts by its disbursement IDs (their sum), of a payment type,
+        ''' from a case holding account (0 for none), its description kept as the reference.
+        ''' </summary>
+        Public Sub New(ByVal pCaseFee As cCaseFee, ByVal pDisbursements As SortedList(Of Integer, Decimal), ByVal pPaymentTypeID As Integer, ByVal pCaseHoldingAccountID As Integer, ByVal pDescription As String)
+            MyBase.New(pCaseFee._DB)
+            CaseID = pCaseFee.CaseID
+            PaymentTypeID = pPaymentTypeID
+            CaseHoldingAccountID = pCaseHoldingAccountID
+            PaymentAmount = pDisbursements.Values.Sum
+            ReferenceNumber = pDescription
+            If PaymentTypeClass IsNot Nothing Then PaymentCategory = PaymentTypeClass.PaymentCategory
+        End Sub
+    End Class
+
     Partial Public Class cQuerySave
         ''' <summary>Stores the image bytes as the signature of the saved field.</summary>
         Public Sub ImportSignature(ByVal pImageBytes As Byte())
