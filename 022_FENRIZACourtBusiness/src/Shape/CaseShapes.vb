@@ -18,6 +18,17 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cPartyJudges
+
+        ''' <summary>An empty judge list on that database.</summary>
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, Optional ByVal pGlobals As cGlobal = Nothing)
+            Me.New()
+            _DB = pDataBase
+            If pGlobals IsNot Nothing Then FENRIZABaseClassItem.GlobalClass = pGlobals
+        End Sub
+
+    End Class
+
     Partial Public Class cGlobal
 
         ''' <summary>The open cases by case ID; Contains asks for a case ID.</summary>
