@@ -57,19 +57,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        ''' <summary>The case is on active probation; a change raises ActiveProbationChanged.</summary>
-        <DBColumn("bit")>
-        Public Property ActiveProbation As Boolean
-            Get
-                Return CBoolFromObj(GetValue("ActiveProbation"))
-            End Get
-            Set(ByVal value As Boolean)
-                If value = ActiveProbation Then Exit Property
-                SetValue("ActiveProbation", value)
-                RaiseEvent ActiveProbationChanged(Me, EventArgs.Empty)
-            End Set
-        End Property
-
         ''' <summary>The case a probation case supervises (0 when it is none).</summary>
         <DBColumn("int")>
         Public Property ParentProbationCaseID As Integer
@@ -163,6 +150,19 @@ Namespace FENRIZA.Court.Business
 #End Region
 
 #Region "Probation"
+        ''' <summary>The case is on probation today: its probation has started and not ended.</summary>
+        Public ReadOnly Property ActiveProbation As Boolean
+            Get
+                Dim lToday As Date = Date.Today
+                Return ProbationStartDate <> Date.MinValue AndAlso ProbationStartDate.Date <= lToday AndAlso (ProbationEndDate = Date.MinValue OrElse ProbationEndDate.Date >= lToday)
+            End Get
+        End Property
+
+        ''' <summary>A change of the probation dates may change ActiveProbation: ActiveProbationChanged.</summary>
+        Private Sub RaiseActiveProbationChanged(ByVal sender As Object, ByVal e As ComponentModel.PropertyChangedEventArgs) Handles Me.PropertyChanged
+            If e.PropertyName = "ProbationStartDate" OrElse e.PropertyName = "ProbationEndDate" Then RaiseEvent ActiveProbationChanged(Me, EventArgs.Empty)
+        End Sub
+
         Private _ParentProbationCase As cCase
 
         ''' <summary>The case a probation case supervises; Nothing for a case that is none.</summary>

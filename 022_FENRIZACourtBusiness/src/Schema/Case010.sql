@@ -13,8 +13,6 @@ ALTER TABLE tblCasePartyAttribute ADD AttributeValue NVARCHAR(MAX) NULL
 GO
 ALTER TABLE tblCase ADD TotalCase BIT NULL
 GO
-ALTER TABLE tblCase ADD ActiveProbation BIT NULL
-GO
 ALTER TABLE tblCase ADD ParentProbationCaseID INT NULL
 GO
 ALTER TABLE tblCase ADD ParentProbationCaseChargeID INT NULL
