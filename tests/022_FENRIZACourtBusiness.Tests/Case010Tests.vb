@@ -70,4 +70,21 @@ Public Class Case010Tests
         Assert.True(lCase.RequiredPartiesPresent)
     End Sub
 
+    ''' <summary>Giving a charge a citation tells CitationAdded with it; taking it off tells CitationRemoved.</summary>
+    <Fact>
+    Public Sub ChargeTellsItsCitationAddedAndRemoved()
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals)
+        lCitation.Save()
+        Dim lCharge As New cCaseCharge(_DL.DataBase, _DL.Globals)
+        Dim lAdded As cCitation = Nothing
+        Dim lRemoved As Boolean
+        AddHandler lCharge.CitationAdded, Sub(s, e) lAdded = e.Citation
+        AddHandler lCharge.CitationRemoved, Sub(s, d) lRemoved = True
+        lCharge.CitationID = lCitation.CitationID
+        Assert.Equal(lCitation.CitationID, lAdded.CitationID)
+        Assert.False(lRemoved)
+        lCharge.CitationID = 0
+        Assert.True(lRemoved)
+    End Sub
+
 End Class
