@@ -330,7 +330,7 @@ Namespace FENRIZA.Court.Business
             Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
             Dim lConfig As SMTPConfig = lGlobals.GetSMTPConfig
             If Not lConfig.IsValid Then Throw New InvalidOperationException("No mail server is set (SmtpHost, SmtpPort).")
-            Dim lFrom As String = CStrFromObj(lGlobals.Settings.GetSettingValue("SmtpFromAddress"))
+            Dim lFrom As String = If(lGlobals.Settings.SmtpFromAddress, "").Trim
             Dim lTo As New MailAddressCollection From {New MailAddress(EMailAddress.Trim)}
             Dim lBody As String = If(pRejected, "Your registration has been rejected.", "Your registration has been accepted.")
             cGlobal.SendEmailUsingSMTP2(lConfig.SmtpHost, lConfig.SmtpPort, lConfig.SmtpUser, lConfig.SmtpPassword, lConfig.SmtpDomain,
@@ -423,7 +423,7 @@ Namespace FENRIZA.Court.Business
                 lTo.Add(New MailAddress(lAddress))
             Next
             If lTo.Count = 0 Then Throw New InvalidOperationException("The e-mail has no addresses.")
-            cGlobal.SendEmailUsingSMTP2(lConfig.SmtpHost, lConfig.SmtpPort, lConfig.SmtpUser, lConfig.SmtpPassword, lConfig.SmtpDomain, New MailAddress(FromAddress.Trim),
+            cGlobal.SendEmailUsingSMTP2(lConfig.SmtpHost, lConfig.SmtpPort, lConfig.SmtpUser, lConfig.SmtpPassword, lConfig.SmtpDomain, New MailAddress(If(String.IsNullOrWhiteSpace(FromAddress), lGlobals.Settings.SmtpFromAddress, FromAddress).Trim),
                                         lTo, Nothing, Subject, Body, Nothing, Nothing, lConfig.SmtpEnableSsl)
             SentDate = _DB.GetCurrentDateTime
             SentByUserID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
