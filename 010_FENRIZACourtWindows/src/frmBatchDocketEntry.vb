@@ -496,7 +496,7 @@ Public Class frmBatchDocketEntry
     Private Sub StartKeyingDocket()
         ' Created once and reused; later dockets only clear its variables.
         If _docketTextBox Is Nothing Then
-            _docketTextBox = New FENRIZA.Court.CourtControls.DocketEntryTextBox()
+            _docketTextBox = New FENRIZA.Court.CourtControls.DocketEntryTextBox(Nothing)
             With _docketTextBox
                 .AcceptsTab = True
                 .Multiline = True

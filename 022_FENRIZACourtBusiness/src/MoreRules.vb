@@ -43,6 +43,8 @@ Namespace FENRIZA.Court.Business
             NotePrivate = 1
             NoteJudge = 2
             NoteCourt = 3
+            NoteWebPersonalOnly = 4
+            NoteProsecutor = 5
         End Enum
     End Class
 
@@ -252,7 +254,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cPartyNames
         ''' <summary>The party's name of a kind (the newest when there are several); Nothing when it has none.</summary>
         Public Function GetByPartyNameType(ByVal pPartyNameType As Integer) As cPartyName
-            Return Me.Where(Function(n) String.Equals(If(n.PartyNameType, "").Trim, CStr(pPartyNameType)) AndAlso Not n.IsDeleted).OrderByDescending(Function(n) n.PartyNameID).FirstOrDefault
+            Return Me.Where(Function(n) n.PartyNameType = pPartyNameType AndAlso Not n.IsDeleted).OrderByDescending(Function(n) n.PartyNameID).FirstOrDefault
         End Function
     End Class
 

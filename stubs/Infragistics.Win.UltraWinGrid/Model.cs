@@ -200,8 +200,21 @@ namespace Infragistics.Win.UltraWinGrid
             band.Layout = _layout; band.Index = _list.Count; _list.Add(band);
         }
         internal void Clear() => _list.Clear();
-        public IEnumerator<UltraGridBand> GetEnumerator() => _list.GetEnumerator();
+        public BandEnumerator GetEnumerator() => new BandEnumerator(_list);
+        IEnumerator<UltraGridBand> IEnumerable<UltraGridBand>.GetEnumerator() => _list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => _list.GetEnumerator();
+    }
+
+    /// <summary>Walks the bands of the layout in order.</summary>
+    public sealed class BandEnumerator : IEnumerator<UltraGridBand>
+    {
+        readonly List<UltraGridBand> _bands; int _index = -1;
+        internal BandEnumerator(List<UltraGridBand> bands) { _bands = bands; }
+        public UltraGridBand Current => _bands[_index];
+        object IEnumerator.Current => Current;
+        public bool MoveNext() => ++_index < _bands.Count;
+        public void Reset() => _index = -1;
+        public void Dispose() { }
     }
 
     public class UltraGridBand

@@ -64,12 +64,12 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property PartyNameType As String
+        Public Overridable Property PartyNameType As Integer
             Get
-                Return CStrFromObj(GetValue("PartyNameType"))
+                Return CIntFromObj(GetValue("PartyNameType"))
             End Get
-            Set(ByVal value As String)
-                SetValue("PartyNameType", value)
+            Set(ByVal value As Integer)
+                SetValue("PartyNameType", CStr(value))
             End Set
         End Property
 
