@@ -1155,7 +1155,7 @@ Public Class frmEditParty
     ''' from there. The file stays locked until the Disposed handler frees the image and deletes it.
     ''' </summary>
     Private Sub LoadSignature()
-        Me.picSignature.Image = Me.Party.Signature
+        Me.picSignature.Image = Me.Party.GetSignature
         If Me.picSignature.Image Is Nothing AndAlso _
             Me.Party.TempSigArray IsNot Nothing Then
             PicSigTempFilePath = System.IO.Path.GetTempFileName()

@@ -44,7 +44,7 @@ Public Class frmLocationTrailHistory
                 .Item(fgkiDate) = caseFileTrail.CreateDate
                 If caseFileTrail.FromCaseLocation IsNot Nothing Then .Item(fgkiFromLocation) = caseFileTrail.FromCaseLocation.LocationDescription.Trim.ToUpper Else .Item(fgkiFromLocation) = "UNKNOWN"
                 If caseFileTrail.ToLocation IsNot Nothing Then .Item(fgkiToLocation) = caseFileTrail.ToLocation.LocationDescription.Trim.ToUpper Else .Item(fgkiToLocation) = "UNKNOWN"
-                .Item(fgkiCaseVolume) = caseFileTrail.CaseVolume
+                .Item(fgkiCaseVolume) = caseFileTrail.Volume
                 .Item(fgkiComment) = caseFileTrail.Comment
             End With
             ' Column 2 is To Location; on the newest row it is the file's current place. With no

@@ -34,22 +34,22 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property FromCaseLocation As String
+        Public Overridable Property FromCaseLocation As cCaseFileLocation
             Get
-                Return CStrFromObj(GetValue("FromCaseLocation"))
+                Return TryCast(GlobalClass, cGlobal).CaseFileLocations.GetByID(CIntFromObj(GetValue("FromCaseLocation")))
             End Get
-            Set(ByVal value As String)
-                SetValue("FromCaseLocation", value)
+            Set(ByVal value As cCaseFileLocation)
+                SetValue("FromCaseLocation", If(value Is Nothing, "", CStr(value.CaseFileLocationID)))
             End Set
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property ToLocation As String
+        Public Overridable Property ToLocation As cCaseFileLocation
             Get
-                Return CStrFromObj(GetValue("ToLocation"))
+                Return TryCast(GlobalClass, cGlobal).CaseFileLocations.GetByID(CIntFromObj(GetValue("ToLocation")))
             End Get
-            Set(ByVal value As String)
-                SetValue("ToLocation", value)
+            Set(ByVal value As cCaseFileLocation)
+                SetValue("ToLocation", If(value Is Nothing, "", CStr(value.CaseFileLocationID)))
             End Set
         End Property
 

@@ -193,7 +193,7 @@ Namespace FENRIZA.Court.Business
             Dim lLast As cCaseFileTrail = pTrails.OrderBy(Function(t) t.CreateDate).ThenBy(Function(t) t.CaseFileTrailID).LastOrDefault
             Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
             If lLast Is Nothing OrElse lGlobals Is Nothing Then Return Nothing
-            Return lGlobals.CaseFileLocations.GetByID(CIntFromObj(lLast.ToLocation))
+            Return lLast.ToLocation
         End Function
 
         Public ReadOnly Property CaseFileTrailsContainsAtLeastOneEntryWithAVloume As Boolean
@@ -212,8 +212,8 @@ Namespace FENRIZA.Court.Business
             Dim lTrail As cCaseFileTrail = CaseFileTrails.CreateNew
             lTrail.CaseID = CaseID
             lTrail.CreateDate = Now
-            lTrail.FromCaseLocation = If(pFromLocationID > 0, pFromLocationID.ToString, "")
-            lTrail.ToLocation = pToLocationID.ToString
+            lTrail.FromCaseLocation = TryCast(GlobalClass, cGlobal).CaseFileLocations.GetByID(pFromLocationID)
+            lTrail.ToLocation = TryCast(GlobalClass, cGlobal).CaseFileLocations.GetByID(pToLocationID)
             lTrail.Comment = pComment
             lTrail.Volume = If(pVolume, "").Trim
             lTrail.Save()
