@@ -162,7 +162,7 @@ Partial Public Class frmScanBatch
     End Sub
     Public Sub PrintSummary()
         If Not ScanBatch Is Nothing Then
-            Using tp As New TextPrint(ScanBatch.GetBatchSummarySheetText)
+            Using tp As New CivilTraffic.TextPrint(ScanBatch.GetBatchSummarySheetText)
                 Using p As New PrintDialog
                     If p.ShowDialog = DialogResult.OK Then
                         tp.PrinterSettings = p.PrinterSettings

@@ -240,12 +240,12 @@ Public Class ucWordForm
 
         TableLayoutPanel1.SuspendLayout()
 
-        For Each singleValue In _data.SingleValues.Reverse
+        For Each singleValue In _data.SingleValues.AsEnumerable.Reverse
             AddLabel(singleValue)
             HandleSingleField(singleValue, False)
         Next
 
-        For Each list In _data.Lists.Reverse
+        For Each list In _data.Lists.AsEnumerable.Reverse
             If list.TemplateField IsNot Nothing AndAlso list.TemplateField.Prompt Then
                 AddLabelButton(list)
             Else
@@ -1102,7 +1102,7 @@ Public Class ucWordForm
 #End Region
 
     Private Sub AsPDFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AsPDFToolStripMenuItem.Click
-        OpenFile(_template.FileContent, ".pdf")
+        OpenFile(Convert.FromBase64String(_template.FileContent), ".pdf")
     End Sub
 
     Private Sub AsWordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AsWordToolStripMenuItem.Click

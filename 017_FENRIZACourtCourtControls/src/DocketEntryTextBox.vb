@@ -35,6 +35,11 @@ Partial Public Class DocketEntryTextBox
         DocketText
         ' The in-court docket entry fills in the docket text as DocketText does.
         Docket = DocketText
+        ' The scan batch's code box writes the code, the other screens the docket text.
+        Code = DocketCode
+        Description = DocketText
+        CaseDocket = DocketText
+        [Short] = DocketText
     End Enum
 
     Public Delegate Sub AddThisDocketFromGroupEventHandler(ByVal sender As FENRIZA.Court.Business.cDocketGroupDocketCode, _

@@ -31,6 +31,7 @@ Namespace FENRIZA.Court.Business
         Container = 1
         Item = 2
         Evidence = 3
+        Group = 4
     End Enum
 
     ''' <summary>A storage location, container or item.</summary>
@@ -44,6 +45,8 @@ Namespace FENRIZA.Court.Business
         ReadOnly Property DisplayType As enumStorageDisplayType
         ''' <summary>Saves the object alone, without its child collections.</summary>
         Sub SaveJustMe()
+        ''' <summary>Sets the object's own special checkout rights to the rights of pRightIDs.</summary>
+        Sub EditRights(ByVal pRightIDs As List(Of Integer), ByVal pParent As IStorage)
     End Interface
 
     ''' <summary>The special checkout rights of a storage object (tblStorageSpecialCheckoutRight by StorageType and StorageID).</summary>

@@ -41,9 +41,9 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>The fields the document marks («Field»), each once, as the JSON of a version's FieldList.</summary>
-        Public Shared Function GetFieldListFromWord(ByVal pFileContent As String, ByVal pTemplate As Object) As String
+        Public Shared Function GetFieldListFromWord(ByVal pFileContent As Object, ByVal pTemplate As Object) As String
             Dim lData As New DocumentTemplateInformation
-            For Each lMatch As RegularExpressions.Match In FieldMark.Matches(ContentText(pFileContent))
+            For Each lMatch As RegularExpressions.Match In FieldMark.Matches(ContentText(If(TypeOf pFileContent Is Byte(), Convert.ToBase64String(DirectCast(pFileContent, Byte())), CStrFromObj(pFileContent))))
                 Dim lName As String = FieldName(lMatch)
                 If lName.Length = 0 OrElse lData.SingleValues.Any(Function(v) v.Field = lName) Then Continue For
                 lData.SingleValues.Add(New DocumentTemplateFieldAndValue With {.Field = lName, .Display = lName, .Value = "", .TemplateField = New DocumentTemplateField With {.FieldName = lName, .FieldType = FieldTypeOf(lName).ToString}})

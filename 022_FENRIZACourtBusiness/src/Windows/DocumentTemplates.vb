@@ -34,7 +34,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     ''' <summary>A field of a template: its name, how it is edited, and the choices of a list field (code, text).</summary>
-    Public Class DocumentTemplateField
+    Partial Public Class DocumentTemplateField
         Public Property FieldName As String = ""
         Public Property FieldType As String = ""
         Public Property FieldDefaultName As String = ""
