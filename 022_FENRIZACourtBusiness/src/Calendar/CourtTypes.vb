@@ -197,16 +197,6 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("bit")>
-        Public Property WarningCourtTypeStatute As Boolean
-            Get
-                Return CBoolFromObj(GetValue("WarningCourtTypeStatute"))
-            End Get
-            Set(ByVal value As Boolean)
-                SetValue("WarningCourtTypeStatute", value)
-            End Set
-        End Property
-
-        <DBColumn("bit")>
         Public Property AllowCloseCaseWithUndisposedCharges As Boolean
             Get
                 Return CBoolFromObj(GetValue("AllowCloseCaseWithUndisposedCharges"))
@@ -424,13 +414,6 @@ Namespace FENRIZA.Court.Business
             Set(ByVal value As String)
                 SetValue("DocketCodeGroup", value)
             End Set
-        End Property
-
-        ''' <summary>The court type's code (the name the callers use for it).</summary>
-        Public ReadOnly Property CourtType As String
-            Get
-                Return CourtTypeCode
-            End Get
         End Property
 
         Private ReadOnly Property Globals As cGlobal

@@ -274,9 +274,6 @@ Namespace FENRIZA.Court.Business
             Return Me.FirstOrDefault(Function(i) String.Equals(If(i.Description, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
         End Function
 
-        Public Function GetByProsecutorCode(ByVal pValue As String) As cProsecutorFinalAction
-            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.ProsecutorCode, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
-        End Function
     End Class
 
     Partial Public Class cPurges

@@ -3,7 +3,7 @@
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblCaseCompliance")>
-    Public Class cBaseCaseCompliance
+    Partial Public Class cBaseCaseCompliance
         Inherits FENRIZABaseClassItem
 
         Public Sub New()

@@ -87,7 +87,7 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
-    Public Class cBaseCommandMaps
+    Partial Public Class cBaseCommandMaps
         Inherits cGlobalList(Of cCommandMap)
 
         Public Sub New()

@@ -77,7 +77,7 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
-    Public Class cBaseProsecutorFinalActions
+    Partial Public Class cBaseProsecutorFinalActions
         Inherits cGlobalList(Of cProsecutorFinalAction)
 
         Public Sub New()

@@ -2,16 +2,6 @@
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseCompliance
-        ''' <summary>The compliance's type: a code of the ComplianceType lookups.</summary>
-        <DBColumn("nvarchar", 255)>
-        Public Property ComplianceType As String
-            Get
-                Return CStrFromObj(GetValue("ComplianceType"))
-            End Get
-            Set(ByVal value As String)
-                SetValue("ComplianceType", value)
-            End Set
-        End Property
 
         ''' <summary>The cCaseCompliances that holds this object; Nothing if it is in none.</summary>
         Public ReadOnly Property ParentCaseCompliances As cCaseCompliances

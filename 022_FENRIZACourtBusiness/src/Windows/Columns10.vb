@@ -25,16 +25,6 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("bit")>
-        Public Property PartyImages As Boolean
-            Get
-                Return CBoolFromObj(GetValue("PartyImages"))
-            End Get
-            Set(ByVal value As Boolean)
-                SetValue("PartyImages", value)
-            End Set
-        End Property
-
-        <DBColumn("bit")>
         Public Property EFileParcel As Boolean
             Get
                 Return CBoolFromObj(GetValue("EFileParcel"))

@@ -15,11 +15,6 @@ Namespace FENRIZA.Court.Business
             Return lKeys
         End Function
 
-        Public ReadOnly Property DoLookup As Keys
-            Get
-                Return KeysOf("DoLookup")
-            End Get
-        End Property
         Public ReadOnly Property DeleteRow As Keys
             Get
                 Return KeysOf("DeleteRow")
