@@ -209,7 +209,7 @@ Public Class frmAddLien
         ' BeginDate is inclusive and EndDate exclusive, and an EndDate of MinValue means
         ' open-ended. The first match in list order wins. If nothing matches, txtPR keeps its
         ' text.
-        If Me.cboInterestType.SelectedValue IsNot Nothing AndAlso CIntFromObj(Me.cboInterestType.SelectedValue) > 0 AndAlso Globals.InterestTypes.GetByID(CIntFromObj(Me.cboInterestType.SelectedValue)).PercentageRateType <> cInterestType.ePercentageRateType.FixedPercentageRate Then
+        If Me.cboInterestType.SelectedValue IsNot Nothing AndAlso CIntFromObj(Me.cboInterestType.SelectedValue) > 0 AndAlso Globals.InterestTypes.GetByID(CIntFromObj(Me.cboInterestType.SelectedValue)).PercentageRateType <> cCaseFee.ePercentageRateType.InterestOnly Then
             For Each interestrate In Globals.InterestRates
                 If pdbJudgement.Value >= interestrate.BeginDate Then
                     If pdbJudgement.Value < If(interestrate.EndDate = Date.MinValue, Date.MaxValue, interestrate.EndDate) Then
