@@ -132,6 +132,14 @@ Namespace FENRIZA.SharedRemoting
             Return 1
         End Function
 
+        ''' <summary>Loads the first row that a query (text) returns; the number of rows read, as Load(ID).</summary>
+        Public Overridable Function Load(ByVal pSQL As String) As Integer
+            Dim lTable As DataTable = _DB.GetDataSet(pSQL, True).Tables(0)
+            If lTable.Rows.Count = 0 Then Return 0
+            LoadFromRow(lTable.Rows(0))
+            Return 1
+        End Function
+
         ''' <summary>Takes the values of a row read from the table; the object is clean afterwards.</summary>
         Public Overridable Sub LoadFromRow(ByVal pRow As DataRow)
             _Loading = True

@@ -18,3 +18,7 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, DisplayOrder, FieldVisib
     ('tblPartyAddress', 'Address1', 17, 1, 0), ('tblPartyAddress', 'Address2', 18, 1, 0), ('tblPartyAddress', 'City', 19, 1, 0),
     ('tblPartyAddress', 'State', 20, 1, 0), ('tblPartyAddress', 'Zip', 21, 1, 0), ('tblPartyPhone', 'PhoneNumber', 22, 1, 0)
 GO
+
+-- An electronic citation's data is found by its number and check digit (bFHP.eCitaionDataExists).
+ALTER TABLE tblFHP ADD CheckDigit NVARCHAR(255) NULL
+GO
