@@ -183,7 +183,7 @@ Partial Public Class ucCaseDocketGridControl
             ' Only the first matching email document's CaseEmailID is used, so other emails on the
             ' same docket number are ignored. The result can be an empty list when no email has
             ' that ID.
-            Return (From cce As cCaseEmail In pActiveDocket.ParentCase.CaseEmails Where cce.CaseEmailID = llstCaseEmailDocuments(0).CaseEmailID).ToList
+            Return (From cce As cCaseEmail In pActiveDocket.ParentCase.CaseEmails Where cce.CaseEmailID = llstCaseEmailDocuments(0).CaseEmailUID).ToList
         End If
         Return Nothing
     End Function

@@ -157,5 +157,13 @@ namespace Drarivan.ImagXpressSdk
             _end = _view.ToImage(point);
             _view.Invalidate();
         }
+
+        /// <summary>Drops the drawn band.</summary>
+        public void Clear()
+        {
+            _start = _end = Point.Empty;
+            Started = false;
+            _view.Invalidate();
+        }
     }
 }

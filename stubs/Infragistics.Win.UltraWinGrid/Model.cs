@@ -561,7 +561,7 @@ namespace Infragistics.Win.UltraWinGrid
         public bool IsFilterRow => false;
         public bool IsSummaryRow => false;
         public bool IsActiveRow => Grid.ActiveRow == this;
-        public bool Activated => IsActiveRow;
+        public bool Activated { get => IsActiveRow; set { if (value) Grid.ActiveRow = this; else if (IsActiveRow) Grid.ActiveRow = null; } }
         public bool DataChanged => false;
         public bool HasParent() => false;
         public bool HasChild() => false;

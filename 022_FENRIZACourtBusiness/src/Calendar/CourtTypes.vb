@@ -582,17 +582,18 @@ Namespace FENRIZA.Court.Business
             Return If(lIDs.Count = 0, "0", String.Join(",", lIDs))
         End Function
 
-        ''' <summary>The court types the user may open, as a table (CourtTypeID, CourtTypeCode, CourtTypeDescription).</summary>
-        Public Function GetDataTableByReadPermissions() As DataTable
+        ''' <summary>The court types the user may open, as a table (CourtTypeID, CourtTypeCode, CourtTypeDescription, CourtType), sorted by pSortField and filtered by pRowFilter.</summary>
+        Public Function GetDataTableByReadPermissions(Optional ByVal pSortField As String = "", Optional ByVal pRowFilter As String = "") As DataTable
             Dim lTable As New DataTable
             lTable.Columns.Add("CourtTypeID", GetType(Integer))
             lTable.Columns.Add("CourtTypeCode", GetType(String))
             lTable.Columns.Add("CourtTypeDescription", GetType(String))
+            lTable.Columns.Add("CourtType", GetType(String))
             Dim lUser As FENRIZALib.FENRIZAUser = _DB.CurrentUser
             For Each lType As cCourtType In Me.Where(Function(c) c.Active AndAlso lUser IsNot Nothing AndAlso lUser.Rights.CanAccess(c.GetRightName))
-                lTable.Rows.Add(lType.CourtTypeID, lType.CourtTypeCode, lType.CourtTypeDescription)
+                lTable.Rows.Add(lType.CourtTypeID, lType.CourtTypeCode, lType.CourtTypeDescription, lType.CourtType)
             Next
-            Return lTable
+            Return New DataView(lTable, pRowFilter, pSortField, DataViewRowState.CurrentRows).ToTable
         End Function
 
         ''' <summary>Whether the fee is one of the court types' restitution fees.</summary>

@@ -65,4 +65,13 @@ Namespace FENRIZA.Court.Business
         End Sub
     End Class
 
+    Partial Public Class cCourtType
+        ''' <summary>The fee groups that hold fees of the court type.</summary>
+        Public ReadOnly Property FeeGroups As cFeeGroups
+            Get
+                Return New cFeeGroups With {._DB = _DB}.GetByCourtType(Me)
+            End Get
+        End Property
+    End Class
+
 End Namespace
