@@ -5,7 +5,7 @@ Imports System.Reflection
 
 Namespace FENRIZA.Court.Business
 
-    Public Class CourtDataLayer
+    Partial Public Class CourtDataLayer
         Implements IDisposable
 
         Private Shared _Current As CourtDataLayer
