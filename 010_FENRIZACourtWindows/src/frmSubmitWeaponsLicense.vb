@@ -75,12 +75,12 @@ Public Class frmSubmitWeaponsLicense
         Dim signature As Image = licenseControl.AppSig
         Dim dt As DataTable = licenseControl.AppDataTable
 
-        Dim resp As SubmitGeorgiaWCLResponse = Me.Provider.SubmitApplication(WeaponsLicenseSubmissionType, dt, img, signature, UseTrainingMode)
+        Dim resp As GAWeaponsLicenseProvider.SubmitGeorgiaWCLResponse = Me.Provider.SubmitApplication(WeaponsLicenseSubmissionType, dt, img, signature, UseTrainingMode)
         ' A Nothing RequestCompleted means failure. The message then begins with "Error", which
         ' btnSubmit_Click checks for.
         If resp.RequestCompleted Is Nothing Then
             appOut = "Error(s) submitting license application."
-            For Each err As SubmitGeorgiaWCLResponseError In resp.ServiceErrors
+            For Each err As GAWeaponsLicenseProvider.SubmitGeorgiaWCLResponseError In resp.ServiceErrors
                 appOut &= vbCrLf & vbCrLf & err.ErrorNumber & ": " & err.ErrorDescription & vbCrLf & " " & err.ErrorRecommendation
             Next
         Else

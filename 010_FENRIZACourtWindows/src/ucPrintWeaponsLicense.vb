@@ -82,7 +82,7 @@ Public Class ucPrintWeaponsLicense
     Private Sub GetAppSig()
         Dim signature As Image
         Try
-            signature = CaseParty.Party.Signature
+            signature = CaseParty.Party.GetSignatureImage
             If signature IsNot Nothing Then
                 Me.AppSig = signature
                 Me.pbAppSignature.Image = Me.AppSig

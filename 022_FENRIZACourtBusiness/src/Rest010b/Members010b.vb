@@ -74,4 +74,30 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
+    Partial Public Class cCheck
+        ''' <summary>A pending check of the account to the party (an agency).</summary>
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, ByVal pGlobals As cGlobal, ByVal pCheckAccountID As Integer, ByVal pPartyID As Integer, ByVal pDisburseImmediately As Boolean)
+            Me.New(pDataBase, pGlobals)
+            CheckAccountID = pCheckAccountID
+            PartyID = pPartyID
+            DisburseImmediately = pDisburseImmediately
+            Status = eCheckStatus.Pending
+            CheckDate = pDataBase.GetCurrentDateTime
+        End Sub
+
+        ''' <summary>A pending check of the account made out to a name and address.</summary>
+        Public Sub New(ByVal pDataBase As FENRIZADataBase, ByVal pGlobals As cGlobal, ByVal pCheckAccountID As Integer, ByVal pName As String, ByVal pAddress1 As String, ByVal pAddress2 As String, ByVal pCity As String, ByVal pState As String, ByVal pZip As String)
+            Me.New(pDataBase, pGlobals)
+            CheckAccountID = pCheckAccountID
+            CheckName = pName
+            Address1 = pAddress1
+            Address2 = pAddress2
+            City = pCity
+            State = pState
+            Zip = pZip
+            Status = eCheckStatus.Pending
+            CheckDate = pDataBase.GetCurrentDateTime
+        End Sub
+    End Class
+
 End Namespace

@@ -256,12 +256,18 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cRestitution
         ''' <summary>The cases whose charges owe the restitution.</summary>
-        Public ReadOnly Property ResponsibleCases As List(Of Integer)
+        Public Property ResponsibleCases As List(Of Integer)
             Get
                 If IsNew Then Return New List(Of Integer)
+                If _ResponsibleCases IsNot Nothing Then Return _ResponsibleCases
                 Return Table(_DB, "SELECT DISTINCT CaseID FROM tblCaseCharge WHERE RestitutionID = @RestitutionID AND CaseID IS NOT NULL ORDER BY CaseID", "@RestitutionID", ID).Rows.Cast(Of DataRow).Select(Function(r) CIntFromObj(r(0))).ToList
             End Get
+            Set(ByVal value As List(Of Integer))
+                ' Nothing (as after a save) reads the cases from the charges again.
+                _ResponsibleCases = value
+            End Set
         End Property
+        Private _ResponsibleCases As List(Of Integer)
     End Class
 
     Partial Public Class cRestitutionDetail
