@@ -248,7 +248,7 @@ Partial Public Class ucForeclosureParcel
     End Sub
 
     Private Sub InitLegalButtons()
-        Dim dd As cDocketDocument = GetLegalDocket()
+        Dim dd As cCaseDocket = GetLegalDocket()
         If dd IsNot Nothing Then
             ' An uploaded legal document takes the place of the typed description, so the text box
             ' is locked. Upload becomes Replace.

@@ -109,7 +109,7 @@ Public Class ucOfficerCalendarItem
             Dim tmpDate As DateTime = Me.BaseDate
             ' MinValue means no date has been set, so the calendar opens on today.
             If tmpDate = DateTime.MinValue Then tmpDate = Date.Now()
-            Using dlgCal As New InCourt.frmShowCalendar(tmpDate, "Date")
+            Using dlgCal As New Court.InCourt.frmShowCalendar(tmpDate, "Date")
                 dlgCal.StartPosition = FormStartPosition.CenterScreen
                 If dlgCal.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     Me.BaseDate = dlgCal.SelectedDate

@@ -63,4 +63,24 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
+    Partial Public Class cBreach
+        ''' <summary>The party (a foreclosure attorney) whose breach statement it is.</summary>
+        <DBColumn("int")>
+        Public Property PartyID As Integer
+            Get
+                Return CIntFromObj(GetValue("PartyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("PartyID", value)
+            End Set
+        End Property
+    End Class
+
+    Partial Public Class cCaseCompliances
+        ''' <summary>A new compliance of the case that is not in the list yet (it is stored on its own).</summary>
+        Public Function CreateNewNoAdd() As cCaseCompliance
+            Return New cCaseCompliance(_DB) With {.CaseID = If(ParentItem Is Nothing, 0, ParentItem.ID)}
+        End Function
+    End Class
+
 End Namespace

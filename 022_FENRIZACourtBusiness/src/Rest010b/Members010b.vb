@@ -100,4 +100,12 @@ Namespace FENRIZA.Court.Business
         End Sub
     End Class
 
+    Partial Public Class cParty
+        ''' <summary>The party's stored signature as an image; Nothing when there is none.</summary>
+        Public Function GetSignatureImage() As Drawing.Image
+            If Signature Is Nothing OrElse Signature.Length = 0 Then Return Nothing
+            Return Drawing.Image.FromStream(New IO.MemoryStream(Signature))
+        End Function
+    End Class
+
 End Namespace

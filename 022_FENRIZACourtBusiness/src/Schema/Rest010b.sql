@@ -25,3 +25,5 @@ CREATE TABLE tblDocumentTemplateShare (
     PartyId INT NULL
 )
 GO
+ALTER TABLE tblBreach ADD PartyID INT NULL
+GO
