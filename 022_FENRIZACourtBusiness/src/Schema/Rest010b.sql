@@ -27,3 +27,7 @@ CREATE TABLE tblDocumentTemplateShare (
 GO
 ALTER TABLE tblBreach ADD PartyID INT NULL
 GO
+ALTER TABLE tblPersonalEventPartyLink ADD CreateByUserID INT NULL
+GO
+ALTER TABLE tblPersonalEventPartyLink ADD ModifyByUserID INT NULL
+GO
