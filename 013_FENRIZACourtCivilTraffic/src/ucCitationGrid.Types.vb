@@ -54,6 +54,7 @@ Partial Public Class ucCitationGrid
             ttb.FENRIZASelectedObject = Citation
             ttb.FENRIZADisplayClassObject = CourtGlobals.Globals.Lookups
             ttb.FENRIZAValueFieldName = ttb.Tag.ToString.Substring(ttb.Tag.ToString.IndexOf(".") + 1)
+            ttb.SetTranslationFromFieldDefaults()
             ttb.Init()
         Next
     End Sub

@@ -154,9 +154,10 @@ Namespace FENRIZA.SharedRemoting
             Return New System.Collections.ObjectModel.Collection(Of T)(pCollection._Items)
         End Operator
 
+        ''' <summary>The items as a List(Of Object), as the lookup boxes and grids read them (a copy).</summary>
         Public ReadOnly Property InnerList As IList Implements IPTGBaseClassCollection.InnerList
             Get
-                Return _Items
+                Return _Items.Cast(Of Object).ToList
             End Get
         End Property
 

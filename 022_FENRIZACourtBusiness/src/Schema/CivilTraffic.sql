@@ -22,3 +22,16 @@ GO
 -- An electronic citation's data is found by its number and check digit (bFHP.eCitaionDataExists).
 ALTER TABLE tblFHP ADD CheckDigit NVARCHAR(255) NULL
 GO
+
+-- The citation grid's lookup boxes (agency, officers, jurisdiction, the vehicle's state, colour,
+-- make and style) take what they list and show from these field defaults.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblCitation', 'AgencyID', 'tblParty', 'agency', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCitation', 'OfficerID', 'tblParty', 'officer', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCitation', 'Officer2ID', 'tblParty', 'officer', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCitation', 'JurisdictionID', 'tblJurisdiction', '', '', 'JurisdictionID', 'JurisdictionCode', 'JurisdictionDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCitation', 'VehicleState', 'tblLookup', 'State', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCitation', 'VehicleColor', 'tblLookup', 'VehicleColor', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCitation', 'VehicleMake', 'tblLookup', 'VehicleMake', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCitation', 'VehicleStyle', 'tblLookup', 'VehicleStyle', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
