@@ -26,7 +26,7 @@ Public Class frmSentenceTemplateSave
         InitializeComponent()
 
         Dim _Judges = CourtGlobal.Globals.PartyJudges_Active
-        Dim _JudgesList As List(Of Court.Business.cParty) = _Judges.OrderBy(Function(t) t.DisplayName).ToList(Of Court.Business.cParty)()
+        Dim _JudgesList As List(Of Court.Business.cParty) = _Judges.OrderBy(Function(t) t.DisplayName).Cast(Of Court.Business.cParty).ToList()
 
         ' ToList copies references only, so renaming item 0 also changes that party in
         ' PartyJudges_Active. With no judges, no all option is added.

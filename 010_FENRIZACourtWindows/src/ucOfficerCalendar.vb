@@ -344,7 +344,7 @@ Public Class ucOfficerCalendar
             If _officers Is Nothing Then
                 ' Loaded once and cached, sorted by DisplayName and then BadgeNumber. It is not
                 ' refreshed until the control is disposed.
-                _officers = CourtGlobal.Globals.PartyOfficers_Active.OrderBy(Function(x) x.DisplayName).ThenBy(Function(y) y.BadgeNumber).ToList(Of cParty)
+                _officers = CourtGlobal.Globals.PartyOfficers_Active.OrderBy(Function(x) x.DisplayName).ThenBy(Function(y) y.BadgeNumber).Cast(Of cParty).ToList
             End If
             Return _officers
         End Get
