@@ -15,7 +15,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cCaseDocket
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
     End Class
@@ -23,7 +23,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cCaseNote
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
     End Class
@@ -31,7 +31,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cCheck
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
     End Class
@@ -39,7 +39,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cCitation
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
     End Class
@@ -47,7 +47,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cEfileDocument
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
     End Class
@@ -55,7 +55,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cTransaction
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
     End Class
@@ -63,7 +63,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cTransactionPayment
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
     End Class
