@@ -132,8 +132,10 @@ Namespace FENRIZA.SharedRemoting
             Return 1
         End Function
 
-        ''' <summary>Loads the first row that a query (text) returns; the number of rows read, as Load(ID).</summary>
+        ''' <summary>Loads the first row that a query (text) returns; the number of rows read, as Load(ID). An ID held as text loads by ID.</summary>
         Public Overridable Function Load(ByVal pSQL As String) As Integer
+            Dim lID As Integer
+            If String.IsNullOrEmpty(pSQL) OrElse Integer.TryParse(pSQL, lID) Then Return Load(lID)
             Dim lTable As DataTable = _DB.GetDataSet(pSQL, True).Tables(0)
             If lTable.Rows.Count = 0 Then Return 0
             LoadFromRow(lTable.Rows(0))
