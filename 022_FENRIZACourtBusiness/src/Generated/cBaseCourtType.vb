@@ -23,12 +23,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property SequenceNumberID As String
+        <DBColumn("int")>
+        Public Overridable Property SequenceNumberID As Integer
             Get
-                Return CStrFromObj(GetValue("SequenceNumberID"))
+                Return CIntFromObj(GetValue("SequenceNumberID"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("SequenceNumberID", value)
             End Set
         End Property

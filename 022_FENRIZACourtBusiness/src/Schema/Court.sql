@@ -1536,7 +1536,7 @@ GO
 
 CREATE TABLE tblCourtType (
     CourtTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    SequenceNumberID NVARCHAR(255) NULL,
+    SequenceNumberID INT NULL,
     TabColorArgb INT NULL,
     AllowEditForConsolidatedCase BIT NULL,
     AllowEditForTransferredCase BIT NULL,
