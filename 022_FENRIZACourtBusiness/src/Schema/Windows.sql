@@ -393,3 +393,14 @@ ALTER TABLE tblCourtTypeDocketCodeRedact ADD DontSendToRedaction BIT NULL
 GO
 ALTER TABLE tblCourtType ADD ShowReferenceNumberOnDockets BIT NULL
 GO
+CREATE TABLE tblExternalImageRequest (
+    ExternalImageRequestID INT IDENTITY(1,1) PRIMARY KEY,
+    CaseID INT NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    Provider NVARCHAR(255) NULL,
+    RequestDate DATETIME NULL,
+    RequestedByPartyID INT NULL
+)
+GO
+ALTER TABLE tblCase ADD ExcludeFromBCCS BIT NULL
+GO
