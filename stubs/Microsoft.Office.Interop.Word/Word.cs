@@ -1,7 +1,7 @@
 // Stand-in for the word processor's COM interop (Microsoft.Office.Interop.Word). The word processor itself is a
 // host program that is not here: documents are .docx/.dotx packages opened and saved with DocumentFormat.OpenXml.
 // Legacy form fields (name, help and status text, result) are read and filled, pictures are placed at a field,
-// tables and their rows give their text, protection and page setup are kept in the package, and the page count
+// tables and their rows give their text, rows are added and deleted, cells take text, protection and page setup are kept in the package, and the page count
 // is the saved statistic (else page breaks + 1). Binary .doc/.dot files can't be read here: Open throws.
 // Making the application visible shows the document's text in a plain window whose Save button raises
 // DocumentBeforeSave and saves; PrintOut prints that text.
@@ -294,10 +294,21 @@ namespace Microsoft.Office.Interop.Word
         internal Range(OpenXmlElement element) { Element = element; }
 
         /// <summary>Paragraphs end with a carriage return; table cells also with the cell mark.</summary>
-        public string Text => Element == null ? "" : Element is W.Run ? TextOf(Element)
-            : string.Concat(Element.Descendants<W.Paragraph>().Select(p => TextOf(p) + (p.Parent is W.TableCell c && c.Elements<W.Paragraph>().Last() == p ? "\r\a" : "\r")));
+        /// <summary>Set on a table cell, the cell's text becomes the given text, one paragraph per carriage return.</summary>
+        public string Text
+        {
+            get => Element == null ? "" : Element is W.Run ? TextOf(Element)
+                : string.Concat(Element.Descendants<W.Paragraph>().Select(p => TextOf(p) + (p.Parent is W.TableCell c && c.Elements<W.Paragraph>().Last() == p ? "\r\a" : "\r")));
+            set
+            {
+                Element.RemoveAllChildren<W.Paragraph>();
+                foreach (var line in (value ?? "").TrimEnd('\r', '\a').Split('\r'))
+                    Element.AppendChild(new W.Paragraph(new W.Run(new W.Text(line) { Space = SpaceProcessingModeValues.Preserve })));
+            }
+        }
         internal static string TextOf(OpenXmlElement e) => string.Concat(e.Descendants<W.Text>().Select(t => t.Text));
-        public Rows Rows => new Rows((Element as W.Table ?? Element?.Ancestors<W.Table>().FirstOrDefault())?.Elements<W.TableRow>() ?? Enumerable.Empty<W.TableRow>());
+        public Rows Rows => new Rows(Element as W.Table ?? Element?.Ancestors<W.Table>().FirstOrDefault());
+        public FormFields FormFields => new FormFields(Element.Descendants<W.FormFieldData>().Select(d => new FormField(null, d)));
     }
 
     public class Tables : List<Table>
@@ -316,11 +327,30 @@ namespace Microsoft.Office.Interop.Word
         public Tables Tables => new Tables(_table.Descendants<W.Table>().Where(t => t.Ancestors<W.Table>().First() == _table).Select(t => new Table(t)));
     }
 
-    public class Rows : List<Row>
+    public class Rows : IEnumerable<Row>
     {
-        internal Rows(IEnumerable<W.TableRow> rows) : base(rows.Select(r => new Row(r))) { }
+        private readonly W.Table _table;
+        private readonly List<Row> _rows;
+        internal Rows(W.Table table) { _table = table; _rows = table?.Elements<W.TableRow>().Select(r => new Row(r)).ToList() ?? new List<Row>(); }
+        public int Count => _rows.Count;
         /// <summary>1-based, as in the word processor.</summary>
-        public new Row this[int index] => base[index - 1];
+        public Row this[int index] => _rows[index - 1];
+        public IEnumerator<Row> GetEnumerator() => _rows.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+
+        /// <summary>A row with the cells of BeforeRow (else of the last row), empty, inserted before BeforeRow or at the end.</summary>
+        public Row Add(object BeforeRow = null)
+        {
+            var before = (BeforeRow as Row)?.Element;
+            var row = (W.TableRow)(before ?? _table.Elements<W.TableRow>().Last()).CloneNode(true);
+            foreach (var cell in row.Elements<W.TableCell>())
+            {
+                foreach (var e in cell.ChildElements.Where(e => !(e is W.TableCellProperties)).ToList()) e.Remove();
+                cell.AppendChild(new W.Paragraph());
+            }
+            if (before != null) before.InsertBeforeSelf(row); else _table.AppendChild(row);
+            return new Row(row);
+        }
     }
 
     public class Row
@@ -328,6 +358,22 @@ namespace Microsoft.Office.Interop.Word
         internal readonly W.TableRow Element;
         internal Row(W.TableRow row) { Element = row; }
         public Range Range => new Range(Element);
+        public Cells Cells => new Cells(Element.Elements<W.TableCell>().Select(c => new Cell(c)));
+        public void Delete() => Element.Remove();
+    }
+
+    public class Cells : List<Cell>
+    {
+        internal Cells(IEnumerable<Cell> items) : base(items) { }
+        /// <summary>1-based, as in the word processor.</summary>
+        public new Cell this[int index] => base[index - 1];
+    }
+
+    public class Cell
+    {
+        private readonly W.TableCell _cell;
+        internal Cell(W.TableCell cell) { _cell = cell; }
+        public Range Range => new Range(_cell);
     }
 
     public class InlineShapes
