@@ -3901,5 +3901,26 @@ GO
 -- The right of the seed court type (cCourtType.GetRightName).
 INSERT INTO tblRight (RightName, RightDescription) VALUES ('CourtTypeCT', 'Cases of court type CT')
 GO
+-- The main window's menus: each needs its item right and its category right (frmMain.CanAccessMenu).
+INSERT INTO tblRight (RightName, RightDescription) VALUES
+    ('Menu_mnuFile', 'Menu_mnuFile'),
+    ('MenuCategory_mnuFile', 'MenuCategory_mnuFile'),
+    ('Menu_mnuCaseManagement', 'Menu_mnuCaseManagement'),
+    ('MenuCategory_mnuCaseManagement', 'MenuCategory_mnuCaseManagement'),
+    ('Menu_mnuPrint', 'Menu_mnuPrint'),
+    ('MenuCategory_mnuPrint', 'MenuCategory_mnuPrint'),
+    ('Menu_mnuAccounting', 'Menu_mnuAccounting'),
+    ('MenuCategory_mnuAccounting', 'MenuCategory_mnuAccounting'),
+    ('Menu_mnuReports', 'Menu_mnuReports'),
+    ('MenuCategory_mnuReports', 'MenuCategory_mnuReports'),
+    ('Menu_mnuAdmin', 'Menu_mnuAdmin'),
+    ('MenuCategory_mnuAdmin', 'MenuCategory_mnuAdmin'),
+    ('Menu_mnuTracking', 'Menu_mnuTracking'),
+    ('MenuCategory_mnuTracking', 'MenuCategory_mnuTracking'),
+    ('Menu_mnuTools', 'Menu_mnuTools'),
+    ('MenuCategory_mnuTools', 'MenuCategory_mnuTools'),
+    ('Menu_mnuHelp', 'Menu_mnuHelp'),
+    ('MenuCategory_mnuHelp', 'MenuCategory_mnuHelp')
+GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight
 GO
