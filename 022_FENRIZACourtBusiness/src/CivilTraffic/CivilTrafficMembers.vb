@@ -16,10 +16,6 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public Sub RaiseThePropertyChangedEvent(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
-            OnValueChanged(e.PropertyName, e.PropertyName)
-        End Sub
-
         Private _CourtType As cCourtType
 
         ''' <summary>
@@ -89,12 +85,6 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The count of citations not complete, kept by the batch search; -1 until it is counted.</summary>
         Public Property CitationsCountNotComplete As Integer = -1
-    End Class
-
-    Partial Public Class cBatchs
-        Public Sub RemoveAt(ByVal pIndex As Integer)
-            Remove(Items(pIndex))
-        End Sub
     End Class
 
     Partial Public Class cCaseCharges

@@ -297,11 +297,6 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>Lets the screens tell the charge's watchers that a value shown from it changed.</summary>
-        Public Sub RaiseThePropertyChangedEvent(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
-            OnValueChanged(e.PropertyName, e.PropertyName)
-        End Sub
-
         ''' <summary>Gives each other charge this charge's sentence and probation conditions, and saves it.</summary>
         Public Sub CopySentencingToCharges(ByVal pCharges As IEnumerable(Of cCaseCharge))
             For Each lCharge As cCaseCharge In pCharges.ToList

@@ -120,11 +120,6 @@ Namespace FENRIZA.Court.Business
             Return lLists
         End Function
 
-        ''' <summary>Raises PropertyChanged for the case on behalf of a screen (e.g. "frmAddEditWarrant_Refresh").</summary>
-        Public Sub RaiseThePropertyChangedEvent(ByVal sender As Object, ByVal e As ComponentModel.PropertyChangedEventArgs)
-            OnValueChanged(e.PropertyName, e.PropertyName)
-        End Sub
-
         ''' <summary>The party types a new party of the case may take: the active ones of its court type for its case type (or for all case types).</summary>
         Public Function NewCasePartyTypes(Optional ByVal pReset As Boolean = False) As cCasePartyTypes
             Dim lTypes As New cCasePartyTypes()

@@ -235,12 +235,6 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
-    Partial Public Class cCases
-        Public Sub RemoveAt(ByVal pIndex As Integer)
-            Remove(Items(pIndex))
-        End Sub
-    End Class
-
 End Namespace
 
 Namespace FENRIZA.Court.Business

@@ -53,11 +53,6 @@ Namespace FENRIZA.Court.Business
         Public Function AllRequiredSignaturesPresent() As Boolean
             Return QuerySaves.IsComplete
         End Function
-
-        ''' <summary>Raises PropertyChanged for the header on behalf of a screen.</summary>
-        Public Sub RaiseThePropertyChangedEvent(ByVal sender As Object, ByVal e As ComponentModel.PropertyChangedEventArgs)
-            OnValueChanged(e.PropertyName, e.PropertyName)
-        End Sub
     End Class
 
     Partial Public Class cRestitution
