@@ -3,6 +3,7 @@ Imports System.Collections.ObjectModel
 Imports FENRIZA.Court.Windows
 Imports Xunit
 
+<Collection("Court")>
 Public Class ProgramTests
 
     Private Shared Sub Startup(ParamArray args() As String)

@@ -1,0 +1,56 @@
+' The tests of 010's screens share one session of the program on the SQL Server stand-in with the
+' schema of 022_FENRIZACourtBusiness/src/Schema loaded (COURT_TEST_DB, else 127.0.0.1:1433): the
+' data layer configured as frmLogin configures it, and the seed's administrator logged in.
+Imports FENRIZA.Court.Windows
+Imports System.Windows.Forms
+Imports Xunit
+
+<CollectionDefinition("Court")>
+Public Class CourtCollection
+    Implements ICollectionFixture(Of CourtFixture)
+End Class
+
+Public Class CourtFixture
+    Implements IDisposable
+
+    Public Shared ReadOnly Property Setting As FENRIZALib.FENRIZAAppSetting
+        Get
+            Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+            If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+            Return New FENRIZALib.FENRIZAAppSetting With {.UrlOrConnectionString = lConnection, .FriendlyName = "Court", .SettingsGroup = "BAY"}
+        End Get
+    End Property
+
+    Public Sub New()
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+        Assert.True(CourtGlobal.ConfigureDataLayer(Setting))
+        Assert.NotNull(CourtGlobal.DataLayer.LoginUser("admin", "admin", True, False, False))
+    End Sub
+
+    ''' <summary>
+    ''' Runs pAction and answers each message box that it shows with pAnswer, handing back the
+    ''' captions and texts of those boxes in the order shown.
+    ''' </summary>
+    Public Shared Function MessagesOf(ByVal pAction As Action, Optional ByVal pAnswer As DialogResult = DialogResult.OK) As List(Of String)
+        Dim lShown As New List(Of String)
+        Dim lTimer As New Timer With {.Interval = 50}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList
+                                        If lForm.GetType.Name = "MessageBoxForm" AndAlso lForm.Visible Then
+                                            lShown.Add(lForm.Text & ": " & CStr(lForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm)))
+                                            lForm.DialogResult = pAnswer
+                                        End If
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            pAction()
+        Finally
+            lTimer.Dispose()
+        End Try
+        Return lShown
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
+End Class

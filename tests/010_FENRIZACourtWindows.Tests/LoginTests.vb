@@ -1,0 +1,48 @@
+' The login through frmLogin, as frmMain shows it: the database version check, a wrong password
+' and the seed's administrator.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class LoginTests
+
+    Private Shared Sub SetAppMinVersion(ByVal pVersion As String)
+        Dim lCmd = CourtGlobal.Database.GetCommand("UPDATE tblSetting SET SettingValue = @Version WHERE SettingKey = 'AppMinVersion'")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@Version", pVersion))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+    End Sub
+
+    <Fact>
+    Public Sub VersionCheckWrongPasswordAndTheAdministratorsLogin()
+        Using lLogin As New frmLogin
+            lLogin.Show()
+            ' The login offers the connections of FENRIZAAppSettings.config; the first is pointed at the test database.
+            Dim lSettings = CType(GetType(frmLogin).GetField("_Settings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lLogin), FENRIZALib.FENRIZAAppSettings)
+            lSettings(0).UrlOrConnectionString = CourtFixture.Setting.UrlOrConnectionString
+            lLogin.cboConnection.SelectedIndex = 0
+            lLogin.txtUserCode.Text = "admin"
+
+            SetAppMinVersion("99.0.0.0")
+            Try
+                lLogin.txtPassword.Text = "admin"
+                Dim lShown = CourtFixture.MessagesOf(Sub() lLogin.DoLogin())
+                Assert.StartsWith("Old Benchmark Version: This Database Requires CourtWin 99.0.0.0 or later", Assert.Single(lShown))
+                Assert.Null(CourtGlobal.DataLayer)
+            Finally
+                Assert.True(CourtGlobal.ConfigureDataLayer(CourtFixture.Setting))
+                SetAppMinVersion("0.0.0.0")
+            End Try
+
+            lLogin.txtPassword.Text = "wrong"
+            Assert.Equal({"Invalid Login: You have entered either an invalid login or an invalid password.  Please try again."}, CourtFixture.MessagesOf(Sub() lLogin.DoLogin()))
+            Assert.NotEqual(DialogResult.OK, lLogin.DialogResult)
+
+            lLogin.txtPassword.Text = "admin"
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lLogin.DoLogin()))
+            Assert.Equal(DialogResult.OK, lLogin.DialogResult)
+            Assert.Equal("admin", CourtGlobal.DataLayer.CurrentUser.UserLogin, ignoreCase:=True)
+        End Using
+    End Sub
+
+End Class
