@@ -93,11 +93,11 @@ namespace Infragistics.Win.UltraWinTabbedMdi
     public delegate void CancelableMdiTabEventHandler(object sender, CancelableMdiTabEventArgs e);
     public delegate void MdiTabContextMenuEventHandler(object sender, MdiTabContextMenuEventArgs e);
 
-    /// <summary>Keeps one tab per MDI child of its MdiParent.</summary>
+    /// <summary>Keeps one tab per MDI child of its MdiParent; the tab row shows while a child is open.</summary>
     public class UltraTabbedMdiManager : Component, ISupportInitialize
     {
         Form _parent;
-        readonly ToolStrip _strip = new ToolStrip { Dock = DockStyle.Top, GripStyle = ToolStripGripStyle.Hidden, RenderMode = ToolStripRenderMode.System, CanOverflow = true };
+        readonly ToolStrip _strip = new ToolStrip { Dock = DockStyle.Top, GripStyle = ToolStripGripStyle.Hidden, RenderMode = ToolStripRenderMode.System, CanOverflow = true, Visible = false };
         MdiTab _active;
 
         public UltraTabbedMdiManager() { TabGroups.List.Add(new MdiTabGroup(this)); }
@@ -181,12 +181,14 @@ namespace Infragistics.Win.UltraWinTabbedMdi
             };
             tab.Button = b;
             _strip.Items.Add(b);
+            _strip.Visible = true;
         }
 
         void Remove(MdiTab tab)
         {
             tab.TabGroup.Tabs.List.Remove(tab);
             if (tab.Button != null) { _strip.Items.Remove(tab.Button); tab.Button.Dispose(); }
+            _strip.Visible = _strip.Items.Count > 0;
             if (_active == tab) _active = null;
             TabClosed?.Invoke(this, new MdiTabEventArgs(tab));
         }
