@@ -33,12 +33,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property TCATSFlag As Boolean
+        <DBColumn("int")>
+        Public Overridable Property TCATSFlag As Integer
             Get
-                Return CBoolFromObj(GetValue("TCATSFlag"))
+                Return CIntFromObj(GetValue("TCATSFlag"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As Integer)
                 SetValue("TCATSFlag", value)
             End Set
         End Property

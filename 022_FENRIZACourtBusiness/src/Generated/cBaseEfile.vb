@@ -43,12 +43,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property FilingPartyId As Boolean
+        <DBColumn("int")>
+        Public Overridable Property FilingPartyId As Integer
             Get
-                Return CBoolFromObj(GetValue("FilingPartyId"))
+                Return CIntFromObj(GetValue("FilingPartyId"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As Integer)
                 SetValue("FilingPartyId", value)
             End Set
         End Property

@@ -1399,7 +1399,7 @@ GO
 CREATE TABLE tblCitation (
     CitationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SendToTCATS BIT NULL,
-    TCATSFlag BIT NULL,
+    TCATSFlag INT NULL,
     TCATSDisposition NVARCHAR(255) NULL,
     CaseDocketID INT NULL,
     PostedSpeed NVARCHAR(255) NULL,
@@ -1914,7 +1914,7 @@ CREATE TABLE tblEfile (
     EfileID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CrossRefNumber NVARCHAR(255) NULL,
     FACCSubmissionDate DATETIME NULL,
-    FilingPartyId BIT NULL,
+    FilingPartyId INT NULL,
     PotentialDuplicateCount INT NULL,
     AcceptedDate DATETIME NULL,
     CaseID INT NULL,
