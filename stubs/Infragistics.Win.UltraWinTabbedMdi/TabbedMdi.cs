@@ -109,7 +109,9 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         public Size ImageSize { get; set; }
         public string SettingsKey { get; set; }
         public bool Enabled { get; set; } = true;
-        public MdiTab ActiveTab => _active;
+        Form _closed;
+        // A child's Activated comes before the parent's MdiChildActivate under Mono: its tab is made when first asked for.
+        public MdiTab ActiveTab => _parent?.ActiveMdiChild is Form f && f != _closed && !f.IsDisposed ? TabOf(f) : _active;
         public event MdiTabEventHandler TabActivated;
         public event MdiTabEventHandler TabDisplayed;
         public event MdiTabEventHandler TabClosed;
@@ -142,6 +144,14 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         {
             var f = _parent.ActiveMdiChild;
             if (f == null) return;
+            var tab = TabOf(f);
+            _active = tab;
+            foreach (var t in TabGroups[0].Tabs) if (t.Button != null) t.Button.Checked = t == tab;
+            TabActivated?.Invoke(this, new MdiTabEventArgs(tab));
+        }
+
+        MdiTab TabOf(Form f)
+        {
             var tab = TabFromForm(f);
             if (tab == null)
             {
@@ -150,14 +160,12 @@ namespace Infragistics.Win.UltraWinTabbedMdi
                 group.Tabs.List.Add(tab);
                 f.WindowState = FormWindowState.Maximized;
                 f.FormClosing += (s, a) => { if (a.Cancel) return; var c = new CancelableMdiTabEventArgs(tab); TabClosing?.Invoke(this, c); a.Cancel = c.Cancel; };
-                f.FormClosed += (s, a) => Remove(tab);
+                f.FormClosed += (s, a) => { _closed = f; Remove(tab); };
                 f.TextChanged += (s, a) => { if (tab.Button != null) tab.Button.Text = f.Text; };
                 AddButton(tab);
                 TabDisplayed?.Invoke(this, new MdiTabEventArgs(tab));
             }
-            _active = tab;
-            foreach (var t in TabGroups[0].Tabs) if (t.Button != null) t.Button.Checked = t == tab;
-            TabActivated?.Invoke(this, new MdiTabEventArgs(tab));
+            return tab;
         }
 
         void AddButton(MdiTab tab)

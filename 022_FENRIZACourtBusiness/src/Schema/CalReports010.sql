@@ -1,0 +1,38 @@
+-- What 010's calendars, reports and dashboard need: their menu rights, the reports that the
+-- Reports menu lists (tblQuery rows of type Report, with their fields; the layouts are
+-- 010_FENRIZACourtWindows/src/Reports/<QueryKey>.rpt), the dashboard's query and its grouping.
+
+INSERT INTO tblRight (RightName, RightDescription) SELECT v.RightName, v.RightName FROM (VALUES
+    ('Menu_mnuCalendar'), ('MenuCategory_mnuCalendar'),
+    ('Menu_btnJudgesCalendar'), ('MenuCategory_btnJudgesCalendar'),
+    ('Menu_btnPartyCalendar'), ('MenuCategory_btnPartyCalendar'),
+    ('Menu_btnPartyEditPartyCalendarLinks'), ('MenuCategory_btnPartyEditPartyCalendarLinks'),
+    ('Menu_btnOfficerCalendar'), ('MenuCategory_btnOfficerCalendar'),
+    ('Menu_btnDashboard'), ('MenuCategory_btnDashboard'),
+    ('DashboardOpenCases')) AS v (RightName)
+    WHERE NOT EXISTS (SELECT 1 FROM tblRight r WHERE r.RightName = v.RightName)
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, r.RightID, 5 FROM tblRight r
+    WHERE NOT EXISTS (SELECT 1 FROM tblRoleRight rr WHERE rr.RoleID = 1 AND rr.RightID = r.RightID)
+GO
+
+-- Report layouts are read from this folder (relative to the program's working folder).
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DefaultReportPath', 'Reports/')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DashboardGroupFields', 'CaseStatus')
+GO
+
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Court Events', 'CourtEventsByDate', 'Report', '',
+    'SELECT e.StartDateTime, e.EventTypeDescription, e.JudgeName, e.CourtRoomCode, c.CaseNumber FROM tblEvent e LEFT JOIN tblCaseEvent ce ON ce.EventID = e.EventID LEFT JOIN tblCase c ON c.CaseID = ce.CaseID WHERE e.StartDateTime >= CAST(@BeginDate AS DATETIME) AND e.StartDateTime < DATEADD(day, 1, CAST(@EndDate AS DATETIME)) ORDER BY e.StartDateTime, c.CaseNumber')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'BeginDate', 'DateTime', '6', 'Begin Date', 1 FROM tblQuery WHERE QueryKey = 'CourtEventsByDate'
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'EndDate', 'DateTime', '6', 'End Date', 1 FROM tblQuery WHERE QueryKey = 'CourtEventsByDate'
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Cases by Status', 'CasesByStatus', 'Report', '',
+    'SELECT CaseNumber, CaseStyle, CaseStatus, CreateDate FROM tblCase WHERE CaseStatus = @CaseStatus ORDER BY CaseNumber')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'CaseStatus', 'String', '16', 'Case Status', 1 FROM tblQuery WHERE QueryKey = 'CasesByStatus'
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, DashboardRightName, HideOnMainMenu, QueryText) VALUES (1, 'Open Cases', 'DashboardOpenCases', 'CaseList', 'DashboardOpenCases', 1,
+    'SELECT CaseID, CaseNumber, CaseStatus, CreateDate FROM tblCase WHERE CaseStatus <> ''CLOS'' ORDER BY CaseNumber')
+GO
