@@ -549,7 +549,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal bool IsEditing(UltraGridCell c) => View.IsCurrentCellInEditMode && ActiveCell == c;
         internal bool IsSelected(UltraGridRow r) { var i = r.Index; return i >= 0 && i < View.RowCount && View.Rows[i].Selected; }
-        internal void Select(UltraGridRow r, bool on) { var i = r.Index; if (i >= 0 && i < View.RowCount) View.Rows[i].Selected = on; }
+        internal void Select(UltraGridRow r, bool on) { var i = r?.Index ?? -1; if (i >= 0 && i < View.RowCount) View.Rows[i].Selected = on; }
         internal bool IsSelected(UltraGridCell c) { var v = ViewColumn(c.Column); var i = c.Row.Index; return v != null && i >= 0 && i < View.RowCount && View.Rows[i].Cells[v.Index].Selected; }
         internal void Select(UltraGridCell c, bool on) { var v = ViewColumn(c.Column); var i = c.Row.Index; if (v != null && i >= 0 && i < View.RowCount) View.Rows[i].Cells[v.Index].Selected = on; }
         internal void ClearSelection() => View.ClearSelection();
