@@ -1,0 +1,170 @@
+' The calendars, the Reports menu's reports and the dashboard, each through its screen as frmMain
+' opens it, on rows that the tests write.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+Friend Module CalReportsData
+    Public Function Exec(ByVal pSql As String, ParamArray pValues() As Object) As Object
+        Dim lCmd = CourtGlobal.Database.GetCommand(pSql)
+        For i As Integer = 0 To pValues.Length - 1
+            lCmd.Parameters.Add(CourtGlobal.Database.Param("@p" & i, pValues(i)))
+        Next
+        Return CourtGlobal.Database.GetDataSet(lCmd).Tables.Cast(Of DataTable).LastOrDefault?.Rows.Cast(Of DataRow).FirstOrDefault?.Item(0)
+    End Function
+
+    ''' <summary>A new party of the type with that name; its ID.</summary>
+    Public Function NewParty(ByVal pType As String, ByVal pLastName As String) As Integer
+        Dim lCode As String = Guid.NewGuid.ToString("N").Substring(0, 12)
+        Exec("INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES (@p0, @p1, 1, GETDATE())", lCode, pType)
+        Dim lID As Integer = CInt(Exec("SELECT PartyID FROM tblParty WHERE PartyCode = @p0", lCode))
+        Exec("INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate) VALUES (@p0, '0', @p1, 'Test', GETDATE())", lID, pLastName)
+        CourtGlobal.Globals.ReloadGlobals("tblParty")
+        Return lID
+    End Function
+
+    ''' <summary>A case with that number and status, and (for a judge) an event of the judge on the case.</summary>
+    Public Sub NewCase(ByVal pNumber As String, ByVal pStatus As String, Optional ByVal pJudgeID As Integer = 0, Optional ByVal pStart As Date = Nothing, Optional ByVal pEventType As String = "")
+        Exec("INSERT INTO tblCase (CaseNumber, CaseStatus, CourtTypeID, CreateDate) VALUES (@p0, @p1, 1, GETDATE())", pNumber, pStatus)
+        If pJudgeID = 0 Then Exit Sub
+        Exec("INSERT INTO tblEvent (JudgeID, StartDateTime, EndDateTime, EventTypeDescription, CourtRoomCode, Active) VALUES (@p0, @p1, @p1, @p2, 'CR1', 1)", pJudgeID, pStart, pEventType)
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime) SELECT MAX(e.EventID), MAX(c.CaseID), @p1 FROM tblEvent e, tblCase c WHERE e.JudgeID = @p0 AND c.CaseNumber = @p2", pJudgeID, pStart, pNumber)
+    End Sub
+
+    ''' <summary>Runs pAction; when the query's parameter dialog shows, pFill fills it and Perform Search is clicked.</summary>
+    Public Sub WithSearchDialog(ByVal pFill As Action(Of frmSearch), ByVal pAction As Action)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lSearch = Application.OpenForms.OfType(Of frmSearch).FirstOrDefault(Function(f) f.Visible)
+                                    If lSearch Is Nothing OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "MessageBoxForm") Then Exit Sub
+                                    lTimer.Stop()
+                                    pFill(lSearch)
+                                    lSearch.btnSearch.PerformClick()
+                                    If lSearch.DialogResult = DialogResult.None Then lSearch.btnCancel.PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            pAction()
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    Public Function Param(ByVal pSearch As frmSearch, ByVal pFieldName As String) As SearchItemInterface
+        Return pSearch.tlpParameters.Controls.OfType(Of SearchItemInterface).First(Function(i) i.ParamFieldName = pFieldName)
+    End Function
+End Module
+
+<Collection("Court")>
+Public Class CalReportsTests
+
+    Private Shared Function Viewer(ByVal pControl As Control) As Control
+        If TypeOf pControl Is CrystalDecisions.Windows.Forms.CrystalReportViewer Then Return pControl
+        Return pControl.Controls.Cast(Of Control).Select(Function(c) Viewer(c)).FirstOrDefault(Function(c) c IsNot Nothing)
+    End Function
+
+    Private Shared Function RunReport(ByVal pQueryKey As String, ByVal pFill As Action(Of frmSearch), ByRef pShown As List(Of String)) As String
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType(pQueryKey, "Report")
+        Using lReport As New frmReport
+            Dim lRan As Boolean
+            Dim lShown As List(Of String) = Nothing
+            WithSearchDialog(pFill, Sub() lShown = CourtFixture.MessagesOf(Sub() lRan = lReport.RunReport(lQuery.QueryID, False, True, "", False)))
+            pShown = lShown
+            Return If(lRan, String.Join(vbLf, Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines), Nothing)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AReportFromTheMenuRunsWithItsParametersAndRefusesABlankOne()
+        Dim lStatus As String = "S" & Now.Ticks
+        NewCase("RPT-1", lStatus)
+        NewCase("RPT-2", lStatus)
+        NewCase("RPT-3", "OPEN")
+        Dim lShown As List(Of String) = Nothing
+
+        Assert.Null(RunReport("CasesByStatus", Sub(s) Param(s, "CaseStatus").ParamValue = "", lShown))
+        Assert.Equal({"Valid Search Criteria Required: Case Status is a required field and cannot be left blank." & vbLf}, lShown)
+
+        Dim lText As String = RunReport("CasesByStatus", Sub(s) Param(s, "CaseStatus").ParamValue = lStatus, lShown)
+        Assert.Empty(lShown)
+        Assert.Contains("CaseStatus: " & lStatus, lText)
+        Assert.Equal(2, lText.Split(CChar(vbLf)).Count(Function(l) l.StartsWith("RPT-")))
+    End Sub
+
+    Private Shared Function Dates(ByVal pBegin As String, ByVal pEnd As String) As Action(Of frmSearch)
+        Return Sub(s)
+                   Param(s, "BeginDate").ParamValue = pBegin
+                   Param(s, "EndDate").ParamValue = pEnd
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub TheCourtEventsReportListsTheEventsOfItsDatesAndRefusesAReversedRange()
+        Dim lJudge As Integer = NewParty("JDG", "Reportjudge")
+        NewCase("EVR-1", "OPEN", lJudge, #3/2/2031 9:00:00 AM#, "Arraignment")
+        NewCase("EVR-2", "OPEN", lJudge, #3/3/2031 1:30:00 PM#, "Pretrial")
+        NewCase("EVR-3", "OPEN", lJudge, #3/9/2031 9:00:00 AM#, "Trial")
+        Dim lShown As List(Of String) = Nothing
+        Assert.Null(RunReport("CourtEventsByDate", Dates("3/3/2031", "3/2/2031"), lShown))
+        Assert.Equal({"Invalid Date Range: Begin Date must be less than or equal to the End Date."}, lShown)
+
+        Dim lText As String = RunReport("CourtEventsByDate", Dates("3/2/2031", "3/3/2031"), lShown)
+        Assert.Contains("EVR-1", lText)
+        Assert.Contains("EVR-2", lText)
+        Assert.DoesNotContain("EVR-3", lText)
+    End Sub
+
+    <Fact>
+    Public Sub TheJudgesCalendarListsTheJudgesEventsOfTheChosenDay()
+        Dim lJudge As Integer = NewParty("JDG", "Calendarjudge")
+        NewCase("JC-1", "OPEN", lJudge, #5/6/2031 9:00:00 AM#, "Arraignment")
+        NewCase("JC-2", "OPEN", lJudge, #5/6/2031 1:30:00 PM#, "Pretrial")
+        NewCase("JC-3", "OPEN", lJudge, #5/7/2031 9:00:00 AM#, "Trial")
+        Using lCalendar As New frmYearlyCalendar
+            lCalendar.Show()
+            lCalendar.cboJudge.SelectedItem = lCalendar.cboJudge.Items.Cast(Of cPartyJudge).Single(Function(j) j.PartyID = lJudge)
+            lCalendar.nudYear.Value = 2031
+            Assert.Contains(#5/6/2031#, lCalendar.calYear.BoldedDates)
+            lCalendar.calYear.SetDate(#5/6/2031#)
+            Dim lItems = lCalendar.lstDay.Items.Cast(Of String).ToList
+            Assert.Equal(2, lItems.Count)
+            Assert.EndsWith("Arraignment  CR1", lItems(0))
+            Assert.EndsWith("Pretrial  CR1", lItems(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThePartyCalendarAddsAPartysEventsToTheChosenDay()
+        Dim lParty As Integer = NewParty("DEF", "Calendarparty")
+        Using lCalendar As New frmPartiesCalendar
+            lCalendar.Show()
+            ' Party Search hands its party to the calendar, which loads the chosen day.
+            GetType(frmPartiesCalendar).GetProperty("CurrentParty", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lCalendar, CourtGlobal.Globals.OpenGlobalParty(lParty))
+            lCalendar.uciYear.SelectedDateRanges.Clear()
+            lCalendar.uciYear.SelectedDateRanges.Add(#6/10/2031#)
+            For Each lTitle As String In {"Hearing", "Meeting"}
+                lCalendar.TitleTextBox.Text = lTitle
+                lCalendar.DescriptionTextBox.Text = "on the case"
+                lCalendar.dtpEndTime.Value = #6/10/2031 11:00:00 AM#
+                lCalendar.AddEventButton.PerformClick()
+            Next
+            Assert.Equal({"Hearing - on the case", "Meeting - on the case"}, lCalendar.uciDay.Appointments.Cast(Of Infragistics.Win.UltraWinSchedule.Appointment).Select(Function(a) a.Subject))
+            Assert.Equal(2, CInt(Exec("SELECT COUNT(*) FROM tblPersonalEvent WHERE PartyID = @p0 AND StartDateTime >= @p1", lParty, #6/10/2031#)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheDashboardLoadsItsCounts()
+        NewCase("DB-1", "OPEN")
+        NewCase("DB-2", "CLOS")
+        Dim lOpen As Integer = CInt(Exec("SELECT COUNT(*) FROM tblCase WHERE CaseStatus <> 'CLOS'"))
+        Using lDashboard As New frmDashboard
+            Dim lResult = Assert.Single(CType(lDashboard.pnlBase.Controls.OfType(Of ucDashboard).Single.ugDash.DataSource, List(Of DashboardResult)))
+            Assert.Equal("Open Cases", lResult.Description)
+            Assert.Equal(lOpen, lResult.CaseCount)
+        End Using
+    End Sub
+
+End Class
