@@ -117,6 +117,21 @@ Public Class CalReportsTests
     End Sub
 
     <Fact>
+    Public Sub ThePrintMenusReportShowsTheOpenCasesEvents()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lJudge As Integer = NewParty("JDG", "Printjudge")
+        NewCase("PR-" & lJudge, "OPEN", lJudge, #7/1/2031 9:00:00 AM#, "Arraignment")
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CInt(Exec("SELECT CaseID FROM tblCase WHERE CaseNumber = @p0", "PR-" & lJudge)))
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CaseEvents", "Report")
+        Assert.Empty(CourtFixture.MessagesOf(Sub() frmMain.PrintReport(lQuery.QueryID, lCase, Nothing)))
+        Using lReport As frmReport = Application.OpenForms.OfType(Of frmReport).Last
+            Dim lText As String = String.Join(vbLf, Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines)
+            Assert.Contains("PR-" & lJudge, lText)
+            Assert.Contains("Arraignment", lText)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheJudgesCalendarListsTheJudgesEventsOfTheChosenDay()
         Dim lJudge As Integer = NewParty("JDG", "Calendarjudge")
         NewCase("JC-1", "OPEN", lJudge, #5/6/2031 9:00:00 AM#, "Arraignment")

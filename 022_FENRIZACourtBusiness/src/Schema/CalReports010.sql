@@ -36,3 +36,9 @@ GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, DashboardRightName, HideOnMainMenu, QueryText) VALUES (1, 'Open Cases', 'DashboardOpenCases', 'CaseList', 'DashboardOpenCases', 1,
     'SELECT CaseID, CaseNumber, CaseStatus, CreateDate FROM tblCase WHERE CaseStatus <> ''CLOS'' ORDER BY CaseNumber')
 GO
+-- The Print menu lists the reports of ProgramControl Case while a case is open; this one is shown on screen.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES (1, 'Case Events', 'CaseEvents', 'Report', 'Case', 'Screen',
+    'SELECT c.CaseNumber, ce.CaseStartDateTime, e.EventTypeDescription, e.CourtRoomCode FROM tblCase c JOIN tblCaseEvent ce ON ce.CaseID = c.CaseID JOIN tblEvent e ON e.EventID = ce.EventID WHERE c.CaseID = @CaseID ORDER BY ce.CaseStartDateTime')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'CaseEvents'
+GO
