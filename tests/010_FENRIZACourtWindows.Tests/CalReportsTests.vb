@@ -171,6 +171,26 @@ Public Class CalReportsTests
     End Sub
 
     <Fact>
+    Public Sub ThePartyCalendarLinksListTheEditorsPartiesAndDeleteTheChosenOne()
+        Dim lAdmin As Integer = CourtGlobal.CurrentUser.PartyID
+        Exec("DELETE FROM tblPersonalEventPartyLink WHERE EditorPartyID = @p0", lAdmin)
+        For Each lName As String In {"Linkone", "Linktwo"}
+            Exec("INSERT INTO tblPersonalEventPartyLink (EditorPartyID, EditingPartyID, CreateDate) VALUES (@p0, @p1, GETDATE())", lAdmin, NewParty("DEF", lName))
+        Next
+        Using lLinks As New frmPersonalEventsPartyEditLinks
+            lLinks.Show()
+            Dim lGrid = lLinks.MainC1FlexGrid
+            Assert.Equal({"Linkone", "Linktwo"}, Enumerable.Range(1, lGrid.Rows.Count - 1).Select(Function(r) CStr(lGrid(r, "Party")).Split(","c)(0)))
+            lGrid.Row = 0
+            Assert.Equal({"Delete Party Calendar Edit: Please select a valid row to delete!"}, CourtFixture.MessagesOf(Sub() lLinks.MainUltraToolbarsManager.Tools("DeletePartyCalendarEdit").PerformClick()))
+            lGrid.Row = 1
+            lLinks.MainUltraToolbarsManager.Tools("DeletePartyCalendarEdit").PerformClick()
+            Assert.Equal(2, lGrid.Rows.Count)
+            Assert.Equal(1, CInt(Exec("SELECT COUNT(*) FROM tblPersonalEventPartyLink WHERE EditorPartyID = @p0", lAdmin)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheDashboardLoadsItsCounts()
         NewCase("DB-1", "OPEN")
         NewCase("DB-2", "CLOS")

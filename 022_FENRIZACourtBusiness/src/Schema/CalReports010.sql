@@ -1,19 +1,10 @@
--- What 010's calendars, reports and dashboard need: their menu rights, the reports that the
+-- What 010's calendars, reports and dashboard need: the reports that the
 -- Reports menu lists (tblQuery rows of type Report, with their fields; the layouts are
--- 010_FENRIZACourtWindows/src/Reports/<QueryKey>.rpt), the dashboard's query and its grouping.
+-- 010_FENRIZACourtWindows/src/Reports/<QueryKey>.rpt), the dashboard's query, its right and grouping.
 
-INSERT INTO tblRight (RightName, RightDescription) SELECT v.RightName, v.RightName FROM (VALUES
-    ('Menu_mnuCalendar'), ('MenuCategory_mnuCalendar'),
-    ('Menu_btnJudgesCalendar'), ('MenuCategory_btnJudgesCalendar'),
-    ('Menu_btnPartyCalendar'), ('MenuCategory_btnPartyCalendar'),
-    ('Menu_btnPartyEditPartyCalendarLinks'), ('MenuCategory_btnPartyEditPartyCalendarLinks'),
-    ('Menu_btnOfficerCalendar'), ('MenuCategory_btnOfficerCalendar'),
-    ('Menu_btnDashboard'), ('MenuCategory_btnDashboard'),
-    ('DashboardOpenCases')) AS v (RightName)
-    WHERE NOT EXISTS (SELECT 1 FROM tblRight r WHERE r.RightName = v.RightName)
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('DashboardOpenCases', 'Dashboard: open cases')
 GO
-INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, r.RightID, 5 FROM tblRight r
-    WHERE NOT EXISTS (SELECT 1 FROM tblRoleRight rr WHERE rr.RoleID = 1 AND rr.RightID = r.RightID)
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName = 'DashboardOpenCases'
 GO
 
 -- Report layouts are read from this folder (relative to the program's working folder).
