@@ -191,6 +191,20 @@ Public Class CalReportsTests
     End Sub
 
     <Fact>
+    Public Sub TheOfficerCalendarShowsTheChosenOfficersSpansAndRefusesADeleteOfNone()
+        Dim lOfficer As Integer = NewParty("OFF", "Calendarofficer")
+        Exec("INSERT INTO tblPartyAvailability (PartyID, StartDateTime, EndDateTime) VALUES (@p0, @p1, @p2)", lOfficer, #8/4/2031 8:00:00 AM#, #8/4/2031 5:00:00 PM#)
+        Exec("INSERT INTO tblPartyAvailability (PartyID, StartDateTime, EndDateTime) VALUES (@p0, @p1, @p2)", lOfficer, #8/5/2031 8:00:00 AM#, #8/5/2031 12:00:00 PM#)
+        Using lForm As New frmOfficerCalendar
+            lForm.Show()
+            Dim lCalendar = lForm.pnlMain.Controls.OfType(Of ucOfficerCalendar).Single
+            lCalendar.cboOfficer.SelectedItem = lCalendar.cboOfficer.Items.OfType(Of cComboItem).Single(Function(i) CInt(i.Value) = lOfficer)
+            Assert.Equal({"08:00 AM - 05:00 PM", "08:00 AM - 12:00 PM"}, lCalendar.uciMain.Appointments.Cast(Of Infragistics.Win.UltraWinSchedule.Appointment).Select(Function(a) a.Subject))
+            Assert.Equal({"No Range(s) Selected: Please select a date range(s)."}, CourtFixture.MessagesOf(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lCalendar.utmMain, {New ToolStripItemClickedEventArgs(lCalendar.btnDelete)})))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheDashboardLoadsItsCounts()
         NewCase("DB-1", "OPEN")
         NewCase("DB-2", "CLOS")
