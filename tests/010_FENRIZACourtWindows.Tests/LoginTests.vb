@@ -15,12 +15,13 @@ Public Class LoginTests
 
     <Fact>
     Public Sub VersionCheckWrongPasswordAndTheAdministratorsLogin()
+        ' The login offers the connections of FENRIZAAppSettings.config at the program's base directory: here, the test database.
+        Dim lSettings As New FENRIZALib.FENRIZAAppSettings
+        lSettings.Add(CourtFixture.Setting)
+        FENRIZALib.Shared.SaveFENRIZAAppSettings(AppDomain.CurrentDomain.BaseDirectory & "FENRIZAAppSettings.config", lSettings)
         Using lLogin As New frmLogin
             lLogin.Show()
-            ' The login offers the connections of FENRIZAAppSettings.config; the first is pointed at the test database.
-            Dim lSettings = CType(GetType(frmLogin).GetField("_Settings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lLogin), FENRIZALib.FENRIZAAppSettings)
-            lSettings(0).UrlOrConnectionString = CourtFixture.Setting.UrlOrConnectionString
-            lLogin.cboConnection.SelectedIndex = 0
+            Assert.Equal("Court", lLogin.cboConnection.Text)
             lLogin.txtUserCode.Text = "admin"
 
             SetAppMinVersion("99.0.0.0")
