@@ -106,7 +106,7 @@ Partial Public Class frmScanBatch
 
 #Region "Controls"
 
-	Private _globalCases As List(Of cCase)
+	Private _globalCases As New List(Of cCase)
 	Private _sendKeyDownEventForDatebox As Boolean
 	Private _autoPrintDocketLabels As Boolean
 
@@ -136,8 +136,8 @@ Partial Public Class frmScanBatch
 	''' Both are Queue(Of T), so items come out in the order they were enqueued. Dequeue on an
 	''' empty queue throws, so check Count first.
 	''' </summary>
-	Private ImprintRemainingQueue As Queue(Of Integer)
-	Private ImprintDocuments As Queue(Of cDocument)
+	Private ImprintRemainingQueue As New Queue(Of Integer)
+	Private ImprintDocuments As New Queue(Of cDocument)
 	Private _showUI As Boolean
 
 	Private _PreviousRow As Integer

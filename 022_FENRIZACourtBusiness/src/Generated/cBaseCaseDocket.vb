@@ -203,12 +203,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property ReferenceNumber As String
+        <DBColumn("int")>
+        Public Overridable Property ReferenceNumber As Integer
             Get
-                Return CStrFromObj(GetValue("ReferenceNumber"))
+                Return CIntFromObj(GetValue("ReferenceNumber"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("ReferenceNumber", value)
             End Set
         End Property

@@ -612,7 +612,7 @@ CREATE TABLE tblCaseDocket (
     KeyedStatus NVARCHAR(255) NULL,
     ExpectedImageCount INT NULL,
     CaseID INT NULL,
-    ReferenceNumber NVARCHAR(255) NULL,
+    ReferenceNumber INT NULL,
     FiledBy NVARCHAR(255) NULL,
     VORStatus NVARCHAR(255) NULL,
     ActionRequiredByUserID INT NULL,
