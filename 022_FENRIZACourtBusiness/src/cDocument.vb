@@ -104,6 +104,7 @@ Namespace FENRIZA.Court.Business
                     OriginalDocumentExtension = DocumentExtension
                 End If
                 DocumentImage = lBytes
+                HasImage = True : HasCurrentImage = True
                 If pPageCount > 0 Then PageCount = pPageCount
                 DisposeOfImageStream()
                 If pSave OrElse pAutoSave Then Save()

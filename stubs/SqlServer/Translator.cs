@@ -146,6 +146,9 @@ sealed class Translator
             List<Tok>? r = null;
             switch (f)
             {
+                // ISNULL(x, '') = '': T-SQL turns '' into the type of x, so an empty date is 1900-01-01.
+                case "ISNULL" when args.Count == 2 && args[1].Count == 1 && args[1][0].K == K.Str && args[1][0].S == "" && close + 2 < t.Count && t[close + 1].IsOp("=") && t[close + 2].K == K.Str && t[close + 2].S == "":
+                    r = W("COALESCE(CAST("); r.AddRange(args[0]); r.AddRange(W("AS text), '') IN ('', '1900-01-01 00:00:00')")); close += 2; break;
                 case "ISNULL" when args.Count == 2 && args[1].Count == 1 && args[1][0].K is K.Str or K.Num:
                     r = Call("tds_isnull", new() { args[0], new() { new Tok(K.Str, args[1][0].S) } }); break;
                 case "ISNULL": r = Call("COALESCE", args); break;

@@ -162,9 +162,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The reference number as shown: eight digits.</summary>
         Public Function FormatReferenceNumber() As String
-            Dim lNumber As Long
-            If Long.TryParse(ReferenceNumber, lNumber) Then Return lNumber.ToString("00000000")
-            Return If(ReferenceNumber, "")
+            Return If(ReferenceNumber > 0, ReferenceNumber.ToString("00000000"), "")
         End Function
 
         Public Sub SetReferenceNumber(ByVal pReferenceNumber As String)
