@@ -172,9 +172,9 @@ Partial Public Class ImageViewer
 
         ' The page must be within 1..Documents.Count() and the collection must not be empty.
         ' Otherwise the buttons and navigators are hidden via SetButtonsVisiblitiy(Nothing).
-        If Documents IsNot Nothing AndAlso Documents.Count() >= _pageNumber AndAlso _pageNumber >= 1 AndAlso _documentCollection.Count() >= 1 Then
-            If _documentCollection.Where(Function(x) (x.DocumentSequence = DocumentSequence AndAlso x.PageSequence = _pageNumber)).FirstOrDefault IsNot Nothing Then
-                Dim cDoc As Business.cDocument = _documentCollection.Where(Function(x) (x.DocumentSequence = DocumentSequence AndAlso x.PageSequence = _pageNumber)).FirstOrDefault
+        If Documents IsNot Nothing AndAlso Documents.Count() >= _pageNumber AndAlso _pageNumber >= 1 AndAlso _documents.Count() >= 1 Then
+            If _documents.Where(Function(x) (x.DocumentSequence = DocumentSequence AndAlso x.PageSequence = _pageNumber)).FirstOrDefault IsNot Nothing Then
+                Dim cDoc As Business.cDocument = _documents.Where(Function(x) (x.DocumentSequence = DocumentSequence AndAlso x.PageSequence = _pageNumber)).FirstOrDefault
 
                 Dim originalExists As Boolean = cDoc.HasOriginalImage
 

@@ -18,7 +18,7 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUE
 GO
 INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCodeGroup) VALUES
     ('SCANDOC', 'Scanned document', 'Scanned document filed', 1, ''),
-    ('SCANMOT', 'Scanned motion', 'Motion filed', 1, '')
+    ('FREETYPE', 'Free text', '', 1, '')
 GO
 INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('Menu_btnCentralScanning', 'Menu_btnCentralScanning'),

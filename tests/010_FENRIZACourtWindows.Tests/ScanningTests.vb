@@ -1,0 +1,142 @@
+' The scanning screens as Case > Central Scanning opens them: batches made in frmScanBatch with
+' pages from the stand-in scanner, listed and reopened from frmBatchScanMonitor, and their
+' documents docketed on a case in frmBatchDocketEntry; the rules a batch's queue rests on.
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class ScanningTests
+
+    ''' <summary>Runs pAction, fills the dialog of type T that it shows with pFill, and answers its message boxes.</summary>
+    Private Shared Function WithDialog(Of T As Form)(ByVal pAction As Action, ByVal pFill As Action(Of T)) As List(Of String)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lDialog As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                                    If lDialog IsNot Nothing Then lTimer.Stop() : pFill(lDialog)
+                                End Sub
+        lTimer.Start()
+        Try
+            Return CourtFixture.MessagesOf(pAction)
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Function
+
+    Private Shared Function Scalar(ByVal pSQL As String, ByVal pID As Integer) As Integer
+        Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", pID))
+        Return CInt(CourtGlobal.Database.ExecuteScalar(lCmd))
+    End Function
+
+    ''' <summary>A batch of type GEN through the new batch dialog, three pages scanned from the stand-in scanner's folder.</summary>
+    Friend Shared Function ScanNewBatch(ByVal pForm As frmScanBatch) As cScanBatch
+        Dim lFolder As String = IO.Path.Combine(IO.Path.GetTempPath, "ScanningTestsPages")
+        IO.Directory.CreateDirectory(lFolder)
+        For i As Integer = 1 To 3
+            Using lPage As New Bitmap(120, 160)
+                Graphics.FromImage(lPage).Clear(Color.White)
+                lPage.Save(IO.Path.Combine(lFolder, "page" & i & ".tif"), System.Drawing.Imaging.ImageFormat.Tiff)
+            End Using
+        Next
+        Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", lFolder)
+        Dim lShown = WithDialog(Of frmScanBatchDate)(Sub() pForm.StartNewScanBatch(0),
+            Sub(d)
+                d.pittScanBatchType.Value = CourtGlobal.Globals.ScanBatchTypes.GetByScanBatchTypeCode("GEN").ScanBatchTypeID
+                d.txtExpectedCount.Text = "3"
+                d.cmdOk.PerformClick()
+            End Sub)
+        Assert.Contains("Scan Count: 3 pages scanned.", lShown)
+        Return pForm.ScanBatch
+    End Function
+
+    <Fact>
+    Public Sub BatchesScannedSavedListedAndReopenedWithTheirPages()
+        Using lScan As New frmScanBatch
+            Dim lFirst As Integer = ScanNewBatch(lScan).ScanBatchID
+            Dim lSecond As Integer = ScanNewBatch(lScan).ScanBatchID
+            For Each lID In {lFirst, lSecond}
+                Assert.Equal(3, Scalar("SELECT COUNT(*) FROM tblDocument d INNER JOIN tblCaseDocket cd ON cd.CaseDocketID = d.SourceTableID WHERE d.SourceTableName = 'tblCaseDocket' AND cd.ScanBatchID = @ID AND d.DocumentImage IS NOT NULL", lID))
+            Next
+
+            Using lMonitor As New frmBatchScanMonitor
+                Dim lOpened As cScanBatch = Nothing
+                AddHandler lMonitor.ShowBatchDetails, Sub(s, e) lOpened = CType(s, cScanBatch)
+                lMonitor.cboBatchType.SelectedItem = "GEN"
+                lMonitor.cboQueueType.SelectedItem = "SCAN"
+                Dim lListed = Enumerable.Range(1, lMonitor.fg.Rows.Count - 1).Select(Function(r) CInt(lMonitor.fg(r, 0))).ToList
+                Assert.Contains(lFirst, lListed)
+                Assert.Contains(lSecond, lListed)
+
+                lMonitor.fg.Row = lListed.IndexOf(lFirst) + 1
+                lMonitor.utmMain.Tools("openbatch").PerformClick()
+                Assert.Equal(lFirst, lOpened.ScanBatchID)
+                lScan.ScanBatch = lOpened
+                Assert.Equal(4, lScan.fg.Rows.Count)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewBatchRefusedWithoutABatchType()
+        Using lDialog As New frmScanBatchDate(0)
+            lDialog.Show()
+            Assert.Equal({"No Batch Type Selected: Please select a batch type!"}, CourtFixture.MessagesOf(Sub() lDialog.cmdOk.PerformClick()))
+            Assert.NotEqual(DialogResult.OK, lDialog.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScannedDocumentDocketedOnACaseThroughImageDocketEntry()
+        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblCase (CaseNumber, CaseStyle, CourtTypeID, CaseOpenDate) VALUES (@Number, 'State v. Scanned', 1, GETDATE())")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@Number", "SCAN-" & Environment.TickCount))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Dim lCaseNumber As String = CStr(lCmd.Parameters(0).Value)
+        Dim lBatch As Integer
+        Using lScan As New frmScanBatch
+            lBatch = ScanNewBatch(lScan).ScanBatchID
+        End Using
+
+        Using lEntry As New frmBatchDocketEntry
+            lEntry.Show()
+            WithDialog(Of frmOpenBatch)(Sub() lEntry.utmMain.Tools("openbatch").PerformClick(),
+                Sub(o)
+                    o.fg.Row = Enumerable.Range(1, o.fg.Rows.Count - 1).First(Function(r) CInt(o.fg(r, 0)) = lBatch)
+                    o.GetType.GetMethod("fg_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o, {o.fg, EventArgs.Empty})
+                End Sub)
+            Assert.Equal(lBatch, lEntry.CaseDocket.ScanBatchID)
+
+            lEntry.fgNewDocket.StartEditing(1, 2)
+            lEntry.fgNewDocket.Editor.Text = lCaseNumber
+            lEntry.fgNewDocket.FinishEditing()
+            Dim lUntil As Date = Now.AddSeconds(10)
+            While lEntry.CaseObject Is Nothing AndAlso Now < lUntil
+                Application.DoEvents()
+            End While
+            Assert.Equal({"Missing Required Field: Docket Text is Required"}, CourtFixture.MessagesOf(Sub() lEntry.utmMain.Tools("nextdocument").PerformClick()))
+
+            lEntry.fgNewDocket.StartEditing(1, 3)
+            lEntry.fgNewDocket.Editor.Text = "Motion filed"
+            lEntry.fgNewDocket.FinishEditing()
+            Assert.Equal({"All Documents Complete: No More Documents"}, CourtFixture.MessagesOf(Sub() lEntry.utmMain.Tools("nextdocument").PerformClick()))
+            Dim lDocket As Integer = lEntry.CaseDocket.CaseDocketID
+            Assert.Equal(cCase.CaseIDByCaseNumber(lCaseNumber), Scalar("SELECT CaseID FROM tblCaseDocket WHERE CaseDocketID = @ID AND KeyedStatus = 'OK' AND DocketText = 'Motion filed'", lDocket))
+            Assert.Equal(3, Scalar("SELECT COUNT(*) FROM tblDocument WHERE SourceTableName = 'tblCaseDocket' AND SourceTableID = @ID", lDocket))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABatchIsReadyToFinalizeOnlyWhenEachDocketHasACase()
+        Dim lQueue As New cScanBatchQueueType(CourtGlobal.Database) With {.FinalizeBatch = True}
+        Dim lBatch As New cScanBatch(CourtGlobal.Database, CourtGlobal.Globals)
+        Dim lDocket As cCaseDocket = lBatch.CaseDockets.CreateNew
+        Assert.False(lBatch.IsReadyToFinalize(lQueue))
+        lDocket.CaseID = 1
+        Assert.True(lBatch.IsReadyToFinalize(lQueue))
+        lBatch.FinalizeDate = Date.Today
+        Assert.False(lBatch.IsReadyToFinalize(lQueue))
+    End Sub
+
+End Class
