@@ -148,7 +148,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cScanBatches
-        Inherits FENRIZABaseClassCollection(Of cScanBatch)
+        Inherits cGlobalList(Of cScanBatch)
 
         Public Sub New()
         End Sub
