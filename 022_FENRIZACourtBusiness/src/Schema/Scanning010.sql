@@ -25,6 +25,8 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('MenuCategory_btnCentralScanning', 'MenuCategory_btnCentralScanning'),
     ('Menu_btnRepairScan', 'Menu_btnRepairScan'),
     ('MenuCategory_btnRepairScan', 'MenuCategory_btnRepairScan'),
+    ('Menu_imagedocketentry', 'Menu_imagedocketentry'),
+    ('MenuCategory_imagedocketentry', 'MenuCategory_imagedocketentry'),
     ('ScanBatchTypeGEN', 'Scan batches of type GEN'),
     ('ScanQueueSCAN', 'The scanning queue'),
     ('ScanQueueINDEX', 'The indexing queue'),
@@ -32,7 +34,7 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('MoveToNextqueue', 'Move a scan batch to its next queue')
 GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight
-    WHERE RightName IN ('Menu_btnCentralScanning', 'MenuCategory_btnCentralScanning', 'Menu_btnRepairScan', 'MenuCategory_btnRepairScan',
+    WHERE RightName IN ('Menu_btnCentralScanning', 'MenuCategory_btnCentralScanning', 'Menu_btnRepairScan', 'MenuCategory_btnRepairScan', 'Menu_imagedocketentry', 'MenuCategory_imagedocketentry',
         'ScanBatchTypeGEN', 'ScanQueueSCAN', 'ScanQueueINDEX', 'MoveBatch', 'MoveToNextqueue')
 GO
 -- The new batch dialog's batch type and default docket code boxes look up from these.
