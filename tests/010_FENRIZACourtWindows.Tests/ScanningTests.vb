@@ -128,6 +128,20 @@ Public Class ScanningTests
     End Sub
 
     <Fact>
+    Public Sub TheDocumentQueueListsAWarrantWaitingForTheJudge()
+        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblCase (CaseNumber, CaseStyle, CourtTypeID) VALUES ('QUEUE-1', 'State v. Queue', 1); " &
+            "INSERT INTO tblCaseProcessAction (CaseID, ProcessActionReasonCode) SELECT MAX(CaseID), 'FTA' FROM tblCase; " &
+            "INSERT INTO tblQueueJudgeWarrant (CaseID, CaseProcessActionID, PartyID, SignatureComplete, gID) SELECT MAX(CaseID), (SELECT MAX(CaseProcessActionID) FROM tblCaseProcessAction), @ID, 0, 'q1' FROM tblCase")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", CourtGlobal.Database.CurrentUser.PartyID))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Using lQueue As New frmDocumentQueue
+            Dim lItem As ucQueueItem = Assert.Single(lQueue.scLeft.Panel1.Controls.OfType(Of ucQueueItem))
+            Assert.Equal("Case# QUEUE-1", lItem.lblCaseNumber.Text)
+            Assert.Equal("Failure to appear", lItem.lblReason.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ABatchIsReadyToFinalizeOnlyWhenEachDocketHasACase()
         Dim lQueue As New cScanBatchQueueType(CourtGlobal.Database) With {.FinalizeBatch = True}
         Dim lBatch As New cScanBatch(CourtGlobal.Database, CourtGlobal.Globals)

@@ -42,3 +42,6 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblScanBatch', 'ScanBatchTypeID', 'tblScanBatchType', '', '', 'ScanBatchTypeID', 'ScanBatchTypeCode', 'ScanBatchTypeDescription', '<ArrayOfAnyType />', 1, 0, 1, 1),
     ('tblCaseDocket', 'DocketCodeID', 'tblDocketCode', '', '', 'DocketCodeID', 'DocketCode', 'Description', '<ArrayOfAnyType />', 1, 1, 1, 0)
 GO
+-- The reason that the document queue shows for a warrant waiting for the judge's signature.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('ProcessActionReason', 'FTA', 'Failure to appear', 1)
+GO
