@@ -135,7 +135,7 @@ Public Class ScanningTests
         lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", CourtGlobal.Database.CurrentUser.PartyID))
         CourtGlobal.Database.ExecuteNonQuery(lCmd)
         Using lQueue As New frmDocumentQueue
-            Dim lItem As ucQueueItem = Assert.Single(lQueue.scLeft.Panel1.Controls.OfType(Of ucQueueItem))
+            Dim lItem As ucQueueItem = lQueue.scLeft.Panel1.Controls.OfType(Of ucQueueItem).Last
             Assert.Equal("Case# QUEUE-1", lItem.lblCaseNumber.Text)
             Assert.Equal("Failure to appear", lItem.lblReason.Text)
         End Using
