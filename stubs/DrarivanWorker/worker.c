@@ -149,6 +149,9 @@ typedef struct { unsigned short arch, reserved; unsigned page; void *min, *max, 
 /* user32's GetSystemMetrics, which the signature forms call to ask whether this is a tablet PC:
  * this machine has one monitor and a three-button mouse, and is no tablet. */
 int GetSystemMetrics(int index) { return index == 19 || index == 80 ? 1 : index == 43 ? 3 : 0; }
+/* user32's GetFocus, which the base form (006's FENRIZAForm) asks on each key: Mono keeps the focus
+ * in its own windows, so no native window has it. */
+void *GetFocus(void) { return 0; }
 void GetNativeSystemInfo(SYSTEM_INFO *si)
 {
     memset(si, 0, sizeof *si);
