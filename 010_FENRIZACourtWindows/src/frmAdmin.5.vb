@@ -89,8 +89,9 @@ Partial Public Class frmAdmin
 			If pbChild = True Then
 				iID = GetCurrentChildID()
 			End If
-			' Rows.Find needs a primary key on the table; a missing ID gives Nothing and the
-			' message below.
+			' Rows.Find needs a primary key on the table (the data layer's tables carry none): the ID
+			' column is made the key. A missing ID gives Nothing and the message below.
+			If dsUse.Tables(0).PrimaryKey.Length = 0 Then dsUse.Tables(0).PrimaryKey = {dsUse.Tables(0).Columns(sTable.Substring(3) & "ID")}
 			dr = dsUse.Tables(0).Rows.Find(iID)
 		End If
 
@@ -156,6 +157,7 @@ Partial Public Class frmAdmin
         Dim iCurID As Integer = 0
 
         iID = GetCurrentID()
+        If dsUse.Tables(0).PrimaryKey.Length = 0 Then dsUse.Tables(0).PrimaryKey = {dsUse.Tables(0).Columns(sTable.Substring(3) & "ID")}
         dr = dsUse.Tables(0).Rows.Find(iID)
 
         Dim frm As New frmEditNotificationType(sTable, iID, dr, pbNewRecord)

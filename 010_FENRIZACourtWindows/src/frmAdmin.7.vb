@@ -38,7 +38,8 @@ Partial Public Class frmAdmin
             cmd.Parameters.Add(Database.Param("@id", dr(sIDField)))
             Database.ExecuteNonQuery(cmd)
         Next
-        dt.AcceptChanges()
+        ' Accepting raises the list's reset, and the binding's row change saves again: only when there was something.
+        If dt.GetChanges() IsNot Nothing Then dt.AcceptChanges()
         CourtGlobal.Globals.ClearGlobals(sTable)
     End Sub
 

@@ -82,3 +82,9 @@ INSERT INTO tblCommandMap (CommandCategory, CommandName, CommandDescription, Def
     ('Wizard', 'WizardPrevious', 'Previous step', '0', '0'),
     ('Wizard', 'WizardFinish', 'Finish', '0', '0')
 GO
+
+-- What frmResetPassword asks of a new password when the court sets no stricter rules.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES
+    ('', 'System', 'PasswordRegEx', '^.{5,}$'),
+    ('', 'System', 'PasswordSecurityRequirement', 'A password has at least 5 characters.')
+GO
