@@ -21,10 +21,6 @@ INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCo
     ('FREETYPE', 'Free text', '', 1, '')
 GO
 INSERT INTO tblRight (RightName, RightDescription) VALUES
-    ('Menu_btnCentralScanning', 'Menu_btnCentralScanning'),
-    ('MenuCategory_btnCentralScanning', 'MenuCategory_btnCentralScanning'),
-    ('Menu_btnRepairScan', 'Menu_btnRepairScan'),
-    ('MenuCategory_btnRepairScan', 'MenuCategory_btnRepairScan'),
     ('Menu_imagedocketentry', 'Menu_imagedocketentry'),
     ('MenuCategory_imagedocketentry', 'MenuCategory_imagedocketentry'),
     ('ScanBatchTypeGEN', 'Scan batches of type GEN'),
