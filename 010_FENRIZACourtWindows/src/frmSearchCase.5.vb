@@ -240,10 +240,10 @@ Partial Public Class frmSearchCase
         Select Case utcSearchCase.SelectedTab.Key
             Case "searchcasenumber"
 
-                ' Only TextBox controls directly on the panel are read, in the panel's control
-                ' order. The WHERE is added at the first non-blank box. sNextWhere stays empty
-                ' until one condition is written and then becomes " AND ".
-                For Each c As Control In pnlSearchCase.Controls
+                ' The TextBox controls on the panel and in its case number panel are read, in
+                ' control order. The WHERE is added at the first non-blank box. sNextWhere stays
+                ' empty until one condition is written and then becomes " AND ".
+                For Each c As Control In pnlSearchCase.Controls.Cast(Of Control).Concat(CaseNumberSplitPanel.Controls.Cast(Of Control))
                     Dim bUniformCaseNumberUsed As Boolean = False
 
                     If TypeOf c Is System.Windows.Forms.TextBox Then
