@@ -22,6 +22,75 @@ Public Class CaseSearchTests
         Loop
     End Sub
 
+    ''' <summary>frmMain as the program starts it, its login answered with the test session's administrator.</summary>
+    Friend Shared Function MainForm() As frmMain
+        If CourtGlobal.HandleToMainForm Is Nothing Then
+            Dim lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        For Each lLogin As frmLogin In Application.OpenForms.OfType(Of frmLogin).Where(Function(f) f.Visible AndAlso f.cboConnection.Items.Count > 0).ToList
+                                            lTimer.Stop()
+                                            Dim lSetting = CType(GetType(frmLogin).GetField("_Settings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lLogin), FENRIZALib.FENRIZAAppSettings)(0)
+                                            lSetting.UrlOrConnectionString = CourtFixture.Setting.UrlOrConnectionString
+                                            lSetting.SettingsGroup = CourtFixture.Setting.SettingsGroup
+                                            lLogin.cboConnection.SelectedIndex = 0
+                                            lLogin.txtUserCode.Text = "admin"
+                                            lLogin.txtPassword.Text = "admin"
+                                            lLogin.DoLogin()
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            Dim lMain As New frmMain
+            lTimer.Dispose()
+            lMain.Show()
+        End If
+        Return CourtGlobal.HandleToMainForm
+    End Function
+
+    ''' <summary>Opens the case as frmMain opens a case found by the search; its case screen comes back.</summary>
+    Friend Shared Function OpenCase(ByVal pCaseID As Integer) As frmCaseInformation
+        MainForm.OpenSingleCase(pCaseID)
+        Return MainForm.MdiChildren.OfType(Of frmCaseInformation).Single(Function(f) f.CaseID = pCaseID)
+    End Function
+
+    <Fact>
+    Public Sub ACaseOpensWithItsTabs()
+        Dim lCase As cCase = NewCase()
+        Dim lForm As frmCaseInformation = OpenCase(lCase.CaseID)
+        Assert.Equal(lCase.CaseNumber, lForm.CaseObject.CaseNumber)
+        For Each lKey As String In {"ucCaseParties", "ucCharges", "ucCaseDocketGridControl", "ucNotes", "General"}
+            lForm.utcCase.Tabs(lKey).Selected = True
+            Assert.NotEmpty(lForm.utcCase.Tabs(lKey).TabPage.Controls(0).Controls)
+        Next
+        lForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CaseNumberAndCaseIDLookUps()
+        Dim lCase As cCase = NewCase()
+        Assert.Equal(lCase.CaseNumber, cCase.CaseNumberFromCaseID(lCase.CaseID))
+        Assert.Equal(lCase.CaseID, cCase.CaseIDByCaseNumber(" " & lCase.CaseNumber & " "))
+        Assert.Equal("", cCase.CaseNumberFromCaseID(-1))
+        Assert.Equal(0, cCase.CaseIDByCaseNumber("no such case"))
+        Dim lFound As Integer
+        Assert.True(cCase.CaseIDByCaseNumber(lCase.CaseSequenceNumber, lCase.CaseOpenYear.ToString, lCase.CourtTypeID, 0, lFound))
+        Assert.Equal(lCase.CaseID, lFound)
+        Assert.False(cCase.CaseIDByCaseNumber(0, lCase.CaseOpenYear.ToString, lCase.CourtTypeID, 0, lFound))
+    End Sub
+
+    <Fact>
+    Public Sub DocketSequenceNumbersCountWithinTheDay()
+        Dim lCase As cCase = NewCase()
+        Dim lDay As New Date(2026, 3, 5, 9, 0, 0)
+        Dim lNumbers As New List(Of Integer)
+        For Each lTime As Date In {lDay, lDay.AddHours(5), lDay.AddDays(1)}
+            Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = lTime, .DocketText = "ENTRY"}
+            lDocket.Save()
+            lNumbers.Add(cCase.SetGetNextDocketSequenceNumber(lCase.CaseID, lTime, lDocket.CaseDocketID))
+        Next
+        Assert.Equal({1, 2, 1}, lNumbers)
+        Assert.Equal(3, cCase.SetGetNextDocketSequenceNumber(lCase.CaseID, lDay, 0))
+    End Sub
+
     <Fact>
     Public Sub SearchFindsACaseByNumber()
         Dim lCase As cCase = NewCase()

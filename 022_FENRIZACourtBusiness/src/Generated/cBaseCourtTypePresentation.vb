@@ -74,11 +74,11 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property General_Events_AppearanceReason As String
+        Public Overridable Property General_Events_AppearanceReason As Boolean
             Get
-                Return CStrFromObj(GetValue("General_Events_AppearanceReason"))
+                Return CBoolFromObj(GetValue("General_Events_AppearanceReason"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("General_Events_AppearanceReason", value)
             End Set
         End Property

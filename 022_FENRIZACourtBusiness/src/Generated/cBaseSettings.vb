@@ -269,9 +269,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property CaseDocketShowAssignedInfo As String
+        Public ReadOnly Property CaseDocketShowAssignedInfo As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("CaseDocketShowAssignedInfo"))
+                Return CBoolFromObj(GetSettingValue("CaseDocketShowAssignedInfo"))
             End Get
         End Property
 

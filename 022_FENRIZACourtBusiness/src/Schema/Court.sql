@@ -1647,7 +1647,7 @@ CREATE TABLE tblCourtTypePresentation (
     SentencingFormat NVARCHAR(255) NULL,
     ChargeDetailsFormat NVARCHAR(255) NULL,
     NewCase_ShowStatusDate BIT NULL,
-    General_Events_AppearanceReason NVARCHAR(255) NULL,
+    General_Events_AppearanceReason BIT NULL,
     Bonds BIT NULL,
     CaseAdditionalFields BIT NULL,
     CaseExports BIT NULL,
