@@ -1163,9 +1163,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property ShowEarliestOrLatestCaseReopen As Boolean
+        Public ReadOnly Property ShowEarliestOrLatestCaseReopen As String
             Get
-                Return CBoolFromObj(GetSettingValue("ShowEarliestOrLatestCaseReopen"))
+                Return CStrFromObj(GetSettingValue("ShowEarliestOrLatestCaseReopen"))
             End Get
         End Property
 

@@ -14,3 +14,9 @@ SELECT 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 'CT' WHERE EXISTS (SELECT 1 FROM tblCour
 GO
 UPDATE tblCourtType SET CourtTypePresentationID = (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation WHERE GeneralPresentationKey = 'CT') WHERE CourtTypeCode = 'CT' AND CourtTypePresentationID IS NULL
 GO
+-- A court type's court results (cCourtType.CourtTypeCourtResults, the case screen's result lists).
+ALTER TABLE tblCourtTypeCourtResult ADD CourtTypeID INT NULL
+GO
+-- Where the defendant of a case is held (the case header's custody field).
+ALTER TABLE tblCase ADD CustodyLocationCode NVARCHAR(255) NULL
+GO
