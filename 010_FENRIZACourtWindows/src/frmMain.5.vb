@@ -91,7 +91,6 @@ Partial Public Class frmMain
         Else
             Dim tempCase As New frmCaseInformation(frmCaseInformation.eOpenMode.SingleCase)
             tempCase.WindowState = FormWindowState.Maximized
-            tempCase.Dock = DockStyle.Fill
 
             ' Setting MdiParent throws unless this form is an MDI container.
             If Not Me.IsMdiContainer Then

@@ -61,7 +61,6 @@ Public Class CaseSearchTests
             lForm.utcCase.Tabs(lKey).Selected = True
             Assert.NotEmpty(lForm.utcCase.Tabs(lKey).TabPage.Controls(0).Controls)
         Next
-        lForm.Close()
     End Sub
 
     <Fact>
