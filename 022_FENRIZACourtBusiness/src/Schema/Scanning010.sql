@@ -29,8 +29,8 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('MoveBatch', 'Move scan batches between queues'),
     ('MoveToNextqueue', 'Move a scan batch to its next queue')
 GO
-INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
-    WHERE RightName IN ('Menu_btnCentralScanning', 'MenuCategory_btnCentralScanning', 'Menu_btnRepairScan', 'MenuCategory_btnRepairScan', 'Menu_imagedocketentry', 'MenuCategory_imagedocketentry',
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight
+    WHERE RightName IN ('Menu_imagedocketentry', 'MenuCategory_imagedocketentry',
         'ScanBatchTypeGEN', 'ScanQueueSCAN', 'ScanQueueINDEX', 'MoveBatch', 'MoveToNextqueue')
 GO
 -- The new batch dialog's batch type and default docket code boxes look up from these.
