@@ -887,15 +887,15 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property NewCaseQuickEventEntry As String
+        Public ReadOnly Property NewCaseQuickEventEntry As Boolean
             Get
-                Return CStrFromObj(GetSettingValue("NewCaseQuickEventEntry"))
+                Return CBoolFromObj(GetSettingValue("NewCaseQuickEventEntry"))
             End Get
         End Property
 
-        Public ReadOnly Property NewCaseStyle As String
+        Public ReadOnly Property NewCaseStyle As NewCaseStyles
             Get
-                Return CStrFromObj(GetSettingValue("NewCaseStyle"))
+                Return CType(CIntFromObj(GetSettingValue("NewCaseStyle")), NewCaseStyles)
             End Get
         End Property
 
