@@ -66,9 +66,14 @@ Namespace FENRIZA.Court.Business
             Return CType(lList, T)
         End Function
 
-        ''' <summary>The global list whose items are stored in the table; Nothing if none is loaded.</summary>
+        ''' <summary>The global list whose items are stored in the table, loaded by its property here when it isn't yet; Nothing if there is none.</summary>
         Public Function GetGlobalFromTableName(ByVal pTableName As String) As IPTGBaseClassCollection
-            Return _Lists.Values.FirstOrDefault(Function(l) String.Equals(l.GetTableName, pTableName, StringComparison.OrdinalIgnoreCase))
+            Dim lList As IPTGBaseClassCollection = _Lists.Values.FirstOrDefault(Function(l) String.Equals(l.GetTableName, pTableName, StringComparison.OrdinalIgnoreCase))
+            If lList IsNot Nothing Then Return lList
+            For Each lProperty As Reflection.PropertyInfo In GetType(cGlobal).GetProperties().Where(Function(p) p.GetIndexParameters.Length = 0 AndAlso GetType(IPTGBaseClassCollection).IsAssignableFrom(p.PropertyType) AndAlso p.PropertyType.GetConstructor(Type.EmptyTypes) IsNot Nothing)
+                If String.Equals(CType(Activator.CreateInstance(lProperty.PropertyType), IPTGBaseClassCollection).GetTableName, pTableName, StringComparison.OrdinalIgnoreCase) Then Return CType(lProperty.GetValue(Me), IPTGBaseClassCollection)
+            Next
+            Return Nothing
         End Function
 
         ''' <summary>Forgets the loaded lists, all of them or those of one table, so they load anew.</summary>

@@ -18,8 +18,24 @@ INSERT INTO tblStatute (UserDefinedCode, StatuteShortDescription, StatuteDescrip
     ('DUI', 'Driving under the influence', 'Driving under the influence', '316.193', 1, 1, 0)
 GO
 INSERT INTO tblCourtTypePresentation (NewCase_CaseTypeDetailFormat, NewCase_ShowCaseCharges, NewCase_ShowEvents, NewCase_ShowCaseFees, NewCase_ShowAttorneys, NewCase_ShowOBTS, NewCase_ShowStatusDate,
-    General, Parties, Charges, Dockets, Fees, CaseNotes, General_Parties, General_Charges, General_Events, General_Dockets) VALUES
-    ('CRIMINAL', 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1)
+    General, Parties, Charges, Dockets, Fees, CaseNotes, General_Parties, General_Charges, General_Events, General_Dockets, General_Events_AppearanceReason) VALUES
+    ('CRIMINAL', 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 'True')
 GO
 UPDATE tblCourtType SET AutoAssignCaseNumber = 1, CourtTypePresentationID = (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation) WHERE CourtTypeID = 1
+GO
+-- What the new case screen's lookup boxes list and show.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblCase', 'CourtTypeID', 'tblCourtType', '', '', 'CourtTypeID', 'CourtTypeCode', 'CourtTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 1),
+    ('tblCase', 'CaseTypeID', 'tblCaseType', '', '', 'CaseTypeID', 'CaseType', 'CaseTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'AgencyID', 'tblParty', 'agency', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'JudgeID', 'tblParty', 'judge', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'JurisdictionID', 'tblJurisdiction', '', '', 'JurisdictionID', 'JurisdictionCode', 'JurisdictionDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'CountyBranchID', 'tblCountyBranch', '', '', 'CountyBranchID', 'CountyBranchCode', 'CountyBranchDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'CustodyLocationCode', 'tblLookup', 'CustodyLocation', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCaseParty', 'CasePartyType', 'tblCasePartyType', '', '', 'CasePartyType', 'CasePartyType', 'Description', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'InitialStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'ArrestingAgencyID', 'tblParty', 'agency', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'InitialChargeStatus', 'tblLookup', 'InitialChargeStatus', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCaseCharge', 'ProsecutorChargeStatus', 'tblLookup', 'ProsecutorChargeStatus', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblEvent', 'EventTypeID', 'tblEventType', '', '', 'EventTypeID', 'EventTypeCode', 'EventTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 0)
 GO
