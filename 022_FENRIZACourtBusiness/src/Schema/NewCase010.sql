@@ -4,10 +4,13 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('Menu_btnNewCase', 'Menu_btnNewCase'), ('MenuCategory_btnNewCase', 'MenuCategory_btnNewCase'),
     ('Menu_btnNewPendingCase', 'Menu_btnNewPendingCase'), ('MenuCategory_btnNewPendingCase', 'MenuCategory_btnNewPendingCase'),
     ('Menu_btnCopyCase', 'Menu_btnCopyCase'), ('MenuCategory_btnCopyCase', 'MenuCategory_btnCopyCase'),
-    ('Menu_btnTransferCase', 'Menu_btnTransferCase'), ('MenuCategory_btnTransferCase', 'MenuCategory_btnTransferCase')
+    ('Menu_btnTransferCase', 'Menu_btnTransferCase'), ('MenuCategory_btnTransferCase', 'MenuCategory_btnTransferCase'),
+    ('AccessPartyType_', 'AccessPartyType_'), ('AccessPartyType_DEF', 'AccessPartyType_DEF')
 GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
-SELECT 1, RightID, 5 FROM tblRight WHERE RightName LIKE 'Menu%btn%Case'
+SELECT 1, RightID, 5 FROM tblRight WHERE RightName LIKE 'Menu%btn%Case' OR RightName LIKE 'AccessPartyType%'
+GO
+INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'DEF', 'Defendant', 'AccessPartyType_DEF', 1, 1)
 GO
 INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtTypeID, SearchByPartyType, AllowAttorney, PresentationOrder, Active) VALUES
     ('DEF', 'Defendant', '1', 1, 0, 1, 1, 1),

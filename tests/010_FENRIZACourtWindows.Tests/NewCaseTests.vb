@@ -1,0 +1,92 @@
+' The new case screens that frmMain's Case menu opens (New Case, New Pending Case), the party search
+' and editor that they open, and the case number rules: on the SQL Server stand-in with the seed of
+' 022_FENRIZACourtBusiness/src/Schema (court type CT, numbered {YYYY}-{CT}-{SEQ6}{ID}).
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Windows
+Imports FENRIZA.Court.Business
+Imports Xunit
+
+<Collection("Court")>
+Public Class NewCaseTests
+
+    ''' <summary>Calls the form's own (private) handler or method by name.</summary>
+    Private Shared Function Run(ByVal pForm As Object, ByVal pName As String, ParamArray pArgs As Object()) As Object
+        Return pForm.GetType.GetMethod(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, pArgs)
+    End Function
+
+    ''' <summary>A new case screen as frmMain's AddNewCase opens it, shown.</summary>
+    Private Shared Function OpenNewCase(ByVal pPending As Boolean) As frmNewCase
+        NewCaseDiag.Watch()
+        Dim lForm As New frmNewCase(pPending)
+        lForm.Show()
+        Application.DoEvents()
+        Return lForm
+    End Function
+
+    ''' <summary>Runs pAction, answering the party search it opens with a new party of that name, saved in the party editor.</summary>
+    Private Shared Function WithNewParty(ByVal pName As String, ByVal pAction As Action) As List(Of String)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(f) f.Visible AndAlso f.Tag Is Nothing)
+                                        If TypeOf lForm Is frmSearchParty Then
+                                            lForm.Tag = "answered"
+                                            CType(lForm, frmSearchParty).txtLastOrBusinessName.Text = pName
+                                            CType(lForm, frmSearchParty).btnNewParty.PerformClick()
+                                        ElseIf TypeOf lForm Is frmEditParty Then
+                                            lForm.Tag = "answered"
+                                            CType(lForm, frmEditParty).btnOK.PerformClick()
+                                        End If
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            Return CourtFixture.MessagesOf(pAction)
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Function
+
+    Private Shared Function CaseOf(ByVal pCaseNumber As String) As cCase
+        Dim lCmd = CourtGlobal.Database.GetCommand("SELECT CaseID FROM tblCase WHERE CaseNumber = @CaseNumber")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseNumber", pCaseNumber))
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lCase.Load(CInt(CourtGlobal.Database.ExecuteScalar(lCmd)))
+        Return lCase
+    End Function
+
+    <Fact>
+    Public Sub NewCaseSavedWithItsDefendantChargeAndNumber()
+        Using lForm As frmNewCase = OpenNewCase(False)
+            lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+            lForm.fgParties(1, 1) = "DEF"
+            Assert.Empty(WithNewParty("Doe", Sub() Run(lForm, "fgParties_AfterEdit", lForm.fgParties, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1))))
+            lForm.fgCaseCharges(1, 1) = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "THEFT").StatuteID
+            Run(lForm, "fgCaseCharges_AfterEdit", lForm.fgCaseCharges, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1))
+            Assert.True(CBool(Run(lForm, "FinishCase")))
+
+            Dim lNumber As String = lForm.CaseFile.CaseNumber
+            Assert.Matches("^\d{4}-CT-\d{6}$", lNumber)
+            Dim lCase As cCase = CaseOf(lNumber)
+            Assert.Equal("DOE", lCase.FirstDefendant.Party.PartyNames(0).LastOrBusinessName)
+            Assert.Equal("THEFT", Assert.Single(lCase.CaseCharges).InitialStatute.UserDefinedCode)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PendingCaseSavedAsPending()
+        Using lForm As frmNewCase = OpenNewCase(True)
+            Assert.True(CBool(Run(lForm, "FinishCase")))
+            Assert.Equal("PEND", CaseOf(lForm.CaseFile.CaseNumber).CaseStatus)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChargesRefusedWithoutAnAgency()
+        Using lForm As frmNewCase = OpenNewCase(False)
+            Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = lForm.Controls.Find("utcNewCase", True).Cast(Of Infragistics.Win.UltraWinTabControl.UltraTabControl).First
+            Assert.Equal({"Need Agency First!: You must select an agency before entering charges."}, CourtFixture.MessagesOf(Sub() lTabs.Tabs("charges").Selected = True))
+            Assert.NotEqual("charges", lTabs.SelectedTab.Key.ToLower)
+        End Using
+    End Sub
+
+End Class
