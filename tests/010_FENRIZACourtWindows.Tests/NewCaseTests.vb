@@ -16,7 +16,6 @@ Public Class NewCaseTests
 
     ''' <summary>A new case screen as frmMain's AddNewCase opens it, shown.</summary>
     Private Shared Function OpenNewCase(ByVal pPending As Boolean) As frmNewCase
-        NewCaseDiag.Watch()
         Dim lForm As New frmNewCase(pPending)
         lForm.Show()
         Application.DoEvents()
@@ -31,10 +30,10 @@ Public Class NewCaseTests
                                         If TypeOf lForm Is frmSearchParty Then
                                             lForm.Tag = "answered"
                                             CType(lForm, frmSearchParty).txtLastOrBusinessName.Text = pName
-                                            CType(lForm, frmSearchParty).btnNewParty.PerformClick()
+                                            lForm.BeginInvoke(New Action(AddressOf CType(lForm, frmSearchParty).btnNewParty.PerformClick))
                                         ElseIf TypeOf lForm Is frmEditParty Then
                                             lForm.Tag = "answered"
-                                            CType(lForm, frmEditParty).btnOK.PerformClick()
+                                            lForm.BeginInvoke(New Action(AddressOf CType(lForm, frmEditParty).btnOK.PerformClick))
                                         End If
                                     Next
                                 End Sub
@@ -87,6 +86,38 @@ Public Class NewCaseTests
             Assert.Equal({"Need Agency First!: You must select an agency before entering charges."}, CourtFixture.MessagesOf(Sub() lTabs.Tabs("charges").Selected = True))
             Assert.NotEqual("charges", lTabs.SelectedTab.Key.ToLower)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub PartyNameAndAddressEditedAndSaved()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "ROE"
+        lParty.Save()
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            lForm.Party.PartyNames(0).LastOrBusinessName = "ROWE"
+            Dim lAddress As cPartyAddress = lForm.Party.PartyAddresses.Add()
+            lAddress.Address1 = "1 MAIN ST"
+            lAddress.City = "SPRINGFIELD"
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+        End Using
+        Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lSaved.Load(lParty.PartyID)
+        Assert.Equal("ROWE", lSaved.PartyNames(0).LastOrBusinessName)
+        Assert.Equal("1 MAIN ST", Assert.Single(lSaved.PartyAddresses).Address1)
+    End Sub
+
+    <Fact>
+    Public Sub CaseNumbersFormedFromYearSequenceAndIdentifierAndCheckedForDuplicates()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CourtTypeID = CourtGlobal.Globals.CourtTypes.First(Function(t) t.CourtTypeCode = "CT").CourtTypeID, .CaseOpenYear = 2024, .CaseSequenceNumber = 42, .DefendantIdentifier = "B"}
+        Assert.Equal("2024-CT-000042B", lCase.CourtType.AssignCaseNumber(lCase, False))
+        lCase.CreateNewCase()
+        ' The case number editor (frmEditCaseNumber) refuses a number that another case has.
+        Dim lTaken As Integer = cCase.CaseNumberCount("2024-CT-000042B", 0)
+        Assert.NotEqual(0, lTaken)
+        Assert.Equal(lTaken - 1, cCase.CaseNumberCount("2024-CT-000042B", lCase.CaseID))
     End Sub
 
 End Class
