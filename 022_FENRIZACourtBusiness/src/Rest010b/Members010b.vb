@@ -82,6 +82,7 @@ Namespace FENRIZA.Court.Business
             PartyID = pPartyID
             DisburseImmediately = pDisburseImmediately
             Status = eCheckStatus.Pending
+            CheckNumber = "0"
             CheckDate = pDataBase.GetCurrentDateTime
         End Sub
 
@@ -96,6 +97,7 @@ Namespace FENRIZA.Court.Business
             State = pState
             Zip = pZip
             Status = eCheckStatus.Pending
+            CheckNumber = "0"
             CheckDate = pDataBase.GetCurrentDateTime
         End Sub
     End Class

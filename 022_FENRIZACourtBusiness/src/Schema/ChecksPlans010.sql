@@ -17,14 +17,14 @@ GO
 INSERT INTO tblFee (FeeType, Active, FeeBaseAmount, FeeCode, FeeDescription, FeeShortDescription, CourtTypeID, DisplayOrder) VALUES
     (0, 1, 0, 'FINE', 'Fine', 'Fine', 1, 1), (0, 1, 0, 'AGYDISB', 'Agency Disbursement', 'Agency Disb', 1, 2), (0, 1, 0, 'BONDISSUE', 'Issued Bonds', 'Issued Bonds', 0, 3)
 GO
-INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES ('PLANDEF1', 'DEF', 1, GETDATE()), ('AGENCY1', 'AGENCY', 1, GETDATE()), ('BONDSMAN1', 'BONDSMAN', 1, GETDATE())
+INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES ('PLANDEF1', 'DEF', 1, GETDATE()), ('AGENCY1', 'AGENCY', 1, GETDATE()), ('AGENCY2', 'AGENCY', 1, GETDATE()), ('BONDSMAN1', 'BONDSMAN', 1, GETDATE())
 GO
 INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate)
-    SELECT PartyID, '0', CASE PartyCode WHEN 'PLANDEF1' THEN 'Doe' WHEN 'AGENCY1' THEN 'County Sheriff' ELSE 'Quick Bail' END, CASE PartyCode WHEN 'PLANDEF1' THEN 'John' ELSE '' END, GETDATE()
-    FROM tblParty WHERE PartyCode IN ('PLANDEF1', 'AGENCY1', 'BONDSMAN1')
+    SELECT PartyID, '0', CASE PartyCode WHEN 'PLANDEF1' THEN 'Doe' WHEN 'AGENCY1' THEN 'County Sheriff' WHEN 'AGENCY2' THEN 'City Police' ELSE 'Quick Bail' END, CASE PartyCode WHEN 'PLANDEF1' THEN 'John' ELSE '' END, GETDATE()
+    FROM tblParty WHERE PartyCode IN ('PLANDEF1', 'AGENCY1', 'AGENCY2', 'BONDSMAN1')
 GO
 INSERT INTO tblPartyAddress (PartyID, Address1, City, State, Zip, AddressType, Active, CreateDate)
-    SELECT PartyID, '1 Main St', 'Springfield', 'FL', '32000', 'HOME', 1, GETDATE() FROM tblParty WHERE PartyCode IN ('PLANDEF1', 'AGENCY1', 'BONDSMAN1')
+    SELECT PartyID, '1 Main St', 'Springfield', 'FL', '32000', 'HOME', 1, GETDATE() FROM tblParty WHERE PartyCode IN ('PLANDEF1', 'AGENCY1', 'AGENCY2', 'BONDSMAN1')
 GO
 INSERT INTO tblCase (CourtTypeID, CaseNumber, CaseStatus, CaseOpenDate, CaseOpenYear, FirstDefendantID, CreateDate)
     SELECT 1, '2026-CT-900001', 'OPEN', GETDATE(), 2026, PartyID, GETDATE() FROM tblParty WHERE PartyCode = 'PLANDEF1'
@@ -49,13 +49,14 @@ INSERT INTO tblCheckAccount (Active, RightName, AccountName, FeeID, RequirePrint
     SELECT 1, '', 'Agency Disbursement', FeeID, 0, (SELECT MAX(SequenceNumberID) FROM tblSequenceNumber) FROM tblFee WHERE FeeCode = 'AGYDISB'
 GO
 INSERT INTO tblMasterGL (AgencyID, CheckAccountID, GLCode, MasterGLDescription, Active)
-    SELECT p.PartyID, a.CheckAccountID, '001-3510', 'Sheriff share of fines', 1 FROM tblParty p, tblCheckAccount a WHERE p.PartyCode = 'AGENCY1' AND a.AccountName = 'Agency Disbursement'
+    SELECT p.PartyID, a.CheckAccountID, CASE p.PartyCode WHEN 'AGENCY1' THEN '001-3510' ELSE '001-3520' END, 'Agency share of fines', 1
+    FROM tblParty p, tblCheckAccount a WHERE p.PartyCode IN ('AGENCY1', 'AGENCY2') AND a.AccountName = 'Agency Disbursement'
 GO
 INSERT INTO tblTransaction (CreateDate, CashierDate, Status, TransactionName, TotalAmount, CreateByUserID) VALUES (DATEADD(day, -(DAY(GETDATE()) + 5), GETDATE()), DATEADD(day, -(DAY(GETDATE()) + 5), GETDATE()), 'POSTED', 'John Doe', 150, 1)
 GO
 INSERT INTO tblTransactionDetail (TransactionID, CaseID, FeeID, AmountPaid, EntryType, Quantity, MasterGLID)
     SELECT (SELECT MAX(TransactionID) FROM tblTransaction), c.CaseID, f.FeeID, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 100 ELSE 50 END, 0, 1, g.MasterGLID
-    FROM tblCase c, tblFee f, tblMasterGL g WHERE c.CaseNumber LIKE '2026-CT-90000%' AND f.FeeCode = 'FINE' AND g.GLCode = '001-3510'
+    FROM tblCase c, tblFee f, tblMasterGL g WHERE f.FeeCode = 'FINE' AND ((c.CaseNumber = '2026-CT-900001' AND g.GLCode = '001-3510') OR (c.CaseNumber = '2026-CT-900002' AND g.GLCode = '001-3520'))
 GO
 ALTER TABLE tblGLDetail ADD CheckDetailID INT NULL
 GO
