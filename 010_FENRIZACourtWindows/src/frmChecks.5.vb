@@ -366,9 +366,9 @@ Partial Public Class frmChecks
             ' CheckAccountID, BondID or RestitutionDetailID.
             If Me.ListOfSearchFields.Count = 0 OrElse
              (Me.ListOfSearchFields.Count = 1 AndAlso
-              (ListOfSearchFields(0) = "CheckAccountID" OrElse
-               ListOfSearchFields(0) = "BondID" OrElse
-               ListOfSearchFields(0) = "RestitutionDetailID")) Then
+              (ListOfSearchFields(0).Split("|"c)(0) = "CheckAccountID" OrElse
+               ListOfSearchFields(0).Split("|"c)(0) = "BondID" OrElse
+               ListOfSearchFields(0).Split("|"c)(0) = "RestitutionDetailID")) Then
 
                 MessageBox.Show("No values to search on.", "Cannot Perform Search", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return

@@ -67,6 +67,7 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUE
     (1, 'Agency checks: amounts owed to agencies', 'AgencyChecks_BMClient', 'System',
      'SELECT g.AgencyID, g.CheckAccountID, d.GLDetailID, g.GLCode, '''' AS FundNumber, '''' AS AccountNumber, g.MasterGLDescription AS AccountDescription, td.AmountPaid AS Amount, 0 AS AgencyYearlyPayAmount, 0 AS PayAmountExceededAgencyID, 0 AS AmountPaidToAgencyThisYear, g.MasterGLID, a.AccountName FROM tblGLDetail d JOIN tblTransactionDetail td ON td.TransactionDetailID = d.TransactionDetailID JOIN tblMasterGL g ON g.MasterGLID = td.MasterGLID JOIN tblCheckAccount a ON a.CheckAccountID = g.CheckAccountID WHERE d.CheckDetailID IS NULL AND d.CreateDate >= @StartDate AND d.CreateDate < @EndDate ORDER BY g.AgencyID, d.GLDetailID'),
     (1, 'Agency checks: GL details paid by a check', 'AgencyChecks_Update', 'System', 'UPDATE tblGLDetail SET CheckDetailID = @CheckDetailID WHERE GLDetailID IN (@GLDetailIDs)'),
+    (1, 'Check search', 'CheckSearch', 'Checks', 'SELECT DISTINCT chk.* FROM tblCheck chk LEFT JOIN tblCheckDetail cd ON cd.CheckID = chk.CheckID @Predicate'),
     (1, 'Receipts of issued bonds', 'ReceiptNumberForBondsISSUED', 'System',
      'SELECT * FROM tblTransaction WHERE Status = ''@TransStatus'' AND TransactionID IN (SELECT TransactionID FROM tblTransactionDetail WHERE FeeID = @IssueBondsFeeID)')
 GO
