@@ -31,6 +31,7 @@ Namespace FENRIZA.Court.Business
         ''' <summary>TotalAmount becomes what is outstanding on the plan's case fees.</summary>
         Public Sub SetTotalAmountDue()
             TotalAmount = FeesOf(Nothing).Sum(Function(f) f.AmountOutstanding)
+            If PaymentPlanCaseFees.Count = 0 Then TotalAmount = ChosenFees(Nothing).Sum(Function(f) f.EffectiveAmountOutstanding)
         End Sub
 
         ''' <summary>AmountPaid becomes what was paid on the plan's case fees.</summary>
@@ -46,6 +47,7 @@ Namespace FENRIZA.Court.Business
         Public Function ForecastPayments(ByVal pMonths As Integer, ByVal pAmount As Decimal, ByVal pFirstDueDate As Date, ByVal pCaseIDs As IEnumerable(Of Integer)) As cPaymentPlanForecast
             Dim lForecast As New cPaymentPlanForecast
             Dim lBalance As Decimal = FeesOf(pCaseIDs).Sum(Function(f) f.AmountOutstanding)
+            If PaymentPlanCaseFees.Count = 0 Then lBalance = ChosenFees(pCaseIDs).Sum(Function(f) f.EffectiveAmountOutstanding)
             Dim lRate As Double = CDbl(InterestRate) / 1200.0
             If lBalance <= 0 Then Return lForecast
             Dim lPayment As Decimal = pAmount

@@ -8,23 +8,22 @@ Namespace FENRIZA.Court.Business
 
         Public ReadOnly Property CaseFees As New Dictionary(Of Integer, List(Of Integer))
 
-        ''' <summary>The chosen case fees of a case (an empty list when none).</summary>
+        ''' <summary>The chosen case fees of a case (an empty list when none); CaseFees holds only cases with chosen fees, so its Count = 0 when none is chosen.</summary>
         Public Function GetCaseFees(ByVal pCaseID As Integer) As List(Of Integer)
             Dim lList As List(Of Integer) = Nothing
-            If Not CaseFees.TryGetValue(pCaseID, lList) Then
-                lList = New List(Of Integer)
-                CaseFees(pCaseID) = lList
-            End If
+            If Not CaseFees.TryGetValue(pCaseID, lList) Then lList = New List(Of Integer)
             Return lList
         End Function
 
         Public Sub AddCaseFee(ByVal pCaseID As Integer, ByVal pCaseFeeID As Integer)
             Dim lList As List(Of Integer) = GetCaseFees(pCaseID)
+            CaseFees(pCaseID) = lList
             If Not lList.Contains(pCaseFeeID) Then lList.Add(pCaseFeeID)
         End Sub
 
         Public Sub RemoveCaseFee(ByVal pCaseID As Integer, ByVal pCaseFeeID As Integer)
             GetCaseFees(pCaseID).Remove(pCaseFeeID)
+            If GetCaseFees(pCaseID).Count = 0 Then CaseFees.Remove(pCaseID)
         End Sub
 
         ''' <summary>Chooses the case's assessed fees that are on the plan.</summary>
