@@ -1,0 +1,173 @@
+' The Accounting menu's checks, agency checks, payment plans, payoff and bond screens, on the rows
+' that 022's Schema/ChecksPlans010.sql seeds (two cases of a defendant with fines of 600 and 300,
+' last month's payments of 100 and 50 owed to two agencies, a bond forfeited ten days ago).
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports System.Windows.Forms
+Imports Xunit
+
+<Collection("Court")>
+Public Class ChecksPlansTests
+
+    ''' <summary>A member of a screen that the tests can't reach by name: a control, or a handler called with pArgs.</summary>
+    Private Shared Function Member(ByVal pObject As Object, ByVal pName As String, ParamArray pArgs As Object()) As Object
+        Dim lFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
+        Dim lProperty = pObject.GetType.GetProperty(pName, lFlags)
+        If lProperty IsNot Nothing AndAlso pArgs.Length = 0 Then Return lProperty.GetValue(pObject)
+        Dim lField = pObject.GetType.GetField(pName, lFlags)
+        If lField IsNot Nothing Then Return lField.GetValue(pObject)
+        Return pObject.GetType.GetMethods(lFlags).First(Function(m) m.Name = pName AndAlso m.GetParameters.Length = pArgs.Length).Invoke(pObject, pArgs)
+    End Function
+
+    Private Shared Function Scalar(ByVal pSql As String) As Object
+        Return CourtGlobal.Database.ExecuteScalar(pSql)
+    End Function
+
+    ''' <summary>Runs pAction while pAnswer acts on each dialog it opens, until pAnswer has handled it.</summary>
+    Private Shared Sub WithDialogs(ByVal pAction As Action, ByVal pAnswer As Func(Of Form, Boolean))
+        Dim lDone As New List(Of Form)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not lDone.Contains(f)).ToList
+                                        If pAnswer(lForm) Then lDone.Add(lForm)
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            pAction()
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AgencyChecksForTheMoneyHeldListedWithTheirTotalsAndOneVoided()
+        Using lCreate As New frmCreateChecks
+            lCreate.Show()
+            Dim lUc As Object = CType(Member(lCreate, "pnlBase"), Panel).Controls("ucCreateChecks")
+            Member(lUc, "SelectAllRowsInGrid")
+            Assert.Equal({"Confirm Create Checks: Create checks for all selected parties?", ": Checks are created!"}, CourtFixture.MessagesOf(Sub() lUc.CreateChecks(), DialogResult.Yes))
+        End Using
+        Assert.Equal(150D, CDec(Scalar("SELECT SUM(CheckAmount) FROM tblCheck WHERE CheckName IN ('County Sheriff', 'City Police') AND CheckNumber = '0'")))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM tblGLDetail WHERE CheckDetailID IS NULL")))
+
+        Using lChecks As New frmChecks
+            lChecks.Show()
+            Dim lAccounts As ToolStripComboBox = Member(lChecks, "cbCheckAccount")
+            lAccounts.SelectedItem = "Agency Disbursement"
+            Assert.Equal("2", Member(lChecks, "lblCheckTotal").Text)
+            Assert.Equal("150.00", Member(lChecks, "lblTotalAmount").Text)
+            Assert.Equal({"Cannot Perform Search: No values to search on."}, CourtFixture.MessagesOf(Sub() Member(lChecks, "btnSearch_Click", Nothing, EventArgs.Empty)))
+
+            Dim lPolice = CType(Member(lChecks, "pnlCheckItems"), Panel).Controls.OfType(Of ucCheckItem).Single(Function(c) c.Check.CheckName = "City Police")
+            Member(lChecks, "HandleCheckRowSelectionChanged", lPolice, EventArgs.Empty)
+            Dim lShown As New List(Of String)
+            WithDialogs(Sub() Member(lChecks, "mnuModifyCheck_Click", Nothing, EventArgs.Empty),
+                        Function(f)
+                            If TypeOf f Is frmVoidCheck AndAlso Application.OpenForms.OfType(Of frmComments).Any Then Return False
+                            lShown.Add(f.Text)
+                            If TypeOf f Is frmComments Then
+                                f.Controls.OfType(Of TextBox).Single.Text = "Agency closed"
+                                f.DialogResult = DialogResult.OK
+                            ElseIf TypeOf f Is frmVoidCheck Then
+                                Member(f, "chkVoid").Checked = True
+                                f.BeginInvoke(New Action(Sub() Member(f, "btnOK").PerformClick()))
+                            Else
+                                f.DialogResult = DialogResult.OK
+                            End If
+                            Return True
+                        End Function)
+            Assert.Equal({"Actions Performed", "Modify Reason", "Please Select Option(s)"}, lShown.OrderBy(Function(t) t))
+            Assert.NotNull(Scalar("SELECT VoidDate FROM tblCheck WHERE CheckID = " & lPolice.Check.CheckID))
+            Assert.Equal("Agency closed", Scalar("SELECT ModifyReason FROM tblCheck WHERE CheckID = " & lPolice.Check.CheckID))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PayoffIsThePrincipalWithItsInterestAndAnEmptyPrincipalIsRefused()
+        Using lCalculator As New frmPayoffCalculator
+            lCalculator.Show()
+            Dim lPrincipal As TextBox = Member(lCalculator, "txtPrincipal")
+            lPrincipal.Text = "1000"
+            Member(lCalculator, "txtInterestRate").Text = "10%"
+            Member(lCalculator, "cboInterestType").SelectedItem = "eSimple"
+            Member(lCalculator, "dtpStartDate").Value = New Date(2025, 1, 1)
+            Member(lCalculator, "dtpPayoffDate").Value = New Date(2025, 7, 20)
+            Member(lCalculator, "btnCalculate").PerformClick()
+            ' Simple interest: 1000 x 10% x 200 / 365 days.
+            Assert.Equal("1,054.79", Member(lCalculator, "lblPayoff").Text)
+
+            lPrincipal.Text = ""
+            Assert.Equal({"Invalid Amount: Please input a valid decimal for Principal"},
+                         CourtFixture.MessagesOf(Sub() Member(lCalculator, "TextBox_Validating", lPrincipal, New System.ComponentModel.CancelEventArgs)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PaymentPlanWithItsScheduleOnACaseThenTheScheduleEdited()
+        Dim lCaseID As Integer = CInt(Scalar("SELECT CaseID FROM tblCase WHERE CaseNumber = '2026-CT-900001'"))
+        Dim lPlanID As Integer
+        Dim lManage As frmManagePaymentPlan = Nothing
+        Assert.StartsWith("Create Payment Plan?: This case is not in a payment plan.", Assert.Single(CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCaseID), DialogResult.Yes)))
+        Using lManage
+            lManage.Show()
+            Dim lSave As Button = Member(lManage, "btnSavePaymentPlan")
+            Assert.Equal({"Cannot create Payment Plan: Please select fee(s) for this plan."}, CourtFixture.MessagesOf(Sub() lSave.PerformClick()))
+            Dim lFees = Member(lManage, "fgCaseFee")
+            Dim lFine As Integer = lFees.Rows.Count - 1
+            lFees(lFine, 0) = True
+            Member(lManage, "fgCaseFee_AfterEdit", lFees, New C1.Win.C1FlexGrid.RowColEventArgs(lFine, 0))
+            Member(lManage, "pdbStartDate").Value = New Date(2027, 1, 15)
+            Member(lManage, "radNumberMonths").Checked = True
+            Member(lManage, "txtMonths").Text = "6"
+            Member(lManage, "CalculateAmountsAndPopulatefgPayments")
+            ' Six installments of 100 for the fine of 600, a month apart.
+            Dim lSchedule = Member(lManage, "fgSchedule")
+            Assert.Equal(7, lSchedule.Rows.Count)
+            Assert.Equal(100D, CDec(lSchedule(6, "AmountDue")))
+            CourtFixture.MessagesOf(Sub() lSave.PerformClick(), DialogResult.Yes)
+            lPlanID = CType(Member(lManage, "PaymentPlan"), cPaymentPlan).PaymentPlanID
+        End Using
+        Assert.Equal(lPlanID, CInt(Scalar("SELECT PaymentPlanID FROM tblCaseFee WHERE CaseID = " & lCaseID)))
+        Assert.Equal(6, CInt(Scalar("SELECT COUNT(*) FROM tblPaymentPlanSchedule WHERE PaymentPlanID = " & lPlanID)))
+        Assert.Equal(New Date(2027, 6, 15), CDate(Scalar("SELECT MAX(PaymentDueDate) FROM tblPaymentPlanSchedule WHERE PaymentPlanID = " & lPlanID)).Date)
+
+        ' The case screen's plan details: the schedule rebuilt at 250 a month, the last payment the rest.
+        Dim lPlan As New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals)
+        lPlan.Load(lPlanID)
+        Using lDetails As New ucPlanDetails(lPlan)
+            WithDialogs(Sub() Member(lDetails, "ChangeAmountDueOnRemaining"),
+                        Function(f)
+                            If TypeOf f Is frmEditPaymentPlanSchedule Then
+                                Member(f, "txtPaymentAmount").Text = "250"
+                                Member(f, "EstablishForecast")
+                                Member(f, "btnOK").PerformClick()
+                            Else
+                                f.DialogResult = DialogResult.Yes
+                            End If
+                            Return True
+                        End Function)
+        End Using
+        ' The case screen's plan list saves the plan when another is chosen or the case closes.
+        lPlan.Save()
+        Assert.Equal("250.00,250.00,100.00", String.Join(",", CourtGlobal.Database.GetDataSet("SELECT AmountDue FROM tblPaymentPlanSchedule WHERE PaymentPlanID = " & lPlanID & " ORDER BY PaymentDueDate").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0)).ToString("0.00"))))
+    End Sub
+
+    <Fact>
+    Public Sub BondsIssuedToABondsmanAndForfeitedAreListedAndEmptyChoicesRefused()
+        Using lIssued As New frmIssuedBonds
+            lIssued.Show()
+            Dim lReceipts As ComboBox = Member(lIssued, "cboReceipts")
+            Assert.StartsWith("TRANSID: ", Assert.Single(lReceipts.Items.Cast(Of cComboItem)).Display)
+            lReceipts.SelectedIndex = -1
+            Assert.Equal({"Cannot Add Bonds: Please select a receipt"}, CourtFixture.MessagesOf(Sub() lIssued.AddBond()))
+        End Using
+        Using lForfeited As New frmForfeitureRealization
+            lForfeited.Show()
+            Dim lBonds As ListView = Member(lForfeited, "lvBonds")
+            Assert.Equal({"2026-CT-900002", "B-2"}, Assert.Single(lBonds.Items.Cast(Of ListViewItem)).SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(2).Select(Function(i) i.Text))
+            Assert.Equal({"Forfeiture Realization: Please select a bond."}, CourtFixture.MessagesOf(Sub() Member(lForfeited, "btnOpenCase").PerformClick()))
+        End Using
+    End Sub
+
+End Class
