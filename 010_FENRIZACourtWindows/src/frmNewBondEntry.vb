@@ -35,8 +35,9 @@ Public Class frmNewBondEntry
 			' Assumes the MDI parent is frmMain; any other parent type throws an
 			' InvalidCastException here.
 			Dim activeMDI As MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.ActiveTab
-			' Sets the bond icon only when the tab has none, so an image already assigned is kept.
-			If (activeMDI.Settings.TabAppearance.Image Is Nothing) Then
+			' Sets the bond icon only when the tab has none, so an image already assigned is kept. Under
+			' Mono the form is activated before its tab exists.
+			If activeMDI IsNot Nothing AndAlso activeMDI.Settings.TabAppearance.Image Is Nothing Then
 				activeMDI.Settings.TabAppearance.Image = My.Resources.Bond_24
 			End If
 			System.Windows.Forms.Application.UseWaitCursor = False
