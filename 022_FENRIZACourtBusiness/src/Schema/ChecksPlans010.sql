@@ -1,16 +1,5 @@
 -- Rights and seed rows of the checks, agency checks, payment plan, payoff and bond screens of the
--- main program (010), reached from frmMain's Accounting menu. Loaded after Court.sql.
-INSERT INTO tblRight (RightName, RightDescription) VALUES
-    ('Menu_btnChecks', 'Menu_btnChecks'), ('MenuCategory_btnChecks', 'MenuCategory_btnChecks'),
-    ('Menu_btnCreateAgencyChecks', 'Menu_btnCreateAgencyChecks'), ('MenuCategory_btnCreateAgencyChecks', 'MenuCategory_btnCreateAgencyChecks'),
-    ('Menu_btnPaymentPlans', 'Menu_btnPaymentPlans'), ('MenuCategory_btnPaymentPlans', 'MenuCategory_btnPaymentPlans'),
-    ('Menu_btnPayoff', 'Menu_btnPayoff'), ('MenuCategory_btnPayoff', 'MenuCategory_btnPayoff'),
-    ('Menu_btnBondManagement', 'Menu_btnBondManagement'), ('MenuCategory_btnBondManagement', 'MenuCategory_btnBondManagement'),
-    ('Menu_btnIssuedBonds', 'Menu_btnIssuedBonds'), ('MenuCategory_btnIssuedBonds', 'MenuCategory_btnIssuedBonds'),
-    ('Menu_btnBondForfeitureRealization', 'Menu_btnBondForfeitureRealization'), ('MenuCategory_btnBondForfeitureRealization', 'MenuCategory_btnBondForfeitureRealization')
-GO
-INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
-GO
+-- main program (010), reached from frmMain's Accounting menu (their menu rights are in Court.sql). Loaded after Court.sql.
 -- A defendant with two open cases whose fines are outstanding (payment plans, bonds), an agency
 -- owed its share of last month's payments (agency checks), and a bondsman's pending purchase of
 -- bonds (issued bonds).
