@@ -64,6 +64,22 @@ Public Class CaseSearchTests
     End Sub
 
     <Fact>
+    Public Sub ANoteAddedOnTheNotesTabIsSaved()
+        Dim lCase As cCase = NewCase()
+        Dim lForm As frmCaseInformation = OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucNotes").Selected = True
+        Dim lNotes As ucNotes = lForm.pnlNotes.Controls.OfType(Of ucNotes).Single
+        ' The Add Note button, as its toolbar hands its click on.
+        Dim lClick = GetType(ucNotes).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For i As Integer = 1 To 2
+            lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnAdd)})
+        Next
+        Dim lCmd = CourtGlobal.Database.GetCommand("SELECT COUNT(*) FROM tblCaseNote WHERE CaseID = @CaseID AND NoteText = '<New Note>'")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", lCase.CaseID))
+        Assert.Equal(2, CInt(CourtGlobal.Database.ExecuteScalar(lCmd)))
+    End Sub
+
+    <Fact>
     Public Sub CaseNumberAndCaseIDLookUps()
         Dim lCase As cCase = NewCase()
         Assert.Equal(lCase.CaseNumber, cCase.CaseNumberFromCaseID(lCase.CaseID))

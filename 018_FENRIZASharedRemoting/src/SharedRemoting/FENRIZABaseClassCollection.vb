@@ -340,6 +340,7 @@ Namespace FENRIZA.SharedRemoting
         Public Overridable Function CreateNewSingleItem(Optional ByVal pAddToCollection As Boolean = True) As FENRIZABaseClassItem Implements IPTGBaseClassCollection.CreateNewSingleItem
             Dim lItem As New T
             lItem._DB = _DB
+            If ParentItem IsNot Nothing AndAlso Not ParentItem.IsNew AndAlso lItem.FieldExists(ParentItem.IDFieldName) Then lItem.FieldByName(ParentItem.IDFieldName) = ParentItem.ID
             If pAddToCollection Then Add(lItem) Else lItem.ParentCollection = Me
             Return lItem
         End Function

@@ -23,12 +23,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property PrivateNote As String
+        <DBColumn("int")>
+        Public Overridable Property PrivateNote As Integer
             Get
-                Return CStrFromObj(GetValue("PrivateNote"))
+                Return CIntFromObj(GetValue("PrivateNote"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("PrivateNote", value)
             End Set
         End Property

@@ -928,7 +928,7 @@ GO
 
 CREATE TABLE tblCaseNote (
     CaseNoteID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    PrivateNote NVARCHAR(MAX) NULL,
+    PrivateNote INT NULL,
     NoteText NVARCHAR(MAX) NULL,
     NoteDate DATETIME NULL,
     CreateByUserID INT NULL,
