@@ -440,7 +440,7 @@ Partial Public Class frmCashier2
             ' Without at least two transaction cases or a selection, the transaction party is
             ' cleared.
             If _transactionCases.Count > 1 AndAlso cboFromCaseParty.SelectedValue IsNot Nothing Then
-                _transactionParty = _transactionCases(1).CaseParties(CType(cboFromCaseParty.SelectedValue, cCashierParty).CasePartyID)
+                _transactionParty = _transactionCases(1).CaseParties.GetByID(CType(cboFromCaseParty.SelectedValue, cCashierParty).CasePartyID)
             Else
                 _transactionParty = Nothing
             End If

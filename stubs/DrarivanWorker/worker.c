@@ -149,6 +149,8 @@ typedef struct { unsigned short arch, reserved; unsigned page; void *min, *max, 
 /* user32's GetSystemMetrics, which the signature forms call to ask whether this is a tablet PC:
  * this machine has one monitor and a three-button mouse, and is no tablet. */
 int GetSystemMetrics(int index) { return index == 19 || index == 80 ? 1 : index == 43 ? 3 : 0; }
+/* user32's GetFocus, which 006's forms ask on each key: Mono's windows are not user32's, so none is known. */
+void *GetFocus(void) { return 0; }
 void GetNativeSystemInfo(SYSTEM_INFO *si)
 {
     memset(si, 0, sizeof *si);

@@ -534,7 +534,6 @@ Namespace FENRIZA.Court.Business
             If ContainsKey(pItem.CaseID) Then RemoveCase(pItem.CaseID)
             If pItem.CaseID = -1 Then Insert(0, pItem) Else Add(pItem)
             AddHandler pItem.FeeRemoved, AddressOf OnFeeRemoved
-            RaiseEvent Refactor()
             Return pItem
         End Function
 
@@ -543,7 +542,6 @@ Namespace FENRIZA.Court.Business
             If lItem Is Nothing Then Exit Sub
             RemoveHandler lItem.FeeRemoved, AddressOf OnFeeRemoved
             Remove(lItem)
-            RaiseEvent Refactor()
         End Sub
 
         Private Sub OnFeeRemoved(ByVal pFee As cFeeThumbnail)
