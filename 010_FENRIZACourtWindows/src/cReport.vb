@@ -2215,16 +2215,15 @@ Public Class cReport
     Private Sub CleanGlobalEvents()
         Dim Tmp As [Delegate] = Nothing
         ' Reads the private AppDomain fields behind DomainUnload and ProcessExit by reflection,
-        ' then removes only the handlers whose target is this instance. A field with no
-        ' subscribers holds Nothing, so GetInvocationList throws NullReferenceException; Dispose
-        ' catches that type, and here the outer Catch wraps it.
-        For Each tmp In CType(GetType(AppDomain).GetField("_domainUnload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), [Delegate]).GetInvocationList()
+        ' then removes only the handlers whose target is this instance. A field that has no
+        ' subscribers, or that the runtime names otherwise, has none to remove.
+        For Each tmp In If(CType(GetType(AppDomain).GetField("_domainUnload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(AppDomain.CurrentDomain), [Delegate])?.GetInvocationList(), {})
             If Not tmp.Target Is Nothing AndAlso tmp.Target.Equals(Me) Then
                 RemoveHandler AppDomain.CurrentDomain.DomainUnload, CType(tmp, EventHandler)
             End If
         Next
 
-        For Each tmp In CType(GetType(AppDomain).GetField("_processExit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), [Delegate]).GetInvocationList()
+        For Each tmp In If(CType(GetType(AppDomain).GetField("_processExit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(AppDomain.CurrentDomain), [Delegate])?.GetInvocationList(), {})
             If Not tmp.Target Is Nothing AndAlso tmp.Target.Equals(Me) Then
                 RemoveHandler AppDomain.CurrentDomain.ProcessExit, CType(tmp, EventHandler)
             End If

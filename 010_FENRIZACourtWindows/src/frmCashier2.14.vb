@@ -210,7 +210,7 @@ Partial Public Class frmCashier2
                   p.VoidDate = Nothing
                   cMF.AddRelatedFeesPerPayment(p, Globals)
 
-                  tpayment = Me._transaction.TransactionPayments(p.PaymentID)
+                  tpayment = Me._transaction.TransactionPayments.GetByID(p.RealPaymentID)
                   If tpayment IsNot Nothing Then
                      tpayment.UNDOVoid()
                      UpdatePayments()
@@ -248,8 +248,8 @@ Partial Public Class frmCashier2
             End If
 
          Else
-            If Me._transaction.TransactionPayments.ContainsItem(p.PaymentID) Then
-               tpayment = Me._transaction.TransactionPayments(p.PaymentID)
+            If Me._transaction.TransactionPayments.ContainsItem(p.RealPaymentID) Then
+               tpayment = Me._transaction.TransactionPayments.GetByID(p.RealPaymentID)
             End If
             ' Payment types with EnableNSF let the user choose NSF or a plain void. Any result
             ' other than OK leaves without refreshing the receipt.

@@ -753,7 +753,7 @@ Namespace FENRIZA.Court.Business
         Public Sub New(ByVal pTransactionPayment As cTransactionPayment, ByVal pVoidOnly As Boolean)
             MyBase.New(pTransactionPayment._DB)
             ImportTransactionPayment(pTransactionPayment)
-            VoidOnly = If(pVoidOnly, "True", "")
+            VoidOnly = pVoidOnly
         End Sub
 
         Public Sub ImportTransactionPayment(ByVal pTransactionPayment As cTransactionPayment)

@@ -170,7 +170,7 @@ Namespace FENRIZA.Court.Business
                 RaiseEvent UpdateProgress(1)
             Next
             For Each lPayment As cPayment In pMF.GlobalPayments.Where(Function(p) p.RealPaymentID = 0 OrElse Not TransactionPayments.Any(Function(t) t.TransactionPaymentID = p.RealPaymentID))
-                If CStrFromObj(lPayment.VoidOnly) <> "" OrElse lPayment.VoidDate <> Date.MinValue Then Continue For
+                If lPayment.VoidOnly OrElse lPayment.VoidDate <> Date.MinValue Then Continue For
                 Dim lNew As cTransactionPayment = AddPayment(lPayment.PaymentTypeID, lPayment.PaymentAmount, lPayment.ReferenceNumber)
                 lNew.Change = lPayment.Change
                 lNew.Refund = lPayment.Refund
@@ -250,11 +250,30 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cTransactionPayment
 
-        ''' <summary>Voids the payment on pVoidDate by the user and stores it; pNSF (the check came back) raises AddNSFCharge for the cashier to charge the NSF fee.</summary>
+        ''' <summary>
+        ''' Voids the payment on pVoidDate by the user and stores it, taking back from the case fees
+        ''' what it paid (its amount less change, overage and refund; the receipt's last entries
+        ''' first); pNSF (the check came back) raises AddNSFCharge for the cashier to charge the NSF fee.
+        ''' </summary>
         Public Sub VoidPayment(ByVal pVoidDate As Date, ByVal pVoidByUserID As Integer, ByVal pNSF As Boolean)
             VoidDate = If(pVoidDate = Date.MinValue, _DB.GetCurrentDateTime, pVoidDate)
             VoidByUserID = pVoidByUserID
             Save()
+            Dim lLeft As Decimal = PaymentAmount - CDecFromObj(Change) - CDecFromObj(Overage) - CDecFromObj(Refund)
+            Dim lTransaction As New cTransaction(_DB)
+            If lTransaction.Load(TransactionID) = 0 Then lLeft = 0D
+            For Each lDetail As cTransactionDetail In lTransaction.TransactionDetails.Where(Function(d) d.VoidDate = Date.MinValue AndAlso d.eEntryType = eEntryType.Normal AndAlso d.CaseFeeID > 0 AndAlso (d.TransactionPaymentID = 0 OrElse d.TransactionPaymentID = TransactionPaymentID)).Reverse.ToList
+                If lLeft <= 0D Then Exit For
+                Dim lCaseFee As New cCaseFee(_DB)
+                If lCaseFee.Load(lDetail.CaseFeeID) = 0 Then Continue For
+                Dim lPart As Decimal = Math.Min(lLeft, lDetail.AmountPaid - lTransaction.TransactionDetails.Where(Function(d) d.CaseFeeID = lDetail.CaseFeeID AndAlso d.eEntryType = eEntryType.Reverse AndAlso d.VoidDate = Date.MinValue).Sum(Function(d) d.AmountPaid))
+                If lPart <= 0D Then Continue For
+                lTransaction.AddCaseFeeDetail(lPart, lCaseFee, eEntryType.Reverse, Nothing, 0, "Payment voided").TransactionPaymentID = TransactionPaymentID
+                lCaseFee.ApplyPayment(-lPart)
+                lCaseFee.Save()
+                lLeft -= lPart
+            Next
+            lTransaction.TransactionDetails.Save()
             If pNSF Then RaiseNSFCharge()
         End Sub
 

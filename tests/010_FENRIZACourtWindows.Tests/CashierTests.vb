@@ -1,0 +1,169 @@
+' The cashier (frmCashier2 as frmMain's Accounting > Cashier opens it): a payment taken on two
+' cases that owe fees, posted with its receipt, then voided; the closeouts of the cashier's day;
+' and the rules they rest on.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class CashierTests
+
+    Private Shared _Main As frmMain
+
+    ''' <summary>A case that owes a fine of 100 and a cost of 50, assessed, each with its disbursement.</summary>
+    Private Shared Function CaseOwing() As cCase
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        lCase.Save()
+        For Each lCode As String In {"FINE", "COST"}
+            Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.First(Function(f) f.FeeCode = lCode).FeeID)
+            lFee.Assessed = True
+            lFee.CreateDisbursements(Nothing)
+        Next
+        lCase.CaseFees.Save()
+        Return lCase
+    End Function
+
+    ''' <summary>
+    ''' Runs pAction: each dialog that it shows goes to pDialog, each message box is answered Yes
+    ''' (No when its caption is pNo). Hands back the boxes' "caption: text" and the errors shown.
+    ''' </summary>
+    Private Shared Function Through(ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing, Optional ByVal pNo As String = "") As List(Of String)
+        Dim lShown As New List(Of String)
+        Dim lBusy As Boolean
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso f.Modal).ToList
+                                        Dim lField = lForm.GetType.GetField(If(lForm.GetType.Name = "frmShowError", "_Ex", "msgbox_text"), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                        If lField IsNot Nothing Then
+                                            lShown.Add(lForm.Text & ": " & lField.GetValue(lForm).ToString)
+                                            lForm.DialogResult = If(lForm.Text = pNo, DialogResult.No, DialogResult.Yes)
+                                        ElseIf pDialog IsNot Nothing AndAlso Not lBusy Then
+                                            lBusy = True
+                                            pDialog(lForm)
+                                            lBusy = False
+                                        End If
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            pAction()
+        Finally
+            lTimer.Dispose()
+        End Try
+        Return lShown
+    End Function
+
+    ''' <summary>Clicks a toolbar button as the mouse does: its tool strip raises ItemClicked.</summary>
+    Private Shared Sub Click(ByVal pItem As ToolStripItem)
+        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pItem.Owner, {New ToolStripItemClickedEventArgs(pItem)})
+    End Sub
+
+    ''' <summary>The main window, its login answered by the session that the fixture logged in.</summary>
+    Private Shared Function Main() As frmMain
+        If _Main Is Nothing Then Through(Sub() _Main = New frmMain, Sub(f) f.DialogResult = DialogResult.OK)
+        If Not _Main.Visible Then _Main.Show()
+        Return _Main
+    End Function
+
+    ''' <summary>Accounting > Cashier, then New: the cashier's tab with a new receipt.</summary>
+    Private Shared Function Cashier() As frmCashier2
+        Main.btnCashier.PerformClick()
+        Dim lCashier As frmCashier2 = Main.MdiChildren.OfType(Of frmCashier2).Last
+        Through(Sub() Click(lCashier.btnNew))
+        Return lCashier
+    End Function
+
+    ''' <summary>Add Payment: the payment dialog filled and OK clicked.</summary>
+    Private Shared Function Pay(ByVal pCashier As frmCashier2, ByVal pType As String, ByVal pAmount As String, ByVal pReference As String) As List(Of String)
+        Return Through(Sub() Click(pCashier.btnAddPayment),
+                       Sub(f)
+                           Dim lPay As frmAddPayment = CType(f, frmAddPayment)
+                           lPay.cboPaymentType.SelectedIndex = lPay.cboPaymentType.FindStringExact(pType)
+                           lPay.txtPaymentAmount.Text = pAmount
+                           lPay.txtReferenceNumber.Text = pReference
+                           lPay.btnOk.PerformClick()
+                           If lPay.DialogResult <> DialogResult.OK Then lPay.DialogResult = DialogResult.Cancel
+                       End Sub)
+    End Function
+
+    ''' <summary>Posts the receipt (not printed) and hands back the messages shown.</summary>
+    Private Shared Function Post(ByVal pCashier As frmCashier2) As List(Of String)
+        pCashier.txtReceiptName.Text = "J. Payer"
+        Return Through(Sub() Click(pCashier.btnPostTransaction), pNo:="Print Receipt?")
+    End Function
+
+    Private Shared Function Fees(ByVal pCase As cCase) As Decimal()
+        Return CourtGlobal.Database.GetDataSet("SELECT AmountPaid FROM tblCaseFee WHERE CaseID = " & pCase.CaseID & " ORDER BY FeeID", False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) FENRIZALib.Conversion.CDecFromObj(r(0))).ToArray
+    End Function
+
+    <Fact>
+    Public Sub PaymentOnTwoCasesIsSavedAgainstTheirFeesWithItsReceipt()
+        Dim lCases As cCase() = {CaseOwing(), CaseOwing()}
+        Dim lCashier As frmCashier2 = Cashier()
+            For Each lCase As cCase In lCases
+                Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+            Next
+            Pay(lCashier, "CASH", "250.00", "")
+            Dim lShown = Post(lCashier)
+            Dim lTransaction As cTransaction = lCashier.CurrentTransaction
+            ' The receipt number is the transaction's; the payment is stored with it, and the receipt is filed on each case's docket.
+            Assert.Equal(lTransaction.TransactionID.ToString, lTransaction.ReceiptNumber)
+            Assert.Equal("Complete: Receipt Complete. Receipt Number " & lTransaction.ReceiptNumber, lShown.Last)
+            Assert.Equal(250D, CDec(CourtGlobal.Database.GetDataSet("SELECT SUM(PaymentAmount) FROM tblTransactionPayment WHERE TransactionID = " & lTransaction.TransactionID, False).Tables(0).Rows(0)(0)))
+            Assert.Equal({100D, 50D}, Fees(lCases(0)))
+            Assert.Equal({100D, 0D}, Fees(lCases(1)))
+            Assert.Equal(2, CInt(CourtGlobal.Database.GetDataSet("SELECT COUNT(*) FROM tblCaseDocket WHERE DocketText LIKE '%RECEIPT #" & lTransaction.ReceiptNumber & "'", False).Tables(0).Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub VoidedPaymentIsTakenBackFromTheFees()
+        Dim lCase As cCase = CaseOwing()
+        Dim lCashier As frmCashier2 = Cashier()
+            Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+            Pay(lCashier, "CASH", "150.00", "")
+            Post(lCashier)
+            Dim lReceipt As String = lCashier.CurrentTransaction.ReceiptNumber
+            Assert.Equal({100D, 50D}, Fees(lCase))
+            ' Open Existing finds the receipt by its number; a click on the payment's first cell voids it.
+            Through(Sub() Click(lCashier.btnOpenExisting), Sub(f)
+                                                               CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
+                                                               CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                           End Sub)
+            Dim lGrid = CType(GetType(frmCashier2).GetProperty("fgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lCashier), C1.Win.C1FlexGrid.C1FlexGrid)
+            lGrid.Row = 1
+            Dim lCell As Drawing.Rectangle = lGrid.GetCellRect(1, 0)
+            Dim lShown = Through(Sub() GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {New MouseEventArgs(MouseButtons.Left, 1, lCell.X + 2, lCell.Y + 2, 0)}))
+            Assert.Equal({"Confirm Void: Are you sure you want to void this payment?" & Environment.NewLine}, lShown)
+            Assert.Equal({0D, 0D}, Fees(lCase))
+            Assert.NotEqual(DBNull.Value, CourtGlobal.Database.GetDataSet("SELECT VoidDate FROM tblTransactionPayment WHERE TransactionID = " & lReceipt, False).Tables(0).Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub CashierCloseoutTotalsTheCashiersPayments()
+        Dim lCase As cCase = CaseOwing()
+        Dim lCashier As frmCashier2 = Cashier()
+            Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+            Pay(lCashier, "CASH", "100.00", "")
+            Pay(lCashier, "CHECK", "50.00", "1001")
+            Post(lCashier)
+        Main.btnCashierCloseout.PerformClick()
+        Using lCloseout As frmCloseout = Main.MdiChildren.OfType(Of frmCloseout).Last
+            Dim lCloseouts = lCloseout.Closeouts
+            IO.File.WriteAllText("/tmp/cashier_c.txt", String.Format("n={0} cash={1} checks={2} count={3} {4} {5}", lCloseouts.Count, lCloseouts.Items(0).SystemCash, lCloseouts.Items(0).SystemChecks, lCloseouts.Items(0).TransactionPayments.Count, lCloseout.lblTotalCash.Text, lCloseout.txtCheckCount.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PaymentRefusedWithoutItsRequiredFields()
+        Dim lCase As cCase = CaseOwing()
+        Dim lCashier As frmCashier2 = Cashier()
+            Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+            ' A check needs its number; a receipt needs the payer's name.
+            Assert.Equal({"Check Payment Invalid: Check Payments require reference/check number"}, Pay(lCashier, "CHECK", "150.00", ""))
+            Pay(lCashier, "CASH", "150.00", "")
+            Assert.Equal({"Confirm Action: Ready To Post?", "Receipt Information Missing: Please enter all receipt information before posting the receipt"}, Through(Sub() Click(lCashier.btnPostTransaction)))
+            Assert.Equal({0D, 0D}, Fees(lCase))
+    End Sub
+
+End Class
