@@ -141,17 +141,22 @@ Public Class CashierTests
 
     <Fact>
     Public Sub CashierCloseoutTotalsTheCashiersPayments()
+        Assert.Empty(Through(Sub() Main.btnCashierCloseout.PerformClick()))
+        Dim lCloseout As frmCloseout = Main.MdiChildren.OfType(Of frmCloseout).Last
+        Dim lBefore As Decimal() = {0D, 0D}
+        If lCloseout.Closeouts.Count > 0 Then lBefore = {lCloseout.Closeouts.Items(0).SystemCash, lCloseout.Closeouts.Items(0).SystemChecks}
+        ' Cash of 120 (20 given back as change) and a check of 50 paid on a case that owes 150.
         Dim lCase As cCase = CaseOwing()
         Dim lCashier As frmCashier2 = Cashier()
-            Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-            Pay(lCashier, "CASH", "100.00", "")
-            Pay(lCashier, "CHECK", "50.00", "1001")
-            Post(lCashier)
-        Main.btnCashierCloseout.PerformClick()
-        Using lCloseout As frmCloseout = Main.MdiChildren.OfType(Of frmCloseout).Last
-            Dim lCloseouts = lCloseout.Closeouts
-            IO.File.WriteAllText("/tmp/cashier_c.txt", String.Format("n={0} cash={1} checks={2} count={3} {4} {5}", lCloseouts.Count, lCloseouts.Items(0).SystemCash, lCloseouts.Items(0).SystemChecks, lCloseouts.Items(0).TransactionPayments.Count, lCloseout.lblTotalCash.Text, lCloseout.txtCheckCount.Text))
-        End Using
+        Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        Pay(lCashier, "CHECK", "50.00", "1001")
+        Pay(lCashier, "CASH", "120.00", "")
+        Assert.Equal("20.00", lCashier.lblChangeDue.Text)
+        Post(lCashier)
+        ' The closeout of the day, loaded again, counts them: cash net of the change, and the check.
+        lCloseout.pdbCloseoutDate.Value = Date.Today.AddDays(-1)
+        Assert.Empty(Through(Sub() lCloseout.pdbCloseoutDate.Value = Date.Today))
+        Assert.Equal({lBefore(0) + 100D, lBefore(1) + 50D}, {lCloseout.Closeouts.Items(0).SystemCash, lCloseout.Closeouts.Items(0).SystemChecks})
     End Sub
 
     <Fact>
