@@ -79,11 +79,12 @@ Public Class CashierTests
         Return Through(Sub() Click(pCashier.btnAddPayment),
                        Sub(f)
                            Dim lPay As frmAddPayment = CType(f, frmAddPayment)
+                           If lPay.Tag IsNot Nothing Then lPay.DialogResult = DialogResult.Cancel : Return
+                           lPay.Tag = pType
                            lPay.cboPaymentType.SelectedIndex = lPay.cboPaymentType.FindStringExact(pType)
                            lPay.txtPaymentAmount.Text = pAmount
                            lPay.txtReferenceNumber.Text = pReference
-                           lPay.btnOk.PerformClick()
-                           If lPay.DialogResult <> DialogResult.OK Then lPay.DialogResult = DialogResult.Cancel
+                           lPay.BeginInvoke(New Action(AddressOf lPay.btnOk.PerformClick))
                        End Sub)
     End Function
 
