@@ -102,42 +102,42 @@ Public Class CashierTests
     Public Sub PaymentOnTwoCasesIsSavedAgainstTheirFeesWithItsReceipt()
         Dim lCases As cCase() = {CaseOwing(), CaseOwing()}
         Dim lCashier As frmCashier2 = Cashier()
-            For Each lCase As cCase In lCases
-                Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-            Next
-            Pay(lCashier, "CASH", "250.00", "")
-            Dim lShown = Post(lCashier)
-            Dim lTransaction As cTransaction = lCashier.CurrentTransaction
-            ' The receipt number is the transaction's; the payment is stored with it, and the receipt is filed on each case's docket.
-            Assert.Equal(lTransaction.TransactionID.ToString, lTransaction.ReceiptNumber)
-            Assert.Equal("Complete: Receipt Complete. Receipt Number " & lTransaction.ReceiptNumber, lShown.Last)
-            Assert.Equal(250D, CDec(CourtGlobal.Database.GetDataSet("SELECT SUM(PaymentAmount) FROM tblTransactionPayment WHERE TransactionID = " & lTransaction.TransactionID, False).Tables(0).Rows(0)(0)))
-            Assert.Equal({100D, 50D}, Fees(lCases(0)))
-            Assert.Equal({100D, 0D}, Fees(lCases(1)))
-            Assert.Equal(2, CInt(CourtGlobal.Database.GetDataSet("SELECT COUNT(*) FROM tblCaseDocket WHERE DocketText LIKE '%RECEIPT #" & lTransaction.ReceiptNumber & "'", False).Tables(0).Rows(0)(0)))
+        For Each lCase As cCase In lCases
+            Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        Next
+        Pay(lCashier, "CASH", "250.00", "")
+        Dim lShown = Post(lCashier)
+        Dim lTransaction As cTransaction = lCashier.CurrentTransaction
+        ' The receipt number is the transaction's; the payment is stored with it, and the receipt is filed on each case's docket.
+        Assert.Equal(lTransaction.TransactionID.ToString, lTransaction.ReceiptNumber)
+        Assert.Equal("Complete: Receipt Complete. Receipt Number " & lTransaction.ReceiptNumber, lShown.Last)
+        Assert.Equal(250D, CDec(CourtGlobal.Database.GetDataSet("SELECT SUM(PaymentAmount) FROM tblTransactionPayment WHERE TransactionID = " & lTransaction.TransactionID, False).Tables(0).Rows(0)(0)))
+        Assert.Equal({100D, 50D}, Fees(lCases(0)))
+        Assert.Equal({100D, 0D}, Fees(lCases(1)))
+        Assert.Equal(2, CInt(CourtGlobal.Database.GetDataSet("SELECT COUNT(*) FROM tblCaseDocket WHERE DocketText LIKE '%RECEIPT #" & lTransaction.ReceiptNumber & "'", False).Tables(0).Rows(0)(0)))
     End Sub
 
     <Fact>
     Public Sub VoidedPaymentIsTakenBackFromTheFees()
         Dim lCase As cCase = CaseOwing()
         Dim lCashier As frmCashier2 = Cashier()
-            Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-            Pay(lCashier, "CASH", "150.00", "")
-            Post(lCashier)
-            Dim lReceipt As String = lCashier.CurrentTransaction.ReceiptNumber
-            Assert.Equal({100D, 50D}, Fees(lCase))
-            ' Open Existing finds the receipt by its number; a click on the payment's first cell voids it.
-            Through(Sub() Click(lCashier.btnOpenExisting), Sub(f)
-                                                               CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
-                                                               CType(f, frmOpenReceipt).btnSearch.PerformClick()
-                                                           End Sub)
-            Dim lGrid = CType(GetType(frmCashier2).GetProperty("fgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lCashier), C1.Win.C1FlexGrid.C1FlexGrid)
-            lGrid.Row = 1
-            Dim lCell As Drawing.Rectangle = lGrid.GetCellRect(1, 0)
-            Dim lShown = Through(Sub() GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {New MouseEventArgs(MouseButtons.Left, 1, lCell.X + 2, lCell.Y + 2, 0)}))
-            Assert.Equal({"Confirm Void: Are you sure you want to void this payment?" & Environment.NewLine}, lShown)
-            Assert.Equal({0D, 0D}, Fees(lCase))
-            Assert.NotEqual(DBNull.Value, CourtGlobal.Database.GetDataSet("SELECT VoidDate FROM tblTransactionPayment WHERE TransactionID = " & lReceipt, False).Tables(0).Rows(0)(0))
+        Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        Pay(lCashier, "CASH", "150.00", "")
+        Post(lCashier)
+        Dim lReceipt As String = lCashier.CurrentTransaction.ReceiptNumber
+        Assert.Equal({100D, 50D}, Fees(lCase))
+        ' Open Existing finds the receipt by its number; a click on the payment's first cell voids it.
+        Through(Sub() Click(lCashier.btnOpenExisting), Sub(f)
+                                                           CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
+                                                           CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                       End Sub)
+        Dim lGrid = CType(GetType(frmCashier2).GetProperty("fgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lCashier), C1.Win.C1FlexGrid.C1FlexGrid)
+        lGrid.Row = 1
+        Dim lCell As Drawing.Rectangle = lGrid.GetCellRect(1, 0)
+        Dim lShown = Through(Sub() GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {New MouseEventArgs(MouseButtons.Left, 1, lCell.X + 2, lCell.Y + 2, 0)}))
+        Assert.Equal({"Confirm Void: Are you sure you want to void this payment?" & Environment.NewLine}, lShown)
+        Assert.Equal({0D, 0D}, Fees(lCase))
+        Assert.NotEqual(DBNull.Value, CourtGlobal.Database.GetDataSet("SELECT VoidDate FROM tblTransactionPayment WHERE TransactionID = " & lReceipt, False).Tables(0).Rows(0)(0))
     End Sub
 
     <Fact>
@@ -164,12 +164,23 @@ Public Class CashierTests
     Public Sub PaymentRefusedWithoutItsRequiredFields()
         Dim lCase As cCase = CaseOwing()
         Dim lCashier As frmCashier2 = Cashier()
-            Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-            ' A check needs its number; a receipt needs the payer's name.
-            Assert.Equal({"Check Payment Invalid: Check Payments require reference/check number"}, Pay(lCashier, "CHECK", "150.00", ""))
-            Pay(lCashier, "CASH", "150.00", "")
-            Assert.Equal({"Confirm Action: Ready To Post?", "Receipt Information Missing: Please enter all receipt information before posting the receipt"}, Through(Sub() Click(lCashier.btnPostTransaction)))
-            Assert.Equal({0D, 0D}, Fees(lCase))
+        Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        ' A check needs its number; a receipt needs the payer's name.
+        Assert.Equal({"Check Payment Invalid: Check Payments require reference/check number"}, Pay(lCashier, "CHECK", "150.00", ""))
+        Pay(lCashier, "CASH", "150.00", "")
+        Assert.Equal({"Confirm Action: Ready To Post?", "Receipt Information Missing: Please enter all receipt information before posting the receipt"}, Through(Sub() Click(lCashier.btnPostTransaction)))
+        Assert.Equal({0D, 0D}, Fees(lCase))
+    End Sub
+
+    <Fact>
+    Public Sub OverpaymentIsChangeUpToTheCashAndOverageBeyondIt()
+        ' A case owes 150: 200 by check leaves 50 of overage and no change; 100 cash with it gives the cash back as change.
+        Dim lReceipt As New cMasterFinancial(CourtGlobal.Globals)
+        lReceipt.AddCase(CaseOwing())
+        lReceipt.AddPayment(New cPayment(New cTransactionPayment(CourtGlobal.Database) With {.PaymentTypeID = CourtGlobal.Globals.PaymentTypes.GetByPaymentType("CHECK").PaymentTypeID, .PaymentAmount = 200D}, False))
+        Assert.Equal({150D, 0D, 50D}, {lReceipt.TotalCaseApplied, lReceipt.TotalChange, lReceipt.TotalOverage})
+        lReceipt.AddPayment(New cPayment(New cTransactionPayment(CourtGlobal.Database) With {.PaymentTypeID = CourtGlobal.Globals.PaymentTypes.GetByPaymentType("CASH").PaymentTypeID, .PaymentAmount = 100D}, False))
+        Assert.Equal({150D, 100D, 50D}, {lReceipt.TotalCaseApplied, lReceipt.TotalChange, lReceipt.TotalOverage})
     End Sub
 
 End Class
