@@ -216,6 +216,13 @@ Partial Public Class ucAppealRecord
     End Sub
 
     ''' <summary>
+    ''' While a block of entries is dragged, the selection stays on that block.
+    ''' </summary>
+    Private Sub fgEntry_BeforeSelChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles fgEntry.BeforeSelChange
+        If Me.SelectedDragRows IsNot Nothing Then e.Cancel = True
+    End Sub
+
+    ''' <summary>
     ''' The control's shortcuts work while the entry grid has focus, so the grid's keys are handed on.
     ''' </summary>
     Private Sub fgEntry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgEntry.KeyDown
