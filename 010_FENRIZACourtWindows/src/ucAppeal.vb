@@ -661,6 +661,7 @@ Public Class ucAppeal
             Dim lAppeal As New cAppeal(CourtGlobal.Database, CourtGlobal.Globals)
             With lAppeal
                 .AppealDate = CourtGlobal.Database.GetCurrentDateTime
+                .CaseID = CaseObject.CaseID
                 .Save()
                 With .AppealCases.CreateNew()
                     .CaseID = CaseObject.CaseID

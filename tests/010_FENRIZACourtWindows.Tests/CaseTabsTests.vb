@@ -82,4 +82,58 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    Private Shared Sub Edit(ByVal pControl As Control, ByVal pGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer, ByVal pValue As Object)
+        pGrid(pRow, pCol) = pValue
+        pControl.GetType.GetMethod(pGrid.Name & "_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pGrid, New C1.Win.C1FlexGrid.RowColEventArgs(pRow, pCol)})
+    End Sub
+
+    <Fact>
+    Public Sub AppealAddedWithItsRecordIsStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = Tab(Of ucAppeal)(lCase, "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            Edit(lTab, lTab.fgAppeal, 1, ucAppeal.enumfgCols.Type, "Civil")
+            Edit(lTab, lTab.fgAppeal, 1, ucAppeal.enumfgCols.CaseNumber, "A-" & lCase.CaseNumber)
+            lTab.utmAppeal.Tools("Record").PerformClick()
+            Dim lRecord As ucAppealRecord = lTab.Controls.Find("ucAppealRecord", True).OfType(Of ucAppealRecord).Single
+            lCase.Save()
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal("A-" & lCase.CaseNumber, lStored.Appeals.Single.AppealCaseNumber)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = Tab(Of ucAppeal)(lStored, "ucAppeal", lHost)
+            Assert.Equal("Civil", lTab.fgAppeal(1, ucAppeal.enumfgCols.Type))
+        End Using
+    End Sub
+
+    ''' <summary>Only a header's include and number boxes, date and text are edited, never in a read-only record, and an edit is written to its entry.</summary>
+    <Fact>
+    Public Sub AppealRecordEditsOnlyTheHeadersFieldsAndWritesThemToTheEntry()
+        Dim lAppeal As New cAppeal(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = NewCase().CaseID}
+        lAppeal.Save()
+        Using lHost As New Form, lRecord As New ucAppealRecord(lAppeal)
+            lHost.Controls.Add(lRecord)
+            lHost.Show()
+            lRecord.TheRecord.AddEntry(-1, Nothing, cIndexEntry.enumRecordEntryType.Header, False)
+            lRecord.TheRecord.AddEntry(0, Nothing, cIndexEntry.enumRecordEntryType.DocketEntry, False)
+            lRecord.fgEntry.Rows.Count = 3
+            For i As Integer = 0 To 1
+                lRecord.fgEntry.Rows(i + 1).UserData = lRecord.TheRecord.IndexEntries(i)
+            Next
+            Dim lCancelled = Function(pRow As Integer, pCol As Integer) As Boolean
+                                 Dim lArgs As New C1.Win.C1FlexGrid.RowColEventArgs(pRow, pCol)
+                                 GetType(ucAppealRecord).GetMethod("fgEntry_BeforeEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lRecord, {lRecord.fgEntry, lArgs})
+                                 Return lArgs.Cancel
+                             End Function
+            Assert.Equal({False, False, True, True, True}, {lCancelled(1, 5), lCancelled(1, 1), lCancelled(1, 6), lCancelled(1, 0), lCancelled(2, 5)})
+            Edit(lRecord, lRecord.fgEntry, 1, 5, "Notice of appeal")
+            Edit(lRecord, lRecord.fgEntry, 1, 1, False)
+            Assert.Equal({"Notice of appeal", "True"}, {lRecord.TheRecord.IndexEntries(0).Text, lRecord.TheRecord.IndexEntries(0).Hide.ToString})
+            lRecord.ReadOnly = True
+            Assert.True(lCancelled(1, 5))
+        End Using
+    End Sub
+
 End Class
