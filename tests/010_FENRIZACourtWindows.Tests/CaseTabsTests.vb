@@ -136,4 +136,24 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BondStartedOnTheCaseIsStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = Tab(Of ucBondManagement)(lCase, "ucBondManagement", lHost)
+            ToolClick(lTab, lTab.btnStartNewBond)
+            Dim lBond As ucCaseBond = CType(GetType(ucBondManagement).GetProperty("_ucCaseBond", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lTab), ucCaseBond)
+            lBond.txtBondAmount.Text = "500"
+            lBond.txtBondAmount.DataBindings(0).WriteValue()
+            lCase.Save()
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal({"CASH", "500"}, {CourtGlobal.Globals.BondTypes(lStored.CaseBonds.Single.BondTypeID).BondTypeCode, lStored.CaseBonds.Single.BondAmount.ToString("0")})
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = Tab(Of ucBondManagement)(lStored, "ucBondManagement", lHost)
+            Assert.Same(lStored.CaseBonds.Single, lTab.fgCaseBonds(lTab.fgCaseBonds.Rows.Count - 1, 5))
+        End Using
+    End Sub
+
 End Class

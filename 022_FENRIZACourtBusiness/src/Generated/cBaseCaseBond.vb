@@ -123,22 +123,22 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property DateIssued As String
+        <DBColumn("datetime")>
+        Public Overridable Property DateIssued As Date
             Get
-                Return CStrFromObj(GetValue("DateIssued"))
+                Return CDateFromObj(GetValue("DateIssued"))
             End Get
-            Set(ByVal value As String)
-                SetValue("DateIssued", value)
+            Set(ByVal value As Date)
+                SetValue("DateIssued", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property Blanket As String
+        <DBColumn("bit")>
+        Public Overridable Property Blanket As Boolean
             Get
-                Return CStrFromObj(GetValue("Blanket"))
+                Return CBoolFromObj(GetValue("Blanket"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("Blanket", value)
             End Set
         End Property
