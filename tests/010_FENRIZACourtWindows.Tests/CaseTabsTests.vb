@@ -156,4 +156,29 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ProcessActionAddedNeedsItsTypeAndIsStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
+        Dim lShown As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As New ucProcessActionGrid(lCase.CaseProcessActions) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lGrid)
+            lHost.Show()
+            OnDialog(Of frmAddEditWarrant)(Sub() ToolClick(lGrid, lGrid.Add, "toolClick"),
+                                           Sub(f)
+                                               lShown = CourtFixture.MessagesOf(Sub() f.btnOk.PerformClick())
+                                               Dim lTypeBox = CType(f.ucCaseProcessAction, ucCaseProcessAction).ttbProcessActionTypeID
+                                               lTypeBox.Value = lType.ProcessActionTypeID
+                                               lTypeBox.DataBindings(0).WriteValue()
+                                               f.btnOk.PerformClick()
+                                           End Sub)
+            Assert.Equal({"Type not Entered!: Please enter a ""Type"" before saving the active process."}, lShown)
+            Assert.Equal("Warrant", lGrid.fgProcessAction(lGrid.fgProcessAction.Rows.Fixed, "ProcessActionTypeID"))
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal(lType.ProcessActionTypeID, lStored.CaseProcessActions.Single.ProcessActionTypeID)
+    End Sub
+
 End Class

@@ -14,3 +14,24 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES ('CASHBonds', 'Cash bo
 GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName = 'CASHBonds'
 GO
+-- The arrest on a process action (022 CaseTabs010/ProcessActionArrest.vb).
+ALTER TABLE tblCaseProcessAction ADD ArrestCaseNumber NVARCHAR(255) NULL, ArrestReason NVARCHAR(255) NULL, BookingNumber NVARCHAR(255) NULL, ArrestDate DATETIME NULL, EndEffectiveDate DATETIME NULL
+GO
+-- The process actions of a case (ucProcessActionGrid, frmAddEditWarrant): a warrant type offered
+-- for court type CT, and the grid's columns (its field defaults).
+INSERT INTO tblProcessActionType (ProcessActionTypeCode, ProcessActionTypeDescription, ActiveProcess) VALUES ('WAR', 'Warrant', 1)
+GO
+INSERT INTO tblCourtTypeProcessActionType (CourtTypeID, ProcessActionTypeID) SELECT 1, ProcessActionTypeID FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'
+GO
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOrder, FieldVisible) VALUES
+    ('tblCaseProcessAction', 'ProcessActionTypeID', 'Type', 1, 1),
+    ('tblCaseProcessAction', 'OrderDate', 'Ordered', 2, 1),
+    ('tblCaseProcessAction', 'WarrantNumber', 'Warrant #', 3, 1)
+GO
+-- The seed court type's presentation: the case screen's tabs it shows, and the process action
+-- screen (frmAddEditWarrant) that reads its ActiveProcessFormat (blank: the standard one).
+INSERT INTO tblCourtTypePresentation (General, Parties, PartiesHistory, Charges, Dockets, Fees, Bonds, CaseNotes, Motions, Tasks, Evidence, ActiveProcessFormat, SentencingFormat, ChargeDetailsFormat) VALUES
+    (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, '', '', '')
+GO
+UPDATE tblCourtType SET CourtTypePresentationID = (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation) WHERE CourtTypeID = 1
+GO
