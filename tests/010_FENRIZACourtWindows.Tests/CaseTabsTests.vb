@@ -167,8 +167,14 @@ Public Class CaseTabsTests
             lHost.Show()
             OnDialog(Of frmAddEditWarrant)(Sub() ToolClick(lGrid, lGrid.Add, "toolClick"),
                                            Sub(f)
-                                               lShown = CourtFixture.MessagesOf(Sub() f.btnOk.PerformClick())
                                                Dim lTypeBox = CType(f.ucCaseProcessAction, ucCaseProcessAction).ttbProcessActionTypeID
+                                               ' The control binds its fields on its own timer.
+                                               For i As Integer = 1 To 100
+                                                   If lTypeBox.DataBindings.Count > 0 Then Exit For
+                                                   Threading.Thread.Sleep(20)
+                                                   Application.DoEvents()
+                                               Next
+                                               lShown = CourtFixture.MessagesOf(Sub() f.btnOk.PerformClick())
                                                lTypeBox.Value = lType.ProcessActionTypeID
                                                lTypeBox.DataBindings(0).WriteValue()
                                                f.btnOk.PerformClick()

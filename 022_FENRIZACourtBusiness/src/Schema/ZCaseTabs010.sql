@@ -1,8 +1,9 @@
 -- Seed rows that the case screen's fee tab (010: ucCaseFeesGrid, frmAddFees, frmManageWaives)
--- offers for the seed court type CT: two fees and a waive reason. Loaded after Court.sql.
-INSERT INTO tblFee (CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, FeeBaseAmount, Active, FeePaymentPriority) VALUES
-    (1, 'FINE', 'Fine', 'Fine', 100, 1, 1),
-    (1, 'COST', 'Court Cost', 'Court Cost', 50, 1, 2)
+-- offers for the seed court type CT: two fees and a waive reason. Named to load last, after the
+-- scripts that add the columns it fills.
+INSERT INTO tblFee (CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, FeeBaseAmount, Active) VALUES
+    (1, 'FINE', 'Fine', 'Fine', 100, 1),
+    (1, 'COST', 'Court Cost', 'Court Cost', 50, 1)
 GO
 INSERT INTO tblWaiveReason (Code, Description, Active, WaiveFee) VALUES ('IND', 'Indigent', 1, 1)
 GO
@@ -15,7 +16,15 @@ GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName = 'CASHBonds'
 GO
 -- The arrest on a process action (022 CaseTabs010/ProcessActionArrest.vb).
-ALTER TABLE tblCaseProcessAction ADD ArrestCaseNumber NVARCHAR(255) NULL, ArrestReason NVARCHAR(255) NULL, BookingNumber NVARCHAR(255) NULL, ArrestDate DATETIME NULL, EndEffectiveDate DATETIME NULL
+ALTER TABLE tblCaseProcessAction ADD ArrestCaseNumber NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseProcessAction ADD ArrestReason NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseProcessAction ADD BookingNumber NVARCHAR(255) NULL
+GO
+ALTER TABLE tblCaseProcessAction ADD ArrestDate DATETIME NULL
+GO
+ALTER TABLE tblCaseProcessAction ADD EndEffectiveDate DATETIME NULL
 GO
 -- The process actions of a case (ucProcessActionGrid, frmAddEditWarrant): a warrant type offered
 -- for court type CT, and the grid's columns (its field defaults).
@@ -28,10 +37,10 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOr
     ('tblCaseProcessAction', 'OrderDate', 'Ordered', 2, 1),
     ('tblCaseProcessAction', 'WarrantNumber', 'Warrant #', 3, 1)
 GO
--- The seed court type's presentation: the case screen's tabs it shows, and the process action
--- screen (frmAddEditWarrant) that reads its ActiveProcessFormat (blank: the standard one).
-INSERT INTO tblCourtTypePresentation (General, Parties, PartiesHistory, Charges, Dockets, Fees, Bonds, CaseNotes, Motions, Tasks, Evidence, ActiveProcessFormat, SentencingFormat, ChargeDetailsFormat) VALUES
-    (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, '', '', '')
+-- The seed court type's presentation: the case screen's tabs it shows; the process action screen
+-- (frmAddEditWarrant) reads its ActiveProcessFormat (none: the standard one).
+INSERT INTO tblCourtTypePresentation (General, Parties, PartiesHistory, Charges, Dockets, Fees, Bonds, CaseNotes, Motions, Tasks, Evidence) VALUES
+    (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1)
 GO
 UPDATE tblCourtType SET CourtTypePresentationID = (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation) WHERE CourtTypeID = 1
 GO
