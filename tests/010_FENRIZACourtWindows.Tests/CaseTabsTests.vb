@@ -187,4 +187,23 @@ Public Class CaseTabsTests
         Assert.Equal(lType.ProcessActionTypeID, lStored.CaseProcessActions.Single.ProcessActionTypeID)
     End Sub
 
+    ''' <summary>The fee tab's assessed totals: what is outstanding is each assessed fee less its payments and waives; an unassessed fee counts only in the overall totals.</summary>
+    <Fact>
+    Public Sub FeeTotalsAreTheAssessedFeesLessPaymentsAndWaives()
+        Dim lCase As cCase = NewCase()
+        For Each lCode As String In {"FINE", "COST", "FINE"}
+            lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.Cast(Of cFee).First(Function(f) f.FeeCode = lCode).FeeID).Assessed = lCase.CaseFees.Count < 3
+        Next
+        lCase.CaseFees(0).ApplyPayment(40D)
+        lCase.CaseFees.Save()
+        lCase.CaseFees.DeterminePreviewWaiveOrder()
+        lCase.CaseFees.DeterminePreview(1, 90D, False)
+        lCase.CaseFees.CommitNewWaives()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            Assert.Equal({"$150.00", "$40.00", "$90.00", "$20.00"}, {lGrid.lblTotalAssessedFee.Text, lGrid.lblTotalAssessedAmountPaid.Text, lGrid.lblTotalAssessedWaivedAmount.Text, lGrid.lblTotalAssessedAmountOutstanding.Text})
+            Assert.Equal({"$250.00", "$120.00"}, {lGrid.lblTotalFee.Text, lGrid.lblTotalAmountOutstanding.Text})
+        End Using
+    End Sub
+
 End Class

@@ -99,10 +99,6 @@ Namespace FENRIZA.Court.Business
             Return Me.Where(Function(f) f.Assessed)
         End Function
 
-        Private Function Restitution() As IEnumerable(Of cCaseFee)
-            Return Me.Where(Function(f) f.RestitutionID > 0)
-        End Function
-
         ''' <summary>What is outstanding on the fees (only those of pCaseFeeIDs when given), interest included.</summary>
         Public Function GetTotalAmountOutstanding(Optional ByVal pCaseFeeIDs As IEnumerable(Of Integer) = Nothing) As Decimal
             Return Me.Where(Function(f) pCaseFeeIDs Is Nothing OrElse pCaseFeeIDs.Contains(f.CaseFeeID)).Sum(Function(f) f.EffectiveAmountOutstanding)
@@ -145,28 +141,29 @@ Namespace FENRIZA.Court.Business
             Return Assessed.Sum(Function(f) f.WaivedAmount)
         End Function
 
+        ''' <summary>The fees' totals as the fee tab shows them: a restitution fee counts with this case's share.</summary>
         Public Function RestitutionGetTotalFees() As Decimal
-            Return Restitution.Sum(Function(f) f.RestitutionTotalFee)
+            Return Me.Sum(Function(f) If(f.RestitutionID > 0, f.RestitutionTotalFee, f.TotalFee))
         End Function
 
         Public Function RestitutionGetTotalAmountPaid() As Decimal
-            Return Restitution.Sum(Function(f) f.RestitutionAmountPaid)
+            Return Me.Sum(Function(f) If(f.RestitutionID > 0, f.RestitutionAmountPaid, f.AmountPaid))
         End Function
 
         Public Function RestitutionGetTotalAmountOutstanding() As Decimal
-            Return Restitution.Sum(Function(f) f.RestitutionAmountOutstanding)
+            Return Me.Sum(Function(f) If(f.RestitutionID > 0, f.RestitutionAmountOutstanding, f.AmountOutstanding))
         End Function
 
         Public Function RestitutionGetTotalAssessedFees() As Decimal
-            Return Restitution.Where(Function(f) f.Assessed).Sum(Function(f) f.RestitutionTotalFee)
+            Return Assessed.Sum(Function(f) If(f.RestitutionID > 0, f.RestitutionTotalFee, f.TotalFee))
         End Function
 
         Public Function RestitutionGetTotalAssessedAmountPaid() As Decimal
-            Return Restitution.Where(Function(f) f.Assessed).Sum(Function(f) f.RestitutionAmountPaid)
+            Return Assessed.Sum(Function(f) If(f.RestitutionID > 0, f.RestitutionAmountPaid, f.AmountPaid))
         End Function
 
         Public Function RestitutionGetTotalAssessedAmountOutstanding() As Decimal
-            Return Restitution.Where(Function(f) f.Assessed).Sum(Function(f) f.RestitutionAmountOutstanding)
+            Return Assessed.Sum(Function(f) If(f.RestitutionID > 0, f.RestitutionAmountOutstanding, f.AmountOutstanding))
         End Function
 
         ''' <summary>What is outstanding on the assessed fees of a payment plan.</summary>
