@@ -206,4 +206,42 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>The sentencing panel that the charge details show, bound once its timer has run.</summary>
+    Private Shared Function Sentencing(ByVal pCharge As cCaseCharge, ByVal pHost As Form) As ucCriminalSentencing
+        Dim lPanel As ucCriminalSentencing = CType(ControlService.GetSentencingControl("", pCharge), ucCriminalSentencing)
+        pHost.Controls.Add(lPanel)
+        pHost.Show()
+        For i As Integer = 1 To 100
+            If lPanel.txtMaxConfinementYears.DataBindings.Count > 0 Then Exit For
+            Threading.Thread.Sleep(20)
+            Application.DoEvents()
+        Next
+        Return lPanel
+    End Function
+
+    <Fact>
+    Public Sub SentenceEnteredOnAChargeIsStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCase.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lPanel As ucCriminalSentencing = Sentencing(lCharge, lHost)
+            lPanel.txtMaxConfinementYears.Text = "2"
+            lPanel.txtMaxConfinementYears.DataBindings(0).WriteValue()
+            lPanel.txtCommunityServiceHours.Text = ""
+            Dim lArgs As New System.ComponentModel.CancelEventArgs
+            Assert.Equal({"Incorrect Value: The value you have entered for CommunityServiceHours is not a money value." & vbLf & "Please correct this value." & vbLf},
+                         CourtFixture.MessagesOf(Sub() GetType(ucCriminalSentencing).GetMethod("txtCommunityServiceHours_Validating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lPanel, {lPanel.txtCommunityServiceHours, lArgs})))
+            Assert.True(lArgs.Cancel)
+            lCase.Save()
+        End Using
+        Dim lStored As New cCaseCharge(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCharge.CaseChargeID)
+        Assert.Equal(2, lStored.MaxConfinementYears)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Assert.Equal("2", Sentencing(lStored, lHost).txtMaxConfinementYears.Text)
+        End Using
+    End Sub
+
 End Class

@@ -44,3 +44,20 @@ INSERT INTO tblCourtTypePresentation (General, Parties, PartiesHistory, Charges,
 GO
 UPDATE tblCourtType SET CourtTypePresentationID = (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation) WHERE CourtTypeID = 1
 GO
+-- The sentence fields of a charge (022 CaseTabs010/ChargeSentence.vb).
+ALTER TABLE tblCaseCharge ADD CourtCostAmount DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseCharge ADD RestitutionAmountSentencing DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseCharge ADD TotalCourtCostsAndFine DECIMAL(18,2) NULL
+GO
+ALTER TABLE tblCaseCharge ADD FailureTermDays INT NULL
+GO
+ALTER TABLE tblCaseCharge ADD FailureTermCreditTimeServed INT NULL
+GO
+ALTER TABLE tblCaseCharge ADD GuidelinesWaived BIT NULL
+GO
+ALTER TABLE tblCaseCharge ADD LicenseReceivedByCourt BIT NULL
+GO
+ALTER TABLE tblCaseCharge ADD SentenceStatusCaseNumber NVARCHAR(255) NULL
+GO
