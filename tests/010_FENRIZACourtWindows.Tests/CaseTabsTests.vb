@@ -1,0 +1,247 @@
+' The case screen's tabs as frmCaseInformation builds them (CourtGlobal.CreateUserControlByName on
+' the case): fees added, assessed and waived, an appeal's record; and the rules they rest on.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class CaseTabsTests
+
+    Private Shared Function NewCase() As cCase
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        lCase.Save()
+        Return lCase
+    End Function
+
+    ''' <summary>Runs pAction on the first dialog of type T that shows while pOpen runs.</summary>
+    Private Shared Sub OnDialog(Of T As Form)(ByVal pOpen As Action, ByVal pAction As Action(Of T))
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lForm As T = Application.OpenForms.OfType(Of T).FirstOrDefault
+                                    If lForm Is Nothing OrElse Not lForm.Visible Then Exit Sub
+                                    lTimer.Stop()
+                                    pAction(lForm)
+                                End Sub
+        lTimer.Start()
+        Try
+            pOpen()
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>A tool of the control's tool strip clicked: Mono's PerformClick raises no ItemClicked.</summary>
+    Private Shared Sub ToolClick(ByVal pControl As Control, ByVal pItem As ToolStripItem, Optional ByVal pHandler As String = "utmMain_ToolClick")
+        pControl.GetType.GetMethod(pHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pItem.Owner, New ToolStripItemClickedEventArgs(pItem)})
+    End Sub
+
+    Private Shared Function Tab(Of T As Control)(ByVal pCase As cCase, ByVal pKey As String, ByVal pHost As Form) As T
+        Dim lControl As T = CType(CourtGlobal.CreateUserControlByName(pKey, CType(pCase, FENRIZA.SharedRemoting.FENRIZABaseClassItem)), T)
+        lControl.Dock = DockStyle.Fill
+        pHost.Controls.Add(lControl)
+        pHost.Show()
+        Return lControl
+    End Function
+
+    <Fact>
+    Public Sub FeesAddedAssessedAndWaivedAreStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            OnDialog(Of frmAddFees)(Sub() lGrid.mnuAddFees.DropDownItems("AddFee").PerformClick(),
+                                    Sub(f)
+                                        For r As Integer = 1 To f.fg.Rows.Count - 1
+                                            f.fg.Rows(r).Item(0) = True
+                                        Next
+                                        f.btnOK.PerformClick()
+                                    End Sub)
+            OnDialog(Of FENRIZA.Court.CourtControls.frmDueDateCalculator)(Sub() ToolClick(lGrid, lGrid.AssessFees), Sub(f) f.DialogResult = DialogResult.OK)
+            Assert.Equal({150D, 2}, {lCase.CaseFees.Where(Function(cf) cf.Assessed).Sum(Function(cf) cf.TotalFee), lCase.CaseFees.Count})
+
+            ' A waive of several fees needs its reason; with it, 120 is spread in payment order.
+            Dim lShown As New List(Of String)
+            OnDialog(Of frmManageWaives)(Sub() ToolClick(lGrid, lGrid.managewaives),
+                                         Sub(f)
+                                             f.radMultiple.Checked = True
+                                             f.txtWaiveAmount.Text = "120"
+                                             GetType(frmManageWaives).GetMethod("txtWaiveAmount_Validating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.txtWaiveAmount, New System.ComponentModel.CancelEventArgs})
+                                             lShown = CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick())
+                                             f.cboMultipleWaiveReason.SelectedIndex = 1
+                                             f.btnOK.PerformClick()
+                                         End Sub)
+            Assert.Equal({"Cannot Save Changes: The following problem(s) must be corrected before saving these changes:" & ChrW(10) & "Please choose a waive reason." & Environment.NewLine}, lShown)
+        End Using
+
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal({120D, 30D}, {lStored.CaseFees.Sum(Function(cf) cf.WaivedAmount), lStored.CaseFees.Sum(Function(cf) cf.AmountOutstanding)})
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = Tab(Of ucCaseFeesGrid)(lStored, "ucCaseFeesGrid", lHost)
+            Assert.Equal(2, Enumerable.Range(lGrid.fgFees.Rows.Fixed, lGrid.fgFees.Rows.Count - lGrid.fgFees.Rows.Fixed).Count(Function(r) TypeOf lGrid.fgFees.Rows(r).UserData Is cCaseFee))
+        End Using
+    End Sub
+
+    Private Shared Sub Edit(ByVal pControl As Control, ByVal pGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer, ByVal pValue As Object)
+        pGrid(pRow, pCol) = pValue
+        pControl.GetType.GetMethod(pGrid.Name & "_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pGrid, New C1.Win.C1FlexGrid.RowColEventArgs(pRow, pCol)})
+    End Sub
+
+    <Fact>
+    Public Sub AppealAddedWithItsRecordIsStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = Tab(Of ucAppeal)(lCase, "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            Edit(lTab, lTab.fgAppeal, 1, ucAppeal.enumfgCols.Type, "Civil")
+            Edit(lTab, lTab.fgAppeal, 1, ucAppeal.enumfgCols.CaseNumber, "A-" & lCase.CaseNumber)
+            lTab.utmAppeal.Tools("Record").PerformClick()
+            Dim lRecord As ucAppealRecord = lTab.Controls.Find("ucAppealRecord", True).OfType(Of ucAppealRecord).Single
+            lCase.Save()
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal("A-" & lCase.CaseNumber, lStored.Appeals.Single.AppealCaseNumber)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = Tab(Of ucAppeal)(lStored, "ucAppeal", lHost)
+            Assert.Equal("Civil", lTab.fgAppeal(1, ucAppeal.enumfgCols.Type))
+        End Using
+    End Sub
+
+    ''' <summary>Only a header's include and number boxes, date and text are edited, never in a read-only record, and an edit is written to its entry.</summary>
+    <Fact>
+    Public Sub AppealRecordEditsOnlyTheHeadersFieldsAndWritesThemToTheEntry()
+        Dim lAppeal As New cAppeal(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = NewCase().CaseID}
+        lAppeal.Save()
+        Using lHost As New Form, lRecord As New ucAppealRecord(lAppeal)
+            lHost.Controls.Add(lRecord)
+            lHost.Show()
+            lRecord.TheRecord.AddEntry(-1, Nothing, cIndexEntry.enumRecordEntryType.Header, False)
+            lRecord.TheRecord.AddEntry(0, Nothing, cIndexEntry.enumRecordEntryType.DocketEntry, False)
+            lRecord.fgEntry.Rows.Count = 3
+            For i As Integer = 0 To 1
+                lRecord.fgEntry.Rows(i + 1).UserData = lRecord.TheRecord.IndexEntries(i)
+            Next
+            Dim lCancelled = Function(pRow As Integer, pCol As Integer) As Boolean
+                                 Dim lArgs As New C1.Win.C1FlexGrid.RowColEventArgs(pRow, pCol)
+                                 GetType(ucAppealRecord).GetMethod("fgEntry_BeforeEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lRecord, {lRecord.fgEntry, lArgs})
+                                 Return lArgs.Cancel
+                             End Function
+            Assert.Equal({False, False, True, True, True}, {lCancelled(1, 5), lCancelled(1, 1), lCancelled(1, 6), lCancelled(1, 0), lCancelled(2, 5)})
+            Edit(lRecord, lRecord.fgEntry, 1, 5, "Notice of appeal")
+            Edit(lRecord, lRecord.fgEntry, 1, 1, False)
+            Assert.Equal({"Notice of appeal", "True"}, {lRecord.TheRecord.IndexEntries(0).Text, lRecord.TheRecord.IndexEntries(0).Hide.ToString})
+            lRecord.ReadOnly = True
+            Assert.True(lCancelled(1, 5))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BondStartedOnTheCaseIsStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = Tab(Of ucBondManagement)(lCase, "ucBondManagement", lHost)
+            ToolClick(lTab, lTab.btnStartNewBond)
+            Dim lBond As ucCaseBond = CType(GetType(ucBondManagement).GetProperty("_ucCaseBond", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lTab), ucCaseBond)
+            lBond.txtBondAmount.Text = "500"
+            lBond.txtBondAmount.DataBindings(0).WriteValue()
+            lCase.Save()
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal({"CASH", "500"}, {CourtGlobal.Globals.BondTypes(lStored.CaseBonds.Single.BondTypeID).BondTypeCode, lStored.CaseBonds.Single.BondAmount.ToString("0")})
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = Tab(Of ucBondManagement)(lStored, "ucBondManagement", lHost)
+            Assert.Same(lStored.CaseBonds.Single, lTab.fgCaseBonds(lTab.fgCaseBonds.Rows.Count - 1, 5))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProcessActionAddedNeedsItsTypeAndIsStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
+        Dim lShown As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As New ucProcessActionGrid(lCase.CaseProcessActions) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lGrid)
+            lHost.Show()
+            OnDialog(Of frmAddEditWarrant)(Sub() ToolClick(lGrid, lGrid.Add, "toolClick"),
+                                           Sub(f)
+                                               Dim lTypeBox = CType(f.ucCaseProcessAction, ucCaseProcessAction).ttbProcessActionTypeID
+                                               ' The control binds its fields on its own timer.
+                                               For i As Integer = 1 To 100
+                                                   If lTypeBox.DataBindings.Count > 0 Then Exit For
+                                                   Threading.Thread.Sleep(20)
+                                                   Application.DoEvents()
+                                               Next
+                                               lShown = CourtFixture.MessagesOf(Sub() f.btnOk.PerformClick())
+                                               lTypeBox.Value = lType.ProcessActionTypeID
+                                               lTypeBox.DataBindings(0).WriteValue()
+                                               f.btnOk.PerformClick()
+                                           End Sub)
+            Assert.Equal({"Type not Entered!: Please enter a ""Type"" before saving the active process."}, lShown)
+            Assert.Equal("Warrant", lGrid.fgProcessAction(lGrid.fgProcessAction.Rows.Fixed, "ProcessActionTypeID"))
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal(lType.ProcessActionTypeID, lStored.CaseProcessActions.Single.ProcessActionTypeID)
+    End Sub
+
+    ''' <summary>The fee tab's assessed totals: what is outstanding is each assessed fee less its payments and waives; an unassessed fee counts only in the overall totals.</summary>
+    <Fact>
+    Public Sub FeeTotalsAreTheAssessedFeesLessPaymentsAndWaives()
+        Dim lCase As cCase = NewCase()
+        For Each lCode As String In {"FINE", "COST", "FINE"}
+            lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.Cast(Of cFee).First(Function(f) f.FeeCode = lCode).FeeID).Assessed = lCase.CaseFees.Count < 3
+        Next
+        lCase.CaseFees(0).ApplyPayment(40D)
+        lCase.CaseFees.Save()
+        lCase.CaseFees.DeterminePreviewWaiveOrder()
+        lCase.CaseFees.DeterminePreview(1, 90D, False)
+        lCase.CaseFees.CommitNewWaives()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            Assert.Equal({"$150.00", "$40.00", "$90.00", "$20.00"}, {lGrid.lblTotalAssessedFee.Text, lGrid.lblTotalAssessedAmountPaid.Text, lGrid.lblTotalAssessedWaivedAmount.Text, lGrid.lblTotalAssessedAmountOutstanding.Text})
+            Assert.Equal({"$250.00", "$120.00"}, {lGrid.lblTotalFee.Text, lGrid.lblTotalAmountOutstanding.Text})
+        End Using
+    End Sub
+
+    ''' <summary>The sentencing panel that the charge details show, bound once its timer has run.</summary>
+    Private Shared Function Sentencing(ByVal pCharge As cCaseCharge, ByVal pHost As Form) As ucCriminalSentencing
+        Dim lPanel As ucCriminalSentencing = CType(ControlService.GetSentencingControl("", pCharge), ucCriminalSentencing)
+        pHost.Controls.Add(lPanel)
+        pHost.Show()
+        For i As Integer = 1 To 100
+            If lPanel.txtMaxConfinementYears.DataBindings.Count > 0 Then Exit For
+            Threading.Thread.Sleep(20)
+            Application.DoEvents()
+        Next
+        Return lPanel
+    End Function
+
+    <Fact>
+    Public Sub SentenceEnteredOnAChargeIsStoredAndShown()
+        Dim lCase As cCase = NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCase.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lPanel As ucCriminalSentencing = Sentencing(lCharge, lHost)
+            lPanel.txtMaxConfinementYears.Text = "2"
+            lPanel.txtMaxConfinementYears.DataBindings(0).WriteValue()
+            lPanel.txtCommunityServiceHours.Text = ""
+            Dim lArgs As New System.ComponentModel.CancelEventArgs
+            Assert.Equal({"Incorrect Value: The value you have entered for CommunityServiceHours is not a money value." & vbLf & "Please correct this value." & vbLf},
+                         CourtFixture.MessagesOf(Sub() GetType(ucCriminalSentencing).GetMethod("txtCommunityServiceHours_Validating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lPanel, {lPanel.txtCommunityServiceHours, lArgs})))
+            Assert.True(lArgs.Cancel)
+            lCase.Save()
+        End Using
+        Dim lStored As New cCaseCharge(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCharge.CaseChargeID)
+        Assert.Equal(2, lStored.MaxConfinementYears)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Assert.Equal("2", Sentencing(lStored, lHost).txtMaxConfinementYears.Text)
+        End Using
+    End Sub
+
+End Class
