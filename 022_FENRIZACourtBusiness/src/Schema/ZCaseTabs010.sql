@@ -37,12 +37,10 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOr
     ('tblCaseProcessAction', 'OrderDate', 'Ordered', 2, 1),
     ('tblCaseProcessAction', 'WarrantNumber', 'Warrant #', 3, 1)
 GO
--- The seed court type's presentation: the case screen's tabs it shows; the process action screen
--- (frmAddEditWarrant) reads its ActiveProcessFormat (none: the standard one).
-INSERT INTO tblCourtTypePresentation (General, Parties, PartiesHistory, Charges, Dockets, Fees, Bonds, CaseNotes, Motions, Tasks, Evidence) VALUES
-    (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1)
-GO
-UPDATE tblCourtType SET CourtTypePresentationID = (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation) WHERE CourtTypeID = 1
+-- The seed court type's presentation (CaseSearch010.sql): the further case screen tabs it shows; the
+-- process action screen (frmAddEditWarrant) reads its ActiveProcessFormat (none: the standard one).
+UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1
+WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeID = 1)
 GO
 -- The sentence fields of a charge (022 CaseTabs010/ChargeSentence.vb).
 ALTER TABLE tblCaseCharge ADD CourtCostAmount DECIMAL(18,2) NULL
