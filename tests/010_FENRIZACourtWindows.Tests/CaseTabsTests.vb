@@ -52,7 +52,7 @@ Public Class CaseTabsTests
             OnDialog(Of frmAddFees)(Sub() lGrid.mnuAddFees.DropDownItems("AddFee").PerformClick(),
                                     Sub(f)
                                         For r As Integer = 1 To f.fg.Rows.Count - 1
-                                            f.fg.Rows(r).Item(0) = True
+                                            f.fg.Rows(r).Item(0) = {"FINE", "COST"}.Contains(CStr(f.fg.Rows(r).Item(1)))
                                         Next
                                         f.btnOK.PerformClick()
                                     End Sub)

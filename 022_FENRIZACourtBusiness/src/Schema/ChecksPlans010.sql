@@ -2,9 +2,9 @@
 -- main program (010), reached from frmMain's Accounting menu (their menu rights are in Court.sql). Loaded after Court.sql.
 -- A defendant with two open cases whose fines are outstanding (payment plans, bonds), an agency
 -- owed its share of last month's payments (agency checks), and a bondsman's pending purchase of
--- bonds (issued bonds).
+-- bonds (issued bonds). The fine is Cashier010.sql's FINE.
 INSERT INTO tblFee (FeeType, Active, FeeBaseAmount, FeeCode, FeeDescription, FeeShortDescription, CourtTypeID, DisplayOrder) VALUES
-    (0, 1, 0, 'FINE', 'Fine', 'Fine', 1, 1), (0, 1, 0, 'AGYDISB', 'Agency Disbursement', 'Agency Disb', 1, 2), (0, 1, 0, 'BONDISSUE', 'Issued Bonds', 'Issued Bonds', 0, 3)
+    (0, 1, 0, 'AGYDISB', 'Agency Disbursement', 'Agency Disb', 1, 2), (0, 1, 0, 'BONDISSUE', 'Issued Bonds', 'Issued Bonds', 0, 3)
 GO
 INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES ('PLANDEF1', 'DEF', 1, GETDATE()), ('AGENCY1', 'AGENCY', 1, GETDATE()), ('AGENCY2', 'AGENCY', 1, GETDATE()), ('BONDSMAN1', 'BONDSMAN', 1, GETDATE())
 GO

@@ -1,10 +1,6 @@
 -- Seed rows that the case screen's fee tab (010: ucCaseFeesGrid, frmAddFees, frmManageWaives)
--- offers for the seed court type CT: two fees and a waive reason. Named to load last, after the
--- scripts that add the columns it fills.
-INSERT INTO tblFee (CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, FeeBaseAmount, Active) VALUES
-    (1, 'FINE', 'Fine', 'Fine', 100, 1),
-    (1, 'COST', 'Court Cost', 'Court Cost', 50, 1)
-GO
+-- offers for the seed court type CT: a waive reason beside the fees FINE and COST of Cashier010.sql.
+-- Named to load last, after the scripts that add the columns it fills.
 INSERT INTO tblWaiveReason (Code, Description, Active, WaiveFee) VALUES ('IND', 'Indigent', 1, 1)
 GO
 -- The bonds tab (ucBondManagement, ucCaseBond): a cash bond type, the case's default, and the
