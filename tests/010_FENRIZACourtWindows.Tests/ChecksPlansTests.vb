@@ -1,5 +1,5 @@
 ' The Accounting menu's checks, agency checks, payment plans, payoff and bond screens, on the rows
-' that 022's Schema/ChecksPlans010.sql seeds (two cases of a defendant with fines of 600 and 300,
+' that 022's Schema/Court.sql seeds (two cases of a defendant with fines of 600 and 300,
 ' last month's payments of 100 and 50 owed to two agencies, a bond forfeited ten days ago).
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Windows

@@ -1,5 +1,5 @@
 ' The columns of tblCitation, tblFHP, tblFieldDefault, tblStatute and tblCourtType that the civil and traffic citation entry (013)
-' keys, reads and checks; Schema/CivilTraffic.sql adds them to the tables.
+' keys, reads and checks; Schema/Court.sql adds them to the tables.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCitation

@@ -1,5 +1,5 @@
 ' E-filed entries' file types, evidence types by code or description, and a case's jail bookings
-' with their charges' statutes, for the main program's (010) screens; columns in Documents010.sql.
+' with their charges' statutes, for the main program's (010) screens; columns in Schema/Court.sql.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cEfileDocument

@@ -11,7 +11,6 @@ CREATE TABLE tblAbbreviation (
     Substitution NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblAccountingDate (
     AccountingDateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CloseByID INT NULL,
@@ -19,21 +18,18 @@ CREATE TABLE tblAccountingDate (
     AccountingDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblAction (
     ActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
     ActionKey NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblActionTask (
     ActionTaskID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RunQueryID INT NULL,
     ActionID INT NULL
 )
 GO
-
 CREATE TABLE tblAppeal (
     AppealID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AppealDispositionDate DATETIME NULL,
@@ -44,26 +40,26 @@ CREATE TABLE tblAppeal (
     CaseID INT NULL,
     PrimaryCase BIT NULL,
     AppealDisposition NVARCHAR(255) NULL,
-    HigherTribunal NVARCHAR(255) NULL
+    HigherTribunal NVARCHAR(255) NULL,
+    RecordXML NVARCHAR(MAX) NULL
 )
 GO
-
 CREATE TABLE tblAppealCase (
     AppealCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
-    AppealID INT NULL
+    AppealID INT NULL,
+    PrimaryCase BIT NULL
 )
 GO
-
 CREATE TABLE tblAppealParty (
     AppealPartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AppealID INT NULL,
     PartyID INT NULL,
     PartyType NVARCHAR(255) NULL,
-    Counter NVARCHAR(255) NULL
+    Counter NVARCHAR(255) NULL,
+    ParentAppealPartyID INT NULL
 )
 GO
-
 CREATE TABLE tblAppealRecordEntry (
     AppealRecordEntryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AppealID INT NULL,
@@ -72,7 +68,6 @@ CREATE TABLE tblAppealRecordEntry (
     EntryType INT NULL
 )
 GO
-
 CREATE TABLE tblApprovalLevel (
     ApprovalLevelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ApprovalLevelText NVARCHAR(MAX) NULL,
@@ -80,14 +75,13 @@ CREATE TABLE tblApprovalLevel (
     ApprovalLevelDescription NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblAttribute (
     AttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ObjectType NVARCHAR(255) NULL,
-    FieldName NVARCHAR(255) NULL
+    FieldName NVARCHAR(255) NULL,
+    FieldQuestion NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblAudit (
     AuditID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SourceTable NVARCHAR(255) NULL,
@@ -99,7 +93,6 @@ CREATE TABLE tblAudit (
     CreateByUserID INT NULL
 )
 GO
-
 CREATE TABLE tblAutoDisposition (
     AutoDispositionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FieldValue NVARCHAR(255) NULL,
@@ -107,10 +100,10 @@ CREATE TABLE tblAutoDisposition (
     CourtTypeID INT NULL,
     FieldName NVARCHAR(255) NULL,
     ConditionalCompare NVARCHAR(255) NULL,
-    Sequence INT NULL
+    Sequence INT NULL,
+    FieldTableName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblBatch (
     BatchID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CompleteDate DATETIME NULL,
@@ -134,16 +127,15 @@ CREATE TABLE tblBatch (
     CreateByUserID INT NULL
 )
 GO
-
 CREATE TABLE tblBondAction (
     BondActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PromptForActionDate BIT NULL,
     BondActionDescription NVARCHAR(255) NULL,
     UndoBondActionDescription NVARCHAR(255) NULL,
-    BondAction NVARCHAR(255) NULL
+    BondAction NVARCHAR(255) NULL,
+    UndoBondAction NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblBondStatus (
     BondStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EnumBondStatus INT NULL,
@@ -151,7 +143,6 @@ CREATE TABLE tblBondStatus (
     BondStatusDescription NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblBondStatusBondAction (
     BondStatusBondActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AllowAction BIT NULL,
@@ -160,7 +151,6 @@ CREATE TABLE tblBondStatusBondAction (
     BondTypeBondStatusID INT NULL
 )
 GO
-
 CREATE TABLE tblBondType (
     BondTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DefaultPostDateToIssueDate BIT NULL,
@@ -169,18 +159,36 @@ CREATE TABLE tblBondType (
     DefaultIssueDate BIT NULL,
     RequireChargeLink BIT NULL,
     SuretyBondBehavior BIT NULL,
-    BondTypeCode NVARCHAR(255) NULL
+    BondTypeCode NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    SequenceNumberID INT NULL,
+    HoldFeeID INT NULL,
+    PaymentTypeID INT NULL,
+    PostDocketCodeID INT NULL,
+    RequireCourtEvent BIT NULL,
+    RequireDefendantInfoToPost BIT NULL,
+    RequireDepositorParty BIT NULL,
+    RequireIssuedDate BIT NULL,
+    RequirePayFeesOnRelease BIT NULL,
+    RequireChargesDisposedToRelease BIT NULL,
+    PropmptForReceiptOnRelease BIT NULL,
+    ShowInsuranceInfo BIT NULL,
+    UseForFeesFines BIT NULL,
+    WarnIfBookingNumberNotFound BIT NULL,
+    ShowOriginalCase BIT NULL,
+    SavePayEstreatureTransaction BIT NULL,
+    DefaultInCase BIT NULL,
+    DefaultOutOfCase BIT NULL
 )
 GO
-
 CREATE TABLE tblBreach (
     BreachID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     BreachText NVARCHAR(MAX) NULL,
     BreachCode NVARCHAR(255) NULL,
-    Active BIT NULL
+    Active BIT NULL,
+    PartyID INT NULL
 )
 GO
-
 CREATE TABLE tblCase (
     CaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
@@ -223,16 +231,41 @@ CREATE TABLE tblCase (
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
     ModifyByUserID INT NULL,
-    CourtDocketManagerID INT NULL
+    CourtDocketManagerID INT NULL,
+    TotalCase BIT NULL,
+    ParentProbationCaseID INT NULL,
+    ParentProbationCaseChargeID INT NULL,
+    CustodyLocationCode NVARCHAR(255) NULL,
+    NeedToDisburseFunds BIT NULL,
+    NeedToDisburseGarnishmentFunds BIT NULL,
+    SchoolElection NVARCHAR(255) NULL,
+    ReOpenDate DATETIME NULL,
+    ReOpenReason NVARCHAR(255) NULL,
+    ReOpenCloseDate DATETIME NULL,
+    JudgeAssignReason NVARCHAR(255) NULL,
+    BookingNumber NVARCHAR(255) NULL,
+    LowerTribunalCaseNumber NVARCHAR(255) NULL,
+    Remark NVARCHAR(MAX) NULL,
+    SchoolElectionDate DATETIME NULL,
+    ProbationStartDate DATETIME NULL,
+    CaseStyleEdited BIT NULL,
+    OfficerID INT NULL,
+    Contested BIT NULL,
+    Jury BIT NULL,
+    ClaimAmount DECIMAL(18,2) NULL,
+    PIAFormsSentDate DATETIME NULL,
+    PIACallDate DATETIME NULL,
+    ProbationEndDate DATETIME NULL,
+    WaiveSpeedyTrial BIT NULL,
+    D6ClearanceFormPrinted BIT NULL,
+    ExcludeFromBCCS BIT NULL
 )
 GO
-
 CREATE TABLE tblCaseAdditionalField (
     CaseAdditionalFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseAlert (
     CaseAlertID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active BIT NULL,
@@ -246,14 +279,13 @@ CREATE TABLE tblCaseAlert (
     CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseBankruptcy (
     CaseBankruptcyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     BankruptcyFileDate DATETIME NULL,
-    BankruptcyReliefOfStayDate DATETIME NULL
+    BankruptcyReliefOfStayDate DATETIME NULL,
+    CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseBond (
     CaseBondID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     BondAmountPaid DECIMAL(18,2) NULL,
@@ -299,30 +331,51 @@ CREATE TABLE tblCaseBond (
     AssignedToCountry NVARCHAR(255) NULL,
     DepositorCountry NVARCHAR(255) NULL,
     CurrentBondStatusID INT NULL,
-    InsurerPartyID INT NULL
+    InsurerPartyID INT NULL,
+    OriginalCaseNumber NVARCHAR(255) NULL,
+    OriginalCharge NVARCHAR(255) NULL,
+    PostCaseDocketID INT NULL,
+    PaymentTypeID INT NULL,
+    RevokeDate DATETIME NULL,
+    SurrenderDate DATETIME NULL,
+    JudgmentDate DATETIME NULL,
+    ForfeitBondFeeID INT NULL,
+    ForfeitTransactionID INT NULL,
+    DefendantAddress1 NVARCHAR(255) NULL,
+    DefendantAddress2 NVARCHAR(255) NULL,
+    DefendantCity NVARCHAR(255) NULL,
+    DefendantState NVARCHAR(255) NULL,
+    DefendantZip NVARCHAR(255) NULL,
+    DefendantCountry NVARCHAR(255) NULL,
+    BondAmountReleased DECIMAL(18,2) NULL,
+    MotionToSetAsideAmount DECIMAL(18,2) NULL,
+    MotionToSetAsideDate DATETIME NULL,
+    DepositorName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseBondActionTaken (
     CaseBondActionTakenID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    UndoDate DATETIME NULL
+    UndoDate DATETIME NULL,
+    CaseBondID INT NULL,
+    BondActionID INT NULL,
+    ActionDate DATETIME NULL,
+    ClerkLogin NVARCHAR(255) NULL,
+    UndoClerkLogin NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseBondActionTakenTransaction (
     CaseBondActionTakenTransactionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CheckID INT NULL,
-    CaseBondActionTakenID INT NULL
+    CaseBondActionTakenID INT NULL,
+    TransactionID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseBondHistory (
     CaseBondHistoryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ActionDate DATETIME NULL,
     ClerkLogin NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseCharge (
     CaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ChargePhase NVARCHAR(255) NULL,
@@ -443,41 +496,144 @@ CREATE TABLE tblCaseCharge (
     LicenseRestrictedCode NVARCHAR(255) NULL,
     CountyOfSupervision NVARCHAR(255) NULL,
     SetBondAmount DECIMAL(18,2) NULL,
-    ProsecutorFinalAction NVARCHAR(255) NULL
+    ProsecutorFinalAction NVARCHAR(255) NULL,
+    ProbationLengthCode NVARCHAR(255) NULL,
+    ProbationTypeCode NVARCHAR(255) NULL,
+    MaxConfinementCode NVARCHAR(255) NULL,
+    MinConfinementCode NVARCHAR(255) NULL,
+    ConfinementTypeCode NVARCHAR(255) NULL,
+    CreditTimeServedCode NVARCHAR(255) NULL,
+    DLActionCode NVARCHAR(255) NULL,
+    LicenseSuspendedCode NVARCHAR(255) NULL,
+    RequiredBy DATETIME NULL,
+    ProsecutorFileDate DATETIME NULL,
+    CreateDate DATETIME NULL,
+    ModifyDate DATETIME NULL,
+    IDISchool BIT NULL,
+    ChildRestraintSchool BIT NULL,
+    DLReExam BIT NULL,
+    CourtStatuteModifiedReason NVARCHAR(255) NULL,
+    ProsecutorGeneralOffenseCharacter NVARCHAR(255) NULL,
+    ProbationStartDate DATETIME NULL,
+    ProbationEndDate DATETIME NULL,
+    DLSuspensionStartDate DATETIME NULL,
+    DLSuspensionEndDate DATETIME NULL,
+    CourtFinalPleaEnteredDate DATETIME NULL,
+    OBTSCreditTimeServedHours INT NULL,
+    DoNotDisplay BIT NULL,
+    ProsecutorDefermentType NVARCHAR(255) NULL,
+    ImpoundmentOwnerID INT NULL,
+    ImpoundmentLienHolderID INT NULL,
+    CourtChargeWeapons NVARCHAR(255) NULL,
+    InitialChargeWeapons NVARCHAR(255) NULL,
+    ProsecutorChargeWeapons NVARCHAR(255) NULL,
+    SentenceStatus INT NULL,
+    SentenceStatusChargeCount INT NULL,
+    InitialStatuteDescription NVARCHAR(255) NULL,
+    CourtCostAmount DECIMAL(18,2) NULL,
+    RestitutionAmountSentencing DECIMAL(18,2) NULL,
+    TotalCourtCostsAndFine DECIMAL(18,2) NULL,
+    FailureTermDays INT NULL,
+    FailureTermCreditTimeServed INT NULL,
+    GuidelinesWaived BIT NULL,
+    LicenseReceivedByCourt BIT NULL,
+    SentenceStatusCaseNumber NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeProbationCondition (
     CaseChargeProbationConditionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ProbationConditionCode NVARCHAR(255) NULL,
     CaseChargeID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeProbationDosage (
     CaseChargeProbationDosageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     InterventionDate DATETIME NULL,
     InterventionType NVARCHAR(255) NULL,
     InterventionStatus NVARCHAR(255) NULL,
-    Hours INT NULL
+    Hours INT NULL,
+    CaseChargeID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeProbationSanction (
     CaseChargeProbationSanctionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ProbationOfficerID INT NULL,
     IncentiveDate DATETIME NULL,
     SanctionDate DATETIME NULL,
-    Notes NVARCHAR(MAX) NULL
-)
-GO
-
-CREATE TABLE tblCaseChargeRecommendation (
-    CaseChargeRecommendationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Notes NVARCHAR(MAX) NULL,
     CaseChargeID INT NULL
 )
 GO
-
+CREATE TABLE tblCaseChargeRecommendation (
+    CaseChargeRecommendationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseChargeID INT NULL,
+    Active BIT NULL,
+    CourtActionTaken NVARCHAR(255) NULL,
+    FineAmount DECIMAL(18,2) NULL,
+    CostOfSupervisionRate DECIMAL(18,2) NULL,
+    CommunityServiceHours INT NULL,
+    CountyOfSupervision NVARCHAR(255) NULL,
+    SentenceNotes NVARCHAR(MAX) NULL,
+    RequiredBy DATETIME NULL,
+    ProbationLengthYears INT NULL,
+    ProbationLengthMonths INT NULL,
+    ProbationLengthDays INT NULL,
+    ProbationLengthCode NVARCHAR(255) NULL,
+    ProbationTypeCode NVARCHAR(255) NULL,
+    MaxConfinementYears INT NULL,
+    MaxConfinementMonths INT NULL,
+    MaxConfinementDays INT NULL,
+    MaxConfinementCode NVARCHAR(255) NULL,
+    ConfinementTypeCode NVARCHAR(255) NULL,
+    MinConfinementYears INT NULL,
+    MinConfinementMonths INT NULL,
+    MinConfinementDays INT NULL,
+    MinConfinementCode NVARCHAR(255) NULL,
+    SuspendConfinementYears INT NULL,
+    SuspendConfinementMonths INT NULL,
+    SuspendConfinementDays INT NULL,
+    CreditTimeServedYears INT NULL,
+    CreditTimeServedMonths INT NULL,
+    CreditTimeServedDays INT NULL,
+    CreditTimeServedCode NVARCHAR(255) NULL,
+    DrugTraffickingTermYears INT NULL,
+    DrugTraffickingTermMonths INT NULL,
+    DrugTraffickingTermDays INT NULL,
+    CommunityControlYears INT NULL,
+    CommunityControlMonths INT NULL,
+    CommunityControlDays INT NULL,
+    LicenseSuspendedYears INT NULL,
+    LicenseSuspendedMonths INT NULL,
+    LicenseSuspendedDays INT NULL,
+    LicenseSuspendedCode NVARCHAR(255) NULL,
+    DLActionCode NVARCHAR(255) NULL,
+    LicenseRestrictedYears INT NULL,
+    LicenseRestrictedMonths INT NULL,
+    LicenseRestrictedDays INT NULL,
+    LicenseRestrictedCode NVARCHAR(255) NULL,
+    SentencingSchoolHours INT NULL,
+    BDISchoolSelected BIT NULL,
+    BDISchoolHours INT NULL,
+    ADISchoolSelected BIT NULL,
+    ADISchoolHours INT NULL,
+    VictimImpactPanelSelected BIT NULL,
+    IDISchool BIT NULL,
+    ChildRestraintSchool BIT NULL,
+    DLReExam BIT NULL,
+    SentenceProvision1 NVARCHAR(255) NULL,
+    SentenceProvision2 NVARCHAR(255) NULL,
+    SentenceProvision3 NVARCHAR(255) NULL,
+    SentenceProvision4 NVARCHAR(255) NULL,
+    SentenceProvision5 NVARCHAR(255) NULL,
+    SpecialSentenceProvision1 NVARCHAR(255) NULL,
+    SpecialSentenceProvision2 NVARCHAR(255) NULL,
+    SpecialSentenceProvision3 NVARCHAR(255) NULL,
+    SpecialSentenceProvision4 NVARCHAR(255) NULL,
+    SpecialSentenceProvision5 NVARCHAR(255) NULL,
+    SpecialSentenceProvision6 NVARCHAR(255) NULL,
+    SpecialSentenceProvision7 NVARCHAR(255) NULL
+)
+GO
 CREATE TABLE tblCaseChargeSentence (
     CaseChargeSentenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SentenceImposedDate DATETIME NULL,
@@ -498,16 +654,54 @@ CREATE TABLE tblCaseChargeSentence (
     SentenceProvision3 NVARCHAR(255) NULL,
     SentenceProvision4 NVARCHAR(255) NULL,
     SentenceProvision5 NVARCHAR(255) NULL,
-    CaseChargeID INT NULL
+    CaseChargeID INT NULL,
+    CommunityControlDays INT NULL,
+    CommunityControlMonths INT NULL,
+    CommunityControlYears INT NULL,
+    MaxConfinementCode NVARCHAR(255) NULL,
+    MaxConfinementDays INT NULL,
+    MaxConfinementMonths INT NULL,
+    MaxConfinementYears INT NULL,
+    MinConfinementCode NVARCHAR(255) NULL,
+    MinConfinementDays INT NULL,
+    MinConfinementMonths INT NULL,
+    MinConfinementYears INT NULL,
+    CreditTimeServedCode NVARCHAR(255) NULL,
+    CreditTimeServedDays INT NULL,
+    CreditTimeServedMonths INT NULL,
+    CreditTimeServedYears INT NULL,
+    LicenseRestrictedCode NVARCHAR(255) NULL,
+    LicenseRestrictedDays INT NULL,
+    LicenseRestrictedMonths INT NULL,
+    LicenseRestrictedYears INT NULL,
+    LicenseSuspendedCode NVARCHAR(255) NULL,
+    LicenseSuspendedDays INT NULL,
+    LicenseSuspendedMonths INT NULL,
+    LicenseSuspendedYears INT NULL,
+    DrugTraffickingTermDays INT NULL,
+    DrugTraffickingTermMonths INT NULL,
+    DrugTraffickingTermYears INT NULL,
+    ProbationLengthCode NVARCHAR(255) NULL,
+    ProbationLengthDays INT NULL,
+    ProbationLengthMonths INT NULL,
+    ProbationLengthYears INT NULL,
+    SuspendConfinementDays INT NULL,
+    SuspendConfinementMonths INT NULL,
+    SuspendConfinementYears INT NULL,
+    CommunityServiceHours INT NULL,
+    CostOfSupervisionRate DECIMAL(18,2) NULL,
+    CountyOfSupervision INT NULL,
+    ProbationTypeCode NVARCHAR(255) NULL,
+    SentenceAction NVARCHAR(255) NULL,
+    ConfinementTypeCode NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeSentenceProbationCondition (
     CaseChargeSentenceProbationConditionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ProbationConditionCode NVARCHAR(255) NULL
+    ProbationConditionCode NVARCHAR(255) NULL,
+    CaseChargeSentenceID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeSentenceProvision (
     CaseChargeSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SentenceProvision NVARCHAR(255) NULL,
@@ -515,19 +709,18 @@ CREATE TABLE tblCaseChargeSentenceProvision (
     CaseChargeID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeSentenceSentenceProvision (
     CaseChargeSentenceSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    SentenceProvision NVARCHAR(255) NULL
+    SentenceProvision NVARCHAR(255) NULL,
+    CaseChargeSentenceID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeSentenceSpecialSentenceProvision (
     CaseChargeSentenceSpecialSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    SpecialSentenceProvision NVARCHAR(255) NULL
+    SpecialSentenceProvision NVARCHAR(255) NULL,
+    CaseChargeSentenceID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeSentenceStatus (
     CaseChargeSentenceStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SentenceStatusType NVARCHAR(255) NULL,
@@ -539,7 +732,6 @@ CREATE TABLE tblCaseChargeSentenceStatus (
     CaseChargeID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseChargeSpecialSentenceProvision (
     CaseChargeSpecialSentenceProvisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SpecialSentenceProvision NVARCHAR(255) NULL,
@@ -547,7 +739,6 @@ CREATE TABLE tblCaseChargeSpecialSentenceProvision (
     CaseChargeID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseCompliance (
     CaseComplianceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseChargeID INT NULL,
@@ -567,10 +758,10 @@ CREATE TABLE tblCaseCompliance (
     AssignedToPartyID INT NULL,
     CreateByUserID INT NULL,
     CreateDate DATETIME NULL,
-    RequiredUnits NVARCHAR(255) NULL
+    RequiredUnits NVARCHAR(255) NULL,
+    ComplianceType NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseComplianceRequiredAmount (
     CaseComplianceRequiredAmountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ReceivedDate DATETIME NULL,
@@ -581,16 +772,15 @@ CREATE TABLE tblCaseComplianceRequiredAmount (
     CaseComplianceID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseCure (
     CaseCureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
     EntityType NVARCHAR(255) NULL,
     IntentToCureDate DATETIME NULL,
-    FundsReceived BIT NULL
+    FundsReceived BIT NULL,
+    CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseDocket (
     CaseDocketID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     BatchMode INT NULL,
@@ -638,19 +828,20 @@ CREATE TABLE tblCaseDocket (
     ActionFinalizedByUserID INT NULL,
     ActionFinalizedDate DATETIME NULL,
     DocumentActionDate DATETIME NULL,
-    QueryID INT NULL
+    QueryID INT NULL,
+    DocumentAction INT NULL,
+    VORRequestedEmail NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseDocumentService (
     CaseDocumentServiceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseEmailDocumentID INT NULL,
     CaseEmailID INT NULL,
     CaseDocketID INT NULL,
-    EmailAddress NVARCHAR(255) NULL
+    EmailAddress NVARCHAR(255) NULL,
+    ToEmailAddress NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseEmail (
     CaseEmailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     UID INT NULL,
@@ -664,16 +855,17 @@ CREATE TABLE tblCaseEmail (
     CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblCaseEmailDocument (
     CaseEmailDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseDocketID INT NULL,
     DocketNumber NVARCHAR(255) NULL,
     CaseEmailUID INT NULL,
-    CaseID INT NULL
+    CaseID INT NULL,
+    DocumentName NVARCHAR(255) NULL,
+    DocumentPath NVARCHAR(MAX) NULL,
+    IsServiceable BIT NULL
 )
 GO
-
 CREATE TABLE tblCaseEvent (
     CaseEventID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EventID INT NULL,
@@ -706,14 +898,12 @@ CREATE TABLE tblCaseEvent (
     NoticeMailedTo NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseEventCaseParty (
     CaseEventCasePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CasePartyID INT NULL,
     CaseEventID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseEvidence (
     CaseEvidenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EvidenceID INT NULL,
@@ -726,10 +916,10 @@ CREATE TABLE tblCaseEvidence (
     Exhibit NVARCHAR(255) NULL,
     ExhibitID INT NULL,
     Description NVARCHAR(255) NULL,
-    Comment NVARCHAR(MAX) NULL
+    Comment NVARCHAR(MAX) NULL,
+    Admitted BIT NULL
 )
 GO
-
 CREATE TABLE tblCaseFee (
     CaseFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FeeID INT NULL,
@@ -763,10 +953,15 @@ CREATE TABLE tblCaseFee (
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
-    ModifyByUserID INT NULL
+    ModifyByUserID INT NULL,
+    InterestAccrued DECIMAL(18,2) NULL,
+    InterestPaid DECIMAL(18,2) NULL,
+    InterestAccruedDate DATETIME NULL,
+    ParentCaseFeeID INT NULL,
+    CheckID INT NULL,
+    DepositFee BIT NULL
 )
 GO
-
 CREATE TABLE tblCaseFeeDisbursement (
     CaseFeeDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     GLDescription NVARCHAR(255) NULL,
@@ -781,23 +976,29 @@ CREATE TABLE tblCaseFeeDisbursement (
     WaivedReason NVARCHAR(255) NULL,
     WaivedByID INT NULL,
     WaivedDate DATETIME NULL,
-    CaseFeeID INT NULL
+    CaseFeeID INT NULL,
+    FeeDisbursementType INT NULL,
+    MasterGLID INT NULL,
+    InactivePerStatuteFeeChange DATETIME NULL,
+    PaymentPriority INT NULL
 )
 GO
-
 CREATE TABLE tblCaseFeeInterest (
     CaseFeeInterestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseFeeID INT NULL
+    CaseFeeID INT NULL,
+    CaseLienID INT NULL,
+    InterestTypeID INT NULL,
+    PercentageRate DECIMAL(18,6) NULL,
+    InterestStartDate DATETIME NULL,
+    Suspend BIT NULL
 )
 GO
-
 CREATE TABLE tblCaseFeeInterestDisbursement (
     CaseFeeInterestDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseFeeDisbursementID INT NULL,
     CaseFeeInterestID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseFeeWaive (
     CaseFeeWaiveID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     WaiveReasonID INT NULL,
@@ -807,10 +1008,10 @@ CREATE TABLE tblCaseFeeWaive (
     UnWaiveByPartyID INT NULL,
     WaiveAmount DECIMAL(18,2) NULL,
     WaiveInterest BIT NULL,
-    CaseFeeID INT NULL
+    CaseFeeID INT NULL,
+    CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblCaseFeeWaiveDisbursement (
     CaseFeeWaiveDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseFeeDisbursementID INT NULL,
@@ -818,13 +1019,11 @@ CREATE TABLE tblCaseFeeWaiveDisbursement (
     CaseFeeWaiveID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseFileLocation (
     CaseFileLocationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     LocationDescription NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseFileTrail (
     CaseFileTrailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CreateDate DATETIME NULL,
@@ -832,10 +1031,10 @@ CREATE TABLE tblCaseFileTrail (
     ToLocation NVARCHAR(255) NULL,
     Comment NVARCHAR(MAX) NULL,
     CaseID INT NULL,
-    CreateByUserID INT NULL
+    CreateByUserID INT NULL,
+    Volume NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseForeclosure (
     CaseForeclosureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -848,17 +1047,17 @@ CREATE TABLE tblCaseForeclosure (
     PublisherPartyID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseHoldingAccount (
     CaseHoldingAccountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     MasterGLID INT NULL,
     AmountToUse NVARCHAR(255) NULL,
     DisbursementsToDrawFrom NVARCHAR(255) NULL,
     CaseNumber NVARCHAR(255) NULL,
-    CaseID INT NULL
+    CaseID INT NULL,
+    TotalAmount DECIMAL(18,2) NULL,
+    AmountInPendingChecks DECIMAL(18,2) NULL
 )
 GO
-
 CREATE TABLE tblCaseJudgeAssignmentHistory (
     CaseJudgeAssignmentHistoryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -875,13 +1074,20 @@ CREATE TABLE tblCaseJudgeAssignmentHistory (
     UnassignedComment NVARCHAR(MAX) NULL
 )
 GO
-
 CREATE TABLE tblCaseLien (
     CaseLienID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    SatisfyDate DATETIME NULL
+    SatisfyDate DATETIME NULL,
+    InterestStartDate DATETIME NULL,
+    LienDate DATETIME NULL,
+    VacatedDate DATETIME NULL,
+    LienPercentage DECIMAL(18,2) NULL,
+    CaseID INT NULL,
+    InterestTypeID INT NULL,
+    Description NVARCHAR(255) NULL,
+    LienAmount DECIMAL(18,2) NULL,
+    CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblCaseLienCaseFee (
     CaseLienCaseFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseFeeID INT NULL,
@@ -889,20 +1095,18 @@ CREATE TABLE tblCaseLienCaseFee (
     CaseLienID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseListPartyTracker (
     CaseListPartyTrackerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     QueryID INT NULL,
-    PartyID INT NULL
+    PartyID INT NULL,
+    CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseMarriage (
     CaseMarriageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseMotion (
     CaseMotionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Conditions NVARCHAR(255) NULL,
@@ -915,17 +1119,17 @@ CREATE TABLE tblCaseMotion (
     MotionResultDescription NVARCHAR(255) NULL,
     CaseEventICPDescription NVARCHAR(255) NULL,
     Comment NVARCHAR(MAX) NULL,
-    CaseID INT NULL
+    CaseID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblCaseMotionCaseCharge (
     CaseMotionCaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseChargeID INT NULL,
     CaseMotionID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseNote (
     CaseNoteID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PrivateNote INT NULL,
@@ -940,13 +1144,14 @@ CREATE TABLE tblCaseNote (
     CourtTypePresentationID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseNoteDocument (
     CaseNoteDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseNoteID INT NULL
+    CaseNoteID INT NULL,
+    IsUserUploaded BIT NULL,
+    DocumentPath NVARCHAR(255) NULL,
+    DocumentName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseNotification (
     CaseNotificationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     NotificationSentDate DATETIME NULL,
@@ -957,13 +1162,18 @@ CREATE TABLE tblCaseNotification (
     NotificationType NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseParcel (
     CaseParcelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CaseID INT NULL
+    CaseID INT NULL,
+    PropertyAddress1 NVARCHAR(255) NULL,
+    PropertyAddress2 NVARCHAR(255) NULL,
+    PropertyCity NVARCHAR(255) NULL,
+    PropertyState NVARCHAR(255) NULL,
+    PropertyZip NVARCHAR(255) NULL,
+    LegalDescription NVARCHAR(MAX) NULL,
+    CountyID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseParty (
     CasePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
@@ -1002,10 +1212,13 @@ CREATE TABLE tblCaseParty (
     ParentCasePartyID INT NULL,
     ModifyDate DATETIME NULL,
     ModifyByUserID INT NULL,
-    CreateByUserID INT NULL
+    CreateByUserID INT NULL,
+    ExaminingDoctorPartyID INT NULL,
+    ExaminingPsychiatristPartyID INT NULL,
+    ExaminingNeutralPartyPartyID INT NULL,
+    PartyAlertCode NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCasePartyAddress (
     CasePartyAddressID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ModifyDate DATETIME NULL,
@@ -1014,20 +1227,19 @@ CREATE TABLE tblCasePartyAddress (
     PartyAddressID INT NULL
 )
 GO
-
 CREATE TABLE tblCasePartyAlert (
     CasePartyAlertID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyAlertCode NVARCHAR(255) NULL,
     CasePartyID INT NULL
 )
 GO
-
 CREATE TABLE tblCasePartyAttribute (
     CasePartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CasePartyID INT NULL
+    CasePartyID INT NULL,
+    AttributeID INT NULL,
+    AttributeValue NVARCHAR(MAX) NULL
 )
 GO
-
 CREATE TABLE tblCasePartyEmailAddress (
     CasePartyEmailAddressID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EmailAddress NVARCHAR(255) NULL,
@@ -1040,7 +1252,6 @@ CREATE TABLE tblCasePartyEmailAddress (
     CasePartyID INT NULL
 )
 GO
-
 CREATE TABLE tblCasePartyRelationship (
     CasePartyRelationshipID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DispositionCode NVARCHAR(255) NULL,
@@ -1057,7 +1268,6 @@ CREATE TABLE tblCasePartyRelationship (
     AllowEditing BIT NULL
 )
 GO
-
 CREATE TABLE tblCasePartyType (
     CasePartyTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SpecialUseCode NVARCHAR(255) NULL,
@@ -1084,37 +1294,35 @@ CREATE TABLE tblCasePartyType (
     CasePartyType NVARCHAR(255) NULL,
     ShowActiveProcessAlert BIT NULL,
     ShowCasePartyAttributes BIT NULL,
-    DisposeRelatedParties BIT NULL
+    DisposeRelatedParties BIT NULL,
+    AllowRestitution BIT NULL,
+    Required BIT NULL
 )
 GO
-
 CREATE TABLE tblCasePetition (
     CasePetitionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PetitionDate DATETIME NULL,
-    PetitionType NVARCHAR(255) NULL
+    PetitionType NVARCHAR(255) NULL,
+    CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCasePetitionAttribute (
     CasePetitionAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CasePetitionID INT NULL
 )
 GO
-
 CREATE TABLE tblCasePetitionCaseDocket (
     CasePetitionCaseDocketID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseDocketID INT NULL,
     CasePetitionID INT NULL
 )
 GO
-
 CREATE TABLE tblCasePetitionCaseProcessAction (
     CasePetitionCaseProcessActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseProcessActionID INT NULL,
     CasePetitionID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseProcessAction (
     CaseProcessActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyJudgeID INT NULL,
@@ -1144,10 +1352,14 @@ CREATE TABLE tblCaseProcessAction (
     OriginatingCaseNumber NVARCHAR(255) NULL,
     ArrestPartyAgencyID INT NULL,
     ModifyByUserID INT NULL,
-    ModifyDate DATETIME NULL
+    ModifyDate DATETIME NULL,
+    ArrestCaseNumber NVARCHAR(255) NULL,
+    ArrestReason NVARCHAR(255) NULL,
+    BookingNumber NVARCHAR(255) NULL,
+    ArrestDate DATETIME NULL,
+    EndEffectiveDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblCaseProcessActionCaseCharge (
     CaseProcessActionCaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     BondAmount DECIMAL(18,2) NULL,
@@ -1157,7 +1369,6 @@ CREATE TABLE tblCaseProcessActionCaseCharge (
     CaseProcessActionID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseProgram (
     CaseProgramID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ProgramType NVARCHAR(255) NULL,
@@ -1169,24 +1380,24 @@ CREATE TABLE tblCaseProgram (
     AssignedToPartyID INT NULL,
     ProgramTypeDescription NVARCHAR(255) NULL,
     AssignedToPartyDisplayName NVARCHAR(255) NULL,
-    CompletedByDisplayName NVARCHAR(255) NULL
+    CompletedByDisplayName NVARCHAR(255) NULL,
+    CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCasePsi (
     CasePsiID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     InterviewerPartyID INT NULL,
     PsiCategory NVARCHAR(255) NULL,
     InterviewDate DATETIME NULL,
-    Consent NVARCHAR(255) NULL
+    Consent NVARCHAR(255) NULL,
+    PSIDocumentsFolder NVARCHAR(255) NULL,
+    CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCasePublication (
     CasePublicationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
 )
 GO
-
 CREATE TABLE tblCaseRearrest (
     CaseRearrestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseReopenID INT NULL,
@@ -1202,34 +1413,44 @@ CREATE TABLE tblCaseRearrest (
     RearrestReasonCode NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCaseRecording (
     CaseRecordingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     InstrumentNumber NVARCHAR(255) NULL,
     RecordingDate DATETIME NULL,
     ReRecorded BIT NULL,
-    RecordDocumentType NVARCHAR(255) NULL
+    RecordDocumentType NVARCHAR(255) NULL,
+    CaseID INT NULL,
+    CaseRedemptionID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseRedemption (
     CaseRedemptionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
     FinalizeByUserID INT NULL,
     FinalizeDate DATETIME NULL,
-    FinalRedemptionAmountDue NVARCHAR(255) NULL
+    FinalRedemptionAmountDue NVARCHAR(255) NULL,
+    RedemptionAmountPaid DECIMAL(18,2) NULL,
+    RefundAmount DECIMAL(18,2) NULL,
+    ActualRedemptionAmount DECIMAL(18,2) NULL,
+    EstimatedRedemptionAmountDue DECIMAL(18,2) NULL,
+    CaseID INT NULL,
+    RedemptionStartDate DATETIME NULL,
+    RedemptionEndDate DATETIME NULL,
+    IntentFiledDate DATETIME NULL,
+    FundsReceived BIT NULL,
+    Priority INT NULL,
+    LienAmount DECIMAL(18,2) NULL
 )
 GO
-
 CREATE TABLE tblCaseRedemptionHolderFee (
     CaseRedemptionHolderFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyType NVARCHAR(255) NULL,
     FeeType INT NULL,
     FeeAmount DECIMAL(18,2) NULL,
-    Note NVARCHAR(MAX) NULL
+    Note NVARCHAR(MAX) NULL,
+    CaseRedemptionID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseReopen (
     CaseReopenID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ReopenReason NVARCHAR(255) NULL,
@@ -1247,21 +1468,18 @@ CREATE TABLE tblCaseReopen (
     CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseReopenCaseCharge (
     CaseReopenCaseChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseChargeID INT NULL,
     CaseReopenID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseReopenCaseParty (
     CaseReopenCasePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseReopenID INT NULL,
     CasePartyID INT NULL
 )
 GO
-
 CREATE TABLE tblCaseTask (
     CaseTaskID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     TaskTypeID INT NULL,
@@ -1276,17 +1494,21 @@ CREATE TABLE tblCaseTask (
     SourceTableName NVARCHAR(255) NULL,
     SourceTableID INT NULL,
     TaskTypeCode NVARCHAR(255) NULL,
-    BondTypeCode NVARCHAR(255) NULL
+    BondTypeCode NVARCHAR(255) NULL,
+    Waived BIT NULL
 )
 GO
-
 CREATE TABLE tblCaseType (
     CaseTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseTypeWithDescription NVARCHAR(255) NULL,
-    CourtTypeID INT NULL
+    CourtTypeID INT NULL,
+    CaseType NVARCHAR(255) NULL,
+    CaseTypeDescription NVARCHAR(255) NULL,
+    ManualAssignCaseNumber BIT NULL,
+    CountyBranchID INT NULL,
+    AllowDisposeCaseBeforeParties BIT NULL
 )
 GO
-
 CREATE TABLE tblCaseUCR (
     CaseUCRID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     JudgeID INT NULL,
@@ -1295,7 +1517,6 @@ CREATE TABLE tblCaseUCR (
     CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblCheck (
     CheckID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CheckName NVARCHAR(255) NULL,
@@ -1321,10 +1542,11 @@ CREATE TABLE tblCheck (
     PartyID INT NULL,
     Description NVARCHAR(255) NULL,
     ReconcileAmount DECIMAL(18,2) NULL,
-    ReconcilePayDate DATETIME NULL
+    ReconcilePayDate DATETIME NULL,
+    VoidByUserID INT NULL,
+    PrintApproval BIT NULL
 )
 GO
-
 CREATE TABLE tblCheckAccount (
     CheckAccountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active BIT NULL,
@@ -1335,27 +1557,29 @@ CREATE TABLE tblCheckAccount (
     SequenceID INT NULL,
     ReconcileAccountNumber NVARCHAR(255) NULL,
     BankID INT NULL,
-    MasterGLID INT NULL
+    MasterGLID INT NULL,
+    ReportID INT NULL
 )
 GO
-
 CREATE TABLE tblCheckAccountApprovalLevel (
     CheckAccountApprovalLevelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ApprovalLevelID INT NULL,
     CheckAccountID INT NULL,
-    ApprovalLevel INT NULL
+    ApprovalLevel INT NULL,
+    RightName NVARCHAR(255) NULL,
+    ApprovalRank INT NULL
 )
 GO
-
 CREATE TABLE tblCheckApproval (
     CheckApprovalID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CheckID INT NULL,
     CheckAccountApprovalLevelID INT NULL,
     Status NVARCHAR(255) NULL,
-    Comment NVARCHAR(MAX) NULL
+    Comment NVARCHAR(MAX) NULL,
+    CreateDate DATETIME NULL,
+    CreateByUserID INT NULL
 )
 GO
-
 CREATE TABLE tblCheckDetail (
     CheckDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     TransactionID INT NULL,
@@ -1375,7 +1599,6 @@ CREATE TABLE tblCheckDetail (
     CheckID INT NULL
 )
 GO
-
 CREATE TABLE tblCheckDetailImage (
     CheckDetailImageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SourceTableName NVARCHAR(255) NULL,
@@ -1383,19 +1606,16 @@ CREATE TABLE tblCheckDetailImage (
     CheckDetailID INT NULL
 )
 GO
-
 CREATE TABLE tblCheckRecipient (
     CheckRecipientID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
 )
 GO
-
 CREATE TABLE tblChildContainer (
     ChildContainerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StorageContainerID INT NULL,
     SubContainerID INT NULL
 )
 GO
-
 CREATE TABLE tblCitation (
     CitationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SendToTCATS BIT NULL,
@@ -1482,10 +1702,11 @@ CREATE TABLE tblCitation (
     VehicleTagNumber NVARCHAR(255) NULL,
     VehicleTrailerTagNumber NVARCHAR(255) NULL,
     Status NVARCHAR(255) NULL,
-    ViolationTime DATETIME NULL
+    ViolationTime DATETIME NULL,
+    TCATSLastID INT NULL,
+    TCATSErrors NVARCHAR(MAX) NULL
 )
 GO
-
 CREATE TABLE tblCloseout (
     CloseoutID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CashierReconciledDate DATETIME NULL,
@@ -1497,10 +1718,16 @@ CREATE TABLE tblCloseout (
     CheckCount INT NULL,
     TotalChecks DECIMAL(18,2) NULL,
     CashierByUserID INT NULL,
-    CloseoutDate DATETIME NULL
+    CloseoutDate DATETIME NULL,
+    DepartmentID INT NULL,
+    SystemCash DECIMAL(18,2) NULL,
+    SystemChecks DECIMAL(18,2) NULL,
+    CashOverShort DECIMAL(18,2) NULL,
+    ChecksOverShort DECIMAL(18,2) NULL,
+    PaymentLocation NVARCHAR(255) NULL,
+    CloseoutSequence INT NULL
 )
 GO
-
 CREATE TABLE tblCommandMap (
     CommandMapID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ShortCut NVARCHAR(255) NULL,
@@ -1510,13 +1737,13 @@ CREATE TABLE tblCommandMap (
     CommandCategory NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblComplianceType (
     ComplianceTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ComplianceTypeCode NVARCHAR(255) NULL
+    ComplianceTypeCode NVARCHAR(255) NULL,
+    ComplianceTypeDescription NVARCHAR(255) NULL,
+    ShowRequired BIT NULL
 )
 GO
-
 CREATE TABLE tblCounty (
     CountyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CountyName NVARCHAR(255) NULL,
@@ -1526,14 +1753,12 @@ CREATE TABLE tblCounty (
     DisplayOrder INT NULL
 )
 GO
-
 CREATE TABLE tblCountyBranch (
     CountyBranchID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CountyBranchCode NVARCHAR(255) NULL,
     CountyBranchDescription NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCourtType (
     CourtTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SequenceNumberID INT NULL,
@@ -1596,47 +1821,55 @@ CREATE TABLE tblCourtType (
     CaseStyleFormat NVARCHAR(255) NULL,
     DocketCodeGroup NVARCHAR(255) NULL,
     CCISExportType NVARCHAR(255) NULL,
-    UCNCourtType NVARCHAR(255) NULL
+    UCNCourtType NVARCHAR(255) NULL,
+    JudgeAssignMethod INT NULL,
+    EscrowDepositFeeID INT NULL,
+    ShowReferenceNumberOnDockets BIT NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeCourtResult (
     CourtTypeCourtResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtResult NVARCHAR(255) NULL,
     SwitchToLocation NVARCHAR(255) NULL,
     ShowPleaForm BIT NULL,
-    CourtResultDescription NVARCHAR(255) NULL
+    CourtResultDescription NVARCHAR(255) NULL,
+    CourtTypeID INT NULL,
+    AtDisposition BIT NULL,
+    DisplayOrder INT NULL,
+    SelectNextEvent BIT NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeCourtResultReport (
     CourtTypeCourtResultReportID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     QueryID INT NULL,
-    CourtTypeCourtResultID INT NULL
+    CourtTypeCourtResultID INT NULL,
+    IsProcessAction BIT NULL,
+    CaseEventUse INT NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeDocketCodeRedact (
-    CourtTypeDocketCodeRedactID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CourtTypeDocketCodeRedactID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeID INT NULL,
+    DocketCodeID INT NULL,
+    DontSendToRedaction BIT NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeFee (
     CourtTypeFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FeeID INT NULL,
     Active BIT NULL,
     SpecialUseCode NVARCHAR(255) NULL,
-    AutoAssess BIT NULL
+    AutoAssess BIT NULL,
+    InterestType INT NULL,
+    CourtTypeID INT NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeJudge (
     CourtTypeJudgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
     JudgeID INT NULL
 )
 GO
-
 CREATE TABLE tblCourtTypePresentation (
     CourtTypePresentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseNotes BIT NULL,
@@ -1694,10 +1927,16 @@ CREATE TABLE tblCourtTypePresentation (
     General_Parties BIT NULL,
     NewCase_ShowCaseCharges BIT NULL,
     Charges BIT NULL,
-    GeneralPresentationKey NVARCHAR(255) NULL
+    GeneralPresentationKey NVARCHAR(255) NULL,
+    ActiveProcessFormat NVARCHAR(255) NULL,
+    Probate BIT NULL,
+    PartyImages BIT NULL,
+    EFileParcel BIT NULL,
+    CourtAppearanceOnChargeGrid BIT NULL,
+    Claimants BIT NULL,
+    CaseTypeID INT NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeProcessActionType (
     CourtTypeProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RequiredSignature BIT NULL,
@@ -1715,31 +1954,35 @@ CREATE TABLE tblCourtTypeProcessActionType (
     ReleaseOptions NVARCHAR(255) NULL,
     ScanDocketCodes NVARCHAR(255) NULL,
     CourtTypeDefault BIT NULL,
-    WarrantSequenceNumberID INT NULL
+    WarrantSequenceNumberID INT NULL,
+    ReportsToPrint NVARCHAR(255) NULL,
+    FinalizeStatusCode NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeProcessActionTypeStatus (
-    CourtTypeProcessActionTypeStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CourtTypeProcessActionTypeStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeProcessActionTypeID INT NULL,
+    StatusCode NVARCHAR(255) NULL,
+    CloseCase BIT NULL,
+    RequireOfficer BIT NULL,
+    AddEvent BIT NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeQuery (
     CourtTypeQueryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
     QueryID INT NULL,
     ShowInCourt BIT NULL,
-    DisplayOrder INT NULL
+    DisplayOrder INT NULL,
+    SpecialUseCode INT NULL
 )
 GO
-
 CREATE TABLE tblDepartment (
     DepartmentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DepartmentDescription NVARCHAR(255) NULL,
     Active BIT NULL
 )
 GO
-
 CREATE TABLE tblDivision (
     DivisionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DivisionName NVARCHAR(255) NULL,
@@ -1749,7 +1992,6 @@ CREATE TABLE tblDivision (
     Active BIT NULL
 )
 GO
-
 CREATE TABLE tblDivisionJudge (
     DivisionJudgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseLoadPercent DECIMAL(18,2) NULL,
@@ -1757,7 +1999,6 @@ CREATE TABLE tblDivisionJudge (
     DivisionID INT NULL
 )
 GO
-
 CREATE TABLE tblDocketCode (
     DocketCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketText NVARCHAR(MAX) NULL,
@@ -1781,24 +2022,23 @@ CREATE TABLE tblDocketCode (
     TemplateKey NVARCHAR(255) NULL,
     ShortDescription NVARCHAR(255) NULL,
     DontSendToRedaction BIT NULL,
-    AssignReferenceNumbers BIT NULL
+    AssignReferenceNumbers BIT NULL,
+    PromptForExpectedPageCount BIT NULL,
+    AutoPrintDocketLabel BIT NULL
 )
 GO
-
 CREATE TABLE tblDocketDocument (
     DocketDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseDocketID INT NULL,
     DocumentID INT NULL
 )
 GO
-
 CREATE TABLE tblDocketGroup (
     DocketGroupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
     Code NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblDocketGroupDocketCode (
     DocketGroupDocketCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketGroupID INT NULL,
@@ -1806,12 +2046,10 @@ CREATE TABLE tblDocketGroupDocketCode (
     Sequence INT NULL
 )
 GO
-
 CREATE TABLE tblDocketOrder (
     DocketOrderID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
 )
 GO
-
 CREATE TABLE tblDocument (
     DocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SourceTableName NVARCHAR(255) NULL,
@@ -1858,10 +2096,10 @@ CREATE TABLE tblDocument (
     ImportFilePartyID INT NULL,
     ImageType NVARCHAR(255) NULL,
     DocumentDescription NVARCHAR(255) NULL,
-    ImportFileDelimeter NVARCHAR(255) NULL
+    ImportFileDelimeter NVARCHAR(255) NULL,
+    Hidden BIT NULL
 )
 GO
-
 CREATE TABLE tblDocumentEndorsement (
     DocumentEndorsementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocumentID INT NULL,
@@ -1870,14 +2108,12 @@ CREATE TABLE tblDocumentEndorsement (
     CreateByUserID INT NULL
 )
 GO
-
 CREATE TABLE tblDocumentSignature (
     DocumentSignatureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
     DocumentID INT NULL
 )
 GO
-
 CREATE TABLE tblDocumentTemplate (
     DocumentTemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Title NVARCHAR(255) NULL,
@@ -1892,7 +2128,6 @@ CREATE TABLE tblDocumentTemplate (
     DocketCodeId INT NULL
 )
 GO
-
 CREATE TABLE tblDocumentTemplatePrompt (
     DocumentTemplatePromptID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PromptName BIT NULL,
@@ -1902,14 +2137,12 @@ CREATE TABLE tblDocumentTemplatePrompt (
     SelectionType INT NULL
 )
 GO
-
 CREATE TABLE tblDocumentTemplatePromptLink (
     DocumentTemplatePromptLinkID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocumentTemplatePromptID INT NULL,
     DocumentTemplateID INT NULL
 )
 GO
-
 CREATE TABLE tblEfile (
     EfileID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CrossRefNumber NVARCHAR(255) NULL,
@@ -1928,29 +2161,51 @@ CREATE TABLE tblEfile (
     PayerCity NVARCHAR(255) NULL,
     PayerState NVARCHAR(255) NULL,
     PayerZip NVARCHAR(255) NULL,
-    RejectedDate DATETIME NULL
+    RejectedDate DATETIME NULL,
+    CaseTypeId INT NULL,
+    PaymentType NVARCHAR(255) NULL,
+    PaymentWaiverRequested BIT NULL,
+    EfileType NVARCHAR(255) NULL,
+    RejectionReason NVARCHAR(255) NULL,
+    CourtTypeId INT NULL
 )
 GO
-
 CREATE TABLE tblEfileDocument (
     EfileDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketCodeID NVARCHAR(255) NULL,
     DocketText NVARCHAR(MAX) NULL,
     Type INT NULL,
     EFileDescription NVARCHAR(255) NULL,
-    EfileID INT NULL
+    EfileID INT NULL,
+    FileType NVARCHAR(255) NULL,
+    SequenceNumber INT NULL
 )
 GO
-
 CREATE TABLE tblEFileParcel (
     EFileParcelID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     LoanType NVARCHAR(255) NULL,
     LoanNumber NVARCHAR(255) NULL,
     AttorneyFileNumber NVARCHAR(255) NULL,
-    EfileID INT NULL
+    EfileID INT NULL,
+    Subdivision NVARCHAR(255) NULL,
+    PropertyType NVARCHAR(255) NULL,
+    PropertyAddress NVARCHAR(255) NULL,
+    PropertyAddress2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL,
+    CountyParcelNumber NVARCHAR(255) NULL,
+    StateParcelNumber NVARCHAR(255) NULL,
+    ReceptionNumber NVARCHAR(255) NULL,
+    LegalDescription NVARCHAR(MAX) NULL,
+    BreachStatement NVARCHAR(MAX) NULL,
+    InterestRate DECIMAL(18,4) NULL,
+    OriginalNoteAmount DECIMAL(18,4) NULL,
+    UnpaidPrincipalBalance DECIMAL(18,4) NULL,
+    RecordingDate DATETIME NULL,
+    DateOfDeedOfTrust DATETIME NULL
 )
 GO
-
 CREATE TABLE tblEfileParty (
     EfilePartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
@@ -1968,10 +2223,11 @@ CREATE TABLE tblEfileParty (
     DOB DATETIME NULL,
     EmailAddress NVARCHAR(255) NULL,
     PhoneNumber NVARCHAR(255) NULL,
-    EfileID INT NULL
+    EfileID INT NULL,
+    AliasName NVARCHAR(255) NULL,
+    ServiceRequested BIT NULL
 )
 GO
-
 CREATE TABLE tblEscrowAccount (
     EscrowAccountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active BIT NULL,
@@ -1985,7 +2241,6 @@ CREATE TABLE tblEscrowAccount (
     MinEscrowBalance DECIMAL(18,2) NULL
 )
 GO
-
 CREATE TABLE tblEvent (
     EventID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EventCountScheduled INT NULL,
@@ -2013,7 +2268,6 @@ CREATE TABLE tblEvent (
     Closed BIT NULL
 )
 GO
-
 CREATE TABLE tblEventType (
     EventTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EventTypeDescription NVARCHAR(255) NULL,
@@ -2025,28 +2279,33 @@ CREATE TABLE tblEventType (
     ScheduleBeforeRequirement BIT NULL
 )
 GO
-
 CREATE TABLE tblEvidence (
     EvidenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EvidenceTypeID INT NULL,
     ReleaseDate DATETIME NULL,
     RetentionDate DATETIME NULL,
-    PurgeID INT NULL
+    PurgeID INT NULL,
+    PurgeDocumentationComplete BIT NULL,
+    Description NVARCHAR(255) NULL,
+    Comment NVARCHAR(MAX) NULL,
+    EvidenceSecurity INT NULL,
+    Biohazard BIT NULL,
+    Hold BIT NULL,
+    ReleaseByUserID INT NULL
 )
 GO
-
 CREATE TABLE tblEvidenceType (
-    EvidenceTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    EvidenceTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    Code NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblExportType (
     ExportTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     TableName NVARCHAR(255) NULL,
     Description NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblFee (
     FeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FeeType INT NULL,
@@ -2063,17 +2322,27 @@ CREATE TABLE tblFee (
     CourtTypeID INT NULL,
     CourtTypePresentationID INT NULL,
     FeeGroupID INT NULL,
-    ICPEnabled BIT NULL
+    ICPEnabled BIT NULL,
+    FeePaymentPriority INT NULL,
+    AddBasedOnEffectiveDates BIT NULL,
+    EffectiveDateCompareField NVARCHAR(255) NULL,
+    AllowFeeBaseOverride BIT NULL,
+    AllowPaymentPriorToDisposition BIT NULL,
+    FeeCategory NVARCHAR(255) NULL,
+    AlertForNumberOfPages BIT NULL
 )
 GO
-
 CREATE TABLE tblFeeDisbursement (
     FeeDisbursementID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DisbursementCode NVARCHAR(255) NULL,
-    FeeID INT NULL
+    FeeID INT NULL,
+    AgencyID INT NULL,
+    JurisdictionID INT NULL,
+    FeeBasedOn NVARCHAR(255) NULL,
+    FeePercentage DECIMAL(18,2) NULL,
+    FSReference NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblFeeGroup (
     FeeGroupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DefaultBaseFineAmount DECIMAL(18,2) NULL,
@@ -2081,7 +2350,6 @@ CREATE TABLE tblFeeGroup (
     DisplayOrder INT NULL
 )
 GO
-
 CREATE TABLE tblFeeStatuteChangeSchedule (
     FeeStatuteChangeScheduleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StartDateTime DATETIME NULL,
@@ -2090,7 +2358,6 @@ CREATE TABLE tblFeeStatuteChangeSchedule (
     MachineName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblFHP (
     FHPID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CitationNumber NVARCHAR(255) NULL,
@@ -2111,10 +2378,10 @@ CREATE TABLE tblFHP (
     DriverLicenseNumber NVARCHAR(255) NULL,
     DriverLicenseClass NVARCHAR(255) NULL,
     DriverLicenseExpireYear NVARCHAR(255) NULL,
-    Telephone NVARCHAR(255) NULL
+    Telephone NVARCHAR(255) NULL,
+    CheckDigit NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblFieldDefault (
     FieldDefaultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ComboListValue NVARCHAR(255) NULL,
@@ -2139,20 +2406,30 @@ CREATE TABLE tblFieldDefault (
     ExportTypeID INT NULL,
     LookupValueField NVARCHAR(255) NULL,
     FieldVisible BIT NULL,
-    IsRequired BIT NULL
+    IsRequired BIT NULL,
+    MultiCaseIgnoreUpdate BIT NULL,
+    FieldQuestion NVARCHAR(255) NULL,
+    FieldReadOnly BIT NULL,
+    UniqueOn BIT NULL,
+    ValidationConditions NVARCHAR(MAX) NULL
 )
 GO
-
 CREATE TABLE tblGLDetail (
     GLDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
     ModifyByUserID INT NULL,
-    TransactionDetailID INT NULL
+    TransactionDetailID INT NULL,
+    CheckDetailID INT NULL,
+    CashierDate DATETIME NULL,
+    DisburseAmount DECIMAL(18,2) NULL,
+    CaseBondID INT NULL,
+    TransactionPaymentID INT NULL,
+    FeeDisbursementID INT NULL,
+    CaseFeeDisbursementID INT NULL
 )
 GO
-
 CREATE TABLE tblIcpPresentation (
     IcpPresentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     IncludePartyEmails BIT NULL,
@@ -2164,14 +2441,17 @@ CREATE TABLE tblIcpPresentation (
     EmailDefaultAdresses NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblInterestType (
     InterestTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
-    SynchronizeWithJudgmentDate BIT NULL
+    SynchronizeWithJudgmentDate BIT NULL,
+    Lien BIT NULL,
+    InterestType INT NULL,
+    PercentageRate DECIMAL(18,2) NULL,
+    PercentageRateType INT NULL,
+    AllowChoosePercentageRate BIT NULL
 )
 GO
-
 CREATE TABLE tblItemCheckout (
     ItemCheckoutID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StorageItemID INT NULL,
@@ -2183,59 +2463,79 @@ CREATE TABLE tblItemCheckout (
     RequestTo_UserLogin NVARCHAR(255) NULL,
     CheckInDate DATETIME NULL,
     CheckInBy_UserLogin NVARCHAR(255) NULL,
-    ToLocation NVARCHAR(255) NULL
+    ToLocation NVARCHAR(255) NULL,
+    RequestDate DATETIME NULL,
+    RequestMadeByPartyID INT NULL,
+    RequestToLocation NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblJailBooking (
     JailBookingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     BookingNumber NVARCHAR(255) NULL,
     LastName NVARCHAR(255) NULL,
     FirstName NVARCHAR(255) NULL,
-    UpdateType NVARCHAR(255) NULL
+    UpdateType NVARCHAR(255) NULL,
+    Custody NVARCHAR(255) NULL,
+    MiddleName NVARCHAR(255) NULL,
+    HomePhone NVARCHAR(255) NULL,
+    WorkPhone NVARCHAR(255) NULL,
+    CellPhone NVARCHAR(255) NULL,
+    Height NVARCHAR(255) NULL,
+    Weight NVARCHAR(255) NULL,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    ZipCode NVARCHAR(255) NULL,
+    HairColor NVARCHAR(255) NULL,
+    EyeColor NVARCHAR(255) NULL,
+    IdentifyingCharacteristics NVARCHAR(255) NULL,
+    RawImportData NVARCHAR(MAX) NULL,
+    DateTimeIn DATETIME NULL
 )
 GO
-
 CREATE TABLE tblJailBookingCharge (
     JailBookingChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OffenseDescription NVARCHAR(255) NULL,
     RefNumber NVARCHAR(255) NULL,
     WarrantNumber NVARCHAR(255) NULL,
     BondAmount DECIMAL(18,2) NULL,
-    JailBookingID INT NULL
+    JailBookingID INT NULL,
+    Statute NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblJailBookingDocument (
     JailBookingDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
-    Extension NVARCHAR(255) NULL
+    Extension NVARCHAR(255) NULL,
+    JailBookingID INT NULL,
+    ImageBlobBytes VARBINARY(MAX) NULL
 )
 GO
-
 CREATE TABLE tblJailBookingParty (
     JailBookingPartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     LastName NVARCHAR(255) NULL,
     FirstName NVARCHAR(255) NULL,
     MiddleName NVARCHAR(255) NULL,
-    PartyType NVARCHAR(255) NULL
+    PartyType NVARCHAR(255) NULL,
+    JailBookingID INT NULL
 )
 GO
-
 CREATE TABLE tblJailBookingPartyImage (
     JailBookingPartyImageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ImageType NVARCHAR(255) NULL,
-    Extension NVARCHAR(255) NULL
+    Extension NVARCHAR(255) NULL,
+    JailBookingID INT NULL,
+    ImageBlobBytes VARBINARY(MAX) NULL
 )
 GO
-
 CREATE TABLE tblJudgeDocketHighlight (
     JudgeDocketHighlightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocketCodeID NVARCHAR(255) NULL,
-    HighlightArgb NVARCHAR(255) NULL
+    HighlightArgb NVARCHAR(255) NULL,
+    JudgeID INT NULL
 )
 GO
-
 CREATE TABLE tblLookup (
     LookupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Code NVARCHAR(255) NULL,
@@ -2256,38 +2556,39 @@ CREATE TABLE tblLookup (
     CreateByUserID INT NULL,
     ModifyDate DATETIME NULL,
     ModifyByUserID INT NULL,
-    RecordID INT NULL
+    RecordID INT NULL,
+    Item2Code NVARCHAR(255) NULL,
+    Item3Code NVARCHAR(255) NULL,
+    OBTSCode NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblMasterGL (
     MasterGLID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AgencyID INT NULL,
     CheckAccountID INT NULL,
     GLCode NVARCHAR(255) NULL,
     MasterGLDescription NVARCHAR(255) NULL,
-    Active BIT NULL
+    Active BIT NULL,
+    MasterFundID INT NULL,
+    MasterAccountID INT NULL,
+    GLDescription NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblMotionBy (
     MotionByID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblMotionResult (
     MotionResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblMotionType (
     MotionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblNoteType (
     NoteTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RightKey NVARCHAR(255) NULL,
@@ -2296,7 +2597,6 @@ CREATE TABLE tblNoteType (
     RightName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblOverride (
     OverrideID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SourceTableID INT NULL,
@@ -2308,7 +2608,6 @@ CREATE TABLE tblOverride (
     CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblPackage (
     PackageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -2322,7 +2621,6 @@ CREATE TABLE tblPackage (
     CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblPackageCaseDocket (
     PackageCaseDocketID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseDocketID INT NULL,
@@ -2332,7 +2630,6 @@ CREATE TABLE tblPackageCaseDocket (
     Review BIT NULL
 )
 GO
-
 CREATE TABLE tblParty (
     PartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EscrowAccountID INT NULL,
@@ -2389,10 +2686,10 @@ CREATE TABLE tblParty (
     CreateDate DATETIME NULL,
     CreateByUserID INT NULL,
     ModifyByUserID INT NULL,
-    CourtTypePresentationID INT NULL
+    CourtTypePresentationID INT NULL,
+    InterpreterLanguage NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPartyAddress (
     PartyAddressID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Address1 NVARCHAR(255) NULL,
@@ -2410,16 +2707,15 @@ CREATE TABLE tblPartyAddress (
     Active BIT NULL,
     Confidential BIT NULL,
     PrimaryCitationAddress BIT NULL,
-    UseForCitation BIT NULL
+    UseForCitation BIT NULL,
+    ModifiedByDisplayName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPartyAttribute (
     PartyAttributeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL
 )
 GO
-
 CREATE TABLE tblPartyAvailability (
     PartyAvailabilityID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
@@ -2431,7 +2727,6 @@ CREATE TABLE tblPartyAvailability (
     ModifyDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblPartyEMail (
     PartyEMailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EMailAddress NVARCHAR(255) NULL,
@@ -2444,7 +2739,6 @@ CREATE TABLE tblPartyEMail (
     UnsubscribeDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblPartyEmployment (
     PartyEmploymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ActivityType NVARCHAR(255) NULL,
@@ -2452,10 +2746,21 @@ CREATE TABLE tblPartyEmployment (
     StartDate DATETIME NULL,
     EndDate DATETIME NULL,
     AddressFormat NVARCHAR(255) NULL,
-    Phone NVARCHAR(255) NULL
+    Phone NVARCHAR(255) NULL,
+    Name NVARCHAR(255) NULL,
+    EmployerID INT NULL,
+    Address1 NVARCHAR(255) NULL,
+    PartyID INT NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL,
+    Wages NVARCHAR(255) NULL,
+    Supervisor NVARCHAR(255) NULL,
+    Contact NVARCHAR(255) NULL,
+    Outcome NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPartyImage (
     PartyImageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
@@ -2463,12 +2768,14 @@ CREATE TABLE tblPartyImage (
     CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblPartyMarriage (
-    PartyMarriageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    PartyMarriageID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    MarriageDate DATETIME NULL,
+    MarriageEndedDate DATETIME NULL,
+    SpouseName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPartyName (
     PartyNameID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     LastOrBusinessName NVARCHAR(255) NULL,
@@ -2483,7 +2790,6 @@ CREATE TABLE tblPartyName (
     PrefixName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPartyNotification (
     PartyNotificationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     NotificationSeverity NVARCHAR(255) NULL,
@@ -2495,7 +2801,6 @@ CREATE TABLE tblPartyNotification (
     NotificationMessage NVARCHAR(MAX) NULL
 )
 GO
-
 CREATE TABLE tblPartyPhone (
     PartyPhoneID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PhoneNumber NVARCHAR(255) NULL,
@@ -2504,19 +2809,21 @@ CREATE TABLE tblPartyPhone (
     ModifiedByDisplayName NVARCHAR(255) NULL,
     OptIn NVARCHAR(255) NULL,
     OptOutDate DATETIME NULL,
-    PartyID INT NULL
+    PartyID INT NULL,
+    CreateByUserID INT NULL,
+    CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblPartyPrescription (
     PartyPrescriptionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StartDateTime DATETIME NULL,
     Dosage NVARCHAR(255) NULL,
     NumberOfRefills NVARCHAR(255) NULL,
-    Notes NVARCHAR(MAX) NULL
+    Notes NVARCHAR(MAX) NULL,
+    Name NVARCHAR(255) NULL,
+    PartyID INT NULL
 )
 GO
-
 CREATE TABLE tblPartyRelationship (
     PartyRelationshipID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RelatedPartyID INT NULL,
@@ -2527,7 +2834,6 @@ CREATE TABLE tblPartyRelationship (
     PartyID INT NULL
 )
 GO
-
 CREATE TABLE tblPartyResult (
     PartyResultID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PIN NVARCHAR(255) NULL,
@@ -2544,17 +2850,17 @@ CREATE TABLE tblPartyResult (
     PartyType NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPartyTest (
     PartyTestID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RequestedByPartyID INT NULL,
     TestType NVARCHAR(255) NULL,
     Result NVARCHAR(255) NULL,
     TestDate DATETIME NULL,
-    ControlName NVARCHAR(255) NULL
+    ControlName NVARCHAR(255) NULL,
+    Summary NVARCHAR(MAX) NULL,
+    PartyID INT NULL
 )
 GO
-
 CREATE TABLE tblPayment (
     PaymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PaymentAmount DECIMAL(18,2) NULL,
@@ -2575,7 +2881,6 @@ CREATE TABLE tblPayment (
     RAR_DetailID INT NULL
 )
 GO
-
 CREATE TABLE tblPaymentPlan (
     PaymentPlanID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PaymentPlanType NVARCHAR(255) NULL,
@@ -2592,27 +2897,33 @@ CREATE TABLE tblPaymentPlan (
     CurrentStatus NVARCHAR(255) NULL,
     CaseLienID INT NULL,
     CaseID INT NULL,
-    TermAmount DECIMAL(18,2) NULL
+    TermAmount DECIMAL(18,2) NULL,
+    CreateDate DATETIME NULL,
+    SentToCollections BIT NULL,
+    SentToCollectionsDate DATETIME NULL,
+    SentToCollectionsAmount DECIMAL(18,2) NULL,
+    ServiceFeeAmount DECIMAL(18,2) NULL
 )
 GO
-
 CREATE TABLE tblPaymentPlanAction (
     PaymentPlanActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
     UndoDescription NVARCHAR(255) NULL,
     AccessibleName NVARCHAR(255) NULL,
     Visible NVARCHAR(255) NULL,
-    PromptForDate BIT NULL
+    PromptForDate BIT NULL,
+    RightName NVARCHAR(255) NULL,
+    ExtendPlan BIT NULL,
+    Action NVARCHAR(255) NULL,
+    UndoAction NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPaymentPlanCase (
     PaymentPlanCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
     PaymentPlanID INT NULL
 )
 GO
-
 CREATE TABLE tblPaymentPlanCaseFee (
     PaymentPlanCaseFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AmountOutstanding DECIMAL(18,2) NULL,
@@ -2626,7 +2937,6 @@ CREATE TABLE tblPaymentPlanCaseFee (
     PaymentPlanID INT NULL
 )
 GO
-
 CREATE TABLE tblPaymentPlanSchedule (
     PaymentPlanScheduleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AmountDue NVARCHAR(255) NULL,
@@ -2638,27 +2948,28 @@ CREATE TABLE tblPaymentPlanSchedule (
     PerDiem NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPaymentPlanStatus (
     PaymentPlanStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Description NVARCHAR(255) NULL
+    Description NVARCHAR(255) NULL,
+    Status NVARCHAR(255) NULL,
+    AllowPayment BIT NULL
 )
 GO
-
 CREATE TABLE tblPaymentPlanType (
     PaymentPlanTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AllowAddCase BIT NULL,
     ControlName NVARCHAR(255) NULL,
-    DefaultType NVARCHAR(255) NULL
+    DefaultType NVARCHAR(255) NULL,
+    CourtTypeID INT NULL,
+    FeeID INT NULL,
+    PaymentPlanType NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPaymentProvider (
     PaymentProviderID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ProviderType NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPaymentType (
     PaymentTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PaymentCategory NVARCHAR(255) NULL,
@@ -2666,10 +2977,12 @@ CREATE TABLE tblPaymentType (
     PaymentProviderID INT NULL,
     ControlName NVARCHAR(255) NULL,
     PaymentTypeDescription NVARCHAR(255) NULL,
-    PaymentType NVARCHAR(255) NULL
+    PaymentType NVARCHAR(255) NULL,
+    CashierAlone BIT NULL,
+    UseCashDrawer BIT NULL,
+    ForApplicationUseOnly BIT NULL
 )
 GO
-
 CREATE TABLE tblPersistText (
     PersistTextID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     TextReplacement NVARCHAR(255) NULL,
@@ -2678,10 +2991,10 @@ CREATE TABLE tblPersistText (
     ControlType NVARCHAR(255) NULL,
     ElementName NVARCHAR(255) NULL,
     Hidden BIT NULL,
-    ParentName NVARCHAR(255) NULL
+    ParentName NVARCHAR(255) NULL,
+    ParentContainerName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPersonalEvent (
     PersonalEventID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EndDateTime DATETIME NULL,
@@ -2693,25 +3006,28 @@ CREATE TABLE tblPersonalEvent (
     CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblPersonalEventPartyLink (
     PersonalEventPartyLinkID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CreateDate DATETIME NULL,
     ModifyDate DATETIME NULL,
     EditorPartyID INT NULL,
-    EditingPartyID INT NULL
+    EditingPartyID INT NULL,
+    CreateByUserID INT NULL,
+    ModifyByUserID INT NULL
 )
 GO
-
 CREATE TABLE tblProcessActionType (
     ProcessActionTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ProcessActionTypeCode NVARCHAR(255) NULL,
     ProcessActionTypeDescription NVARCHAR(255) NULL,
     FinalizeStatus NVARCHAR(255) NULL,
-    PrintOnFinalize BIT NULL
+    PrintOnFinalize BIT NULL,
+    EnableMultiCase BIT NULL,
+    RequireCaseEvent BIT NULL,
+    ActiveProcess BIT NULL,
+    RequireCaseCharge BIT NULL
 )
 GO
-
 CREATE TABLE tblProsecutorFinalAction (
     ProsecutorFinalActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
@@ -2720,7 +3036,6 @@ CREATE TABLE tblProsecutorFinalAction (
     ProsecutorCode NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblPurge (
     PurgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PurgeByPartyID INT NULL,
@@ -2732,10 +3047,12 @@ CREATE TABLE tblPurge (
     QueryID INT NULL,
     CaseID INT NULL,
     FieldTableName NVARCHAR(255) NULL,
-    FieldName NVARCHAR(255) NULL
+    FieldName NVARCHAR(255) NULL,
+    PurgeDispositionNumber NVARCHAR(255) NULL,
+    SizeAtDisk DECIMAL(18,0) NULL,
+    CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblQuery (
     QueryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active BIT NULL,
@@ -2773,17 +3090,18 @@ CREATE TABLE tblQuery (
     DelayPrintingUntilAfterPost BIT NULL,
     TruncateOnImport BIT NULL,
     RefreshAfterListAction BIT NULL,
-    WordAllowEditing BIT NULL
+    WordAllowEditing BIT NULL,
+    ICPReport BIT NULL,
+    SpecialUseCode INT NULL,
+    AppendToImage NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblQueryAction (
     QueryActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     QueryID INT NULL,
     ActionName NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblQueryField (
     QueryFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FieldType NVARCHAR(255) NULL,
@@ -2804,10 +3122,10 @@ CREATE TABLE tblQueryField (
     MultiPrintOption INT NULL,
     MultiPrintGlobalProperty NVARCHAR(255) NULL,
     MultiPrintConditionalCompare NVARCHAR(255) NULL,
-    MultiPrintDisplayField NVARCHAR(255) NULL
+    MultiPrintDisplayField NVARCHAR(255) NULL,
+    FieldDefault NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblQuerySave (
     QuerySaveID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SignatureDescription NVARCHAR(255) NULL,
@@ -2823,7 +3141,6 @@ CREATE TABLE tblQuerySave (
     QuerySaveHeaderID INT NULL
 )
 GO
-
 CREATE TABLE tblQuerySaveHeader (
     QuerySaveHeaderID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -2838,10 +3155,10 @@ CREATE TABLE tblQuerySaveHeader (
     DocumentSequence INT NULL,
     PageSequence INT NULL,
     FinalizeByUserID INT NULL,
-    FinalizeDate DATETIME NULL
+    FinalizeDate DATETIME NULL,
+    DocumentID INT NULL
 )
 GO
-
 CREATE TABLE tblQueueJudgeWarrant (
     QueueJudgeWarrantID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -2856,7 +3173,6 @@ CREATE TABLE tblQueueJudgeWarrant (
     QueryID INT NULL
 )
 GO
-
 CREATE TABLE tblRecordDocument (
     RecordDocumentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseDocketID INT NULL,
@@ -2867,7 +3183,6 @@ CREATE TABLE tblRecordDocument (
     DocumentID INT NULL
 )
 GO
-
 CREATE TABLE tblRecurrence (
     RecurrenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SourceTableName NVARCHAR(255) NULL,
@@ -2889,7 +3204,6 @@ CREATE TABLE tblRecurrence (
     RecurrenceMonthDayType INT NULL
 )
 GO
-
 CREATE TABLE tblRelatedCase (
     RelatedCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ChildCaseID INT NULL,
@@ -2899,7 +3213,6 @@ CREATE TABLE tblRelatedCase (
     ParentCaseID INT NULL
 )
 GO
-
 CREATE TABLE tblRelatedCaseBond (
     RelatedCaseBondID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseChargeID INT NULL,
@@ -2908,7 +3221,6 @@ CREATE TABLE tblRelatedCaseBond (
     CaseNumber NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblRelatedFee (
     RelatedFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ServiceFeeID INT NULL,
@@ -2916,22 +3228,23 @@ CREATE TABLE tblRelatedFee (
     CourtTypeID INT NULL
 )
 GO
-
 CREATE TABLE tblRemoteSignature (
     RemoteSignatureID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SignatureCode NVARCHAR(255) NULL,
     Complete BIT NULL,
     Signature VARBINARY(MAX) NULL,
     CaseID INT NULL,
-    CreateDate DATETIME NULL
+    CreateDate DATETIME NULL,
+    QuerySaveID INT NULL,
+    PartyID INT NULL
 )
 GO
-
 CREATE TABLE tblRestitution (
-    RestitutionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+    RestitutionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TotalRestitutionAmount DECIMAL(18,2) NULL,
+    TotalAmountOutstanding DECIMAL(18,2) NULL
 )
 GO
-
 CREATE TABLE tblRestitutionDetail (
     RestitutionDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RestitutionAmount DECIMAL(18,2) NULL,
@@ -2943,10 +3256,10 @@ CREATE TABLE tblRestitutionDetail (
     BadCheckNumber NVARCHAR(255) NULL,
     BadCheckDate DATETIME NULL,
     BadCheckAmount DECIMAL(18,2) NULL,
-    PaymentPriority INT NULL
+    PaymentPriority INT NULL,
+    RestitutionID INT NULL
 )
 GO
-
 CREATE TABLE tblRight (
     RightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RightCategory NVARCHAR(255) NULL,
@@ -2956,7 +3269,6 @@ CREATE TABLE tblRight (
     PartyID INT NULL
 )
 GO
-
 CREATE TABLE tblRole (
     RoleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RoleName NVARCHAR(255) NULL,
@@ -2966,7 +3278,6 @@ CREATE TABLE tblRole (
     WebTimeout INT NULL
 )
 GO
-
 CREATE TABLE tblScanBatch (
     ScanBatchID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CheckedOutByUserID INT NULL,
@@ -2987,7 +3298,6 @@ CREATE TABLE tblScanBatch (
     Comments NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblScanBatchQueue (
     ScanBatchQueueID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ScanBatchID INT NULL,
@@ -2998,7 +3308,6 @@ CREATE TABLE tblScanBatchQueue (
     CompleteByUserID INT NULL
 )
 GO
-
 CREATE TABLE tblScanBatchQueueType (
     ScanBatchQueueTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ShowImageControl BIT NULL,
@@ -3029,34 +3338,99 @@ CREATE TABLE tblScanBatchQueueType (
     ViewStyle NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblScanBatchType (
     ScanBatchTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RightName NVARCHAR(255) NULL,
     ScanBatchTypeCode NVARCHAR(255) NULL,
     ScanBatchTypeDescription NVARCHAR(255) NULL,
     DocketsOnly BIT NULL,
-    ScanImagesToDocketsOnlyBatch BIT NULL
+    ScanImagesToDocketsOnlyBatch BIT NULL,
+    DocketCodeGroup NVARCHAR(255) NULL,
+    EnableTimeStamp BIT NULL
 )
 GO
-
 CREATE TABLE tblSentenceTemplate (
     SentenceTemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     TemplateName NVARCHAR(255) NULL,
     DisplayOrder INT NULL,
     StatuteID INT NULL,
     CourtTypeID INT NULL,
-    JudgeID INT NULL
+    JudgeID INT NULL,
+    CourtActionTaken NVARCHAR(255) NULL,
+    FineAmount DECIMAL(18,2) NULL,
+    CostOfSupervisionRate DECIMAL(18,2) NULL,
+    CommunityServiceHours INT NULL,
+    CountyOfSupervision NVARCHAR(255) NULL,
+    SentenceNotes NVARCHAR(MAX) NULL,
+    RequiredBy DATETIME NULL,
+    ProbationLengthYears INT NULL,
+    ProbationLengthMonths INT NULL,
+    ProbationLengthDays INT NULL,
+    ProbationLengthCode NVARCHAR(255) NULL,
+    ProbationTypeCode NVARCHAR(255) NULL,
+    MaxConfinementYears INT NULL,
+    MaxConfinementMonths INT NULL,
+    MaxConfinementDays INT NULL,
+    MaxConfinementCode NVARCHAR(255) NULL,
+    ConfinementTypeCode NVARCHAR(255) NULL,
+    MinConfinementYears INT NULL,
+    MinConfinementMonths INT NULL,
+    MinConfinementDays INT NULL,
+    MinConfinementCode NVARCHAR(255) NULL,
+    SuspendConfinementYears INT NULL,
+    SuspendConfinementMonths INT NULL,
+    SuspendConfinementDays INT NULL,
+    CreditTimeServedYears INT NULL,
+    CreditTimeServedMonths INT NULL,
+    CreditTimeServedDays INT NULL,
+    CreditTimeServedCode NVARCHAR(255) NULL,
+    DrugTraffickingTermYears INT NULL,
+    DrugTraffickingTermMonths INT NULL,
+    DrugTraffickingTermDays INT NULL,
+    CommunityControlYears INT NULL,
+    CommunityControlMonths INT NULL,
+    CommunityControlDays INT NULL,
+    LicenseSuspendedYears INT NULL,
+    LicenseSuspendedMonths INT NULL,
+    LicenseSuspendedDays INT NULL,
+    LicenseSuspendedCode NVARCHAR(255) NULL,
+    DLActionCode NVARCHAR(255) NULL,
+    LicenseRestrictedYears INT NULL,
+    LicenseRestrictedMonths INT NULL,
+    LicenseRestrictedDays INT NULL,
+    LicenseRestrictedCode NVARCHAR(255) NULL,
+    SentencingSchoolHours INT NULL,
+    BDISchoolSelected BIT NULL,
+    BDISchoolHours INT NULL,
+    ADISchoolSelected BIT NULL,
+    ADISchoolHours INT NULL,
+    VictimImpactPanelSelected BIT NULL,
+    IDISchool BIT NULL,
+    ChildRestraintSchool BIT NULL,
+    DLReExam BIT NULL,
+    SentenceProvision1 NVARCHAR(255) NULL,
+    SentenceProvision2 NVARCHAR(255) NULL,
+    SentenceProvision3 NVARCHAR(255) NULL,
+    SentenceProvision4 NVARCHAR(255) NULL,
+    SentenceProvision5 NVARCHAR(255) NULL,
+    SpecialSentenceProvision1 NVARCHAR(255) NULL,
+    SpecialSentenceProvision2 NVARCHAR(255) NULL,
+    SpecialSentenceProvision3 NVARCHAR(255) NULL,
+    SpecialSentenceProvision4 NVARCHAR(255) NULL,
+    SpecialSentenceProvision5 NVARCHAR(255) NULL,
+    SpecialSentenceProvision6 NVARCHAR(255) NULL,
+    SpecialSentenceProvision7 NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblSentencingPresentation (
     SentencingPresentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SentencingPresentationCode NVARCHAR(255) NULL,
-    SentencingPresentationDescription NVARCHAR(255) NULL
+    SentencingPresentationDescription NVARCHAR(255) NULL,
+    ShowDLSuspensionDateFields BIT NULL,
+    Provisions NVARCHAR(255) NULL,
+    SpecialProvisions NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblSequenceNumber (
     SequenceNumberID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SequenceNumber INT NULL,
@@ -3064,7 +3438,6 @@ CREATE TABLE tblSequenceNumber (
     Description NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblSetting (
     SettingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SettingValue NVARCHAR(255) NULL,
@@ -3073,7 +3446,6 @@ CREATE TABLE tblSetting (
     SettingGroup NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblSplitCheckDetail (
     SplitCheckDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     InvoiceAmount DECIMAL(18,2) NULL,
@@ -3081,7 +3453,6 @@ CREATE TABLE tblSplitCheckDetail (
     CheckID INT NULL
 )
 GO
-
 CREATE TABLE tblStatute (
     StatuteID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     UserDefinedCode NVARCHAR(255) NULL,
@@ -3103,10 +3474,16 @@ CREATE TABLE tblStatute (
     CitationRequired BIT NULL,
     CaseEventRequired INT NULL,
     MinAgeRequired INT NULL,
-    TemplateID INT NULL
+    TemplateID INT NULL,
+    AllowSchool BIT NULL,
+    EssentialFacts NVARCHAR(MAX) NULL,
+    ChargeLevel NVARCHAR(255) NULL,
+    ChargeDegree NVARCHAR(255) NULL,
+    WeaponsRelated BIT NULL,
+    DrugRelated BIT NULL,
+    StatuteLongDescription NVARCHAR(MAX) NULL
 )
 GO
-
 CREATE TABLE tblStatuteFee (
     StatuteFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FeeID INT NULL,
@@ -3118,7 +3495,6 @@ CREATE TABLE tblStatuteFee (
     StatuteID INT NULL
 )
 GO
-
 CREATE TABLE tblStorageContainer (
     StorageContainerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
@@ -3128,7 +3504,6 @@ CREATE TABLE tblStorageContainer (
     StorageLocationID INT NULL
 )
 GO
-
 CREATE TABLE tblStorageItem (
     StorageItemID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -3147,14 +3522,13 @@ CREATE TABLE tblStorageItem (
     StorageContainerID INT NULL
 )
 GO
-
 CREATE TABLE tblStorageItemGroup (
     StorageItemGroupID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     MemberStorageItemID INT NULL,
-    StorageItemID INT NULL
+    StorageItemID INT NULL,
+    MemberDescription NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblStorageItemType (
     StorageItemTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RequireToLocationToCheckOut BIT NULL,
@@ -3169,10 +3543,11 @@ CREATE TABLE tblStorageItemType (
     CheckoutRightName NVARCHAR(255) NULL,
     TransferRightName NVARCHAR(255) NULL,
     SetHomeLocRightName NVARCHAR(255) NULL,
-    CheckCourtTypeAccess BIT NULL
+    CheckCourtTypeAccess BIT NULL,
+    SwipeFormat NVARCHAR(255) NULL,
+    SwipeQueryKey NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblStorageLocation (
     StorageLocationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL,
@@ -3185,7 +3560,6 @@ CREATE TABLE tblStorageLocation (
     Active BIT NULL
 )
 GO
-
 CREATE TABLE tblStorageSpecialCheckoutRight (
     StorageSpecialCheckoutRightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     RightID INT NULL,
@@ -3193,28 +3567,30 @@ CREATE TABLE tblStorageSpecialCheckoutRight (
     StorageID INT NULL
 )
 GO
-
 CREATE TABLE tblSupremeCourtReport (
     SupremeCourtReportID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL
 )
 GO
-
 CREATE TABLE tblTaskType (
     TaskTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    TaskTypeCode NVARCHAR(255) NULL
+    TaskTypeCode NVARCHAR(255) NULL,
+    TaskTypeDescription NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblTemplate (
     TemplateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ControlName NVARCHAR(255) NULL,
     TemplateKey NVARCHAR(255) NULL,
     TemplateDescription NVARCHAR(255) NULL,
-    DefaultTemplate BIT NULL
+    DefaultTemplate BIT NULL,
+    TemplateGroup NVARCHAR(255) NULL,
+    CreateByUserID INT NULL,
+    ModifyByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblTemplateHighlight (
     TemplateHighlightID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     HighlightDescription NVARCHAR(255) NULL,
@@ -3225,7 +3601,6 @@ CREATE TABLE tblTemplateHighlight (
     TemplateID INT NULL
 )
 GO
-
 CREATE TABLE tblTemplateHighlightTemplateObject (
     TemplateHighlightTemplateObjectID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FieldLocationX INT NULL,
@@ -3236,7 +3611,6 @@ CREATE TABLE tblTemplateHighlightTemplateObject (
     TemplateObjectID INT NULL
 )
 GO
-
 CREATE TABLE tblTemplateObject (
     TemplateObjectID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FontName NVARCHAR(255) NULL,
@@ -3275,7 +3649,6 @@ CREATE TABLE tblTemplateObject (
     RowStyle NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblTransaction (
     TransactionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PaymentLocation NVARCHAR(255) NULL,
@@ -3299,10 +3672,13 @@ CREATE TABLE tblTransaction (
     ModifyByUserID INT NULL,
     TransactionStatus INT NULL,
     CashierByUserID INT NULL,
-    TotalAmount DECIMAL(18,2) NULL
+    TotalAmount DECIMAL(18,2) NULL,
+    OBOCasePartyID INT NULL,
+    EscrowAccountID INT NULL,
+    RefundAmount DECIMAL(18,2) NULL,
+    LockByUserID INT NULL
 )
 GO
-
 CREATE TABLE tblTransactionCase (
     TransactionCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -3310,7 +3686,6 @@ CREATE TABLE tblTransactionCase (
     Amount DECIMAL(18,2) NULL
 )
 GO
-
 CREATE TABLE tblTransactionDetail (
     TransactionDetailID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -3334,10 +3709,10 @@ CREATE TABLE tblTransactionDetail (
     Quantity INT NULL,
     MasterGLID INT NULL,
     CaseBondID INT NULL,
-    Comment NVARCHAR(255) NULL
+    Comment NVARCHAR(255) NULL,
+    WaivedRelatedFees NVARCHAR(MAX) NULL
 )
 GO
-
 CREATE TABLE tblTransactionPayment (
     TransactionPaymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Balance DECIMAL(18,2) NULL,
@@ -3357,10 +3732,11 @@ CREATE TABLE tblTransactionPayment (
     TransactionID INT NULL,
     CheckPartyID INT NULL,
     CheckName NVARCHAR(255) NULL,
-    CloseoutID INT NULL
+    CloseoutID INT NULL,
+    VoidByUserID INT NULL,
+    Signature VARBINARY(MAX) NULL
 )
 GO
-
 CREATE TABLE tblUserPreference (
     UserPreferenceID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ElementData NVARCHAR(MAX) NULL,
@@ -3370,14 +3746,14 @@ CREATE TABLE tblUserPreference (
     ElementType NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblWaiveReason (
     WaiveReasonID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active BIT NULL,
-    Description NVARCHAR(255) NULL
+    Description NVARCHAR(255) NULL,
+    WaiveFee BIT NULL,
+    Code NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblZipCode (
     ZipCodeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     City NVARCHAR(255) NULL,
@@ -3389,21 +3765,18 @@ CREATE TABLE tblZipCode (
     ZipCode NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblHoliday (
     HolidayID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     HolidayDate DATETIME NULL,
     Description NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblJurisdiction (
     JurisdictionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     JurisdictionCode NVARCHAR(255) NULL,
     JurisdictionDescription NVARCHAR(255) NULL
 )
 GO
-
 CREATE TABLE tblServiceSetting (
     ServiceSettingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     SettingName NVARCHAR(255) NULL,
@@ -3418,7 +3791,6 @@ CREATE TABLE tblRoleRight (
     RightPermission INT NULL
 )
 GO
-
 CREATE TABLE tblPartyTracker (
     PartyTrackerID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
@@ -3429,7 +3801,6 @@ CREATE TABLE tblPartyTracker (
     LastUpdate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblLoginHistory (
     LoginHistoryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
@@ -3440,7 +3811,6 @@ CREATE TABLE tblLoginHistory (
     Successful BIT NULL
 )
 GO
-
 CREATE TABLE tblUserActiveCase (
     UserActiveCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
@@ -3449,7 +3819,6 @@ CREATE TABLE tblUserActiveCase (
     CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblCaseViewHistory (
     CaseViewHistoryID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -3460,14 +3829,12 @@ CREATE TABLE tblCaseViewHistory (
     CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblCourtTypeEventType (
     CourtTypeEventTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
     EventTypeID INT NULL
 )
 GO
-
 CREATE TABLE tblNotificationType (
     NotificationTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     NotificationType NVARCHAR(255) NULL,
@@ -3479,7 +3846,6 @@ CREATE TABLE tblNotificationType (
     ModifyDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblCourtRoom (
     CourtRoomID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtRoomCode NVARCHAR(255) NULL,
@@ -3487,14 +3853,12 @@ CREATE TABLE tblCourtRoom (
     Active BIT NULL
 )
 GO
-
 CREATE TABLE tblJudge (
     JudgeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
     Active BIT NULL
 )
 GO
-
 CREATE TABLE OfficerSchedule (
     OfficerScheduleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
@@ -3503,7 +3867,6 @@ CREATE TABLE OfficerSchedule (
     [End Time] NVARCHAR(50) NULL
 )
 GO
-
 CREATE TABLE MLParty (
     MLPartyID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseID INT NULL,
@@ -3521,7 +3884,6 @@ CREATE TABLE MLParty (
     CreateDate DATETIME NULL
 )
 GO
-
 CREATE TABLE tblErrorLog (
     ErrorLogID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ErrorType NVARCHAR(50) NULL,
@@ -3532,7 +3894,6 @@ CREATE TABLE tblErrorLog (
     CreateDate DATETIME NULL
 )
 GO
-
 -- A charge with its statute's description, by the phase the charge is in.
 CREATE VIEW view_CaseCharge AS
 SELECT cc.*, COALESCE(sc.StatuteDescription, sp.StatuteDescription, si.StatuteDescription) AS StatuteDescription
@@ -3541,7 +3902,6 @@ LEFT OUTER JOIN tblStatute sc ON sc.StatuteID = cc.CourtStatuteID
 LEFT OUTER JOIN tblStatute sp ON sp.StatuteID = cc.ProsecutorStatuteID
 LEFT OUTER JOIN tblStatute si ON si.StatuteID = cc.InitialStatuteID
 GO
-
 -- "Last, First Middle" of a party's newest name; a business name alone.
 CREATE FUNCTION dbo.fnGetDisplayNameByPartyID (@PartyID INT)
 RETURNS NVARCHAR(800)
@@ -3552,7 +3912,6 @@ BEGIN
         FROM tblPartyName WHERE PartyID = @PartyID ORDER BY PartyNameID DESC), '')
 END
 GO
-
 -- The date part of a date and time given as text.
 CREATE FUNCTION dbo.fnToShortDateTime (@Value NVARCHAR(50))
 RETURNS DATETIME
@@ -3561,7 +3920,6 @@ BEGIN
     RETURN CAST(CAST(@Value AS DATE) AS DATETIME)
 END
 GO
-
 -- Adds (ID 0) or changes a party's availability and returns its ID; 0 when the time overlaps
 -- another availability of the party.
 CREATE PROCEDURE win_AddEditPartyAvailability_2_7
@@ -3588,7 +3946,6 @@ BEGIN
     END
 END
 GO
-
 -- One member of a case's mailing list.
 CREATE PROCEDURE win_spInsertMailListParty_2_7
     @CaseID INT, @AttorneyFileNumber NVARCHAR(255), @Type NVARCHAR(255), @LastOrBusinessName NVARCHAR(255),
@@ -3600,7 +3957,6 @@ BEGIN
     VALUES (@CaseID, @AttorneyFileNumber, @Type, @LastOrBusinessName, @FirstName, @MiddleName, @Address1, @Address2, @City, @State, @Zip, @CreateByUserID, GETDATE())
 END
 GO
-
 -- The jail booking charge of a case's charge (same booking number) with its bond amount.
 CREATE PROCEDURE win_GetJailbookingChargeWithBondAmountByCaseIDAndCaseChargeID_2_5
     @CaseID INT, @CaseChargeID INT
@@ -3614,7 +3970,6 @@ BEGIN
     ORDER BY jbc.JailBookingChargeID DESC
 END
 GO
-
 -- The other cases where the party stands with the same party type.
 CREATE PROCEDURE win_RelatedCasesContainingPartyAndPartyTypeExists_2_7
     @CaseID INT, @PartyID INT, @CasePartyType NVARCHAR(255)
@@ -3626,7 +3981,6 @@ BEGIN
     ORDER BY c.CaseNumber
 END
 GO
-
 -- Fees whose scheduled statute change has not been applied yet.
 CREATE PROCEDURE win_GetFeesToRecalculatePerCurrentStatute_2_6
 AS
@@ -3635,7 +3989,6 @@ BEGIN
     WHERE EXISTS (SELECT 1 FROM tblFeeStatuteChangeSchedule s WHERE s.FeeID = f.FeeID AND s.CompleteDateTime IS NULL AND s.StartDateTime <= GETDATE())
 END
 GO
-
 -- How many open case fees of a fee a statute change would recalculate.
 CREATE PROCEDURE win_GetCaseFeeCountForFeeIDPerStatuteChanged_2_6
     @FEEID INT
@@ -3644,7 +3997,6 @@ BEGIN
     SELECT COUNT(*) FROM tblCaseFee WHERE FeeID = @FEEID AND ISNULL(AmountOutstanding, 0) > 0
 END
 GO
-
 -- Active users a case note can be shared with.
 CREATE PROCEDURE win_GetUsersForCaseNoteSharing_2_7
 AS
@@ -3655,7 +4007,6 @@ BEGIN
     ORDER BY DisplayName
 END
 GO
-
 -- A case of the defendant, with a citation of the same offense date written by the same officer.
 CREATE PROCEDURE win_FindCaseForSimilarCitation_2_7
     @DefendantID INT, @OffenseDate DATETIME, @OfficerBadgeNumber NVARCHAR(255)
@@ -3671,7 +4022,6 @@ BEGIN
     ORDER BY c.CaseID DESC
 END
 GO
-
 -- Agencies (parties of a type) for the citation search.
 CREATE PROCEDURE win_GetAgenciesForCitationSearch_2_5
     @PartyType NVARCHAR(50)
@@ -3682,14 +4032,12 @@ BEGIN
     ORDER BY p.PartyCode
 END
 GO
-
 CREATE PROCEDURE win_GetCountyBranchesForCitationSearch_2_5
 AS
 BEGIN
     SELECT CountyBranchID, CountyBranchCode, CountyBranchDescription FROM tblCountyBranch ORDER BY CountyBranchCode
 END
 GO
-
 -- Activates a web registration: the party's login becomes active.
 CREATE PROCEDURE Web_ActivateRegistration
     @PartyID INT
@@ -3698,7 +4046,6 @@ BEGIN
     UPDATE tblParty SET UserActive = 1, Active = 1, ModifyDate = GETDATE() WHERE PartyID = @PartyID
 END
 GO
-
 -- Rejects an attorney's web registration: the party's login stays inactive.
 CREATE PROCEDURE Win_RejectAttorneyRegistration
     @PartyID INT
@@ -3707,7 +4054,6 @@ BEGIN
     UPDATE tblParty SET UserActive = 0, ModifyDate = GETDATE() WHERE PartyID = @PartyID
 END
 GO
-
 CREATE PROCEDURE InsertErrorLog
     @ErrorType NVARCHAR(50), @ErrorText NVARCHAR(MAX), @ErrorSource NVARCHAR(255) = NULL, @MachineName NVARCHAR(255) = NULL, @PartyID INT = NULL
 AS
@@ -3716,7 +4062,6 @@ BEGIN
     VALUES (@ErrorType, @ErrorText, @ErrorSource, @MachineName, @PartyID, GETDATE())
 END
 GO
-
 -- Seed: the versions the login checks, one court type with its case number sequence, one administrator.
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DBVersion', '2.7.0.0')
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'AppMinVersion', '0.0.0.0')
@@ -3728,7 +4073,6 @@ INSERT INTO tblParty (PartyCode, PrimaryPartyType, UserLogin, UserPassword, User
 VALUES ('ADMIN', 'USER', 'admin', 'admin', 0, 1, 1, 1, GETDATE())
 INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate) VALUES (1, '0', 'Administrator', '', GETDATE())
 GO
-
 -- The rights the program asks for by name, all granted to the administrator's role.
 INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('AcceptPendingCase', 'AcceptPendingCase'),
@@ -4084,4 +4428,610 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('MenuCategory_btnCopyCase', 'MenuCategory_btnCopyCase')
 GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight
+GO
+-- What the administration screens of the main program (010) need: the
+-- Admin menu's queries (frmMain lists each tblQuery row of type Admin as Admin_<QueryKey>_<QueryID>),
+-- the field defaults that frmAdmin and frmAdminDetail show and require, the rights they ask for,
+-- the Tools menu's item rights, and the commands that frmKeyboardCustomize binds to keys.
+-- (frmAdmin drops the character before ORDER BY as it joins its WHERE part: two spaces stand there.)
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, AccessRightName, QueryText) VALUES
+    (1, 'Roles and Rights', 'Rights', 'Admin', 'RightsAdmin', ''),
+    (1, 'Keyboard Shortcuts', 'tblCommandMap', 'Admin', '', ''),
+    (1, 'Fees', 'tblFee', 'Admin', 'Admin_tblFee', 'SELECT * FROM tblFee  ORDER BY FeeCode'),
+    (1, 'Lookups', 'tblLookup', 'Admin', 'Admin_tblLookup', 'SELECT * FROM tblLookup  ORDER BY LookupGroup, Code'),
+    (1, 'Notification Types', 'tblNotificationType', 'Admin', 'Admin_tblNotificationType', 'SELECT * FROM tblNotificationType  ORDER BY NotificationType')
+GO
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder, FieldVisible, IsRequired) VALUES
+    ('tblFee', 'FeeID', 'int', 1, 1, 0),
+    ('tblFee', 'FeeCode', 'string', 2, 1, 1),
+    ('tblFee', 'FeeDescription', 'string', 3, 1, 1),
+    ('tblFee', 'FeeBaseAmount', 'decimal', 4, 1, 0),
+    ('tblFee', 'Active', 'boolean', 5, 1, 0),
+    ('tblFeeDisbursement', 'FeeDisbursementID', 'int', 1, 1, 0),
+    ('tblFeeDisbursement', 'FeeID', 'int', 2, 1, 0),
+    ('tblFeeDisbursement', 'DisbursementCode', 'string', 3, 1, 1),
+    ('tblFeeDisbursement', 'FeePercentage', 'decimal', 4, 1, 0),
+    ('tblLookup', 'LookupID', 'int', 1, 1, 0),
+    ('tblLookup', 'LookupGroup', 'string', 2, 1, 1),
+    ('tblLookup', 'Code', 'string', 3, 1, 1),
+    ('tblLookup', 'Description', 'string', 4, 1, 0),
+    ('tblLookup', 'Active', 'boolean', 5, 1, 0),
+    ('tblNotificationType', 'NotificationTypeID', 'int', 1, 1, 0),
+    ('tblNotificationType', 'NotificationType', 'string', 2, 1, 1),
+    ('tblNotificationType', 'Description', 'string', 3, 1, 0),
+    ('tblNotificationType', 'Subject', 'string', 4, 1, 0)
+GO
+INSERT INTO tblRight (RightName, RightDescription) VALUES
+    ('RightsAdmin', 'RightsAdmin'), ('Admin_tblFee', 'Admin_tblFee'), ('Admin_tblLookup', 'Admin_tblLookup'),
+    ('Admin_tblNotificationType', 'Admin_tblNotificationType')
+GO
+-- The administrator's role holds every right.
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
+SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
+GO
+-- The commands that the screens read through CourtKeys; ShortCut and DefaultShortCut hold the
+-- key code as a number (System.Windows.Forms.Keys), 0 for none.
+INSERT INTO tblCommandMap (CommandCategory, CommandName, CommandDescription, DefaultShortCut, ShortCut) VALUES
+    ('General', 'CancelOperation', 'Cancel the dialog', '27', '27'),
+    ('General', 'RefreshScreen', 'Refresh the screen', '116', '116'),
+    ('General', 'Print', 'Print', '0', '0'),
+    ('General', 'FocusOnSearch', 'Move to the search or the other grid', '0', '0'),
+    ('Grid', 'AddRow', 'Add a row', '0', '0'),
+    ('Grid', 'DeleteRow', 'Delete a row (Ctrl) or clear the cell', '0', '0'),
+    ('Grid', 'DeleteRowForce', 'Delete a row without asking', '0', '0'),
+    ('Grid', 'DuplicateRow', 'Duplicate the row', '0', '0'),
+    ('Grid', 'ShowDetail', 'Show the row in detail', '0', '0'),
+    ('Grid', 'StartEdit', 'Edit the cell', '0', '0'),
+    ('Grid', 'ViewAudit', 'Audit history of the cell', '0', '0'),
+    ('Grid', 'ViewAuditTree', 'Audit history of the record', '0', '0'),
+    ('Grid', 'FieldInfo', 'Field information', '0', '0'),
+    ('Grid', 'DoLookup', 'Look up a value', '0', '0'),
+    ('Grid', 'SetCurrentDate', 'Enter the current date', '0', '0'),
+    ('Case', 'NewCase', 'New case', '0', '0'),
+    ('Case', 'OpenCase', 'Open a case', '0', '0'),
+    ('Case', 'CloseCaseForm', 'Close the case', '0', '0'),
+    ('Case', 'EditParty', 'Edit the party', '0', '0'),
+    ('Case', 'EditChargeCountSequence', 'Change the charges'' count order', '0', '0'),
+    ('Case', 'ToggleDetails', 'Show or hide details', '0', '0'),
+    ('Case', 'SetTabColor', 'Colour the case tab', '0', '0'),
+    ('Docket', 'DocketFind', 'Find in the dockets', '131142', '131142'),
+    ('Docket', 'DocketFindNext', 'Find the next', '114', '114'),
+    ('Docket', 'DocketHighlight', 'Highlight the docket', '0', '0'),
+    ('Images', 'Scan', 'Scan', '0', '0'),
+    ('Images', 'CopyImages', 'Copy pages', '0', '0'),
+    ('Images', 'PasteImages', 'Paste pages', '0', '0'),
+    ('Wizard', 'WizardNext', 'Next step', '0', '0'),
+    ('Wizard', 'WizardPrevious', 'Previous step', '0', '0'),
+    ('Wizard', 'WizardFinish', 'Finish', '0', '0')
+GO
+-- What frmResetPassword asks of a new password when the court sets no stricter rules.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES
+    ('', 'System', 'PasswordRegEx', '^.{5,}$'),
+    ('', 'System', 'PasswordSecurityRequirement', 'A password has at least 5 characters.')
+GO
+-- What 010's calendars, reports and dashboard need: the reports that the
+-- Reports menu lists (tblQuery rows of type Report, with their fields; the layouts are
+-- 010_FENRIZACourtWindows/src/Reports/<QueryKey>.rpt), the dashboard's query, its right and grouping.
+
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('DashboardOpenCases', 'Dashboard: open cases')
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName = 'DashboardOpenCases'
+GO
+-- Report layouts are read from this folder (relative to the program's working folder).
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DefaultReportPath', 'Reports/')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DashboardGroupFields', 'CaseStatus')
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Court Events', 'CourtEventsByDate', 'Report', '',
+    'SELECT e.StartDateTime, e.EventTypeDescription, e.JudgeName, e.CourtRoomCode, c.CaseNumber FROM tblEvent e LEFT JOIN tblCaseEvent ce ON ce.EventID = e.EventID LEFT JOIN tblCase c ON c.CaseID = ce.CaseID WHERE e.StartDateTime >= CAST(@BeginDate AS DATETIME) AND e.StartDateTime < DATEADD(day, 1, CAST(@EndDate AS DATETIME)) ORDER BY e.StartDateTime, c.CaseNumber')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'BeginDate', 'DateTime', '6', 'Begin Date', 1 FROM tblQuery WHERE QueryKey = 'CourtEventsByDate'
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'EndDate', 'DateTime', '6', 'End Date', 1 FROM tblQuery WHERE QueryKey = 'CourtEventsByDate'
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Cases by Status', 'CasesByStatus', 'Report', '',
+    'SELECT CaseNumber, CaseStyle, CaseStatus, CreateDate FROM tblCase WHERE CaseStatus = @CaseStatus ORDER BY CaseNumber')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'CaseStatus', 'String', '16', 'Case Status', 1 FROM tblQuery WHERE QueryKey = 'CasesByStatus'
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, DashboardRightName, HideOnMainMenu, QueryText) VALUES (1, 'Open Cases', 'DashboardOpenCases', 'CaseList', 'DashboardOpenCases', 1,
+    'SELECT CaseID, CaseNumber, CaseStatus, CreateDate FROM tblCase WHERE CaseStatus <> ''CLOS'' ORDER BY CaseNumber')
+GO
+-- The Print menu lists the reports of ProgramControl Case while a case is open; this one is shown on screen.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES (1, 'Case Events', 'CaseEvents', 'Report', 'Case', 'Screen',
+    'SELECT c.CaseNumber, ce.CaseStartDateTime, e.EventTypeDescription, e.CourtRoomCode FROM tblCase c JOIN tblCaseEvent ce ON ce.CaseID = c.CaseID JOIN tblEvent e ON e.EventID = ce.EventID WHERE c.CaseID = @CaseID ORDER BY ce.CaseStartDateTime')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'CaseEvents'
+GO
+CREATE TABLE tblJudgeAssignmentCounter (
+    JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CourtTypeID INT NULL,
+    DivisionID INT NULL,
+    JudgeID INT NULL,
+    AssignmentCount INT NULL,
+    ModifyDate DATETIME NULL
+)
+GO
+-- Case search and the case screen (010): the seed court type's uniform case number, which the
+-- case search matches as county code, year, court type and six-digit sequence.
+UPDATE tblCourtType SET UniformCaseNumberFormat = '{YYYY}{CT}{SEQ6}{ID}' WHERE CourtTypeCode = 'CT' AND UniformCaseNumberFormat IS NULL
+GO
+-- The case screen opens a case of the seed court type with the right AccessCourtType_ and its code.
+INSERT INTO tblRight (RightName, RightDescription) SELECT 'AccessCourtType_CT', 'Open cases of court type CT' WHERE NOT EXISTS (SELECT 1 FROM tblRight WHERE RightName = 'AccessCourtType_CT')
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight r WHERE RightName = 'AccessCourtType_CT' AND NOT EXISTS (SELECT 1 FROM tblRoleRight rr WHERE rr.RoleID = 1 AND rr.RightID = r.RightID)
+GO
+-- The seed court type's presentation: which tabs of the case screen and sections of its General
+-- tab show (the screen hides every tab of a court type without one).
+INSERT INTO tblCourtTypePresentation (General, Parties, Charges, Dockets, Fees, Bonds, CaseNotes, General_Parties, General_Charges, General_Dockets, General_Events, GeneralPresentationKey)
+SELECT 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 'CT' WHERE EXISTS (SELECT 1 FROM tblCourtType WHERE CourtTypeCode = 'CT' AND CourtTypePresentationID IS NULL)
+GO
+UPDATE tblCourtType SET CourtTypePresentationID = (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation WHERE GeneralPresentationKey = 'CT') WHERE CourtTypeCode = 'CT' AND CourtTypePresentationID IS NULL
+GO
+-- The cashier's seed (010's Accounting menu): the payment types it takes and the fees of the seed
+-- court type CT that cases owe (each added only when no other script seeded its code).
+INSERT INTO tblPaymentType (PaymentType, PaymentTypeDescription, PaymentCategory, EnableNSF)
+    SELECT 'CASH', 'Cash', 'CASH', 0 WHERE NOT EXISTS (SELECT 1 FROM tblPaymentType WHERE PaymentType = 'CASH')
+GO
+INSERT INTO tblPaymentType (PaymentType, PaymentTypeDescription, PaymentCategory, EnableNSF)
+    SELECT 'CHECK', 'Check', 'CHECK', 0 WHERE NOT EXISTS (SELECT 1 FROM tblPaymentType WHERE PaymentType = 'CHECK')
+GO
+INSERT INTO tblFee (CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, FeeBaseAmount, Active)
+    SELECT 1, 'FINE', 'Fine', 'Fine', 100, 1 WHERE NOT EXISTS (SELECT 1 FROM tblFee WHERE FeeCode = 'FINE')
+GO
+INSERT INTO tblFee (CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, FeeBaseAmount, Active)
+    SELECT 1, 'COST', 'Court Cost', 'Court Cost', 50, 1 WHERE NOT EXISTS (SELECT 1 FROM tblFee WHERE FeeCode = 'COST')
+GO
+-- Each fee's money goes to one disbursement (a case fee is paid through its disbursements).
+INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode)
+    SELECT FeeID, FeeCode FROM tblFee WHERE FeeCode IN ('FINE', 'COST') AND FeeID NOT IN (SELECT FeeID FROM tblFeeDisbursement WHERE FeeID IS NOT NULL)
+GO
+-- The receipt that the cashier prints and files with the cases (the query keyed Receipt, its layout
+-- 010_FENRIZACourtWindows/src/Reports/Receipt.rpt): what the transaction paid on each case's fees.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES (1, 'Receipt', 'Receipt', 'Report', 1,
+    'SELECT t.ReceiptNumber, t.CashierDate, t.TransactionName, c.CaseNumber, f.FeeCode, d.AmountPaid FROM tblTransaction t JOIN tblTransactionDetail d ON d.TransactionID = t.TransactionID LEFT JOIN tblCase c ON c.CaseID = d.CaseID LEFT JOIN tblFee f ON f.FeeID = d.FeeID WHERE t.TransactionID = @TransactionID ORDER BY c.CaseNumber, f.FeeCode')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'TransactionID', 'Integer', '11', 'Transaction', 1 FROM tblQuery WHERE QueryKey = 'Receipt'
+GO
+-- The docket that files a posted receipt on each of its cases.
+INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, AutoDocket, DocketCodeGroup)
+    SELECT 'RECEIPT', 'Receipt', 'Receipt', 1, 1, '' WHERE NOT EXISTS (SELECT 1 FROM tblDocketCode WHERE DocketCode = 'RECEIPT')
+GO
+-- Open Existing (frmOpenReceipt): the receipts that its search fields find (@Predicate).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES (1, 'Search receipts', 'SearchTransaction', 'Financial', 1,
+    'SELECT DISTINCT t.TransactionID, t.ReceiptNumber, chk.CheckNumber, t.CashierDate, t.TransactionName, tp.ReferenceNumber, t.Status FROM tblTransaction t LEFT JOIN tblTransactionPayment tp ON tp.TransactionID = t.TransactionID LEFT JOIN tblTransactionDetail d ON d.TransactionID = t.TransactionID LEFT JOIN tblCase c ON c.CaseID = d.CaseID LEFT JOIN tblCheckDetail cd ON cd.TransactionID = t.TransactionID LEFT JOIN tblCheck chk ON chk.CheckID = cd.CheckID @Predicate ORDER BY t.TransactionID DESC')
+GO
+-- Rights and seed rows of the checks, agency checks, payment plan, payoff and bond screens of the
+-- main program (010), reached from frmMain's Accounting menu (their menu rights are above).
+-- A defendant with two open cases whose fines are outstanding (payment plans, bonds), an agency
+-- owed its share of last month's payments (agency checks), and a bondsman's pending purchase of
+-- bonds (issued bonds). The fine is the cashier's FINE above.
+INSERT INTO tblFee (FeeType, Active, FeeBaseAmount, FeeCode, FeeDescription, FeeShortDescription, CourtTypeID, DisplayOrder) VALUES
+    (0, 1, 0, 'AGYDISB', 'Agency Disbursement', 'Agency Disb', 1, 2), (0, 1, 0, 'BONDISSUE', 'Issued Bonds', 'Issued Bonds', 0, 3)
+GO
+INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES ('PLANDEF1', 'DEF', 1, GETDATE()), ('AGENCY1', 'AGENCY', 1, GETDATE()), ('AGENCY2', 'AGENCY', 1, GETDATE()), ('BONDSMAN1', 'BONDSMAN', 1, GETDATE())
+GO
+INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate)
+    SELECT PartyID, '0', CASE PartyCode WHEN 'PLANDEF1' THEN 'Doe' WHEN 'AGENCY1' THEN 'County Sheriff' WHEN 'AGENCY2' THEN 'City Police' ELSE 'Quick Bail' END, CASE PartyCode WHEN 'PLANDEF1' THEN 'John' ELSE '' END, GETDATE()
+    FROM tblParty WHERE PartyCode IN ('PLANDEF1', 'AGENCY1', 'AGENCY2', 'BONDSMAN1')
+GO
+INSERT INTO tblPartyAddress (PartyID, Address1, City, State, Zip, AddressType, Active, CreateDate)
+    SELECT PartyID, '1 Main St', 'Springfield', 'FL', '32000', 'HOME', 1, GETDATE() FROM tblParty WHERE PartyCode IN ('PLANDEF1', 'AGENCY1', 'AGENCY2', 'BONDSMAN1')
+GO
+INSERT INTO tblCase (CourtTypeID, CaseNumber, CaseStatus, CaseOpenDate, CaseOpenYear, FirstDefendantID, CreateDate)
+    SELECT 1, '2026-CT-900001', 'OPEN', GETDATE(), 2026, PartyID, GETDATE() FROM tblParty WHERE PartyCode = 'PLANDEF1'
+GO
+INSERT INTO tblCase (CourtTypeID, CaseNumber, CaseStatus, CaseOpenDate, CaseOpenYear, FirstDefendantID, CreateDate)
+    SELECT 1, '2026-CT-900002', 'OPEN', GETDATE(), 2026, PartyID, GETDATE() FROM tblParty WHERE PartyCode = 'PLANDEF1'
+GO
+INSERT INTO tblCaseParty (CaseID, PartyID, PartySequence, CasePartyType, CreateDate)
+    SELECT CaseID, FirstDefendantID, 1, 'DEF', GETDATE() FROM tblCase WHERE CaseNumber LIKE '2026-CT-90000%'
+GO
+INSERT INTO tblCaseFee (CaseID, FeeID, Assessed, TotalFee, AmountOutstanding, AmountPaid, WaivedAmount, CreateDate)
+    SELECT c.CaseID, f.FeeID, 1, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 600 ELSE 300 END, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 600 ELSE 300 END, 0, 0, GETDATE()
+    FROM tblCase c, tblFee f WHERE c.CaseNumber LIKE '2026-CT-90000%' AND f.FeeCode = 'FINE'
+GO
+INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount, BondAmountPaid, DefendantPartyID, PostDate, ForfeitDate, NonCase)
+    SELECT CaseID, 'B-' + RIGHT(CaseNumber, 1), 250, 250, FirstDefendantID, GETDATE(), CASE CaseNumber WHEN '2026-CT-900002' THEN DATEADD(day, -10, GETDATE()) ELSE NULL END, 0
+    FROM tblCase WHERE CaseNumber LIKE '2026-CT-90000%'
+GO
+INSERT INTO tblSequenceNumber (SequenceNumber, Description) VALUES (1000, 'Agency Disbursement checks')
+GO
+INSERT INTO tblCheckAccount (Active, RightName, AccountName, FeeID, RequirePrintApproval, SequenceID)
+    SELECT 1, '', 'Agency Disbursement', FeeID, 0, (SELECT MAX(SequenceNumberID) FROM tblSequenceNumber) FROM tblFee WHERE FeeCode = 'AGYDISB'
+GO
+INSERT INTO tblMasterGL (AgencyID, CheckAccountID, GLCode, MasterGLDescription, Active)
+    SELECT p.PartyID, a.CheckAccountID, CASE p.PartyCode WHEN 'AGENCY1' THEN '001-3510' ELSE '001-3520' END, 'Agency share of fines', 1
+    FROM tblParty p, tblCheckAccount a WHERE p.PartyCode IN ('AGENCY1', 'AGENCY2') AND a.AccountName = 'Agency Disbursement'
+GO
+INSERT INTO tblTransaction (CreateDate, CashierDate, Status, TransactionName, TotalAmount, CreateByUserID) VALUES (DATEADD(day, -(DAY(GETDATE()) + 5), GETDATE()), DATEADD(day, -(DAY(GETDATE()) + 5), GETDATE()), 'POSTED', 'John Doe', 150, 1)
+GO
+INSERT INTO tblTransactionDetail (TransactionID, CaseID, FeeID, AmountPaid, EntryType, Quantity, MasterGLID)
+    SELECT (SELECT MAX(TransactionID) FROM tblTransaction), c.CaseID, f.FeeID, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 100 ELSE 50 END, 0, 1, g.MasterGLID
+    FROM tblCase c, tblFee f, tblMasterGL g WHERE f.FeeCode = 'FINE' AND ((c.CaseNumber = '2026-CT-900001' AND g.GLCode = '001-3510') OR (c.CaseNumber = '2026-CT-900002' AND g.GLCode = '001-3520'))
+GO
+INSERT INTO tblGLDetail (TransactionDetailID, CreateDate, CreateByUserID)
+    SELECT d.TransactionDetailID, t.CreateDate, 1 FROM tblTransactionDetail d JOIN tblTransaction t ON t.TransactionID = d.TransactionID WHERE d.MasterGLID IS NOT NULL
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES
+    (1, 'Agency checks: amounts owed to agencies', 'AgencyChecks_BMClient', 'System',
+     'SELECT g.AgencyID, g.CheckAccountID, d.GLDetailID, g.GLCode, '''' AS FundNumber, '''' AS AccountNumber, g.MasterGLDescription AS AccountDescription, td.AmountPaid AS Amount, 0 AS AgencyYearlyPayAmount, 0 AS PayAmountExceededAgencyID, 0 AS AmountPaidToAgencyThisYear, g.MasterGLID, a.AccountName FROM tblGLDetail d JOIN tblTransactionDetail td ON td.TransactionDetailID = d.TransactionDetailID JOIN tblMasterGL g ON g.MasterGLID = td.MasterGLID JOIN tblCheckAccount a ON a.CheckAccountID = g.CheckAccountID WHERE d.CheckDetailID IS NULL AND d.CreateDate >= @StartDate AND d.CreateDate < @EndDate ORDER BY g.AgencyID, d.GLDetailID'),
+    (1, 'Agency checks: GL details paid by a check', 'AgencyChecks_Update', 'System', 'UPDATE tblGLDetail SET CheckDetailID = @CheckDetailID WHERE GLDetailID IN (@GLDetailIDs)'),
+    (1, 'Check search', 'CheckSearch', 'Checks', 'SELECT DISTINCT chk.* FROM tblCheck chk LEFT JOIN tblCheckDetail cd ON cd.CheckID = chk.CheckID @Predicate'),
+    (1, 'Receipts of issued bonds', 'ReceiptNumberForBondsISSUED', 'System',
+     'SELECT * FROM tblTransaction WHERE Status = ''@TransStatus'' AND TransactionID IN (SELECT TransactionID FROM tblTransactionDetail WHERE FeeID = @IssueBondsFeeID)')
+GO
+INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, IssueBondsFeeID) SELECT 'NONCASE', 'Non-case receipts', 0, FeeID FROM tblFee WHERE FeeCode = 'BONDISSUE'
+GO
+INSERT INTO tblTransaction (CreateDate, Status, TransactionName, TotalAmount, CreateByUserID) VALUES (GETDATE(), 'PENDINGTRANS', 'Quick Bail', 500, 1)
+GO
+INSERT INTO tblTransactionDetail (TransactionID, FeeID, AmountPaid, EntryType, Quantity)
+    SELECT (SELECT MAX(TransactionID) FROM tblTransaction), FeeID, 500, 0, 1 FROM tblFee WHERE FeeCode = 'BONDISSUE'
+GO
+-- What the civil and traffic citation entry (013) reads: the jurisdictions that each agency serves (cPartyAgency.Jurisdictions).
+CREATE TABLE tblPartyAgencyJurisdiction (
+    PartyAgencyJurisdictionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartyID INT NULL,
+    JurisdictionID INT NULL
+)
+GO
+-- The party grid of the citation entry (ucPartyGrid) shows one row per field default of the
+-- party's fields, all shown and none required until a court changes them.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, DisplayOrder, FieldVisible, IsRequired) VALUES
+    ('tblParty', 'SSN', 1, 1, 0), ('tblParty', 'DriversLicenseState', 2, 1, 0), ('tblParty', 'DriversLicenseNumber', 3, 1, 0),
+    ('tblParty', 'DriversLicenseClass', 4, 1, 0), ('tblParty', 'DriversLicenseExpirationYear', 5, 1, 0),
+    ('tblPartyName', 'LastOrBusinessName', 6, 1, 0), ('tblPartyName', 'FirstName', 7, 1, 0), ('tblPartyName', 'MiddleName', 8, 1, 0),
+    ('tblPartyName', 'SuffixName', 9, 1, 0), ('tblParty', 'DOB', 10, 1, 0), ('tblParty', 'Gender', 11, 1, 0), ('tblParty', 'Race', 12, 1, 0),
+    ('tblParty', 'Height', 13, 1, 0), ('tblParty', 'Weight', 14, 1, 0), ('tblParty', 'EyeColor', 15, 1, 0), ('tblParty', 'HairColor', 16, 1, 0),
+    ('tblPartyAddress', 'Address1', 17, 1, 0), ('tblPartyAddress', 'Address2', 18, 1, 0), ('tblPartyAddress', 'City', 19, 1, 0),
+    ('tblPartyAddress', 'State', 20, 1, 0), ('tblPartyAddress', 'Zip', 21, 1, 0), ('tblPartyPhone', 'PhoneNumber', 22, 1, 0)
+GO
+-- The citation grid's lookup boxes (agency, officers, jurisdiction, the vehicle's state, colour,
+-- make and style) take what they list and show from these field defaults.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblCitation', 'AgencyID', 'tblParty', 'agency', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCitation', 'OfficerID', 'tblParty', 'officer', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCitation', 'Officer2ID', 'tblParty', 'officer', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCitation', 'JurisdictionID', 'tblJurisdiction', '', '', 'JurisdictionID', 'JurisdictionCode', 'JurisdictionDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCitation', 'VehicleState', 'tblLookup', 'State', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCitation', 'VehicleColor', 'tblLookup', 'VehicleColor', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCitation', 'VehicleMake', 'tblLookup', 'VehicleMake', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCitation', 'VehicleStyle', 'tblLookup', 'VehicleStyle', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
+CREATE TABLE tblEFileReRecording (
+    EFileReRecordingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EfileID INT NULL,
+    ReRecordingNumber NVARCHAR(255) NULL,
+    ReRecordingDate DATETIME NULL
+)
+GO
+CREATE TABLE tblEFilePartyAddress (
+    EFilePartyAddressID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EfilePartyID INT NULL,
+    Address1 NVARCHAR(255) NULL,
+    Address2 NVARCHAR(255) NULL,
+    City NVARCHAR(255) NULL,
+    State NVARCHAR(255) NULL,
+    Zip NVARCHAR(255) NULL
+)
+GO
+CREATE TABLE tbleRecord (
+    eRecordID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseDocketID INT NULL,
+    DocumentType NVARCHAR(255) NULL,
+    Names NVARCHAR(MAX) NULL,
+    DateSubmitted DATETIME NULL,
+    RecordDate DATETIME NULL,
+    DocumentRequestDate DATETIME NULL
+)
+GO
+CREATE TABLE tblStorageItemTypePurgeDocumentation (
+    StorageItemTypePurgeDocumentationID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StorageItemTypeID INT NULL,
+    Code NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL
+)
+GO
+CREATE TABLE tblCaseNoteShare (
+    CaseNoteShareID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseNoteID INT NULL,
+    PartyID INT NULL
+)
+GO
+CREATE TABLE tblDocketRefNumber (
+    DocketRefNumberID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseID INT NULL,
+    CaseDocketID INT NULL,
+    DocketDate DATETIME NULL,
+    DocketSequenceNumber INT NULL
+)
+GO
+CREATE TABLE tblInterestRate (
+    InterestRateID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BeginDate DATETIME NULL,
+    EndDate DATETIME NULL,
+    InterestRate DECIMAL(18,6) NULL
+)
+GO
+CREATE TABLE tblMasterFund (
+    MasterFundID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL
+)
+GO
+CREATE TABLE tblMasterAccount (
+    MasterAccountID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description NVARCHAR(255) NULL,
+    AccountNumber NVARCHAR(255) NULL
+)
+GO
+CREATE TABLE tblPaymentPlanActionTaken (
+    PaymentPlanActionTakenID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentPlanID INT NULL,
+    PaymentPlanActionID INT NULL,
+    ActionDate DATETIME NULL,
+    UndoDate DATETIME NULL,
+    PriorStatus NVARCHAR(255) NULL,
+    DaysExtended INT NULL
+)
+GO
+CREATE TABLE tblPaymentPlanStatusAction (
+    PaymentPlanStatusActionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentPlanStatusID INT NULL,
+    PaymentPlanActionID INT NULL
+)
+GO
+CREATE TABLE tblEssentialFact (
+    EssentialFactID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StatuteID INT NULL,
+    Description NVARCHAR(255) NULL
+)
+GO
+CREATE TABLE tblPaymentProviderSetting (
+    PaymentProviderSettingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PaymentProviderID INT NULL,
+    SettingName NVARCHAR(255) NULL,
+    SettingValue NVARCHAR(255) NULL
+)
+GO
+-- The quick links and sentencing tabs that an in-court presentation (tblIcpPresentation) shows.
+CREATE TABLE tblIcpPresentationQuickLink (
+    IcpPresentationQuickLinkID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IcpPresentationID INT NULL,
+    ControlName NVARCHAR(255) NULL,
+    Caption NVARCHAR(255) NULL,
+    Sequence INT NULL,
+    Visible BIT NULL
+)
+GO
+CREATE TABLE tblIcpPresentationSentencingTab (
+    IcpPresentationSentencingTabID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IcpPresentationID INT NULL,
+    TabName NVARCHAR(255) NULL,
+    Caption NVARCHAR(255) NULL,
+    Sequence INT NULL,
+    Visible BIT NULL
+)
+GO
+-- The quick links of presentation 0, shown where no presentation fits: every tab, under the button's own caption.
+INSERT INTO tblIcpPresentationQuickLink (IcpPresentationID, ControlName, Caption, Sequence, Visible) VALUES
+    (0, 'CourtAppearance', '', 1, 1), (0, 'ProcessActions', '', 2, 1), (0, 'ProsecutorPhase', '', 3, 1),
+    (0, 'Sentencing', '', 4, 1), (0, 'Fees', '', 5, 1), (0, 'Dockets', '', 6, 1), (0, 'Motions', '', 7, 1),
+    (0, 'Compliances', '', 8, 1), (0, 'Events', '', 9, 1), (0, 'Forms', '', 10, 1), (0, 'Summary', '', 11, 1),
+    (0, 'MuniSentencing', '', 12, 1)
+GO
+-- The statuses each bond type has, and the code that undoes a bond action.
+CREATE TABLE tblBondTypeBondStatus (
+    BondTypeBondStatusID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BondTypeID INT NULL,
+    BondStatusID INT NULL
+)
+GO
+-- The charges a fee was assessed for.
+CREATE TABLE tblCaseFeeCharge (
+    CaseFeeChargeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseFeeID INT NULL,
+    CaseChargeID INT NULL
+)
+GO
+-- The court docket's query (the list of a session's cases on its events, that the docket screen and
+-- the in-court window show); @EventIDs and @CourtTypeIDs are replaced by lists of IDs.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Court Docket', 'CourtDocket_System', 'CourtDocket',
+    'SELECT ce.CaseEventID, c.CaseID, c.CaseNumber, c.CaseStyle, ce.CaseStartDateTime, ce.EventTypeDescription, ce.CourtResult, ce.Remark FROM tblCaseEvent ce JOIN tblCase c ON c.CaseID = ce.CaseID WHERE ce.EventID IN (@EventIDs) AND c.CourtTypeID IN (@CourtTypeIDs) ORDER BY c.CaseNumber')
+GO
+-- The in-court window's sentencing tabs are shown unless a setting turns one off.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABCommService', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABCommunity', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABConfineMax', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABConfineMin', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABCredit', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABDLRes', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABDLSus', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABDrug', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABProbation', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABProvNotes', 'True')
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABSuspended', 'True')
+GO
+-- Seed rows for 010's new-case, party and copy/transfer screens: their menu rights (granted to the
+-- Administrator), the party types a new case takes and charges to file.
+INSERT INTO tblRight (RightName, RightDescription)
+SELECT n, n FROM (SELECT 'Menu_btnNewCase' AS n UNION ALL SELECT 'MenuCategory_btnNewCase' UNION ALL SELECT 'Menu_btnNewPendingCase'
+    UNION ALL SELECT 'MenuCategory_btnNewPendingCase' UNION ALL SELECT 'Menu_btnCopyCase' UNION ALL SELECT 'MenuCategory_btnCopyCase'
+    UNION ALL SELECT 'Menu_btnTransferCase' UNION ALL SELECT 'MenuCategory_btnTransferCase' UNION ALL SELECT 'AccessPartyType_'
+    UNION ALL SELECT 'AccessPartyType_DEF') v WHERE NOT EXISTS (SELECT 1 FROM tblRight r WHERE r.RightName = v.n)
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
+SELECT 1, RightID, 5 FROM tblRight r WHERE (RightName LIKE 'Menu%btn%Case' OR RightName LIKE 'AccessPartyType%')
+    AND NOT EXISTS (SELECT 1 FROM tblRoleRight rr WHERE rr.RoleID = 1 AND rr.RightID = r.RightID)
+GO
+INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'DEF', 'Defendant', 'AccessPartyType_DEF', 1, 1)
+GO
+INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtTypeID, SearchByPartyType, AllowAttorney, PresentationOrder, Active) VALUES
+    ('DEF', 'Defendant', '1', 1, 0, 1, 1, 1),
+    ('PLT', 'Plaintiff', '2', 1, 0, 1, 2, 1)
+GO
+INSERT INTO tblStatute (UserDefinedCode, StatuteShortDescription, StatuteDescription, StatuteNumber, DefaultCourtTypeID, Active, CaseEventRequired) VALUES
+    ('THEFT', 'Petit theft', 'Petit theft', '812.014', 1, 1, 0),
+    ('DUI', 'Driving under the influence', 'Driving under the influence', '316.193', 1, 1, 0)
+GO
+-- The court type's presentation (made here unless another seed made it) shows the criminal new case layout.
+INSERT INTO tblCourtTypePresentation (General, Parties, Charges, Dockets, Fees, CaseNotes, General_Parties, General_Charges, General_Events, General_Dockets)
+SELECT 1, 1, 1, 1, 1, 1, 1, 1, 1, 1 WHERE NOT EXISTS (SELECT 1 FROM tblCourtType WHERE CourtTypeCode = 'CT' AND CourtTypePresentationID IS NOT NULL)
+GO
+UPDATE tblCourtType SET AutoAssignCaseNumber = 1, CourtTypePresentationID = COALESCE(CourtTypePresentationID, (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation)) WHERE CourtTypeCode = 'CT'
+GO
+UPDATE tblCourtTypePresentation SET NewCase_CaseTypeDetailFormat = 'CRIMINAL', NewCase_ShowCaseCharges = 1, NewCase_ShowEvents = 1, NewCase_ShowCaseFees = 1,
+    NewCase_ShowAttorneys = 1, NewCase_ShowOBTS = 1, NewCase_ShowStatusDate = 1, General_Events_AppearanceReason = 'True'
+WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeCode = 'CT')
+GO
+-- What the new case screen's lookup boxes list and show.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblCase', 'CourtTypeID', 'tblCourtType', '', '', 'CourtTypeID', 'CourtTypeCode', 'CourtTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 1),
+    ('tblCase', 'CaseTypeID', 'tblCaseType', '', '', 'CaseTypeID', 'CaseType', 'CaseTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'AgencyID', 'tblParty', 'agency', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'JudgeID', 'tblParty', 'judge', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'JurisdictionID', 'tblJurisdiction', '', '', 'JurisdictionID', 'JurisdictionCode', 'JurisdictionDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'CountyBranchID', 'tblCountyBranch', '', '', 'CountyBranchID', 'CountyBranchCode', 'CountyBranchDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCase', 'CustodyLocationCode', 'tblLookup', 'CustodyLocation', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCaseParty', 'CasePartyType', 'tblCasePartyType', '', '', 'CasePartyType', 'CasePartyType', 'Description', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'InitialStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'ArrestingAgencyID', 'tblParty', 'agency', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'InitialChargeStatus', 'tblLookup', 'InitialChargeStatus', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCaseCharge', 'ProsecutorChargeStatus', 'tblLookup', 'ProsecutorChargeStatus', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblEvent', 'EventTypeID', 'tblEventType', '', '', 'EventTypeID', 'EventTypeCode', 'EventTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 0)
+GO
+CREATE TABLE tblDocumentTemplateField (
+    DocumentTemplateFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldName NVARCHAR(255) NULL,
+    FieldType NVARCHAR(255) NULL,
+    FieldDefaultName NVARCHAR(255) NULL,
+    Prompt BIT NULL
+)
+GO
+CREATE TABLE tblDocumentTemplateAccess (
+    DocumentTemplateAccessID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserID INT NULL,
+    PartyId INT NULL
+)
+GO
+CREATE TABLE tblDocumentTemplateShare (
+    DocumentTemplateShareID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserID INT NULL,
+    PartyId INT NULL
+)
+GO
+-- The scanning screens of the main program (010): a batch type with its queues (scan, then index
+-- and finalize), the central scanning monitor's two queries, docket codes for scanned documents,
+-- and the rights that the menus and queues ask for, given to the Administrator.
+INSERT INTO tblScanBatchType (RightName, ScanBatchTypeCode, ScanBatchTypeDescription, DocketsOnly, ScanImagesToDocketsOnlyBatch, DocketCodeGroup, EnableTimeStamp)
+VALUES ('ScanBatchTypeGEN', 'GEN', 'General Filings', 0, 0, '', 0)
+GO
+INSERT INTO tblScanBatchQueueType (ScanBatchTypeID, Sequence, ScanBatchQueueTypeKey, ScanBatchQueueTypeDescription, RightName, ShowImageControl, VerifyImageCount, AllowMultiUser,
+    ShowCaseFileLocation, RequireViewEveryImage, FinalizeBatch, CaseNumberFormat, ScanImages, AddImages, RemoveImages, RescanImages, RedactImages, EditDockets, CreateDockets,
+    EditDocketInfo, AssignReferenceNumbers, AllowPrintDocketLabel, AutoPrintDocketLabel, AutoDisplayCaseSearch, ShowReferenceNumberField, ViewStyle)
+VALUES (1, 1, 'SCAN', 'Scanning', 'ScanQueueSCAN', 1, 0, 0, 0, 0, 0, 0, 1, 1, 1, 1, 0, 1, 1, 1, 0, 0, 0, 0, 0, '0'),
+       (1, 2, 'INDEX', 'Indexing', 'ScanQueueINDEX', 1, 0, 0, 0, 0, 1, 0, 0, 1, 1, 0, 0, 1, 1, 1, 0, 0, 0, 0, 0, '0')
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Scan batches of the monitor', 'ScanBatchLoad', 'System',
+    'SELECT sb.* FROM tblScanBatch sb WHERE sb.ScanBatchID IN (SELECT sbq.ScanBatchID FROM tblScanBatchQueue sbq INNER JOIN tblScanBatch b ON b.ScanBatchID = sbq.ScanBatchID INNER JOIN tblScanBatchType sbt ON sbt.ScanBatchTypeID = b.ScanBatchTypeID @Predicate)')
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Scan batch queues of the monitor', 'ScanBatchLoadDT', 'System',
+    'SELECT sbq.ScanBatchID, sbq.ScanBatchQueueTypeID, sbq.CompleteDate, (SELECT COUNT(*) FROM tblCaseDocket d WHERE d.ScanBatchID = sbq.ScanBatchID AND ISNULL(d.CaseID, 0) = 0) AS RemainingDockets FROM tblScanBatchQueue sbq INNER JOIN tblScanBatch b ON b.ScanBatchID = sbq.ScanBatchID INNER JOIN tblScanBatchType sbt ON sbt.ScanBatchTypeID = b.ScanBatchTypeID @Predicate ORDER BY sbq.ScanBatchID')
+GO
+INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCodeGroup) VALUES
+    ('SCANDOC', 'Scanned document', 'Scanned document filed', 1, ''),
+    ('FREETYPE', 'Free text', '', 1, '')
+GO
+INSERT INTO tblRight (RightName, RightDescription) VALUES
+    ('Menu_imagedocketentry', 'Menu_imagedocketentry'),
+    ('MenuCategory_imagedocketentry', 'MenuCategory_imagedocketentry'),
+    ('ScanBatchTypeGEN', 'Scan batches of type GEN'),
+    ('ScanQueueSCAN', 'The scanning queue'),
+    ('ScanQueueINDEX', 'The indexing queue'),
+    ('MoveBatch', 'Move scan batches between queues'),
+    ('MoveToNextqueue', 'Move a scan batch to its next queue')
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight
+    WHERE RightName IN ('Menu_imagedocketentry', 'MenuCategory_imagedocketentry',
+        'ScanBatchTypeGEN', 'ScanQueueSCAN', 'ScanQueueINDEX', 'MoveBatch', 'MoveToNextqueue')
+GO
+-- The new batch dialog's batch type and default docket code boxes look up from these.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblScanBatch', 'ScanBatchTypeID', 'tblScanBatchType', '', '', 'ScanBatchTypeID', 'ScanBatchTypeCode', 'ScanBatchTypeDescription', '<ArrayOfAnyType />', 1, 0, 1, 1),
+    ('tblCaseDocket', 'DocketCodeID', 'tblDocketCode', '', '', 'DocketCodeID', 'DocketCode', 'Description', '<ArrayOfAnyType />', 1, 1, 1, 0)
+GO
+-- The reason that the document queue shows for a warrant waiting for the judge's signature.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('ProcessActionReason', 'FTA', 'Failure to appear', 1)
+GO
+CREATE TABLE tblExportTypeCourtType (
+    ExportTypeCourtTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ExportTypeID INT NULL,
+    CourtTypeID INT NULL
+)
+GO
+-- The citation entry (013) keys each citation on a citation template (cTemplates.DefaultUTCTemplateID):
+-- the court's uniform traffic citation.
+INSERT INTO tblTemplate (TemplateKey, TemplateDescription, TemplateGroup, DefaultTemplate) VALUES ('UTC', 'Uniform Traffic Citation', 'Citation', 1)
+GO
+-- 010's notification types (admin screen, DataAccess): its INSERT names no columns, so the
+-- table is made again with every column it writes, in the order of its VALUES.
+DROP TABLE tblNotificationType
+GO
+CREATE TABLE tblNotificationType (
+    NotificationTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NotificationType NVARCHAR(255) NULL,
+    Description NVARCHAR(255) NULL,
+    Subject NVARCHAR(255) NULL,
+    Message NVARCHAR(MAX) NULL,
+    SendToCasePartyTypes NVARCHAR(255) NULL,
+    QueryID INT NULL,
+    Frequency NVARCHAR(50) NULL,
+    Recurrence NVARCHAR(50) NULL,
+    DailyFrequency NVARCHAR(50) NULL,
+    LastRunDate DATETIME NULL,
+    ReportID INT NULL,
+    ExportShare NVARCHAR(255) NULL,
+    PrinterName NVARCHAR(255) NULL,
+    CreatedByUserID INT NULL,
+    CreateDate DATETIME NULL,
+    ModifyByUserID INT NULL,
+    ModifyDate DATETIME NULL
+)
+GO
+CREATE TABLE tblDocumentTemplateVersion (DocumentTemplateVersionID INT IDENTITY(1,1) NOT NULL PRIMARY KEY, DocumentTemplateId INT NULL, Title NVARCHAR(255) NULL, Description NVARCHAR(MAX) NULL, FileContent NVARCHAR(MAX) NULL, FieldList NVARCHAR(MAX) NULL, DocumentType NVARCHAR(50) NULL, CaseId INT NULL, CaseNumber NVARCHAR(255) NULL, PartyId INT NULL, CaseEventId INT NULL, PromptSelection NVARCHAR(MAX) NULL, IsQueued BIT NULL, IsSigned BIT NULL)
+GO
+CREATE TABLE tblExternalImageRequest (
+    ExternalImageRequestID INT IDENTITY(1,1) PRIMARY KEY,
+    CaseID INT NULL,
+    CaseNumber NVARCHAR(255) NULL,
+    Provider NVARCHAR(255) NULL,
+    RequestDate DATETIME NULL,
+    RequestedByPartyID INT NULL
+)
+GO
+-- Seed rows that the case screen's fee tab (010: ucCaseFeesGrid, frmAddFees, frmManageWaives)
+-- offers for the seed court type CT: a waive reason beside the cashier's fees FINE and COST above.
+INSERT INTO tblWaiveReason (Code, Description, Active, WaiveFee) VALUES ('IND', 'Indigent', 1, 1)
+GO
+-- The bonds tab (ucBondManagement, ucCaseBond): a cash bond type, the case's default, and the
+-- Administrator's right to add it (cBondType.BondTypeCode & "Bonds").
+INSERT INTO tblBondType (BondTypeCode, Description, DefaultInCase, DefaultOutOfCase) VALUES ('CASH', 'Cash Bond', 1, 1)
+GO
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('CASHBonds', 'Cash bonds')
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName = 'CASHBonds'
+GO
+-- The process actions of a case (ucProcessActionGrid, frmAddEditWarrant): a warrant type offered
+-- for court type CT, and the grid's columns (its field defaults).
+INSERT INTO tblProcessActionType (ProcessActionTypeCode, ProcessActionTypeDescription, ActiveProcess) VALUES ('WAR', 'Warrant', 1)
+GO
+INSERT INTO tblCourtTypeProcessActionType (CourtTypeID, ProcessActionTypeID) SELECT 1, ProcessActionTypeID FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'
+GO
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOrder, FieldVisible) VALUES
+    ('tblCaseProcessAction', 'ProcessActionTypeID', 'Type', 1, 1),
+    ('tblCaseProcessAction', 'OrderDate', 'Ordered', 2, 1),
+    ('tblCaseProcessAction', 'WarrantNumber', 'Warrant #', 3, 1)
+GO
+-- The seed court type's presentation (above): the further case screen tabs it shows; the
+-- process action screen (frmAddEditWarrant) reads its ActiveProcessFormat (none: the standard one).
+UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1
+WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeID = 1)
 GO
