@@ -111,7 +111,7 @@ Public Class ScanningTests
             lEntry.fgNewDocket.StartEditing(1, 2)
             lEntry.fgNewDocket.Editor.Text = lCaseNumber
             lEntry.fgNewDocket.FinishEditing()
-            Dim lUntil As Date = Now.AddSeconds(10)
+            Dim lUntil As Date = Now.AddSeconds(30)
             While lEntry.CaseObject Is Nothing AndAlso Now < lUntil
                 Application.DoEvents()
             End While

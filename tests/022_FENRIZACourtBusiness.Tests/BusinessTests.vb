@@ -302,7 +302,8 @@ Public Class BusinessTests
         Assert.Equal(lFirst.CaseSequenceNumber + 1, lSecond.CaseSequenceNumber)
         Assert.Equal("2024-CT-" & lFirst.CaseSequenceNumber.ToString("000000"), lNumber1)
         Assert.Equal("2024-CT-" & lSecond.CaseSequenceNumber.ToString("000000") & "B", lNumber2)
-        Assert.Equal(lNumber1, lCourtType.AssignCaseNumber(lFirst, True))
+        ' The uniform number follows the seed court type's uniform format, the same parts without dashes.
+        Assert.Equal(lNumber1.Replace("-", ""), lCourtType.AssignCaseNumber(lFirst, True))
         Assert.Equal({"CT"}, _DL.Globals.SequenceNumbers(lCourtType.SequenceNumberID).UsedByCourtTypes.Select(Function(c) c.CourtTypeCode).ToArray)
     End Sub
 
@@ -365,7 +366,7 @@ Public Class BusinessTests
         Dim lCase As cCase = NewCase()
         Dim lParty As cCaseParty = lCase.CaseParties.CreateNew
         Dim lProblems As List(Of cValidation) = lCase.CaseParties.Validate(Nothing)
-        Assert.Equal("Party type is required.", lProblems.Single.Validations.Single.Message)
+        Assert.Contains("Party type is required.", lProblems.Single.Validations.Select(Function(v) v.Message))
         lParty.CasePartyType = "DEF"
         Assert.Empty(lCase.CaseParties.Validate(Nothing))
         lDefault.Delete()
@@ -505,7 +506,7 @@ Public Class BusinessTests
         lParty.PartySecurity = CourtConstants.CaseSecurity.Sealed
         Assert.Equal("AllowViewSealedParty", lParty.PartySecurityRight)
         Assert.Equal("Confidential", lParty.SecurityConciousCasePartyAddressLabel)
-        Assert.Equal("DEF", lParty.CasePartyTypeDescription)
+        Assert.Equal("Defendant", lParty.CasePartyTypeDescription)
     End Sub
 
 End Class

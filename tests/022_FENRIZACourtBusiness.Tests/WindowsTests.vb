@@ -130,6 +130,8 @@ Public Class WindowsTests
         lMaps.LoadAll()
         Assert.Equal(Windows.Forms.Keys.Control Or Windows.Forms.Keys.L, lMaps.KeysOf(lMap.CommandName))
         Assert.Equal(Windows.Forms.Keys.None, lMaps.KeysOf("NoSuchCommand"))
+        ' The row goes again: the main program's key screen reads every command's ShortCut as a number.
+        lMap.Delete()
     End Sub
 
 End Class
