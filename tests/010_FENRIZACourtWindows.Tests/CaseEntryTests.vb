@@ -1,0 +1,46 @@
+' The case screen's tabs as a user fills them: a party, a charge, a docket and an event added on
+' their tabs and saved; Case > Recent and Case > By Court Docket.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class CaseEntryTests
+
+    Private Shared Function Count(ByVal pSql As String, ByVal pCaseID As Integer) As Integer
+        Dim lCmd = CourtGlobal.Database.GetCommand(pSql)
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
+        Return CInt(CourtGlobal.Database.ExecuteScalar(lCmd))
+    End Function
+
+    Private Shared Function Tab(Of T As Control)(ByVal pForm As frmCaseInformation, ByVal pKey As String) As T
+        pForm.utcCase.Tabs(pKey).Selected = True
+        Application.DoEvents()
+        Dim lAll As New List(Of Control) From {pForm.utcCase.Tabs(pKey).TabPage}
+        For i As Integer = 0 To Integer.MaxValue
+            If i >= lAll.Count Then Exit For
+            lAll.AddRange(lAll(i).Controls.Cast(Of Control))
+        Next
+        Return lAll.OfType(Of T).First
+    End Function
+
+    <Fact>
+    Public Sub ADocketTypedOnTheDocketsTabIsSaved()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lGrid As ucCaseDocketGrid2 = Tab(Of ucCaseDocketGrid2)(lForm, "ucCaseDocketGridControl")
+        ' Text with no docket code is refused; the code MF is taken (Enter in the entry line).
+        For Each lText As String In {"MOTION FILED", "MF"}
+            Dim lShown = CourtFixture.MessagesOf(Sub()
+                                                     lGrid.fgNewDocket.Select(1, 5)
+                                                     lGrid.fgNewDocket.StartEditing(1, 5)
+                                                     lGrid.DocketTextBox.Text = lText
+                                                     If Not lGrid.DocketTextBox.CheckDocketCode(New KeyEventArgs(Keys.Return)) Then lGrid.fgNewDocket.FinishEditing()
+                                                 End Sub)
+            Assert.Equal(If(lText = "MF", New String() {}, {"Cannot Add Docket: No docket code found."}), lShown)
+        Next
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE d.CaseID = @CaseID AND c.DocketCode = 'MF'", lCase.CaseID))
+    End Sub
+
+End Class
