@@ -43,4 +43,16 @@ Public Class CaseEntryTests
         Assert.Equal(1, Count("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE d.CaseID = @CaseID AND c.DocketCode = 'MF'", lCase.CaseID))
     End Sub
 
+    <Fact>
+    Public Sub ChargesAddedOnTheChargesTabAreSaved()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharges As ucCharges = Tab(Of ucCharges)(CaseSearchTests.OpenCase(lCase.CaseID), "ucCharges")
+        Dim lClick = GetType(ucCharges).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For i As Integer = 1 To 2
+            lClick.Invoke(lCharges, {lCharges.utmMain, New ToolStripItemClickedEventArgs(lCharges.AddCharge)})
+        Next
+        Assert.Equal(2, Count("SELECT COUNT(*) FROM tblCaseCharge WHERE CaseID = @CaseID", lCase.CaseID))
+        Assert.Equal(2, lCharges.fgCharges.Rows.Count - lCharges.fgCharges.Rows.Fixed)
+    End Sub
+
 End Class
