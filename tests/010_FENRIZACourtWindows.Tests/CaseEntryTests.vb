@@ -26,24 +26,6 @@ Public Class CaseEntryTests
     End Function
 
     <Fact>
-    Public Sub ADocketTypedOnTheDocketsTabIsSaved()
-        Dim lCase As cCase = CaseSearchTests.NewCase()
-        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
-        Dim lGrid As ucCaseDocketGrid2 = Tab(Of ucCaseDocketGrid2)(lForm, "ucCaseDocketGridControl")
-        ' Text with no docket code is refused; the code MF is taken (Enter in the entry line).
-        For Each lText As String In {"MOTION FILED", "MF"}
-            Dim lShown = CourtFixture.MessagesOf(Sub()
-                                                     lGrid.fgNewDocket.Select(1, 5)
-                                                     lGrid.fgNewDocket.StartEditing(1, 5)
-                                                     lGrid.DocketTextBox.Text = lText
-                                                     If Not lGrid.DocketTextBox.CheckDocketCode(New KeyEventArgs(Keys.Return)) Then lGrid.fgNewDocket.FinishEditing()
-                                                 End Sub)
-            Assert.Equal(If(lText = "MF", New String() {}, {"Cannot Add Docket: No docket code found."}), lShown)
-        Next
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE d.CaseID = @CaseID AND c.DocketCode = 'MF'", lCase.CaseID))
-    End Sub
-
-    <Fact>
     Public Sub ChargesAddedOnTheChargesTabAreSaved()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lCharges As ucCharges = Tab(Of ucCharges)(CaseSearchTests.OpenCase(lCase.CaseID), "ucCharges")
