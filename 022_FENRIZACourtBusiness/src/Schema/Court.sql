@@ -537,7 +537,43 @@ CREATE TABLE tblCaseCharge (
     FailureTermCreditTimeServed INT NULL,
     GuidelinesWaived BIT NULL,
     LicenseReceivedByCourt BIT NULL,
-    SentenceStatusCaseNumber NVARCHAR(255) NULL
+    SentenceStatusCaseNumber NVARCHAR(255) NULL,
+    CourtChargeAmount DECIMAL(18,2) NULL,
+    CourtChargeRange NVARCHAR(255) NULL,
+    CourtChargeUnit NVARCHAR(255) NULL,
+    ImpoundmentDays INT NULL,
+    ImpoundmentNoticeDate DATETIME NULL,
+    ImpoundmentPlateNumber NVARCHAR(255) NULL,
+    ImpoundmentVIN NVARCHAR(255) NULL,
+    ImpoundmentVehicleColor NVARCHAR(255) NULL,
+    ImpoundmentVehicleMake NVARCHAR(255) NULL,
+    ImpoundmentVehicleModel NVARCHAR(255) NULL,
+    ImpoundmentVehicleYear NVARCHAR(255) NULL,
+    AppealDate DATETIME NULL,
+    AppearanceTypeCode NVARCHAR(255) NULL,
+    ComplaintNumber NVARCHAR(255) NULL,
+    CourtEssentialFactID NVARCHAR(255) NULL,
+    CourtEssentialFacts NVARCHAR(255) NULL,
+    CourtGeneralOffenseCharacter NVARCHAR(255) NULL,
+    CourtStatuteDescription NVARCHAR(255) NULL,
+    InitialChargeAmount DECIMAL(18,2) NULL,
+    InitialChargeRange NVARCHAR(255) NULL,
+    InitialChargeUnit NVARCHAR(255) NULL,
+    InitialEssentialFactID NVARCHAR(255) NULL,
+    InitialEssentialFacts NVARCHAR(255) NULL,
+    InitialGeneralOffenseCharacter NVARCHAR(255) NULL,
+    ProsecutorChargeAmount DECIMAL(18,2) NULL,
+    ProsecutorChargeRange NVARCHAR(255) NULL,
+    ProsecutorChargeUnit NVARCHAR(255) NULL,
+    ProsecutorDefermentDate DATETIME NULL,
+    ProsecutorDefermentEndDate DATETIME NULL,
+    ProsecutorDefermentStatus NVARCHAR(255) NULL,
+    ProsecutorEssentialFactID NVARCHAR(255) NULL,
+    ProsecutorEssentialFacts NVARCHAR(255) NULL,
+    SAOCaseNumber NVARCHAR(255) NULL,
+    TrialType NVARCHAR(255) NULL,
+    VerdictDate DATETIME NULL,
+    VerdictTypeCode NVARCHAR(255) NULL
 )
 GO
 CREATE TABLE tblCaseChargeProbationCondition (
@@ -5034,4 +5070,9 @@ GO
 -- process action screen (frmAddEditWarrant) reads its ActiveProcessFormat (none: the standard one).
 UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1
 WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeID = 1)
+GO
+-- Seed rows for the case screen's tabs (parties, charges, dockets, events).
+-- A docket code of court type 1 that the Dockets tab's entry line knows.
+INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCodeGroup, CourtTypeID) VALUES
+    ('MF', 'Motion filed', 'MOTION FILED', 1, '', 1)
 GO
