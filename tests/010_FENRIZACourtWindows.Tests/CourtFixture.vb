@@ -51,6 +51,21 @@ Public Class CourtFixture
         Return lShown
     End Function
 
+    ''' <summary>
+    ''' Lets go of what the tests left open, as the test host unloads them without the program's
+    ''' own exit: a window left open would be finalized there on the finalizer thread, where
+    ''' hiding it waits for X11 events that only its own thread takes, and a case header's save
+    ''' would wait on the main window's thread, so that the test host never ends.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        CourtGlobal.HandleToMainForm = Nothing
+        Dim lControls As New Stack(Of Control)(Application.OpenForms.Cast(Of Control))
+        Do While lControls.Count > 0
+            Dim lControl As Control = lControls.Pop
+            GC.SuppressFinalize(lControl)
+            For Each lChild As Control In lControl.Controls
+                lControls.Push(lChild)
+            Next
+        Loop
     End Sub
 End Class
