@@ -35,6 +35,17 @@ Partial Public Class frmCaseInformation
     End Sub
 
     ''' <summary>
+    ''' Mono disables every other form while a dialog shows, and its OnEnabledChanged then calls
+    ''' Refresh on the form and each of its controls, which here save and reload the case (any
+    ''' dialog took as long as all open cases' saves, or hung on a message of theirs); Windows
+    ''' leaves Enabled alone. The case window, an MDI child, whose main window the dialog disables,
+    ''' is only repainted.
+    ''' </summary>
+    Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
+        If IsMdiChild Then Invalidate(True) Else MyBase.OnEnabledChanged(e)
+    End Sub
+
+    ''' <summary>
     ''' Tab display, tool permissions and the payment plans control are all recalculated so they
     ''' match the new read-only state.
     ''' </summary>

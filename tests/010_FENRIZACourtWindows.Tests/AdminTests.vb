@@ -7,12 +7,12 @@ Imports FENRIZA.Court.Windows
 Imports Xunit
 
 Friend Module AdminTesting
-    ''' <summary>Runs pRun; when the modal dialog of type T shows, pOnDialog acts on it once.</summary>
+    ''' <summary>Runs pRun; when the modal dialog of type T shows, pOnDialog acts on it once (forms shown otherwise are passed by).</summary>
     Public Sub WithDialog(Of T As Form)(ByVal pOnDialog As Action(Of T), ByVal pRun As Action)
         Dim lDone As Boolean = False
         Dim lTimer As New Timer With {.Interval = 100}
         AddHandler lTimer.Tick, Sub()
-                                    Dim lForm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                                    Dim lForm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
                                     If lDone OrElse lForm Is Nothing Then Exit Sub
                                     lDone = True
                                     pOnDialog(lForm)

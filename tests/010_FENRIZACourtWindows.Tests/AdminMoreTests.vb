@@ -1,0 +1,139 @@
+' The admin screen's other tools (frmAdmin as the Admin menu opens it): notification types, fees
+' recalculated per statute, fee validation, printing, the layout reset, a row's audit and the
+' category filter.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class AdminMoreTests
+
+    ''' <summary>The admin screen of the Admin menu's item, on the row whose field holds the value.</summary>
+    Private Shared Function Opened(ByVal pKey As String, ByVal pField As String, ByVal pValue As String) As frmAdmin
+        Dim lForm As New frmAdmin(pKey)
+        lForm.Show()
+        Application.DoEvents()
+        Dim lView = CType(lForm.bsAdmin.List, DataView)
+        lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) CStr(lView(i)(pField)) = pValue)
+        Return lForm
+    End Function
+
+    <Fact>
+    Public Sub ANotificationTypeEditedInItsDialogAndABlankDescriptionRefused()
+        Scalar("DELETE FROM tblNotificationType WHERE NotificationType = '7'; INSERT INTO tblNotificationType (NotificationType, Description) VALUES ('7', 'Hearing reminder')")
+        Using lForm = Opened("Admin_tblNotificationType_5", "NotificationType", "7")
+            Dim lRefused As List(Of String) = Nothing
+            WithDialog(Of frmEditNotificationType)(Sub(d)
+                                                       d.tlpFields.GetControlFromPosition(1, 1).Text = ""
+                                                       lRefused = CourtFixture.MessagesOf(Sub() d.btnOK.PerformClick())
+                                                       d.tlpFields.GetControlFromPosition(1, 1).Text = "Hearing reminder, civil"
+                                                       d.tlpFields.GetControlFromPosition(1, 2).Text = "Your hearing"
+                                                       d.btnOK.PerformClick()
+                                                   End Sub, Sub() lForm.btnEditNotificationType.PerformClick())
+            Assert.Equal({"Description Required: Please enter a description."}, lRefused)
+            Assert.Equal("Your hearing", Scalar("SELECT Subject FROM tblNotificationType WHERE NotificationType = '7' AND Description = 'Hearing reminder, civil'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnOpenCaseFeeRecalculatedToItsFeesNewDisbursements()
+        Scalar("DELETE FROM tblFee WHERE FeeCode = 'STATUTE'; INSERT INTO tblFee (FeeCode, FeeDescription, FeeBaseAmount, Active) VALUES ('STATUTE', 'Statute fee', 10, 1)")
+        Dim lFeeID As Integer = CInt(Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'STATUTE'"))
+        Scalar(String.Format("INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode, FeePercentage) VALUES ({0}, 'CITY', 60), ({0}, 'COUNTY', 40);" &
+                             "INSERT INTO tblFeeStatuteChangeSchedule (StartDateTime, FeeID) VALUES (DATEADD(day, -1, GETDATE()), {0});" &
+                             "INSERT INTO tblCaseFee (CaseID, FeeID, AmountOutstanding) VALUES ({1}, {0}, 10)", lFeeID, CaseSearchTests.NewCase().CaseID))
+        Dim lCaseFeeID As Integer = CInt(Scalar("SELECT MAX(CaseFeeID) FROM tblCaseFee"))
+        Scalar("INSERT INTO tblCaseFeeDisbursement (CaseFeeID, FeeDisbursementID, DisburseAmount, AmountOutstanding) VALUES (" & lCaseFeeID & ", 0, 10, 10)")
+        CourtGlobal.Globals.ClearGlobals("tblFee")
+        Using lForm = Opened("Admin_tblFee_3", "FeeCode", "STATUTE")
+            Dim lListed As New List(Of String)
+            WithDialog(Of frmUpdateCaseFeesPerStatute)(Sub(d)
+                                                           For r As Integer = d.fg.Rows.Fixed To d.fg.Rows.Count - 1
+                                                               lListed.Add(d.fg(r, 2) & " " & d.fg(r, 3))
+                                                           Next
+                                                           d.btnUpdate.PerformClick()
+                                                           d.btnOK.PerformClick()
+                                                       End Sub, Sub() lForm.btnUpdateFeesPerStatute.PerformClick())
+            Assert.Contains("STATUTE 1", lListed)
+        End Using
+        Dim lOutstanding = Function(pCode As String) CDec(Scalar("SELECT SUM(d.AmountOutstanding) FROM tblCaseFeeDisbursement d LEFT JOIN tblFeeDisbursement f ON f.FeeDisbursementID = d.FeeDisbursementID WHERE d.CaseFeeID = " & lCaseFeeID & " AND ISNULL(f.DisbursementCode, '') = '" & pCode & "'"))
+        Assert.Equal({6D, 4D, 0D}, {lOutstanding("CITY"), lOutstanding("COUNTY"), lOutstanding("")})
+    End Sub
+
+    <Fact>
+    Public Sub AFeeValidatedAndCalculatedOnATrialCase()
+        Using lForm = Opened("Admin_tblFee_3", "FeeCode", "COST")
+            Dim lShown As List(Of String) = Nothing
+            Dim lCalculated As String = Nothing
+            WithDialog(Of Form)(Sub(d)
+                                    Dim lCheck = d.Controls.OfType(Of ucFeeValidation).Single
+                                    lShown = CourtFixture.MessagesOf(Sub() lCheck.btnValidate.PerformClick())
+                                    lCheck.btnCalculate.PerformClick()
+                                    lCalculated = lCheck.fgFees(lCheck.fgFees.Rows.Fixed, 2) & " " & lCheck.fgFees(lCheck.fgFees.Rows.Fixed, 4)
+                                    d.Close()
+                                End Sub, Sub() lForm.btnValidateFee.PerformClick())
+            Assert.Equal("ValidationResults: Validation is Successfull!", lShown.Single.TrimEnd)
+            Assert.Equal("COST Court Cost", lCalculated)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheTablePrintsUnderItsHeader()
+        Using lForm = Opened("Admin_tblFee_3", "FeeCode", "COST")
+            ' No printer here: the print is stopped as it begins.
+            Dim lPrinted As String = Nothing
+            AddHandler lForm.fg.PrintParameters.PrintDocument.BeginPrint, Sub(s, e)
+                                                                               lPrinted = CType(s, Drawing.Printing.PrintDocument).DocumentName
+                                                                               e.Cancel = True
+                                                                           End Sub
+            lForm.btnPrint.PerformClick()
+            Assert.StartsWith("Admin:  tblFee  Print Date:  ", lPrinted)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AMovedColumnKeptUntilTheLayoutIsReset()
+        Dim lFile As String = CourtGlobal.Globals.AppDataFolder & "UserData\" & CourtGlobal.CurrentUser.UserLogin & "_FrmAdmin_tblFee.xml"
+        Dim lDefault As Integer
+        Using lForm = Opened("Admin_tblFee_3", "FeeCode", "COST")
+            lDefault = lForm.fg.Cols("FeeCode").Index
+            lForm.fg.Cols.Move(lDefault, 1)
+            GetType(frmAdmin).GetMethod("fg_AfterDragColumn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.fg, Nothing})
+        End Using
+        Using lForm = Opened("Admin_tblFee_3", "FeeCode", "COST")
+            Assert.Equal(1, lForm.fg.Cols("FeeCode").Index)
+            lForm.btnResetLayout.PerformClick()
+            Assert.Equal(lDefault, lForm.fg.Cols("FeeCode").Index)
+            Assert.False(IO.File.Exists(lFile))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheAuditOfTheChosenRowOpens()
+        Using lForm = Opened("Admin_tblFee_3", "FeeCode", "COST")
+            Dim lAudited As String = Nothing
+            WithDialog(Of frmViewAuditTree)(Sub(d)
+                                                lAudited = d.ParentObject.GetTableName & " " & d.ParentObject.ID
+                                                d.Close()
+                                            End Sub, Sub() lForm.ViewAuditRow.PerformClick())
+            Assert.Equal("tblFee " & Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'COST'").ToString, lAudited)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheCategoryTreeListsOnlyTheChosenGroup()
+        Using lForm As New frmAdmin("Admin_tblLookup_4")
+            lForm.Show()
+            Application.DoEvents()
+            Dim lTree = lForm.tvCategoryFilter.Tree
+            Dim lView = CType(lForm.bsAdmin.List, DataView)
+            Dim lAll As Integer = lView.Count
+            lTree.SelectedNode = lTree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "ProcessActionReason")
+            lView = CType(lForm.bsAdmin.List, DataView)
+            Assert.Equal({"ProcessActionReason"}, lView.Cast(Of DataRowView).Select(Function(r) CStr(r("LookupGroup"))).Distinct)
+            lTree.SelectedNode = lTree.Nodes(0)
+            Assert.Equal(lAll, CType(lForm.bsAdmin.List, DataView).Count)
+        End Using
+    End Sub
+End Class

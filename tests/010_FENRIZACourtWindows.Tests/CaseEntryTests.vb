@@ -1,0 +1,40 @@
+' The case screen's tabs as a user fills them: a party, a charge, a docket and an event added on
+' their tabs and saved; Case > Recent and Case > By Court Docket.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class CaseEntryTests
+
+    Private Shared Function Count(ByVal pSql As String, ByVal pCaseID As Integer) As Integer
+        Dim lCmd = CourtGlobal.Database.GetCommand(pSql)
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
+        Return CInt(CourtGlobal.Database.ExecuteScalar(lCmd))
+    End Function
+
+    Private Shared Function Tab(Of T As Control)(ByVal pForm As frmCaseInformation, ByVal pKey As String) As T
+        pForm.utcCase.Tabs(pKey).Selected = True
+        Application.DoEvents()
+        Dim lAll As New List(Of Control) From {pForm.utcCase.Tabs(pKey).TabPage}
+        For i As Integer = 0 To Integer.MaxValue
+            If i >= lAll.Count Then Exit For
+            lAll.AddRange(lAll(i).Controls.Cast(Of Control))
+        Next
+        Return lAll.OfType(Of T).First
+    End Function
+
+    <Fact>
+    Public Sub ChargesAddedOnTheChargesTabAreSaved()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharges As ucCharges = Tab(Of ucCharges)(CaseSearchTests.OpenCase(lCase.CaseID), "ucCharges")
+        Dim lClick = GetType(ucCharges).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For i As Integer = 1 To 2
+            lClick.Invoke(lCharges, {lCharges.utmMain, New ToolStripItemClickedEventArgs(lCharges.AddCharge)})
+        Next
+        Assert.Equal(2, Count("SELECT COUNT(*) FROM tblCaseCharge WHERE CaseID = @CaseID", lCase.CaseID))
+        Assert.Equal(2, lCharges.fgCharges.Rows.Count - lCharges.fgCharges.Rows.Fixed)
+    End Sub
+
+End Class
