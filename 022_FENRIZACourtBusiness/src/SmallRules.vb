@@ -66,9 +66,10 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cDocketCodes
-        ''' <summary>The docket code of that code that is (or is not) active.</summary>
+        ''' <summary>The docket code (active or not) of that code, else of that title (its description), as the docket entry line finds it.</summary>
         Public Function GetByDocketCodeActive(ByVal pDocketCode As String, ByVal pActive As Boolean) As cDocketCode
-            Return Me.FirstOrDefault(Function(d) d.Active = pActive AndAlso String.Equals(If(d.DocketCode, "").Trim, If(pDocketCode, "").Trim, StringComparison.OrdinalIgnoreCase))
+            Return If(Me.FirstOrDefault(Function(d) d.Active = pActive AndAlso String.Equals(If(d.DocketCode, "").Trim, If(pDocketCode, "").Trim, StringComparison.OrdinalIgnoreCase)),
+                      Me.FirstOrDefault(Function(d) d.Active = pActive AndAlso String.Equals(If(d.Description, "").Trim, If(pDocketCode, "").Trim, StringComparison.OrdinalIgnoreCase)))
         End Function
     End Class
 

@@ -26,6 +26,23 @@ Public Class CaseEntryTests
     End Function
 
     <Fact>
+    Public Sub ADocketTypedByItsCodesTitleIsSavedAndTextOfNoCodeRefused()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lGrid As ucCaseDocketGrid2 = Tab(Of ucCaseDocketGrid2)(CaseSearchTests.OpenCase(lCase.CaseID), "ucCaseDocketGridControl")
+        ' Enter in the entry line: the title of the code MF is taken, text of no code refused.
+        For Each lText As String In {"Hearing held", "Motion filed"}
+            Dim lShown = CourtFixture.MessagesOf(Sub()
+                                                     lGrid.fgNewDocket.Select(1, 5)
+                                                     lGrid.fgNewDocket.StartEditing(1, 5)
+                                                     lGrid.DocketTextBox.Text = lText
+                                                     If Not lGrid.DocketTextBox.CheckDocketCode(New KeyEventArgs(Keys.Return)) Then lGrid.fgNewDocket.FinishEditing()
+                                                 End Sub)
+            Assert.Equal(If(lText = "Motion filed", New String() {}, {"Cannot Add Docket: No docket code found."}), lShown)
+        Next
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE d.CaseID = @CaseID AND c.DocketCode = 'MF'", lCase.CaseID))
+    End Sub
+
+    <Fact>
     Public Sub ChargesAddedOnTheChargesTabAreSaved()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lCharges As ucCharges = Tab(Of ucCharges)(CaseSearchTests.OpenCase(lCase.CaseID), "ucCharges")
