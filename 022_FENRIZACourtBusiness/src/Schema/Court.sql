@@ -5076,3 +5076,7 @@ GO
 INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCodeGroup, CourtTypeID) VALUES
     ('MF', 'Motion filed', 'MOTION FILED', 1, '', 1)
 GO
+-- The admin screen (frmAdmin) of Admin > Lookups shows its category tree of lookup groups; a
+-- group chosen there lists only its lookups.
+UPDATE tblQuery SET ProgramControl = 'Filter=LookupGroup' WHERE QueryType = 'Admin' AND QueryKey = 'tblLookup'
+GO
