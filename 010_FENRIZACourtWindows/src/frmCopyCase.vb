@@ -280,6 +280,8 @@ Public Class frmCopyCase
                     System.Windows.Forms.Application.UseWaitCursor = False
                     Call DisplayCourtException("Case Copying Error", "Case already belongs to this Court Type, cannot complete copying.", Business.CourtException.MessageType.Warning)
                     Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+                Else
+                    Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 End If
             Catch ex As Exception
                 ShowError(ex, "")
