@@ -21,26 +21,118 @@ Public Class CaseActionsTests
         Return CourtGlobal.Database.ExecuteScalar(lCmd)
     End Function
 
+    Private Shared Function NewCaseWithDockets(ParamArray pTexts As String()) As cCase
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        For Each lText As String In pTexts
+            Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = Date.Today, .DocketText = lText}
+            lDocket.Save()
+        Next
+        Return lCase
+    End Function
+
+    ''' <summary>The item clicked with its dialog handled by pOnDialog; the message boxes shown meanwhile, each answered Yes.</summary>
+    Private Shared Function ToolDialog(Of T As Form)(ByVal pItem As Func(Of frmMain, ToolStripItem), ByVal pOnDialog As Action(Of T)) As List(Of String)
+        Return CourtFixture.MessagesOf(Sub() AdminTesting.WithDialog(Of T)(pOnDialog, Sub() Tool(pItem)), DialogResult.Yes)
+    End Function
+
+    Private Shared Function ActiveCase() As frmCaseInformation
+        Return CType(CaseSearchTests.MainForm.utMDI.ActiveTab.Form, frmCaseInformation)
+    End Function
+
     <Fact>
     Public Sub EachSecurityActionConfirmsAndStoresItsFlagOnTheOpenCase()
-        Dim lActions As New Dictionary(Of Func(Of frmMain, ToolStripItem), CaseSecurity) From {
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.Activate()
+        For Each lAction In New Dictionary(Of Func(Of frmMain, ToolStripItem), CaseSecurity) From {
             {Function(m) m.btnSeal, CaseSecurity.Sealed}, {Function(m) m.btnExpunge, CaseSecurity.Expunged},
             {Function(m) m.btnConfidential, CaseSecurity.Confidential}, {Function(m) m.btnHideFromWeb, CaseSecurity.HideFromWeb},
             {Function(m) m.btnVORRequired, CaseSecurity.VORRequired}}
-        Dim lCaseID As Integer
-        For Each lAction In lActions
-            lCaseID = CaseSearchTests.NewCase().CaseID
-            CaseSearchTests.OpenCase(lCaseID).Activate()
+            lForm.CaseObject.SetPublic()
             Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() Tool(lAction.Key), DialogResult.Yes)
             Assert.Single(lShown)
             Assert.StartsWith("Are you sure?: Are you sure", lShown(0))
-            Assert.Equal(CInt(lAction.Value), CInt(Scalar("SELECT CaseSecurity FROM tblCase WHERE CaseID = @CaseID", lCaseID)))
+            Assert.Equal(CInt(lAction.Value), CInt(Scalar("SELECT CaseSecurity FROM tblCase WHERE CaseID = @CaseID", lForm.CaseID)))
         Next
-        ' The last case is VOR Required: sealing it is refused and leaves it as it was.
+        ' The case is VOR Required: sealing it is refused and leaves it as it was.
         Dim lRefused As List(Of String) = CourtFixture.MessagesOf(Sub() Tool(Function(m) m.btnSeal), DialogResult.Yes)
         Assert.Single(lRefused)
         Assert.StartsWith("Cannot Seal Case: ", lRefused(0))
-        Assert.Equal(CInt(CaseSecurity.VORRequired), CInt(Scalar("SELECT CaseSecurity FROM tblCase WHERE CaseID = @CaseID", lCaseID)))
+        Assert.Equal(CInt(CaseSecurity.VORRequired), CInt(Scalar("SELECT CaseSecurity FROM tblCase WHERE CaseID = @CaseID", lForm.CaseID)))
+    End Sub
+
+    <Fact>
+    Public Sub UnSealingAsksASupervisorsReasonAndOpensTheCaseAgain()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.Activate()
+        lForm.CaseObject.SealCase()
+        Dim lShown As List(Of String) = ToolDialog(Of frmOverride)(Function(m) m.btnSeal, Sub(d)
+                                                                                          d.btnOK.PerformClick()
+                                                                                          d.txtOverrideReason.Text = "Sealed in error"
+                                                                                          d.btnOK.PerformClick()
+                                                                                      End Sub)
+        Assert.Equal({"Un-Seal Case: Are you sure you want to un-seal case# " & lForm.CaseObject.CaseNumber & "?", "Invalid Override Reason: You must enter an override reason."}, lShown)
+        Assert.Equal(CInt(CaseSecurity.Normal), CInt(Scalar("SELECT CaseSecurity FROM tblCase WHERE CaseID = @CaseID", lForm.CaseID)))
+        Assert.Equal("Sealed in error", Scalar("SELECT OverrideReason FROM tblOverride WHERE SourceTableID = @CaseID AND OverrideType = 'Un-Seal Case'", lForm.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub CopyDocketsCopiesTheCheckedDocketsOfAnotherOpenCase()
+        Dim lFrom As cCase = NewCaseWithDockets("FIRST ENTRY", "SECOND ENTRY")
+        Dim lTo As cCase = CaseSearchTests.NewCase()
+        CaseSearchTests.OpenCase(lFrom.CaseID)
+        CaseSearchTests.OpenCase(lTo.CaseID).Activate()
+        Assert.Empty(ToolDialog(Of frmCopyDockets)(Function(m) m.btnCopyDockets, Sub(d)
+                                                                                     d.cboOpenCases.SelectedItem = d.cboOpenCases.Items.Cast(Of cCase).Single(Function(c) c.CaseID = lFrom.CaseID)
+                                                                                     d.fgDockets.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) CStr(r("DocketText")) = "SECOND ENTRY")("Select") = False
+                                                                                     d.btnOk.PerformClick()
+                                                                                 End Sub))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE CaseID = @CaseID", lTo.CaseID)))
+        Assert.Equal("FIRST ENTRY", Scalar("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @CaseID", lTo.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub CopyCaseRefusesAnEmptyCourtTypeThenOpensTheCopyWithItsDockets()
+        Dim lCase As cCase = NewCaseWithDockets("COPIED ENTRY")
+        CaseSearchTests.OpenCase(lCase.CaseID).Activate()
+        Dim lShown As List(Of String) = ToolDialog(Of frmCopyCase)(Function(m) m.btnCopyCase, Sub(d)
+                                                                                          d.btnOk.PerformClick()
+                                                                                          d.cboCourtType.SelectedValue = lCase.CourtTypeID
+                                                                                          d.btnOk.PerformClick()
+                                                                                      End Sub)
+        Assert.Equal({"No CourtType Selected: Please select a courttype."}, lShown)
+        Assert.NotEqual(lCase.CaseID, ActiveCase.CaseID)
+        Assert.Equal("COPIED ENTRY", Scalar("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @CaseID", ActiveCase.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub TransferCaseOpensTheNewCaseAndLinksTheOldOneToIt()
+        Dim lCase As cCase = NewCaseWithDockets("TRANSFERRED ENTRY")
+        CaseSearchTests.OpenCase(lCase.CaseID).Activate()
+        Assert.Empty(ToolDialog(Of frmTransferCase)(Function(m) m.btnTransferCase, Sub(d)
+                                                                                       d.cboCourtType.SelectedValue = lCase.CourtTypeID
+                                                                                       d.btnOk.PerformClick()
+                                                                                   End Sub))
+        Assert.Equal(ActiveCase.CaseID, CInt(Scalar("SELECT TransferredToCaseID FROM tblCase WHERE CaseID = @CaseID", lCase.CaseID)))
+        Assert.Equal("TRANSFERRED ENTRY", Scalar("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @CaseID", ActiveCase.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub SendEmailFilesTheMailAndRecordsItOnTheOpenCase()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CaseSearchTests.OpenCase(lCase.CaseID).Activate()
+        Dim lOutbox As String = FENRIZA.Shared.Email.Mapi.MailPickupDirectory
+        Dim lBefore As Integer = If(IO.Directory.Exists(lOutbox), IO.Directory.GetFiles(lOutbox).Length, 0)
+        Assert.Empty(CourtFixture.MessagesOf(Sub() Tool(Function(m) m.btnSendEmail)))
+        Assert.Equal(lBefore + 1, IO.Directory.GetFiles(lOutbox).Length)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM tblCaseEmail WHERE CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+
+    <Fact>
+    Public Sub RefreshCasesIsRefusedWhileCaseTabsAreOpen()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CaseSearchTests.OpenCase(lCase.CaseID).Activate()
+        Assert.Equal({"Cannot Close Open Cases: Please close all tabs before closing cases in memory."}, CourtFixture.MessagesOf(Sub() Tool(Function(m) m.btnCloseOpenCases)))
+        Assert.True(CourtGlobal.Globals.OpenCases.Contains(lCase.CaseID))
     End Sub
 
 End Class
