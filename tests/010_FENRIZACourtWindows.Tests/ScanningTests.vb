@@ -112,7 +112,8 @@ Public Class ScanningTests
             lEntry.fgNewDocket.Editor.Text = lCaseNumber
             lEntry.fgNewDocket.FinishEditing()
             Dim lUntil As Date = Now.AddSeconds(30)
-            While lEntry.CaseObject Is Nothing AndAlso Now < lUntil
+            ' The case is looked up on a thread of its own, which styles the number's cell last.
+            While lEntry.fgNewDocket.GetCellStyle(1, 2) Is Nothing AndAlso Now < lUntil
                 Application.DoEvents()
             End While
             Assert.Equal({"Missing Required Field: Docket Text is Required"}, CourtFixture.MessagesOf(Sub() lEntry.utmMain.Tools("nextdocument").PerformClick()))
