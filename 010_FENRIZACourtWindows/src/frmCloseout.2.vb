@@ -567,12 +567,12 @@ Partial Public Class frmCloseout
     ''' </summary>
     Private Sub CashAmount_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles txtStartingCashAmount.TextChanged, txtEndingCashAmount.TextChanged
-        If Not mbLoadingCloseouts AndAlso IsNumeric(txtStartingCashAmount.Text) AndAlso
-           IsNumeric(txtEndingCashAmount.Text) Then
-            lblTotalCash.Text = (CDec(txtEndingCashAmount.Text) - CDec(txtStartingCashAmount.Text)) _
+        If Not mbLoadingCloseouts AndAlso IsNumeric(txtStartingCashAmount.Text.Replace("$", "")) AndAlso
+           IsNumeric(txtEndingCashAmount.Text.Replace("$", "")) Then
+            lblTotalCash.Text = (CDec(txtEndingCashAmount.Text.Replace("$", "")) - CDec(txtStartingCashAmount.Text.Replace("$", ""))) _
                     .ToString("$#,###,##0.00")
 
-            Dim lcCashOverShort As Decimal = (CDec(txtEndingCashAmount.Text) - CDec(txtStartingCashAmount.Text) _
+            Dim lcCashOverShort As Decimal = (CDec(txtEndingCashAmount.Text.Replace("$", "")) - CDec(txtStartingCashAmount.Text.Replace("$", "")) _
                                               - _Closeout.SystemCash)
             lblCashOverShort.Text = lcCashOverShort.ToString("$#,###,##0.00")
 
@@ -582,9 +582,9 @@ Partial Public Class frmCloseout
 
             ' The closeout is updated only after both fields hold numeric text.
             With _Closeout
-                .StartingCash = CDec(txtStartingCashAmount.Text)
-                .EndingCash = CDec(txtEndingCashAmount.Text)
-                .TotalCash = CDec(lblTotalCash.Text)
+                .StartingCash = CDec(txtStartingCashAmount.Text.Replace("$", ""))
+                .EndingCash = CDec(txtEndingCashAmount.Text.Replace("$", ""))
+                .TotalCash = CDec(lblTotalCash.Text.Replace("$", ""))
 
                 .UpdateOverShort()
             End With

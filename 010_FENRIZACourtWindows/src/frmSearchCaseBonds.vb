@@ -176,7 +176,7 @@ Public Class frmSearchCaseBonds
         Try
             Dim CaseBond As cCaseBond = Nothing
             For Each row As C1.Win.C1FlexGrid.Row In fgBonds.Rows
-                If row(eColumn.Select) Then
+                If row.Index >= fgBonds.Rows.Fixed AndAlso row(eColumn.Select) Then
                     CaseBond = TryCast(row(eColumn.Casebond), cCaseBond)
                     ' The Contains check stops the same bond being added twice when the list
                     ' already holds it.
