@@ -13,12 +13,6 @@ Public Class CloseoutTests
         Return CourtGlobal.Database.ExecuteScalar(pSql)
     End Function
 
-    ''' <summary>A member that the screen keeps to itself: a property's value, or a method called.</summary>
-    Private Shared Function Member(ByVal pObject As Object, ByVal pName As String) As Object
-        Dim lFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
-        Dim lProperty = pObject.GetType.GetProperty(pName, lFlags)
-        Return If(lProperty IsNot Nothing, lProperty.GetValue(pObject), pObject.GetType.GetMethod(pName, lFlags, Nothing, Type.EmptyTypes, Nothing).Invoke(pObject, Nothing))
-    End Function
 
     ''' <summary>A day long past (from pYear on) that no other test uses, with the cashier's completed receipt of 120 cash (20 of it change) and a check of 50.</summary>
     Private Shared Function DayWithPayments(ByVal pCashierID As Integer, ByVal pYear As Integer) As Date
@@ -71,13 +65,17 @@ Public Class CloseoutTests
             Dim lShown As List(Of String) = Nothing
             AdminTesting.WithDialog(Of frmSearchCase)(Sub(s)
                                                          s.SearchName("Doe", "John", "")
-                                                         Member(s, "Search")
+                                                         s.btnSearch.PerformClick()
+                                                         Dim lUntil As Date = Date.Now.AddSeconds(20)
+                                                         Do Until s.btnSearch.Enabled OrElse Date.Now > lUntil
+                                                             Application.DoEvents()
+                                                         Loop
                                                          For Each lRow In s.ug.Rows
                                                              lRow.Selected = True
                                                          Next
                                                          lShown = CourtFixture.MessagesOf(Sub() s.btnAddToList.PerformClick(), DialogResult.Yes)
                                                          s.btnDone.PerformClick()
-                                                     End Sub, Sub() CType(Member(lPlan, "utmMain"), Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).Tools("addcase").PerformClick())
+                                                     End Sub, Sub() CType(GetType(frmManagePaymentPlan).GetProperty("utmMain", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lPlan), Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).Tools("addcase").PerformClick())
             Assert.StartsWith("Create Payment Plan?: ", Assert.Single(lShown))
             Assert.Equal(2, lPlan.fgCases.Rows.Count - lPlan.fgCases.Rows.Fixed)
         End Using
