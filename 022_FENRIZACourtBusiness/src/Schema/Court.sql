@@ -4700,8 +4700,8 @@ INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, IssueBond
 GO
 INSERT INTO tblTransaction (CreateDate, Status, TransactionName, TotalAmount, CreateByUserID) VALUES (GETDATE(), 'PENDINGTRANS', 'Quick Bail', 500, 1)
 GO
-INSERT INTO tblTransactionDetail (TransactionID, FeeID, AmountPaid, EntryType, Quantity)
-    SELECT (SELECT MAX(TransactionID) FROM tblTransaction), FeeID, 500, 0, 1 FROM tblFee WHERE FeeCode = 'BONDISSUE'
+INSERT INTO tblTransactionDetail (TransactionID, FeeID, AmountPaid, TotalFee, EntryType, Quantity)
+    SELECT (SELECT MAX(TransactionID) FROM tblTransaction), FeeID, 500, 500, 0, 1 FROM tblFee WHERE FeeCode = 'BONDISSUE'
 GO
 -- What the civil and traffic citation entry (013) reads: the jurisdictions that each agency serves (cPartyAgency.Jurisdictions).
 CREATE TABLE tblPartyAgencyJurisdiction (
@@ -5079,4 +5079,13 @@ GO
 -- The admin screen (frmAdmin) of Admin > Lookups shows its category tree of lookup groups; a
 -- group chosen there lists only its lookups.
 UPDATE tblQuery SET ProgramControl = 'Filter=LookupGroup' WHERE QueryType = 'Admin' AND QueryKey = 'tblLookup'
+GO
+-- Accounting > Issued Bonds Manager, Add Bond: the bonds issued to a bondsman that no case and no
+-- receipt holds yet (System_SearchIssuedBonds), and two such bonds of Quick Bail (BONDSMAN1).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Issued bonds to add to a receipt', 'System_SearchIssuedBonds', 'System',
+    'SELECT * FROM tblCaseBond WHERE (CaseID IS NULL OR CaseID = 0) AND (IssuedBondTransactionID IS NULL OR IssuedBondTransactionID = 0) AND PostDate IS NULL ORDER BY BondNumber')
+GO
+INSERT INTO tblCaseBond (BondNumber, BondAmount, BondAmountPaid, BondTypeID, DepositorPartyID, DateIssued, NonCase)
+    SELECT 'IB-' + x.n, 250, 0, t.BondTypeID, p.PartyID, GETDATE(), 1
+    FROM (SELECT '1' AS n UNION SELECT '2') x, tblBondType t, tblParty p WHERE t.BondTypeCode = 'CASH' AND p.PartyCode = 'BONDSMAN1'
 GO
