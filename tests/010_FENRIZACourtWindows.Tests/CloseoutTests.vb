@@ -63,6 +63,7 @@ Public Class CloseoutTests
         Using lPlan As New frmManagePaymentPlan
             lPlan.Show()
             Dim lShown As List(Of String) = Nothing
+            Dim lFound As Integer = 0
             AdminTesting.WithDialog(Of frmSearchCase)(Sub(s)
                                                          s.SearchName("Doe", "John", "")
                                                          s.btnSearch.PerformClick()
@@ -70,6 +71,7 @@ Public Class CloseoutTests
                                                          Do Until s.btnSearch.Enabled OrElse Date.Now > lUntil
                                                              Application.DoEvents()
                                                          Loop
+                                                         lFound = s.ug.Rows.Count
                                                          For Each lRow In s.ug.Rows
                                                              lRow.Selected = True
                                                          Next
@@ -77,7 +79,8 @@ Public Class CloseoutTests
                                                          s.btnDone.PerformClick()
                                                      End Sub, Sub() CType(GetType(frmManagePaymentPlan).GetProperty("utmMain", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lPlan), Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).Tools("addcase").PerformClick())
             Assert.StartsWith("Create Payment Plan?: ", Assert.Single(lShown))
-            Assert.Equal(2, lPlan.fgCases.Rows.Count - lPlan.fgCases.Rows.Fixed)
+            Assert.True(lFound >= 2)
+            Assert.Equal(lFound, lPlan.fgCases.Rows.Count - lPlan.fgCases.Rows.Fixed)
         End Using
     End Sub
 

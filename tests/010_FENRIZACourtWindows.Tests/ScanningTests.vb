@@ -112,8 +112,12 @@ Public Class ScanningTests
             lEntry.fgNewDocket.Editor.Text = lCaseNumber
             lEntry.fgNewDocket.FinishEditing()
             Dim lUntil As Date = Now.AddSeconds(30)
-            ' The case is looked up on a thread of its own, which styles the number's cell last.
-            While lEntry.fgNewDocket.GetCellStyle(1, 2) Is Nothing AndAlso Now < lUntil
+            ' The case is looked up on a thread of its own, which writes it on the docket and saves it.
+            While Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE CaseDocketID = @ID AND CaseID > 0", lEntry.CaseDocket.CaseDocketID) = 0 AndAlso Now < lUntil
+                Application.DoEvents()
+            End While
+            lUntil = Now.AddSeconds(1)
+            While Now < lUntil
                 Application.DoEvents()
             End While
             Assert.Equal({"Missing Required Field: Docket Text is Required"}, CourtFixture.MessagesOf(Sub() lEntry.utmMain.Tools("nextdocument").PerformClick()))
