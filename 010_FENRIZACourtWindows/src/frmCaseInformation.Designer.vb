@@ -1195,7 +1195,9 @@ Partial Class frmCaseInformation
         Me.pnlHolder.Controls.Add(Me.ugbImageControl)
         Me.pnlHolder.Dock = System.Windows.Forms.DockStyle.Right
         Me.pnlHolder.Width = 400
+        Me.pnlHolder.Visible = False
         Me.splImageControl.Dock = System.Windows.Forms.DockStyle.Right
+        Me.splImageControl.Visible = False
         Me.pnlData.Controls.AddRange(New System.Windows.Forms.Control() {Me.utcCase, Me.splImageControl, Me.pnlHolder})
         Me.pnlData.Dock = System.Windows.Forms.DockStyle.Fill
         Me.fgList.Dock = System.Windows.Forms.DockStyle.Fill

@@ -447,7 +447,7 @@ Partial Class frmMain
         'mnuCaseManagement
         '
         Me.mnuCaseManagement.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.mnuCaseManagement.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnNewCase, Me.btnNewPendingCase, Me.mnuNewCaseBatch, Me.ToolStripSeparator8, Me.btnSearch, Me.ToolStripSeparator20, Me.mnuByListPopup, Me.btnByCourtDocket, Me.mnuImportListPopup, Me.mnuExportListPopup, Me.ToolStripSeparator9, Me.mnuMostRecentCases, Me.ToolStripSeparator10, Me.btnOldCaseFileTracking, Me.btnCentralScanning, New System.Windows.Forms.ToolStripMenuItem("Image Docket Entry", Nothing, Nothing, "imagedocketentry")})
+        Me.mnuCaseManagement.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnNewCase, Me.btnNewPendingCase, Me.mnuNewCaseBatch, Me.ToolStripSeparator8, Me.btnSearch, Me.ToolStripSeparator20, Me.mnuByListPopup, Me.btnByCourtDocket, Me.mnuImportListPopup, Me.mnuExportListPopup, Me.ToolStripSeparator9, Me.mnuMostRecentCases, Me.ToolStripSeparator10, Me.btnOldCaseFileTracking, Me.btnCentralScanning, New System.Windows.Forms.ToolStripMenuItem("Image Docket Entry", Nothing, Nothing, "imagedocketentry"), New System.Windows.Forms.ToolStripMenuItem("My Documents Queue", Nothing, Nothing, "MyDocumentsQueue")})
         Me.mnuCaseManagement.ForeColor = System.Drawing.Color.Black
         Me.mnuCaseManagement.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.mnuCaseManagement.Name = "mnuCaseManagement"
