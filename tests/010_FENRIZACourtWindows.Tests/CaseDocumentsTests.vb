@@ -1,0 +1,73 @@
+' The case screen's documents as frmMain opens them: a file attached to a docket on the Dockets
+' (Documents) tab and shown; a Word form made from a template and filed on the case; My Documents
+' Queue from the Case menu.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class CaseDocumentsTests
+
+    Private Shared Function Docket(ByVal pCase As cCase, ByVal pText As String) As cCaseDocket
+        Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = pCase.CaseID, .DocketDate = Now, .DocketText = pText}
+        lDocket.Save()
+        Return lDocket
+    End Function
+
+    ''' <summary>The viewer's Import tool clicked and its open-file dialog answered with pFile.</summary>
+    Private Shared Sub AttachFile(ByVal pViewer As ucImage, ByVal pFile As String)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                        IO.File.AppendAllText("/tmp/casedocs_trace.txt", String.Join("#", Every(f).Select(Function(c) c.Text)))
+                                        f.Close()
+                                    Next
+                                    Dim lForm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "DialogForm")
+                                    If lForm Is Nothing OrElse lForm.Tag IsNot Nothing Then Exit Sub
+                                    lForm.Tag = "x"
+                                    Every(lForm).OfType(Of ComboBox).First(Function(c) c.Text = "").Text = pFile
+                                    Every(lForm).OfType(Of Button).First(Function(c) c.Text = "Open").PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            pViewer.utmMain.Tools("import").PerformClick()
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Iterator Function Every(ByVal pControl As Control) As IEnumerable(Of Control)
+        For Each c As Control In pControl.Controls
+            Yield c
+            For Each d In Every(c)
+                Yield d
+            Next
+        Next
+    End Function
+
+    <Fact>
+    Public Sub AFileAttachedToADocketIsStoredAndShown()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Docket(lCase, "MOTION FILED")
+        Docket(lCase, "ORDER ENTERED")
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+        Dim lTab As ucCaseDocketGridControl = lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage.Controls(0).Controls.OfType(Of ucCaseDocketGridControl).Single
+        Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lTab.CaseDocketGrid.fgDockets
+        Assert.Equal(2, lGrid.Rows.Count - lGrid.Rows.Fixed)
+        lGrid.Row = lGrid.Rows.Fixed
+        Dim lDocket As cCaseDocket = lTab.DocketSelection
+        Dim lFile As String = IO.Path.Combine(IO.Path.GetTempPath, "CaseDocumentsTests.png")
+        Using lPage As New Drawing.Bitmap(200, 260)
+            lPage.Save(lFile, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Assert.Empty(CourtFixture.MessagesOf(Sub() AttachFile(lTab.ImageControl, lFile)))
+        Assert.Equal("Document 1: page 1 of 1", lTab.ImageControl.lblPosition.Text)
+        Assert.NotNull(lTab.ImageControl.IXView.Image)
+        Dim lStored As New cCaseDocket(CourtGlobal.Database)
+        lStored.Load(lDocket.CaseDocketID)
+        Assert.Equal(".png", Assert.Single(lStored.Documents).DocumentExtension)
+    End Sub
+
+End Class
