@@ -482,7 +482,7 @@ Public Class frmReport
                         End If
 
                         If Me.GlobalCases.Contains(qsh.CaseID) Then
-                            Me.CurrentCase = Me.GlobalCases(qsh.CaseID)
+                            Me.CurrentCase = Me.GlobalCases.GetByID(qsh.CaseID)
                         Else
                             Me.CurrentCase = Nothing
                         End If
@@ -1355,9 +1355,9 @@ Public Class frmReport
                             Dim iCaseID As Integer = qsh.CaseID
                             Dim iQSHID As Integer = qsh.ID
                             qsh.Dispose()
-                            qsh = Me.GlobalCases(iCaseID).QuerySaveHeaders(iQSHID)
+                            qsh = Me.GlobalCases.GetByID(iCaseID).QuerySaveHeaders.GetByID(iQSHID)
                             rr.UserData = qsh
-                            qsh.ParentCollection = Me.GlobalCases(qsh.CaseID).QuerySaveHeaders
+                            qsh.ParentCollection = Me.GlobalCases.GetByID(qsh.CaseID).QuerySaveHeaders
                         End If
                         ' The table cached by HandleDataSourceSet for the grid's current row is
                         ' handed to RefillReport.
@@ -1386,7 +1386,7 @@ Public Class frmReport
                             nR.FillReport()
                         End If
                         If Me.GlobalCases.Contains(qsh.CaseID) Then
-                            Me.CurrentCase = Me.GlobalCases(qsh.CaseID)
+                            Me.CurrentCase = Me.GlobalCases.GetByID(qsh.CaseID)
                         Else
                             Me.CurrentCase = Nothing
                         End If

@@ -70,4 +70,38 @@ Public Class CaseDocumentsTests
         Assert.Equal(".png", Assert.Single(lStored.Documents).DocumentExtension)
     End Sub
 
+    <Fact>
+    Public Sub MyDocumentsQueueFromTheCaseMenuListsMyPendingDocuments()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblQuerySaveHeader (CaseID, SourceTableName, SourceTableID, QueryID, FinalizeStatus, ClerkPartyID, CreateDate) SELECT @CaseID, 'tblCase', @CaseID, MIN(QueryID), s, @PartyID, GETDATE() FROM tblQuery, (SELECT 2 AS s UNION SELECT 6) t WHERE QueryType = 'Report' GROUP BY s")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", lCase.CaseID))
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@PartyID", CourtGlobal.Database.CurrentUser.PartyID))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Dim lItem As ToolStripItem = lMain.mnuCaseManagement.DropDownItems("MyDocumentsQueue")
+        Assert.True(lItem.Enabled)
+        Dim lListed As New List(Of Integer)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each f In Application.OpenForms.OfType(Of frmReport).Where(Function(x) x.Visible).ToList
+                                        For r As Integer = f.fgDocuments.Rows.Fixed To f.fgDocuments.Rows.Count - 1
+                                            Dim lHeader = TryCast(f.fgDocuments.Rows(r).UserData, cQuerySaveHeader)
+                                            If lHeader IsNot Nothing Then lListed.Add(lHeader.CaseID)
+                                        Next
+                                        f.Close()
+                                    Next
+                                    For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                        lListed.Add(-1)
+                                        f.Close()
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            GetType(frmMain).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {lMain.mnuCaseManagement, New ToolStripItemClickedEventArgs(lItem)})
+        Finally
+            lTimer.Dispose()
+        End Try
+        Assert.Equal({lCase.CaseID}, lListed.Where(Function(id) id = lCase.CaseID OrElse id = -1))
+    End Sub
+
 End Class

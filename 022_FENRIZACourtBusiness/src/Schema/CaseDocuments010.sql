@@ -8,7 +8,7 @@ INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5
     WHERE RightName IN ('Menu_MyDocumentsQueue', 'MenuCategory_MyDocumentsQueue')
 GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'My pending documents', 'MyPendingDocuments', 'System',
-    'SELECT qsh.* FROM tblQuerySaveHeader qsh WHERE qsh.FinalizeStatus = 2 AND qsh.ClerkPartyID = @PartyID ORDER BY qsh.CreateDate')
+    'SELECT qsh.* FROM tblQuerySaveHeader qsh INNER JOIN tblQuery q ON q.QueryID = qsh.QueryID WHERE qsh.FinalizeStatus = 2 AND qsh.ClerkPartyID = @PartyID ORDER BY qsh.CreateDate')
 GO
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, ObjectFieldName) SELECT QueryID, '@PartyID', 'Integer', 'PartyID' FROM tblQuery WHERE QueryKey = 'MyPendingDocuments'
 GO
