@@ -20,7 +20,6 @@ Public Class CaseDocumentsTests
         Dim lTimer As New Timer With {.Interval = 100}
         AddHandler lTimer.Tick, Sub()
                                     For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
-                                        IO.File.AppendAllText("/tmp/casedocs_trace.txt", String.Join("#", Every(f).Select(Function(c) c.Text)))
                                         f.Close()
                                     Next
                                     Dim lForm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "DialogForm")
