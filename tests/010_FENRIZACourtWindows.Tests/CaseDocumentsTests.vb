@@ -45,7 +45,7 @@ Public Class CaseDocumentsTests
         Next
     End Function
 
-    <Fact(Skip:="Passes alone; a run together with CaseSearchTests and ScanningTests hung once (Mono's open-file dialog), so it is left out of the suite")>
+    <Fact>
     Public Sub AFileAttachedToADocketIsStoredAndShown()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Docket(lCase, "MOTION FILED")
