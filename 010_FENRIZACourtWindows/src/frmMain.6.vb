@@ -284,12 +284,14 @@ Partial Public Class frmMain
 
         'Load MRO Menu
         ' Figure out the longest case string for the menu width
+        ' (the first line, "Case: " and the number, counts too: a case without parties has no style)
         For Each o As MROCase In _mroCases
-
-            If o.CaseVS.Length > _longestLength Then
-                _longestLength = o.CaseVS.Length
-                _longestWord = o.CaseVS
-            End If
+            For Each lLine As String In {o.CaseVS, "Case: " & o.CaseNumber}
+                If lLine.Length > _longestLength Then
+                    _longestLength = lLine.Length
+                    _longestWord = lLine
+                End If
+            Next
         Next
 
         _tmpLabel = New Label
