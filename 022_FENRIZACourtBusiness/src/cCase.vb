@@ -66,9 +66,10 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>Puts the case on a court event (hearing); the new case event is returned.</summary>
+        ''' <summary>Puts the case on a court event (hearing) at its start, of its type; the new case event is returned.</summary>
         Public Function ScheduleCaseEvent(ByVal pEvent As cEvent) As cCaseEvent
-            Dim lCaseEvent As New cCaseEvent(_DB) With {.EventID = pEvent.EventID, .CaseID = CaseID}
+            Dim lCaseEvent As New cCaseEvent(_DB) With {.EventID = pEvent.EventID, .CaseID = CaseID, .CaseStartDateTime = pEvent.StartDateTime, .CaseEventTypeID = pEvent.EventTypeID,
+                .CaseEventTypeCode = If(pEvent.EventType?.EventTypeCode, pEvent.EventTypeCode), .CaseEventTypeDescription = If(pEvent.EventType?.EventTypeDescription, pEvent.EventTypeDescription)}
             CaseEvents.Add(lCaseEvent)
             Return lCaseEvent
         End Function

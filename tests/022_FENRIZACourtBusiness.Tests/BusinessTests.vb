@@ -231,7 +231,7 @@ Public Class BusinessTests
         Assert.Equal(lEvent.EventID, lSession.AddEvent(lEvent.EventID, _DL.DataBase, _DL.Globals).EventID)
         Assert.Equal(lEvent.EventID.ToString, lSession.GetCommaDelimitedListOfEventIDs)
         lSession.AddCase(lCase)
-        Dim lCaseEvent As cCaseEvent = lCase.CaseEvents(0)
+        Dim lCaseEvent As cCaseEvent = lCase.CaseEvents.Items(0)
         Assert.Equal(lCaseEvent.CaseEventID, lSession.GetFirstCaseEventIDForCase(lCase.CaseID))
         Assert.True(lSession.HasEventForThisDay(New Date(2025, 4, 1)))
         Dim lChanged As cCaseEvent = Nothing

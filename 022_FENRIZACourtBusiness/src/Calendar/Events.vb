@@ -65,10 +65,11 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' The events from that date on, of the judge and event type when given (0 for any), with
-        ''' the judge's display name (DisplayName), by start time.
+        ''' the judge's display name (DisplayName), the cases scheduled on each (CaseCount) and their
+        ''' defendants (NumberPins), by start time.
         ''' </summary>
         Public Shared Function GetEventsByParameters(ByVal pDB As FENRIZADataBase, ByVal pFromDate As Date, ByVal pJudgeID As Integer, ByVal pEventTypeID As Integer) As DataTable
-            Dim lTable As DataTable = Table(DB(pDB), "SELECT * FROM tblEvent WHERE StartDateTime >= @From AND (@JudgeID = 0 OR JudgeID = @JudgeID) AND (@EventTypeID = 0 OR EventTypeID = @EventTypeID) ORDER BY StartDateTime, EventID",
+            Dim lTable As DataTable = Table(DB(pDB), "SELECT e.*, (SELECT COUNT(*) FROM tblCaseEvent ce WHERE ce.EventID = e.EventID) AS CaseCount, (SELECT COUNT(DISTINCT c.FirstDefendantID) FROM tblCaseEvent ce JOIN tblCase c ON c.CaseID = ce.CaseID WHERE ce.EventID = e.EventID) AS NumberPins FROM tblEvent e WHERE StartDateTime >= @From AND (@JudgeID = 0 OR JudgeID = @JudgeID) AND (@EventTypeID = 0 OR EventTypeID = @EventTypeID) ORDER BY StartDateTime, EventID",
                                             "@From", pFromDate.Date, "@JudgeID", pJudgeID, "@EventTypeID", pEventTypeID)
             If Not lTable.Columns.Contains("DisplayName") Then lTable.Columns.Add("DisplayName", GetType(String))
             Dim lNames As New Dictionary(Of Integer, String)

@@ -11,3 +11,7 @@ GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('EditCaseParty_DEF', 'EditCaseParty_PLT', 'EditCaseParty_AGENCY', 'EditCaseParty_AGCY', 'EditCaseParty_BONDSMAN', 'EditCaseParty_OFF')
     AND RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
+-- An event type for the calendar's events that cases are scheduled on (the Events of the case
+-- screen, Case > By Court Docket).
+INSERT INTO tblEventType (EventTypeCode, EventTypeDescription, Active) VALUES ('HRG', 'Hearing', 1)
+GO

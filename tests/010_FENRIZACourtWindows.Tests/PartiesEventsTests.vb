@@ -1,0 +1,60 @@
+' A case's parties and events on the case screen as frmMain opens a case (the Parties tab's Add
+' Party through the party search, its Delete Party; the General tab's events added from the
+' calendar's events and deleted), Case > Recent and Case > By Court Docket.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class PartiesEventsTests
+
+    Private Shared Function CountOf(ByVal pSQL As String, ByVal pCaseID As Integer) As Integer
+        Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
+        Return CInt(CourtGlobal.Database.ExecuteScalar(lCmd))
+    End Function
+
+    ''' <summary>A tool of the control clicked as its tool strip hands the click on (Mono's PerformClick raises no ItemClicked).</summary>
+    Private Shared Sub ToolClick(ByVal pControl As Control, ByVal pItem As ToolStripItem, ByVal pHandler As String)
+        pControl.GetType.GetMethod(pHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pItem.Owner, New ToolStripItemClickedEventArgs(pItem)})
+    End Sub
+
+    ''' <summary>A calendar event of type Hearing at pStart, as the calendar keeps it.</summary>
+    Friend Shared Function NewEvent(ByVal pStart As Date) As cEvent
+        Dim lEvent As New cEvent(CourtGlobal.Database, CourtGlobal.Globals) With {.EventTypeID = 1, .StartDateTime = pStart, .EndDateTime = pStart.AddHours(1), .Active = True, .EventCountMax = 50, .CourtRoomCode = "A"}
+        lEvent.Save()
+        Return lEvent
+    End Function
+
+    ''' <summary>Picks pEvent in the event selection (frmNextEvent2) as a user picks it from the day's events; no row refused first.</summary>
+    Private Shared Function PickEvent(ByVal pForm As frmNextEvent2, ByVal pEvent As cEvent) As List(Of String)
+        Dim lGrid = CType(GetType(frmNextEvent2).GetProperty("fgEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm), C1.Win.C1FlexGrid.C1FlexGrid)
+        Dim lAdd = Sub() GetType(frmNextEvent2).GetMethod("AddfgEventsRowTofgSelectedEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, Nothing)
+        lGrid.Row = -1
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(lAdd)
+        lGrid.Row = lGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) pEvent.EventID.Equals(r.UserData))
+        lShown.AddRange(CourtFixture.MessagesOf(lAdd))
+        pForm.btnOK.PerformClick()
+        Return lShown
+    End Function
+
+    <Fact>
+    Public Sub AnEventAddedOnTheCaseIsStoredShownAndDeleted()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lEvent As cEvent = NewEvent(Date.Today.AddHours(9))
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lGrid As ucCaseEventsGrid = lForm.Controls.Find("ucCaseEventsGrid", True).OfType(Of ucCaseEventsGrid).Single
+        Dim lShown As New List(Of String)
+        WithDialog(Of frmNextEvent2)(Sub(f) lShown = PickEvent(f, lEvent), Sub() ToolClick(lGrid, lGrid.btnAdd, "utmMain_ToolClick"))
+        Assert.Equal({"No Event Selected: Please select an event from the Available Events"}, lShown)
+        Const lCount As String = "SELECT COUNT(*) FROM tblCaseEvent WHERE CaseID = @CaseID"
+        Assert.Equal(1, CountOf(lCount, lCase.CaseID))
+        Assert.Equal({"1", Date.Today.ToShortDateString, "A"}, {"ActualEventType", "EventDate", "Room"}.Select(Function(c) CStr(lGrid.fgCaseEvents(1, c))))
+
+        lGrid.fgCaseEvents.Row = 1
+        CourtFixture.MessagesOf(Sub() ToolClick(lGrid, lGrid.btnDelete, "utmMain_ToolClick"), DialogResult.Yes)
+        Assert.Equal(0, CountOf(lCount, lCase.CaseID))
+    End Sub
+
+End Class
