@@ -57,4 +57,55 @@ Public Class PartiesEventsTests
         Assert.Equal(0, CountOf(lCount, lCase.CaseID))
     End Sub
 
+    ''' <summary>Runs pAction, answering the party search with a new party of that name, saved in the party editor.</summary>
+    Private Shared Sub WithNewParty(ByVal pName As String, ByVal pAction As Action)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(f) f.Visible AndAlso f.Tag Is Nothing)
+                                        If TypeOf lForm Is frmSearchParty Then
+                                            lForm.Tag = "answered"
+                                            CType(lForm, frmSearchParty).txtLastOrBusinessName.Text = pName
+                                            lForm.BeginInvoke(New Action(AddressOf CType(lForm, frmSearchParty).btnNewParty.PerformClick))
+                                        ElseIf TypeOf lForm Is frmEditParty Then
+                                            lForm.Tag = "answered"
+                                            lForm.BeginInvoke(New Action(AddressOf CType(lForm, frmEditParty).btnOK.PerformClick))
+                                        End If
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            CourtFixture.MessagesOf(pAction)
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub APartyAddedOnThePartiesTabIsStoredShownAndRemoved()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseParties").Selected = True
+        Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
+        Const lCount As String = "SELECT COUNT(*) FROM tblCaseParty WHERE CaseID = @CaseID AND CasePartyType = 'PLT'"
+        For Each lName As String In {"Plaintiff One", "Plaintiff Two"}
+            WithNewParty(lName, Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_PLT"), "utmMain_toolClick"))
+        Next
+        Assert.Equal(2, CountOf(lCount, lCase.CaseID))
+        Assert.Equal(2, lTab.pnlCasePartyType.Controls.OfType(Of ucCasePartiesGroup).Sum(Function(g) g.fg.Rows.Count))
+
+        lTab.CurrentCaseParty = lForm.CaseObject.CaseParties.Last
+        CourtFixture.MessagesOf(Sub() ToolClick(lTab, lTab.DeleteParty, "utmMain_toolClick"), DialogResult.Yes)
+        Assert.Equal(1, CountOf(lCount, lCase.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub RecentListsTheOpenedCaseByItsNumberEvenWithoutAStyle()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lHost = CaseSearchTests.MainForm.mnuMostRecentCases.DropDownItems.OfType(Of ToolStripControlHost).Single(Function(h) h.Name = "opencase_" & lCase.CaseID)
+        Dim lLabel As FENRIZA.DradaNo.DoubleLabel = CType(lHost.Control, FENRIZA.DradaNo.DoubleLabel)
+        Assert.Equal("Case: " & lCase.CaseNumber, lLabel.FirstLineText)
+        Assert.True(lLabel.FirstLine.Width >= TextRenderer.MeasureText(lLabel.FirstLineText, New Drawing.Font("Verdana", 8.5F)).Width - 10)
+    End Sub
+
 End Class
