@@ -1,0 +1,111 @@
+' A case's parties and events on the case screen as frmMain opens a case (the Parties tab's Add
+' Party through the party search, its Delete Party; the General tab's events added from the
+' calendar's events and deleted), Case > Recent and Case > By Court Docket.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class PartiesEventsTests
+
+    Private Shared Function CountOf(ByVal pSQL As String, ByVal pCaseID As Integer) As Integer
+        Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
+        Return CInt(CourtGlobal.Database.ExecuteScalar(lCmd))
+    End Function
+
+    ''' <summary>A tool of the control clicked as its tool strip hands the click on (Mono's PerformClick raises no ItemClicked).</summary>
+    Private Shared Sub ToolClick(ByVal pControl As Control, ByVal pItem As ToolStripItem, ByVal pHandler As String)
+        pControl.GetType.GetMethod(pHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pItem.Owner, New ToolStripItemClickedEventArgs(pItem)})
+    End Sub
+
+    ''' <summary>A calendar event of type Hearing at pStart, as the calendar keeps it.</summary>
+    Friend Shared Function NewEvent(ByVal pStart As Date) As cEvent
+        Dim lEvent As New cEvent(CourtGlobal.Database, CourtGlobal.Globals) With {.EventTypeID = 1, .StartDateTime = pStart, .EndDateTime = pStart.AddHours(1), .Active = True, .EventCountMax = 50, .CourtRoomCode = "A"}
+        lEvent.Save()
+        Return lEvent
+    End Function
+
+    ''' <summary>Picks pEvent in the event selection (frmNextEvent2) as a user picks it from the day's events; no row refused first.</summary>
+    Private Shared Function PickEvent(ByVal pForm As frmNextEvent2, ByVal pEvent As cEvent) As List(Of String)
+        Dim lGrid = CType(GetType(frmNextEvent2).GetProperty("fgEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm), C1.Win.C1FlexGrid.C1FlexGrid)
+        Dim lAdd = Sub() GetType(frmNextEvent2).GetMethod("AddfgEventsRowTofgSelectedEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, Nothing)
+        lGrid.Row = -1
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(lAdd)
+        lGrid.Row = lGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) pEvent.EventID.Equals(r.UserData))
+        lShown.AddRange(CourtFixture.MessagesOf(lAdd))
+        pForm.btnOK.PerformClick()
+        Return lShown
+    End Function
+
+    <Fact>
+    Public Sub AnEventAddedOnTheCaseIsStoredShownAndDeleted()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lEvent As cEvent = NewEvent(Date.Today.AddHours(9))
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lGrid As ucCaseEventsGrid = lForm.Controls.Find("ucCaseEventsGrid", True).OfType(Of ucCaseEventsGrid).Single
+        Dim lShown As New List(Of String)
+        WithDialog(Of frmNextEvent2)(Sub(f) lShown = PickEvent(f, lEvent), Sub() ToolClick(lGrid, lGrid.btnAdd, "utmMain_ToolClick"))
+        Assert.Equal({"No Event Selected: Please select an event from the Available Events"}, lShown)
+        Const lCount As String = "SELECT COUNT(*) FROM tblCaseEvent WHERE CaseID = @CaseID"
+        Assert.Equal(1, CountOf(lCount, lCase.CaseID))
+        Assert.Equal({"1", Date.Today.ToShortDateString, "A"}, {"ActualEventType", "EventDate", "Room"}.Select(Function(c) CStr(lGrid.fgCaseEvents(1, c))))
+
+        lGrid.fgCaseEvents.Row = 1
+        CourtFixture.MessagesOf(Sub() ToolClick(lGrid, lGrid.btnDelete, "utmMain_ToolClick"), DialogResult.Yes)
+        Assert.Equal(0, CountOf(lCount, lCase.CaseID))
+    End Sub
+
+    ''' <summary>Runs pAction, answering the party search with a new party of that name, saved in the party editor.</summary>
+    Private Shared Sub WithNewParty(ByVal pName As String, ByVal pAction As Action)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(f) f.Visible AndAlso f.Tag Is Nothing)
+                                        If TypeOf lForm Is frmSearchParty Then
+                                            lForm.Tag = "answered"
+                                            CType(lForm, frmSearchParty).txtLastOrBusinessName.Text = pName
+                                            lForm.BeginInvoke(New Action(AddressOf CType(lForm, frmSearchParty).btnNewParty.PerformClick))
+                                        ElseIf TypeOf lForm Is frmEditParty Then
+                                            lForm.Tag = "answered"
+                                            lForm.BeginInvoke(New Action(AddressOf CType(lForm, frmEditParty).btnOK.PerformClick))
+                                        End If
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            CourtFixture.MessagesOf(pAction)
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub APartyAddedOnThePartiesTabIsStoredShownAndRemoved()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseParties").Selected = True
+        Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
+        Const lCount As String = "SELECT COUNT(*) FROM tblCaseParty WHERE CaseID = @CaseID AND CasePartyType = 'PLT'"
+        For Each lName As String In {"Plaintiff One", "Plaintiff Two"}
+            WithNewParty(lName, Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_PLT"), "utmMain_toolClick"))
+        Next
+        Assert.Equal(2, CountOf(lCount, lCase.CaseID))
+        Assert.Equal(2, lTab.pnlCasePartyType.Controls.OfType(Of ucCasePartiesGroup).Sum(Function(g) g.fg.Rows.Count))
+
+        lTab.CurrentCaseParty = lForm.CaseObject.CaseParties.Last
+        CourtFixture.MessagesOf(Sub() ToolClick(lTab, lTab.DeleteParty, "utmMain_toolClick"), DialogResult.Yes)
+        Assert.Equal(1, CountOf(lCount, lCase.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub RecentListsTheOpenedCaseByItsNumberEvenWithoutAStyle()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lHost = CaseSearchTests.MainForm.mnuMostRecentCases.DropDownItems.OfType(Of ToolStripControlHost).Single(Function(h) h.Name = "opencase_" & lCase.CaseID)
+        Dim lLabel As FENRIZA.DradaNo.DoubleLabel = CType(lHost.Control, FENRIZA.DradaNo.DoubleLabel)
+        Assert.Equal("Case: " & lCase.CaseNumber, lLabel.FirstLineText)
+        Assert.True(lLabel.FirstLine.Width >= TextRenderer.MeasureText(lLabel.FirstLineText, New Drawing.Font("Verdana", 8.5F)).Width - 10)
+    End Sub
+
+End Class
