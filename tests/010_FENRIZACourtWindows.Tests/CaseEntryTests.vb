@@ -8,7 +8,7 @@ Imports Xunit
 <Collection("Court")>
 Public Class CaseEntryTests
 
-    Private Shared Function Count(ByVal pSql As String, ByVal pCaseID As Integer) As Integer
+    Friend Shared Function Count(ByVal pSql As String, ByVal pCaseID As Integer) As Integer
         Dim lCmd = CourtGlobal.Database.GetCommand(pSql)
         lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
         Return CInt(CourtGlobal.Database.ExecuteScalar(lCmd))

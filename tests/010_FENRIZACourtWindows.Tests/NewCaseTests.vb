@@ -23,7 +23,7 @@ Public Class NewCaseTests
     End Function
 
     ''' <summary>Runs pAction, answering the party search it opens with a new party of that name, saved in the party editor.</summary>
-    Private Shared Function WithNewParty(ByVal pName As String, ByVal pAction As Action) As List(Of String)
+    Friend Shared Function WithNewParty(ByVal pName As String, ByVal pAction As Action) As List(Of String)
         Dim lTimer As New Timer With {.Interval = 100}
         AddHandler lTimer.Tick, Sub()
                                     For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(f) f.Visible AndAlso f.Tag Is Nothing)

@@ -9,12 +9,6 @@ Imports Xunit
 <Collection("Court")>
 Public Class PartiesEventsTests
 
-    Private Shared Function CountOf(ByVal pSQL As String, ByVal pCaseID As Integer) As Integer
-        Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
-        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
-        Return CInt(CourtGlobal.Database.ExecuteScalar(lCmd))
-    End Function
-
     ''' <summary>A tool of the control clicked as its tool strip hands the click on (Mono's PerformClick raises no ItemClicked).</summary>
     Private Shared Sub ToolClick(ByVal pControl As Control, ByVal pItem As ToolStripItem, ByVal pHandler As String)
         pControl.GetType.GetMethod(pHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pItem.Owner, New ToolStripItemClickedEventArgs(pItem)})
@@ -49,35 +43,12 @@ Public Class PartiesEventsTests
         WithDialog(Of frmNextEvent2)(Sub(f) lShown = PickEvent(f, lEvent), Sub() ToolClick(lGrid, lGrid.btnAdd, "utmMain_ToolClick"))
         Assert.Equal({"No Event Selected: Please select an event from the Available Events"}, lShown)
         Const lCount As String = "SELECT COUNT(*) FROM tblCaseEvent WHERE CaseID = @CaseID"
-        Assert.Equal(1, CountOf(lCount, lCase.CaseID))
+        Assert.Equal(1, CaseEntryTests.Count(lCount, lCase.CaseID))
         Assert.Equal({"1", Date.Today.ToShortDateString, "A"}, {"ActualEventType", "EventDate", "Room"}.Select(Function(c) CStr(lGrid.fgCaseEvents(1, c))))
 
         lGrid.fgCaseEvents.Row = 1
         CourtFixture.MessagesOf(Sub() ToolClick(lGrid, lGrid.btnDelete, "utmMain_ToolClick"), DialogResult.Yes)
-        Assert.Equal(0, CountOf(lCount, lCase.CaseID))
-    End Sub
-
-    ''' <summary>Runs pAction, answering the party search with a new party of that name, saved in the party editor.</summary>
-    Private Shared Sub WithNewParty(ByVal pName As String, ByVal pAction As Action)
-        Dim lTimer As New Timer With {.Interval = 100}
-        AddHandler lTimer.Tick, Sub()
-                                    For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(f) f.Visible AndAlso f.Tag Is Nothing)
-                                        If TypeOf lForm Is frmSearchParty Then
-                                            lForm.Tag = "answered"
-                                            CType(lForm, frmSearchParty).txtLastOrBusinessName.Text = pName
-                                            lForm.BeginInvoke(New Action(AddressOf CType(lForm, frmSearchParty).btnNewParty.PerformClick))
-                                        ElseIf TypeOf lForm Is frmEditParty Then
-                                            lForm.Tag = "answered"
-                                            lForm.BeginInvoke(New Action(AddressOf CType(lForm, frmEditParty).btnOK.PerformClick))
-                                        End If
-                                    Next
-                                End Sub
-        lTimer.Start()
-        Try
-            CourtFixture.MessagesOf(pAction)
-        Finally
-            lTimer.Dispose()
-        End Try
+        Assert.Equal(0, CaseEntryTests.Count(lCount, lCase.CaseID))
     End Sub
 
     <Fact>
@@ -88,14 +59,14 @@ Public Class PartiesEventsTests
         Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
         Const lCount As String = "SELECT COUNT(*) FROM tblCaseParty WHERE CaseID = @CaseID AND CasePartyType = 'PLT'"
         For Each lName As String In {"Plaintiff One", "Plaintiff Two"}
-            WithNewParty(lName, Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_PLT"), "utmMain_toolClick"))
+            NewCaseTests.WithNewParty(lName, Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_PLT"), "utmMain_toolClick"))
         Next
-        Assert.Equal(2, CountOf(lCount, lCase.CaseID))
+        Assert.Equal(2, CaseEntryTests.Count(lCount, lCase.CaseID))
         Assert.Equal(2, lTab.pnlCasePartyType.Controls.OfType(Of ucCasePartiesGroup).Sum(Function(g) g.fg.Rows.Count))
 
         lTab.CurrentCaseParty = lForm.CaseObject.CaseParties.Last
         CourtFixture.MessagesOf(Sub() ToolClick(lTab, lTab.DeleteParty, "utmMain_toolClick"), DialogResult.Yes)
-        Assert.Equal(1, CountOf(lCount, lCase.CaseID))
+        Assert.Equal(1, CaseEntryTests.Count(lCount, lCase.CaseID))
     End Sub
 
     <Fact>
