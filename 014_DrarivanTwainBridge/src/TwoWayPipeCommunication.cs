@@ -165,7 +165,9 @@ namespace DrarivanTwainBridge
             using (token.Register(() => { completion.SetResult(true); }))
             {
                 await Task.WhenAny(task, completion.Task).ConfigureAwait(false);
-                if (completion.Task.IsCompleted) return true;
+                // The poll stops as soon as the token is cancelled, which can be before the
+                // registration above has completed the other task.
+                if (completion.Task.IsCompleted || token.IsCancellationRequested) return true;
             }
 
             return false;
