@@ -567,12 +567,15 @@ Partial Public Class frmCloseout
     ''' </summary>
     Private Sub CashAmount_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles txtStartingCashAmount.TextChanged, txtEndingCashAmount.TextChanged
-        If Not mbLoadingCloseouts AndAlso IsNumeric(txtStartingCashAmount.Text.Replace("$", "")) AndAlso
-           IsNumeric(txtEndingCashAmount.Text.Replace("$", "")) Then
-            lblTotalCash.Text = (CDec(txtEndingCashAmount.Text.Replace("$", "")) - CDec(txtStartingCashAmount.Text.Replace("$", ""))) _
+        ' The amounts are shown with "$", which is read without it (as lblCheckOverShort below).
+        Dim lStarting As String = txtStartingCashAmount.Text.Replace("$", "")
+        Dim lEnding As String = txtEndingCashAmount.Text.Replace("$", "")
+        If Not mbLoadingCloseouts AndAlso IsNumeric(lStarting) AndAlso
+           IsNumeric(lEnding) Then
+            lblTotalCash.Text = (CDec(lEnding) - CDec(lStarting)) _
                     .ToString("$#,###,##0.00")
 
-            Dim lcCashOverShort As Decimal = (CDec(txtEndingCashAmount.Text.Replace("$", "")) - CDec(txtStartingCashAmount.Text.Replace("$", "")) _
+            Dim lcCashOverShort As Decimal = (CDec(lEnding) - CDec(lStarting) _
                                               - _Closeout.SystemCash)
             lblCashOverShort.Text = lcCashOverShort.ToString("$#,###,##0.00")
 
@@ -582,8 +585,8 @@ Partial Public Class frmCloseout
 
             ' The closeout is updated only after both fields hold numeric text.
             With _Closeout
-                .StartingCash = CDec(txtStartingCashAmount.Text.Replace("$", ""))
-                .EndingCash = CDec(txtEndingCashAmount.Text.Replace("$", ""))
+                .StartingCash = CDec(lStarting)
+                .EndingCash = CDec(lEnding)
                 .TotalCash = CDec(lblTotalCash.Text.Replace("$", ""))
 
                 .UpdateOverShort()
