@@ -375,12 +375,8 @@ Public Class ucImage
 
     Private Sub ImportFiles()
         If Not ValidateImageModification(True) Then Exit Sub
-        ' The record is kept across the dialog: under Mono its closing refreshes the case screen,
-        ' which empties this viewer.
-        Dim lTarget As IImageClass = _imageClass
         Using dlg As New OpenFileDialog With {.Filter = "Images and documents|*.tif;*.tiff;*.jpg;*.png;*.bmp;*.pdf;*.doc;*.docx|All files|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-            _imageClass = lTarget
             AddPages(New List(Of Byte()) From {IO.File.ReadAllBytes(dlg.FileName)}, IO.Path.GetExtension(dlg.FileName).ToLower)
         End Using
     End Sub
