@@ -22,7 +22,7 @@ Public Class PartiesEventsTests
     End Function
 
     ''' <summary>Picks pEvent in the event selection (frmNextEvent2) as a user picks it from the day's events; no row refused first.</summary>
-    Private Shared Function PickEvent(ByVal pForm As frmNextEvent2, ByVal pEvent As cEvent) As List(Of String)
+    Friend Shared Function PickEvent(ByVal pForm As frmNextEvent2, ByVal pEvent As cEvent) As List(Of String)
         Dim lGrid = CType(GetType(frmNextEvent2).GetProperty("fgEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm), C1.Win.C1FlexGrid.C1FlexGrid)
         Dim lAdd = Sub() GetType(frmNextEvent2).GetMethod("AddfgEventsRowTofgSelectedEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, Nothing)
         lGrid.Row = -1

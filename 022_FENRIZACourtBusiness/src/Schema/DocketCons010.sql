@@ -1,0 +1,8 @@
+-- Seed for 010's court docket and audio recorder (Case > By Court Docket, frmAudioRecorder).
+-- The court docket hides and reads the EventID of each row, so its query returns it.
+UPDATE tblQuery SET QueryText = REPLACE(QueryText, 'SELECT ce.CaseEventID, c.CaseID,', 'SELECT ce.CaseEventID, ce.EventID, c.CaseID,') WHERE QueryKey = 'CourtDocket_System' AND QueryText NOT LIKE '%ce.EventID,%'
+GO
+-- The recorder button of the court docket and of the case events grid.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) SELECT '', 'System', 'CaseEventRecorderEnabled', 'True'
+    WHERE NOT EXISTS (SELECT 1 FROM tblSetting WHERE SettingKey = 'CaseEventRecorderEnabled')
+GO
