@@ -1,6 +1,7 @@
 // Stand-in for the court audio player's COM object (DCPlayerLib.DCPlayerCore), a device that is not
 // to be had here: CreateObject finds this class by its ProgId. It opens a recording file and keeps
-// the play position by the clock for the file's length; it sends no sound to a speaker.
+// the play position by the clock for the file's length; it sends no sound to a speaker. Like the one
+// player program that the COM object drives, every instance shares one player.
 using System;
 using System.IO;
 using System.Runtime.InteropServices;
@@ -10,11 +11,12 @@ namespace DCPlayerLib
     [ComVisible(true), ProgId("DCPlayerLib.DCPlayerCore")]
     public class DCPlayerCore
     {
-        private TimeSpan _length, _position;
-        private DateTime _started;
-        private bool _running;
+        private static TimeSpan _length, _position;
+        private static DateTime _started;
+        private static bool _running;
+        private static string _error = "";
 
-        public string ErrorInfo { get; private set; } = "";
+        public string ErrorInfo { get { return _error; } private set { _error = value; } }
 
         public bool Playing => _running && _position + (DateTime.Now - _started) < _length;
 

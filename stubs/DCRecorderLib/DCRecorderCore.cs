@@ -1,6 +1,7 @@
 // Stand-in for the court audio recorder's COM object (DCRecorderLib.DCRecorderCore), a device that
 // is not to be had here: CreateObject finds this class by its ProgId. A recording takes no sound;
-// StopRecord writes a silent 8 kHz mono WAV file as long as the recording ran.
+// StopRecord writes a silent 8 kHz mono WAV file as long as the recording ran. Like the one recorder
+// program that the COM object drives, every instance shares one recording.
 using System;
 using System.IO;
 using System.Runtime.InteropServices;
@@ -10,11 +11,13 @@ namespace DCRecorderLib
     [ComVisible(true), ProgId("DCRecorderLib.DCRecorderCore")]
     public class DCRecorderCore
     {
-        private DateTime _started;
+        private static DateTime _started;
+        private static string _name = "", _error = "";
+        private static bool _recording;
 
-        public string NameRecFile { get; private set; } = "";
-        public bool Recording { get; private set; }
-        public string ErrorInfo { get; private set; } = "";
+        public string NameRecFile { get { return _name; } private set { _name = value; } }
+        public bool Recording { get { return _recording; } private set { _recording = value; } }
+        public string ErrorInfo { get { return _error; } private set { _error = value; } }
 
         /// <summary>Names a new recording file in the temp folder, or the given one.</summary>
         public void CreateRecFile(object fileName)

@@ -10,7 +10,7 @@ Imports Xunit
 Public Class PartiesEventsTests
 
     ''' <summary>A tool of the control clicked as its tool strip hands the click on (Mono's PerformClick raises no ItemClicked).</summary>
-    Private Shared Sub ToolClick(ByVal pControl As Control, ByVal pItem As ToolStripItem, ByVal pHandler As String)
+    Friend Shared Sub ToolClick(ByVal pControl As Control, ByVal pItem As ToolStripItem, ByVal pHandler As String)
         pControl.GetType.GetMethod(pHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pItem.Owner, New ToolStripItemClickedEventArgs(pItem)})
     End Sub
 
