@@ -60,4 +60,33 @@ Public Class DocketConsolidateTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ConsolidateOpenCasesMovesTheListsCasesIntoTheSelectedOneAndRefusesAgain()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        CalReportsData.Exec("INSERT INTO tblCaseDocket (CaseID, DocketText, DocketDate) VALUES (@p0, 'MOVED', GETDATE())", lCases(1).CaseID)
+        lMain.OpenList(CInt(CalReportsData.Exec("SELECT QueryID FROM tblQuery WHERE QueryKey = 'CustomCaseList'")))
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.List)
+        Assert.True(lMain.btnConsolidateOpenCases.Enabled)
+        Assert.Equal({"Not enough cases: There are no cases to consolidate, please select more cases for the list"}, CourtFixture.MessagesOf(Sub() lMain.btnConsolidateOpenCases.PerformClick()))
+        Dim lArgs As New CaseSearchEventArgs
+        lArgs.CaseIDs.AddRange(lCases.Select(Function(c) c.CaseID))
+        GetType(frmCaseInformation).GetMethod("AddCasesToList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lList, {Nothing, lArgs})
+
+        lList.fgList.Rows(1).Selected = True
+        Dim lTarget As Integer = CInt(lList.fgList.Rows(1)("CaseID"))
+        WithDialog(Of frmConsolidateMultipleCase_New)(Sub(d)
+                                                          Dim lWizard As ucCaseConsolidation = d.ConsolidationControl
+                                                          For Each lButton As Button In {lWizard.btnNextStart, lWizard.btnNextParties, lWizard.btnNextDockets, lWizard.btnNextCharges, lWizard.btnNextBonds, lWizard.btnNextWarrants, lWizard.btnConsolidate, d.btnCancel}
+                                                              GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lButton, {EventArgs.Empty})
+                                                          Next
+                                                      End Sub, Sub() lMain.btnConsolidateOpenCases.PerformClick())
+        Const lLinked As String = "SELECT COUNT(*) FROM tblCase WHERE ConsolidatedToCaseID = @CaseID AND CaseCloseDate IS NOT NULL"
+        Assert.Equal(2, CaseEntryTests.Count(lLinked, lTarget))
+        Assert.Equal(If(lTarget = lCases(1).CaseID, 1, 2), CaseEntryTests.Count("SELECT COUNT(*) FROM tblCaseDocket WHERE DocketText = 'MOVED' AND CaseID IN (@CaseID, " & lCases(1).CaseID & ")", lTarget))
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() lMain.btnConsolidateOpenCases.PerformClick(), DialogResult.No)
+        Assert.StartsWith("Possible Problems: The following problems exist:", lShown.Single)
+        Assert.Contains(String.Format("has already been consolidated to {0}.", cCase.CaseNumberFromCaseID(lTarget)), lShown.Single)
+    End Sub
+
 End Class

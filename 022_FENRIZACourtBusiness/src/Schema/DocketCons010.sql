@@ -6,3 +6,9 @@ GO
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) SELECT '', 'System', 'CaseEventRecorderEnabled', 'True'
     WHERE NOT EXISTS (SELECT 1 FROM tblSetting WHERE SettingKey = 'CaseEventRecorderEnabled')
 GO
+-- A case list of the cases the user adds to it (Case > By List; its Add Case opens the case search),
+-- the list that Tools > Consolidate Open Cases consolidates.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) SELECT 1, 'Custom Case List', 'CustomCaseList', 'CaseList',
+    'SELECT CaseID, CaseNumber, CaseStyle, CaseStatus FROM tblCase WHERE CaseID IN (@CaseIDs) ORDER BY CaseNumber'
+    WHERE NOT EXISTS (SELECT 1 FROM tblQuery WHERE QueryKey = 'CustomCaseList')
+GO
