@@ -114,7 +114,7 @@ Public Class ucCaseConsolidation
         Dim r As C1.Win.C1FlexGrid.Row = Nothing
         For Each c As Court.Business.cCase In Me.ConsolidationCases
             For Each cpId As Integer In c.ConsolidationCasePartyIDS
-                If c.CaseParties.Contains(cpId) Then cp = c.CaseParties.Item(cpId)
+                If c.CaseParties.Contains(cpId) Then cp = c.CaseParties.GetByID(cpId)
                 If Not cp Is Nothing Then
                     r = Me.fgPartyType.Rows.Add
                     r.UserData = cp
