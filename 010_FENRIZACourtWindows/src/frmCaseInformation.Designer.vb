@@ -1201,6 +1201,9 @@ Partial Class frmCaseInformation
         Me.pnlData.Controls.AddRange(New System.Windows.Forms.Control() {Me.utcCase, Me.splImageControl, Me.pnlHolder})
         Me.pnlData.Dock = System.Windows.Forms.DockStyle.Fill
         Me.fgList.Dock = System.Windows.Forms.DockStyle.Fill
+        CType(Me.fgList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.fgList.DataSource = Me.bsList
+        CType(Me.fgList, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlListGrid.Controls.Add(Me.fgList)
         Me.pnlListGrid.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlGridSearch.Controls.Add(Me.pnlListGrid)

@@ -159,7 +159,7 @@ Partial Public Class frmCaseInformation
 
 	Private _ucCaseAlerts As ucCaseAlerts
 
-	Private _LastButtonClicked As String
+	Private _LastButtonClicked As String = String.Empty
 	Private _incourtCaseList As List(Of Integer)
 	''' <summary>
 	''' Not declared WithEvents, so no Handles clause receives events from this case. Only the

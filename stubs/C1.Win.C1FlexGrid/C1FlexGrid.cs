@@ -476,8 +476,8 @@ namespace C1.Win.C1FlexGrid
             // a cursor past the rows that are left moves to the last of them (none: -1)
             if (_row >= Rows.Count) _row = _rowSel = Rows.Count > Rows.Fixed ? Rows.Count - 1 : -1;
             SyncCurrency();
-            // the cursor follows the data, and the grid tells so as when the user moves it
-            if (_row != oldRow || _col != oldCol)
+            // the cursor follows the data, and the grid tells so as when the user moves it (not while it is initialized)
+            if (!_initializing && (_row != oldRow || _col != oldCol))
             {
                 AfterRowColChange?.Invoke(this, new RangeEventArgs(oldRange, Selection));
                 RowColChange?.Invoke(this, EventArgs.Empty);

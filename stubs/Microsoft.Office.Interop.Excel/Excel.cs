@@ -169,10 +169,11 @@ namespace Microsoft.Office.Interop.Excel
         internal string ToCsv()
         {
             var sb = new StringBuilder();
+            var width = Values.Count == 0 ? 0 : Values.Keys.Max(k => k.Col); // every row spans the used columns, as Excel writes them
             foreach (var row in Values.GroupBy(v => v.Key.Row))
             {
                 var cols = row.ToDictionary(v => v.Key.Col, v => Convert.ToString(v.Value, CultureInfo.InvariantCulture));
-                sb.AppendLine(string.Join(",", Enumerable.Range(1, cols.Keys.Max()).Select(c =>
+                sb.AppendLine(string.Join(",", Enumerable.Range(1, width).Select(c =>
                     cols.TryGetValue(c, out var s) ? (s.IndexOfAny(new[] { ',', '"', '\n' }) >= 0 ? "\"" + s.Replace("\"", "\"\"") + "\"" : s) : "")));
             }
             return sb.ToString();
