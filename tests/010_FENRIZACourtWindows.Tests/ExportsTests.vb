@@ -3,6 +3,7 @@
 ' table (Case > Import List) and a mailing list read from a workbook into the case's mail list.
 Imports System.IO
 Imports System.IO.Compression
+Imports System.Data
 Imports System.Windows.Forms
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Windows
@@ -34,6 +35,76 @@ Public Class ExportsTests
         lCmd.Parameters.Add(CourtGlobal.Database.Param(pName, pValue))
         Return CourtGlobal.Database.ExecuteScalar(lCmd)
     End Function
+
+    ''' <summary>Runs pAction, answering its open-file dialog with pFile.</summary>
+    Private Shared Sub WithFile(ByVal pFile As String, ByVal pAction As Action)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lForm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "DialogForm" AndAlso f.Tag Is Nothing)
+                                    If lForm Is Nothing Then Exit Sub
+                                    lForm.Tag = "x"
+                                    Dim lAll = Every(lForm).ToList
+                                    lAll.OfType(Of ComboBox).First(Function(c) c.Text = "").Text = pFile
+                                    lAll.OfType(Of Button).First(Function(c) c.Text = "Open").PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            pAction()
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Iterator Function Every(ByVal pControl As Control) As IEnumerable(Of Control)
+        For Each c As Control In pControl.Controls
+            Yield c
+            For Each d In Every(c)
+                Yield d
+            Next
+        Next
+    End Function
+
+    ''' <summary>A mailing list of two members under its header row, in the 8 columns that the import reads.</summary>
+    Private Shared Function MailingList() As String
+        Return Workbook({"File", "Type", "Name", "Address1", "Address2", "City", "State", "Zip"},
+                        {"F-1", "OWNER", "Doe,Jane Ann", "1 Main St", "", "Springfield", "IL", "62701"},
+                        {"F-2", "LIEN", "First Bank", "2 Oak Ave, Suite 5", "", "Salem", "OR", "97301"})
+    End Function
+
+    Private Shared Function MailedNames(ByVal pCaseID As Integer) As String
+        Dim lCmd = CourtGlobal.Database.GetCommand("SELECT LastOrBusinessName, FirstName, MiddleName, Address1, City FROM MLParty WHERE CaseID = @CaseID ORDER BY MLPartyID")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
+        Return String.Join("|", CourtGlobal.Database.ExecuteDataSet(lCmd).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join(";", r.ItemArray)))
+    End Function
+
+    Private Const Mailed As String = "Doe;Jane;Ann;1 Main St;Springfield|First Bank;;;2 Oak Ave, Suite 5;Salem"
+
+    <Fact>
+    Public Sub MailingListImportedOnTheCasePartiesTab()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        ' The tab offers the import for foreclosure cases only.
+        lCase.CourtType.CourtTypePresentation.ForeclosureParcel = True
+        Try
+            Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+            lForm.utcCase.Tabs("ucCaseParties").Selected = True
+            Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
+            Assert.True(lTab.btnImportMailList.Visible)
+            WithFile(MailingList, Sub() GetType(ucCaseParties2).GetMethod("utmMain_toolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {lTab.utmMain, New ToolStripItemClickedEventArgs(lTab.btnImportMailList)}))
+        Finally
+            lCase.CourtType.CourtTypePresentation.ForeclosureParcel = False
+        End Try
+        Assert.Equal(Mailed, MailedNames(lCase.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub MailingListImportedOnTheNewCaseScreen()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            WithFile(MailingList, Sub() lForm.GetType.GetMethod("lblImportMailList_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm, EventArgs.Empty}))
+            Assert.Equal(Mailed, MailedNames(lForm.CaseFile.CaseID))
+        End Using
+    End Sub
 
     <Fact>
     Public Sub ListExportedToAWorkbook()
