@@ -1,5 +1,6 @@
 // Stand-in for WebSupergoo.ABCpdf11: a PDF document that hands the work on to PDFsharp. Page IDs
-// here are the page numbers, so Doc.Page and ObjectSoup work on pages only.
+// here are the page numbers, so Doc.Page and ObjectSoup work on pages only. A Word (.docx) file
+// is read as the plain pages of its paragraphs' text.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -55,6 +56,9 @@ namespace WebSupergoo.ABCpdf11
 
         public void Read(byte[] data)
         {
+            if (data.Length > 1 && data[0] == 'P' && data[1] == 'K')
+                using (var word = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(new MemoryStream(data), false))
+                    data = PlainPages.ToPdf(word.MainDocumentPart.Document.Body.Elements<DocumentFormat.OpenXml.Wordprocessing.Paragraph>().Select(p => p.InnerText).ToList());
             _pdf.Dispose();
             _pdf = PdfReader.Open(new MemoryStream(data), PdfDocumentOpenMode.Modify);
             _pageNumber = PageCount > 0 ? 1 : 0;

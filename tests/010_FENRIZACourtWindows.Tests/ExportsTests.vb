@@ -140,4 +140,42 @@ Public Class ExportsTests
         Assert.Equal(2, New cImportFile(QueryOf("tblImportedCase"), lFile).ImportFile())
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM tblImportedCase WHERE FileName = @File", "@File", lFile)))
     End Sub
+
+    ''' <summary>A Word document (.docx) of the paragraphs given.</summary>
+    Private Shared Function WordFile(ParamArray pParagraphs As String()) As MemoryStream
+        Dim lStream As New MemoryStream
+        Using lWord = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Create(lStream, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            lWord.AddMainDocumentPart.Document = New DocumentFormat.OpenXml.Wordprocessing.Document(New DocumentFormat.OpenXml.Wordprocessing.Body(
+                pParagraphs.Select(Function(p) New DocumentFormat.OpenXml.Wordprocessing.Paragraph(New DocumentFormat.OpenXml.Wordprocessing.Run(New DocumentFormat.OpenXml.Wordprocessing.Text(p))))))
+        End Using
+        lStream.Position = 0
+        Return lStream
+    End Function
+
+    <Fact>
+    Public Sub EfiledWordDocumentReviewedAsAPdfAndAccepted()
+        CaseSearchTests.MainForm()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lEfile As New cEfile(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .CaseNumber = lCase.CaseNumber, .CrossRefNumber = "EF-" & lCase.CaseID, .FACCSubmissionDate = Date.Now}
+        lEfile.Save()
+        Dim lEntry As cEfileDocument = lEfile.EfileDocuments.CreateNew
+        lEntry.Type = eImageOrText.Image : lEntry.FileType = "application/msword" : lEntry.EFileDescription = "Motion" : lEntry.DocketCodeID = "2"
+        lEfile.Save()
+        Dim lPage As cDocument = lEntry.Documents(False).CreateNew
+        lPage.PageSequence = 1 : lPage.DocumentSequence = 1 : lPage.SourceTableName = lEntry.GetTableName : lPage.SourceTableID = lEntry.ID : lPage.DocumentExtension = "docx"
+        lPage.Save()
+        lPage.SaveImage(WordFile("Motion to continue", "Filed by the defendant"), False)
+        ' As the case list's row opens it: the filing loaded by its ID, then the review.
+        Dim lLoaded As New cEfile(Nothing, Nothing)
+        lLoaded.Load(lEfile.ID)
+        Using lReview As New frmEFileReview(lLoaded)
+            Dim lEntryNow As cEfileDocument = lLoaded.EfileDocuments.Single
+            Assert.Equal("application/pdf", lEntryNow.FileType)
+            Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(lEntryNow.Documents(False).Items(0).DocumentBytes, 0, 4))
+            lReview.Show()
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lReview.btnAccept.PerformClick()))
+            Assert.Equal(DialogResult.OK, lReview.DialogResult)
+        End Using
+        Assert.False(cEfile.Pending(lEfile.ID))
+    End Sub
 End Class
