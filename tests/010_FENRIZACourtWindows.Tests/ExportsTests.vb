@@ -1,0 +1,181 @@
+' The jobs of 010 that run through the spreadsheet and PDF stand-ins: a list exported to a
+' workbook (Case > Export List, Tools > Export To Excel), a workbook read into the import list's
+' table (Case > Import List) and a mailing list read from a workbook into the case's mail list.
+Imports System.IO
+Imports System.IO.Compression
+Imports System.Data
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class ExportsTests
+
+    Private Shared Function QueryOf(ByVal pKey As String) As cQuery
+        Return CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = pKey)
+    End Function
+
+    ''' <summary>A workbook of the rows given, each row's cells in the columns A, B, C, ... of its first sheet.</summary>
+    Private Shared Function Workbook(ParamArray pRows As String()()) As String
+        Dim lFile As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim lExcel = CreateObject("Excel.Application")
+        Dim lBook = lExcel.Workbooks.Add()
+        For r As Integer = 0 To pRows.Length - 1
+            For c As Integer = 0 To pRows(r).Length - 1
+                lBook.Worksheets(1).Cells(r + 1, c + 1) = pRows(r)(c)
+            Next
+        Next
+        lBook.SaveAs(lFile)
+        Return lFile
+    End Function
+
+    Private Shared Function Scalar(ByVal pSQL As String, ByVal pName As String, ByVal pValue As Object) As Object
+        Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
+        lCmd.Parameters.Add(CourtGlobal.Database.Param(pName, pValue))
+        Return CourtGlobal.Database.ExecuteScalar(lCmd)
+    End Function
+
+    ''' <summary>Runs pAction, answering its open-file dialog with pFile.</summary>
+    Private Shared Sub WithFile(ByVal pFile As String, ByVal pAction As Action)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lForm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "DialogForm" AndAlso f.Tag Is Nothing)
+                                    If lForm Is Nothing Then Exit Sub
+                                    lForm.Tag = "x"
+                                    Dim lAll = Every(lForm).ToList
+                                    lAll.OfType(Of ComboBox).First(Function(c) c.Text = "").Text = pFile
+                                    lAll.OfType(Of Button).First(Function(c) c.Text = "Open").PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            pAction()
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Iterator Function Every(ByVal pControl As Control) As IEnumerable(Of Control)
+        For Each c As Control In pControl.Controls
+            Yield c
+            For Each d In Every(c)
+                Yield d
+            Next
+        Next
+    End Function
+
+    ''' <summary>A mailing list of two members under its header row, in the 8 columns that the import reads.</summary>
+    Private Shared Function MailingList() As String
+        Return Workbook({"File", "Type", "Name", "Address1", "Address2", "City", "State", "Zip"},
+                        {"F-1", "OWNER", "Doe,Jane Ann", "1 Main St", "", "Springfield", "IL", "62701"},
+                        {"F-2", "LIEN", "First Bank", "2 Oak Ave, Suite 5", "", "Salem", "OR", "97301"})
+    End Function
+
+    Private Shared Function MailedNames(ByVal pCaseID As Integer) As String
+        Dim lCmd = CourtGlobal.Database.GetCommand("SELECT LastOrBusinessName, FirstName, MiddleName, Address1, City FROM MLParty WHERE CaseID = @CaseID ORDER BY MLPartyID")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
+        Return String.Join("|", CourtGlobal.Database.ExecuteDataSet(lCmd).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join(";", r.ItemArray)))
+    End Function
+
+    Private Const Mailed As String = "Doe;Jane;Ann;1 Main St;Springfield|First Bank;;;2 Oak Ave, Suite 5;Salem"
+
+    <Fact>
+    Public Sub MailingListImportedOnTheCasePartiesTab()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        ' The tab offers the import for foreclosure cases only.
+        lCase.CourtType.CourtTypePresentation.ForeclosureParcel = True
+        Try
+            Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+            lForm.utcCase.Tabs("ucCaseParties").Selected = True
+            Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
+            Assert.True(lTab.btnImportMailList.Visible)
+            WithFile(MailingList, Sub() GetType(ucCaseParties2).GetMethod("utmMain_toolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {lTab.utmMain, New ToolStripItemClickedEventArgs(lTab.btnImportMailList)}))
+        Finally
+            lCase.CourtType.CourtTypePresentation.ForeclosureParcel = False
+        End Try
+        Assert.Equal(Mailed, MailedNames(lCase.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub MailingListImportedOnTheNewCaseScreen()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            WithFile(MailingList, Sub() lForm.GetType.GetMethod("lblImportMailList_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm, EventArgs.Empty}))
+            Assert.Equal(Mailed, MailedNames(lForm.CaseFile.CaseID))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ListExportedToAWorkbook()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Dim lQuery As cQuery = QueryOf("ExportCases")
+        Dim lFile As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".xlsx")
+        lQuery.DefaultProcessedDirectory = lFile
+        Try
+            lMain.OpenList(lQuery.QueryID)
+            Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+            Assert.Equal({"Export Complete"}, CourtFixture.MessagesOf(Sub() lList.btnExportToExcel.PerformClick()).Select(Function(m) m.Trim(":"c, " "c)))
+        Finally
+            lQuery.DefaultProcessedDirectory = ""
+        End Try
+        Dim lSheet As String
+        Using lZip = ZipFile.OpenRead(lFile), lReader As New StreamReader(lZip.GetEntry("xl/worksheets/sheet1.xml").Open)
+            lSheet = lReader.ReadToEnd
+        End Using
+        Assert.Contains(">CaseNumber<", lSheet)
+        For Each lCase As cCase In lCases
+            Assert.Contains(">" & lCase.CaseNumber & "<", lSheet)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub WorkbookImportedIntoTheImportListsTable()
+        Dim lFile As String = Workbook({"CaseNumber", "PartyName", "CaseStatus"}, {"IMP-1", "Doe, Jane", "OPEN"}, {"IMP-2", "Roe's Garage", "CLOS"})
+        Assert.Equal(2, New cImportFile(QueryOf("tblImportedCase"), lFile).ImportFile())
+        Assert.Equal("Doe, Jane", Scalar("SELECT PartyName FROM tblImportedCase WHERE CaseNumber = 'IMP-1' AND FileName = @File", "@File", lFile))
+        Assert.Equal("Roe's Garage", Scalar("SELECT PartyName FROM tblImportedCase WHERE CaseNumber = 'IMP-2' AND FileName = @File", "@File", lFile))
+        ' The same file again is counted, not read twice.
+        Assert.Equal(2, New cImportFile(QueryOf("tblImportedCase"), lFile).ImportFile())
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM tblImportedCase WHERE FileName = @File", "@File", lFile)))
+    End Sub
+
+    ''' <summary>A Word document (.docx) of the paragraphs given.</summary>
+    Private Shared Function WordFile(ParamArray pParagraphs As String()) As MemoryStream
+        Dim lStream As New MemoryStream
+        Using lWord = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Create(lStream, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            lWord.AddMainDocumentPart.Document = New DocumentFormat.OpenXml.Wordprocessing.Document(New DocumentFormat.OpenXml.Wordprocessing.Body(
+                pParagraphs.Select(Function(p) New DocumentFormat.OpenXml.Wordprocessing.Paragraph(New DocumentFormat.OpenXml.Wordprocessing.Run(New DocumentFormat.OpenXml.Wordprocessing.Text(p))))))
+        End Using
+        lStream.Position = 0
+        Return lStream
+    End Function
+
+    <Fact>
+    Public Sub EfiledWordDocumentReviewedAsAPdfAndAccepted()
+        CaseSearchTests.MainForm()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lEfile As New cEfile(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .CaseNumber = lCase.CaseNumber, .CrossRefNumber = "EF-" & lCase.CaseID, .FACCSubmissionDate = Date.Now}
+        lEfile.Save()
+        Dim lEntry As cEfileDocument = lEfile.EfileDocuments.CreateNew
+        lEntry.Type = eImageOrText.Image : lEntry.FileType = "application/msword" : lEntry.EFileDescription = "Motion" : lEntry.DocketCodeID = "2"
+        lEfile.Save()
+        Dim lPage As cDocument = lEntry.Documents(False).CreateNew
+        lPage.PageSequence = 1 : lPage.DocumentSequence = 1 : lPage.SourceTableName = lEntry.GetTableName : lPage.SourceTableID = lEntry.ID : lPage.DocumentExtension = "docx"
+        lPage.Save()
+        lPage.SaveImage(WordFile("Motion to continue", "Filed by the defendant"), False)
+        ' As the case list's row opens it: the filing loaded by its ID, then the review.
+        Dim lLoaded As New cEfile(Nothing, Nothing)
+        lLoaded.Load(lEfile.ID)
+        Using lReview As New frmEFileReview(lLoaded)
+            Dim lEntryNow As cEfileDocument = lLoaded.EfileDocuments.Single
+            Assert.Equal("application/pdf", lEntryNow.FileType)
+            Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(lEntryNow.Documents(False).Items(0).DocumentBytes, 0, 4))
+            lReview.Show()
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lReview.btnAccept.PerformClick()))
+            Assert.Equal(DialogResult.OK, lReview.DialogResult)
+        End Using
+        Assert.False(cEfile.Pending(lEfile.ID))
+    End Sub
+End Class
