@@ -225,10 +225,13 @@ Public Class frmWordForm
     End Function
 
     Public Sub AddTemplate(ByVal template As cDocumentTemplate, ByVal id As Integer, ByVal t As System.Type, ByVal c As cCase, query As cQuery)
-        ' Map template into new version of template in case it is saved when printing
+        ' Map template into new version of template in case it is saved when printing (the map is set up anew each time)
+        Mapper.Reset()
         Mapper.Initialize(Sub(x)
                               x.CreateMap(Of cDocumentTemplate, cDocumentTemplateVersion)().
-                              ForMember(Function(y As cDocumentTemplateVersion) CObj(y.DocumentTemplateId), Sub(y) y.MapFrom(Function(z As cDocumentTemplate) z.ID))
+                              ForMember(Function(y As cDocumentTemplateVersion) CObj(y.DocumentTemplateId), Sub(y) y.MapFrom(Function(z As cDocumentTemplate) z.ID)).
+                              ForMember(Function(y As cDocumentTemplateVersion) CObj(y.FileContent), Sub(y) y.MapFrom(Function(z As cDocumentTemplate) If(z.FileContent Is Nothing, Nothing, Convert.ToBase64String(z.FileContent)))).
+                              ForMember(Function(y As cDocumentTemplateVersion) y.ParentCollection, Sub(y) y.Ignore())
                           End Sub)
 
         Dim version = Mapper.Map(Of cDocumentTemplate, cDocumentTemplateVersion)(template)

@@ -903,7 +903,7 @@ Public Class ucWordForm
                 signatureInfo.Signature = New Bitmap(c.GetSignature())
             End Using
         End If
-        Return BaseDocumentTemplate.GetPDFFromTemplate(item.Template, item.TemplateCase, 0, item.Template.FileContent, item.Template.FieldList, False, True, Nothing, [Enum].Parse(GetType(DocumentType), item.Template.DocumentType), item.Template.CaseNumber, If(signatureInfo IsNot Nothing, signatureInfo.Signature, Nothing), returnWord)
+        Return BaseDocumentTemplate.GetPDFFromTemplate(item.Template, item.TemplateCase, 0, item.Template.FileContent, item.Template.FieldList, False, True, Nothing, [Enum].Parse(GetType(DocumentType), item.Template.DocumentType, True), item.Template.CaseNumber, If(signatureInfo IsNot Nothing, signatureInfo.Signature, Nothing), returnWord)
     End Function
 
     ''' <summary>

@@ -1,15 +1,16 @@
 ' The Word forms of the main program (010): a template version's fields read from its document
-' and filled from the record it is made for, kept as JSON, written into the document («Field»
+' and filled from the record it is made for, kept as JSON, written into the document («Field» or {Field}
 ' marks of the RTF text), and the version queued, signed and completed as a docket's document.
 Imports System.Drawing
 Imports System.Runtime.Serialization.Json
 Imports System.Text
+Imports DocumentFormat.OpenXml.Packaging
 
 Namespace FENRIZA.Court.Business
 
     Public NotInheritable Class BaseDocumentTemplate
 
-        Private Shared ReadOnly FieldMark As New RegularExpressions.Regex("«([^«»]+)»|\\'ab(.+?)\\'bb|MERGEFIELD\s+""?([\w\.]+)")
+        Private Shared ReadOnly FieldMark As New RegularExpressions.Regex("«([^«»]+)»|\\'ab(.+?)\\'bb|MERGEFIELD\s+""?([\w\.]+)|\\\{([^{}\\]+)\\\}")
 
         Private Shared Function Serializer() As DataContractJsonSerializer
             Return New DataContractJsonSerializer(GetType(DocumentTemplateInformation), New DataContractJsonSerializerSettings With {.UseSimpleDictionaryFormat = True})
@@ -34,7 +35,14 @@ Namespace FENRIZA.Court.Business
         Friend Shared Function ContentText(ByVal pFileContent As String) As String
             If String.IsNullOrEmpty(pFileContent) Then Return ""
             Try
-                Return Encoding.UTF8.GetString(Convert.FromBase64String(pFileContent))
+                Dim lBytes As Byte() = Convert.FromBase64String(pFileContent)
+                ' A .docx (a zip, as the template editor saves it) is read as RTF of its paragraphs.
+                If lBytes.Length > 1 AndAlso lBytes(0) = &H50 AndAlso lBytes(1) = &H4B Then
+                    Using lDoc As WordprocessingDocument = WordprocessingDocument.Open(New IO.MemoryStream(lBytes), False)
+                        Return "{\rtf1 " & String.Join("\par" & vbLf, lDoc.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.Paragraph).Select(Function(p) String.Concat(p.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.Text).Select(Function(t) t.Text)).Replace("\", "\\").Replace("{", "\{").Replace("}", "\}"))) & "}"
+                    End Using
+                End If
+                Return Encoding.UTF8.GetString(lBytes)
             Catch ex As FormatException
                 Return pFileContent
             End Try
@@ -52,7 +60,7 @@ Namespace FENRIZA.Court.Business
         End Function
 
         Private Shared Function FieldName(ByVal pMatch As RegularExpressions.Match) As String
-            Return (pMatch.Groups(1).Value & pMatch.Groups(2).Value & pMatch.Groups(3).Value).Trim
+            Return (pMatch.Groups(1).Value & pMatch.Groups(2).Value & pMatch.Groups(3).Value & pMatch.Groups(4).Value).Trim
         End Function
 
         Private Shared Function FieldTypeOf(ByVal pName As String) As FieldType

@@ -1,0 +1,52 @@
+' Word forms from document templates: the Print menu's query whose template the Word form fills
+' with the case's fields and files on the case when completed, and Admin's template editor.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class WordFormsTests
+
+    <Fact>
+    Public Sub TheNoticeIsFilledWithEachCasesFieldsAndFiledOnTheCase()
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("NoticeToAppear", "Report")
+        ' The Word form is shown over frmMain's default instance, which the program starts as its main window.
+        Dim lForms As Object = GetType(frmMain).Assembly.GetType("FENRIZA.Court.Windows.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        lForms.GetType.GetField("m_frmMain").SetValue(lForms, CaseSearchTests.MainForm)
+        For i As Integer = 1 To 2
+            Dim lCase As cCase = CaseSearchTests.NewCase()
+            Assert.Empty(CourtFixture.MessagesOf(Sub() frmMain.PrintReport(lQuery.QueryID, lCase, Nothing)))
+            Using lForm As frmWordForm = Application.OpenForms.OfType(Of frmWordForm).Last
+                Dim lWord As ucWordForm = lForm.Panel2.Controls.OfType(Of ucWordForm).Single
+                Dim lText As String = lWord.Panel1.Controls.OfType(Of ucWordFormControl).Single.TextControl1.Text
+                Assert.Contains("Case number: " & lCase.CaseNumber, lText)
+                Assert.Contains("Case status: " & lCase.CaseStatus, lText)
+                CourtFixture.MessagesOf(Sub() lWord.CompleteButton.PerformClick())
+                Assert.Equal(1, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID JOIN tblDocument p ON p.SourceTableName = 'tblCaseDocket' AND p.SourceTableID = d.CaseDocketID WHERE c.DocketCode = 'MF' AND d.CaseID = " & lCase.CaseID)))
+                Assert.Empty(CourtFixture.MessagesOf(Sub() lForm.Close()))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AdminsTemplateEditorSavesTheEditedTemplate()
+        Dim lID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT DocumentTemplateID FROM tblDocumentTemplate WHERE Title = 'Notice to Appear'"))
+        Using lAdmin As New frmAdmin("Admin_DocumentTemplate_1")
+            lAdmin.Show()
+            Application.DoEvents()
+            lAdmin.fg.Row = lAdmin.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) TypeOf r.DataSource Is Data.DataRowView AndAlso CInt(CType(r.DataSource, Data.DataRowView)("Id")) = lID).Index
+            lAdmin.EditTemplateButton.PerformClick()
+            Dim lEditor As frmWordEditor = Application.OpenForms.OfType(Of frmWordEditor).Single
+            Assert.Contains("{CaseNumber}", lEditor.TextControl1.Text)
+            lEditor.TextControl1.AppendText(vbLf & "Judge: {JudgeID}")
+            lEditor.SaveButton.PerformClick()
+            CourtFixture.MessagesOf(Sub() lEditor.Close(), DialogResult.No)
+        End Using
+        Dim lTemplate As New cDocumentTemplate(CourtGlobal.Database, CourtGlobal.Globals)
+        lTemplate.Load(lID)
+        Assert.Contains("""JudgeID""", lTemplate.FieldList)
+        Assert.Contains("""JudgeID""", BaseDocumentTemplate.GetFieldListFromWord(lTemplate.FileContent, lTemplate))
+    End Sub
+
+End Class
