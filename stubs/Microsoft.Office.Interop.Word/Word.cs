@@ -47,10 +47,14 @@ namespace Microsoft.Office.Interop.Word
         public string ActivePrinter { get => _printer ?? (_printer = new PrinterSettings().PrinterName); set => _printer = value; }
         public event ApplicationEvents4_DocumentBeforeSaveEventHandler DocumentBeforeSave;
 
+        private bool _saving;
+        /// <summary>Raises DocumentBeforeSave; a save made by its handler raises it no second time.</summary>
         internal bool BeforeSave(Document doc)
         {
             bool ui = false, cancel = false;
-            DocumentBeforeSave?.Invoke(doc, ref ui, ref cancel);
+            if (_saving) return true;
+            _saving = true;
+            try { DocumentBeforeSave?.Invoke(doc, ref ui, ref cancel); } finally { _saving = false; }
             return !cancel;
         }
 

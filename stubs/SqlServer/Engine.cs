@@ -246,7 +246,7 @@ sealed class Engine
                     return;
                 }
                 if (t.Count > 2 && t[1].Is("NOCOUNT")) noCount = t[2].Is("ON");
-                if (t.Count > 3 && t[1].Is("IDENTITY_INSERT") && t[^1].Is("OFF")) Run(Lexer.Lex($"SELECT tds_reseed('{t[2].S.Replace("'", "''")}')"), vars, false);
+                if (t.Count > 3 && t[1].Is("IDENTITY_INSERT") && t[^1].Is("OFF")) Run(Lexer.Lex($"SELECT COUNT(*) FROM (SELECT tds_reseed('{t[2].S.Replace("'", "''")}') AS r) x"), vars, false);
                 return;
             case "SELECT":
                 {

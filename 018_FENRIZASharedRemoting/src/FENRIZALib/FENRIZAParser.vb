@@ -1,6 +1,6 @@
 ' The product's FENRIZALib library, written from its callers: the parser that fills texts (docket
 ' texts, e-mail subjects, questions) and checks conditions from an object's values. A
-' [Name] or [Child.Name] in Text is replaced by that value of OwnerObject; Eval also computes
+' [Name] or [Child.Name] (or {{Name}}) in Text is replaced by that value of OwnerObject; Eval also computes
 ' the result as an expression (comparisons, arithmetic, AND/OR, IIF, LEN ...).
 Imports System.Text.RegularExpressions
 
@@ -9,7 +9,7 @@ Namespace FENRIZALib
     Public Class FENRIZAParser
         Implements IDisposable
 
-        Private Shared ReadOnly _Token As New Regex("\[([A-Za-z_][A-Za-z0-9_]*(\.[A-Za-z_][A-Za-z0-9_]*)*)\]")
+        Private Shared ReadOnly _Token As New Regex("\{\{(?<p>[A-Za-z_][A-Za-z0-9_]*(\.[A-Za-z_][A-Za-z0-9_]*)*)\}\}|\[(?<p>[A-Za-z_][A-Za-z0-9_]*(\.[A-Za-z_][A-Za-z0-9_]*)*)\]")
         Private ReadOnly _Strict As Boolean
         Private ReadOnly _KeepUnknown As Boolean
 
@@ -50,7 +50,7 @@ Namespace FENRIZALib
             Dim lError As Boolean = False
             Dim lResult As String = _Token.Replace(If(Text, ""), Function(m)
                                                                       Dim lFound As Boolean
-                                                                      Dim lValue As Object = GetPathValue(OwnerObject, m.Groups(1).Value, lFound)
+                                                                      Dim lValue As Object = GetPathValue(OwnerObject, m.Groups("p").Value, lFound)
                                                                       If Not lFound Then
                                                                           _ErrorCount += 1
                                                                           If _Strict Then lError = True

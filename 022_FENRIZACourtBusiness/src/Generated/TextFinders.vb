@@ -288,7 +288,7 @@ Namespace FENRIZA.Court.Business
         End Function
 
         Public Function GetByDocketCodeID(ByVal pValue As String) As cQuery
-            Return Me.FirstOrDefault(Function(i) String.Equals(If(i.DocketCodeID, "").Trim, If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
+            Return Me.FirstOrDefault(Function(i) String.Equals(CStr(i.DocketCodeID), If(pValue, "").Trim, StringComparison.OrdinalIgnoreCase))
         End Function
 
         ''' <summary>The queries of that type, read anew.</summary>

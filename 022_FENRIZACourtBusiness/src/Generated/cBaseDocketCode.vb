@@ -64,21 +64,21 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property DefaultHideCode As String
+        Public Overridable Property DefaultHideCode As Integer
             Get
-                Return CStrFromObj(GetValue("DefaultHideCode"))
+                Return CIntFromObj(GetValue("DefaultHideCode"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("DefaultHideCode", value)
             End Set
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property DefaultHideFromWeb As String
+        Public Overridable Property DefaultHideFromWeb As Boolean
             Get
-                Return CStrFromObj(GetValue("DefaultHideFromWeb"))
+                Return CBoolFromObj(GetValue("DefaultHideFromWeb"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 SetValue("DefaultHideFromWeb", value)
             End Set
         End Property

@@ -104,11 +104,11 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("nvarchar")>
-        Public Overridable Property DocketCodeID As String
+        Public Overridable Property DocketCodeID As Integer
             Get
-                Return CStrFromObj(GetValue("DocketCodeID"))
+                Return CIntFromObj(GetValue("DocketCodeID"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("DocketCodeID", value)
             End Set
         End Property

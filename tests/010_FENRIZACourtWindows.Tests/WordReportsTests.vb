@@ -1,0 +1,36 @@
+' The jobs that run through the Word-document stand-ins: a Word report (cWordReport) as frmMain's
+' Print menu runs it on the open case, filled from its template and docketed as a PDF on save.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class WordReportsTests
+
+    Private Shared Function Scalar(ByVal pSQL As String, ByVal pCaseID As Integer) As Object
+        Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
+        Return CourtGlobal.Database.ExecuteScalar(lCmd)
+    End Function
+
+    <Fact>
+    Public Sub ThePrintMenusWordReportIsFilledFromTheCaseAndDocketedAsPdfOnSave()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        CaseSearchTests.MainForm()
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CaseSearchTests.NewCase().CaseID)
+        lCase.CaseStyle = "STATE VS WORDREPORT"
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CaseLetter", "Report")
+        Assert.Empty(CourtFixture.MessagesOf(Sub() frmMain.PrintReport(lQuery.QueryID, lCase, Nothing)))
+        Using lWindow As Form = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Controls.OfType(Of TextBox).Any AndAlso f.Controls.OfType(Of FlowLayoutPanel).Any)
+            Dim lText As String = lWindow.Controls.OfType(Of TextBox).Single.Text
+            Assert.Contains("Case number: " & lCase.CaseNumber, lText)
+            Assert.Contains("Style: STATE VS WORDREPORT", lText)
+            ' Save asks whether to docket; yes files the document as a PDF on a docket of the case.
+            Dim lShown = CourtFixture.MessagesOf(Sub() CType(lWindow.Controls.OfType(Of FlowLayoutPanel).Single.Controls(0), Button).PerformClick(), DialogResult.Yes)
+            Assert.Equal({"Add Document to Docket?: Would you like to docket this Document?", "Save Complete: Document saved to docket. Please close Word Application"}, lShown)
+        End Using
+        Assert.Equal("PDF", CStr(Scalar("SELECT d.DocumentExtension FROM tblDocument d JOIN tblCaseDocket cd ON cd.CaseDocketID = d.SourceTableID AND d.SourceTableName = 'tblCaseDocket' WHERE cd.CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+
+End Class
