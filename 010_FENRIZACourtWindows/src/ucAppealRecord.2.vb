@@ -457,7 +457,7 @@ Partial Public Class ucAppealRecord
                         GetListCase(recordDocument.CaseNumber).CaseEvidences.GetByEvidenceID(recordDocument.CaseDocketID)
                         LoadDocument(recordDocument, Nothing)
                     Else
-                        Dim caseDocket As cCaseDocket = GetListCase(recordDocument.CaseNumber).CaseDockets(recordDocument.CaseDocketID)
+                        Dim caseDocket As cCaseDocket = GetListCase(recordDocument.CaseNumber).CaseDockets.GetByCaseDocketID(recordDocument.CaseDocketID)
                         LoadDocument(recordDocument, caseDocket)
                         caseDocket = Nothing
                     End If

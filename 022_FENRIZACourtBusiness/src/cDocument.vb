@@ -106,6 +106,7 @@ Namespace FENRIZA.Court.Business
                 DocumentImage = lBytes
                 HasImage = True : HasCurrentImage = True
                 If pPageCount > 0 Then PageCount = pPageCount
+                If eDocumentExtension = eImageType.PDF Then Try : PDFPageCount = cDocuments.PdfPageCount(lBytes) : Catch : End Try ' a PDF's pages are counted as it is stored
                 DisposeOfImageStream()
                 If pSave OrElse pAutoSave Then Save()
                 Return True

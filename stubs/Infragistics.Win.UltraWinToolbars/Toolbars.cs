@@ -685,7 +685,7 @@ namespace Infragistics.Win.UltraWinToolbars
                 s.Dock = vertical ? DockStyle.Left : DockStyle.Top;
                 Controls.Add(s);
             }
-            var shown = Controls.OfType<ToolStrip>().Where(s => s.Visible).ToList();
+            var shown = Controls.OfType<ToolStrip>().Where(s => ((UltraToolbar)s.Tag).Visible).ToList();
             if (vertical) Width = shown.Sum(s => s.GetPreferredSize(Size.Empty).Width);
             else Height = shown.Sum(s => s.GetPreferredSize(Size.Empty).Height);
             ResumeLayout(true);

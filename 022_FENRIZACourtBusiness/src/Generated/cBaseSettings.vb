@@ -917,9 +917,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property PagesPerAppealsWordDocument As String
+        Public ReadOnly Property PagesPerAppealsWordDocument As Integer
             Get
-                Return CStrFromObj(GetSettingValue("PagesPerAppealsWordDocument"))
+                Return CIntFromObj(GetSettingValue("PagesPerAppealsWordDocument"))
             End Get
         End Property
 

@@ -16,3 +16,11 @@ INSERT INTO tblFieldDefault (FieldDefaultID, FieldTableName, FieldName, FieldTyp
 GO
 SET IDENTITY_INSERT tblFieldDefault OFF
 GO
+-- The record on appeal (010's AppealGeneration): its font size and page margins in inches.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES
+    ('', 'Appeals', 'AppealFontSize', '12'),
+    ('', 'Appeals', 'DefaultTopMargin', '1'),
+    ('', 'Appeals', 'DefaultBottomMargin', '1'),
+    ('', 'Appeals', 'DefaultLeftMargin', '1'),
+    ('', 'Appeals', 'DefaultRightMargin', '1')
+GO
