@@ -16,6 +16,6 @@ INSERT INTO tblRight (RightName, RightDescription)
     SELECT CONCAT(v.p, 'CaseList_CustomCaseList_', q.QueryID), CONCAT(v.p, 'CaseList_CustomCaseList_', q.QueryID)
     FROM tblQuery q CROSS JOIN (SELECT 'Menu_' AS p UNION ALL SELECT 'MenuCategory_') v WHERE q.QueryKey = 'CustomCaseList'
 GO
-INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight r WHERE RightName LIKE 'Menu%CaseList[_]CustomCaseList[_]%'
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight r WHERE RightName LIKE 'Menu%CustomCaseList%'
     AND NOT EXISTS (SELECT 1 FROM tblRoleRight rr WHERE rr.RoleID = 1 AND rr.RightID = r.RightID)
 GO
