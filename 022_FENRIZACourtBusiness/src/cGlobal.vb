@@ -571,7 +571,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Makes the folder and the folders above it when they are missing.</summary>
         Public Shared Sub MakeDirectories(ByVal pPath As String)
-            If Not String.IsNullOrEmpty(pPath) Then IO.Directory.CreateDirectory(pPath)
+            If Not String.IsNullOrEmpty(pPath) Then IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(pPath.Replace("\"c, IO.Path.DirectorySeparatorChar)))
         End Sub
 
         ''' <summary>"case number - first defendant" of a case; "" for none.</summary>
