@@ -606,7 +606,7 @@ Public Class AppealGeneration
                 Return
             End If
             START("Creating Starting Index (FULL)", TheRecord.IndexEntries.Count - 1, 0)
-            ProgressForm.Show()
+            ProgressForm.Invoke(Sub() ProgressForm.Show()) ' on the form's own thread, as START shows it
 
 
             'Create the main body of the Record
@@ -764,7 +764,7 @@ Public Class AppealGeneration
         Finally
             ' This also runs on the early Returns for missing templates, so the progress form is
             ' hidden on every exit.
-            ProgressForm.Hide()
+            ProgressForm.Invoke(Sub() ProgressForm.Hide())
             _CreatingIndex = False
         End Try
     End Sub
