@@ -33,4 +33,28 @@ Public Class WordReportsTests
         Assert.Equal("PDF", CStr(Scalar("SELECT d.DocumentExtension FROM tblDocument d JOIN tblCaseDocket cd ON cd.CaseDocketID = d.SourceTableID AND d.SourceTableName = 'tblCaseDocket' WHERE cd.CaseID = @CaseID", lCase.CaseID)))
     End Sub
 
+    ''' <summary>The Appeals tab's record takes the case's docketed PDF as an entry of its pages (the generation itself needs the program's own folder and MONO_IOMAP, so it is tried from the program).</summary>
+    <Fact>
+    Public Sub TheAppealRecordTakesTheDocketedPdfAsAnEntry()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        CaseSearchTests.MainForm()
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CaseSearchTests.NewCase().CaseID)
+        Dim lPdf As New IO.MemoryStream
+        Call New Aspose.Words.Document("Reports/CaseLetter.dot").Save(lPdf, Aspose.Words.SaveFormat.Pdf)
+        Assert.True(cDocketReport.DocketWordReport(lPdf.ToArray, lCase.CaseID, 0, "Notice of appeal"))
+        Dim lDocket As cCaseDocket = CType(lCase.CaseDockets.Items(0), cCaseDocket)
+        lDocket.DocketSequenceNumber = 1
+        lDocket.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = CType(CourtGlobal.CreateUserControlByName("ucAppeal", CType(lCase, FENRIZA.SharedRemoting.FENRIZABaseClassItem)), ucAppeal)
+            lTab.Dock = DockStyle.Fill
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            CourtFixture.MessagesOf(Sub() lTab.utmAppeal.Tools("Record").PerformClick())
+            Dim lEntry = lTab.Controls.Find("ucAppealRecord", True).OfType(Of ucAppealRecord).Single.TheRecord.IndexEntries.Single
+            Assert.Equal({lDocket.CaseDocketID, 1}, {lEntry.CaseDocketID, lEntry.Documents.Count})
+        End Using
+    End Sub
+
 End Class
