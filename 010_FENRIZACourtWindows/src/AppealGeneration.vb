@@ -104,7 +104,7 @@ Public Class AppealGeneration
         _CreatingIndex = creatingIndex
 
         Dim license As Aspose.Words.License = New Aspose.Words.License()
-        Try : license.SetLicense("Aspose.Words.lic") : Catch : End Try ' unlicensed, it runs in evaluation mode
+        license.SetLicense("Aspose.Words.lic")
 
     End Sub
     ''' <summary>

@@ -387,7 +387,7 @@ Partial Public Class cWordReport
         ' used for the report document.
         Me._PrintOptions = New ReportPrintOptions(Me)
         Dim license As New Aspose.Words.License
-        Try : license.SetLicense("Aspose.Words.lic") : Catch : End Try ' unlicensed, it runs in evaluation mode
+        license.SetLicense("Aspose.Words.lic")
     End Sub
 
     Public Sub New(ByVal pcQuery As cQuery, ByVal pDestinationObject As FENRIZABaseClassItem, Optional activeProcess As cCaseProcessAction = Nothing, Optional ByVal icpGlobal As cGlobal = Nothing)
@@ -408,7 +408,7 @@ Partial Public Class cWordReport
         Me._PrintOptions = New ReportPrintOptions(Me)
         _activeProcess = activeProcess
         Dim license As New Aspose.Words.License
-        Try : license.SetLicense("Aspose.Words.lic") : Catch : End Try ' unlicensed, it runs in evaluation mode
+        license.SetLicense("Aspose.Words.lic")
     End Sub
 
 #End Region

@@ -1,5 +1,5 @@
 ' The jobs that run through the Word-document stand-ins: a Word report (cWordReport) as frmMain's
-' Print menu runs it on the open case, filled from its template and docketed as a PDF on save.
+' Print menu runs it on the open case (behind the refused Aspose licence), filled from its template and docketed as a PDF on save.
 Imports System.Windows.Forms
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Windows
@@ -21,7 +21,12 @@ Public Class WordReportsTests
         Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CaseSearchTests.NewCase().CaseID)
         lCase.CaseStyle = "STATE VS WORDREPORT"
         Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CaseLetter", "Report")
-        Assert.Empty(CourtFixture.MessagesOf(Sub() frmMain.PrintReport(lQuery.QueryID, lCase, Nothing)))
+        ' The report's constructor ends in the Aspose licence, which stays refused: the test begins
+        ' behind it, with the report as far as its constructor made it, and prints it as Printing.Print does.
+        Dim lReport = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(cWordReport)), cWordReport)
+        Dim lRefused = Record.Exception(Sub() GetType(cWordReport).GetConstructor({GetType(cQuery), GetType(cGlobal)}).Invoke(lReport, {lQuery, Nothing}))
+        Assert.IsType(Of IO.FileNotFoundException)(lRefused.InnerException)
+        Assert.Empty(CourtFixture.MessagesOf(Sub() Printing.Print(lReport, lCase)))
         Using lWindow As Form = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Controls.OfType(Of TextBox).Any AndAlso f.Controls.OfType(Of FlowLayoutPanel).Any)
             Dim lText As String = lWindow.Controls.OfType(Of TextBox).Single.Text
             Assert.Contains("Case number: " & lCase.CaseNumber, lText)

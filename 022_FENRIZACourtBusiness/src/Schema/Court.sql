@@ -5120,3 +5120,104 @@ GO
 -- screen, Case > By Court Docket).
 INSERT INTO tblEventType (EventTypeCode, EventTypeDescription, Active) VALUES ('HRG', 'Hearing', 1)
 GO
+-- Seed for 010's court docket and audio recorder (Case > By Court Docket, frmAudioRecorder).
+-- The court docket hides and reads the EventID of each row, so its query returns it.
+UPDATE tblQuery SET QueryText = REPLACE(QueryText, 'SELECT ce.CaseEventID, c.CaseID,', 'SELECT ce.CaseEventID, ce.EventID, c.CaseID,') WHERE QueryKey = 'CourtDocket_System' AND QueryText NOT LIKE '%ce.EventID,%'
+GO
+-- The recorder button of the court docket and of the case events grid.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) SELECT '', 'System', 'CaseEventRecorderEnabled', 'True'
+    WHERE NOT EXISTS (SELECT 1 FROM tblSetting WHERE SettingKey = 'CaseEventRecorderEnabled')
+GO
+-- A case list of the cases the user adds to it (Case > By List; its Add Case opens the case search),
+-- the list that Tools > Consolidate Open Cases consolidates.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) SELECT 1, 'Custom Case List', 'CustomCaseList', 'CaseList',
+    'SELECT CaseID, CaseNumber, CaseStyle, CaseStatus FROM tblCase WHERE CaseID IN (@CaseIDs) ORDER BY CaseNumber'
+    WHERE NOT EXISTS (SELECT 1 FROM tblQuery WHERE QueryKey = 'CustomCaseList')
+GO
+INSERT INTO tblRight (RightName, RightDescription)
+    SELECT CONCAT(v.p, 'CaseList_CustomCaseList_', q.QueryID), CONCAT(v.p, 'CaseList_CustomCaseList_', q.QueryID)
+    FROM tblQuery q CROSS JOIN (SELECT 'Menu_' AS p UNION ALL SELECT 'MenuCategory_') v WHERE q.QueryKey = 'CustomCaseList'
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight r WHERE RightName LIKE 'Menu%CustomCaseList%'
+    AND NOT EXISTS (SELECT 1 FROM tblRoleRight rr WHERE rr.RoleID = 1 AND rr.RightID = r.RightID)
+GO
+-- Lists of 010's Case menu that run through the spreadsheet and PDF stand-ins: an import list
+-- (Case > Import List) that reads the columns A to C of a workbook into tblImportedCase, an
+-- export list (Case > Export List, then Tools > Export To Excel) and the pending e-filings
+-- (Case > By List), whose row opens the e-file review.
+CREATE TABLE tblImportedCase (
+    ImportedCaseID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseNumber NVARCHAR(255) NULL,
+    PartyName NVARCHAR(255) NULL,
+    CaseStatus NVARCHAR(255) NULL,
+    FileName NVARCHAR(255) NULL,
+    ImportDate DATETIME NULL,
+    ImportByUserID INT NULL
+)
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, SkipRowCount, QueryText) VALUES (1, 'Cases from a spreadsheet', 'tblImportedCase', 'ImportList', 0, '')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldQuestion)
+    SELECT QueryID, f.FieldName, f.FieldQuestion FROM tblQuery, (VALUES ('A', 'CaseNumber'), ('B', 'PartyName'), ('C', 'CaseStatus'), ('FileName', 'FileName'), ('ImportDate', 'ImportDate'), ('ImportByUserID', 'ImportByUserID')) f (FieldName, FieldQuestion)
+    WHERE QueryKey = 'tblImportedCase'
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES
+    (1, 'Cases to a spreadsheet', 'ExportCases', 'ExportList', 'SELECT CaseID, CaseNumber, CaseStyle, CaseStatus FROM tblCase ORDER BY CaseNumber'),
+    (1, 'Pending e-filings', 'PendingEfilings', 'CaseList', 'SELECT e.CaseID, e.EfileID, e.CaseNumber, e.CrossRefNumber, e.FACCSubmissionDate FROM tblEfile e WHERE e.AcceptedDate IS NULL AND e.RejectedDate IS NULL ORDER BY e.EfileID')
+GO
+-- The menu items (named groupPrefix_QueryKey_QueryID) and their categories, for the administrator.
+INSERT INTO tblRight (RightName, RightDescription)
+    SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('tblImportedCase', 'ExportCases', 'PendingEfilings')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
+    SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
+GO
+-- Word forms of the main program (010): a document template (its file a .docx, as the template
+-- editor frmWordEditor saves it) whose {Field} marks the Word form fills from the case, the Print
+-- menu's query that opens it (tblQuery.DocumentTemplateID), and Admin's list of templates
+-- (frmAdmin shows the editor for the table named DocumentTemplate, its rows by Id).
+ALTER TABLE tblDocumentTemplate ALTER COLUMN FieldList NVARCHAR(MAX)
+GO
+CREATE VIEW DocumentTemplate AS SELECT DocumentTemplateID AS Id, Title, Description, Type, DocketCodeId FROM tblDocumentTemplate
+GO
+INSERT INTO tblDocumentTemplate (Title, Description, Type, PromptForCaseEvent, FileContent, UniqueId, PartyId, DocketCodeId, FieldList)
+    SELECT 'Notice to Appear', 'Notice to the defendant', 0, 0, 0x504B030414000000080003148F5DCC548C10E00000009C010000130000005B436F6E74656E745F54797065735D2E786D6C7D90CB4EC33010457FC5F216C513BA400825E902CA1258940FB0EC4962E1973C6E297FCFA42D5DA0C2D2BE8F33BADDFA10BCD8632197622F6F552B054693AC8B532FDFB7CFCDBD5C0FDDF62B2309B646EAE55C6B7E00203363D0A452C6C8CA984AD0959F6582ACCD879E10566D7B0726C58AB13675E99043F784A3DEF92A3607FE3E610B7A92E2F1645C58BDD4397B6774651DF6D1FEA2346782E2E4D143B3CB74C3060957098BF237E09C7BE51D8AB328DE74A92F3AB00B3E53B16093D9054EAAFF6BAEDC99C6D119BCE497B65C9241221E387875518276F1E77E38CE3D7C03504B030414000000080003148F5D3657DEDCA2000000180100000B0000005F72656C732F2E72656C738DCF3B0EC2300C06E0AB44DEA90B0342A8691784D415950344899B46340F25E1757B323050C4C068FBF767B9E91E7666378AC978C7615DD5C0C849AF8CD31CCEC371B583AE6D4E348B5C12693221B1B2E2128729E7B0474C72222B52E503B932197DB42297326A0C425E8426DCD4F516E3A7014B93F58A43ECD51AD8F00CF48FEDC7D1483A7879B5E4F28F135F89228BA82973B8FBA850BDDB556101DB06172FB62F504B030414000000080003148F5DBD71F428050100003A02000011000000776F72642F646F63756D656E742E786D6CA591CB6AC33010457F45685FCBEDA214633B8434856EE2D0BA1F204B93D8603D9891E386D27FAF6452BAE9A2A49B2B2E1ACEC09C72F56E467602A4C1D98ADF6639676095D3833D56FCAD7DBA79E08C82B45A8ECE42C5CF407C559773A19D9A0CD8C022C0523157BC0FC1174290EAC148CA9C071BFF0E0E8D0CB1E251CC0EB547A78028F2CD28EEF2FC5E1839589E909DD3E7F4FA149862A117E4A58AAB3D02019E80D7BBA67DDE6C59DBB0F57EBF5DBF94228ED6297149FF27CA4612303B990EB0601FA9ED96F2F90F5C3C5598E8827B5DCA95B8269E0FF48594CAA30C7025ABED81693840B41885512FC79149EF4122EB200A0216E284721386EC970DE25B8DF8D15E7F01504B0102140314000000080003148F5DCC548C10E00000009C0100001300000000000000000000008001000000005B436F6E74656E745F54797065735D2E786D6C504B0102140314000000080003148F5D3657DEDCA2000000180100000B00000000000000000000008001110100005F72656C732F2E72656C73504B0102140314000000080003148F5DBD71F428050100003A0200001100000000000000000000008001DC010000776F72642F646F63756D656E742E786D6C504B05060000000003000300B9000000100300000000, NEWID(), '1', DocketCodeID,
+    '{"Lists":[],"SingleValues":[{"Display":"CaseNumber","Field":"CaseNumber","Hidden":false,"Sign":false,"TemplateField":{"FieldName":"CaseNumber","FieldType":"Text"},"Value":""},{"Display":"CaseStatus","Field":"CaseStatus","Hidden":false,"Sign":false,"TemplateField":{"FieldName":"CaseStatus","FieldType":"Text"},"Value":""},{"Display":"CaseOpenDate","Field":"CaseOpenDate","Hidden":false,"Sign":false,"TemplateField":{"FieldName":"CaseOpenDate","FieldType":"Date"},"Value":""}]}'
+    FROM tblDocketCode WHERE DocketCode = 'MF'
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, DocumentTemplateID, QueryText)
+    SELECT 1, 'Notice to Appear', 'NoticeToAppear', 'Report', 'Case', 'Screen', DocumentTemplateID, '' FROM tblDocumentTemplate WHERE Title = 'Notice to Appear'
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, AccessRightName, QueryText) VALUES
+    (1, 'Document Templates', 'DocumentTemplate', 'Admin', 'Admin_DocumentTemplate', 'SELECT * FROM DocumentTemplate  ORDER BY Title')
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('Admin_DocumentTemplate', 'Admin_DocumentTemplate')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName = 'Admin_DocumentTemplate'
+GO
+-- The docket code box of the Word form and of the template editor (tblDocumentTemplate.DocketCodeId).
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblDocumentTemplate', 'DocketCodeId', 'tblDocketCode', '', '', 'DocketCodeID', 'DocketCode', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
+-- Word reports (010's cWordReport): a case notice filled from the Word template Reports/CaseLetter.dot,
+-- listed in the Print menu while a case is open. Its form fields are named Field<FieldDefaultID>_...,
+-- so the field defaults that they name are seeded with fixed IDs.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, WordForm, WordAllowEditing, QueryText) VALUES (1, 'Case Notice', 'CaseLetter', 'Report', 'Case', 'Screen', 1, 1, '')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'CaseLetter'
+GO
+SET IDENTITY_INSERT tblFieldDefault ON
+GO
+INSERT INTO tblFieldDefault (FieldDefaultID, FieldTableName, FieldName, FieldType, FieldFormat) VALUES
+    (9001, 'tblCase', 'CaseNumber', 'string', ''),
+    (9002, 'tblCase', 'CaseStyle', 'string', ''),
+    (9003, 'tblCase', 'CaseStatus', 'string', ''),
+    (9004, 'tblCaseParty', 'ProperName', 'string', ''),
+    (9005, 'tblCaseParty', 'CasePartyType', 'string', '')
+GO
+SET IDENTITY_INSERT tblFieldDefault OFF
+GO
+-- The record on appeal (010's AppealGeneration): its font size and page margins in inches.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES
+    ('', 'Appeals', 'AppealFontSize', '12'),
+    ('', 'Appeals', 'DefaultTopMargin', '1'),
+    ('', 'Appeals', 'DefaultBottomMargin', '1'),
+    ('', 'Appeals', 'DefaultLeftMargin', '1'),
+    ('', 'Appeals', 'DefaultRightMargin', '1')
+GO
