@@ -20,7 +20,7 @@ Namespace FENRIZA.Court.Business
                 lDocket.SourceTableName = pSource.GetTableName
                 lDocket.SourceTableID = pSource.ID
             End If
-            lDocket.HideCode = CIntFromObj(pDocketCode.DefaultHideCode)
+            lDocket.HideCode = pDocketCode.DefaultHideCode
             lDocket.Save()
             Return lDocket
         End Function
@@ -31,7 +31,7 @@ Namespace FENRIZA.Court.Business
             Dim lCode As cDocketCode = If(lGlobals Is Nothing, Nothing, lGlobals.DocketCodes.GetByID(pDocketCodeID))
             Dim lText As String = If(lCode Is Nothing, "", lCode.Parse(If(pObject, CObj(ParentCase))))
             Dim lDocket As cCaseDocket = AddCaseDocket(pDate, pDocketCodeID, lText)
-            If lCode IsNot Nothing Then lDocket.HideCode = CIntFromObj(lCode.DefaultHideCode)
+            If lCode IsNot Nothing Then lDocket.HideCode = lCode.DefaultHideCode
             Return lDocket
         End Function
 
