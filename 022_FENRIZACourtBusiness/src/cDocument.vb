@@ -104,6 +104,7 @@ Namespace FENRIZA.Court.Business
                     OriginalDocumentExtension = DocumentExtension
                 End If
                 DocumentImage = lBytes
+                If Not IsNew Then DocumentPath = Nothing : SetImagePath() ' the stored image's name follows its extension
                 HasImage = True : HasCurrentImage = True
                 If pPageCount > 0 Then PageCount = pPageCount
                 If eDocumentExtension = eImageType.PDF Then Try : PDFPageCount = cDocuments.PdfPageCount(lBytes) : Catch : End Try ' a PDF's pages are counted as it is stored

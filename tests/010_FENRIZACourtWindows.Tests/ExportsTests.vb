@@ -90,6 +90,8 @@ Public Class ExportsTests
             Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
             Assert.True(lTab.btnImportMailList.Visible)
             WithFile(MailingList, Sub() GetType(ucCaseParties2).GetMethod("utmMain_toolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {lTab.utmMain, New ToolStripItemClickedEventArgs(lTab.btnImportMailList)}))
+            ' The members show on the tab as the case's mailing list recipients.
+            Assert.Equal({"Doe, Jane Ann", "First Bank"}, lTab.pnlCasePartyType.Controls.OfType(Of ucCasePartiesGroup).Single(Function(g) Every(g).Any(Function(c) c.Text = "Mailing List Recipient")).fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) Split(CStr(r("PartyName")), " (")(0)))
         Finally
             lCase.CourtType.CourtTypePresentation.ForeclosureParcel = False
         End Try
@@ -103,6 +105,7 @@ Public Class ExportsTests
             Application.DoEvents()
             WithFile(MailingList, Sub() lForm.GetType.GetMethod("lblImportMailList_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm, EventArgs.Empty}))
             Assert.Equal(Mailed, MailedNames(lForm.CaseFile.CaseID))
+            Assert.Equal({"Doe, Jane Ann", "First Bank"}, lForm.fgParties.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Where(Function(r) TypeOf r.UserData Is cCaseParty).Select(Function(r) CStr(r(2))))
         End Using
     End Sub
 
@@ -168,9 +171,13 @@ Public Class ExportsTests
         ' As the case list's row opens it: the filing loaded by its ID, then the review.
         Dim lLoaded As New cEfile(Nothing, Nothing)
         lLoaded.Load(lEfile.ID)
-        Using lReview As New frmEFileReview(lLoaded)
+        Dim lReview As frmEFileReview = Nothing
+        ' Its text PDF has no scanned images to turn into TIFF pages, so it stays a PDF.
+        Assert.StartsWith("PDF Conversion Failed:", CourtFixture.MessagesOf(Sub() lReview = New frmEFileReview(lLoaded)).First)
+        Using lReview
             Dim lEntryNow As cEfileDocument = lLoaded.EfileDocuments.Single
             Assert.Equal("application/pdf", lEntryNow.FileType)
+            Assert.Equal("pdf", lEntryNow.Documents(False).Items(0).DocumentExtension)
             Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(lEntryNow.Documents(False).Items(0).DocumentBytes, 0, 4))
             lReview.Show()
             Assert.Empty(CourtFixture.MessagesOf(Sub() lReview.btnAccept.PerformClick()))

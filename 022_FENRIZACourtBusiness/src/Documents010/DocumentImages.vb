@@ -256,12 +256,12 @@ Namespace FENRIZA.Court.Business
         End Sub
 
         ''' <summary>
-        ''' Turns each PDF page into TIFF pages, one a PDF page, where the PDF page holds a scanned
-        ''' (JPEG) image. False, with the reason in pErrors, when a PDF has a page without one.
+        ''' Turns each PDF page (extension pdf, or "pdfconverting" as a caller marks it) into TIFF pages, one a PDF page, where the PDF
+        ''' page holds a scanned (JPEG) image. False, with the reason in pErrors, when a PDF has a page without one.
         ''' </summary>
         Public Function ConvertPDFToTiffSynchronous(ByRef pErrors As String) As Boolean
             pErrors = ""
-            For Each lPdf As cDocument In Ordered.Where(Function(d) d.eDocumentExtension = eImageType.PDF).ToList
+            For Each lPdf As cDocument In Ordered.Where(Function(d) If(d.DocumentExtension, "").ToLower.Contains("pdf")).ToList
                 Dim lImages As List(Of Byte()) = ScannedPageImages(lPdf.DocumentBytes)
                 If lImages Is Nothing Then
                     pErrors &= "Document " & lPdf.DocumentSequence & " has pages that are not scanned images." & vbCrLf

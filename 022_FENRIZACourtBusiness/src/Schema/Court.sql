@@ -3991,6 +3991,17 @@ AS
 BEGIN
     INSERT INTO MLParty (CaseID, AttorneyFileNumber, [Type], LastOrBusinessName, FirstName, MiddleName, Address1, Address2, City, State, Zip, CreateByUserID, CreateDate)
     VALUES (@CaseID, @AttorneyFileNumber, @Type, @LastOrBusinessName, @FirstName, @MiddleName, @Address1, @Address2, @City, @State, @Zip, @CreateByUserID, GETDATE())
+    -- The member becomes a party with that name and address, on the case as a MAIL party.
+    DECLARE @PartyID INT, @CasePartyID INT
+    INSERT INTO tblParty (PrimaryPartyType, Active, CreateByUserID, CreateDate) VALUES ('MAIL', 1, @CreateByUserID, GETDATE())
+    SET @PartyID = SCOPE_IDENTITY()
+    INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, MiddleName, CreateDate) VALUES (@PartyID, '0', @LastOrBusinessName, @FirstName, @MiddleName, GETDATE())
+    INSERT INTO tblPartyAddress (PartyID, Address1, Address2, City, State, Zip, AddressType, CreatedWithinCaseID, Active, CreateByUserID, CreateDate)
+    VALUES (@PartyID, @Address1, @Address2, @City, @State, @Zip, 'MAIL', @CaseID, 1, @CreateByUserID, GETDATE())
+    INSERT INTO tblCaseParty (CaseID, PartyID, PartySequence, CasePartyType, CreateByUserID, CreateDate)
+    VALUES (@CaseID, @PartyID, (SELECT ISNULL(MAX(PartySequence), 0) + 1 FROM tblCaseParty WHERE CaseID = @CaseID), 'MAIL', @CreateByUserID, GETDATE())
+    SET @CasePartyID = SCOPE_IDENTITY()
+    INSERT INTO tblCasePartyAddress (CasePartyID, PartyAddressID) SELECT @CasePartyID, MAX(PartyAddressID) FROM tblPartyAddress WHERE PartyID = @PartyID
 END
 GO
 -- The jail booking charge of a case's charge (same booking number) with its bond amount.
@@ -4902,7 +4913,8 @@ INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, Displa
 GO
 INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtTypeID, SearchByPartyType, AllowAttorney, PresentationOrder, Active) VALUES
     ('DEF', 'Defendant', '1', 1, 0, 1, 1, 1),
-    ('PLT', 'Plaintiff', '2', 1, 0, 1, 2, 1)
+    ('PLT', 'Plaintiff', '2', 1, 0, 1, 2, 1),
+    ('MAIL', 'Mailing List Recipient', '0', 1, 0, 0, 99, 1)
 GO
 INSERT INTO tblStatute (UserDefinedCode, StatuteShortDescription, StatuteDescription, StatuteNumber, DefaultCourtTypeID, Active, CaseEventRequired) VALUES
     ('THEFT', 'Petit theft', 'Petit theft', '812.014', 1, 1, 0),
