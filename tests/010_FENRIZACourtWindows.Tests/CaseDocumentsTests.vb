@@ -36,7 +36,7 @@ Public Class CaseDocumentsTests
         End Try
     End Sub
 
-    Private Shared Iterator Function Every(ByVal pControl As Control) As IEnumerable(Of Control)
+    Friend Shared Iterator Function Every(ByVal pControl As Control) As IEnumerable(Of Control)
         For Each c As Control In pControl.Controls
             Yield c
             For Each d In Every(c)

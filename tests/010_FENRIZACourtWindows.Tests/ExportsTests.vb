@@ -30,7 +30,7 @@ Public Class ExportsTests
         Return lFile
     End Function
 
-    Private Shared Function Scalar(ByVal pSQL As String, ByVal pName As String, ByVal pValue As Object) As Object
+    Friend Shared Function Scalar(ByVal pSQL As String, ByVal pName As String, ByVal pValue As Object) As Object
         Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
         lCmd.Parameters.Add(CourtGlobal.Database.Param(pName, pValue))
         Return CourtGlobal.Database.ExecuteScalar(lCmd)
@@ -43,7 +43,7 @@ Public Class ExportsTests
                                     Dim lForm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "DialogForm" AndAlso f.Tag Is Nothing)
                                     If lForm Is Nothing Then Exit Sub
                                     lForm.Tag = "x"
-                                    Dim lAll = Every(lForm).ToList
+                                    Dim lAll = CaseDocumentsTests.Every(lForm).ToList
                                     lAll.OfType(Of ComboBox).First(Function(c) c.Text = "").Text = pFile
                                     lAll.OfType(Of Button).First(Function(c) c.Text = "Open").PerformClick()
                                 End Sub
@@ -54,15 +54,6 @@ Public Class ExportsTests
             lTimer.Dispose()
         End Try
     End Sub
-
-    Private Shared Iterator Function Every(ByVal pControl As Control) As IEnumerable(Of Control)
-        For Each c As Control In pControl.Controls
-            Yield c
-            For Each d In Every(c)
-                Yield d
-            Next
-        Next
-    End Function
 
     ''' <summary>A mailing list of two members under its header row, in the 8 columns that the import reads.</summary>
     Private Shared Function MailingList() As String
@@ -91,7 +82,7 @@ Public Class ExportsTests
             Assert.True(lTab.btnImportMailList.Visible)
             WithFile(MailingList, Sub() GetType(ucCaseParties2).GetMethod("utmMain_toolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {lTab.utmMain, New ToolStripItemClickedEventArgs(lTab.btnImportMailList)}))
             ' The members show on the tab as the case's mailing list recipients.
-            Assert.Equal({"Doe, Jane Ann", "First Bank"}, lTab.pnlCasePartyType.Controls.OfType(Of ucCasePartiesGroup).Single(Function(g) Every(g).Any(Function(c) c.Text = "Mailing List Recipient")).fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) Split(CStr(r("PartyName")), " (")(0)))
+            Assert.Equal({"Doe, Jane Ann", "First Bank"}, lTab.pnlCasePartyType.Controls.OfType(Of ucCasePartiesGroup).Single(Function(g) CaseDocumentsTests.Every(g).Any(Function(c) c.Text = "Mailing List Recipient")).fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) Split(CStr(r("PartyName")), " (")(0)))
         Finally
             lCase.CourtType.CourtTypePresentation.ForeclosureParcel = False
         End Try

@@ -8,12 +8,6 @@ Imports Xunit
 <Collection("Court")>
 Public Class WordReportsTests
 
-    Private Shared Function Scalar(ByVal pSQL As String, ByVal pCaseID As Integer) As Object
-        Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
-        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
-        Return CourtGlobal.Database.ExecuteScalar(lCmd)
-    End Function
-
     <Fact>
     Public Sub ThePrintMenusWordReportIsFilledFromTheCaseAndDocketedAsPdfOnSave()
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
@@ -35,7 +29,7 @@ Public Class WordReportsTests
             Dim lShown = CourtFixture.MessagesOf(Sub() CType(lWindow.Controls.OfType(Of FlowLayoutPanel).Single.Controls(0), Button).PerformClick(), DialogResult.Yes)
             Assert.Equal({"Add Document to Docket?: Would you like to docket this Document?", "Save Complete: Document saved to docket. Please close Word Application"}, lShown)
         End Using
-        Assert.Equal("PDF", CStr(Scalar("SELECT d.DocumentExtension FROM tblDocument d JOIN tblCaseDocket cd ON cd.CaseDocketID = d.SourceTableID AND d.SourceTableName = 'tblCaseDocket' WHERE cd.CaseID = @CaseID", lCase.CaseID)))
+        Assert.Equal("PDF", CStr(ExportsTests.Scalar("SELECT d.DocumentExtension FROM tblDocument d JOIN tblCaseDocket cd ON cd.CaseDocketID = d.SourceTableID AND d.SourceTableName = 'tblCaseDocket' WHERE cd.CaseID = @CaseID", "@CaseID", lCase.CaseID)))
     End Sub
 
     ''' <summary>The Appeals tab's record takes the case's docketed PDF as an entry of its pages (the generation itself needs the program's own folder and MONO_IOMAP, so it is tried from the program).</summary>
