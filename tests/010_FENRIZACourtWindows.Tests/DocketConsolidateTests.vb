@@ -65,6 +65,7 @@ Public Class DocketConsolidateTests
         Dim lMain As frmMain = CaseSearchTests.MainForm
         Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
         CalReportsData.Exec("INSERT INTO tblCaseDocket (CaseID, DocketText, DocketDate) VALUES (@p0, 'MOVED', GETDATE())", lCases(1).CaseID)
+        CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, InitialSequenceNumber, OBTSNumber) VALUES (@p0, 1, 'MOVED')", lCases(1).CaseID)
         lMain.OpenList(CInt(CalReportsData.Exec("SELECT QueryID FROM tblQuery WHERE QueryKey = 'CustomCaseList'")))
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.List)
         Assert.True(lMain.btnConsolidateOpenCases.Enabled)
@@ -84,6 +85,8 @@ Public Class DocketConsolidateTests
         Const lLinked As String = "SELECT COUNT(*) FROM tblCase WHERE ConsolidatedToCaseID = @CaseID AND CaseCloseDate IS NOT NULL"
         Assert.Equal(2, CaseEntryTests.Count(lLinked, lTarget))
         Assert.Equal(If(lTarget = lCases(1).CaseID, 1, 2), CaseEntryTests.Count("SELECT COUNT(*) FROM tblCaseDocket WHERE DocketText = 'MOVED' AND CaseID IN (@CaseID, " & lCases(1).CaseID & ")", lTarget))
+        ' The wizard's charge step starts with the undisposed charges chosen: the charge is copied too.
+        Assert.Equal(If(lTarget = lCases(1).CaseID, 1, 2), CaseEntryTests.Count("SELECT COUNT(*) FROM tblCaseCharge WHERE OBTSNumber = 'MOVED' AND CaseID IN (@CaseID, " & lCases(1).CaseID & ")", lTarget))
         Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() lMain.btnConsolidateOpenCases.PerformClick(), DialogResult.No)
         Assert.StartsWith("Possible Problems: The following problems exist:", lShown.Single)
         Assert.Contains(String.Format("has already been consolidated to {0}.", cCase.CaseNumberFromCaseID(lTarget)), lShown.Single)

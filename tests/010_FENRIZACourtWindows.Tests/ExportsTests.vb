@@ -163,13 +163,14 @@ Public Class ExportsTests
         Dim lLoaded As New cEfile(Nothing, Nothing)
         lLoaded.Load(lEfile.ID)
         Dim lReview As frmEFileReview = Nothing
-        ' Its text PDF has no scanned images to turn into TIFF pages, so it stays a PDF.
-        Assert.StartsWith("PDF Conversion Failed:", CourtFixture.MessagesOf(Sub() lReview = New frmEFileReview(lLoaded)).First)
+        ' Its text PDF has no scanned images to turn into TIFF pages, so it stays a PDF, stamped on its first page.
+        Assert.StartsWith("PDF Conversion Failed:", CourtFixture.MessagesOf(Sub() lReview = New frmEFileReview(lLoaded)).Single)
         Using lReview
             Dim lEntryNow As cEfileDocument = lLoaded.EfileDocuments.Single
             Assert.Equal("application/pdf", lEntryNow.FileType)
             Assert.Equal("pdf", lEntryNow.Documents(False).Items(0).DocumentExtension)
             Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(lEntryNow.Documents(False).Items(0).DocumentBytes, 0, 4))
+            Assert.True(lEntryNow.Documents(False).Items(0).ImageStamped)
             lReview.Show()
             Assert.Empty(CourtFixture.MessagesOf(Sub() lReview.btnAccept.PerformClick()))
             Assert.Equal(DialogResult.OK, lReview.DialogResult)

@@ -569,11 +569,14 @@ Namespace FENRIZA.Court.Business
         ''' <summary>
         ''' Consolidates the case into pTarget: its dockets are copied to the target (with their own
         ''' or today's date), its parties the target lacks are added, and the case is marked
-        ''' consolidated to the target and closed.
+        ''' consolidated to the target and closed. From the consolidation wizard (Consolidating set)
+        ''' only the dockets, parties, charges, bonds and warrants it chose are copied, each party
+        ''' with the type it maps it to.
         ''' </summary>
         Public Sub ConsolidateTo(ByVal pTarget As cCase)
             If pTarget Is Nothing OrElse pTarget.CaseID = CaseID Then Exit Sub
-            Dim lDockets As List(Of cCaseDocket) = CaseDockets.Where(Function(d) Not d.IsDeleted AndAlso Not _ConsolidatedDocketIDs.Contains(d.CaseDocketID)).ToList
+            Dim lChosen = Function(pIDs As List(Of Integer), pID As Integer) Not Consolidating OrElse pIDs.Contains(pID)
+            Dim lDockets As List(Of cCaseDocket) = CaseDockets.Where(Function(d) Not d.IsDeleted AndAlso lChosen(ConsolidationCaseDocketIDs, d.ID) AndAlso Not _ConsolidatedDocketIDs.Contains(d.CaseDocketID)).ToList
             RaiseEvent StartProgress("Consolidating " & CaseNumber & " to " & pTarget.CaseNumber, lDockets.Count)
             Dim lNow As Date = _DB.GetCurrentDateTime
             For Each lDocket As cCaseDocket In lDockets
@@ -585,12 +588,38 @@ Namespace FENRIZA.Court.Business
                 RaiseEvent IncrementConsolidation(Me, EventArgs.Empty)
             Next
             pTarget.CaseDockets.Save()
-            For Each lParty As cCaseParty In CaseParties.Where(Function(p) Not p.IsDeleted AndAlso p.PartyID > 0 AndAlso pTarget.CaseParties.GetByPartyIDCasePartyType(p.PartyID, p.CasePartyType) Is Nothing).ToList
+            For Each lParty As cCaseParty In CaseParties.Where(Function(p) Not p.IsDeleted AndAlso p.PartyID > 0 AndAlso lChosen(ConsolidationCasePartyIDS, p.ID)).ToList
+                Dim lType As String = If(ConsolidationCaseCasePartyTypeMapping.ContainsKey(lParty.ID) AndAlso ConsolidationCaseCasePartyTypeMapping(lParty.ID) <> "", ConsolidationCaseCasePartyTypeMapping(lParty.ID), lParty.CasePartyType)
+                If pTarget.CaseParties.GetByPartyIDCasePartyType(lParty.PartyID, lType) IsNot Nothing Then Continue For
                 Dim lCopy As cCaseParty = pTarget.CaseParties.CreateNew
                 lParty.CopyTo(lCopy, "CasePartyID", "CaseID")
                 lCopy.CaseID = pTarget.CaseID
+                lCopy.CasePartyType = lType
             Next
             pTarget.CaseParties.Save()
+            If Consolidating Then
+                Dim lChargeMap As New Dictionary(Of Integer, Integer)
+                For Each lCharge As cCaseCharge In CaseCharges.Where(Function(c) ConsolidationCaseChargeIDs.Contains(c.ID)).ToList
+                    Dim lCopy As cCaseCharge = pTarget.CaseCharges.CreateNew
+                    lCharge.CopyTo(lCopy, "CaseChargeID", "CaseID")
+                    lCopy.CaseID = pTarget.CaseID
+                    lCopy.Save()
+                    lChargeMap(lCharge.CaseChargeID) = lCopy.CaseChargeID
+                Next
+                For Each lBond As cCaseBond In CaseBonds.Where(Function(b) ConsolidationCaseBondIDs.Contains(b.ID)).ToList
+                    Dim lCopy As cCaseBond = pTarget.CaseBonds.CreateNew
+                    lBond.CopyTo(lCopy, "CaseBondID", "CaseID")
+                    lCopy.CaseID = pTarget.CaseID
+                    If lChargeMap.ContainsKey(lBond.CaseChargeID) Then lCopy.CaseChargeID = lChargeMap(lBond.CaseChargeID)
+                Next
+                pTarget.CaseBonds.Save()
+                For Each lWarrant As cCaseProcessAction In CaseProcessActions.Where(Function(w) ConsolidationCaseProcessActionIDs.Contains(w.ID)).ToList
+                    Dim lCopy As cCaseProcessAction = pTarget.CaseProcessActions.CreateNew
+                    lWarrant.CopyTo(lCopy, "CaseProcessActionID", "CaseID")
+                    lCopy.CaseID = pTarget.CaseID
+                Next
+                pTarget.CaseProcessActions.Save()
+            End If
             ConsolidatedToCaseID = pTarget.CaseID
             If Not IsClosed Then CaseCloseDate = lNow
             Save()

@@ -47,7 +47,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ImpoundmentNoticeDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ImpoundmentNoticeDate", value)
+                SetValue("ImpoundmentNoticeDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -116,7 +116,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("AppealDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("AppealDate", value)
+                SetValue("AppealDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -276,7 +276,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ProsecutorDefermentDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ProsecutorDefermentDate", value)
+                SetValue("ProsecutorDefermentDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -286,7 +286,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("ProsecutorDefermentEndDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("ProsecutorDefermentEndDate", value)
+                SetValue("ProsecutorDefermentEndDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 
@@ -346,7 +346,7 @@ Namespace FENRIZA.Court.Business
                 Return CDateFromObj(GetValue("VerdictDate"))
             End Get
             Set(ByVal value As Date)
-                SetValue("VerdictDate", value)
+                SetValue("VerdictDate", If(value = Date.MinValue, Nothing, CObj(value)))
             End Set
         End Property
 

@@ -1,6 +1,6 @@
 ' What the image viewer of the citation entry (013) and the case screens (010) call of a document
 ' page: a media file fetched to a local file with its progress (and cancelled), the original image
-' kept before a change and put back, the filing stamp printed on a page in the background, a page
+' kept before a change and put back, the filing stamp printed on a page (an image, or a PDF's first page) in the background, a page
 ' drawn as a bitmap for printing, the viewed PDF page.
 Imports System.Drawing
 Imports System.IO
@@ -89,7 +89,8 @@ Namespace FENRIZA.Court.Business
             Dim lBytes As Byte() = lImage.ToArray
             Dim lText As String = "FILED " & If(String.IsNullOrEmpty(pDateText), If(FileDate = Date.MinValue, CreateDate, FileDate).ToString("MM/dd/yyyy"), pDateText) & "   Page " & PageSequence & " of " & pTotalPages
             _BeforeImprint = DocumentImage
-            _ImprintTask = Threading.Tasks.Task.Run(Function() Imprint(lBytes, lText))
+            Dim lPdf As Boolean = eDocumentExtension = eImageType.PDF
+            _ImprintTask = Threading.Tasks.Task.Run(Function() If(lPdf, PlainPdf.Stamp(lBytes, lText), Imprint(lBytes, lText)))
         End Sub
 
         Private Shared Function Imprint(ByVal pImage As Byte(), ByVal pText As String) As Byte()

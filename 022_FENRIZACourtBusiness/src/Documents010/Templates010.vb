@@ -149,13 +149,28 @@ Namespace FENRIZA.Court.Business
             Return IO.File.ReadAllBytes(FontFile)
         End Function
 
-        Public Shared Function FromText(ByVal pText As String, ByVal pSignature As Bitmap) As Byte()
+        Private Shared Sub UseSystemFont()
             If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing AndAlso FontFile IsNot Nothing Then
                 Try
                     PdfSharp.Fonts.GlobalFontSettings.FontResolver = New PlainPdf
                 Catch ex As InvalidOperationException
                 End Try
             End If
+        End Sub
+
+        ''' <summary>The PDF with pText printed at the top of its first page (a filing stamp).</summary>
+        Public Shared Function Stamp(ByVal pPdf As Byte(), ByVal pText As String) As Byte()
+            UseSystemFont()
+            Using lDoc As PdfSharp.Pdf.PdfDocument = PdfSharp.Pdf.IO.PdfReader.Open(New IO.MemoryStream(pPdf), PdfSharp.Pdf.IO.PdfDocumentOpenMode.Modify)
+                Using g As PdfSharp.Drawing.XGraphics = PdfSharp.Drawing.XGraphics.FromPdfPage(lDoc.Pages(0), PdfSharp.Drawing.XGraphicsPdfPageOptions.Append)
+                    g.DrawString(pText, New PdfSharp.Drawing.XFont("Plain", 10), PdfSharp.Drawing.XBrushes.Black, 10, 20)
+                End Using
+                Return cDocuments.ToBytes(lDoc)
+            End Using
+        End Function
+
+        Public Shared Function FromText(ByVal pText As String, ByVal pSignature As Bitmap) As Byte()
+            UseSystemFont()
             Using lDoc As New PdfSharp.Pdf.PdfDocument
                 Dim lFont As New PdfSharp.Drawing.XFont("Plain", 10)
                 Dim lLines As String() = If(pText, "").Replace(vbCr, "").Split(ControlChars.Lf)
