@@ -255,6 +255,13 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 var band = DisplayLayout.Bands[0];
                 View.DataSource = null;
+                // Mono's view reads a binding source's position before its currency manager moves it into
+                // a shorter new list (and throws): the position is moved first, by a handler ahead of the view's.
+                if (_list is BindingSource && View.BindingContext?[_list] is CurrencyManager manager)
+                {
+                    manager.ListChanged -= KeepPositionInList;
+                    manager.ListChanged += KeepPositionInList;
+                }
                 View.Columns.Clear();
                 foreach (var c in band.Columns.OrderBy(c => c.Header.VisiblePosition))
                 {
@@ -275,6 +282,15 @@ namespace Infragistics.Win.UltraWinGrid
             }
             finally { _building = false; }
             AutoFit();
+        }
+
+        // Position's setter would first end the edit of a row no longer there: the manager's protected field is set.
+        static readonly System.Reflection.FieldInfo ListPosition = typeof(CurrencyManager).GetField("listposition", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance);
+
+        static void KeepPositionInList(object sender, ListChangedEventArgs e)
+        {
+            var manager = (CurrencyManager)sender;
+            if (manager.Count > 0 && manager.Position >= manager.Count) ListPosition.SetValue(manager, manager.Count - 1);
         }
 
         void ApplyColumn(UltraGridColumn c, DataGridViewColumn v)

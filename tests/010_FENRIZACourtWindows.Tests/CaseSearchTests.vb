@@ -115,6 +115,11 @@ Public Class CaseSearchTests
             AddHandler lSearch.OpenCases, Sub(s, e) lOpened.AddRange(e.CaseIDs)
             lSearch.Show()
             lSearch.txtYear.Text = lCase.CaseOpenYear.ToString
+            ' The year's cases are listed first, the last chosen: the search below binds fewer rows than that position.
+            lSearch.btnSearch.PerformClick()
+            WaitFor(Function() lSearch.btnSearch.Enabled)
+            Assert.True(lSearch.ug.Rows.Count > 1)
+            lSearch.ug.ActiveRow = lSearch.ug.Rows(lSearch.ug.Rows.Count - 1)
             lSearch.txtSequence.Text = lCase.CaseSequenceNumber.ToString
             lSearch.btnSearch.PerformClick()
             WaitFor(Function() lSearch.btnSearch.Enabled)
