@@ -52,6 +52,7 @@ Public Class CaseEntryTests
         Next
         Assert.Equal(2, Count("SELECT COUNT(*) FROM tblCaseCharge WHERE CaseID = @CaseID", lCase.CaseID))
         Assert.Equal(2, lCharges.fgCharges.Rows.Count - lCharges.fgCharges.Rows.Fixed)
+        Assert.Equal(3, Count("SELECT SUM(ChargeCount) FROM tblCaseCharge WHERE CaseID = @CaseID", lCase.CaseID))
     End Sub
 
 End Class

@@ -90,7 +90,12 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cCaseCharges
 
         Public Function AddCharge(ByVal pCharge As cCaseCharge) As cCaseCharge
-            If pCharge Is Nothing Then Return CreateNew()
+            If pCharge Is Nothing Then
+                pCharge = CreateNew()
+                pCharge.InitialSequenceNumber = Count
+                pCharge.ChargeCount = Count
+                Return pCharge
+            End If
             Add(pCharge)
             Return pCharge
         End Function
