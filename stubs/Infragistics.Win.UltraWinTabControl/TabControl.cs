@@ -253,7 +253,8 @@ namespace Infragistics.Win.UltraWinTabControl
             {
                 var b = new ToolStripButton(t.Text) { Tag = t, Checked = t == _selected, Enabled = t.Enabled, ToolTipText = t.ToolTipText, AutoToolTip = false };
                 if (t == _selected) b.Font = new Font(_header.Font, FontStyle.Bold);
-                b.Click += (s, e) => SelectedTab = (UltraTab)((ToolStripItem)s).Tag;
+                // a tab clicked takes the focus first, as the vendor's control does, so the field left is validated (and may keep it)
+                b.Click += (s, e) => { if (!Focus() && ContainsFocus) return; SelectedTab = (UltraTab)((ToolStripItem)s).Tag; };
                 t.Button = b;
                 _header.Items.Add(b);
             }
