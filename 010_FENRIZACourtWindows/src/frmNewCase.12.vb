@@ -124,14 +124,15 @@ Partial Public Class frmNewCase
 
     Private Sub txtClaimAmount_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClaimAmount.Validated
         If Not _bLoading Then
-            _case.ClaimAmount = CDecFromObj(Me.txtClaimAmount.Text)
+            _case.ClaimAmount = CDecFromObj(Me.txtClaimAmount.Text.Replace("$", ""))
         End If
     End Sub
 
     Private Sub txtClaimAmount_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles txtClaimAmount.Validating
-        ' A lone "$" counts as empty. Bad input is cleared rather than cancelled, so Validated
+        ' A lone "$" counts as empty, and "$" is read without it (the machine's culture may have
+        ' another currency sign). Bad input is cleared rather than cancelled, so Validated
         ' still runs and stores whatever CDecFromObj makes of the empty text.
-        If Me.txtClaimAmount.Text <> String.Empty AndAlso Not IsNumeric(Me.txtClaimAmount.Text) AndAlso Me.txtClaimAmount.Text <> "$" Then
+        If Me.txtClaimAmount.Text <> String.Empty AndAlso Not IsNumeric(Me.txtClaimAmount.Text.Replace("$", "")) AndAlso Me.txtClaimAmount.Text <> "$" Then
             MessageBox.Show("Claim amount is not valid.  Please enter a numeric claim amount.", "Invalid Claim Amount", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.txtClaimAmount.Text = String.Empty
         End If
