@@ -27,4 +27,22 @@ Public Class AccNewPartyTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ChargeOfTheNewCaseScreenIsNumberedAndItsClaimAmountReadWithTheDollarSign()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+            lForm.fgCaseCharges(1, 1) = CourtGlobal.Globals.Statutes.First.StatuteID
+            Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            GetType(frmNewCase).GetMethod("fgCaseCharges_AfterEdit", lFlags).Invoke(lForm, {lForm.fgCaseCharges, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)})
+            Assert.Equal(1, CType(lForm.fgCaseCharges.Rows(1).UserData, cCaseCharge).ChargeCount)
+
+            CType(GetType(frmNewCase).GetProperty("txtClaimAmount", lFlags).GetValue(lForm), Control).Text = "$12.50"
+            Assert.Empty(CourtFixture.MessagesOf(Sub() GetType(frmNewCase).GetMethod("txtClaimAmount_Validating", lFlags).Invoke(lForm, {Nothing, New System.ComponentModel.CancelEventArgs})))
+            GetType(frmNewCase).GetMethod("txtClaimAmount_Validated", lFlags).Invoke(lForm, {Nothing, EventArgs.Empty})
+            Assert.Equal(12.5D, lForm.CaseFile.ClaimAmount)
+        End Using
+    End Sub
+
 End Class
