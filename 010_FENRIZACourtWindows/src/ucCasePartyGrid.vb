@@ -326,8 +326,10 @@ Public Class ucCasePartyGrid
             'Create a new one for editting if necessary
             If Row.UserData Is Nothing Then
                 ' The party object is created on the first edit, so a blank entry row adds nothing
-                ' to the collection until the user types into it.
+                ' to the collection until the user types into it. Like a row added through the
+                ' grid, it is an AKA (type 1).
                 lPartyName = PartyNames.CreateNew()
+                lPartyName.PartyNameType = 1
                 Row.UserData = lPartyName
             Else
                 lPartyName = CType(Row.UserData, cPartyName)

@@ -28,6 +28,27 @@ Public Class AccNewPartyTests
     End Sub
 
     <Fact>
+    Public Sub AnAliasTypedOnThePartyEditorsAkaTabIsSavedAsAnAka()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "POE"
+        lParty.Save()
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            Dim lGrid As ucCasePartyGrid = lForm.Controls.Find("pnlPartyAKAs", True).Single.Controls.OfType(Of ucCasePartyGrid).Single
+            Dim lRow As Integer = lGrid.fgCaseParties.Rows.Count - 1
+            For Each lHandler As String In {"fgCaseParties_StartEdit", "fgCaseParties_AfterEdit"}
+                lGrid.fgCaseParties(lRow, 3) = "POWE"
+                GetType(ucCasePartyGrid).GetMethod(lHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid.fgCaseParties, New C1.Win.C1FlexGrid.RowColEventArgs(lRow, 3)})
+            Next
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lSaved.Load(lParty.PartyID)
+        Assert.Equal(1, lSaved.PartyNames.Single(Function(n) n.LastOrBusinessName = "POWE").PartyNameType)
+    End Sub
+
+    <Fact>
     Public Sub ChargeOfTheNewCaseScreenIsNumberedAndItsClaimAmountReadWithTheDollarSign()
         Using lForm As New frmNewCase(False)
             lForm.Show()
