@@ -1,0 +1,69 @@
+' The party search that frmMain's Admin > Parties opens (maintenance and merging), the new case screens'
+' charges and claim amount: on the SQL Server stand-in with the seed of 022_FENRIZACourtBusiness/src/Schema.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Windows
+Imports FENRIZA.Court.Business
+Imports Xunit
+
+<Collection("Court")>
+Public Class AccNewPartyTests
+
+    <Fact>
+    Public Sub PartySearchFromTheAdminMenuListsThePartiesFound()
+        Using lForm As New frmSearchParty(True, True)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.txtLastOrBusinessName.Text = "DOE"
+            lForm.SelectType = Infragistics.Win.UltraWinGrid.SelectType.Extended
+            lForm.ShowMerge = True
+            lForm.btnSearch.PerformClick()
+            Dim lThread = CType(GetType(frmSearchParty).GetField("_RetrieveThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm), Threading.Thread)
+            While lThread.IsAlive
+                Application.DoEvents()
+            End While
+            Application.DoEvents()
+            Assert.Equal("Doe", lForm.ug.Rows(0).Cells("Last/Business").Value)
+            Assert.True(lForm.btnEditParty.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnAliasTypedOnThePartyEditorsAkaTabIsSavedAsAnAka()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "POE"
+        lParty.Save()
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            Dim lGrid As ucCasePartyGrid = lForm.Controls.Find("pnlPartyAKAs", True).Single.Controls.OfType(Of ucCasePartyGrid).Single
+            Dim lRow As Integer = lGrid.fgCaseParties.Rows.Count - 1
+            For Each lHandler As String In {"fgCaseParties_StartEdit", "fgCaseParties_AfterEdit"}
+                lGrid.fgCaseParties(lRow, 3) = "POWE"
+                GetType(ucCasePartyGrid).GetMethod(lHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid.fgCaseParties, New C1.Win.C1FlexGrid.RowColEventArgs(lRow, 3)})
+            Next
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lSaved.Load(lParty.PartyID)
+        Assert.Equal(1, lSaved.PartyNames.Single(Function(n) n.LastOrBusinessName = "POWE").PartyNameType)
+    End Sub
+
+    <Fact>
+    Public Sub ChargeOfTheNewCaseScreenIsNumberedAndItsClaimAmountReadWithTheDollarSign()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+            lForm.fgCaseCharges(1, 1) = CourtGlobal.Globals.Statutes.First.StatuteID
+            Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            GetType(frmNewCase).GetMethod("fgCaseCharges_AfterEdit", lFlags).Invoke(lForm, {lForm.fgCaseCharges, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)})
+            Assert.Equal(1, CType(lForm.fgCaseCharges.Rows(1).UserData, cCaseCharge).ChargeCount)
+
+            CType(GetType(frmNewCase).GetProperty("txtClaimAmount", lFlags).GetValue(lForm), Control).Text = "$12.50"
+            Assert.Empty(CourtFixture.MessagesOf(Sub() GetType(frmNewCase).GetMethod("txtClaimAmount_Validating", lFlags).Invoke(lForm, {Nothing, New System.ComponentModel.CancelEventArgs})))
+            GetType(frmNewCase).GetMethod("txtClaimAmount_Validated", lFlags).Invoke(lForm, {Nothing, EventArgs.Empty})
+            Assert.Equal(12.5D, lForm.CaseFile.ClaimAmount)
+        End Using
+    End Sub
+
+End Class
