@@ -600,9 +600,10 @@ Partial Public Class frmCaseInformation
 
 
         DisposeOtherUsersAlert()
-        ' Hidden and detached from the MDI parent last, after every part has been released.
+        ' Hidden and detached from the MDI parent last, after every part has been released; a closed
+        ' child is already out of the MDI client (Mono disposes it there, then reads its MdiParent).
         Me.Visible = False
-        Me.MdiParent = Nothing
+        If Me.Parent IsNot Nothing Then Me.MdiParent = Nothing
 
     End Sub
 

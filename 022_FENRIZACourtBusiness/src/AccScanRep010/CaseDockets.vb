@@ -1,0 +1,15 @@
+' What the scanning screens and the case screens ask of a case's or a batch's dockets.
+Namespace FENRIZA.Court.Business
+
+    Partial Public Class cCaseDockets
+
+        ''' <summary>The docket of that ID (CaseDocketID), as the screens read it; Nothing if there is none.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pCaseDocketID As Integer) As cCaseDocket
+            Get
+                Return GetByCaseDocketID(pCaseDocketID)
+            End Get
+        End Property
+
+    End Class
+
+End Namespace
