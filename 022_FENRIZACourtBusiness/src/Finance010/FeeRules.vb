@@ -39,17 +39,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        ''' <summary>The court types the fee is used in.</summary>
+        Private _CourtTypeFees As cCourtTypeFees
+
+        ''' <summary>The court types the fee is used in, kept with the fee so that links added to it stay.</summary>
         Public ReadOnly Property CourtTypeFees As cCourtTypeFees
             Get
-                Dim lList As New cCourtTypeFees(_DB)
-                Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
-                If lGlobals IsNot Nothing Then
-                    For Each lItem As cCourtTypeFee In lGlobals.CourtTypeFees.Where(Function(f) f.FeeID = FeeID)
-                        lList.Add(lItem)
-                    Next
-                End If
-                Return lList
+                Return ChildList(_CourtTypeFees, Me)
             End Get
         End Property
 
