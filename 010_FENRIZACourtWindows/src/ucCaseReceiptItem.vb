@@ -83,7 +83,7 @@ Public Class ucCaseReceiptItem
 
     Private Sub ucCaseReceiptItem_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         If Not IsDisposed AndAlso Not Disposing Then
-            Using g As Graphics = e.Graphics
+            Dim g As Graphics = e.Graphics
                 Using Font As New System.Drawing.Font(Me.Font, System.Drawing.FontStyle.Regular)
                     Dim iX1, iSpreadX1, iX2 As Integer
                     iX1 = lblOustanding.Location.X + lblOustanding.Width
@@ -101,7 +101,6 @@ Public Class ucCaseReceiptItem
                     iX4 = iX3 + iSpreadX2
                     g.DrawLine(Pens.DarkGray, iX4, 0, iX4, Height)
                 End Using
-            End Using
         End If
     End Sub
 

@@ -90,9 +90,8 @@ Partial Public Class ucRecieptCase
             Dim startPoint As New Point(btnRemoveCase.Location.X, pnlHeader.Height - 2)
             Dim endpoint As New Point(Label4.Location.X + lblColBalance.Width + 4, pnlHeader.Height - 2)
 
-            Using g As Graphics = e.Graphics
+            Dim g As Graphics = e.Graphics
                 g.DrawLine(Pens.Black, startPoint, endpoint)
-            End Using
         End If
     End Sub
 
@@ -106,12 +105,11 @@ Partial Public Class ucRecieptCase
 
     Private Sub SplitContainer1_Panel2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles spContainer.Paint
         If Not IsDisposed AndAlso Not Disposing Then
-            Using g As Graphics = e.Graphics
+            Dim g As Graphics = e.Graphics
                 Dim startPoint As New Point(lblTotal.Location.X, lblOutstanding.Location.Y - 4)
                 Dim endpoint As New Point(lblAllocate.Location.X + lblAllocate.Width + 4, lblOutstanding.Location.Y - 4)
 
                 g.DrawLine(Pens.Black, startPoint, endpoint)
-            End Using
         End If
     End Sub
 

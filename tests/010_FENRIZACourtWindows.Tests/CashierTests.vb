@@ -153,6 +153,7 @@ Public Class CashierTests
         Pay(lCashier, "CHECK", "50.00", "1001")
         Pay(lCashier, "CASH", "120.00", "")
         Assert.Equal("20.00", lCashier.lblChangeDue.Text)
+        Assert.True(lCashier.btnPostTransaction.Enabled)
         Post(lCashier)
         ' The closeout of the day, loaded again, counts them: cash net of the change, and the check.
         lCloseout.pdbCloseoutDate.Value = Date.Today.AddDays(-1)

@@ -6,7 +6,6 @@ Namespace FENRIZA.Court.Business
     ''' <summary>What the cashier screen is doing with its receipt.</summary>
     Public Enum ReceiptMode
         None
-        Init
         Pending
         Norm
         Hosp
@@ -66,6 +65,8 @@ Namespace FENRIZA.Court.Business
         PromptSavedUnsavedChangesToViewing
         Close
         DocImport
+        ' A receipt that New starts is a new transaction (posting and the toolbar treat it so).
+        Init = NewTransaction
     End Enum
 
     ''' <summary>The special use codes of court type fees that the cashier looks for.</summary>
