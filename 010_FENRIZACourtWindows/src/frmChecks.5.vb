@@ -51,7 +51,7 @@ Partial Public Class frmChecks
         strFmtAmount.Trimming = StringTrimming.EllipsisWord
         strFmtAmount.Alignment = StringAlignment.Far
         strFmtAmount.LineAlignment = StringAlignment.Far
-        Using graphics As Graphics = e.Graphics
+        Dim graphics As Graphics = e.Graphics
             ' The gradient runs from the bottom edge (start colour) up to the top (end colour).
             Dim shadingBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, Me.pnlHeader.Height), New Point(0, 0), gradientBackStart, gradientBackEnd)
             graphics.FillRectangle(shadingBrush, rectangle)
@@ -192,7 +192,6 @@ Partial Public Class frmChecks
                 End If
             End If
 
-        End Using
         ' The scroll width equals the right edge of the last drawn label (offsetX + gap). In the
         ' example above, that is 190.
         Me.sc1.Panel1.AutoScrollMinSize = New Size(offsetX + gap, 0)
@@ -246,7 +245,7 @@ Partial Public Class frmChecks
         Dim pntAmount As New Point(1051, 4)
         Dim rectAmount As New Rectangle(pntAmount, New Size(58, 13))
 
-        Using graphics As Graphics = e.Graphics
+        Dim graphics As Graphics = e.Graphics
             Dim shadingBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, Me.pnlHeader.Height), New Point(0, 0), gradientBackStart, gradientBackEnd)
             graphics.FillRectangle(shadingBrush, rectangle)
             graphics.DrawString("CREATED", font, Brushes.Black, rectCreated, strFmt)
@@ -258,7 +257,6 @@ Partial Public Class frmChecks
             graphics.DrawString("RECIPIENT", font, Brushes.Black, rectRecipient, strFmt)
             graphics.DrawString("ADDRESS", font, Brushes.Black, rectAddress, strFmt)
             graphics.DrawString("AMOUNT", font, Brushes.Black, rectAmount, strFmtAmount)
-        End Using
         ' 1109 is the right edge of the AMOUNT label: 1051 + 58.
         Me.sc1.Panel1.AutoScrollMinSize = New Size(1109, 0)
     End Sub

@@ -642,13 +642,12 @@ Partial Public Class frmOpenReceipt
         yStartRange = txtCaseOpenYearRange.Location.Y
         Dim iMultiplierHeightCaseNumberRange As Integer = (txtCaseSequenceNumber.Location.Y + txtCaseSequenceNumber.Height) - yStartRange
         Dim locationCaseNumberRange As New Point(xStartRange, yStartRange)
-        Using g As Graphics = e.Graphics
+        Dim g As Graphics = e.Graphics
             Call cGlobal.CurlyBracket(g, location, 24, iMultiplierHeight, False)    'point to the left
             Call cGlobal.CurlyBracket(g, locationRange, 24, iMultiplierHeightRange, True)    'point to the right
 
             Call cGlobal.CurlyBracket(g, locationCaseNumber, 24, iMultiplierHeightCaseNumber, False)    'point to the left
             Call cGlobal.CurlyBracket(g, locationCaseNumberRange, 24, iMultiplierHeightCaseNumberRange, True)    'point to the right
-        End Using
     End Sub
 
     Private Sub txtPaymentPlanID_TextChanged(sender As Object, e As EventArgs) Handles txtPaymentPlanID.TextChanged

@@ -510,12 +510,11 @@ GetValue:
         Dim loc4 As New Drawing.Point(x, y)
 
 
-        Using g As Graphics = e.Graphics
+        Dim g As Graphics = e.Graphics
             cGlobal.CurlyBracket(g, loc, 24, h, False)
             cGlobal.CurlyBracket(g, loc2, 24, h2, True)
             cGlobal.CurlyBracket(g, loc3, 24, h3, False)
             cGlobal.CurlyBracket(g, loc4, 24, h4, True)
-        End Using
     End Sub
 
     Private Sub frmSeacrhNSFCheck_Shown(sender As Object, e As EventArgs) Handles Me.Shown

@@ -407,7 +407,7 @@ Public Class ucCheckItem
                 End With
 
                 Using bgBrush As New SolidBrush(bgColor)
-                    Using g As Graphics = e.Graphics
+                    Dim g As Graphics = e.Graphics
                         g.FillRectangle(bgBrush, rectBg)
 
                         Dim fontField As New Font("Microsoft Sans Serif", 7.25F, FontStyle.Regular, GraphicsUnit.Point)
@@ -670,7 +670,6 @@ Public Class ucCheckItem
                             g.DrawRectangle(Pens.Red, rectOuterBorder)
                             g.DrawRectangle(Pens.Red, rectInnerBorder)
                         End If
-                    End Using
                 End Using
             End Using
         End Using
@@ -783,7 +782,7 @@ Public Class ucCheckItem
                 End With
 
                 Using bgBrush As New SolidBrush(bgColor)
-                    Using g As Graphics = e.Graphics
+                    Dim g As Graphics = e.Graphics
                         g.FillRectangle(bgBrush, rectBg)
 
                         Dim rDate As String = If(Me._check.ReconcileDate = Nothing, "", Me._check.ReconcileDate.ToShortDateString())
@@ -811,7 +810,6 @@ Public Class ucCheckItem
                             g.DrawRectangle(Pens.Red, rectOuterBorder)
                             g.DrawRectangle(Pens.Red, rectInnerBorder)
                         End If
-                    End Using
                 End Using
             End Using
         End Using
