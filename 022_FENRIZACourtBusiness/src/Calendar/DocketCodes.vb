@@ -138,12 +138,11 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>The index, in the case's dockets, of the docket at that place of the order (by its ID once the dockets were reloaded).</summary>
+        ''' <summary>The ID of the docket at that place of the order, by which the grids read it from the case's dockets.</summary>
         Default Public ReadOnly Property Item(ByVal pPosition As Integer) As Integer
             Get
                 If _Source Is Nothing Then Return pPosition
-                Dim lIndex As Integer = _Source.IndexOf(_Sorted(pPosition))
-                Return If(lIndex >= 0, lIndex, _Source.ToList.FindIndex(Function(d) d.CaseDocketID = _Sorted(pPosition).CaseDocketID))
+                Return _Sorted(pPosition).CaseDocketID
             End Get
         End Property
 
