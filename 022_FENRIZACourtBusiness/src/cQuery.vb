@@ -50,12 +50,14 @@ Namespace FENRIZA.Court.Business
                 If pKeepSet AndAlso lField.FieldValueSet Then Continue For
                 lField.FieldValue = Nothing
                 lField.FieldValueSet = False
+                lField.SourceObject = Nothing
             Next
         End Sub
 
         ''' <summary>
         ''' Fills the fields whose source object is of the item's class (or that have none) from the
-        ''' item's value of the field's object field (its name when it has none); pFieldName
+        ''' item's value of the field's object field (its name when it has none), the item becoming
+        ''' the field's source object (its query save records it); pFieldName
         ''' limits it to one field. pSignatureRequired False skips the fields that need a signature.
         ''' </summary>
         Public Sub LoadQueryFieldsFromItem(ByVal pItem As FENRIZABaseClassItem, Optional ByVal pFieldName As String = "", Optional ByVal pSignatureRequired As Boolean = True)
@@ -68,6 +70,7 @@ Namespace FENRIZA.Court.Business
                 If Not pItem.FieldExists(lName) Then Continue For
                 lField.FieldValue = CStrFromObj(pItem.FieldByName(lName))
                 lField.FieldValueSet = True
+                lField.SourceObject = pItem
             Next
         End Sub
 

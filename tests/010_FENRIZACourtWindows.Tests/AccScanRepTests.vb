@@ -1,5 +1,6 @@
 ' Central scanning as a user indexes a batch: the case picked in the case search is written on
-' the batch's docket, which the screen finds among the batch's dockets by its ID.
+' the batch's docket, which the screen finds among the batch's dockets by its ID. The Print menu
+' on a list of cases (a court docket): each selected case's report keeps the case it was run for.
 Imports System.Windows.Forms
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Windows
@@ -33,6 +34,18 @@ Public Class AccScanRepTests
             lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lDocket.CaseDocketID))
             Assert.Equal(lCase.CaseID, CInt(CourtGlobal.Database.ExecuteScalar(lCmd)))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AReportPrintedForEachCaseOfAListKeepsItsCase()
+        Dim lJudge As Integer = NewParty("JDG", "Listjudge")
+        NewCase("PL-" & lJudge, "OPEN", lJudge, #8/3/2031 9:00:00 AM#, "Arraignment")
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CInt(Exec("SELECT CaseID FROM tblCase WHERE CaseNumber = @p0", "PL-" & lJudge)))
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CaseEvents", "Report")
+        ' As frmMain prints a Print menu report for each selected row of a case list.
+        Dim lSaved As cQuerySaveHeader = Nothing
+        Assert.Empty(CourtFixture.MessagesOf(Sub() lSaved = Printing.Print(lQuery, Nothing, lCase, Nothing, Nothing, "", 1, False, True, False, Nothing)))
+        Assert.Equal(CStr(lCase.CaseID), Assert.Single(lSaved.QuerySaves).EnteredValue)
     End Sub
 
 End Class
