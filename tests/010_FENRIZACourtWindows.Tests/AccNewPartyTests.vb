@@ -49,6 +49,22 @@ Public Class AccNewPartyTests
     End Sub
 
     <Fact>
+    Public Sub APrimaryPartyMergedInTheProgressWindowPointsToThePartyKept()
+        Dim lParties = {"KEPT", "MERGED"}.Select(Function(n)
+                                                     Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "OFF", .Active = True}
+                                                     lParty.PartyNames.Add().LastOrBusinessName = n
+                                                     lParty.Save()
+                                                     Return lParty
+                                                 End Function).ToList
+        Using lForm As New frmProgress(AddressOf cParty.MergePrimaryParty)
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lForm.StartPrimaryPartyMerge(lParties(1).PartyID, lParties(0).PartyID)))
+        End Using
+        Dim lMerged As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lMerged.Load(lParties(1).PartyID)
+        Assert.Equal(lParties(0).PartyID, lMerged.MergedToPartyID)
+    End Sub
+
+    <Fact>
     Public Sub ChargeOfTheNewCaseScreenIsNumberedAndItsClaimAmountReadWithTheDollarSign()
         Using lForm As New frmNewCase(False)
             lForm.Show()

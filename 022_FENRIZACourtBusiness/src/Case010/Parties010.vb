@@ -363,12 +363,18 @@ Namespace FENRIZA.Court.Business
             pFrom.Save()
         End Sub
 
-        ''' <summary>The primary-party merge of the progress form: pArgument holds the party to merge into and the party merged (a cParty pair).</summary>
-        Public Shared Sub MergePrimaryParty(ByVal pArgument As Object)
-            Dim lPair As Tuple(Of cParty, cParty) = TryCast(pArgument, Tuple(Of cParty, cParty))
-            If lPair Is Nothing Then Exit Sub
-            lPair.Item1.MergePartyFrom(lPair.Item2)
-        End Sub
+        ''' <summary>The primary-party merge of the progress form (010's delMergePrimaryParties): pFrom merged into pTo, reporting through the form's callbacks; the failure text, empty when it merged.</summary>
+        Public Shared Function MergePrimaryParty(ByVal pFrom As cParty, ByVal pTo As cParty, ByVal pStart As StartProgress, ByVal pIncrement As Increment, ByVal pChange As ChangeMessage,
+                                                 ByVal pLoggedInID As Integer, ByVal pHistoryID As Integer, ByVal pConnection As String) As String
+            Try
+                pStart("Merging " & pFrom.DisplayName & " to " & pTo.DisplayName, 1, 0)
+                pTo.MergePartyFrom(pFrom)
+                pIncrement(1)
+                Return ""
+            Catch ex As Exception
+                Return ex.Message
+            End Try
+        End Function
 
 #End Region
     End Class
