@@ -36,10 +36,10 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>The party's newest name.</summary>
+        ''' <summary>The party's newest name of type Name (0), before its aliases (AKA, type 1 and up).</summary>
         Public ReadOnly Property PrimaryPartyName As cPartyName
             Get
-                Return PartyNames.OrderByDescending(Function(n) n.PartyNameID).FirstOrDefault
+                Return PartyNames.OrderBy(Function(n) n.PartyNameType > 0).ThenByDescending(Function(n) n.PartyNameID).FirstOrDefault
             End Get
         End Property
 

@@ -46,6 +46,7 @@ Public Class AccNewPartyTests
         Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
         lSaved.Load(lParty.PartyID)
         Assert.Equal(1, lSaved.PartyNames.Single(Function(n) n.LastOrBusinessName = "POWE").PartyNameType)
+        Assert.Equal("POE", lSaved.DisplayName)
     End Sub
 
     <Fact>
