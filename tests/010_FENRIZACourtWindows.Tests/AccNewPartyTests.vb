@@ -66,6 +66,22 @@ Public Class AccNewPartyTests
     End Sub
 
     <Fact>
+    Public Sub AChargeTypedOnTheSimpleNewCaseScreenTakesItsStatute()
+        Using lForm As New frmNewCaseSimple(False, CourtGlobal.Globals.CourtTypes.First(Function(t) t.CourtTypeCode = "CT").CourtTypeID)
+            Assert.Empty(CourtFixture.MessagesOf(Sub()
+                                                     lForm.Show()
+                                                     Application.DoEvents()
+                                                 End Sub))
+            Dim lDefendant As cCaseParty = lForm.CaseFile.CaseParties.CreateNew("DEF")
+            lDefendant.Party = CourtGlobal.Globals.OpenGlobalParty(2)
+            lForm.fgCaseCharges.StartEditing(1, 1)
+            CType(lForm.fgCaseCharges.Editor, FENRIZA.Court.CourtControls.ucIndTranslatedTextBox).TextBox.Text = "THEFT"
+            lForm.fgCaseCharges.FinishEditing()
+            Assert.Equal("THEFT", CType(lForm.fgCaseCharges.Rows(1).UserData, cCaseCharge).InitialStatute.UserDefinedCode)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChargeOfTheNewCaseScreenIsNumberedAndItsClaimAmountReadWithTheDollarSign()
         Using lForm As New frmNewCase(False)
             lForm.Show()
