@@ -309,8 +309,9 @@ Public Class frmMergeParty
                         loProgressForm.Text = String.Format("Merge {0} to {1}", lPartyFrom.DisplayName, PartyTo.DisplayName)
                         loProgressForm.lblInfo.Text = "This process may take a few moments...feel free to minimize this form.  You will be notified upon completion."
                         loProgressForm.MaximizeBox = False
-                        loProgressForm.StartPrimaryPartyMergeAsync(lPartyFrom.ID, PartyTo.ID)
+                        ' Shown first, so that the merge's progress reaches the window through Invoke.
                         loProgressForm.Show()
+                        loProgressForm.StartPrimaryPartyMergeAsync(lPartyFrom.ID, PartyTo.ID)
                         loProgressForm.BringToFront()
                         loProgressForm.Invalidate()
                         loProgressForm.Update()
