@@ -46,6 +46,39 @@ Public Class AccNewPartyTests
         Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
         lSaved.Load(lParty.PartyID)
         Assert.Equal(1, lSaved.PartyNames.Single(Function(n) n.LastOrBusinessName = "POWE").PartyNameType)
+        Assert.Equal("POE", lSaved.DisplayName)
+    End Sub
+
+    <Fact>
+    Public Sub APrimaryPartyMergedInTheProgressWindowPointsToThePartyKept()
+        Dim lParties = {"KEPT", "MERGED"}.Select(Function(n)
+                                                     Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "OFF", .Active = True}
+                                                     lParty.PartyNames.Add().LastOrBusinessName = n
+                                                     lParty.Save()
+                                                     Return lParty
+                                                 End Function).ToList
+        Using lForm As New frmProgress(AddressOf cParty.MergePrimaryParty)
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lForm.StartPrimaryPartyMerge(lParties(1).PartyID, lParties(0).PartyID)))
+        End Using
+        Dim lMerged As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lMerged.Load(lParties(1).PartyID)
+        Assert.Equal(lParties(0).PartyID, lMerged.MergedToPartyID)
+    End Sub
+
+    <Fact>
+    Public Sub AChargeTypedOnTheSimpleNewCaseScreenTakesItsStatute()
+        Using lForm As New frmNewCaseSimple(False, CourtGlobal.Globals.CourtTypes.First(Function(t) t.CourtTypeCode = "CT").CourtTypeID)
+            Assert.Empty(CourtFixture.MessagesOf(Sub()
+                                                     lForm.Show()
+                                                     Application.DoEvents()
+                                                 End Sub))
+            Dim lDefendant As cCaseParty = lForm.CaseFile.CaseParties.CreateNew("DEF")
+            lDefendant.Party = CourtGlobal.Globals.OpenGlobalParty(2)
+            lForm.fgCaseCharges.StartEditing(1, 1)
+            CType(lForm.fgCaseCharges.Editor, FENRIZA.Court.CourtControls.ucIndTranslatedTextBox).TextBox.Text = "THEFT"
+            lForm.fgCaseCharges.FinishEditing()
+            Assert.Equal("THEFT", CType(lForm.fgCaseCharges.Rows(1).UserData, cCaseCharge).InitialStatute.UserDefinedCode)
+        End Using
     End Sub
 
     <Fact>
