@@ -600,9 +600,10 @@ Partial Public Class frmCaseInformation
 
 
         DisposeOtherUsersAlert()
-        ' Hidden and detached from the MDI parent last, after every part has been released.
+        ' Hidden and detached from the MDI parent last, after every part has been released (Mono's
+        ' MDI client has already taken a closed child out, and reads its MdiParent after this).
         Me.Visible = False
-        Me.MdiParent = Nothing
+        If Me.Parent IsNot Nothing Then Me.MdiParent = Nothing
 
     End Sub
 

@@ -55,7 +55,7 @@ Public Class frmDashboard
 
     Private Sub frmDashboard_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         Visible = False
-        Me.MdiParent = Nothing
+        If Me.Parent IsNot Nothing Then Me.MdiParent = Nothing
     End Sub
 
     Private Sub frmDashboard_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
