@@ -129,12 +129,13 @@ Namespace FENRIZA.Court.Business
 #Region "Login"
         ''' <summary>
         ''' The user of that login when the password fits (or is not checked: pWindowsLogin, where
-        ''' the login is the Windows user's, or pBypassPassword); Nothing otherwise. A password
+        ''' the login screen gives the Windows user's login or the user's own on a ReLog, or
+        ''' pBypassPassword); Nothing otherwise. A password
         ''' stored with UserGUID 0 is compared as typed, else as its salted hash. An inactive
         ''' user comes back with Active False. pSetCurrentUser makes the user the database's.
         ''' </summary>
         Public Function LoginUser(ByVal pUserLogin As String, ByVal pPassword As String, ByVal pSetCurrentUser As Boolean, ByVal pWindowsLogin As Boolean, ByVal pBypassPassword As Boolean) As FENRIZALib.FENRIZAUser
-            Dim lLogin As String = If(pWindowsLogin, Environment.UserName, If(pUserLogin, "").Trim)
+            Dim lLogin As String = If(pUserLogin, "").Trim
             Dim lTable As DataTable = Table(_DataBase, "SELECT * FROM tblParty WHERE UserLogin = @UserLogin", "@UserLogin", lLogin)
             If lTable.Rows.Count = 0 Then Return Nothing
             Dim lRow As DataRow = lTable.Rows(0)

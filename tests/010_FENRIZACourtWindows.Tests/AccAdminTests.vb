@@ -29,4 +29,10 @@ Public Class AccAdminTests
             Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM tblCourtTypeFee WHERE FeeID = (SELECT FeeID FROM tblFee WHERE FeeCode = 'COST')")))
         End Using
     End Sub
+
+    ''' <summary>File > ReLog logs back in as the same user: the login screen passes the user's login with the password unchecked.</summary>
+    <Fact>
+    Public Sub AReLogLogsInAsTheSameUserWithoutThePassword()
+        Assert.Equal("admin", CourtGlobal.DataLayer.LoginUser("admin", "************", True, True, False)?.UserLogin)
+    End Sub
 End Class
