@@ -74,8 +74,8 @@ Partial Public Class frmMain
         Dim accessibleName As String = CStrFromObj(e.ClickedItem.AccessibleName)
 
         'UserPermissons
-        If Not New String() {"report", "admin"}.Contains(accessibleName.ToLower) AndAlso Not CanAccessMenu(e.ClickedItem.Name) Then
-            ' Report and admin items skip the generic CanAccessMenu check. The cursor is cleared
+        If Not New String() {"report", "admin", "mrocases"}.Contains(accessibleName.ToLower) AndAlso Not CanAccessMenu(e.ClickedItem.Name) Then
+            ' Report, admin and recent-case items (named by the case, so no right names them) skip the generic CanAccessMenu check. The cursor is cleared
             ' before the modal message so it does not stay busy.
             Application.UseWaitCursor = False
             MsgBox("Your role (" & Globals.Roles(CurrentUser.RoleID).RoleName & ") does not have the rights to use the Menu item " & e.ClickedItem.Text & ".", MsgBoxStyle.Exclamation, "Action Not Allowed")

@@ -351,6 +351,8 @@ Partial Public Class frmMain
             MruHost.AccessibleName = "MROCases"
             MruHost.Tag = o.CaseID
             MruHost.Padding = New Padding(0)
+            ' Mono's PerformClick of a hosted control raises only its Click, not the menu's DropDownItemClicked
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler MruHost.Click, Sub(s, a) utmMain_ToolClick(s, New ToolStripItemClickedEventArgs(CType(s, ToolStripItem)))
             dblLabel.ToolStripHost = MruHost
             If CourtGlobal.Globals.Settings.MuniSystem Then
                 ' This replaces the first line set above, so the first line shows the file
