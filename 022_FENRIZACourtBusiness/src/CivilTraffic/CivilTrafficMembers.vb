@@ -93,7 +93,6 @@ Namespace FENRIZA.Court.Business
             If pCharge Is Nothing Then
                 pCharge = CreateNew()
                 pCharge.InitialSequenceNumber = Count
-                pCharge.ChargeCount = Count
                 Return pCharge
             End If
             Add(pCharge)
