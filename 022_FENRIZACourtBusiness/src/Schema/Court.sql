@@ -5254,9 +5254,9 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupValue
 GO
 -- What the party screens of the main program (010) need: the Admin menu's Parties item (frmMain opens
 -- the party search for maintenance and merging on a tblQuery row of type Admin keyed Parties), and the
--- party search's query (frmSearchParty adds its WHERE part from the fields filled, on the aliases p and pn).
+-- party search's query (frmSearchParty and 013's bPartySearch add their WHERE part from the fields filled, on the aliases p and pn; 013 reads PIN, Name Type, Address, Phone and Type).
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, AccessRightName, QueryText) VALUES (1, 'Parties', 'Parties', 'Admin', '', ''),
-    (1, '', 'GeneralPartySearch', 'PartySearch', '', 'SELECT TOP (500) pn.LastOrBusinessName AS [Last/Business], pn.FirstName AS [First], pn.MiddleName AS [Middle], p.DOB, p.Gender, p.DriversLicenseNumber AS [DL#], p.DriversLicenseState AS [DL State], p.SSN, p.PartyCode AS [Party Code], p.UserLogin AS [Login], p.PartyID FROM tblParty p INNER JOIN tblPartyName pn ON p.PartyID = pn.PartyID')
+    (1, '', 'GeneralPartySearch', 'PartySearch', '', 'SELECT TOP (500) p.PartyID AS PIN, pn.LastOrBusinessName AS [Last/Business], pn.FirstName AS [First], pn.MiddleName AS [Middle], l.Description AS [Name Type], p.DOB, p.Gender, p.DriversLicenseNumber AS [DL#], p.DriversLicenseState AS [DL State], p.SSN, pa.Address1 + '', '' + pa.City AS Address, ISNULL(pp.PhoneNumber, '''') AS Phone, p.PrimaryPartyType AS Type, p.PartyCode AS [Party Code], p.UserLogin AS [Login], p.PartyID FROM tblParty p INNER JOIN tblPartyName pn ON p.PartyID = pn.PartyID LEFT OUTER JOIN tblPartyPhone pp ON p.PartyID = pp.PartyID AND pp.PhoneType = ''PRIMARY'' LEFT OUTER JOIN tblPartyAddress pa ON p.PartyID = pa.PartyID LEFT OUTER JOIN tblLookup l ON pn.PartyNameType = l.Code AND l.LookupGroup = ''PartyNameType''')
 GO
 -- The question grids' templates: the party editor's Party Information (ucPartyInfoGrid: key the party's type,
 -- here DEF, or PartyDefault for a party with none) and the simple new case screen's case questions (ucNewCaseQAGrid, key
