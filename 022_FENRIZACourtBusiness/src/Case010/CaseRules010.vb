@@ -597,29 +597,7 @@ Namespace FENRIZA.Court.Business
                 lCopy.CasePartyType = lType
             Next
             pTarget.CaseParties.Save()
-            If Consolidating Then
-                Dim lChargeMap As New Dictionary(Of Integer, Integer)
-                For Each lCharge As cCaseCharge In CaseCharges.Where(Function(c) ConsolidationCaseChargeIDs.Contains(c.ID)).ToList
-                    Dim lCopy As cCaseCharge = pTarget.CaseCharges.CreateNew
-                    lCharge.CopyTo(lCopy, "CaseChargeID", "CaseID")
-                    lCopy.CaseID = pTarget.CaseID
-                    lCopy.Save()
-                    lChargeMap(lCharge.CaseChargeID) = lCopy.CaseChargeID
-                Next
-                For Each lBond As cCaseBond In CaseBonds.Where(Function(b) ConsolidationCaseBondIDs.Contains(b.ID)).ToList
-                    Dim lCopy As cCaseBond = pTarget.CaseBonds.CreateNew
-                    lBond.CopyTo(lCopy, "CaseBondID", "CaseID")
-                    lCopy.CaseID = pTarget.CaseID
-                    If lChargeMap.ContainsKey(lBond.CaseChargeID) Then lCopy.CaseChargeID = lChargeMap(lBond.CaseChargeID)
-                Next
-                pTarget.CaseBonds.Save()
-                For Each lWarrant As cCaseProcessAction In CaseProcessActions.Where(Function(w) ConsolidationCaseProcessActionIDs.Contains(w.ID)).ToList
-                    Dim lCopy As cCaseProcessAction = pTarget.CaseProcessActions.CreateNew
-                    lWarrant.CopyTo(lCopy, "CaseProcessActionID", "CaseID")
-                    lCopy.CaseID = pTarget.CaseID
-                Next
-                pTarget.CaseProcessActions.Save()
-            End If
+            If Consolidating Then CopyChargesBondsWarrantsTo(pTarget, ConsolidationCaseChargeIDs, ConsolidationCaseBondIDs, ConsolidationCaseProcessActionIDs)
             ConsolidatedToCaseID = pTarget.CaseID
             If Not IsClosed Then CaseCloseDate = lNow
             Save()
@@ -651,14 +629,7 @@ Namespace FENRIZA.Court.Business
                 .CaseSequenceNumber = pSequenceNumber, .CaseOpenYear = pCaseOpenYear, .CaseStatus = CaseStatus, .DivisionID = DivisionID, .AgencyID = AgencyID, .FirstDefendantID = FirstDefendantID, .FirstPlaintiffID = FirstPlaintiffID}
             lNew.EnableAutoDocket = Not pSuppressAutoDockets
             lNew.CreateNewCase()
-            Dim lChargeMap As New Dictionary(Of Integer, Integer)
-            For Each lCharge As cCaseCharge In CaseCharges.Where(Function(c) pCharges.Contains(c.CaseChargeID))
-                Dim lCopy As cCaseCharge = lNew.CaseCharges.CreateNew
-                lCharge.CopyTo(lCopy, "CaseChargeID", "CaseID")
-                lCopy.CaseID = lNew.CaseID
-                lCopy.Save()
-                lChargeMap(lCharge.CaseChargeID) = lCopy.CaseChargeID
-            Next
+            CopyChargesBondsWarrantsTo(lNew, pCharges, pBonds, pWarrants)
             For Each lParty As cCaseParty In CaseParties.Where(Function(p) pParties.Contains(p.CasePartyID))
                 Dim lCopy As cCaseParty = lNew.CaseParties.CreateNew
                 lParty.CopyTo(lCopy, "CasePartyID", "CaseID", "ParentCasePartyID")
@@ -666,23 +637,35 @@ Namespace FENRIZA.Court.Business
                 If pCasePartyTypeMapping IsNot Nothing AndAlso pCasePartyTypeMapping.ContainsKey(lParty.CasePartyType) Then lCopy.CasePartyType = pCasePartyTypeMapping(lParty.CasePartyType)
             Next
             lNew.CaseParties.Save()
-            For Each lBond As cCaseBond In CaseBonds.Where(Function(b) pBonds.Contains(b.CaseBondID))
-                Dim lCopy As cCaseBond = lNew.CaseBonds.CreateNew
-                lBond.CopyTo(lCopy, "CaseBondID", "CaseID")
-                lCopy.CaseID = lNew.CaseID
-                If lChargeMap.ContainsKey(lBond.CaseChargeID) Then lCopy.CaseChargeID = lChargeMap(lBond.CaseChargeID)
-            Next
-            lNew.CaseBonds.Save()
-            For Each lWarrant As cCaseProcessAction In CaseProcessActions.Where(Function(w) pWarrants.Contains(w.CaseProcessActionID))
-                Dim lCopy As cCaseProcessAction = lNew.CaseProcessActions.CreateNew
-                lWarrant.CopyTo(lCopy, "CaseProcessActionID", "CaseID")
-                lCopy.CaseID = lNew.CaseID
-            Next
-            lNew.CaseProcessActions.Save()
             CopyDockets(pDockets, New List(Of cCase) From {lNew})
             lNew.CreateRelatedCaseRecord(CaseID, "Copied From")
             Return lNew
         End Function
+
+        ''' <summary>Copies the charges, bonds (linked to the copied charges) and warrants of these IDs to pTarget.</summary>
+        Private Sub CopyChargesBondsWarrantsTo(ByVal pTarget As cCase, ByVal pCharges As List(Of Integer), ByVal pBonds As List(Of Integer), ByVal pWarrants As List(Of Integer))
+            Dim lChargeMap As New Dictionary(Of Integer, Integer)
+            For Each lCharge As cCaseCharge In CaseCharges.Where(Function(c) pCharges.Contains(c.CaseChargeID)).ToList
+                Dim lCopy As cCaseCharge = pTarget.CaseCharges.CreateNew
+                lCharge.CopyTo(lCopy, "CaseChargeID", "CaseID")
+                lCopy.CaseID = pTarget.CaseID
+                lCopy.Save()
+                lChargeMap(lCharge.CaseChargeID) = lCopy.CaseChargeID
+            Next
+            For Each lBond As cCaseBond In CaseBonds.Where(Function(b) pBonds.Contains(b.CaseBondID)).ToList
+                Dim lCopy As cCaseBond = pTarget.CaseBonds.CreateNew
+                lBond.CopyTo(lCopy, "CaseBondID", "CaseID")
+                lCopy.CaseID = pTarget.CaseID
+                If lChargeMap.ContainsKey(lBond.CaseChargeID) Then lCopy.CaseChargeID = lChargeMap(lBond.CaseChargeID)
+            Next
+            pTarget.CaseBonds.Save()
+            For Each lWarrant As cCaseProcessAction In CaseProcessActions.Where(Function(w) pWarrants.Contains(w.CaseProcessActionID)).ToList
+                Dim lCopy As cCaseProcessAction = pTarget.CaseProcessActions.CreateNew
+                lWarrant.CopyTo(lCopy, "CaseProcessActionID", "CaseID")
+                lCopy.CaseID = pTarget.CaseID
+            Next
+            pTarget.CaseProcessActions.Save()
+        End Sub
 
         ''' <summary>
         ''' Transfers the case: a copy in the new court type (with the chosen charges and dockets,

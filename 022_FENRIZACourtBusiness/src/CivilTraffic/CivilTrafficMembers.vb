@@ -89,6 +89,13 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseCharges
 
+        ''' <summary>A new charge, added to the collection and numbered last (ChargeCount).</summary>
+        Public Overrides Function CreateNew() As cCaseCharge
+            Dim lCharge As cCaseCharge = MyBase.CreateNew()
+            lCharge.ChargeCount = Count
+            Return lCharge
+        End Function
+
         Public Function AddCharge(ByVal pCharge As cCaseCharge) As cCaseCharge
             If pCharge Is Nothing Then
                 pCharge = CreateNew()
