@@ -30,9 +30,7 @@ Public Class AccScanRepTests
                 lTimer.Dispose()
             End Try
             Assert.Same(lDocket, lBatch.CaseDockets(lDocket.CaseDocketID))
-            Dim lCmd = CourtGlobal.Database.GetCommand("SELECT CaseID FROM tblCaseDocket WHERE CaseDocketID = @ID")
-            lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lDocket.CaseDocketID))
-            Assert.Equal(lCase.CaseID, CInt(CourtGlobal.Database.ExecuteScalar(lCmd)))
+            Assert.Equal(lCase.CaseID, CInt(ExportsTests.Scalar("SELECT CaseID FROM tblCaseDocket WHERE CaseDocketID = @ID", "@ID", lDocket.CaseDocketID)))
         End Using
     End Sub
 
