@@ -82,6 +82,17 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>A fee's disbursement rows show the codes of the fee's own disbursements, each found by its ID.</summary>
+    <Fact>
+    Public Sub FeeDisbursementsShowTheirFeesDisbursementCodes()
+        Dim lFee As cCaseFee = New cCase(CourtGlobal.Database, CourtGlobal.Globals).CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("COST").FeeID)
+        lFee.CreateDisbursements(Nothing)
+        Using lGrid As New ucCaseFeeDisbursementsGrid(lFee)
+            lGrid.BindData()
+            Assert.Equal("COST", CStr(lGrid.fgFeeDisbursements(1, 2)))
+        End Using
+    End Sub
+
     Private Shared Sub Edit(ByVal pControl As Control, ByVal pGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer, ByVal pValue As Object)
         pGrid(pRow, pCol) = pValue
         pControl.GetType.GetMethod(pGrid.Name & "_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pGrid, New C1.Win.C1FlexGrid.RowColEventArgs(pRow, pCol)})
