@@ -76,6 +76,8 @@ Public Class CaseTabsTests
         Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
         lStored.Load(lCase.CaseID)
         Assert.Equal({120D, 30D}, {lStored.CaseFees.Sum(Function(cf) cf.WaivedAmount), lStored.CaseFees.Sum(Function(cf) cf.AmountOutstanding)})
+        ' Each fee added carries its fee's disbursements (one each, of its whole amount).
+        Assert.Equal({150D, 2}, {lStored.CaseFees.Sum(Function(cf) cf.CaseFeeDisbursements.Sum(Function(d) d.DisburseAmount)), lStored.CaseFees.Sum(Function(cf) cf.CaseFeeDisbursements.Count)})
         Using lHost As New Form With {.Width = 1400, .Height = 900}
             Dim lGrid As ucCaseFeesGrid = Tab(Of ucCaseFeesGrid)(lStored, "ucCaseFeesGrid", lHost)
             Assert.Equal(2, Enumerable.Range(lGrid.fgFees.Rows.Fixed, lGrid.fgFees.Rows.Count - lGrid.fgFees.Rows.Fixed).Count(Function(r) TypeOf lGrid.fgFees.Rows(r).UserData Is cCaseFee))

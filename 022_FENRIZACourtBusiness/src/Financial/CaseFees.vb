@@ -80,7 +80,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' Adds a fee of the global list to the case, not assessed yet: its total is the fee's base
-        ''' amount, all outstanding, on the charge when one is given.
+        ''' amount, all outstanding, on the charge when one is given, with the fee's disbursements.
         ''' </summary>
         Public Function AddCaseFee(ByVal pFeeID As Integer, Optional ByVal pCaseCharge As cCaseCharge = Nothing) As cCaseFee
             Dim lFee As cFee = Nothing
@@ -91,6 +91,7 @@ Namespace FENRIZA.Court.Business
             If pCaseCharge IsNot Nothing Then lCaseFee.CaseChargeID = pCaseCharge.CaseChargeID
             lCaseFee.TotalFee = If(lFee Is Nothing, 0D, lFee.FeeBaseAmount)
             lCaseFee.Recalculate()
+            lCaseFee.CreateDisbursements(lFee)
             Add(lCaseFee)
             Return lCaseFee
         End Function
