@@ -7,3 +7,7 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblPartyAddress', 'AddressType', 'tblLookup', 'AddressType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblPartyAddress', 'Country', 'tblLookup', 'Country', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
 GO
+-- An assessed fee needs its effective date (the Fees tab refuses one without it), so the seeded
+-- cases' fees take their creation date.
+UPDATE tblCaseFee SET EffectiveDate = CreateDate WHERE Assessed = 1 AND EffectiveDate IS NULL
+GO
