@@ -468,7 +468,7 @@ Partial Public Class frmNewCaseSimple
 
 		' The arrest name is set only when the first defendant has exactly one name. Otherwise
 		' it is left unchanged.
-		If Me._case.CaseParties.GetDefendant(1).Party Is Nothing = False _
+		If Me._case.CaseParties.GetDefendant(1) IsNot Nothing AndAlso Me._case.CaseParties.GetDefendant(1).Party Is Nothing = False _
 		AndAlso Me._case.CaseParties.GetDefendant(1).Party.PartyNames.Count = 1 Then
 			cse.ArrestPartyNameID = Me._case.CaseParties.GetDefendant(1).Party.PartyNames.Items(0).PartyNameID
 		End If

@@ -12,10 +12,10 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>The queue the batch is in: the latest one not complete; Nothing when none is open.</summary>
+        ''' <summary>The queue the batch is in: the latest one not complete, else (all complete, or finalized) the last one; Nothing before its first queue.</summary>
         Public ReadOnly Property ActiveQueue As cScanBatchQueue
             Get
-                Return ScanBatchQueues.Where(Function(q) q.CompleteDate = Date.MinValue).OrderByDescending(Function(q) q.StartDate).ThenByDescending(Function(q) q.ScanBatchQueueID).FirstOrDefault
+                Return ScanBatchQueues.OrderBy(Function(q) q.CompleteDate <> Date.MinValue).ThenByDescending(Function(q) q.StartDate).ThenByDescending(Function(q) q.ScanBatchQueueID).FirstOrDefault
             End Get
         End Property
 
@@ -28,10 +28,10 @@ Namespace FENRIZA.Court.Business
             Return lQueue
         End Function
 
-        ''' <summary>Completes the active queue at pDate and stores the batch.</summary>
+        ''' <summary>Completes the active queue at pDate and stores the batch (a queue completed already stays as it is).</summary>
         Public Sub CompleteActiveQueue(ByVal pDate As Date)
             Dim lQueue As cScanBatchQueue = ActiveQueue
-            If lQueue Is Nothing Then Exit Sub
+            If lQueue Is Nothing OrElse lQueue.CompleteDate <> Date.MinValue Then Exit Sub
             lQueue.CompleteDate = pDate
             lQueue.CompleteByUserID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
             Save()

@@ -72,6 +72,18 @@ Public Class NewCaseTests
     End Sub
 
     <Fact>
+    Public Sub SimpleNewCaseTakesAChargeTypedBeforeItsDefendant()
+        Using lForm As New frmNewCaseSimple(False, 0)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.CaseFile.CourtTypeID = CourtGlobal.Globals.CourtTypes.First(Function(t) t.CourtTypeCode = "CT").CourtTypeID
+            lForm.fgCaseCharges(1, 1) = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "DUI").StatuteID
+            Run(lForm, "fgCaseCharges_AfterEdit", lForm.fgCaseCharges, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1))
+            Assert.Equal("DUI", Assert.Single(lForm.CaseFile.CaseCharges).InitialStatute.UserDefinedCode)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PendingCaseSavedAsPending()
         Using lForm As frmNewCase = OpenNewCase(True)
             Assert.True(CBool(Run(lForm, "FinishCase")))

@@ -80,6 +80,26 @@ Public Class ScanningTests
     End Sub
 
     <Fact>
+    Public Sub AFinalizedBatchOpensFromTheMonitorInItsLastQueue()
+        Using lScan As New frmScanBatch
+            Dim lID As Integer = ScanNewBatch(lScan).ScanBatchID
+            lScan.GetType.GetMethod("FinalizeBatch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, Nothing)
+            Using lMonitor As New frmBatchScanMonitor
+                Dim lOpened As cScanBatch = Nothing
+                AddHandler lMonitor.ShowBatchDetails, Sub(s, e) lOpened = CType(s, cScanBatch)
+                lMonitor.chkShowComplete.Checked = True
+                lMonitor.cboBatchType.SelectedItem = "GEN"
+                lMonitor.cboQueueType.SelectedItem = "SCAN"
+                lMonitor.fg.Row = Enumerable.Range(1, lMonitor.fg.Rows.Count - 1).First(Function(r) CInt(lMonitor.fg(r, 0)) = lID)
+                lMonitor.utmMain.Tools("openbatch").PerformClick()
+                lScan.ScanBatch = lOpened
+                Assert.EndsWith("Queue: SCAN", lScan.btnBatchInfo.Text)
+                Assert.Equal(4, lScan.fg.Rows.Count)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewBatchRefusedWithoutABatchType()
         Using lDialog As New frmScanBatchDate(0)
             lDialog.Show()
