@@ -137,14 +137,18 @@ Partial Public Class frmScanBatch
         If CaseDocket Is Nothing Then Exit Sub
         ' Saved before CurrentDocument is reassigned below.
         Dim PageSequence As Integer = CurrentDocument.PageSequence
-        ' AndAlso binds tighter than OrElse, so the viewer is reloaded in three cases: it is empty
-        ' while the docket has pages, it has pages while the docket has none, or it holds a null
-        ' document while _allowShowDocumentInViewer is set.
+        ' AndAlso binds tighter than OrElse, so the viewer is reloaded when it is empty while the
+        ' docket has pages, it has pages while the docket has none, it holds a null document while
+        ' _allowShowDocumentInViewer is set, or it holds another docket's pages; it then shows the
+        ' row's page.
         If (Viewer.Documents Is Nothing OrElse Viewer.Documents.Count() = 0) AndAlso CaseDocket.Documents(0) IsNot Nothing OrElse _
             (Viewer.Documents IsNot Nothing AndAlso Viewer.Documents.Count() > 0 AndAlso CaseDocket.Documents(0) Is Nothing) OrElse _
-            (Viewer.Documents.Any(Function(d) d Is Nothing AndAlso _allowShowDocumentInViewer) AndAlso _allowShowDocumentInViewer) Then
+            (Viewer.Documents.Any(Function(d) d Is Nothing AndAlso _allowShowDocumentInViewer) AndAlso _allowShowDocumentInViewer) OrElse _
+            Viewer.Documents IsNot CaseDocket.Documents(0) Then
             Viewer.SetDocumentsNoAction(CaseDocket.Documents(0))
-            Viewer.PageNumber = PageSequence
+            Viewer.SetPageNumber(PageSequence)
+        ElseIf Viewer.PageNumber <> PageSequence Then
+            Viewer.SetPageNumber(PageSequence)
         End If
         If _allowShowDocumentInViewer Then
             ' CurrentDocument is re-resolved by page sequence against the docket's own page list.

@@ -100,6 +100,18 @@ Public Class ScanningTests
     End Sub
 
     <Fact>
+    Public Sub DeletePageTakesThePageOfTheSelectedRow()
+        Using lScan As New frmScanBatch
+            Dim lDocket As cCaseDocket = ScanNewBatch(lScan).CaseDockets.Items.Last
+            Dim lSecond As Integer = lDocket.Documents.First(Function(d) d.PageSequence = 2).DocumentID
+            lScan.fg.Row = 2
+            Dim lClick As Action = Sub() lScan.GetType.GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lScan.utmMain, New ToolStripItemClickedEventArgs(lScan.btnDeletePage)})
+            Assert.Equal({"Confirm Delete Page.: Are you sure you wish to delete this page?"}, CourtFixture.MessagesOf(lClick, DialogResult.Yes))
+            Assert.Equal(0, Scalar("SELECT COUNT(*) FROM tblDocument WHERE DocumentID = @ID", lSecond))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewBatchRefusedWithoutABatchType()
         Using lDialog As New frmScanBatchDate(0)
             lDialog.Show()
