@@ -505,7 +505,8 @@ Partial Public Class frmNewCaseSimple
     Protected Function FinishAndAdd() As Boolean
         ' A new blank case is started only when finishing succeeded and the form will not close by
         ' itself.
-        If Me.FinishCase AndAlso Not Me.chkAutoClose.Checked Then
+        FinishAndAdd = Me.FinishCase
+        If FinishAndAdd AndAlso Not Me.chkAutoClose.Checked Then
             Me.StartNewCase()
         End If
     End Function

@@ -51,10 +51,10 @@ Partial Public Class frmNewCaseSimple
 
 	Private Sub btnFinishAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFinishAdd.Click
 		If AllRequiredPartyTypesPresent() = True Then
-			Me.FinishAndAdd()
+			Dim lCreated As Boolean = Me.FinishAndAdd()
 			Me.pittCourtType.Enabled = True
 
-			If Me.chkAutoClose.Checked Then
+			If lCreated AndAlso Me.chkAutoClose.Checked Then
 				' The flag is set before Close, so it is already True while the form closes.
 				_FinishedOrCanceled = True
 				Me.Close()

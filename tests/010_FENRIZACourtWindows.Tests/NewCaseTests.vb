@@ -84,6 +84,16 @@ Public Class NewCaseTests
     End Sub
 
     <Fact>
+    Public Sub SimpleNewCaseRefusedWithoutACourtTypeStaysOpen()
+        Using lForm As New frmNewCaseSimple(False, 0)
+            lForm.Show()
+            Application.DoEvents()
+            Assert.Equal({"Create Case Canceled: You must select a court type before creating a case."}, CourtFixture.MessagesOf(AddressOf lForm.btnFinishAdd.PerformClick))
+            Assert.False(lForm.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PendingCaseSavedAsPending()
         Using lForm As frmNewCase = OpenNewCase(True)
             Assert.True(CBool(Run(lForm, "FinishCase")))
