@@ -173,13 +173,13 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>
-        ''' Finds the case of a number typed in parts (sequence, year, court type, and case type when
-        ''' above 0) into pCaseID; False when there is none (a sequence below 1 names none).
+        ''' Finds the case of a number typed in parts (year, sequence, court type, and case type when
+        ''' above 0) into pCaseID; False when there is none (a year below 1 names none).
         ''' </summary>
-        Public Shared Function CaseIDByCaseNumber(ByVal pSequence As Integer, ByVal pYear As String, ByVal pCourtTypeID As Integer, ByVal pCaseTypeID As Integer, ByRef pCaseID As Integer) As Boolean
-            If pSequence < 1 Then Return False
+        Public Shared Function CaseIDByCaseNumber(ByVal pYear As Integer, ByVal pSequence As String, ByVal pCourtTypeID As Integer, ByVal pCaseTypeID As Integer, ByRef pCaseID As Integer) As Boolean
+            If pYear < 1 Then Return False
             pCaseID = CIntFromObj(Scalar(DB(), "SELECT TOP 1 CaseID FROM tblCase WHERE CaseSequenceNumber = @Sequence AND CaseOpenYear = @Year AND CourtTypeID = @CourtTypeID AND (@CaseTypeID <= 0 OR CaseTypeID = @CaseTypeID) ORDER BY CaseID",
-                "@Sequence", pSequence, "@Year", CIntFromObj(pYear), "@CourtTypeID", pCourtTypeID, "@CaseTypeID", pCaseTypeID))
+                "@Sequence", CIntFromObj(pSequence), "@Year", pYear, "@CourtTypeID", pCourtTypeID, "@CaseTypeID", pCaseTypeID))
             Return pCaseID > 0
         End Function
 

@@ -35,6 +35,22 @@ Public Class AccScanRepTests
     End Sub
 
     <Fact>
+    Public Sub ABatchDocketTakesTheCaseKeyedByYearSequenceAndCourtType()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Using lScan As New frmScanBatch
+            Dim lDocket As cCaseDocket = ScanningTests.ScanNewBatch(lScan).CaseDockets.Items.Last
+            Dim lRow As Integer = lScan.fg.Rows.Count - 1
+            lScan.fg.Row = lRow
+            lScan.GetType.GetProperty("CaseDocket", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lScan, lDocket)
+            lScan.fg(lRow, 6) = CStr(lCase.CaseOpenYear)
+            lScan.fg(lRow, 7) = CStr(lCase.CaseSequenceNumber)
+            lScan.fg(lRow, 8) = lCase.CourtType.CourtType
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lScan.GetType.GetMethod("fg_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lScan.fg, New C1.Win.C1FlexGrid.RowColEventArgs(lRow, 9)})))
+            Assert.Equal(lCase.CaseID, CInt(ExportsTests.Scalar("SELECT CaseID FROM tblCaseDocket WHERE CaseDocketID = @ID", "@ID", lDocket.CaseDocketID)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AReportPrintedForEachCaseOfAListKeepsItsCase()
         Dim lJudge As Integer = NewParty("JDG", "Listjudge")
         NewCase("PL-" & lJudge, "OPEN", lJudge, #8/3/2031 9:00:00 AM#, "Arraignment")

@@ -87,9 +87,9 @@ Public Class CaseSearchTests
         Assert.Equal("", cCase.CaseNumberFromCaseID(-1))
         Assert.Equal(0, cCase.CaseIDByCaseNumber("no such case"))
         Dim lFound As Integer
-        Assert.True(cCase.CaseIDByCaseNumber(lCase.CaseSequenceNumber, lCase.CaseOpenYear.ToString, lCase.CourtTypeID, 0, lFound))
+        Assert.True(cCase.CaseIDByCaseNumber(lCase.CaseOpenYear, lCase.CaseSequenceNumber.ToString, lCase.CourtTypeID, 0, lFound))
         Assert.Equal(lCase.CaseID, lFound)
-        Assert.False(cCase.CaseIDByCaseNumber(0, lCase.CaseOpenYear.ToString, lCase.CourtTypeID, 0, lFound))
+        Assert.False(cCase.CaseIDByCaseNumber(0, lCase.CaseSequenceNumber.ToString, lCase.CourtTypeID, 0, lFound))
     End Sub
 
     <Fact>
