@@ -51,10 +51,10 @@ Partial Public Class frmNewCaseSimple
 
 	Private Sub btnFinishAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFinishAdd.Click
 		If AllRequiredPartyTypesPresent() = True Then
-			Me.FinishAndAdd()
+			Dim lCreated As Boolean = Me.FinishAndAdd()
 			Me.pittCourtType.Enabled = True
 
-			If Me.chkAutoClose.Checked Then
+			If lCreated AndAlso Me.chkAutoClose.Checked Then
 				' The flag is set before Close, so it is already True while the form closes.
 				_FinishedOrCanceled = True
 				Me.Close()
@@ -468,7 +468,7 @@ Partial Public Class frmNewCaseSimple
 
 		' The arrest name is set only when the first defendant has exactly one name. Otherwise
 		' it is left unchanged.
-		If Me._case.CaseParties.GetDefendant(1).Party Is Nothing = False _
+		If Me._case.CaseParties.GetDefendant(1) IsNot Nothing AndAlso Me._case.CaseParties.GetDefendant(1).Party Is Nothing = False _
 		AndAlso Me._case.CaseParties.GetDefendant(1).Party.PartyNames.Count = 1 Then
 			cse.ArrestPartyNameID = Me._case.CaseParties.GetDefendant(1).Party.PartyNames.Items(0).PartyNameID
 		End If

@@ -80,6 +80,38 @@ Public Class ScanningTests
     End Sub
 
     <Fact>
+    Public Sub AFinalizedBatchOpensFromTheMonitorInItsLastQueue()
+        Using lScan As New frmScanBatch
+            Dim lID As Integer = ScanNewBatch(lScan).ScanBatchID
+            lScan.GetType.GetMethod("FinalizeBatch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, Nothing)
+            Using lMonitor As New frmBatchScanMonitor
+                Dim lOpened As cScanBatch = Nothing
+                AddHandler lMonitor.ShowBatchDetails, Sub(s, e) lOpened = CType(s, cScanBatch)
+                lMonitor.chkShowComplete.Checked = True
+                lMonitor.cboBatchType.SelectedItem = "GEN"
+                lMonitor.cboQueueType.SelectedItem = "SCAN"
+                lMonitor.fg.Row = Enumerable.Range(1, lMonitor.fg.Rows.Count - 1).First(Function(r) CInt(lMonitor.fg(r, 0)) = lID)
+                lMonitor.utmMain.Tools("openbatch").PerformClick()
+                lScan.ScanBatch = lOpened
+                Assert.EndsWith("Queue: SCAN", lScan.btnBatchInfo.Text)
+                Assert.Equal(4, lScan.fg.Rows.Count)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletePageTakesThePageOfTheSelectedRow()
+        Using lScan As New frmScanBatch
+            Dim lDocket As cCaseDocket = ScanNewBatch(lScan).CaseDockets.Items.Last
+            Dim lSecond As Integer = lDocket.Documents.First(Function(d) d.PageSequence = 2).DocumentID
+            lScan.fg.Row = 2
+            Dim lClick As Action = Sub() lScan.GetType.GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lScan.utmMain, New ToolStripItemClickedEventArgs(lScan.btnDeletePage)})
+            Assert.Equal({"Confirm Delete Page.: Are you sure you wish to delete this page?"}, CourtFixture.MessagesOf(lClick, DialogResult.Yes))
+            Assert.Equal(0, Scalar("SELECT COUNT(*) FROM tblDocument WHERE DocumentID = @ID", lSecond))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewBatchRefusedWithoutABatchType()
         Using lDialog As New frmScanBatchDate(0)
             lDialog.Show()
