@@ -546,7 +546,9 @@ Public Class FENRIZABaseSingleUC
 		End Select
 
 		' Runs for every control, so an unsupported type leaves here with no bindings at all.
-		' For supported types it keeps a repeated call from stacking bindings.
+		' For supported types it keeps a repeated call from stacking bindings. Under Mono a cleared
+		' binding still writes the control's value to its old object on Validating, so it is stopped first.
+		For Each oldBinding As Binding In pcControl.DataBindings : oldBinding.DataSourceUpdateMode = DataSourceUpdateMode.Never : Next
 		pcControl.DataBindings.Clear()
 
 		If sbindingProperty <> "" Then

@@ -170,4 +170,26 @@ Public Class ChecksPlansTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ANewBondsNumberTypedOnTheCaseLeavesTheBondShownBeforeAsItWas()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        Dim lOld As New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = lCase.CaseNumber, .BondAmount = 250}
+        lCase.CaseBonds.Add(lOld)
+        lCase.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CType(CourtGlobal.CreateUserControlByName("ucBondManagement", CType(lCase, FENRIZA.SharedRemoting.FENRIZABaseClassItem)), ucBondManagement)
+            lTab.Dock = DockStyle.Fill
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            Dim lBond As ucCaseBond = CType(Member(lTab, "_ucCaseBond"), ucCaseBond)
+            ' The bond's panel binds its fields on its own timer; here at once.
+            CType(Member(lBond, "FenrizaClassAssigner1"), FENRIZA.DradaNo.FENRIZAClassAssigner).Reset(lBond)
+            Member(lTab, "utmMain_ToolClick", lTab.btnStartNewBond.Owner, New ToolStripItemClickedEventArgs(lTab.btnStartNewBond))
+            Dim lNumber As TextBox = lBond.txtBondNumber
+            lNumber.Text = "B-NEW"
+            CourtFixture.MessagesOf(Sub() Member(lNumber, "OnValidating", New System.ComponentModel.CancelEventArgs))
+        End Using
+        Assert.Equal({lCase.CaseNumber, "B-NEW"}, lCase.CaseBonds.Select(Function(b) b.BondNumber))
+    End Sub
+
 End Class
