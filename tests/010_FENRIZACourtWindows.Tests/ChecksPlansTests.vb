@@ -105,7 +105,10 @@ Public Class ChecksPlansTests
 
     <Fact>
     Public Sub PaymentPlanWithItsScheduleOnACaseThenTheScheduleEdited()
-        Dim lCaseID As Integer = CInt(Scalar("SELECT CaseID FROM tblCase WHERE CaseNumber = '2026-CT-900001'"))
+        Dim lNew As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        lNew.Save()
+        Dim lCaseID As Integer = lNew.CaseID
+        Call New cCaseFee(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCaseID, .FeeID = 1, .Assessed = True, .TotalFee = 600, .AmountOutstanding = 600}.Save()
         Dim lPlanID As Integer
         Dim lManage As frmManagePaymentPlan = Nothing
         Assert.StartsWith("Create Payment Plan?: This case is not in a payment plan.", Assert.Single(CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCaseID), DialogResult.Yes)))
@@ -129,6 +132,10 @@ Public Class ChecksPlansTests
             lPlanID = CType(Member(lManage, "PaymentPlan"), cPaymentPlan).PaymentPlanID
         End Using
         Assert.Equal(lPlanID, CInt(Scalar("SELECT PaymentPlanID FROM tblCaseFee WHERE CaseID = " & lCaseID)))
+        ' The case finds the plan that holds it, as its plan list and the cashier do.
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lCase.Load(lCaseID)
+        Assert.Contains(lCase.PaymentPlans, Function(p) p.PaymentPlanID = lPlanID)
         Assert.Equal(6, CInt(Scalar("SELECT COUNT(*) FROM tblPaymentPlanSchedule WHERE PaymentPlanID = " & lPlanID)))
         Assert.Equal(New Date(2027, 6, 15), CDate(Scalar("SELECT MAX(PaymentDueDate) FROM tblPaymentPlanSchedule WHERE PaymentPlanID = " & lPlanID)).Date)
 

@@ -272,6 +272,11 @@ Namespace FENRIZA.Court.Business
         <ForeignKeyTable("tblPaymentPlan")>
         Public ReadOnly Property PaymentPlans As cPaymentPlans
             Get
+                ' A plan made on the payment plan screen holds its cases in tblPaymentPlanCase.
+                If _PaymentPlans Is Nothing AndAlso Not IsNew Then
+                    _PaymentPlans = New cPaymentPlans(Me)
+                    _PaymentPlans.LoadBySQL("SELECT * FROM tblPaymentPlan WHERE CaseID = @CaseID OR PaymentPlanID IN (SELECT PaymentPlanID FROM tblPaymentPlanCase WHERE CaseID = @CaseID)", _DB.Param("@CaseID", CaseID))
+                End If
                 Return ChildList(_PaymentPlans, Me)
             End Get
         End Property
