@@ -1,4 +1,4 @@
-' What the cashier and the case screen ask of a case's payment plans.
+' What the cashier and the case screen ask of a case's payment plans, and the plan details' agency.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cPaymentPlans
@@ -8,6 +8,21 @@ Namespace FENRIZA.Court.Business
             Get
                 Return GetByID(pPaymentPlanID)
             End Get
+        End Property
+
+    End Class
+
+    Partial Public Class cPaymentPlan
+
+        ''' <summary>The collection agency that the plan was sent to (the plan details bind it).</summary>
+        <DBColumn("int")>
+        Public Overridable Property SentToCollectionAgencyID As Integer
+            Get
+                Return CIntFromObj(GetValue("SentToCollectionAgencyID"))
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("SentToCollectionAgencyID", value)
+            End Set
         End Property
 
     End Class
