@@ -105,7 +105,10 @@ Public Class ChecksPlansTests
 
     <Fact>
     Public Sub PaymentPlanWithItsScheduleOnACaseThenTheScheduleEdited()
-        Dim lCaseID As Integer = CInt(Scalar("SELECT CaseID FROM tblCase WHERE CaseNumber = '2026-CT-900001'"))
+        Dim lNew As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        lNew.Save()
+        Dim lCaseID As Integer = lNew.CaseID
+        Call New cCaseFee(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCaseID, .FeeID = 1, .Assessed = True, .TotalFee = 600, .AmountOutstanding = 600}.Save()
         Dim lPlanID As Integer
         Dim lManage As frmManagePaymentPlan = Nothing
         Assert.StartsWith("Create Payment Plan?: This case is not in a payment plan.", Assert.Single(CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCaseID), DialogResult.Yes)))
@@ -129,6 +132,10 @@ Public Class ChecksPlansTests
             lPlanID = CType(Member(lManage, "PaymentPlan"), cPaymentPlan).PaymentPlanID
         End Using
         Assert.Equal(lPlanID, CInt(Scalar("SELECT PaymentPlanID FROM tblCaseFee WHERE CaseID = " & lCaseID)))
+        ' The case finds the plan that holds it, as its plan list and the cashier do.
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lCase.Load(lCaseID)
+        Assert.Contains(lCase.PaymentPlans, Function(p) p.PaymentPlanID = lPlanID)
         Assert.Equal(6, CInt(Scalar("SELECT COUNT(*) FROM tblPaymentPlanSchedule WHERE PaymentPlanID = " & lPlanID)))
         Assert.Equal(New Date(2027, 6, 15), CDate(Scalar("SELECT MAX(PaymentDueDate) FROM tblPaymentPlanSchedule WHERE PaymentPlanID = " & lPlanID)).Date)
 
@@ -168,6 +175,28 @@ Public Class ChecksPlansTests
             Assert.Equal({"2026-CT-900002", "B-2"}, Assert.Single(lBonds.Items.Cast(Of ListViewItem)).SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(2).Select(Function(i) i.Text))
             Assert.Equal({"Forfeiture Realization: Please select a bond."}, CourtFixture.MessagesOf(Sub() Member(lForfeited, "btnOpenCase").PerformClick()))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ANewBondsNumberTypedOnTheCaseLeavesTheBondShownBeforeAsItWas()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        Dim lOld As New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = lCase.CaseNumber, .BondAmount = 250}
+        lCase.CaseBonds.Add(lOld)
+        lCase.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CType(CourtGlobal.CreateUserControlByName("ucBondManagement", CType(lCase, FENRIZA.SharedRemoting.FENRIZABaseClassItem)), ucBondManagement)
+            lTab.Dock = DockStyle.Fill
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            Dim lBond As ucCaseBond = CType(Member(lTab, "_ucCaseBond"), ucCaseBond)
+            ' The bond's panel binds its fields on its own timer; here at once.
+            CType(Member(lBond, "FenrizaClassAssigner1"), FENRIZA.DradaNo.FENRIZAClassAssigner).Reset(lBond)
+            Member(lTab, "utmMain_ToolClick", lTab.btnStartNewBond.Owner, New ToolStripItemClickedEventArgs(lTab.btnStartNewBond))
+            Dim lNumber As TextBox = lBond.txtBondNumber
+            lNumber.Text = "B-NEW"
+            CourtFixture.MessagesOf(Sub() Member(lNumber, "OnValidating", New System.ComponentModel.CancelEventArgs))
+        End Using
+        Assert.Equal({lCase.CaseNumber, "B-NEW"}, lCase.CaseBonds.Select(Function(b) b.BondNumber))
     End Sub
 
 End Class
