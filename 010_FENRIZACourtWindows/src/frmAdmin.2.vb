@@ -415,6 +415,7 @@ Partial Public Class frmAdmin
 
         ' Set Column Defaults
         SetColumnDefaults2(fg, _dvFieldDefaults)
+        LoadLayout(False)
 
         _bLoading = False
         Application.DoEvents()

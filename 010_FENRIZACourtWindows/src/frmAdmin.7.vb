@@ -81,9 +81,11 @@ Partial Public Class frmAdmin
 
     Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         SaveChanges(bsAdmin)
+        Dim iID As Integer = GetCurrentID()
         If ShowDetail(False, False) Then
             GetData()
             BindGrid()
+            bsAdmin.Position = bsAdmin.Find(GetParentTableIDFieldName(), iID)
         End If
     End Sub
 

@@ -265,8 +265,10 @@ Public Class ucRightsGrid
                         ' gives 0.
                         Dim i1 As Integer = Convert.ToInt32(CBool(fgRights.Rows(e.Row)(1)))
                         _SecurityObject.SetRolePermission(oFENRIZARight.RightID, oFENRIZARight.RoleID, CType(i1, FENRIZARight.PermissionEnum))
+                        oFENRIZARight.RightPermission = CType(i1, FENRIZARight.PermissionEnum)
                     Else
                         _SecurityObject.SetRolePermission(oFENRIZARight.RightID, oFENRIZARight.RoleID, CType(CInt(fgRights.Rows(e.Row)(1)), FENRIZARight.PermissionEnum))
+                        oFENRIZARight.RightPermission = CType(CInt(fgRights.Rows(e.Row)(1)), FENRIZARight.PermissionEnum)
                     End If
                 End If
             End If

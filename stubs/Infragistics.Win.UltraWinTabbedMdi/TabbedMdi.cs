@@ -71,7 +71,8 @@ namespace Infragistics.Win.UltraWinTabbedMdi
     public class MdiTabGroupsCollection : IEnumerable<MdiTabGroup>, IEnumerable
     {
         internal readonly List<MdiTabGroup> List = new List<MdiTabGroup>();
-        public int Count => List.Count;
+        // the one group is kept, but counts only while it has tabs: the vendor's manager drops an empty group
+        public int Count => List.Count(g => g.Tabs.Count > 0);
         public MdiTabGroup this[int index] => List[index];
         public MdiTabGroupEnumerator GetEnumerator() => new MdiTabGroupEnumerator(List);
         IEnumerator<MdiTabGroup> IEnumerable<MdiTabGroup>.GetEnumerator() => List.GetEnumerator();
