@@ -1,7 +1,8 @@
-' Regressions of the Admin menu's screens found in the acceptance sweep (frmAdmin as the Admin menu
-' opens it).
+' Regressions of the Admin and Tools menus' screens found in the acceptance sweep, each through its
+' screen as frmMain opens it (frmAdmin, the party editor's user login, Tools > Refresh Cases).
 Imports System.Windows.Forms
 Imports C1.Win.C1FlexGrid
+Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Windows
 Imports Xunit
 
@@ -28,6 +29,68 @@ Public Class AccAdminTests
             Assert.Equal({False, True}, lShown)
             Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM tblCourtTypeFee WHERE FeeID = (SELECT FeeID FROM tblFee WHERE FeeCode = 'COST')")))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnEditedRowStaysChosenAndAMovedColumnInPlaceWhenTheTableReloads()
+        Scalar("DELETE FROM tblLookup WHERE Code IN ('ZZ1', 'ZZ2'); INSERT INTO tblLookup (LookupGroup, Code, Active) VALUES ('AAGroup', 'ZZ1', 1), ('AAGroup', 'ZZ2', 1)")
+        Using lForm As New frmAdmin("Admin_tblLookup_4")
+            lForm.Show()
+            Application.DoEvents()
+            lForm.fg.Cols.Move(lForm.fg.Cols("Code").Index, 1)
+            GetType(frmAdmin).GetMethod("fg_AfterDragColumn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.fg, Nothing})
+            lForm.bsAdmin.Position = 0
+            Assert.Equal("ZZ1", CStr(CType(lForm.bsAdmin.Current, DataRowView)("Code")))
+            ' The edit moves the row to the end of the table's order.
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              SetField(d, "LookupGroup", "zzzGroup")
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() lForm.btnEdit.PerformClick())
+            Assert.Equal("ZZ1", CStr(CType(lForm.bsAdmin.Current, DataRowView)("Code")))
+            Assert.Equal(1, lForm.fg.Cols("Code").Index)
+            lForm.btnResetLayout.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>Edit User Login on the party editor: the login count shows, an active login needs a role, and OK with one asks for the password.</summary>
+    <Fact>
+    Public Sub AUserLoginWithARoleAndAPasswordGivenOnThePartyEditor()
+        Scalar("UPDATE tblParty SET UserLogin = NULL WHERE UserLogin = 'jdoe'")
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True, .LoginCount = 4}
+        lParty.PartyNames.Add().LastOrBusinessName = "DOE"
+        lParty.Save()
+        Dim lShown As String = Nothing, lRefused As List(Of String) = Nothing
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            WithDialog(Of frmPartyUserInfo)(Sub(d)
+                                                Dim lUser As ucPartyUserInfo = d.pnlUserInfo.Controls.OfType(Of ucPartyUserInfo).Single
+                                                lUser.fenriZaClassAssigner1.Reset(lUser)
+                                                lShown = lUser.lblCountLogin.Text
+                                                lUser.txtLogin.Text = "jdoe" : lUser.chkLoginActive.Checked = True : d.ValidateChildren()
+                                                lRefused = CourtFixture.MessagesOf(AddressOf d.btnOK.PerformClick)
+                                                lUser.pttRole.Value = 1 : d.ValidateChildren()
+                                                WithDialog(Of frmResetPassword)(Sub(p)
+                                                                                    p.txtPassword.Text = "Secret77" : p.txtPasswordConfirm.Text = "Secret77"
+                                                                                    p.OK_Button.PerformClick()
+                                                                                End Sub, AddressOf d.btnOK.PerformClick)
+                                            End Sub, AddressOf lForm.LaunchEditUserLogin)
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Assert.Equal("4", lShown)
+        Assert.Equal({"Invalid Role: You must choose a valid role for an active login user."}, lRefused)
+        Assert.Equal(1, CourtGlobal.DataLayer.LoginUser("jdoe", "Secret77", False, False, False)?.RoleID)
+    End Sub
+
+    ''' <summary>Tools > Refresh Cases with no tab open lets go of the cases kept in memory.</summary>
+    <Fact>
+    Public Sub RefreshCasesWithNoTabOpenLetsGoOfTheOpenCases()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Dim lCase = CaseSearchTests.NewCase()
+        CaseSearchTests.OpenCase(lCase.CaseID)
+        CourtFixture.MessagesOf(Sub() Array.ForEach(lMain.MdiChildren, Sub(f) f.Close()), DialogResult.No)
+        Assert.Empty(CourtFixture.MessagesOf(Sub() GetType(frmMain).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {lMain.mnuTools, New ToolStripItemClickedEventArgs(lMain.btnCloseOpenCases)})))
+        Assert.False(CourtGlobal.Globals.OpenCases.Contains(lCase.CaseID))
     End Sub
 
     ''' <summary>File > ReLog logs back in as the same user: the login screen passes the user's login with the password unchecked.</summary>

@@ -121,6 +121,9 @@ Public Class RolesAndRightsTests
             lGrid(lRow, 1) = FENRIZALib.FENRIZARight.PermissionEnum.Update
             GetType(ucRightsGrid).GetMethod("fgRights_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lRoles.RightsTree, {lGrid, New C1.Win.C1FlexGrid.RowColEventArgs(lRow, 1)})
             Assert.Equal(CInt(FENRIZALib.FENRIZARight.PermissionEnum.Update), CInt(Scalar("SELECT rr.RightPermission FROM tblRoleRight rr JOIN tblRight r ON r.RightID = rr.RightID WHERE r.RightName = 'ViewAuditHistory' AND rr.RoleID = " & lRoleID)))
+            ' Drawn again (as a dialog over it makes Mono do), the grid shows the right as it was set.
+            lRoles.RightsTree.Refresh()
+            Assert.Equal(CInt(FENRIZALib.FENRIZARight.PermissionEnum.Update), CInt(lGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) TypeOf r.UserData Is cRight AndAlso CType(r.UserData, cRight).RightName = "ViewAuditHistory")(1)))
         End Using
     End Sub
 End Class
