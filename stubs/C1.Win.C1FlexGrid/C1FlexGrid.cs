@@ -313,6 +313,9 @@ namespace C1.Win.C1FlexGrid
             if (x != null && x.Check != CheckEnum.None) return x.Check;
             object v = GetData(row, col);
             if (v is bool) return (bool)v ? CheckEnum.Checked : CheckEnum.Unchecked;
+            // a text value ("True") under a Boolean style shows as the vendor's grid converts it
+            bool b;
+            if (v is string && DataTypeOf(row, col) == typeof(bool) && bool.TryParse((string)v, out b)) return b ? CheckEnum.Checked : CheckEnum.Unchecked;
             return CheckEnum.None;
         }
         public void SetCellCheck(int row, int col, CheckEnum check)

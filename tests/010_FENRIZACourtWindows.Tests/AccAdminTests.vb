@@ -1,5 +1,5 @@
 ' Regressions of the Admin and Tools menus' screens found in the acceptance sweep, each through its
-' screen as frmMain opens it (frmAdmin, the party editor's user login, Tools > Refresh Cases).
+' screen as frmMain opens it (frmAdmin with its settings, the party editor's user login, Tools > Refresh Cases).
 Imports System.Windows.Forms
 Imports C1.Win.C1FlexGrid
 Imports FENRIZA.Court.Business
@@ -50,6 +50,24 @@ Public Class AccAdminTests
             Assert.Equal(1, lForm.fg.Cols("Code").Index)
             lForm.btnResetLayout.PerformClick()
         End Using
+    End Sub
+
+    ''' <summary>Admin > Settings: a Boolean setting ticked in the grid, and a setting added with the data type its value is edited in.</summary>
+    <Fact>
+    Public Sub ABooleanSettingTickedAndASettingAddedWithItsDataType()
+        Scalar("DELETE FROM tblSetting WHERE SettingKey IN ('SweepFlag', 'SweepText'); INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('SweepFlag', 'False', 'Boolean')")
+        Using lForm As New frmAdmin("Admin_tblSetting")
+            lForm.Show()
+            Application.DoEvents()
+            Dim lRow As Integer = lForm.fg.FindRow("SweepFlag", lForm.fg.Rows.Fixed, lForm.fg.Cols("SettingKey").Index, False, True, False)
+            lForm.fg.SetCellCheck(lRow, lForm.fg.Cols("SettingValue").Index, CheckEnum.Checked)
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              SetField(d, "SettingKey", "SweepText") : SetField(d, "SettingDataType", "String")
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() lForm.btnAdd.PerformClick())
+        End Using
+        Assert.Equal("True", Scalar("SELECT SettingValue FROM tblSetting WHERE SettingKey = 'SweepFlag'"))
+        Assert.Equal("String", Scalar("SELECT SettingDataType FROM tblSetting WHERE SettingKey = 'SweepText'"))
     End Sub
 
     ''' <summary>Edit User Login on the party editor: the login count shows, an active login needs a role, and OK with one asks for the password.</summary>
