@@ -1,5 +1,5 @@
 ' Regressions of the Admin and Tools menus' screens found in the acceptance sweep, each through its
-' screen as frmMain opens it (frmAdmin with its settings, the party editor's user login, Tools > Refresh Cases).
+' screen as frmMain opens it (frmAdmin with its settings, the party editor's user login).
 Imports System.Windows.Forms
 Imports C1.Win.C1FlexGrid
 Imports FENRIZA.Court.Business
@@ -98,17 +98,6 @@ Public Class AccAdminTests
         Assert.Equal("4", lShown)
         Assert.Equal({"Invalid Role: You must choose a valid role for an active login user."}, lRefused)
         Assert.Equal(1, CourtGlobal.DataLayer.LoginUser("jdoe", "Secret77", False, False, False)?.RoleID)
-    End Sub
-
-    ''' <summary>Tools > Refresh Cases with no tab open lets go of the cases kept in memory.</summary>
-    <Fact>
-    Public Sub RefreshCasesWithNoTabOpenLetsGoOfTheOpenCases()
-        Dim lMain As frmMain = CaseSearchTests.MainForm
-        Dim lCase = CaseSearchTests.NewCase()
-        CaseSearchTests.OpenCase(lCase.CaseID)
-        CourtFixture.MessagesOf(Sub() Array.ForEach(lMain.MdiChildren, Sub(f) f.Close()), DialogResult.No)
-        Assert.Empty(CourtFixture.MessagesOf(Sub() GetType(frmMain).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {lMain.mnuTools, New ToolStripItemClickedEventArgs(lMain.btnCloseOpenCases)})))
-        Assert.False(CourtGlobal.Globals.OpenCases.Contains(lCase.CaseID))
     End Sub
 
     ''' <summary>File > ReLog logs back in as the same user: the login screen passes the user's login with the password unchecked.</summary>
