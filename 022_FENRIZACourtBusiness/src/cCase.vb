@@ -70,6 +70,8 @@ Namespace FENRIZA.Court.Business
         Public Function ScheduleCaseEvent(ByVal pEvent As cEvent) As cCaseEvent
             Dim lCaseEvent As New cCaseEvent(_DB) With {.EventID = pEvent.EventID, .CaseID = CaseID, .CaseStartDateTime = pEvent.StartDateTime, .CaseEventTypeID = pEvent.EventTypeID,
                 .CaseEventTypeCode = If(pEvent.EventType?.EventTypeCode, pEvent.EventTypeCode), .CaseEventTypeDescription = If(pEvent.EventType?.EventTypeDescription, pEvent.EventTypeDescription)}
+            lCaseEvent.EventTypeCode = lCaseEvent.CaseEventTypeCode
+            lCaseEvent.EventTypeDescription = lCaseEvent.CaseEventTypeDescription
             CaseEvents.Add(lCaseEvent)
             Return lCaseEvent
         End Function

@@ -216,4 +216,21 @@ Public Class CalReportsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AHearingAddedOnTheCaseAtItsTimeCarriesItsTypeToTheCalendarAndRefusesNoType()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lGrid As ucCaseEventsGrid = CaseSearchTests.OpenCase(lCase.CaseID).Controls.Find("ucCaseEventsGrid", True).OfType(Of ucCaseEventsGrid).Single
+        Dim lRefused As List(Of String) = Nothing
+        WithDialog(Of frmAddSpecialEvent)(Sub(d)
+                                              lRefused = CourtFixture.MessagesOf(Sub() d.btnOK.PerformClick())
+                                              d.SpecialEventsControl.cboEventType.SelectedValue = 1
+                                              d.SpecialEventsControl.cboCourtRoom.SelectedValue = "CR2"
+                                              d.SpecialEventsControl.dtpEnd.Value = #4/8/2031 10:00:00 AM#
+                                              d.SpecialEventsControl.dtpStart.Value = #4/8/2031 9:30:00 AM#
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() PartiesEventsTests.ToolClick(lGrid, lGrid.btnAddSpecialEvent, "utmMain_ToolClick"))
+        Assert.Equal({"Event Type Missing: You must choose an event type first."}, lRefused)
+        Assert.Equal("Hearing CR2 Hearing", Exec("SELECT e.EventTypeDescription + ' ' + e.CourtRoomCode + ' ' + ce.EventTypeDescription FROM tblCaseEvent ce JOIN tblEvent e ON e.EventID = ce.EventID WHERE ce.CaseID = @p0 AND e.StartDateTime = @p1", lCase.CaseID, #4/8/2031 9:30:00 AM#))
+    End Sub
+
 End Class

@@ -5,7 +5,7 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cBaseEvent
         <DBColumn("int")>
-        Public Property JudgeID As Integer
+        Public Overridable Property JudgeID As Integer
             Get
                 Return CIntFromObj(GetValue("JudgeID"))
             End Get
