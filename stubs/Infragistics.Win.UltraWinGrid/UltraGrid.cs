@@ -547,7 +547,7 @@ namespace Infragistics.Win.UltraWinGrid
                 var i = value.Index;
                 if (i < 0 || i >= View.RowCount) return;
                 var col = View.CurrentCell?.ColumnIndex ?? -1;
-                if (col < 0 || !View.Columns[col].Visible) col = View.Columns.GetFirstColumn(DataGridViewElementStates.Visible)?.Index ?? -1;
+                if (col < 0 || !View.Columns[col].Visible) col = View.Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).OrderBy(c => c.DisplayIndex).FirstOrDefault()?.Index ?? -1; // Mono's GetFirstColumn finds no visible column
                 if (col >= 0 && View.Rows[i].Visible) View.CurrentCell = View.Rows[i].Cells[col];
             }
         }

@@ -205,14 +205,19 @@ Public Class CalReportsTests
     End Sub
 
     <Fact>
-    Public Sub TheDashboardLoadsItsCounts()
+    Public Sub TheDashboardLoadsItsCountsAndRefreshesItsCases()
         NewCase("DB-1", "OPEN")
         NewCase("DB-2", "CLOS")
         Dim lOpen As Integer = CInt(Exec("SELECT COUNT(*) FROM tblCase WHERE CaseStatus <> 'CLOS'"))
         Using lDashboard As New frmDashboard
-            Dim lResult = Assert.Single(CType(lDashboard.pnlBase.Controls.OfType(Of ucDashboard).Single.ugDash.DataSource, List(Of DashboardResult)))
+            lDashboard.Show()
+            Dim lDash As ucDashboard = lDashboard.pnlBase.Controls.OfType(Of ucDashboard).Single
+            Dim lResult = Assert.Single(CType(lDash.ugDash.DataSource, List(Of DashboardResult)))
             Assert.Equal("Open Cases", lResult.Description)
             Assert.Equal(lOpen, lResult.CaseCount)
+            NewCase("DB-3", "OPEN")
+            lDash.RefreshData()
+            Assert.Equal(lOpen + 1, CType(lDash.ugDetails.DataSource, GridItems_Lower).Count)
         End Using
     End Sub
 
