@@ -53,7 +53,7 @@ namespace C1.Win.C1FlexGrid
                 string value = kv.Value;
                 item.Click += (s, e) => SetFilter(col, value);
             }
-            menu.Closed += (s, e) => BeginInvoke((MethodInvoker)menu.Dispose);
+            menu.Closed += (s, e) => { if (IsHandleCreated) BeginInvoke((MethodInvoker)menu.Dispose); else menu.Dispose(); };
             menu.Show(this, new Point(header.Left, header.Bottom));
         }
 

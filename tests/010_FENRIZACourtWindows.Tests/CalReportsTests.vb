@@ -238,4 +238,33 @@ Public Class CalReportsTests
         Assert.Equal("Hearing CR2 Hearing", Exec("SELECT e.EventTypeDescription + ' ' + e.CourtRoomCode + ' ' + ce.EventTypeDescription FROM tblCaseEvent ce JOIN tblEvent e ON e.EventID = ce.EventID WHERE ce.CaseID = @p0 AND e.StartDateTime = @p1", lCase.CaseID, #4/8/2031 9:30:00 AM#))
     End Sub
 
+    <Fact>
+    Public Sub ACaseAddedToTheCourtDocketIsScheduledAtTheHearingAndRemovedAgain()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(14))
+        Dim lOnDocket As cCase = CaseSearchTests.NewCase()
+        lOnDocket.ScheduleCaseEvent(lEvent)
+        lOnDocket.CaseEvents.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        WithDialog(Of frmSearchCase)(Sub(s)
+                                         s.txtYear.Text = CStr(lCase.CaseOpenYear)
+                                         s.txtSequence.Text = CStr(lCase.CaseSequenceNumber)
+                                         s.btnSearch.PerformClick()
+                                         Dim lUntil As Date = Date.Now.AddSeconds(20)
+                                         Do Until Not s.Visible OrElse s.btnSearch.Enabled OrElse Date.Now > lUntil
+                                             Application.DoEvents()
+                                         Loop
+                                         If s.Visible Then s.ug.Rows(0).Selected = True : s.btnAddToList.PerformClick() : s.btnDone.PerformClick()
+                                     End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnAddCase, "ToolStrip_ItemClicked"))
+        Const lScheduled As String = "SELECT CaseEventTypeDescription FROM tblCaseEvent WHERE CaseID = @p0 AND EventID = @p1 AND CaseStartDateTime = @p2"
+        Assert.Equal("Hearing", Exec(lScheduled, lCase.CaseID, lEvent.EventID, lEvent.StartDateTime))
+        Dim lRow = lDocket.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) CStr(r("CaseNumber")) = lCase.CaseNumber)
+
+        lRow.Selected = True
+        CourtFixture.MessagesOf(Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnRemoveCase, "ToolStrip_ItemClicked"), DialogResult.Yes)
+        Assert.Null(Exec(lScheduled, lCase.CaseID, lEvent.EventID, lEvent.StartDateTime))
+    End Sub
+
 End Class

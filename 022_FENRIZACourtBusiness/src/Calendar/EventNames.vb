@@ -32,4 +32,24 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cCaseEvent
+
+        ''' <summary>A case event put on an event with no start of its own takes the event's start and type, as ScheduleCaseEvent gives them.</summary>
+        Public Overrides Property EventID As Integer
+            Get
+                Return MyBase.EventID
+            End Get
+            Set(ByVal value As Integer)
+                MyBase.EventID = value
+                If CaseStartDateTime <> Date.MinValue OrElse value <= 0 OrElse _DB Is Nothing OrElse ParentEvent Is Nothing Then Exit Property
+                CaseStartDateTime = ParentEvent.StartDateTime
+                CaseEventTypeCode = ParentEvent.EventTypeCode
+                CaseEventTypeDescription = ParentEvent.EventTypeDescription
+                EventTypeCode = CaseEventTypeCode
+                EventTypeDescription = CaseEventTypeDescription
+            End Set
+        End Property
+
+    End Class
+
 End Namespace
