@@ -51,8 +51,7 @@ Public Class frmExceptionMessage
     Private Sub frmExceptionMessage_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim rectangle As New Rectangle(255, 24, 123, 123)
 
-        Using gr As Graphics = e.Graphics
-            gr.DrawImage(_bgImage, rectangle)
-        End Using
+        Dim gr As Graphics = e.Graphics
+        gr.DrawImage(_bgImage, rectangle)
     End Sub
 End Class
