@@ -267,4 +267,19 @@ Public Class CalReportsTests
         Assert.Null(Exec(lScheduled, lCase.CaseID, lEvent.EventID, lEvent.StartDateTime))
     End Sub
 
+    <Fact>
+    Public Sub AHearingsTimeChangedOnTheCaseIsMovedOnceConfirmed()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.ScheduleCaseEvent(PartiesEventsTests.NewEvent(#10/6/2031 9:00:00 AM#))
+        lCase.CaseEvents.Save()
+        Dim lGrid As ucCaseEventsGrid = CaseSearchTests.OpenCase(lCase.CaseID).Controls.Find("ucCaseEventsGrid", True).OfType(Of ucCaseEventsGrid).Single
+        Dim lAfterEdit = Sub() GetType(ucCaseEventsGrid).GetMethod("fgCaseEvents_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid.fgCaseEvents, New C1.Win.C1FlexGrid.RowColEventArgs(1, 5)})
+        lGrid.fgCaseEvents.Row = 1
+        For Each lAnswer In {DialogResult.No, DialogResult.Yes}
+            lGrid.fgCaseEvents(1, 5) = "3:30 PM"
+            Assert.Equal({"Confirm Time Change: Change Case Event Date/Time to: " & #10/6/2031 3:30:00 PM#.ToString}, CourtFixture.MessagesOf(lAfterEdit, lAnswer))
+            Assert.Equal(If(lAnswer = DialogResult.Yes, #10/6/2031 3:30:00 PM#, #10/6/2031 9:00:00 AM#), CDate(Exec("SELECT CaseStartDateTime FROM tblCaseEvent WHERE CaseID = @p0", lCase.CaseID)))
+        Next
+    End Sub
+
 End Class
