@@ -24,7 +24,7 @@ Public Class ucAddSpecialEvent
         _loading = False
     End Sub
 
-    ''' <summary>Only the event types of this court type are offered; 0 offers every active type.</summary>
+    ''' <summary>Only the event types of this court type are offered; 0, or a court type with none, offers every active type.</summary>
     Public Property DisplayForCourtTypeID As Integer
         Get
             Return _courtTypeID
@@ -32,6 +32,7 @@ Public Class ucAddSpecialEvent
         Set(value As Integer)
             _courtTypeID = value
             Dim ids As List(Of Integer) = If(value > 0, CourtGlobal.Globals.CourtTypes.GetByID(value).EventTypes, Nothing)
+            If ids IsNot Nothing AndAlso ids.Count = 0 Then ids = Nothing
             Dim wasLoading As Boolean = _loading
             _loading = True
             cboEventType.DataSource = CourtGlobal.Globals.EventTypes.Where(Function(t) t.Active AndAlso (ids Is Nothing OrElse ids.Contains(t.EventTypeID))).OrderBy(Function(t) t.EventTypeDescription).ToList
