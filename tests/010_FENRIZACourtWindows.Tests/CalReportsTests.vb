@@ -205,15 +205,81 @@ Public Class CalReportsTests
     End Sub
 
     <Fact>
-    Public Sub TheDashboardLoadsItsCounts()
+    Public Sub TheDashboardLoadsItsCountsAndRefreshesItsCases()
         NewCase("DB-1", "OPEN")
         NewCase("DB-2", "CLOS")
         Dim lOpen As Integer = CInt(Exec("SELECT COUNT(*) FROM tblCase WHERE CaseStatus <> 'CLOS'"))
         Using lDashboard As New frmDashboard
-            Dim lResult = Assert.Single(CType(lDashboard.pnlBase.Controls.OfType(Of ucDashboard).Single.ugDash.DataSource, List(Of DashboardResult)))
+            lDashboard.Show()
+            Dim lDash As ucDashboard = lDashboard.pnlBase.Controls.OfType(Of ucDashboard).Single
+            Dim lResult = Assert.Single(CType(lDash.ugDash.DataSource, List(Of DashboardResult)))
             Assert.Equal("Open Cases", lResult.Description)
             Assert.Equal(lOpen, lResult.CaseCount)
+            NewCase("DB-3", "OPEN")
+            lDash.RefreshData()
+            Assert.Equal(lOpen + 1, CType(lDash.ugDetails.DataSource, GridItems_Lower).Count)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AHearingAddedOnTheCaseAtItsTimeCarriesItsTypeToTheCalendarAndRefusesNoType()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lGrid As ucCaseEventsGrid = CaseSearchTests.OpenCase(lCase.CaseID).Controls.Find("ucCaseEventsGrid", True).OfType(Of ucCaseEventsGrid).Single
+        Dim lRefused As List(Of String) = Nothing
+        WithDialog(Of frmAddSpecialEvent)(Sub(d)
+                                              lRefused = CourtFixture.MessagesOf(Sub() d.btnOK.PerformClick())
+                                              d.SpecialEventsControl.cboEventType.SelectedValue = 1
+                                              d.SpecialEventsControl.cboCourtRoom.SelectedValue = "CR2"
+                                              d.SpecialEventsControl.dtpEnd.Value = #4/8/2031 10:00:00 AM#
+                                              d.SpecialEventsControl.dtpStart.Value = #4/8/2031 9:30:00 AM#
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() PartiesEventsTests.ToolClick(lGrid, lGrid.btnAddSpecialEvent, "utmMain_ToolClick"))
+        Assert.Equal({"Event Type Missing: You must choose an event type first."}, lRefused)
+        Assert.Equal("Hearing CR2 Hearing", Exec("SELECT e.EventTypeDescription + ' ' + e.CourtRoomCode + ' ' + ce.EventTypeDescription FROM tblCaseEvent ce JOIN tblEvent e ON e.EventID = ce.EventID WHERE ce.CaseID = @p0 AND e.StartDateTime = @p1", lCase.CaseID, #4/8/2031 9:30:00 AM#))
+    End Sub
+
+    <Fact>
+    Public Sub ACaseAddedToTheCourtDocketIsScheduledAtTheHearingAndRemovedAgain()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(14))
+        Dim lOnDocket As cCase = CaseSearchTests.NewCase()
+        lOnDocket.ScheduleCaseEvent(lEvent)
+        lOnDocket.CaseEvents.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        WithDialog(Of frmSearchCase)(Sub(s)
+                                         s.txtYear.Text = CStr(lCase.CaseOpenYear)
+                                         s.txtSequence.Text = CStr(lCase.CaseSequenceNumber)
+                                         s.btnSearch.PerformClick()
+                                         Dim lUntil As Date = Date.Now.AddSeconds(20)
+                                         Do Until Not s.Visible OrElse s.btnSearch.Enabled OrElse Date.Now > lUntil
+                                             Application.DoEvents()
+                                         Loop
+                                         If s.Visible Then s.ug.Rows(0).Selected = True : s.btnAddToList.PerformClick() : s.btnDone.PerformClick()
+                                     End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnAddCase, "ToolStrip_ItemClicked"))
+        Const lScheduled As String = "SELECT CaseEventTypeDescription FROM tblCaseEvent WHERE CaseID = @p0 AND EventID = @p1 AND CaseStartDateTime = @p2"
+        Assert.Equal("Hearing", Exec(lScheduled, lCase.CaseID, lEvent.EventID, lEvent.StartDateTime))
+        Dim lRow = lDocket.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) CStr(r("CaseNumber")) = lCase.CaseNumber)
+
+        lRow.Selected = True
+        CourtFixture.MessagesOf(Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnRemoveCase, "ToolStrip_ItemClicked"), DialogResult.Yes)
+        Assert.Null(Exec(lScheduled, lCase.CaseID, lEvent.EventID, lEvent.StartDateTime))
+    End Sub
+
+    <Fact>
+    Public Sub AHearingsTimeChangedOnTheCaseIsMovedOnceConfirmed()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.ScheduleCaseEvent(PartiesEventsTests.NewEvent(#10/6/2031 9:00:00 AM#))
+        lCase.CaseEvents.Save()
+        Dim lGrid As ucCaseEventsGrid = CaseSearchTests.OpenCase(lCase.CaseID).Controls.Find("ucCaseEventsGrid", True).OfType(Of ucCaseEventsGrid).Single
+        Dim lAfterEdit = Sub() GetType(ucCaseEventsGrid).GetMethod("fgCaseEvents_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid.fgCaseEvents, New C1.Win.C1FlexGrid.RowColEventArgs(1, 5)})
+        lGrid.fgCaseEvents.Row = 1
+        For Each lAnswer In {DialogResult.No, DialogResult.Yes}
+            lGrid.fgCaseEvents(1, 5) = "3:30 PM"
+            Assert.Equal({"Confirm Time Change: Change Case Event Date/Time to: " & #10/6/2031 3:30:00 PM#.ToString}, CourtFixture.MessagesOf(lAfterEdit, lAnswer))
+            Assert.Equal(If(lAnswer = DialogResult.Yes, #10/6/2031 3:30:00 PM#, #10/6/2031 9:00:00 AM#), CDate(Exec("SELECT CaseStartDateTime FROM tblCaseEvent WHERE CaseID = @p0", lCase.CaseID)))
+        Next
     End Sub
 
 End Class
