@@ -2938,7 +2938,8 @@ CREATE TABLE tblPaymentPlan (
     SentToCollections BIT NULL,
     SentToCollectionsDate DATETIME NULL,
     SentToCollectionsAmount DECIMAL(18,2) NULL,
-    ServiceFeeAmount DECIMAL(18,2) NULL
+    ServiceFeeAmount DECIMAL(18,2) NULL,
+    SentToCollectionAgencyID INT NULL
 )
 GO
 CREATE TABLE tblPaymentPlanAction (
@@ -3479,7 +3480,8 @@ CREATE TABLE tblSetting (
     SettingValue NVARCHAR(255) NULL,
     SettingKey NVARCHAR(255) NULL,
     SettingCategory NVARCHAR(255) NULL,
-    SettingGroup NVARCHAR(255) NULL
+    SettingGroup NVARCHAR(255) NULL,
+    SettingDataType NVARCHAR(50) NULL
 )
 GO
 CREATE TABLE tblSplitCheckDetail (
@@ -5269,4 +5271,62 @@ INSERT INTO tblTemplateObject (TemplateID, FieldTableName, FieldName, FieldQuest
         ('PartyDefault', 'tblPartyName', 'MiddleName', 'Middle Name', 3), ('PartyDefault', 'tblParty', 'DOB', 'Date of Birth', 4), ('PartyDefault', 'tblParty', 'Gender', 'Gender', 5),
         ('PartyDefault', 'tblParty', 'SSN', 'SSN', 6), ('PartyDefault', 'tblParty', 'DriversLicenseNumber', 'DL#', 7), ('CourtTypeDefault', 'tblCase', 'CaseOpenDate', 'File Date', 1), ('CourtTypeDefault', 'tblCase', 'CaseStyle', 'Case Style', 2)
     ) o (TemplateKey, FieldTableName, FieldName, FieldQuestion, RowSequence) WHERE t.TemplateKey = o.TemplateKey OR t.TemplateKey = 'DEF' AND o.TemplateKey = 'PartyDefault'
+GO
+UPDATE tblSetting SET SettingDataType = CASE WHEN SettingValue IN ('True', 'False') THEN 'Boolean' ELSE 'String' END
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, AccessRightName, QueryText) VALUES
+    (1, 'Settings', 'tblSetting', 'Admin', 'Admin_tblSetting', 'SELECT * FROM tblSetting  ORDER BY SettingKey'),
+    (1, 'Queries', 'tblQuery', 'Admin', 'Admin_tblQuery', 'SELECT * FROM tblQuery  ORDER BY QueryType, Description')
+GO
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder, FieldVisible, IsRequired) VALUES
+    ('tblSetting', 'SettingID', 'int', 1, 1, 0),
+    ('tblSetting', 'SettingKey', 'string', 2, 1, 1),
+    ('tblSetting', 'SettingValue', 'string', 3, 1, 0),
+    ('tblSetting', 'SettingDataType', 'string', 4, 1, 0),
+    ('tblQuery', 'QueryID', 'int', 1, 1, 0),
+    ('tblQuery', 'QueryKey', 'string', 2, 1, 1),
+    ('tblQuery', 'QueryType', 'string', 3, 1, 1),
+    ('tblQuery', 'Description', 'string', 4, 1, 0),
+    ('tblQuery', 'Active', 'boolean', 5, 1, 0),
+    ('tblQuery', 'QueryText', 'string', 6, 1, 0),
+    ('tblQueryField', 'QueryFieldID', 'int', 1, 1, 0),
+    ('tblQueryField', 'QueryID', 'int', 2, 1, 0),
+    ('tblQueryField', 'FieldName', 'string', 3, 1, 1),
+    ('tblQueryField', 'FieldQuestion', 'string', 4, 1, 0),
+    ('tblQueryField', 'FieldType', 'string', 5, 1, 0),
+    ('tblQueryField', 'Required', 'boolean', 6, 1, 0)
+GO
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('Admin_tblSetting', 'Admin_tblSetting'), ('Admin_tblQuery', 'Admin_tblQuery')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('Admin_tblSetting', 'Admin_tblQuery')
+GO
+-- Seed rows that the court calendar needs to schedule a hearing from a case: a judge and two court
+-- rooms (lookup group CourtRoom).
+INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES ('JUDGE1', 'JDG', 1, GETDATE())
+GO
+INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate)
+    SELECT PartyID, '0', 'Baker', 'Ann', GETDATE() FROM tblParty WHERE PartyCode = 'JUDGE1'
+GO
+INSERT INTO tblLookup (Code, Description, LookupGroup, Active, DisplayOrder) VALUES ('CR1', 'Courtroom 1', 'CourtRoom', 1, 1), ('CR2', 'Courtroom 2', 'CourtRoom', 1, 2)
+GO
+-- The party address grid's type, state and country boxes take their lists from these field
+-- defaults (lookup groups AddressType, State, Country; a value not in the list is kept as typed).
+UPDATE tblFieldDefault SET LookupTable = 'tblLookup', LookupGroup = 'State', LookupGroupField = 'LookupGroup', LookupValueField = 'Code', LookupDisplayField = 'Code', LookupDescriptionField = 'Description', LookupColumns = '<ArrayOfAnyType />', LookupRequired = 0, LookupAllowNull = 1
+    WHERE FieldTableName = 'tblPartyAddress' AND FieldName = 'State'
+GO
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblPartyAddress', 'AddressType', 'tblLookup', 'AddressType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblPartyAddress', 'Country', 'tblLookup', 'Country', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
+-- An assessed fee needs its effective date (the Fees tab refuses one without it), so the seeded
+-- cases' fees take their creation date.
+UPDATE tblCaseFee SET EffectiveDate = CreateDate WHERE Assessed = 1 AND EffectiveDate IS NULL
+GO
+-- What the bond panel's booking number check needs: the court's county in tblCounty, found by
+-- the setting CountyCode, which the seed leaves empty (a code would prefix the case search's
+-- uniform case numbers), with no length rule (BookingNumberLengthMax 0).
+INSERT INTO tblCounty (CountyName, OBTSCode, BookingNumberLengthMax, BookingNumberLengthMin, DisplayOrder) VALUES ('Home County', '', 0, 0, 1)
+GO
+-- Seed for the case screens: the case statuses that New Pending Case (PEND) and the seeded cases
+-- (OPEN) have, so that the case screen's status box lists them and keeps them when a case is opened.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CaseStatus', 'PEND', 'Pending', 1), ('CaseStatus', 'OPEN', 'Open', 1), ('CaseStatus', 'CLOS', 'Closed', 1)
 GO
