@@ -28,13 +28,13 @@ Namespace FENRIZA.Court.Business
             Return lQueue
         End Function
 
-        ''' <summary>Completes the active queue at pDate and stores the batch (a queue completed already stays as it is).</summary>
-        Public Sub CompleteActiveQueue(ByVal pDate As Date)
+        ''' <summary>Completes the active queue at pDate and stores the batch unless pSave is False (a queue completed already stays as it is).</summary>
+        Public Sub CompleteActiveQueue(ByVal pDate As Date, Optional ByVal pSave As Boolean = True)
             Dim lQueue As cScanBatchQueue = ActiveQueue
             If lQueue Is Nothing OrElse lQueue.CompleteDate <> Date.MinValue Then Exit Sub
             lQueue.CompleteDate = pDate
             lQueue.CompleteByUserID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
-            Save()
+            If pSave Then Save()
         End Sub
 
         Public Function IsCheckedOutBy(ByVal pUserID As Integer) As Boolean

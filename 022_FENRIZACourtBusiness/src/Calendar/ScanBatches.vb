@@ -262,10 +262,7 @@ Namespace FENRIZA.Court.Business
         ''' <summary>Completes the batch: its open queue ends, it is marked finalized by the user and checked in; True when done.</summary>
         Public Function FinalizeBatch() As Boolean
             Dim lNow As Date = _DB.GetCurrentDateTime
-            If ActiveQueue IsNot Nothing AndAlso ActiveQueue.CompleteDate = Date.MinValue Then
-                ActiveQueue.CompleteDate = lNow
-                ActiveQueue.CompleteByUserID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
-            End If
+            CompleteActiveQueue(lNow, False)
             FinalizeDate = lNow
             FinalizeByUserID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
             CheckedOutByUserID = 0

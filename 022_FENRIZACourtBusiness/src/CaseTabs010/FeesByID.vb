@@ -5,7 +5,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cFees
         Default Public Shadows ReadOnly Property Item(ByVal pFeeID As Integer) As cFee
             Get
-                Return GetByFeeID(pFeeID)
+                Return GetByID(pFeeID)
             End Get
         End Property
     End Class
@@ -13,7 +13,7 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cFeeDisbursements
         Default Public Shadows ReadOnly Property Item(ByVal pFeeDisbursementID As Integer) As cFeeDisbursement
             Get
-                Return Items.FirstOrDefault(Function(i) i.FeeDisbursementID = pFeeDisbursementID)
+                Return GetByID(pFeeDisbursementID)
             End Get
         End Property
     End Class

@@ -51,11 +51,7 @@ Namespace FENRIZA.Court.Business
             Dim lQueueType As New cScanBatchQueueType(_DB)
             If pQueueTypeID > 0 AndAlso lQueueType.Load(pQueueTypeID) = 0 Then Throw New ArgumentException("The queue type " & pQueueTypeID & " does not exist.")
             ScanBatchTypeID = pScanBatchTypeID
-            Dim lOpen As cScanBatchQueue = ActiveQueue
-            If lOpen IsNot Nothing AndAlso lOpen.CompleteDate = Date.MinValue Then
-                lOpen.CompleteDate = _DB.GetCurrentDateTime
-                lOpen.CompleteByUserID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
-            End If
+            CompleteActiveQueue(_DB.GetCurrentDateTime, False)
             If pQueueTypeID > 0 Then OpenQueue(lQueueType, False)
             Save()
         End Sub
