@@ -4675,8 +4675,8 @@ GO
 INSERT INTO tblCaseParty (CaseID, PartyID, PartySequence, CasePartyType, CreateDate)
     SELECT CaseID, FirstDefendantID, 1, 'DEF', GETDATE() FROM tblCase WHERE CaseNumber LIKE '2026-CT-90000%'
 GO
-INSERT INTO tblCaseFee (CaseID, FeeID, Assessed, TotalFee, AmountOutstanding, AmountPaid, WaivedAmount, CreateDate)
-    SELECT c.CaseID, f.FeeID, 1, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 600 ELSE 300 END, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 600 ELSE 300 END, 0, 0, GETDATE()
+INSERT INTO tblCaseFee (CaseID, FeeID, Assessed, TotalFee, AmountOutstanding, AmountPaid, WaivedAmount, CreateDate, EffectiveDate)
+    SELECT c.CaseID, f.FeeID, 1, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 600 ELSE 300 END, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 600 ELSE 300 END, 0, 0, GETDATE(), GETDATE()
     FROM tblCase c, tblFee f WHERE c.CaseNumber LIKE '2026-CT-90000%' AND f.FeeCode = 'FINE'
 GO
 INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount, BondAmountPaid, DefendantPartyID, PostDate, ForfeitDate, NonCase)
@@ -5316,10 +5316,6 @@ GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
     ('tblPartyAddress', 'AddressType', 'tblLookup', 'AddressType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblPartyAddress', 'Country', 'tblLookup', 'Country', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
-GO
--- An assessed fee needs its effective date (the Fees tab refuses one without it), so the seeded
--- cases' fees take their creation date.
-UPDATE tblCaseFee SET EffectiveDate = CreateDate WHERE Assessed = 1 AND EffectiveDate IS NULL
 GO
 -- What the bond panel's booking number check needs: the court's county in tblCounty, found by
 -- the setting CountyCode, which the seed leaves empty (a code would prefix the case search's
