@@ -364,6 +364,7 @@ Public Class ucNotes
             ' The note is saved with placeholder text so that LoadData lists it. Because _loading
             ' is false by then, the following Select loads the note through AfterSelChange.
             newNote.NoteText = "<New Note>"
+            newNote.NoteDate = Now
             newNote.Save()
 
             LoadData()

@@ -331,8 +331,9 @@ Partial Public Class DocketEntryTextBox
     End Sub
     Private Sub DocketEntryTextBox_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SelectionChanged
         ' Keeps the caret out of the protected prefix however it gets there, including by
-        ' mouse.
-        If Me.SelectionStart < MinPosition Then
+        ' mouse. In a text shorter than the prefix the caret stays at its end (Mono raises
+        ' SelectionChanged again when the clamped caret does not move).
+        If Me.SelectionStart < Math.Min(MinPosition, Me.TextLength) Then
             Me.SelectionStart = MinPosition
         End If
     End Sub
