@@ -64,6 +64,9 @@ Public Class frmSelectMode2
                 ' order and Controls(0) is the last one added.
                 lButton.BringToFront()
             Next
+            ' Under Mono an auto-sized form keeps its filled panel at the first height, hiding all
+            ' but the first button; the form is already as tall as its buttons.
+            Me.AutoSize = False
             ' Focus goes to the last button in the list.
             Me.pnlButtons.Controls(0).Focus()
         Catch ex As Exception

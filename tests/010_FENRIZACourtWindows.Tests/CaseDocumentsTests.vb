@@ -103,4 +103,24 @@ Public Class CaseDocumentsTests
         Assert.Equal({lCase.CaseID}, lListed.Where(Function(id) id = lCase.CaseID OrElse id = -1))
     End Sub
 
+    ''' <summary>The Dockets tab's tools follow the selected docket's view-on-request status, a number (eVORStatus): Reset VOR only for one submitted.</summary>
+    <Fact>
+    Public Sub DocketToolsFollowTheSelectedDocketsViewOnRequestStatus()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lSubmitted As cCaseDocket = Docket(lCase, "ORDER ENTERED")
+        lSubmitted.VORStatus = eVORStatus.VORSUBMITTED
+        lSubmitted.Save()
+        Docket(lCase, "MOTION FILED")
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+        Dim lTab As ucCaseDocketGridControl = lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage.Controls(0).Controls.OfType(Of ucCaseDocketGridControl).Single
+        Dim lShown As New List(Of Boolean)
+        For r As Integer = lTab.CaseDocketGrid.fgDockets.Rows.Fixed To lTab.CaseDocketGrid.fgDockets.Rows.Count - 1
+            lTab.CaseDocketGrid.fgDockets.Row = r
+            lTab.SetDocketToolMenus(lTab.DocketSelection)
+            lShown.Add(lTab.btnResetVOR.Available)
+        Next
+        Assert.Equal({False, True}, lShown)
+    End Sub
+
 End Class

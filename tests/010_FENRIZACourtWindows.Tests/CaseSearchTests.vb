@@ -74,7 +74,7 @@ Public Class CaseSearchTests
         For i As Integer = 1 To 2
             lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnAdd)})
         Next
-        Dim lCmd = CourtGlobal.Database.GetCommand("SELECT COUNT(*) FROM tblCaseNote WHERE CaseID = @CaseID AND NoteText = '<New Note>'")
+        Dim lCmd = CourtGlobal.Database.GetCommand("SELECT COUNT(*) FROM tblCaseNote WHERE CaseID = @CaseID AND NoteText = '<New Note>' AND NoteDate IS NOT NULL")
         lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", lCase.CaseID))
         Assert.Equal(2, CInt(CourtGlobal.Database.ExecuteScalar(lCmd)))
     End Sub

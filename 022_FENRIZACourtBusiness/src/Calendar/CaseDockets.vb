@@ -140,8 +140,8 @@ Namespace FENRIZA.Court.Business
             Dim lHasDocuments As Boolean = Not IsNew AndAlso Documents.Count > 0
             If ActionRequiredByUserID > 0 AndAlso ActionCompleteDate = Date.MinValue Then
                 DocketIcon = eIcon.PendingJudge
-            ElseIf Not String.IsNullOrEmpty(VORStatus) AndAlso lHasDocuments Then
-                DocketIcon = If(String.Equals(VORStatus, "C", StringComparison.OrdinalIgnoreCase), eIcon.RecordedDocumentComplete, eIcon.RecordedDocumentSubmitted)
+            ElseIf VORStatus > 0 AndAlso lHasDocuments Then
+                DocketIcon = If(VORStatus = eVORStatus.VORSERVED, eIcon.RecordedDocumentComplete, eIcon.RecordedDocumentSubmitted)
             ElseIf Not String.IsNullOrEmpty(SourceTableName) Then
                 DocketIcon = If(lHasDocuments, eIcon.CoopManual, eIcon.CoopAuto)
             Else

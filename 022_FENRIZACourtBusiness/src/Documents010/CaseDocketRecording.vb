@@ -164,8 +164,8 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Marks the view-on-request done and sends the requester the notice that the document is ready.</summary>
         Public Sub CompleteViewOnRequest()
-            If String.IsNullOrEmpty(VORStatus) AndAlso String.IsNullOrEmpty(VORRequestedEmail) Then Exit Sub
-            VORStatus = "Complete"
+            If VORStatus = 0 AndAlso String.IsNullOrEmpty(VORRequestedEmail) Then Exit Sub
+            VORStatus = eVORStatus.VORSERVED
             ActionCompleteDate = _DB.GetCurrentDateTime
             Save()
             If _SendVORNotification IsNot Nothing AndAlso Not String.IsNullOrWhiteSpace(VORRequestedEmail) Then

@@ -223,12 +223,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property VORStatus As String
+        <DBColumn("int")>
+        Public Overridable Property VORStatus As Integer
             Get
-                Return CStrFromObj(GetValue("VORStatus"))
+                Return CIntFromObj(GetValue("VORStatus"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("VORStatus", value)
             End Set
         End Property
