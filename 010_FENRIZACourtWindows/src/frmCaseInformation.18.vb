@@ -364,6 +364,8 @@ Partial Public Class frmCaseInformation
 
         Try
             btnMultiEdit.Visible = False
+            ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
 
             If Me.MdiParent Is Nothing Then
                 ' this occurs from celililte when you make a calendar remove event and the 
