@@ -39,7 +39,7 @@ Public Class CaseEntryTests
                                                  End Sub)
             Assert.Equal(If(lText = "Motion filed", New String() {}, {"Cannot Add Docket: No docket code found."}), lShown)
         Next
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE d.CaseID = @CaseID AND c.DocketCode = 'MF'", lCase.CaseID))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE d.CaseID = @CaseID AND c.DocketCode = 'MF' AND d.DocketSequenceNumber = 1", lCase.CaseID))
     End Sub
 
     <Fact>
