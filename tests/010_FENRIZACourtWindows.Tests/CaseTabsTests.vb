@@ -257,4 +257,14 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>A party's phone saved names the user who changed it, as the Parties tab's detail shows it ("Modified ... By").</summary>
+    <Fact>
+    Public Sub APartysPhoneSavedNamesTheUserWhoChangedIt()
+        Dim lPhone As New cPartyPhone(CourtGlobal.Database, CourtGlobal.Globals) With {.PartyID = CourtGlobal.Database.CurrentUser.PartyID, .PhoneNumber = "5550100"}
+        lPhone.Save()
+        Dim lStored As New cPartyPhone(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lPhone.PartyPhoneID)
+        Assert.Equal("Administrator", lStored.ModifiedByDisplayName)
+    End Sub
+
 End Class

@@ -193,6 +193,7 @@ Namespace FENRIZA.SharedRemoting
             End If
             If FieldExists("ModifyDate") Then SetValue("ModifyDate", lNow)
             If FieldExists("ModifyByUserID") Then SetValue("ModifyByUserID", lUserID)
+            If FieldAttributes("ModifiedByDisplayName") IsNot Nothing Then SetValue("ModifiedByDisplayName", If(pDB.CurrentUser Is Nothing, "", pDB.CurrentUser.UserName))
             Dim lCmd As DbCommand = pDB.GetCommand()
             Dim lColumns As New List(Of String)
             For Each lName As String In If(pIsNew, CType(_Fields.Keys, IEnumerable(Of String)), _DirtyFields)
