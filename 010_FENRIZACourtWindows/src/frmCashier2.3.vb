@@ -23,6 +23,13 @@ Partial Public Class frmCashier2
     Private Sub Refactor() Handles _MasterFinancial.Refactor
         UpdateReceipt()
     End Sub
+    ''' <summary>A case's portion applied changed: once the case takes it, the payments are applied again and Post follows.</summary>
+    Private Sub PortionAppliedChanged()
+        If IsHandleCreated Then BeginInvoke(New MethodInvoker(Sub()
+                                                                  UpdateTotals()
+                                                                  UpdateMenu()
+                                                              End Sub))
+    End Sub
     Private Sub _MasterFinancial_NonCaseFeeRemoved(ByVal pcFeeThumb As FENRIZA.Court.Business.cFeeThumbnail, ByVal e As System.EventArgs) Handles _MasterFinancial.NonCaseFeeRemoved
         ' Non-case fee controls are keyed by the CaseFeeID text. A fee with no matching control is
         ' ignored.

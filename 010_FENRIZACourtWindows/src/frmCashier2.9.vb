@@ -56,6 +56,7 @@ Partial Public Class frmCashier2
                         ' and in the single-item teardown below, or disposed panels keep
                         ' calling back into this form.
                         AddHandler Item.RemoveCase, AddressOf RemoveCase
+                        AddHandler Item.PortionAppliedChanged, AddressOf PortionAppliedChanged
                         AddHandler Item.PartialPaymentFeeAdded, AddressOf PrintPartialPaymentAgreementIfNecessary
                         AddHandler Item.ExtensionFeeAdded, AddressOf PrintExtensionAgreementIfNecessary
                         AddHandler Item.AffidavitPaymentFeeAdded, AddressOf PrintAffidavitAgreementIfNecessary
@@ -161,6 +162,7 @@ Partial Public Class frmCashier2
                         Item.Silent = _PostSilent
                         Item.Name = _transactionCases(i).CaseID.ToString
                         AddHandler Item.RemoveCase, AddressOf RemoveCase
+                        AddHandler Item.PortionAppliedChanged, AddressOf PortionAppliedChanged
                         AddHandler Item.PartialPaymentFeeAdded, AddressOf PrintPartialPaymentAgreementIfNecessary
                         AddHandler Item.ExtensionFeeAdded, AddressOf PrintExtensionAgreementIfNecessary
                         AddHandler Item.AffidavitPaymentFeeAdded, AddressOf PrintAffidavitAgreementIfNecessary

@@ -240,9 +240,15 @@ namespace Infragistics.Win.UltraWinToolbars
             var w = InstanceProps.Width > 0 ? InstanceProps.Width : SharedProps.Width;
             // The control keeps its form's binding context when the toolbar moves it into its overflow.
             c.BindingContext = c.BindingContext ?? new BindingContext();
-            var h = new ToolStripControlHost(c) { AutoSize = false };
-            h.Size = new Size(w > 0 ? w : c.Width, c.Height);
-            return h;
+            return new FixedHost(c, new Size(w > 0 ? w : c.Width, c.Height));
+        }
+
+        /// <summary>A host of one size: Mono's strip left a fixed-size host at the width 0 of its first, narrow layout.</summary>
+        class FixedHost : ToolStripControlHost
+        {
+            readonly Size _size;
+            public FixedHost(Control c, Size size) : base(c) { _size = size; }
+            public override Size GetPreferredSize(Size constrainingSize) => _size;
         }
         internal override void UpdateItem(ToolStripItem item) { if (item is ToolStripControlHost) { item.Visible = SharedProps.Visible && InstanceProps.Visible; item.Enabled = SharedProps.Enabled; } else base.UpdateItem(item); }
     }
@@ -620,7 +626,9 @@ namespace Infragistics.Win.UltraWinToolbars
                 top.ToolbarsManager = this;
                 return;
             }
-            foreach (var a in _areas.Where(x => !x.IsDisposed && !x.Disposing).ToList()) a.Fill(Toolbars.Where(t => t.DockedPosition == a.DockedPosition || (t.DockedPosition == DockedPosition.Floating && a.DockedPosition == DockedPosition.Top))
+            // A toolbar shows in the first dock area of its position; a form's second area there stays empty.
+            var live = _areas.Where(x => !x.IsDisposed && !x.Disposing).ToList();
+            foreach (var a in live) a.Fill(live.First(x => x.DockedPosition == a.DockedPosition) != a ? new List<UltraToolbar>() : Toolbars.Where(t => t.DockedPosition == a.DockedPosition || (t.DockedPosition == DockedPosition.Floating && a.DockedPosition == DockedPosition.Top))
                                                      .OrderBy(t => t.DockedRow).ThenBy(t => t.DockedColumn).ToList());
         }
 
