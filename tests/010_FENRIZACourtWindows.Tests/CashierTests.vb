@@ -174,6 +174,23 @@ Public Class CashierTests
     End Sub
 
     <Fact>
+    Public Sub PartialPaymentPostsOnceTheCasesPortionAppliedIsLowered()
+        Dim lCase As cCase = CaseOwing()
+        Dim lCashier As frmCashier2 = Cashier()
+        Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        Pay(lCashier, "CASH", "60.00", "")
+        Assert.False(lCashier.btnPostTransaction.Enabled)
+        ' The clerk lowers the case's portion applied to what is paid and presses Enter: Post is enabled.
+        Dim lReceiptCase As ucRecieptCase = lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single
+        lReceiptCase.txtAmountToPay.Text = "60"
+        lReceiptCase.UpdateAmountPaid(True, True)
+        Application.DoEvents()
+        Assert.True(lCashier.btnPostTransaction.Enabled)
+        Post(lCashier)
+        Assert.Equal(60D, Fees(lCase).Sum)
+    End Sub
+
+    <Fact>
     Public Sub OverpaymentIsChangeUpToTheCashAndOverageBeyondIt()
         ' A case owes 150: 200 by check leaves 50 of overage and no change; 100 cash with it gives the cash back as change.
         Dim lReceipt As New cMasterFinancial(CourtGlobal.Globals)
