@@ -524,6 +524,7 @@ Public Class frmBatchScanMonitor
           Exit Sub
         End If
         Batch.FinalizeBatch()
+        LoadBatches(LastSQL, LastSQLDT)
       End If
     End If
   End Sub

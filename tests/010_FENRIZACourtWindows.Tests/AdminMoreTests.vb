@@ -70,11 +70,11 @@ Public Class AdminMoreTests
                                     Dim lCheck = d.Controls.OfType(Of ucFeeValidation).Single
                                     lShown = CourtFixture.MessagesOf(Sub() lCheck.btnValidate.PerformClick())
                                     lCheck.btnCalculate.PerformClick()
-                                    lCalculated = lCheck.fgFees(lCheck.fgFees.Rows.Fixed, 2) & " " & lCheck.fgFees(lCheck.fgFees.Rows.Fixed, 4)
+                                    lCalculated = lCheck.fgFees(lCheck.fgFees.Rows.Fixed, 2) & " " & lCheck.fgFees(lCheck.fgFees.Rows.Fixed, 4) & " " & CDec(lCheck.fgFees(lCheck.fgFees.Rows.Fixed, 6)).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                                     d.Close()
                                 End Sub, Sub() lForm.btnValidateFee.PerformClick())
             Assert.Equal("ValidationResults: Validation is Successfull!", lShown.Single.TrimEnd)
-            Assert.Equal("COST Court Cost", lCalculated)
+            Assert.Equal("COST Court Cost 50.00", lCalculated)
         End Using
     End Sub
 

@@ -190,4 +190,42 @@ Public Class ScanningTests
         Assert.False(lBatch.IsReadyToFinalize(lQueue))
     End Sub
 
+    ''' <summary>The monitor listing the batches of type GEN in the queue, on the batch's row, where the tool is clicked; the batches listed then.</summary>
+    Private Shared Function OnMonitorRow(ByVal pQueue As String, ByVal pID As Integer, ByVal pTool As String, ByVal pAnswer As DialogResult) As List(Of Integer)
+        Using lMonitor As New frmBatchScanMonitor
+            lMonitor.cboBatchType.SelectedItem = "GEN"
+            lMonitor.cboQueueType.SelectedItem = pQueue
+            Dim lListed = Function() Enumerable.Range(1, lMonitor.fg.Rows.Count - 1).Select(Function(r) CInt(lMonitor.fg(r, 0))).ToList
+            lMonitor.fg.Row = lListed().IndexOf(pID) + 1
+            CourtFixture.MessagesOf(Sub() lMonitor.utmMain.Tools(pTool).PerformClick(), pAnswer)
+            Return lListed()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ABatchDeletedFromTheMonitorTakesItsDocketsPagesAndQueues()
+        Using lScan As New frmScanBatch
+            Dim lBatch As cScanBatch = ScanNewBatch(lScan)
+            Dim lDocketID As Integer = lBatch.CaseDockets.Items.Last.CaseDocketID
+            Assert.DoesNotContain(lBatch.ScanBatchID, OnMonitorRow("SCAN", lBatch.ScanBatchID, "deletebatch", DialogResult.Yes))
+            Assert.Equal(0, Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE ScanBatchID = @ID", lBatch.ScanBatchID) + Scalar("SELECT COUNT(*) FROM tblScanBatchQueue WHERE ScanBatchID = @ID", lBatch.ScanBatchID) +
+                         Scalar("SELECT COUNT(*) FROM tblDocument WHERE SourceTableName = 'tblCaseDocket' AND SourceTableID = @ID", lDocketID))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABatchFinalizedFromTheMonitorLeavesItsList()
+        Using lScan As New frmScanBatch
+            Dim lBatch As cScanBatch = ScanNewBatch(lScan)
+            Dim lCaseID As Integer = CaseSearchTests.NewCase().CaseID
+            For Each lDocket As cCaseDocket In lBatch.CaseDockets
+                lDocket.CaseID = lCaseID
+            Next
+            lBatch.CompleteActiveQueue(Date.Now, False)
+            lBatch.OpenQueue(lBatch.ScanBatchType.ScanBatchQueueTypes.GetByScanBatchQueueTypeKey("INDEX"), True)
+            Assert.DoesNotContain(lBatch.ScanBatchID, OnMonitorRow("INDEX", lBatch.ScanBatchID, "finalizebatch", DialogResult.OK))
+            Assert.Equal(1, Scalar("SELECT COUNT(*) FROM tblScanBatch WHERE ScanBatchID = @ID AND FinalizeDate IS NOT NULL", lBatch.ScanBatchID))
+        End Using
+    End Sub
+
 End Class

@@ -223,12 +223,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("bit")>
-        Public Overridable Property UseThisFineAmountForCalculatingFeeInstead As Boolean
+        <DBColumn("decimal")>
+        Public Overridable Property UseThisFineAmountForCalculatingFeeInstead As Decimal
             Get
-                Return CBoolFromObj(GetValue("UseThisFineAmountForCalculatingFeeInstead"))
+                Return CDecFromObj(GetValue("UseThisFineAmountForCalculatingFeeInstead"))
             End Get
-            Set(ByVal value As Boolean)
+            Set(ByVal value As Decimal)
                 SetValue("UseThisFineAmountForCalculatingFeeInstead", value)
             End Set
         End Property
