@@ -228,4 +228,19 @@ Public Class ScanningTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CitationBatchSearchListsABatchWithCitationsLeft()
+        CourtGlobal.Database.ExecuteNonQuery(CourtGlobal.Database.GetCommand("INSERT INTO tblBatch (Agency, CreateDate, Sequence) VALUES ('SEARCHED', GETDATE(), 1); INSERT INTO tblCitation (BatchID, CitationNumber) SELECT MAX(BatchID), 'S100' FROM tblBatch"))
+        Dim lFriend = Function(o As Object, n As String) o.GetType.GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o, Nothing)
+        Using lSearch As New FENRIZA.Court.CivilTraffic.frmBatchSearch
+            lSearch.Show()
+            WithDialog(Of FENRIZA.Court.CivilTraffic.frmBatch2)(Sub() CType(lFriend(lSearch, "utmMain"), Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).Tools("search").PerformClick(),
+                Sub(d)
+                    CType(lFriend(d, "txtCitationNumber"), TextBox).Text = "S100"
+                    CType(lFriend(d, "btnSearch"), Button).PerformClick()
+                End Sub)
+            Assert.Equal("SEARCHED", CType(lFriend(lSearch, "cg"), C1.Win.C1FlexGrid.C1FlexGrid)(1, 7))
+        End Using
+    End Sub
+
 End Class
