@@ -701,6 +701,7 @@ Public Class frmReport
     Public Sub DisplayReport()
         If Me.Mode <> enumMode.Query Then
             crViewer.ReportSource = CType(Me.CurrentReport, ReportDocument)
+            crViewer.BringToFront()
             crViewer.RefreshReport()
         End If
     End Sub

@@ -126,8 +126,9 @@ Public Class CalReportsTests
         Assert.Empty(CourtFixture.MessagesOf(Sub() frmMain.PrintReport(lQuery.QueryID, lCase, Nothing)))
         Using lReport As frmReport = Application.OpenForms.OfType(Of frmReport).Last
             Dim lText As String = String.Join(vbLf, Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines)
-            Assert.Contains("PR-" & lJudge, lText)
+            Assert.Contains("CaseNumber: PR-" & lJudge, lText)
             Assert.Contains("Arraignment", lText)
+            Assert.Equal(0, Viewer(lReport).Parent.Controls.GetChildIndex(Viewer(lReport)))
         End Using
     End Sub
 
