@@ -178,3 +178,23 @@ Public Class ExportsTests
         Assert.False(cEfile.Pending(lEfile.ID))
     End Sub
 End Class
+
+' The Tracking and Case File Tracker screens of the Tools and Case menus (settings CaseTrackerEnabled 2 and 1).
+<Collection("Court")>
+Public Class TrackingTests
+
+    <Fact>
+    Public Sub TheStorageDetailShowsALocationsContactAndPhone()
+        Dim lLocation As cStorageLocation = CourtGlobal.Globals.StorageLocations.CreateNew
+        lLocation.Description = "VAULT " & Now.Ticks
+        lLocation.Contact = "Records clerk"
+        lLocation.Phone = "555-0100"
+        lLocation.Save()
+        Using lDetail As New ucStorageDetail
+            lDetail.CreateControl()
+            lDetail.DisplayObject = lLocation
+            Assert.Equal("555-0100", lDetail.txtPhone.Text)
+            Assert.Equal("Records clerk", lDetail.txtContact.Text)
+        End Using
+    End Sub
+End Class

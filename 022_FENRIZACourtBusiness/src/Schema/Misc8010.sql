@@ -6,3 +6,12 @@ GO
 -- Case file locations for the case file tracker (setting CaseTrackerEnabled 1) and the tracking screens.
 INSERT INTO tblCaseFileLocation (LocationDescription) VALUES ('FILE ROOM'), ('CLERK OFFICE')
 GO
+-- The storage detail panel's location contact, phone and web flag, and an item's volume.
+ALTER TABLE tblStorageLocation ADD Contact NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStorageLocation ADD Phone NVARCHAR(255) NULL
+GO
+ALTER TABLE tblStorageLocation ADD AvailableOnWeb BIT NULL
+GO
+ALTER TABLE tblStorageItem ADD VolumeNumber NVARCHAR(255) NULL
+GO
