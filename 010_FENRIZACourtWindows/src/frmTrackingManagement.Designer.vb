@@ -101,6 +101,7 @@ Partial Class frmTrackingManagement
         Me.BackColor = System.Drawing.Color.AliceBlue
         Me.ClientSize = New System.Drawing.Size(995, 487)
         Me.Controls.Add(Me.utcTrack)
+        Me.KeyPreview = True
         Me.Name = "frmTrackingManagement"
         Me.Text = "Evidence/Casefile Tracking Management"
         CType(Me.utcTrack, System.ComponentModel.ISupportInitialize).EndInit()

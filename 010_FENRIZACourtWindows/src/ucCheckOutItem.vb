@@ -1060,7 +1060,7 @@ Public Class ucCheckOutItem
                         End If
                         lRow.Item(fgCol.Description) = item.StorageDescription
                         lRow.Item(fgCol.CurrentLocation) = item.CurrentLocation
-                        lRow.Item(fgCol.GroupType) = [Enum].GetName(GetType(enumGroupType), item.GroupType)
+                        lRow.Item(fgCol.GroupType) = [Enum].GetName(GetType(enumGroupType), item.eGroupType)
                         lRow.Item(fgCol.GroupName) = item.GroupName
                     End If
 
@@ -1104,7 +1104,7 @@ Public Class ucCheckOutItem
                         End If
                         lRow.Item(1) = item.StorageDescription
                         lRow.Item(2) = item.CurrentLocation
-                        lRow.Item(3) = [Enum].GetName(GetType(enumGroupType), item.GroupType)
+                        lRow.Item(3) = [Enum].GetName(GetType(enumGroupType), item.eGroupType)
                         lRow.Item(4) = item.GroupName
                     End If
 

@@ -52,4 +52,13 @@ Namespace FENRIZA.Court.Business
         End Property
     End Class
 
+    Partial Public Class cStorageItems
+        ''' <summary>The item of that ID (StorageItemID), as the item management screen reads the items of a case; Nothing if there is none.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pStorageItemID As Integer) As cStorageItem
+            Get
+                Return GetByID(pStorageItemID)
+            End Get
+        End Property
+    End Class
+
 End Namespace

@@ -15,3 +15,8 @@ ALTER TABLE tblStorageLocation ADD AvailableOnWeb BIT NULL
 GO
 ALTER TABLE tblStorageItem ADD VolumeNumber NVARCHAR(255) NULL
 GO
+-- The tracked item types of Tracking > Management's Item Management and My Checkouts (which opens on CASEFILE).
+INSERT INTO tblStorageItemType (Description, ApplicationKey, ItemAccessRightName, ItemMaintenanceRightName, CheckinRightName, CheckoutRightName, TransferRightName, SetHomeLocRightName, AllowTransfer, RequirePartyToCheckOut, RequireToLocationToCheckOut, CheckCourtTypeAccess, SwipeFormat) VALUES
+    ('Case File', 'CASEFILE', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 1, 0, 1, 0, 'CaseNumber'),
+    ('Evidence', 'EVIDENCE', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 1, 0, 1, 0, '')
+GO
