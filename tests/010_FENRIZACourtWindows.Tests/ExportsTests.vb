@@ -179,7 +179,7 @@ Public Class ExportsTests
     End Sub
 End Class
 
-' The Tracking and Case File Tracker screens of the Tools and Case menus (settings CaseTrackerEnabled 2 and 1).
+' Tracking > Management and My Checkouts (setting CaseTrackerEnabled 2).
 <Collection("Court")>
 Public Class TrackingTests
 
@@ -195,6 +195,22 @@ Public Class TrackingTests
             lDetail.DisplayObject = lLocation
             Assert.Equal("555-0100", lDetail.txtPhone.Text)
             Assert.Equal("Records clerk", lDetail.txtContact.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MyCheckoutsListsTheCaseFilesCheckedOutToTheUser()
+        Dim lNumber As String = "TRK-" & Now.Ticks
+        CalReportsData.NewCase(lNumber, "OPEN")
+        CalReportsData.Exec("INSERT INTO tblStorageItem (CaseID, CaseNumber, StorageDescription, StorageItemTypeID) SELECT c.CaseID, c.CaseNumber, 'Case file', t.StorageItemTypeID FROM tblCase c, tblStorageItemType t WHERE c.CaseNumber = @p0 AND t.ApplicationKey = 'CASEFILE'", lNumber)
+        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), 'admin' FROM tblStorageItem WHERE CaseNumber = @p0", lNumber)
+        Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.MyCheckouts)
+            lForm.Show()
+            Application.DoEvents()
+            Dim lGrid = lForm.tpcItemCheckout.Controls.OfType(Of ucCheckOutItem).Single.fgItems
+            Dim lRow As Integer = lGrid.FindRow(lNumber, lGrid.Rows.Fixed, 1, False, True, False)
+            Assert.True(lRow > 0)
+            Assert.Equal("NotInGroup", lGrid(lRow, 4))
         End Using
     End Sub
 End Class
