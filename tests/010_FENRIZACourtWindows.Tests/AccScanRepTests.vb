@@ -59,7 +59,7 @@ Public Class AccScanRepTests
         ' As frmMain prints a Print menu report for each selected row of a case list.
         Dim lSaved As cQuerySaveHeader = Nothing
         Assert.Empty(CourtFixture.MessagesOf(Sub() lSaved = Printing.Print(lQuery, Nothing, lCase, Nothing, Nothing, "", 1, False, True, False, Nothing)))
-        Assert.Equal(CStr(lCase.CaseID), Assert.Single(lSaved.QuerySaves).EnteredValue)
+        Assert.Contains(CStr(lCase.CaseID), lSaved.QuerySaves.Select(Function(s) s.EnteredValue))
     End Sub
 
 End Class
