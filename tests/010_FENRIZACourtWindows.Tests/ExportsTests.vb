@@ -178,3 +178,39 @@ Public Class ExportsTests
         Assert.False(cEfile.Pending(lEfile.ID))
     End Sub
 End Class
+
+' Tracking > Management and My Checkouts (setting CaseTrackerEnabled 2).
+<Collection("Court")>
+Public Class TrackingTests
+
+    <Fact>
+    Public Sub TheStorageDetailShowsALocationsContactAndPhone()
+        Dim lLocation As cStorageLocation = CourtGlobal.Globals.StorageLocations.CreateNew
+        lLocation.Description = "VAULT " & Now.Ticks
+        lLocation.Contact = "Records clerk"
+        lLocation.Phone = "555-0100"
+        lLocation.Save()
+        Using lDetail As New ucStorageDetail
+            lDetail.CreateControl()
+            lDetail.DisplayObject = lLocation
+            Assert.Equal("555-0100", lDetail.txtPhone.Text)
+            Assert.Equal("Records clerk", lDetail.txtContact.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MyCheckoutsListsTheCaseFilesCheckedOutToTheUser()
+        Dim lNumber As String = "TRK-" & Now.Ticks
+        CalReportsData.NewCase(lNumber, "OPEN")
+        CalReportsData.Exec("INSERT INTO tblStorageItem (CaseID, CaseNumber, StorageDescription, StorageItemTypeID) SELECT c.CaseID, c.CaseNumber, 'Case file', t.StorageItemTypeID FROM tblCase c, tblStorageItemType t WHERE c.CaseNumber = @p0 AND t.ApplicationKey = 'CASEFILE'", lNumber)
+        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), 'admin' FROM tblStorageItem WHERE CaseNumber = @p0", lNumber)
+        Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.MyCheckouts)
+            lForm.Show()
+            Application.DoEvents()
+            Dim lGrid = lForm.tpcItemCheckout.Controls.OfType(Of ucCheckOutItem).Single.fgItems
+            Dim lRow As Integer = lGrid.FindRow(lNumber, lGrid.Rows.Fixed, 1, False, True, False)
+            Assert.True(lRow > 0)
+            Assert.Equal("NotInGroup", lGrid(lRow, 4))
+        End Using
+    End Sub
+End Class
