@@ -1,9 +1,3 @@
--- The case screen's tabs (session 8): a docket's view-on-request status is a number (eVORStatus:
--- 0 none, 1 submitted, 2 served), as the Dockets tab compares and selects it.
-ALTER TABLE tblCaseDocket DROP COLUMN VORStatus
-GO
-ALTER TABLE tblCaseDocket ADD VORStatus INT NULL
-GO
 -- A charge's court phase (Charges tab, Court), which opens its Sentencing tab once filled: the
 -- court statute and judge boxes, the charge status, plea and court action lists.
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
