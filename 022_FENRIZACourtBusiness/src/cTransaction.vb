@@ -105,6 +105,8 @@ Namespace FENRIZA.Court.Business
             lDB.PushTrans("SaveTransaction")
             Try
                 eStatus = pStatus
+                ' The receipt screens read the status text: PENDINGTRANS while saved for later, OK once posted.
+                Status = If(pStatus = eTransactionStatus.Completed, "OK", If(pStatus = eTransactionStatus.Saved, "PENDINGTRANS", Status))
                 If pStatus = eTransactionStatus.Completed Then
                     CashierDate = If(pCashierDate = Date.MinValue, lDB.GetCurrentDateTime, pCashierDate)
                     If lDB.CurrentUser IsNot Nothing Then CashierByUserID = lDB.CurrentUser.PartyID
