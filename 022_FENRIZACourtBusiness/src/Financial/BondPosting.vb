@@ -63,6 +63,7 @@ Namespace FENRIZA.Court.Business
             PostTransactionID = lTrans.TransactionID
             BondAmountPaid = BondAmount
             BondAmountAvailable = BondAmount
+            SetStatus("POSTED")
             Save()
         End Sub
 

@@ -12,3 +12,23 @@ GO
 INSERT INTO tblTransactionPayment (TransactionID, PaymentTypeID, PaymentAmount, ReferenceNumber)
     SELECT t.TransactionID, p.PaymentTypeID, 500, '' FROM tblTransaction t, tblPaymentType p WHERE t.Status = 'PENDINGTRANS' AND t.TransactionName = 'Quick Bail' AND p.PaymentType = 'CASH'
 GO
+-- Bond Management's actions on cash bonds (ucBondManagement): each toolbar and Options item
+-- needs the rights <bond type code><item name without btn> and <code>_<name>; the actions (tblBondAction, named
+-- as the items) show where the bond's type and status allow them (tblBondStatusBondAction).
+INSERT INTO tblRight (RightName, RightDescription) SELECT 'CASH' + n.Name, 'Cash bonds: ' + n.Name FROM (VALUES ('mnuAddOptions'), ('StartNewBond'), ('AddBond'), ('EditCharge'), ('AddExistingBond'), ('Delete'), ('RemoveBond'), ('SplitBond'), ('Post'), ('Forfeit'), ('Estreat'), ('PayEstreature'), ('Release'), ('Motion'), ('ReleasePaidAmount'), ('Revoke'), ('Surrender'), ('Issue'), ('UndoPost'), ('UndoForfeit'), ('UndoEstreat'), ('UndoPayEstreature'), ('UndoRelease'), ('UndoMotion'), ('UndoReleasePaidAmount'), ('UndoRevoke'), ('UndoSurrender'), ('UndoIssue'), ('Search'), ('PostAll'), ('Scan'), ('AddCreate'), ('Assign'), ('UnAssign'), ('PayEstreated'), ('Bonds')) n (Name) UNION SELECT 'CASH_' + n.Name, 'Cash bonds: ' + n.Name FROM (VALUES ('mnuAddOptions'), ('StartNewBond'), ('AddBond'), ('EditCharge'), ('AddExistingBond'), ('Delete'), ('RemoveBond'), ('SplitBond'), ('Post'), ('Forfeit'), ('Estreat'), ('PayEstreature'), ('Release'), ('Motion'), ('ReleasePaidAmount'), ('Revoke'), ('Surrender'), ('Issue'), ('UndoPost'), ('UndoForfeit'), ('UndoEstreat'), ('UndoPayEstreature'), ('UndoRelease'), ('UndoMotion'), ('UndoReleasePaidAmount'), ('UndoRevoke'), ('UndoSurrender'), ('UndoIssue'), ('Search'), ('PostAll'), ('Scan')) n (Name)
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightDescription LIKE 'Cash bonds: %'
+GO
+INSERT INTO tblBondAction (BondAction, BondActionDescription, UndoBondAction, UndoBondActionDescription, PromptForActionDate) VALUES
+    ('Post', 'Post', 'UndoPost', 'Undo Post', 0), ('Forfeit', 'Forfeit', 'UndoForfeit', 'Undo Forfeit', 0),
+    ('Release', 'Release', 'UndoRelease', 'Undo Release', 0), ('Delete', 'Delete Bond', '', '', 0)
+GO
+INSERT INTO tblBondTypeBondStatus (BondTypeID, BondStatusID) SELECT t.BondTypeID, s.BondStatusID FROM tblBondType t, tblBondStatus s WHERE t.BondTypeCode = 'CASH'
+GO
+INSERT INTO tblBondStatusBondAction (BondTypeBondStatusID, BondActionID, AllowAction, AllowUndoAction)
+    SELECT ts.BondTypeBondStatusID, a.BondActionID, CASE WHEN s.BondStatus IN ('NOTREADYTOPOST', 'READYTOPOST') OR a.BondAction <> 'Post' AND s.BondStatus = 'POSTED' THEN 1 ELSE 0 END,
+        CASE WHEN (s.BondStatus = 'POSTED' AND a.BondAction = 'Post') OR (s.BondStatus = 'FORFEITED' AND a.BondAction = 'Forfeit') OR (s.BondStatus = 'RELEASED' AND a.BondAction = 'Release') THEN 1 ELSE 0 END
+    FROM tblBondTypeBondStatus ts JOIN tblBondStatus s ON s.BondStatusID = ts.BondStatusID, tblBondAction a
+    WHERE (s.BondStatus IN ('NOTREADYTOPOST', 'READYTOPOST') AND a.BondAction IN ('Post', 'Delete')) OR (s.BondStatus = 'POSTED' AND a.BondAction IN ('Post', 'Forfeit', 'Release'))
+       OR (s.BondStatus = 'FORFEITED' AND a.BondAction = 'Forfeit') OR (s.BondStatus = 'RELEASED' AND a.BondAction = 'Release')
+GO
