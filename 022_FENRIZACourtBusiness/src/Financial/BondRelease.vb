@@ -48,7 +48,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>A pending check from the bond to the recipient.</summary>
         Private Sub WriteCheck(ByVal pRecipient As cCheckRecipient, ByVal pTransactionID As Integer)
-            Dim lCheck As New cCheck(_DB) With {.CheckAccountID = CheckAccountID(), .Status = eCheckStatus.Pending, .CheckDate = _DB.GetCurrentDateTime,
+            Dim lCheck As New cCheck(_DB) With {.CheckAccountID = CheckAccountID(), .Status = eCheckStatus.Pending, .CheckNumber = "0", .CheckDate = _DB.GetCurrentDateTime,
                 .CheckName = pRecipient.DisplayName, .Description = "Bond " & BondNumber}
             If pRecipient.Party IsNot Nothing Then lCheck.PartyID = pRecipient.Party.PartyID
             If pRecipient.Party Is Nothing AndAlso pRecipient.Name = DepositorName Then

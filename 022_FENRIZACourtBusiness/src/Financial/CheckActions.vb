@@ -30,7 +30,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>A new pending check to the same payee from the same account, for the same details; stored.</summary>
         Public Function Reissue() As cCheck
-            Dim lNew As New cCheck(_DB) With {.CheckAccountID = CheckAccountID, .Status = eCheckStatus.Pending, .CheckDate = _DB.GetCurrentDateTime, .Description = Description,
+            Dim lNew As New cCheck(_DB) With {.CheckAccountID = CheckAccountID, .Status = eCheckStatus.Pending, .CheckNumber = "0", .CheckDate = _DB.GetCurrentDateTime, .Description = Description,
                 .CheckName = CheckName, .Address1 = Address1, .Address2 = Address2, .City = City, .State = State, .Zip = Zip, .PartyID = PartyID}
             For Each lDetail As cCheckDetail In CheckDetails
                 lNew.AddDetail(lDetail.CaseID, lDetail.BondID, lDetail.RestitutionDetailID, lDetail.InvoiceAmount, lDetail.Description, lDetail.OriginatingTransactionID, lDetail.CaseDocketID, lDetail.CaseHoldingAccountID, lDetail.RefundReason)

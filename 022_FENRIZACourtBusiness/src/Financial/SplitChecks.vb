@@ -200,7 +200,7 @@ Namespace FENRIZA.Court.Business
                 lDB.PushTrans("SplitChecks")
                 Try
                     For Each lSplit As cSplitInfo In lSplitCheck.Splits.Where(Function(s) s.SplitAmount > 0)
-                        Dim lNew As New cCheck(lDB) With {.CheckAccountID = lOriginal.CheckAccountID, .Status = eCheckStatus.Pending, .CheckDate = lOriginal.CheckDate, .Description = lOriginal.Description,
+                        Dim lNew As New cCheck(lDB) With {.CheckAccountID = lOriginal.CheckAccountID, .Status = eCheckStatus.Pending, .CheckNumber = "0", .CheckDate = lOriginal.CheckDate, .Description = lOriginal.Description,
                             .CheckName = lSplit.CheckName, .Address1 = lSplit.Address1, .Address2 = lSplit.Address2, .City = lSplit.City, .State = lSplit.State, .Zip = lSplit.Zip, .PartyID = lSplit.PartyID}
                         Dim lToTake As Decimal = lSplit.SplitAmount
                         For Each lDetail As cSplitCheckDetail In lSplitCheck.Details

@@ -32,3 +32,6 @@ INSERT INTO tblBondStatusBondAction (BondTypeBondStatusID, BondActionID, AllowAc
     WHERE (s.BondStatus IN ('NOTREADYTOPOST', 'READYTOPOST') AND a.BondAction IN ('Post', 'Delete')) OR (s.BondStatus = 'POSTED' AND a.BondAction IN ('Post', 'Forfeit', 'Release'))
        OR (s.BondStatus = 'FORFEITED' AND a.BondAction = 'Forfeit') OR (s.BondStatus = 'RELEASED' AND a.BondAction = 'Release')
 GO
+-- A cash bond pays the case's fees and fines when it is released (cCaseBond.GetFeesToPay).
+UPDATE tblBondType SET UseForFeesFines = 1 WHERE BondTypeCode = 'CASH'
+GO
