@@ -27,6 +27,8 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As cBondStatus)
                 CurrentBondStatusID = If(value Is Nothing, 0, value.BondStatusID)
+                ' The bond screens follow the status by its text (BondStatus).
+                RaiseThePropertyChangedEvent(Me, New ComponentModel.PropertyChangedEventArgs("BondStatus"))
             End Set
         End Property
 
