@@ -35,3 +35,13 @@ GO
 -- A cash bond pays the case's fees and fines when it is released (cCaseBond.GetFeesToPay).
 UPDATE tblBondType SET UseForFeesFines = 1 WHERE BondTypeCode = 'CASH'
 GO
+-- The check that Checks > Print prints (the check account's ReportID; its layout
+-- 010_FENRIZACourtWindows/src/Reports/BankCheck.rpt): payee, address, number, date and amount.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES (1, 'Bank check', 'BankCheck', 'Report', 1,
+    'SELECT CheckNumber, CheckDate, CheckName, Address1, Address2, City, State, Zip, CheckAmount, Description FROM tblCheck WHERE CheckID = @CheckID')
+GO
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'CheckID', 'Integer', '11', 'Check', 1 FROM tblQuery WHERE QueryKey = 'BankCheck'
+GO
+UPDATE tblCheckAccount SET ReportID = (SELECT QueryID FROM tblQuery WHERE QueryKey = 'BankCheck') WHERE AccountName = 'Agency Disbursement'
+GO
