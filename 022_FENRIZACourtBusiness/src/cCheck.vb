@@ -11,7 +11,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Adds a detail for pAmount and raises the check's amount by it.</summary>
         Public Function AddDetail(ByVal pCaseID As Integer, ByVal pBondID As Integer, ByVal pRestitutionDetailID As Integer, ByVal pAmount As Decimal, ByVal pDescription As String, ByVal pOriginatingTransactionID As Integer, Optional ByVal pCaseDocketID As Integer = 0, Optional ByVal pCaseHoldingAccountID As Integer = 0, Optional ByVal pRefundReason As String = "") As cCheckDetail
-            Dim lDetail As New cCheckDetail(_DB) With {.CaseID = pCaseID, .BondID = pBondID, .RestitutionDetailID = pRestitutionDetailID, .InvoiceAmount = pAmount, .NetAmount = pAmount,
+            Dim lDetail As New cCheckDetail(_DB) With {.Valid = True, .CaseID = pCaseID, .BondID = pBondID, .RestitutionDetailID = pRestitutionDetailID, .InvoiceAmount = pAmount, .NetAmount = pAmount,
                 .Description = pDescription, .OriginatingTransactionID = pOriginatingTransactionID, .TransactionID = pOriginatingTransactionID, .CaseDocketID = pCaseDocketID, .CaseHoldingAccountID = pCaseHoldingAccountID, .RefundReason = pRefundReason}
             CheckDetails.Add(lDetail)
             CheckAmount += pAmount

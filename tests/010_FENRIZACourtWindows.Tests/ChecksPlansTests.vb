@@ -199,4 +199,39 @@ Public Class ChecksPlansTests
         Assert.Equal({lCase.CaseNumber, "B-NEW"}, lCase.CaseBonds.Select(Function(b) b.BondNumber))
     End Sub
 
+    <Fact>
+    Public Sub APostedBondIsPostedAndItsReleaseCheckShowsPendingOnTheBond()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        Dim lBond As New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = lCase.CaseNumber, .BondAmount = 200, .DepositorName = "Jane Roe",
+            .BondTypeID = CourtGlobal.Globals.BondTypes.Single(Function(t) t.BondTypeCode = "CASH").BondTypeID}
+        lCase.CaseBonds.Add(lBond)
+        lCase.Save()
+        Dim lChanged As New List(Of String)
+        AddHandler lBond.PropertyChanged, Sub(s, e) lChanged.Add(e.PropertyName)
+        lBond.Post(Nothing, Date.Today)
+        ' The bond screens follow the status under BondStatus.
+        Assert.Equal("POSTED", lBond.BondStatus)
+        Assert.Contains("BondStatus", lChanged)
+        Assert.Equal("", lBond.Release(Date.Today, {New cCheckRecipient("Jane Roe", 200D)}, False, Nothing, Nothing).ToString)
+        Using lScreen As New ucCaseBond(lBond)
+            Member(lScreen, "LoadChecks", True)
+            Dim lGrid = Member(lScreen, "fgTransactions")
+            Dim lLast As Integer = lGrid.Rows.Count - 1
+            Assert.Equal({"Check", "PENDING", "Jane Roe"}, {lGrid(lLast, "DisburseType"), lGrid(lLast, "Reference"), lGrid(lLast, "CheckName")})
+        End Using
+        ' The check is written from the agency account, whose checks the test above counts.
+        CourtGlobal.Database.ExecuteNonQuery("DELETE FROM tblCheck WHERE CheckName = 'Jane Roe'")
+    End Sub
+
+    <Fact>
+    Public Sub AReceiptSavedForLaterIsPendingAndOncePostedItIsOK()
+        Dim lReceipt As New cTransaction(CourtGlobal.Database, CourtGlobal.Globals) With {.TransactionName = "Quick Bail"}
+        lReceipt.AddPayment(0, 50D, "")
+        lReceipt.SaveTransaction(False, eTransactionStatus.Saved, Date.MinValue)
+        ' Open Existing and Issued Bonds list pending receipts by PENDINGTRANS, posted ones by OK.
+        Assert.Equal("PENDINGTRANS", Scalar("SELECT Status FROM tblTransaction WHERE TransactionID = " & lReceipt.TransactionID))
+        lReceipt.Post(Date.MinValue)
+        Assert.Equal("OK", Scalar("SELECT Status FROM tblTransaction WHERE TransactionID = " & lReceipt.TransactionID))
+    End Sub
+
 End Class
