@@ -45,3 +45,12 @@ INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQues
 GO
 UPDATE tblCheckAccount SET ReportID = (SELECT QueryID FROM tblQuery WHERE QueryKey = 'BankCheck') WHERE AccountName = 'Agency Disbursement'
 GO
+-- Payment plan statuses: a new plan is ACTIVE and takes payments; the action CANCEL (its name
+-- becomes the plan's status) is offered on an active plan, its undo on a cancelled one.
+INSERT INTO tblPaymentPlanStatus (Status, Description, AllowPayment) VALUES ('ACTIVE', 'Active', 1), ('CANCEL', 'Cancelled', 0)
+GO
+INSERT INTO tblPaymentPlanAction (Action, Description, UndoAction, UndoDescription, PromptForDate, ExtendPlan, RightName) VALUES ('CANCEL', 'Cancel Plan', 'UNDOCANCEL', 'Undo Cancel Plan', 0, 0, '')
+GO
+INSERT INTO tblPaymentPlanStatusAction (PaymentPlanStatusID, PaymentPlanActionID)
+    SELECT s.PaymentPlanStatusID, a.PaymentPlanActionID FROM tblPaymentPlanStatus s, tblPaymentPlanAction a WHERE a.Action = 'CANCEL'
+GO
