@@ -123,11 +123,11 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        ''' <summary>The payment plan status that the plan's CurrentStatus column names; Nothing when none.</summary>
+        ''' <summary>The payment plan status that the plan's Status names (set when it is made and by its actions); Nothing when none.</summary>
         Public ReadOnly Property CurrentStatus As cPaymentPlanStatus
             Get
                 Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
-                Return If(lGlobals Is Nothing, Nothing, lGlobals.PaymentPlanStatuses.GetByStatus(CStrFromObj(GetValue("CurrentStatus"))))
+                Return If(lGlobals Is Nothing, Nothing, lGlobals.PaymentPlanStatuses.GetByStatus(CStrFromObj(GetValue("Status"))))
             End Get
         End Property
 
