@@ -128,7 +128,8 @@ Public Class ChecksPlansTests
             Dim lSchedule = Member(lManage, "fgSchedule")
             Assert.Equal(7, lSchedule.Rows.Count)
             Assert.Equal(100D, CDec(lSchedule(6, "AmountDue")))
-            CourtFixture.MessagesOf(Sub() lSave.PerformClick(), DialogResult.Yes)
+            ' The schedule on the screen is the plan's: no warning that it has none.
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lSave.PerformClick(), DialogResult.Yes))
             lPlanID = CType(Member(lManage, "PaymentPlan"), cPaymentPlan).PaymentPlanID
         End Using
         Assert.Equal(lPlanID, CInt(Scalar("SELECT PaymentPlanID FROM tblCaseFee WHERE CaseID = " & lCaseID)))

@@ -180,7 +180,8 @@ Namespace FENRIZA.Court.Business
         Public Function ValidatePaymentPlan() As String
             Dim lMessages As New List(Of String)
             If FakePaymentPlanCaseFees.CaseFees.Values.All(Function(l) l.Count = 0) AndAlso Outstanding(0) = 0 Then lMessages.Add("The plan has no fees.")
-            If PaymentPlanSchedules.Count = 0 Then lMessages.Add("The plan has no payment schedule.")
+            ' A new plan's schedule is stored from the screen after this check, so only a stored plan's is checked.
+            If PaymentPlanID > 0 AndAlso PaymentPlanSchedules.Count = 0 Then lMessages.Add("The plan has no payment schedule.")
             If PaymentPlanSchedules.Any(Function(s) CDecFromObj(s.AmountDue) < 0) Then lMessages.Add("A scheduled payment is below zero.")
             Return String.Join(vbCrLf, lMessages)
         End Function
