@@ -54,3 +54,12 @@ GO
 INSERT INTO tblPaymentPlanStatusAction (PaymentPlanStatusID, PaymentPlanActionID)
     SELECT s.PaymentPlanStatusID, a.PaymentPlanActionID FROM tblPaymentPlanStatus s, tblPaymentPlanAction a WHERE a.Action = 'CANCEL'
 GO
+-- Case search by payment plan (contract #) or installment (coupon #): the cases the plan holds;
+-- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
+-- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
+    (1, 'Cases of a payment plan', 'PaymentPlan', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of a payment plan installment', 'PaymentPlanSchedule', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlanSchedule ON tblPaymentPlanSchedule.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
+GO
