@@ -3557,7 +3557,8 @@ CREATE TABLE tblStorageItem (
     CreateDate DATETIME NULL,
     Location NVARCHAR(255) NULL,
     ExhibitID INT NULL,
-    StorageContainerID INT NULL
+    StorageContainerID INT NULL,
+    VolumeNumber NVARCHAR(255) NULL
 )
 GO
 CREATE TABLE tblStorageItemGroup (
@@ -3595,7 +3596,10 @@ CREATE TABLE tblStorageLocation (
     City NVARCHAR(255) NULL,
     State NVARCHAR(255) NULL,
     Zip NVARCHAR(255) NULL,
-    Active BIT NULL
+    Active BIT NULL,
+    Contact NVARCHAR(255) NULL,
+    Phone NVARCHAR(255) NULL,
+    AvailableOnWeb BIT NULL
 )
 GO
 CREATE TABLE tblStorageSpecialCheckoutRight (
@@ -5063,7 +5067,7 @@ INSERT INTO tblWaiveReason (Code, Description, Active, WaiveFee) VALUES ('IND', 
 GO
 -- The bonds tab (ucBondManagement, ucCaseBond): a cash bond type, the case's default, and the
 -- Administrator's right to add it (cBondType.BondTypeCode & "Bonds").
-INSERT INTO tblBondType (BondTypeCode, Description, DefaultInCase, DefaultOutOfCase) VALUES ('CASH', 'Cash Bond', 1, 1)
+INSERT INTO tblBondType (BondTypeCode, Description, DefaultInCase, DefaultOutOfCase, UseForFeesFines) VALUES ('CASH', 'Cash Bond', 1, 1, 1)
 GO
 INSERT INTO tblRight (RightName, RightDescription) VALUES ('CASHBonds', 'Cash bonds')
 GO
@@ -5325,4 +5329,104 @@ GO
 -- Seed for the case screens: the case statuses that New Pending Case (PEND) and the seeded cases
 -- (OPEN) have, so that the case screen's status box lists them and keeps them when a case is opened.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CaseStatus', 'PEND', 'Pending', 1), ('CaseStatus', 'OPEN', 'Open', 1), ('CaseStatus', 'CLOS', 'Closed', 1)
+GO
+-- Session 8's admin and scanning sweep: roles 1 and 2 are the built-in roles that the role editor keeps (it removes only RoleID > 2);
+-- the batch monitor's Delete Batch asks for the right DeleteBatch, which the Administrator has.
+INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('User', 'User', 1)
+GO
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('DeleteBatch', 'Delete scan batches')
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName = 'DeleteBatch'
+GO
+-- Citation Batch Search (013's frmBatch2): its fields are written as b. (the batch), c. (its
+-- citations), p. (who checked it out) and cb. (county branch); @SearchBatchComplete filters on the
+-- count of the batch's citations not complete.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Search citation batches', 'SearchBatches', 'CitationEntry',
+'SELECT * FROM (SELECT b.*, (SELECT COUNT(*) FROM tblCitation x WHERE x.BatchID = b.BatchID AND x.CompleteDate IS NULL) AS CitationsCountNotComplete FROM tblBatch b
+ WHERE b.BatchID IN (SELECT b.BatchID FROM tblBatch b LEFT JOIN tblCitation c ON c.BatchID = b.BatchID LEFT JOIN tblParty p ON p.PartyID = b.CheckOutByUserID
+ LEFT JOIN tblCountyBranch cb ON cb.CountyBranchID = b.CountyBranchID @Predicate)) s WHERE @SearchBatchComplete ORDER BY BatchID')
+GO
+-- A charge's court phase (Charges tab, Court), which opens its Sentencing tab once filled: the
+-- court statute and judge boxes, the charge status, plea and court action lists.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblCaseCharge', 'CourtStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'DispositionJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0)
+GO
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CourtChargeStatus', 'DISP', 'Disposed', 1),
+    ('CourtFinalPlea', 'G', 'Guilty', 1), ('CourtFinalPlea', 'NG', 'Not guilty', 1), ('CourtActionTaken', 'ADJ', 'Adjudicated guilty', 1)
+GO
+-- Seed rows of the bond and issued-bond screens (session 8): the bond statuses that the bond
+-- screens and cCaseBond look up by code (EnumBondStatus is cCaseBond.eBondStatus: a bond is
+-- editable below FilingPending, posted from Posted on), the payment type that Issued Bonds posts
+-- each bond with, and the bondsman's payment on the seeded pending receipt of issued bonds.
+INSERT INTO tblBondStatus (EnumBondStatus, BondStatus, BondStatusDescription) VALUES
+    (0, 'NOTREADYTOPOST', 'Not Ready To Post'), (0, 'READYTOPOST', 'Ready To Post'), (2, 'ISSUED', 'Issued'),
+    (4, 'POSTED', 'Posted'), (5, 'FORFEITED', 'Forfeited'), (5, 'ESTREATUREUNPAID', 'Estreature Unpaid'),
+    (5, 'ESTREATUREPAID', 'Estreature Paid'), (7, 'RELEASED', 'Released')
+GO
+INSERT INTO tblPaymentType (PaymentType, PaymentTypeDescription, PaymentCategory, EnableNSF) VALUES ('CASH BOND DEPOSIT', 'Cash Bond Deposit', 'CASH', 0)
+GO
+INSERT INTO tblTransactionPayment (TransactionID, PaymentTypeID, PaymentAmount, ReferenceNumber)
+    SELECT t.TransactionID, p.PaymentTypeID, 500, '' FROM tblTransaction t, tblPaymentType p WHERE t.Status = 'PENDINGTRANS' AND t.TransactionName = 'Quick Bail' AND p.PaymentType = 'CASH'
+GO
+-- Bond Management's actions on cash bonds (ucBondManagement): each toolbar and Options item
+-- needs the rights <bond type code><item name without btn> and <code>_<name>; the actions (tblBondAction, named
+-- as the items) show where the bond's type and status allow them (tblBondStatusBondAction).
+INSERT INTO tblRight (RightName, RightDescription) SELECT 'CASH' + n.Name, 'Cash bonds: ' + n.Name FROM (VALUES ('mnuAddOptions'), ('StartNewBond'), ('AddBond'), ('EditCharge'), ('AddExistingBond'), ('Delete'), ('RemoveBond'), ('SplitBond'), ('Post'), ('Forfeit'), ('Estreat'), ('PayEstreature'), ('Release'), ('Motion'), ('ReleasePaidAmount'), ('Revoke'), ('Surrender'), ('Issue'), ('UndoPost'), ('UndoForfeit'), ('UndoEstreat'), ('UndoPayEstreature'), ('UndoRelease'), ('UndoMotion'), ('UndoReleasePaidAmount'), ('UndoRevoke'), ('UndoSurrender'), ('UndoIssue'), ('Search'), ('PostAll'), ('Scan'), ('AddCreate'), ('Assign'), ('UnAssign'), ('PayEstreated'), ('Bonds')) n (Name) UNION SELECT 'CASH_' + n.Name, 'Cash bonds: ' + n.Name FROM (VALUES ('mnuAddOptions'), ('StartNewBond'), ('AddBond'), ('EditCharge'), ('AddExistingBond'), ('Delete'), ('RemoveBond'), ('SplitBond'), ('Post'), ('Forfeit'), ('Estreat'), ('PayEstreature'), ('Release'), ('Motion'), ('ReleasePaidAmount'), ('Revoke'), ('Surrender'), ('Issue'), ('UndoPost'), ('UndoForfeit'), ('UndoEstreat'), ('UndoPayEstreature'), ('UndoRelease'), ('UndoMotion'), ('UndoReleasePaidAmount'), ('UndoRevoke'), ('UndoSurrender'), ('UndoIssue'), ('Search'), ('PostAll'), ('Scan')) n (Name)
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightDescription LIKE 'Cash bonds: %'
+GO
+INSERT INTO tblBondAction (BondAction, BondActionDescription, UndoBondAction, UndoBondActionDescription, PromptForActionDate) VALUES
+    ('Post', 'Post', 'UndoPost', 'Undo Post', 0), ('Forfeit', 'Forfeit', 'UndoForfeit', 'Undo Forfeit', 0),
+    ('Release', 'Release', 'UndoRelease', 'Undo Release', 0), ('Delete', 'Delete Bond', '', '', 0)
+GO
+INSERT INTO tblBondTypeBondStatus (BondTypeID, BondStatusID) SELECT t.BondTypeID, s.BondStatusID FROM tblBondType t, tblBondStatus s WHERE t.BondTypeCode = 'CASH'
+GO
+INSERT INTO tblBondStatusBondAction (BondTypeBondStatusID, BondActionID, AllowAction, AllowUndoAction)
+    SELECT ts.BondTypeBondStatusID, a.BondActionID, CASE WHEN s.BondStatus IN ('NOTREADYTOPOST', 'READYTOPOST') OR a.BondAction <> 'Post' AND s.BondStatus = 'POSTED' THEN 1 ELSE 0 END,
+        CASE WHEN (s.BondStatus = 'POSTED' AND a.BondAction = 'Post') OR (s.BondStatus = 'FORFEITED' AND a.BondAction = 'Forfeit') OR (s.BondStatus = 'RELEASED' AND a.BondAction = 'Release') THEN 1 ELSE 0 END
+    FROM tblBondTypeBondStatus ts JOIN tblBondStatus s ON s.BondStatusID = ts.BondStatusID, tblBondAction a
+    WHERE (s.BondStatus IN ('NOTREADYTOPOST', 'READYTOPOST') AND a.BondAction IN ('Post', 'Delete')) OR (s.BondStatus = 'POSTED' AND a.BondAction IN ('Post', 'Forfeit', 'Release'))
+       OR (s.BondStatus = 'FORFEITED' AND a.BondAction = 'Forfeit') OR (s.BondStatus = 'RELEASED' AND a.BondAction = 'Release')
+GO
+-- The check that Checks > Print prints (the check account's ReportID; its layout
+-- 010_FENRIZACourtWindows/src/Reports/BankCheck.rpt): payee, address, number, date and amount.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES (1, 'Bank check', 'BankCheck', 'Report', 1,
+    'SELECT CheckNumber, CheckDate, CheckName, Address1, Address2, City, State, Zip, CheckAmount, Description FROM tblCheck WHERE CheckID = @CheckID')
+GO
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'CheckID', 'Integer', '11', 'Check', 1 FROM tblQuery WHERE QueryKey = 'BankCheck'
+GO
+UPDATE tblCheckAccount SET ReportID = (SELECT QueryID FROM tblQuery WHERE QueryKey = 'BankCheck') WHERE AccountName = 'Agency Disbursement'
+GO
+-- Payment plan statuses: a new plan is ACTIVE and takes payments; the action CANCEL (its name
+-- becomes the plan's status) is offered on an active plan, its undo on a cancelled one.
+INSERT INTO tblPaymentPlanStatus (Status, Description, AllowPayment) VALUES ('ACTIVE', 'Active', 1), ('CANCEL', 'Cancelled', 0)
+GO
+INSERT INTO tblPaymentPlanAction (Action, Description, UndoAction, UndoDescription, PromptForDate, ExtendPlan, RightName) VALUES ('CANCEL', 'Cancel Plan', 'UNDOCANCEL', 'Undo Cancel Plan', 0, 0, '')
+GO
+INSERT INTO tblPaymentPlanStatusAction (PaymentPlanStatusID, PaymentPlanActionID)
+    SELECT s.PaymentPlanStatusID, a.PaymentPlanActionID FROM tblPaymentPlanStatus s, tblPaymentPlanAction a WHERE a.Action = 'CANCEL'
+GO
+-- Case search by payment plan (contract #) or installment (coupon #): the cases the plan holds;
+-- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
+-- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
+    (1, 'Cases of a payment plan', 'PaymentPlan', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of a payment plan installment', 'PaymentPlanSchedule', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlanSchedule ON tblPaymentPlanSchedule.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
+GO
+-- Session 8 sweep (reports, print and tools menus): seed rows that Court.sql lacks.
+-- The Case Events layout's header formula CaseNumber is filled from the query field of that name, taken from the case.
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseNumber', 'String', '16', 'Case Number', 0, 'cCase', 'CaseNumber' FROM tblQuery WHERE QueryKey = 'CaseEvents'
+GO
+-- Case file locations for the case file tracker (setting CaseTrackerEnabled 1) and the tracking screens.
+INSERT INTO tblCaseFileLocation (LocationDescription) VALUES ('FILE ROOM'), ('CLERK OFFICE')
+GO
+-- The tracked item types of Tracking > Management's Item Management and My Checkouts (which opens on CASEFILE).
+INSERT INTO tblStorageItemType (Description, ApplicationKey, ItemAccessRightName, ItemMaintenanceRightName, CheckinRightName, CheckoutRightName, TransferRightName, SetHomeLocRightName, AllowTransfer, RequirePartyToCheckOut, RequireToLocationToCheckOut, CheckCourtTypeAccess, SwipeFormat) VALUES
+    ('Case File', 'CASEFILE', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 1, 0, 1, 0, 'CaseNumber'),
+    ('Evidence', 'EVIDENCE', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 1, 0, 1, 0, '')
 GO
