@@ -125,10 +125,14 @@ Public Class CourtComboBox
         Dim classObject As IPTGBaseClassCollection = GetFENRIZADisplayClassObject()
         If classObject Is Nothing Then Return 0
         Dim selected As Object = Me.SelectedValue
+        ' SelectedValueChanged, which the binding writes back on, is held while the list fills.
+        _IsPopulating = True
         Me.DisplayMember = FENRIZADisplayMember
         Me.ValueMember = FENRIZAValueMember
         GetFENRIZADataSource(classObject)
         If selected IsNot Nothing Then Me.SelectedValue = selected
+        _IsPopulating = False
+        _PopulationOccurred = True
         Return Me.Items.Count
     End Function
 

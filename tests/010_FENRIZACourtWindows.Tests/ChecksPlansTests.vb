@@ -55,11 +55,13 @@ Public Class ChecksPlansTests
             lChecks.Show()
             Dim lAccounts As ToolStripComboBox = Member(lChecks, "cbCheckAccount")
             lAccounts.SelectedItem = "Agency Disbursement"
-            Assert.Equal("2", Member(lChecks, "lblCheckTotal").Text)
-            Assert.Equal("150.00", Member(lChecks, "lblTotalAmount").Text)
+            ' Other test projects' pending checks may be listed beside these.
+            Dim lItems = CType(Member(lChecks, "pnlCheckItems"), Panel).Controls.OfType(Of ucCheckItem)
+            Assert.Equal(150D, lItems.Where(Function(c) c.Check.CheckName = "County Sheriff" OrElse c.Check.CheckName = "City Police").Sum(Function(c) c.Check.CheckAmount))
+            Assert.Equal(lItems.Count.ToString, Member(lChecks, "lblCheckTotal").Text)
             Assert.Equal({"Cannot Perform Search: No values to search on."}, CourtFixture.MessagesOf(Sub() Member(lChecks, "btnSearch_Click", Nothing, EventArgs.Empty)))
 
-            Dim lPolice = CType(Member(lChecks, "pnlCheckItems"), Panel).Controls.OfType(Of ucCheckItem).Single(Function(c) c.Check.CheckName = "City Police")
+            Dim lPolice = lItems.Single(Function(c) c.Check.CheckName = "City Police")
             Member(lChecks, "HandleCheckRowSelectionChanged", lPolice, EventArgs.Empty)
             Dim lShown As New List(Of String)
             WithDialogs(Sub() Member(lChecks, "mnuModifyCheck_Click", Nothing, EventArgs.Empty),

@@ -129,3 +129,39 @@ Public Class CourtTranslatedLabelTests
     End Sub
 
 End Class
+
+Public Class CourtComboBoxTests
+
+    Private Class Holder
+        Public Property Value As Integer
+    End Class
+
+    Private Class CaseHeader
+        Inherits FENRIZA.DradaNo.FENRIZABaseSingleUC
+        Friend ReadOnly cboStatus As New CourtComboBox With {.FENRIZADisplayClass = "G.Lookups", .FENRIZADisplayMember = "Description", .FENRIZAValueMember = "LookupID"}
+        Public Sub New()
+            Controls.Add(cboStatus)
+        End Sub
+    End Class
+
+    ''' <summary>As the charge's disposition name: an item chosen once the list is filled reaches the field bound to it.</summary>
+    <Fact>
+    Public Sub AnItemChosenIsWrittenToTheBoundField()
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
+        Using lLayer As New CourtDataLayer(True, lConnection, False, 0), lHeader As New CaseHeader, lForm As New Form
+            lHeader.ClassObject = New cLookup(lLayer.DataBase, lLayer.Globals)
+            lForm.Controls.Add(lHeader)
+            lForm.Show()
+            Dim lHolder As New Holder
+            Assert.True(lHeader.cboStatus.Repopulate() > 1)
+            ' Bound as FENRIZABindControl binds a combo box, with its parse of the chosen value.
+            Dim lBinding As New Binding("SelectedValue", lHolder, "Value", True, DataSourceUpdateMode.OnPropertyChanged)
+            AddHandler lBinding.Parse, AddressOf lHeader.ParseEntryValue
+            lHeader.cboStatus.DataBindings.Add(lBinding)
+            lHeader.cboStatus.SelectedIndex = 1
+            Assert.Equal(CInt(lHeader.cboStatus.SelectedValue), lHolder.Value)
+        End Using
+    End Sub
+
+End Class
