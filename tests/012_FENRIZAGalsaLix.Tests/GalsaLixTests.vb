@@ -109,11 +109,15 @@ Public Class CourtTranslatedLabelTests
         End Sub
     End Class
 
+    ''' <summary>The test database: COURT_TEST_DB, else the stand-in on 127.0.0.1:1433.</summary>
+    Friend Shared Function Connection() As String
+        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
+        Return If(String.IsNullOrEmpty(lConnection), "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1", lConnection)
+    End Function
+
     <Fact>
     Public Sub ShowsTheDescriptionOfItsValueFromTheGlobalList()
-        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
-        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
-        Using lLayer As New CourtDataLayer(True, lConnection, False, 0), lHeader As New CaseHeader
+        Using lLayer As New CourtDataLayer(True, Connection(), False, 0), lHeader As New CaseHeader
             Dim lCode As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
             Dim lID As Integer = CInt(lLayer.DataBase.ExecuteScalar("INSERT INTO tblLookup (LookupGroup, Code, Description) VALUES ('TESTSTATUS', '" & lCode & "', 'Warrant issued'); SELECT CAST(SCOPE_IDENTITY() AS int)"))
             Try
@@ -147,9 +151,7 @@ Public Class CourtComboBoxTests
     ''' <summary>As the charge's disposition name: an item chosen once the list is filled reaches the field bound to it.</summary>
     <Fact>
     Public Sub AnItemChosenIsWrittenToTheBoundField()
-        Dim lConnection As String = Environment.GetEnvironmentVariable("COURT_TEST_DB")
-        If String.IsNullOrEmpty(lConnection) Then lConnection = "Data Source=127.0.0.1,1433;Initial Catalog=Court;User ID=sa;Password=CourtStandIn1"
-        Using lLayer As New CourtDataLayer(True, lConnection, False, 0), lHeader As New CaseHeader, lForm As New Form
+        Using lLayer As New CourtDataLayer(True, CourtTranslatedLabelTests.Connection(), False, 0), lHeader As New CaseHeader, lForm As New Form
             lHeader.ClassObject = New cLookup(lLayer.DataBase, lLayer.Globals)
             lForm.Controls.Add(lHeader)
             lForm.Show()
