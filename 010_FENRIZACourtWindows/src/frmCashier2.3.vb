@@ -263,6 +263,10 @@ Partial Public Class frmCashier2
 
         MyBase.Refresh()
     End Sub
+    ''' <summary>Under Mono a dialog's enabling calls Refresh, which would show a posted receipt as new; the MDI child only repaints (as frmCaseInformation).</summary>
+    Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
+        If IsMdiChild Then Invalidate(True) Else MyBase.OnEnabledChanged(e)
+    End Sub
     Private Sub OpenTransactionByNSFCheck()
         Using lDialog As New frmSeacrhNSFCheck
             If lDialog.ShowDialog() = DialogResult.OK Then

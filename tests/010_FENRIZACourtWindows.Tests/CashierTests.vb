@@ -111,6 +111,8 @@ Public Class CashierTests
         ' The receipt number is the transaction's; the payment is stored with it, and the receipt is filed on each case's docket.
         Assert.Equal(lTransaction.TransactionID.ToString, lTransaction.ReceiptNumber)
         Assert.Equal("Complete: Receipt Complete. Receipt Number " & lTransaction.ReceiptNumber, lShown.Last)
+        ' Closing the message box (it disabled the window) leaves the posted receipt's number shown.
+        Assert.Equal(lTransaction.ReceiptNumber, lCashier.lblReceiptNumber.Text)
         Assert.Equal(250D, CDec(CourtGlobal.Database.GetDataSet("SELECT SUM(PaymentAmount) FROM tblTransactionPayment WHERE TransactionID = " & lTransaction.TransactionID, False).Tables(0).Rows(0)(0)))
         Assert.Equal({100D, 50D}, Fees(lCases(0)))
         Assert.Equal({100D, 0D}, Fees(lCases(1)))
