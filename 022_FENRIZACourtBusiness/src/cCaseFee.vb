@@ -107,10 +107,12 @@ Namespace FENRIZA.Court.Business
             AmountOutstanding = TotalFee - AmountPaid - WaivedAmount
         End Sub
 
-        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding.</summary>
+        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding; the fee's payment plan takes it too.</summary>
         Public Sub ApplyPayment(ByVal pAmount As Decimal)
             AmountPaid += pAmount
             Recalculate()
+            Dim lPlan As New cPaymentPlan(_DB)
+            If PaymentPlanID > 0 AndAlso lPlan.Load(PaymentPlanID) > 0 Then lPlan.ApplyPayment(pAmount)
         End Sub
 
         ''' <summary>The CaseID of a case fee; 0 when there is none.</summary>

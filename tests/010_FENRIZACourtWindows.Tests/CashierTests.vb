@@ -82,7 +82,7 @@ Public Class CashierTests
                            If lPay.Tag IsNot Nothing Then lPay.DialogResult = DialogResult.Cancel : Return
                            lPay.Tag = pType
                            lPay.cboPaymentType.SelectedIndex = lPay.cboPaymentType.FindStringExact(pType)
-                           lPay.txtPaymentAmount.Text = pAmount
+                           If pAmount IsNot Nothing Then lPay.txtPaymentAmount.Text = pAmount
                            lPay.txtReferenceNumber.Text = pReference
                            lPay.BeginInvoke(New Action(AddressOf lPay.btnOk.PerformClick))
                        End Sub)
@@ -201,6 +201,42 @@ Public Class CashierTests
         Assert.Equal({150D, 0D, 50D}, {lReceipt.TotalCaseApplied, lReceipt.TotalChange, lReceipt.TotalOverage})
         lReceipt.AddPayment(New cPayment(New cTransactionPayment(CourtGlobal.Database) With {.PaymentTypeID = CourtGlobal.Globals.PaymentTypes.GetByPaymentType("CASH").PaymentTypeID, .PaymentAmount = 100D}, False))
         Assert.Equal({150D, 100D, 50D}, {lReceipt.TotalCaseApplied, lReceipt.TotalChange, lReceipt.TotalOverage})
+    End Sub
+
+    <Fact>
+    Public Sub PlansInstallmentsPaidAtTheCashierArePaidOnThePlanAndItsFees()
+        ' A case owes 150, its fees on a plan of three installments of 50 made on the plan screen.
+        Dim lCase As cCase = CaseOwing()
+        Dim lManage As frmManagePaymentPlan = Nothing
+        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCase.CaseID), DialogResult.Yes)
+        Dim lPlanID As Integer
+        Using lManage
+            lManage.Show()
+            Dim lCall = Sub(pName As String, pArgs As Object()) GetType(frmManagePaymentPlan).GetMethod(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, pArgs)
+            Dim lFees = lManage.fgCaseFee
+            For i As Integer = lFees.Rows.Fixed To lFees.Rows.Count - 1
+                lFees(i, 0) = True
+                lCall("fgCaseFee_AfterEdit", {lFees, New C1.Win.C1FlexGrid.RowColEventArgs(i, 0)})
+            Next
+            lManage.radNumberMonths.Checked = True
+            lManage.txtMonths.Text = "3"
+            lCall("CalculateAmountsAndPopulatefgPayments", {})
+            CourtFixture.MessagesOf(Sub() lManage.btnSavePaymentPlan.PerformClick(), DialogResult.Yes)
+            lPlanID = lManage.PaymentPlan.PaymentPlanID
+        End Using
+        Dim lCashier As frmCashier2 = Cashier()
+        For lPaid As Integer = 1 To 2
+            ' Open Existing by the plan's number; Add Payment offers the installment due.
+            Through(Sub() Click(lCashier.btnOpenExisting), Sub(f)
+                                                               CType(f, frmOpenReceipt).txtPaymentPlanID.Text = lPlanID.ToString
+                                                               CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                           End Sub)
+            Pay(lCashier, "CASH", Nothing, "")
+            Post(lCashier)
+            Assert.Equal(50D * lPaid, Fees(lCase).Sum)
+            Assert.Equal(50D * lPaid, CDec(CourtGlobal.Database.ExecuteScalar("SELECT AmountPaid FROM tblPaymentPlan WHERE PaymentPlanID = " & lPlanID)))
+            Assert.Equal(lPaid, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblPaymentPlanSchedule WHERE PaidAmount = 50 AND PaymentPlanID = " & lPlanID)))
+        Next
     End Sub
 
 End Class
