@@ -232,6 +232,12 @@ Public Class CashierTests
                                                                CType(f, frmOpenReceipt).btnSearch.PerformClick()
                                                            End Sub)
             Pay(lCashier, "CASH", Nothing, "")
+            ' The clerk lowers the case's portion applied to the installment.
+            Dim lReceiptCase As ucRecieptCase = lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single
+            lReceiptCase.txtAmountToPay.Text = "50"
+            lReceiptCase.UpdateAmountPaid(True, True)
+            Application.DoEvents()
+            Assert.True(lCashier.btnPostTransaction.Enabled)
             Post(lCashier)
             Assert.Equal(50D * lPaid, Fees(lCase).Sum)
             Assert.Equal(50D * lPaid, CDec(CourtGlobal.Database.ExecuteScalar("SELECT AmountPaid FROM tblPaymentPlan WHERE PaymentPlanID = " & lPlanID)))
