@@ -55,4 +55,20 @@ Public Class CaseEntryTests
         Assert.Equal(3, Count("SELECT SUM(ChargeCount) FROM tblCaseCharge WHERE CaseID = @CaseID", lCase.CaseID))
     End Sub
 
+    <Fact>
+    Public Sub AForeclosureParcelTabOpensAndKeepsTheCountyChosen()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParcels.CreateNew()
+        lCase.CaseForeclosures.CreateNew()
+        lCase.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As New ucForeclosureParcel(lCase) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            lTab.CourtComboBox1.SelectedIndex = lTab.CourtComboBox1.Items.Count - 1
+            lCase.Save()
+            Assert.Equal(CInt(lTab.CourtComboBox1.SelectedValue), Count("SELECT CountyID FROM tblCaseParcel WHERE CaseID = @CaseID", lCase.CaseID))
+        End Using
+    End Sub
+
 End Class
