@@ -604,6 +604,9 @@ Public Class FENRIZABaseSingleUC
 				pcControl.AccessibleDescription = "inbinding"
 				pcControl.DataBindings.Add(pbindItem)
 				pcControl.AccessibleDescription = ""
+				' Under Mono a binding does not follow its object's PropertyChanged as under .NET, so a
+				' value that the code changes (a bond's status after Post) reaches the control here.
+				AddHandler pItem.PropertyChanged, Sub(s, e) If e.PropertyName = pinfo.FieldName AndAlso pcControl.DataBindings.Cast(Of Binding).Contains(pbindItem) Then pbindItem.ReadValue()
 				Return 1
 			End If
 		End If
