@@ -62,4 +62,44 @@ Public Class AccScanRepTests
         Assert.Contains(CStr(lCase.CaseID), lSaved.QuerySaves.Select(Function(s) s.EnteredValue))
     End Sub
 
+    ''' <summary>Bond Management's status over the bond follows Post and Forfeit, which the program makes on the bond.</summary>
+    <Fact>
+    Public Sub BondManagementsStatusFollowsPostAndForfeit()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        lCase.CaseBonds.Add(New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = lCase.CaseNumber, .BondAmount = 200, .DepositorName = "Jane Roe",
+            .BondTypeID = CourtGlobal.Globals.BondTypes.Single(Function(t) t.BondTypeCode = "CASH").BondTypeID})
+        lCase.CaseBonds(0).CheckForUnpostedStatus()
+        lCase.Save()
+        Dim lFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim lMember = Function(o As Object, n As String) o.GetType.GetProperty(n, lFlags).GetValue(o)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CType(CourtGlobal.CreateUserControlByName("ucBondManagement", CType(lCase, FENRIZA.SharedRemoting.FENRIZABaseClassItem)), ucBondManagement)
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            Dim lBond = CType(lMember(lTab, "_ucCaseBond"), ucCaseBond)
+            ' The bond's panel binds its fields on its own timer; here at once.
+            CType(lMember(lBond, "FenrizaClassAssigner1"), FENRIZA.DradaNo.FENRIZAClassAssigner).Reset(lBond)
+            For Each lTool In {lTab.btnPost, lTab.btnForfeit}
+                GetType(ucBondManagement).GetMethod("utmMain_ToolClick", lFlags).Invoke(lTab, {lTool.Owner, New ToolStripItemClickedEventArgs(lTool)})
+                Assert.Equal(lBond.CaseBond.CurrentBondStatus.StatusDescription, lBond.ptlBondStatus.Text)
+            Next
+            Assert.Equal("FORFEITED", lBond.CaseBond.BondStatus)
+        End Using
+        ' Issued Bonds lists the forfeited bonds; this one goes.
+        Dim lDelete = CourtGlobal.Database.GetCommand("DELETE FROM tblCaseBond WHERE CaseID = @CaseID")
+        lDelete.Parameters.Add(CourtGlobal.Database.Param("@CaseID", lCase.CaseID))
+        CourtGlobal.Database.ExecuteNonQuery(lDelete)
+    End Sub
+
+    <Fact>
+    Public Sub AFeeCalculatedOnATrialCaseListsItsDisbursementsWithTheirGLAccount()
+        Using lHost As New Form, lCheck As New ucFeeValidation(CourtGlobal.Globals.Fees.GetByFeeCode("COST"))
+            lHost.Controls.Add(lCheck)
+            lHost.Show()
+            lCheck.btnCalculate.PerformClick()
+            Dim lRow As Integer = lCheck.fgFeeDisbursements.Rows.Fixed
+            Assert.Equal({"COST", "001-3510", "50.00"}, {lCheck.fgFeeDisbursements(lRow, 1), lCheck.fgFeeDisbursements(lRow, 2), CDec(lCheck.fgFeeDisbursements(lRow, 5)).ToString("0.00", Globalization.CultureInfo.InvariantCulture)})
+        End Using
+    End Sub
+
 End Class

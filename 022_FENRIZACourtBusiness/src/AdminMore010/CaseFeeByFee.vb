@@ -1,6 +1,6 @@
 ' A new case fee given its fee on a case's fee list is figured at once, as the fee screens and the
 ' admin screen's fee validation read it: the fine typed for the calculation, else the fee's base
-' amount, all outstanding.
+' amount, all outstanding, with its disbursements.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseFee
@@ -13,6 +13,7 @@ Namespace FENRIZA.Court.Business
                 If ParentCaseFees Is Nothing OrElse Not IsNew OrElse TotalFee <> 0D Then Exit Property
                 TotalFee = UseThisFineAmountForCalculatingFeeInstead
                 Recalculate(Nothing, "")
+                CreateDisbursements(Nothing)
             End Set
         End Property
     End Class

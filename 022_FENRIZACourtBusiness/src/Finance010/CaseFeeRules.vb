@@ -162,7 +162,7 @@ Namespace FENRIZA.Court.Business
             For i As Integer = 0 To lList.Count - 1
                 Dim lAmount As Decimal = If(i = lList.Count - 1, lLeft, Math.Round(TotalFee * lList(i).FeePercentage / 100D, 2))
                 lLeft -= lAmount
-                CaseFeeDisbursements.Add(New cCaseFeeDisbursement(_DB) With {.CaseFeeID = CaseFeeID, .FeeDisbursementID = lList(i).FeeDisbursementID,
+                CaseFeeDisbursements.Add(New cCaseFeeDisbursement(_DB) With {.CaseFeeID = CaseFeeID, .FeeDisbursementID = lList(i).FeeDisbursementID, .MasterGLID = lList(i).MasterGLID,
                     .DisburseAmount = lAmount, .AmountOutstanding = lAmount, .DisbursementPriority = i + 1})
             Next
         End Sub

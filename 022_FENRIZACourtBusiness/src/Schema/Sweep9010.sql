@@ -31,3 +31,14 @@ ALTER TABLE tblCaseParcel ADD Portion BIT NULL
 GO
 ALTER TABLE tblCaseParcel ADD Subdivision NVARCHAR(255) NULL
 GO
+-- A fee disbursement's GL account; the seeded fines and costs go to one (Admin > Fees > Validate Fee lists it).
+ALTER TABLE tblFeeDisbursement ADD MasterGLID INT NULL
+GO
+INSERT INTO tblMasterAccount (Description, AccountNumber) VALUES ('Fines and costs', '001-3510')
+GO
+INSERT INTO tblMasterGL (GLCode, GLDescription, MasterGLDescription, MasterAccountID, Active)
+    SELECT '001-3510-100', 'Court fines and costs', 'Court fines and costs', MasterAccountID, 1 FROM tblMasterAccount WHERE AccountNumber = '001-3510'
+GO
+UPDATE tblFeeDisbursement SET MasterGLID = (SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100')
+    WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode IN ('FINE', 'COST'))
+GO
