@@ -42,3 +42,16 @@ GO
 UPDATE tblFeeDisbursement SET MasterGLID = (SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100')
     WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode IN ('FINE', 'COST'))
 GO
+-- Bond Management's Post All tells ready bonds from bonds not ready by their status's step; the
+-- seeded cases' bonds are cash bonds, posted (and the second forfeited), with that status.
+UPDATE tblBondStatus SET EnumBondStatus = 1 WHERE BondStatus = 'READYTOPOST'
+GO
+UPDATE tblCaseBond SET BondTypeID = (SELECT MAX(BondTypeID) FROM tblBondType WHERE BondTypeCode = 'CASH'),
+    CurrentBondStatusID = (SELECT MAX(BondStatusID) FROM tblBondStatus WHERE BondStatus = CASE WHEN tblCaseBond.ForfeitDate IS NULL THEN 'POSTED' ELSE 'FORFEITED' END)
+    WHERE BondNumber IN ('B-1', 'B-2')
+GO
+-- Post All posts only bonds whose type names the docket of a posting.
+INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, AutoDocket, DocketCodeGroup) VALUES ('BONDPOST', 'Bond posted', 'Bond posted', 1, 1, '')
+GO
+UPDATE tblBondType SET PostDocketCodeID = (SELECT MAX(DocketCodeID) FROM tblDocketCode WHERE DocketCode = 'BONDPOST') WHERE BondTypeCode = 'CASH'
+GO
