@@ -25,7 +25,7 @@ Public Class frmForfeitureRealization
                              Database.Param("@From", If(dtFrom.Value = Date.MinValue, New Date(1900, 1, 1), dtFrom.Value.Date)), Database.Param("@To", lTo))
             For Each lBond As cCaseBond In lBonds
                 Dim lItem As New ListViewItem(cCase.CaseNumberFromCaseID(lBond.CaseID, Database))
-                lItem.SubItems.AddRange(New String() {lBond.BondNumber, lBond.DefendantName, If(lBond.BondType Is Nothing, "", lBond.BondType.ToString),
+                lItem.SubItems.AddRange(New String() {lBond.BondNumber, lBond.DefendantName, If(lBond.BondType Is Nothing, "", lBond.BondType.Description),
                                                       lBond.BondAmount.ToString("C"), lBond.ForfeitDate.ToShortDateString})
                 lItem.Tag = lBond.CaseID
                 lvBonds.Items.Add(lItem)
