@@ -167,6 +167,8 @@ Namespace FENRIZA.SharedRemoting
         End Function
 
         Public Overridable Sub Add(ByVal pItem As T)
+            ' An item already held (CreateNew adds the item it makes) is not added twice.
+            If _Items.Contains(pItem) Then Exit Sub
             AddSilent(pItem)
             Dim lArgs As New ItemAddedEventArgs(pItem)
             RaiseEvent ItemAdded(Me, lArgs)

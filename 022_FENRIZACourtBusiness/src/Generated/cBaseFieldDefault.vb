@@ -103,12 +103,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("int")>
-        Public Overridable Property LookupSortOrder As Integer
+        <DBColumn("nvarchar")>
+        Public Overridable Property LookupSortOrder As String
             Get
-                Return CIntFromObj(GetValue("LookupSortOrder"))
+                Return CStrFromObj(GetValue("LookupSortOrder"))
             End Get
-            Set(ByVal value As Integer)
+            Set(ByVal value As String)
                 SetValue("LookupSortOrder", value)
             End Set
         End Property
