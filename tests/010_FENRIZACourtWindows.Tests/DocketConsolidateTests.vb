@@ -92,4 +92,34 @@ Public Class DocketConsolidateTests
         Assert.Contains(String.Format("has already been consolidated to {0}.", cCase.CaseNumberFromCaseID(lTarget)), lShown.Single)
     End Sub
 
+    <Fact>
+    Public Sub InCourtAChargeAddedFromTheStatuteLookupIsStoredAndListedOnce()
+        Dim lCases As cCase() = Nothing
+        Dim lForm As frmCaseInformation = OpenDocket(Hearing(lCases))
+        PartiesEventsTests.ToolClick(lForm, lForm.btnInCourt, "ToolStrip_ItemClicked")
+        Dim lInCourt As Form = Application.OpenForms.OfType(Of FENRIZA.Court.InCourt.frmMain).Last
+        Try
+            Dim lList = CType(lInCourt.Controls.Find("fgCaseInfo", True).Single, C1.Win.C1FlexGrid.C1FlexGrid)
+            lList.Row = lList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) CStr(r("CaseNumber")) = lCases(0).CaseNumber)
+            lList.Rows(lList.Row).Selected = True
+            Dim lTabs = CType(lInCourt.Controls.Find("utcMain", True).Single, Infragistics.Win.UltraWinTabControl.UltraTabControl)
+            lTabs.SelectedTab = lTabs.Tabs("Details")
+            CType(lInCourt.Controls.Find("SentencingButton", True).Single, Button).PerformClick()
+            Dim lStatute As Integer = CInt(CalReportsData.Exec("SELECT MIN(StatuteID) FROM tblStatute"))
+            ' The statute lookup loads its statutes, sorted by what its field default names (else its error dialog would wait below).
+            Using lLookup As FENRIZA.DradaNo.frmLookup = FENRIZA.DradaNo.StaticInfo.delInitLookupForm("tblCaseCharge", "CourtStatuteID")
+                lLookup.LookupControl.LoadControl(lLookup.DataSource, Nothing)
+            End Using
+            WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
+                                                         l.SelectedValue = lStatute
+                                                         l.DialogResult = DialogResult.OK
+                                                     End Sub, Sub() CType(lInCourt.Controls.Find("btnAddCharge", True).Single, Button).PerformClick())
+            Dim lCharges = CType(lInCourt.Controls.Find("ChargesGrid", True).First, C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal(1, lCharges.Rows.Count - lCharges.Rows.Fixed)
+            Assert.Equal(lStatute, CInt(CalReportsData.Exec("SELECT ProsecutorStatuteID FROM tblCaseCharge WHERE CaseID = @p0", lCases(0).CaseID)))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
 End Class
