@@ -222,6 +222,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridBand(string key, int parentIndex) { Key = key; Columns = new ColumnsCollection(this); SortedColumns = new SortedColumnsCollection(this); ColumnFilters = new ColumnFiltersCollection(this); }
         public string Key { get; set; }
         internal bool Auto;
+        internal System.Data.DataTable Table;
         public int Index { get; internal set; }
         public UltraGridLayout Layout { get; internal set; }
         public ColumnsCollection Columns { get; }
@@ -254,7 +255,8 @@ namespace Infragistics.Win.UltraWinGrid
         public int Count => _list.Count;
         public UltraGridColumn this[int index] => _list[index];
         public UltraGridColumn this[string key] => Find(key) ?? throw new ArgumentException("No column with the key " + key);
-        internal UltraGridColumn Find(string key) => _list.FirstOrDefault(c => string.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase));
+        internal UltraGridColumn Find(string key) => _list.FirstOrDefault(c => string.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase))
+            ?? (_band.Table?.Columns.Contains(key) == true ? Attach(new UltraGridColumn(key)) : null);
         public bool Exists(string key) => Find(key) != null;
         public int IndexOf(string key) => _list.FindIndex(c => string.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase));
         public int IndexOf(UltraGridColumn c) => _list.IndexOf(c);

@@ -52,7 +52,7 @@ namespace Infragistics.Win.UltraWinGrid
             View.CellFormatting += OnCellFormatting;
             View.CurrentCellChanged += (s, e) => OnCurrentCellChanged();
             View.SelectionChanged += (s, e) => { if (!_building) AfterSelectChange?.Invoke(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow))); };
-            View.CellClick += (s, e) => { var c = CellAt(e.RowIndex, e.ColumnIndex); if (c != null) ClickCell?.Invoke(this, new ClickCellEventArgs(c)); };
+            View.CellClick += (s, e) => { var c = CellAt(e.RowIndex, e.ColumnIndex); if (c != null) ClickCell?.Invoke(this, new ClickCellEventArgs(c)); ShowChildRows(ViewRow(e.RowIndex)); };
             View.CellContentClick += (s, e) => { var c = CellAt(e.RowIndex, e.ColumnIndex); if (c != null && View.Columns[e.ColumnIndex] is DataGridViewButtonColumn) ClickCellButton?.Invoke(this, new CellEventArgs(c)); };
             View.CellDoubleClick += (s, e) =>
             {
@@ -157,7 +157,8 @@ namespace Infragistics.Win.UltraWinGrid
             if (_init > 0) return;
             if (_list is IBindingList old) old.ListChanged -= OnListChanged;
             _rows.Clear();
-            _lastActiveRow = null; _lastActiveCell = null;
+            _lastActiveRow = null; _lastActiveCell = null; _expandedRow = null;
+            if (_childGrid != null) _childGrid.DataSource = null;
             // A data set without a member shows its first table.
             var member = _dataMember == "" && _dataSource is System.Data.DataSet set && set.Tables.Count > 0 ? set.Tables[0].TableName : _dataMember;
             var source = _dataSource == null ? null : ListBindingHelper.GetList(_dataSource, member);
@@ -190,10 +191,51 @@ namespace Infragistics.Win.UltraWinGrid
                     col.Property = pd;
                 }
                 if (_list is IBindingList bl) bl.ListChanged += OnListChanged;
+                if (_dataSource is System.Data.DataSet ds && ds.Tables[member]?.ChildRelations.Count > 0) { if (band.Auto) band.Key = member; AddRelationBands(ds.Tables[member], band); }
             }
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
             BuildView();
             FireInitializeRows();
+        }
+
+        // A data set's relations are bands keyed by the relation's name, whose columns are its child table's.
+        void AddRelationBands(System.Data.DataTable table, UltraGridBand parent)
+        {
+            foreach (System.Data.DataRelation r in table.ChildRelations)
+            {
+                var b = DisplayLayout.Bands[r.RelationName];
+                if (b == null) DisplayLayout.Bands.Add(b = new UltraGridBand(r.RelationName, parent.Index) { ParentBand = parent });
+                b.Table = r.ChildTable;
+                AddRelationBands(r.ChildTable, b);
+            }
+        }
+
+        // The rows of an expanded row (the active row of hierarchical data) show in a grid below, in the band of their relation.
+        UltraGridBase _childGrid, _parentGrid;
+        UltraGridRow _expandedRow;
+        UltraGridBase TopGrid => _parentGrid?.TopGrid ?? this;
+
+        void ShowChildRows(UltraGridRow row)
+        {
+            var view = row?.ListObject as System.Data.DataRowView;
+            if (row == _expandedRow || view == null || view.Row.Table.ChildRelations.Count == 0) return;
+            _expandedRow = row;
+            var e = new CancelableRowEventArgs(row);
+            BeforeRowExpanded?.Invoke(this, e);
+            var rel = view.Row.Table.ChildRelations.Cast<System.Data.DataRelation>().FirstOrDefault(r => view.Row.GetChildRows(r).Length > 0);
+            if (_childGrid == null)
+            {
+                _childGrid = new UltraGrid { Dock = DockStyle.Bottom, Height = Height / 2, _parentGrid = this };
+                _childGrid.DisplayLayout.Override.AllowUpdate = TopGrid.DisplayLayout.Override.AllowUpdate;
+                _childGrid.BeforeRowExpanded += (s, a) => BeforeRowExpanded?.Invoke(this, a);
+                _childGrid.DoubleClickRow += (s, a) => DoubleClickRow?.Invoke(this, a);
+                Controls.Add(_childGrid);
+            }
+            _childGrid.DataSource = null;
+            if (e.Cancel || rel == null) return;
+            _childGrid.DisplayLayout.Bands.Clear();
+            _childGrid.DisplayLayout.Bands.Add(TopGrid.DisplayLayout.Bands[rel.RelationName]);
+            _childGrid.DataSource = view.CreateChildView(rel);
         }
 
         void FireInitializeRows()
@@ -411,6 +453,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 _lastActiveRow = row;
                 if (row != null) { BeforeRowActivate?.Invoke(this, new RowEventArgs(row)); AfterRowActivate?.Invoke(this, EventArgs.Empty); }
+                ShowChildRows(row);
             }
             if (cell != _lastActiveCell)
             {
