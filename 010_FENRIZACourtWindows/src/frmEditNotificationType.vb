@@ -84,6 +84,8 @@ Public Class frmEditNotificationType
         If _newRecord Then
             model.CreatedByUserID = model.ModifyByUserID
             model.CreateDate = model.ModifyDate
+            ' Not run yet: the earliest date a datetime column takes (an unset Date is refused).
+            model.LastRunDate = Data.SqlTypes.SqlDateTime.MinValue.Value
             da.InsertNotificationType(model)
         Else
             da.UpdateNotificationType(model)

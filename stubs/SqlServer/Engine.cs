@@ -415,6 +415,7 @@ sealed class Engine
     public List<object?[]> Run(List<Tok> t, Dictionary<string, Var> vars, bool send, bool textParams = false)
     {
         var ps = new List<NpgsqlParameter>(); var index = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+        t = WithInsertColumns(t);
         var tr = new Translator(name =>
         {
             switch (name.ToUpperInvariant())
@@ -485,6 +486,19 @@ sealed class Engine
                 c.Parameters.Add(new NpgsqlParameter { Value = n }); c.ExecuteNonQuery();
             }
         return result;
+    }
+
+    /// <summary>An INSERT that names no columns fills every column but the identity in SQL Server; PostgreSQL's fills them all in order.</summary>
+    List<Tok> WithInsertColumns(List<Tok> t)
+    {
+        int n = t.Count > 1 && t[1].Is("INTO") ? 2 : 1, v = n;
+        while (v < t.Count && (t[v].IsName && !t[v].Is("VALUES") && !t[v].Is("SELECT") || t[v].IsOp("."))) v++;
+        if (!t[0].Is("INSERT") || v == n || v >= t.Count || !(t[v].Is("VALUES") || t[v].Is("SELECT")) || t[v - 1].S.StartsWith('#')) return t;
+        using var c = new NpgsqlCommand("SELECT string_agg(column_name, ',' ORDER BY ordinal_position) FROM information_schema.columns WHERE table_schema = current_schema() AND table_name = lower($1) AND is_identity = 'NO'", pg);
+        c.Parameters.Add(new NpgsqlParameter { Value = t[v - 1].S });
+        if (c.ExecuteScalar() is not string cols) return t;
+        var r = t.GetRange(0, v); r.AddRange(Lexer.Lex("(" + cols + ")")); r.AddRange(t.GetRange(v, t.Count - v));
+        return r;
     }
 
     static bool IsDml(List<Tok> t) => t[0].Is("INSERT") || t[0].Is("UPDATE") || t[0].Is("DELETE") || t[0].Is("MERGE");

@@ -36,6 +36,19 @@ Public Class AdminMoreTests
         End Using
     End Sub
 
+    ''' <summary>On an empty list, Edit Notification opens the dialog as for a new type; OK stores it.</summary>
+    <Fact>
+    Public Sub ANewNotificationTypeStoredFromItsDialog()
+        Scalar("DELETE FROM tblNotificationType WHERE NotificationType = '8'")
+        Using lDialog As New frmEditNotificationType("tblNotificationType", 0, Nothing, False)
+            lDialog.Show()
+            lDialog.tlpFields.GetControlFromPosition(1, 0).Text = "8"
+            lDialog.tlpFields.GetControlFromPosition(1, 1).Text = "Warrant notice"
+            lDialog.btnOK.PerformClick()
+        End Using
+        Assert.Equal("Warrant notice", Scalar("SELECT Description FROM tblNotificationType WHERE NotificationType = '8'"))
+    End Sub
+
     <Fact>
     Public Sub AnOpenCaseFeeRecalculatedToItsFeesNewDisbursements()
         Scalar("DELETE FROM tblFee WHERE FeeCode = 'STATUTE'; INSERT INTO tblFee (FeeCode, FeeDescription, FeeBaseAmount, Active) VALUES ('STATUTE', 'Statute fee', 10, 1)")
