@@ -2428,7 +2428,7 @@ CREATE TABLE tblFieldDefault (
     LookupGroup NVARCHAR(255) NULL,
     FieldTableName NVARCHAR(255) NULL,
     LookupColumns NVARCHAR(255) NULL,
-    LookupSortOrder INT NULL,
+    LookupSortOrder NVARCHAR(255) NULL,
     FieldType NVARCHAR(255) NULL,
     ToolTipText NVARCHAR(MAX) NULL,
     GridColumnName NVARCHAR(255) NULL,

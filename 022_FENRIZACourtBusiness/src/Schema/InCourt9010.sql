@@ -1,7 +1,4 @@
 -- The in-court window's schema additions (session 9), loaded after Court.sql.
--- A lookup's sort order is the name of its sort field, with " DESC" when descending (frmAdmin).
-ALTER TABLE tblFieldDefault ALTER COLUMN LookupSortOrder NVARCHAR(255)
-GO
 -- The fine and the court cost are offered by the in-court window's Add Fee (ICP enabled).
 UPDATE tblFee SET ICPEnabled = 1 WHERE FeeCode IN ('FINE', 'COST')
 GO
