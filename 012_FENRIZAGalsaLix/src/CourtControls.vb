@@ -130,7 +130,8 @@ Public Class CourtComboBox
         Me.DisplayMember = FENRIZADisplayMember
         Me.ValueMember = FENRIZAValueMember
         GetFENRIZADataSource(classObject)
-        If selected IsNot Nothing Then Me.SelectedValue = selected
+        ' As under Windows, the refilled list keeps no item unless one was chosen before.
+        If selected IsNot Nothing Then Me.SelectedValue = selected Else Me.SelectedIndex = -1
         _IsPopulating = False
         _PopulationOccurred = True
         Return Me.Items.Count
