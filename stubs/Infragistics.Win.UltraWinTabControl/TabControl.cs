@@ -33,7 +33,8 @@ namespace Infragistics.Win.UltraWinTabControl
         public int Index => Owner?.Tabs.IndexOf(this) ?? -1;
         public int VisibleIndex => Owner?.VisibleTabs.IndexOf(this) ?? -1;
         public bool Visible { get => _visible; set { _visible = value; Owner?.OnTabVisibility(this); } }
-        public bool Enabled { get => _enabled; set { _enabled = value; Owner?.UpdateHeader(); } }
+        // the tab's page is enabled with it (a page left disabled by the designer opens with its tab)
+        public bool Enabled { get => _enabled; set { _enabled = value; if (_page != null) _page.Enabled = value; Owner?.UpdateHeader(); } }
         public bool Selected { get => Owner?.SelectedTab == this; set { if (value && Owner != null) Owner.SelectedTab = this; } }
         public bool Active => Owner?.ActiveTab == this;
         public object Tag { get; set; }

@@ -321,11 +321,9 @@ Namespace FENRIZA.Court.Business
             Save()
         End Sub
 
-        ''' <summary>Drops the appeal's record, so that it is built again.</summary>
+        ''' <summary>Lets go of the record read into memory (the case window closing); the saved record stays.</summary>
         Public Sub ClearRecord()
             _TheRecord = Nothing
-            RecordXML = ""
-            Save()
         End Sub
 
     End Class
