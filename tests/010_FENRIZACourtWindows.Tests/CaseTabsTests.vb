@@ -242,19 +242,72 @@ Public Class CaseTabsTests
             Dim lPanel As ucCriminalSentencing = Sentencing(lCharge, lHost)
             lPanel.txtMaxConfinementYears.Text = "2"
             lPanel.txtMaxConfinementYears.DataBindings(0).WriteValue()
+            ' Leaving a term writes it also as reported to OBTS.
+            GetType(ucCriminalSentencing).GetMethod("TextBoxYears_Validating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lPanel, {lPanel.txtMaxConfinementYears, New System.ComponentModel.CancelEventArgs})
             lPanel.txtCommunityServiceHours.Text = ""
             Dim lArgs As New System.ComponentModel.CancelEventArgs
             Assert.Equal({"Incorrect Value: The value you have entered for CommunityServiceHours is not a money value." & vbLf & "Please correct this value." & vbLf},
                          CourtFixture.MessagesOf(Sub() GetType(ucCriminalSentencing).GetMethod("txtCommunityServiceHours_Validating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lPanel, {lPanel.txtCommunityServiceHours, lArgs})))
             Assert.True(lArgs.Cancel)
-            lCase.Save()
+            Assert.Empty(ErrorsOf(AddressOf lCase.Save))
         End Using
         Dim lStored As New cCaseCharge(CourtGlobal.Database, CourtGlobal.Globals)
         lStored.Load(lCharge.CaseChargeID)
-        Assert.Equal(2, lStored.MaxConfinementYears)
+        Assert.Equal({2, 2}, {lStored.MaxConfinementYears, CInt(lStored.FieldByName("OBTSMaxConfinementYears"))})
         Using lHost As New Form With {.Width = 1400, .Height = 900}
             Assert.Equal("2", Sentencing(lStored, lHost).txtMaxConfinementYears.Text)
         End Using
+    End Sub
+
+    ''' <summary>The case window, closing, lets go of each appeal's record; the record saved stays.</summary>
+    <Fact>
+    Public Sub AnAppealsRecordStaysStoredWhenTheCaseWindowLetsItGo()
+        Dim lAppeal As New cAppeal(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = NewCase().CaseID}
+        lAppeal.TheRecord.AddEntry(-1, Nothing, cIndexEntry.enumRecordEntryType.Header, False)
+        lAppeal.TheRecord.IndexEntries(0).Text = "Notice of appeal"
+        lAppeal.SaveRecord()
+        lAppeal.ClearRecord()
+        Dim lStored As New cAppeal(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lAppeal.AppealID)
+        Assert.Equal("Notice of appeal", lStored.TheRecord.IndexEntries(0).Text)
+    End Sub
+
+    ''' <summary>Runs pAction, closing each error window that it shows; hands back their titles.</summary>
+    Private Shared Function ErrorsOf(ByVal pAction As Action) As List(Of String)
+        Dim lErrors As New List(Of String)
+        Using lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                            lErrors.Add(f.Text)
+                                            f.Close()
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            pAction()
+        End Using
+        Return lErrors
+    End Function
+
+    ''' <summary>A charge's Court phase shows its stored disposition name, found by the name's ID.</summary>
+    <Fact>
+    Public Sub AChargesStoredDispositionNameIsShown()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "ROE"
+        lParty.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParties.CreateNew("DEF").Party = lParty
+        With lCase.CaseCharges.CreateNew()
+            .ChargeCount = 1
+            .DispositionPartyNameID = lParty.PartyNames.Items(0).PartyNameID
+        End With
+        lCase.Save()
+        Dim lForm As frmCaseInformation = Nothing
+        Assert.Empty(ErrorsOf(Sub()
+                                  lForm = CaseSearchTests.OpenCase(lCase.CaseID)
+                                  lForm.utcCase.Tabs("ucCharges").Selected = True
+                                  Application.DoEvents()
+                              End Sub))
+        Assert.Equal("ROE", lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single.cboDispositionPartyName.Text)
     End Sub
 
     ''' <summary>A party's phone saved names the user who changed it, as the Parties tab's detail shows it ("Modified ... By").</summary>

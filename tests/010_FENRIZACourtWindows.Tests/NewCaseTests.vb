@@ -66,7 +66,7 @@ Public Class NewCaseTests
             Dim lNumber As String = lForm.CaseFile.CaseNumber
             Assert.Matches("^\d{4}-CT-\d{6}$", lNumber)
             Dim lCase As cCase = CaseOf(lNumber)
-            Assert.Equal("DOE", lCase.FirstDefendant.Party.PartyNames(0).LastOrBusinessName)
+            Assert.Equal("DOE", lCase.FirstDefendant.Party.PartyNames.Items(0).LastOrBusinessName)
             Assert.Equal("THEFT", Assert.Single(lCase.CaseCharges).InitialStatute.UserDefinedCode)
         End Using
     End Sub
@@ -118,7 +118,7 @@ Public Class NewCaseTests
         Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
             lForm.LoadPartyInformation()
             lForm.Show()
-            lForm.Party.PartyNames(0).LastOrBusinessName = "ROWE"
+            lForm.Party.PartyNames.Items(0).LastOrBusinessName = "ROWE"
             Dim lAddress As cPartyAddress = lForm.Party.PartyAddresses.Add()
             lAddress.Address1 = "1 MAIN ST"
             lAddress.City = "SPRINGFIELD"
@@ -127,7 +127,7 @@ Public Class NewCaseTests
         End Using
         Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
         lSaved.Load(lParty.PartyID)
-        Assert.Equal("ROWE", lSaved.PartyNames(0).LastOrBusinessName)
+        Assert.Equal("ROWE", lSaved.PartyNames.Items(0).LastOrBusinessName)
         Assert.Equal("1 MAIN ST", Assert.Single(lSaved.PartyAddresses).Address1)
     End Sub
 
