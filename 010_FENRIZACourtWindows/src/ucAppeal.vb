@@ -97,8 +97,11 @@ Public Class ucAppeal
     Private Sub SetDispInfo(ByVal pAppeal As cAppeal)
         If pAppeal IsNot Nothing Then
             ' The combo is only set after Load has bound its DataSource.
+            ' Showing the appeal's disposition writes nothing back to it (mbLoading holds the handler).
             If mbFormLoaded Then
+                mbLoading = True
                 cboDisposition.SelectedValue = pAppeal.AppealDisposition
+                mbLoading = False
             End If
             ' Date.MinValue means no disposition date and is shown as empty text. The
             ' ToShortDateString round trip drops the time part.

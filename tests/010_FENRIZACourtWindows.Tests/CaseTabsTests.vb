@@ -121,6 +121,19 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>Moving from an appeal with a disposition to one without shows none and leaves each as it was.</summary>
+    <Fact>
+    Public Sub MovingToAnAppealWithoutDispositionShowsNone()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = Tab(Of ucAppeal)(NewCase(), "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.cboDisposition.SelectedIndex = 1
+            Assert.Empty(ErrorsOf(Sub() lTab.fgAppeal.Row = 2))
+            Assert.Equal({"Reversed", ""}, {CType(lTab.fgAppeal.Rows(1).UserData, cAppeal).AppealDisposition, CType(lTab.fgAppeal.Rows(2).UserData, cAppeal).AppealDisposition})
+        End Using
+    End Sub
+
     ''' <summary>Only a header's include and number boxes, date and text are edited, never in a read-only record, and an edit is written to its entry.</summary>
     <Fact>
     Public Sub AppealRecordEditsOnlyTheHeadersFieldsAndWritesThemToTheEntry()
