@@ -573,7 +573,31 @@ CREATE TABLE tblCaseCharge (
     SAOCaseNumber NVARCHAR(255) NULL,
     TrialType NVARCHAR(255) NULL,
     VerdictDate DATETIME NULL,
-    VerdictTypeCode NVARCHAR(255) NULL
+    VerdictTypeCode NVARCHAR(255) NULL,
+    OBTSProbationLengthYears INT NULL,
+    OBTSProbationLengthMonths INT NULL,
+    OBTSProbationLengthDays INT NULL,
+    OBTSMaxConfinementYears INT NULL,
+    OBTSMaxConfinementMonths INT NULL,
+    OBTSMaxConfinementDays INT NULL,
+    OBTSMinConfinementYears INT NULL,
+    OBTSMinConfinementMonths INT NULL,
+    OBTSMinConfinementDays INT NULL,
+    OBTSSuspendConfinementYears INT NULL,
+    OBTSSuspendConfinementMonths INT NULL,
+    OBTSSuspendConfinementDays INT NULL,
+    OBTSCommunityControlYears INT NULL,
+    OBTSCommunityControlMonths INT NULL,
+    OBTSCommunityControlDays INT NULL,
+    OBTSLicenseSuspendedYears INT NULL,
+    OBTSLicenseSuspendedMonths INT NULL,
+    OBTSLicenseSuspendedDays INT NULL,
+    OBTSLicenseRestrictedYears INT NULL,
+    OBTSLicenseRestrictedMonths INT NULL,
+    OBTSLicenseRestrictedDays INT NULL,
+    OBTSDrugTraffickingTermYears INT NULL,
+    OBTSDrugTraffickingTermMonths INT NULL,
+    OBTSDrugTraffickingTermDays INT NULL
 )
 GO
 CREATE TABLE tblCaseChargeProbationCondition (
@@ -1080,7 +1104,18 @@ CREATE TABLE tblCaseForeclosure (
     WrittenBid DECIMAL(18,2) NULL,
     Deficiency DECIMAL(18,2) NULL,
     BreachDescription NVARCHAR(MAX) NULL,
-    PublisherPartyID INT NULL
+    PublisherPartyID INT NULL,
+    IntentToCureDate DATETIME NULL,
+    SaleAmount DECIMAL(18,2) NULL,
+    OriginalSaleDate DATETIME NULL,
+    CurrentSaleDate DATETIME NULL,
+    MaxSaleDate DATETIME NULL,
+    ProofOfPublication BIT NULL,
+    IntentToRedeemDeadline DATETIME NULL,
+    DateOfDeedOfTrust DATETIME NULL,
+    InterestRate DECIMAL(18,4) NULL,
+    OriginalLoanAmount DECIMAL(18,2) NULL,
+    UnpaidPrincipalBalance DECIMAL(18,2) NULL
 )
 GO
 CREATE TABLE tblCaseHoldingAccount (
@@ -1207,7 +1242,12 @@ CREATE TABLE tblCaseParcel (
     PropertyState NVARCHAR(255) NULL,
     PropertyZip NVARCHAR(255) NULL,
     LegalDescription NVARCHAR(MAX) NULL,
-    CountyID INT NULL
+    CountyID INT NULL,
+    PropertyType NVARCHAR(255) NULL,
+    StateParcelNumber NVARCHAR(255) NULL,
+    CountyParcelNumber NVARCHAR(255) NULL,
+    Portion BIT NULL,
+    Subdivision NVARCHAR(255) NULL
 )
 GO
 CREATE TABLE tblCaseParty (
@@ -2376,7 +2416,8 @@ CREATE TABLE tblFeeDisbursement (
     JurisdictionID INT NULL,
     FeeBasedOn NVARCHAR(255) NULL,
     FeePercentage DECIMAL(18,2) NULL,
-    FSReference NVARCHAR(255) NULL
+    FSReference NVARCHAR(255) NULL,
+    MasterGLID INT NULL
 )
 GO
 CREATE TABLE tblFeeGroup (
@@ -5429,4 +5470,44 @@ GO
 INSERT INTO tblStorageItemType (Description, ApplicationKey, ItemAccessRightName, ItemMaintenanceRightName, CheckinRightName, CheckoutRightName, TransferRightName, SetHomeLocRightName, AllowTransfer, RequirePartyToCheckOut, RequireToLocationToCheckOut, CheckCourtTypeAccess, SwipeFormat) VALUES
     ('Case File', 'CASEFILE', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 1, 0, 1, 0, 'CaseNumber'),
     ('Evidence', 'EVIDENCE', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 1, 0, 1, 0, '')
+GO
+-- Seed of the case screen's Appeal tab: the lists of its grid's Type and Higher Tribunal columns and of its Disposition box.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('AppealType', 'CIV', 'Civil', 1, 1), ('AppealType', 'CRIM', 'Criminal', 1, 2),
+    ('AppealTribunals', 'CIRCUIT', 'Circuit Court', 1, 1), ('AppealTribunals', 'DCA', 'District Court of Appeal', 1, 2),
+    ('AppealDisposition', 'AFF', 'Affirmed', 1, 1), ('AppealDisposition', 'REV', 'Reversed', 1, 2)
+GO
+-- The fine and the court cost are offered by the in-court window's Add Fee (ICP enabled).
+UPDATE tblFee SET ICPEnabled = 1 WHERE FeeCode IN ('FINE', 'COST')
+GO
+-- What the in-court Motions tab offers for a motion's type, who moved it and its result.
+INSERT INTO tblMotionType (Description) VALUES ('Continuance'), ('Dismiss')
+GO
+INSERT INTO tblMotionBy (Description) VALUES ('Defense'), ('State')
+GO
+INSERT INTO tblMotionResult (Description) VALUES ('Granted'), ('Denied')
+GO
+-- What the in-court Compliances tab offers for a compliance's type and action.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('ComplianceType', 'CS', 'Community service', 1, 1), ('ComplianceType', 'DS', 'Driving school', 1, 2), ('ComplianceAction', 'CONT', 'Continue', 1, 1), ('ComplianceAction', 'CLOSE', 'Close', 1, 2)
+GO
+INSERT INTO tblMasterAccount (Description, AccountNumber) VALUES ('Fines and costs', '001-3510')
+GO
+INSERT INTO tblMasterGL (GLCode, GLDescription, MasterGLDescription, MasterAccountID, Active)
+    SELECT '001-3510-100', 'Court fines and costs', 'Court fines and costs', MasterAccountID, 1 FROM tblMasterAccount WHERE AccountNumber = '001-3510'
+GO
+UPDATE tblFeeDisbursement SET MasterGLID = (SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100')
+    WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode IN ('FINE', 'COST'))
+GO
+-- Bond Management's Post All tells ready bonds from bonds not ready by their status's step; the
+-- seeded cases' bonds are cash bonds, posted (and the second forfeited), with that status.
+UPDATE tblBondStatus SET EnumBondStatus = 1 WHERE BondStatus = 'READYTOPOST'
+GO
+UPDATE tblCaseBond SET BondTypeID = (SELECT MAX(BondTypeID) FROM tblBondType WHERE BondTypeCode = 'CASH'),
+    CurrentBondStatusID = (SELECT MAX(BondStatusID) FROM tblBondStatus WHERE BondStatus = CASE WHEN tblCaseBond.ForfeitDate IS NULL THEN 'POSTED' ELSE 'FORFEITED' END)
+    WHERE BondNumber IN ('B-1', 'B-2')
+GO
+-- Post All posts only bonds whose type names the docket of a posting.
+INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, AutoDocket, DocketCodeGroup) VALUES ('BONDPOST', 'Bond posted', 'Bond posted', 1, 1, '')
+GO
+UPDATE tblBondType SET PostDocketCodeID = (SELECT MAX(DocketCodeID) FROM tblDocketCode WHERE DocketCode = 'BONDPOST') WHERE BondTypeCode = 'CASH'
 GO
