@@ -5388,10 +5388,13 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUE
  LEFT JOIN tblCountyBranch cb ON cb.CountyBranchID = b.CountyBranchID @Predicate)) s WHERE @SearchBatchComplete ORDER BY BatchID')
 GO
 -- A charge's court phase (Charges tab, Court), which opens its Sentencing tab once filled: the
--- court statute and judge boxes, the charge status, plea and court action lists.
+-- court statute and judge boxes, the charge status, plea and court action lists; the prosecutor
+-- phase's statute and the Sentencing panel's judge boxes.
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
     ('tblCaseCharge', 'CourtStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
-    ('tblCaseCharge', 'DispositionJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0)
+    ('tblCaseCharge', 'DispositionJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'ProsecutorStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblCaseCharge', 'SentencingJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
 GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CourtChargeStatus', 'DISP', 'Disposed', 1),
     ('CourtFinalPlea', 'G', 'Guilty', 1), ('CourtFinalPlea', 'NG', 'Not guilty', 1), ('CourtActionTaken', 'ADJ', 'Adjudicated guilty', 1)
