@@ -231,13 +231,12 @@ Public Class CashierTests
                                                                CType(f, frmOpenReceipt).txtPaymentPlanID.Text = lPlanID.ToString
                                                                CType(f, frmOpenReceipt).btnSearch.PerformClick()
                                                            End Sub)
+            ' The case's portion applied is the installment, so the payment posts with no change.
             Pay(lCashier, "CASH", Nothing, "")
-            ' The clerk lowers the case's portion applied to the installment.
-            Dim lReceiptCase As ucRecieptCase = lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single
-            lReceiptCase.txtAmountToPay.Text = "50"
-            lReceiptCase.UpdateAmountPaid(True, True)
             Application.DoEvents()
+            Assert.Equal("50.00", lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single.txtAmountToPay.Text)
             Assert.True(lCashier.btnPostTransaction.Enabled)
+            Assert.Equal("0.00", lCashier.lblChangeDue.Text)
             Post(lCashier)
             Assert.Equal(50D * lPaid, Fees(lCase).Sum)
             Assert.Equal(50D * lPaid, CDec(CourtGlobal.Database.ExecuteScalar("SELECT AmountPaid FROM tblPaymentPlan WHERE PaymentPlanID = " & lPlanID)))

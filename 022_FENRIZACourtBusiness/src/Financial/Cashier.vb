@@ -301,6 +301,8 @@ Namespace FENRIZA.Court.Business
                 Next
             End If
             _Max = Fees.TotalAmountOustanding
+            ' On a payment plan the receipt pays the case's share of the installments due (what the cashier offers as the payment).
+            If pPaymentPlan IsNot Nothing AndAlso CaseID > 0 Then _Max = Math.Min(_Max, pPaymentPlan.AmountToPay(CaseID, 0D, Nothing))
         End Sub
 
         Public ReadOnly Property [Case] As cCase
