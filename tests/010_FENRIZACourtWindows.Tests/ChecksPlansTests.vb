@@ -81,6 +81,8 @@ Public Class ChecksPlansTests
                         End Function)
             Assert.Equal({"Actions Performed", "Modify Reason", "Please Select Option(s)"}, lShown.OrderBy(Function(t) t))
             Assert.NotNull(Scalar("SELECT VoidDate FROM tblCheck WHERE CheckID = " & lPolice.Check.CheckID))
+            ' The list shows the voided check's status as VOID.
+            Assert.Equal("VOID", lPolice.Check.StatusWithPrintApproval)
             Assert.Equal("Agency closed", Scalar("SELECT ModifyReason FROM tblCheck WHERE CheckID = " & lPolice.Check.CheckID))
         End Using
     End Sub

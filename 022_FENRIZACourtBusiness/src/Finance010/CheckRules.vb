@@ -116,13 +116,13 @@ Namespace FENRIZA.Court.Business
             Return lHistory
         End Function
 
-        ''' <summary>The check's status; a pending check of an account that requires print approval names the level it waits for.</summary>
+        ''' <summary>The check's status (VOID once it has a void date); a pending check of an account that requires print approval names the level it waits for.</summary>
         Public ReadOnly Property StatusWithPrintApproval As String
             Get
-                Dim lStatus As String = [Enum].GetName(GetType(eCheckStatus), Status)
+                Dim lStatus As String = [Enum].GetName(GetType(eCheckStatus), If(VoidDate = Date.MinValue, Status, eCheckStatus.Void))
                 lStatus = If(lStatus, "").ToUpper
                 Dim lAccount As cCheckAccount = Account
-                If Status <> eCheckStatus.Pending OrElse lAccount Is Nothing OrElse Not lAccount.RequirePrintApproval Then Return lStatus
+                If lStatus <> "PENDING" OrElse lAccount Is Nothing OrElse Not lAccount.RequirePrintApproval Then Return lStatus
                 Dim lNext As cCheckAccountApprovalLevel = LoadNextCheckAccountApprovalLevel()
                 Return If(lNext Is Nothing, lStatus, lStatus & " LEVEL " & lNext.ApprovalLevel)
             End Get

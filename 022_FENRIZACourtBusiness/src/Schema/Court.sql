@@ -4733,8 +4733,8 @@ GO
 INSERT INTO tblCheckAccount (Active, RightName, AccountName, FeeID, RequirePrintApproval, SequenceID)
     SELECT 1, '', 'Agency Disbursement', FeeID, 0, (SELECT MAX(SequenceNumberID) FROM tblSequenceNumber) FROM tblFee WHERE FeeCode = 'AGYDISB'
 GO
-INSERT INTO tblMasterGL (AgencyID, CheckAccountID, GLCode, MasterGLDescription, Active)
-    SELECT p.PartyID, a.CheckAccountID, CASE p.PartyCode WHEN 'AGENCY1' THEN '001-3510' ELSE '001-3520' END, 'Agency share of fines', 1
+INSERT INTO tblMasterGL (AgencyID, CheckAccountID, GLCode, MasterGLDescription, GLDescription, Active)
+    SELECT p.PartyID, a.CheckAccountID, CASE p.PartyCode WHEN 'AGENCY1' THEN '001-3510' ELSE '001-3520' END, 'Agency share of fines', 'Agency share of fines', 1
     FROM tblParty p, tblCheckAccount a WHERE p.PartyCode IN ('AGENCY1', 'AGENCY2') AND a.AccountName = 'Agency Disbursement'
 GO
 INSERT INTO tblTransaction (CreateDate, CashierDate, Status, TransactionName, TotalAmount, CreateByUserID) VALUES (DATEADD(day, -(DAY(GETDATE()) + 5), GETDATE()), DATEADD(day, -(DAY(GETDATE()) + 5), GETDATE()), 'POSTED', 'John Doe', 150, 1)
