@@ -83,7 +83,6 @@ Public Class frmExportOptions
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ExportList()
-        Me.DialogResult = System.Windows.Forms.DialogResult.OK
 
     End Sub
 
@@ -166,6 +165,8 @@ Public Class frmExportOptions
             wr.Close()
         End If
         Application.UseWaitCursor = False
+        ' Only a written file closes the dialog as OK; a refused empty file name leaves it open.
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
 

@@ -192,7 +192,13 @@ namespace Infragistics.Win.UltraWinToolbars
         public int SelectedIndex
         {
             get => ((ComboBoxTool)Root)._index;
-            set { var r = (ComboBoxTool)Root; r._index = value; foreach (var i in r.Items.OfType<ToolStripComboBox>()) if (i.SelectedIndex != value) i.SelectedIndex = value; }
+            set
+            {
+                // a combo made before the value list grew takes its items again (its index at -1, so that no value change is raised)
+                var r = (ComboBoxTool)Root; r._index = -1;
+                foreach (var i in r.Items.OfType<ToolStripComboBox>()) if (value >= i.Items.Count) { i.Items.Clear(); i.Items.AddRange(ValueList.ValueListItems.ToArray()); }
+                r._index = value; foreach (var i in r.Items.OfType<ToolStripComboBox>()) if (i.SelectedIndex != value) i.SelectedIndex = value;
+            }
         }
         public ValueListItem SelectedItem { get => SelectedIndex >= 0 && SelectedIndex < ValueList.ValueListItems.Count ? ValueList.ValueListItems[SelectedIndex] : null; set => SelectedIndex = value == null ? -1 : ValueList.ValueListItems.IndexOf(value); }
         public object Value { get => SelectedItem?.DataValue; set => SelectedItem = ValueList.ValueListItems.ValueListItemFromDataValue(value); }

@@ -125,6 +125,21 @@ Public Class ExportsTests
     End Sub
 
     <Fact>
+    Public Sub ExportListWithoutAFileNameIsRefusedAndStaysOpen()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(QueryOf("ExportCases").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Dim lResult As DialogResult
+        Dim lShown = CourtFixture.MessagesOf(Sub() WithDialog(Of frmExportOptions)(Sub(d)
+                                                                                               d.btnOK.PerformClick()
+                                                                                               lResult = d.DialogResult
+                                                                                               d.DialogResult = DialogResult.Cancel
+                                                                                           End Sub, Sub() lList.btnExportList.PerformClick()))
+        Assert.Equal(DialogResult.None, lResult)
+        Assert.Equal({"Cannot Export List: Please select an export file name.", ": Export Canceled"}, lShown)
+    End Sub
+
+    <Fact>
     Public Sub WorkbookImportedIntoTheImportListsTable()
         Dim lFile As String = Workbook({"CaseNumber", "PartyName", "CaseStatus"}, {"IMP-1", "Doe, Jane", "OPEN"}, {"IMP-2", "Roe's Garage", "CLOS"})
         Assert.Equal(2, New cImportFile(QueryOf("tblImportedCase"), lFile).ImportFile())
@@ -176,6 +191,34 @@ Public Class ExportsTests
             Assert.Equal(DialogResult.OK, lReview.DialogResult)
         End Using
         Assert.False(cEfile.Pending(lEfile.ID))
+    End Sub
+
+    <Fact>
+    Public Sub EfiledTiffPageShowsOnTheReviewsDocumentsTab()
+        CaseSearchTests.MainForm()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lEfile As New cEfile(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .CaseNumber = lCase.CaseNumber, .CrossRefNumber = "EFT-" & lCase.CaseID, .FACCSubmissionDate = Date.Now}
+        lEfile.Save()
+        Dim lEntry As cEfileDocument = lEfile.EfileDocuments.CreateNew
+        lEntry.Type = eImageOrText.Image : lEntry.FileType = "image/tiff" : lEntry.EFileDescription = "Letter" : lEntry.DocketCodeID = "2"
+        lEfile.Save()
+        Dim lPage As cDocument = lEntry.Documents(False).CreateNew
+        lPage.PageSequence = 1 : lPage.DocumentSequence = 1 : lPage.SourceTableName = lEntry.GetTableName : lPage.SourceTableID = lEntry.ID : lPage.DocumentExtension = "tif"
+        lPage.Save()
+        Dim lTiff As New MemoryStream
+        Using lBitmap As New Drawing.Bitmap(85, 110)
+            lBitmap.Save(lTiff, Drawing.Imaging.ImageFormat.Tiff)
+        End Using
+        lTiff.Position = 0
+        lPage.SaveImage(lTiff, False)
+        Dim lLoaded As New cEfile(Nothing, Nothing)
+        lLoaded.Load(lEfile.ID)
+        Using lReview As New frmEFileReview(lLoaded)
+            lReview.Show()
+            Dim lTabs = CaseDocumentsTests.Every(lReview).OfType(Of Infragistics.Win.UltraWinTabControl.UltraTabControl).First(Function(t) t.Tabs.Any(Function(b) b.Key = "documents"))
+            lTabs.SelectedTab = lTabs.Tabs("documents")
+            Assert.Same(lLoaded.EfileDocuments.Single, CaseDocumentsTests.Every(lReview).OfType(Of ucImage).Single.CurrentImageClass)
+        End Using
     End Sub
 End Class
 
