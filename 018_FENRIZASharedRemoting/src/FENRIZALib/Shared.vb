@@ -95,12 +95,13 @@ Namespace FENRIZALib
 
         ''' <summary>
         ''' Reads a typed date: m/d/yy(yy), m-d-yy(yy), mmddyy, mmddyyyy, or T for today with an
-        ''' optional +/- number of days. Empty text is Date.MinValue; unreadable text sets pInvalid.
+        ''' optional +/- number of days. Empty text (or only an empty mask's separators, "  /  /") is
+        ''' Date.MinValue; unreadable text sets pInvalid.
         ''' </summary>
         Public Shared Function ParseDateString(ByVal pText As String, ByRef pInvalid As Boolean) As Date
             pInvalid = False
             Dim lText As String = If(pText, "").Trim
-            If lText = "" Then Return Date.MinValue
+            If lText.Trim("/"c, "-"c, "."c, " "c) = "" Then Return Date.MinValue
             Dim lToday = System.Text.RegularExpressions.Regex.Match(lText, "^[Tt]\s*([+-]\s*\d+)?$")
             If lToday.Success Then Return Date.Today.AddDays(If(lToday.Groups(1).Success, CInt(lToday.Groups(1).Value.Replace(" ", "")), 0))
             Dim lResult As Date
