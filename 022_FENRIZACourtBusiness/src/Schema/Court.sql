@@ -5157,6 +5157,10 @@ GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight
     WHERE RightName IN ('Menu_MyDocumentsQueue', 'MenuCategory_MyDocumentsQueue')
 GO
+-- Tools > View MyCourt (frmMyCourt: the recent cases and the notifications): its menu rights.
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('Menu_ViewMyCourt', 'Menu_ViewMyCourt'), ('MenuCategory_ViewMyCourt', 'MenuCategory_ViewMyCourt')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('Menu_ViewMyCourt', 'MenuCategory_ViewMyCourt')
+GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'My pending documents', 'MyPendingDocuments', 'System',
     'SELECT qsh.* FROM tblQuerySaveHeader qsh INNER JOIN tblQuery q ON q.QueryID = qsh.QueryID WHERE qsh.FinalizeStatus = 2 AND qsh.ClerkPartyID = @PartyID ORDER BY qsh.CreateDate')
 GO
@@ -5245,6 +5249,9 @@ INSERT INTO tblDocumentTemplate (Title, Description, Type, PromptForCaseEvent, F
 GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, DocumentTemplateID, QueryText)
     SELECT 1, 'Notice to Appear', 'NoticeToAppear', 'Report', 'Case', 'Screen', DocumentTemplateID, '' FROM tblDocumentTemplate WHERE Title = 'Notice to Appear'
+-- In Court's Print Forms lists the forms of the case's court type (tblCourtTypeQuery, ShowInCourt).
+INSERT INTO tblCourtTypeQuery (CourtTypeID, QueryID, ShowInCourt, DisplayOrder)
+    SELECT t.CourtTypeID, q.QueryID, 1, 0 FROM tblCourtType t, tblQuery q WHERE t.CourtTypeCode = 'CT' AND q.QueryKey IN ('CaseEvents', 'NoticeToAppear')
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, AccessRightName, QueryText) VALUES
     (1, 'Document Templates', 'DocumentTemplate', 'Admin', 'Admin_DocumentTemplate', 'SELECT * FROM DocumentTemplate  ORDER BY Title')
 INSERT INTO tblRight (RightName, RightDescription) VALUES ('Admin_DocumentTemplate', 'Admin_DocumentTemplate')
@@ -5345,8 +5352,8 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES ('Admin_tblSetting', '
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('Admin_tblSetting', 'Admin_tblQuery')
 GO
 -- Seed rows that the court calendar needs to schedule a hearing from a case: a judge and two court
--- rooms (lookup group CourtRoom).
-INSERT INTO tblParty (PartyCode, PrimaryPartyType, Active, CreateDate) VALUES ('JUDGE1', 'JDG', 1, GETDATE())
+-- rooms (lookup group CourtRoom). The judge's login makes the judge a recipient of Send Documents.
+INSERT INTO tblParty (PartyCode, PrimaryPartyType, UserLogin, Active, CreateDate) VALUES ('JUDGE1', 'JDG', 'judge1', 1, GETDATE())
 GO
 INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate)
     SELECT PartyID, '0', 'Baker', 'Ann', GETDATE() FROM tblParty WHERE PartyCode = 'JUDGE1'
