@@ -804,7 +804,7 @@ Partial Class frmMain
         'mnuTools
         '
         Me.mnuTools.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSendEmail, Me.btnClearAttachments, Me.btnPrintScreen, Me.btnCloseOpenCases, Me.ToolStripSeparator15, Me.btnConsolidateOpenCases, Me.btnCopyCase, Me.btnTransferCase, Me.btnCopyDockets, Me.btnSeal, Me.btnExpunge, Me.btnConfidential, Me.btnHideFromWeb, Me.btnVORRequired, Me.ToolStripSeparator16, Me.btnPrinters, Me.mnuWindowSize, Me.ToolStripSeparator17, Me.btnChangePassword, Me.btnUserOptions, Me.ToolStripSeparator18, Me.btnRepairScan})
+        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSendEmail, Me.btnClearAttachments, Me.btnPrintScreen, Me.btnCloseOpenCases, Me.ToolStripSeparator15, Me.btnConsolidateOpenCases, Me.btnCopyCase, Me.btnTransferCase, Me.btnCopyDockets, Me.btnSeal, Me.btnExpunge, Me.btnConfidential, Me.btnHideFromWeb, Me.btnVORRequired, Me.ToolStripSeparator16, Me.btnPrinters, Me.mnuWindowSize, Me.ToolStripSeparator17, Me.btnChangePassword, Me.btnUserOptions, New System.Windows.Forms.ToolStripMenuItem("View MyCourt", Nothing, Nothing, "View MyCourt"), Me.ToolStripSeparator18, Me.btnRepairScan})
         Me.mnuTools.ForeColor = System.Drawing.Color.Black
         Me.mnuTools.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.mnuTools.Name = "mnuTools"
