@@ -1,6 +1,6 @@
 ' The case screen's documents as frmMain opens them: a file attached to a docket on the Dockets
 ' (Documents) tab and shown; a Word form made from a template and filed on the case; My Documents
-' Queue from the Case menu.
+' Queue from the Case menu; Send Documents to the judge; Tools > View MyCourt.
 Imports System.Windows.Forms
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Windows
@@ -121,6 +121,57 @@ Public Class CaseDocumentsTests
             lShown.Add(lTab.btnResetVOR.Available)
         Next
         Assert.Equal({False, True}, lShown)
+    End Sub
+
+    ''' <summary>Dockets tab > Tools > Send Documents: the judge (who has a login) gets the ticked docket to sign; Ok with none ticked is refused.</summary>
+    <Fact>
+    Public Sub SendDocumentsSendsTheTickedDocketToTheJudge()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lDocket As cCaseDocket = Docket(lCase, "MOTION FILED")
+        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lDocket.CaseDocketID))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Dim lJudgeID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'JUDGE1'"))
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+        Dim lTab As ucCaseDocketGridControl = lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage.Controls(0).Controls.OfType(Of ucCaseDocketGridControl).Single
+        Dim lRefused As List(Of String) = Nothing
+        Dim lTo As Object = Nothing
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each e In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                        e.Close()
+                                    Next
+                                    Dim f As frmSendDocuments = Application.OpenForms.OfType(Of frmSendDocuments).FirstOrDefault(Function(x) x.Visible)
+                                    If f Is Nothing Then Exit Sub
+                                    lTimer.Stop()
+                                    lTo = f.cboToParty.SelectedValue
+                                    lRefused = CourtFixture.MessagesOf(Sub() f.cmdOk.PerformClick())
+                                    f.fgDockets.Rows(1).Item(0) = True
+                                    f.cmdOk.PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            GetType(ucCaseDocketGridControl).GetMethod("utmDockets_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {lTab.mnuTools, New ToolStripItemClickedEventArgs(lTab.btnSendDocuments)})
+        Finally
+            lTimer.Dispose()
+        End Try
+        Assert.Equal(lJudgeID, lTo)
+        Assert.Contains("0 Documents Selected", String.Join(" ", lRefused))
+        Assert.Equal(1, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblPackage p JOIN tblPackageCaseDocket d ON d.PackageID = p.PackageID WHERE d.Sign = 1 AND p.ToPartyID = " & lJudgeID & " AND d.CaseDocketID = " & lDocket.CaseDocketID)))
+    End Sub
+
+    <Fact>
+    Public Sub ViewMyCourtFromTheToolsMenuListsTheRecentCases()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Dim lItem As ToolStripItem = lMain.mnuTools.DropDownItems("View MyCourt")
+        Assert.Empty(CourtFixture.MessagesOf(Sub() GetType(frmMain).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {lMain.mnuTools, New ToolStripItemClickedEventArgs(lItem)})))
+        Using lMyCourt As frmMyCourt = lMain.MdiChildren.OfType(Of frmMyCourt).Single
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lMyCourt.pnlMyCases.Controls.OfType(Of ucMyCases).Single.fg
+            Assert.Contains(lCase.CaseNumber, lGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) CStr(r("CaseNumber"))))
+        End Using
     End Sub
 
 End Class

@@ -333,4 +333,25 @@ Public Class CaseTabsTests
         Assert.Equal("Administrator", lStored.ModifiedByDisplayName)
     End Sub
 
+    ''' <summary>A date cleared from the case header's date box, as a user tabs on, is empty and not marked invalid.</summary>
+    <Fact>
+    Public Sub ADateClearedFromTheCaseHeaderIsEmptyNotInvalid()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("General").Selected = True
+        Dim lBox As FENRIZA.GalsaLix.CourtDateBox = CaseDocumentsTests.Every(lForm).OfType(Of ucCaseGeneralHeader).First.pdbProbationStartDate
+        lBox.Value = New Date(2026, 1, 5)
+        lBox.TextBox.Text = ""
+        lForm.ValidateChildren()
+        Assert.Equal({"", Date.MinValue.ToString}, {CType(lBox.TextBox, FENRIZA.DradaNo.FENRIZATextBox).ErrorTxt, lBox.Value.ToString})
+    End Sub
+
+    ''' <summary>In Court's Print Forms lists the forms of the case's court type.</summary>
+    <Fact>
+    Public Sub PrintFormsListsTheFormsOfTheCasesCourtType()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Using lPage As New FENRIZA.Court.CourtControls.Touch.LookPanelPage("Print Reports", "CourtForms", True, CType(lCase.CourtType, cCourtType).CourtTypeQueries)
+            Assert.Equal({"CaseEvents", "NoticeToAppear"}, CaseDocumentsTests.Every(lPage).OfType(Of FENRIZA.Court.CourtControls.Touch.LookupButton).Select(Function(b) b.Lookup.Code).OrderBy(Function(c) c))
+        End Using
+    End Sub
+
 End Class
