@@ -354,4 +354,22 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>Create/View Record on a new appeal: each docket with documents is an index header of the record, shown with its date and text.</summary>
+    <Fact>
+    Public Sub ANewRecordShowsEachDocketsDateAndText()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = New Date(2026, 3, 4), .DocketText = "MOTION FILED"}
+        lDocket.Save()
+        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lDocket.CaseDocketID))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = Tab(Of ucAppeal)(lCase, "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.utmAppeal.Tools("Record").PerformClick()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lTab.Controls.Find("ucAppealRecord", True).OfType(Of ucAppealRecord).Single.fgEntry
+            Assert.Equal({New Date(2026, 3, 4).ToShortDateString, "MOTION FILED"}, {CStr(lGrid(1, 4)), CStr(lGrid(1, 5))})
+        End Using
+    End Sub
+
 End Class

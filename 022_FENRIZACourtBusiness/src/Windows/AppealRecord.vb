@@ -21,7 +21,8 @@ Namespace FENRIZA.Court.Business
             Index = 8
             IndexWithDate = 9
             Document = 10
-            DocumentEntry = 11
+            ''' <summary>An entry of a docket's documents, as the record builds it: a header of the index.</summary>
+            DocumentEntry = Header
             DocketEntry = 12
             TranscriptDocket = 13
             HearingTranscript = 14
