@@ -333,4 +333,43 @@ Public Class CaseTabsTests
         Assert.Equal("Administrator", lStored.ModifiedByDisplayName)
     End Sub
 
+    ''' <summary>A date cleared from the case header's date box, as a user tabs on, is empty and not marked invalid.</summary>
+    <Fact>
+    Public Sub ADateClearedFromTheCaseHeaderIsEmptyNotInvalid()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("General").Selected = True
+        Dim lBox As FENRIZA.GalsaLix.CourtDateBox = CaseDocumentsTests.Every(lForm).OfType(Of ucCaseGeneralHeader).First.pdbProbationStartDate
+        lBox.Value = New Date(2026, 1, 5)
+        lBox.TextBox.Text = ""
+        lForm.ValidateChildren()
+        Assert.Equal({"", Date.MinValue.ToString}, {CType(lBox.TextBox, FENRIZA.DradaNo.FENRIZATextBox).ErrorTxt, lBox.Value.ToString})
+    End Sub
+
+    ''' <summary>In Court's Print Forms lists the forms of the case's court type.</summary>
+    <Fact>
+    Public Sub PrintFormsListsTheFormsOfTheCasesCourtType()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Using lPage As New FENRIZA.Court.CourtControls.Touch.LookPanelPage("Print Reports", "CourtForms", True, CType(lCase.CourtType, cCourtType).CourtTypeQueries)
+            Assert.Equal({"CaseEvents", "NoticeToAppear"}, CaseDocumentsTests.Every(lPage).OfType(Of FENRIZA.Court.CourtControls.Touch.LookupButton).Select(Function(b) b.Lookup.Code).OrderBy(Function(c) c))
+        End Using
+    End Sub
+
+    ''' <summary>Create/View Record on a new appeal: each docket with documents is an index header of the record, shown with its date and text.</summary>
+    <Fact>
+    Public Sub ANewRecordShowsEachDocketsDateAndText()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = New Date(2026, 3, 4), .DocketText = "MOTION FILED"}
+        lDocket.Save()
+        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lDocket.CaseDocketID))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = Tab(Of ucAppeal)(lCase, "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.utmAppeal.Tools("Record").PerformClick()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lTab.Controls.Find("ucAppealRecord", True).OfType(Of ucAppealRecord).Single.fgEntry
+            Assert.Equal({New Date(2026, 3, 4).ToShortDateString, "MOTION FILED"}, {CStr(lGrid(1, 4)), CStr(lGrid(1, 5))})
+        End Using
+    End Sub
+
 End Class
