@@ -71,4 +71,25 @@ Public Class CaseEntryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ANewCaseWithNoStatusYetIsClosedFromItsStatusBox()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lHeader As ucCaseGeneralHeader = Tab(Of ucCaseGeneralHeader)(CaseSearchTests.OpenCase(lCase.CaseID), "General")
+        lHeader.luCaseStatus.SelectedValue = "CLOS"
+        Assert.Equal("CLOS", lHeader.CaseObject.CaseStatus)
+    End Sub
+
+    <Fact>
+    Public Sub TheChargesGridShowsTheStatusOfTheChargesCurrentPhase()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        With lCase.CaseCharges.CreateNew()
+            .ChargePhase = "C"
+            .InitialChargeStatus = "FILED"
+            .CourtChargeStatus = "DISP"
+        End With
+        lCase.Save()
+        Dim lCharges As ucCharges = Tab(Of ucCharges)(CaseSearchTests.OpenCase(lCase.CaseID), "ucCharges")
+        Assert.Equal("DISP", lCharges.fgCharges(lCharges.fgCharges.Rows.Fixed, "ChargeStatus"))
+    End Sub
+
 End Class

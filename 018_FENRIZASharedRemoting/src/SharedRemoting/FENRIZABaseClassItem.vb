@@ -303,11 +303,11 @@ Namespace FENRIZA.SharedRemoting
             End Set
         End Property
 
-        ''' <summary>A column's value as it was loaded or last saved, before the changes since.</summary>
+        ''' <summary>A column's value as it was loaded or last saved, before the changes since; DBNull when it was empty, as in its data row.</summary>
         Public Function GetFieldOriginalValue(ByVal pFieldName As String) As Object
             Dim lValue As Object = Nothing
-            If _OriginalValues.TryGetValue(pFieldName, lValue) Then Return lValue
-            Return GetValue(pFieldName)
+            If Not _OriginalValues.TryGetValue(pFieldName, lValue) Then lValue = GetValue(pFieldName)
+            Return If(lValue, DBNull.Value)
         End Function
 
         ''' <summary>The names of the columns the object holds a value for.</summary>

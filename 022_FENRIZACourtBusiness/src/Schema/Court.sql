@@ -5397,7 +5397,8 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblCaseCharge', 'SentencingJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
 GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CourtChargeStatus', 'DISP', 'Disposed', 1),
-    ('CourtFinalPlea', 'G', 'Guilty', 1), ('CourtFinalPlea', 'NG', 'Not guilty', 1), ('CourtActionTaken', 'ADJ', 'Adjudicated guilty', 1)
+    ('CourtFinalPlea', 'G', 'Guilty', 1), ('CourtFinalPlea', 'NG', 'Not guilty', 1), ('CourtActionTaken', 'ADJ', 'Adjudicated guilty', 1),
+    ('InitialChargeStatus', 'ARR', 'Arrested', 1), ('InitialChargeStatus', 'FILED', 'Filed', 1), ('ProsecutorChargeStatus', 'FILED', 'Filed', 1), ('ProsecutorChargeStatus', 'NOLLE', 'Nolle prosequi', 1)
 GO
 -- Seed rows of the bond and issued-bond screens (session 8): the bond statuses that the bond
 -- screens and cCaseBond look up by code (EnumBondStatus is cCaseBond.eBondStatus: a bond is

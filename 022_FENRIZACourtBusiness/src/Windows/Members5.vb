@@ -55,11 +55,9 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cCaseCharge
-        ''' <summary>A field of the charge's current statute by name (e.g. "ChargeLevel"); "" when there is no statute.</summary>
+        ''' <summary>The charge's own field of its current phase by name ("ChargeStatus" is CourtChargeStatus in the court phase); "" when it is empty.</summary>
         Public Function CurrentPhaseFieldByName(ByVal pFieldName As String) As Object
-            Dim lStatute As cStatute = CurrentPhaseStatute
-            If lStatute Is Nothing Then Return ""
-            Dim lValue As Object = lStatute.FieldByName(pFieldName)
+            Dim lValue As Object = GetValue(If(ChargePhase = "C", "Court", If(ChargePhase = "P", "Prosecutor", "Initial")) & pFieldName)
             Return If(lValue Is Nothing OrElse TypeOf lValue Is DBNull, "", lValue)
         End Function
     End Class
