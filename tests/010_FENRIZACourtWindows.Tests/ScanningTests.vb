@@ -243,4 +243,14 @@ Public Class ScanningTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AScannedDocumentKeepsItsDocketDateWhenItsDateCellIsEdited()
+        Using lScan As New frmScanBatch
+            Dim lBatch As cScanBatch = ScanNewBatch(lScan)
+            lScan.fg.Select(1, 4)
+            Assert.True(lScan.fg.FinishEditing())
+            Assert.Equal(0, Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE ScanBatchID = @ID AND DocketDate IS NULL", lBatch.ScanBatchID))
+        End Using
+    End Sub
+
 End Class
