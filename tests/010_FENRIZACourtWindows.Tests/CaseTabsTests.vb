@@ -372,4 +372,12 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>The General tab of a case of court type CT shows its process actions (warrants), where Add opens the warrant screen.</summary>
+    <Fact>
+    Public Sub TheGeneralTabShowsTheCasesProcessActions()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("General").Selected = True
+        Assert.Single(CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid))
+    End Sub
+
 End Class

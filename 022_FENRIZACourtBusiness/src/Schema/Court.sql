@@ -5126,8 +5126,9 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOr
     ('tblCaseProcessAction', 'WarrantNumber', 'Warrant #', 3, 1)
 GO
 -- The seed court type's presentation (above): the further case screen tabs it shows; the
--- process action screen (frmAddEditWarrant) reads its ActiveProcessFormat (none: the standard one).
-UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1
+-- process action screen (frmAddEditWarrant) reads its ActiveProcessFormat (none: the standard one);
+-- the General tab shows the case's process actions (warrants) with General_ActiveProcess.
+UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1, General_ActiveProcess = 1
 WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeID = 1)
 GO
 -- Seed rows for the case screen's tabs (parties, charges, dockets, events).
