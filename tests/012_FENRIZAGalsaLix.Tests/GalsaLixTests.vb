@@ -38,9 +38,11 @@ Public Class CourtDateBoxTests
     Public Sub TextThatIsNoDateIsRejected()
         Using lBox As New CourtDateBox, lForm As Form = NewForm(lBox)
             lBox.Value = New Date(2024, 3, 5)
+            Dim lError As String = ""
+            AddHandler lBox.BeforeValueChanged, Sub() lError = CType(lBox.TextBox, FENRIZA.DradaNo.FENRIZATextBox).ErrorTxt
             TypeAndLeave(lForm, lBox, "45/45/2024")
             Assert.Equal(Date.MinValue, lBox.Value)
-            Assert.Contains("Invalid Date", CType(lBox.TextBox, FENRIZA.DradaNo.FENRIZATextBox).ErrorTxt)
+            Assert.Equal("Invalid Date Entered (45/45/2024)", lError)
         End Using
     End Sub
 
