@@ -163,6 +163,11 @@ Partial Public Class frmAdmin
         Dim frm As New frmEditNotificationType(sTable, iID, dr, pbNewRecord)
 
         Dim diagRes As DialogResult = frm.ShowDialog
+        ' A new type is stored with no row of the grid behind it, so the list is read again.
+        If diagRes = System.Windows.Forms.DialogResult.OK AndAlso dr Is Nothing Then
+            GetData()
+            BindGrid()
+        End If
 
     End Sub
 

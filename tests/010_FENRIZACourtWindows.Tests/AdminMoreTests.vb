@@ -49,6 +49,22 @@ Public Class AdminMoreTests
         Assert.Equal("Warrant notice", Scalar("SELECT Description FROM tblNotificationType WHERE NotificationType = '8'"))
     End Sub
 
+    ''' <summary>Edit Notification on the admin screen's empty list: the type stored shows in the list.</summary>
+    <Fact>
+    Public Sub ANewNotificationTypeListedOnTheAdminScreen()
+        Scalar("DELETE FROM tblNotificationType")
+        Using lForm As New frmAdmin("Admin_tblNotificationType_5")
+            lForm.Show()
+            Application.DoEvents()
+            WithDialog(Of frmEditNotificationType)(Sub(d)
+                                                       d.tlpFields.GetControlFromPosition(1, 0).Text = "9"
+                                                       d.tlpFields.GetControlFromPosition(1, 1).Text = "Bond notice"
+                                                       d.btnOK.PerformClick()
+                                                   End Sub, Sub() lForm.btnEditNotificationType.PerformClick())
+            Assert.Equal({"Bond notice"}, CType(lForm.bsAdmin.List, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("Description"))))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AnOpenCaseFeeRecalculatedToItsFeesNewDisbursements()
         Scalar("DELETE FROM tblFee WHERE FeeCode = 'STATUTE'; INSERT INTO tblFee (FeeCode, FeeDescription, FeeBaseAmount, Active) VALUES ('STATUTE', 'Statute fee', 10, 1)")
