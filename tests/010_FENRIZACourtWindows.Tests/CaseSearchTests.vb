@@ -129,4 +129,19 @@ Public Class CaseSearchTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SearchByPropertyFindsTheCaseOfTheStreet()
+        Dim lCase As cCase = NewCase()
+        lCase.CaseParcels.CreateNew().PropertyAddress1 = "77 Quarry Lane " & lCase.CaseID
+        lCase.Save()
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.utcSearchCase.Tabs("searchproperty").Selected = True
+            lSearch.txtStreetAddress.Text = "77 Quarry Lane " & lCase.CaseID
+            lSearch.btnSearch.PerformClick()
+            WaitFor(Function() lSearch.btnSearch.Enabled)
+            Assert.Equal(lCase.CaseID, CInt(Assert.Single(lSearch.ug.Rows).Cells("CaseID").Value))
+        End Using
+    End Sub
+
 End Class
