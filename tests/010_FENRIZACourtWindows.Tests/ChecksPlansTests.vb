@@ -148,6 +148,10 @@ Public Class ChecksPlansTests
         Dim lPlan As New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals)
         lPlan.Load(lPlanID)
         Using lDetails As New ucPlanDetails(lPlan)
+            ' No agency yet: the Collections Agency box shows it empty, not "{Loading...}".
+            Dim lAgency As Control = Member(lDetails, "pttSendToCollectionAgencyID")
+            CType(Member(lDetails, "FenrizaClassAssigner1"), FENRIZA.DradaNo.FENRIZAClassAssigner).Reset(lDetails)
+            Assert.Equal("", lAgency.Text)
             WithDialogs(Sub() Member(lDetails, "ChangeAmountDueOnRemaining"),
                         Function(f)
                             If TypeOf f Is frmEditPaymentPlanSchedule Then

@@ -5452,6 +5452,10 @@ GO
 INSERT INTO tblPaymentPlanStatusAction (PaymentPlanStatusID, PaymentPlanActionID)
     SELECT s.PaymentPlanStatusID, a.PaymentPlanActionID FROM tblPaymentPlanStatus s, tblPaymentPlanAction a WHERE a.Action = 'CANCEL'
 GO
+-- The plan details' Collections Agency box looks its agency up among the agencies, as the case's does.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblPaymentPlan', 'SentToCollectionAgencyID', 'tblParty', 'AGCY', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
 -- Case search by payment plan (contract #) or installment (coupon #): the cases the plan holds;
 -- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
 -- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights.
