@@ -164,6 +164,18 @@ Public Class ChecksPlansTests
                             Return True
                         End Function)
         End Using
+        ' Edit Due Dates: the administrator holds the right to move due dates, so no override is asked.
+        Using lDates As New frmEditDueDates(lPlan)
+            lDates.Show()
+            Dim lAsked As New List(Of Form)
+            WithDialogs(Sub() CType(Member(lDates, "btnOK"), Button).PerformClick(), Function(f)
+                                                                                        lAsked.Add(f)
+                                                                                        f.DialogResult = DialogResult.Cancel
+                                                                                        Return True
+                                                                                    End Function)
+            Assert.Empty(lAsked)
+            Assert.Equal(DialogResult.OK, lDates.DialogResult)
+        End Using
         ' The case screen's plan list saves the plan when another is chosen or the case closes.
         lPlan.Save()
         Assert.Equal("250.00,250.00,100.00", String.Join(",", CourtGlobal.Database.GetDataSet("SELECT AmountDue FROM tblPaymentPlanSchedule WHERE PaymentPlanID = " & lPlanID & " ORDER BY PaymentDueDate").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0)).ToString("0.00"))))

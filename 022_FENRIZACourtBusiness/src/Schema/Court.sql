@@ -4258,6 +4258,7 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('EditEFileRejectReason', 'EditEFileRejectReason'),
     ('EditFinalizedRedemptionAmount', 'EditFinalizedRedemptionAmount'),
     ('EditPaymentPlanSchedule', 'EditPaymentPlanSchedule'),
+    ('EditPaymentPlanScheduleDueDate', 'EditPaymentPlanScheduleDueDate'),
     ('EditPendingCheck', 'EditPendingCheck'),
     ('EditSpecialRights', 'EditSpecialRights'),
     ('EditTransactionWithoutSupervisorOverride', 'EditTransactionWithoutSupervisorOverride'),
