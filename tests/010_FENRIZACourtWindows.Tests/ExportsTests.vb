@@ -161,19 +161,25 @@ Public Class ExportsTests
         Return lStream
     End Function
 
-    <Fact>
-    Public Sub EfiledWordDocumentReviewedAsAPdfAndAccepted()
+    ''' <summary>A new case's e-filing (pEfile) with one entry of the file type given and its first page, whose content is left to the caller.</summary>
+    Private Shared Function EfiledPage(ByRef pEfile As cEfile, ByVal pCrossRefPrefix As String, ByVal pFileType As String, ByVal pDescription As String, ByVal pExtension As String) As cDocument
         CaseSearchTests.MainForm()
         Dim lCase As cCase = CaseSearchTests.NewCase()
-        Dim lEfile As New cEfile(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .CaseNumber = lCase.CaseNumber, .CrossRefNumber = "EF-" & lCase.CaseID, .FACCSubmissionDate = Date.Now}
-        lEfile.Save()
-        Dim lEntry As cEfileDocument = lEfile.EfileDocuments.CreateNew
-        lEntry.Type = eImageOrText.Image : lEntry.FileType = "application/msword" : lEntry.EFileDescription = "Motion" : lEntry.DocketCodeID = "2"
-        lEfile.Save()
+        pEfile = New cEfile(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .CaseNumber = lCase.CaseNumber, .CrossRefNumber = pCrossRefPrefix & lCase.CaseID, .FACCSubmissionDate = Date.Now}
+        pEfile.Save()
+        Dim lEntry As cEfileDocument = pEfile.EfileDocuments.CreateNew
+        lEntry.Type = eImageOrText.Image : lEntry.FileType = pFileType : lEntry.EFileDescription = pDescription : lEntry.DocketCodeID = "2"
+        pEfile.Save()
         Dim lPage As cDocument = lEntry.Documents(False).CreateNew
-        lPage.PageSequence = 1 : lPage.DocumentSequence = 1 : lPage.SourceTableName = lEntry.GetTableName : lPage.SourceTableID = lEntry.ID : lPage.DocumentExtension = "docx"
+        lPage.PageSequence = 1 : lPage.DocumentSequence = 1 : lPage.SourceTableName = lEntry.GetTableName : lPage.SourceTableID = lEntry.ID : lPage.DocumentExtension = pExtension
         lPage.Save()
-        lPage.SaveImage(WordFile("Motion to continue", "Filed by the defendant"), False)
+        Return lPage
+    End Function
+
+    <Fact>
+    Public Sub EfiledWordDocumentReviewedAsAPdfAndAccepted()
+        Dim lEfile As cEfile = Nothing
+        EfiledPage(lEfile, "EF-", "application/msword", "Motion", "docx").SaveImage(WordFile("Motion to continue", "Filed by the defendant"), False)
         ' As the case list's row opens it: the filing loaded by its ID, then the review.
         Dim lLoaded As New cEfile(Nothing, Nothing)
         lLoaded.Load(lEfile.ID)
@@ -195,16 +201,8 @@ Public Class ExportsTests
 
     <Fact>
     Public Sub EfiledTiffPageShowsOnTheReviewsDocumentsTab()
-        CaseSearchTests.MainForm()
-        Dim lCase As cCase = CaseSearchTests.NewCase()
-        Dim lEfile As New cEfile(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .CaseNumber = lCase.CaseNumber, .CrossRefNumber = "EFT-" & lCase.CaseID, .FACCSubmissionDate = Date.Now}
-        lEfile.Save()
-        Dim lEntry As cEfileDocument = lEfile.EfileDocuments.CreateNew
-        lEntry.Type = eImageOrText.Image : lEntry.FileType = "image/tiff" : lEntry.EFileDescription = "Letter" : lEntry.DocketCodeID = "2"
-        lEfile.Save()
-        Dim lPage As cDocument = lEntry.Documents(False).CreateNew
-        lPage.PageSequence = 1 : lPage.DocumentSequence = 1 : lPage.SourceTableName = lEntry.GetTableName : lPage.SourceTableID = lEntry.ID : lPage.DocumentExtension = "tif"
-        lPage.Save()
+        Dim lEfile As cEfile = Nothing
+        Dim lPage As cDocument = EfiledPage(lEfile, "EFT-", "image/tiff", "Letter", "tif")
         Dim lTiff As New MemoryStream
         Using lBitmap As New Drawing.Bitmap(85, 110)
             lBitmap.Save(lTiff, Drawing.Imaging.ImageFormat.Tiff)
