@@ -19,6 +19,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>Stores the case; one that has no first defendant or plaintiff yet (FirstDefendantID, FirstPlaintiffID) takes them from its parties.</summary>
+        Public Overrides Sub Save()
+            If FirstDefendantID <= 0 AndAlso FirstDefendant IsNot Nothing Then FirstDefendantID = FirstDefendant.PartyID
+            If FirstPlaintiffID <= 0 AndAlso FirstPlaintiff IsNot Nothing Then FirstPlaintiffID = FirstPlaintiff.PartyID
+            MyBase.Save()
+        End Sub
+
         Private Function FirstPartyOfType(ByVal pCasePartyType As String) As cCaseParty
             Return CaseParties.Where(Function(p) String.Equals(p.CasePartyType, pCasePartyType, StringComparison.OrdinalIgnoreCase) AndAlso Not p.IsDeleted).OrderBy(Function(p) p.PartySequence).ThenBy(Function(p) p.CasePartyID).FirstOrDefault
         End Function

@@ -67,6 +67,7 @@ Public Class NewCaseTests
             Assert.Matches("^\d{4}-CT-\d{6}$", lNumber)
             Dim lCase As cCase = CaseOf(lNumber)
             Assert.Equal("DOE", lCase.FirstDefendant.Party.PartyNames.Items(0).LastOrBusinessName)
+            Assert.Equal(lCase.FirstDefendant.PartyID, lCase.FirstDefendantID)
             Assert.Equal("THEFT", Assert.Single(lCase.CaseCharges).InitialStatute.UserDefinedCode)
         End Using
     End Sub
