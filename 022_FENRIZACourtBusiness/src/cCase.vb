@@ -21,8 +21,8 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Stores the case; one that has no first defendant or plaintiff yet (FirstDefendantID, FirstPlaintiffID) takes them from its parties.</summary>
         Public Overrides Sub Save()
-            If FirstDefendantID <= 0 AndAlso FirstDefendant IsNot Nothing Then FirstDefendantID = FirstDefendant.PartyID
-            If FirstPlaintiffID <= 0 AndAlso FirstPlaintiff IsNot Nothing Then FirstPlaintiffID = FirstPlaintiff.PartyID
+            If FirstDefendantID <= 0 Then FirstDefendantID = If(FirstDefendant?.PartyID, 0)
+            If FirstPlaintiffID <= 0 Then FirstPlaintiffID = If(FirstPlaintiff?.PartyID, 0)
             MyBase.Save()
         End Sub
 

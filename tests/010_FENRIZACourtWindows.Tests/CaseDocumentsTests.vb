@@ -128,9 +128,7 @@ Public Class CaseDocumentsTests
     Public Sub SendDocumentsSendsTheTickedDocketToTheJudge()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lDocket As cCaseDocket = Docket(lCase, "MOTION FILED")
-        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())")
-        lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lDocket.CaseDocketID))
-        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        ExportsTests.Scalar("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())", "@ID", lDocket.CaseDocketID)
         Dim lJudgeID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'JUDGE1'"))
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
         lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True

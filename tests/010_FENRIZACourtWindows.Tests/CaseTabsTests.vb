@@ -360,9 +360,7 @@ Public Class CaseTabsTests
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = New Date(2026, 3, 4), .DocketText = "MOTION FILED"}
         lDocket.Save()
-        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())")
-        lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lDocket.CaseDocketID))
-        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        ExportsTests.Scalar("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())", "@ID", lDocket.CaseDocketID)
         Using lHost As New Form With {.Width = 1400, .Height = 900}
             Dim lTab As ucAppeal = Tab(Of ucAppeal)(lCase, "ucAppeal", lHost)
             lTab.utmAppeal.Tools("NewAppeal").PerformClick()
