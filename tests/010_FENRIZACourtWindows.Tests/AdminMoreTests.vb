@@ -166,3 +166,42 @@ Public Class AdminMoreTests
         End Using
     End Sub
 End Class
+
+' Session 11's admin sweep: Roles and Rights as the Admin menu opens it.
+<Collection("Court")>
+Public Class AdminSession11Tests
+
+    <Fact>
+    Public Sub ARightsValueIsPickedFromItsListOfPermissions()
+        Scalar("DELETE FROM tblRoleRight WHERE RoleID = 2 AND RightID = (SELECT RightID FROM tblRight WHERE RightName = 'ViewAuditHistory')")
+        Using lForm As New frmRightsEditor
+            lForm.Show()
+            Dim lRoles = lForm.ucRoles
+            lRoles.ulvRoleList.SelectedItems.Add(lRoles.ulvRoleList.Items.Cast(Of Infragistics.Win.UltraWinListView.UltraListViewItem).First(Function(i) CStr(i.Value) = "User"))
+            Dim lGrid = lRoles.RightsTree.fgRights
+            Dim lRow As Integer = lGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) TypeOf r.UserData Is cRight AndAlso CType(r.UserData, cRight).RightName = "ViewAuditHistory").Index
+            Assert.True(lGrid.StartEditing(lRow, 1))
+            Dim lList = Assert.IsType(Of ComboBox)(lGrid.Editor)
+            Assert.Equal({"NoAccess", "ReadOnly", "ReadWithAudit", "Update", "Add", "Delete"}, lList.Items.Cast(Of Object).Select(Function(i) i.ToString))
+            lList.SelectedItem = "Update"
+            Assert.True(lGrid.FinishEditing())
+            Assert.Equal(CInt(FENRIZALib.FENRIZARight.PermissionEnum.Update), CInt(Scalar("SELECT rr.RightPermission FROM tblRoleRight rr JOIN tblRight r ON r.RightID = rr.RightID WHERE r.RightName = 'ViewAuditHistory' AND rr.RoleID = 2")))
+        End Using
+        Scalar("DELETE FROM tblRoleRight WHERE RoleID = 2 AND RightID = (SELECT RightID FROM tblRight WHERE RightName = 'ViewAuditHistory')")
+    End Sub
+
+    <Fact>
+    Public Sub ANewRolesTypeIsPickedFromTheRoleTypes()
+        Scalar("DELETE FROM tblRole WHERE RoleName = 'Web clerks'")
+        Using lForm As New frmRightsEditor
+            lForm.Show()
+            WithDialog(Of frmEditRole)(Sub(d)
+                                           d.txtRoleName.Text = "Web clerks"
+                                           d.lkpRoleType.SelectedItem = d.lkpRoleType.Items.Cast(Of Object).Single(Function(i) i.Code = "WEB")
+                                           d.OK_Button.PerformClick()
+                                       End Sub, Sub() lForm.ucRoles.btnAdd.PerformClick())
+        End Using
+        Assert.Equal("WEB", Scalar("SELECT RoleType FROM tblRole WHERE RoleName = 'Web clerks'"))
+        Scalar("DELETE FROM tblRole WHERE RoleName = 'Web clerks'")
+    End Sub
+End Class

@@ -5383,6 +5383,7 @@ GO
 -- Session 8's admin and scanning sweep: roles 1 and 2 are the built-in roles that the role editor keeps (it removes only RoleID > 2);
 -- the batch monitor's Delete Batch asks for the right DeleteBatch, which the Administrator has.
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('User', 'User', 1)
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('RoleType', 'COURT', 'Court staff', 1, 1), ('RoleType', 'WEB', 'Web user', 1, 2)
 GO
 INSERT INTO tblRight (RightName, RightDescription) VALUES ('DeleteBatch', 'Delete scan batches')
 GO
