@@ -25,6 +25,13 @@ Partial Public Class frmAdmin
 
         For Each dr As DataRow In dt.Rows
             If dr.RowState <> DataRowState.Modified Then Continue For
+            ' A row whose required field was emptied keeps its stored values.
+            Dim sMissing As String = String.Join(", ", dt.Columns.Cast(Of DataColumn).Where(Function(c) Globals.FieldDefaults_GetByTableNameFieldName(sTable, c.ColumnName) IsNot Nothing AndAlso ValidData(c, Globals.FieldDefaults_GetByTableNameFieldName(sTable, c.ColumnName), dr(c)) = 2).Select(Function(c) c.ColumnName))
+            If sMissing <> String.Empty Then
+                MessageBox.Show("The following fields must be entered before saving:" & vbCrLf & sMissing, "Cannot Save", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                dr.RejectChanges()
+                Continue For
+            End If
             Dim cmd As Common.DbCommand = Database.GetCommand()
             Dim sSet As New Text.StringBuilder
             For Each dc As DataColumn In dt.Columns

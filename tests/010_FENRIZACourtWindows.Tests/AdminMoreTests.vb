@@ -204,4 +204,18 @@ Public Class AdminSession11Tests
         Assert.Equal("WEB", Scalar("SELECT RoleType FROM tblRole WHERE RoleName = 'Web clerks'"))
         Scalar("DELETE FROM tblRole WHERE RoleName = 'Web clerks'")
     End Sub
+
+    <Fact>
+    Public Sub ARequiredFieldEmptiedInTheGridIsRefusedAndKept()
+        Using lForm As New frmAdmin("Admin_tblLookup_4")
+            lForm.Show()
+            Application.DoEvents()
+            Dim lView = CType(lForm.bsAdmin.List, DataView)
+            lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) CStr(lView(i)("Code")) = "FTA")
+            CType(lForm.bsAdmin.Current, DataRowView)("Code") = ""
+            Assert.Equal({"Cannot Save: The following fields must be entered before saving:" & vbCrLf & "Code"}, CourtFixture.MessagesOf(Sub() lForm.bsAdmin.Position = If(lForm.bsAdmin.Position = 0, 1, 0)))
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM tblLookup WHERE LookupGroup = 'ProcessActionReason' AND Code = 'FTA'")))
+            Assert.Contains("FTA", lView.Cast(Of DataRowView).Select(Function(r) CStr(r("Code"))))
+        End Using
+    End Sub
 End Class
