@@ -100,11 +100,13 @@ Namespace FENRIZA.Court.Business
 
 #Region "New cases"
         ''' <summary>
-        ''' Makes the case a numbered case: it is opened today (unless it has an open date) and
-        ''' numbered by its court type (unless it has a number), then stored.
+        ''' Makes the case a numbered case: it is opened today (unless it has an open date), OPEN
+        ''' (unless it has a status) and numbered by its court type (unless it has a number), then
+        ''' stored.
         ''' </summary>
         Public Sub CreateNewCase()
             If CaseOpenDate = Date.MinValue Then CaseOpenDate = _DB.GetCurrentDateTime
+            If String.IsNullOrEmpty(CaseStatus) Then CaseStatus = "OPEN"
             If String.IsNullOrEmpty(CaseNumber) AndAlso CourtType IsNot Nothing Then
                 CaseNumber = CourtType.AssignCaseNumber(Me, False)
                 UniformCaseNumber = CourtType.AssignCaseNumber(Me, True)

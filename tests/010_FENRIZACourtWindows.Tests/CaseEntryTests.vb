@@ -74,6 +74,8 @@ Public Class CaseEntryTests
     <Fact>
     Public Sub ANewCaseWithNoStatusYetIsClosedFromItsStatusBox()
         Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.FieldByName("CaseStatus") = DBNull.Value
+        lCase.Save()
         Dim lHeader As ucCaseGeneralHeader = Tab(Of ucCaseGeneralHeader)(CaseSearchTests.OpenCase(lCase.CaseID), "General")
         lHeader.luCaseStatus.SelectedValue = "CLOS"
         Assert.Equal("CLOS", lHeader.CaseObject.CaseStatus)

@@ -144,3 +144,20 @@ Public Class NewCaseTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class NewCaseSession11Tests
+
+    <Fact>
+    Public Sub ANewCaseIsOpen()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            Assert.True(CBool(lForm.GetType.GetMethod("FinishCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)))
+            Dim lCmd = CourtGlobal.Database.GetCommand("SELECT CaseStatus FROM tblCase WHERE CaseNumber = @CaseNumber")
+            lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseNumber", lForm.CaseFile.CaseNumber))
+            Assert.Equal("OPEN", CStr(CourtGlobal.Database.ExecuteScalar(lCmd)))
+        End Using
+    End Sub
+
+End Class
