@@ -66,7 +66,7 @@ Namespace FENRIZA.Court.Business
                 Dim lText As String = If(lValue Is Nothing, "", CStr(lValue)).Trim
                 Dim lEmpty As Boolean = lText = "" OrElse (TypeOf lValue Is Integer AndAlso CInt(lValue) = 0) OrElse (TypeOf lValue Is Date AndAlso CDate(lValue) = Date.MinValue)
                 Dim lCaption As String = If(String.IsNullOrEmpty(lDefault.LookupCaption), lDefault.FieldName, lDefault.LookupCaption)
-                If lDefault.LookupRequired AndAlso lEmpty Then
+                If lDefault.IsRequired AndAlso lEmpty Then
                     lResult.Add(lDefault.FieldName, "Required", lCaption & " is required.", lLevel)
                 ElseIf Not lEmpty AndAlso TypeOf lValue Is String AndAlso Not String.IsNullOrEmpty(lDefault.LookupGroup) AndAlso lGlobals.Lookups.LookupGroupExists(lDefault.LookupGroup) Then
                     If lGlobals.Lookups.GetByCode(lText, lDefault.LookupGroup) Is Nothing Then lResult.Add(lDefault.FieldName, "Lookup", lCaption & " '" & lText & "' is not in " & lDefault.LookupGroup & ".", lLevel)

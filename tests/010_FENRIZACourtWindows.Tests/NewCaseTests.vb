@@ -160,4 +160,18 @@ Public Class NewCaseSession11Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LeavingTheChargesWarnsOnlyOfFieldsThatTheFieldDefaultsRequire()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+            Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = lForm.Controls.Find("utcNewCase", True).Cast(Of Infragistics.Win.UltraWinTabControl.UltraTabControl).First
+            lTabs.Tabs("charges").Selected = True
+            ' The case has no case type, branch, judge or jurisdiction, which its field defaults look up but don't require.
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lTabs.Tabs("fees").Selected = True, DialogResult.No))
+            Assert.Equal("fees", lTabs.SelectedTab.Key.ToLower)
+        End Using
+    End Sub
+
 End Class

@@ -360,7 +360,7 @@ Public Class BusinessTests
 
     <Fact>
     Public Sub ValidationReportsRequiredFieldsOfTheFieldDefaults()
-        Dim lDefault As New cFieldDefault(_DL.DataBase) With {.FieldTableName = "tblCaseParty", .FieldName = "CasePartyType", .LookupRequired = True, .LookupCaption = "Party type"}
+        Dim lDefault As New cFieldDefault(_DL.DataBase) With {.FieldTableName = "tblCaseParty", .FieldName = "CasePartyType", .IsRequired = True, .LookupCaption = "Party type"}
         lDefault.Save()
         _DL.Globals.ClearGlobals("tblFieldDefault")
         Dim lCase As cCase = NewCase()
