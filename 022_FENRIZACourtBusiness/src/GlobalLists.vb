@@ -197,7 +197,7 @@ Namespace FENRIZA.Court.Business
             If lCourtType Is Nothing Then Return ""
             Dim lMax As Integer = 0
             If String.Equals(pCasePartyTypeCode, "DEF", StringComparison.OrdinalIgnoreCase) Then lMax = lCourtType.MaxDefendantCount
-            If String.Equals(pCasePartyTypeCode, "PLT", StringComparison.OrdinalIgnoreCase) Then lMax = lCourtType.MaxPlaintiffCount
+            If String.Equals(pCasePartyTypeCode, "PLTF", StringComparison.OrdinalIgnoreCase) Then lMax = lCourtType.MaxPlaintiffCount
             If lMax > 0 AndAlso lSame.Count >= lMax Then
                 Return "Court type " & lCourtType.CourtTypeCode & " allows " & lMax & " " & pCasePartyTypeCode & " part" & If(lMax = 1, "y", "ies") & " on a case."
             End If

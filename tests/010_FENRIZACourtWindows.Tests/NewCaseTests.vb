@@ -174,4 +174,17 @@ Public Class NewCaseSession11Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub APlaintiffEnteredOnTheNewCaseIsItsFirstPlaintiff()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.fgParties(1, 1) = "PLTF"
+            NewCaseTests.WithNewParty("Roe", Sub() lForm.GetType.GetMethod("fgParties_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.fgParties, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)}))
+            Assert.True(CBool(lForm.GetType.GetMethod("FinishCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)))
+            Assert.Equal("ROE", lForm.CaseFile.FirstPlaintiff.Party.PartyNames.Items(0).LastOrBusinessName)
+            Assert.Equal(lForm.CaseFile.FirstPlaintiff.PartyID, lForm.CaseFile.FirstPlaintiffID)
+        End Using
+    End Sub
+
 End Class

@@ -57,9 +57,9 @@ Public Class PartiesEventsTests
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
         lForm.utcCase.Tabs("ucCaseParties").Selected = True
         Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
-        Const lCount As String = "SELECT COUNT(*) FROM tblCaseParty WHERE CaseID = @CaseID AND CasePartyType = 'PLT'"
+        Const lCount As String = "SELECT COUNT(*) FROM tblCaseParty WHERE CaseID = @CaseID AND CasePartyType = 'PLTF'"
         For Each lName As String In {"Plaintiff One", "Plaintiff Two"}
-            NewCaseTests.WithNewParty(lName, Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_PLT"), "utmMain_toolClick"))
+            NewCaseTests.WithNewParty(lName, Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_PLTF"), "utmMain_toolClick"))
         Next
         Assert.Equal(2, CaseEntryTests.Count(lCount, lCase.CaseID))
         Assert.Equal(2, lTab.pnlCasePartyType.Controls.OfType(Of ucCasePartiesGroup).Sum(Function(g) g.fg.Rows.Count))

@@ -4961,7 +4961,7 @@ INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, Displa
 GO
 INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtTypeID, SearchByPartyType, AllowAttorney, PresentationOrder, Active) VALUES
     ('DEF', 'Defendant', '1', 1, 0, 1, 1, 1),
-    ('PLT', 'Plaintiff', '2', 1, 0, 1, 2, 1),
+    ('PLTF', 'Plaintiff', '2', 1, 0, 1, 2, 1),
     ('MAIL', 'Mailing List Recipient', '0', 1, 0, 0, 99, 1)
 GO
 INSERT INTO tblStatute (UserDefinedCode, StatuteShortDescription, StatuteDescription, StatuteNumber, DefaultCourtTypeID, Active, CaseEventRequired) VALUES
@@ -5172,13 +5172,13 @@ GO
 -- EditCaseParty_<its primary party type> (ucCasePartiesGroup.SetContextMenu); granted to the administrator.
 INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('EditCaseParty_DEF', 'EditCaseParty_DEF'),
-    ('EditCaseParty_PLT', 'EditCaseParty_PLT'),
+    ('EditCaseParty_PLTF', 'EditCaseParty_PLTF'),
     ('EditCaseParty_AGENCY', 'EditCaseParty_AGENCY'),
     ('EditCaseParty_AGCY', 'EditCaseParty_AGCY'),
     ('EditCaseParty_BONDSMAN', 'EditCaseParty_BONDSMAN'),
     ('EditCaseParty_OFF', 'EditCaseParty_OFF')
 GO
-INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('EditCaseParty_DEF', 'EditCaseParty_PLT', 'EditCaseParty_AGENCY', 'EditCaseParty_AGCY', 'EditCaseParty_BONDSMAN', 'EditCaseParty_OFF')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('EditCaseParty_DEF', 'EditCaseParty_PLTF', 'EditCaseParty_AGENCY', 'EditCaseParty_AGCY', 'EditCaseParty_BONDSMAN', 'EditCaseParty_OFF')
     AND RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
 -- An event type for the calendar's events that cases are scheduled on (the Events of the case
