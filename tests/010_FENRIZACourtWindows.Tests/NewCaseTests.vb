@@ -187,4 +187,24 @@ Public Class NewCaseSession11Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub APhoneTypeTypedInThePartyEditorIsKept()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "PHONER"
+        lParty.PartyPhones.Add().PhoneNumber = "(555) 000-1111"
+        lParty.Save()
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            Dim lPhones As C1.Win.C1FlexGrid.C1FlexGrid = CType(lForm.pnlPartyPhone.Controls(0), ucCasePartyPhoneGrid).fgCasePhones
+            Assert.True(lPhones.StartEditing(1, 1))
+            lPhones.Editor.Text = "PRIMARY"
+            Assert.True(lPhones.FinishEditing())
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lSaved.Load(lParty.PartyID)
+        Assert.Equal("PRIMARY", Assert.Single(lSaved.PartyPhones).PhoneType)
+    End Sub
+
 End Class

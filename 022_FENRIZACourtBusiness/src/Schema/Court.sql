@@ -5362,14 +5362,20 @@ INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName,
 GO
 INSERT INTO tblLookup (Code, Description, LookupGroup, Active, DisplayOrder) VALUES ('CR1', 'Courtroom 1', 'CourtRoom', 1, 1), ('CR2', 'Courtroom 2', 'CourtRoom', 1, 2)
 GO
--- The party address grid's type, state and country boxes take their lists from these field
--- defaults (lookup groups AddressType, State, Country; a value not in the list is kept as typed).
+-- The party address grid's type, state and country boxes, and the phone and e-mail grids' type
+-- boxes, take their lists from these field defaults (lookup groups AddressType, State, Country,
+-- PhoneType, EMailType; a value not in the list is kept as typed).
 UPDATE tblFieldDefault SET LookupTable = 'tblLookup', LookupGroup = 'State', LookupGroupField = 'LookupGroup', LookupValueField = 'Code', LookupDisplayField = 'Code', LookupDescriptionField = 'Description', LookupColumns = '<ArrayOfAnyType />', LookupRequired = 0, LookupAllowNull = 1
     WHERE FieldTableName = 'tblPartyAddress' AND FieldName = 'State'
 GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
     ('tblPartyAddress', 'AddressType', 'tblLookup', 'AddressType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
-    ('tblPartyAddress', 'Country', 'tblLookup', 'Country', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+    ('tblPartyAddress', 'Country', 'tblLookup', 'Country', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblPartyPhone', 'PhoneType', 'tblLookup', 'PhoneType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblPartyEMail', 'EMailType', 'tblLookup', 'EMailType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
+-- The party search (query GeneralPartySearch) shows a party's PRIMARY phone.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('PhoneType', 'PRIMARY', 'Primary', 1)
 GO
 -- What the bond panel's booking number check needs: the court's county in tblCounty, found by
 -- the setting CountyCode, which the seed leaves empty (a code would prefix the case search's
