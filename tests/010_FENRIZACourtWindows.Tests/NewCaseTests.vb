@@ -207,4 +207,22 @@ Public Class NewCaseSession11Tests
         Assert.Equal("PRIMARY", Assert.Single(lSaved.PartyPhones).PhoneType)
     End Sub
 
+    <Fact>
+    Public Sub CaseSearchByStatuteNumberFindsTheCasesOfThatStatute()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseCharges.CreateNew().InitialStatuteID = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "DUI").StatuteID
+        lCase.Save()
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.txtStatuteNumber.Text = "316.193"
+            Assert.Empty(CourtFixture.MessagesOf(Sub()
+                                                     lSearch.btnSearch.PerformClick()
+                                                     Do Until lSearch.btnSearch.Enabled
+                                                         Application.DoEvents()
+                                                     Loop
+                                                 End Sub))
+            Assert.Contains(lCase.CaseID, lSearch.ug.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) CInt(r.Cells("CaseID").Value)))
+        End Using
+    End Sub
+
 End Class
