@@ -208,20 +208,29 @@ Public Class NewCaseSession11Tests
     End Sub
 
     <Fact>
-    Public Sub CaseSearchByStatuteNumberFindsTheCasesOfThatStatute()
+    Public Sub CaseSearchByStatuteOrArrestingCaseNumberFindsTheCasesOfThatCharge()
         Dim lCase As cCase = CaseSearchTests.NewCase()
-        lCase.CaseCharges.CreateNew().InitialStatuteID = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "DUI").StatuteID
+        With lCase.CaseCharges.CreateNew()
+            .InitialStatuteID = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "DUI").StatuteID
+            .ArrestingCaseNumber = "AR-" & lCase.CaseID
+        End With
         lCase.Save()
+        For Each lBox As String In {"txtStatuteNumber", "txtArrestingCaseNumber"}
+            FindCase(lCase.CaseID, lBox, If(lBox = "txtStatuteNumber", "316.193", "AR-" & lCase.CaseID))
+        Next
+    End Sub
+
+    Private Shared Sub FindCase(ByVal pCaseID As Integer, ByVal pBox As String, ByVal pText As String)
         Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
             lSearch.Show()
-            lSearch.txtStatuteNumber.Text = "316.193"
+            lSearch.Controls.Find(pBox, True)(0).Text = pText
             Assert.Empty(CourtFixture.MessagesOf(Sub()
                                                      lSearch.btnSearch.PerformClick()
                                                      Do Until lSearch.btnSearch.Enabled
                                                          Application.DoEvents()
                                                      Loop
                                                  End Sub))
-            Assert.Contains(lCase.CaseID, lSearch.ug.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) CInt(r.Cells("CaseID").Value)))
+            Assert.Contains(pCaseID, lSearch.ug.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) CInt(r.Cells("CaseID").Value)))
         End Using
     End Sub
 

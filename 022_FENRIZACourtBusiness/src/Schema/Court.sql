@@ -5476,7 +5476,9 @@ GO
 -- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
 -- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights. By property:
 -- the cases of a parcel, its WHERE on tblCaseParcel, tblCaseForeclosure and the law firm (lf). By
--- statute #: the cases with a charge of that statute (@StatuteNumber, with the box's wildcards).
+-- statute #: the cases with a charge of that statute (@StatuteNumber, with the box's wildcards);
+-- by arresting case #, warrant # and complaint #: the screen's WHERE on the charges (and rearrests)
+-- or warrants.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
     (1, 'Cases of a payment plan', 'PaymentPlan', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
@@ -5485,7 +5487,13 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, 
     (1, 'Cases of a property', 'PropertySearch', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, tblCaseParcel.PropertyAddress1, tblCaseParcel.PropertyCity, tblCaseParcel.PropertyZip, tblCase.CaseID FROM tblCase JOIN tblCaseParcel ON tblCaseParcel.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID LEFT JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblCaseParty lfcp ON lfcp.CaseID = tblCase.CaseID LEFT JOIN tblParty lf ON lf.PartyID = lfcp.PartyID LEFT JOIN tblPartyName ON tblPartyName.PartyID = lf.PartyID'),
     (1, 'Cases of a statute', 'StatuteNumberSearch', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, s.StatuteNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge cc ON cc.CaseID = tblCase.CaseID JOIN tblStatute s ON s.StatuteID = cc.InitialStatuteID AND s.StatuteNumber LIKE @StatuteNumber LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, s.StatuteNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge cc ON cc.CaseID = tblCase.CaseID JOIN tblStatute s ON s.StatuteID = cc.InitialStatuteID AND s.StatuteNumber LIKE @StatuteNumber LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of an arresting agency case number', 'ArrestingCaseNumber', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ArrestingCaseNumber, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of a warrant number', 'WarrantNumberSearch', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseProcessAction.WarrantNumber, tblCase.CaseID FROM tblCase JOIN tblCaseProcessAction ON tblCaseProcessAction.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of a complaint number', 'ComplaintNumber', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ComplaintNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
 GO
 -- Session 8 sweep (reports, print and tools menus): seed rows that Court.sql lacks.
 -- The Case Events layout's header formula CaseNumber is filled from the query field of that name, taken from the case.
