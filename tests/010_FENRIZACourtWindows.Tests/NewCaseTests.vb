@@ -144,3 +144,94 @@ Public Class NewCaseTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class NewCaseSession11Tests
+
+    <Fact>
+    Public Sub ANewCaseIsOpen()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            Assert.True(CBool(lForm.GetType.GetMethod("FinishCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)))
+            Dim lCmd = CourtGlobal.Database.GetCommand("SELECT CaseStatus FROM tblCase WHERE CaseNumber = @CaseNumber")
+            lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseNumber", lForm.CaseFile.CaseNumber))
+            Assert.Equal("OPEN", CStr(CourtGlobal.Database.ExecuteScalar(lCmd)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LeavingTheChargesWarnsOnlyOfFieldsThatTheFieldDefaultsRequire()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+            Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = lForm.Controls.Find("utcNewCase", True).Cast(Of Infragistics.Win.UltraWinTabControl.UltraTabControl).First
+            lTabs.Tabs("charges").Selected = True
+            ' The case has no case type, branch, judge or jurisdiction, which its field defaults look up but don't require.
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lTabs.Tabs("fees").Selected = True, DialogResult.No))
+            Assert.Equal("fees", lTabs.SelectedTab.Key.ToLower)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub APlaintiffEnteredOnTheNewCaseIsItsFirstPlaintiff()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.fgParties(1, 1) = "PLTF"
+            NewCaseTests.WithNewParty("Roe", Sub() lForm.GetType.GetMethod("fgParties_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.fgParties, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)}))
+            Assert.True(CBool(lForm.GetType.GetMethod("FinishCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)))
+            Assert.Equal("ROE", lForm.CaseFile.FirstPlaintiff.Party.PartyNames.Items(0).LastOrBusinessName)
+            Assert.Equal(lForm.CaseFile.FirstPlaintiff.PartyID, lForm.CaseFile.FirstPlaintiffID)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub APhoneTypeTypedInThePartyEditorIsKept()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "PHONER"
+        lParty.PartyPhones.Add().PhoneNumber = "(555) 000-1111"
+        lParty.Save()
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            Dim lPhones As C1.Win.C1FlexGrid.C1FlexGrid = CType(lForm.pnlPartyPhone.Controls(0), ucCasePartyPhoneGrid).fgCasePhones
+            Assert.True(lPhones.StartEditing(1, 1))
+            lPhones.Editor.Text = "PRIMARY"
+            Assert.True(lPhones.FinishEditing())
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lSaved.Load(lParty.PartyID)
+        Assert.Equal("PRIMARY", Assert.Single(lSaved.PartyPhones).PhoneType)
+    End Sub
+
+    <Fact>
+    Public Sub CaseSearchByStatuteOrArrestingCaseNumberFindsTheCasesOfThatCharge()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        With lCase.CaseCharges.CreateNew()
+            .InitialStatuteID = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "DUI").StatuteID
+            .ArrestingCaseNumber = "AR-" & lCase.CaseID
+        End With
+        lCase.Save()
+        For Each lBox As String In {"txtStatuteNumber", "txtArrestingCaseNumber"}
+            FindCase(lCase.CaseID, lBox, If(lBox = "txtStatuteNumber", "316.193", "AR-" & lCase.CaseID))
+        Next
+    End Sub
+
+    Private Shared Sub FindCase(ByVal pCaseID As Integer, ByVal pBox As String, ByVal pText As String)
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.Controls.Find(pBox, True)(0).Text = pText
+            Assert.Empty(CourtFixture.MessagesOf(Sub()
+                                                     lSearch.btnSearch.PerformClick()
+                                                     Do Until lSearch.btnSearch.Enabled
+                                                         Application.DoEvents()
+                                                     Loop
+                                                 End Sub))
+            Assert.Contains(pCaseID, lSearch.ug.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) CInt(r.Cells("CaseID").Value)))
+        End Using
+    End Sub
+
+End Class

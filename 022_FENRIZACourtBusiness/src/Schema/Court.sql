@@ -204,7 +204,7 @@ CREATE TABLE tblCase (
     DispositionCode NVARCHAR(255) NULL,
     CaseCloseDate DATETIME NULL,
     FirstDefendantID INT NULL,
-    CaseTypeID INT NULL,
+    CaseTypeID INT NULL DEFAULT 0,
     ConsolidatedToCaseID INT NULL,
     TransferredToCaseID INT NULL,
     SwornByOfficerID INT NULL,
@@ -4961,7 +4961,7 @@ INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, Displa
 GO
 INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtTypeID, SearchByPartyType, AllowAttorney, PresentationOrder, Active) VALUES
     ('DEF', 'Defendant', '1', 1, 0, 1, 1, 1),
-    ('PLT', 'Plaintiff', '2', 1, 0, 1, 2, 1),
+    ('PLTF', 'Plaintiff', '2', 1, 0, 1, 2, 1),
     ('MAIL', 'Mailing List Recipient', '0', 1, 0, 0, 99, 1)
 GO
 INSERT INTO tblStatute (UserDefinedCode, StatuteShortDescription, StatuteDescription, StatuteNumber, DefaultCourtTypeID, Active, CaseEventRequired) VALUES
@@ -5172,13 +5172,13 @@ GO
 -- EditCaseParty_<its primary party type> (ucCasePartiesGroup.SetContextMenu); granted to the administrator.
 INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('EditCaseParty_DEF', 'EditCaseParty_DEF'),
-    ('EditCaseParty_PLT', 'EditCaseParty_PLT'),
+    ('EditCaseParty_PLTF', 'EditCaseParty_PLTF'),
     ('EditCaseParty_AGENCY', 'EditCaseParty_AGENCY'),
     ('EditCaseParty_AGCY', 'EditCaseParty_AGCY'),
     ('EditCaseParty_BONDSMAN', 'EditCaseParty_BONDSMAN'),
     ('EditCaseParty_OFF', 'EditCaseParty_OFF')
 GO
-INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('EditCaseParty_DEF', 'EditCaseParty_PLT', 'EditCaseParty_AGENCY', 'EditCaseParty_AGCY', 'EditCaseParty_BONDSMAN', 'EditCaseParty_OFF')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('EditCaseParty_DEF', 'EditCaseParty_PLTF', 'EditCaseParty_AGENCY', 'EditCaseParty_AGCY', 'EditCaseParty_BONDSMAN', 'EditCaseParty_OFF')
     AND RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
 -- An event type for the calendar's events that cases are scheduled on (the Events of the case
@@ -5362,14 +5362,20 @@ INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName,
 GO
 INSERT INTO tblLookup (Code, Description, LookupGroup, Active, DisplayOrder) VALUES ('CR1', 'Courtroom 1', 'CourtRoom', 1, 1), ('CR2', 'Courtroom 2', 'CourtRoom', 1, 2)
 GO
--- The party address grid's type, state and country boxes take their lists from these field
--- defaults (lookup groups AddressType, State, Country; a value not in the list is kept as typed).
+-- The party address grid's type, state and country boxes, and the phone and e-mail grids' type
+-- boxes, take their lists from these field defaults (lookup groups AddressType, State, Country,
+-- PhoneType, EMailType; a value not in the list is kept as typed).
 UPDATE tblFieldDefault SET LookupTable = 'tblLookup', LookupGroup = 'State', LookupGroupField = 'LookupGroup', LookupValueField = 'Code', LookupDisplayField = 'Code', LookupDescriptionField = 'Description', LookupColumns = '<ArrayOfAnyType />', LookupRequired = 0, LookupAllowNull = 1
     WHERE FieldTableName = 'tblPartyAddress' AND FieldName = 'State'
 GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
     ('tblPartyAddress', 'AddressType', 'tblLookup', 'AddressType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
-    ('tblPartyAddress', 'Country', 'tblLookup', 'Country', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+    ('tblPartyAddress', 'Country', 'tblLookup', 'Country', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblPartyPhone', 'PhoneType', 'tblLookup', 'PhoneType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblPartyEMail', 'EMailType', 'tblLookup', 'EMailType', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
+-- The party search (query GeneralPartySearch) shows a party's PRIMARY phone.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('PhoneType', 'PRIMARY', 'Primary', 1)
 GO
 -- What the bond panel's booking number check needs: the court's county in tblCounty, found by
 -- the setting CountyCode, which the seed leaves empty (a code would prefix the case search's
@@ -5470,14 +5476,25 @@ GO
 -- Case search by payment plan (contract #) or installment (coupon #): the cases the plan holds;
 -- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
 -- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights. By property:
--- the cases of a parcel, its WHERE on tblCaseParcel, tblCaseForeclosure and the law firm (lf).
+-- the cases of a parcel, its WHERE on tblCaseParcel, tblCaseForeclosure and the law firm (lf). By
+-- statute #: the cases with a charge of that statute (@StatuteNumber, with the box's wildcards);
+-- by arresting case #, warrant # and complaint #: the screen's WHERE on the charges (and rearrests)
+-- or warrants.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
     (1, 'Cases of a payment plan', 'PaymentPlan', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a payment plan installment', 'PaymentPlanSchedule', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlanSchedule ON tblPaymentPlanSchedule.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a property', 'PropertySearch', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, tblCaseParcel.PropertyAddress1, tblCaseParcel.PropertyCity, tblCaseParcel.PropertyZip, tblCase.CaseID FROM tblCase JOIN tblCaseParcel ON tblCaseParcel.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID LEFT JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblCaseParty lfcp ON lfcp.CaseID = tblCase.CaseID LEFT JOIN tblParty lf ON lf.PartyID = lfcp.PartyID LEFT JOIN tblPartyName ON tblPartyName.PartyID = lf.PartyID')
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, tblCaseParcel.PropertyAddress1, tblCaseParcel.PropertyCity, tblCaseParcel.PropertyZip, tblCase.CaseID FROM tblCase JOIN tblCaseParcel ON tblCaseParcel.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID LEFT JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblCaseParty lfcp ON lfcp.CaseID = tblCase.CaseID LEFT JOIN tblParty lf ON lf.PartyID = lfcp.PartyID LEFT JOIN tblPartyName ON tblPartyName.PartyID = lf.PartyID'),
+    (1, 'Cases of a statute', 'StatuteNumberSearch', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, s.StatuteNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge cc ON cc.CaseID = tblCase.CaseID JOIN tblStatute s ON s.StatuteID = cc.InitialStatuteID AND s.StatuteNumber LIKE @StatuteNumber LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of an arresting agency case number', 'ArrestingCaseNumber', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ArrestingCaseNumber, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of a warrant number', 'WarrantNumberSearch', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseProcessAction.WarrantNumber, tblCase.CaseID FROM tblCase JOIN tblCaseProcessAction ON tblCaseProcessAction.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of a complaint number', 'ComplaintNumber', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ComplaintNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
 GO
 -- Session 8 sweep (reports, print and tools menus): seed rows that Court.sql lacks.
 -- The Case Events layout's header formula CaseNumber is filled from the query field of that name, taken from the case.
