@@ -10,18 +10,18 @@ Imports Xunit
 Public Class CaseActionsTests
 
     ''' <summary>The Tools menu's item clicked, as the menu hands its click on to frmMain.</summary>
-    Private Shared Sub Tool(ByVal pItem As Func(Of frmMain, ToolStripItem))
+    Friend Shared Sub Tool(ByVal pItem As Func(Of frmMain, ToolStripItem))
         Dim lMain As frmMain = CaseSearchTests.MainForm
         GetType(frmMain).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {lMain.mnuTools, New ToolStripItemClickedEventArgs(pItem(lMain))})
     End Sub
 
-    Private Shared Function Scalar(ByVal pSQL As String, ByVal pCaseID As Integer) As Object
+    Friend Shared Function Scalar(ByVal pSQL As String, ByVal pCaseID As Integer) As Object
         Dim lCmd = CourtGlobal.Database.GetCommand(pSQL)
         lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", pCaseID))
         Return CourtGlobal.Database.ExecuteScalar(lCmd)
     End Function
 
-    Private Shared Function NewCaseWithDockets(ParamArray pTexts As String()) As cCase
+    Friend Shared Function NewCaseWithDockets(ParamArray pTexts As String()) As cCase
         Dim lCase As cCase = CaseSearchTests.NewCase()
         For Each lText As String In pTexts
             Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = Date.Today, .DocketText = lText}
@@ -31,7 +31,7 @@ Public Class CaseActionsTests
     End Function
 
     ''' <summary>The item clicked with its dialog handled by pOnDialog; the message boxes shown meanwhile, each answered Yes.</summary>
-    Private Shared Function ToolDialog(Of T As Form)(ByVal pItem As Func(Of frmMain, ToolStripItem), ByVal pOnDialog As Action(Of T)) As List(Of String)
+    Friend Shared Function ToolDialog(Of T As Form)(ByVal pItem As Func(Of frmMain, ToolStripItem), ByVal pOnDialog As Action(Of T)) As List(Of String)
         Return CourtFixture.MessagesOf(Sub() AdminTesting.WithDialog(Of T)(pOnDialog, Sub() Tool(pItem)), DialogResult.Yes)
     End Function
 
@@ -133,6 +133,59 @@ Public Class CaseActionsTests
         CaseSearchTests.OpenCase(lCase.CaseID).Activate()
         Assert.Equal({"Cannot Close Open Cases: Please close all tabs before closing cases in memory."}, CourtFixture.MessagesOf(Sub() Tool(Function(m) m.btnCloseOpenCases)))
         Assert.True(CourtGlobal.Globals.OpenCases.Contains(lCase.CaseID))
+    End Sub
+
+End Class
+
+' Session 11: the case Tools menu's copies, the custom case list's toolbar and the Dockets tab, tried as a user.
+<Collection("Court")>
+Public Class CaseToolsSession11Tests
+
+    <Fact>
+    Public Sub CopyCaseLeavesOutADocketUntickedInItsGrid()
+        Dim lCase As cCase = CaseActionsTests.NewCaseWithDockets("KEPT ENTRY", "LEFT ENTRY")
+        CaseSearchTests.OpenCase(lCase.CaseID).Activate()
+        Assert.Empty(CaseActionsTests.ToolDialog(Of frmCopyCase)(Function(m) m.btnCopyCase, Sub(d)
+                                                                                               d.cboCourtType.SelectedValue = lCase.CourtTypeID
+                                                                                               Dim lRow As C1.Win.C1FlexGrid.Row = d.fgDockets.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) CStr(r("DocketText")) = "LEFT ENTRY")
+                                                                                               d.fgDockets.StartEditing(lRow.Index, d.fgDockets.Cols("Select").Index)
+                                                                                               d.btnOk.PerformClick()
+                                                                                           End Sub))
+        Dim lCopy As Integer = CType(CaseSearchTests.MainForm.utMDI.ActiveTab.Form, frmCaseInformation).CaseID
+        Assert.NotEqual(lCase.CaseID, lCopy)
+        Assert.Equal("KEPT ENTRY", CaseActionsTests.Scalar("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @CaseID", lCopy))
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE CaseID = @CaseID", lCopy)))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomCaseListsListButtonInItsToolbarOverflowTurnsBetweenCaseAndList()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CInt(CalReportsData.Exec("SELECT QueryID FROM tblQuery WHERE QueryKey = 'CustomCaseList'")))
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.List)
+        Dim lArgs As New CaseSearchEventArgs
+        lArgs.CaseIDs.AddRange({CaseSearchTests.NewCase().CaseID, CaseSearchTests.NewCase().CaseID})
+        GetType(frmCaseInformation).GetMethod("AddCasesToList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lList, {Nothing, lArgs})
+        Assert.Equal(frmCaseInformation.eViewMode.List, lList.ViewMode)
+        Dim lOverflow As ToolStripDropDown = lList.utbList.OverflowButton.DropDown
+        Dim lClick = Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lOverflow, {New ToolStripItemClickedEventArgs(lList.btnDetails)})
+        lClick()
+        Assert.Equal(frmCaseInformation.eViewMode.Detail, lList.ViewMode)
+        Assert.Equal(CInt(lList.fgList.Rows(lList.fgList.Row)("CaseID")), lList.CaseID)
+        lClick()
+        Assert.Equal(frmCaseInformation.eViewMode.List, lList.ViewMode)
+    End Sub
+
+    <Fact>
+    Public Sub ADocketsTextOpensForEditingWithTheTextItHolds()
+        Dim lCase As cCase = CaseActionsTests.NewCaseWithDockets("MOTION FILED BY DEFENDANT")
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+        Dim lTab As ucCaseDocketGridControl = lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage.Controls(0).Controls.OfType(Of ucCaseDocketGridControl).Single
+        Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lTab.CaseDocketGrid.fgDockets
+        Assert.True(lGrid.StartEditing(lGrid.Rows.Fixed, ucCaseDocketGrid2.eColumnNameFGCol.DocketText))
+        Assert.Equal("MOTION FILED BY DEFENDANT", lTab.CaseDocketGrid.DocketTextBox.Text)
+        lGrid.FinishEditing(True)
+        Assert.Equal("MOTION FILED BY DEFENDANT", CaseActionsTests.Scalar("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @CaseID", lCase.CaseID))
     End Sub
 
 End Class
