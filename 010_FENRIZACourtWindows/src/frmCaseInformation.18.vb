@@ -367,6 +367,7 @@ Partial Public Class frmCaseInformation
             ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow
             If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
             If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utbCourtDocket.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utbList.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
 
             If Me.MdiParent Is Nothing Then
                 ' this occurs from celililte when you make a calendar remove event and the 
