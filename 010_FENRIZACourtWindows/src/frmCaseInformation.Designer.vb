@@ -733,7 +733,7 @@ Partial Class frmCaseInformation
         Me.UltraTabPageControl32.Name = "UltraTabPageControl32"
         Me.mnuAddPlaintiff.Text = "Add Plaintiff"
         Me.mnuAddDefendant.Text = "Add Defendant"
-        Me.ToolStripLabel1.Text = "Tool Strip Label"
+        Me.ToolStripLabel1.Text = "Case:"
         Me.lblTCATSError.Text = "TCATS Error"
         Me.lblInterpreterNeeded.Text = "Interpreter Needed"
         Me.lblPartyAlerts.Text = "Party Alerts"
