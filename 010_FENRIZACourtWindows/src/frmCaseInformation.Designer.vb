@@ -1206,9 +1206,9 @@ Partial Class frmCaseInformation
         CType(Me.fgList, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlListGrid.Controls.Add(Me.fgList)
         Me.pnlListGrid.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.pnlGridSearch.Controls.Add(Me.pnlListGrid)
+        Me.pnlData.Controls.Add(Me.pnlListGrid)
         Me.pnlGridSearch.Dock = System.Windows.Forms.DockStyle.Top
-        Me.pnlGridSearch.Height = 220
+        Me.pnlGridSearch.Height = 33
         Me.splGrids.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnlBase.Controls.AddRange(New System.Windows.Forms.Control() {Me.pnlData, Me.splGrids, Me.pnlGridSearch, Me.pnl_utbActiveCaseUsers, Me.pnl_utbOtherActiveProcess, Me.pnl_utbPartyDisposotionAlerts, Me.pnl_utbInterpreter_utbPartyAlert, Me.pnl_utbActiveProcess_utbConfidentialAddress, Me.pnl_utbJuvenile_utbCaseSecurity_utbRedactionNeeded, Me.pnl_utbMultipleCases, Me.pnl_utbCaseSealed_base, Me.pnl_utbTCATSErrors, Me.pnl_bnList2, Me.pnl_utbList, Me.pnl_utbCourtDocket, Me.pnl_utbMainToolbar})
         Me.pnlBase.Dock = System.Windows.Forms.DockStyle.Fill

@@ -173,6 +173,11 @@ Public Class CaseToolsSession11Tests
         Assert.Equal(CInt(lList.fgList.Rows(lList.fgList.Row)("CaseID")), lList.CaseID)
         lClick()
         Assert.Equal(frmCaseInformation.eViewMode.List, lList.ViewMode)
+        ' Remove Case clicked on a case opened from the list shows the list without it.
+        lClick()
+        PartiesEventsTests.ToolClick(lList, lList.btnRemoveCase2, "ToolStrip_ItemClicked")
+        Assert.Equal(1, lList.fgList.Rows.Count - lList.fgList.Rows.Fixed)
+        Assert.True(lList.fgList.Visible)
     End Sub
 
     <Fact>
