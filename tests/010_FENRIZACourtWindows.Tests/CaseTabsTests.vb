@@ -8,14 +8,14 @@ Imports Xunit
 <Collection("Court")>
 Public Class CaseTabsTests
 
-    Private Shared Function NewCase() As cCase
+    Friend Shared Function NewCase() As cCase
         Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
         lCase.Save()
         Return lCase
     End Function
 
     ''' <summary>Runs pAction on the first dialog of type T that shows while pOpen runs.</summary>
-    Private Shared Sub OnDialog(Of T As Form)(ByVal pOpen As Action, ByVal pAction As Action(Of T))
+    Friend Shared Sub OnDialog(Of T As Form)(ByVal pOpen As Action, ByVal pAction As Action(Of T))
         Dim lTimer As New Timer With {.Interval = 100}
         AddHandler lTimer.Tick, Sub()
                                     Dim lForm As T = Application.OpenForms.OfType(Of T).FirstOrDefault
@@ -32,11 +32,11 @@ Public Class CaseTabsTests
     End Sub
 
     ''' <summary>A tool of the control's tool strip clicked: Mono's PerformClick raises no ItemClicked.</summary>
-    Private Shared Sub ToolClick(ByVal pControl As Control, ByVal pItem As ToolStripItem, Optional ByVal pHandler As String = "utmMain_ToolClick")
+    Friend Shared Sub ToolClick(ByVal pControl As Control, ByVal pItem As ToolStripItem, Optional ByVal pHandler As String = "utmMain_ToolClick")
         pControl.GetType.GetMethod(pHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pItem.Owner, New ToolStripItemClickedEventArgs(pItem)})
     End Sub
 
-    Private Shared Function Tab(Of T As Control)(ByVal pCase As cCase, ByVal pKey As String, ByVal pHost As Form) As T
+    Friend Shared Function Tab(Of T As Control)(ByVal pCase As cCase, ByVal pKey As String, ByVal pHost As Form) As T
         Dim lControl As T = CType(CourtGlobal.CreateUserControlByName(pKey, CType(pCase, FENRIZA.SharedRemoting.FENRIZABaseClassItem)), T)
         lControl.Dock = DockStyle.Fill
         pHost.Controls.Add(lControl)
@@ -376,6 +376,56 @@ Public Class CaseTabsTests
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
         lForm.utcCase.Tabs("General").Selected = True
         Assert.Single(CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid))
+    End Sub
+
+End Class
+
+''' <summary>Session 11: the Bond Management and Fees tabs tried again as a user.</summary>
+<Collection("Court")>
+Public Class BondsFeesSession11Tests
+
+    ''' <summary>A bond started on the case, posted and forfeited lists both actions, with the clerk, in its history.</summary>
+    <Fact>
+    Public Sub ABondsPostAndForfeitAreInItsHistory()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CaseTabsTests.Tab(Of ucBondManagement)(CaseTabsTests.NewCase(), "ucBondManagement", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnStartNewBond)
+            Dim lBond As ucCaseBond = CType(GetType(ucBondManagement).GetProperty("_ucCaseBond", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lTab), ucCaseBond)
+            lBond.txtBondAmount.Text = "300"
+            lBond.txtBondAmount.DataBindings(0).WriteValue()
+            CaseTabsTests.ToolClick(lTab, lTab.btnPost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnForfeit)
+            Using lHistory As New frmBondHistory(lBond.CaseBond)
+                Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lHistory.ucBondHistory.fg
+                Assert.Equal({"Post", "admin", "Forfeit", "admin"}, {CStr(lGrid(1, 0)), CStr(lGrid(1, 2)), CStr(lGrid(2, 0)), CStr(lGrid(2, 2))})
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>Add Statute Fees lists the case's charges and, for the one chosen, its statute's fees; a fee ticked is added on the charge.</summary>
+    <Fact>
+    Public Sub AStatuteFeeTickedIsAddedOnItsCharge()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCharge.InitialStatuteID = CInt(ExportsTests.Scalar("SELECT StatuteID FROM tblStatute WHERE UserDefinedCode = @Code", "@Code", "THEFT"))
+        lCase.Save()
+        Dim lListed As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            CaseTabsTests.OnDialog(Of frmAddStatuteFees)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.mnuAddFees.DropDownItems("AddStatuteFees")),
+                                                        Sub(f)
+                                                            f.fgCharges.Select(1, 0)
+                                                            For r As Integer = 1 To f.fg.Rows.Count - 1
+                                                                lListed.Add(CStr(f.fg(r, "Code")))
+                                                            Next
+                                                            f.fg(1, "Add") = True
+                                                            GetType(frmAddStatuteFees).GetMethod("fg_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.fg, New C1.Win.C1FlexGrid.RowColEventArgs(1, 0)})
+                                                            f.btnOK.PerformClick()
+                                                        End Sub)
+        End Using
+        Assert.Equal({"FINE", "COST"}, lListed.OrderByDescending(Function(c) c))
+        Assert.Equal(lCharge.CaseChargeID, lCase.CaseFees.Single.CaseChargeID)
     End Sub
 
 End Class

@@ -10,6 +10,27 @@ Namespace FENRIZA.Court.Business
             If lStatus IsNot Nothing Then CurrentBondStatus = lStatus
         End Sub
 
+        ''' <summary>
+        ''' Records on the stored bond the action taken (its history), or with pUndo the undoing of
+        ''' pTaken, else of the last one of the action not undone yet.
+        ''' </summary>
+        Private Sub RecordAction(ByVal pAction As String, Optional ByVal pUndo As Boolean = False, Optional ByVal pTaken As cCaseBondActionTaken = Nothing)
+            Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+            Dim lAction As cBondAction = If(lGlobals Is Nothing, Nothing, lGlobals.BondActions.GetByBondAction(pAction))
+            If lAction Is Nothing Then Exit Sub
+            Dim lLogin As String = If(_DB.CurrentUser Is Nothing, "", _DB.CurrentUser.UserLogin)
+            If pUndo Then
+                If pTaken Is Nothing Then pTaken = CaseBondActionTakens.LastOrDefault(Function(a) a.BondActionID = lAction.BondActionID AndAlso a.UndoDate = Date.MinValue)
+                If pTaken Is Nothing Then Exit Sub
+                pTaken.UndoDate = _DB.GetCurrentDateTime
+                pTaken.UndoClerkLogin = lLogin
+            Else
+                pTaken = New cCaseBondActionTaken(_DB, lGlobals) With {.CaseBondID = CaseBondID, .BondActionID = lAction.BondActionID, .ActionDate = _DB.GetCurrentDateTime, .ClerkLogin = lLogin}
+                CaseBondActionTakens.Add(pTaken)
+            End If
+            pTaken.Save()
+        End Sub
+
         ''' <summary>A posted bond's status: posted, else ready or not ready to post.</summary>
         Private Sub SetPostedOrUnpostedStatus()
             If PostDate = Date.MinValue Then CheckForUnpostedStatus() Else SetStatus("POSTED")
@@ -19,6 +40,7 @@ Namespace FENRIZA.Court.Business
             ForfeitDate = If(pDate = Date.MinValue, _DB.GetCurrentDateTime, pDate)
             SetStatus("FORFEITED")
             Save()
+            RecordAction("Forfeit")
         End Sub
 
         ''' <summary>A surety bond is estreated: forfeited with its estreature not paid yet.</summary>
@@ -26,12 +48,14 @@ Namespace FENRIZA.Court.Business
             ForfeitDate = If(pDate = Date.MinValue, _DB.GetCurrentDateTime, pDate)
             SetStatus("ESTREATUREUNPAID")
             Save()
+            RecordAction("Estreat")
         End Sub
 
         Public Sub UndoForfeit()
             ForfeitDate = Date.MinValue
             SetPostedOrUnpostedStatus()
             Save()
+            RecordAction("Forfeit", True)
         End Sub
 
         ''' <summary>
@@ -39,7 +63,7 @@ Namespace FENRIZA.Court.Business
         ''' from the bond since the release are reversed, and what the bond holds is available
         ''' again (stored).
         ''' </summary>
-        Public Sub UndoRelease()
+        Public Sub UndoRelease(Optional ByVal pSelected As cCaseBondActionTaken = Nothing)
             If ReleasedDate = Date.MinValue Then Exit Sub
             Dim lUserID As Integer = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
             For Each lCheck As cCheck In Checks.Where(Function(c) c.Status = eCheckStatus.Pending AndAlso c.VoidDate = Date.MinValue).ToList
@@ -66,6 +90,7 @@ Namespace FENRIZA.Court.Business
             BondAmountAvailable = BondAmountPaid - AmountOfPendingChecks
             SetPostedOrUnpostedStatus()
             Save()
+            RecordAction("Release", True, pSelected)
         End Sub
 
         ''' <summary>
@@ -107,7 +132,7 @@ Namespace FENRIZA.Court.Business
                         UndoPost(False)
                     End If
                 Case "RELEASE"
-                    UndoRelease()
+                    UndoRelease(TryCast(pSelected, cCaseBondActionTaken))
                 Case "FORFEIT", "ESTREAT"
                     UndoForfeit()
                 Case "REVOKE"

@@ -52,6 +52,8 @@ Namespace FENRIZA.Court.Business
         ''' </summary>
         Public Sub Post(ByVal pPaymentType As cPaymentType, ByVal pPostDate As Date)
             Dim lType As cPaymentType = If(pPaymentType, If(BondType Is Nothing, Nothing, BondType.PaymentType(Me)))
+            ' A bond started on the screen is stored first, so the receipt's payment names it.
+            If IsNew Then Save()
             Dim lTrans As New cTransaction(_DB, TryCast(GlobalClass, cGlobal))
             lTrans.TransactionName = DepositorName
             Dim lPayment As cTransactionPayment = lTrans.AddPayment(lType, BondAmount, BondNumber)
@@ -65,6 +67,7 @@ Namespace FENRIZA.Court.Business
             BondAmountAvailable = BondAmount
             SetStatus("POSTED")
             Save()
+            RecordAction("Post")
         End Sub
 
         ''' <summary>Posts the bond when nothing keeps it from it; the reasons come back otherwise ("" when posted).</summary>
@@ -92,6 +95,7 @@ Namespace FENRIZA.Court.Business
             BondAmountAvailable = 0D
             CheckForUnpostedStatus()
             Save()
+            RecordAction("Post", True)
         End Sub
 
     End Class

@@ -70,6 +70,7 @@ Namespace FENRIZA.Court.Business
             If lStatus IsNot Nothing Then CurrentBondStatus = lStatus
             UnloadChecks()
             Save()
+            RecordAction("Release")
         End Sub
 
         ''' <summary>

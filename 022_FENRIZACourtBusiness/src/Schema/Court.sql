@@ -4968,6 +4968,10 @@ INSERT INTO tblStatute (UserDefinedCode, StatuteShortDescription, StatuteDescrip
     ('THEFT', 'Petit theft', 'Petit theft', '812.014', 1, 1, 0),
     ('DUI', 'Driving under the influence', 'Driving under the influence', '316.193', 1, 1, 0)
 GO
+-- The fees that a charge of petit theft brings (the Fees tab's Add Statute Fees).
+INSERT INTO tblStatuteFee (StatuteID, FeeID, AutoAssess)
+    SELECT s.StatuteID, f.FeeID, 0 FROM tblStatute s, tblFee f WHERE s.UserDefinedCode = 'THEFT' AND f.FeeCode IN ('FINE', 'COST')
+GO
 -- The court type's presentation (made here unless another seed made it) shows the criminal new case layout.
 INSERT INTO tblCourtTypePresentation (General, Parties, Charges, Dockets, Fees, CaseNotes, General_Parties, General_Charges, General_Events, General_Dockets)
 SELECT 1, 1, 1, 1, 1, 1, 1, 1, 1, 1 WHERE NOT EXISTS (SELECT 1 FROM tblCourtType WHERE CourtTypeCode = 'CT' AND CourtTypePresentationID IS NOT NULL)
@@ -5109,7 +5113,7 @@ INSERT INTO tblWaiveReason (Code, Description, Active, WaiveFee) VALUES ('IND', 
 GO
 -- The bonds tab (ucBondManagement, ucCaseBond): a cash bond type, the case's default, and the
 -- Administrator's right to add it (cBondType.BondTypeCode & "Bonds").
-INSERT INTO tblBondType (BondTypeCode, Description, DefaultInCase, DefaultOutOfCase, UseForFeesFines) VALUES ('CASH', 'Cash Bond', 1, 1, 1)
+INSERT INTO tblBondType (BondTypeCode, Description, DefaultInCase, DefaultOutOfCase, UseForFeesFines, PaymentTypeID) SELECT 'CASH', 'Cash Bond', 1, 1, 1, PaymentTypeID FROM tblPaymentType WHERE PaymentType = 'CASH'
 GO
 INSERT INTO tblRight (RightName, RightDescription) VALUES ('CASHBonds', 'Cash bonds')
 GO
