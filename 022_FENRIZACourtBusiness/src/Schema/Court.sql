@@ -4687,6 +4687,13 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, 
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
     SELECT QueryID, 'TransactionID', 'Integer', '11', 'Transaction', 1 FROM tblQuery WHERE QueryKey = 'Receipt'
 GO
+-- A transaction's detail (the Fees tab's Transactions > Detail, layout Reports/TransactionDetail.rpt):
+-- each entry with its case, fee, amount owed and paid.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES (1, 'Transaction Detail', 'TransactionDetail', 'Report', 1,
+    'SELECT t.ReceiptNumber, t.CashierDate, t.Status, c.CaseNumber, f.FeeCode, d.TotalFee, d.AmountPaid FROM tblTransaction t JOIN tblTransactionDetail d ON d.TransactionID = t.TransactionID LEFT JOIN tblCase c ON c.CaseID = d.CaseID LEFT JOIN tblFee f ON f.FeeID = d.FeeID WHERE t.TransactionID = @TransactionID ORDER BY d.TransactionDetailID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'TransactionID', 'Integer', '11', 'Transaction', 1 FROM tblQuery WHERE QueryKey = 'TransactionDetail'
+GO
 -- The docket that files a posted receipt on each of its cases.
 INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, AutoDocket, DocketCodeGroup)
     SELECT 'RECEIPT', 'Receipt', 'Receipt', 1, 1, '' WHERE NOT EXISTS (SELECT 1 FROM tblDocketCode WHERE DocketCode = 'RECEIPT')
