@@ -428,4 +428,20 @@ Public Class BondsFeesSession11Tests
         Assert.Equal(lCharge.CaseChargeID, lCase.CaseFees.Single.CaseChargeID)
     End Sub
 
+    ''' <summary>The case toolbar's Next Case and Previous Case move to the case of the next and previous number of the year and court type.</summary>
+    <Fact>
+    Public Sub NextAndPreviousCaseMoveByCaseNumber()
+        Dim lFirst As cCase = CaseSearchTests.NewCase()
+        Dim lSecond As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lFirst.CaseID)
+        Dim lShown As New List(Of String)
+        ' At either end the toolbar says "End of Case set", answered here so the test goes on.
+        For Each lItem As ToolStripItem In {lForm.btnNextCase, lForm.btnPreviousCase}
+            lShown.AddRange(CourtFixture.MessagesOf(Sub() CaseTabsTests.ToolClick(lForm, lItem, "ToolStrip_ItemClicked")))
+            lShown.Add(lForm.CaseObject.CaseNumber)
+        Next
+        lForm.Close()
+        Assert.Equal({lSecond.CaseNumber, lFirst.CaseNumber}, lShown)
+    End Sub
+
 End Class

@@ -386,27 +386,27 @@ Namespace FENRIZA.Court.Business
 #End Region
 
 #Region "Browsing by number"
-        Private Function LoadBySequence(ByVal pYear As Integer, ByVal pSequence As Integer, ByVal pCourtTypeCodes As String, ByVal pNext As Boolean) As Integer
-            Dim lCodes As List(Of String) = If(pCourtTypeCodes, "").Split(","c).Select(Function(s) s.Trim).Where(Function(s) s <> "").ToList
+        Private Function LoadBySequence(ByVal pYear As Integer, ByVal pSequence As Integer, ByVal pCourtTypeIDs As String, ByVal pNext As Boolean) As Integer
+            Dim lCodes As List(Of Integer) = If(pCourtTypeIDs, "").Split(","c).Select(Function(s) CIntFromObj(s.Trim)).Where(Function(i) i > 0).ToList
             Dim lArgs As New List(Of Object) From {"@Year", pYear, "@Seq", pSequence}
             For i As Integer = 0 To lCodes.Count - 1
                 lArgs.Add("@ct" & i) : lArgs.Add(lCodes(i))
             Next
-            Dim lIn As String = If(lCodes.Count = 0, "", " AND t.CourtTypeCode IN (" & String.Join(", ", lCodes.Select(Function(v, i) "@ct" & i)) & ")")
+            Dim lIn As String = If(lCodes.Count = 0, "", " AND c.CourtTypeID IN (" & String.Join(", ", lCodes.Select(Function(v, i) "@ct" & i)) & ")")
             Dim lID As Integer = CIntFromObj(Scalar(_DB, "SELECT TOP 1 c.CaseID FROM tblCase c INNER JOIN tblCourtType t ON t.CourtTypeID = c.CourtTypeID WHERE c.CaseOpenYear = @Year AND c.CaseSequenceNumber " &
                                                     If(pNext, ">= @Seq", "<= @Seq") & lIn & " ORDER BY c.CaseSequenceNumber " & If(pNext, "", "DESC") & ", c.DefendantIdentifier " & If(pNext, "", "DESC") & ", c.CaseID", lArgs.ToArray))
             If lID <= 0 Then Return 0
             Return Load(lID)
         End Function
 
-        ''' <summary>Loads the first case of the year from that sequence number on, in those court types (codes, comma separated).</summary>
-        Public Function LoadFirstCase(ByVal pYear As Integer, ByVal pSequence As Integer, ByVal pCourtTypeCodes As String) As Integer
-            Return LoadBySequence(pYear, pSequence, pCourtTypeCodes, True)
+        ''' <summary>Loads the first case of the year from that sequence number on, in those court types (IDs, comma separated).</summary>
+        Public Function LoadFirstCase(ByVal pYear As Integer, ByVal pSequence As Integer, ByVal pCourtTypeIDs As String) As Integer
+            Return LoadBySequence(pYear, pSequence, pCourtTypeIDs, True)
         End Function
 
         ''' <summary>Loads the last case of the year up to that sequence number, in those court types.</summary>
-        Public Function LoadPreviousCase(ByVal pYear As Integer, ByVal pSequence As Integer, ByVal pCourtTypeCodes As String) As Integer
-            Return LoadBySequence(pYear, pSequence, pCourtTypeCodes, False)
+        Public Function LoadPreviousCase(ByVal pYear As Integer, ByVal pSequence As Integer, ByVal pCourtTypeIDs As String) As Integer
+            Return LoadBySequence(pYear, pSequence, pCourtTypeIDs, False)
         End Function
 #End Region
 
