@@ -84,9 +84,9 @@ Namespace FENRIZA.Court.Business
             Return lCitation
         End Function
 
-        ''' <summary>The citation of that number; a new one (CitationID 0) when there is none.</summary>
+        ''' <summary>The citation of that full number (its number and check digit); a new one (CitationID 0) when there is none.</summary>
         Public Shared Function GetCitationByCitationNumber(ByVal pCitationNumber As String) As cCitation
-            Return LoadOne("SELECT TOP 1 * FROM tblCitation WHERE CitationNumber = @CitationNumber ORDER BY CitationID DESC", "@CitationNumber", If(pCitationNumber, "").Trim)
+            Return LoadOne("SELECT TOP 1 * FROM tblCitation WHERE CitationNumber + ISNULL(CheckDigit, '') = @CitationNumber ORDER BY CitationID DESC", "@CitationNumber", If(pCitationNumber, "").Trim)
         End Function
 
         ''' <summary>

@@ -83,6 +83,9 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        ''' <summary>The count of the batch's citations, kept by the batch search; -1 until it is counted.</summary>
+        Public Property CitationsCount As Integer = -1
+
         ''' <summary>The count of citations not complete, kept by the batch search; -1 until it is counted.</summary>
         Public Property CitationsCountNotComplete As Integer = -1
     End Class

@@ -54,16 +54,6 @@ Namespace FENRIZA.Court.Business
         End Property
 
         <DBColumn("int")>
-        Public Overridable Property CitationsCount As Integer
-            Get
-                Return CIntFromObj(GetValue("CitationsCount"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("CitationsCount", value)
-            End Set
-        End Property
-
-        <DBColumn("int")>
         Public Overridable Property Sequence As Integer
             Get
                 Return CIntFromObj(GetValue("Sequence"))

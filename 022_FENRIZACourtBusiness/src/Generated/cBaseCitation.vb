@@ -133,12 +133,12 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("nvarchar")>
-        Public Overridable Property BatchItemNumber As String
+        <DBColumn("int")>
+        Public Overridable Property BatchItemNumber As Integer
             Get
-                Return CStrFromObj(GetValue("BatchItemNumber"))
+                Return CIntFromObj(GetValue("BatchItemNumber"))
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Integer)
                 SetValue("BatchItemNumber", value)
             End Set
         End Property

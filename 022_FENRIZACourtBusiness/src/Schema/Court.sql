@@ -109,7 +109,6 @@ CREATE TABLE tblBatch (
     CompleteDate DATETIME NULL,
     CheckOutDate DATETIME NULL,
     CheckOutByUserID INT NULL,
-    CitationsCount INT NULL,
     Sequence INT NULL,
     CreateDate DATETIME NULL,
     Agency NVARCHAR(255) NULL,
@@ -1705,7 +1704,7 @@ CREATE TABLE tblCitation (
     CheckOutDate DATETIME NULL,
     CompleteDate DATETIME NULL,
     CompleteByUserID INT NULL,
-    BatchItemNumber NVARCHAR(255) NULL,
+    BatchItemNumber INT NULL,
     BatchTotalCount INT NULL,
     JurisdictionID INT NULL,
     AgencyID INT NULL,
@@ -4160,6 +4159,8 @@ GO
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DBVersion', '2.7.0.0')
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'AppMinVersion', '0.0.0.0')
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'EncryptPassword', 'False')
+-- Civil and traffic citations (013's citation entry and batch search under Case > New From Batch).
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'CivilTraffic', 'True')
 INSERT INTO tblSequenceNumber (SequenceNumber, RequireFirstSequence, Description) VALUES (0, 0, 'Case numbers')
 INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, SequenceNumberID, CaseNumberFormat) VALUES ('CT', 'Court', 1, 1, '{YYYY}-{CT}-{SEQ6}{ID}')
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('Administrator', 'Administrator', 1)
