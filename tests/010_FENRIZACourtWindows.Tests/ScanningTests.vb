@@ -254,3 +254,58 @@ Public Class ScanningTests
     End Sub
 
 End Class
+
+' Citation entry (Case > New From Batch > Citation Entry) on the batches that the transmitter
+' uploads: a citation's number and check digit stored apart, each citation with its page.
+<Collection("Court")>
+Public Class ScanSession11Tests
+
+    Private Shared Function Friendly(ByVal pObject As Object, ByVal pName As String) As Object
+        Return pObject.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pObject, Nothing)
+    End Function
+
+    ''' <summary>An uploaded batch of two citations numbered pNumber1 and pNumber2 with check digit 7, each with a page; its BatchID.</summary>
+    Private Shared Function UploadedBatch(ByVal pNumber As String) As Integer
+        Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblBatch (Agency, CreateDate, Sequence, ScanCompleteDate) VALUES ('UPLOADED', GETDATE(), 1, GETDATE()); " &
+            "INSERT INTO tblDocument (SourceTableName, DocumentExtension) VALUES ('tblCitation', 'tif'); " &
+            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, DocumentID) SELECT MAX(BatchID), @Number + '1', '7', (SELECT MAX(DocumentID) FROM tblDocument) FROM tblBatch; " &
+            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, DocumentID) SELECT MAX(BatchID), @Number + '2', '7', (SELECT MAX(DocumentID) FROM tblDocument) FROM tblBatch")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@Number", pNumber))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Return CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(BatchID) FROM tblBatch")))
+    End Function
+
+    <Fact>
+    Public Sub OpenBatchListsTheBatchWithItsCountAndOpensItsFirstCitation()
+        Dim lNumber As String = "B" & Environment.TickCount Mod 100000
+        Dim lBatchID As Integer = UploadedBatch(lNumber)
+        Using lList As New FENRIZA.Court.CivilTraffic.frmBatch2(FENRIZA.Court.CivilTraffic.frmBatch2.eOpenMode.CitationEntry)
+            lList.Show()
+            CType(Friendly(lList, "txtCitationNumber"), TextBox).Text = lNumber
+            CType(Friendly(lList, "btnSearch"), Button).PerformClick()
+            Dim lGrid = CType(Friendly(lList, "fgBatches"), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal(lBatchID, CInt(lGrid(1, 1)))
+            Assert.Equal(2, CInt(lGrid(1, 12)))
+
+            Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+                lEntry.Show()
+                lEntry.CurrentBatch = CType(lGrid.Rows(1).UserData, cBatch)
+                Assert.Equal(lNumber & "1", CType(Friendly(lEntry, "CurrentCitation"), cCitation).CitationNumber)
+                lEntry.CurrentBatch = Nothing
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpenCitationFindsACitationByItsNumberAndCheckDigit()
+        Dim lNumber As String = "C" & Environment.TickCount Mod 100000
+        UploadedBatch(lNumber)
+        Using lSearch As New FENRIZA.Court.CivilTraffic.frmCitationSearch
+            lSearch.Show()
+            CType(Friendly(lSearch, "txtCitationNumber"), TextBox).Text = lNumber & "27"
+            Assert.Empty(CourtFixture.MessagesOf(Sub() CType(Friendly(lSearch, "btnOK"), Button).PerformClick()))
+            Assert.Equal(lNumber & "2", lSearch.Citation.CitationNumber)
+        End Using
+    End Sub
+
+End Class
