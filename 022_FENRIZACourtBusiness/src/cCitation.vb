@@ -91,17 +91,17 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' The next citation to enter: scanned (it has a document), not complete, in no case, and
-        ''' checked out to nobody else than the user; by batch and place in the batch. A new one
+        ''' checked out to nobody else than the user; by batch and citation. A new one
         ''' (CitationID 0) when there is none.
         ''' </summary>
         Public Shared Function GetNextCitation(ByVal pUserID As Integer) As cCitation
-            Return LoadOne("SELECT TOP 1 * FROM tblCitation WHERE ISNULL(DocumentID, 0) > 0 AND CompleteDate IS NULL AND ISNULL(CaseID, 0) = 0 AND (ISNULL(CheckOutByUserID, 0) = 0 OR CheckOutByUserID = @UserID) ORDER BY BatchID, BatchItemNumber, CitationID", "@UserID", pUserID)
+            Return LoadOne("SELECT TOP 1 * FROM tblCitation WHERE ISNULL(DocumentID, 0) > 0 AND CompleteDate IS NULL AND ISNULL(CaseID, 0) = 0 AND (ISNULL(CheckOutByUserID, 0) = 0 OR CheckOutByUserID = @UserID) ORDER BY BatchID, CitationID", "@UserID", pUserID)
         End Function
 
         ''' <summary>The citations not complete yet.</summary>
         Public Shared Function GetIncompleteCitations() As cCitations
             Dim lResult As New cCitations(DB())
-            lResult.LoadBySQL("SELECT * FROM tblCitation WHERE CompleteDate IS NULL ORDER BY BatchID, BatchItemNumber, CitationID")
+            lResult.LoadBySQL("SELECT * FROM tblCitation WHERE CompleteDate IS NULL ORDER BY BatchID, CitationID")
             Return lResult
         End Function
 

@@ -290,7 +290,9 @@ Public Class ScanSession11Tests
             Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
                 lEntry.Show()
                 lEntry.CurrentBatch = CType(lGrid.Rows(1).UserData, cBatch)
-                Assert.Equal(lNumber & "1", CType(Friendly(lEntry, "CurrentCitation"), cCitation).CitationNumber)
+                Dim lCurrent = CType(Friendly(lEntry, "CurrentCitation"), cCitation)
+                Assert.Equal(lNumber & "1", lCurrent.CitationNumber)
+                Assert.Equal({1, 2}, {lCurrent.BatchItemNumber, lCurrent.BatchTotalCount})
                 lEntry.CurrentBatch = Nothing
             End Using
         End Using

@@ -133,25 +133,11 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("int")>
+        ''' <summary>The citation's place in its batch, as citation entry lists the batch; not stored, so it stays when the citation is read again.</summary>
         Public Overridable Property BatchItemNumber As Integer
-            Get
-                Return CIntFromObj(GetValue("BatchItemNumber"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("BatchItemNumber", value)
-            End Set
-        End Property
 
-        <DBColumn("int")>
+        ''' <summary>The count of its batch's citations, as citation entry lists the batch; not stored, so it stays when the citation is read again.</summary>
         Public Overridable Property BatchTotalCount As Integer
-            Get
-                Return CIntFromObj(GetValue("BatchTotalCount"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("BatchTotalCount", value)
-            End Set
-        End Property
 
         <DBColumn("int")>
         Public Overridable Property JurisdictionID As Integer

@@ -1704,8 +1704,6 @@ CREATE TABLE tblCitation (
     CheckOutDate DATETIME NULL,
     CompleteDate DATETIME NULL,
     CompleteByUserID INT NULL,
-    BatchItemNumber INT NULL,
-    BatchTotalCount INT NULL,
     JurisdictionID INT NULL,
     AgencyID INT NULL,
     CitationNumber NVARCHAR(255) NULL,
