@@ -264,12 +264,12 @@ Public Class ScanSession11Tests
         Return pObject.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pObject, Nothing)
     End Function
 
-    ''' <summary>An uploaded batch of two citations numbered pNumber1 and pNumber2 with check digit 7, each with a page; its BatchID.</summary>
+    ''' <summary>An uploaded batch of two citations numbered pNumber1 and pNumber2 with check digit 7, each with a page, on the court's citation template; its BatchID.</summary>
     Private Shared Function UploadedBatch(ByVal pNumber As String) As Integer
         Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblBatch (Agency, CreateDate, Sequence, ScanCompleteDate) VALUES ('UPLOADED', GETDATE(), 1, GETDATE()); " &
             "INSERT INTO tblDocument (SourceTableName, DocumentExtension) VALUES ('tblCitation', 'tif'); " &
-            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, DocumentID) SELECT MAX(BatchID), @Number + '1', '7', (SELECT MAX(DocumentID) FROM tblDocument) FROM tblBatch; " &
-            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, DocumentID) SELECT MAX(BatchID), @Number + '2', '7', (SELECT MAX(DocumentID) FROM tblDocument) FROM tblBatch")
+            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, DocumentID, TemplateID) SELECT MAX(BatchID), @Number + '1', '7', (SELECT MAX(DocumentID) FROM tblDocument), (SELECT TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC') FROM tblBatch; " &
+            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, DocumentID, TemplateID) SELECT MAX(BatchID), @Number + '2', '7', (SELECT MAX(DocumentID) FROM tblDocument), (SELECT TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC') FROM tblBatch")
         lCmd.Parameters.Add(CourtGlobal.Database.Param("@Number", pNumber))
         CourtGlobal.Database.ExecuteNonQuery(lCmd)
         Return CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(BatchID) FROM tblBatch")))
@@ -293,6 +293,8 @@ Public Class ScanSession11Tests
                 Dim lCurrent = CType(Friendly(lEntry, "CurrentCitation"), cCitation)
                 Assert.Equal(lNumber & "1", lCurrent.CitationNumber)
                 Assert.Equal({1, 2}, {lCurrent.BatchItemNumber, lCurrent.BatchTotalCount})
+                Dim lCitationTab = CType(Friendly(Friendly(lEntry, "_wizard"), "tabCitation"), Control)
+                Assert.Contains(lCitationTab.Controls.Cast(Of Control), Function(c) TypeOf c Is FENRIZA.Court.CivilTraffic.ucCitationGrid)
                 lEntry.CurrentBatch = Nothing
             End Using
         End Using

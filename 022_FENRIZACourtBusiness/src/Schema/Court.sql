@@ -5063,8 +5063,8 @@ CREATE TABLE tblExportTypeCourtType (
 )
 GO
 -- The citation entry (013) keys each citation on a citation template (cTemplates.DefaultUTCTemplateID):
--- the court's uniform traffic citation.
-INSERT INTO tblTemplate (TemplateKey, TemplateDescription, TemplateGroup, DefaultTemplate) VALUES ('UTC', 'Uniform Traffic Citation', 'Citation', 1)
+-- the court's uniform traffic citation, keyed in the citation grid (ucCitationWizard's Citation tab).
+INSERT INTO tblTemplate (TemplateKey, TemplateDescription, TemplateGroup, DefaultTemplate, ControlName) VALUES ('UTC', 'Uniform Traffic Citation', 'Citation', 1, 'ucCitationGrid')
 GO
 -- 010's notification types (admin screen, DataAccess): its INSERT names no columns, so the
 -- table is made again with every column it writes, in the order of its VALUES.
