@@ -109,7 +109,6 @@ CREATE TABLE tblBatch (
     CompleteDate DATETIME NULL,
     CheckOutDate DATETIME NULL,
     CheckOutByUserID INT NULL,
-    CitationsCount INT NULL,
     Sequence INT NULL,
     CreateDate DATETIME NULL,
     Agency NVARCHAR(255) NULL,
@@ -1705,8 +1704,6 @@ CREATE TABLE tblCitation (
     CheckOutDate DATETIME NULL,
     CompleteDate DATETIME NULL,
     CompleteByUserID INT NULL,
-    BatchItemNumber NVARCHAR(255) NULL,
-    BatchTotalCount INT NULL,
     JurisdictionID INT NULL,
     AgencyID INT NULL,
     CitationNumber NVARCHAR(255) NULL,
@@ -4160,6 +4157,8 @@ GO
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DBVersion', '2.7.0.0')
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'AppMinVersion', '0.0.0.0')
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'EncryptPassword', 'False')
+-- Civil and traffic citations (013's citation entry and batch search under Case > New From Batch).
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'CivilTraffic', 'True')
 INSERT INTO tblSequenceNumber (SequenceNumber, RequireFirstSequence, Description) VALUES (0, 0, 'Case numbers')
 INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, SequenceNumberID, CaseNumberFormat) VALUES ('CT', 'Court', 1, 1, '{YYYY}-{CT}-{SEQ6}{ID}')
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('Administrator', 'Administrator', 1)
@@ -5075,8 +5074,8 @@ CREATE TABLE tblExportTypeCourtType (
 )
 GO
 -- The citation entry (013) keys each citation on a citation template (cTemplates.DefaultUTCTemplateID):
--- the court's uniform traffic citation.
-INSERT INTO tblTemplate (TemplateKey, TemplateDescription, TemplateGroup, DefaultTemplate) VALUES ('UTC', 'Uniform Traffic Citation', 'Citation', 1)
+-- the court's uniform traffic citation, keyed in the citation grid (ucCitationWizard's Citation tab).
+INSERT INTO tblTemplate (TemplateKey, TemplateDescription, TemplateGroup, DefaultTemplate, ControlName) VALUES ('UTC', 'Uniform Traffic Citation', 'Citation', 1, 'ucCitationGrid')
 GO
 -- 010's notification types (admin screen, DataAccess): its INSERT names no columns, so the
 -- table is made again with every column it writes, in the order of its VALUES.
