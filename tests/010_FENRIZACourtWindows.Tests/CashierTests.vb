@@ -12,7 +12,7 @@ Public Class CashierTests
     Private Shared _Main As frmMain
 
     ''' <summary>A case that owes a fine of 100 and a cost of 50, assessed, each with its disbursement.</summary>
-    Private Shared Function CaseOwing() As cCase
+    Friend Shared Function CaseOwing() As cCase
         Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
         lCase.Save()
         For Each lCode As String In {"FINE", "COST"}
@@ -28,7 +28,7 @@ Public Class CashierTests
     ''' Runs pAction: each dialog that it shows goes to pDialog, each message box is answered Yes
     ''' (No when its caption is pNo). Hands back the boxes' "caption: text" and the errors shown.
     ''' </summary>
-    Private Shared Function Through(ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing, Optional ByVal pNo As String = "") As List(Of String)
+    Friend Shared Function Through(ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing, Optional ByVal pNo As String = "") As List(Of String)
         Dim lShown As New List(Of String)
         Dim lBusy As Boolean
         Dim lTimer As New Timer With {.Interval = 100}
@@ -67,7 +67,7 @@ Public Class CashierTests
     End Function
 
     ''' <summary>Accounting > Cashier, then New: the cashier's tab with a new receipt.</summary>
-    Private Shared Function Cashier() As frmCashier2
+    Friend Shared Function Cashier() As frmCashier2
         Main.btnCashier.PerformClick()
         Dim lCashier As frmCashier2 = Main.MdiChildren.OfType(Of frmCashier2).Last
         Through(Sub() Click(lCashier.btnNew))
@@ -244,4 +244,28 @@ Public Class CashierTests
         Next
     End Sub
 
+End Class
+
+<Collection("Court")>
+Public Class CashierSession11Tests
+
+    ''' <summary>
+    ''' The setting ExcludeZeroBalanceFeesFromCashierThreshold is a count of fees: a case with fewer
+    ''' fees shows its paid ones on the receipt too (before, it was read as a yes/no and hid them always).
+    ''' </summary>
+    <Fact>
+    Public Sub ACaseWithFewerFeesThanTheThresholdShowsItsPaidFeesOnTheReceipt()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        CourtGlobal.Database.ExecuteScalar("UPDATE tblCaseFee SET AmountPaid = TotalFee, AmountOutstanding = 0 WHERE CaseID = " & lCase.CaseID & " AND FeeID = " & CourtGlobal.Globals.Fees.First(Function(f) f.FeeCode = "COST").FeeID)
+        CourtGlobal.Database.ExecuteScalar("INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('ExcludeZeroBalanceFeesFromCashierThreshold', '10', 'Integer')")
+        CourtGlobal.Globals.ClearGlobals("tblSetting")
+        Try
+            Dim lCashier As frmCashier2 = CashierTests.Cashier()
+            CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+            Assert.Equal(2, lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single.pnlItems.Controls.OfType(Of ucCaseReceiptItem).Count)
+        Finally
+            CourtGlobal.Database.ExecuteScalar("DELETE FROM tblSetting WHERE SettingKey = 'ExcludeZeroBalanceFeesFromCashierThreshold'")
+            CourtGlobal.Globals.ClearGlobals("tblSetting")
+        End Try
+    End Sub
 End Class

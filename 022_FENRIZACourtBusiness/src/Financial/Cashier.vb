@@ -278,7 +278,7 @@ Namespace FENRIZA.Court.Business
     End Class
 
     ''' <summary>
-    ''' One case of a receipt: its fees that are outstanding, how much the receipt may pay on it
+    ''' One case of a receipt: its assessed fees (those paid in full too), how much the receipt may pay on it
     ''' (MaxAmountCanPayOnCase) and what it does pay (TotalPaidOnCase).
     ''' </summary>
     Public Class cCaseMasterFinancial
@@ -295,7 +295,7 @@ Namespace FENRIZA.Court.Business
             UseBonds = pUseBonds
             If CaseID > 0 Then
                 For Each lCaseFee As cCaseFee In pCase.CaseFees
-                    If Not lCaseFee.Assessed OrElse lCaseFee.AmountOutstanding <= 0 Then Continue For
+                    If Not lCaseFee.Assessed Then Continue For
                     If pPaymentPlan IsNot Nothing AndAlso lCaseFee.PaymentPlanID <> pPaymentPlan.PaymentPlanID Then Continue For
                     Fees.Add(New cFeeThumbnail(lCaseFee))
                 Next

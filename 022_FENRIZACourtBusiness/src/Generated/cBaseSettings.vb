@@ -647,9 +647,9 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property ExcludeZeroBalanceFeesFromCashierThreshold As Boolean
+        Public ReadOnly Property ExcludeZeroBalanceFeesFromCashierThreshold As Integer
             Get
-                Return CBoolFromObj(GetSettingValue("ExcludeZeroBalanceFeesFromCashierThreshold"))
+                Return CIntFromObj(GetSettingValue("ExcludeZeroBalanceFeesFromCashierThreshold"))
             End Get
         End Property
 
