@@ -75,7 +75,7 @@ Public Class CashierTests
     End Function
 
     ''' <summary>Add Payment: the payment dialog filled and OK clicked.</summary>
-    Private Shared Function Pay(ByVal pCashier As frmCashier2, ByVal pType As String, ByVal pAmount As String, ByVal pReference As String) As List(Of String)
+    Friend Shared Function Pay(ByVal pCashier As frmCashier2, ByVal pType As String, ByVal pAmount As String, ByVal pReference As String) As List(Of String)
         Return Through(Sub() Click(pCashier.btnAddPayment),
                        Sub(f)
                            Dim lPay As frmAddPayment = CType(f, frmAddPayment)
@@ -89,7 +89,7 @@ Public Class CashierTests
     End Function
 
     ''' <summary>Posts the receipt (not printed) and hands back the messages shown.</summary>
-    Private Shared Function Post(ByVal pCashier As frmCashier2) As List(Of String)
+    Friend Shared Function Post(ByVal pCashier As frmCashier2) As List(Of String)
         pCashier.txtReceiptName.Text = "J. Payer"
         Return Through(Sub() Click(pCashier.btnPostTransaction), pNo:="Print Receipt?")
     End Function
@@ -267,5 +267,23 @@ Public Class CashierSession11Tests
             CourtGlobal.Database.ExecuteScalar("DELETE FROM tblSetting WHERE SettingKey = 'ExcludeZeroBalanceFeesFromCashierThreshold'")
             CourtGlobal.Globals.ClearGlobals("tblSetting")
         End Try
+    End Sub
+
+    ''' <summary>An existing receipt opened at the cashier leaves its escrow account box empty, and the cashier closes without refusing it.</summary>
+    <Fact>
+    Public Sub AReceiptOpenedAtTheCashierClosesWithoutAnEscrowAccountMessage()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        Dim lReceipt As String = lCashier.CurrentTransaction.ReceiptNumber
+        CashierTests.Through(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lCashier.btnOpenExisting.Owner, {New ToolStripItemClickedEventArgs(lCashier.btnOpenExisting)}),
+                             Sub(f)
+                                 CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
+                                 CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                             End Sub)
+        Assert.Equal("", lCashier.pittEscrowAccount.Text.Trim("0"c))
+        Assert.DoesNotContain(CashierTests.Through(AddressOf lCashier.Close), Function(m) m.Contains("Invalid Value"))
     End Sub
 End Class

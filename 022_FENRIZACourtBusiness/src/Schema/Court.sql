@@ -5466,6 +5466,11 @@ GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
     ('tblPaymentPlan', 'SentToCollectionAgencyID', 'tblParty', 'AGCY', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
 GO
+-- The cashier's escrow account box looks its account up by name; with no account chosen it stays
+-- empty (without the row it showed "{Base obj not found}" and refused it when the cashier closed).
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
+    ('tblEscrowAccount', 'EscrowAccountID', 'tblEscrowAccount', '', '', 'EscrowAccountID', 'AccountName', '', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
 -- Case search by payment plan (contract #) or installment (coupon #): the cases the plan holds;
 -- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
 -- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights. By property:
