@@ -55,7 +55,7 @@ Public Class CashierTests
     End Function
 
     ''' <summary>Clicks a toolbar button as the mouse does: its tool strip raises ItemClicked.</summary>
-    Private Shared Sub Click(ByVal pItem As ToolStripItem)
+    Friend Shared Sub Click(ByVal pItem As ToolStripItem)
         GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pItem.Owner, {New ToolStripItemClickedEventArgs(pItem)})
     End Sub
 
@@ -285,5 +285,32 @@ Public Class CashierSession11Tests
                              End Sub)
         Assert.Equal("", lCashier.pittEscrowAccount.Text.Trim("0"c))
         Assert.DoesNotContain(CashierTests.Through(AddressOf lCashier.Close), Function(m) m.Contains("Invalid Value"))
+    End Sub
+    <Fact>
+    Public Sub APlansInstallmentSavedForLaterKeepsItsPlan()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lManage As frmManagePaymentPlan = Nothing
+        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCase.CaseID), DialogResult.Yes)
+        Dim lPlanID As Integer
+        Using lManage
+            lManage.Show()
+            lManage.fgCaseFee(lManage.fgCaseFee.Rows.Fixed, 0) = True
+            GetType(frmManagePaymentPlan).GetMethod("fgCaseFee_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {lManage.fgCaseFee, New C1.Win.C1FlexGrid.RowColEventArgs(lManage.fgCaseFee.Rows.Fixed, 0)})
+            lManage.radNumberMonths.Checked = True
+            lManage.txtMonths.Text = "2"
+            GetType(frmManagePaymentPlan).GetMethod("CalculateAmountsAndPopulatefgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {})
+            CourtFixture.MessagesOf(Sub() lManage.btnSavePaymentPlan.PerformClick(), DialogResult.Yes)
+            lPlanID = lManage.PaymentPlan.PaymentPlanID
+        End Using
+        ' Open Existing by the plan's number, its installment paid, then Save Transaction.
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnOpenExisting), Sub(f)
+                                                                                     CType(f, frmOpenReceipt).txtPaymentPlanID.Text = lPlanID.ToString
+                                                                                     CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                                                 End Sub)
+        CashierTests.Pay(lCashier, "CASH", Nothing, "")
+        lCashier.txtReceiptName.Text = "J. Payer"
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnSaveTransaction))
+        Assert.Equal(lPlanID, CInt(CourtGlobal.Database.ExecuteScalar("SELECT MAX(t.PaymentPlanID) FROM tblTransaction t JOIN tblTransactionDetail d ON d.TransactionID = t.TransactionID WHERE t.Status = 'PENDINGTRANS' AND d.CaseID = " & lCase.CaseID)))
     End Sub
 End Class

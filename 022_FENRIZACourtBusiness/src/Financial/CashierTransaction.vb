@@ -179,6 +179,8 @@ Namespace FENRIZA.Court.Business
                 lNew.EscrowAccountID = If(lPayment.EscrowAccountID > 0, lPayment.EscrowAccountID, EscrowAccountID)
             Next
             RefundAmount = pMF.TotalRefund
+            ' A plan's installment keeps its plan, so a receipt saved for later reopens and posts on it.
+            If pMF.PaymentPlan IsNot Nothing Then PaymentPlanID = pMF.PaymentPlan.PaymentPlanID
             OBOCasePartyID = pMF.OBOCasePartyID
         End Sub
 
