@@ -313,4 +313,17 @@ Public Class CashierSession11Tests
         CashierTests.Through(Sub() CashierTests.Click(lCashier.btnSaveTransaction))
         Assert.Equal(lPlanID, CInt(CourtGlobal.Database.ExecuteScalar("SELECT MAX(t.PaymentPlanID) FROM tblTransaction t JOIN tblTransactionDetail d ON d.TransactionID = t.TransactionID WHERE t.Status = 'PENDINGTRANS' AND d.CaseID = " & lCase.CaseID)))
     End Sub
+    <Fact>
+    Public Sub CloseoutsListTheCashierByLogin()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        ' Cashier Closeout as frmMain opens it (its own window here, so the menu's tab stays free for the other tests).
+        Using lCloseout As New frmCloseout(False)
+            lCloseout.Show()
+            Assert.Equal("admin", lCloseout.fgCloseouts.GetDataDisplay(lCloseout.fgCloseouts.Rows.Fixed, lCloseout.fgCloseouts.Cols("CashierByUserID").Index))
+        End Using
+    End Sub
 End Class

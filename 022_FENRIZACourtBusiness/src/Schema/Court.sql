@@ -5471,6 +5471,10 @@ GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
     ('tblEscrowAccount', 'EscrowAccountID', 'tblEscrowAccount', '', '', 'EscrowAccountID', 'AccountName', '', '<ArrayOfAnyType />', 0, 1, 1, 0)
 GO
+-- The closeouts list each cashier by login (the grid's lookup: table|key|display|clause).
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, ComboListValue, FieldVisible, IsRequired) VALUES
+    ('tblCloseout', 'CashierByUserID', '-tblParty|PartyID|UserLogin|WHERE UserLogin IS NOT NULL', 1, 0)
+GO
 -- Case search by payment plan (contract #) or installment (coupon #): the cases the plan holds;
 -- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
 -- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights. By property:
