@@ -12,7 +12,7 @@ Public Class CashierTests
     Private Shared _Main As frmMain
 
     ''' <summary>A case that owes a fine of 100 and a cost of 50, assessed, each with its disbursement.</summary>
-    Private Shared Function CaseOwing() As cCase
+    Friend Shared Function CaseOwing() As cCase
         Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
         lCase.Save()
         For Each lCode As String In {"FINE", "COST"}
@@ -28,7 +28,7 @@ Public Class CashierTests
     ''' Runs pAction: each dialog that it shows goes to pDialog, each message box is answered Yes
     ''' (No when its caption is pNo). Hands back the boxes' "caption: text" and the errors shown.
     ''' </summary>
-    Private Shared Function Through(ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing, Optional ByVal pNo As String = "") As List(Of String)
+    Friend Shared Function Through(ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing, Optional ByVal pNo As String = "") As List(Of String)
         Dim lShown As New List(Of String)
         Dim lBusy As Boolean
         Dim lTimer As New Timer With {.Interval = 100}
@@ -55,7 +55,7 @@ Public Class CashierTests
     End Function
 
     ''' <summary>Clicks a toolbar button as the mouse does: its tool strip raises ItemClicked.</summary>
-    Private Shared Sub Click(ByVal pItem As ToolStripItem)
+    Friend Shared Sub Click(ByVal pItem As ToolStripItem)
         GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pItem.Owner, {New ToolStripItemClickedEventArgs(pItem)})
     End Sub
 
@@ -67,7 +67,7 @@ Public Class CashierTests
     End Function
 
     ''' <summary>Accounting > Cashier, then New: the cashier's tab with a new receipt.</summary>
-    Private Shared Function Cashier() As frmCashier2
+    Friend Shared Function Cashier() As frmCashier2
         Main.btnCashier.PerformClick()
         Dim lCashier As frmCashier2 = Main.MdiChildren.OfType(Of frmCashier2).Last
         Through(Sub() Click(lCashier.btnNew))
@@ -75,7 +75,7 @@ Public Class CashierTests
     End Function
 
     ''' <summary>Add Payment: the payment dialog filled and OK clicked.</summary>
-    Private Shared Function Pay(ByVal pCashier As frmCashier2, ByVal pType As String, ByVal pAmount As String, ByVal pReference As String) As List(Of String)
+    Friend Shared Function Pay(ByVal pCashier As frmCashier2, ByVal pType As String, ByVal pAmount As String, ByVal pReference As String) As List(Of String)
         Return Through(Sub() Click(pCashier.btnAddPayment),
                        Sub(f)
                            Dim lPay As frmAddPayment = CType(f, frmAddPayment)
@@ -89,7 +89,7 @@ Public Class CashierTests
     End Function
 
     ''' <summary>Posts the receipt (not printed) and hands back the messages shown.</summary>
-    Private Shared Function Post(ByVal pCashier As frmCashier2) As List(Of String)
+    Friend Shared Function Post(ByVal pCashier As frmCashier2) As List(Of String)
         pCashier.txtReceiptName.Text = "J. Payer"
         Return Through(Sub() Click(pCashier.btnPostTransaction), pNo:="Print Receipt?")
     End Function
@@ -244,4 +244,86 @@ Public Class CashierTests
         Next
     End Sub
 
+End Class
+
+<Collection("Court")>
+Public Class CashierSession11Tests
+
+    ''' <summary>
+    ''' The setting ExcludeZeroBalanceFeesFromCashierThreshold is a count of fees: a case with fewer
+    ''' fees shows its paid ones on the receipt too (before, it was read as a yes/no and hid them always).
+    ''' </summary>
+    <Fact>
+    Public Sub ACaseWithFewerFeesThanTheThresholdShowsItsPaidFeesOnTheReceipt()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        CourtGlobal.Database.ExecuteScalar("UPDATE tblCaseFee SET AmountPaid = TotalFee, AmountOutstanding = 0 WHERE CaseID = " & lCase.CaseID & " AND FeeID = " & CourtGlobal.Globals.Fees.First(Function(f) f.FeeCode = "COST").FeeID)
+        CourtGlobal.Database.ExecuteScalar("INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('ExcludeZeroBalanceFeesFromCashierThreshold', '10', 'Integer')")
+        CourtGlobal.Globals.ClearGlobals("tblSetting")
+        Try
+            Dim lCashier As frmCashier2 = CashierTests.Cashier()
+            CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+            Assert.Equal(2, lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single.pnlItems.Controls.OfType(Of ucCaseReceiptItem).Count)
+        Finally
+            CourtGlobal.Database.ExecuteScalar("DELETE FROM tblSetting WHERE SettingKey = 'ExcludeZeroBalanceFeesFromCashierThreshold'")
+            CourtGlobal.Globals.ClearGlobals("tblSetting")
+        End Try
+    End Sub
+
+    ''' <summary>An existing receipt opened at the cashier leaves its escrow account box empty, and the cashier closes without refusing it.</summary>
+    <Fact>
+    Public Sub AReceiptOpenedAtTheCashierClosesWithoutAnEscrowAccountMessage()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        Dim lReceipt As String = lCashier.CurrentTransaction.ReceiptNumber
+        CashierTests.Through(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lCashier.btnOpenExisting.Owner, {New ToolStripItemClickedEventArgs(lCashier.btnOpenExisting)}),
+                             Sub(f)
+                                 CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
+                                 CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                             End Sub)
+        Assert.Equal("", lCashier.pittEscrowAccount.Text.Trim("0"c))
+        Assert.DoesNotContain(CashierTests.Through(AddressOf lCashier.Close), Function(m) m.Contains("Invalid Value"))
+    End Sub
+    <Fact>
+    Public Sub APlansInstallmentSavedForLaterKeepsItsPlan()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lManage As frmManagePaymentPlan = Nothing
+        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCase.CaseID), DialogResult.Yes)
+        Dim lPlanID As Integer
+        Using lManage
+            lManage.Show()
+            lManage.fgCaseFee(lManage.fgCaseFee.Rows.Fixed, 0) = True
+            GetType(frmManagePaymentPlan).GetMethod("fgCaseFee_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {lManage.fgCaseFee, New C1.Win.C1FlexGrid.RowColEventArgs(lManage.fgCaseFee.Rows.Fixed, 0)})
+            lManage.radNumberMonths.Checked = True
+            lManage.txtMonths.Text = "2"
+            GetType(frmManagePaymentPlan).GetMethod("CalculateAmountsAndPopulatefgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {})
+            CourtFixture.MessagesOf(Sub() lManage.btnSavePaymentPlan.PerformClick(), DialogResult.Yes)
+            lPlanID = lManage.PaymentPlan.PaymentPlanID
+        End Using
+        ' Open Existing by the plan's number, its installment paid, then Save Transaction.
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnOpenExisting), Sub(f)
+                                                                                     CType(f, frmOpenReceipt).txtPaymentPlanID.Text = lPlanID.ToString
+                                                                                     CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                                                 End Sub)
+        CashierTests.Pay(lCashier, "CASH", Nothing, "")
+        lCashier.txtReceiptName.Text = "J. Payer"
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnSaveTransaction))
+        Assert.Equal(lPlanID, CInt(CourtGlobal.Database.ExecuteScalar("SELECT MAX(t.PaymentPlanID) FROM tblTransaction t JOIN tblTransactionDetail d ON d.TransactionID = t.TransactionID WHERE t.Status = 'PENDINGTRANS' AND d.CaseID = " & lCase.CaseID)))
+    End Sub
+    <Fact>
+    Public Sub CloseoutsListTheCashierByLogin()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        ' Cashier Closeout as frmMain opens it (its own window here, so the menu's tab stays free for the other tests).
+        Using lCloseout As New frmCloseout(False)
+            lCloseout.Show()
+            Assert.Equal("admin", lCloseout.fgCloseouts.GetDataDisplay(lCloseout.fgCloseouts.Rows.Fixed, lCloseout.fgCloseouts.Cols("CashierByUserID").Index))
+        End Using
+    End Sub
 End Class
