@@ -83,8 +83,9 @@ Public NotInheritable Class bBatch
 
     ''' <summary>
     ''' Writes each citation of a batch already created in the court (the last character of its
-    ''' number is the check digit unless the batch ignores it), stores each page with the image web
-    ''' service as a document of the citation, and stamps the batch's scan complete date.
+    ''' number is the check digit unless the batch ignores it), stores each page as a document of the
+    ''' citation and then its image with the image web service, which files the image under that
+    ''' document's row, and stamps the batch's scan complete date.
     ''' </summary>
     Public Shared Function UploadBatch(ByVal batch As cBatch) As cBatchSummary
         Using db As New dBatch(ConnectionString), docs As New dDocument(ConnectionString), ws As New wsImage(ImageServiceUrl())
@@ -108,7 +109,7 @@ Public NotInheritable Class bBatch
                     doc.DocumentSequence = i + 1
                     doc.PageSequence = pageSequence + i
                     doc.ModifyDate = Now
-                    If Not ws.SaveImage(doc.DocumentID, c.Citation(i), doc.DocumentExtension, True, False) OrElse Not docs.SaveImage(doc) Then
+                    If Not docs.SaveImage(doc) OrElse Not ws.SaveImage(doc.DocumentID, c.Citation(i), doc.DocumentExtension, True, False) Then
                         Throw New ApplicationException("Page " & (i + 1).ToString() & " of citation " & c.CitationNumber & " could not be saved.")
                     End If
                 Next
