@@ -208,7 +208,7 @@ Public Class NewCaseSession11Tests
     End Sub
 
     <Fact>
-    Public Sub CaseSearchByStatuteOrArrestingCaseNumberFindsTheCasesOfThatCharge()
+    Public Sub CaseSearchByAChargeBondCitationForeclosureOrPartyNumberFindsItsCase()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         With lCase.CaseCharges.CreateNew()
             .InitialStatuteID = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "DUI").StatuteID
@@ -218,11 +218,21 @@ Public Class NewCaseSession11Tests
         For Each lBox As String In {"txtStatuteNumber", "txtArrestingCaseNumber"}
             FindCase(lCase.CaseID, lBox, If(lBox = "txtStatuteNumber", "316.193", "AR-" & lCase.CaseID))
         Next
+        lCase.CaseBonds.Add(New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = "BN-" & lCase.CaseID, .BondAmount = 100})
+        lCase.Save()
+        ExportsTests.Scalar("INSERT INTO tblCitation (CaseID, VehicleTagNumber) VALUES (@CaseID, 'TG-' + CAST(@CaseID AS VARCHAR(9))); " &
+            "INSERT INTO tblCaseForeclosure (CaseID, AttorneyFileNumber) VALUES (@CaseID, 'AF-' + CAST(@CaseID AS VARCHAR(9))); " &
+            "INSERT INTO tblParty (DOCNumber) VALUES ('DC-' + CAST(@CaseID AS VARCHAR(9))); " &
+            "INSERT INTO tblCaseParty (CaseID, PartyID) SELECT @CaseID, MAX(PartyID) FROM tblParty", "CaseID", lCase.CaseID)
+        For Each lBox As String In {"CitationVehicleTagNumber:TG", "BondNumber:BN", "AttorneyFileNumber:AF", "DOCNumber:DC"}
+            FindCase(lCase.CaseID, "txt" & lBox.Split(":"c)(0), lBox.Split(":"c)(1) & "-" & lCase.CaseID)
+        Next
     End Sub
 
     Private Shared Sub FindCase(ByVal pCaseID As Integer, ByVal pBox As String, ByVal pText As String)
         Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
             lSearch.Show()
+            If pBox = "txtDOCNumber" Then lSearch.utcSearchCase.Tabs("searchparty").Selected = True
             lSearch.Controls.Find(pBox, True)(0).Text = pText
             Assert.Empty(CourtFixture.MessagesOf(Sub()
                                                      lSearch.btnSearch.PerformClick()

@@ -2736,6 +2736,7 @@ CREATE TABLE tblParty (
     ModifyDate DATETIME NULL,
     FamilyCode NVARCHAR(255) NULL,
     InmateID NVARCHAR(255) NULL,
+    DOCNumber NVARCHAR(255) NULL,
     DOD DATETIME NULL,
     PIACallDate DATETIME NULL,
     PartyAlertCode NVARCHAR(255) NULL,
@@ -5478,7 +5479,8 @@ GO
 -- the cases of a parcel, its WHERE on tblCaseParcel, tblCaseForeclosure and the law firm (lf). By
 -- statute #: the cases with a charge of that statute (@StatuteNumber, with the box's wildcards);
 -- by arresting case #, warrant # and complaint #: the screen's WHERE on the charges (and rearrests)
--- or warrants.
+-- or warrants; by vehicle tag # and bond #: its WHERE on tblCitation or tblCaseBond (a subquery);
+-- by attorney file #: its WHERE on tblCaseForeclosure.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
     (1, 'Cases of a payment plan', 'PaymentPlan', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
@@ -5493,7 +5495,13 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, 
     (1, 'Cases of a warrant number', 'WarrantNumberSearch', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseProcessAction.WarrantNumber, tblCase.CaseID FROM tblCase JOIN tblCaseProcessAction ON tblCaseProcessAction.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a complaint number', 'ComplaintNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ComplaintNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ComplaintNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of a vehicle tag number', 'CitationVehicleTagNumber', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of a bond number', 'BondNumber', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+    (1, 'Cases of an attorney file number', 'AttorneyFileNumber', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseForeclosure.AttorneyFileNumber, tblCase.CaseID FROM tblCase JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
 GO
 -- Session 8 sweep (reports, print and tools menus): seed rows that Court.sql lacks.
 -- The Case Events layout's header formula CaseNumber is filled from the query field of that name, taken from the case.
