@@ -222,9 +222,9 @@ Public Class NewCaseSession11Tests
         lCase.Save()
         ExportsTests.Scalar("INSERT INTO tblCitation (CaseID, VehicleTagNumber) VALUES (@CaseID, 'TG-' + CAST(@CaseID AS VARCHAR(9))); " &
             "INSERT INTO tblCaseForeclosure (CaseID, AttorneyFileNumber) VALUES (@CaseID, 'AF-' + CAST(@CaseID AS VARCHAR(9))); " &
-            "INSERT INTO tblParty (DOCNumber) VALUES ('DC-' + CAST(@CaseID AS VARCHAR(9))); " &
+            "INSERT INTO tblParty (DOCNumber, DriversLicenseNumber) VALUES ('DC-' + CAST(@CaseID AS VARCHAR(9)), 'DL-' + CAST(@CaseID AS VARCHAR(9))); " &
             "INSERT INTO tblCaseParty (CaseID, PartyID) SELECT @CaseID, MAX(PartyID) FROM tblParty", "CaseID", lCase.CaseID)
-        For Each lBox As String In {"CitationVehicleTagNumber:TG", "BondNumber:BN", "AttorneyFileNumber:AF", "DOCNumber:DC"}
+        For Each lBox As String In {"CitationVehicleTagNumber:TG", "BondNumber:BN", "AttorneyFileNumber:AF", "DOCNumber:DC", "DriversLicenseNumber:DL"}
             FindCase(lCase.CaseID, "txt" & lBox.Split(":"c)(0), lBox.Split(":"c)(1) & "-" & lCase.CaseID)
         Next
     End Sub
@@ -232,7 +232,7 @@ Public Class NewCaseSession11Tests
     Private Shared Sub FindCase(ByVal pCaseID As Integer, ByVal pBox As String, ByVal pText As String)
         Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
             lSearch.Show()
-            If pBox = "txtDOCNumber" Then lSearch.utcSearchCase.Tabs("searchparty").Selected = True
+            If pBox = "txtDOCNumber" OrElse pBox = "txtDriversLicenseNumber" Then lSearch.utcSearchCase.Tabs("searchparty").Selected = True
             lSearch.Controls.Find(pBox, True)(0).Text = pText
             Assert.Empty(CourtFixture.MessagesOf(Sub()
                                                      lSearch.btnSearch.PerformClick()

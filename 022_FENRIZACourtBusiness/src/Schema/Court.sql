@@ -5480,7 +5480,9 @@ GO
 -- statute #: the cases with a charge of that statute (@StatuteNumber, with the box's wildcards);
 -- by arresting case #, warrant # and complaint #: the screen's WHERE on the charges (and rearrests)
 -- or warrants; by vehicle tag # and bond #: its WHERE on tblCitation or tblCaseBond (a subquery);
--- by attorney file #: its WHERE on tblCaseForeclosure.
+-- by attorney file #: its WHERE on tblCaseForeclosure. By party (CasePartySearch, for both the
+-- party's boxes and a party's key): the screen's WHERE names the party as vp (vpo with its
+-- sealed/expunged box), its case party as cp and its case as c.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
     (1, 'Cases of a payment plan', 'PaymentPlan', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
@@ -5501,7 +5503,9 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, 
     (1, 'Cases of a bond number', 'BondNumber', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of an attorney file number', 'AttorneyFileNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseForeclosure.AttorneyFileNumber, tblCase.CaseID FROM tblCase JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseForeclosure.AttorneyFileNumber, tblCase.CaseID FROM tblCase JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID',
+    (1, 'Cases of a party', 'CasePartySearch', 'CaseSearch', 1,
+     'SELECT DISTINCT c.CaseNumber, vp.LastOrBusinessName, vp.FirstName, vp.MiddleName, vp.DOB, vp.Gender, vp.DriversLicenseNumber, cp.CasePartyType, c.CaseID FROM tblCase c JOIN tblCaseParty cp ON cp.CaseID = c.CaseID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vp ON vp.PartyID = cp.PartyID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vpo ON vpo.PartyID = cp.PartyID')
 GO
 -- Session 8 sweep (reports, print and tools menus): seed rows that Court.sql lacks.
 -- The Case Events layout's header formula CaseNumber is filled from the query field of that name, taken from the case.
