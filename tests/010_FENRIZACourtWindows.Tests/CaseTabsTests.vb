@@ -444,4 +444,25 @@ Public Class BondsFeesSession11Tests
         Assert.Equal({lSecond.CaseNumber, lFirst.CaseNumber}, lShown)
     End Sub
 
+    ''' <summary>A bond started in the session, posted and released lists the case's fee that it paid in its disbursement grid at once.</summary>
+    <Fact>
+    Public Sub AReleasedBondsPaidFeeIsListedAtOnce()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Call New cCaseFee(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .FeeID = 1, .Assessed = True, .TotalFee = 100, .AmountOutstanding = 100}.Save()
+        Dim lListed As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CaseTabsTests.Tab(Of ucBondManagement)(lCase, "ucBondManagement", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnStartNewBond)
+            Dim lBond As ucCaseBond = CType(GetType(ucBondManagement).GetProperty("_ucCaseBond", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lTab), ucCaseBond)
+            lBond.txtBondAmount.Text = "300"
+            lBond.txtBondAmount.DataBindings(0).WriteValue()
+            CaseTabsTests.ToolClick(lTab, lTab.btnPost)
+            CaseTabsTests.OnDialog(Of frmReleaseBond)(Sub() CourtFixture.MessagesOf(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnRelease), DialogResult.No), Sub(f) f.btnOK.PerformClick())
+            For r As Integer = 1 To lBond.fgTransactions.Rows.Count - 1
+                lListed.Add(CStr(lBond.fgTransactions(r, "DisburseType")) & " " & CDec(lBond.fgTransactions(r, "DisburseAmount")).ToString("0.00"))
+            Next
+        End Using
+        Assert.Contains("Paid Fee 100.00", lListed)
+    End Sub
+
 End Class

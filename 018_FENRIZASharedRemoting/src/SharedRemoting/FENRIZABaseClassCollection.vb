@@ -443,9 +443,13 @@ Namespace FENRIZA.SharedRemoting
             LoadByFieldValue(ParentItem.IDFieldName, ParentItem.ID)
         End Sub
 
-        ''' <summary>Runs the last load again.</summary>
+        ''' <summary>Runs the last load again; children made while their parent was new, once it is stored, are loaded as its children.</summary>
         Public Overridable Sub Refresh() Implements IPTGBaseClassCollection.Refresh
-            If _LastSQL IsNot Nothing Then LoadBySQL(_LastSQL, _LastParams)
+            If _LastSQL IsNot Nothing Then
+                LoadBySQL(_LastSQL, _LastParams)
+            ElseIf ParentItem IsNot Nothing AndAlso Not ParentItem.IsNew AndAlso New T().FieldExists(ParentItem.IDFieldName) Then
+                LoadChildren()
+            End If
         End Sub
 
         ''' <summary>Loads one item by its ID and adds it, in place of an item with that ID.</summary>
