@@ -16,8 +16,16 @@ Namespace FENRIZA.Court.Business
             Released = 7
         End Enum
 
-        ''' <summary>What the screens still count as available of the bond while they apply it.</summary>
-        Public Property BondAmountAvailable As Decimal
+        ''' <summary>What of the bond is still available to pay fees with (stored, as the screens that void checks save it).</summary>
+        <DBColumn("decimal")>
+        Public Overridable Property BondAmountAvailable As Decimal
+            Get
+                Return CDecFromObj(GetValue("BondAmountAvailable"))
+            End Get
+            Set(ByVal value As Decimal)
+                SetValue("BondAmountAvailable", value)
+            End Set
+        End Property
 
         ''' <summary>The bond's status in the global list.</summary>
         Public Property CurrentBondStatus As cBondStatus

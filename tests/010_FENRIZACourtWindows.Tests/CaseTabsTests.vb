@@ -465,4 +465,20 @@ Public Class BondsFeesSession11Tests
         Assert.Contains("Paid Fee 100.00", lListed)
     End Sub
 
+    ''' <summary>A bond started on the case and posted shows its whole amount available at once, and so does it read again.</summary>
+    <Fact>
+    Public Sub APostedBondShowsItsAmountAvailable()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CaseTabsTests.Tab(Of ucBondManagement)(CaseTabsTests.NewCase(), "ucBondManagement", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnStartNewBond)
+            Dim lBond As ucCaseBond = CType(GetType(ucBondManagement).GetProperty("_ucCaseBond", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lTab), ucCaseBond)
+            lBond.txtBondAmount.Text = "300"
+            lBond.txtBondAmount.DataBindings(0).WriteValue()
+            CaseTabsTests.ToolClick(lTab, lTab.btnPost)
+            Dim lStored As New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals)
+            lStored.Load(lBond.CaseBond.CaseBondID)
+            Assert.Equal({"300.00", "300.00"}, {lBond.lblBondAmountAvailable.Text, lStored.BondAmountAvailable.ToString("0.00")})
+        End Using
+    End Sub
+
 End Class

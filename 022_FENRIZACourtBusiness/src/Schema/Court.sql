@@ -348,6 +348,7 @@ CREATE TABLE tblCaseBond (
     DefendantZip NVARCHAR(255) NULL,
     DefendantCountry NVARCHAR(255) NULL,
     BondAmountReleased DECIMAL(18,2) NULL,
+    BondAmountAvailable DECIMAL(18,2) NULL,
     MotionToSetAsideAmount DECIMAL(18,2) NULL,
     MotionToSetAsideDate DATETIME NULL,
     DepositorName NVARCHAR(255) NULL
@@ -4732,8 +4733,8 @@ INSERT INTO tblCaseFee (CaseID, FeeID, Assessed, TotalFee, AmountOutstanding, Am
     SELECT c.CaseID, f.FeeID, 1, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 600 ELSE 300 END, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 600 ELSE 300 END, 0, 0, GETDATE(), GETDATE()
     FROM tblCase c, tblFee f WHERE c.CaseNumber LIKE '2026-CT-90000%' AND f.FeeCode = 'FINE'
 GO
-INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount, BondAmountPaid, DefendantPartyID, PostDate, ForfeitDate, NonCase)
-    SELECT CaseID, 'B-' + RIGHT(CaseNumber, 1), 250, 250, FirstDefendantID, GETDATE(), CASE CaseNumber WHEN '2026-CT-900002' THEN DATEADD(day, -10, GETDATE()) ELSE NULL END, 0
+INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount, BondAmountPaid, BondAmountAvailable, DefendantPartyID, PostDate, ForfeitDate, NonCase)
+    SELECT CaseID, 'B-' + RIGHT(CaseNumber, 1), 250, 250, 250, FirstDefendantID, GETDATE(), CASE CaseNumber WHEN '2026-CT-900002' THEN DATEADD(day, -10, GETDATE()) ELSE NULL END, 0
     FROM tblCase WHERE CaseNumber LIKE '2026-CT-90000%'
 GO
 INSERT INTO tblSequenceNumber (SequenceNumber, Description) VALUES (1000, 'Agency Disbursement checks')
