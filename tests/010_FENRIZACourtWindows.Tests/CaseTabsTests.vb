@@ -444,7 +444,7 @@ Public Class BondsFeesSession11Tests
         Assert.Equal({lSecond.CaseNumber, lFirst.CaseNumber}, lShown)
     End Sub
 
-    ''' <summary>A bond started in the session, posted and released lists the case's fee that it paid in its disbursement grid at once.</summary>
+    ''' <summary>A bond started in the session, posted and released lists the case's fee that it paid in its disbursement grid at once, and the open case owes that fee no more.</summary>
     <Fact>
     Public Sub AReleasedBondsPaidFeeIsListedAtOnce()
         Dim lCase As cCase = CaseTabsTests.NewCase()
@@ -461,6 +461,8 @@ Public Class BondsFeesSession11Tests
             For r As Integer = 1 To lBond.fgTransactions.Rows.Count - 1
                 lListed.Add(CStr(lBond.fgTransactions(r, "DisburseType")) & " " & CDec(lBond.fgTransactions(r, "DisburseAmount")).ToString("0.00"))
             Next
+            ' the fee paid is owed no more when another bond is released
+            Assert.Empty(lBond.CaseBond.GetFeesToPay())
         End Using
         Assert.Contains("Paid Fee 100.00", lListed)
     End Sub

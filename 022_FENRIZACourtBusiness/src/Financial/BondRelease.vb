@@ -99,6 +99,8 @@ Namespace FENRIZA.Court.Business
                     Dim lType As cPaymentType = If(BondType Is Nothing, Nothing, BondType.PaymentType(Me))
                     lTrans.AddPayment(lType, lPaid, BondNumber).CaseBondID = CaseBondID
                     lTrans.SaveTransaction(False, eTransactionStatus.Completed, If(pDate = Date.MinValue, _DB.GetCurrentDateTime, pDate))
+                    ' The receipt paid the fees' stored rows; the open case reads them again.
+                    If ParentCase IsNot Nothing Then lFees.ForEach(Sub(f) ParentCase.CaseFees.LoadSingleItem(f.CaseFee.CaseFeeID))
                 End If
             Catch ex As Exception
                 OnPaymentError(ex.Message)
