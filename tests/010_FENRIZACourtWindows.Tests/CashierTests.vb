@@ -326,4 +326,20 @@ Public Class CashierSession11Tests
             Assert.Equal("admin", lCloseout.fgCloseouts.GetDataDisplay(lCloseout.fgCloseouts.Rows.Fixed, lCloseout.fgCloseouts.Cols("CashierByUserID").Index))
         End Using
     End Sub
+    ''' <summary>A posted receipt opened with Open Existing is viewed: New is enabled and leaving it asks nothing (before, its mode read as Pending, a transaction in progress).</summary>
+    <Fact>
+    Public Sub APostedReceiptOpenedOffersNewAndLeavesWithoutAsking()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        Dim lReceipt As String = lCashier.CurrentTransaction.ReceiptNumber
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnOpenExisting), Sub(f)
+                                                                                     CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
+                                                                                     CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                                                 End Sub)
+        Assert.True(lCashier.btnNew.Enabled)
+        Assert.DoesNotContain(CashierTests.Through(Sub() CashierTests.Click(lCashier.btnNew)), Function(m) m.Contains("Transaction in progress"))
+    End Sub
 End Class

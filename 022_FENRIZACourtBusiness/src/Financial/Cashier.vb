@@ -6,6 +6,8 @@ Namespace FENRIZA.Court.Business
     ''' <summary>What the cashier screen is doing with its receipt.</summary>
     Public Enum ReceiptMode
         None
+        ' Open Existing sets Mode = 1: a posted receipt is viewed (New, Print and Edit enabled).
+        PostedUnsavedChangesToViewing
         Pending
         Norm
         Hosp
@@ -59,7 +61,6 @@ Namespace FENRIZA.Court.Business
         TransactionReceiptScanning
         TransactionReceiptScanningModify
         PostedUnsavedChangesToNew
-        PostedUnsavedChangesToViewing
         PresavedUnsavedChangesToNew
         PresavedUnsavedChangesToViewing
         PromptSavedUnsavedChangesToViewing
