@@ -269,23 +269,6 @@ Public Class CashierSession11Tests
         End Try
     End Sub
 
-    ''' <summary>An existing receipt opened at the cashier leaves its escrow account box empty, and the cashier closes without refusing it.</summary>
-    <Fact>
-    Public Sub AReceiptOpenedAtTheCashierClosesWithoutAnEscrowAccountMessage()
-        Dim lCase As cCase = CashierTests.CaseOwing()
-        Dim lCashier As frmCashier2 = CashierTests.Cashier()
-        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-        CashierTests.Pay(lCashier, "CASH", "150.00", "")
-        CashierTests.Post(lCashier)
-        Dim lReceipt As String = lCashier.CurrentTransaction.ReceiptNumber
-        CashierTests.Through(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lCashier.btnOpenExisting.Owner, {New ToolStripItemClickedEventArgs(lCashier.btnOpenExisting)}),
-                             Sub(f)
-                                 CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
-                                 CType(f, frmOpenReceipt).btnSearch.PerformClick()
-                             End Sub)
-        Assert.Equal("", lCashier.pittEscrowAccount.Text.Trim("0"c))
-        Assert.DoesNotContain(CashierTests.Through(AddressOf lCashier.Close), Function(m) m.Contains("Invalid Value"))
-    End Sub
     <Fact>
     Public Sub APlansInstallmentSavedForLaterKeepsItsPlan()
         Dim lCase As cCase = CashierTests.CaseOwing()
@@ -326,7 +309,7 @@ Public Class CashierSession11Tests
             Assert.Equal("admin", lCloseout.fgCloseouts.GetDataDisplay(lCloseout.fgCloseouts.Rows.Fixed, lCloseout.fgCloseouts.Cols("CashierByUserID").Index))
         End Using
     End Sub
-    ''' <summary>A posted receipt opened with Open Existing is viewed: New is enabled and leaving it asks nothing (before, its mode read as Pending, a transaction in progress).</summary>
+    ''' <summary>A posted receipt opened with Open Existing is viewed: its escrow account box is empty, New is enabled and leaving it asks nothing (before, its mode read as Pending, a transaction in progress), and the cashier closes without refusing the escrow box.</summary>
     <Fact>
     Public Sub APostedReceiptOpenedOffersNewAndLeavesWithoutAsking()
         Dim lCase As cCase = CashierTests.CaseOwing()
@@ -339,7 +322,8 @@ Public Class CashierSession11Tests
                                                                                      CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
                                                                                      CType(f, frmOpenReceipt).btnSearch.PerformClick()
                                                                                  End Sub)
+        Assert.Equal("", lCashier.pittEscrowAccount.Text.Trim("0"c))
         Assert.True(lCashier.btnNew.Enabled)
-        Assert.DoesNotContain(CashierTests.Through(Sub() CashierTests.Click(lCashier.btnNew)), Function(m) m.Contains("Transaction in progress"))
+        Assert.DoesNotContain(CashierTests.Through(AddressOf lCashier.Close), Function(m) m.Contains("Transaction in progress") OrElse m.Contains("Invalid Value"))
     End Sub
 End Class
