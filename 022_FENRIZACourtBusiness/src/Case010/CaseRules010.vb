@@ -387,13 +387,13 @@ Namespace FENRIZA.Court.Business
 
 #Region "Browsing by number"
         Private Function LoadBySequence(ByVal pYear As Integer, ByVal pSequence As Integer, ByVal pCourtTypeIDs As String, ByVal pNext As Boolean) As Integer
-            Dim lCodes As List(Of Integer) = If(pCourtTypeIDs, "").Split(","c).Select(Function(s) CIntFromObj(s.Trim)).Where(Function(i) i > 0).ToList
+            Dim lIDs As List(Of Integer) = If(pCourtTypeIDs, "").Split(","c).Select(Function(s) CIntFromObj(s.Trim)).Where(Function(i) i > 0).ToList
             Dim lArgs As New List(Of Object) From {"@Year", pYear, "@Seq", pSequence}
-            For i As Integer = 0 To lCodes.Count - 1
-                lArgs.Add("@ct" & i) : lArgs.Add(lCodes(i))
+            For i As Integer = 0 To lIDs.Count - 1
+                lArgs.Add("@ct" & i) : lArgs.Add(lIDs(i))
             Next
-            Dim lIn As String = If(lCodes.Count = 0, "", " AND c.CourtTypeID IN (" & String.Join(", ", lCodes.Select(Function(v, i) "@ct" & i)) & ")")
-            Dim lID As Integer = CIntFromObj(Scalar(_DB, "SELECT TOP 1 c.CaseID FROM tblCase c INNER JOIN tblCourtType t ON t.CourtTypeID = c.CourtTypeID WHERE c.CaseOpenYear = @Year AND c.CaseSequenceNumber " &
+            Dim lIn As String = If(lIDs.Count = 0, "", " AND c.CourtTypeID IN (" & String.Join(", ", lIDs.Select(Function(v, i) "@ct" & i)) & ")")
+            Dim lID As Integer = CIntFromObj(Scalar(_DB, "SELECT TOP 1 c.CaseID FROM tblCase c WHERE c.CaseOpenYear = @Year AND c.CaseSequenceNumber " &
                                                     If(pNext, ">= @Seq", "<= @Seq") & lIn & " ORDER BY c.CaseSequenceNumber " & If(pNext, "", "DESC") & ", c.DefendantIdentifier " & If(pNext, "", "DESC") & ", c.CaseID", lArgs.ToArray))
             If lID <= 0 Then Return 0
             Return Load(lID)
