@@ -327,3 +327,44 @@ Public Class CashierSession11Tests
         Assert.DoesNotContain(CashierTests.Through(AddressOf lCashier.Close), Function(m) m.Contains("Transaction in progress") OrElse m.Contains("Invalid Value"))
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class PlanReceiptSession12Tests
+
+    ''' <summary>A plan's installment saved for later, opened again with Open Existing, asks for the installment, not the case's whole balance, and posts on the plan.</summary>
+    <Fact>
+    Public Sub APlansReceiptSavedForLaterOpensAgainOnItsInstallment()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lManage As frmManagePaymentPlan = Nothing
+        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCase.CaseID), DialogResult.Yes)
+        Dim lPlanID As Integer
+        Using lManage
+            lManage.Show()
+            For i As Integer = lManage.fgCaseFee.Rows.Fixed To lManage.fgCaseFee.Rows.Count - 1
+                lManage.fgCaseFee(i, 0) = True
+                GetType(frmManagePaymentPlan).GetMethod("fgCaseFee_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {lManage.fgCaseFee, New C1.Win.C1FlexGrid.RowColEventArgs(i, 0)})
+            Next
+            lManage.radNumberMonths.Checked = True
+            lManage.txtMonths.Text = "3"
+            GetType(frmManagePaymentPlan).GetMethod("CalculateAmountsAndPopulatefgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {})
+            CourtFixture.MessagesOf(Sub() lManage.btnSavePaymentPlan.PerformClick(), DialogResult.Yes)
+            lPlanID = lManage.PaymentPlan.PaymentPlanID
+        End Using
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        Dim lOpen = Sub(pBox As Func(Of frmOpenReceipt, TextBox), pValue As String) CashierTests.Through(Sub() CashierTests.Click(lCashier.btnOpenExisting), Sub(f)
+                                                                                                                                                        pBox(CType(f, frmOpenReceipt)).Text = pValue
+                                                                                                                                                        CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                                                                                                                    End Sub)
+        lOpen(Function(f) f.txtPaymentPlanID, lPlanID.ToString)
+        CashierTests.Pay(lCashier, "CASH", Nothing, "")
+        lCashier.txtReceiptName.Text = "J. Payer"
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnSaveTransaction))
+        Dim lTransactionID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT MAX(TransactionID) FROM tblTransaction WHERE Status = 'PENDINGTRANS' AND PaymentPlanID = " & lPlanID))
+        lOpen(Function(f) f.txtTransactionID, lTransactionID.ToString)
+        Application.DoEvents()
+        Assert.Equal("50.00", lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single.txtAmountToPay.Text)
+        Assert.Equal("0.00", lCashier.lblChangeDue.Text)
+        CashierTests.Post(lCashier)
+        Assert.Equal(50D, CDec(CourtGlobal.Database.ExecuteScalar("SELECT AmountPaid FROM tblPaymentPlan WHERE PaymentPlanID = " & lPlanID)))
+    End Sub
+End Class

@@ -693,11 +693,13 @@ Namespace FENRIZA.Court.Business
         End Sub
 
         ''' <summary>
-        ''' Fills the receipt from a stored transaction: its cases, and its payments as payments
+        ''' Fills the receipt from a stored transaction: its plan, its cases, and its payments as payments
         ''' that can only be voided.
         ''' </summary>
         Public Sub LoadFromTransaction(ByVal pTransaction As cTransaction, ByVal pCases As IEnumerable(Of cCase))
             Dim lCases As List(Of cCase) = pCases.ToList
+            ' A plan's receipt pays the plan's installments on its cases (the form looks for the plan before they are opened).
+            If PaymentPlan Is Nothing Then PaymentPlan = pTransaction.PaymentPlan
             RaiseEvent RestartProgress("Loading the receipt", lCases.Count + pTransaction.TransactionPayments.Count, 0)
             For Each lCase As cCase In lCases
                 RaiseEvent UpdateMessage("Case " & lCase.CaseNumber)

@@ -134,6 +134,15 @@ Namespace FENRIZA.Court.Business
         ''' are new (pReplace first drops the details and payments not stored yet).
         ''' </summary>
         Public Sub LoadFromMasterFinancial(ByVal pMF As cMasterFinancial, ByVal pReplace As Boolean)
+            ' A receipt saved for later is taken in afresh: the details and case amounts that it was saved with give way.
+            If Not IsNew AndAlso CashierDate = Date.MinValue Then
+                For Each lDetail As cTransactionDetail In TransactionDetails.Where(Function(d) Not d.IsNew).ToList
+                    lDetail.Delete(False)
+                Next
+                For Each lCase As cTransactionCase In TransactionCases
+                    lCase.Amount = 0D
+                Next
+            End If
             If pReplace Then
                 For Each lDetail As cTransactionDetail In TransactionDetails.Where(Function(d) d.IsNew).ToList
                     TransactionDetails.Remove(lDetail)
