@@ -126,7 +126,8 @@ Namespace FENRIZA.Court.Business
         End Sub
 
         Private Sub ApplyToCaseFees()
-            For Each lGroup In TransactionDetails.Where(Function(d) d.CaseFeeID > 0).GroupBy(Function(d) d.CaseFeeID)
+            ' A voided entry (a receipt reversed by Edit) was taken back from its fee when it was voided.
+            For Each lGroup In TransactionDetails.Where(Function(d) d.CaseFeeID > 0 AndAlso d.VoidDate = Date.MinValue).GroupBy(Function(d) d.CaseFeeID)
                 Dim lCaseFee As New cCaseFee(_DB)
                 If lCaseFee.Load(lGroup.Key) = 0 Then Continue For
                 lCaseFee.ApplyPayment(lGroup.Sum(Function(d) d.SignedAmount))

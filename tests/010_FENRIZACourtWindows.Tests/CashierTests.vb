@@ -367,4 +367,22 @@ Public Class PlanReceiptSession12Tests
         CashierTests.Post(lCashier)
         Assert.Equal(50D, CDec(CourtGlobal.Database.ExecuteScalar("SELECT AmountPaid FROM tblPaymentPlan WHERE PaymentPlanID = " & lPlanID)))
     End Sub
+    ''' <summary>Edit on a posted receipt (right ChangeTransaction) reverses it; paid again, it posts anew on its fees once.</summary>
+    <Fact>
+    Public Sub APostedReceiptEditedIsReversedAndPostsAgain()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        Assert.Contains("Transaction Edit Warning: All accounting entries for this transaction will be reversed.", CashierTests.Through(Sub() CashierTests.Click(lCashier.btnEditTransaction)).Last)
+        Dim lFees = Function() CourtGlobal.Database.GetDataSet("SELECT AmountPaid FROM tblCaseFee WHERE CaseID = " & lCase.CaseID & " ORDER BY FeeID", False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray
+        Assert.Equal({0D, 0D}, lFees())
+        ' The reversed receipt waits for its new post: New is off, Post comes on once it is paid.
+        Assert.False(lCashier.btnNew.Enabled)
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        Assert.True(lCashier.btnPostTransaction.Enabled)
+        CashierTests.Post(lCashier)
+        Assert.Equal({100D, 50D}, lFees())
+    End Sub
 End Class

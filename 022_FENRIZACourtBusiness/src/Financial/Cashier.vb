@@ -56,7 +56,6 @@ Namespace FENRIZA.Court.Business
         ImportTextFile
         MasterDisbursement
         NonCashBail
-        OtherPayor
         Trust
         TransactionReceiptScanning
         TransactionReceiptScanningModify
@@ -68,6 +67,8 @@ Namespace FENRIZA.Court.Business
         DocImport
         ' A receipt that New starts is a new transaction (posting and the toolbar treat it so).
         Init = NewTransaction
+        ' Edit on a posted receipt reverses it and takes it up again to be posted anew (New and Open Existing wait for that post).
+        OtherPayor = PostedUnsavedChangesToNew
     End Enum
 
     ''' <summary>The special use codes of court type fees that the cashier looks for.</summary>

@@ -4227,6 +4227,7 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('ChangeCourtTypeAndCaseTypeOnChildCase', 'ChangeCourtTypeAndCaseTypeOnChildCase'),
     ('ChangePartyType', 'ChangePartyType'),
     ('ChangeResponsibleParty', 'ChangeResponsibleParty'),
+    ('ChangeTransaction', 'ChangeTransaction'),
     ('ChecksAccess', 'ChecksAccess'),
     ('CompleteMarriageHistory', 'CompleteMarriageHistory'),
     ('ConfidentialCase', 'ConfidentialCase'),
