@@ -327,3 +327,62 @@ Public Class CashierSession11Tests
         Assert.DoesNotContain(CashierTests.Through(AddressOf lCashier.Close), Function(m) m.Contains("Transaction in progress") OrElse m.Contains("Invalid Value"))
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class PlanReceiptSession12Tests
+
+    ''' <summary>A plan's installment saved for later, opened again with Open Existing, asks for the installment, not the case's whole balance, and posts on the plan.</summary>
+    <Fact>
+    Public Sub APlansReceiptSavedForLaterOpensAgainOnItsInstallment()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lManage As frmManagePaymentPlan = Nothing
+        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCase.CaseID), DialogResult.Yes)
+        Dim lPlanID As Integer
+        Using lManage
+            lManage.Show()
+            For i As Integer = lManage.fgCaseFee.Rows.Fixed To lManage.fgCaseFee.Rows.Count - 1
+                lManage.fgCaseFee(i, 0) = True
+                GetType(frmManagePaymentPlan).GetMethod("fgCaseFee_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {lManage.fgCaseFee, New C1.Win.C1FlexGrid.RowColEventArgs(i, 0)})
+            Next
+            lManage.radNumberMonths.Checked = True
+            lManage.txtMonths.Text = "3"
+            GetType(frmManagePaymentPlan).GetMethod("CalculateAmountsAndPopulatefgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {})
+            CourtFixture.MessagesOf(Sub() lManage.btnSavePaymentPlan.PerformClick(), DialogResult.Yes)
+            lPlanID = lManage.PaymentPlan.PaymentPlanID
+        End Using
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        Dim lOpen = Sub(pBox As Func(Of frmOpenReceipt, TextBox), pValue As String) CashierTests.Through(Sub() CashierTests.Click(lCashier.btnOpenExisting), Sub(f)
+                                                                                                                                                        pBox(CType(f, frmOpenReceipt)).Text = pValue
+                                                                                                                                                        CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                                                                                                                    End Sub)
+        lOpen(Function(f) f.txtPaymentPlanID, lPlanID.ToString)
+        CashierTests.Pay(lCashier, "CASH", Nothing, "")
+        lCashier.txtReceiptName.Text = "J. Payer"
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnSaveTransaction))
+        Dim lTransactionID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT MAX(TransactionID) FROM tblTransaction WHERE Status = 'PENDINGTRANS' AND PaymentPlanID = " & lPlanID))
+        lOpen(Function(f) f.txtTransactionID, lTransactionID.ToString)
+        Application.DoEvents()
+        Assert.Equal("50.00", lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single.txtAmountToPay.Text)
+        Assert.Equal("0.00", lCashier.lblChangeDue.Text)
+        CashierTests.Post(lCashier)
+        Assert.Equal(50D, CDec(CourtGlobal.Database.ExecuteScalar("SELECT AmountPaid FROM tblPaymentPlan WHERE PaymentPlanID = " & lPlanID)))
+    End Sub
+    ''' <summary>Edit on a posted receipt (right ChangeTransaction) reverses it; paid again, it posts anew on its fees once.</summary>
+    <Fact>
+    Public Sub APostedReceiptEditedIsReversedAndPostsAgain()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        Assert.Contains("Transaction Edit Warning: All accounting entries for this transaction will be reversed.", CashierTests.Through(Sub() CashierTests.Click(lCashier.btnEditTransaction)).Last)
+        Dim lFees = Function() CourtGlobal.Database.GetDataSet("SELECT AmountPaid FROM tblCaseFee WHERE CaseID = " & lCase.CaseID & " ORDER BY FeeID", False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray
+        Assert.Equal({0D, 0D}, lFees())
+        ' The reversed receipt waits for its new post: New is off, Post comes on once it is paid.
+        Assert.False(lCashier.btnNew.Enabled)
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        Assert.True(lCashier.btnPostTransaction.Enabled)
+        CashierTests.Post(lCashier)
+        Assert.Equal({100D, 50D}, lFees())
+    End Sub
+End Class

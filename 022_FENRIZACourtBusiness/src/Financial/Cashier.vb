@@ -56,7 +56,6 @@ Namespace FENRIZA.Court.Business
         ImportTextFile
         MasterDisbursement
         NonCashBail
-        OtherPayor
         Trust
         TransactionReceiptScanning
         TransactionReceiptScanningModify
@@ -68,6 +67,8 @@ Namespace FENRIZA.Court.Business
         DocImport
         ' A receipt that New starts is a new transaction (posting and the toolbar treat it so).
         Init = NewTransaction
+        ' Edit on a posted receipt reverses it and takes it up again to be posted anew (New and Open Existing wait for that post).
+        OtherPayor = PostedUnsavedChangesToNew
     End Enum
 
     ''' <summary>The special use codes of court type fees that the cashier looks for.</summary>
@@ -693,11 +694,13 @@ Namespace FENRIZA.Court.Business
         End Sub
 
         ''' <summary>
-        ''' Fills the receipt from a stored transaction: its cases, and its payments as payments
+        ''' Fills the receipt from a stored transaction: its plan, its cases, and its payments as payments
         ''' that can only be voided.
         ''' </summary>
         Public Sub LoadFromTransaction(ByVal pTransaction As cTransaction, ByVal pCases As IEnumerable(Of cCase))
             Dim lCases As List(Of cCase) = pCases.ToList
+            ' A plan's receipt pays the plan's installments on its cases (the form looks for the plan before they are opened).
+            If PaymentPlan Is Nothing Then PaymentPlan = pTransaction.PaymentPlan
             RaiseEvent RestartProgress("Loading the receipt", lCases.Count + pTransaction.TransactionPayments.Count, 0)
             For Each lCase As cCase In lCases
                 RaiseEvent UpdateMessage("Case " & lCase.CaseNumber)
