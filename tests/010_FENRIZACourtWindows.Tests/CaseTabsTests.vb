@@ -484,3 +484,30 @@ Public Class BondsFeesSession11Tests
     End Sub
 
 End Class
+
+''' <summary>Session 12: the case tabs, and the party merge, tried again as a user.</summary>
+<Collection("Court")>
+Public Class CaseTabsSession12Tests
+
+    ''' <summary>A party merged in the merge window hands its names to the party kept and is no longer active, so the party search drops it.</summary>
+    <Fact>
+    Public Sub AMergedPartysNamesGoToThePartyKeptAndItIsNoLongerActive()
+        Dim lParties = {"KEEP", "MERGE"}.Select(Function(n)
+                                                    Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+                                                    lParty.PartyNames.Add().LastOrBusinessName = n
+                                                    lParty.Save()
+                                                    Return lParty
+                                                End Function).ToList
+        Using lForm As New frmMergeParty(lParties(0))
+            lForm.AddFromParty(lParties(1).PartyID, False)
+            lForm.DoMerge()
+        End Using
+        Dim lKept As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lKept.Load(lParties(0).PartyID)
+        Dim lMerged As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lMerged.Load(lParties(1).PartyID)
+        Assert.Equal({"KEEP", "MERGE"}, lKept.PartyNames.Select(Function(n) n.LastOrBusinessName).OrderBy(Function(n) n))
+        Assert.False(lMerged.Active)
+    End Sub
+
+End Class

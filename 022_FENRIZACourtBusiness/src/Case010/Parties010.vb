@@ -353,13 +353,18 @@ Namespace FENRIZA.Court.Business
             Return True
         End Function
 
-        ''' <summary>Moves the cases of pFrom (its case parties) to this party and marks pFrom merged into it.</summary>
+        ''' <summary>
+        ''' Moves the child rows and the cases of pFrom (its case parties) to this party and marks
+        ''' pFrom merged into it and inactive, so the party search (active parties) no longer lists it.
+        ''' </summary>
         Public Sub MergePartyFrom(ByVal pFrom As cParty)
             If pFrom Is Nothing OrElse pFrom.ID = ID Then Exit Sub
+            MergePartyChildTables(pFrom)
             _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCaseParty SET PartyID = @To WHERE PartyID = @From", "@To", ID, "@From", pFrom.ID))
             _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCase SET FirstDefendantID = @To WHERE FirstDefendantID = @From", "@To", ID, "@From", pFrom.ID))
             _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCase SET FirstPlaintiffID = @To WHERE FirstPlaintiffID = @From", "@To", ID, "@From", pFrom.ID))
             pFrom.MergedToPartyID = ID
+            pFrom.Active = False
             pFrom.Save()
         End Sub
 
