@@ -510,4 +510,20 @@ Public Class CaseTabsSession12Tests
         Assert.False(lMerged.Active)
     End Sub
 
+    ''' <summary>A charge's statute cleared on the Charges tab is refused as required (its field default), with the charge's own message.</summary>
+    <Fact>
+    Public Sub AChargesStatuteClearedOnTheChargesTabIsRefusedAsRequired()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        With lCase.CaseCharges.CreateNew()
+            .ChargeCount = 1
+            .InitialStatuteID = CInt(ExportsTests.Scalar("SELECT StatuteID FROM tblStatute WHERE UserDefinedCode = @Code", "@Code", "THEFT"))
+        End With
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() lForm.CaseObject.CaseCharges.Items(0).InitialStatuteID = 0)
+        Assert.Equal({"Charge Validation Error: Statute is required."}, lShown)
+    End Sub
+
 End Class

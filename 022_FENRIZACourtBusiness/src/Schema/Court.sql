@@ -5424,6 +5424,10 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblCaseCharge', 'ProsecutorStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCaseCharge', 'SentencingJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
 GO
+-- A charge's statute (the Initial and Court phases' * Charge Cd) is required: cleared on the
+-- Charges tab, it is refused with "Charge Validation Error: Statute is required.".
+UPDATE tblFieldDefault SET IsRequired = 1, LookupCaption = 'Statute' WHERE FieldTableName = 'tblCaseCharge' AND FieldName IN ('InitialStatuteID', 'CourtStatuteID')
+GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CourtChargeStatus', 'DISP', 'Disposed', 1),
     ('CourtFinalPlea', 'G', 'Guilty', 1), ('CourtFinalPlea', 'NG', 'Not guilty', 1), ('CourtActionTaken', 'ADJ', 'Adjudicated guilty', 1),
     ('InitialChargeStatus', 'ARR', 'Arrested', 1), ('InitialChargeStatus', 'FILED', 'Filed', 1), ('ProsecutorChargeStatus', 'FILED', 'Filed', 1), ('ProsecutorChargeStatus', 'NOLLE', 'Nolle prosequi', 1)
