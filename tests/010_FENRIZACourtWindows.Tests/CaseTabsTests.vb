@@ -526,4 +526,36 @@ Public Class CaseTabsSession12Tests
         Assert.Equal({"Charge Validation Error: Statute is required."}, lShown)
     End Sub
 
+    ''' <summary>The warrant screen's Status box lists the warrant statuses (lookup group ExecuteStatus); the one picked is stored with the warrant.</summary>
+    <Fact>
+    Public Sub AWarrantsStatusIsPickedFromItsListAndStored()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lListed As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As New ucProcessActionGrid(lCase.CaseProcessActions) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lGrid)
+            lHost.Show()
+            CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Add, "toolClick"),
+                                                         Sub(f)
+                                                             Dim lAction As ucCaseProcessAction = CType(f.ucCaseProcessAction, ucCaseProcessAction)
+                                                             ' The control binds its fields on its own timer.
+                                                             For i As Integer = 1 To 100
+                                                                 If lAction.luExecuteStatusCode.DataBindings.Count > 0 Then Exit For
+                                                                 Threading.Thread.Sleep(20)
+                                                                 Application.DoEvents()
+                                                             Next
+                                                             lAction.ttbProcessActionTypeID.Value = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR").ProcessActionTypeID
+                                                             lAction.ttbProcessActionTypeID.DataBindings(0).WriteValue()
+                                                             lListed.AddRange(lAction.luExecuteStatusCode.Items.Cast(Of cLookup).Select(Function(l) l.Code).Where(Function(c) c <> ""))
+                                                             lAction.luExecuteStatusCode.SelectedValue = "SERVED"
+                                                             lAction.luExecuteStatusCode.DataBindings(0).WriteValue()
+                                                             f.btnOk.PerformClick()
+                                                         End Sub)
+        End Using
+        Assert.Equal({"ISSUED", "RECALLED", "SERVED"}, lListed.OrderBy(Function(c) c))
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal("SERVED", lStored.CaseProcessActions.Single.ExecuteStatusCode)
+    End Sub
+
 End Class

@@ -5133,6 +5133,9 @@ INSERT INTO tblProcessActionType (ProcessActionTypeCode, ProcessActionTypeDescri
 GO
 INSERT INTO tblCourtTypeProcessActionType (CourtTypeID, ProcessActionTypeID) SELECT 1, ProcessActionTypeID FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'
 GO
+-- The statuses that the warrant screen's Status box lists (lookup group ExecuteStatus).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('ExecuteStatus', 'ISSUED', 'Issued', 1, 1), ('ExecuteStatus', 'SERVED', 'Served', 1, 2), ('ExecuteStatus', 'RECALLED', 'Recalled', 1, 3)
+GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOrder, FieldVisible) VALUES
     ('tblCaseProcessAction', 'ProcessActionTypeID', 'Type', 1, 1),
     ('tblCaseProcessAction', 'OrderDate', 'Ordered', 2, 1),
