@@ -489,9 +489,9 @@ End Class
 <Collection("Court")>
 Public Class CaseTabsSession12Tests
 
-    ''' <summary>A party merged in the merge window hands its names to the party kept and is no longer active, so the party search drops it.</summary>
+    ''' <summary>A party merged in the merge window hands its names to the party kept as aliases and is no longer active, so the party search drops it.</summary>
     <Fact>
-    Public Sub AMergedPartysNamesGoToThePartyKeptAndItIsNoLongerActive()
+    Public Sub AMergedPartysNamesGoToThePartyKeptAsAliasesAndItIsNoLongerActive()
         Dim lParties = {"KEEP", "MERGE"}.Select(Function(n)
                                                     Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
                                                     lParty.PartyNames.Add().LastOrBusinessName = n
@@ -507,6 +507,7 @@ Public Class CaseTabsSession12Tests
         Dim lMerged As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
         lMerged.Load(lParties(1).PartyID)
         Assert.Equal({"KEEP", "MERGE"}, lKept.PartyNames.Select(Function(n) n.LastOrBusinessName).OrderBy(Function(n) n))
+        Assert.Equal("KEEP", lKept.DisplayName)
         Assert.False(lMerged.Active)
     End Sub
 

@@ -342,11 +342,12 @@ Namespace FENRIZA.Court.Business
         Private Shared ReadOnly MergeTables As String() = {"tblPartyAddress", "tblPartyName", "tblPartyPhone", "tblPartyImage", "tblPartyEMail", "tblCaseRedemption"}
 
         ''' <summary>
-        ''' Moves the child rows (addresses, names, phones, images, ...) of pFrom to this party; False
-        ''' when the parties are one or either is new.
+        ''' Moves the child rows (addresses, names, phones, images, ...) of pFrom to this party, its names
+        ''' as this party's aliases (AKA); False when the parties are one or either is new.
         ''' </summary>
         Public Function MergePartyChildTables(ByVal pFrom As cParty) As Boolean
             If pFrom Is Nothing OrElse pFrom.IsNew OrElse IsNew OrElse pFrom.ID = ID Then Return False
+            _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblPartyName SET PartyNameType = @AKA WHERE PartyID = @From", "@AKA", "1", "@From", pFrom.ID))
             For Each lTable As String In MergeTables
                 _DB.ExecuteNonQuery(Command(_DB, "UPDATE " & lTable & " SET PartyID = @To WHERE PartyID = @From", "@To", ID, "@From", pFrom.ID))
             Next
