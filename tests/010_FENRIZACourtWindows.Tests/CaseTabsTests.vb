@@ -484,3 +484,79 @@ Public Class BondsFeesSession11Tests
     End Sub
 
 End Class
+
+''' <summary>Session 12: the case tabs, and the party merge, tried again as a user.</summary>
+<Collection("Court")>
+Public Class CaseTabsSession12Tests
+
+    ''' <summary>A party merged in the merge window hands its names to the party kept as aliases and is no longer active, so the party search drops it.</summary>
+    <Fact>
+    Public Sub AMergedPartysNamesGoToThePartyKeptAsAliasesAndItIsNoLongerActive()
+        Dim lParties = {"KEEP", "MERGE"}.Select(Function(n)
+                                                    Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+                                                    lParty.PartyNames.Add().LastOrBusinessName = n
+                                                    lParty.Save()
+                                                    Return lParty
+                                                End Function).ToList
+        Using lForm As New frmMergeParty(lParties(0))
+            lForm.AddFromParty(lParties(1).PartyID, False)
+            lForm.DoMerge()
+        End Using
+        Dim lKept As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lKept.Load(lParties(0).PartyID)
+        Dim lMerged As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lMerged.Load(lParties(1).PartyID)
+        Assert.Equal({"KEEP", "MERGE"}, lKept.PartyNames.Select(Function(n) n.LastOrBusinessName).OrderBy(Function(n) n))
+        Assert.Equal("KEEP", lKept.DisplayName)
+        Assert.False(lMerged.Active)
+    End Sub
+
+    ''' <summary>A charge's statute cleared on the Charges tab is refused as required (its field default), with the charge's own message.</summary>
+    <Fact>
+    Public Sub AChargesStatuteClearedOnTheChargesTabIsRefusedAsRequired()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        With lCase.CaseCharges.CreateNew()
+            .ChargeCount = 1
+            .InitialStatuteID = CInt(ExportsTests.Scalar("SELECT StatuteID FROM tblStatute WHERE UserDefinedCode = @Code", "@Code", "THEFT"))
+        End With
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() lForm.CaseObject.CaseCharges.Items(0).InitialStatuteID = 0)
+        Assert.Equal({"Charge Validation Error: Statute is required."}, lShown)
+    End Sub
+
+    ''' <summary>The warrant screen's Status box lists the warrant statuses (lookup group ExecuteStatus); the one picked is stored with the warrant.</summary>
+    <Fact>
+    Public Sub AWarrantsStatusIsPickedFromItsListAndStored()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lListed As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As New ucProcessActionGrid(lCase.CaseProcessActions) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lGrid)
+            lHost.Show()
+            CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Add, "toolClick"),
+                                                         Sub(f)
+                                                             Dim lAction As ucCaseProcessAction = CType(f.ucCaseProcessAction, ucCaseProcessAction)
+                                                             ' The control binds its fields on its own timer.
+                                                             For i As Integer = 1 To 100
+                                                                 If lAction.luExecuteStatusCode.DataBindings.Count > 0 Then Exit For
+                                                                 Threading.Thread.Sleep(20)
+                                                                 Application.DoEvents()
+                                                             Next
+                                                             lAction.ttbProcessActionTypeID.Value = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR").ProcessActionTypeID
+                                                             lAction.ttbProcessActionTypeID.DataBindings(0).WriteValue()
+                                                             lListed.AddRange(lAction.luExecuteStatusCode.Items.Cast(Of cLookup).Select(Function(l) l.Code).Where(Function(c) c <> ""))
+                                                             lAction.luExecuteStatusCode.SelectedValue = "SERVED"
+                                                             lAction.luExecuteStatusCode.DataBindings(0).WriteValue()
+                                                             f.btnOk.PerformClick()
+                                                         End Sub)
+        End Using
+        Assert.Equal({"ISSUED", "RECALLED", "SERVED"}, lListed.OrderBy(Function(c) c))
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal("SERVED", lStored.CaseProcessActions.Single.ExecuteStatusCode)
+    End Sub
+
+End Class

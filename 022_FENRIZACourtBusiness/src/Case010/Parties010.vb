@@ -342,24 +342,30 @@ Namespace FENRIZA.Court.Business
         Private Shared ReadOnly MergeTables As String() = {"tblPartyAddress", "tblPartyName", "tblPartyPhone", "tblPartyImage", "tblPartyEMail", "tblCaseRedemption"}
 
         ''' <summary>
-        ''' Moves the child rows (addresses, names, phones, images, ...) of pFrom to this party; False
-        ''' when the parties are one or either is new.
+        ''' Moves the child rows (addresses, names, phones, images, ...) of pFrom to this party, its names
+        ''' as this party's aliases (AKA); False when the parties are one or either is new.
         ''' </summary>
         Public Function MergePartyChildTables(ByVal pFrom As cParty) As Boolean
             If pFrom Is Nothing OrElse pFrom.IsNew OrElse IsNew OrElse pFrom.ID = ID Then Return False
+            _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblPartyName SET PartyNameType = @AKA WHERE PartyID = @From", "@AKA", "1", "@From", pFrom.ID))
             For Each lTable As String In MergeTables
                 _DB.ExecuteNonQuery(Command(_DB, "UPDATE " & lTable & " SET PartyID = @To WHERE PartyID = @From", "@To", ID, "@From", pFrom.ID))
             Next
             Return True
         End Function
 
-        ''' <summary>Moves the cases of pFrom (its case parties) to this party and marks pFrom merged into it.</summary>
+        ''' <summary>
+        ''' Moves the child rows and the cases of pFrom (its case parties) to this party and marks
+        ''' pFrom merged into it and inactive, so the party search (active parties) no longer lists it.
+        ''' </summary>
         Public Sub MergePartyFrom(ByVal pFrom As cParty)
             If pFrom Is Nothing OrElse pFrom.ID = ID Then Exit Sub
+            MergePartyChildTables(pFrom)
             _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCaseParty SET PartyID = @To WHERE PartyID = @From", "@To", ID, "@From", pFrom.ID))
             _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCase SET FirstDefendantID = @To WHERE FirstDefendantID = @From", "@To", ID, "@From", pFrom.ID))
             _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCase SET FirstPlaintiffID = @To WHERE FirstPlaintiffID = @From", "@To", ID, "@From", pFrom.ID))
             pFrom.MergedToPartyID = ID
+            pFrom.Active = False
             pFrom.Save()
         End Sub
 

@@ -5134,6 +5134,9 @@ INSERT INTO tblProcessActionType (ProcessActionTypeCode, ProcessActionTypeDescri
 GO
 INSERT INTO tblCourtTypeProcessActionType (CourtTypeID, ProcessActionTypeID) SELECT 1, ProcessActionTypeID FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'
 GO
+-- The statuses that the warrant screen's Status box lists (lookup group ExecuteStatus).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('ExecuteStatus', 'ISSUED', 'Issued', 1, 1), ('ExecuteStatus', 'SERVED', 'Served', 1, 2), ('ExecuteStatus', 'RECALLED', 'Recalled', 1, 3)
+GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOrder, FieldVisible) VALUES
     ('tblCaseProcessAction', 'ProcessActionTypeID', 'Type', 1, 1),
     ('tblCaseProcessAction', 'OrderDate', 'Ordered', 2, 1),
@@ -5424,6 +5427,10 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblCaseCharge', 'DispositionJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
     ('tblCaseCharge', 'ProsecutorStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCaseCharge', 'SentencingJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
+GO
+-- A charge's statute (the Initial and Court phases' * Charge Cd) is required: cleared on the
+-- Charges tab, it is refused with "Charge Validation Error: Statute is required.".
+UPDATE tblFieldDefault SET IsRequired = 1, LookupCaption = 'Statute' WHERE FieldTableName = 'tblCaseCharge' AND FieldName IN ('InitialStatuteID', 'CourtStatuteID')
 GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CourtChargeStatus', 'DISP', 'Disposed', 1),
     ('CourtFinalPlea', 'G', 'Guilty', 1), ('CourtFinalPlea', 'NG', 'Not guilty', 1), ('CourtActionTaken', 'ADJ', 'Adjudicated guilty', 1),
