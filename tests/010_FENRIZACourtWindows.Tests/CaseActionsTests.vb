@@ -194,3 +194,58 @@ Public Class CaseToolsSession11Tests
     End Sub
 
 End Class
+
+' Session 12: the Fees tab's fee groups and the judge and documents that Copy Case, Transfer Case and Copy Dockets carry.
+<Collection("Court")>
+Public Class FeesJudgeSession12Tests
+
+    <Fact>
+    Public Sub AddFeeGroupListsTheCourtTypesGroupsAndAddsTheChosenGroupsFees()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lListed As String() = Nothing
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            Assert.Empty(CourtFixture.MessagesOf(Sub() AdminTesting.WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
+                                                                     Dim lGroups As cFeeGroups = CType(l.DataSource, cFeeGroups)
+                                                                     lListed = lGroups.Select(Function(g) g.FeeGroupDescription).ToArray
+                                                                     Dim lChosen As cFeeGroup = lGroups.FirstOrDefault(Function(g) g.FeeGroupDescription = "Court Cost")
+                                                                     If lChosen IsNot Nothing Then l.SelectedValue = lChosen.FeeGroupID
+                                                                     l.DialogResult = If(lChosen Is Nothing, DialogResult.Cancel, DialogResult.OK)
+                                                                 End Sub, Sub() lGrid.mnuAddFees.DropDownItems("AddFeeGroup").PerformClick())))
+        End Using
+        Assert.Equal({"Court Cost", "Fine"}, lListed)
+        Assert.Equal("COST", CaseActionsTests.Scalar("SELECT f.FeeCode FROM tblCaseFee cf JOIN tblFee f ON f.FeeID = cf.FeeID WHERE cf.CaseID = @CaseID", lCase.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub CopyCaseOffersTheCourtTypesJudgeAndMakesThemTheCopysJudge()
+        Dim lCase As cCase = CaseActionsTests.NewCaseWithDockets("JUDGED ENTRY")
+        CaseSearchTests.OpenCase(lCase.CaseID).Activate()
+        Dim lJudge As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'JUDGE1'"))
+        Assert.Empty(CaseActionsTests.ToolDialog(Of frmCopyCase)(Function(m) m.btnCopyCase, Sub(d)
+                                                                                               d.cboCourtType.SelectedValue = lCase.CourtTypeID
+                                                                                               d.cboJudge.SelectedItem = d.cboJudge.Items.Cast(Of cPartyJudge).FirstOrDefault(Function(j) j.PartyID = lJudge)
+                                                                                               d.btnOk.PerformClick()
+                                                                                           End Sub))
+        Dim lCopy As frmCaseInformation = CType(CaseSearchTests.MainForm.utMDI.ActiveTab.Form, frmCaseInformation)
+        Assert.Equal(lJudge, CInt(CaseActionsTests.Scalar("SELECT JudgeID FROM tblCase WHERE CaseID = @CaseID", lCopy.CaseID)))
+        Assert.Equal("Baker, Ann", lCopy.lblJudgeName.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CopyDocketsCarriesTheDocketsDocuments()
+        Dim lFrom As cCase = CaseSearchTests.NewCase()
+        Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lFrom.CaseID, .DocketDate = Date.Today, .DocketText = "FILED MOTION"}
+        lDocket.Documents.Add(New cDocument(CourtGlobal.Database) With {.DocumentImage = {1, 2, 3}, .DocumentExtension = "tif", .DocumentSequence = 1, .PageSequence = 1})
+        lDocket.Save()
+        Dim lTo As cCase = CaseSearchTests.NewCase()
+        CaseSearchTests.OpenCase(lFrom.CaseID)
+        CaseSearchTests.OpenCase(lTo.CaseID).Activate()
+        Assert.Empty(CaseActionsTests.ToolDialog(Of frmCopyDockets)(Function(m) m.btnCopyDockets, Sub(d)
+                                                                                                     d.cboOpenCases.SelectedItem = d.cboOpenCases.Items.Cast(Of cCase).Single(Function(c) c.CaseID = lFrom.CaseID)
+                                                                                                     d.btnOk.PerformClick()
+                                                                                                 End Sub))
+        Assert.Equal({1, 2, 3}, CType(CaseActionsTests.Scalar("SELECT d.DocumentImage FROM tblDocument d JOIN tblCaseDocket c ON c.CaseDocketID = d.SourceTableID AND d.SourceTableName = 'tblCaseDocket' WHERE c.CaseID = @CaseID", lTo.CaseID), Byte()).Select(Function(b) CInt(b)))
+    End Sub
+
+End Class

@@ -605,13 +605,14 @@ Namespace FENRIZA.Court.Business
 #End Region
 
 #Region "Copy and transfer"
-        ''' <summary>Copies the dockets (by CaseDocketID) to each of the cases.</summary>
+        ''' <summary>Copies the dockets (by CaseDocketID), with their documents, to each of the cases.</summary>
         Public Sub CopyDockets(ByVal pCaseDocketIDs As List(Of Integer), ByVal pToCases As List(Of cCase))
             For Each lCase As cCase In pToCases
                 For Each lDocket As cCaseDocket In CaseDockets.Where(Function(d) pCaseDocketIDs.Contains(d.CaseDocketID))
                     Dim lCopy As cCaseDocket = lCase.CaseDockets.CreateNew
                     lDocket.CopyTo(lCopy, "CaseDocketID", "CaseID")
                     lCopy.CaseID = lCase.CaseID
+                    cCaseDocket.Copy(lDocket, lCopy, True)
                 Next
                 lCase.CaseDockets.Save()
             Next
@@ -636,6 +637,13 @@ Namespace FENRIZA.Court.Business
                 lCopy.CaseID = lNew.CaseID
                 If pCasePartyTypeMapping IsNot Nothing AndAlso pCasePartyTypeMapping.ContainsKey(lParty.CasePartyType) Then lCopy.CasePartyType = pCasePartyTypeMapping(lParty.CasePartyType)
             Next
+            ' The chosen judge is the new case's judge party (the case screen finds JudgeID among the JDG parties).
+            If pJudgeID > 0 Then
+                Dim lJudge As cCaseParty = If(lNew.CaseParties.GetByCasePartyType("JDG"), lNew.CaseParties.CreateNew)
+                lJudge.CaseID = lNew.CaseID
+                lJudge.CasePartyType = "JDG"
+                lJudge.PartyID = pJudgeID
+            End If
             lNew.CaseParties.Save()
             CopyDockets(pDockets, New List(Of cCase) From {lNew})
             lNew.CreateRelatedCaseRecord(CaseID, "Copied From")

@@ -4677,6 +4677,13 @@ GO
 INSERT INTO tblFee (CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, FeeBaseAmount, Active)
     SELECT 1, 'COST', 'Court Cost', 'Court Cost', 50, 1 WHERE NOT EXISTS (SELECT 1 FROM tblFee WHERE FeeCode = 'COST')
 GO
+-- The fee groups that the Fees tab's Add Fee Group offers (a court type's groups are those of its
+-- fees, tblFee.FeeGroupID): one for the fine, one for the court cost.
+INSERT INTO tblFeeGroup (FeeGroupDescription, DefaultBaseFineAmount, DisplayOrder) VALUES ('Fine', 0, 1), ('Court Cost', 0, 2)
+GO
+UPDATE tblFee SET FeeGroupID = (SELECT MIN(FeeGroupID) FROM tblFeeGroup WHERE FeeGroupDescription = 'Fine') WHERE FeeCode = 'FINE'
+UPDATE tblFee SET FeeGroupID = (SELECT MIN(FeeGroupID) FROM tblFeeGroup WHERE FeeGroupDescription = 'Court Cost') WHERE FeeCode = 'COST'
+GO
 -- Each fee's money goes to one disbursement (a case fee is paid through its disbursements).
 INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode)
     SELECT FeeID, FeeCode FROM tblFee WHERE FeeCode IN ('FINE', 'COST') AND FeeID NOT IN (SELECT FeeID FROM tblFeeDisbursement WHERE FeeID IS NOT NULL)
@@ -5371,6 +5378,9 @@ INSERT INTO tblParty (PartyCode, PrimaryPartyType, UserLogin, Active, CreateDate
 GO
 INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName, CreateDate)
     SELECT PartyID, '0', 'Baker', 'Ann', GETDATE() FROM tblParty WHERE PartyCode = 'JUDGE1'
+GO
+-- The judge sits for court type CT (Copy Case and Transfer Case offer the court type's judges).
+INSERT INTO tblCourtTypeJudge (CourtTypeID, JudgeID) SELECT c.CourtTypeID, p.PartyID FROM tblCourtType c, tblParty p WHERE c.CourtTypeCode = 'CT' AND p.PartyCode = 'JUDGE1'
 GO
 INSERT INTO tblLookup (Code, Description, LookupGroup, Active, DisplayOrder) VALUES ('CR1', 'Courtroom 1', 'CourtRoom', 1, 1), ('CR2', 'Courtroom 2', 'CourtRoom', 1, 2)
 GO
