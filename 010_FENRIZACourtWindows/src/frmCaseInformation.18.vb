@@ -365,9 +365,10 @@ Partial Public Class frmCaseInformation
         Try
             btnMultiEdit.Visible = False
             ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utbCourtDocket.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utbList.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
+            ' (joined once: Refresh runs this handler again)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked : AddHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbCourtDocket.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked : AddHandler utbCourtDocket.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbList.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked : AddHandler utbList.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
 
             If Me.MdiParent Is Nothing Then
                 ' this occurs from celililte when you make a calendar remove event and the 

@@ -248,4 +248,18 @@ Public Class FeesJudgeSession12Tests
         Assert.Equal({1, 2, 3}, CType(CaseActionsTests.Scalar("SELECT d.DocumentImage FROM tblDocument d JOIN tblCaseDocket c ON c.CaseDocketID = d.SourceTableID AND d.SourceTableName = 'tblCaseDocket' WHERE c.CaseID = @CaseID", lTo.CaseID), Byte()).Select(Function(b) CInt(b)))
     End Sub
 
+    ''' <summary>Next Case clicked in the toolbar's overflow moves one case on, also after the case screen was refreshed (as a dialog refreshes it under Mono).</summary>
+    <Fact>
+    Public Sub NextCaseInTheOverflowMovesOneCaseAfterARefresh()
+        Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCases(0).CaseID)
+        lForm.Refresh()
+        lForm.Refresh()
+        Dim lOverflow As ToolStripDropDown = lForm.utbMainToolbar.OverflowButton.DropDown
+        CourtFixture.MessagesOf(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lOverflow, {New ToolStripItemClickedEventArgs(lForm.btnNextCase)}))
+        Dim lShown As String = lForm.CaseObject.CaseNumber
+        lForm.Close()
+        Assert.Equal(lCases(1).CaseNumber, lShown)
+    End Sub
+
 End Class
