@@ -64,7 +64,7 @@ Public Class CalReportsTests
         Return pControl.Controls.Cast(Of Control).Select(Function(c) Viewer(c)).FirstOrDefault(Function(c) c IsNot Nothing)
     End Function
 
-    Private Shared Function RunReport(ByVal pQueryKey As String, ByVal pFill As Action(Of frmSearch), ByRef pShown As List(Of String)) As String
+    Friend Shared Function RunReport(ByVal pQueryKey As String, ByVal pFill As Action(Of frmSearch), ByRef pShown As List(Of String)) As String
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType(pQueryKey, "Report")
         Using lReport As New frmReport
@@ -93,7 +93,7 @@ Public Class CalReportsTests
         Assert.Equal(2, lText.Split(CChar(vbLf)).Count(Function(l) l.StartsWith("RPT-")))
     End Sub
 
-    Private Shared Function Dates(ByVal pBegin As String, ByVal pEnd As String) As Action(Of frmSearch)
+    Friend Shared Function Dates(ByVal pBegin As String, ByVal pEnd As String) As Action(Of frmSearch)
         Return Sub(s)
                    Param(s, "BeginDate").ParamValue = pBegin
                    Param(s, "EndDate").ParamValue = pEnd
@@ -281,6 +281,21 @@ Public Class CalReportsTests
             Assert.Equal({"Confirm Time Change: Change Case Event Date/Time to: " & #10/6/2031 3:30:00 PM#.ToString}, CourtFixture.MessagesOf(lAfterEdit, lAnswer))
             Assert.Equal(If(lAnswer = DialogResult.Yes, #10/6/2031 3:30:00 PM#, #10/6/2031 9:00:00 AM#), CDate(Exec("SELECT CaseStartDateTime FROM tblCaseEvent WHERE CaseID = @p0", lCase.CaseID)))
         Next
+    End Sub
+
+End Class
+
+' Session 12: the calendars, reports, dashboard, options and in-court screens swept again.
+<Collection("Court")>
+Public Class CalRepSession12Tests
+
+    <Fact>
+    Public Sub TheCourtEventsReportListsTheWholeDaysEventsWhenItsDatesCarryTheTimeOfDay()
+        Dim lJudge As Integer = NewParty("JDG", "Daytimejudge")
+        NewCase("EVD-1", "OPEN", lJudge, #3/4/2031 9:00:00 AM#, "Arraignment")
+        Dim lShown As List(Of String) = Nothing
+        ' The date pickers hold the time of day at which the report was asked for.
+        Assert.Contains("EVD-1", CalReportsTests.RunReport("CourtEventsByDate", CalReportsTests.Dates("3/4/2031 2:00:00 PM", "3/4/2031 2:00:00 PM"), lShown))
     End Sub
 
 End Class

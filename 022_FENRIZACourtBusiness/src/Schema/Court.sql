@@ -4618,7 +4618,7 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DashboardGroupFields', 'CaseStatus')
 GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Court Events', 'CourtEventsByDate', 'Report', '',
-    'SELECT e.StartDateTime, e.EventTypeDescription, e.JudgeName, e.CourtRoomCode, c.CaseNumber FROM tblEvent e LEFT JOIN tblCaseEvent ce ON ce.EventID = e.EventID LEFT JOIN tblCase c ON c.CaseID = ce.CaseID WHERE e.StartDateTime >= CAST(@BeginDate AS DATETIME) AND e.StartDateTime < DATEADD(day, 1, CAST(@EndDate AS DATETIME)) ORDER BY e.StartDateTime, c.CaseNumber')
+    'SELECT e.StartDateTime, e.EventTypeDescription, e.JudgeName, e.CourtRoomCode, c.CaseNumber FROM tblEvent e LEFT JOIN tblCaseEvent ce ON ce.EventID = e.EventID LEFT JOIN tblCase c ON c.CaseID = ce.CaseID WHERE e.StartDateTime >= CAST(@BeginDate AS DATE) AND e.StartDateTime < DATEADD(day, 1, CAST(@EndDate AS DATE)) ORDER BY e.StartDateTime, c.CaseNumber')
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
     SELECT QueryID, 'BeginDate', 'DateTime', '6', 'Begin Date', 1 FROM tblQuery WHERE QueryKey = 'CourtEventsByDate'
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
