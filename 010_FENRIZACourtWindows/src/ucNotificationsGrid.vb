@@ -60,9 +60,10 @@ Public Class ucNotificationsGrid
 
         Dim sender As String = String.Empty
         ' Each row loads its sender's party separately, so a reload costs one extra load per
-        ' notification.
+        ' notification. The sender is the notification's creator, as in the message pane; its
+        ' PartyID is the party it was sent to.
         Using x As New cParty(Globals.Database, Globals)
-            x.Load(pn.PartyID)
+            x.Load(pn.CreateByUserID)
             sender = x.DisplayName
         End Using
 

@@ -298,4 +298,14 @@ Public Class CalRepSession12Tests
         Assert.Contains("EVD-1", CalReportsTests.RunReport("CourtEventsByDate", CalReportsTests.Dates("3/4/2031 2:00:00 PM", "3/4/2031 2:00:00 PM"), lShown))
     End Sub
 
+    <Fact>
+    Public Sub MyCourtsNotificationsNameTheirSenderAsTheMessageDoes()
+        Dim lSender As Integer = NewParty("DEF", "Notifysender")
+        Exec("INSERT INTO tblPartyNotification (NotificationSeverity, PartyID, NotificationTitle, CreateDate, CreateByUserID, NotificationMessage) VALUES ('0', @p0, 'Signed', @p1, @p2, 'Signed by the judge.')", CourtGlobal.CurrentUser.PartyID, Date.Now.AddYears(20), lSender)
+        Using lMyCourt As New frmMyCourt
+            Dim lGrid = lMyCourt.pnlNotifications.Controls.OfType(Of ucMyNotifications).Single.sc.Panel1.Controls.OfType(Of ucNotificationsGrid).Single.fg
+            Assert.Equal(CourtGlobal.Globals.OpenGlobalParty(lSender).DisplayName, lGrid(1, "From"))
+        End Using
+    End Sub
+
 End Class
