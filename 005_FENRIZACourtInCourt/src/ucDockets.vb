@@ -650,7 +650,8 @@ Public Class ucDockets
             listBoxAutoComplete.Hide()
             Dim dc As Business.cDocketCode = CourtGlobals.Globals.DocketCodes.FirstOrDefault(Function(x) String.Compare(x.DocketCode, _docketEntry.Text, True) = 0)
             If dc IsNot Nothing Then
-                If _docketEntry.CheckDocketCode(e) Then
+                ' A code that finishes the entry was saved by FinishEdit, which emptied the box.
+                If _docketEntry.CheckDocketCode(e) AndAlso _docketEntry.TextLength > 0 Then
                     _docketEntry.Text = dc.DocketText
                     _docketEntry.SelectionStart = _docketEntry.Text.Length
                     _docketEntry.SelectionLength = 0

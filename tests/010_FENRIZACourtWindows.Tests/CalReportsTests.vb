@@ -308,4 +308,39 @@ Public Class CalRepSession12Tests
         End Using
     End Sub
 
+    Private Shared Function Descendants(ByVal pControl As Control) As IEnumerable(Of Control)
+        Return pControl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
+    <Fact>
+    Public Sub InCourtEachDocketCodeEnteredIsFiledOnce()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        PartiesEventsTests.ToolClick(lDocket, lDocket.btnInCourt, "ToolStrip_ItemClicked")
+        Dim lInCourt As Form = Application.OpenForms.OfType(Of FENRIZA.Court.InCourt.frmMain).Last
+        Try
+            Dim lTabs = CType(lInCourt.Controls.Find("utcMain", True).Single, Infragistics.Win.UltraWinTabControl.UltraTabControl)
+            lTabs.SelectedTab = lTabs.Tabs("Details")
+            CType(lInCourt.Controls.Find("DocketsButton", True).Single, Button).PerformClick()
+            Dim lEntry = Descendants(lInCourt).OfType(Of FENRIZA.Court.CourtControls.DocketEntryTextBox).First(Function(d) d.Visible AndAlso d.EnableAutoComplete)
+            Dim lDockets As Control = lEntry
+            Do Until TypeOf lDockets Is FENRIZA.Court.InCourt.ucDockets
+                lDockets = lDockets.Parent
+            Loop
+            ' The code typed in the entry line and Return, twice.
+            For i As Integer = 1 To 2
+                lEntry.Text = "MF"
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lEntry, {New KeyEventArgs(Keys.Return)})
+            Next
+            Dim lMF As Integer = CourtGlobal.Globals.DocketCodes.First(Function(c) c.DocketCode = "MF").DocketCodeID
+            Assert.Equal({lMF, lMF}, CType(lDockets, FENRIZA.Court.InCourt.ucDockets).DocketCase.CaseDockets.Select(Function(d) d.DocketCodeID))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
 End Class
