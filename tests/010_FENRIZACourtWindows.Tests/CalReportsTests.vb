@@ -59,7 +59,7 @@ End Module
 <Collection("Court")>
 Public Class CalReportsTests
 
-    Private Shared Function Viewer(ByVal pControl As Control) As Control
+    Friend Shared Function Viewer(ByVal pControl As Control) As Control
         If TypeOf pControl Is CrystalDecisions.Windows.Forms.CrystalReportViewer Then Return pControl
         Return pControl.Controls.Cast(Of Control).Select(Function(c) Viewer(c)).FirstOrDefault(Function(c) c IsNot Nothing)
     End Function
@@ -312,14 +312,20 @@ Public Class CalRepSession12Tests
         Return pControl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
 
-    <Fact>
-    Public Sub InCourtEachDocketCodeEnteredIsFiledOnce()
+    ''' <summary>Case > By Court Docket on a new hearing today that holds a new case; the docket.</summary>
+    Private Shared Function OpenHearingDocket(ByRef pCase As cCase) As frmCaseInformation
         Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
-        Dim lCase As cCase = CaseSearchTests.NewCase()
-        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        pCase = CaseSearchTests.NewCase()
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, pCase.CaseID, lEvent.StartDateTime)
         Dim lMain As frmMain = CaseSearchTests.MainForm
         WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
-        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        Return lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+    End Function
+
+    <Fact>
+    Public Sub InCourtEachDocketCodeEnteredIsFiledOnce()
+        Dim lCase As cCase = Nothing
+        Dim lDocket As frmCaseInformation = OpenHearingDocket(lCase)
         PartiesEventsTests.ToolClick(lDocket, lDocket.btnInCourt, "ToolStrip_ItemClicked")
         Dim lInCourt As Form = Application.OpenForms.OfType(Of FENRIZA.Court.InCourt.frmMain).Last
         Try
@@ -341,6 +347,23 @@ Public Class CalRepSession12Tests
         Finally
             CourtFixture.MessagesOf(Sub() lInCourt.Close())
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheCourtDocketsIndigentStatusFormShowsTheSelectedCasesDefendant()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCase As cCase = Nothing
+        Dim lDocket As frmCaseInformation = OpenHearingDocket(lCase)
+        Exec("UPDATE tblCase SET FirstDefendantID = @p0 WHERE CaseID = @p1", NewParty("DEF", "Indigentdefendant"), lCase.CaseID)
+        lDocket.fgList.Row = lDocket.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) CStr(r("CaseNumber")) = lCase.CaseNumber)
+        Dim lText As String = Nothing
+        ' The form shows in the report viewer, as a dialog.
+        WithDialog(Of frmReport)(Sub(r)
+                                     lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                     r.Close()
+                                 End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnIndigentStatusForm, "ToolStrip_ItemClicked"))
+        Assert.Contains("CaseID: " & lCase.CaseID, lText)
+        Assert.Contains(lCase.CaseNumber & "  Indigentdefendant", lText)
     End Sub
 
 End Class

@@ -4638,6 +4638,13 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'CaseEvents'
 GO
+-- The court docket's Indigent Status Form (layout Reports/ApplicationOfCriminalIndigentStatus.rpt): the
+-- selected case's defendant, shown on screen.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Application of Criminal Indigent Status', 'ApplicationOfCriminalIndigentStatus', 'Report', '', 'Screen', 1,
+    'SELECT c.CaseNumber, n.LastOrBusinessName, n.FirstName, n.MiddleName, p.DOB FROM tblCase c LEFT JOIN tblParty p ON p.PartyID = c.FirstDefendantID LEFT JOIN tblPartyName n ON n.PartyID = p.PartyID AND n.PartyNameType = ''0'' WHERE c.CaseID = @CaseID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'ApplicationOfCriminalIndigentStatus'
+GO
 CREATE TABLE tblJudgeAssignmentCounter (
     JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
