@@ -59,12 +59,12 @@ End Module
 <Collection("Court")>
 Public Class CalReportsTests
 
-    Private Shared Function Viewer(ByVal pControl As Control) As Control
+    Friend Shared Function Viewer(ByVal pControl As Control) As Control
         If TypeOf pControl Is CrystalDecisions.Windows.Forms.CrystalReportViewer Then Return pControl
         Return pControl.Controls.Cast(Of Control).Select(Function(c) Viewer(c)).FirstOrDefault(Function(c) c IsNot Nothing)
     End Function
 
-    Private Shared Function RunReport(ByVal pQueryKey As String, ByVal pFill As Action(Of frmSearch), ByRef pShown As List(Of String)) As String
+    Friend Shared Function RunReport(ByVal pQueryKey As String, ByVal pFill As Action(Of frmSearch), ByRef pShown As List(Of String)) As String
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType(pQueryKey, "Report")
         Using lReport As New frmReport
@@ -93,7 +93,7 @@ Public Class CalReportsTests
         Assert.Equal(2, lText.Split(CChar(vbLf)).Count(Function(l) l.StartsWith("RPT-")))
     End Sub
 
-    Private Shared Function Dates(ByVal pBegin As String, ByVal pEnd As String) As Action(Of frmSearch)
+    Friend Shared Function Dates(ByVal pBegin As String, ByVal pEnd As String) As Action(Of frmSearch)
         Return Sub(s)
                    Param(s, "BeginDate").ParamValue = pBegin
                    Param(s, "EndDate").ParamValue = pEnd
@@ -281,6 +281,89 @@ Public Class CalReportsTests
             Assert.Equal({"Confirm Time Change: Change Case Event Date/Time to: " & #10/6/2031 3:30:00 PM#.ToString}, CourtFixture.MessagesOf(lAfterEdit, lAnswer))
             Assert.Equal(If(lAnswer = DialogResult.Yes, #10/6/2031 3:30:00 PM#, #10/6/2031 9:00:00 AM#), CDate(Exec("SELECT CaseStartDateTime FROM tblCaseEvent WHERE CaseID = @p0", lCase.CaseID)))
         Next
+    End Sub
+
+End Class
+
+' Session 12: the calendars, reports, dashboard, options and in-court screens swept again.
+<Collection("Court")>
+Public Class CalRepSession12Tests
+
+    <Fact>
+    Public Sub TheCourtEventsReportListsTheWholeDaysEventsWhenItsDatesCarryTheTimeOfDay()
+        Dim lJudge As Integer = NewParty("JDG", "Daytimejudge")
+        NewCase("EVD-1", "OPEN", lJudge, #3/4/2031 9:00:00 AM#, "Arraignment")
+        Dim lShown As List(Of String) = Nothing
+        ' The date pickers hold the time of day at which the report was asked for.
+        Assert.Contains("EVD-1", CalReportsTests.RunReport("CourtEventsByDate", CalReportsTests.Dates("3/4/2031 2:00:00 PM", "3/4/2031 2:00:00 PM"), lShown))
+    End Sub
+
+    <Fact>
+    Public Sub MyCourtsNotificationsNameTheirSenderAsTheMessageDoes()
+        Dim lSender As Integer = NewParty("DEF", "Notifysender")
+        Exec("INSERT INTO tblPartyNotification (NotificationSeverity, PartyID, NotificationTitle, CreateDate, CreateByUserID, NotificationMessage) VALUES ('0', @p0, 'Signed', @p1, @p2, 'Signed by the judge.')", CourtGlobal.CurrentUser.PartyID, Date.Now.AddYears(20), lSender)
+        Using lMyCourt As New frmMyCourt
+            Dim lGrid = lMyCourt.pnlNotifications.Controls.OfType(Of ucMyNotifications).Single.sc.Panel1.Controls.OfType(Of ucNotificationsGrid).Single.fg
+            Assert.Equal(CourtGlobal.Globals.OpenGlobalParty(lSender).DisplayName, lGrid(1, "From"))
+        End Using
+    End Sub
+
+    Private Shared Function Descendants(ByVal pControl As Control) As IEnumerable(Of Control)
+        Return pControl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
+    ''' <summary>Case > By Court Docket on a new hearing today that holds a new case; the docket.</summary>
+    Private Shared Function OpenHearingDocket(ByRef pCase As cCase) As frmCaseInformation
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
+        pCase = CaseSearchTests.NewCase()
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, pCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Return lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+    End Function
+
+    <Fact>
+    Public Sub InCourtEachDocketCodeEnteredIsFiledOnce()
+        Dim lCase As cCase = Nothing
+        Dim lDocket As frmCaseInformation = OpenHearingDocket(lCase)
+        PartiesEventsTests.ToolClick(lDocket, lDocket.btnInCourt, "ToolStrip_ItemClicked")
+        Dim lInCourt As Form = Application.OpenForms.OfType(Of FENRIZA.Court.InCourt.frmMain).Last
+        Try
+            Dim lTabs = CType(lInCourt.Controls.Find("utcMain", True).Single, Infragistics.Win.UltraWinTabControl.UltraTabControl)
+            lTabs.SelectedTab = lTabs.Tabs("Details")
+            CType(lInCourt.Controls.Find("DocketsButton", True).Single, Button).PerformClick()
+            Dim lEntry = Descendants(lInCourt).OfType(Of FENRIZA.Court.CourtControls.DocketEntryTextBox).First(Function(d) d.Visible AndAlso d.EnableAutoComplete)
+            Dim lDockets As Control = lEntry
+            Do Until TypeOf lDockets Is FENRIZA.Court.InCourt.ucDockets
+                lDockets = lDockets.Parent
+            Loop
+            ' The code typed in the entry line and Return, twice.
+            For i As Integer = 1 To 2
+                lEntry.Text = "MF"
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lEntry, {New KeyEventArgs(Keys.Return)})
+            Next
+            Dim lMF As Integer = CourtGlobal.Globals.DocketCodes.First(Function(c) c.DocketCode = "MF").DocketCodeID
+            Assert.Equal({lMF, lMF}, CType(lDockets, FENRIZA.Court.InCourt.ucDockets).DocketCase.CaseDockets.Select(Function(d) d.DocketCodeID))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheCourtDocketsIndigentStatusFormShowsTheSelectedCasesDefendant()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCase As cCase = Nothing
+        Dim lDocket As frmCaseInformation = OpenHearingDocket(lCase)
+        Exec("UPDATE tblCase SET FirstDefendantID = @p0 WHERE CaseID = @p1", NewParty("DEF", "Indigentdefendant"), lCase.CaseID)
+        lDocket.fgList.Row = lDocket.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) CStr(r("CaseNumber")) = lCase.CaseNumber)
+        Dim lText As String = Nothing
+        ' The form shows in the report viewer, as a dialog.
+        WithDialog(Of frmReport)(Sub(r)
+                                     lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                     r.Close()
+                                 End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnIndigentStatusForm, "ToolStrip_ItemClicked"))
+        Assert.Contains("CaseID: " & lCase.CaseID, lText)
+        Assert.Contains(lCase.CaseNumber & "  Indigentdefendant", lText)
     End Sub
 
 End Class

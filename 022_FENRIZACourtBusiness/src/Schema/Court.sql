@@ -4619,7 +4619,7 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'DashboardGroupFields', 'CaseStatus')
 GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Court Events', 'CourtEventsByDate', 'Report', '',
-    'SELECT e.StartDateTime, e.EventTypeDescription, e.JudgeName, e.CourtRoomCode, c.CaseNumber FROM tblEvent e LEFT JOIN tblCaseEvent ce ON ce.EventID = e.EventID LEFT JOIN tblCase c ON c.CaseID = ce.CaseID WHERE e.StartDateTime >= CAST(@BeginDate AS DATETIME) AND e.StartDateTime < DATEADD(day, 1, CAST(@EndDate AS DATETIME)) ORDER BY e.StartDateTime, c.CaseNumber')
+    'SELECT e.StartDateTime, e.EventTypeDescription, e.JudgeName, e.CourtRoomCode, c.CaseNumber FROM tblEvent e LEFT JOIN tblCaseEvent ce ON ce.EventID = e.EventID LEFT JOIN tblCase c ON c.CaseID = ce.CaseID WHERE e.StartDateTime >= CAST(@BeginDate AS DATE) AND e.StartDateTime < DATEADD(day, 1, CAST(@EndDate AS DATE)) ORDER BY e.StartDateTime, c.CaseNumber')
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
     SELECT QueryID, 'BeginDate', 'DateTime', '6', 'Begin Date', 1 FROM tblQuery WHERE QueryKey = 'CourtEventsByDate'
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
@@ -4638,6 +4638,13 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
     'SELECT c.CaseNumber, ce.CaseStartDateTime, e.EventTypeDescription, e.CourtRoomCode FROM tblCase c JOIN tblCaseEvent ce ON ce.CaseID = c.CaseID JOIN tblEvent e ON e.EventID = ce.EventID WHERE c.CaseID = @CaseID ORDER BY ce.CaseStartDateTime')
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'CaseEvents'
+GO
+-- The court docket's Indigent Status Form (layout Reports/ApplicationOfCriminalIndigentStatus.rpt): the
+-- selected case's defendant, shown on screen.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Application of Criminal Indigent Status', 'ApplicationOfCriminalIndigentStatus', 'Report', '', 'Screen', 1,
+    'SELECT c.CaseNumber, n.LastOrBusinessName, n.FirstName, n.MiddleName, p.DOB FROM tblCase c LEFT JOIN tblParty p ON p.PartyID = c.FirstDefendantID LEFT JOIN tblPartyName n ON n.PartyID = p.PartyID AND n.PartyNameType = ''0'' WHERE c.CaseID = @CaseID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'ApplicationOfCriminalIndigentStatus'
 GO
 CREATE TABLE tblJudgeAssignmentCounter (
     JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
