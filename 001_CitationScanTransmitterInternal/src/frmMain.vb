@@ -1293,8 +1293,8 @@ Public Class frmMain
         _citation = Nothing
         CitationGrid1 = Nothing
 
-        ECitationGrid1.Dispose()
         If Not ECitationGrid1 Is Nothing Then
+            ECitationGrid1.Dispose()
             RemoveHandler ECitationGrid1.ShowCase, AddressOf CitationGrid1_ShowCase
         End If
         ECitationGrid1 = Nothing

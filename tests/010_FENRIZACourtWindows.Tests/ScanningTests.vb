@@ -313,3 +313,37 @@ Public Class ScanSession11Tests
     End Sub
 
 End Class
+
+' Session 12: the citation and scanning screens as frmMain's Case menu opens them.
+<Collection("Court")>
+Public Class CitScanSession12Tests
+
+    ''' <summary>The Case menu's item clicked, as its submenu hands the click on to frmMain.</summary>
+    Private Shared Sub CaseMenu(ByVal pMenu As ToolStripItem, ByVal pItem As ToolStripItem)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        GetType(frmMain).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {pMenu, New ToolStripItemClickedEventArgs(pItem)})
+    End Sub
+
+    <Fact>
+    Public Sub NewFromBatchOffersAndOpensTheCitationScanTransmitter()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Assert.True(lMain.btnCitationScanTransmitter.Available)
+        CaseMenu(lMain.mnuNewCaseBatch, lMain.btnCitationScanTransmitter)
+        Dim lTransmitter As Form = lMain.MdiChildren.Single(Function(f) f.Text = "Citation Scan Transmitter")
+        ' Under Mono the tab's window is disposed twice as it closes (by its MDI client, then by its close).
+        Dim lErrors As Integer = 0
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                        lErrors += 1
+                                        f.Close()
+                                    Next
+                                End Sub
+        lTimer.Start()
+        lTransmitter.Close()
+        lTimer.Dispose()
+        Assert.Equal(0, lErrors)
+        Assert.True(lTransmitter.IsDisposed)
+    End Sub
+
+End Class
