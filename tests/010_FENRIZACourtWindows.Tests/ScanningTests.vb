@@ -346,4 +346,24 @@ Public Class CitScanSession12Tests
         Assert.True(lTransmitter.IsDisposed)
     End Sub
 
+    <Fact>
+    Public Sub TheCitationTabOpensOnACitationWhoseChargeHasAStatute()
+        CourtGlobal.Database.ExecuteNonQuery(CourtGlobal.Database.GetCommand("INSERT INTO tblBatch (Agency, CreateDate, Sequence, ScanCompleteDate) VALUES ('STATUTE', GETDATE(), 1, GETDATE()); " &
+            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, TemplateID) SELECT MAX(BatchID), 'T1', '7', (SELECT TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC') FROM tblBatch"))
+        Dim lBatch As New cBatch(CourtGlobal.Database, CourtGlobal.Globals)
+        lBatch.Load(CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(BatchID) FROM tblBatch"))))
+        Dim lFriend = Function(o As Object, n As String) o.GetType.GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o, Nothing)
+        Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+            lEntry.Show()
+            lEntry.CurrentBatch = lBatch
+            Dim lWizard = CType(lFriend(lEntry, "_wizard"), FENRIZA.Court.CivilTraffic.ucCitationWizard)
+            lWizard.Statute = CourtGlobal.Globals.Statutes.First
+            ' Entering the citation grid takes the charge's statute and marks the speeds required or not by it.
+            Dim lGrid = lFriend(lWizard, "_citationGrid")
+            lGrid.GetType.GetMethod("ucCitationGrid_Enter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid, EventArgs.Empty})
+            Assert.Equal(lWizard.Statute.StatuteID, CType(lGrid, FENRIZA.Court.CivilTraffic.ucCitationGrid).Citation.StatuteID)
+            lEntry.CurrentBatch = Nothing
+        End Using
+    End Sub
+
 End Class

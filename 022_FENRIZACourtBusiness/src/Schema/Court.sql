@@ -4801,6 +4801,10 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblCitation', 'VehicleColor', 'tblLookup', 'VehicleColor', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCitation', 'VehicleMake', 'tblLookup', 'VehicleMake', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCitation', 'VehicleStyle', 'tblLookup', 'VehicleStyle', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+-- Actual and posted speed, which the citation grid makes required when a citation's statute is a
+-- speeding one (violation codes 574 and 575).
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldVisible, IsRequired) VALUES
+    ('tblCitation', 'ActualSpeed', 1, 0), ('tblCitation', 'PostedSpeed', 1, 0)
 GO
 CREATE TABLE tblEFileReRecording (
     EFileReRecordingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
