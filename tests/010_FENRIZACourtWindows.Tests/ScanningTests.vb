@@ -313,3 +313,57 @@ Public Class ScanSession11Tests
     End Sub
 
 End Class
+
+' Session 12: the citation and scanning screens as frmMain's Case menu opens them.
+<Collection("Court")>
+Public Class CitScanSession12Tests
+
+    ''' <summary>The Case menu's item clicked, as its submenu hands the click on to frmMain.</summary>
+    Private Shared Sub CaseMenu(ByVal pMenu As ToolStripItem, ByVal pItem As ToolStripItem)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        GetType(frmMain).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {pMenu, New ToolStripItemClickedEventArgs(pItem)})
+    End Sub
+
+    <Fact>
+    Public Sub NewFromBatchOffersAndOpensTheCitationScanTransmitter()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Assert.True(lMain.btnCitationScanTransmitter.Available)
+        CaseMenu(lMain.mnuNewCaseBatch, lMain.btnCitationScanTransmitter)
+        Dim lTransmitter As Form = lMain.MdiChildren.Single(Function(f) f.Text = "Citation Scan Transmitter")
+        ' Under Mono the tab's window is disposed twice as it closes (by its MDI client, then by its close).
+        Dim lErrors As Integer = 0
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                        lErrors += 1
+                                        f.Close()
+                                    Next
+                                End Sub
+        lTimer.Start()
+        lTransmitter.Close()
+        lTimer.Dispose()
+        Assert.Equal(0, lErrors)
+        Assert.True(lTransmitter.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub TheCitationTabOpensOnACitationWhoseChargeHasAStatute()
+        CourtGlobal.Database.ExecuteNonQuery(CourtGlobal.Database.GetCommand("INSERT INTO tblBatch (Agency, CreateDate, Sequence, ScanCompleteDate) VALUES ('STATUTE', GETDATE(), 1, GETDATE()); " &
+            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, TemplateID) SELECT MAX(BatchID), 'T1', '7', (SELECT TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC') FROM tblBatch"))
+        Dim lBatch As New cBatch(CourtGlobal.Database, CourtGlobal.Globals)
+        lBatch.Load(CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(BatchID) FROM tblBatch"))))
+        Dim lFriend = Function(o As Object, n As String) o.GetType.GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o, Nothing)
+        Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+            lEntry.Show()
+            lEntry.CurrentBatch = lBatch
+            Dim lWizard = CType(lFriend(lEntry, "_wizard"), FENRIZA.Court.CivilTraffic.ucCitationWizard)
+            lWizard.Statute = CourtGlobal.Globals.Statutes.First
+            ' Entering the citation grid takes the charge's statute and marks the speeds required or not by it.
+            Dim lGrid = lFriend(lWizard, "_citationGrid")
+            lGrid.GetType.GetMethod("ucCitationGrid_Enter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid, EventArgs.Empty})
+            Assert.Equal(lWizard.Statute.StatuteID, CType(lGrid, FENRIZA.Court.CivilTraffic.ucCitationGrid).Citation.StatuteID)
+            lEntry.CurrentBatch = Nothing
+        End Using
+    End Sub
+
+End Class

@@ -4161,6 +4161,8 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'EncryptPassword', 'False')
 -- Civil and traffic citations (013's citation entry and batch search under Case > New From Batch).
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'CivilTraffic', 'True')
+-- The citation scan transmitter (001) under Case > New From Batch.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'EnableCitationScanTransmitterOption', 'True')
 INSERT INTO tblSequenceNumber (SequenceNumber, RequireFirstSequence, Description) VALUES (0, 0, 'Case numbers')
 INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, SequenceNumberID, CaseNumberFormat) VALUES ('CT', 'Court', 1, 1, '{YYYY}-{CT}-{SEQ6}{ID}')
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('Administrator', 'Administrator', 1)
@@ -4814,6 +4816,10 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblCitation', 'VehicleColor', 'tblLookup', 'VehicleColor', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCitation', 'VehicleMake', 'tblLookup', 'VehicleMake', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCitation', 'VehicleStyle', 'tblLookup', 'VehicleStyle', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0)
+-- Actual and posted speed, which the citation grid makes required when a citation's statute is a
+-- speeding one (violation codes 574 and 575).
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldVisible, IsRequired) VALUES
+    ('tblCitation', 'ActualSpeed', 1, 0), ('tblCitation', 'PostedSpeed', 1, 0)
 GO
 CREATE TABLE tblEFileReRecording (
     EFileReRecordingID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
