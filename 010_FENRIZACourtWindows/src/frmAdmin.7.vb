@@ -10,7 +10,8 @@ Partial Public Class frmAdmin
     ''' <summary>
     ''' Ends the pending edit of the binding source's grid and writes the changed rows of its table
     ''' back to the admin table (bsAdmin) or the child table (bsChildren), one UPDATE per row keyed
-    ''' on the table's ID field. Only columns that have a field default for the table are written.
+    ''' on the table's ID field. Columns that have a field default for the table are written, and
+    ''' any other column of the table that was edited in the grid.
     ''' </summary>
     Private Sub SaveChanges(ByVal bs As BindingSource)
         If bs Is Nothing OrElse bs.DataSource Is Nothing OrElse Me.ReadOnly Then Exit Sub
@@ -35,7 +36,7 @@ Partial Public Class frmAdmin
             Dim cmd As Common.DbCommand = Database.GetCommand()
             Dim sSet As New Text.StringBuilder
             For Each dc As DataColumn In dt.Columns
-                If String.Compare(dc.ColumnName, sIDField, True) = 0 OrElse Globals.FieldDefaults_GetByTableNameFieldName(sTable, dc.ColumnName) Is Nothing Then Continue For
+                If String.Compare(dc.ColumnName, sIDField, True) = 0 OrElse Globals.FieldDefaults_GetByTableNameFieldName(sTable, dc.ColumnName) Is Nothing AndAlso (dc.ColumnName = "Sort" OrElse dr(dc, DataRowVersion.Original).Equals(dr(dc))) Then Continue For
                 If sSet.Length > 0 Then sSet.Append(",")
                 sSet.Append(dc.ColumnName & "=@p" & cmd.Parameters.Count.ToString)
                 cmd.Parameters.Add(Database.Param("@p" & cmd.Parameters.Count.ToString, dr(dc)))

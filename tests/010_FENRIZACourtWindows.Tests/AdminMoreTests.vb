@@ -219,3 +219,44 @@ Public Class AdminSession11Tests
         End Using
     End Sub
 End Class
+
+' Session 12's admin sweep: the Admin menu's screens after the shared pieces changed.
+<Collection("Court")>
+Public Class AdminSession12Tests
+
+    Private Shared Function Opened(ByVal pKey As String, ByVal pField As String, ByVal pValue As String) As frmAdmin
+        Dim lForm As New frmAdmin(pKey)
+        lForm.Show()
+        Application.DoEvents()
+        Dim lView = CType(lForm.bsAdmin.List, DataView)
+        lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) CStr(lView(i)(pField)) = pValue)
+        Return lForm
+    End Function
+
+    ''' <summary>Admin > Queries > Set Court Types links the chosen query to the court type ticked.</summary>
+    <Fact>
+    Public Sub AQuerysCourtTypeIsSetFromSetCourtTypes()
+        Dim lLinks As String = "FROM tblCourtTypeQuery WHERE QueryID = (SELECT QueryID FROM tblQuery WHERE QueryKey = 'tblSetting')"
+        Scalar("DELETE " & lLinks)
+        Using lForm = Opened("Admin_tblQuery", "QueryKey", "tblSetting")
+            WithDialog(Of frmAdminChildLinks)(Sub(d)
+                                                  d.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) CStr(r(1)) = "CT")(0) = True
+                                                  d.btnOK.PerformClick()
+                                              End Sub, Sub() lForm.btnChildLinks.PerformClick())
+        End Using
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) " & lLinks & " AND CourtTypeID = (SELECT CourtTypeID FROM tblCourtType WHERE CourtTypeCode = 'CT')")))
+        Scalar("DELETE " & lLinks)
+    End Sub
+
+    ''' <summary>A column that the grid shows but no field default names (a setting's category) is stored when edited there.</summary>
+    <Fact>
+    Public Sub AColumnEditedInTheGridIsStoredThoughNoFieldDefaultNamesIt()
+        Scalar("DELETE FROM tblSetting WHERE SettingKey = 'SweepCategory'; INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('SweepCategory', 'x', 'String')")
+        Using lForm = Opened("Admin_tblSetting", "SettingKey", "SweepCategory")
+            CType(lForm.bsAdmin.Current, DataRowView)("SettingCategory") = "System"
+            lForm.bsAdmin.Position = If(lForm.bsAdmin.Position = 0, 1, 0)
+        End Using
+        Assert.Equal("System", Scalar("SELECT ISNULL(SettingCategory, '') FROM tblSetting WHERE SettingKey = 'SweepCategory'"))
+        Scalar("DELETE FROM tblSetting WHERE SettingKey = 'SweepCategory'")
+    End Sub
+End Class

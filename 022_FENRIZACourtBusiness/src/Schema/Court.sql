@@ -5302,10 +5302,11 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
     ('', 'Appeals', 'DefaultRightMargin', '1')
 GO
 -- Seed rows for the Admin and Tools menus of the main program (010), loaded after Court.sql.
--- Fees' Set Court Types (frmAdminChildLinks) heads its list with the field question of the join
--- table's court type field.
+-- Fees' and Queries' Set Court Types (frmAdminChildLinks) heads its list with the field question
+-- of the join table's court type field.
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, FieldQuestion, FieldVisible, IsRequired) VALUES
-    ('tblCourtTypeFee', 'CourtTypeID', 'int', 'Court Type', 1, 0)
+    ('tblCourtTypeFee', 'CourtTypeID', 'int', 'Court Type', 1, 0),
+    ('tblCourtTypeQuery', 'CourtTypeID', 'int', 'Court Type', 1, 0)
 GO
 -- The seeded cases as the case search finds them: a case type (0, none, as new cases get) their sequence and uniform numbers.
 UPDATE tblCase SET CaseTypeID = 0, CaseSequenceNumber = CAST(RIGHT(CaseNumber, 6) AS INT), UniformCaseNumber = CaseNumber WHERE CaseNumber IN ('2026-CT-900001', '2026-CT-900002')
