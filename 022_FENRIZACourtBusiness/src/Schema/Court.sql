@@ -5417,6 +5417,10 @@ GO
 -- The party search (query GeneralPartySearch) shows a party's PRIMARY phone.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('PhoneType', 'PRIMARY', 'Primary', 1)
 GO
+-- The lists of the address type, state and country boxes (the seeded addresses are HOME, FL).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('AddressType', 'HOME', 'Home', 1), ('AddressType', 'MAIL', 'Mailing', 1),
+    ('State', 'FL', 'Florida', 1), ('State', 'GA', 'Georgia', 1), ('Country', 'US', 'United States', 1)
+GO
 -- What the bond panel's booking number check needs: the court's county in tblCounty, found by
 -- the setting CountyCode, which the seed leaves empty (a code would prefix the case search's
 -- uniform case numbers), with no length rule (BookingNumberLengthMax 0).
