@@ -734,7 +734,7 @@ Partial Class frmMain
         '
         'mnuCalendar
         '
-        Me.mnuCalendar.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnJudgesCalendar, Me.btnPartyCalendar, Me.btnPartyEditPartyCalendarLinks, Me.btnOfficerCalendar})
+        Me.mnuCalendar.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnJudgesCalendar, Me.btnPartyCalendar, Me.btnPartyEditPartyCalendarLinks, Me.btnOfficerCalendar, New System.Windows.Forms.ToolStripMenuItem("Calendar Grid", Nothing, Nothing, "frmCalendarGrid")})
         Me.mnuCalendar.ForeColor = System.Drawing.Color.FromArgb(CType(CType(21, Byte), Integer), CType(CType(66, Byte), Integer), CType(CType(139, Byte), Integer))
         Me.mnuCalendar.Name = "mnuCalendar"
         Me.mnuCalendar.Size = New System.Drawing.Size(131, 22)

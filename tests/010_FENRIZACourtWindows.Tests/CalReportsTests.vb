@@ -366,4 +366,14 @@ Public Class CalRepSession12Tests
         Assert.Contains(lCase.CaseNumber & "  Indigentdefendant", lText)
     End Sub
 
+    <Fact>
+    Public Sub AdminCalendarGridListsTheCalendarsEvents()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(#9/9/2031 9:00:00 AM#)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Assert.Empty(CourtFixture.MessagesOf(Sub() lMain.mnuCalendar.DropDownItems("frmCalendarGrid").PerformClick()))
+        Using lGrid As frmCalendarGrid = lMain.MdiChildren.OfType(Of frmCalendarGrid).Last
+            Assert.Contains(CType(lGrid.ugEvents.DataSource, cEvents), Function(e) e.EventID = lEvent.EventID)
+        End Using
+    End Sub
+
 End Class

@@ -5182,6 +5182,10 @@ GO
 INSERT INTO tblRight (RightName, RightDescription) VALUES ('Menu_ViewMyCourt', 'Menu_ViewMyCourt'), ('MenuCategory_ViewMyCourt', 'MenuCategory_ViewMyCourt')
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('Menu_ViewMyCourt', 'MenuCategory_ViewMyCourt')
 GO
+-- Admin > Calendar > Calendar Grid (frmCalendarGrid: the calendar's events in a grid): its menu rights.
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('Menu_frmCalendarGrid', 'Menu_frmCalendarGrid'), ('MenuCategory_frmCalendarGrid', 'MenuCategory_frmCalendarGrid')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('Menu_frmCalendarGrid', 'MenuCategory_frmCalendarGrid')
+GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'My pending documents', 'MyPendingDocuments', 'System',
     'SELECT qsh.* FROM tblQuerySaveHeader qsh INNER JOIN tblQuery q ON q.QueryID = qsh.QueryID WHERE qsh.FinalizeStatus = 2 AND qsh.ClerkPartyID = @PartyID ORDER BY qsh.CreateDate')
 GO
