@@ -222,11 +222,15 @@ Public Class FeesJudgeSession12Tests
         Dim lCase As cCase = CaseActionsTests.NewCaseWithDockets("JUDGED ENTRY")
         CaseSearchTests.OpenCase(lCase.CaseID).Activate()
         Dim lJudge As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'JUDGE1'"))
+        Dim lSteps As Integer() = Nothing
         Assert.Empty(CaseActionsTests.ToolDialog(Of frmCopyCase)(Function(m) m.btnCopyCase, Sub(d)
                                                                                                d.cboCourtType.SelectedValue = lCase.CourtTypeID
                                                                                                d.cboJudge.SelectedItem = d.cboJudge.Items.Cast(Of cPartyJudge).FirstOrDefault(Function(j) j.PartyID = lJudge)
                                                                                                d.btnOk.PerformClick()
+                                                                                               lSteps = d.lvCopy.Items.Cast(Of ListViewItem).Select(Function(i) i.ImageIndex).ToArray
                                                                                            End Sub))
+        ' Each step of the copy list is marked done as the copy goes through it.
+        Assert.Equal({2, 2, 2, 2, 2, 2}, lSteps)
         Dim lCopy As frmCaseInformation = CType(CaseSearchTests.MainForm.utMDI.ActiveTab.Form, frmCaseInformation)
         Assert.Equal(lJudge, CInt(CaseActionsTests.Scalar("SELECT JudgeID FROM tblCase WHERE CaseID = @CaseID", lCopy.CaseID)))
         Assert.Equal("Baker, Ann", lCopy.lblJudgeName.Text)
