@@ -313,3 +313,29 @@ Public Class ScanSession11Tests
     End Sub
 
 End Class
+
+' The scan batch's viewer after Delete Page.
+<Collection("Court")>
+Public Class ScanViewSession12Tests
+
+    Private Shared Function Friendly(ByVal pObject As Object, ByVal pName As String) As Object
+        Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+        Dim lProperty = pObject.GetType.GetProperty(pName, lFlags)
+        Return If(lProperty IsNot Nothing, lProperty.GetValue(pObject, Nothing), pObject.GetType.GetField(pName, lFlags).GetValue(pObject))
+    End Function
+
+    <Fact>
+    Public Sub AfterDeletePageTheViewerShowsThePageThatTookTheRow()
+        Using lScan As New frmScanBatch
+            ScanningTests.ScanNewBatch(lScan)
+            lScan.fg.Row = 2
+            Dim lView = Friendly(Friendly(lScan, "_viewer"), "IXView")
+            Dim lShown As Object = Friendly(lView, "Image")
+            Dim lClick As Action = Sub() lScan.GetType.GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lScan.utmMain, New ToolStripItemClickedEventArgs(lScan.btnDeletePage)})
+            CourtFixture.MessagesOf(lClick, DialogResult.Yes)
+            Assert.NotNull(Friendly(lView, "Image"))
+            Assert.NotSame(lShown, Friendly(lView, "Image"))
+        End Using
+    End Sub
+
+End Class
