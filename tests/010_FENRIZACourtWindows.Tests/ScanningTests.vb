@@ -314,7 +314,7 @@ Public Class ScanSession11Tests
 
 End Class
 
-' The scan batch's viewer after Delete Page.
+' The scan batch's viewer after Delete Page, and the citation template combo of citation entry.
 <Collection("Court")>
 Public Class ScanViewSession12Tests
 
@@ -335,6 +335,15 @@ Public Class ScanViewSession12Tests
             CourtFixture.MessagesOf(lClick, DialogResult.Yes)
             Assert.NotNull(Friendly(lView, "Image"))
             Assert.NotSame(lShown, Friendly(lView, "Image"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CitationEntryOffersTheCourtCitationTemplate()
+        Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+            lEntry.Show()
+            Dim lCombo = CType(Friendly(lEntry, "cboCitationType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool)
+            Assert.Contains(lCombo.ValueList.ValueListItems.Cast(Of Infragistics.Win.ValueListItem), Function(i) i.DisplayText.StartsWith("Uniform Traffic Citation--"))
         End Using
     End Sub
 

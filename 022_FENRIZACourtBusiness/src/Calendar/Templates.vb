@@ -41,6 +41,15 @@ Namespace FENRIZA.Court.Business
 
     End Class
 
+    Partial Public Class cTemplateHighlights
+        ''' <summary>The highlight by its ID: citation entry and 001 read TemplateHighlights(TemplateHighlightID), after Contains(ID).</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pTemplateHighlightID As Integer) As cTemplateHighlight
+            Get
+                Return GetByID(pTemplateHighlightID)
+            End Get
+        End Property
+    End Class
+
     Partial Public Class cDocumentTemplate
         <DBColumn("int")>
         Public Property DocketCodeId As Integer

@@ -5079,6 +5079,9 @@ GO
 -- the court's uniform traffic citation, keyed in the citation grid (ucCitationWizard's Citation tab).
 INSERT INTO tblTemplate (TemplateKey, TemplateDescription, TemplateGroup, DefaultTemplate, ControlName) VALUES ('UTC', 'Uniform Traffic Citation', 'Citation', 1, 'ucCitationGrid')
 GO
+-- Its citation type (the template combos of citation entry and of 001 list template--highlight).
+INSERT INTO tblTemplateHighlight (HighlightDescription, HighlightCode, TemplateID) SELECT 'Citation', 'CIT', TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC'
+GO
 -- 010's notification types (admin screen, DataAccess): its INSERT names no columns, so the
 -- table is made again with every column it writes, in the order of its VALUES.
 DROP TABLE tblNotificationType
