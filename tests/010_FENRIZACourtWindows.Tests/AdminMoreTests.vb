@@ -15,7 +15,7 @@ Public Class AdminMoreTests
         lForm.Show()
         Application.DoEvents()
         Dim lView = CType(lForm.bsAdmin.List, DataView)
-        lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) CStr(lView(i)(pField)) = pValue)
+        lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) Convert.ToString(lView(i)(pField)) = pValue)
         Return lForm
     End Function
 
@@ -229,7 +229,7 @@ Public Class AdminSession12Tests
         lForm.Show()
         Application.DoEvents()
         Dim lView = CType(lForm.bsAdmin.List, DataView)
-        lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) CStr(lView(i)(pField)) = pValue)
+        lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) Convert.ToString(lView(i)(pField)) = pValue)
         Return lForm
     End Function
 
