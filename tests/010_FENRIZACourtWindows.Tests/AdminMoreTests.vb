@@ -10,7 +10,7 @@ Imports Xunit
 Public Class AdminMoreTests
 
     ''' <summary>The admin screen of the Admin menu's item, on the row whose field holds the value.</summary>
-    Private Shared Function Opened(ByVal pKey As String, ByVal pField As String, ByVal pValue As String) As frmAdmin
+    Friend Shared Function Opened(ByVal pKey As String, ByVal pField As String, ByVal pValue As String) As frmAdmin
         Dim lForm As New frmAdmin(pKey)
         lForm.Show()
         Application.DoEvents()
@@ -224,21 +224,12 @@ End Class
 <Collection("Court")>
 Public Class AdminSession12Tests
 
-    Private Shared Function Opened(ByVal pKey As String, ByVal pField As String, ByVal pValue As String) As frmAdmin
-        Dim lForm As New frmAdmin(pKey)
-        lForm.Show()
-        Application.DoEvents()
-        Dim lView = CType(lForm.bsAdmin.List, DataView)
-        lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) Convert.ToString(lView(i)(pField)) = pValue)
-        Return lForm
-    End Function
-
     ''' <summary>Admin > Queries > Set Court Types links the chosen query to the court type ticked.</summary>
     <Fact>
     Public Sub AQuerysCourtTypeIsSetFromSetCourtTypes()
         Dim lLinks As String = "FROM tblCourtTypeQuery WHERE QueryID = (SELECT QueryID FROM tblQuery WHERE QueryKey = 'tblSetting')"
         Scalar("DELETE " & lLinks)
-        Using lForm = Opened("Admin_tblQuery", "QueryKey", "tblSetting")
+        Using lForm = AdminMoreTests.Opened("Admin_tblQuery", "QueryKey", "tblSetting")
             WithDialog(Of frmAdminChildLinks)(Sub(d)
                                                   d.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) CStr(r(1)) = "CT")(0) = True
                                                   d.btnOK.PerformClick()
@@ -252,7 +243,7 @@ Public Class AdminSession12Tests
     <Fact>
     Public Sub AColumnEditedInTheGridIsStoredThoughNoFieldDefaultNamesIt()
         Scalar("DELETE FROM tblSetting WHERE SettingKey = 'SweepCategory'; INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('SweepCategory', 'x', 'String')")
-        Using lForm = Opened("Admin_tblSetting", "SettingKey", "SweepCategory")
+        Using lForm = AdminMoreTests.Opened("Admin_tblSetting", "SettingKey", "SweepCategory")
             CType(lForm.bsAdmin.Current, DataRowView)("SettingCategory") = "System"
             lForm.bsAdmin.Position = If(lForm.bsAdmin.Position = 0, 1, 0)
         End Using
