@@ -377,3 +377,41 @@ Public Class CalRepSession12Tests
     End Sub
 
 End Class
+
+' Session 12: the court docket's Plea Form and the calendar grid.
+<Collection("Court")>
+Public Class PleaFormSession12Tests
+
+    <Fact>
+    Public Sub TheCourtDocketsPleaFormFilesThePleasEnteredAndShowsTheForm()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        With lCase.CaseCharges.CreateNew()
+            .ChargeCount = 1
+            .InitialStatuteID = CourtGlobal.Globals.Statutes.First.StatuteID
+        End With
+        lCase.Save()
+        Dim lDefendant As Integer = NewParty("DEF", "Pleadefendant")
+        Exec("INSERT INTO tblCaseParty (CaseID, PartyID, CasePartyType) VALUES (@p0, @p1, 'DEF')", lCase.CaseID, lDefendant)
+        Exec("UPDATE tblCase SET FirstDefendantID = @p0 WHERE CaseID = @p1", lDefendant, lCase.CaseID)
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        lDocket.fgList.Row = lDocket.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) CStr(r("CaseNumber")) = lCase.CaseNumber)
+        ' Guilty on every charge in the plea dialog; the form then shows in a report window.
+        WithDialog(Of frmEnterPlea2)(Sub(p)
+                                         p.chkGuilty.Checked = True
+                                         p.btnOk.PerformClick()
+                                     End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnPleaForm, "ToolStrip_ItemClicked"))
+        Dim lText As String
+        Using lReport As frmReport = lMain.MdiChildren.OfType(Of frmReport).Last
+            lText = String.Join(vbLf, CalReportsTests.Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines)
+        End Using
+        Assert.Contains("InCourtPlea: 1 - Guilty", lText)
+        Assert.Contains(lCase.CaseNumber & "  Pleadefendant", lText)
+        Assert.Equal("PLEA ENTERED: 1 - Guilty", Exec("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @p0", lCase.CaseID))
+    End Sub
+
+End Class

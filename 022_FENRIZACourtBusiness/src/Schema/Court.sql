@@ -4645,6 +4645,14 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'ApplicationOfCriminalIndigentStatus'
 GO
+-- The court docket's Plea Form (layout Reports/PleaForm.rpt), the court type's query of special use PLEA:
+-- the case's defendant, and the pleas entered (the case event's InCourtPlea).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Plea Form', 'PleaForm', 'Report', '', 'Screen', 1,
+    'SELECT c.CaseNumber, n.LastOrBusinessName, n.FirstName FROM tblCase c LEFT JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID AND n.PartyNameType = ''0'' WHERE c.CaseID = @CaseID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'PleaForm'
+    UNION ALL SELECT QueryID, 'InCourtPlea', 'String', '16', 'Plea', 0, 'cCaseEvent', 'InCourtPlea' FROM tblQuery WHERE QueryKey = 'PleaForm'
+GO
 CREATE TABLE tblJudgeAssignmentCounter (
     JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
@@ -4945,7 +4953,7 @@ GO
 -- The court docket's query (the list of a session's cases on its events, that the docket screen and
 -- the in-court window show); @EventIDs and @CourtTypeIDs are replaced by lists of IDs.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Court Docket', 'CourtDocket_System', 'CourtDocket',
-    'SELECT ce.CaseEventID, c.CaseID, c.CaseNumber, c.CaseStyle, ce.CaseStartDateTime, ce.EventTypeDescription, ce.CourtResult, ce.Remark FROM tblCaseEvent ce JOIN tblCase c ON c.CaseID = ce.CaseID WHERE ce.EventID IN (@EventIDs) AND c.CourtTypeID IN (@CourtTypeIDs) ORDER BY c.CaseNumber')
+    'SELECT ce.CaseEventID, c.CaseID, c.CaseNumber, c.CaseStyle, ce.CaseStartDateTime, ce.EventTypeDescription, ce.CourtResult, ce.Remark, ce.InCourtPlea AS Plea FROM tblCaseEvent ce JOIN tblCase c ON c.CaseID = ce.CaseID WHERE ce.EventID IN (@EventIDs) AND c.CourtTypeID IN (@CourtTypeIDs) ORDER BY c.CaseNumber')
 GO
 -- The in-court window's sentencing tabs are shown unless a setting turns one off.
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABCommService', 'True')
@@ -5156,6 +5164,10 @@ GO
 INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCodeGroup, CourtTypeID) VALUES
     ('MF', 'Motion filed', 'MOTION FILED', 1, '', 1)
 GO
+-- The docket that the court docket's Plea Form files (its default image courtplea), with the pleas entered.
+INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCodeGroup, DefaultImage) VALUES
+    ('PLEA', 'Plea entered', 'PLEA ENTERED: [InCourtPlea]', 1, '', 'courtplea')
+GO
 -- The admin screen (frmAdmin) of Admin > Lookups shows its category tree of lookup groups; a
 -- group chosen there lists only its lookups.
 UPDATE tblQuery SET ProgramControl = 'Filter=LookupGroup' WHERE QueryType = 'Admin' AND QueryKey = 'tblLookup'
@@ -5277,6 +5289,8 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 -- In Court's Print Forms lists the forms of the case's court type (tblCourtTypeQuery, ShowInCourt).
 INSERT INTO tblCourtTypeQuery (CourtTypeID, QueryID, ShowInCourt, DisplayOrder)
     SELECT t.CourtTypeID, q.QueryID, 1, 0 FROM tblCourtType t, tblQuery q WHERE t.CourtTypeCode = 'CT' AND q.QueryKey IN ('CaseEvents', 'NoticeToAppear')
+INSERT INTO tblCourtTypeQuery (CourtTypeID, QueryID, ShowInCourt, DisplayOrder, SpecialUseCode)
+    SELECT t.CourtTypeID, q.QueryID, 0, 0, 1 FROM tblCourtType t, tblQuery q WHERE t.CourtTypeCode = 'CT' AND q.QueryKey = 'PleaForm'
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, AccessRightName, QueryText) VALUES
     (1, 'Document Templates', 'DocumentTemplate', 'Admin', 'Admin_DocumentTemplate', 'SELECT * FROM DocumentTemplate  ORDER BY Title')
 INSERT INTO tblRight (RightName, RightDescription) VALUES ('Admin_DocumentTemplate', 'Admin_DocumentTemplate')
@@ -5438,6 +5452,11 @@ GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CourtChargeStatus', 'DISP', 'Disposed', 1),
     ('CourtFinalPlea', 'G', 'Guilty', 1), ('CourtFinalPlea', 'NG', 'Not guilty', 1), ('CourtActionTaken', 'ADJ', 'Adjudicated guilty', 1),
     ('InitialChargeStatus', 'ARR', 'Arrested', 1), ('InitialChargeStatus', 'FILED', 'Filed', 1), ('ProsecutorChargeStatus', 'FILED', 'Filed', 1), ('ProsecutorChargeStatus', 'NOLLE', 'Nolle prosequi', 1)
+GO
+-- The pleas of the court docket's plea dialog (frmEnterPlea2) by their OBTS codes: 2 guilty, 3 no
+-- contest, 5 not guilty; and the special use of the Plea Form's query (tblCourtTypeQuery).
+UPDATE tblLookup SET OBTSCode = CASE Code WHEN 'G' THEN '2' ELSE '5' END WHERE LookupGroup = 'CourtFinalPlea' AND Code IN ('G', 'NG')
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, OBTSCode) VALUES ('CourtFinalPlea', 'NC', 'No contest', 1, '3'), ('QuerySpecialUseCodes', '1', 'PLEA', 1, '')
 GO
 -- Seed rows of the bond and issued-bond screens (session 8): the bond statuses that the bond
 -- screens and cCaseBond look up by code (EnumBondStatus is cCaseBond.eBondStatus: a bond is
