@@ -23,6 +23,11 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cTransaction
 
+        ''' <summary>The receipt as a report's title names it: its receipt number.</summary>
+        Public Overrides Function ToString() As String
+            Return ReceiptNumber
+        End Function
+
         Public Property eStatus As eTransactionStatus
             Get
                 Return CType(TransactionStatus, eTransactionStatus)

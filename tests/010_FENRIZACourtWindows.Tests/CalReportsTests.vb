@@ -414,4 +414,15 @@ Public Class PleaFormSession12Tests
         Assert.Equal("PLEA ENTERED: 1 - Guilty", Exec("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @p0", lCase.CaseID))
     End Sub
 
+    <Fact>
+    Public Sub TheCalendarGridShowsEachEventsTypeByItsDescription()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(#9/10/2031 9:00:00 AM#)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Assert.Empty(CourtFixture.MessagesOf(Sub() lMain.mnuCalendar.DropDownItems("frmCalendarGrid").PerformClick()))
+        Using lGrid As frmCalendarGrid = lMain.MdiChildren.OfType(Of frmCalendarGrid).Last
+            Dim lRow = lGrid.ugEvents.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single(Function(r) CType(r.ListObject, cEvent).EventID = lEvent.EventID)
+            Assert.Equal("Hearing", lRow.Cells("EventType").Text)
+        End Using
+    End Sub
+
 End Class

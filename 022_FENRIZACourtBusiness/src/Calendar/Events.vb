@@ -110,6 +110,11 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cEventType
 
+        ''' <summary>The event type as the calendar's grids and lists show it: its description.</summary>
+        Public Overrides Function ToString() As String
+            Return EventTypeDescription
+        End Function
+
         ''' <summary>The key of the query that lists the cases of an event of this type in court.</summary>
         <Attributes.DBColumn("nvarchar")>
         Public Property CourtDocketListKey As String
