@@ -139,18 +139,16 @@ Partial Public Class frmScanBatch
         Dim PageSequence As Integer = CurrentDocument.PageSequence
         ' AndAlso binds tighter than OrElse, so the viewer is reloaded when it is empty while the
         ' docket has pages, it has pages while the docket has none, it holds a null document while
-        ' _allowShowDocumentInViewer is set, or it holds another docket's pages. Either way it then
-        ' shows the row's page afresh, also when the page number is the same (after Delete Page the
-        ' next page takes that number, after Rescan Page the page has a new image).
+        ' _allowShowDocumentInViewer is set, or it holds another docket's pages. It then shows the
+        ' row's page afresh, also when the page number is the same (after Delete Page the next page
+        ' takes that number, after Rescan Page the page has a new image).
         If (Viewer.Documents Is Nothing OrElse Viewer.Documents.Count() = 0) AndAlso CaseDocket.Documents(0) IsNot Nothing OrElse _
             (Viewer.Documents IsNot Nothing AndAlso Viewer.Documents.Count() > 0 AndAlso CaseDocket.Documents(0) Is Nothing) OrElse _
             (Viewer.Documents.Any(Function(d) d Is Nothing AndAlso _allowShowDocumentInViewer) AndAlso _allowShowDocumentInViewer) OrElse _
             Viewer.Documents IsNot CaseDocket.Documents(0) Then
             Viewer.SetDocumentsNoAction(CaseDocket.Documents(0))
-            Viewer.SetPageNumber(PageSequence)
-        Else
-            Viewer.SetPageNumber(PageSequence)
         End If
+        Viewer.SetPageNumber(PageSequence)
         If _allowShowDocumentInViewer Then
             ' CurrentDocument is re-resolved by page sequence against the docket's own page list.
             CurrentDocument = CaseDocket.Documents(0).FirstOrDefault(Function(d) d.PageSequence = PageSequence)

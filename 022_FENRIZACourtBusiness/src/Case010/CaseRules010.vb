@@ -625,13 +625,14 @@ Namespace FENRIZA.Court.Business
         ''' </summary>
         Public Function CopyCase(ByVal pCourtTypeID As Integer, ByVal pJudgeID As Integer, ByVal pCharges As List(Of Integer), ByVal pDockets As List(Of Integer), ByVal pParties As List(Of Integer),
                                  ByVal pBonds As List(Of Integer), ByVal pWarrants As List(Of Integer), ByVal pCaseTypeID As Integer, ByVal pSuppressAutoDockets As Boolean, ByVal pSequenceNumber As Integer,
-                                 ByVal pCasePartyTypeMapping As SortedList(Of String, String), ByVal pCountyBranchID As Integer, Optional ByVal pCaseOpenYear As Integer = 0) As cCase
+                                 ByVal pCasePartyTypeMapping As SortedList(Of String, String), ByVal pCountyBranchID As Integer, Optional ByVal pCaseOpenYear As Integer = 0,
+                                 Optional ByVal pProgressName As String = "Copy Case") As cCase
             Dim lNew As New cCase(_DB, TryCast(GlobalClass, cGlobal)) With {.CourtTypeID = pCourtTypeID, .JudgeID = pJudgeID, .CaseTypeID = pCaseTypeID, .CountyBranchID = pCountyBranchID,
                 .CaseSequenceNumber = pSequenceNumber, .CaseOpenYear = pCaseOpenYear, .CaseStatus = CaseStatus, .DivisionID = DivisionID, .AgencyID = AgencyID, .FirstDefendantID = FirstDefendantID, .FirstPlaintiffID = FirstPlaintiffID}
             lNew.EnableAutoDocket = Not pSuppressAutoDockets
-            CopyProgress(1)
+            CopyProgress(pProgressName, 1)
             lNew.CreateNewCase()
-            CopyProgress(2)
+            CopyProgress(pProgressName, 2)
             For Each lParty As cCaseParty In CaseParties.Where(Function(p) pParties.Contains(p.CasePartyID))
                 Dim lCopy As cCaseParty = lNew.CaseParties.CreateNew
                 lParty.CopyTo(lCopy, "CasePartyID", "CaseID", "ParentCasePartyID")
@@ -646,23 +647,20 @@ Namespace FENRIZA.Court.Business
                 lJudge.PartyID = pJudgeID
             End If
             lNew.CaseParties.Save()
-            CopyProgress(3)
+            CopyProgress(pProgressName, 3)
             CopyChargesBondsWarrantsTo(lNew, pCharges, pBonds, pWarrants)
-            CopyProgress(4)
+            CopyProgress(pProgressName, 4)
             CopyDockets(pDockets, New List(Of cCase) From {lNew})
             lNew.CreateRelatedCaseRecord(CaseID, "Copied From")
             For lStep As Integer = 5 To 7
-                CopyProgress(lStep)
+                CopyProgress(pProgressName, lStep)
             Next
             Return lNew
         End Function
 
-        ''' <summary>The name under which the copy screens follow a copy's steps (the transfer screen's while a transfer runs).</summary>
-        Private mCopyProgressName As String = "Copy Case"
-
-        ''' <summary>Tells the copy or transfer screen that step pStep of 7 (case, parties, charges, dockets, bonds, warrants, done) has begun.</summary>
-        Private Sub CopyProgress(ByVal pStep As Integer)
-            OnPercentDoneNotification(New SharedRemoting.PercentDoneNotificationEventArgs(mCopyProgressName, pStep, 7, pStep))
+        ''' <summary>Tells the copy or transfer screen (pName) that step pStep of 7 (case, parties, charges, dockets, bonds, warrants, done) has begun.</summary>
+        Private Sub CopyProgress(ByVal pName As String, ByVal pStep As Integer)
+            OnPercentDoneNotification(New SharedRemoting.PercentDoneNotificationEventArgs(pName, pStep, 7, pStep))
         End Sub
 
         ''' <summary>Copies the charges, bonds (linked to the copied charges) and warrants of these IDs to pTarget.</summary>
@@ -698,13 +696,7 @@ Namespace FENRIZA.Court.Business
                                      ByVal pSuppressAutoDockets As Boolean, ByVal pSequenceNumber As Integer, ByVal pCasePartyTypeMapping As SortedList(Of String, String), ByVal pCountyBranchID As Integer,
                                      Optional ByVal pCaseOpenYear As Integer = 0) As cCase
             Dim lParties As List(Of Integer) = CaseParties.Where(Function(p) Not p.IsDeleted).Select(Function(p) p.CasePartyID).ToList
-            mCopyProgressName = "Case Transfer"
-            Dim lNew As cCase
-            Try
-                lNew = CopyCase(pCourtTypeID, pJudgeID, pCharges, pDockets, lParties, New List(Of Integer), New List(Of Integer), pCaseTypeID, pSuppressAutoDockets, pSequenceNumber, pCasePartyTypeMapping, pCountyBranchID, pCaseOpenYear)
-            Finally
-                mCopyProgressName = "Copy Case"
-            End Try
+            Dim lNew As cCase = CopyCase(pCourtTypeID, pJudgeID, pCharges, pDockets, lParties, New List(Of Integer), New List(Of Integer), pCaseTypeID, pSuppressAutoDockets, pSequenceNumber, pCasePartyTypeMapping, pCountyBranchID, pCaseOpenYear, "Case Transfer")
             TransferredToCaseID = lNew.CaseID
             Save()
             Return lNew
