@@ -48,7 +48,25 @@ namespace C1.Win.C1FlexGrid
         public AllowResizingEnum AllowResizing { get; set; } = AllowResizingEnum.Columns;
         public AllowFreezingEnum AllowFreezing { get; set; }
         public bool AllowEditing { get; set; } = true;
-        public bool AllowAddNew { get; set; }
+        /// <summary>Shows the new row template: a blank last row, counted in Rows, that becomes a new row once the user edits it.</summary>
+        public bool AllowAddNew { get { return _allowAddNew; } set { _allowAddNew = value; StructureChanged(); } }
+        bool _allowAddNew;
+        Row _newRow;
+        internal bool IsNewRow(int row) { return _newRow != null && row >= 0 && row < Rows.Count && Rows[row] == _newRow; }
+        /// <summary>The end of the data rows: the new row template, if shown, or else Rows.Count.</summary>
+        int DataEnd { get { return Rows.Count > 0 && Rows[Rows.Count - 1] == _newRow ? Rows.Count - 1 : Rows.Count; } }
+
+        /// <summary>Keeps the new row template last while AllowAddNew is on.</summary>
+        void PlaceNewRow()
+        {
+            if (_rows == null) return;
+            int at = _newRow == null ? -1 : Rows.List.IndexOf(_newRow);
+            if (!_allowAddNew) { if (at >= 0) Rows.List.RemoveAt(at); _newRow = null; return; }
+            if (_newRow == null) _newRow = Rows.Make();
+            if (at >= 0 && at == Rows.List.Count - 1) return;
+            if (at >= 0) Rows.List.RemoveAt(at);
+            if (Rows.List.Count >= Rows.Fixed) Rows.List.Add(_newRow);
+        }
         public bool AllowDelete { get; set; }
         public bool AllowFiltering { get { return _allowFiltering; } set { _allowFiltering = value; Invalidate(); } }
         bool _allowFiltering;
@@ -355,7 +373,7 @@ namespace C1.Win.C1FlexGrid
         public virtual CellRange GetMergedRange(int row, int col, bool clip) { return GetMergedRange(row, col); }
 
         /// <summary>Adds a row holding the tab-separated values.</summary>
-        public Row AddItem(string item) { return AddItem(item, Rows.Count); }
+        public Row AddItem(string item) { return AddItem(item, DataEnd); }
         public Row AddItem(string item, int index)
         {
             return AddItem((item ?? "").Split('\t'), index, Cols.Fixed > 0 && (item ?? "").StartsWith("\t") ? 0 : 0);
@@ -363,7 +381,7 @@ namespace C1.Win.C1FlexGrid
         public Row AddItem(object[] items, int rowIndex, int colIndex)
         {
             var r = Rows.Insert(rowIndex);
-            for (int i = 0; i < items.Length && colIndex + i < Cols.Count; i++) SetData(rowIndex, colIndex + i, items[i]);
+            for (int i = 0; i < items.Length && colIndex + i < Cols.Count; i++) SetData(r.Index, colIndex + i, items[i]);
             return r;
         }
         public void RemoveItem(int index) { Rows.Remove(index); }
@@ -452,19 +470,24 @@ namespace C1.Win.C1FlexGrid
             }
         }
 
-        /// <summary>Lays the rows out again from the bound list.</summary>
-        void RefreshRows()
+        /// <summary>Lays the rows out again from the bound list. On a change of the list, cell and row styles stay where they were (less a deleted row's).</summary>
+        void RefreshRows() { RefreshRows(null); }
+        void RefreshRows(ListChangedEventArgs change)
         {
             int oldRow = _row, oldCol = _col;
             var oldRange = Selection;
             Row current = _row >= Rows.Fixed && _row < Rows.Count ? Rows[_row] : null;
             object currentItem = current == null ? null : current.DataSource;
+            var kept = change == null ? new List<Row>() : Rows.List.GetRange(Rows.Fixed, Math.Max(0, DataEnd - Rows.Fixed));
+            if (change != null && change.ListChangedType == ListChangedType.ItemDeleted && change.NewIndex >= 0 && change.NewIndex < kept.Count) kept.RemoveAt(change.NewIndex);
             Rows.List.RemoveRange(Rows.Fixed, Math.Max(0, Rows.Count - Rows.Fixed));
             if (_list != null)
                 foreach (object item in _list)
                 {
                     var r = Rows.Make();
                     r.DataSource = item;
+                    int k = Rows.List.Count - Rows.Fixed;
+                    if (k < kept.Count) { r.Extra = kept[k].Extra; r._style = kept[k]._style; }
                     Rows.List.Add(r);
                 }
             _listSel.Clear();
@@ -542,14 +565,14 @@ namespace C1.Win.C1FlexGrid
             if (_inSetData) { Invalidate(); return; }
             if (e.ListChangedType == ListChangedType.PropertyDescriptorAdded || e.ListChangedType == ListChangedType.PropertyDescriptorDeleted
                 || e.ListChangedType == ListChangedType.PropertyDescriptorChanged) BindColumns();
-            RefreshRows();
+            RefreshRows(e);
         }
 
         /// <summary>The user asked for a new row: it is added (to the bound list too), announced, and edited.</summary>
         void AddNewRow(int col)
         {
-            if (!FinishEditing()) return;
-            int index = Rows.Count;
+            if (!FinishEditing() || !AllowEditing) return;
+            int index = DataEnd;
             var bl = _list as IBindingList;
             if (bl != null && bl.AllowNew)
             {
@@ -564,11 +587,11 @@ namespace C1.Win.C1FlexGrid
                         System.Media.SystemSounds.Beep.Play();
                         return;
                     }
-                if (Rows.Count == index) RefreshRows();
+                if (DataEnd == index) RefreshRows(new ListChangedEventArgs(ListChangedType.Reset, -1));
             }
             else if (_list == null) Rows.Add();
             else return;
-            if (Rows.Count <= index) return;
+            if (DataEnd <= index) return;
             var be = new RowColEventArgs(index, col);
             BeforeAddRow?.Invoke(this, be);
             if (be.Cancel)
@@ -686,12 +709,12 @@ namespace C1.Win.C1FlexGrid
             if (bl != null && bl.SupportsSorting && c.Bound != null && col1 == col2)
             {
                 bl.ApplySort(c.Bound, desc ? ListSortDirection.Descending : ListSortDirection.Ascending);
-                RefreshRows();
+                RefreshRows(new ListChangedEventArgs(ListChangedType.Reset, -1));
             }
             else
             {
                 int first = Rows.Fixed + Rows.Frozen;
-                var rows = Rows.List.GetRange(first, Math.Max(0, Rows.Count - first));
+                var rows = Rows.List.GetRange(first, Math.Max(0, DataEnd - first));
                 var keys = new Dictionary<Row, object[]>();
                 foreach (Row r in rows)
                 {
