@@ -76,12 +76,25 @@ namespace Infragistics.Win.UltraWinGrid
             View.RowValidated += (s, e) => { var r = ViewRow(e.RowIndex); if (!_building && r != null) AfterRowUpdate?.Invoke(this, new RowEventArgs(r)); };
             View.CellBeginEdit += (s, e) =>
             {
+                _editScroll = View.HorizontalScrollingOffset;
                 // A row or cell set to anything but AllowEdit is not edited.
                 var c = CellAt(e.RowIndex, e.ColumnIndex);
                 if (c != null && (c.Row.Activation != Activation.AllowEdit || (c.Row.Cells.HasCell(c.Column, out var cell) && cell.Activation != Activation.AllowEdit))) e.Cancel = true;
             };
             View.DataError += (s, e) => { e.ThrowException = false; Error?.Invoke(this, new ErrorEventArgs(e.Exception?.Message)); };
-            View.Scroll += (s, e) => { if (e.ScrollOrientation == ScrollOrientation.VerticalScroll) BeforeRowRegionScroll?.Invoke(this, new BeforeRowRegionScrollEventArgs()); };
+            View.Scroll += (s, e) =>
+            {
+                if (e.ScrollOrientation == ScrollOrientation.VerticalScroll) BeforeRowRegionScroll?.Invoke(this, new BeforeRowRegionScrollEventArgs());
+                // Mono's view leaves an open cell editor where it was when the columns scroll: it moves with its cell
+                else if (View.EditingControl != null && e.NewValue != _editScroll)
+                {
+                    Control ed = View.EditingControl.Parent != null && View.EditingControl.Parent != View ? View.EditingControl.Parent : View.EditingControl;
+                    ed.Left -= e.NewValue - _editScroll;
+                    _editScroll = e.NewValue;
+                    // an editor whose cell has scrolled under the row headers is not shown
+                    ed.Visible = ed.Left >= (View.RowHeadersVisible ? View.RowHeadersWidth : 0);
+                }
+            };
             View.Sorted += (s, e) => AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0]));
             // The view fills the grid, so its mouse and key events are the grid's own.
             View.MouseDown += (s, e) => OnMouseDown(e);
@@ -141,6 +154,7 @@ namespace Infragistics.Win.UltraWinGrid
         public event RowEventHandler AfterRowUpdate;
         public event CancelableRowEventHandler BeforeRowExpanded;
         public event BeforeRowRegionScrollEventHandler BeforeRowRegionScroll;
+        int _editScroll;
         public event ColScrollRegionEventHandler AfterColRegionSize;
         public event AfterColPosChangedEventHandler AfterColPosChanged;
         public event BandEventHandler AfterSortChange;
