@@ -155,6 +155,13 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseFees
 
+        ''' <summary>The fee of that ID (CaseFeeID), as the screens read it; Nothing if there is none.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pCaseFeeID As Integer) As cCaseFee
+            Get
+                Return Me.FirstOrDefault(Function(f) f.CaseFeeID = pCaseFeeID)
+            End Get
+        End Property
+
         ''' <summary>What is outstanding on the assessed fees.</summary>
         Public Function GetTotalAssessedAmountOutstanding() As Decimal
             Return Me.Where(Function(f) f.Assessed).Sum(Function(f) f.AmountOutstanding)

@@ -386,3 +386,56 @@ Public Class PlanReceiptSession12Tests
         Assert.Equal({100D, 50D}, lFees())
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class CashierSession13Tests
+
+    ''' <summary>A fee's Interest > Add Interest Source offers the seeded sources; Judgment Interest takes the day's statutory rate and is listed in the interest grid's columns.</summary>
+    <Fact>
+    Public Sub AnInterestSourceChosenIsAddedToTheFeeAtTheStatutoryRate()
+        Dim lFee As cCaseFee = CashierTests.CaseOwing().CaseFees.Items(0)
+        Using lManage As New frmManageInterest(lFee)
+            lManage.Show()
+            Dim lInterest As ucCaseFeeInterest = lManage.InterestControl
+            CashierTests.Through(Sub() CashierTests.Click(lInterest.btnAdd), Sub(f)
+                                                                                 Dim lAdd As frmAddInterest = CType(f, frmAddInterest)
+                                                                                 If lAdd.Tag IsNot Nothing Then lAdd.DialogResult = DialogResult.Cancel : Return
+                                                                                 lAdd.Tag = True
+                                                                                 lAdd.cboInterestType.SelectedIndex = lAdd.cboInterestType.FindStringExact("Judgment Interest")
+                                                                                 lAdd.BeginInvoke(New Action(AddressOf lAdd.btnOK.PerformClick))
+                                                                             End Sub)
+            Assert.Equal(0.05D, lFee.CaseFeeInterests.Single.PercentageRate)
+            Assert.Equal("Judgment Interest", lInterest.fgCFI(lInterest.fgCFI.Rows.Fixed, "InterestTypeID"))
+        End Using
+    End Sub
+
+    ''' <summary>Add Judgment on a seeded case: its fine is ticked in the Select column and taken (its disbursement has its GL).</summary>
+    <Fact>
+    Public Sub ALienOnTheSeededCasesFineIsTakenOnceTheFeeIsTicked()
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CInt(CourtGlobal.Database.ExecuteScalar("SELECT CaseID FROM tblCase WHERE CaseNumber = '2026-CT-900002'")))
+        Using lAdd As New frmAddLien(lCase, CourtGlobal.Globals)
+            lAdd.Show()
+            lAdd.fg(lAdd.fg.Rows.Fixed, "Select") = True
+            Assert.Empty(CashierTests.Through(AddressOf lAdd.btnOK.PerformClick))
+            Assert.Equal(DialogResult.OK, lAdd.DialogResult)
+        End Using
+    End Sub
+
+    ''' <summary>Fees > Manage Liens > Add Judgment: the new lien lists its fee, found by its CaseFeeID.</summary>
+    <Fact>
+    Public Sub ALienAddedListsItsFee()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Using lLiens As New frmLienJudgement(lCase)
+            lLiens.Show()
+            Assert.Empty(CashierTests.Through(Sub() CashierTests.Click(lLiens.CaseLienControl.btnAdd), Sub(f)
+                                                                                                        Dim lAdd As frmAddLien = CType(f, frmAddLien)
+                                                                                                        If lAdd.Tag IsNot Nothing Then lAdd.DialogResult = DialogResult.Cancel : Return
+                                                                                                        lAdd.Tag = True
+                                                                                                        lAdd.chkSelectAll.Checked = True
+                                                                                                        lAdd.BeginInvoke(New Action(AddressOf lAdd.btnOK.PerformClick))
+                                                                                                    End Sub))
+            Dim lGrid = lLiens.CaseLienControl.fgFee
+            Assert.Contains(lCase.CaseFees.Items(0).ToString, Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed).Select(Function(r) CStr(lGrid(r, 1))))
+        End Using
+    End Sub
+End Class

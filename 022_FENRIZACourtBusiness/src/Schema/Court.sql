@@ -2527,6 +2527,11 @@ CREATE TABLE tblInterestType (
     AllowChoosePercentageRate BIT NULL
 )
 GO
+-- The interest sources that a fee's Interest (frmAddInterest) offers: simple interest at the
+-- statutory rate of the day (tblInterestRate), or at a rate typed for the fee.
+INSERT INTO tblInterestType (Description, SynchronizeWithJudgmentDate, Lien, InterestType, PercentageRate, PercentageRateType, AllowChoosePercentageRate) VALUES
+    ('Judgment Interest', 0, 0, 1, 0, 0, 0), ('Contract Interest', 0, 0, 1, 0, 2, 1)
+GO
 CREATE TABLE tblItemCheckout (
     ItemCheckoutID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StorageItemID INT NULL,
@@ -4884,6 +4889,8 @@ CREATE TABLE tblInterestRate (
     InterestRate DECIMAL(18,6) NULL
 )
 GO
+INSERT INTO tblInterestRate (BeginDate, InterestRate) VALUES ('2020-01-01', 0.05)
+GO
 CREATE TABLE tblMasterFund (
     MasterFundID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description NVARCHAR(255) NULL
@@ -5629,6 +5636,10 @@ INSERT INTO tblMasterGL (GLCode, GLDescription, MasterGLDescription, MasterAccou
 GO
 UPDATE tblFeeDisbursement SET MasterGLID = (SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100')
     WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode IN ('FINE', 'COST'))
+GO
+-- The seeded cases' fine disbursements take their fee disbursement's GL, as a fee added on a case does.
+UPDATE tblCaseFeeDisbursement SET MasterGLID = (SELECT fd.MasterGLID FROM tblFeeDisbursement fd WHERE fd.FeeDisbursementID = tblCaseFeeDisbursement.FeeDisbursementID)
+    WHERE MasterGLID IS NULL
 GO
 -- Bond Management's Post All tells ready bonds from bonds not ready by their status's step; the
 -- seeded cases' bonds are cash bonds, posted (and the second forfeited), with that status.
