@@ -438,4 +438,16 @@ Public Class CashierSession13Tests
             Assert.Contains(lCase.CaseFees.Items(0).ToString, Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed).Select(Function(r) CStr(lGrid(r, 1))))
         End Using
     End Sub
+    ''' <summary>Import Payment File offers the seeded agency file type; an agency's file is read into each case's amount.</summary>
+    <Fact>
+    Public Sub AnAgencysPaymentFileIsReadIntoItsCasesAmounts()
+        Dim lCases As cCase() = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
+        Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, "cashier_agency_payments.csv")
+        IO.File.WriteAllText(lPath, "CaseNumber,Amount" & vbCrLf & lCases(0).CaseNumber & ",100.00" & vbCrLf & lCases(1).CaseNumber & ",50.00" & vbCrLf)
+        Using lSelect As New frmSelectImportFile("Imports.Payments")
+            Dim lFile As New cImportPaymentFile(lSelect.lookup) With {.FilePath = lPath}
+            Assert.Equal("", lFile.ValidateFile(Nothing).ToString)
+            Assert.Equal({100D, 50D}, lFile.ImportPaymentRecords.Select(Function(r) r.TotalPaymentAmount).ToArray)
+        End Using
+    End Sub
 End Class

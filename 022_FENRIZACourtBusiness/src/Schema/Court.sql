@@ -5174,6 +5174,10 @@ INSERT INTO tblCourtTypeProcessActionType (CourtTypeID, ProcessActionTypeID) SEL
 GO
 -- The statuses that the warrant screen's Status box lists (lookup group ExecuteStatus).
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('ExecuteStatus', 'ISSUED', 'Issued', 1, 1), ('ExecuteStatus', 'SERVED', 'Served', 1, 2), ('ExecuteStatus', 'RECALLED', 'Recalled', 1, 3)
+-- The cashier's Import Payment File types (lookup group Imports.Payments): an agency's comma-separated
+-- file of case numbers and amounts, paid by the seeded agency County Sheriff.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder)
+    SELECT 'Imports.Payments', 'AGENCYCSV', 'FileTypeName=Agency payments|Delimeter=,|SkipFirstLine=True|PartyID=' + CAST(PartyID AS NVARCHAR(10)) + '|CaseNumber|Amount', 1, 1 FROM tblParty WHERE PartyCode = 'AGENCY1'
 GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOrder, FieldVisible) VALUES
     ('tblCaseProcessAction', 'ProcessActionTypeID', 'Type', 1, 1),
