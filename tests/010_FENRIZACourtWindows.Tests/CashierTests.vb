@@ -450,4 +450,28 @@ Public Class CashierSession13Tests
             Assert.Equal({100D, 50D}, lFile.ImportPaymentRecords.Select(Function(r) r.TotalPaymentAmount).ToArray)
         End Using
     End Sub
+    ''' <summary>Bond Management's disbursement grid: a right click on a printed check of the bond (its number is the reference) offers Attach Image to Bond Check.</summary>
+    <Fact>
+    Public Sub APrintedBondCheckOffersToAttachAnImage()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        Dim lBond As New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = lCase.CaseNumber, .BondAmount = 200, .DepositorName = "Jane Roe",
+            .BondTypeID = CourtGlobal.Globals.BondTypes.Single(Function(t) t.BondTypeCode = "CASH").BondTypeID}
+        lCase.CaseBonds.Add(lBond)
+        lCase.Save()
+        lBond.Post(Nothing, Date.Today)
+        lBond.Release(Date.Today, {New cCheckRecipient(lCase.CaseNumber, 200D)}, False, Nothing, Nothing)
+        CourtGlobal.Database.ExecuteNonQuery("UPDATE tblCheck SET CheckNumber = 1001 WHERE CheckName = '" & lCase.CaseNumber & "'")
+        Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using lHost As New Form, lScreen As New ucCaseBond(lBond)
+            lHost.Controls.Add(lScreen)
+            lHost.Show()
+            GetType(ucCaseBond).GetMethod("LoadChecks", lFlags).Invoke(lScreen, {True})
+            lScreen.fgTransactions.Row = lScreen.fgTransactions.Rows.Count - 1
+            GetType(ucCaseBond).GetMethod("fgTransactions_MouseClick", lFlags).Invoke(lScreen, {lScreen.fgTransactions, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+            Dim lMenu = CType(GetType(ucCaseBond).GetProperty("_cmsBondCheck", lFlags).GetValue(lScreen), ContextMenuStrip)
+            Assert.Equal("Attach Image to Bond Check", lMenu.Items(0).Text)
+            lMenu.Close()
+        End Using
+        CourtGlobal.Database.ExecuteNonQuery("DELETE FROM tblCheck WHERE CheckName = '" & lCase.CaseNumber & "'")
+    End Sub
 End Class
