@@ -386,3 +386,92 @@ Public Class PlanReceiptSession12Tests
         Assert.Equal({100D, 50D}, lFees())
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class CashierSession13Tests
+
+    ''' <summary>A fee's Interest > Add Interest Source offers the seeded sources; Judgment Interest takes the day's statutory rate and is listed in the interest grid's columns.</summary>
+    <Fact>
+    Public Sub AnInterestSourceChosenIsAddedToTheFeeAtTheStatutoryRate()
+        Dim lFee As cCaseFee = CashierTests.CaseOwing().CaseFees.Items(0)
+        Using lManage As New frmManageInterest(lFee)
+            lManage.Show()
+            Dim lInterest As ucCaseFeeInterest = lManage.InterestControl
+            CashierTests.Through(Sub() CashierTests.Click(lInterest.btnAdd), Sub(f)
+                                                                                 Dim lAdd As frmAddInterest = CType(f, frmAddInterest)
+                                                                                 If lAdd.Tag IsNot Nothing Then lAdd.DialogResult = DialogResult.Cancel : Return
+                                                                                 lAdd.Tag = True
+                                                                                 lAdd.cboInterestType.SelectedIndex = lAdd.cboInterestType.FindStringExact("Judgment Interest")
+                                                                                 lAdd.BeginInvoke(New Action(AddressOf lAdd.btnOK.PerformClick))
+                                                                             End Sub)
+            Assert.Equal(0.05D, lFee.CaseFeeInterests.Single.PercentageRate)
+            Assert.Equal("Judgment Interest", lInterest.fgCFI(lInterest.fgCFI.Rows.Fixed, "InterestTypeID"))
+        End Using
+    End Sub
+
+    ''' <summary>Add Judgment on a seeded case: its fine is ticked in the Select column and taken (its disbursement has its GL).</summary>
+    <Fact>
+    Public Sub ALienOnTheSeededCasesFineIsTakenOnceTheFeeIsTicked()
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CInt(CourtGlobal.Database.ExecuteScalar("SELECT CaseID FROM tblCase WHERE CaseNumber = '2026-CT-900002'")))
+        Using lAdd As New frmAddLien(lCase, CourtGlobal.Globals)
+            lAdd.Show()
+            lAdd.fg(lAdd.fg.Rows.Fixed, "Select") = True
+            Assert.Empty(CashierTests.Through(AddressOf lAdd.btnOK.PerformClick))
+            Assert.Equal(DialogResult.OK, lAdd.DialogResult)
+        End Using
+    End Sub
+
+    ''' <summary>Fees > Manage Liens > Add Judgment: the new lien lists its fee, found by its CaseFeeID.</summary>
+    <Fact>
+    Public Sub ALienAddedListsItsFee()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Using lLiens As New frmLienJudgement(lCase)
+            lLiens.Show()
+            Assert.Empty(CashierTests.Through(Sub() CashierTests.Click(lLiens.CaseLienControl.btnAdd), Sub(f)
+                                                                                                        Dim lAdd As frmAddLien = CType(f, frmAddLien)
+                                                                                                        If lAdd.Tag IsNot Nothing Then lAdd.DialogResult = DialogResult.Cancel : Return
+                                                                                                        lAdd.Tag = True
+                                                                                                        lAdd.chkSelectAll.Checked = True
+                                                                                                        lAdd.BeginInvoke(New Action(AddressOf lAdd.btnOK.PerformClick))
+                                                                                                    End Sub))
+            Dim lGrid = lLiens.CaseLienControl.fgFee
+            Assert.Contains(lCase.CaseFees.Items(0).ToString, Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed).Select(Function(r) CStr(lGrid(r, 1))))
+        End Using
+    End Sub
+    ''' <summary>Import Payment File offers the seeded agency file type; an agency's file is read into each case's amount.</summary>
+    <Fact>
+    Public Sub AnAgencysPaymentFileIsReadIntoItsCasesAmounts()
+        Dim lCases As cCase() = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
+        Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, "cashier_agency_payments.csv")
+        IO.File.WriteAllText(lPath, "CaseNumber,Amount" & vbCrLf & lCases(0).CaseNumber & ",100.00" & vbCrLf & lCases(1).CaseNumber & ",50.00" & vbCrLf)
+        Using lSelect As New frmSelectImportFile("Imports.Payments")
+            Dim lFile As New cImportPaymentFile(lSelect.lookup) With {.FilePath = lPath}
+            Assert.Equal("", lFile.ValidateFile(Nothing).ToString)
+            Assert.Equal({100D, 50D}, lFile.ImportPaymentRecords.Select(Function(r) r.TotalPaymentAmount).ToArray)
+        End Using
+    End Sub
+    ''' <summary>Bond Management's disbursement grid: a right click on a printed check of the bond (its number is the reference) offers Attach Image to Bond Check.</summary>
+    <Fact>
+    Public Sub APrintedBondCheckOffersToAttachAnImage()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        Dim lBond As New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = lCase.CaseNumber, .BondAmount = 200, .DepositorName = "Jane Roe",
+            .BondTypeID = CourtGlobal.Globals.BondTypes.Single(Function(t) t.BondTypeCode = "CASH").BondTypeID}
+        lCase.CaseBonds.Add(lBond)
+        lCase.Save()
+        lBond.Post(Nothing, Date.Today)
+        lBond.Release(Date.Today, {New cCheckRecipient(lCase.CaseNumber, 200D)}, False, Nothing, Nothing)
+        CourtGlobal.Database.ExecuteNonQuery("UPDATE tblCheck SET CheckNumber = 1001 WHERE CheckName = '" & lCase.CaseNumber & "'")
+        Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using lHost As New Form, lScreen As New ucCaseBond(lBond)
+            lHost.Controls.Add(lScreen)
+            lHost.Show()
+            GetType(ucCaseBond).GetMethod("LoadChecks", lFlags).Invoke(lScreen, {True})
+            lScreen.fgTransactions.Row = lScreen.fgTransactions.Rows.Count - 1
+            GetType(ucCaseBond).GetMethod("fgTransactions_MouseClick", lFlags).Invoke(lScreen, {lScreen.fgTransactions, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+            Dim lMenu = CType(GetType(ucCaseBond).GetProperty("_cmsBondCheck", lFlags).GetValue(lScreen), ContextMenuStrip)
+            Assert.Equal("Attach Image to Bond Check", lMenu.Items(0).Text)
+            lMenu.Close()
+        End Using
+        CourtGlobal.Database.ExecuteNonQuery("DELETE FROM tblCheck WHERE CheckName = '" & lCase.CaseNumber & "'")
+    End Sub
+End Class
