@@ -299,13 +299,11 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cFeeGroups
-        ''' <summary>The fee groups that hold fees of the court type.</summary>
+        ''' <summary>The fee groups that hold fees of the court type (tblFeeGroupFee).</summary>
         Public Function GetByCourtType(ByVal pCourtType As cCourtType) As cFeeGroups
-            Dim lGlobals As cGlobal = TryCast(FENRIZABaseClassItem.GlobalClass, cGlobal)
             Dim lResult As New cFeeGroups With {._DB = _DB}
-            If pCourtType Is Nothing OrElse lGlobals Is Nothing Then Return lResult
-            Dim lParams As System.Data.Common.DbParameter() = lGlobals.Fees.Where(Function(f) f.CourtTypeID = pCourtType.ID).Select(Function(f) f.FeeGroupID).Distinct.Select(Function(id, i) _DB.Param("@ID" & i, id)).ToArray
-            If lParams.Length > 0 Then lResult.LoadBySQL("SELECT * FROM tblFeeGroup WHERE FeeGroupID IN (" & String.Join(", ", lParams.Select(Function(p) p.ParameterName)) & ")", lParams)
+            If pCourtType Is Nothing Then Return lResult
+            lResult.LoadBySQL("SELECT * FROM tblFeeGroup WHERE FeeGroupID IN (SELECT gf.FeeGroupID FROM tblFeeGroupFee gf JOIN tblFee f ON f.FeeID = gf.FeeID WHERE f.CourtTypeID = @CourtTypeID)", _DB.Param("@CourtTypeID", pCourtType.ID))
             Return lResult
         End Function
     End Class

@@ -251,3 +251,35 @@ Public Class AdminSession12Tests
         Scalar("DELETE FROM tblSetting WHERE SettingKey = 'SweepCategory'")
     End Sub
 End Class
+
+' Session 13's admin sweep: the fee groups' admin screen and the admin screen's child rows.
+<Collection("Court")>
+Public Class AdminSession13Tests
+
+    ''' <summary>An admin query on tblFeeGroup (as Admin > Queries makes it) lists a group's fees as its child rows; a fee added there is one of the group's fees.</summary>
+    <Fact>
+    Public Sub AFeeAddedToAFeeGroupOnItsAdminScreenIsOneOfTheGroupsFees()
+        Scalar("DELETE FROM tblQuery WHERE QueryKey = 'tblFeeGroup'; INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Fee Groups', 'tblFeeGroup', 'Admin', 'SELECT * FROM tblFeeGroup  ORDER BY DisplayOrder')")
+        CourtGlobal.Globals.ClearGlobals("tblQuery")
+        Using lForm = AdminMoreTests.Opened("Admin_tblFeeGroup", "FeeGroupDescription", "Court Cost")
+            Assert.Equal(1, lForm.bsChildren.Count)
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              SetField(d, "FeeID", Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'FINE'"))
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() lForm.btnAddChild.PerformClick())
+            Assert.Equal(2, lForm.bsChildren.Count)
+        End Using
+        Dim lGroup As cFeeGroup = CourtGlobal.Globals.FeeGroups.GetByCourtType(CourtGlobal.Globals.CourtTypes(1)).First(Function(g) g.FeeGroupDescription = "Court Cost")
+        Assert.Equal({"COST", "FINE"}, lGroup.Fees.Select(Function(f) f.FeeCode))
+        Scalar("DELETE FROM tblFeeGroupFee WHERE FeeGroupFeeID > 2; DELETE FROM tblQuery WHERE QueryKey = 'tblFeeGroup'")
+        CourtGlobal.Globals.ClearGlobals("tblQuery")
+    End Sub
+
+    ''' <summary>Deleting a fee's disbursement asks about that disbursement, not about the fee.</summary>
+    <Fact>
+    Public Sub DeletingAChildRowNamesTheChildTable()
+        Using lForm = AdminMoreTests.Opened("Admin_tblFee_3", "FeeCode", "FINE")
+            Assert.Equal({"Delete Row: Delete the selected FeeDisbursement row?"}, CourtFixture.MessagesOf(Sub() lForm.btnDeleteChild.PerformClick(), DialogResult.No))
+        End Using
+    End Sub
+End Class

@@ -749,10 +749,6 @@ Namespace FENRIZA.Court.Business
         Public Function GetByCourtTypeID(ByVal pValue As Integer) As cFee
             Return Me.FirstOrDefault(Function(i) i.CourtTypeID = pValue)
         End Function
-
-        Public Function GetByFeeGroupID(ByVal pValue As Integer) As cFee
-            Return Me.FirstOrDefault(Function(i) i.FeeGroupID = pValue)
-        End Function
     End Class
 
     Partial Public Class cIcpPresentations

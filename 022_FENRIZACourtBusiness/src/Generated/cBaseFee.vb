@@ -153,16 +153,6 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
-        <DBColumn("int")>
-        Public Overridable Property FeeGroupID As Integer
-            Get
-                Return CIntFromObj(GetValue("FeeGroupID"))
-            End Get
-            Set(ByVal value As Integer)
-                SetValue("FeeGroupID", value)
-            End Set
-        End Property
-
     End Class
 
     Partial Public Class cFee

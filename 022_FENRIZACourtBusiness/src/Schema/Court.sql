@@ -2395,7 +2395,6 @@ CREATE TABLE tblFee (
     CaseMasterFinancialID INT NULL,
     CourtTypeID INT NULL,
     CourtTypePresentationID INT NULL,
-    FeeGroupID INT NULL,
     ICPEnabled BIT NULL,
     FeePaymentPriority INT NULL,
     AddBasedOnEffectiveDates BIT NULL,
@@ -2423,6 +2422,12 @@ CREATE TABLE tblFeeGroup (
     DefaultBaseFineAmount DECIMAL(18,2) NULL,
     FeeGroupDescription NVARCHAR(255) NULL,
     DisplayOrder INT NULL
+)
+GO
+CREATE TABLE tblFeeGroupFee (
+    FeeGroupFeeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FeeGroupID INT NULL,
+    FeeID INT NULL
 )
 GO
 CREATE TABLE tblFeeStatuteChangeSchedule (
@@ -4696,11 +4701,16 @@ INSERT INTO tblFee (CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, F
     SELECT 1, 'COST', 'Court Cost', 'Court Cost', 50, 1 WHERE NOT EXISTS (SELECT 1 FROM tblFee WHERE FeeCode = 'COST')
 GO
 -- The fee groups that the Fees tab's Add Fee Group offers (a court type's groups are those of its
--- fees, tblFee.FeeGroupID): one for the fine, one for the court cost.
+-- fees, tblFeeGroupFee, the fee group's child table in frmAdmin): one for the fine, one for the court cost.
 INSERT INTO tblFeeGroup (FeeGroupDescription, DefaultBaseFineAmount, DisplayOrder) VALUES ('Fine', 0, 1), ('Court Cost', 0, 2)
 GO
-UPDATE tblFee SET FeeGroupID = (SELECT MIN(FeeGroupID) FROM tblFeeGroup WHERE FeeGroupDescription = 'Fine') WHERE FeeCode = 'FINE'
-UPDATE tblFee SET FeeGroupID = (SELECT MIN(FeeGroupID) FROM tblFeeGroup WHERE FeeGroupDescription = 'Court Cost') WHERE FeeCode = 'COST'
+INSERT INTO tblFeeGroupFee (FeeGroupID, FeeID) SELECT g.FeeGroupID, f.FeeID FROM tblFeeGroup g, tblFee f WHERE g.FeeGroupDescription = 'Fine' AND f.FeeCode = 'FINE'
+INSERT INTO tblFeeGroupFee (FeeGroupID, FeeID) SELECT g.FeeGroupID, f.FeeID FROM tblFeeGroup g, tblFee f WHERE g.FeeGroupDescription = 'Court Cost' AND f.FeeCode = 'COST'
+GO
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder, FieldVisible, IsRequired, ComboListValue) VALUES
+    ('tblFeeGroupFee', 'FeeGroupFeeID', 'int', 1, 1, 0, NULL),
+    ('tblFeeGroupFee', 'FeeGroupID', 'int', 2, 1, 0, NULL),
+    ('tblFeeGroupFee', 'FeeID', 'int', 3, 1, 1, '-tblFee|FeeID|FeeCode|')
 GO
 -- Each fee's money goes to one disbursement (a case fee is paid through its disbursements).
 INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode)
