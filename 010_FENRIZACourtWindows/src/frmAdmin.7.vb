@@ -62,7 +62,8 @@ Partial Public Class frmAdmin
         Dim sIDField As String = If(isChild, GetChildTableIDFieldName(), GetParentTableIDFieldName())
         Dim iID As Integer = If(isChild, GetCurrentChildID(), GetCurrentID())
         If iID <= 0 Then Exit Sub
-        If Not pbForce AndAlso MessageBox.Show("Delete the selected " & _ActiveQuery.Description & " row?", "Delete Row", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
+        ' A child row is named by its own table (tblFeeDisbursement gives FeeDisbursement), not by the admin query.
+        If Not pbForce AndAlso MessageBox.Show("Delete the selected " & If(isChild, sTable.Substring(3), _ActiveQuery.Description) & " row?", "Delete Row", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
 
         Dim cmd As Common.DbCommand = Database.GetCommand("DELETE FROM " & sTable & " WHERE " & sIDField & "=@id")
         cmd.Parameters.Add(Database.Param("@id", iID))
