@@ -57,3 +57,22 @@ Public Class WordReportsTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class ReportsSession13Tests
+
+    ''' <summary>A case that a docket's print shows in the report queue stays on file once the queue is closed and the case is saved again (the queue takes its cases out of its list).</summary>
+    <Fact>
+    Public Sub ACaseShownInTheReportQueueStaysOnFileAfterTheQueueCloses()
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CaseSearchTests.NewCase().CaseID)
+        Dim lCases As New cCases(CourtGlobal.Database, CourtGlobal.Globals)
+        lCases.Add(lCase)
+        Using lQueue As New frmReport(New cQuerySaveHeader() {}, lCases)
+            lQueue.Show()
+            lQueue.Close()
+        End Using
+        lCase.Save()
+        Assert.Equal(1, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblCase WHERE CaseID = " & lCase.CaseID)))
+    End Sub
+
+End Class

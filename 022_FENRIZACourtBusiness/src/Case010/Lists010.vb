@@ -77,6 +77,15 @@ Namespace FENRIZA.Court.Business
             _IsDisposed = True
         End Sub
 
+        ''' <summary>
+        ''' Takes the case out of the list and leaves the case as it is: a list of cases holds the
+        ''' shared open cases (the report queue, the cashier, appeals), which stay on file.
+        ''' </summary>
+        Public Overrides Sub Remove(ByVal pItem As cCase)
+            MyBase.Remove(pItem)
+            If pItem IsNot Nothing AndAlso _Removed.Remove(pItem) Then pItem.IsDeleted = False
+        End Sub
+
         Private Shared Function LoadCases(ByVal pSQL As String, ByVal pID As Integer) As List(Of cCase)
             Dim lCases As New cCases(DB(), CourtDataLayer.GlobalsShared)
             lCases.LoadBySQL(pSQL, DB().Param("@ID", pID))
