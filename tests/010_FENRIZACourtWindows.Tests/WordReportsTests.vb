@@ -75,4 +75,33 @@ Public Class ReportsSession13Tests
         Assert.Equal(1, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblCase WHERE CaseID = " & lCase.CaseID)))
     End Sub
 
+    ''' <summary>A case's report printed again, as a docket's Print menu prints it, takes up the report saved the first time.</summary>
+    <Fact>
+    Public Sub ACaseReportPrintedAgainTakesUpItsSavedReport()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CaseEvents", "Report")
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(CaseSearchTests.NewCase().CaseID)
+        Dim lErrors As New List(Of String)
+        Dim lHeaders As New List(Of cQuerySaveHeader)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                        lErrors.Add(f.Text)
+                                        f.Close()
+                                    Next
+                                End Sub
+        lTimer.Start()
+        CourtGlobal.Globals.InCourtPrinting = True
+        Try
+            For i As Integer = 1 To 2
+                lHeaders.Add(Printing.Print(lQuery, Nothing, lCase, Nothing, Nothing, "", 1, False, True, False, Nothing))
+            Next
+        Finally
+            CourtGlobal.Globals.InCourtPrinting = False
+            lTimer.Dispose()
+        End Try
+        Assert.Empty(lErrors)
+        Assert.Equal(lHeaders(0).QuerySaveHeaderID, lHeaders(1).QuerySaveHeaderID)
+    End Sub
+
 End Class

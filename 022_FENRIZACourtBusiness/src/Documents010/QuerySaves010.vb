@@ -77,6 +77,13 @@ Namespace FENRIZA.Court.Business
     End Class
 
     Partial Public Class cQuerySaveHeaders
+        ''' <summary>The saved report of that ID (QuerySaveHeaderID), as the report code takes up a case's; Nothing if there is none.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pQuerySaveHeaderID As Integer) As cQuerySaveHeader
+            Get
+                Return Me.FirstOrDefault(Function(i) i.QuerySaveHeaderID = pQuerySaveHeaderID)
+            End Get
+        End Property
+
         ''' <summary>Loads the saved reports of the query for the case's hearing of that event.</summary>
         Public Sub LoadByQueryIDCaseIDEventID(ByVal pQueryID As Integer, ByVal pCaseID As Integer, ByVal pEventID As Integer)
             Dim lDB As FENRIZADataBase = DB(_DB)
