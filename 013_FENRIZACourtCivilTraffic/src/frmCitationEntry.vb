@@ -789,6 +789,8 @@ Public Class frmCitationEntry
                 ' A searched citation is worked in queue mode, so the batch grid is collapsed.
                 If Not _wizard.Enabled Then _wizard.Enabled = True
                 Me.Mode = eCitationMode.Queue
+                ' Queue mode has no batch: the open one is checked in and its list cleared.
+                Me.CurrentBatch = Nothing
                 _wizard.OpenCitation(criteria.Citation)
             End If
 

@@ -81,6 +81,8 @@ Namespace FENRIZA.Court.Business
             Dim lCitation As New cCitation(lDB, TryCast(FENRIZABaseClassItem.GlobalClass, cGlobal))
             Dim lTable As DataTable = Table(lDB, pSQL, pNamesAndValues)
             If lTable.Rows.Count > 0 Then lCitation.LoadFromRow(lTable.Rows(0))
+            ' Read alone, the citation still tells the count of its batch (the queue's "1 of 3").
+            If lCitation.BatchID > 0 Then lCitation.BatchTotalCount = CInt(Scalar(lDB, "SELECT COUNT(*) FROM tblCitation WHERE BatchID = @BatchID", "@BatchID", lCitation.BatchID))
             Return lCitation
         End Function
 

@@ -265,7 +265,7 @@ Public Class ScanSession11Tests
     End Function
 
     ''' <summary>An uploaded batch of two citations numbered pNumber1 and pNumber2 with check digit 7, each with a page, on the court's citation template; its BatchID.</summary>
-    Private Shared Function UploadedBatch(ByVal pNumber As String) As Integer
+    Friend Shared Function UploadedBatch(ByVal pNumber As String) As Integer
         Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblBatch (Agency, CreateDate, Sequence, ScanCompleteDate) VALUES ('UPLOADED', GETDATE(), 1, GETDATE()); " &
             "INSERT INTO tblDocument (SourceTableName, DocumentExtension) VALUES ('tblCitation', 'tif'); " &
             "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, DocumentID, TemplateID) SELECT MAX(BatchID), @Number + '1', '7', (SELECT MAX(DocumentID) FROM tblDocument), (SELECT TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC') FROM tblBatch; " &
@@ -398,6 +398,58 @@ Public Class ScanViewSession12Tests
             lEntry.Show()
             Dim lCombo = CType(Friendly(lEntry, "cboCitationType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool)
             Assert.Contains(lCombo.ValueList.ValueListItems.Cast(Of Infragistics.Win.ValueListItem), Function(i) i.DisplayText.StartsWith("Uniform Traffic Citation--"))
+        End Using
+    End Sub
+
+End Class
+
+' Session 13: Open Citation in citation entry (Case > New From Batch > Citation Entry).
+<Collection("Court")>
+Public Class CitationsSession13Tests
+
+    Private Shared Function Friendly(ByVal pObject As Object, ByVal pName As String) As Object
+        Return pObject.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pObject, Nothing)
+    End Function
+
+    ''' <summary>Open Citation clicked on pEntry and pNumber found in its search; the toolbar's queue caption.</summary>
+    Private Shared Function OpenCitation(ByVal pEntry As FENRIZA.Court.CivilTraffic.frmCitationEntry, ByVal pNumber As String) As String
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lSearch = Application.OpenForms.OfType(Of FENRIZA.Court.CivilTraffic.frmCitationSearch).FirstOrDefault(Function(f) f.Visible)
+                                    If lSearch IsNot Nothing Then
+                                        lTimer.Stop()
+                                        CType(Friendly(lSearch, "txtCitationNumber"), TextBox).Text = pNumber
+                                        CType(Friendly(lSearch, "btnOK"), Button).PerformClick()
+                                    End If
+                                End Sub
+        lTimer.Start()
+        Dim lTool = CType(Friendly(pEntry, "OpenCitation"), Infragistics.Win.UltraWinToolbars.ToolBase)
+        pEntry.GetType.GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pEntry, {pEntry, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(lTool, Nothing)})
+        lTimer.Dispose()
+        Return CType(Friendly(pEntry, "QueueInfo"), Infragistics.Win.UltraWinToolbars.ToolBase).SharedProps.Caption
+    End Function
+
+    <Fact>
+    Public Sub OpenCitationCountsTheCitationsOfItsBatch()
+        Dim lNumber As String = "Q" & Environment.TickCount Mod 100000
+        ScanSession11Tests.UploadedBatch(lNumber)
+        Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+            lEntry.Show()
+            Assert.Equal("1 of 2", OpenCitation(lEntry, lNumber & "27"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpenCitationAfterABatchLeavesThatBatch()
+        Dim lNumber As String = "R" & Environment.TickCount Mod 100000
+        Dim lOpen As New cBatch(CourtGlobal.Database, CourtGlobal.Globals)
+        lOpen.Load(ScanSession11Tests.UploadedBatch(lNumber & "A"))
+        ScanSession11Tests.UploadedBatch(lNumber & "B")
+        Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+            lEntry.Show()
+            lEntry.CurrentBatch = lOpen
+            Assert.Equal("1 of 2", OpenCitation(lEntry, lNumber & "B27"))
+            Assert.Null(lEntry.CurrentBatch)
         End Using
     End Sub
 
