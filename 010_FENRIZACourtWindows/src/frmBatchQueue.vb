@@ -95,7 +95,8 @@ Public Class frmBatchQueue
         SetupDisplay()
 
         Try
-            cboBatch.SelectedItem = scanBatchID.ToString
+            ' The list holds combo items valued by batch ID, so the batch is picked by its value.
+            cboBatch.SelectedValue = scanBatchID
         Catch
         End Try
 

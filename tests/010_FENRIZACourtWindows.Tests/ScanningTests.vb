@@ -453,4 +453,15 @@ Public Class CitationsSession13Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MoveToNewBatchOffersTheNewBatch()
+        Using lScan As New frmScanBatch
+            ScanningTests.ScanNewBatch(lScan)
+            Dim lNew As Integer = ScanningTests.ScanNewBatch(lScan).ScanBatchID
+            Using lQueue As New frmBatchQueue(lNew)
+                Assert.Equal(lNew, lQueue.SelectedScanBatchID)
+            End Using
+        End Using
+    End Sub
+
 End Class
