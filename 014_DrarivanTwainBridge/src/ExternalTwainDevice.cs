@@ -183,7 +183,9 @@ namespace DrarivanTwainBridge
                     // Each page must be acknowledged with the caller's Cancel choice before the
                     // helper continues.
                     SendData(new SendData<bool>(TwoWayPipeCommunication.CANCEL, data.Value.Cancel), _scanCommunication, cancel.Token);
-                    Receive(_scanCommunication, cancel.Token);
+                    // The helper acknowledges before it ends the session, so the acknowledgement
+                    // is read even when the session's end arrives first; else the next scan reads it.
+                    Receive(_scanCommunication, _cancel.Token);
                     // Stops reading pages after the caller cancels.
                     if (data.Value.Cancel) break;
                 }

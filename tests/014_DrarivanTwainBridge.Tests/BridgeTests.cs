@@ -52,7 +52,7 @@ namespace DrarivanTwainBridge.Tests
         /// <summary>
         /// The scan screen's sequence against the stand-in scanner, through the helper process.
         /// </summary>
-        private static List<(int Pending, byte[] Image)> Scan(string[] pages, bool cancelFirst)
+        private static List<(int Pending, byte[] Image)> Scan(string[] pages, bool cancelFirst, int scans = 1)
         {
             var folder = Path.Combine(Path.GetTempPath(), "scanner-" + Guid.NewGuid());
             Directory.CreateDirectory(folder);
@@ -86,8 +86,11 @@ namespace DrarivanTwainBridge.Tests
                     Assert.True(device.IsCapabilitySupported(AdvancedCapability.CapDuplexEnabled));
                     device.SetCapability(new CapabilityContainerOneValueFloat(AdvancedCapability.CapDuplexEnabled) { Value = 1 });
                     Assert.False(device.ShowUserInterface);
-                    device.StartSession();
-                    device.CloseSession();
+                    for (var i = 0; i < scans; i++)
+                    {
+                        device.StartSession();
+                        device.CloseSession();
+                    }
                 }
                 return scanned;
             }
@@ -108,6 +111,12 @@ namespace DrarivanTwainBridge.Tests
                 using (var image = Image.FromStream(new MemoryStream(page.Image)))
                     Assert.Equal(new Size(40, 60), image.Size);
             }
+        }
+
+        [Fact]
+        public void EachScanOfOneHelperDeliversItsPages()
+        {
+            Assert.Equal(new[] { 1, 0, 1, 0, 1, 0 }, Scan(new[] { "page1.tif", "page2.tif" }, false, 3).ConvertAll(p => p.Pending));
         }
 
         [Fact]
