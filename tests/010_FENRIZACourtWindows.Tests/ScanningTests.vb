@@ -464,4 +464,18 @@ Public Class CitationsSession13Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EditTemplatesOpensOnTheCitationsPage()
+        Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals)
+        lCitation.Load(CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(CitationID) FROM tblCitation WHERE BatchID = " & ScanSession11Tests.UploadedBatch("E" & Environment.TickCount Mod 100000)))))
+        Dim lPage As Object = Nothing
+        CourtFixture.MessagesOf(Sub()
+                                    Using lEdit As New FENRIZA.Court.CivilTraffic.frmEditTemplate(lCitation)
+                                        lEdit.Show()
+                                        lPage = CallByName(Friendly(lEdit, "_viewer"), "PageNumber", CallType.Get)
+                                    End Using
+                                End Sub)
+        Assert.Equal(1, CInt(lPage))
+    End Sub
+
 End Class

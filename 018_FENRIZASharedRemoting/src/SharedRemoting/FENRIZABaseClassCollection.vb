@@ -309,7 +309,7 @@ Namespace FENRIZA.SharedRemoting
             Dim lPrevious As String = _SortField
             _SortField = If(pFieldName, "")
             If _SortField = "" Then
-                _Items.Sort(Function(a, b) _Sequence(a).CompareTo(_Sequence(b)))
+                _Items.Sort(Function(a, b) SequenceOf(a).CompareTo(SequenceOf(b)))
             Else
                 Dim lOrdered As IOrderedEnumerable(Of T) = _Items.OrderBy(Function(i) 0)
                 For Each lPart As String In _SortField.Split(","c)
@@ -322,12 +322,18 @@ Namespace FENRIZA.SharedRemoting
                         lOrdered = lOrdered.ThenBy(Function(i) i.FieldByName(lField), lComparer)
                     End If
                 Next
-                lOrdered = lOrdered.ThenBy(Function(i) _Sequence(i))
+                lOrdered = lOrdered.ThenBy(Function(i) SequenceOf(i))
                 Dim lList As List(Of T) = lOrdered.ToList
                 _Items.Clear()
                 _Items.AddRange(lList)
             End If
             Return lPrevious
+        End Function
+
+        ''' <summary>Where the item was loaded or added; one put straight into Items comes after those.</summary>
+        Private Function SequenceOf(ByVal pItem As T) As Integer
+            Dim lSequence As Integer
+            Return If(_Sequence.TryGetValue(pItem, lSequence), lSequence, Integer.MaxValue)
         End Function
 
         Private Shared Function CompareValues(ByVal a As Object, ByVal b As Object) As Integer
