@@ -195,9 +195,11 @@ namespace Infragistics.Win.UltraWinToolbars
             set
             {
                 // a combo made before the value list grew takes its items again (its index at -1, so that no value change is raised)
-                var r = (ComboBoxTool)Root; r._index = -1;
+                var r = (ComboBoxTool)Root; var old = r._index; r._index = -1;
                 foreach (var i in r.Items.OfType<ToolStripComboBox>()) if (value >= i.Items.Count) { i.Items.Clear(); i.Items.AddRange(ValueList.ValueListItems.ToArray()); }
                 r._index = value; foreach (var i in r.Items.OfType<ToolStripComboBox>()) if (i.SelectedIndex != value) i.SelectedIndex = value;
+                // a selection made in code changes the tool's value too, as a pick does
+                if (old != value) (Manager ?? r.Manager)?.OnToolValueChanged(this);
             }
         }
         public ValueListItem SelectedItem { get => SelectedIndex >= 0 && SelectedIndex < ValueList.ValueListItems.Count ? ValueList.ValueListItems[SelectedIndex] : null; set => SelectedIndex = value == null ? -1 : ValueList.ValueListItems.IndexOf(value); }

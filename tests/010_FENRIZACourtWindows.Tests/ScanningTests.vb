@@ -464,18 +464,28 @@ Public Class CitationsSession13Tests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub EditTemplatesOpensOnTheCitationsPage()
+    ''' <summary>What pRead finds on Edit Templates opened for a new uploaded citation, as citation entry opens it.</summary>
+    Private Shared Function OnEditTemplates(ByVal pRead As Func(Of Form, Object)) As Object
         Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals)
         lCitation.Load(CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(CitationID) FROM tblCitation WHERE BatchID = " & ScanSession11Tests.UploadedBatch("E" & Environment.TickCount Mod 100000)))))
-        Dim lPage As Object = Nothing
+        Dim lRead As Object = Nothing
         CourtFixture.MessagesOf(Sub()
                                     Using lEdit As New FENRIZA.Court.CivilTraffic.frmEditTemplate(lCitation)
                                         lEdit.Show()
-                                        lPage = CallByName(Friendly(lEdit, "_viewer"), "PageNumber", CallType.Get)
+                                        lRead = pRead(lEdit)
                                     End Using
                                 End Sub)
-        Assert.Equal(1, CInt(lPage))
+        Return lRead
+    End Function
+
+    <Fact>
+    Public Sub EditTemplatesOpensOnTheCitationsPage()
+        Assert.Equal(1, CInt(OnEditTemplates(Function(f) CallByName(Friendly(f, "_viewer"), "PageNumber", CallType.Get))))
+    End Sub
+
+    <Fact>
+    Public Sub EditTemplatesShowsTheFirstHighlightsKey()
+        Assert.Equal("CIT", OnEditTemplates(Function(f) f.Controls.Find("txtKey", True).Single.Text))
     End Sub
 
 End Class
