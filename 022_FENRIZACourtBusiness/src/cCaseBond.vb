@@ -27,6 +27,11 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        ''' <summary>The bond as the consolidation wizard lists it: number, amount and status.</summary>
+        Public Overrides Function ToString() As String
+            Return BondNumber & " - " & BondAmount.ToString("N2") & " " & BondStatus
+        End Function
+
         ''' <summary>The bond's status in the global list.</summary>
         Public Property CurrentBondStatus As cBondStatus
             Get

@@ -123,3 +123,23 @@ Public Class DocketConsolidateTests
     End Sub
 
 End Class
+
+' The Tools menu's wizards and lists tried as a user in session 13.
+<Collection("Court")>
+Public Class ToolsSession13Tests
+
+    <Fact>
+    Public Sub TheConsolidationWizardNamesEachBondAndWarrantOfACase()
+        Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        CalReportsData.Exec("INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount, CurrentBondStatusID) VALUES (@p0, 'WIZ-1', 150, (SELECT BondStatusID FROM tblBondStatus WHERE BondStatus = 'POSTED'))", lCases(1).CaseID)
+        CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber) VALUES (@p0, (SELECT MIN(ProcessActionTypeID) FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'), 'W-9')", lCases(1).CaseID)
+        Using lDialog As New frmConsolidateMultipleCase_New(lCases(0), New List(Of Integer) From {lCases(1).CaseID})
+            Dim lWizard As ucCaseConsolidation = lDialog.ConsolidationControl
+            lWizard.LoadBonds()
+            lWizard.LoadWarrants()
+            Assert.Equal(String.Format("WIZ-1 - {0} POSTED", 150D.ToString("N2")), lWizard.tvBonds.Nodes(0).Nodes(0).Text)
+            Assert.Equal("Warrant W-9 ", lWizard.tvWarrants.Nodes(0).Nodes(0).Text)
+        End Using
+    End Sub
+
+End Class

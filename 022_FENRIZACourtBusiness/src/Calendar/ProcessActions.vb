@@ -6,6 +6,11 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseProcessAction
 
+        ''' <summary>The warrant as the consolidation wizard lists it: its type, number and order date.</summary>
+        Public Overrides Function ToString() As String
+            Return If(ProcessActionType Is Nothing, "", ProcessActionType.ProcessActionTypeDescription & " ") & WarrantNumber & " " & If(OrderDate = Date.MinValue, "", OrderDate.ToShortDateString)
+        End Function
+
         <DBColumn("nvarchar")>
         Public Property ArrestOBTSNumber As String
             Get
