@@ -142,4 +142,17 @@ Public Class ToolsSession13Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ImageDocketEntryHandsOutTheNextScannedDocumentWithNoBatchOpened()
+        Using lScan As New frmScanBatch
+            ScanningTests.ScanNewBatch(lScan)
+        End Using
+        ' Central Scanning's batches have no court type, so Next Document offers them to any user.
+        Using lEntry As New frmBatchDocketEntry
+            lEntry.Show()
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lEntry.utmMain.Tools("nextdocument").PerformClick()))
+            Assert.True(lEntry.CaseDocket.ScanBatchID > 0)
+        End Using
+    End Sub
+
 End Class

@@ -20,7 +20,7 @@ Namespace FENRIZA.Court.Business
             Return NextDocument(pScanBatch._DB, "d.ScanBatchID = @ScanBatchID", "@ScanBatchID", pScanBatch.ScanBatchID)
         End Function
 
-        ''' <summary>The next document not keyed yet of the open batches of those court types; Nothing when none is left.</summary>
+        ''' <summary>The next document not keyed yet of the open batches of those court types (or of none, as a batch with no court type opens for anyone); Nothing when none is left.</summary>
         Public Shared Function GetNextDocument(ByVal pCourtTypes As cCourtTypes) As ScanBatchItem
             If pCourtTypes Is Nothing OrElse pCourtTypes.Count = 0 Then Return Nothing
             Dim lArgs As New List(Of Object)
@@ -30,7 +30,7 @@ Namespace FENRIZA.Court.Business
                 lArgs.Add(lIDs.Last)
                 lArgs.Add(lCourtType.CourtTypeID)
             Next
-            Return NextDocument(pCourtTypes._DB, "b.FinalizeDate IS NULL AND b.CourtTypeID IN (" & String.Join(", ", lIDs) & ")", lArgs.ToArray)
+            Return NextDocument(pCourtTypes._DB, "b.FinalizeDate IS NULL AND (ISNULL(b.CourtTypeID, 0) = 0 OR b.CourtTypeID IN (" & String.Join(", ", lIDs) & "))", lArgs.ToArray)
         End Function
 
         Private Shared Function NextDocument(ByVal pDB As FENRIZADataBase, ByVal pWhere As String, ByVal ParamArray pArgs() As Object) As ScanBatchItem
