@@ -155,4 +155,18 @@ Public Class ToolsSession13Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheCasesEmailsTabShowsAPendingEmailsAddressesAndPlainBody()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CalReportsData.Exec("INSERT INTO tblCaseEmail (CaseID, FromAddress, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@court.test', 'filer@example.test', 'E-filing accepted', '<p>Accepted &amp; filed</p>', GETDATE())", lCase.CaseID)
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseEmails").Selected = True
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+        Next
+        Dim lDetail As Control = lForm.Controls.Find("pnlCaseEmail", True).Single
+        Assert.Equal("filer@example.test", lDetail.Controls.Find("tbTo", True).Single.Text)
+        Assert.Equal("Accepted & filed", lDetail.Controls.Find("tbEmailBody", True).Single.Text)
+    End Sub
+
 End Class

@@ -114,6 +114,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The body as plain text, its HTML tags taken out (the case's Emails tab shows it).</summary>
+        Public ReadOnly Property BodyNonHTML As String
+            Get
+                Return Net.WebUtility.HtmlDecode(Text.RegularExpressions.Regex.Replace(If(Body, ""), "<[^>]*>", ""))
+            End Get
+        End Property
+
         ''' <summary>The dockets attached to the e-mail (tblCaseEmailDocument by CaseEmailUID).</summary>
         Public ReadOnly Property CaseEmailDocuments As cCaseEmailDocuments
             Get
