@@ -160,11 +160,14 @@ Public Class ToolsSession13Tests
         Dim lCase As cCase = CaseSearchTests.NewCase()
         CalReportsData.Exec("INSERT INTO tblCaseEmail (CaseID, FromAddress, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@court.test', 'filer@example.test', 'E-filing accepted', '<p>Accepted &amp; filed</p>', GETDATE())", lCase.CaseID)
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.Activate()
         lForm.utcCase.Tabs("ucCaseEmails").Selected = True
-        For i As Integer = 1 To 20
-            Application.DoEvents()
-        Next
         Dim lDetail As Control = lForm.Controls.Find("pnlCaseEmail", True).Single
+        ' The detail binds its boxes when it loads, once shown.
+        Dim lUntil As Date = Now.AddSeconds(5)
+        While lDetail.Controls.Find("tbTo", True).Single.Text = "" AndAlso Now < lUntil
+            Application.DoEvents()
+        End While
         Assert.Equal("filer@example.test", lDetail.Controls.Find("tbTo", True).Single.Text)
         Assert.Equal("Accepted & filed", lDetail.Controls.Find("tbEmailBody", True).Single.Text)
     End Sub
