@@ -123,3 +123,53 @@ Public Class DocketConsolidateTests
     End Sub
 
 End Class
+
+' The Tools menu's wizards and lists tried as a user in session 13.
+<Collection("Court")>
+Public Class ToolsSession13Tests
+
+    <Fact>
+    Public Sub TheConsolidationWizardNamesEachBondAndWarrantOfACase()
+        Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        CalReportsData.Exec("INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount, CurrentBondStatusID) VALUES (@p0, 'WIZ-1', 150, (SELECT BondStatusID FROM tblBondStatus WHERE BondStatus = 'POSTED'))", lCases(1).CaseID)
+        CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber) VALUES (@p0, (SELECT MIN(ProcessActionTypeID) FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'), 'W-9')", lCases(1).CaseID)
+        Using lDialog As New frmConsolidateMultipleCase_New(lCases(0), New List(Of Integer) From {lCases(1).CaseID})
+            Dim lWizard As ucCaseConsolidation = lDialog.ConsolidationControl
+            lWizard.LoadBonds()
+            lWizard.LoadWarrants()
+            Assert.Equal(String.Format("WIZ-1 - {0} POSTED", 150D.ToString("N2")), lWizard.tvBonds.Nodes(0).Nodes(0).Text)
+            Assert.Equal("Warrant W-9 ", lWizard.tvWarrants.Nodes(0).Nodes(0).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImageDocketEntryHandsOutTheNextScannedDocumentWithNoBatchOpened()
+        Using lScan As New frmScanBatch
+            ScanningTests.ScanNewBatch(lScan)
+        End Using
+        ' Central Scanning's batches have no court type, so Next Document offers them to any user.
+        Using lEntry As New frmBatchDocketEntry
+            lEntry.Show()
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lEntry.utmMain.Tools("nextdocument").PerformClick()))
+            Assert.True(lEntry.CaseDocket.ScanBatchID > 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheCasesEmailsTabShowsAPendingEmailsAddressesAndPlainBody()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CalReportsData.Exec("INSERT INTO tblCaseEmail (CaseID, FromAddress, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@court.test', 'filer@example.test', 'E-filing accepted', '<p>Accepted &amp; filed</p>', GETDATE())", lCase.CaseID)
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.Activate()
+        lForm.utcCase.Tabs("ucCaseEmails").Selected = True
+        Dim lDetail As Control = lForm.Controls.Find("pnlCaseEmail", True).Single
+        ' The detail binds its boxes when it loads, once shown.
+        Dim lUntil As Date = Now.AddSeconds(5)
+        While lDetail.Controls.Find("tbTo", True).Single.Text = "" AndAlso Now < lUntil
+            Application.DoEvents()
+        End While
+        Assert.Equal("filer@example.test", lDetail.Controls.Find("tbTo", True).Single.Text)
+        Assert.Equal("Accepted & filed", lDetail.Controls.Find("tbEmailBody", True).Single.Text)
+    End Sub
+
+End Class
