@@ -560,3 +560,69 @@ Public Class CaseTabsSession12Tests
     End Sub
 
 End Class
+
+''' <summary>Session 13: the case screen's less-tried tabs and dialogs, tried as a user.</summary>
+<Collection("Court")>
+Public Class CaseTabsSession13Tests
+
+    Private Shared Function Inside(Of T As Control)(ByVal pControl As Control) As T
+        For Each lChild As Control In pControl.Controls
+            If TypeOf lChild Is T Then Return CType(lChild, T)
+            Dim lFound As T = Inside(Of T)(lChild)
+            If lFound IsNot Nothing Then Return lFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The Evidences tab opens with its columns; an exhibit added gets a new evidence record (its images are an empty list) of a type picked from the list.</summary>
+    <Fact>
+    Public Sub AnExhibitAddedOnTheEvidencesTabGetsAnEvidenceRecordOfItsType()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucCaseEvidences = CaseTabsTests.Tab(Of ucCaseEvidences)(lCase, "ucCaseEvidences", lHost)
+            Assert.Equal("Type", lTab.fg.Cols("EvidenceType").Caption)
+            CaseTabsTests.ToolClick(lTab, lTab.btnAddExhibit, "utmCaseEvidence_ToolClick")
+            Dim lDetail As ucCaseEvidence = Inside(Of ucCaseEvidence)(lTab)
+            lDetail.utmEvidence.Tools("New").PerformClick()
+            Application.DoEvents()
+            lDetail.cboEvidenceTypeID.SelectedValue = CourtGlobal.Globals.EvidenceTypes.GetByCode("WEAPON").ID
+            ' The next exhibit added stores the one before.
+            CaseTabsTests.ToolClick(lTab, lTab.btnAddExhibit, "utmCaseEvidence_ToolClick")
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal({"WEAPON", ""}, lStored.CaseEvidences.Cast(Of cCaseEvidence).OrderBy(Function(e) e.CaseEvidenceID).Select(Function(e) If(e.Evidence Is Nothing, "", e.Evidence.EvidenceType_Code)))
+    End Sub
+
+    ''' <summary>A task added on the Tasks tab takes its type from the task types, which its grid shows under Type.</summary>
+    <Fact>
+    Public Sub ATaskAddedOnTheTasksTabTakesItsTypeFromTheList()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucCaseTasks = CaseTabsTests.Tab(Of ucCaseTasks)(lCase, "ucCaseTasks", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnAdd)
+            Dim lTask As ucCaseTask = Inside(Of ucCaseTask)(lTab)
+            lTask.cboTaskType.SelectedValue = CourtGlobal.Globals.TaskTypes.Cast(Of cTaskType).Single(Function(t) t.TaskTypeCode = "CALL").TaskTypeID
+            GetType(ucCaseTask).GetMethod("FieldChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTask, {lTask.cboTaskType, EventArgs.Empty})
+            Assert.Equal({"Type", "Call party"}, {lTab.fg(0, "TaskTypeID"), lTab.fg(1, "TaskTypeID")})
+            CaseTabsTests.ToolClick(lTab, lTab.btnAdd)
+        End Using
+        Assert.Equal("CALL", ExportsTests.Scalar("SELECT t.TaskTypeCode FROM tblCaseTask c JOIN tblTaskType t ON t.TaskTypeID = c.TaskTypeID WHERE c.CaseID = @Code", "@Code", lCase.CaseID))
+    End Sub
+
+    ''' <summary>Add Case Alert lists the alert types (lookup group CaseAlertTypes); the one picked is stored as an active alert of the case.</summary>
+    <Fact>
+    Public Sub AnAlertAddedOnTheCaseScreenIsOfATypeFromItsList()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Dim lListed As New List(Of String)
+        CaseTabsTests.OnDialog(Of frmAddCaseAlert)(Sub() CaseTabsTests.ToolClick(lForm, lForm.btnAddCaseAlert, "ToolStrip_ItemClicked"),
+                                                   Sub(f)
+                                                       lListed.AddRange(f.luCaseAlertType.Items.Cast(Of cLookup).Select(Function(l) l.Code).Where(Function(c) c <> ""))
+                                                       f.luCaseAlertType.SelectedValue = "SAFETY"
+                                                       f.btnOk.PerformClick()
+                                                   End Sub)
+        Assert.Equal({"FTA", "SAFETY"}, lListed.OrderBy(Function(c) c))
+        Assert.Equal("SAFETY", ExportsTests.Scalar("SELECT CaseAlertType FROM tblCaseAlert WHERE Active = 1 AND CaseID = @Code", "@Code", lForm.CaseID))
+    End Sub
+
+End Class

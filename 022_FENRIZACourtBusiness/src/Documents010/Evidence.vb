@@ -23,7 +23,7 @@ Namespace FENRIZA.Court.Business
 
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
 
@@ -68,7 +68,7 @@ Namespace FENRIZA.Court.Business
 
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
 

@@ -53,7 +53,7 @@ Namespace FENRIZA.Court.Business
 
         Public ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments Implements IImageClass.Documents
             Get
-                Return Documents
+                Return Me.Documents()
             End Get
         End Property
 

@@ -5603,6 +5603,32 @@ INSERT INTO tblStorageItemType (Description, ApplicationKey, ItemAccessRightName
     ('Case File', 'CASEFILE', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 'CaseFileAccess', 1, 0, 1, 0, 'CaseNumber'),
     ('Evidence', 'EVIDENCE', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 'EvidenceAccess', 1, 0, 1, 0, '')
 GO
+-- The case screen's Evidences tab: its grid's columns (tblCaseEvidence, and the evidence's type
+-- from tblEvidence), the evidence types and whom an exhibit is submitted for.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldQuestion, DisplayOrder, FieldVisible) VALUES
+    ('tblCaseEvidence', 'Exhibit', 'Exhibit', 1, 1), ('tblCaseEvidence', 'ExhibitID', 'Exhibit ID', 2, 1),
+    ('tblCaseEvidence', 'Admitted', 'Admitted', 3, 1), ('tblCaseEvidence', 'Description', 'Description', 4, 1),
+    ('tblEvidence', 'EvidenceType', 'Type', 5, 1), ('tblCaseEvidence', 'ExhibitDate', 'Exhibit Date', 6, 1),
+    ('tblCaseEvidence', 'ExhibitIDDate', 'ID Date', 7, 1), ('tblCaseEvidence', 'CaseEventID', 'Event', 8, 1),
+    ('tblCaseEvidence', 'SubmitByCasePartyID', 'Submitted By', 9, 1), ('tblCaseEvidence', 'SubmitFor', 'Submitted For', 10, 1),
+    ('tblCaseEvidence', 'Comment', 'Comment', 11, 1)
+GO
+-- The right that adding, editing and deleting a case's evidence asks for.
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('Evidence', 'Case evidence')
+GO
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName = 'Evidence'
+GO
+INSERT INTO tblEvidenceType (Code, Description) VALUES ('DOC', 'Document'), ('PHOTO', 'Photograph'), ('WEAPON', 'Weapon')
+GO
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('EvidenceSubmitFor', 'ST', 'State', 1, 1), ('EvidenceSubmitFor', 'DF', 'Defense', 1, 2)
+GO
+-- The case screen's Tasks tab and a docket's Add Task list the task types; Add Case Alert lists the alert types.
+INSERT INTO tblTaskType (TaskTypeCode, TaskTypeDescription) VALUES ('REVIEW', 'Review file'), ('CALL', 'Call party')
+GO
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('CaseAlertTypes', 'FTA', 'Failed to appear', 1, 1), ('CaseAlertTypes', 'SAFETY', 'Officer safety', 1, 2)
+GO
 -- Seed of the case screen's Appeal tab: the lists of its grid's Type and Higher Tribunal columns and of its Disposition box.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('AppealType', 'CIV', 'Civil', 1, 1), ('AppealType', 'CRIM', 'Criminal', 1, 2),
