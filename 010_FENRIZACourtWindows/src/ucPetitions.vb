@@ -77,6 +77,10 @@ Public Class ucPetitions
         ' Saved through the case's list, which files the new petition under the case.
         _case.CasePetitions.Save()
         LoadList()
+        ' The new petition is the one shown for editing.
+        For Each lItem As ListViewItem In lvPetitions.Items
+            lItem.Selected = lItem.Tag Is p
+        Next
     End Sub
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click

@@ -625,4 +625,21 @@ Public Class CaseTabsSession13Tests
         Assert.Equal("SAFETY", ExportsTests.Scalar("SELECT CaseAlertType FROM tblCaseAlert WHERE Active = 1 AND CaseID = @Code", "@Code", lForm.CaseID))
     End Sub
 
+    ''' <summary>Each petition added on the Petitions tab is the one shown for editing, so each keeps the type picked for it (lookup group PetitionType).</summary>
+    <Fact>
+    Public Sub EachPetitionAddedKeepsTheTypePickedForIt()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucPetitions = CaseTabsTests.Tab(Of ucPetitions)(lCase, "ucPetitions", lHost)
+            For Each lType As String In {"INJ", "MOD"}
+                lTab.btnAdd.PerformClick()
+                lTab.cboPetitionType.SelectedValue = lType
+                GetType(ucPetitions).GetMethod("DetailChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {lTab.cboPetitionType, EventArgs.Empty})
+            Next
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal({"INJ", "MOD"}, lStored.CasePetitions.Cast(Of cCasePetition).Select(Function(p) p.PetitionType).OrderBy(Function(t) t))
+    End Sub
+
 End Class

@@ -5629,6 +5629,10 @@ GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('CaseAlertTypes', 'FTA', 'Failed to appear', 1, 1), ('CaseAlertTypes', 'SAFETY', 'Officer safety', 1, 2)
 GO
+-- The Petitions tab's Type box (lookup group PetitionType).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('PetitionType', 'INJ', 'Petition for injunction', 1, 1), ('PetitionType', 'MOD', 'Petition to modify', 1, 2)
+GO
 -- Seed of the case screen's Appeal tab: the lists of its grid's Type and Higher Tribunal columns and of its Disposition box.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('AppealType', 'CIV', 'Civil', 1, 1), ('AppealType', 'CRIM', 'Criminal', 1, 2),
