@@ -642,4 +642,33 @@ Public Class CaseTabsSession13Tests
         Assert.Equal({"INJ", "MOD"}, lStored.CasePetitions.Cast(Of cCasePetition).Select(Function(p) p.PetitionType).OrderBy(Function(t) t))
     End Sub
 
+    ''' <summary>Fees > Manage Liens > Add Judgment lists the fees with a Select box and the interest types (its lien type by default); a judgment on the ticked fee is stored, and none ticked is refused.</summary>
+    <Fact>
+    Public Sub ALienJudgmentIsAddedOnTheTickedFeeAtItsInterestType()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        With lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID)
+            .CreateDisbursements(Nothing)
+            .Assessed = True
+        End With
+        lCase.Save()
+        Dim lShown As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            CaseTabsTests.OnDialog(Of frmLienJudgement)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Lien),
+                Sub(j)
+                    CaseTabsTests.OnDialog(Of frmAddLien)(Sub() CaseTabsTests.ToolClick(j.CaseLienControl, j.CaseLienControl.btnAdd),
+                        Sub(f)
+                            lShown = CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick())
+                            f.fg(f.fg.Rows.Fixed, 0) = True
+                            lShown.AddRange(CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick()))
+                        End Sub)
+                    j.btnOK.PerformClick()
+                End Sub)
+        End Using
+        Assert.Equal({"Invalid Data: Please correct the following problems." & ChrW(10) & "Please choose at least one fee." & Environment.NewLine}, lShown)
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal("Judgment interest", CourtGlobal.Globals.InterestTypes.GetByID(lStored.CaseLiens.Cast(Of cCaseLien).Single.InterestTypeID).Description)
+    End Sub
+
 End Class
