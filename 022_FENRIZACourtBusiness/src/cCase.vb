@@ -145,10 +145,11 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>Closes the case at pDate (its close date); False when pDate is empty.</summary>
+        ''' <summary>Closes the case at pDate (its close date and status CLOS); False when pDate is empty.</summary>
         Public Function CloseCase(ByVal pDate As Date) As Boolean
             If pDate = Date.MinValue Then Return False
             CaseCloseDate = pDate
+            CaseStatus = "CLOS"
             Return True
         End Function
         ''' <summary>
@@ -166,6 +167,7 @@ Namespace FENRIZA.Court.Business
             Next
             CaseReopens.Add(lReopen)
             CaseCloseDate = Nothing
+            CaseStatus = "REOP"
             Save()
             Return lReopen.CaseReopenID
         End Function

@@ -671,4 +671,21 @@ Public Class CaseTabsSession13Tests
         Assert.Equal("Judgment interest", CourtGlobal.Globals.InterestTypes.GetByID(lStored.CaseLiens.Cast(Of cCaseLien).Single.InterestTypeID).Description)
     End Sub
 
+    ''' <summary>A case closed from the General tab's status box is stored CLOS (so Manage Reopens opens), and reopened from it with a reason it is REOP with a reopen record.</summary>
+    <Fact>
+    Public Sub ACaseClosedAndReopenedFromItsStatusBoxKeepsThatStatus()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("General").Selected = True
+        Application.DoEvents()
+        Dim lHeader As ucCaseGeneralHeader = Inside(Of ucCaseGeneralHeader)(lForm.utcCase.Tabs("General").TabPage)
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() lHeader.luCaseStatus.SelectedValue = "CLOS", DialogResult.Yes)
+        Assert.Equal({"Confirm Case Close (" & lForm.CaseObject.ToString & "): Are you sure you wish to close this case?"}, lShown)
+        Assert.Equal("CLOS", ExportsTests.Scalar("SELECT CaseStatus FROM tblCase WHERE CaseID = @Code", "@Code", lCase.CaseID))
+        lHeader.CaseObject.ReOpenReason = "NEWEV"
+        lHeader.luCaseStatus.SelectedValue = "REOP"
+        Assert.Equal("REOP", ExportsTests.Scalar("SELECT CaseStatus FROM tblCase WHERE CaseID = @Code", "@Code", lCase.CaseID))
+        Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseReopen WHERE CaseID = @Code", "@Code", lCase.CaseID)))
+    End Sub
+
 End Class

@@ -5450,6 +5450,8 @@ GO
 -- Seed for the case screens: the case statuses that New Pending Case (PEND) and the seeded cases
 -- (OPEN) have, so that the case screen's status box lists them and keeps them when a case is opened.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CaseStatus', 'PEND', 'Pending', 1), ('CaseStatus', 'OPEN', 'Open', 1), ('CaseStatus', 'CLOS', 'Closed', 1)
+-- A closed case is reopened from its status box (REOP) for a reason of the General tab's ReOpen Reason box.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CaseStatus', 'REOP', 'Reopened', 1), ('ReopenReason', 'NEWEV', 'New evidence', 1), ('ReopenReason', 'MOTION', 'Motion granted', 1)
 GO
 -- Session 8's admin and scanning sweep: roles 1 and 2 are the built-in roles that the role editor keeps (it removes only RoleID > 2);
 -- the batch monitor's Delete Batch asks for the right DeleteBatch, which the Administrator has.
