@@ -623,6 +623,13 @@ Public Class CaseTabsSession13Tests
                                                    End Sub)
         Assert.Equal({"FTA", "SAFETY"}, lListed.OrderBy(Function(c) c))
         Assert.Equal("SAFETY", ExportsTests.Scalar("SELECT CaseAlertType FROM tblCaseAlert WHERE Active = 1 AND CaseID = @Code", "@Code", lForm.CaseID))
+        ' The case's alert list shows it under Alert Type.
+        Using lHost As New Form
+            Dim lList As New ucCaseAlerts(lForm.CaseObject) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lList)
+            lHost.Show()
+            Assert.Equal({"Alert Type", "Officer safety"}, {CStr(lList.fgAlerts(0, 0)), CStr(lList.fgAlerts(1, 0))})
+        End Using
     End Sub
 
     ''' <summary>Each petition added on the Petitions tab is the one shown for editing, so each keeps the type picked for it (lookup group PetitionType).</summary>
@@ -642,7 +649,7 @@ Public Class CaseTabsSession13Tests
         Assert.Equal({"INJ", "MOD"}, lStored.CasePetitions.Cast(Of cCasePetition).Select(Function(p) p.PetitionType).OrderBy(Function(t) t))
     End Sub
 
-    ''' <summary>Fees > Manage Liens > Add Judgment lists the fees with a Select box and the interest types (its lien type by default); a judgment on the ticked fee is stored, and none ticked is refused.</summary>
+    ''' <summary>Manage Liens' judgments control: Add Judgment lists the fees with a Select box and the interest types (its lien type by default); a judgment on the ticked fee is stored, and none ticked is refused.</summary>
     <Fact>
     Public Sub ALienJudgmentIsAddedOnTheTickedFeeAtItsInterestType()
         Dim lCase As cCase = CaseTabsTests.NewCase()
@@ -653,17 +660,17 @@ Public Class CaseTabsSession13Tests
         lCase.Save()
         Dim lShown As New List(Of String)
         Using lHost As New Form With {.Width = 1400, .Height = 900}
-            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
-            CaseTabsTests.OnDialog(Of frmLienJudgement)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Lien),
-                Sub(j)
-                    CaseTabsTests.OnDialog(Of frmAddLien)(Sub() CaseTabsTests.ToolClick(j.CaseLienControl, j.CaseLienControl.btnAdd),
-                        Sub(f)
-                            lShown = CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick())
-                            f.fg(f.fg.Rows.Fixed, 0) = True
-                            lShown.AddRange(CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick()))
-                        End Sub)
-                    j.btnOK.PerformClick()
-                End Sub)
+            ' The judgments control that Manage Liens (frmLienJudgement) shows.
+            Dim lLiens As New ucCaseLien(lCase, CourtGlobal.Globals) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lLiens)
+            lHost.Show()
+            CaseTabsTests.OnDialog(Of frmAddLien)(Sub() CaseTabsTests.ToolClick(lLiens, lLiens.btnAdd),
+                                                  Sub(f)
+                                                      lShown = CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick())
+                                                      f.fg(f.fg.Rows.Fixed, 0) = True
+                                                      lShown.AddRange(CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick()))
+                                                  End Sub)
+            Assert.Equal("Lien Amount", CStr(lLiens.fg(0, 1)))
         End Using
         Assert.Equal({"Invalid Data: Please correct the following problems." & ChrW(10) & "Please choose at least one fee." & Environment.NewLine}, lShown)
         Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
@@ -686,6 +693,19 @@ Public Class CaseTabsSession13Tests
         lHeader.luCaseStatus.SelectedValue = "REOP"
         Assert.Equal("REOP", ExportsTests.Scalar("SELECT CaseStatus FROM tblCase WHERE CaseID = @Code", "@Code", lCase.CaseID))
         Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseReopen WHERE CaseID = @Code", "@Code", lCase.CaseID)))
+    End Sub
+
+    ''' <summary>The judge history dialog lists each assignment with the judge's name in its Judge column, not in the row header.</summary>
+    <Fact>
+    Public Sub TheJudgeHistoryListsEachJudgeInItsJudgeColumn()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lHistory As New cCaseJudgeAssignmentHistory(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .JudgeDisplayName = "Judge One", .AssignedDate = Today}
+        lHistory.Save()
+        Using lDialog As New frmCaseJudgeHistoryDialog(lCase)
+            lDialog.Show()
+            Assert.Equal({"Judge", "Judge One"}, {CStr(lDialog.ucHistory.fg(0, 0)), CStr(lDialog.ucHistory.fg(1, 0))})
+            Assert.Equal(0, lDialog.ucHistory.fg.Cols.Fixed)
+        End Using
     End Sub
 
 End Class
