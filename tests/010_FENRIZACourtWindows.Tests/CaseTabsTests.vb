@@ -560,3 +560,152 @@ Public Class CaseTabsSession12Tests
     End Sub
 
 End Class
+
+''' <summary>Session 13: the case screen's less-tried tabs and dialogs, tried as a user.</summary>
+<Collection("Court")>
+Public Class CaseTabsSession13Tests
+
+    Private Shared Function Inside(Of T As Control)(ByVal pControl As Control) As T
+        For Each lChild As Control In pControl.Controls
+            If TypeOf lChild Is T Then Return CType(lChild, T)
+            Dim lFound As T = Inside(Of T)(lChild)
+            If lFound IsNot Nothing Then Return lFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The Evidences tab opens with its columns; an exhibit added gets a new evidence record (its images are an empty list) of a type picked from the list.</summary>
+    <Fact>
+    Public Sub AnExhibitAddedOnTheEvidencesTabGetsAnEvidenceRecordOfItsType()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucCaseEvidences = CaseTabsTests.Tab(Of ucCaseEvidences)(lCase, "ucCaseEvidences", lHost)
+            Assert.Equal("Type", lTab.fg.Cols("EvidenceType").Caption)
+            CaseTabsTests.ToolClick(lTab, lTab.btnAddExhibit, "utmCaseEvidence_ToolClick")
+            Dim lDetail As ucCaseEvidence = Inside(Of ucCaseEvidence)(lTab)
+            lDetail.utmEvidence.Tools("New").PerformClick()
+            Application.DoEvents()
+            lDetail.cboEvidenceTypeID.SelectedValue = CourtGlobal.Globals.EvidenceTypes.GetByCode("WEAPON").ID
+            ' The next exhibit added stores the one before.
+            CaseTabsTests.ToolClick(lTab, lTab.btnAddExhibit, "utmCaseEvidence_ToolClick")
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal({"WEAPON", ""}, lStored.CaseEvidences.Cast(Of cCaseEvidence).OrderBy(Function(e) e.CaseEvidenceID).Select(Function(e) If(e.Evidence Is Nothing, "", e.Evidence.EvidenceType_Code)))
+    End Sub
+
+    ''' <summary>A task added on the Tasks tab takes its type from the task types, which its grid shows under Type.</summary>
+    <Fact>
+    Public Sub ATaskAddedOnTheTasksTabTakesItsTypeFromTheList()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucCaseTasks = CaseTabsTests.Tab(Of ucCaseTasks)(lCase, "ucCaseTasks", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnAdd)
+            Dim lTask As ucCaseTask = Inside(Of ucCaseTask)(lTab)
+            lTask.cboTaskType.SelectedValue = CourtGlobal.Globals.TaskTypes.Cast(Of cTaskType).Single(Function(t) t.TaskTypeCode = "CALL").TaskTypeID
+            GetType(ucCaseTask).GetMethod("FieldChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTask, {lTask.cboTaskType, EventArgs.Empty})
+            Assert.Equal({"Type", "Call party"}, {lTab.fg(0, "TaskTypeID"), lTab.fg(1, "TaskTypeID")})
+            CaseTabsTests.ToolClick(lTab, lTab.btnAdd)
+        End Using
+        Assert.Equal("CALL", ExportsTests.Scalar("SELECT t.TaskTypeCode FROM tblCaseTask c JOIN tblTaskType t ON t.TaskTypeID = c.TaskTypeID WHERE c.CaseID = @Code", "@Code", lCase.CaseID))
+    End Sub
+
+    ''' <summary>Add Case Alert lists the alert types (lookup group CaseAlertTypes); the one picked is stored as an active alert of the case.</summary>
+    <Fact>
+    Public Sub AnAlertAddedOnTheCaseScreenIsOfATypeFromItsList()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Dim lListed As New List(Of String)
+        CaseTabsTests.OnDialog(Of frmAddCaseAlert)(Sub() CaseTabsTests.ToolClick(lForm, lForm.btnAddCaseAlert, "ToolStrip_ItemClicked"),
+                                                   Sub(f)
+                                                       lListed.AddRange(f.luCaseAlertType.Items.Cast(Of cLookup).Select(Function(l) l.Code).Where(Function(c) c <> ""))
+                                                       f.luCaseAlertType.SelectedValue = "SAFETY"
+                                                       f.btnOk.PerformClick()
+                                                   End Sub)
+        Assert.Equal({"FTA", "SAFETY"}, lListed.OrderBy(Function(c) c))
+        Assert.Equal("SAFETY", ExportsTests.Scalar("SELECT CaseAlertType FROM tblCaseAlert WHERE Active = 1 AND CaseID = @Code", "@Code", lForm.CaseID))
+        ' The case's alert list shows it under Alert Type.
+        Using lHost As New Form
+            Dim lList As New ucCaseAlerts(lForm.CaseObject) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lList)
+            lHost.Show()
+            Assert.Equal({"Alert Type", "Officer safety"}, {CStr(lList.fgAlerts(0, 0)), CStr(lList.fgAlerts(1, 0))})
+        End Using
+    End Sub
+
+    ''' <summary>Each petition added on the Petitions tab is the one shown for editing, so each keeps the type picked for it (lookup group PetitionType).</summary>
+    <Fact>
+    Public Sub EachPetitionAddedKeepsTheTypePickedForIt()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucPetitions = CaseTabsTests.Tab(Of ucPetitions)(lCase, "ucPetitions", lHost)
+            For Each lType As String In {"INJ", "MOD"}
+                lTab.btnAdd.PerformClick()
+                lTab.cboPetitionType.SelectedValue = lType
+                GetType(ucPetitions).GetMethod("DetailChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {lTab.cboPetitionType, EventArgs.Empty})
+            Next
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal({"INJ", "MOD"}, lStored.CasePetitions.Cast(Of cCasePetition).Select(Function(p) p.PetitionType).OrderBy(Function(t) t))
+    End Sub
+
+    ''' <summary>Manage Liens' judgments control: Add Judgment lists the fees with a Select box and the interest types (its lien type by default); a judgment on the ticked fee is stored, and none ticked is refused.</summary>
+    <Fact>
+    Public Sub ALienJudgmentIsAddedOnTheTickedFeeAtItsInterestType()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        With lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID)
+            .CreateDisbursements(Nothing)
+            .Assessed = True
+        End With
+        lCase.Save()
+        Dim lShown As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            ' The judgments control that Manage Liens (frmLienJudgement) shows.
+            Dim lLiens As New ucCaseLien(lCase, CourtGlobal.Globals) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lLiens)
+            lHost.Show()
+            CaseTabsTests.OnDialog(Of frmAddLien)(Sub() CaseTabsTests.ToolClick(lLiens, lLiens.btnAdd),
+                                                  Sub(f)
+                                                      lShown = CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick())
+                                                      f.fg(f.fg.Rows.Fixed, 0) = True
+                                                      lShown.AddRange(CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick()))
+                                                  End Sub)
+            Assert.Equal("Lien Amount", CStr(lLiens.fg(0, 1)))
+        End Using
+        Assert.Equal({"Invalid Data: Please correct the following problems." & ChrW(10) & "Please choose at least one fee." & Environment.NewLine}, lShown)
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal("Judgment interest", CourtGlobal.Globals.InterestTypes.GetByID(lStored.CaseLiens.Cast(Of cCaseLien).Single.InterestTypeID).Description)
+    End Sub
+
+    ''' <summary>A case closed from the General tab's status box is stored CLOS (so Manage Reopens opens), and reopened from it with a reason it is REOP with a reopen record.</summary>
+    <Fact>
+    Public Sub ACaseClosedAndReopenedFromItsStatusBoxKeepsThatStatus()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("General").Selected = True
+        Application.DoEvents()
+        Dim lHeader As ucCaseGeneralHeader = Inside(Of ucCaseGeneralHeader)(lForm.utcCase.Tabs("General").TabPage)
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() lHeader.luCaseStatus.SelectedValue = "CLOS", DialogResult.Yes)
+        Assert.Equal({"Confirm Case Close (" & lForm.CaseObject.ToString & "): Are you sure you wish to close this case?"}, lShown)
+        Assert.Equal("CLOS", ExportsTests.Scalar("SELECT CaseStatus FROM tblCase WHERE CaseID = @Code", "@Code", lCase.CaseID))
+        lHeader.CaseObject.ReOpenReason = "NEWEV"
+        lHeader.luCaseStatus.SelectedValue = "REOP"
+        Assert.Equal("REOP", ExportsTests.Scalar("SELECT CaseStatus FROM tblCase WHERE CaseID = @Code", "@Code", lCase.CaseID))
+        Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseReopen WHERE CaseID = @Code", "@Code", lCase.CaseID)))
+    End Sub
+
+    ''' <summary>The judge history dialog lists each assignment with the judge's name in its Judge column, not in the row header.</summary>
+    <Fact>
+    Public Sub TheJudgeHistoryListsEachJudgeInItsJudgeColumn()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lHistory As New cCaseJudgeAssignmentHistory(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .JudgeDisplayName = "Judge One", .AssignedDate = Today}
+        lHistory.Save()
+        Using lDialog As New frmCaseJudgeHistoryDialog(lCase)
+            lDialog.Show()
+            Assert.Equal({"Judge", "Judge One"}, {CStr(lDialog.ucHistory.fg(0, 0)), CStr(lDialog.ucHistory.fg(1, 0))})
+            Assert.Equal(0, lDialog.ucHistory.fg.Cols.Fixed)
+        End Using
+    End Sub
+
+End Class
