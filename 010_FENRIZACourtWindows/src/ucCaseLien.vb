@@ -451,7 +451,7 @@ Public Class ucCaseLien
         If lienCaseFee Is Nothing Then Exit Sub
 
         With lienCaseFee
-            Dim caseFee As cCaseFee = CaseObject.CaseFees.GetByID(.CaseFeeID)
+            Dim caseFee As cCaseFee = CaseObject.CaseFees(.CaseFeeID)
             ' If the case has no fee with this ID, the row is left blank.
             If caseFee IsNot Nothing Then
                 row.Item(fgFeeCol.Fee) = caseFee.ToString
