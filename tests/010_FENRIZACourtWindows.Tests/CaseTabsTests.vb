@@ -649,7 +649,7 @@ Public Class CaseTabsSession13Tests
         Assert.Equal({"INJ", "MOD"}, lStored.CasePetitions.Cast(Of cCasePetition).Select(Function(p) p.PetitionType).OrderBy(Function(t) t))
     End Sub
 
-    ''' <summary>Manage Liens' judgments control: Add Judgment lists the fees with a Select box and the interest types (its lien type by default); a judgment on the ticked fee is stored, and none ticked is refused.</summary>
+    ''' <summary>Manage Liens' judgments control: Add Judgment lists the fees with a Select box and the interest types (its lien type by default); a judgment on the ticked fee is stored and lists that fee, and none ticked is refused.</summary>
     <Fact>
     Public Sub ALienJudgmentIsAddedOnTheTickedFeeAtItsInterestType()
         Dim lCase As cCase = CaseTabsTests.NewCase()
@@ -671,11 +671,13 @@ Public Class CaseTabsSession13Tests
                                                       lShown.AddRange(CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick()))
                                                   End Sub)
             Assert.Equal("Lien Amount", CStr(lLiens.fg(0, 1)))
+            ' The new lien lists its fee, found by its CaseFeeID.
+            Assert.Contains(lCase.CaseFees.Items(0).ToString, Enumerable.Range(lLiens.fgFee.Rows.Fixed, lLiens.fgFee.Rows.Count - lLiens.fgFee.Rows.Fixed).Select(Function(r) CStr(lLiens.fgFee(r, 1))))
         End Using
         Assert.Equal({"Invalid Data: Please correct the following problems." & ChrW(10) & "Please choose at least one fee." & Environment.NewLine}, lShown)
         Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
         lStored.Load(lCase.CaseID)
-        Assert.Equal("Judgment interest", CourtGlobal.Globals.InterestTypes.GetByID(lStored.CaseLiens.Cast(Of cCaseLien).Single.InterestTypeID).Description)
+        Assert.Equal("Lien interest", CourtGlobal.Globals.InterestTypes.GetByID(lStored.CaseLiens.Cast(Of cCaseLien).Single.InterestTypeID).Description)
     End Sub
 
     ''' <summary>A case closed from the General tab's status box is stored CLOS (so Manage Reopens opens), and reopened from it with a reason it is REOP with a reopen record.</summary>

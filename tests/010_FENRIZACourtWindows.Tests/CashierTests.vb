@@ -421,23 +421,6 @@ Public Class CashierSession13Tests
         End Using
     End Sub
 
-    ''' <summary>Fees > Manage Liens > Add Judgment: the new lien lists its fee, found by its CaseFeeID.</summary>
-    <Fact>
-    Public Sub ALienAddedListsItsFee()
-        Dim lCase As cCase = CashierTests.CaseOwing()
-        Using lLiens As New frmLienJudgement(lCase)
-            lLiens.Show()
-            Assert.Empty(CashierTests.Through(Sub() CashierTests.Click(lLiens.CaseLienControl.btnAdd), Sub(f)
-                                                                                                        Dim lAdd As frmAddLien = CType(f, frmAddLien)
-                                                                                                        If lAdd.Tag IsNot Nothing Then lAdd.DialogResult = DialogResult.Cancel : Return
-                                                                                                        lAdd.Tag = True
-                                                                                                        lAdd.chkSelectAll.Checked = True
-                                                                                                        lAdd.BeginInvoke(New Action(AddressOf lAdd.btnOK.PerformClick))
-                                                                                                    End Sub))
-            Dim lGrid = lLiens.CaseLienControl.fgFee
-            Assert.Contains(lCase.CaseFees.Items(0).ToString, Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed).Select(Function(r) CStr(lGrid(r, 1))))
-        End Using
-    End Sub
     ''' <summary>Import Payment File offers the seeded agency file type; an agency's file is read into each case's amount.</summary>
     <Fact>
     Public Sub AnAgencysPaymentFileIsReadIntoItsCasesAmounts()

@@ -5657,7 +5657,7 @@ INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VAL
     ('PetitionType', 'INJ', 'Petition for injunction', 1, 1), ('PetitionType', 'MOD', 'Petition to modify', 1, 2)
 GO
 -- The interest type that a lien judgment (Fees > Manage Liens > Add Judgment) takes by default, at its own rate.
-INSERT INTO tblInterestType (Description, SynchronizeWithJudgmentDate, Lien, InterestType, PercentageRate, PercentageRateType, AllowChoosePercentageRate) VALUES ('Judgment interest', 1, 1, 0, 0.05, 2, 1)
+INSERT INTO tblInterestType (Description, SynchronizeWithJudgmentDate, Lien, InterestType, PercentageRate, PercentageRateType, AllowChoosePercentageRate) VALUES ('Lien interest', 1, 1, 0, 0.05, 2, 1)
 GO
 -- Seed of the case screen's Appeal tab: the lists of its grid's Type and Higher Tribunal columns and of its Disposition box.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
