@@ -458,3 +458,20 @@ Public Class CashierSession13Tests
         CourtGlobal.Database.ExecuteNonQuery("DELETE FROM tblCheck WHERE CheckName = '" & lCase.CaseNumber & "'")
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class CashierSession14Tests
+
+    ''' <summary>A payment on two cases posted, then New: the posted receipt is no transaction in progress, so New starts a receipt without asking.</summary>
+    <Fact>
+    Public Sub NewAfterAPostStartsAReceiptWithoutAsking()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        For Each lCase As cCase In {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
+            CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        Next
+        CashierTests.Pay(lCashier, "CASH", "300.00", "")
+        CashierTests.Post(lCashier)
+        Assert.Empty(CashierTests.Through(Sub() CashierTests.Click(lCashier.btnNew)))
+        Assert.Equal("PENDING", lCashier.lblReceiptNumber.Text)
+    End Sub
+End Class

@@ -17,7 +17,6 @@ Namespace FENRIZA.Court.Business
         NonCase
         Payment
         PostingPayment
-        NewReceipt
         NewTransaction
         NewTransactionFromRavOrGav
         InitialReceipt
@@ -65,8 +64,10 @@ Namespace FENRIZA.Court.Business
         PromptSavedUnsavedChangesToViewing
         Close
         DocImport
-        ' A receipt that New starts is a new transaction (posting and the toolbar treat it so).
+        ' A receipt that New starts is a new transaction (posting and the toolbar treat it so), and its
+        ' post makes it a receipt viewed, so New and Open Existing no longer ask of it.
         Init = NewTransaction
+        NewReceipt = NewTransaction
         ' Edit on a posted receipt reverses it and takes it up again to be posted anew (New and Open Existing wait for that post).
         OtherPayor = PostedUnsavedChangesToNew
     End Enum
