@@ -474,4 +474,22 @@ Public Class CashierSession14Tests
         Assert.Empty(CashierTests.Through(Sub() CashierTests.Click(lCashier.btnNew)))
         Assert.Equal("PENDING", lCashier.lblReceiptNumber.Text)
     End Sub
+
+    ''' <summary>A plan saved on the plan screen: its Print menu offers the plan's agreement (the reports of ProgramControl ManagePaymentPlan).</summary>
+    <Fact>
+    Public Sub ASavedPlansPrintMenuOffersItsAgreement()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lManage As frmManagePaymentPlan = Nothing
+        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCase.CaseID), DialogResult.Yes)
+        Using lManage
+            lManage.Show()
+            Dim lFees = lManage.fgCaseFee
+            lFees(lFees.Rows.Fixed, 0) = True
+            GetType(frmManagePaymentPlan).GetMethod("fgCaseFee_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {lFees, New C1.Win.C1FlexGrid.RowColEventArgs(lFees.Rows.Fixed, 0)})
+            CourtFixture.MessagesOf(Sub() lManage.btnSavePaymentPlan.PerformClick(), DialogResult.Yes)
+            Dim lTools = CType(GetType(frmManagePaymentPlan).GetProperty("utmMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lManage), Infragistics.Win.UltraWinToolbars.UltraToolbarsManager)
+            Dim lPrint = CType(lTools.Tools("print"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
+            Assert.Contains("Payment Plan Agreement", lPrint.Tools.Cast(Of Infragistics.Win.UltraWinToolbars.ToolBase).Select(Function(t) t.SharedProps.Caption))
+        End Using
+    End Sub
 End Class

@@ -5566,6 +5566,17 @@ GO
 INSERT INTO tblPaymentPlanStatusAction (PaymentPlanStatusID, PaymentPlanActionID)
     SELECT s.PaymentPlanStatusID, a.PaymentPlanActionID FROM tblPaymentPlanStatus s, tblPaymentPlanAction a WHERE a.Action = 'CANCEL'
 GO
+-- The plan screen's Print menu lists the reports of ProgramControl ManagePaymentPlan, a case's
+-- Payment Plans tab those of PaymentPlans (layouts Reports/<QueryKey>.rpt): the plan's agreement
+-- and its coupons, each installment with its due date and amount, shown on screen.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES
+    (1, 'Payment Plan Agreement', 'PaymentPlanAgreement', 'Report', 'ManagePaymentPlan', 'Screen',
+     'SELECT p.PaymentPlanID, p.Status, p.TotalAmount, s.PaymentDueDate, s.AmountDue, s.PaidAmount FROM tblPaymentPlan p JOIN tblPaymentPlanSchedule s ON s.PaymentPlanID = p.PaymentPlanID WHERE p.PaymentPlanID = @PaymentPlanID ORDER BY s.PaymentDueDate'),
+    (1, 'Payment Plan Coupons', 'CourtPaymentCouponPerPlan', 'Report', 'PaymentPlans', 'Screen',
+     'SELECT s.PaymentPlanScheduleID, p.PaymentPlanID, s.PaymentDueDate, s.AmountDue FROM tblPaymentPlan p JOIN tblPaymentPlanSchedule s ON s.PaymentPlanID = p.PaymentPlanID WHERE p.PaymentPlanID = @PaymentPlanID ORDER BY s.PaymentDueDate')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
+    SELECT QueryID, 'PaymentPlanID', 'Integer', '11', 'Payment Plan', 1 FROM tblQuery WHERE QueryKey IN ('PaymentPlanAgreement', 'CourtPaymentCouponPerPlan')
+GO
 -- The plan details' Collections Agency box looks its agency up among the agencies, as the case's does.
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
     ('tblPaymentPlan', 'SentToCollectionAgencyID', 'tblParty', 'AGCY', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
