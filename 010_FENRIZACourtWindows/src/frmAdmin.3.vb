@@ -65,7 +65,7 @@ Partial Public Class frmAdmin
             End If
             Dim iFrom As Integer = sSQL.IndexOf("ORDER BY")
             If iFrom > 0 Then
-                sSQL = sSQL.Substring(0, iFrom - 1) & sActiveWhere & sSQL.Substring(iFrom)
+                sSQL = sSQL.Substring(0, iFrom) & sActiveWhere & sSQL.Substring(iFrom)
             Else
                 sSQL &= sActiveWhere
             End If

@@ -283,3 +283,20 @@ Public Class AdminSession13Tests
         End Using
     End Sub
 End Class
+
+' Session 14's admin sweep: the template editors, admin queries, user options, password reset and Help.
+<Collection("Court")>
+Public Class AdminSession14Tests
+
+    ''' <summary>An admin query written with one space before ORDER BY (the party question templates, tblTemplate) lists its rows and their template objects.</summary>
+    <Fact>
+    Public Sub AnAdminQueryWithOneSpaceBeforeOrderByListsItsRows()
+        Scalar("DELETE FROM tblQuery WHERE QueryKey = 'tblTemplate'; INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Templates', 'tblTemplate', 'Admin', 'SELECT * FROM tblTemplate ORDER BY TemplateKey')")
+        CourtGlobal.Globals.ClearGlobals("tblQuery")
+        Using lForm = AdminMoreTests.Opened("Admin_tblTemplate", "TemplateKey", "DEF")
+            Assert.Equal(7, lForm.bsChildren.Count)
+        End Using
+        Scalar("DELETE FROM tblQuery WHERE QueryKey = 'tblTemplate'")
+        CourtGlobal.Globals.ClearGlobals("tblQuery")
+    End Sub
+End Class
