@@ -288,15 +288,11 @@ End Class
 <Collection("Court")>
 Public Class AdminSession14Tests
 
-    ''' <summary>An admin query written with one space before ORDER BY (the party question templates, tblTemplate) lists its rows and their template objects.</summary>
+    ''' <summary>Admin > Templates, whose query has one space before ORDER BY, lists the party question templates and a template's questions.</summary>
     <Fact>
-    Public Sub AnAdminQueryWithOneSpaceBeforeOrderByListsItsRows()
-        Scalar("DELETE FROM tblQuery WHERE QueryKey = 'tblTemplate'; INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Templates', 'tblTemplate', 'Admin', 'SELECT * FROM tblTemplate ORDER BY TemplateKey')")
-        CourtGlobal.Globals.ClearGlobals("tblQuery")
+    Public Sub TheTemplatesAdminQueryListsATemplatesQuestions()
         Using lForm = AdminMoreTests.Opened("Admin_tblTemplate", "TemplateKey", "DEF")
             Assert.Equal(7, lForm.bsChildren.Count)
         End Using
-        Scalar("DELETE FROM tblQuery WHERE QueryKey = 'tblTemplate'")
-        CourtGlobal.Globals.ClearGlobals("tblQuery")
     End Sub
 End Class

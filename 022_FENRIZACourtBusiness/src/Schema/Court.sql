@@ -5409,7 +5409,8 @@ UPDATE tblSetting SET SettingDataType = CASE WHEN SettingValue IN ('True', 'Fals
 GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, AccessRightName, QueryText) VALUES
     (1, 'Settings', 'tblSetting', 'Admin', 'Admin_tblSetting', 'SELECT * FROM tblSetting  ORDER BY SettingKey'),
-    (1, 'Queries', 'tblQuery', 'Admin', 'Admin_tblQuery', 'SELECT * FROM tblQuery  ORDER BY QueryType, Description')
+    (1, 'Queries', 'tblQuery', 'Admin', 'Admin_tblQuery', 'SELECT * FROM tblQuery  ORDER BY QueryType, Description'),
+    (1, 'Templates', 'tblTemplate', 'Admin', 'Admin_tblTemplate', 'SELECT * FROM tblTemplate ORDER BY TemplateGroup, TemplateKey')
 GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder, FieldVisible, IsRequired) VALUES
     ('tblSetting', 'SettingID', 'int', 1, 1, 0),
@@ -5427,10 +5428,26 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder,
     ('tblQueryField', 'FieldName', 'string', 3, 1, 1),
     ('tblQueryField', 'FieldQuestion', 'string', 4, 1, 0),
     ('tblQueryField', 'FieldType', 'string', 5, 1, 0),
-    ('tblQueryField', 'Required', 'boolean', 6, 1, 0)
+    ('tblQueryField', 'Required', 'boolean', 6, 1, 0),
+    ('tblTemplate', 'TemplateID', 'int', 1, 1, 0),
+    ('tblTemplate', 'TemplateKey', 'string', 2, 1, 1),
+    ('tblTemplate', 'TemplateDescription', 'string', 3, 1, 0),
+    ('tblTemplate', 'TemplateGroup', 'string', 4, 1, 0),
+    ('tblTemplate', 'DefaultTemplate', 'boolean', 5, 1, 0),
+    ('tblTemplate', 'ControlName', 'string', 6, 1, 0),
+    ('tblTemplateObject', 'TemplateObjectID', 'int', 1, 1, 0),
+    ('tblTemplateObject', 'TemplateID', 'int', 2, 1, 0),
+    ('tblTemplateObject', 'FieldTableName', 'string', 3, 1, 1),
+    ('tblTemplateObject', 'FieldName', 'string', 4, 1, 1),
+    ('tblTemplateObject', 'FieldQuestion', 'string', 5, 1, 0),
+    ('tblTemplateObject', 'ObjectType', 'string', 6, 1, 0),
+    ('tblTemplateObject', 'RowSequence', 'int', 7, 1, 0),
+    ('tblTemplateObject', 'FieldVisible', 'boolean', 8, 1, 0),
+    ('tblTemplateObject', 'FieldReadOnly', 'boolean', 9, 1, 0),
+    ('tblTemplateObject', 'IsRequired', 'boolean', 10, 1, 0)
 GO
-INSERT INTO tblRight (RightName, RightDescription) VALUES ('Admin_tblSetting', 'Admin_tblSetting'), ('Admin_tblQuery', 'Admin_tblQuery')
-INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('Admin_tblSetting', 'Admin_tblQuery')
+INSERT INTO tblRight (RightName, RightDescription) VALUES ('Admin_tblSetting', 'Admin_tblSetting'), ('Admin_tblQuery', 'Admin_tblQuery'), ('Admin_tblTemplate', 'Admin_tblTemplate')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission) SELECT 1, RightID, 5 FROM tblRight WHERE RightName IN ('Admin_tblSetting', 'Admin_tblQuery', 'Admin_tblTemplate')
 GO
 -- Seed rows that the court calendar needs to schedule a hearing from a case: a judge and two court
 -- rooms (lookup group CourtRoom). The judge's login makes the judge a recipient of Send Documents.
