@@ -283,3 +283,16 @@ Public Class AdminSession13Tests
         End Using
     End Sub
 End Class
+
+' Session 14's admin sweep: the template editors, admin queries, user options, password reset and Help.
+<Collection("Court")>
+Public Class AdminSession14Tests
+
+    ''' <summary>Admin > Templates, whose query has one space before ORDER BY, lists the party question templates and a template's questions.</summary>
+    <Fact>
+    Public Sub TheTemplatesAdminQueryListsATemplatesQuestions()
+        Using lForm = AdminMoreTests.Opened("Admin_tblTemplate", "TemplateKey", "DEF")
+            Assert.Equal(7, lForm.bsChildren.Count)
+        End Using
+    End Sub
+End Class
