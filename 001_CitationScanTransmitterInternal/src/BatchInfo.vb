@@ -590,7 +590,6 @@ Public Class BatchInfo
                 ' This is Nothing while no handler is attached, and then the event is not raised.
                 If ShowCitationImageEvent IsNot Nothing Then
                     GC.Collect()
-                    GC.WaitForFullGCComplete()
                     RaiseEvent ShowCitationImage()
                 End If
             End If

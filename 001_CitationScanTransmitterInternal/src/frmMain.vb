@@ -864,6 +864,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub CreateBatch()
         txtTargetCount.Text = String.Empty
+        UseTargetCount = False
         Dim agency As String = String.Empty
         Dim countybranchid As Integer = CSTGlobal.Globals.Settings.CSTBranchID
         Dim officer As Integer = 0

@@ -63,4 +63,68 @@ Partial Public Class ProgramTests
         Assert.Equal("E" & officer, bBatch.GetCitationsForBatch(batch).Citations.Single().CitationNumber)
     End Sub
 
+    <Fact>
+    Public Sub ANewBatchEmptiesTheTargetCountAndNoLongerHoldsItsCitationsToIt()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "cstcount-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        For i As Integer = 1 To 2
+            Page().Save(IO.Path.Combine(folder, "page" & i & ".tif"), Drawing.Imaging.ImageFormat.Tiff)
+        Next
+        Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", folder)
+        Using main As New frmMain, t As New Timer With {.Interval = 200}
+            main.Show()
+            main.txtTargetCount.Text = "3"
+            GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.txtTargetCount, {New System.ComponentModel.CancelEventArgs})
+            AddHandler t.Tick, Sub()
+                                   For Each f As frmCreateBatch In Application.OpenForms.OfType(Of frmCreateBatch).ToList
+                                       f.btnOK.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            main.utmMain.Tools("newbatch").PerformClick()
+            t.Stop()
+            Assert.Equal("", main.txtTargetCount.Text)
+            main.utmMain.Tools("scanpage").PerformClick()
+            ' A count is shown against a target count only.
+            Assert.Equal("Citations", main.ugbCitations.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheMagistrateSigningAfterTheOfficerShowsTheCitationAgain()
+        For Each key As String In {"CSTSelectOfficer", "CSTAllowSwornMagistrate"}
+            CSTGlobal.Globals.Settings.Add(New FENRIZA.Court.Business.cSetting With {.SettingKey = key, .SettingValue = "True"})
+        Next
+        Dim signature As Byte()
+        Using ms As New IO.MemoryStream
+            Page().Save(ms, Drawing.Imaging.ImageFormat.Bmp)
+            signature = ms.ToArray
+        End Using
+        ' The magistrate's stored signature is taken, so no pad is asked for.
+        Dim cmd As Data.Common.DbCommand = CSTGlobal.Database.GetCommand("UPDATE tblParty SET Signature = @Signature WHERE PartyID = @PartyID")
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@Signature", signature))
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@PartyID", CSTGlobal.Database.CurrentUser.PartyID))
+        CSTGlobal.Database.ExecuteNonQuery(cmd)
+        Try
+            Dim batch As CitationScanTransmitter.Core.cBatch = bBatch.CreateBatch("SO", "clerk", 0, 0, False, False)
+            bBatch.UpdateOfficerSignature(batch.BatchID, signature)
+            Dim shown As Boolean = False
+            Using host As New Form, info As New BatchInfo
+                host.Controls.Add(info)
+                host.Show()
+                info.SetCheckToAllowOfficerToSign(Function() True)
+                info.SetCheckToAllowMagistrateToSign(Function() True)
+                AddHandler info.ShowCitationImage, Sub() shown = True
+                info.Batch = bBatch.GetCitationsForBatch(batch)
+                info.btnMagSig.PerformClick()
+            End Using
+            Assert.True(shown)
+            Assert.NotNull(bBatch.GetMagistrateSignature(batch.BatchID))
+        Finally
+            cmd = CSTGlobal.Database.GetCommand("UPDATE tblParty SET Signature = NULL WHERE PartyID = @PartyID")
+            cmd.Parameters.Add(CSTGlobal.Database.Param("@PartyID", CSTGlobal.Database.CurrentUser.PartyID))
+            CSTGlobal.Database.ExecuteNonQuery(cmd)
+        End Try
+    End Sub
+
 End Class
