@@ -2471,7 +2471,7 @@ CREATE TABLE tblFieldDefault (
     DefaultValue NVARCHAR(255) NULL,
     LookupGroup NVARCHAR(255) NULL,
     FieldTableName NVARCHAR(255) NULL,
-    LookupColumns NVARCHAR(255) NULL,
+    LookupColumns NVARCHAR(MAX) NULL,
     LookupSortOrder NVARCHAR(255) NULL,
     FieldType NVARCHAR(255) NULL,
     ToolTipText NVARCHAR(MAX) NULL,
@@ -5182,6 +5182,9 @@ INSERT INTO tblProcessActionType (ProcessActionTypeCode, ProcessActionTypeDescri
 GO
 INSERT INTO tblCourtTypeProcessActionType (CourtTypeID, ProcessActionTypeID) SELECT 1, ProcessActionTypeID FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'
 GO
+-- Court type CT's court results (dispositions of a hearing) that the in-court window and the docket offer.
+INSERT INTO tblCourtTypeCourtResult (CourtTypeID, CourtResult, CourtResultDescription, AtDisposition, DisplayOrder) VALUES (1, 'CONT', 'Continued', 0, 1), (1, 'DISP', 'Disposed', 1, 2)
+GO
 -- The statuses that the warrant screen's Status box lists (lookup group ExecuteStatus).
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('ExecuteStatus', 'ISSUED', 'Issued', 1, 1), ('ExecuteStatus', 'SERVED', 'Served', 1, 2), ('ExecuteStatus', 'RECALLED', 'Recalled', 1, 3)
 -- The cashier's Import Payment File types (lookup group Imports.Payments): an agency's comma-separated
@@ -5493,9 +5496,10 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUE
 GO
 -- A charge's court phase (Charges tab, Court), which opens its Sentencing tab once filled: the
 -- court statute and judge boxes, the charge status, plea and court action lists; the prosecutor
--- phase's statute and the Sentencing panel's judge boxes.
+-- phase's statute and the Sentencing panel's judge boxes. In court's Add Charge, the court statute
+-- lookup lists each statute's code and description (its LookupColumns).
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup, LookupGroupField, LookupValueField, LookupDisplayField, LookupDescriptionField, LookupColumns, LookupRequired, LookupAllowNull, FieldVisible, IsRequired) VALUES
-    ('tblCaseCharge', 'CourtStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblCaseCharge', 'CourtStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType xmlns:i="http://www.w3.org/2001/XMLSchema-instance"><anyType i:type="FENRIZAColumnInfo"><DataField>UserDefinedCode</DataField><Caption>Code</Caption></anyType><anyType i:type="FENRIZAColumnInfo"><DataField>StatuteShortDescription</DataField><Caption>Statute</Caption></anyType></ArrayOfAnyType>', 1, 1, 1, 0),
     ('tblCaseCharge', 'DispositionJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
     ('tblCaseCharge', 'ProsecutorStatuteID', 'tblStatute', '', '', 'StatuteID', 'UserDefinedCode', 'StatuteShortDescription', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCaseCharge', 'SentencingJudgeID', 'tblParty', 'JDG', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
@@ -5512,6 +5516,12 @@ GO
 -- contest, 5 not guilty; and the special use of the Plea Form's query (tblCourtTypeQuery).
 UPDATE tblLookup SET OBTSCode = CASE Code WHEN 'G' THEN '2' ELSE '5' END WHERE LookupGroup = 'CourtFinalPlea' AND Code IN ('G', 'NG')
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, OBTSCode) VALUES ('CourtFinalPlea', 'NC', 'No contest', 1, '3'), ('QuerySpecialUseCodes', '1', 'PLEA', 1, '')
+-- The in-court window offers a charge's status, plea and disposition from its ICP-enabled lookups.
+UPDATE tblLookup SET ICPEnabled = 1 WHERE LookupGroup IN ('CourtChargeStatus', 'CourtFinalPlea', 'CourtActionTaken')
+-- The in-court Sentencing panel's probation and confinement codes.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, ICPEnabled) VALUES ('ProbationType', 'SUP', 'Supervised', 1, 1), ('ProbationType', 'UNSUP', 'Unsupervised', 1, 1),
+    ('ProbationLengthCode', 'STD', 'Standard term', 1, 1), ('ProbationCondition', 'NOCON', 'No contact with the victim', 1, 1),
+    ('ConfinementType', 'JAIL', 'County jail', 1, 1), ('ConfinementLengthCode', 'TS', 'Time served', 1, 1)
 GO
 -- Seed rows of the bond and issued-bond screens (session 8): the bond statuses that the bond
 -- screens and cCaseBond look up by code (EnumBondStatus is cCaseBond.eBondStatus: a bond is
