@@ -426,3 +426,110 @@ Public Class PleaFormSession12Tests
     End Sub
 
 End Class
+
+' Session 14: the in-court window's court results, statute lookup, dispositions and sentencing codes.
+<Collection("Court")>
+Public Class InCourtSession14Tests
+
+    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+        Return pParent.Controls.Find(pName, True).OfType(Of T).First(Function(c) c.Visible)
+    End Function
+
+    ''' <summary>The tapped choice's codes in a touch list (frmPopLookups); taps pCode's button.</summary>
+    Private Shared Function Tap(ByVal pForm As Form, ByVal pCode As String) As String()
+        Dim lButtons = pForm.Controls.Find("pnlButtons", True).Single.Controls.OfType(Of FENRIZA.Court.CourtControls.Touch.LookupButton).ToList
+        lButtons.FirstOrDefault(Function(b) b.Lookup.Code = pCode)?.PerformClick()
+        If pForm.Visible Then pForm.Close()
+        Return lButtons.Select(Function(b) b.Lookup.Code).ToArray
+    End Function
+
+    ''' <summary>A hearing today holding a new case, its docket opened from Case > By Court Docket and
+    ''' In Court from the docket, the case chosen and the Details tab shown; pQuickLink is clicked.</summary>
+    Private Shared Function OpenInCourt(ByRef pCase As cCase, ByVal pQuickLink As String) As Form
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
+        pCase = CaseSearchTests.NewCase()
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, pCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        PartiesEventsTests.ToolClick(lDocket, lDocket.btnInCourt, "ToolStrip_ItemClicked")
+        Dim lInCourt As Form = Application.OpenForms.OfType(Of FENRIZA.Court.InCourt.frmMain).Last
+        Dim lTabs = CType(lInCourt.Controls.Find("utcMain", True).Single, Infragistics.Win.UltraWinTabControl.UltraTabControl)
+        lTabs.SelectedTab = lTabs.Tabs("Details")
+        CType(lInCourt.Controls.Find(pQuickLink, True).Single, Button).PerformClick()
+        Return lInCourt
+    End Function
+
+    ''' <summary>Sentencing's Add Charge; the statute lookup's visible column captions, the first statute picked.</summary>
+    Private Shared Function AddCharge(ByVal pInCourt As Form) As String()
+        Dim lCaptions As String() = Nothing
+        WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
+                                                     Dim lGrid = CType(l.Controls.Find("ug", True).Single, Infragistics.Win.UltraWinGrid.UltraGrid)
+                                                     lCaptions = lGrid.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).Select(Function(c) c.Header.Caption).ToArray
+                                                     l.SelectedValue = CInt(Exec("SELECT MIN(StatuteID) FROM tblStatute"))
+                                                     l.DialogResult = DialogResult.OK
+                                                 End Sub, Sub() CType(pInCourt.Controls.Find("btnAddCharge", True).Single, Button).PerformClick())
+        Return lCaptions
+    End Function
+
+    <Fact>
+    Public Sub InCourtAddChargesStatuteLookupShowsEachStatutesCodeAndDescription()
+        Dim lCase As cCase = Nothing
+        Dim lInCourt As Form = OpenInCourt(lCase, "SentencingButton")
+        Try
+            Assert.Equal({"Code", "Statute"}, AddCharge(lInCourt))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub InCourtAHearingsCourtResultIsChosenFromTheCourtTypesResults()
+        Dim lCase As cCase = Nothing
+        Dim lInCourt As Form = OpenInCourt(lCase, "EventsButton")
+        Try
+            Dim lEvents = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lInCourt, "EventsGrid")
+            lEvents.Row = -1
+            lEvents.Row = 1
+            Dim lOffered As String() = Nothing
+            WithDialog(Of FENRIZA.Court.CourtControls.frmPopLookups)(Sub(p) lOffered = Tap(p, "CONT"), Sub() Find(Of Button)(lInCourt, "btnCourtResult").PerformClick())
+            Assert.Equal({"CONT", "DISP"}, lOffered)
+            Assert.Equal("CONT", Exec("SELECT CourtResult FROM tblCaseEvent WHERE CaseID = @p0", lCase.CaseID))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub InCourtAChargesDispositionIsOfferedAndDisposingItGivesTheHearingItsDisposedResult()
+        Dim lCase As cCase = Nothing
+        Dim lInCourt As Form = OpenInCourt(lCase, "SentencingButton")
+        Try
+            AddCharge(lInCourt)
+            Dim lOffered As String() = Nothing
+            WithDialog(Of FENRIZA.Court.CourtControls.frmPopLookups)(Sub(p) lOffered = Tap(p, "ADJ"), Sub() Find(Of Button)(lInCourt, "btnCourtActionTaken").PerformClick())
+            Assert.Contains("ADJ", lOffered)
+            Assert.Equal("ADJ", Exec("SELECT CourtActionTaken FROM tblCaseCharge WHERE CaseID = @p0", lCase.CaseID))
+            Assert.Equal("DISP", Exec("SELECT CourtResult FROM tblCaseEvent WHERE CaseID = @p0", lCase.CaseID))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub InCourtSentencingOffersTheProbationTypesAndStoresTheOneTapped()
+        Dim lCase As cCase = Nothing
+        Dim lInCourt As Form = OpenInCourt(lCase, "SentencingButton")
+        Try
+            AddCharge(lInCourt)
+            Dim lType As Control = lInCourt.Controls.Find("Probation", True).Single.Controls.Find("lkpType", True).Single
+            Dim lOffered As String() = Nothing
+            WithDialog(Of FENRIZA.Court.CourtControls.frmPopLookups)(Sub(p) lOffered = Tap(p, "SUP"), Sub() CType(lType.Controls.Find("btnDescription", True).Single, Button).PerformClick())
+            Assert.Equal({"SUP", "UNSUP"}, lOffered)
+            Assert.Equal("SUP", Exec("SELECT ProbationTypeCode FROM tblCaseCharge WHERE CaseID = @p0", lCase.CaseID))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
+End Class
