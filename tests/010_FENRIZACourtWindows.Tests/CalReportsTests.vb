@@ -517,6 +517,21 @@ Public Class InCourtSession14Tests
     End Sub
 
     <Fact>
+    Public Sub InCourtAddingAnEventTheCaseIsOnAlreadyNamesThatHearingAndItsTime()
+        Dim lCase As cCase = Nothing
+        Dim lInCourt As Form = OpenInCourt(lCase, "EventsButton")
+        Try
+            Dim lEvent As New cEvent(CourtGlobal.Database, CourtGlobal.Globals)
+            lEvent.Load(CInt(Exec("SELECT EventID FROM tblCaseEvent WHERE CaseID = @p0", lCase.CaseID)))
+            Dim lShown As List(Of String) = Nothing
+            WithDialog(Of frmNextEvent2)(Sub(f) lShown = PartiesEventsTests.PickEvent(f, lEvent), Sub() Find(Of Button)(lInCourt, "btnAddEvent").PerformClick())
+            Assert.Contains(String.Format("has already been scheduled for Hearing {0:g}", lEvent.StartDateTime), String.Join(vbLf, lShown))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InCourtSentencingOffersTheProbationTypesAndStoresTheOneTapped()
         Dim lCase As cCase = Nothing
         Dim lInCourt As Form = OpenInCourt(lCase, "SentencingButton")

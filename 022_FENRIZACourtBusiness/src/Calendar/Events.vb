@@ -167,6 +167,11 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseEvent
 
+        ''' <summary>The case's event as messages name it: its type and start.</summary>
+        Public Overrides Function ToString() As String
+            Return String.Format("{0} {1:g}", EventTypeDescription, CaseStartDateTime).Trim
+        End Function
+
         ''' <summary>Whether the event's court result is a disposition (the lookup's key in group CourtResult is "D"/disposed).</summary>
         Public ReadOnly Property CourtResultIsDisposed As Boolean
             Get
