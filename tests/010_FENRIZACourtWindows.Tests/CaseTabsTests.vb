@@ -711,3 +711,84 @@ Public Class CaseTabsSession13Tests
     End Sub
 
 End Class
+<Collection("Court")>
+Public Class CaseTabsSession14Tests
+
+    Private Shared Function Inside(Of T As Control)(ByVal pControl As Control) As T
+        For Each lChild As Control In pControl.Controls
+            Dim lFound As T = If(TryCast(lChild, T), Inside(Of T)(lChild))
+            If lFound IsNot Nothing Then Return lFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Court type CT allows codefendants: Add Codefendants is on, and its dialog lists the case's codefendant case.</summary>
+    <Fact>
+    Public Sub AddCodefendantsListsTheCasesCodefendantCase()
+        Dim lBase As cCase = CaseSearchTests.NewCase()
+        Dim lCodefendant As cCase = CaseSearchTests.NewCase()
+        lCodefendant.CreateRelatedCaseRecordsForCodefendantCases(lBase.CaseID)
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lBase.CaseID)
+        Assert.True(lForm.btnAddCodefendants.Enabled)
+        Dim lListed As New List(Of String)
+        CaseTabsTests.OnDialog(Of frmAddCodefendant)(Sub() CaseTabsTests.ToolClick(lForm, lForm.btnAddCodefendants, "ToolStrip_ItemClicked"),
+                                                     Sub(f)
+                                                         lListed.AddRange(Enumerable.Range(1, f.TheCodefendants.fgExistingCases.Rows.Count - 1).Select(Function(r) CStr(f.TheCodefendants.fgExistingCases(r, 1))))
+                                                         f.Close()
+                                                     End Sub)
+        Assert.Equal({lCodefendant.CaseNumber}, lListed)
+    End Sub
+
+    ''' <summary>A case of CT shows View Additional Fields, whose dialog asks the questions of template CaseAdditionalFields.</summary>
+    <Fact>
+    Public Sub AdditionalFieldsAskTheTemplatesQuestions()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Assert.True(lForm.btnViewAdditionalFields.Visible)
+        Using lDialog As New frmAdditionalFields(lForm.CaseObject)
+            lDialog.Show()
+            Dim lGrid As FENRIZA.Court.CourtControls.PTGQAGrid = Inside(Of ucCaseAdditionalFields)(lDialog).qaGrid
+            Assert.Equal({"Claim Amount", "Remark"}, Enumerable.Range(1, lGrid.Rows.Count - 1).Select(Function(r) CStr(lGrid(r, 0))))
+        End Using
+    End Sub
+
+    ''' <summary>A case of CT shows its Foreclosure tab, and its General tab lists compliances in the columns of their field defaults.</summary>
+    <Fact>
+    Public Sub ACaseShowsItsForeclosureTabAndCompliances()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Assert.True(lForm.utcCase.Tabs("ucForeclosure").Visible)
+        lForm.utcCase.Tabs("General").Selected = True
+        Application.DoEvents()
+        Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Inside(Of ucCompliances)(lForm.utcCase.Tabs("General").TabPage).fgCompliances
+        Assert.Equal({"Type", "Required By", "Complete", "Completed", "Action", "Comment"}, Enumerable.Range(1, lGrid.Cols.Count - 1).Select(Function(c) lGrid.Cols(c).Caption))
+    End Sub
+
+    ''' <summary>Edit Template on a citation of template UTC lists the template's fields.</summary>
+    <Fact>
+    Public Sub EditTemplateListsTheUniformTrafficCitationsFields()
+        Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals) With {.TemplateID = CourtGlobal.Globals.Templates.GetByTemplateKey("UTC").TemplateID}
+        Using lEdit As New FENRIZA.Court.CivilTraffic.frmEditTemplate(lCitation)
+            lEdit.Show()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = CType(lEdit.Controls.Find("fgTemplate", True).Single, C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal({"Citation Number", "Check Digit", "Violation Date", "Location", "Tag Number", "Officer"}, Enumerable.Range(0, lGrid.Rows.Count).Select(Function(r) CStr(lGrid(r, 0))))
+        End Using
+    End Sub
+
+    ''' <summary>Case Search by a sequence number too long for an integer finds no case (it failed on converting it).</summary>
+    <Fact>
+    Public Sub ASequenceNumberTooLongForAnIntegerFindsNoCase()
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.txtYear.Text = "2026"
+            lSearch.txtSequence.Text = "99999999999"
+            Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub()
+                                                                        lSearch.btnSearch.PerformClick()
+                                                                        Dim lUntil As Date = Date.Now.AddSeconds(20)
+                                                                        Do Until lSearch.btnSearch.Enabled OrElse Date.Now > lUntil
+                                                                            Application.DoEvents()
+                                                                        Loop
+                                                                    End Sub)
+            Assert.Equal({"No Records Found: No records found matching your criteria."}, lShown)
+        End Using
+    End Sub
+
+End Class

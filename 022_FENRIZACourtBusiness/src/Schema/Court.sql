@@ -5128,6 +5128,13 @@ GO
 -- Its citation type (the template combos of citation entry and of 001 list template--highlight).
 INSERT INTO tblTemplateHighlight (HighlightDescription, HighlightCode, TemplateID) SELECT 'Citation', 'CIT', TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC'
 GO
+-- Its fields (the citation grid's controls are tagged tblCitation.<field>), which Edit Template lists.
+INSERT INTO tblTemplateObject (TemplateID, FieldTableName, FieldName, FieldQuestion, ObjectType, FieldVisible, FieldReadOnly, IsRequired, RowSequence)
+    SELECT t.TemplateID, 'tblCitation', o.FieldName, o.FieldQuestion, 'Field', 1, 0, 0, o.RowSequence FROM tblTemplate t,
+    (VALUES ('CitationNumber', 'Citation Number', 1), ('CheckDigit', 'Check Digit', 2), ('ViolationDate', 'Violation Date', 3),
+        ('ViolationLocation', 'Location', 4), ('VehicleTagNumber', 'Tag Number', 5), ('OfficerID', 'Officer', 6)
+    ) o (FieldName, FieldQuestion, RowSequence) WHERE t.TemplateKey = 'UTC'
+GO
 -- 010's notification types (admin screen, DataAccess): its INSERT names no columns, so the
 -- table is made again with every column it writes, in the order of its VALUES.
 DROP TABLE tblNotificationType
@@ -5199,6 +5206,13 @@ GO
 -- the General tab shows the case's process actions (warrants) with General_ActiveProcess.
 UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1, General_ActiveProcess = 1
 WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeID = 1)
+GO
+-- Court type CT allows codefendant cases (Add Codefendants on the case toolbar) and shows the case's
+-- Foreclosure tab, Additional Fields (template CaseAdditionalFields) and the General tab's compliances.
+UPDATE tblCourtType SET AllowCodefendants = 1 WHERE CourtTypeCode = 'CT'
+GO
+UPDATE tblCourtTypePresentation SET Foreclosure = 1, CaseAdditionalFields = 1, General_Compliances = 1
+WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeCode = 'CT')
 GO
 -- Seed rows for the case screen's tabs (parties, charges, dockets, events).
 -- A docket code of court type 1 that the Dockets tab's entry line knows.
@@ -5404,6 +5418,13 @@ INSERT INTO tblTemplateObject (TemplateID, FieldTableName, FieldName, FieldQuest
         ('PartyDefault', 'tblPartyName', 'MiddleName', 'Middle Name', 3), ('PartyDefault', 'tblParty', 'DOB', 'Date of Birth', 4), ('PartyDefault', 'tblParty', 'Gender', 'Gender', 5),
         ('PartyDefault', 'tblParty', 'SSN', 'SSN', 6), ('PartyDefault', 'tblParty', 'DriversLicenseNumber', 'DL#', 7), ('CourtTypeDefault', 'tblCase', 'CaseOpenDate', 'File Date', 1), ('CourtTypeDefault', 'tblCase', 'CaseStyle', 'Case Style', 2)
     ) o (TemplateKey, FieldTableName, FieldName, FieldQuestion, RowSequence) WHERE t.TemplateKey = o.TemplateKey OR t.TemplateKey = 'DEF' AND o.TemplateKey = 'PartyDefault'
+GO
+-- The case's Additional Fields (frmAdditionalFields, template CaseAdditionalFields on the case's own columns).
+INSERT INTO tblTemplate (TemplateKey, TemplateDescription, TemplateGroup, DefaultTemplate) VALUES ('CaseAdditionalFields', 'Case additional fields', 'Case', 0)
+GO
+INSERT INTO tblTemplateObject (TemplateID, FieldTableName, FieldName, FieldQuestion, ObjectType, FieldVisible, FieldReadOnly, IsRequired, RowSequence)
+    SELECT TemplateID, 'tblCase', o.FieldName, o.FieldQuestion, 'Field', 1, 0, 0, o.RowSequence FROM tblTemplate,
+    (VALUES ('ClaimAmount', 'Claim Amount', 1), ('Remark', 'Remark', 2)) o (FieldName, FieldQuestion, RowSequence) WHERE TemplateKey = 'CaseAdditionalFields'
 GO
 UPDATE tblSetting SET SettingDataType = CASE WHEN SettingValue IN ('True', 'False') THEN 'Boolean' ELSE 'String' END
 GO
@@ -5677,6 +5698,12 @@ INSERT INTO tblMotionResult (Description) VALUES ('Granted'), ('Denied')
 GO
 -- What the in-court Compliances tab offers for a compliance's type and action.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('ComplianceType', 'CS', 'Community service', 1, 1), ('ComplianceType', 'DS', 'Driving school', 1, 2), ('ComplianceAction', 'CONT', 'Continue', 1, 1), ('ComplianceAction', 'CLOSE', 'Close', 1, 2)
+GO
+-- The columns of the case screen's compliances grid (ucCompliances).
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, FieldFormat, FieldQuestion, DisplayOrder, FieldVisible) VALUES
+    ('tblCaseCompliance', 'ComplianceType', 'nvarchar', '', 'Type', 1, 1), ('tblCaseCompliance', 'RequiredBy', 'datetime', 'MM/dd/yyyy', 'Required By', 2, 1),
+    ('tblCaseCompliance', 'Complete', 'bit', '', 'Complete', 3, 1), ('tblCaseCompliance', 'CompleteDate', 'datetime', 'MM/dd/yyyy', 'Completed', 4, 1),
+    ('tblCaseCompliance', 'ComplianceAction', 'nvarchar', '', 'Action', 5, 1), ('tblCaseCompliance', 'Comment', 'nvarchar', '', 'Comment', 6, 1)
 GO
 INSERT INTO tblMasterAccount (Description, AccountNumber) VALUES ('Fines and costs', '001-3510')
 GO
