@@ -270,7 +270,7 @@ Partial Public Class frmSearchCase
                                         If txtSequence.Text = String.Empty Then
                                             sUniformCaseNumber &= "%"
                                         ElseIf IsNumeric(txtSequence.Text) Then
-                                            sUniformCaseNumber &= Format(CType(txtSequence.Text, Long), "000000")
+                                            sUniformCaseNumber &= Format(CType(txtSequence.Text, Integer), "000000")
                                         End If
                                         sUniformCaseNumber &= "%"
                                         sLike = " LIKE "

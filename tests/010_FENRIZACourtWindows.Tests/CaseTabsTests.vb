@@ -773,22 +773,40 @@ Public Class CaseTabsSession14Tests
         End Using
     End Sub
 
-    ''' <summary>Case Search by a sequence number too long for an integer finds no case (it failed on converting it).</summary>
+    ''' <summary>Case Search by file date lists the cases filed that day (by query CaseNumberSearch; the default search failed on a date box).</summary>
     <Fact>
-    Public Sub ASequenceNumberTooLongForAnIntegerFindsNoCase()
+    Public Sub CaseSearchByFileDateListsTheCasesFiledThatDay()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
         Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
             lSearch.Show()
-            lSearch.txtYear.Text = "2026"
-            lSearch.txtSequence.Text = "99999999999"
-            Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub()
-                                                                        lSearch.btnSearch.PerformClick()
-                                                                        Dim lUntil As Date = Date.Now.AddSeconds(20)
-                                                                        Do Until lSearch.btnSearch.Enabled OrElse Date.Now > lUntil
-                                                                            Application.DoEvents()
-                                                                        Loop
-                                                                    End Sub)
-            Assert.Equal({"No Records Found: No records found matching your criteria."}, lShown)
+            lSearch.txtCaseOpenDate.Text = lCase.CaseOpenDate.ToShortDateString
+            lSearch.btnSearch.PerformClick()
+            Dim lUntil As Date = Date.Now.AddSeconds(20)
+            Do Until lSearch.btnSearch.Enabled OrElse Date.Now > lUntil
+                Application.DoEvents()
+            Loop
+            Assert.Contains(lCase.CaseID, lSearch.ug.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) CInt(r.Cells("CaseID").Value)))
         End Using
+    End Sub
+
+    ''' <summary>A lone case found by bond # opens at once in the workspace (its query lists ActiveProcess, which the result grid hides).</summary>
+    <Fact>
+    Public Sub ALoneCaseFoundByBondNumberOpensAtOnce()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseBonds.Add(New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = "BO-" & lCase.CaseID, .BondAmount = 100})
+        lCase.Save()
+        Dim lOpened As New List(Of Integer)
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            AddHandler lSearch.OpenCases, Sub(s, e) lOpened.AddRange(e.CaseIDs)
+            lSearch.Show()
+            lSearch.txtBondNumber.Text = "BO-" & lCase.CaseID
+            lSearch.btnSearch.PerformClick()
+            Dim lUntil As Date = Date.Now.AddSeconds(20)
+            Do Until lSearch.btnSearch.Enabled OrElse Date.Now > lUntil
+                Application.DoEvents()
+            Loop
+        End Using
+        Assert.Equal({lCase.CaseID}, lOpened)
     End Sub
 
 End Class

@@ -5600,6 +5600,7 @@ GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, ComboListValue, FieldVisible, IsRequired) VALUES
     ('tblCloseout', 'CashierByUserID', '-tblParty|PartyID|UserLogin|WHERE UserLogin IS NOT NULL', 1, 0)
 GO
+-- Each Case Search query lists the case's ActiveProcess beside its CaseID (the result grid hides both).
 -- Case search by payment plan (contract #) or installment (coupon #): the cases the plan holds;
 -- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
 -- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights. By property:
@@ -5612,27 +5613,34 @@ GO
 -- sealed/expunged box), its case party as cp and its case as c.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
     (1, 'Cases of a payment plan', 'PaymentPlan', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a payment plan installment', 'PaymentPlanSchedule', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlanSchedule ON tblPaymentPlanSchedule.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlanSchedule ON tblPaymentPlanSchedule.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a property', 'PropertySearch', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, tblCaseParcel.PropertyAddress1, tblCaseParcel.PropertyCity, tblCaseParcel.PropertyZip, tblCase.CaseID FROM tblCase JOIN tblCaseParcel ON tblCaseParcel.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID LEFT JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblCaseParty lfcp ON lfcp.CaseID = tblCase.CaseID LEFT JOIN tblParty lf ON lf.PartyID = lfcp.PartyID LEFT JOIN tblPartyName ON tblPartyName.PartyID = lf.PartyID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, tblCaseParcel.PropertyAddress1, tblCaseParcel.PropertyCity, tblCaseParcel.PropertyZip, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseParcel ON tblCaseParcel.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID LEFT JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblCaseParty lfcp ON lfcp.CaseID = tblCase.CaseID LEFT JOIN tblParty lf ON lf.PartyID = lfcp.PartyID LEFT JOIN tblPartyName ON tblPartyName.PartyID = lf.PartyID'),
     (1, 'Cases of a statute', 'StatuteNumberSearch', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, s.StatuteNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge cc ON cc.CaseID = tblCase.CaseID JOIN tblStatute s ON s.StatuteID = cc.InitialStatuteID AND s.StatuteNumber LIKE @StatuteNumber LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, s.StatuteNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseCharge cc ON cc.CaseID = tblCase.CaseID JOIN tblStatute s ON s.StatuteID = cc.InitialStatuteID AND s.StatuteNumber LIKE @StatuteNumber LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of an arresting agency case number', 'ArrestingCaseNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ArrestingCaseNumber, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ArrestingCaseNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a warrant number', 'WarrantNumberSearch', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseProcessAction.WarrantNumber, tblCase.CaseID FROM tblCase JOIN tblCaseProcessAction ON tblCaseProcessAction.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseProcessAction.WarrantNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseProcessAction ON tblCaseProcessAction.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a complaint number', 'ComplaintNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ComplaintNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ComplaintNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a vehicle tag number', 'CitationVehicleTagNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a bond number', 'BondNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of an attorney file number', 'AttorneyFileNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseForeclosure.AttorneyFileNumber, tblCase.CaseID FROM tblCase JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseForeclosure.AttorneyFileNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a party', 'CasePartySearch', 'CaseSearch', 1,
-     'SELECT DISTINCT c.CaseNumber, vp.LastOrBusinessName, vp.FirstName, vp.MiddleName, vp.DOB, vp.Gender, vp.DriversLicenseNumber, cp.CasePartyType, c.CaseID FROM tblCase c JOIN tblCaseParty cp ON cp.CaseID = c.CaseID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vp ON vp.PartyID = cp.PartyID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vpo ON vpo.PartyID = cp.PartyID')
+     'SELECT DISTINCT c.CaseNumber, vp.LastOrBusinessName, vp.FirstName, vp.MiddleName, vp.DOB, vp.Gender, vp.DriversLicenseNumber, cp.CasePartyType, c.ActiveProcess, c.CaseID FROM tblCase c JOIN tblCaseParty cp ON cp.CaseID = c.CaseID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vp ON vp.PartyID = cp.PartyID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vpo ON vpo.PartyID = cp.PartyID')
+GO
+-- By case number (year, sequence, court and case type, offense and file dates) and by citation #,
+-- SAO case #, booking # and OBTS # (sub-types with no query of their own take CaseNumberSearch): the
+-- screen's WHERE on the case, its charges and citations (and rearrests, which it joins on).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
+    (1, 'Cases of a case number', 'CaseNumberSearch', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblCitation ON tblCitation.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
 GO
 -- Session 8 sweep (reports, print and tools menus): seed rows that Court.sql lacks.
 -- The Case Events layout's header formula CaseNumber is filled from the query field of that name, taken from the case.
