@@ -809,4 +809,25 @@ Public Class CaseTabsSession14Tests
         Assert.Equal({lCase.CaseID}, lOpened)
     End Sub
 
+    ''' <summary>Select Parties on a codefendant's new case copies the base case's ticked party (found by its CasePartyID).</summary>
+    <Fact>
+    Public Sub SelectPartiesCopiesTheBaseCasesPartyToTheCodefendantCase()
+        Dim lBase As cCase = CaseSearchTests.NewCase()
+        lBase.CaseParties.CreateNew("DEF").Party = CourtGlobal.Globals.OpenGlobalParty(2)
+        lBase.Save()
+        Using lForm As New frmNewCase(False) With {.CodefendentBaseCaseID = lBase.CaseID}
+            CourtFixture.MessagesOf(Sub()
+                                        lForm.Show()
+                                        Application.DoEvents()
+                                    End Sub)
+            CaseTabsTests.OnDialog(Of frmGeneric)(Sub() lForm.btnSelectParties.PerformClick(),
+                                                  Sub(f)
+                                                      Dim lPick As ucGenericSelection = Inside(Of ucGenericSelection)(f)
+                                                      lPick.fg(lPick.fg.Rows.Fixed, "Select") = True
+                                                      f.btnOK.PerformClick()
+                                                  End Sub)
+            Assert.Contains(lForm.CaseParties.Cast(Of cCaseParty), Function(p) p.PartyID = 2 AndAlso p.CasePartyType = "DEF")
+        End Using
+    End Sub
+
 End Class

@@ -20,6 +20,13 @@ Namespace FENRIZA.Court.Business
     End Enum
 
     Partial Public Class cCaseParties
+        ''' <summary>The case party of that ID (CasePartyID), as the screens read it; Nothing if there is none.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pCasePartyID As Integer) As cCaseParty
+            Get
+                Return GetByID(pCasePartyID)
+            End Get
+        End Property
+
         Private ReadOnly Property PartiesCourtType As cCourtType
             Get
                 Return TryCast(ParentItem, cCase)?.CourtType
