@@ -711,3 +711,123 @@ Public Class CaseTabsSession13Tests
     End Sub
 
 End Class
+<Collection("Court")>
+Public Class CaseTabsSession14Tests
+
+    Private Shared Function Inside(Of T As Control)(ByVal pControl As Control) As T
+        For Each lChild As Control In pControl.Controls
+            Dim lFound As T = If(TryCast(lChild, T), Inside(Of T)(lChild))
+            If lFound IsNot Nothing Then Return lFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Court type CT allows codefendants: Add Codefendants is on, and its dialog lists the case's codefendant case.</summary>
+    <Fact>
+    Public Sub AddCodefendantsListsTheCasesCodefendantCase()
+        Dim lBase As cCase = CaseSearchTests.NewCase()
+        Dim lCodefendant As cCase = CaseSearchTests.NewCase()
+        lCodefendant.CreateRelatedCaseRecordsForCodefendantCases(lBase.CaseID)
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lBase.CaseID)
+        Assert.True(lForm.btnAddCodefendants.Enabled)
+        Dim lListed As New List(Of String)
+        CaseTabsTests.OnDialog(Of frmAddCodefendant)(Sub() CaseTabsTests.ToolClick(lForm, lForm.btnAddCodefendants, "ToolStrip_ItemClicked"),
+                                                     Sub(f)
+                                                         lListed.AddRange(Enumerable.Range(1, f.TheCodefendants.fgExistingCases.Rows.Count - 1).Select(Function(r) CStr(f.TheCodefendants.fgExistingCases(r, 1))))
+                                                         f.Close()
+                                                     End Sub)
+        Assert.Equal({lCodefendant.CaseNumber}, lListed)
+    End Sub
+
+    ''' <summary>A case of CT shows View Additional Fields, whose dialog asks the questions of template CaseAdditionalFields.</summary>
+    <Fact>
+    Public Sub AdditionalFieldsAskTheTemplatesQuestions()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Assert.True(lForm.btnViewAdditionalFields.Visible)
+        Using lDialog As New frmAdditionalFields(lForm.CaseObject)
+            lDialog.Show()
+            Dim lGrid As FENRIZA.Court.CourtControls.PTGQAGrid = Inside(Of ucCaseAdditionalFields)(lDialog).qaGrid
+            Assert.Equal({"Claim Amount", "Remark"}, Enumerable.Range(1, lGrid.Rows.Count - 1).Select(Function(r) CStr(lGrid(r, 0))))
+        End Using
+    End Sub
+
+    ''' <summary>A case of CT shows its Foreclosure tab, and its General tab lists compliances in the columns of their field defaults.</summary>
+    <Fact>
+    Public Sub ACaseShowsItsForeclosureTabAndCompliances()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Assert.True(lForm.utcCase.Tabs("ucForeclosure").Visible)
+        lForm.utcCase.Tabs("General").Selected = True
+        Application.DoEvents()
+        Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Inside(Of ucCompliances)(lForm.utcCase.Tabs("General").TabPage).fgCompliances
+        Assert.Equal({"Type", "Required By", "Complete", "Completed", "Action", "Comment"}, Enumerable.Range(1, lGrid.Cols.Count - 1).Select(Function(c) lGrid.Cols(c).Caption))
+    End Sub
+
+    ''' <summary>Edit Template on a citation of template UTC lists the template's fields.</summary>
+    <Fact>
+    Public Sub EditTemplateListsTheUniformTrafficCitationsFields()
+        Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals) With {.TemplateID = CourtGlobal.Globals.Templates.GetByTemplateKey("UTC").TemplateID}
+        Using lEdit As New FENRIZA.Court.CivilTraffic.frmEditTemplate(lCitation)
+            lEdit.Show()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = CType(lEdit.Controls.Find("fgTemplate", True).Single, C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal({"Citation Number", "Check Digit", "Violation Date", "Location", "Tag Number", "Officer"}, Enumerable.Range(0, lGrid.Rows.Count).Select(Function(r) CStr(lGrid(r, 0))))
+        End Using
+    End Sub
+
+    ''' <summary>Case Search by file date lists the cases filed that day (by query CaseNumberSearch; the default search failed on a date box).</summary>
+    <Fact>
+    Public Sub CaseSearchByFileDateListsTheCasesFiledThatDay()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.txtCaseOpenDate.Text = lCase.CaseOpenDate.ToShortDateString
+            lSearch.btnSearch.PerformClick()
+            Dim lUntil As Date = Date.Now.AddSeconds(20)
+            Do Until lSearch.btnSearch.Enabled OrElse Date.Now > lUntil
+                Application.DoEvents()
+            Loop
+            Assert.Contains(lCase.CaseID, lSearch.ug.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) CInt(r.Cells("CaseID").Value)))
+        End Using
+    End Sub
+
+    ''' <summary>A lone case found by bond # opens at once in the workspace (its query lists ActiveProcess, which the result grid hides).</summary>
+    <Fact>
+    Public Sub ALoneCaseFoundByBondNumberOpensAtOnce()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseBonds.Add(New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = "BO-" & lCase.CaseID, .BondAmount = 100})
+        lCase.Save()
+        Dim lOpened As New List(Of Integer)
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            AddHandler lSearch.OpenCases, Sub(s, e) lOpened.AddRange(e.CaseIDs)
+            lSearch.Show()
+            lSearch.txtBondNumber.Text = "BO-" & lCase.CaseID
+            lSearch.btnSearch.PerformClick()
+            Dim lUntil As Date = Date.Now.AddSeconds(20)
+            Do Until lSearch.btnSearch.Enabled OrElse Date.Now > lUntil
+                Application.DoEvents()
+            Loop
+        End Using
+        Assert.Equal({lCase.CaseID}, lOpened)
+    End Sub
+
+    ''' <summary>Select Parties on a codefendant's new case copies the base case's ticked party (found by its CasePartyID).</summary>
+    <Fact>
+    Public Sub SelectPartiesCopiesTheBaseCasesPartyToTheCodefendantCase()
+        Dim lBase As cCase = CaseSearchTests.NewCase()
+        lBase.CaseParties.CreateNew("DEF").Party = CourtGlobal.Globals.OpenGlobalParty(2)
+        lBase.Save()
+        Using lForm As New frmNewCase(False) With {.CodefendentBaseCaseID = lBase.CaseID}
+            CourtFixture.MessagesOf(Sub()
+                                        lForm.Show()
+                                        Application.DoEvents()
+                                    End Sub)
+            CaseTabsTests.OnDialog(Of frmGeneric)(Sub() lForm.btnSelectParties.PerformClick(),
+                                                  Sub(f)
+                                                      Dim lPick As ucGenericSelection = Inside(Of ucGenericSelection)(f)
+                                                      lPick.fg(lPick.fg.Rows.Fixed, "Select") = True
+                                                      f.btnOK.PerformClick()
+                                                  End Sub)
+            Assert.Contains(lForm.CaseParties.Cast(Of cCaseParty), Function(p) p.PartyID = 2 AndAlso p.CasePartyType = "DEF")
+        End Using
+    End Sub
+
+End Class

@@ -5128,6 +5128,13 @@ GO
 -- Its citation type (the template combos of citation entry and of 001 list template--highlight).
 INSERT INTO tblTemplateHighlight (HighlightDescription, HighlightCode, TemplateID) SELECT 'Citation', 'CIT', TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC'
 GO
+-- Its fields (the citation grid's controls are tagged tblCitation.<field>), which Edit Template lists.
+INSERT INTO tblTemplateObject (TemplateID, FieldTableName, FieldName, FieldQuestion, ObjectType, FieldVisible, FieldReadOnly, IsRequired, RowSequence)
+    SELECT t.TemplateID, 'tblCitation', o.FieldName, o.FieldQuestion, 'Field', 1, 0, 0, o.RowSequence FROM tblTemplate t,
+    (VALUES ('CitationNumber', 'Citation Number', 1), ('CheckDigit', 'Check Digit', 2), ('ViolationDate', 'Violation Date', 3),
+        ('ViolationLocation', 'Location', 4), ('VehicleTagNumber', 'Tag Number', 5), ('OfficerID', 'Officer', 6)
+    ) o (FieldName, FieldQuestion, RowSequence) WHERE t.TemplateKey = 'UTC'
+GO
 -- 010's notification types (admin screen, DataAccess): its INSERT names no columns, so the
 -- table is made again with every column it writes, in the order of its VALUES.
 DROP TABLE tblNotificationType
@@ -5202,6 +5209,13 @@ GO
 -- the General tab shows the case's process actions (warrants) with General_ActiveProcess.
 UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1, General_ActiveProcess = 1
 WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeID = 1)
+GO
+-- Court type CT allows codefendant cases (Add Codefendants on the case toolbar) and shows the case's
+-- Foreclosure tab, Additional Fields (template CaseAdditionalFields) and the General tab's compliances.
+UPDATE tblCourtType SET AllowCodefendants = 1 WHERE CourtTypeCode = 'CT'
+GO
+UPDATE tblCourtTypePresentation SET Foreclosure = 1, CaseAdditionalFields = 1, General_Compliances = 1
+WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeCode = 'CT')
 GO
 -- Seed rows for the case screen's tabs (parties, charges, dockets, events).
 -- A docket code of court type 1 that the Dockets tab's entry line knows.
@@ -5407,6 +5421,13 @@ INSERT INTO tblTemplateObject (TemplateID, FieldTableName, FieldName, FieldQuest
         ('PartyDefault', 'tblPartyName', 'MiddleName', 'Middle Name', 3), ('PartyDefault', 'tblParty', 'DOB', 'Date of Birth', 4), ('PartyDefault', 'tblParty', 'Gender', 'Gender', 5),
         ('PartyDefault', 'tblParty', 'SSN', 'SSN', 6), ('PartyDefault', 'tblParty', 'DriversLicenseNumber', 'DL#', 7), ('CourtTypeDefault', 'tblCase', 'CaseOpenDate', 'File Date', 1), ('CourtTypeDefault', 'tblCase', 'CaseStyle', 'Case Style', 2)
     ) o (TemplateKey, FieldTableName, FieldName, FieldQuestion, RowSequence) WHERE t.TemplateKey = o.TemplateKey OR t.TemplateKey = 'DEF' AND o.TemplateKey = 'PartyDefault'
+GO
+-- The case's Additional Fields (frmAdditionalFields, template CaseAdditionalFields on the case's own columns).
+INSERT INTO tblTemplate (TemplateKey, TemplateDescription, TemplateGroup, DefaultTemplate) VALUES ('CaseAdditionalFields', 'Case additional fields', 'Case', 0)
+GO
+INSERT INTO tblTemplateObject (TemplateID, FieldTableName, FieldName, FieldQuestion, ObjectType, FieldVisible, FieldReadOnly, IsRequired, RowSequence)
+    SELECT TemplateID, 'tblCase', o.FieldName, o.FieldQuestion, 'Field', 1, 0, 0, o.RowSequence FROM tblTemplate,
+    (VALUES ('ClaimAmount', 'Claim Amount', 1), ('Remark', 'Remark', 2)) o (FieldName, FieldQuestion, RowSequence) WHERE TemplateKey = 'CaseAdditionalFields'
 GO
 UPDATE tblSetting SET SettingDataType = CASE WHEN SettingValue IN ('True', 'False') THEN 'Boolean' ELSE 'String' END
 GO
@@ -5617,6 +5638,7 @@ GO
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, ComboListValue, FieldVisible, IsRequired) VALUES
     ('tblCloseout', 'CashierByUserID', '-tblParty|PartyID|UserLogin|WHERE UserLogin IS NOT NULL', 1, 0)
 GO
+-- Each Case Search query lists the case's ActiveProcess beside its CaseID (the result grid hides both).
 -- Case search by payment plan (contract #) or installment (coupon #): the cases the plan holds;
 -- the search screen appends its WHERE on tblPaymentPlan.PaymentPlanID or
 -- tblPaymentPlanSchedule.PaymentPlanScheduleID and the court and case type rights. By property:
@@ -5629,27 +5651,34 @@ GO
 -- sealed/expunged box), its case party as cp and its case as c.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
     (1, 'Cases of a payment plan', 'PaymentPlan', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlan ON tblPaymentPlan.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a payment plan installment', 'PaymentPlanSchedule', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlanSchedule ON tblPaymentPlanSchedule.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblPaymentPlanCase ppc ON ppc.CaseID = tblCase.CaseID JOIN tblPaymentPlanSchedule ON tblPaymentPlanSchedule.PaymentPlanID = ppc.PaymentPlanID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a property', 'PropertySearch', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, tblCaseParcel.PropertyAddress1, tblCaseParcel.PropertyCity, tblCaseParcel.PropertyZip, tblCase.CaseID FROM tblCase JOIN tblCaseParcel ON tblCaseParcel.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID LEFT JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblCaseParty lfcp ON lfcp.CaseID = tblCase.CaseID LEFT JOIN tblParty lf ON lf.PartyID = lfcp.PartyID LEFT JOIN tblPartyName ON tblPartyName.PartyID = lf.PartyID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, tblCaseParcel.PropertyAddress1, tblCaseParcel.PropertyCity, tblCaseParcel.PropertyZip, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseParcel ON tblCaseParcel.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID LEFT JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblCaseParty lfcp ON lfcp.CaseID = tblCase.CaseID LEFT JOIN tblParty lf ON lf.PartyID = lfcp.PartyID LEFT JOIN tblPartyName ON tblPartyName.PartyID = lf.PartyID'),
     (1, 'Cases of a statute', 'StatuteNumberSearch', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, s.StatuteNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge cc ON cc.CaseID = tblCase.CaseID JOIN tblStatute s ON s.StatuteID = cc.InitialStatuteID AND s.StatuteNumber LIKE @StatuteNumber LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, s.StatuteNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseCharge cc ON cc.CaseID = tblCase.CaseID JOIN tblStatute s ON s.StatuteID = cc.InitialStatuteID AND s.StatuteNumber LIKE @StatuteNumber LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of an arresting agency case number', 'ArrestingCaseNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ArrestingCaseNumber, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ArrestingCaseNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a warrant number', 'WarrantNumberSearch', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseProcessAction.WarrantNumber, tblCase.CaseID FROM tblCase JOIN tblCaseProcessAction ON tblCaseProcessAction.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseProcessAction.WarrantNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseProcessAction ON tblCaseProcessAction.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a complaint number', 'ComplaintNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ComplaintNumber, tblCase.CaseID FROM tblCase JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseCharge.ComplaintNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a vehicle tag number', 'CitationVehicleTagNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a bond number', 'BondNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of an attorney file number', 'AttorneyFileNumber', 'CaseSearch', 1,
-     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseForeclosure.AttorneyFileNumber, tblCase.CaseID FROM tblCase JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseForeclosure.AttorneyFileNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a party', 'CasePartySearch', 'CaseSearch', 1,
-     'SELECT DISTINCT c.CaseNumber, vp.LastOrBusinessName, vp.FirstName, vp.MiddleName, vp.DOB, vp.Gender, vp.DriversLicenseNumber, cp.CasePartyType, c.CaseID FROM tblCase c JOIN tblCaseParty cp ON cp.CaseID = c.CaseID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vp ON vp.PartyID = cp.PartyID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vpo ON vpo.PartyID = cp.PartyID')
+     'SELECT DISTINCT c.CaseNumber, vp.LastOrBusinessName, vp.FirstName, vp.MiddleName, vp.DOB, vp.Gender, vp.DriversLicenseNumber, cp.CasePartyType, c.ActiveProcess, c.CaseID FROM tblCase c JOIN tblCaseParty cp ON cp.CaseID = c.CaseID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vp ON vp.PartyID = cp.PartyID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vpo ON vpo.PartyID = cp.PartyID')
+GO
+-- By case number (year, sequence, court and case type, offense and file dates) and by citation #,
+-- SAO case #, booking # and OBTS # (sub-types with no query of their own take CaseNumberSearch): the
+-- screen's WHERE on the case, its charges and citations (and rearrests, which it joins on).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, QueryText) VALUES
+    (1, 'Cases of a case number', 'CaseNumberSearch', 'CaseSearch', 1,
+     'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblCitation ON tblCitation.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
 GO
 -- Session 8 sweep (reports, print and tools menus): seed rows that Court.sql lacks.
 -- The Case Events layout's header formula CaseNumber is filled from the query field of that name, taken from the case.
@@ -5715,6 +5744,12 @@ INSERT INTO tblMotionResult (Description) VALUES ('Granted'), ('Denied')
 GO
 -- What the in-court Compliances tab offers for a compliance's type and action.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('ComplianceType', 'CS', 'Community service', 1, 1), ('ComplianceType', 'DS', 'Driving school', 1, 2), ('ComplianceAction', 'CONT', 'Continue', 1, 1), ('ComplianceAction', 'CLOSE', 'Close', 1, 2)
+GO
+-- The columns of the case screen's compliances grid (ucCompliances).
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, FieldFormat, FieldQuestion, DisplayOrder, FieldVisible) VALUES
+    ('tblCaseCompliance', 'ComplianceType', 'nvarchar', '', 'Type', 1, 1), ('tblCaseCompliance', 'RequiredBy', 'datetime', 'MM/dd/yyyy', 'Required By', 2, 1),
+    ('tblCaseCompliance', 'Complete', 'bit', '', 'Complete', 3, 1), ('tblCaseCompliance', 'CompleteDate', 'datetime', 'MM/dd/yyyy', 'Completed', 4, 1),
+    ('tblCaseCompliance', 'ComplianceAction', 'nvarchar', '', 'Action', 5, 1), ('tblCaseCompliance', 'Comment', 'nvarchar', '', 'Comment', 6, 1)
 GO
 INSERT INTO tblMasterAccount (Description, AccountNumber) VALUES ('Fines and costs', '001-3510')
 GO
