@@ -173,3 +173,80 @@ Public Class CaseDocumentsTests
     End Sub
 
 End Class
+
+' Session 14: the case screen's Case File Location (storage items, check out and in), note
+' attachments, the Documents tab and process actions, as frmMain opens the case.
+<Collection("Court")>
+Public Class StorageSession14Tests
+
+    ''' <summary>Clicks the case toolbar's Case File Location and runs pAct on its Storage Items window, answering the check-out dialog with pLocation.</summary>
+    Private Shared Sub OnStorageItems(ByVal pForm As frmCaseInformation, ByVal pLocation As String, ByVal pAct As Action(Of ucCaseTracking))
+        Dim lBusy As Boolean = False
+        ' A second timer answers the dialogs, as Mono holds a timer's ticks while its handler runs.
+        Dim lDialogs As New Timer With {.Interval = 100}
+        AddHandler lDialogs.Tick, Sub()
+                                      For Each f In Application.OpenForms.OfType(Of frmOverrideRights).Where(Function(x) x.Visible).ToList
+                                          f.DialogResult = DialogResult.Cancel
+                                      Next
+                                      For Each f In Application.OpenForms.OfType(Of frmCheckOutItem).Where(Function(x) x.Visible).ToList
+                                          f.cboLocation.SelectedIndex = f.cboLocation.FindStringExact(pLocation)
+                                          f.btnOK.PerformClick()
+                                      Next
+                                  End Sub
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lItems As frmCaseStorageItems = Application.OpenForms.OfType(Of frmCaseStorageItems).FirstOrDefault(Function(x) x.Visible)
+                                    If lItems Is Nothing OrElse lBusy Then Exit Sub
+                                    lBusy = True
+                                    Try
+                                        pAct(lItems.CaseTrackingControl)
+                                    Finally
+                                        lItems.Close()
+                                    End Try
+                                End Sub
+        lTimer.Start()
+        lDialogs.Start()
+        Try
+            PartiesEventsTests.ToolClick(pForm, pForm.btnCaseFileLocation, "ToolStrip_ItemClicked")
+        Finally
+            lTimer.Dispose()
+            lDialogs.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Add Volume needs the right AddStorageItem (seeded), and the volume is listed by its description.</summary>
+    <Fact>
+    Public Sub AVolumeAddedToTheCaseFileIsListedByItsDescription()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lListed As String = Nothing
+        OnStorageItems(CaseSearchTests.OpenCase(lCase.CaseID), "", Sub(t)
+                                                                       t.utmMain.Tools("addvolume").PerformClick()
+                                                                       lListed = If(t.fgItems.Rows.Count > t.fgItems.Rows.Fixed, CStr(t.fgItems(t.fgItems.Rows.Fixed, 1)), "")
+                                                                   End Sub)
+        Assert.Equal(lCase.CaseNumber & " Volume 1", lListed)
+    End Sub
+
+    ''' <summary>Quick Check Out and Quick Check In: the volume's row shows where it went, and its checkouts list it out and back in.</summary>
+    <Fact>
+    Public Sub AVolumeCheckedOutAndInShowsItsLocationAndCheckouts()
+        Dim lLocation As cStorageLocation = CourtGlobal.Globals.StorageLocations.CreateNew
+        lLocation.Description = "DESK " & Now.Ticks
+        lLocation.Active = True
+        lLocation.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lOut As String = Nothing, lOutRow As String = Nothing, lInRow As String = Nothing
+        OnStorageItems(CaseSearchTests.OpenCase(lCase.CaseID), lLocation.Description, Sub(t)
+                                                                                          t.utmMain.Tools("addvolume").PerformClick()
+                                                                                          t.utmMain.Tools("quickcheckout").PerformClick()
+                                                                                          lOut = CStr(t.fgItems(t.fgItems.Rows.Fixed, 2))
+                                                                                          Dim g = t.DetailControl.fgCheckout
+                                                                                          lOutRow = If(g.Rows.Count > g.Rows.Fixed, CStr(g(g.Rows.Fixed, 5)), "")
+                                                                                          t.utmMain.Tools("quickcheckin").PerformClick()
+                                                                                          lInRow = If(g.Rows.Count > g.Rows.Fixed, CStr(g(g.Rows.Fixed, 4)), "")
+                                                                                      End Sub)
+        Assert.Equal(lLocation.Description, lOut)
+        Assert.Equal(lLocation.Description, lOutRow)
+        Assert.Equal("admin", lInRow)
+    End Sub
+
+End Class

@@ -72,25 +72,29 @@ Namespace FENRIZA.Court.Business
         ''' </summary>
         Public Function Checkout(ByVal pBarcode As String, ByVal pLocation As String, ByVal pPartyID As Integer, ByVal pDate As Date, ByVal pComment As String) As Boolean
             If IsCheckedOut Then Return False
-            Dim lCheckout As New cItemCheckout(_DB) With {.StorageItemID = StorageItemID, .CheckOutDate = pDate, .CheckOutBy_UserLogin = CurrentLogin,
-                .CheckOutTo_UserLogin = LoginOf(pPartyID), .ToLocation = pLocation, .Comment = pComment}
-            lCheckout.Save()
             CurrentLocation = pLocation
             Save()
+            ' Made among the item's checkouts, so that the screens listing them hear of it.
+            With ItemCheckouts.CreateNew
+                .CheckOutDate = pDate : .CheckOutBy_UserLogin = CurrentLogin : .CheckOutTo_UserLogin = LoginOf(pPartyID) : .ToLocation = pLocation : .Comment = pComment
+                .Save()
+            End With
             Return True
         End Function
 
         ''' <summary>Checks the item in: at the location given, else (or with pToHome) at its home location.</summary>
         Public Sub Checkin(ByVal pLocation As String, ByVal pPartyID As Integer, ByVal pDate As Date, ByVal pComment As String, ByVal pToHome As Boolean)
             Dim lCheckout As cItemCheckout = OpenCheckout()
-            If lCheckout IsNot Nothing Then
-                lCheckout.CheckInDate = pDate
-                lCheckout.CheckInBy_UserLogin = If(pPartyID > 0, LoginOf(pPartyID), CurrentLogin)
-                If Not String.IsNullOrEmpty(pComment) Then lCheckout.Comment = pComment
-                lCheckout.Save()
-            End If
             CurrentLocation = If(pToHome OrElse String.IsNullOrEmpty(pLocation), HomeLocationFull, pLocation)
             Save()
+            If lCheckout IsNot Nothing Then
+                ' The item's own checkout, where it holds it, so that the screens listing them hear of it.
+                lCheckout = If(ItemCheckouts.GetByID(lCheckout.ItemCheckoutID), lCheckout)
+                lCheckout.CheckInBy_UserLogin = If(pPartyID > 0, LoginOf(pPartyID), CurrentLogin)
+                If Not String.IsNullOrEmpty(pComment) Then lCheckout.Comment = pComment
+                lCheckout.CheckInDate = pDate
+                lCheckout.Save()
+            End If
         End Sub
 
         ''' <summary>Asks for the item to be brought to a party at a location, with a priority.</summary>

@@ -188,6 +188,16 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The item as the screens list it: its description, where no other is stored.</summary>
+        Public Overrides Property StorageDescription As String
+            Get
+                Return If(String.IsNullOrEmpty(MyBase.StorageDescription), Description, MyBase.StorageDescription)
+            End Get
+            Set(ByVal value As String)
+                MyBase.StorageDescription = value
+            End Set
+        End Property
+
         Private ReadOnly Property IStorage_HomePath As String Implements IStorage.HomePath
             Get
                 Return If(Location, "")
