@@ -192,6 +192,11 @@ Public Class StorageSession14Tests
                                           f.cboLocation.SelectedIndex = f.cboLocation.FindStringExact(pLocation)
                                           f.btnOK.PerformClick()
                                       Next
+                                      For Each f In Application.OpenForms.OfType(Of frmRequestItem).Where(Function(x) x.Visible).ToList
+                                          f.cboPerson.SelectedIndex = f.cboPerson.FindStringExact("Administrator")
+                                          f.cboLocation.SelectedIndex = f.cboLocation.FindStringExact(pLocation)
+                                          f.btnOK.PerformClick()
+                                      Next
                                   End Sub
         Dim lTimer As New Timer With {.Interval = 100}
         AddHandler lTimer.Tick, Sub()
@@ -247,6 +252,24 @@ Public Class StorageSession14Tests
         Assert.Equal(lLocation.Description, lOut)
         Assert.Equal(lLocation.Description, lOutRow)
         Assert.Equal("admin", lInRow)
+    End Sub
+
+    ''' <summary>Quick Request: the volume's checkouts list it as requested of the chosen person.</summary>
+    <Fact>
+    Public Sub AVolumeRequestedIsListedAsRequested()
+        Dim lLocation As cStorageLocation = CourtGlobal.Globals.StorageLocations.CreateNew
+        lLocation.Description = "ROOM " & Now.Ticks
+        lLocation.Active = True
+        lLocation.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lListed As String = Nothing
+        OnStorageItems(CaseSearchTests.OpenCase(lCase.CaseID), lLocation.Description, Sub(t)
+                                                                                          t.utmMain.Tools("addvolume").PerformClick()
+                                                                                          t.utmMain.Tools("QuickRequest").PerformClick()
+                                                                                          Dim g = t.DetailControl.fgCheckout
+                                                                                          lListed = If(g.Rows.Count > g.Rows.Fixed, CStr(g(g.Rows.Fixed, 0)), "")
+                                                                                      End Sub)
+        Assert.Equal("REQUESTED", lListed)
     End Sub
 
 End Class

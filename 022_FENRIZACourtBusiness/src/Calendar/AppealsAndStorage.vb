@@ -99,8 +99,12 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Asks for the item to be brought to a party at a location, with a priority.</summary>
         Public Sub MakeRequest(ByVal pDate As Date, ByVal pByPartyID As Integer, ByVal pToPartyID As Integer, ByVal pToLocation As String, ByVal pPriority As Integer, ByVal pComment As String, ByVal pSave As Boolean)
-            Dim lRequest As New cItemCheckout(_DB) With {.StorageItemID = StorageItemID, .RequestTo_UserLogin = LoginOf(pToPartyID), .ToLocation = pToLocation,
-                .RequestPriority = pPriority, .Comment = If(String.IsNullOrEmpty(pComment), "Requested by " & LoginOf(pByPartyID) & " on " & pDate.ToString("g"), pComment)}
+            ' A stored request is made among the item's checkouts, so that the screens listing them hear of it.
+            Dim lRequest As cItemCheckout = If(pSave, ItemCheckouts.CreateNew, New cItemCheckout(_DB) With {.StorageItemID = StorageItemID})
+            With lRequest
+                .RequestTo_UserLogin = LoginOf(pToPartyID) : .ToLocation = pToLocation : .RequestPriority = pPriority
+                .Comment = If(String.IsNullOrEmpty(pComment), "Requested by " & LoginOf(pByPartyID) & " on " & pDate.ToString("g"), pComment)
+            End With
             If pSave Then lRequest.Save()
         End Sub
 
