@@ -105,3 +105,29 @@ Public Class ReportsSession13Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class ReportsSession14Tests
+
+    ''' <summary>The court docket's Batch Print lists the hearings' reports (ProgramControl CaseEvents) and shows the selected case's hearing notice in the report queue.</summary>
+    <Fact>
+    Public Sub TheCourtDocketsBatchPrintShowsTheSelectedCasesHearingNotice()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(7))
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Exec("UPDATE tblCase SET FirstDefendantID = @p0 WHERE CaseID = @p1", NewParty("DEF", "Batchdefendant"), lCase.CaseID)
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        lDocket.fgList.Row = lDocket.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) CStr(r("CaseNumber")) = lCase.CaseNumber)
+        Dim lItem As ToolStripItem = lDocket.mnuBatchPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Hearing Notice")
+        Dim lText As String = Nothing
+        WithDialog(Of frmReport)(Sub(r)
+                                     lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                     r.Close()
+                                 End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lItem, "ToolStrip_ItemClicked"))
+        Assert.Contains(lCase.CaseNumber & "  Batchdefendant", lText)
+    End Sub
+
+End Class

@@ -4666,6 +4666,13 @@ INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQues
     SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'PleaForm'
     UNION ALL SELECT QueryID, 'InCourtPlea', 'String', '16', 'Plea', 0, 'cCaseEvent', 'InCourtPlea' FROM tblQuery WHERE QueryKey = 'PleaForm'
 GO
+-- A case event's notice to appear (layout Reports/NoticeToAppearCaseEvent.rpt): the Print menu of the
+-- case's Events and the court docket's Batch Print (reports of ProgramControl CaseEvents), one a selected hearing.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES (1, 'Hearing Notice', 'NoticeToAppearCaseEvent', 'Report', 'CaseEvents', 'Screen',
+    'SELECT c.CaseNumber, n.LastOrBusinessName, n.FirstName, ce.CaseStartDateTime, e.EventTypeDescription, e.CourtRoomCode FROM tblCaseEvent ce JOIN tblCase c ON c.CaseID = ce.CaseID LEFT JOIN tblEvent e ON e.EventID = ce.EventID LEFT JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID AND n.PartyNameType = ''0'' WHERE ce.CaseEventID = @CaseEventID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseEventID', 'Int32', '11', 'Hearing', 1, 'cCaseEvent', 'CaseEventID' FROM tblQuery WHERE QueryKey = 'NoticeToAppearCaseEvent'
+GO
 CREATE TABLE tblJudgeAssignmentCounter (
     JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
