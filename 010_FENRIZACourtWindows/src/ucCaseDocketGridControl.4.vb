@@ -21,7 +21,7 @@ Partial Public Class ucCaseDocketGridControl
     ''' first by its AccessibleName tag, then by its lowercased Name, so one command can be wired
     ''' from several controls.
     ''' </summary>
-    Private Sub utmDockets_ToolClick(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles utmDockets.ItemClicked, mnuTools.DropDownItemClicked, mnuPrintDoc.DropDownItemClicked, mnuHide.DropDownItemClicked, mnuAddSig.DropDownItemClicked, mnuAddTextStamp.DropDownItemClicked, utmDocketsContext.ItemClicked, cmsHide.DropDownItemClicked, cmsPrint.DropDownItemClicked
+    Private Sub utmDockets_ToolClick(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles utmDockets.ItemClicked, mnuTools.DropDownItemClicked, mnuPrint.DropDownItemClicked, mnuPrintDoc.DropDownItemClicked, mnuHide.DropDownItemClicked, mnuAddSig.DropDownItemClicked, mnuAddTextStamp.DropDownItemClicked, utmDocketsContext.ItemClicked, cmsHide.DropDownItemClicked, cmsPrint.DropDownItemClicked
         If TypeOf e.ClickedItem Is ToolStripMenuItem Then
             ' Only leaf items close the Tools dropdown. Items with submenus leave it open so the
             ' user can keep navigating.

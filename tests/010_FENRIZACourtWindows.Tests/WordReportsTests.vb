@@ -130,4 +130,34 @@ Public Class ReportsSession14Tests
         Assert.Contains(lCase.CaseNumber & "  Batchdefendant", lText)
     End Sub
 
+    ''' <summary>The Dockets tab's own Print menu (the reports of ProgramControl CaseDockets) prints the clicked report on the selected docket's case.</summary>
+    <Fact>
+    Public Sub TheDocketsPrintMenuPrintsTheClickedReportOnTheCase()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        ' A report of the Dockets tab as Admin > Queries adds one: the case's events, in the layout of CaseEvents.
+        Exec("INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) SELECT 1, 'Docket Events', QueryKey, QueryType, 'CaseDockets', Printer, QueryText FROM tblQuery WHERE QueryKey = 'CaseEvents' AND ProgramControl = 'Case'")
+        Exec("INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName) SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE ProgramControl = 'CaseDockets'")
+        CourtGlobal.Globals.ClearGlobals("tblQuery")
+        Dim lText As String = Nothing
+        Try
+            Dim lCase As cCase = CaseActionsTests.NewCaseWithDockets("ORDER ENTERED")
+            Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
+            Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+            Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+            lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+            Dim lTab As ucCaseDocketGridControl = lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage.Controls(0).Controls.OfType(Of ucCaseDocketGridControl).Single
+            lTab.CaseDocketGrid.fgDockets.Row = lTab.CaseDocketGrid.fgDockets.Rows.Fixed
+            Dim lItem As ToolStripItem = lTab.mnuPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Docket Events")
+            ' The click as the menu hands it on (Mono's PerformClick raises no DropDownItemClicked).
+            WithDialog(Of frmReport)(Sub(r)
+                                         lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                         r.Close()
+                                     End Sub, Sub() GetType(ToolStripDropDownItem).GetMethod("OnDropDownItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lTab.mnuPrint, {New ToolStripItemClickedEventArgs(lItem)}))
+            Assert.Contains(vbLf & lCase.CaseNumber & "  ", lText)
+        Finally
+            Exec("DELETE FROM tblQueryField WHERE QueryID IN (SELECT QueryID FROM tblQuery WHERE ProgramControl = 'CaseDockets'); DELETE FROM tblQuery WHERE ProgramControl = 'CaseDockets'")
+            CourtGlobal.Globals.ClearGlobals("tblQuery")
+        End Try
+    End Sub
+
 End Class
