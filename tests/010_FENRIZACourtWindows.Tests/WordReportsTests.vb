@@ -130,6 +130,30 @@ Public Class ReportsSession14Tests
         Assert.Contains(lCase.CaseNumber & "  Batchdefendant", lText)
     End Sub
 
+    ''' <summary>The Bonds tab's Print menu lists Bond Issued (the report that the bond's print names "bondissued") and shows the selected bond with its case and defendant.</summary>
+    <Fact>
+    Public Sub TheBondsPrintMenuShowsTheSelectedBondIssued()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        lCase.CaseBonds.Add(New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = "BI-" & lCase.CaseNumber, .BondAmount = 300, .DefendantPartyID = NewParty("DEF", "Bonddefendant"),
+            .BondTypeID = CourtGlobal.Globals.BondTypes.Single(Function(t) t.BondTypeCode = "CASH").BondTypeID})
+        lCase.Save()
+        Dim lFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim lText As String = Nothing
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CaseTabsTests.Tab(Of ucBondManagement)(lCase, "ucBondManagement", lHost)
+            Dim lBond = CType(GetType(ucBondManagement).GetProperty("_ucCaseBond", lFlags).GetValue(lTab), ucCaseBond)
+            Dim lPrint = CType(lBond.utmMain.Tools("Print"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
+            Dim lTool = lPrint.Tools.Cast(Of Infragistics.Win.UltraWinToolbars.ToolBase).Single(Function(t) t.SharedProps.Caption = "Bond Issued")
+            WithDialog(Of frmReport)(Sub(r)
+                                         lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                         r.Close()
+                                     End Sub, Sub() GetType(ucCaseBond).GetMethod("utmMain_ToolClick", lFlags).Invoke(lBond, {lBond.utmMain, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(lTool, Nothing)}))
+        End Using
+        Assert.Contains(lCase.CaseNumber & "  BI-" & lCase.CaseNumber, lText)
+        Assert.Contains("Bonddefendant", lText)
+    End Sub
+
     ''' <summary>The Dockets tab's own Print menu (the reports of ProgramControl CaseDockets) prints the clicked report on the selected docket's case.</summary>
     <Fact>
     Public Sub TheDocketsPrintMenuPrintsTheClickedReportOnTheCase()

@@ -4673,6 +4673,13 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseEventID', 'Int32', '11', 'Hearing', 1, 'cCaseEvent', 'CaseEventID' FROM tblQuery WHERE QueryKey = 'NoticeToAppearCaseEvent'
 GO
+-- The bond issued (layout Reports/BondIssued.rpt), the report that the Bonds tab's Print menu (reports of
+-- ProgramControl CaseBonds) names "bondissued": the selected bond, its case and defendant.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES (1, 'Bond Issued', 'BondIssued', 'Report', 'CaseBonds', 'Screen',
+    'SELECT c.CaseNumber, b.BondNumber, b.BondAmount, b.DateIssued, n.LastOrBusinessName, n.FirstName FROM tblCaseBond b LEFT JOIN tblCase c ON c.CaseID = b.CaseID LEFT JOIN tblPartyName n ON n.PartyID = b.DefendantPartyID AND n.PartyNameType = ''0'' WHERE b.CaseBondID = @CaseBondID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseBondID', 'Int32', '11', 'Bond', 1, 'cCaseBond', 'CaseBondID' FROM tblQuery WHERE QueryKey = 'BondIssued'
+GO
 CREATE TABLE tblJudgeAssignmentCounter (
     JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
