@@ -184,4 +184,27 @@ Public Class ReportsSession14Tests
         End Try
     End Sub
 
+    ''' <summary>The Active Process Print menu's Process Action prints the report keyed by the warrant's type code (WAR): the warrant with its case.</summary>
+    <Fact>
+    Public Sub TheActiveProcessPrintsTheWarrantsReport()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber, OrderDate, CreateDate) SELECT @p0, ProcessActionTypeID, @p1, GETDATE(), GETDATE() FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'", lCase.CaseID, "W-" & lCase.CaseNumber)
+        Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CaseProcessActionID) SELECT CaseID, 1, CaseProcessActionID FROM tblCaseProcessAction WHERE CaseID = @p0", lCase.CaseID)
+        lCase.Load(lCase.CaseID)
+        Dim lText As String = Nothing
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As New ucProcessActionGrid(lCase.CaseProcessActions) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lGrid)
+            lHost.Show()
+            lGrid.fgProcessAction.Row = lGrid.fgProcessAction.Rows.Fixed
+            Dim lShown = CourtFixture.MessagesOf(Sub() WithDialog(Of frmReport)(Sub(r)
+                                                                                 lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                                                                 r.Close()
+                                                                             End Sub, Sub() PartiesEventsTests.ToolClick(lGrid, lGrid.PrintMenu.DropDownItems("ProcessAction"), "toolClick")))
+            Assert.Empty(lShown)
+        End Using
+        Assert.Contains(lCase.CaseNumber & "  W-" & lCase.CaseNumber, lText)
+    End Sub
+
 End Class

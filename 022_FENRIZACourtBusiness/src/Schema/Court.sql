@@ -4680,6 +4680,13 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseBondID', 'Int32', '11', 'Bond', 1, 'cCaseBond', 'CaseBondID' FROM tblQuery WHERE QueryKey = 'BondIssued'
 GO
+-- The warrant (layout Reports/WAR.rpt): Print > Process Action of the Active Process prints the report keyed by
+-- the process action's type code (PrintDoc), here the seeded type WAR: the warrant with its case and defendant.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Warrant', 'WAR', 'Report', '', 'Screen', 1,
+    'SELECT c.CaseNumber, pa.WarrantNumber, pa.OrderDate, pa.SetBondAmount, n.LastOrBusinessName, n.FirstName FROM tblCaseProcessAction pa JOIN tblCase c ON c.CaseID = pa.CaseID LEFT JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID AND n.PartyNameType = ''0'' WHERE pa.CaseProcessActionID = @CaseProcessActionID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseProcessActionID', 'Int32', '11', 'Process Action', 1, 'cCaseProcessAction', 'CaseProcessActionID' FROM tblQuery WHERE QueryKey = 'WAR'
+GO
 CREATE TABLE tblJudgeAssignmentCounter (
     JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
