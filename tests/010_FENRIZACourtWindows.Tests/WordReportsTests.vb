@@ -105,3 +105,106 @@ Public Class ReportsSession13Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class ReportsSession14Tests
+
+    ''' <summary>The court docket's Batch Print lists the hearings' reports (ProgramControl CaseEvents) and shows the selected case's hearing notice in the report queue.</summary>
+    <Fact>
+    Public Sub TheCourtDocketsBatchPrintShowsTheSelectedCasesHearingNotice()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(7))
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Exec("UPDATE tblCase SET FirstDefendantID = @p0 WHERE CaseID = @p1", NewParty("DEF", "Batchdefendant"), lCase.CaseID)
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        lDocket.fgList.Row = lDocket.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) CStr(r("CaseNumber")) = lCase.CaseNumber)
+        Dim lItem As ToolStripItem = lDocket.mnuBatchPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Hearing Notice")
+        Dim lText As String = Nothing
+        WithDialog(Of frmReport)(Sub(r)
+                                     lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                     r.Close()
+                                 End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lItem, "ToolStrip_ItemClicked"))
+        Assert.Contains(lCase.CaseNumber & "  Batchdefendant", lText)
+    End Sub
+
+    ''' <summary>The Bonds tab's Print menu lists Bond Issued (the report that the bond's print names "bondissued") and shows the selected bond with its case and defendant.</summary>
+    <Fact>
+    Public Sub TheBondsPrintMenuShowsTheSelectedBondIssued()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        lCase.CaseBonds.Add(New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = "BI-" & lCase.CaseNumber, .BondAmount = 300, .DefendantPartyID = NewParty("DEF", "Bonddefendant"),
+            .BondTypeID = CourtGlobal.Globals.BondTypes.Single(Function(t) t.BondTypeCode = "CASH").BondTypeID})
+        lCase.Save()
+        Dim lFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim lText As String = Nothing
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CaseTabsTests.Tab(Of ucBondManagement)(lCase, "ucBondManagement", lHost)
+            Dim lBond = CType(GetType(ucBondManagement).GetProperty("_ucCaseBond", lFlags).GetValue(lTab), ucCaseBond)
+            Dim lPrint = CType(lBond.utmMain.Tools("Print"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
+            Dim lTool = lPrint.Tools.Cast(Of Infragistics.Win.UltraWinToolbars.ToolBase).Single(Function(t) t.SharedProps.Caption = "Bond Issued")
+            WithDialog(Of frmReport)(Sub(r)
+                                         lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                         r.Close()
+                                     End Sub, Sub() GetType(ucCaseBond).GetMethod("utmMain_ToolClick", lFlags).Invoke(lBond, {lBond.utmMain, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(lTool, Nothing)}))
+        End Using
+        Assert.Contains(lCase.CaseNumber & "  BI-" & lCase.CaseNumber, lText)
+        Assert.Contains("Bonddefendant", lText)
+    End Sub
+
+    ''' <summary>The Dockets tab's own Print menu (the reports of ProgramControl CaseDockets) prints the clicked report on the selected docket's case.</summary>
+    <Fact>
+    Public Sub TheDocketsPrintMenuPrintsTheClickedReportOnTheCase()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        ' A report of the Dockets tab as Admin > Queries adds one: the case's events, in the layout of CaseEvents.
+        Exec("INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) SELECT 1, 'Docket Events', QueryKey, QueryType, 'CaseDockets', Printer, QueryText FROM tblQuery WHERE QueryKey = 'CaseEvents' AND ProgramControl = 'Case'")
+        Exec("INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName) SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE ProgramControl = 'CaseDockets'")
+        CourtGlobal.Globals.ClearGlobals("tblQuery")
+        Dim lText As String = Nothing
+        Try
+            Dim lCase As cCase = CaseActionsTests.NewCaseWithDockets("ORDER ENTERED")
+            Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
+            Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+            Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+            lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+            Dim lTab As ucCaseDocketGridControl = lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage.Controls(0).Controls.OfType(Of ucCaseDocketGridControl).Single
+            lTab.CaseDocketGrid.fgDockets.Row = lTab.CaseDocketGrid.fgDockets.Rows.Fixed
+            Dim lItem As ToolStripItem = lTab.mnuPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Docket Events")
+            ' The click as the menu hands it on (Mono's PerformClick raises no DropDownItemClicked).
+            WithDialog(Of frmReport)(Sub(r)
+                                         lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                         r.Close()
+                                     End Sub, Sub() GetType(ToolStripDropDownItem).GetMethod("OnDropDownItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lTab.mnuPrint, {New ToolStripItemClickedEventArgs(lItem)}))
+            Assert.Contains(vbLf & lCase.CaseNumber & "  ", lText)
+        Finally
+            Exec("DELETE FROM tblQueryField WHERE QueryID IN (SELECT QueryID FROM tblQuery WHERE ProgramControl = 'CaseDockets'); DELETE FROM tblQuery WHERE ProgramControl = 'CaseDockets'")
+            CourtGlobal.Globals.ClearGlobals("tblQuery")
+        End Try
+    End Sub
+
+    ''' <summary>The Active Process Print menu's Process Action prints the report keyed by the warrant's type code (WAR): the warrant with its case.</summary>
+    <Fact>
+    Public Sub TheActiveProcessPrintsTheWarrantsReport()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber, OrderDate, CreateDate) SELECT @p0, ProcessActionTypeID, @p1, GETDATE(), GETDATE() FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'", lCase.CaseID, "W-" & lCase.CaseNumber)
+        Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CaseProcessActionID) SELECT CaseID, 1, CaseProcessActionID FROM tblCaseProcessAction WHERE CaseID = @p0", lCase.CaseID)
+        lCase.Load(lCase.CaseID)
+        Dim lText As String = Nothing
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As New ucProcessActionGrid(lCase.CaseProcessActions) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lGrid)
+            lHost.Show()
+            lGrid.fgProcessAction.Row = lGrid.fgProcessAction.Rows.Fixed
+            Dim lShown = CourtFixture.MessagesOf(Sub() WithDialog(Of frmReport)(Sub(r)
+                                                                                 lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                                                                 r.Close()
+                                                                             End Sub, Sub() PartiesEventsTests.ToolClick(lGrid, lGrid.PrintMenu.DropDownItems("ProcessAction"), "toolClick")))
+            Assert.Empty(lShown)
+        End Using
+        Assert.Contains(lCase.CaseNumber & "  W-" & lCase.CaseNumber, lText)
+    End Sub
+
+End Class

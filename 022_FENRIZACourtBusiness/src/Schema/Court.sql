@@ -4670,6 +4670,27 @@ INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQues
     SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'PleaForm'
     UNION ALL SELECT QueryID, 'InCourtPlea', 'String', '16', 'Plea', 0, 'cCaseEvent', 'InCourtPlea' FROM tblQuery WHERE QueryKey = 'PleaForm'
 GO
+-- A case event's notice to appear (layout Reports/NoticeToAppearCaseEvent.rpt): the Print menu of the
+-- case's Events and the court docket's Batch Print (reports of ProgramControl CaseEvents), one a selected hearing.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES (1, 'Hearing Notice', 'NoticeToAppearCaseEvent', 'Report', 'CaseEvents', 'Screen',
+    'SELECT c.CaseNumber, n.LastOrBusinessName, n.FirstName, ce.CaseStartDateTime, e.EventTypeDescription, e.CourtRoomCode FROM tblCaseEvent ce JOIN tblCase c ON c.CaseID = ce.CaseID LEFT JOIN tblEvent e ON e.EventID = ce.EventID LEFT JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID AND n.PartyNameType = ''0'' WHERE ce.CaseEventID = @CaseEventID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseEventID', 'Int32', '11', 'Hearing', 1, 'cCaseEvent', 'CaseEventID' FROM tblQuery WHERE QueryKey = 'NoticeToAppearCaseEvent'
+GO
+-- The bond issued (layout Reports/BondIssued.rpt), the report that the Bonds tab's Print menu (reports of
+-- ProgramControl CaseBonds) names "bondissued": the selected bond, its case and defendant.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES (1, 'Bond Issued', 'BondIssued', 'Report', 'CaseBonds', 'Screen',
+    'SELECT c.CaseNumber, b.BondNumber, b.BondAmount, b.DateIssued, n.LastOrBusinessName, n.FirstName FROM tblCaseBond b LEFT JOIN tblCase c ON c.CaseID = b.CaseID LEFT JOIN tblPartyName n ON n.PartyID = b.DefendantPartyID AND n.PartyNameType = ''0'' WHERE b.CaseBondID = @CaseBondID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseBondID', 'Int32', '11', 'Bond', 1, 'cCaseBond', 'CaseBondID' FROM tblQuery WHERE QueryKey = 'BondIssued'
+GO
+-- The warrant (layout Reports/WAR.rpt): Print > Process Action of the Active Process prints the report keyed by
+-- the process action's type code (PrintDoc), here the seeded type WAR: the warrant with its case and defendant.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Warrant', 'WAR', 'Report', '', 'Screen', 1,
+    'SELECT c.CaseNumber, pa.WarrantNumber, pa.OrderDate, pa.SetBondAmount, n.LastOrBusinessName, n.FirstName FROM tblCaseProcessAction pa JOIN tblCase c ON c.CaseID = pa.CaseID LEFT JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID AND n.PartyNameType = ''0'' WHERE pa.CaseProcessActionID = @CaseProcessActionID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseProcessActionID', 'Int32', '11', 'Process Action', 1, 'cCaseProcessAction', 'CaseProcessActionID' FROM tblQuery WHERE QueryKey = 'WAR'
+GO
 CREATE TABLE tblJudgeAssignmentCounter (
     JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
