@@ -158,7 +158,7 @@ Namespace FENRIZA.Court.Business
         ''' <summary>The fee of that ID (CaseFeeID), as the screens read it; Nothing if there is none.</summary>
         Default Public Shadows ReadOnly Property Item(ByVal pCaseFeeID As Integer) As cCaseFee
             Get
-                Return Me.FirstOrDefault(Function(f) f.CaseFeeID = pCaseFeeID)
+                Return GetByID(pCaseFeeID)
             End Get
         End Property
 

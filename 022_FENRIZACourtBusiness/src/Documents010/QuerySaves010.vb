@@ -80,7 +80,7 @@ Namespace FENRIZA.Court.Business
         ''' <summary>The saved report of that ID (QuerySaveHeaderID), as the report code takes up a case's; Nothing if there is none.</summary>
         Default Public Shadows ReadOnly Property Item(ByVal pQuerySaveHeaderID As Integer) As cQuerySaveHeader
             Get
-                Return Me.FirstOrDefault(Function(i) i.QuerySaveHeaderID = pQuerySaveHeaderID)
+                Return GetByID(pQuerySaveHeaderID)
             End Get
         End Property
 
