@@ -12,6 +12,8 @@ Namespace FENRIZA.Court.Business
         ReadOnly Property Documents(Optional ByVal pGroup As Integer = DocumentTypeGroup.None, Optional ByVal boundType As OnDemandServiceTypeEnum = OnDemandServiceTypeEnum.Default) As cDocuments
         Property DocumentCount As Integer
         ReadOnly Property ClassID As Integer
+        ''' <summary>The text the image screens (frmImageControl's list) show the record by.</summary>
+        ReadOnly Property DisplayText As String
         Function ClassGetTableName() As String
     End Interface
 

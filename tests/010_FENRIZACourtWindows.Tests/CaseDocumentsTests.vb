@@ -273,3 +273,49 @@ Public Class StorageSession14Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class NoteAttachmentsSession15Tests
+
+    ''' <summary>Notes tab: a file added from the file system to a note is listed by View Attachments under its name, not its class name.</summary>
+    <Fact>
+    Public Sub ANotesAttachedFileIsListedByItsName()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucNotes").Selected = True
+        Dim lNotes As ucNotes = lForm.pnlNotes.Controls.OfType(Of ucNotes).Single
+        Dim lClick = GetType(ucNotes).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnAdd)})
+        Dim lFile As String = IO.Path.Combine(IO.Path.GetTempPath, "NoteLetter.png")
+        Using lImage As New Drawing.Bitmap(20, 20)
+            lImage.Save(lFile, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim lTexts As New List(Of String)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lDialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "DialogForm")
+                                    If lDialog IsNot Nothing AndAlso lDialog.Tag Is Nothing Then
+                                        lDialog.Tag = "x"
+                                        CaseDocumentsTests.Every(lDialog).OfType(Of ComboBox).Where(Function(c) c.Text = "").OrderBy(Function(c) c.Top).First.Text = lFile
+                                        CaseDocumentsTests.Every(lDialog).OfType(Of Button).First(Function(c) c.Text = "Open").PerformClick()
+                                    End If
+                                    Dim lViewer As frmImageControl = Application.OpenForms.OfType(Of frmImageControl).FirstOrDefault(Function(f) f.Visible)
+                                    If lViewer Is Nothing Then Exit Sub
+                                    For Each lItem As Object In lViewer.cboParents.Items
+                                        lTexts.Add(lViewer.cboParents.GetItemText(lItem))
+                                    Next
+                                    lViewer.Close()
+                                End Sub
+        lTimer.Start()
+        Try
+            lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnAddFile)})
+            lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnViewAttachments)})
+        Finally
+            lTimer.Dispose()
+        End Try
+        Dim lCmd = CourtGlobal.Database.GetCommand("SELECT d.DocumentName FROM tblCaseNoteDocument d JOIN tblCaseNote n ON n.CaseNoteID = d.CaseNoteID WHERE n.CaseID = @CaseID")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", lCase.CaseID))
+        Assert.Equal({CStr(CourtGlobal.Database.ExecuteScalar(lCmd))}, lTexts)
+    End Sub
+
+End Class

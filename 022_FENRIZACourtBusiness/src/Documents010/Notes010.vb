@@ -71,6 +71,13 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The text the image screens list the record by.</summary>
+        Public ReadOnly Property DisplayText As String Implements IImageClass.DisplayText
+            Get
+                Return DocumentName
+            End Get
+        End Property
+
         Public Function ClassGetTableName() As String Implements IImageClass.ClassGetTableName
             Return GetTableName()
         End Function
