@@ -296,3 +296,28 @@ Public Class AdminSession14Tests
         End Using
     End Sub
 End Class
+
+' Session 15: the grid stand-ins as the program's screens use them.
+<Collection("Court")>
+Public Class GridsSession15Tests
+
+    ''' <summary>Quick Request on a volume offers Delete Request at once (and no second request), and Delete Request takes the request back.</summary>
+    <Fact>
+    Public Sub ARequestedVolumeOffersDeleteRequestAtOnce()
+        Dim lLocation As cStorageLocation = CourtGlobal.Globals.StorageLocations.CreateNew
+        lLocation.Description = "SHELF " & Now.Ticks
+        lLocation.Active = True
+        lLocation.Save()
+        Dim lOffered As New List(Of Boolean)
+        StorageSession14Tests.OnStorageItems(CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID), lLocation.Description,
+                                             Sub(t)
+                                                 t.utmMain.Tools("addvolume").PerformClick()
+                                                 t.utmMain.Tools("QuickRequest").PerformClick()
+                                                 lOffered.Add(t.utmMain.Tools("DeleteRequest").SharedProps.Enabled)
+                                                 lOffered.Add(t.utmMain.Tools("QuickRequest").SharedProps.Enabled)
+                                                 t.utmMain.Tools("DeleteRequest").PerformClick()
+                                                 lOffered.Add(t.utmMain.Tools("QuickRequest").SharedProps.Enabled)
+                                             End Sub)
+        Assert.Equal({True, False, True}, lOffered)
+    End Sub
+End Class

@@ -180,7 +180,7 @@ End Class
 Public Class StorageSession14Tests
 
     ''' <summary>Clicks the case toolbar's Case File Location and runs pAct on its Storage Items window, answering the check-out dialog with pLocation.</summary>
-    Private Shared Sub OnStorageItems(ByVal pForm As frmCaseInformation, ByVal pLocation As String, ByVal pAct As Action(Of ucCaseTracking))
+    Friend Shared Sub OnStorageItems(ByVal pForm As frmCaseInformation, ByVal pLocation As String, ByVal pAct As Action(Of ucCaseTracking))
         Dim lBusy As Boolean = False
         ' A second timer answers the dialogs, as Mono holds a timer's ticks while its handler runs.
         Dim lDialogs As New Timer With {.Interval = 100}

@@ -501,6 +501,7 @@ Namespace FENRIZA.SharedRemoting
 
         Friend Sub OnNewChildSaved(ByVal sender As Object, ByVal e As ItemAddedEventArgs)
             RaiseEvent NewChildSaved(sender, e)
+            If Owner IsNot Nothing Then Owner.OnNewChildSaved(sender, e)
         End Sub
 
         Protected Sub OnPercentDoneNotification(ByVal e As PercentDoneNotificationEventArgs)
