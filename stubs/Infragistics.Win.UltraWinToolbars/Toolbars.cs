@@ -131,7 +131,8 @@ namespace Infragistics.Win.UltraWinToolbars
         internal override ToolStripItem CreateItem(bool onMenu)
         {
             ToolStripItem i = onMenu ? new ToolStripMenuItem() : (ToolStripItem)new ToolStripButton();
-            i.Click += (s, e) => Manager?.OnToolClick((ToolBase)((ToolStripItem)s).Tag);
+            // a button in the toolbar's overflow closes the overflow once its tool has run (under Mono it stayed open when the tool disabled the button)
+            i.Click += (s, e) => { Manager?.OnToolClick((ToolBase)((ToolStripItem)s).Tag); (((ToolStripItem)s).GetCurrentParent() as ToolStripOverflow)?.Close(); };
             return i;
         }
     }
