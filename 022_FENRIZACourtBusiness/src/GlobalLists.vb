@@ -99,12 +99,12 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>
-        ''' Writes a stream to a file and returns the file's name ("" when nothing was written). An
+        ''' Writes a stream to a file and returns "" once it is written, else why it was not (its callers test for ""). An
         ''' existing file is replaced when pOverwrite is set, else a numbered name beside it is used;
         ''' pCloseStream closes the stream afterwards; pOpen opens the file with its program.
         ''' </summary>
         Public Function StreamToFile(ByVal pStream As IO.Stream, ByVal pFileName As String, Optional ByVal pOverwrite As Boolean = True, Optional ByVal pCloseStream As Boolean = False, Optional ByVal pOpen As Boolean = False) As String
-            If pStream Is Nothing OrElse String.IsNullOrEmpty(pFileName) Then Return ""
+            If pStream Is Nothing OrElse String.IsNullOrEmpty(pFileName) Then Return "Nothing to write."
             Dim lName As String = pFileName
             If Not pOverwrite Then
                 Dim n As Integer = 1
@@ -121,9 +121,9 @@ Namespace FENRIZA.Court.Business
                 If pStream.CanSeek Then pStream.Position = 0
                 If pCloseStream Then pStream.Close()
                 If pOpen Then Process.Start(lName)
-                Return lName
-            Catch ex As IO.IOException
                 Return ""
+            Catch ex As IO.IOException
+                Return ex.Message
             End Try
         End Function
 

@@ -173,3 +173,21 @@ Public Class ToolsSession13Tests
     End Sub
 
 End Class
+
+' The main window's File, Case, Tools, Tracking and Help menus tried as a user in session 15.
+<Collection("Court")>
+Public Class MainMenuSession15Tests
+
+    <Fact>
+    Public Sub SendEmailCarriesTheDocumentsAddedToTheAttachments()
+        CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID).Activate()
+        Dim lOutbox As String = FENRIZA.Shared.Email.Mapi.MailPickupDirectory
+        IO.Directory.CreateDirectory(lOutbox)
+        Dim lBefore As String() = IO.Directory.GetFiles(lOutbox)
+        Dim lName As String = "Order" & Now.Ticks
+        CaseSearchTests.MainForm.AddAttachment(New IO.MemoryStream(Text.Encoding.ASCII.GetBytes("%PDF-1.4")), lName, False, "ORDER", 0)
+        Assert.Equal({"Clear Attachments: Would you like to clear the attachments?"}, CourtFixture.MessagesOf(Sub() CaseActionsTests.Tool(Function(m) m.btnSendEmail), DialogResult.Yes))
+        Assert.Contains(IO.Directory.GetFiles(lOutbox).Except(lBefore), Function(f) IO.File.ReadAllText(f).Contains(lName & ".PDF"))
+    End Sub
+
+End Class
