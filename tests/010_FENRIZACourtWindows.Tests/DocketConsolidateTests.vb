@@ -190,4 +190,22 @@ Public Class MainMenuSession15Tests
         Assert.Contains(IO.Directory.GetFiles(lOutbox).Except(lBefore), Function(f) IO.File.ReadAllText(f).Contains(lName & ".PDF"))
     End Sub
 
+    <Fact>
+    Public Sub SendEmailGoesToTheCasePartyTickedInThePartyList()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lParty As Integer = CalReportsData.NewParty("DEF", "Mailed")
+        Dim lAddress As String = "mailed" & Now.Ticks & "@example.test"
+        CalReportsData.Exec("INSERT INTO tblPartyEmail (PartyID, EmailAddress, EmailType, Active, CreateDate) VALUES (@p0, @p1, 'PRIMARY', 1, GETDATE())", lParty, lAddress)
+        CalReportsData.Exec("INSERT INTO tblCaseParty (CaseID, PartyID, CasePartyType) VALUES (@p0, @p1, 'DEF')", lCase.CaseID, lParty)
+        CaseSearchTests.OpenCase(lCase.CaseID).Activate()
+        Dim lOutbox As String = FENRIZA.Shared.Email.Mapi.MailPickupDirectory
+        IO.Directory.CreateDirectory(lOutbox)
+        Dim lBefore As String() = IO.Directory.GetFiles(lOutbox)
+        Assert.Empty(CourtFixture.MessagesOf(Sub() AdminTesting.WithDialog(Of frmSelectCaseParty)(Sub(d)
+                                                                                                   d.fgParties(1, 0) = True
+                                                                                                   d.btnOK.PerformClick()
+                                                                                               End Sub, Sub() CaseActionsTests.Tool(Function(m) m.btnSendEmail))))
+        Assert.Contains(IO.Directory.GetFiles(lOutbox).Except(lBefore), Function(f) IO.File.ReadAllText(f).Contains(lAddress))
+    End Sub
+
 End Class
