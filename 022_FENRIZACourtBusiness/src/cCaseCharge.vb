@@ -21,6 +21,17 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        ''' <summary>The number of the charge's case; a charge saved without one shows its case's.</summary>
+        Public Overrides Property CaseNumber As String
+            Get
+                If MyBase.CaseNumber = "" AndAlso ParentCase IsNot Nothing Then Return ParentCase.CaseNumber
+                Return MyBase.CaseNumber
+            End Get
+            Set(ByVal value As String)
+                MyBase.CaseNumber = value
+            End Set
+        End Property
+
         Public ReadOnly Property CurrentPhaseStatuteID As Integer
             Get
                 Select Case ChargePhase

@@ -445,7 +445,7 @@ Public Class InCourtSession14Tests
 
     ''' <summary>A hearing today holding a new case, its docket opened from Case > By Court Docket and
     ''' In Court from the docket, the case chosen and the Details tab shown; pQuickLink is clicked.</summary>
-    Private Shared Function OpenInCourt(ByRef pCase As cCase, ByVal pQuickLink As String) As Form
+    Friend Shared Function OpenInCourt(ByRef pCase As cCase, ByVal pQuickLink As String) As Form
         Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
         pCase = CaseSearchTests.NewCase()
         Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, pCase.CaseID, lEvent.StartDateTime)
@@ -542,6 +542,29 @@ Public Class InCourtSession14Tests
             WithDialog(Of FENRIZA.Court.CourtControls.frmPopLookups)(Sub(p) lOffered = Tap(p, "SUP"), Sub() CType(lType.Controls.Find("btnDescription", True).Single, Button).PerformClick())
             Assert.Equal({"SUP", "UNSUP"}, lOffered)
             Assert.Equal("SUP", Exec("SELECT ProbationTypeCode FROM tblCaseCharge WHERE CaseID = @p0", lCase.CaseID))
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
+End Class
+
+' Session 15: the calendars and the in-court window from a docket.
+<Collection("Court")>
+Public Class CalendarsSession15Tests
+
+    <Fact>
+    Public Sub InCourtAChargeTheProsecutorAddsShowsItsCaseNumber()
+        Dim lCase As cCase = Nothing
+        Dim lInCourt As Form = InCourtSession14Tests.OpenInCourt(lCase, "ProsecutorPhaseButton")
+        Try
+            Dim lShown = Function(pName As String) lInCourt.Controls.Find(pName, True).First(Function(c) c.Visible)
+            WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
+                                                         l.SelectedValue = CInt(Exec("SELECT MIN(StatuteID) FROM tblStatute"))
+                                                         l.DialogResult = DialogResult.OK
+                                                     End Sub, Sub() CType(lShown("btnAdd"), Button).PerformClick())
+            Dim lGrid = CType(lShown("ChargesGrid"), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal(lCase.CaseNumber, CStr(lGrid(lGrid.Rows.Fixed, "CaseNumber")))
         Finally
             CourtFixture.MessagesOf(Sub() lInCourt.Close())
         End Try
