@@ -256,3 +256,45 @@ Public Class ChecksPlansTests
     End Sub
 
 End Class
+
+''' <summary>Session 15's tries of the Accounting menu and a case's money tools.</summary>
+<Collection("Court")>
+Public Class AccountingSession15Tests
+
+    ''' <summary>A left click on the grid at the cell's check box, as a user ticks it.</summary>
+    Private Shared Sub ClickCheck(ByVal pGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer)
+        Dim lCell As Drawing.Rectangle = pGrid.GetCellRect(pRow, pCol)
+        Dim lClick As New MouseEventArgs(MouseButtons.Left, 1, lCell.Left + lCell.Width \ 2, lCell.Top + lCell.Height \ 2, 0)
+        For Each lName As String In {"OnMouseDown", "OnMouseUp"}
+            pGrid.GetType.GetMethod(lName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pGrid, {lClick})
+        Next
+    End Sub
+
+    ''' <summary>Case Tools > Transfer Fees: the fee ticked in the fee list moves to the case picked in the case search; the other fee stays.</summary>
+    <Fact>
+    Public Sub TransferFeesMovesTheFeeTickedInTheListToTheCasePicked()
+        Dim lFrom As cCase = CaseSearchTests.NewCase()
+        For Each lCode As String In {"FINE", "COST"}
+            lFrom.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode(lCode).FeeID).CreateDisbursements(Nothing)
+        Next
+        lFrom.Save()
+        Dim lTo As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lFrom.CaseID)
+        Dim lCost As Integer = lForm.CaseObject.CaseFees.Single(Function(f) f.FeeCode = "COST").CaseFeeID
+        CaseTabsTests.OnDialog(Of frmSelectCaseFee)(
+            Sub() CaseTabsTests.OnDialog(Of frmSearchCase)(Sub() PartiesEventsTests.ToolClick(lForm, lForm.btnTransferFees, "ToolStrip_ItemClicked"),
+                                                            Sub(s)
+                                                                s.txtYear.Text = CStr(lTo.CaseOpenYear)
+                                                                s.txtSequence.Text = CStr(lTo.CaseSequenceNumber)
+                                                                s.btnSearch.PerformClick()
+                                                            End Sub),
+            Sub(f)
+                ClickCheck(f.fg, f.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) r.Index > 0 AndAlso CInt(r("CaseFeeID")) = lCost).Index, 0)
+                f.btnOK.PerformClick()
+            End Sub)
+        ' The ticked fee is on the case picked; the other stays.
+        Assert.Equal(lTo.CaseID, CInt(CaseActionsTests.Scalar("SELECT CaseID FROM tblCaseFee WHERE CaseFeeID = @CaseID", lCost)))
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseFee WHERE CaseID = @CaseID", lFrom.CaseID)))
+    End Sub
+
+End Class

@@ -148,9 +148,9 @@ Namespace FENRIZA.Court.Business
             Return lFee
         End Function
 
-        ''' <summary>Moves the fees (by fee ID) that nothing was paid on to the other case (stored).</summary>
+        ''' <summary>Moves the case fees (by case fee ID, as Transfer Fees ticks them) that nothing was paid on to the other case (stored).</summary>
         Public Sub TransferCaseFeesToNewCase(ByVal pCase As cCase, ByVal pFeeIDs As List(Of Integer))
-            For Each lFee As cCaseFee In CaseFees.Where(Function(f) pFeeIDs.Contains(f.FeeID) AndAlso f.AmountPaid = 0).ToList
+            For Each lFee As cCaseFee In CaseFees.Where(Function(f) pFeeIDs.Contains(f.CaseFeeID) AndAlso f.AmountPaid = 0).ToList
                 lFee.RemoveFromRelatedPaymentPlans()
                 lFee.CaseID = pCase.CaseID
                 lFee.CaseChargeID = 0
