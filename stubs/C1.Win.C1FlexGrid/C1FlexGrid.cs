@@ -610,7 +610,8 @@ namespace C1.Win.C1FlexGrid
         #region Selection
         public int Row { get { return _row; } set { Select(value, _col); } }
         public int Col { get { return _col; } set { Select(_row, value); } }
-        public int RowSel { get { return _rowSel; } set { Select(_row, _col, value, _colSel); } }
+        // where the selection is one row (Row, ByRow), setting RowSel selects that row
+        public int RowSel { get { return _rowSel; } set { if (_selMode == SelectionModeEnum.Row || _selMode == SelectionModeEnum.ByRow) Select(value, _col); else Select(_row, _col, value, _colSel); } }
         public int ColSel { get { return _colSel; } set { Select(_row, _col, _rowSel, value); } }
         /// <summary>The selected cells' text, tab between columns and new line between rows.</summary>
         public string Clip { get { return Selection.Clip; } set { var rg = Selection; rg.Clip = value; } }

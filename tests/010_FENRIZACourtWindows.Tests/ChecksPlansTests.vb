@@ -297,4 +297,43 @@ Public Class AccountingSession15Tests
         Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseFee WHERE CaseID = @CaseID", lFrom.CaseID)))
     End Sub
 
+    ''' <summary>A charge's Restitution tab: Add Detail lists each victim picked (the case's VICT parties); Create Restitution Fees puts on the case a restitution fee (court type CT's) for each victim's amount.</summary>
+    <Fact>
+    Public Sub EachVictimAddedToAChargesRestitutionOwesItsAmountAsARestitutionFee()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCase.Save()
+        For Each lCode As String In {"AGENCY1", "AGENCY2"}
+            Dim lVictim As cCaseParty = lCase.CaseParties.CreateNew("VICT")
+            lVictim.PartyID = CInt(CaseActionsTests.Scalar("SELECT PartyID FROM tblParty WHERE PartyCode = '" & lCode & "'", 0))
+            lVictim.Save()
+        Next
+        ' The charge details give a charge with no restitution a new one.
+        lCharge.Restitution = New cRestitution
+        Using lHost As New Form With {.Width = 1200, .Height = 700}
+            Dim lTab As New ucCaseRestitution(lCharge) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            For lVictim As Integer = 1 To 2
+                CaseTabsTests.OnDialog(Of frmRestitutionVictim)(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnAddDetail),
+                                                                Sub(f)
+                                                                    f.cboVictims.SelectedIndex = lVictim
+                                                                    f.btnOk.PerformClick()
+                                                                End Sub)
+            Next
+            Assert.Equal({"County Sheriff", "City Police"}, lTab.fgDetails.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Skip(1).Select(Function(r) CStr(r("Victim"))))
+            Dim lAmount As Decimal = 100
+            For Each lDetail As cRestitutionDetail In lCharge.Restitution.RestitutionDetails
+                lDetail.RestitutionAmount = lAmount
+                lDetail.Save()
+                lAmount += 50
+            Next
+            CaseTabsTests.ToolClick(lTab, lTab.btnCreateFees)
+        End Using
+        Const lFees As String = "SELECT SUM(f.TotalFee) FROM tblCaseFee f JOIN tblRestitutionDetail d ON d.RestitutionDetailID = f.RestitutionDetailID JOIN tblCourtType t ON t.RestitutionFeeID = f.FeeID WHERE f.CaseID = @CaseID"
+        Assert.Equal(250D, CDec(CaseActionsTests.Scalar(lFees, lCase.CaseID)))
+        Assert.Equal(2, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseFee WHERE RestitutionTotalFee > 0 AND CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+
 End Class

@@ -4730,6 +4730,12 @@ GO
 INSERT INTO tblFee (CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, FeeBaseAmount, Active)
     SELECT 1, 'COST', 'Court Cost', 'Court Cost', 50, 1 WHERE NOT EXISTS (SELECT 1 FROM tblFee WHERE FeeCode = 'COST')
 GO
+-- Court type CT's restitution fee (fee type 2, Restitution): a charge's restitution details are
+-- owed on the case as fees of it (tblCourtType.RestitutionFeeID).
+INSERT INTO tblFee (FeeType, CourtTypeID, FeeCode, FeeShortDescription, FeeDescription, FeeBaseAmount, Active) VALUES (2, 1, 'REST', 'Restitution', 'Restitution', 0, 1)
+GO
+UPDATE tblCourtType SET RestitutionFeeID = (SELECT FeeID FROM tblFee WHERE FeeCode = 'REST') WHERE CourtTypeCode = 'CT'
+GO
 -- The fee groups that the Fees tab's Add Fee Group offers (a court type's groups are those of its
 -- fees, tblFeeGroupFee, the fee group's child table in frmAdmin): one for the fine, one for the court cost.
 INSERT INTO tblFeeGroup (FeeGroupDescription, DefaultBaseFineAmount, DisplayOrder) VALUES ('Fine', 0, 1), ('Court Cost', 0, 2)
@@ -4744,7 +4750,7 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder,
 GO
 -- Each fee's money goes to one disbursement (a case fee is paid through its disbursements).
 INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode)
-    SELECT FeeID, FeeCode FROM tblFee WHERE FeeCode IN ('FINE', 'COST') AND FeeID NOT IN (SELECT FeeID FROM tblFeeDisbursement WHERE FeeID IS NOT NULL)
+    SELECT FeeID, FeeCode FROM tblFee WHERE FeeCode IN ('FINE', 'COST', 'REST') AND FeeID NOT IN (SELECT FeeID FROM tblFeeDisbursement WHERE FeeID IS NOT NULL)
 GO
 -- The receipt that the cashier prints and files with the cases (the query keyed Receipt, its layout
 -- 010_FENRIZACourtWindows/src/Reports/Receipt.rpt): what the transaction paid on each case's fees.
@@ -5782,7 +5788,7 @@ INSERT INTO tblMasterGL (GLCode, GLDescription, MasterGLDescription, MasterAccou
     SELECT '001-3510-100', 'Court fines and costs', 'Court fines and costs', MasterAccountID, 1 FROM tblMasterAccount WHERE AccountNumber = '001-3510'
 GO
 UPDATE tblFeeDisbursement SET MasterGLID = (SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100')
-    WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode IN ('FINE', 'COST'))
+    WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode IN ('FINE', 'COST', 'REST'))
 GO
 -- The seeded cases' fine disbursements take their fee disbursement's GL, as a fee added on a case does.
 UPDATE tblCaseFeeDisbursement SET MasterGLID = (SELECT fd.MasterGLID FROM tblFeeDisbursement fd WHERE fd.FeeDisbursementID = tblCaseFeeDisbursement.FeeDisbursementID)

@@ -162,17 +162,26 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' Brings the case's fees in line with the charge: once bSynchronizeRestitutionFees is set,
-        ''' the restitution gets its fee (the court type's restitution fee, for the charge's
-        ''' restitution amount) unless it has one already.
+        ''' the restitution gets its fees (the court type's restitution fee) unless it has them
+        ''' already: one a victim's detail for the detail's amount, as the restitution screens read
+        ''' them by RestitutionDetailID (one for the charge's restitution amount when it has none).
         ''' </summary>
         Public Sub SynchronizeCaseFees()
             Dim lCase As cCase = ParentCase
             If Not bSynchronizeRestitutionFees OrElse lCase Is Nothing OrElse RestitutionID <= 0 OrElse RestitutionFeesAreCreated Then Exit Sub
             If lCase.CourtType Is Nothing OrElse lCase.CourtType.RestitutionFeeID <= 0 Then Exit Sub
-            Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(lCase.CourtType.RestitutionFeeID, Me)
-            lFee.RestitutionID = RestitutionID
-            If RestitutionAmount > 0 Then lFee.TotalFee = RestitutionAmount
-            lFee.Recalculate()
+            Dim lDetails As List(Of cRestitutionDetail) = Restitution.RestitutionDetails.Where(Function(d) Not d.IsDeleted).ToList
+            If lDetails.Count = 0 Then lDetails.Add(Nothing)
+            For Each lDetail As cRestitutionDetail In lDetails
+                Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(lCase.CourtType.RestitutionFeeID, Me)
+                lFee.RestitutionID = RestitutionID
+                Dim lAmount As Decimal = If(lDetail Is Nothing, RestitutionAmount, lDetail.RestitutionAmount)
+                If lDetail IsNot Nothing Then lFee.RestitutionDetailID = lDetail.RestitutionDetailID
+                If lAmount > 0 Then lFee.TotalFee = lAmount
+                lFee.RestitutionTotalFee = lFee.TotalFee
+                lFee.Recalculate()
+                lFee.SetRestitutionAmountOutstanding()
+            Next
             lCase.CaseFees.Save()
             bSynchronizeRestitutionFees = False
         End Sub
