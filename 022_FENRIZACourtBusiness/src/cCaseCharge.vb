@@ -103,6 +103,13 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseCharges
 
+        ''' <summary>The charge of that ID (CaseChargeID), as the screens read it after Contains(ID); Nothing if there is none.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pCaseChargeID As Integer) As cCaseCharge
+            Get
+                Return GetByID(pCaseChargeID)
+            End Get
+        End Property
+
         ''' <summary>The charge of that count; Nothing if there is none.</summary>
         Public Function GetByChargeCount(ByVal pChargeCount As Integer) As cCaseCharge
             Return Me.FirstOrDefault(Function(c) c.ChargeCount = pChargeCount)

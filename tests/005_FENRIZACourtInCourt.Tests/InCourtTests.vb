@@ -162,7 +162,7 @@ Public Class InCourtTests
     <Fact>
     Public Sub RevokingClearsTheSentenceWhileReinstatingOnlyDocketsIt()
         Dim lCase As cCase = _F.NewCase(2)
-        Dim lRevoked As cCaseCharge = lCase.CaseCharges(0), lReinstated As cCaseCharge = lCase.CaseCharges(1)
+        Dim lRevoked As cCaseCharge = lCase.CaseCharges.Items(0), lReinstated As cCaseCharge = lCase.CaseCharges.Items(1)
         For Each lCharge As cCaseCharge In lCase.CaseCharges
             lCharge.FineAmount = 200D
             lCharge.ProbationLengthMonths = 6
@@ -180,7 +180,7 @@ Public Class InCourtTests
     <Fact>
     Public Sub TemplateFillsOnlyEmptyValuesUnlessOverwriting()
         Dim lCase As cCase = _F.NewCase(1)
-        Dim lCharge As cCaseCharge = lCase.CaseCharges(0)
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.Items(0)
         lCharge.FineAmount = 50D
         Dim lTemplate As New cSentenceTemplate(_F.G.Database, _F.G) With {.TemplateName = "T " & lCase.CaseNumber}
         lTemplate.FieldByName("FineAmount") = 300D
@@ -200,7 +200,7 @@ Public Class InCourtTests
     <Fact>
     Public Sub UndoingTheRecordingPutsBackChangesAndRemovesAdditions()
         Dim lCase As cCase = _F.NewCase(1)
-        Dim lCharge As cCaseCharge = lCase.CaseCharges(0)
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.Items(0)
         lCharge.FineAmount = 10D
         lCharge.Save()
         lCase.StartRecording()
@@ -225,7 +225,7 @@ Public Class InCourtTests
         Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = New Date(2024, 5, 6, 9, 0, 0)}
         Dim lTab As New MuniSentencingTab
         Assert.False(lTab.IsModified(lCase, lHearing, New Date(2024, 5, 7)))
-        lCase.CaseCharges(0).SentenceImposedDate = New Date(2024, 5, 6)
+        lCase.CaseCharges.Items(0).SentenceImposedDate = New Date(2024, 5, 6)
         Assert.True(lTab.IsModified(lCase, lHearing, New Date(2024, 5, 7)))
         Assert.False(lTab.IsModified(lCase, Nothing, New Date(2024, 5, 6)))
     End Sub

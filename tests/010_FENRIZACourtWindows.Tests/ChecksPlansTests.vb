@@ -336,4 +336,25 @@ Public Class AccountingSession15Tests
         Assert.Equal(2, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseFee WHERE RestitutionTotalFee > 0 AND CaseID = @CaseID", lCase.CaseID)))
     End Sub
 
+    ''' <summary>The Fees tab on a case whose fee is linked to its charge: the fee's row names the charge (the case's charges are read by CaseChargeID).</summary>
+    <Fact>
+    Public Sub AFeeLinkedToTheCasesChargeIsListedOnTheFeesTabWithItsCharge()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCase.Save()
+        lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID, lCharge).CreateDisbursements(Nothing)
+        lCase.Save()
+        ' An error on the tab is not shown (its dialog would wait for a user) but leaves the row unfilled.
+        CourtGlobal.Globals.DontShowError = True
+        Try
+            Using lHost As New Form With {.Width = 1400, .Height = 900}
+                Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+                Assert.Equal(lCharge.CaseChargeID, CInt(lGrid.fgFees(1, 3)))
+            End Using
+        Finally
+            CourtGlobal.Globals.DontShowError = False
+        End Try
+    End Sub
+
 End Class

@@ -283,13 +283,13 @@ Public Class BusinessTests
         Dim lReloaded As New cCase(_DL.DataBase, _DL.Globals)
         lReloaded.Load(lCase.CaseID)
         Assert.True(lReloaded.IsClosed)
-        Assert.Equal("I", lReloaded.CaseCharges(0).ChargePhase)
-        Dim lReopenID As Integer = lReloaded.ReopenCase(New Date(2025, 6, 1), "NEWTRIAL", {lReloaded.CaseCharges(0)}, Nothing, "")
+        Assert.Equal("I", lReloaded.CaseCharges.Items(0).ChargePhase)
+        Dim lReopenID As Integer = lReloaded.ReopenCase(New Date(2025, 6, 1), "NEWTRIAL", {lReloaded.CaseCharges.Items(0)}, Nothing, "")
         Dim lAgain As New cCase(_DL.DataBase, _DL.Globals)
         lAgain.Load(lCase.CaseID)
         Assert.False(lAgain.IsClosed)
         Assert.Equal(lReopenID, lAgain.CaseReopens.Single.CaseReopenID)
-        Assert.Equal(lReloaded.CaseCharges(0).CaseChargeID, lAgain.CaseReopens(0).CaseReopenCaseCharges.Single.CaseChargeID)
+        Assert.Equal(lReloaded.CaseCharges.Items(0).CaseChargeID, lAgain.CaseReopens(0).CaseReopenCaseCharges.Single.CaseChargeID)
     End Sub
 
     <Fact>

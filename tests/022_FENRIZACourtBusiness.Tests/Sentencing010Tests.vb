@@ -24,7 +24,7 @@ Public Class Sentencing010Tests
 
     <Fact>
     Public Sub SynchronizeSentencingKeepsOneSentenceOfTheImposedDateWithTheChargesTerms()
-        Dim lCharge As cCaseCharge = NewCaseWithCharges(1).CaseCharges(0)
+        Dim lCharge As cCaseCharge = NewCaseWithCharges(1).CaseCharges.Items(0)
         Assert.False(lCharge.HasSentencing)
         lCharge.SentenceImposedDate = New Date(2026, 3, 2)
         lCharge.MaxConfinementDays = 30
@@ -59,8 +59,8 @@ Public Class Sentencing010Tests
     Public Sub AnArrestingCaseNumberInUseIsReportedOnlyForOtherCases()
         Dim lCase As cCase = NewCaseWithCharges(1)
         Dim lNumber As String = "A-" & Guid.NewGuid.ToString("N").Substring(0, 8)
-        lCase.CaseCharges(0).ArrestingCaseNumber = lNumber
-        lCase.CaseCharges(0).Save()
+        lCase.CaseCharges.Items(0).ArrestingCaseNumber = lNumber
+        lCase.CaseCharges.Items(0).Save()
         Assert.Contains(lCase.CaseNumber, cCaseCharge.CheckArrestingCaseNumber(lNumber, 0).ToString)
         Assert.Equal(0, cCaseCharge.CheckArrestingCaseNumber(lNumber, lCase.CaseID).Length)
         Assert.Equal(0, cCaseCharge.CheckArrestingCaseNumber("", 0).Length)
