@@ -334,6 +334,8 @@ Public Class AccountingSession15Tests
         Const lFees As String = "SELECT SUM(f.TotalFee) FROM tblCaseFee f JOIN tblRestitutionDetail d ON d.RestitutionDetailID = f.RestitutionDetailID JOIN tblCourtType t ON t.RestitutionFeeID = f.FeeID WHERE f.CaseID = @CaseID"
         Assert.Equal(250D, CDec(CaseActionsTests.Scalar(lFees, lCase.CaseID)))
         Assert.Equal(2, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseFee WHERE RestitutionTotalFee > 0 AND CaseID = @CaseID", lCase.CaseID)))
+        ' The cashier pays them through their disbursements.
+        Assert.Equal(250D, CDec(CaseActionsTests.Scalar("SELECT SUM(d.DisburseAmount) FROM tblCaseFeeDisbursement d JOIN tblCaseFee f ON f.CaseFeeID = d.CaseFeeID WHERE f.CaseID = @CaseID", lCase.CaseID)))
     End Sub
 
     ''' <summary>The Fees tab on a case whose fee is linked to its charge: the fee's row names the charge (the case's charges are read by CaseChargeID).</summary>

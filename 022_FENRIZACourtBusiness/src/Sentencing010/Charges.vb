@@ -177,7 +177,12 @@ Namespace FENRIZA.Court.Business
                 lFee.RestitutionID = RestitutionID
                 Dim lAmount As Decimal = If(lDetail Is Nothing, RestitutionAmount, lDetail.RestitutionAmount)
                 If lDetail IsNot Nothing Then lFee.RestitutionDetailID = lDetail.RestitutionDetailID
-                If lAmount > 0 Then lFee.TotalFee = lAmount
+                If lAmount > 0 Then
+                    lFee.TotalFee = lAmount
+                    ' Its disbursements share the amount, not the fee's base amount they were made for.
+                    lFee.CaseFeeDisbursements.Clear()
+                    lFee.CreateDisbursements(Nothing)
+                End If
                 lFee.RestitutionTotalFee = lFee.TotalFee
                 lFee.Recalculate()
                 lFee.SetRestitutionAmountOutstanding()
