@@ -330,6 +330,8 @@ Public Class AccountingSession15Tests
                 lAmount += 50
             Next
             CaseTabsTests.ToolClick(lTab, lTab.btnCreateFees)
+            ' The tab's totals: all of it is outstanding.
+            Assert.Equal("$250.00", lTab.Controls.Find("lblTotalAmountOutstanding", True).Single.Text)
         End Using
         Const lFees As String = "SELECT SUM(f.TotalFee) FROM tblCaseFee f JOIN tblRestitutionDetail d ON d.RestitutionDetailID = f.RestitutionDetailID JOIN tblCourtType t ON t.RestitutionFeeID = f.FeeID WHERE f.CaseID = @CaseID"
         Assert.Equal(250D, CDec(CaseActionsTests.Scalar(lFees, lCase.CaseID)))

@@ -156,6 +156,18 @@ Namespace FENRIZA.Court.Business
                 SetValue("RestitutionID", value)
             End Set
         End Property
+
+        ''' <summary>The victim's amount; what is outstanding of it follows (the amount less what was paid), as the restitution tab and its totals read it.</summary>
+        <DBColumn("decimal")>
+        Public Overrides Property RestitutionAmount As Decimal
+            Get
+                Return MyBase.RestitutionAmount
+            End Get
+            Set(ByVal value As Decimal)
+                MyBase.RestitutionAmount = value
+                AmountOutstanding = value - AmountPaid
+            End Set
+        End Property
     End Class
 
     Partial Public Class cStatute
