@@ -256,3 +256,109 @@ Public Class ChecksPlansTests
     End Sub
 
 End Class
+
+''' <summary>Session 15's tries of the Accounting menu and a case's money tools.</summary>
+<Collection("Court")>
+Public Class AccountingSession15Tests
+
+    ''' <summary>A left click on the grid at the cell's check box, as a user ticks it.</summary>
+    Private Shared Sub ClickCheck(ByVal pGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer)
+        Dim lCell As Drawing.Rectangle = pGrid.GetCellRect(pRow, pCol)
+        Dim lClick As New MouseEventArgs(MouseButtons.Left, 1, lCell.Left + lCell.Width \ 2, lCell.Top + lCell.Height \ 2, 0)
+        For Each lName As String In {"OnMouseDown", "OnMouseUp"}
+            pGrid.GetType.GetMethod(lName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pGrid, {lClick})
+        Next
+    End Sub
+
+    ''' <summary>Case Tools > Transfer Fees: the fee ticked in the fee list moves to the case picked in the case search; the other fee stays.</summary>
+    <Fact>
+    Public Sub TransferFeesMovesTheFeeTickedInTheListToTheCasePicked()
+        Dim lFrom As cCase = CaseSearchTests.NewCase()
+        For Each lCode As String In {"FINE", "COST"}
+            lFrom.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode(lCode).FeeID).CreateDisbursements(Nothing)
+        Next
+        lFrom.Save()
+        Dim lTo As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lFrom.CaseID)
+        Dim lCost As Integer = lForm.CaseObject.CaseFees.Single(Function(f) f.FeeCode = "COST").CaseFeeID
+        CaseTabsTests.OnDialog(Of frmSelectCaseFee)(
+            Sub() CaseTabsTests.OnDialog(Of frmSearchCase)(Sub() PartiesEventsTests.ToolClick(lForm, lForm.btnTransferFees, "ToolStrip_ItemClicked"),
+                                                            Sub(s)
+                                                                s.txtYear.Text = CStr(lTo.CaseOpenYear)
+                                                                s.txtSequence.Text = CStr(lTo.CaseSequenceNumber)
+                                                                s.btnSearch.PerformClick()
+                                                            End Sub),
+            Sub(f)
+                ClickCheck(f.fg, f.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) r.Index > 0 AndAlso CInt(r("CaseFeeID")) = lCost).Index, 0)
+                f.btnOK.PerformClick()
+            End Sub)
+        ' The ticked fee is on the case picked; the other stays.
+        Assert.Equal(lTo.CaseID, CInt(CaseActionsTests.Scalar("SELECT CaseID FROM tblCaseFee WHERE CaseFeeID = @CaseID", lCost)))
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseFee WHERE CaseID = @CaseID", lFrom.CaseID)))
+    End Sub
+
+    ''' <summary>A charge's Restitution tab: Add Detail lists each victim picked (the case's VICT parties); Create Restitution Fees puts on the case a restitution fee (court type CT's) for each victim's amount.</summary>
+    <Fact>
+    Public Sub EachVictimAddedToAChargesRestitutionOwesItsAmountAsARestitutionFee()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCase.Save()
+        For Each lCode As String In {"AGENCY1", "AGENCY2"}
+            Dim lVictim As cCaseParty = lCase.CaseParties.CreateNew("VICT")
+            lVictim.PartyID = CInt(CaseActionsTests.Scalar("SELECT PartyID FROM tblParty WHERE PartyCode = '" & lCode & "'", 0))
+            lVictim.Save()
+        Next
+        ' The charge details give a charge with no restitution a new one.
+        lCharge.Restitution = New cRestitution
+        Using lHost As New Form With {.Width = 1200, .Height = 700}
+            Dim lTab As New ucCaseRestitution(lCharge) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            For lVictim As Integer = 1 To 2
+                CaseTabsTests.OnDialog(Of frmRestitutionVictim)(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnAddDetail),
+                                                                Sub(f)
+                                                                    f.cboVictims.SelectedIndex = lVictim
+                                                                    f.btnOk.PerformClick()
+                                                                End Sub)
+            Next
+            Assert.Equal({"County Sheriff", "City Police"}, lTab.fgDetails.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Skip(1).Select(Function(r) CStr(r("Victim"))))
+            Dim lAmount As Decimal = 100
+            For Each lDetail As cRestitutionDetail In lCharge.Restitution.RestitutionDetails
+                lDetail.RestitutionAmount = lAmount
+                lDetail.Save()
+                lAmount += 50
+            Next
+            CaseTabsTests.ToolClick(lTab, lTab.btnCreateFees)
+            ' The tab's totals: all of it is outstanding.
+            Assert.Equal("$250.00", lTab.Controls.Find("lblTotalAmountOutstanding", True).Single.Text)
+        End Using
+        Const lFees As String = "SELECT SUM(f.TotalFee) FROM tblCaseFee f JOIN tblRestitutionDetail d ON d.RestitutionDetailID = f.RestitutionDetailID JOIN tblCourtType t ON t.RestitutionFeeID = f.FeeID WHERE f.CaseID = @CaseID"
+        Assert.Equal(250D, CDec(CaseActionsTests.Scalar(lFees, lCase.CaseID)))
+        Assert.Equal(2, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseFee WHERE RestitutionTotalFee > 0 AND CaseID = @CaseID", lCase.CaseID)))
+        ' The cashier pays them through their disbursements.
+        Assert.Equal(250D, CDec(CaseActionsTests.Scalar("SELECT SUM(d.DisburseAmount) FROM tblCaseFeeDisbursement d JOIN tblCaseFee f ON f.CaseFeeID = d.CaseFeeID WHERE f.CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+
+    ''' <summary>The Fees tab on a case whose fee is linked to its charge: the fee's row names the charge (the case's charges are read by CaseChargeID).</summary>
+    <Fact>
+    Public Sub AFeeLinkedToTheCasesChargeIsListedOnTheFeesTabWithItsCharge()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCase.Save()
+        lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID, lCharge).CreateDisbursements(Nothing)
+        lCase.Save()
+        ' An error on the tab is not shown (its dialog would wait for a user) but leaves the row unfilled.
+        CourtGlobal.Globals.DontShowError = True
+        Try
+            Using lHost As New Form With {.Width = 1400, .Height = 900}
+                Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+                Assert.Equal(lCharge.CaseChargeID, CInt(lGrid.fgFees(1, 3)))
+            End Using
+        Finally
+            CourtGlobal.Globals.DontShowError = False
+        End Try
+    End Sub
+
+End Class
