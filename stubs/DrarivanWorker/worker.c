@@ -4,6 +4,7 @@
  * pages, the files of the folder that the environment variable DRARIVAN_SCANNER names, in name
  * order. Unlocking always refuses, so the components stay in their evaluation mode.
  * Built with gcc by DrarivanWorker.targets; Mono reaches it through the dllmap in worker.dll.config. */
+#define _GNU_SOURCE
 #include <dirent.h>
 #include <math.h>
 #include <stdarg.h>
@@ -149,8 +150,25 @@ typedef struct { unsigned short arch, reserved; unsigned page; void *min, *max, 
 /* user32's GetSystemMetrics, which the signature forms call to ask whether this is a tablet PC:
  * this machine has one monitor and a three-button mouse, and is no tablet. */
 int GetSystemMetrics(int index) { return index == 19 || index == 80 ? 1 : index == 43 ? 3 : 0; }
-/* user32's GetFocus, which 006's forms ask on each key: Mono's windows are not user32's, so none is known. */
-void *GetFocus(void) { return 0; }
+/* user32's GetFocus, which 006's forms ask on each key: Mono's windows are not user32's, so the
+ * focused window is asked of Mono's own Windows Forms (XplatUI.GetFocus) through its embedding API. */
+void *GetFocus(void)
+{
+    static void *method;
+    void *(*invoke)(void *, void *, void **, void **) = dlsym(RTLD_DEFAULT, "mono_runtime_invoke");
+    void *(*unbox)(void *) = dlsym(RTLD_DEFAULT, "mono_object_unbox");
+    if (!method) {
+        void *(*image_loaded)(const char *) = dlsym(RTLD_DEFAULT, "mono_image_loaded");
+        void *(*class_from_name)(void *, const char *, const char *) = dlsym(RTLD_DEFAULT, "mono_class_from_name");
+        void *(*method_from_name)(void *, const char *, int) = dlsym(RTLD_DEFAULT, "mono_class_get_method_from_name");
+        void *image = image_loaded && invoke && unbox ? image_loaded("System.Windows.Forms") : 0;
+        void *xplatui = image ? class_from_name(image, "System.Windows.Forms", "XplatUI") : 0;
+        method = xplatui ? method_from_name(xplatui, "GetFocus", 0) : 0;
+        if (!method) return 0;
+    }
+    void *handle = invoke(method, 0, 0, 0);
+    return handle ? *(void **)unbox(handle) : 0;
+}
 void GetNativeSystemInfo(SYSTEM_INFO *si)
 {
     memset(si, 0, sizeof *si);

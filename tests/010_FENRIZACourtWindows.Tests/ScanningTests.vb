@@ -489,3 +489,34 @@ Public Class CitationsSession13Tests
     End Sub
 
 End Class
+
+' The libraries' screens as 010 and 001 reach them (session 15).
+<Collection("Court")>
+Public Class CitationsSession15Tests
+
+    <Fact>
+    Public Sub TextAdministrationReplacesTheTextOfAControlOnTheFocusedForm()
+        Dim lReplacement As String = "Bond No. " & Environment.TickCount
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.txtSAOCaseNumber.Focus()
+            Application.DoEvents()
+            Dim lTimer As New Timer With {.Interval = 100}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim lText = Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmTextReplacement2).FirstOrDefault(Function(f) f.Visible)
+                                        If lText IsNot Nothing Then
+                                            lTimer.Stop()
+                                            Dim lList = CType(lText.Controls.Find("lstControls", True).Single, ListView)
+                                            lList.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "BondNumberLabel").Selected = True
+                                            lText.Controls.Find("txtReplace", True).Single.Text = lReplacement
+                                            CType(lText.Controls.Find("btnOK", True).Single, Button).PerformClick()
+                                        End If
+                                    End Sub
+            lTimer.Start()
+            GetType(FENRIZA.DradaNo.FENRIZAForm).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lSearch, {New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.Alt Or Keys.T)})
+            lTimer.Dispose()
+            Assert.Equal(lReplacement, lSearch.Controls.Find("BondNumberLabel", True).Single.Text)
+        End Using
+    End Sub
+
+End Class
