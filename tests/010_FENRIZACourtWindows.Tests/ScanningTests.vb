@@ -519,4 +519,20 @@ Public Class CitationsSession15Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheEventSelectionOfACitationsStatuteNamesItsColumns()
+        PartiesEventsTests.NewEvent(Date.Today.AddHours(10))
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCaptions As IEnumerable(Of String) = Nothing
+        CourtFixture.MessagesOf(Sub()
+                                    ' As StatuteCaseEvent opens it when a citation's statute requires an event.
+                                    Using lEvents As New FENRIZA.Court.CivilTraffic.frmNextEvent2(lCase.Judge, CType(Nothing, cEventType), lCase.CourtTypeID) With {.CaseToScheduleEventFor = lCase, .DisplayMode = FENRIZA.Court.CivilTraffic.frmNextEvent2.eDisplayMode.SelectSingleEvent}
+                                        lEvents.Show()
+                                        Dim lGrid = CType(lEvents.GetType.GetProperty("fgEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lEvents), C1.Win.C1FlexGrid.C1FlexGrid)
+                                        lCaptions = Enumerable.Range(1, 7).Select(Function(c) lGrid.Cols(c).Caption).ToList
+                                    End Using
+                                End Sub, DialogResult.No)
+        Assert.Equal({"Judge", "Event", "Start", "End", "Cases", "Pins", "Max Cases"}, lCaptions)
+    End Sub
+
 End Class
