@@ -535,4 +535,22 @@ Public Class CitationsSession15Tests
         Assert.Equal({"Judge", "Event", "Start", "End", "Cases", "Pins", "Max Cases"}, lCaptions)
     End Sub
 
+    <Fact>
+    Public Sub TheAdministratorChangesACitationsNumberWithNoOverride()
+        Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals) With {.CitationNumber = "N" & Environment.TickCount}
+        Dim lOverrides As Integer = 0
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lOverride In Application.OpenForms.OfType(Of frmOverrideRights).Where(Function(f) f.Visible).ToList
+                                        lOverrides += 1
+                                        lOverride.DialogResult = DialogResult.Cancel
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Dim lAnswer = FENRIZA.Court.CivilTraffic.ucCitationGrid.ValidateCitationNumber(lCitation, lCitation.CitationNumber & "1", Nothing, Nothing)
+        lTimer.Dispose()
+        Assert.Equal(0, lOverrides)
+        Assert.NotEqual(FENRIZA.Court.CivilTraffic.ucCitationGrid.CitationNumberValidationAnswer.RevertCitationNumber, lAnswer)
+    End Sub
+
 End Class
