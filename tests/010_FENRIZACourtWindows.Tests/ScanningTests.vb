@@ -489,3 +489,68 @@ Public Class CitationsSession13Tests
     End Sub
 
 End Class
+
+' The libraries' screens as 010 and 001 reach them (session 15).
+<Collection("Court")>
+Public Class CitationsSession15Tests
+
+    <Fact>
+    Public Sub TextAdministrationReplacesTheTextOfAControlOnTheFocusedForm()
+        Dim lReplacement As String = "Bond No. " & Environment.TickCount
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.txtSAOCaseNumber.Focus()
+            Application.DoEvents()
+            Dim lTimer As New Timer With {.Interval = 100}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim lText = Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmTextReplacement2).FirstOrDefault(Function(f) f.Visible)
+                                        If lText IsNot Nothing Then
+                                            lTimer.Stop()
+                                            Dim lList = CType(lText.Controls.Find("lstControls", True).Single, ListView)
+                                            lList.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "BondNumberLabel").Selected = True
+                                            lText.Controls.Find("txtReplace", True).Single.Text = lReplacement
+                                            CType(lText.Controls.Find("btnOK", True).Single, Button).PerformClick()
+                                        End If
+                                    End Sub
+            lTimer.Start()
+            GetType(FENRIZA.DradaNo.FENRIZAForm).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lSearch, {New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.Alt Or Keys.T)})
+            lTimer.Dispose()
+            Assert.Equal(lReplacement, lSearch.Controls.Find("BondNumberLabel", True).Single.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheEventSelectionOfACitationsStatuteNamesItsColumns()
+        PartiesEventsTests.NewEvent(Date.Today.AddHours(10))
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCaptions As IEnumerable(Of String) = Nothing
+        CourtFixture.MessagesOf(Sub()
+                                    ' As StatuteCaseEvent opens it when a citation's statute requires an event.
+                                    Using lEvents As New FENRIZA.Court.CivilTraffic.frmNextEvent2(lCase.Judge, CType(Nothing, cEventType), lCase.CourtTypeID) With {.CaseToScheduleEventFor = lCase, .DisplayMode = FENRIZA.Court.CivilTraffic.frmNextEvent2.eDisplayMode.SelectSingleEvent}
+                                        lEvents.Show()
+                                        Dim lGrid = CType(lEvents.GetType.GetProperty("fgEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lEvents), C1.Win.C1FlexGrid.C1FlexGrid)
+                                        lCaptions = Enumerable.Range(1, 7).Select(Function(c) lGrid.Cols(c).Caption).ToList
+                                    End Using
+                                End Sub, DialogResult.No)
+        Assert.Equal({"Judge", "Event", "Start", "End", "Cases", "Pins", "Max Cases"}, lCaptions)
+    End Sub
+
+    <Fact>
+    Public Sub TheAdministratorChangesACitationsNumberWithNoOverride()
+        Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals) With {.CitationNumber = "N" & Environment.TickCount}
+        Dim lOverrides As Integer = 0
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lOverride In Application.OpenForms.OfType(Of frmOverrideRights).Where(Function(f) f.Visible).ToList
+                                        lOverrides += 1
+                                        lOverride.DialogResult = DialogResult.Cancel
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Dim lAnswer = FENRIZA.Court.CivilTraffic.ucCitationGrid.ValidateCitationNumber(lCitation, lCitation.CitationNumber & "1", Nothing, Nothing)
+        lTimer.Dispose()
+        Assert.Equal(0, lOverrides)
+        Assert.NotEqual(FENRIZA.Court.CivilTraffic.ucCitationGrid.CitationNumberValidationAnswer.RevertCitationNumber, lAnswer)
+    End Sub
+
+End Class
