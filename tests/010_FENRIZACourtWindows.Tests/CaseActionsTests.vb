@@ -267,3 +267,70 @@ Public Class FeesJudgeSession12Tests
     End Sub
 
 End Class
+
+' Session 15: the case screen's Tools menu and toolbar items not tried before, clicked as a user clicks them.
+<Collection("Court")>
+Public Class CaseToolsSession15Tests
+
+    ''' <summary>The case toolbar's item clicked on the case window, with its dialog handled by pOnDialog (a supervisor override given a reason); the message boxes shown meanwhile, answered Yes; no error window may show.</summary>
+    Private Shared Function Click(Of T As Form)(ByVal pForm As frmCaseInformation, ByVal pItem As ToolStripItem, ByVal pOnDialog As Action(Of T)) As List(Of String)
+        Dim lErrors As New List(Of String)
+        Using lTimer As New Timer With {.Interval = 100}
+            AddHandler lTimer.Tick, Sub()
+                                        For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                            lErrors.Add(f.Text)
+                                            f.Close()
+                                        Next
+                                        For Each f In Application.OpenForms.OfType(Of frmOverride).Where(Function(o) o.Visible AndAlso o.txtOverrideReason.Text = "").ToList
+                                            f.txtOverrideReason.Text = "Tried by the tests"
+                                            f.btnOK.PerformClick()
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() AdminTesting.WithDialog(Of T)(pOnDialog, Sub() GetType(frmCaseInformation).GetMethod("ToolStrip_ItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, {pItem.Owner, New ToolStripItemClickedEventArgs(pItem)})), DialogResult.Yes)
+            Assert.Empty(lErrors)
+            Return lShown
+        End Using
+    End Function
+
+    ''' <summary>Relate Cases stores the other case with a relationship from its list; Related Cases then lists it with that relation and opens with no error.</summary>
+    <Fact>
+    Public Sub RelatedCasesListsTheCaseRelatedWithItsRelationship()
+        Dim lOther As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Click(Of frmRelateCases)(lForm, lForm.btnRelateCases, Sub(d)
+                                                                  Dim lRow = d.NewRelatedCasesUltraDataSource.Rows.Add
+                                                                  lRow("CaseID") = lOther.CaseID
+                                                                  lRow("CaseNumber") = lOther.CaseNumber
+                                                                  lRow("Relationship") = d.NewRelatedCasesUltraGrid.DisplayLayout.Bands(0).Columns("Relationship").ValueList.ValueListItems(0).DataValue
+                                                                  d.OkButton.PerformClick()
+                                                              End Sub)
+        Dim lListed As Object() = Nothing
+        Click(Of frmRelatedCase)(lForm, lForm.btnRelatedCases, Sub(d)
+                                                                   lListed = {d.fgRelated(1, "Case Number"), d.fgRelated(1, "Relation")}
+                                                                   d.Close()
+                                                               End Sub)
+        Assert.Equal({lOther.CaseNumber, "COMPANION"}, lListed)
+    End Sub
+
+    ''' <summary>Edit Case Number (after the supervisor's override) builds the number from the sequence typed: another case's number is refused, a free one is stored with its sequence.</summary>
+    <Fact>
+    Public Sub EditCaseNumberRefusesAnotherCasesNumberAndStoresANewSequencesNumber()
+        Dim lOther As cCase = CaseSearchTests.NewCase()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lSequence As Integer = 800000 + lCase.CaseSequenceNumber
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lShown As List(Of String) = Click(Of frmEditCaseNumber)(lForm, lForm.btnEditCaseNumber, Sub(d)
+                                                                                                        d.btnUnlockAllFields.PerformClick()
+                                                                                                        d.txtSequenceNumber.Text = lOther.CaseSequenceNumber.ToString
+                                                                                                        d.btnOK.PerformClick()
+                                                                                                        d.txtSequenceNumber.Text = lSequence.ToString
+                                                                                                        d.btnOK.PerformClick()
+                                                                                                    End Sub)
+        Assert.Single(lShown)
+        Assert.StartsWith("Cannot Save Case Number Changes: Case Number " & lOther.CaseNumber & " already exists.", lShown(0))
+        Assert.Equal(lSequence, CInt(CaseActionsTests.Scalar("SELECT CaseSequenceNumber FROM tblCase WHERE CaseID = @CaseID", lCase.CaseID)))
+        Assert.EndsWith("-CT-" & lSequence.ToString("000000"), CStr(CaseActionsTests.Scalar("SELECT CaseNumber FROM tblCase WHERE CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+
+End Class

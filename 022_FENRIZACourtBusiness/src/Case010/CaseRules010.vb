@@ -344,11 +344,21 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>The cases related to it (tblRelatedCase either way): CaseID, CaseNumber, Relation, CaseStatus.</summary>
+        ''' <summary>The cases related to it (tblRelatedCase either way), in the columns frmRelatedCase shows: CaseID, Case Number, Charge, Case Status, Relation, Party Name, Alerts.</summary>
         Public Shared Function GetRelatedCases(ByVal pCase As cCase) As DataTable
             If pCase Is Nothing OrElse pCase.IsNew Then Return Nothing
-            Return Table(pCase._DB, "SELECT c.CaseID, c.CaseNumber, r.Relation, c.CaseStatus FROM tblRelatedCase r INNER JOIN tblCase c ON c.CaseID = CASE WHEN r.ParentCaseID = @CaseID THEN r.ChildCaseID ELSE r.ParentCaseID END " &
+            Dim lTable As DataTable = Table(pCase._DB, "SELECT c.CaseID, c.CaseNumber AS [Case Number], (SELECT MIN(ch.CurrentPhaseStatuteDescription) FROM tblCaseCharge ch WHERE ch.CaseID = c.CaseID) AS Charge, c.CaseStatus AS [Case Status], r.Relation, c.FirstDefendantID " &
+                         "FROM tblRelatedCase r INNER JOIN tblCase c ON c.CaseID = CASE WHEN r.ParentCaseID = @CaseID THEN r.ChildCaseID ELSE r.ParentCaseID END " &
                          "WHERE r.ParentCaseID = @CaseID OR r.ChildCaseID = @CaseID ORDER BY c.CaseNumber", "@CaseID", pCase.CaseID)
+            lTable.Columns.Add("Party Name", GetType(String))
+            lTable.Columns.Add("Alerts", GetType(String))
+            For Each lRow As DataRow In lTable.Rows
+                lRow("Party Name") = cParty.GetPartyDisplayName(CIntFromObj(lRow("FirstDefendantID")), pCase._DB)
+                lRow("Alerts") = String.Join(", ", Table(pCase._DB, "SELECT l.Description FROM tblCaseAlert a INNER JOIN tblLookup l ON l.LookupGroup = 'CaseAlertTypes' AND l.Code = a.CaseAlertType WHERE a.CaseID = @CaseID AND a.Active = 1",
+                                                         "@CaseID", lRow("CaseID")).Rows.Cast(Of DataRow).Select(Function(a) CStr(a(0))))
+            Next
+            lTable.Columns.Remove("FirstDefendantID")
+            Return lTable
         End Function
 
         ''' <summary>The case's change history from the audit: CaseId, field, old and new value, when and by whom.</summary>

@@ -5748,6 +5748,10 @@ GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('PetitionType', 'INJ', 'Petition for injunction', 1, 1), ('PetitionType', 'MOD', 'Petition to modify', 1, 2)
 GO
+-- Tools > Relate Cases: the Relationship column's list (lookup group CaseRelationshipType).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('CaseRelationshipType', 'COMPANION', 'Companion case', 1, 1), ('CaseRelationshipType', 'PRIOR', 'Prior case', 1, 2)
+GO
 -- The interest type that a lien judgment (Fees > Manage Liens > Add Judgment) takes by default, at its own rate.
 INSERT INTO tblInterestType (Description, SynchronizeWithJudgmentDate, Lien, InterestType, PercentageRate, PercentageRateType, AllowChoosePercentageRate) VALUES ('Lien interest', 1, 1, 0, 0.05, 2, 1)
 GO

@@ -120,6 +120,13 @@ Namespace FENRIZA.Court.Business
             CaseStatus = "OPEN"
             Save()
         End Sub
+
+        ''' <summary>A numbered case's number follows its year, sequence, court type and defendant letter as they change (Edit Case Number reads it from its copy of the case).</summary>
+        Protected Overrides Sub OnValueChanged(ByVal pPropertyName As String, ByVal pFieldName As String)
+            MyBase.OnValueChanged(pPropertyName, pFieldName)
+            If {"CaseOpenYear", "CaseSequenceNumber", "CourtTypeID", "DefendantIdentifier"}.Contains(pFieldName) AndAlso Not String.IsNullOrEmpty(CaseNumber) AndAlso CaseSequenceNumber > 0 AndAlso
+                TypeOf GlobalClass Is cGlobal AndAlso CourtType IsNot Nothing Then CaseNumber = CourtType.AssignCaseNumber(Me, False)
+        End Sub
     End Class
 
     Partial Public Class cValidation
