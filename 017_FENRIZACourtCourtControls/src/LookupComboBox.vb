@@ -191,8 +191,10 @@ Public Class LookupComboBox
         If pIndex < 0 Then SelectedIndex = -1
     End Sub
 
+    ''' <summary>The index of the lookup of that code; -1 for an empty code (no choice, not the blank line).</summary>
     Private Function IndexOfCode(ByVal pCode As String) As Integer
         Dim lCode As String = If(pCode, "").Trim
+        If lCode = "" Then Return -1
         Return _Items.FindIndex(Function(l) String.Equals(If(l.Code, "").Trim, lCode, StringComparison.OrdinalIgnoreCase))
     End Function
 

@@ -333,4 +333,17 @@ Public Class CaseToolsSession15Tests
         Assert.EndsWith("-CT-" & lSequence.ToString("000000"), CStr(CaseActionsTests.Scalar("SELECT CaseNumber FROM tblCase WHERE CaseID = @CaseID", lCase.CaseID)))
     End Sub
 
+    ''' <summary>Add Case Alert with no alert type chosen stores nothing; with a type chosen it stores an active alert of that type.</summary>
+    <Fact>
+    Public Sub AddCaseAlertStoresNoAlertWithoutAType()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Click(Of frmAddCaseAlert)(lForm, lForm.btnAddCaseAlert, Sub(d) d.btnOk.PerformClick())
+        Click(Of frmAddCaseAlert)(lForm, lForm.btnAddCaseAlert, Sub(d)
+                                                                    d.luCaseAlertType.SelectedCode = "FTA"
+                                                                    d.btnOk.PerformClick()
+                                                                End Sub)
+        Assert.Equal("FTA", CaseActionsTests.Scalar("SELECT CaseAlertType FROM tblCaseAlert WHERE CaseID = @CaseID AND Active = 1", lForm.CaseID))
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseAlert WHERE CaseID = @CaseID", lForm.CaseID)))
+    End Sub
+
 End Class
