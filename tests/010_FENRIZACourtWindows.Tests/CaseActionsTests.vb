@@ -272,12 +272,16 @@ End Class
 <Collection("Court")>
 Public Class CaseToolsSession15Tests
 
-    ''' <summary>The case toolbar's item clicked on the case window, with its dialog handled by pOnDialog (a supervisor override given a reason); the message boxes shown meanwhile, answered Yes; no error window may show.</summary>
+    ''' <summary>The case toolbar's item clicked on the case window, with its dialog handled by pOnDialog (a supervisor override given a reason); the message boxes shown meanwhile, answered Yes; no error window or request for another user's rights may show.</summary>
     Private Shared Function Click(Of T As Form)(ByVal pForm As frmCaseInformation, ByVal pItem As ToolStripItem, ByVal pOnDialog As Action(Of T)) As List(Of String)
         Dim lErrors As New List(Of String)
         Using lTimer As New Timer With {.Interval = 100}
             AddHandler lTimer.Tick, Sub()
                                         For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                            lErrors.Add(f.Text)
+                                            f.Close()
+                                        Next
+                                        For Each f In Application.OpenForms.OfType(Of frmOverrideRights).Where(Function(o) o.Visible).ToList
                                             lErrors.Add(f.Text)
                                             f.Close()
                                         Next
@@ -344,6 +348,24 @@ Public Class CaseToolsSession15Tests
                                                                 End Sub)
         Assert.Equal("FTA", CaseActionsTests.Scalar("SELECT CaseAlertType FROM tblCaseAlert WHERE CaseID = @CaseID AND Active = 1", lForm.CaseID))
         Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseAlert WHERE CaseID = @CaseID", lForm.CaseID)))
+    End Sub
+
+    ''' <summary>The toolbar's Division item on a case with a judge offers court type CT's divisions, and the one picked becomes the case's division.</summary>
+    <Fact>
+    Public Sub DivisionOffersTheCourtTypesDivisionsOnACaseWithAJudge()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.JudgeID = CInt(CourtGlobal.Database.ExecuteScalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'JUDGE1'"))
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lListed As String() = Nothing
+        Click(Of FENRIZA.DradaNo.frmLookup)(lForm, lForm.btnDistrict_Case, Sub(l)
+                                                                               Dim lDivisions As cDivisions = CType(l.DataSource, cDivisions)
+                                                                               lListed = lDivisions.Select(Function(d) d.DivisionName).ToArray
+                                                                               l.SelectedValue = lDivisions.Single(Function(d) d.DivisionCode = "CRIM").DivisionID
+                                                                               l.DialogResult = DialogResult.OK
+                                                                           End Sub)
+        Assert.Equal({"Civil Division", "Criminal Division"}, lListed)
+        Assert.Equal(CInt(CourtGlobal.Database.ExecuteScalar("SELECT DivisionID FROM tblDivision WHERE DivisionCode = 'CRIM'")), lForm.CaseObject.DivisionID)
     End Sub
 
 End Class

@@ -4238,6 +4238,7 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('CasePartyAlertManagement', 'CasePartyAlertManagement'),
     ('CashierAccess', 'CashierAccess'),
     ('ChangeCourtTypeAndCaseTypeOnChildCase', 'ChangeCourtTypeAndCaseTypeOnChildCase'),
+    ('ChangeDivision', 'ChangeDivision'),
     ('ChangePartyType', 'ChangePartyType'),
     ('ChangeResponsibleParty', 'ChangeResponsibleParty'),
     ('ChangeTransaction', 'ChangeTransaction'),
@@ -5507,6 +5508,10 @@ INSERT INTO tblPartyName (PartyID, PartyNameType, LastOrBusinessName, FirstName,
 GO
 -- The judge sits for court type CT (Copy Case and Transfer Case offer the court type's judges).
 INSERT INTO tblCourtTypeJudge (CourtTypeID, JudgeID) SELECT c.CourtTypeID, p.PartyID FROM tblCourtType c, tblParty p WHERE c.CourtTypeCode = 'CT' AND p.PartyCode = 'JUDGE1'
+GO
+-- Court type CT's divisions, which the case toolbar's Division item offers once the case has a judge.
+INSERT INTO tblDivision (DivisionName, DivisionCode, CourtTypeID, Active) SELECT 'Civil Division', 'CIV', CourtTypeID, 1 FROM tblCourtType WHERE CourtTypeCode = 'CT'
+INSERT INTO tblDivision (DivisionName, DivisionCode, CourtTypeID, Active) SELECT 'Criminal Division', 'CRIM', CourtTypeID, 1 FROM tblCourtType WHERE CourtTypeCode = 'CT'
 GO
 INSERT INTO tblLookup (Code, Description, LookupGroup, Active, DisplayOrder) VALUES ('CR1', 'Courtroom 1', 'CourtRoom', 1, 1), ('CR2', 'Courtroom 2', 'CourtRoom', 1, 2)
 GO
