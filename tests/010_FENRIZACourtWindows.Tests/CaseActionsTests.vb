@@ -368,4 +368,28 @@ Public Class CaseToolsSession15Tests
         Assert.Equal(CInt(CourtGlobal.Database.ExecuteScalar("SELECT DivisionID FROM tblDivision WHERE DivisionCode = 'CRIM'")), lForm.CaseObject.DivisionID)
     End Sub
 
+    ''' <summary>Party Alerts on a case with a defendant: an alert added there offers the seeded party alerts in its named Alert column, and the one chosen is stored with the case.</summary>
+    <Fact>
+    Public Sub PartyAlertsOfferTheSeededAlertsAndTheOneChosenIsStored()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "ALERTED"
+        lParty.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParties.CreateNew("DEF").Party = lParty
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lOffered As String() = Nothing
+        Click(Of frmManageCasePartyAlerts2)(lForm, lForm.lblPartyAlerts, Sub(d)
+                                                                            GetType(frmManageCasePartyAlerts2).GetMethod("picAdd_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {d.picAdd, EventArgs.Empty})
+                                                                            Dim lCombo As ComboBox = CType(d.fgAlert.Cols("Alert").Style.Editor, ComboBox)
+                                                                            lOffered = CType(lCombo.DataSource, IList).Cast(Of Object).Select(Function(i) lCombo.GetItemText(i)).ToArray
+                                                                            d.fgAlert(d.fgAlert.Rows.Count - 1, "Alert") = "Violent history"
+                                                                            GetType(frmManageCasePartyAlerts2).GetMethod("fgAlert_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {d.fgAlert, New C1.Win.C1FlexGrid.RowColEventArgs(d.fgAlert.Rows.Count - 1, 1)})
+                                                                            d.btnOK.PerformClick()
+                                                                        End Sub)
+        lForm.utcCase.Tabs("ucCaseParties").Selected = True
+        Assert.Equal({"", "Violent history", "Escape risk"}, lOffered)
+        Assert.Equal("VIOLENT", CaseActionsTests.Scalar("SELECT a.PartyAlertCode FROM tblCasePartyAlert a INNER JOIN tblCaseParty cp ON cp.CasePartyID = a.CasePartyID WHERE cp.CaseID = @CaseID", lCase.CaseID))
+    End Sub
+
 End Class

@@ -5749,6 +5749,10 @@ GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('CaseAlertTypes', 'FTA', 'Failed to appear', 1, 1), ('CaseAlertTypes', 'SAFETY', 'Officer safety', 1, 2)
 GO
+-- A case party's alerts (Parties tab > Party Alert, lookup group PartyAlerts).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('PartyAlerts', 'VIOLENT', 'Violent history', 1, 1), ('PartyAlerts', 'ESCAPE', 'Escape risk', 1, 2)
+GO
 -- The Petitions tab's Type box (lookup group PetitionType).
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('PetitionType', 'INJ', 'Petition for injunction', 1, 1), ('PetitionType', 'MOD', 'Petition to modify', 1, 2)
