@@ -392,4 +392,13 @@ Public Class CaseToolsSession15Tests
         Assert.Equal("VIOLENT", CaseActionsTests.Scalar("SELECT a.PartyAlertCode FROM tblCasePartyAlert a INNER JOIN tblCaseParty cp ON cp.CasePartyID = a.CasePartyID WHERE cp.CaseID = @CaseID", lCase.CaseID))
     End Sub
 
+    ''' <summary>A case that another user has open shows that user's login in its Active Case Users bar (setting OtherUsersInCaseInterval, a time span).</summary>
+    <Fact>
+    Public Sub ACaseAnotherUserHasOpenNamesThatUser()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CaseActionsTests.Scalar("INSERT INTO tblUserActiveCase (PartyID, CaseID, MachineName, CreateDate) SELECT PartyID, @CaseID, 'OTHER', GETDATE() FROM tblParty WHERE PartyCode = 'JUDGE1'", lCase.CaseID)
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Assert.Equal("Other Users: judge1", lForm.lblActiveCaseUsers.Text)
+    End Sub
+
 End Class

@@ -905,9 +905,10 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        Public ReadOnly Property OtherUsersInCaseInterval As Integer
+        ''' <summary>How often the case screen asks who else has the case open, as a time span ("00:00:30").</summary>
+        Public ReadOnly Property OtherUsersInCaseInterval As String
             Get
-                Return CIntFromObj(GetSettingValue("OtherUsersInCaseInterval"))
+                Return CStrFromObj(GetSettingValue("OtherUsersInCaseInterval"))
             End Get
         End Property
 
