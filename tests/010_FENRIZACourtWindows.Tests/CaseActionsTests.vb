@@ -401,4 +401,21 @@ Public Class CaseToolsSession15Tests
         Assert.Equal("Other Users: judge1", lForm.lblActiveCaseUsers.Text)
     End Sub
 
+    ''' <summary>A court docket's Primary Clerk button offers the users, and the clerk picked is stored on the hearing and named on the button.</summary>
+    <Fact>
+    Public Sub TheDocketsPrimaryClerkIsPickedFromTheUsersAndNamedOnItsButton()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(10))
+        CalReportsData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, CaseSearchTests.NewCase().CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        Dim lClerk As Integer = CourtGlobal.CurrentUser.PartyID
+        Click(Of FENRIZA.DradaNo.frmLookup)(lDocket, lDocket.btnPrimaryClerk, Sub(l)
+                                                                               l.SelectedValue = lClerk
+                                                                               l.DialogResult = DialogResult.OK
+                                                                           End Sub)
+        Assert.Equal(lClerk, CInt(CaseActionsTests.Scalar("SELECT PrimaryClerkID FROM tblEvent WHERE EventID = @CaseID", lEvent.EventID)))
+        Assert.Equal(CourtGlobal.Globals.PartyUsers.GetByID(lClerk).DisplayName, lDocket.btnPrimaryClerk.Text)
+    End Sub
+
 End Class

@@ -11,6 +11,7 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("PrimaryClerkID", value)
+                PrimaryClerkDisplayName = ClerkName(value)
             End Set
         End Property
 
@@ -21,8 +22,15 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("SecondaryClerkID", value)
+                SecondaryClerkDisplayName = ClerkName(value)
             End Set
         End Property
+
+        ''' <summary>The name of the clerk (a user) that the docket's clerk buttons show.</summary>
+        Private Function ClerkName(ByVal pPartyID As Integer) As String
+            Dim lClerk As cPartyUser = If(pPartyID > 0, TryCast(GlobalClass, cGlobal)?.PartyUsers.GetByID(pPartyID), Nothing)
+            Return If(lClerk Is Nothing, "", lClerk.DisplayName)
+        End Function
 
         ''' <summary>A closed event takes no more cases without an override.</summary>
         <Attributes.DBColumn("bit")>

@@ -5078,7 +5078,9 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblCaseCharge', 'ArrestingAgencyID', 'tblParty', 'agency', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
     ('tblCaseCharge', 'InitialChargeStatus', 'tblLookup', 'InitialChargeStatus', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCaseCharge', 'ProsecutorChargeStatus', 'tblLookup', 'ProsecutorChargeStatus', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
-    ('tblEvent', 'EventTypeID', 'tblEventType', '', '', 'EventTypeID', 'EventTypeCode', 'EventTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 0)
+    ('tblEvent', 'EventTypeID', 'tblEventType', '', '', 'EventTypeID', 'EventTypeCode', 'EventTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblEvent', 'PrimaryClerkID', 'tblParty', 'user', '', 'PartyID', 'UserLogin', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblEvent', 'SecondaryClerkID', 'tblParty', 'user', '', 'PartyID', 'UserLogin', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
 GO
 CREATE TABLE tblDocumentTemplateField (
     DocumentTemplateFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
