@@ -20,7 +20,17 @@ Namespace FENRIZA.Court.Business
         Public Property NewCaseIds As New List(Of Integer)
         Public ReadOnly Property SelectedCaseEventsIDs As New List(Of Integer)
         Public Property SelectedCaseEventID As Integer
+        Private _SelectedCase As cCase
+        ''' <summary>The case chosen; unless one was set, the session's case that holds the selected case event.</summary>
         Public Property SelectedCase As cCase
+            Get
+                If _SelectedCase IsNot Nothing OrElse SelectedCaseEventID <= 0 Then Return _SelectedCase
+                Return Cases.FirstOrDefault(Function(c) c.CaseEvents.Any(Function(ce) ce.CaseEventID = SelectedCaseEventID))
+            End Get
+            Set(ByVal value As cCase)
+                _SelectedCase = value
+            End Set
+        End Property
         Public Property MultiSelectedCases As Boolean
         Public Property CurrentDataSet As DataSet
         Public Property CourtDocketQuery As cQuery

@@ -418,4 +418,30 @@ Public Class CaseToolsSession15Tests
         Assert.Equal(CourtGlobal.Globals.PartyUsers.GetByID(lClerk).DisplayName, lDocket.btnPrimaryClerk.Text)
     End Sub
 
+    ''' <summary>Edit Participants on a court docket's case (its details shown) lists the case's parties, and the ones ticked become the hearing's participants.</summary>
+    <Fact>
+    Public Sub EditParticipantsOnADocketsCaseStoresThePartiesTicked()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "PARTICIPANT"
+        lParty.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParties.CreateNew("DEF").Party = lParty
+        lCase.Save()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(11))
+        CalReportsData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        lDocket.fgList.Row = 1
+        Dim lListed As String() = Nothing
+        Click(Of frmEditCaseEventCaseParties)(lDocket, lDocket.btnEditParticipants, Sub(d)
+                                                                                        Dim lTable As DataTable = CType(d.pnlMain.Controls.OfType(Of ucCaseEventCasePartiesGrid).Single.fgCaseParties.DataSource, DataTable)
+                                                                                        lListed = lTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name"))).ToArray
+                                                                                        lTable.Rows(0)("IsParticipant") = True
+                                                                                        d.btnOk.PerformClick()
+                                                                                    End Sub)
+        Assert.StartsWith("PARTICIPANT", Assert.Single(lListed))
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseEventCaseParty p INNER JOIN tblCaseEvent ce ON ce.CaseEventID = p.CaseEventID WHERE ce.CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+
 End Class
