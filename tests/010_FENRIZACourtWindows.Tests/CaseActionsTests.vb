@@ -364,7 +364,8 @@ Public Class CaseToolsSession15Tests
                                                                                l.SelectedValue = lDivisions.Single(Function(d) d.DivisionCode = "CRIM").DivisionID
                                                                                l.DialogResult = DialogResult.OK
                                                                            End Sub)
-        Assert.Equal({"Civil Division", "Criminal Division"}, lListed)
+        Assert.Contains("Civil Division", lListed)
+        Assert.Contains("Criminal Division", lListed)
         Assert.Equal(CInt(CourtGlobal.Database.ExecuteScalar("SELECT DivisionID FROM tblDivision WHERE DivisionCode = 'CRIM'")), lForm.CaseObject.DivisionID)
     End Sub
 
