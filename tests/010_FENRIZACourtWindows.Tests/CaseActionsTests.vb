@@ -267,3 +267,182 @@ Public Class FeesJudgeSession12Tests
     End Sub
 
 End Class
+
+' Session 15: the case screen's Tools menu and toolbar items not tried before, clicked as a user clicks them.
+<Collection("Court")>
+Public Class CaseToolsSession15Tests
+
+    ''' <summary>The case toolbar's item clicked on the case window, with its dialog handled by pOnDialog (a supervisor override given a reason); the message boxes shown meanwhile, answered Yes; no error window or request for another user's rights may show.</summary>
+    Private Shared Function Click(Of T As Form)(ByVal pForm As frmCaseInformation, ByVal pItem As ToolStripItem, ByVal pOnDialog As Action(Of T)) As List(Of String)
+        Dim lErrors As New List(Of String)
+        Using lTimer As New Timer With {.Interval = 100}
+            AddHandler lTimer.Tick, Sub()
+                                        For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
+                                            lErrors.Add(f.Text)
+                                            f.Close()
+                                        Next
+                                        For Each f In Application.OpenForms.OfType(Of frmOverrideRights).Where(Function(o) o.Visible).ToList
+                                            lErrors.Add(f.Text)
+                                            f.Close()
+                                        Next
+                                        For Each f In Application.OpenForms.OfType(Of frmOverride).Where(Function(o) o.Visible AndAlso o.txtOverrideReason.Text = "").ToList
+                                            f.txtOverrideReason.Text = "Tried by the tests"
+                                            f.btnOK.PerformClick()
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() AdminTesting.WithDialog(Of T)(pOnDialog, Sub() GetType(frmCaseInformation).GetMethod("ToolStrip_ItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, {pItem.Owner, New ToolStripItemClickedEventArgs(pItem)})), DialogResult.Yes)
+            Assert.Empty(lErrors)
+            Return lShown
+        End Using
+    End Function
+
+    ''' <summary>Relate Cases stores the other case with a relationship from its list; Related Cases then lists it with that relation and opens with no error.</summary>
+    <Fact>
+    Public Sub RelatedCasesListsTheCaseRelatedWithItsRelationship()
+        Dim lOther As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Click(Of frmRelateCases)(lForm, lForm.btnRelateCases, Sub(d)
+                                                                  Dim lRow = d.NewRelatedCasesUltraDataSource.Rows.Add
+                                                                  lRow("CaseID") = lOther.CaseID
+                                                                  lRow("CaseNumber") = lOther.CaseNumber
+                                                                  lRow("Relationship") = d.NewRelatedCasesUltraGrid.DisplayLayout.Bands(0).Columns("Relationship").ValueList.ValueListItems(0).DataValue
+                                                                  d.OkButton.PerformClick()
+                                                              End Sub)
+        Dim lListed As Object() = Nothing
+        Click(Of frmRelatedCase)(lForm, lForm.btnRelatedCases, Sub(d)
+                                                                   lListed = {d.fgRelated(1, "Case Number"), d.fgRelated(1, "Relation")}
+                                                                   d.Close()
+                                                               End Sub)
+        Assert.Equal({lOther.CaseNumber, "COMPANION"}, lListed)
+    End Sub
+
+    ''' <summary>Edit Case Number (after the supervisor's override) builds the number from the sequence typed: another case's number is refused, a free one is stored with its sequence.</summary>
+    <Fact>
+    Public Sub EditCaseNumberRefusesAnotherCasesNumberAndStoresANewSequencesNumber()
+        Dim lOther As cCase = CaseSearchTests.NewCase()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lSequence As Integer = 800000 + lCase.CaseSequenceNumber
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lShown As List(Of String) = Click(Of frmEditCaseNumber)(lForm, lForm.btnEditCaseNumber, Sub(d)
+                                                                                                        d.btnUnlockAllFields.PerformClick()
+                                                                                                        d.txtSequenceNumber.Text = lOther.CaseSequenceNumber.ToString
+                                                                                                        d.btnOK.PerformClick()
+                                                                                                        d.txtSequenceNumber.Text = lSequence.ToString
+                                                                                                        d.btnOK.PerformClick()
+                                                                                                    End Sub)
+        Assert.Single(lShown)
+        Assert.StartsWith("Cannot Save Case Number Changes: Case Number " & lOther.CaseNumber & " already exists.", lShown(0))
+        Assert.Equal(lSequence, CInt(CaseActionsTests.Scalar("SELECT CaseSequenceNumber FROM tblCase WHERE CaseID = @CaseID", lCase.CaseID)))
+        Assert.EndsWith("-CT-" & lSequence.ToString("000000"), CStr(CaseActionsTests.Scalar("SELECT CaseNumber FROM tblCase WHERE CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+
+    ''' <summary>Add Case Alert with no alert type chosen stores nothing; with a type chosen it stores an active alert of that type.</summary>
+    <Fact>
+    Public Sub AddCaseAlertStoresNoAlertWithoutAType()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Click(Of frmAddCaseAlert)(lForm, lForm.btnAddCaseAlert, Sub(d) d.btnOk.PerformClick())
+        Click(Of frmAddCaseAlert)(lForm, lForm.btnAddCaseAlert, Sub(d)
+                                                                    d.luCaseAlertType.SelectedCode = "FTA"
+                                                                    d.btnOk.PerformClick()
+                                                                End Sub)
+        Assert.Equal("FTA", CaseActionsTests.Scalar("SELECT CaseAlertType FROM tblCaseAlert WHERE CaseID = @CaseID AND Active = 1", lForm.CaseID))
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseAlert WHERE CaseID = @CaseID", lForm.CaseID)))
+    End Sub
+
+    ''' <summary>The toolbar's Division item on a case with a judge offers court type CT's divisions, and the one picked becomes the case's division.</summary>
+    <Fact>
+    Public Sub DivisionOffersTheCourtTypesDivisionsOnACaseWithAJudge()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.JudgeID = CInt(CourtGlobal.Database.ExecuteScalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'JUDGE1'"))
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lListed As String() = Nothing
+        Click(Of FENRIZA.DradaNo.frmLookup)(lForm, lForm.btnDistrict_Case, Sub(l)
+                                                                               Dim lDivisions As cDivisions = CType(l.DataSource, cDivisions)
+                                                                               lListed = lDivisions.Select(Function(d) d.DivisionName).ToArray
+                                                                               l.SelectedValue = lDivisions.Single(Function(d) d.DivisionCode = "CRIM").DivisionID
+                                                                               l.DialogResult = DialogResult.OK
+                                                                           End Sub)
+        Assert.Contains("Civil Division", lListed)
+        Assert.Contains("Criminal Division", lListed)
+        Assert.Equal(CInt(CourtGlobal.Database.ExecuteScalar("SELECT DivisionID FROM tblDivision WHERE DivisionCode = 'CRIM'")), lForm.CaseObject.DivisionID)
+    End Sub
+
+    ''' <summary>Party Alerts on a case with a defendant: an alert added there offers the seeded party alerts in its named Alert column, and the one chosen is stored with the case.</summary>
+    <Fact>
+    Public Sub PartyAlertsOfferTheSeededAlertsAndTheOneChosenIsStored()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "ALERTED"
+        lParty.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParties.CreateNew("DEF").Party = lParty
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lOffered As String() = Nothing
+        Click(Of frmManageCasePartyAlerts2)(lForm, lForm.lblPartyAlerts, Sub(d)
+                                                                            GetType(frmManageCasePartyAlerts2).GetMethod("picAdd_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {d.picAdd, EventArgs.Empty})
+                                                                            Dim lCombo As ComboBox = CType(d.fgAlert.Cols("Alert").Style.Editor, ComboBox)
+                                                                            lOffered = CType(lCombo.DataSource, IList).Cast(Of Object).Select(Function(i) lCombo.GetItemText(i)).ToArray
+                                                                            d.fgAlert(d.fgAlert.Rows.Count - 1, "Alert") = "Violent history"
+                                                                            GetType(frmManageCasePartyAlerts2).GetMethod("fgAlert_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {d.fgAlert, New C1.Win.C1FlexGrid.RowColEventArgs(d.fgAlert.Rows.Count - 1, 1)})
+                                                                            d.btnOK.PerformClick()
+                                                                        End Sub)
+        lForm.utcCase.Tabs("ucCaseParties").Selected = True
+        Assert.Equal({"", "Violent history", "Escape risk"}, lOffered)
+        Assert.Equal("VIOLENT", CaseActionsTests.Scalar("SELECT a.PartyAlertCode FROM tblCasePartyAlert a INNER JOIN tblCaseParty cp ON cp.CasePartyID = a.CasePartyID WHERE cp.CaseID = @CaseID", lCase.CaseID))
+    End Sub
+
+    ''' <summary>A case that another user has open shows that user's login in its Active Case Users bar (setting OtherUsersInCaseInterval, a time span).</summary>
+    <Fact>
+    Public Sub ACaseAnotherUserHasOpenNamesThatUser()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CaseActionsTests.Scalar("INSERT INTO tblUserActiveCase (PartyID, CaseID, MachineName, CreateDate) SELECT PartyID, @CaseID, 'OTHER', GETDATE() FROM tblParty WHERE PartyCode = 'JUDGE1'", lCase.CaseID)
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Assert.Equal("Other Users: judge1", lForm.lblActiveCaseUsers.Text)
+    End Sub
+
+    ''' <summary>A court docket's Primary Clerk button offers the users, and the clerk picked is stored on the hearing and named on the button.</summary>
+    <Fact>
+    Public Sub TheDocketsPrimaryClerkIsPickedFromTheUsersAndNamedOnItsButton()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(10))
+        CalReportsData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, CaseSearchTests.NewCase().CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        Dim lClerk As Integer = CourtGlobal.CurrentUser.PartyID
+        Click(Of FENRIZA.DradaNo.frmLookup)(lDocket, lDocket.btnPrimaryClerk, Sub(l)
+                                                                               l.SelectedValue = lClerk
+                                                                               l.DialogResult = DialogResult.OK
+                                                                           End Sub)
+        Assert.Equal(lClerk, CInt(CaseActionsTests.Scalar("SELECT PrimaryClerkID FROM tblEvent WHERE EventID = @CaseID", lEvent.EventID)))
+        Assert.Equal(CourtGlobal.Globals.PartyUsers.GetByID(lClerk).DisplayName, lDocket.btnPrimaryClerk.Text)
+    End Sub
+
+    ''' <summary>Edit Participants on a court docket's case (its details shown) lists the case's parties, and the ones ticked become the hearing's participants.</summary>
+    <Fact>
+    Public Sub EditParticipantsOnADocketsCaseStoresThePartiesTicked()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "PARTICIPANT"
+        lParty.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParties.CreateNew("DEF").Party = lParty
+        lCase.Save()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(11))
+        CalReportsData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        lDocket.fgList.Row = 1
+        Dim lListed As String() = Nothing
+        Click(Of frmEditCaseEventCaseParties)(lDocket, lDocket.btnEditParticipants, Sub(d)
+                                                                                        Dim lTable As DataTable = CType(d.pnlMain.Controls.OfType(Of ucCaseEventCasePartiesGrid).Single.fgCaseParties.DataSource, DataTable)
+                                                                                        lListed = lTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name"))).ToArray
+                                                                                        lTable.Rows(0)("IsParticipant") = True
+                                                                                        d.btnOk.PerformClick()
+                                                                                    End Sub)
+        Assert.StartsWith("PARTICIPANT", Assert.Single(lListed))
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseEventCaseParty p INNER JOIN tblCaseEvent ce ON ce.CaseEventID = p.CaseEventID WHERE ce.CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+
+End Class

@@ -4173,6 +4173,8 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'CivilTraffic', 'True')
 -- The citation scan transmitter (001) under Case > New From Batch.
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'EnableCitationScanTransmitterOption', 'True')
+-- The case screen shows the other users who have the case open, asked every 30 seconds.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'System', 'OtherUsersInCaseInterval', '00:00:30')
 INSERT INTO tblSequenceNumber (SequenceNumber, RequireFirstSequence, Description) VALUES (0, 0, 'Case numbers')
 INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, SequenceNumberID, CaseNumberFormat) VALUES ('CT', 'Court', 1, 1, '{YYYY}-{CT}-{SEQ6}{ID}')
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('Administrator', 'Administrator', 1)
@@ -4238,6 +4240,7 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('CasePartyAlertManagement', 'CasePartyAlertManagement'),
     ('CashierAccess', 'CashierAccess'),
     ('ChangeCourtTypeAndCaseTypeOnChildCase', 'ChangeCourtTypeAndCaseTypeOnChildCase'),
+    ('ChangeDivision', 'ChangeDivision'),
     ('ChangePartyType', 'ChangePartyType'),
     ('ChangeResponsibleParty', 'ChangeResponsibleParty'),
     ('ChangeTransaction', 'ChangeTransaction'),
@@ -5085,7 +5088,9 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, LookupTable, LookupGroup
     ('tblCaseCharge', 'ArrestingAgencyID', 'tblParty', 'agency', '', 'PartyID', 'PartyCode', 'DisplayName', '<ArrayOfAnyType />', 1, 1, 1, 0),
     ('tblCaseCharge', 'InitialChargeStatus', 'tblLookup', 'InitialChargeStatus', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
     ('tblCaseCharge', 'ProsecutorChargeStatus', 'tblLookup', 'ProsecutorChargeStatus', 'LookupGroup', 'Code', 'Code', 'Description', '<ArrayOfAnyType />', 0, 1, 1, 0),
-    ('tblEvent', 'EventTypeID', 'tblEventType', '', '', 'EventTypeID', 'EventTypeCode', 'EventTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 0)
+    ('tblEvent', 'EventTypeID', 'tblEventType', '', '', 'EventTypeID', 'EventTypeCode', 'EventTypeDescription', '<ArrayOfAnyType />', 1, 1, 1, 0),
+    ('tblEvent', 'PrimaryClerkID', 'tblParty', 'user', '', 'PartyID', 'UserLogin', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0),
+    ('tblEvent', 'SecondaryClerkID', 'tblParty', 'user', '', 'PartyID', 'UserLogin', 'DisplayName', '<ArrayOfAnyType />', 0, 1, 1, 0)
 GO
 CREATE TABLE tblDocumentTemplateField (
     DocumentTemplateFieldID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
@@ -5518,6 +5523,10 @@ GO
 -- The judge sits for court type CT (Copy Case and Transfer Case offer the court type's judges).
 INSERT INTO tblCourtTypeJudge (CourtTypeID, JudgeID) SELECT c.CourtTypeID, p.PartyID FROM tblCourtType c, tblParty p WHERE c.CourtTypeCode = 'CT' AND p.PartyCode = 'JUDGE1'
 GO
+-- Court type CT's divisions, which the case toolbar's Division item offers once the case has a judge.
+INSERT INTO tblDivision (DivisionName, DivisionCode, CourtTypeID, Active) SELECT 'Civil Division', 'CIV', CourtTypeID, 1 FROM tblCourtType WHERE CourtTypeCode = 'CT'
+INSERT INTO tblDivision (DivisionName, DivisionCode, CourtTypeID, Active) SELECT 'Criminal Division', 'CRIM', CourtTypeID, 1 FROM tblCourtType WHERE CourtTypeCode = 'CT'
+GO
 INSERT INTO tblLookup (Code, Description, LookupGroup, Active, DisplayOrder) VALUES ('CR1', 'Courtroom 1', 'CourtRoom', 1, 1), ('CR2', 'Courtroom 2', 'CourtRoom', 1, 2)
 GO
 -- The party address grid's type, state and country boxes, and the phone and e-mail grids' type
@@ -5754,9 +5763,17 @@ GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('CaseAlertTypes', 'FTA', 'Failed to appear', 1, 1), ('CaseAlertTypes', 'SAFETY', 'Officer safety', 1, 2)
 GO
+-- A case party's alerts (Parties tab > Party Alert, lookup group PartyAlerts).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('PartyAlerts', 'VIOLENT', 'Violent history', 1, 1), ('PartyAlerts', 'ESCAPE', 'Escape risk', 1, 2)
+GO
 -- The Petitions tab's Type box (lookup group PetitionType).
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('PetitionType', 'INJ', 'Petition for injunction', 1, 1), ('PetitionType', 'MOD', 'Petition to modify', 1, 2)
+GO
+-- Tools > Relate Cases: the Relationship column's list (lookup group CaseRelationshipType).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('CaseRelationshipType', 'COMPANION', 'Companion case', 1, 1), ('CaseRelationshipType', 'PRIOR', 'Prior case', 1, 2)
 GO
 -- The interest type that a lien judgment (Fees > Manage Liens > Add Judgment) takes by default, at its own rate.
 INSERT INTO tblInterestType (Description, SynchronizeWithJudgmentDate, Lien, InterestType, PercentageRate, PercentageRateType, AllowChoosePercentageRate) VALUES ('Lien interest', 1, 1, 0, 0.05, 2, 1)
