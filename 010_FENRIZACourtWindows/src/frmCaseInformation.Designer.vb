@@ -1203,6 +1203,7 @@ Partial Class frmCaseInformation
         Me.fgList.Dock = System.Windows.Forms.DockStyle.Fill
         CType(Me.fgList, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.fgList.DataSource = Me.bsList
+        Me.fgList.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.ListBox
         CType(Me.fgList, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlListGrid.Controls.Add(Me.fgList)
         Me.pnlListGrid.Dock = System.Windows.Forms.DockStyle.Fill

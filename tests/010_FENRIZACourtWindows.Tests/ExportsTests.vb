@@ -255,3 +255,31 @@ Public Class TrackingTests
         End Using
     End Sub
 End Class
+
+' The case screen's lists and their actions (session 15): the payments imported from a workbook
+' posted from their list (Case > By List > Imported payments, List Actions > Post Transactions In List).
+<Collection("Court")>
+Public Class CaseListsSession15Tests
+
+    <Fact>
+    Public Sub ImportedPaymentsPostedFromTheirListEachOnItsOwnReceipt()
+        Dim lCases = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
+        Dim lFile As String = "payments-" & Guid.NewGuid.ToString("N") & ".xlsx"
+        For Each lCase As cCase In lCases
+            Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber, FileName) VALUES (@CaseNumber, 60, '', @File)")
+            lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseNumber", lCase.CaseNumber))
+            lCmd.Parameters.Add(CourtGlobal.Database.Param("@File", lFile))
+            CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Next
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "ImportedPayments").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.True(lList.btnPostTransactionsInList.Available)
+        lList.btnSelectAll.PerformClick()
+        Dim lShown = CashierTests.Through(Sub() lList.btnPostTransactionsInList.PerformClick())
+        Assert.Equal({"Are you sure?: Post receipt for all selected payments?", "List Action: List Action 'Post Transactions In List' Complete"}, lShown)
+        For Each lCase As cCase In lCases
+            Assert.Equal(60D, CDec(ExportsTests.Scalar("SELECT SUM(p.PaymentAmount) FROM ImportedPayment i INNER JOIN tblTransactionPayment p ON p.TransactionID = i.TransactionID WHERE i.CaseNumber = @CaseNumber", "@CaseNumber", lCase.CaseNumber)))
+        Next
+    End Sub
+End Class

@@ -5354,6 +5354,34 @@ INSERT INTO tblRight (RightName, RightDescription)
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
+-- Payments read from a workbook (Case > Import List > "Payments from a spreadsheet": case number,
+-- amount and reference in the columns A to C) and the case list that posts them (Case > By List >
+-- "Imported payments", ProgramControl PostTransactionsInList): Post Transactions In List posts a
+-- cash receipt for each selected row and writes its TransactionID back (UpdateTableName and
+-- UpdateFieldName); Add Case To List and Remove Case add and delete the table's rows.
+CREATE TABLE ImportedPayment (
+    ImportedPaymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseNumber NVARCHAR(255) NULL,
+    PaymentAmount DECIMAL(18, 2) NULL,
+    ReferenceNumber NVARCHAR(255) NULL,
+    TransactionID INT NULL,
+    FileName NVARCHAR(255) NULL,
+    ImportDate DATETIME NULL,
+    ImportByUserID INT NULL
+)
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, SkipRowCount, QueryText) VALUES (1, 'Payments from a spreadsheet', 'ImportedPayment', 'ImportList', 0, '')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldQuestion)
+    SELECT QueryID, f.FieldName, f.FieldQuestion FROM tblQuery, (VALUES ('A', 'CaseNumber'), ('B', 'PaymentAmount'), ('C', 'ReferenceNumber'), ('FileName', 'FileName'), ('ImportDate', 'ImportDate'), ('ImportByUserID', 'ImportByUserID')) f (FieldName, FieldQuestion)
+    WHERE QueryKey = 'ImportedPayment'
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Imported payments', 'ImportedPayments', 'CaseList', 'PostTransactionsInList',
+    'SELECT c.CaseID, i.CaseNumber, p.PaymentTypeID, i.PaymentAmount, i.ReferenceNumber, i.TransactionID, ''ImportedPayment'' AS UpdateTableName, ''ImportedPaymentID'' AS UpdateFieldName, i.ImportedPaymentID AS UpdateTableID FROM ImportedPayment i INNER JOIN tblCase c ON c.CaseNumber = i.CaseNumber INNER JOIN tblPaymentType p ON p.PaymentType = ''CASH'' ORDER BY i.ImportedPaymentID')
+INSERT INTO tblRight (RightName, RightDescription)
+    SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
+    SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
+GO
 -- Word forms of the main program (010): a document template (its file a .docx, as the template
 -- editor frmWordEditor saves it) whose {Field} marks the Word form fills from the case, the Print
 -- menu's query that opens it (tblQuery.DocumentTemplateID), and Admin's list of templates
