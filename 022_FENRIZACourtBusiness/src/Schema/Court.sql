@@ -5358,7 +5358,8 @@ GO
 -- amount and reference in the columns A to C) and the case list that posts them (Case > By List >
 -- "Imported payments", ProgramControl PostTransactionsInList): Post Transactions In List posts a
 -- cash receipt for each selected row and writes its TransactionID back (UpdateTableName and
--- UpdateFieldName); Add Case To List and Remove Case add and delete the table's rows.
+-- UpdateFieldName); Add Case To List, Edit Source Table and Remove Case add, edit and delete the
+-- table's rows in the detail dialog (its fields by tblFieldDefault).
 CREATE TABLE ImportedPayment (
     ImportedPaymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CaseNumber NVARCHAR(255) NULL,
@@ -5374,6 +5375,10 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, SkipRowCount, Qu
 INSERT INTO tblQueryField (QueryID, FieldName, FieldQuestion)
     SELECT QueryID, f.FieldName, f.FieldQuestion FROM tblQuery, (VALUES ('A', 'CaseNumber'), ('B', 'PaymentAmount'), ('C', 'ReferenceNumber'), ('FileName', 'FileName'), ('ImportDate', 'ImportDate'), ('ImportByUserID', 'ImportByUserID')) f (FieldName, FieldQuestion)
     WHERE QueryKey = 'ImportedPayment'
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder, FieldVisible, IsRequired) VALUES
+    ('ImportedPayment', 'CaseNumber', 'string', 1, 1, 1),
+    ('ImportedPayment', 'PaymentAmount', 'decimal', 2, 1, 1),
+    ('ImportedPayment', 'ReferenceNumber', 'string', 3, 1, 0)
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Imported payments', 'ImportedPayments', 'CaseList', 'PostTransactionsInList',
     'SELECT c.CaseID, i.CaseNumber, p.PaymentTypeID, i.PaymentAmount, i.ReferenceNumber, i.TransactionID, ''ImportedPayment'' AS UpdateTableName, ''ImportedPaymentID'' AS UpdateFieldName, i.ImportedPaymentID AS UpdateTableID FROM ImportedPayment i INNER JOIN tblCase c ON c.CaseNumber = i.CaseNumber INNER JOIN tblPaymentType p ON p.PaymentType = ''CASH'' ORDER BY i.ImportedPaymentID')
 INSERT INTO tblRight (RightName, RightDescription)
