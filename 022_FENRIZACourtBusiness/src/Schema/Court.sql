@@ -5381,9 +5381,14 @@ INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder,
     ('ImportedPayment', 'ReferenceNumber', 'string', 3, 1, 0)
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Imported payments', 'ImportedPayments', 'CaseList', 'PostTransactionsInList',
     'SELECT c.CaseID, i.CaseNumber, p.PaymentTypeID, i.PaymentAmount, i.ReferenceNumber, i.TransactionID, ''ImportedPayment'' AS UpdateTableName, ''ImportedPaymentID'' AS UpdateFieldName, i.ImportedPaymentID AS UpdateTableID FROM ImportedPayment i INNER JOIN tblCase c ON c.CaseNumber = i.CaseNumber INNER JOIN tblPaymentType p ON p.PaymentType = ''CASH'' ORDER BY i.ImportedPaymentID')
+-- The dockets that hold documents (Case > By List > "Docket documents"): the list shows the selected
+-- docket's pages in its viewer (column CaseDocketID) and the case's Tools > Export Images writes each
+-- row's PDF under its ExportFileName (the source table and ID from the column tblCaseDocket.CaseDocketID).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Docket documents', 'DocketDocuments', 'CaseList',
+    'SELECT c.CaseID, cd.CaseDocketID, c.CaseNumber, cd.DocketText, c.CaseNumber + ''-'' + CAST(cd.CaseDocketID AS NVARCHAR(10)) + ''.pdf'' AS ExportFileName, cd.CaseDocketID AS [tblCaseDocket.CaseDocketID] FROM tblCaseDocket cd INNER JOIN tblCase c ON c.CaseID = cd.CaseID WHERE EXISTS (SELECT 1 FROM tblDocument d WHERE d.SourceTableName = ''tblCaseDocket'' AND d.SourceTableID = cd.CaseDocketID) ORDER BY c.CaseNumber, cd.CaseDocketID')
 INSERT INTO tblRight (RightName, RightDescription)
     SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
-    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments')
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments')
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
