@@ -815,6 +815,7 @@ Partial Class frmCaseInformation
         Me.btnRemoveDispositionUpdate2.Text = "Remove Disposition Update"
         Me.btnRemoveD62.Text = "Remove D"
         Me.lblImportPaymentAmount.Text = "Import Payment Amount"
+        Me.lblImportPaymentAmount.Visible = False
         Me.lblTCATSFlags2.Text = "TCATS Flags"
         Me.lblListName.Text = "List Name"
         Me.btnExportList2.Text = "Export List"

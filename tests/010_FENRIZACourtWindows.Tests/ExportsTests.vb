@@ -282,4 +282,12 @@ Public Class CaseListsSession15Tests
             Assert.Equal(60D, CDec(ExportsTests.Scalar("SELECT SUM(p.PaymentAmount) FROM ImportedPayment i INNER JOIN tblTransactionPayment p ON p.TransactionID = i.TransactionID WHERE i.CaseNumber = @CaseNumber", "@CaseNumber", lCase.CaseNumber)))
         Next
     End Sub
+
+    <Fact>
+    Public Sub TheImportPaymentAmountShowsOnlyOnAPostingList()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "DocketDocuments").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.False(lList.lblImportPaymentAmount.Available)
+    End Sub
 End Class
