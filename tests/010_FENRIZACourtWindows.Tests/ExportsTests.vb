@@ -290,4 +290,21 @@ Public Class CaseListsSession15Tests
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
         Assert.False(lList.lblImportPaymentAmount.Available)
     End Sub
+
+    <Fact>
+    Public Sub OfficerSchedulesImportedAsAvailableTimesAndAnEndBeforeItsStartRefused()
+        Dim lPartyID As Integer = CalReportsData.NewParty("OFF", "Officer")
+        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], [Start Time], [End Time]) VALUES (@p0, '12/20/2026', '900', '1130'), (@p0, '12/21/2026', '1400', '1300')", lPartyID)
+        Dim lRefused As Integer = CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID))
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.True(lList.btnImportOfficerSchedule.Available)
+        lList.btnSelectAll.PerformClick()
+        Dim lShown = CashierTests.Through(Sub() lList.btnImportOfficerSchedule.PerformClick())
+        Assert.Equal({"Are you sure?: Import these officer availability times?", "Records Imported: 1 records imported!"}, {lShown(0), lShown(2)})
+        Assert.Contains("Record " & lRefused & ": StartdateTime > EndDateTime.", lShown(1))
+        Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblPartyAvailability WHERE PartyID = @PartyID AND StartDateTime = '2026-12-20 09:00' AND EndDateTime = '2026-12-20 11:30'", "@PartyID", lPartyID)))
+        Assert.Equal(lRefused, CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID)))
+    End Sub
 End Class

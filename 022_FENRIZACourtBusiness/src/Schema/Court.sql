@@ -5386,9 +5386,19 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 -- row's PDF under its ExportFileName (the source table and ID from the column tblCaseDocket.CaseDocketID).
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Docket documents', 'DocketDocuments', 'CaseList',
     'SELECT c.CaseID, cd.CaseDocketID, c.CaseNumber, cd.DocketText, c.CaseNumber + ''-'' + CAST(cd.CaseDocketID AS NVARCHAR(10)) + ''.pdf'' AS ExportFileName, cd.CaseDocketID AS [tblCaseDocket.CaseDocketID] FROM tblCaseDocket cd INNER JOIN tblCase c ON c.CaseID = cd.CaseID WHERE EXISTS (SELECT 1 FROM tblDocument d WHERE d.SourceTableName = ''tblCaseDocket'' AND d.SourceTableID = cd.CaseDocketID) ORDER BY c.CaseNumber, cd.CaseDocketID')
+-- Officers' hours read from a workbook into OfficerSchedule (Case > Import List > "Officer schedules
+-- from a spreadsheet": the officer's PartyID, date, start and end time as 0000 - 2359 in the columns A
+-- to D) and their list (Case > By List > "Officer schedules", ProgramControl ImportOfficerSchedule),
+-- whose Import Officer Schedule makes each selected row the officer's available time.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, SkipRowCount, QueryText) VALUES (1, 'Officer schedules from a spreadsheet', 'OfficerSchedule', 'ImportList', 0, '')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldQuestion)
+    SELECT QueryID, f.FieldName, f.FieldQuestion FROM tblQuery, (VALUES ('A', 'PartyID'), ('B', 'Date'), ('C', 'Start Time'), ('D', 'End Time')) f (FieldName, FieldQuestion)
+    WHERE QueryKey = 'OfficerSchedule'
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Officer schedules', 'OfficerSchedules', 'CaseList', 'ImportOfficerSchedule',
+    'SELECT s.OfficerScheduleID, s.PartyID, p.PartyCode, s.[Date], s.[Start Time], s.[End Time] FROM OfficerSchedule s LEFT JOIN tblParty p ON p.PartyID = s.PartyID ORDER BY s.OfficerScheduleID')
 INSERT INTO tblRight (RightName, RightDescription)
     SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
-    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments')
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments', 'OfficerSchedule', 'OfficerSchedules')
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
