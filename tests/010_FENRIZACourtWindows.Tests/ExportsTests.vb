@@ -307,4 +307,21 @@ Public Class CaseListsSession15Tests
         Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblPartyAvailability WHERE PartyID = @PartyID AND StartDateTime = '2026-12-20 09:00' AND EndDateTime = '2026-12-20 11:30'", "@PartyID", lPartyID)))
         Assert.Equal(lRefused, CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID)))
     End Sub
+
+    <Fact>
+    Public Sub CasesWithOverdueCompliancesSentToCollections()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        For Each lCase As cCase In lCases
+            CalReportsData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY')", lCase.CaseID)
+        Next
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OverdueCompliances").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.True(lList.btnSendAllToCollections.Available)
+        lList.btnSelectAll.PerformClick()
+        Assert.Equal({"Are you sure?: Send selected cases in this list to collections?", "List Action: List Action 'Send Cases to Collections' Complete"}, CashierTests.Through(Sub() lList.btnSendAllToCollections.PerformClick()))
+        For Each lCase As cCase In lCases
+            Assert.IsType(Of Date)(CalReportsData.Exec("SELECT SentToCollectionDate FROM tblCase WHERE CaseID = @p0", lCase.CaseID))
+        Next
+    End Sub
 End Class

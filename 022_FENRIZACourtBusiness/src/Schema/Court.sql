@@ -5396,9 +5396,13 @@ INSERT INTO tblQueryField (QueryID, FieldName, FieldQuestion)
     WHERE QueryKey = 'OfficerSchedule'
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Officer schedules', 'OfficerSchedules', 'CaseList', 'ImportOfficerSchedule',
     'SELECT s.OfficerScheduleID, s.PartyID, p.PartyCode, s.[Date], s.[Start Time], s.[End Time] FROM OfficerSchedule s LEFT JOIN tblParty p ON p.PartyID = s.PartyID ORDER BY s.OfficerScheduleID')
+-- The cases with a compliance past its date and not complete (Case > By List > "Overdue compliances",
+-- ProgramControl OverdueCompliances), whose Send All To Collections sends the selected cases.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Overdue compliances', 'OverdueCompliances', 'CaseList', 'OverdueCompliances',
+    'SELECT c.CaseID, c.CaseNumber, c.CaseStatus, c.SentToCollectionDate FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCompliance cc WHERE cc.CaseID = c.CaseID AND ISNULL(cc.Complete, 0) = 0 AND cc.RequiredBy < GETDATE()) ORDER BY c.CaseNumber')
 INSERT INTO tblRight (RightName, RightDescription)
     SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
-    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments', 'OfficerSchedule', 'OfficerSchedules')
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments', 'OfficerSchedule', 'OfficerSchedules', 'OverdueCompliances')
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
