@@ -324,4 +324,41 @@ Public Class CaseListsSession15Tests
             Assert.IsType(Of Date)(CalReportsData.Exec("SELECT SentToCollectionDate FROM tblCase WHERE CaseID = @p0", lCase.CaseID))
         Next
     End Sub
+
+    <Fact>
+    Public Sub TheOverdueCompliancesOfTheD6CasesReportedToTheState()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        For Each lCase As cCase In lCases
+            CalReportsData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY')", lCase.CaseID)
+        Next
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "D6Cases").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.True(lList.btnD6CasesInList.Available)
+        Assert.Equal({"Are you sure?: Process D6 for all cases in this list?", "List Action: List Action 'Process D6 for All Cases' Complete"}, CashierTests.Through(Sub() lList.btnD6CasesInList.PerformClick()))
+        For Each lCase As cCase In lCases
+            Assert.IsType(Of Date)(CalReportsData.Exec("SELECT DateActionIssued FROM tblCaseCompliance WHERE CaseID = @p0", lCase.CaseID))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FlaggedCitationsApprovedForTCATSAndTheSelectedOneUnApproved()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        For Each lCase As cCase In lCases
+            CalReportsData.Exec("INSERT INTO tblCitation (CaseID, CitationNumber, TCATSFlag, SendToTCATS) VALUES (@p0, @p1, 1, 0)", lCase.CaseID, "TC-" & lCase.CaseID)
+            CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CitationID) SELECT @p0, 1, CitationID FROM tblCitation WHERE CitationNumber = @p1", lCase.CaseID, "TC-" & lCase.CaseID)
+        Next
+        Dim lSent = Function(pCase As cCase) CBool(CalReportsData.Exec("SELECT SendToTCATS FROM tblCitation WHERE CaseID = @p0", pCase.CaseID))
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "CitationsForTCATS").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.Equal({"Send Citations to TCATS?: Authorize all citations to send to TCATS?", "List Action: List Action 'Send Citations to TCATS' Complete"}, CashierTests.Through(Sub() lList.btnSendCitationsToTCATS.PerformClick()))
+        Assert.True(lCases.All(lSent))
+        Dim lRow As Integer = lList.fgList.FindRow(lCases(0).CaseNumber, 1, lList.fgList.Cols("CaseNumber").Index, False, True, False)
+        Assert.Equal("APPROVED TO SEND TO TCATS", lList.fgList(lRow, "TCATSApprovalStatus"))
+        lList.fgList.Rows(lRow).Selected = True
+        lList.btnUnApproveSelectedCitations.PerformClick()
+        Assert.False(lSent(lCases(0)))
+        Assert.True(lSent(lCases(1)))
+    End Sub
 End Class

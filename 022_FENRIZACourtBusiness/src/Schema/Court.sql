@@ -5400,9 +5400,17 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 -- ProgramControl OverdueCompliances), whose Send All To Collections sends the selected cases.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Overdue compliances', 'OverdueCompliances', 'CaseList', 'OverdueCompliances',
     'SELECT c.CaseID, c.CaseNumber, c.CaseStatus, c.SentToCollectionDate FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCompliance cc WHERE cc.CaseID = c.CaseID AND ISNULL(cc.Complete, 0) = 0 AND cc.RequiredBy < GETDATE()) ORDER BY c.CaseNumber')
+-- The cases whose overdue compliances were not yet reported to the state (Case > By List > "D6 cases",
+-- ProgramControl D6CasesInList: D6 Cases In List reports them), and the cases whose citations are
+-- flagged for the state (Case > By List > "Citations for TCATS", ProgramControl SendCitationsToTCATS:
+-- Send Citations To TCATS approves them, Un-Approve Selected Citations takes the approval back).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'D6 cases', 'D6Cases', 'CaseList', 'D6CasesInList',
+    'SELECT c.CaseID, c.CaseNumber, c.CaseStatus FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCompliance cc WHERE cc.CaseID = c.CaseID AND ISNULL(cc.Complete, 0) = 0 AND ISNULL(cc.TCATSD6Action, 0) = 0 AND cc.DateActionIssued IS NULL AND cc.RequiredBy < GETDATE()) ORDER BY c.CaseNumber'),
+    (1, 'Citations for TCATS', 'CitationsForTCATS', 'CaseList', 'SendCitationsToTCATS',
+    'SELECT c.CaseID, c.CaseNumber, '''' AS TCATSApprovalStatus FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCharge ch INNER JOIN tblCitation ct ON ct.CitationID = ch.CitationID WHERE ch.CaseID = c.CaseID AND (ct.TCATSFlag IN (1, 2, 3, 4) OR ct.TCATSDisposition IN (''1'', ''3''))) ORDER BY c.CaseNumber')
 INSERT INTO tblRight (RightName, RightDescription)
     SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
-    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments', 'OfficerSchedule', 'OfficerSchedules', 'OverdueCompliances')
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments', 'OfficerSchedule', 'OfficerSchedules', 'OverdueCompliances', 'D6Cases', 'CitationsForTCATS')
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
