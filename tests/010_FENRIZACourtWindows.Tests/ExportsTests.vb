@@ -361,4 +361,21 @@ Public Class CaseListsSession15Tests
         Assert.False(lSent(lCases(0)))
         Assert.True(lSent(lCases(1)))
     End Sub
+
+    <Fact>
+    Public Sub TheSelectedPendingEmailsCancelled()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        For Each lCase As cCase In lCases
+            CalReportsData.Exec("INSERT INTO tblCaseEmail (CaseID, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@example.org', 'Hearing', 'Notice', GETDATE())", lCase.CaseID)
+        Next
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "PendingEmails").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.True(lList.btnCancelPendingEmail.Available)
+        For Each lRow As C1.Win.C1FlexGrid.Row In lList.fgList.Rows
+            lRow.Selected = lRow.Index > 0 AndAlso lCases.Take(2).Any(Function(c) c.CaseNumber = CStr(lRow("CaseNumber")))
+        Next
+        Assert.Equal({"Are you sure?: Cancel Pending Emails for selected rows?", "List Action: List Action 'Cancel Pending Emails' Complete"}, CashierTests.Through(Sub() lList.btnCancelPendingEmail.PerformClick()))
+        Assert.Equal({0, 0, 1}, lCases.Select(Function(c) CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCaseEmail WHERE CaseID = @p0", c.CaseID))))
+    End Sub
 End Class

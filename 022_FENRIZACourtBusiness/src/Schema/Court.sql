@@ -5408,9 +5408,14 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
     'SELECT c.CaseID, c.CaseNumber, c.CaseStatus FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCompliance cc WHERE cc.CaseID = c.CaseID AND ISNULL(cc.Complete, 0) = 0 AND ISNULL(cc.TCATSD6Action, 0) = 0 AND cc.DateActionIssued IS NULL AND cc.RequiredBy < GETDATE()) ORDER BY c.CaseNumber'),
     (1, 'Citations for TCATS', 'CitationsForTCATS', 'CaseList', 'SendCitationsToTCATS',
     'SELECT c.CaseID, c.CaseNumber, '''' AS TCATSApprovalStatus FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCharge ch INNER JOIN tblCitation ct ON ct.CitationID = ch.CitationID WHERE ch.CaseID = c.CaseID AND (ct.TCATSFlag IN (1, 2, 3, 4) OR ct.TCATSDisposition IN (''1'', ''3''))) ORDER BY c.CaseNumber')
+-- The cases' e-mails not sent yet (Case > By List > "Pending e-mails", ProgramControl PendingEmails):
+-- Send Pending Email sends the selected rows' e-mails (SmtpHost, SmtpPort), Cancel Pending Email
+-- deletes them.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Pending e-mails', 'PendingEmails', 'CaseList', 'PendingEmails',
+    'SELECT e.CaseID, e.CaseEmailID, c.CaseNumber, e.ToAddresses, e.Subject, e.CreateDate FROM tblCaseEmail e INNER JOIN tblCase c ON c.CaseID = e.CaseID WHERE e.SentDate IS NULL ORDER BY e.CaseEmailID')
 INSERT INTO tblRight (RightName, RightDescription)
     SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
-    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments', 'OfficerSchedule', 'OfficerSchedules', 'OverdueCompliances', 'D6Cases', 'CitationsForTCATS')
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments', 'OfficerSchedule', 'OfficerSchedules', 'OverdueCompliances', 'D6Cases', 'CitationsForTCATS', 'PendingEmails')
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
