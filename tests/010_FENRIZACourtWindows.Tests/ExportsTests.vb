@@ -261,6 +261,11 @@ End Class
 <Collection("Court")>
 Public Class CaseListsSession15Tests
 
+    ''' <summary>The item of that text that the list's own toolbar offers under List Actions.</summary>
+    Private Shared Function ListAction(ByVal pList As frmCaseInformation, ByVal pText As String) As ToolStripItem
+        Return pList.mnuListActions2.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = pText AndAlso i.Available)
+    End Function
+
     <Fact>
     Public Sub ImportedPaymentsPostedFromTheirListEachOnItsOwnReceipt()
         Dim lCases = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
@@ -299,9 +304,8 @@ Public Class CaseListsSession15Tests
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
-        Assert.True(lList.btnImportOfficerSchedule.Available)
         lList.btnSelectAll.PerformClick()
-        Dim lShown = CashierTests.Through(Sub() lList.btnImportOfficerSchedule.PerformClick())
+        Dim lShown = CashierTests.Through(Sub() ListAction(lList, "Import Officer Schedule").PerformClick())
         Assert.Equal({"Are you sure?: Import these officer availability times?", "Records Imported: 1 records imported!"}, {lShown(0), lShown(2)})
         Assert.Contains("Record " & lRefused & ": StartdateTime > EndDateTime.", lShown(1))
         Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblPartyAvailability WHERE PartyID = @PartyID AND StartDateTime = '2026-12-20 09:00' AND EndDateTime = '2026-12-20 11:30'", "@PartyID", lPartyID)))
@@ -371,11 +375,10 @@ Public Class CaseListsSession15Tests
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "PendingEmails").QueryID)
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
-        Assert.True(lList.btnCancelPendingEmail.Available)
         For Each lRow As C1.Win.C1FlexGrid.Row In lList.fgList.Rows
             lRow.Selected = lRow.Index > 0 AndAlso lCases.Take(2).Any(Function(c) c.CaseNumber = CStr(lRow("CaseNumber")))
         Next
-        Assert.Equal({"Are you sure?: Cancel Pending Emails for selected rows?", "List Action: List Action 'Cancel Pending Emails' Complete"}, CashierTests.Through(Sub() lList.btnCancelPendingEmail.PerformClick()))
+        Assert.Equal({"Are you sure?: Cancel Pending Emails for selected rows?", "List Action: List Action 'Cancel Pending Emails' Complete"}, CashierTests.Through(Sub() ListAction(lList, "Cancel Pending Email").PerformClick()))
         Assert.Equal({0, 0, 1}, lCases.Select(Function(c) CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCaseEmail WHERE CaseID = @p0", c.CaseID))))
     End Sub
 End Class
