@@ -263,7 +263,7 @@ Public Class CalReportsTests
         Assert.Equal("Hearing", Exec(lScheduled, lCase.CaseID, lEvent.EventID, lEvent.StartDateTime))
         Dim lRow = lDocket.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) CStr(r("CaseNumber")) = lCase.CaseNumber)
 
-        lRow.Selected = True
+        lDocket.fgList.Row = lRow.Index
         CourtFixture.MessagesOf(Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnRemoveCase, "ToolStrip_ItemClicked"), DialogResult.Yes)
         Assert.Null(Exec(lScheduled, lCase.CaseID, lEvent.EventID, lEvent.StartDateTime))
     End Sub

@@ -381,4 +381,24 @@ Public Class CaseListsSession15Tests
         Assert.Equal({"Are you sure?: Cancel Pending Emails for selected rows?", "List Action: List Action 'Cancel Pending Emails' Complete"}, CashierTests.Through(Sub() ListAction(lList, "Cancel Pending Email").PerformClick()))
         Assert.Equal({0, 0, 1}, lCases.Select(Function(c) CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCaseEmail WHERE CaseID = @p0", c.CaseID))))
     End Sub
+
+    <Fact>
+    Public Sub ACustomCaseListsCasesMakeAPaymentPlan()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "CustomCaseList").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Dim lArgs As New CaseSearchEventArgs
+        lArgs.CaseIDs.AddRange(lCases.Select(Function(c) c.CaseID))
+        GetType(frmCaseInformation).GetMethod("AddCasesToList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lList, {Nothing, lArgs})
+        Dim lPlanCases As String() = Nothing
+        CashierTests.Through(Sub() ListAction(lList, "Create Payment Plan").PerformClick(),
+                             Sub(f)
+                                 Dim lPlan = TryCast(f, frmManagePaymentPlan)
+                                 If lPlan Is Nothing OrElse lPlanCases IsNot Nothing Then Return
+                                 lPlanCases = lPlan.fgCases.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Where(Function(r) r.Index >= lPlan.fgCases.Rows.Fixed).Select(Function(r) CStr(r("CaseNumber"))).ToArray
+                                 lPlan.BeginInvoke(New Action(Sub() lPlan.DialogResult = DialogResult.Cancel))
+                             End Sub, "Unsaved Payment Plan")
+        Assert.Equal(lCases.Select(Function(c) c.CaseNumber).OrderBy(Function(n) n), lPlanCases.OrderBy(Function(n) n))
+    End Sub
 End Class

@@ -5312,8 +5312,9 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
     WHERE NOT EXISTS (SELECT 1 FROM tblSetting WHERE SettingKey = 'CaseEventRecorderEnabled')
 GO
 -- A case list of the cases the user adds to it (Case > By List; its Add Case opens the case search),
--- the list that Tools > Consolidate Open Cases consolidates.
-INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) SELECT 1, 'Custom Case List', 'CustomCaseList', 'CaseList',
+-- the list that Tools > Consolidate Open Cases consolidates; ProgramControl Custom offers its List
+-- Actions > Create Payment Plan on the list's cases.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) SELECT 1, 'Custom Case List', 'CustomCaseList', 'CaseList', 'Custom',
     'SELECT CaseID, CaseNumber, CaseStyle, CaseStatus FROM tblCase WHERE CaseID IN (@CaseIDs) ORDER BY CaseNumber'
     WHERE NOT EXISTS (SELECT 1 FROM tblQuery WHERE QueryKey = 'CustomCaseList')
 GO
