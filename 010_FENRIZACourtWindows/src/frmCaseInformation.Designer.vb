@@ -815,6 +815,7 @@ Partial Class frmCaseInformation
         Me.btnRemoveDispositionUpdate2.Text = "Remove Disposition Update"
         Me.btnRemoveD62.Text = "Remove D"
         Me.lblImportPaymentAmount.Text = "Import Payment Amount"
+        Me.lblImportPaymentAmount.Visible = False
         Me.lblTCATSFlags2.Text = "TCATS Flags"
         Me.lblListName.Text = "List Name"
         Me.btnExportList2.Text = "Export List"
@@ -881,8 +882,8 @@ Partial Class frmCaseInformation
         Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnDeleteCase, Me.btnEditCaseNumber, Me.btnAddCodefendants, Me.btnFlagForRedaction, Me.btnTransferFees, Me.btnEditRetentionDate, Me.btnRelateCases, Me.btnViewJailData, Me.btnManageReopens, Me.btnAddStatuteFees, Me.btnRefreshCase, Me.btnUnlockCase, Me.btnOtherImages, Me.btnExportToExcel, Me.btnExportImages})
         Me.mnuRemoveFromTCATS.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnRemoveCitationUpdate, Me.btnRemoveDispositionUpdate, Me.btnRemoveD6})
         Me.mnuRemoveFromTCATS2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnRemoveCitationUpdate2, Me.btnRemoveDispositionUpdate2, Me.btnRemoveD62})
-        Me.mnuListActions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnD6CasesInList, Me.btnFailedToCompleteSchool, Me.btnSendCitationsToTCATS, Me.btnSendSelectedCitationsToTCATS, Me.btnUnApproveSelectedCitations, Me.btnCreatePaymentPlan, Me.btnSendAllToCollections, Me.btnPostTransactionsInList, Me.btnAutoPostTransactionsInList, Me.btnOpenTransaction, Me.btnReapplyToCase, Me.btnCompleteVORRequests, Me.btnAcceptRegistration, Me.btnRejectRegistration, Me.btnImportOfficerSchedule, Me.btnSendPendingEmail, Me.btnCancelPendingEmail, Me.btnSendPendingNotification, Me.btnCancelPendingNotification})
-        Me.mnuListActions2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnD6CasesInList2, Me.btnFailedToCompleteSchool2, Me.btnSendCitationsToTCATS2, Me.btnSendSelectedCitationsToTCATS2, Me.btnUnApproveSelectedCitations2, Me.btnCreatePaymentPlan2, Me.btnSendAllToCollections2, Me.btnPostTransactionsInList2, Me.btnAutoPostTransactionsInList2, Me.btnOpenTransaction2, Me.btnReapplyToCase2, Me.btnCompleteVORRequests2, Me.btnAcceptRegistration2, Me.btnRejectRegistration2})
+        Me.mnuListActions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnD6CasesInList, Me.btnFailedToCompleteSchool, Me.btnSendCitationsToTCATS, Me.btnSendSelectedCitationsToTCATS, Me.btnUnApproveSelectedCitations, Me.btnCreatePaymentPlan, Me.btnSendAllToCollections, Me.btnPostTransactionsInList, Me.btnAutoPostTransactionsInList, Me.btnOpenTransaction, Me.btnReapplyToCase, Me.btnCompleteVORRequests, Me.btnAcceptRegistration, Me.btnRejectRegistration})
+        Me.mnuListActions2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnD6CasesInList2, Me.btnFailedToCompleteSchool2, Me.btnSendCitationsToTCATS2, Me.btnSendSelectedCitationsToTCATS2, Me.btnUnApproveSelectedCitations2, Me.btnCreatePaymentPlan2, Me.btnSendAllToCollections2, Me.btnPostTransactionsInList2, Me.btnAutoPostTransactionsInList2, Me.btnOpenTransaction2, Me.btnReapplyToCase2, Me.btnCompleteVORRequests2, Me.btnAcceptRegistration2, Me.btnRejectRegistration2, Me.btnImportOfficerSchedule, Me.btnSendPendingEmail, Me.btnCancelPendingEmail, Me.btnSendPendingNotification, Me.btnCancelPendingNotification})
         Me.mnuListOptions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnExportList, Me.btnPrintList, Me.btnSelectAll, Me.btnInvertSelection})
         Me.mnuListOptions2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnExportList3, Me.btnPrintList2, Me.btnSelectAll2, Me.btnInvertSelection2})
         Me.cmsTreeView.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAddPlaintiff, Me.mnuAddDefendant})
@@ -1203,6 +1204,7 @@ Partial Class frmCaseInformation
         Me.fgList.Dock = System.Windows.Forms.DockStyle.Fill
         CType(Me.fgList, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.fgList.DataSource = Me.bsList
+        Me.fgList.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.ListBox
         CType(Me.fgList, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlListGrid.Controls.Add(Me.fgList)
         Me.pnlListGrid.Dock = System.Windows.Forms.DockStyle.Fill

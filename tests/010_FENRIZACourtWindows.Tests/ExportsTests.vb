@@ -255,3 +255,150 @@ Public Class TrackingTests
         End Using
     End Sub
 End Class
+
+' The case screen's lists and their actions (session 15): the payments imported from a workbook
+' posted from their list (Case > By List > Imported payments, List Actions > Post Transactions In List).
+<Collection("Court")>
+Public Class CaseListsSession15Tests
+
+    ''' <summary>The item of that text that the list's own toolbar offers under List Actions.</summary>
+    Private Shared Function ListAction(ByVal pList As frmCaseInformation, ByVal pText As String) As ToolStripItem
+        Return pList.mnuListActions2.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = pText AndAlso i.Available)
+    End Function
+
+    <Fact>
+    Public Sub ImportedPaymentsPostedFromTheirListEachOnItsOwnReceipt()
+        Dim lCases = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
+        Dim lFile As String = "payments-" & Guid.NewGuid.ToString("N") & ".xlsx"
+        For Each lCase As cCase In lCases
+            Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber, FileName) VALUES (@CaseNumber, 60, '', @File)")
+            lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseNumber", lCase.CaseNumber))
+            lCmd.Parameters.Add(CourtGlobal.Database.Param("@File", lFile))
+            CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Next
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "ImportedPayments").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.True(lList.btnPostTransactionsInList.Available)
+        lList.btnSelectAll.PerformClick()
+        Dim lShown = CashierTests.Through(Sub() lList.btnPostTransactionsInList.PerformClick())
+        Assert.Equal({"Are you sure?: Post receipt for all selected payments?", "List Action: List Action 'Post Transactions In List' Complete"}, lShown)
+        For Each lCase As cCase In lCases
+            Assert.Equal(60D, CDec(ExportsTests.Scalar("SELECT SUM(p.PaymentAmount) FROM ImportedPayment i INNER JOIN tblTransactionPayment p ON p.TransactionID = i.TransactionID WHERE i.CaseNumber = @CaseNumber", "@CaseNumber", lCase.CaseNumber)))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TheImportPaymentAmountShowsOnlyOnAPostingList()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "DocketDocuments").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.False(lList.lblImportPaymentAmount.Available)
+    End Sub
+
+    <Fact>
+    Public Sub OfficerSchedulesImportedAsAvailableTimesAndAnEndBeforeItsStartRefused()
+        Dim lPartyID As Integer = CalReportsData.NewParty("OFF", "Officer")
+        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], [Start Time], [End Time]) VALUES (@p0, '12/20/2026', '900', '1130'), (@p0, '12/21/2026', '1400', '1300')", lPartyID)
+        Dim lRefused As Integer = CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID))
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        lList.btnSelectAll.PerformClick()
+        Dim lShown = CashierTests.Through(Sub() ListAction(lList, "Import Officer Schedule").PerformClick())
+        Assert.Equal({"Are you sure?: Import these officer availability times?", "Records Imported: 1 records imported!"}, {lShown(0), lShown(2)})
+        Assert.Contains("Record " & lRefused & ": StartdateTime > EndDateTime.", lShown(1))
+        Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblPartyAvailability WHERE PartyID = @PartyID AND StartDateTime = '2026-12-20 09:00' AND EndDateTime = '2026-12-20 11:30'", "@PartyID", lPartyID)))
+        Assert.Equal(lRefused, CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID)))
+    End Sub
+
+    <Fact>
+    Public Sub CasesWithOverdueCompliancesSentToCollections()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        For Each lCase As cCase In lCases
+            CalReportsData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY')", lCase.CaseID)
+        Next
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OverdueCompliances").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.True(lList.btnSendAllToCollections.Available)
+        lList.btnSelectAll.PerformClick()
+        Assert.Equal({"Are you sure?: Send selected cases in this list to collections?", "List Action: List Action 'Send Cases to Collections' Complete"}, CashierTests.Through(Sub() lList.btnSendAllToCollections.PerformClick()))
+        For Each lCase As cCase In lCases
+            Assert.IsType(Of Date)(CalReportsData.Exec("SELECT SentToCollectionDate FROM tblCase WHERE CaseID = @p0", lCase.CaseID))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TheOverdueCompliancesOfTheD6CasesReportedToTheState()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        For Each lCase As cCase In lCases
+            CalReportsData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY')", lCase.CaseID)
+        Next
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "D6Cases").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.True(lList.btnD6CasesInList.Available)
+        Assert.Equal({"Are you sure?: Process D6 for all cases in this list?", "List Action: List Action 'Process D6 for All Cases' Complete"}, CashierTests.Through(Sub() lList.btnD6CasesInList.PerformClick()))
+        For Each lCase As cCase In lCases
+            Assert.IsType(Of Date)(CalReportsData.Exec("SELECT DateActionIssued FROM tblCaseCompliance WHERE CaseID = @p0", lCase.CaseID))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FlaggedCitationsApprovedForTCATSAndTheSelectedOneUnApproved()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        For Each lCase As cCase In lCases
+            CalReportsData.Exec("INSERT INTO tblCitation (CaseID, CitationNumber, TCATSFlag, SendToTCATS) VALUES (@p0, @p1, 1, 0)", lCase.CaseID, "TC-" & lCase.CaseID)
+            CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CitationID) SELECT @p0, 1, CitationID FROM tblCitation WHERE CitationNumber = @p1", lCase.CaseID, "TC-" & lCase.CaseID)
+        Next
+        Dim lSent = Function(pCase As cCase) CBool(CalReportsData.Exec("SELECT SendToTCATS FROM tblCitation WHERE CaseID = @p0", pCase.CaseID))
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "CitationsForTCATS").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Assert.Equal({"Send Citations to TCATS?: Authorize all citations to send to TCATS?", "List Action: List Action 'Send Citations to TCATS' Complete"}, CashierTests.Through(Sub() lList.btnSendCitationsToTCATS.PerformClick()))
+        Assert.True(lCases.All(lSent))
+        Dim lRow As Integer = lList.fgList.FindRow(lCases(0).CaseNumber, 1, lList.fgList.Cols("CaseNumber").Index, False, True, False)
+        Assert.Equal("APPROVED TO SEND TO TCATS", lList.fgList(lRow, "TCATSApprovalStatus"))
+        lList.fgList.Rows(lRow).Selected = True
+        lList.btnUnApproveSelectedCitations.PerformClick()
+        Assert.False(lSent(lCases(0)))
+        Assert.True(lSent(lCases(1)))
+    End Sub
+
+    <Fact>
+    Public Sub TheSelectedPendingEmailsCancelled()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        For Each lCase As cCase In lCases
+            CalReportsData.Exec("INSERT INTO tblCaseEmail (CaseID, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@example.org', 'Hearing', 'Notice', GETDATE())", lCase.CaseID)
+        Next
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "PendingEmails").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        For Each lRow As C1.Win.C1FlexGrid.Row In lList.fgList.Rows
+            lRow.Selected = lRow.Index > 0 AndAlso lCases.Take(2).Any(Function(c) c.CaseNumber = CStr(lRow("CaseNumber")))
+        Next
+        Assert.Equal({"Are you sure?: Cancel Pending Emails for selected rows?", "List Action: List Action 'Cancel Pending Emails' Complete"}, CashierTests.Through(Sub() ListAction(lList, "Cancel Pending Email").PerformClick()))
+        Assert.Equal({0, 0, 1}, lCases.Select(Function(c) CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCaseEmail WHERE CaseID = @p0", c.CaseID))))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomCaseListsCasesMakeAPaymentPlan()
+        Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "CustomCaseList").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Dim lArgs As New CaseSearchEventArgs
+        lArgs.CaseIDs.AddRange(lCases.Select(Function(c) c.CaseID))
+        GetType(frmCaseInformation).GetMethod("AddCasesToList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lList, {Nothing, lArgs})
+        Dim lPlanCases As String() = Nothing
+        CashierTests.Through(Sub() ListAction(lList, "Create Payment Plan").PerformClick(),
+                             Sub(f)
+                                 Dim lPlan = TryCast(f, frmManagePaymentPlan)
+                                 If lPlan Is Nothing OrElse lPlanCases IsNot Nothing Then Return
+                                 lPlanCases = lPlan.fgCases.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Where(Function(r) r.Index >= lPlan.fgCases.Rows.Fixed).Select(Function(r) CStr(r("CaseNumber"))).ToArray
+                                 lPlan.BeginInvoke(New Action(Sub() lPlan.DialogResult = DialogResult.Cancel))
+                             End Sub, "Unsaved Payment Plan")
+        Assert.Equal(lCases.Select(Function(c) c.CaseNumber).OrderBy(Function(n) n), lPlanCases.OrderBy(Function(n) n))
+    End Sub
+End Class

@@ -5327,8 +5327,9 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
     WHERE NOT EXISTS (SELECT 1 FROM tblSetting WHERE SettingKey = 'CaseEventRecorderEnabled')
 GO
 -- A case list of the cases the user adds to it (Case > By List; its Add Case opens the case search),
--- the list that Tools > Consolidate Open Cases consolidates.
-INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) SELECT 1, 'Custom Case List', 'CustomCaseList', 'CaseList',
+-- the list that Tools > Consolidate Open Cases consolidates; ProgramControl Custom offers its List
+-- Actions > Create Payment Plan on the list's cases.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) SELECT 1, 'Custom Case List', 'CustomCaseList', 'CaseList', 'Custom',
     'SELECT CaseID, CaseNumber, CaseStyle, CaseStatus FROM tblCase WHERE CaseID IN (@CaseIDs) ORDER BY CaseNumber'
     WHERE NOT EXISTS (SELECT 1 FROM tblQuery WHERE QueryKey = 'CustomCaseList')
 GO
@@ -5366,6 +5367,71 @@ GO
 INSERT INTO tblRight (RightName, RightDescription)
     SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
     FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('tblImportedCase', 'ExportCases', 'PendingEfilings')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
+    SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
+GO
+-- Payments read from a workbook (Case > Import List > "Payments from a spreadsheet": case number,
+-- amount and reference in the columns A to C) and the case list that posts them (Case > By List >
+-- "Imported payments", ProgramControl PostTransactionsInList): Post Transactions In List posts a
+-- cash receipt for each selected row and writes its TransactionID back (UpdateTableName and
+-- UpdateFieldName); Add Case To List, Edit Source Table and Remove Case add, edit and delete the
+-- table's rows in the detail dialog (its fields by tblFieldDefault).
+CREATE TABLE ImportedPayment (
+    ImportedPaymentID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CaseNumber NVARCHAR(255) NULL,
+    PaymentAmount DECIMAL(18, 2) NULL,
+    ReferenceNumber NVARCHAR(255) NULL,
+    TransactionID INT NULL,
+    FileName NVARCHAR(255) NULL,
+    ImportDate DATETIME NULL,
+    ImportByUserID INT NULL
+)
+GO
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, SkipRowCount, QueryText) VALUES (1, 'Payments from a spreadsheet', 'ImportedPayment', 'ImportList', 0, '')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldQuestion)
+    SELECT QueryID, f.FieldName, f.FieldQuestion FROM tblQuery, (VALUES ('A', 'CaseNumber'), ('B', 'PaymentAmount'), ('C', 'ReferenceNumber'), ('FileName', 'FileName'), ('ImportDate', 'ImportDate'), ('ImportByUserID', 'ImportByUserID')) f (FieldName, FieldQuestion)
+    WHERE QueryKey = 'ImportedPayment'
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder, FieldVisible, IsRequired) VALUES
+    ('ImportedPayment', 'CaseNumber', 'string', 1, 1, 1),
+    ('ImportedPayment', 'PaymentAmount', 'decimal', 2, 1, 1),
+    ('ImportedPayment', 'ReferenceNumber', 'string', 3, 1, 0)
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Imported payments', 'ImportedPayments', 'CaseList', 'PostTransactionsInList',
+    'SELECT c.CaseID, i.CaseNumber, p.PaymentTypeID, i.PaymentAmount, i.ReferenceNumber, i.TransactionID, ''ImportedPayment'' AS UpdateTableName, ''ImportedPaymentID'' AS UpdateFieldName, i.ImportedPaymentID AS UpdateTableID FROM ImportedPayment i INNER JOIN tblCase c ON c.CaseNumber = i.CaseNumber INNER JOIN tblPaymentType p ON p.PaymentType = ''CASH'' ORDER BY i.ImportedPaymentID')
+-- The dockets that hold documents (Case > By List > "Docket documents"): the list shows the selected
+-- docket's pages in its viewer (column CaseDocketID) and the case's Tools > Export Images writes each
+-- row's PDF under its ExportFileName (the source table and ID from the column tblCaseDocket.CaseDocketID).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Docket documents', 'DocketDocuments', 'CaseList',
+    'SELECT c.CaseID, cd.CaseDocketID, c.CaseNumber, cd.DocketText, c.CaseNumber + ''-'' + CAST(cd.CaseDocketID AS NVARCHAR(10)) + ''.pdf'' AS ExportFileName, cd.CaseDocketID AS [tblCaseDocket.CaseDocketID] FROM tblCaseDocket cd INNER JOIN tblCase c ON c.CaseID = cd.CaseID WHERE EXISTS (SELECT 1 FROM tblDocument d WHERE d.SourceTableName = ''tblCaseDocket'' AND d.SourceTableID = cd.CaseDocketID) ORDER BY c.CaseNumber, cd.CaseDocketID')
+-- Officers' hours read from a workbook into OfficerSchedule (Case > Import List > "Officer schedules
+-- from a spreadsheet": the officer's PartyID, date, start and end time as 0000 - 2359 in the columns A
+-- to D) and their list (Case > By List > "Officer schedules", ProgramControl ImportOfficerSchedule),
+-- whose Import Officer Schedule makes each selected row the officer's available time.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, SkipRowCount, QueryText) VALUES (1, 'Officer schedules from a spreadsheet', 'OfficerSchedule', 'ImportList', 0, '')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldQuestion)
+    SELECT QueryID, f.FieldName, f.FieldQuestion FROM tblQuery, (VALUES ('A', 'PartyID'), ('B', 'Date'), ('C', 'Start Time'), ('D', 'End Time')) f (FieldName, FieldQuestion)
+    WHERE QueryKey = 'OfficerSchedule'
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Officer schedules', 'OfficerSchedules', 'CaseList', 'ImportOfficerSchedule',
+    'SELECT s.OfficerScheduleID, s.PartyID, p.PartyCode, s.[Date], s.[Start Time], s.[End Time] FROM OfficerSchedule s LEFT JOIN tblParty p ON p.PartyID = s.PartyID ORDER BY s.OfficerScheduleID')
+-- The cases with a compliance past its date and not complete (Case > By List > "Overdue compliances",
+-- ProgramControl OverdueCompliances), whose Send All To Collections sends the selected cases.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Overdue compliances', 'OverdueCompliances', 'CaseList', 'OverdueCompliances',
+    'SELECT c.CaseID, c.CaseNumber, c.CaseStatus, c.SentToCollectionDate FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCompliance cc WHERE cc.CaseID = c.CaseID AND ISNULL(cc.Complete, 0) = 0 AND cc.RequiredBy < GETDATE()) ORDER BY c.CaseNumber')
+-- The cases whose overdue compliances were not yet reported to the state (Case > By List > "D6 cases",
+-- ProgramControl D6CasesInList: D6 Cases In List reports them), and the cases whose citations are
+-- flagged for the state (Case > By List > "Citations for TCATS", ProgramControl SendCitationsToTCATS:
+-- Send Citations To TCATS approves them, Un-Approve Selected Citations takes the approval back).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'D6 cases', 'D6Cases', 'CaseList', 'D6CasesInList',
+    'SELECT c.CaseID, c.CaseNumber, c.CaseStatus FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCompliance cc WHERE cc.CaseID = c.CaseID AND ISNULL(cc.Complete, 0) = 0 AND ISNULL(cc.TCATSD6Action, 0) = 0 AND cc.DateActionIssued IS NULL AND cc.RequiredBy < GETDATE()) ORDER BY c.CaseNumber'),
+    (1, 'Citations for TCATS', 'CitationsForTCATS', 'CaseList', 'SendCitationsToTCATS',
+    'SELECT c.CaseID, c.CaseNumber, '''' AS TCATSApprovalStatus FROM tblCase c WHERE EXISTS (SELECT 1 FROM tblCaseCharge ch INNER JOIN tblCitation ct ON ct.CitationID = ch.CitationID WHERE ch.CaseID = c.CaseID AND (ct.TCATSFlag IN (1, 2, 3, 4) OR ct.TCATSDisposition IN (''1'', ''3''))) ORDER BY c.CaseNumber')
+-- The cases' e-mails not sent yet (Case > By List > "Pending e-mails", ProgramControl PendingEmails):
+-- Send Pending Email sends the selected rows' e-mails (SmtpHost, SmtpPort), Cancel Pending Email
+-- deletes them.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Pending e-mails', 'PendingEmails', 'CaseList', 'PendingEmails',
+    'SELECT e.CaseID, e.CaseEmailID, c.CaseNumber, e.ToAddresses, e.Subject, e.CreateDate FROM tblCaseEmail e INNER JOIN tblCase c ON c.CaseID = e.CaseID WHERE e.SentDate IS NULL ORDER BY e.CaseEmailID')
+INSERT INTO tblRight (RightName, RightDescription)
+    SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('ImportedPayment', 'ImportedPayments', 'DocketDocuments', 'OfficerSchedule', 'OfficerSchedules', 'OverdueCompliances', 'D6Cases', 'CitationsForTCATS', 'PendingEmails')
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
