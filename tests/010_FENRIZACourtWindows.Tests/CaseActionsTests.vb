@@ -398,8 +398,19 @@ Public Class CaseToolsSession15Tests
     Public Sub ACaseAnotherUserHasOpenNamesThatUser()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         CaseActionsTests.Scalar("INSERT INTO tblUserActiveCase (PartyID, CaseID, MachineName, CreateDate) SELECT PartyID, @CaseID, 'OTHER', GETDATE() FROM tblParty WHERE PartyCode = 'JUDGE1'", lCase.CaseID)
-        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
-        Assert.Equal("Other Users: judge1", lForm.lblActiveCaseUsers.Text)
+        ' The site's interval, set only here: the other tests' case screens run no timer.
+        Dim lSetting As cSetting = CourtGlobal.Globals.Settings.CreateNew
+        lSetting.SettingKey = "OtherUsersInCaseInterval"
+        lSetting.SettingValue = "00:00:30"
+        lSetting.Save()
+        Try
+            Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+            Assert.Equal("Other Users: judge1", lForm.lblActiveCaseUsers.Text)
+            lForm.Close()
+        Finally
+            lSetting.SettingValue = ""
+            lSetting.Save()
+        End Try
     End Sub
 
     ''' <summary>A court docket's Primary Clerk button offers the users, and the clerk picked is stored on the hearing and named on the button.</summary>
