@@ -53,14 +53,18 @@ Namespace FENRIZA.Court.Business
         VORSERVED = 2
     End Enum
 
-    ''' <summary>How far a saved query (report) has come toward being final.</summary>
+    ''' <summary>
+    ''' How far a saved query (report) has come toward being final. A new one waits for its
+    ''' signatures (1); once they are complete it waits to be finalized (2): the screens take 1 and 2
+    ''' for a document not finalized, and the report viewer offers Finalize for either.
+    ''' </summary>
     Public Enum enumFinalizeStatus
-        Created = 0
+        Created = 1
         Draft = 1
+        WaitingForSignature = 1
         Pending = 2
-        NeedsReview = 3
-        WaitingForSignature = 4
-        WaitingForFinalize = 5
+        NeedsReview = 2
+        WaitingForFinalize = 2
         Finalized = 6
         eFinalized = Finalized
     End Enum

@@ -49,8 +49,20 @@ Namespace FENRIZA.Court.Business
 #End Region
 
 #Region "Screens"
-        ''' <summary>Whether the screens show the case without letting it be changed.</summary>
+        ''' <summary>
+        ''' Whether the screens show the case without letting it be changed: the user's role grants its
+        ''' court type's AccessCourtType_ right read-only, until a value is set (Unlock Case's override).
+        ''' </summary>
         Public Property IsReadOnly As Boolean
+            Get
+                If _IsReadOnly.HasValue Then Return _IsReadOnly.Value
+                Return CourtTypeID > 0 AndAlso _DB.CurrentUser IsNot Nothing AndAlso _DB.CurrentUser.Rights.IsRightReadOnly(CourtTypeRight)
+            End Get
+            Set(ByVal value As Boolean)
+                _IsReadOnly = value
+            End Set
+        End Property
+        Private _IsReadOnly As Boolean?
 
         ''' <summary>The record whose documents the case screen shows.</summary>
         Public Property SelectedImageClass As IImageClass

@@ -145,3 +145,98 @@ Public Class CaseSearchTests
     End Sub
 
 End Class
+
+' The case lists whose actions need their own list (warrants, attorney registrations) and a case of a
+' court type that the role may only read.
+<Collection("Court")>
+Public Class ListsTests
+
+    Private Shared Function OpenList(ByVal pQueryKey As String) As frmCaseInformation
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = pQueryKey).QueryID)
+        Return lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+    End Function
+
+    Private Shared Function Column(ByVal pList As frmCaseInformation, ByVal pName As String) As List(Of String)
+        Return pList.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Where(Function(r) r.Index >= pList.fgList.Rows.Fixed).Select(Function(r) CStr(r(pName))).ToList
+    End Function
+
+    <Fact>
+    Public Sub TheWarrantListShowsTodaysWarrantsOfTheChosenExecuteStatus()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        For Each lStatus As String In {"ISSUED", "SERVED"}
+            CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, WarrantNumber, ExecuteStatusCode, ExecuteDate) VALUES (@p0, @p1, @p2, GETDATE())", lCase.CaseID, "W" & lCase.CaseID & lStatus, lStatus)
+        Next
+        Dim lList As frmCaseInformation = OpenList("WarrantsMaster")
+        Assert.True(lList.cboExecuteStatus.Available)
+        Assert.Contains("W" & lCase.CaseID & "ISSUED", Column(lList, "WarrantNumber"))
+        lList.cboExecuteStatus.SelectedItem = "Served"
+        Assert.Contains("W" & lCase.CaseID & "SERVED", Column(lList, "WarrantNumber"))
+        Assert.DoesNotContain("W" & lCase.CaseID & "ISSUED", Column(lList, "WarrantNumber"))
+        lList.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AnAttorneysRegistrationAcceptedFromTheList()
+        Dim lPartyID As Integer = CalReportsData.NewParty("ATT", "Counsel")
+        CalReportsData.Exec("UPDATE tblParty SET UserLogin = @p1, UserActive = 0 WHERE PartyID = @p0", lPartyID, "att" & lPartyID)
+        Dim lList As frmCaseInformation = OpenList("AttorneyRegistrations")
+        Assert.True(lList.btnAcceptRegistration2.Available)
+        For Each lRow As C1.Win.C1FlexGrid.Row In lList.fgList.Rows
+            lRow.Selected = lRow.Index > 0 AndAlso CInt(lRow("PartyID")) = lPartyID
+        Next
+        Assert.Equal({"Are you sure?: Activate Registrations for selected rows?", "List Action: List Action 'Activate Attorney Registration' Complete"},
+                     CashierTests.Through(Sub() lList.btnAcceptRegistration2.PerformClick()))
+        Assert.True(CBool(CalReportsData.Exec("SELECT UserActive FROM tblParty WHERE PartyID = @p0", lPartyID)))
+        Assert.DoesNotContain(lPartyID.ToString, Column(lList, "PartyID"))
+        lList.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ADocumentJustMadeIsPendingAndOnceSignedWaitsToBeFinalized()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lQueryID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT MIN(QueryID) FROM tblQuery WHERE QueryType = 'Report'"))
+        Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = Date.Now, .DocketText = "ORDER", .QueryID = lQueryID}
+        lDocket.Save()
+        ' As the report makes a case's document, and as it marks it once all its signatures are in.
+        Dim lHeader As New cQuerySaveHeader(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .SourceTableName = "tblCaseDocket", .SourceTableID = lDocket.CaseDocketID, .QueryID = lQueryID, .eFinalizeStatus = enumFinalizeStatus.Created}
+        lHeader.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lListed = Function(pButton As ToolStripItem)
+                          Dim lIDs As New List(Of Integer)
+                          Dim lShown = CashierTests.Through(Sub() CashierTests.Click(pButton),
+                                                            Sub(f)
+                                                                Dim lReport = TryCast(f, frmReport)
+                                                                If lReport Is Nothing Then Return
+                                                                For r As Integer = lReport.fgDocuments.Rows.Fixed To lReport.fgDocuments.Rows.Count - 1
+                                                                    Dim lQSH = TryCast(lReport.fgDocuments.Rows(r).UserData, cQuerySaveHeader)
+                                                                    If lQSH IsNot Nothing Then lIDs.Add(lQSH.QuerySaveHeaderID)
+                                                                Next
+                                                                lReport.Close()
+                                                            End Sub)
+                          Return If(lIDs.Count > 0, lIDs, lShown.Select(Function(m) -1).ToList)
+                      End Function
+        Assert.Equal({lHeader.QuerySaveHeaderID}, lListed(lForm.btnPendingDocuments))
+        Assert.Equal({-1}, lListed(lForm.btnShowWaitingFinalize))
+        lHeader.eFinalizeStatus = enumFinalizeStatus.NeedsReview
+        lHeader.Save()
+        Assert.Equal({lHeader.QuerySaveHeaderID}, lListed(lForm.btnShowWaitingFinalize))
+        lForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ACaseOfACourtTypeTheRoleMayOnlyReadOpensReadOnlyWithUnlockCase()
+        CaseSearchTests.MainForm()
+        Dim lRight = CourtGlobal.Database.CurrentUser.Rights("AccessCourtType_CT")
+        Dim lPermission = lRight.RightPermission
+        lRight.RightPermission = FENRIZALib.FENRIZARight.PermissionEnum.ReadOnly
+        Try
+            Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+            Assert.True(lForm.ReadOnly)
+            Assert.True(lForm.btnUnlockCase.Available)
+            lForm.Close()
+        Finally
+            lRight.RightPermission = lPermission
+        End Try
+    End Sub
+End Class

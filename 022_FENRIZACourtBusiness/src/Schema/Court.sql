@@ -5892,3 +5892,17 @@ INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, AutoDock
 GO
 UPDATE tblBondType SET PostDocketCodeID = (SELECT MAX(DocketCodeID) FROM tblDocketCode WHERE DocketCode = 'BONDPOST') WHERE BondTypeCode = 'CASH'
 GO
+-- session 16 (lists): the warrant list (Case > By List > "Warrants", QueryKey WarrantsMaster), which
+-- the list screen filters by its Execute Status box and From/To dates (it keeps the text before
+-- WHERE), and the attorneys' web registrations not yet active (ProgramControl AttorneyRegistration:
+-- Accept Registration activates the selected parties' logins, Reject Registration rejects them).
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Warrants', 'WarrantsMaster', 'CaseList',
+    'SELECT c.CaseID, c.CaseNumber, cpa.WarrantNumber, cpa.ExecuteStatusCode, cpa.ExecuteDate FROM tblCaseProcessAction cpa INNER JOIN tblCase c ON c.CaseID = cpa.CaseID WHERE DATEADD(dd,0,DATEDIFF(dd,0,cpa.ExecuteDate)) = DATEADD(dd,0,DATEDIFF(dd,0,GETDATE())) ORDER BY cpa.ExecuteDate ASC')
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, RefreshAfterListAction, QueryText) VALUES (1, 'Attorney registrations', 'AttorneyRegistrations', 'CaseList', 'AttorneyRegistration', 1,
+    'SELECT p.PartyID, p.PartyCode, p.UserLogin, p.CreateDate FROM tblParty p WHERE p.PrimaryPartyType = ''ATT'' AND ISNULL(p.UserLogin, '''') <> '''' AND ISNULL(p.UserActive, 0) = 0 ORDER BY p.PartyID')
+INSERT INTO tblRight (RightName, RightDescription)
+    SELECT p.Prefix + QueryType + '_' + QueryKey + '_' + CAST(QueryID AS NVARCHAR(10)), Description
+    FROM tblQuery, (VALUES ('Menu_'), ('MenuCategory_')) p (Prefix) WHERE QueryKey IN ('WarrantsMaster', 'AttorneyRegistrations')
+INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
+    SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
+GO
