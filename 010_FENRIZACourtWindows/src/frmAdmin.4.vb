@@ -216,7 +216,7 @@ Partial Public Class frmAdmin
             Case "tblmessage", "tblnotificationtype"
                 Select Case fg.Cols(e.Col).Name.ToLower
                     Case "message"
-                        Dim sData As String = CType(Me.fg.Rows(e.Row).Item("Message"), String)
+                        Dim sData As String = StringUtils.GetString(Me.fg.Rows(e.Row).Item("Message"))
                         Dim mfHTMLEditor As New frmHTMLEditor(sData)
                         If mfHTMLEditor.ShowDialog <> DialogResult.OK Then
                             e.Cancel = True

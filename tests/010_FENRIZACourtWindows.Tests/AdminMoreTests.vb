@@ -321,3 +321,24 @@ Public Class GridsSession15Tests
         Assert.Equal({True, False, True}, lOffered)
     End Sub
 End Class
+
+' Session 16's admin sweep: the admin grids' own editors.
+<Collection("Court")>
+Public Class AdminSession16Tests
+
+    ''' <summary>A notification type added with Add has no message yet; editing its Message cell opens the HTML editor, whose text is stored.</summary>
+    <Fact>
+    Public Sub ANotificationTypesEmptyMessageIsEditedInTheHtmlEditor()
+        Scalar("DELETE FROM tblNotificationType WHERE NotificationType = '16'; INSERT INTO tblNotificationType (NotificationType, Description) VALUES ('16', 'Bond reminder')")
+        Using lForm = AdminMoreTests.Opened("Admin_tblNotificationType_5", "NotificationType", "16")
+            Dim lRow As Integer = lForm.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) Convert.ToString(r("NotificationType")) = "16").Index
+            WithDialog(Of frmHTMLEditor)(Sub(d)
+                                             d.htmlEditor.InnerHtml = "<p>Your bond</p>"
+                                             d.btnOK.PerformClick()
+                                         End Sub, Sub() lForm.fg.StartEditing(lRow, lForm.fg.Cols("Message").Index))
+            lForm.fg.FinishEditing()
+            lForm.Close()
+        End Using
+        Assert.Equal("<p>Your bond</p>", Scalar("SELECT Message FROM tblNotificationType WHERE NotificationType = '16'"))
+    End Sub
+End Class
