@@ -337,6 +337,7 @@ Private Sub InitializeComponent()
         '
         Me.txtFind.Name = "txtFind"
         Me.txtFind.Size = New System.Drawing.Size(100, 25)
+        Me.txtFind.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
         '
         'btnFind
         '

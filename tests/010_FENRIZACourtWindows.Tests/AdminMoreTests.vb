@@ -341,4 +341,14 @@ Public Class AdminSession16Tests
         End Using
         Assert.Equal("<p>Your bond</p>", Scalar("SELECT Message FROM tblNotificationType WHERE NotificationType = '16'"))
     End Sub
+
+    ''' <summary>The Find box keeps its width while empty (Mono sizes a tool strip's text box by its text), so it can be clicked and typed in.</summary>
+    <Fact>
+    Public Sub TheEmptyFindBoxCanBeClicked()
+        Using lForm As New frmAdmin("Admin_tblLookup_4")
+            lForm.Show()
+            Application.DoEvents()
+            Assert.Equal(100, lForm.txtFind.Width)
+        End Using
+    End Sub
 End Class
