@@ -107,12 +107,18 @@ Namespace FENRIZA.Court.Business
             AmountOutstanding = TotalFee - AmountPaid - WaivedAmount
         End Sub
 
-        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding; the fee's payment plan takes it too.</summary>
+        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding; the fee's payment plan takes it too, and a restitution fee's victim: its detail and the detail's fees on every responsible case.</summary>
         Public Sub ApplyPayment(ByVal pAmount As Decimal)
             AmountPaid += pAmount
             Recalculate()
             Dim lPlan As New cPaymentPlan(_DB)
             If PaymentPlanID > 0 AndAlso lPlan.Load(PaymentPlanID) > 0 Then lPlan.ApplyPayment(pAmount)
+            If RestitutionDetailID <= 0 Then Exit Sub
+            RestitutionAmountPaid += pAmount
+            SetRestitutionAmountOutstanding()
+            _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblRestitutionDetail SET AmountPaid = ISNULL(AmountPaid, 0) + @Amount, AmountOutstanding = ISNULL(RestitutionAmount, 0) - ISNULL(AmountPaid, 0) - @Amount WHERE RestitutionDetailID = @ID", "@Amount", pAmount, "@ID", RestitutionDetailID))
+            _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCaseFee SET RestitutionAmountPaid = ISNULL(RestitutionAmountPaid, 0) + @Amount, RestitutionAmountOutstanding = ISNULL(RestitutionTotalFee, 0) - ISNULL(RestitutionAmountPaid, 0) - @Amount WHERE RestitutionDetailID = @ID AND CaseFeeID <> @CaseFeeID",
+                "@Amount", pAmount, "@ID", RestitutionDetailID, "@CaseFeeID", CaseFeeID))
         End Sub
 
         ''' <summary>The CaseID of a case fee; 0 when there is none.</summary>

@@ -362,3 +362,49 @@ Public Class AccountingSession15Tests
     End Sub
 
 End Class
+
+''' <summary>Session 16's tries of the Accounting menu: what the cashier's payments do to a victim's restitution.</summary>
+<Collection("Court")>
+Public Class AccountingSession16Tests
+
+    ''' <summary>Accounting > Cashier: a payment on a charge's restitution fee is paid to its victim (the restitution detail's amount paid and outstanding, as its tab lists them) and shows as the fee's restitution paid.</summary>
+    <Fact>
+    Public Sub APaymentOnARestitutionFeeIsPaidToItsVictim()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        ' A disposed charge: the cashier posts nothing on a case with undisposed charges.
+        lCharge.CourtDecisionDate = Date.Today
+        lCase.Save()
+        Dim lVictim As cCaseParty = lCase.CaseParties.CreateNew("VICT")
+        lVictim.PartyID = CInt(CaseActionsTests.Scalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'AGENCY1'", 0))
+        lVictim.Save()
+        lCharge.Restitution = New cRestitution
+        Dim lDetail As cRestitutionDetail
+        Using lHost As New Form With {.Width = 1200, .Height = 700}
+            Dim lTab As New ucCaseRestitution(lCharge) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            CaseTabsTests.OnDialog(Of frmRestitutionVictim)(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnAddDetail),
+                                                            Sub(f)
+                                                                f.cboVictims.SelectedIndex = 1
+                                                                f.btnOk.PerformClick()
+                                                            End Sub)
+            lDetail = lCharge.Restitution.RestitutionDetails.Single
+            lDetail.RestitutionAmount = 100
+            lDetail.Save()
+            CaseTabsTests.ToolClick(lTab, lTab.btnCreateFees)
+        End Using
+        Dim lFee As cCaseFee = lCase.CaseFees.Single(Function(f) f.RestitutionDetailID = lDetail.RestitutionDetailID)
+        lFee.Assessed = True
+        lFee.Save()
+
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "100.00", "")
+        CashierTests.Post(lCashier)
+        Assert.Equal({100D, 0D}, CourtGlobal.Database.GetDataSet("SELECT AmountPaid, AmountOutstanding FROM tblRestitutionDetail WHERE RestitutionDetailID = " & lDetail.RestitutionDetailID, False).Tables(0).Rows(0).ItemArray.Select(Function(v) CDec(v)))
+        Assert.Equal(100D, CDec(CaseActionsTests.Scalar("SELECT RestitutionAmountPaid FROM tblCaseFee WHERE CaseFeeID = @CaseID", lFee.CaseFeeID)))
+    End Sub
+
+End Class
