@@ -107,12 +107,20 @@ Namespace FENRIZA.Court.Business
             AmountOutstanding = TotalFee - AmountPaid - WaivedAmount
         End Sub
 
-        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding; the fee's payment plan takes it too, and a restitution fee's victim: its detail and the detail's fees on every responsible case.</summary>
+        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding; the fee's payment plan and its disbursements take it too, and a restitution fee's victim: its detail and the detail's fees on every responsible case.</summary>
         Public Sub ApplyPayment(ByVal pAmount As Decimal)
             AmountPaid += pAmount
             Recalculate()
             Dim lPlan As New cPaymentPlan(_DB)
             If PaymentPlanID > 0 AndAlso lPlan.Load(PaymentPlanID) > 0 Then lPlan.ApplyPayment(pAmount)
+            ' Its disbursements take the payment in their priority order, each up to what it has outstanding (one taken back, from the last).
+            Dim lLeft As Decimal = pAmount
+            For Each lDisbursement As cCaseFeeDisbursement In If(pAmount > 0, CaseFeeDisbursements.OrderBy(Function(d) d.DisbursementPriority), CaseFeeDisbursements.OrderByDescending(Function(d) d.DisbursementPriority)).ToList
+                Dim lPart As Decimal = If(lLeft > 0, Math.Min(lLeft, lDisbursement.AmountOutstanding), Math.Max(lLeft, -lDisbursement.AmountPaid))
+                lDisbursement.AmountPaid += lPart
+                lDisbursement.AmountOutstanding -= lPart
+                lLeft -= lPart
+            Next
             If RestitutionDetailID <= 0 Then Exit Sub
             RestitutionAmountPaid += pAmount
             SetRestitutionAmountOutstanding()

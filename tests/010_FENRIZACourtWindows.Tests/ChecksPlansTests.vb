@@ -407,4 +407,18 @@ Public Class AccountingSession16Tests
         Assert.Equal(100D, CDec(CaseActionsTests.Scalar("SELECT RestitutionAmountPaid FROM tblCaseFee WHERE CaseFeeID = @CaseID", lFee.CaseFeeID)))
     End Sub
 
+    ''' <summary>Accounting > Cashier: what a receipt pays on a fee is paid on the fee's disbursements (as its Fee Disbursements grid lists them), and taken back from them when the payment is voided.</summary>
+    <Fact>
+    Public Sub APaymentIsPaidOnTheFeesDisbursementsAndAVoidTakesItBack()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        Const lSql As String = "SELECT SUM(d.AmountPaid) FROM tblCaseFeeDisbursement d JOIN tblCaseFee f ON f.CaseFeeID = d.CaseFeeID WHERE f.CaseID = @CaseID"
+        Assert.Equal(150D, CDec(CaseActionsTests.Scalar(lSql, lCase.CaseID)))
+        lCashier.CurrentTransaction.TransactionPayments.Single.VoidPayment(Date.MinValue, 1, False)
+        Assert.Equal(0D, CDec(CaseActionsTests.Scalar(lSql, lCase.CaseID)))
+    End Sub
+
 End Class
