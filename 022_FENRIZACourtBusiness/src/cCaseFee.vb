@@ -107,12 +107,26 @@ Namespace FENRIZA.Court.Business
             AmountOutstanding = TotalFee - AmountPaid - WaivedAmount
         End Sub
 
-        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding; the fee's payment plan takes it too.</summary>
+        ''' <summary>Applies a payment (a negative amount takes one back) and recalculates what is outstanding; the fee's payment plan and its disbursements take it too, and a restitution fee's victim: its detail and the detail's fees on every responsible case.</summary>
         Public Sub ApplyPayment(ByVal pAmount As Decimal)
             AmountPaid += pAmount
             Recalculate()
             Dim lPlan As New cPaymentPlan(_DB)
             If PaymentPlanID > 0 AndAlso lPlan.Load(PaymentPlanID) > 0 Then lPlan.ApplyPayment(pAmount)
+            ' Its disbursements take the payment in their priority order, each up to what it has outstanding (one taken back, from the last).
+            Dim lLeft As Decimal = pAmount
+            For Each lDisbursement As cCaseFeeDisbursement In If(pAmount > 0, CaseFeeDisbursements.OrderBy(Function(d) d.DisbursementPriority), CaseFeeDisbursements.OrderByDescending(Function(d) d.DisbursementPriority)).ToList
+                Dim lPart As Decimal = If(lLeft > 0, Math.Min(lLeft, lDisbursement.AmountOutstanding), Math.Max(lLeft, -lDisbursement.AmountPaid))
+                lDisbursement.AmountPaid += lPart
+                lDisbursement.AmountOutstanding -= lPart
+                lLeft -= lPart
+            Next
+            If RestitutionDetailID <= 0 Then Exit Sub
+            RestitutionAmountPaid += pAmount
+            SetRestitutionAmountOutstanding()
+            _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblRestitutionDetail SET AmountPaid = ISNULL(AmountPaid, 0) + @Amount, AmountOutstanding = ISNULL(RestitutionAmount, 0) - ISNULL(AmountPaid, 0) - @Amount WHERE RestitutionDetailID = @ID", "@Amount", pAmount, "@ID", RestitutionDetailID))
+            _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCaseFee SET RestitutionAmountPaid = ISNULL(RestitutionAmountPaid, 0) + @Amount, RestitutionAmountOutstanding = ISNULL(RestitutionTotalFee, 0) - ISNULL(RestitutionAmountPaid, 0) - @Amount WHERE RestitutionDetailID = @ID AND CaseFeeID <> @CaseFeeID",
+                "@Amount", pAmount, "@ID", RestitutionDetailID, "@CaseFeeID", CaseFeeID))
         End Sub
 
         ''' <summary>The CaseID of a case fee; 0 when there is none.</summary>
