@@ -219,7 +219,7 @@ Public Class ECitationGrid
         Else
             r.Item(4) = citation.CitationNumber
         End If
-        SetValidImage(0, citation)
+        SetValidImage(r.Index, citation)
         r.Item(5) = citation.Officer
         r.Item(6) = citation.Defendant
         r.Item(7) = citation.DOB
@@ -290,7 +290,7 @@ Public Class ECitationGrid
             c = CType(r.UserData, cCitation)
 
             Dim colIdx As Integer
-            For colIdx = 0 To 15
+            For colIdx = 0 To 17
                 If c.ECitationSkip Then
                     cg.SetCellStyle(r.Index, colIdx, _existStyle)
                 Else
@@ -307,11 +307,11 @@ Public Class ECitationGrid
 
                 cg.SetCellImage(r.Index, 1, My.Resources.Status_Flag_Green)
                 cg.Rows(cg.Row).Item(4) = c.CitationNumber
-                r.Item(14) = c.SkipReason
+                r.Item(16) = c.SkipReason
             Else
                 cg.SetCellImage(r.Index, 1, My.Resources.Status_Flag_Red)
                 cg.Rows(cg.Row).Item(4) = c.CitationNumber + " (skip)"
-                r.Item(14) = c.SkipReason
+                r.Item(16) = c.SkipReason
             End If
         End If
 

@@ -128,3 +128,54 @@ Partial Public Class ProgramTests
     End Sub
 
 End Class
+
+' Session 16 (cst): the transmitter's screens as its own main window opens them.
+Public Class CstSession16Tests
+
+    Public Sub New()
+        Dim setup As New ProgramTests
+    End Sub
+
+    <Fact>
+    Public Sub ExcludingAnECitationShowsItsReasonUnderSkipReason()
+        Dim officer As Integer = New Random().Next(100000, 999999)
+        Dim cmd As Data.Common.DbCommand = CSTGlobal.Database.GetCommand("INSERT INTO tblCitation (CitationNumber, OfficerID, ECitationSkip) VALUES (@Number, @OfficerID, 0)")
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@Number", "E" & officer))
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@OfficerID", officer))
+        CSTGlobal.Database.ExecuteNonQuery(cmd)
+        Dim batch As CitationScanTransmitter.Core.cBatch = bBatch.CreateBatch("SO", "clerk", 0, officer, True, False)
+        Using main As New frmMain, t As New Timer With {.Interval = 100}
+            main.Show()
+            ' Open Batch picks the batch; Delete Citation is answered Yes and given a reason.
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x IsNot main AndAlso x.Visible).ToList
+                                       If TypeOf f Is frmOpenBatch Then
+                                           Dim frm As frmOpenBatch = CType(f, frmOpenBatch)
+                                           frm.rdoShowAll.Checked = True
+                                           frm.btnSearch.PerformClick()
+                                           frm.cg.Select(frm.cg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) batch.BatchID.Equals(r("batchid"))).Index, 1)
+                                           GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.cg, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+                                       ElseIf f.GetType.Name = "MessageBoxForm" Then
+                                           f.DialogResult = DialogResult.Yes
+                                       Else
+                                           GetAll(f).OfType(Of TextBox).First.Text = "Duplicate ticket"
+                                           GetAll(f).OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            main.utmMain.Tools("openbatch").PerformClick()
+            main.utmMain.Tools("delete").PerformClick()
+            t.Stop()
+            Dim grid As ECitationGrid = CType(GetType(frmMain).GetField("ECitationGrid1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), ECitationGrid)
+            Assert.Equal("Skip Reason", grid.cg.Cols(16).Caption)
+            Assert.Equal("Duplicate ticket", grid.cg(1, 16))
+            Assert.Equal("", CStr(grid.cg(1, 14)))
+        End Using
+    End Sub
+
+    Private Shared Function GetAll(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(GetAll(x)))
+    End Function
+
+End Class
