@@ -174,6 +174,19 @@ Public Class CstSession16Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnECitationBatchNamesEachCitationsOfficerAndCharge()
+        Dim officer As CitationScanTransmitter.Core.cParty = bParty.GetOfficers().First(Function(p) p.PartyCode = "OFF1")
+        Dim number As String = "E" & New Random().Next(100000, 999999)
+        Dim cmd As Data.Common.DbCommand = CSTGlobal.Database.GetCommand("INSERT INTO tblCitation (CitationNumber, OfficerID, StatuteID, ECitationSkip) SELECT @Number, @OfficerID, StatuteID, 0 FROM tblStatute WHERE StatuteNumber = '316.193'")
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@Number", number))
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@OfficerID", officer.PartyID))
+        CSTGlobal.Database.ExecuteNonQuery(cmd)
+        Dim batch As CitationScanTransmitter.Core.cBatch = bBatch.CreateBatch("SO", "clerk", 0, officer.PartyID, True, False)
+        Dim c As CitationScanTransmitter.Core.cCitation = bBatch.GetCitationsForBatch(batch).Citations.Single(Function(x) x.CitationNumber = number)
+        Assert.Equal({"Deputy Smith", "316.193", "Driving under the influence"}, {c.Officer, c.Statute, c.Charge})
+    End Sub
+
     Private Shared Function GetAll(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(GetAll(x)))
     End Function

@@ -81,12 +81,14 @@ GO
 CREATE PROCEDURE dbo.CitationsByBatchID @batchId INT
 AS
 BEGIN
-    SELECT c.CitationID, c.CitationNumber, c.CheckDigit, cs.CaseNumber, CAST(NULL AS NVARCHAR(255)) AS Defendant, CAST(NULL AS NVARCHAR(255)) AS Charge,
-        c.ViolationDate, CAST(NULL AS NVARCHAR(255)) AS Statute, 0 AS MinAgeRequired, CAST(NULL AS DATETIME) AS DOB,
-        CAST(NULL AS NVARCHAR(255)) AS Jurisdiction, c.ViolationLocation, CAST(NULL AS NVARCHAR(255)) AS Officer,
+    SELECT c.CitationID, c.CitationNumber, c.CheckDigit, cs.CaseNumber, CAST(NULL AS NVARCHAR(255)) AS Defendant, st.StatuteShortDescription AS Charge,
+        c.ViolationDate, st.StatuteNumber AS Statute, 0 AS MinAgeRequired, CAST(NULL AS DATETIME) AS DOB,
+        j.JurisdictionDescription AS Jurisdiction, c.ViolationLocation,
+        (SELECT TOP 1 n.LastOrBusinessName FROM tblPartyName n WHERE n.PartyID = c.OfficerID ORDER BY n.PartyNameID DESC) AS Officer,
         c.ECitationSkip, c.SkipReason, ISNULL(c.TemplateID, 0) AS TemplateID, ISNULL(c.TemplateHighlightID, 0) AS TemplateHighlightID,
         ISNULL(c.CompanionCitation, 0) AS CompanionCitation, ISNULL(c.Crash, 0) AS Crash
-    FROM tblCitation c LEFT JOIN tblCase cs ON cs.CaseID = c.CaseID
+    FROM tblCitation c LEFT JOIN tblCase cs ON cs.CaseID = c.CaseID LEFT JOIN tblStatute st ON st.StatuteID = c.StatuteID
+        LEFT JOIN tblJurisdiction j ON j.JurisdictionID = c.JurisdictionID
     WHERE c.BatchID = @batchId ORDER BY c.CitationID
 END
 GO
