@@ -3,9 +3,9 @@
 
 Namespace FENRIZA.Court.Business
 
-    ''' <summary>Which query save headers count as current (those of the disposal itself).</summary>
+    ''' <summary>Which query save headers count as current (those of the disposal itself): the status a new header has (enumFinalizeStatus.Created).</summary>
     Public Enum eFinalizeStatusType
-        Current = 0
+        Current = 1
     End Enum
 
     ''' <summary>A compliance's D6 action (tblCaseCompliance.TCATSD6Action); 3 is the clearance sent to TCATS when SendD6Clearance is on.</summary>
