@@ -5054,6 +5054,9 @@ INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtT
     ('PLTF', 'Plaintiff', '2', 1, 0, 1, 2, 1),
     ('MAIL', 'Mailing List Recipient', '0', 1, 0, 0, 99, 1)
 GO
+-- session 16 (casetabs): the Parties History tab lists the defendant's other cases.
+UPDATE tblCasePartyType SET AllowPartyHistory = 1 WHERE CasePartyType = 'DEF'
+GO
 INSERT INTO tblStatute (UserDefinedCode, StatuteShortDescription, StatuteDescription, StatuteNumber, DefaultCourtTypeID, Active, CaseEventRequired) VALUES
     ('THEFT', 'Petit theft', 'Petit theft', '812.014', 1, 1, 0),
     ('DUI', 'Driving under the influence', 'Driving under the influence', '316.193', 1, 1, 0)
