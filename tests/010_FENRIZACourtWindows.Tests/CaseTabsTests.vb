@@ -853,27 +853,27 @@ Public Class CaseTabsSession16Tests
         Assert.Contains(lCases(0).CaseNumber, Enumerable.Range(1, lOther.Rows.Count - 1).Select(Function(r) CStr(lOther(r, "CaseNumber"))))
     End Sub
 
-    ''' <summary>The Motions tab shows its columns; of two motions added, the one whose type is picked stays when the other is deleted.</summary>
+    ''' <summary>The case screen's Motions tab shows its columns; of two motions added, the one whose type is picked from its column's list stays when the other is deleted.</summary>
     <Fact>
     Public Sub AMotionsTypeIsPickedInItsColumnAndTheOtherMotionDeleted()
-        Dim lCase As cCase = CaseTabsTests.NewCase()
-        Using lHost As New Form With {.Width = 1400, .Height = 900}
-            Dim lTab As ucCaseMotions = CaseTabsTests.Tab(Of ucCaseMotions)(lCase, "ucCaseMotions", lHost)
-            Dim lGrid = CType(lTab.Controls.Find("fg", True).Single, C1.Win.C1FlexGrid.C1FlexGrid)
-            Assert.Equal({"Motion Type", "Motion By", "Result", "Hearing", "Conditions", "Comment"}, Enumerable.Range(1, lGrid.Cols.Count - 1).Select(Function(c) lGrid.Cols(c).Caption))
-            CaseTabsTests.ToolClick(lTab, lTab.btnAdd)
-            CaseTabsTests.ToolClick(lTab, lTab.btnAdd)
-            lGrid.Row = 1
-            lGrid.StartEditing(1, 1)
-            CType(lGrid.Cols(1).Editor, ComboBox).SelectedIndex = 1
-            lGrid.FinishEditing()
-            Assert.Equal("Continuance", CStr(lGrid(1, 1)))
-            lGrid.Row = 2
-            Assert.Equal({"Confirm Delete: Are you sure you wish to delete this motion?"}, CourtFixture.MessagesOf(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnDelete), DialogResult.Yes))
-            lCase.Save()
-        End Using
-        Assert.Equal("Continuance", ExportsTests.Scalar("SELECT t.Description FROM tblCaseMotion m JOIN tblMotionType t ON t.MotionTypeID = m.MotionTypeID WHERE m.CaseID = @Code", "@Code", lCase.CaseID))
-        Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseMotion WHERE CaseID = @Code", "@Code", lCase.CaseID)))
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("ucCaseMotions").Selected = True
+        Application.DoEvents()
+        Dim lTab As ucCaseMotions = CaseDocumentsTests.Every(lForm).OfType(Of ucCaseMotions).Single
+        Dim lGrid = CType(lTab.Controls.Find("fg", True).Single, C1.Win.C1FlexGrid.C1FlexGrid)
+        Assert.Equal({"Motion Type", "Motion By", "Result", "Hearing", "Conditions", "Comment"}, Enumerable.Range(1, lGrid.Cols.Count - 1).Select(Function(c) lGrid.Cols(c).Caption))
+        CaseTabsTests.ToolClick(lTab, lTab.btnAdd)
+        CaseTabsTests.ToolClick(lTab, lTab.btnAdd)
+        lGrid.Row = 1
+        lGrid.StartEditing(1, 1)
+        CType(lGrid.Cols(1).Editor, ComboBox).SelectedIndex = 1
+        lGrid.FinishEditing()
+        Assert.Equal("Continuance", CStr(lGrid(1, 1)))
+        lGrid.Row = 2
+        Assert.Equal({"Confirm Delete: Are you sure you wish to delete this motion?"}, CourtFixture.MessagesOf(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnDelete), DialogResult.Yes))
+        lForm.CaseObject.Save()
+        Assert.Equal("Continuance", ExportsTests.Scalar("SELECT t.Description FROM tblCaseMotion m JOIN tblMotionType t ON t.MotionTypeID = m.MotionTypeID WHERE m.CaseID = @Code", "@Code", lForm.CaseID))
+        Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseMotion WHERE CaseID = @Code", "@Code", lForm.CaseID)))
     End Sub
 
 End Class
