@@ -82,9 +82,9 @@ Public Class frmNextEvent2
       If eventType IsNot Nothing Then
 
         If cpt IsNot Nothing AndAlso cpt.TextReplacement.Trim.Length > 0 Then
-          MessageBox.Show(String.Format("There are no events scheduled for event type ""{0}"" AND {1} ""{2}"" All {3}s will be searched now.", eventType.EventTypeCode, cpt.TextReplacement, selectedJudge.DisplayName, cpt.TextReplacement), "No Events Scheduled", MessageBoxButtons.OK, MessageBoxIcon.Information)
+          MessageBox.Show(String.Format("There are no events scheduled for event type ""{0}"" AND {1} ""{2}"" All {3}s will be searched now.", eventType.EventTypeCode, cpt.TextReplacement, selectedJudge?.DisplayName, cpt.TextReplacement), "No Events Scheduled", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
-          MessageBox.Show(String.Format("There are no events scheduled for event type ""{0}"" AND Judge ""{1}"" All Judges will be searched now.", eventType.EventTypeCode, selectedJudge.DisplayName), "No Events Scheduled", MessageBoxButtons.OK, MessageBoxIcon.Information)
+          MessageBox.Show(String.Format("There are no events scheduled for event type ""{0}"" AND Judge ""{1}"" All Judges will be searched now.", eventType.EventTypeCode, selectedJudge?.DisplayName), "No Events Scheduled", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
       End If

@@ -241,12 +241,13 @@ Namespace FENRIZA.SharedRemoting
             Return _Items.IndexOf(pItem)
         End Function
 
+        ''' <summary>Walks a copy of the items, so an item may be deleted (leaving the list) inside a For Each.</summary>
         Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
-            Return _Items.GetEnumerator
+            Return _Items.ToList.GetEnumerator
         End Function
 
         Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _Items.GetEnumerator
+            Return GetEnumerator()
         End Function
 #End Region
 

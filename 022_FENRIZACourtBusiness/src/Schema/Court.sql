@@ -5892,3 +5892,7 @@ INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, AutoDock
 GO
 UPDATE tblBondType SET PostDocketCodeID = (SELECT MAX(DocketCodeID) FROM tblDocketCode WHERE DocketCode = 'BONDPOST') WHERE BondTypeCode = 'CASH'
 GO
+-- session 16 (newcase): the party editor's Party Relationship tab lists its relationship types (lookup group RelationshipType).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('RelationshipType', 'PARENT', 'Parent', 1, 1), ('RelationshipType', 'SPOUSE', 'Spouse', 1, 2)
+GO
