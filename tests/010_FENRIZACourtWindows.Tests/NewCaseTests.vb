@@ -249,33 +249,37 @@ End Class
 <Collection("Court")>
 Public Class NewCaseSession16Tests
 
-    Private Shared Sub EditEvent(ByVal pForm As frmNewCase, ByVal pType As Object)
-        pForm.fgCaseEvents(1, 1) = pType
-        pForm.GetType.GetMethod("fgCaseEvents_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, {pForm.fgCaseEvents, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)})
-    End Sub
-
-    <Fact>
-    Public Sub AnEventTypeOnAnEmptyCalendarSaysSoAndSearchesAllJudges()
-        ' The calendar is emptied for the test: every event is moved back out of the search's two months.
-        ExportsTests.Scalar("UPDATE tblEvent SET StartDateTime = DATEADD(year, -20, StartDateTime) WHERE @Years = 20", "@Years", 20)
+    ''' <summary>Types an event type in the events grid; the messages come back, and the event selection it may open is cancelled.</summary>
+    Private Shared Function EditEvent(ByVal pForm As frmNewCase, ByVal pType As Object) As List(Of String)
         Dim lTimer As New Timer With {.Interval = 100}
         AddHandler lTimer.Tick, Sub()
                                     For Each lForm As frmNextEvent2 In Application.OpenForms.OfType(Of frmNextEvent2).Where(Function(f) f.Visible).ToList
                                         lForm.DialogResult = DialogResult.Cancel
                                     Next
                                 End Sub
+        lTimer.Start()
+        Try
+            pForm.fgCaseEvents(1, 1) = pType
+            Return CourtFixture.MessagesOf(Sub() pForm.GetType.GetMethod("fgCaseEvents_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, {pForm.fgCaseEvents, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)}))
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub AnEventTypeOnAnEmptyCalendarSaysSoAndSearchesAllJudges()
+        ' The calendar is emptied for the test: every event is moved back out of the search's two months.
+        ExportsTests.Scalar("UPDATE tblEvent SET StartDateTime = DATEADD(year, -20, StartDateTime) WHERE @Years = 20", "@Years", 20)
         Try
             Using lForm As New frmNewCase(False)
                 lForm.Show()
                 Application.DoEvents()
                 lForm.CaseFile.JudgeID = 0
-                lTimer.Start()
                 Dim lHearing As cEventType = CourtGlobal.Globals.EventTypes.Cast(Of cEventType).First(Function(t) t.EventTypeCode = "HRG")
                 Assert.Contains("No Events Scheduled: There are no events scheduled for event type ""HRG"" AND Judge """" All Judges will be searched now.",
-                                CourtFixture.MessagesOf(Sub() EditEvent(lForm, lHearing.EventTypeID)))
+                                EditEvent(lForm, lHearing.EventTypeID))
             End Using
         Finally
-            lTimer.Dispose()
             ExportsTests.Scalar("UPDATE tblEvent SET StartDateTime = DATEADD(year, 20, StartDateTime) WHERE @Years = 20", "@Years", 20)
         End Try
     End Sub
@@ -285,7 +289,7 @@ Public Class NewCaseSession16Tests
         Using lForm As New frmNewCase(False)
             lForm.Show()
             Application.DoEvents()
-            Assert.Contains("Invalid Event Type: ZZZ is not a valid event type.", CourtFixture.MessagesOf(Sub() EditEvent(lForm, "ZZZ")))
+            Assert.Contains("Invalid Event Type: ZZZ is not a valid event type.", EditEvent(lForm, "ZZZ"))
             Assert.True(CBool(lForm.GetType.GetMethod("FinishCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)))
             Assert.Equal(0, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseEvent WHERE CaseID = @CaseID", "@CaseID", lForm.CaseFile.CaseID)))
         End Using
