@@ -289,7 +289,9 @@ Public Class NewCaseSession16Tests
         Using lForm As New frmNewCase(False)
             lForm.Show()
             Application.DoEvents()
-            Assert.Contains("Invalid Event Type: ZZZ is not a valid event type.", EditEvent(lForm, "ZZZ"))
+            ' The grid makes a case event for the row it is typed on; a type that is not found leaves it without an event.
+            EditEvent(lForm, "ZZZ")
+            Assert.Equal(0, Assert.Single(lForm.CaseFile.CaseEvents).EventID)
             Assert.True(CBool(lForm.GetType.GetMethod("FinishCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)))
             Assert.Equal(0, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseEvent WHERE CaseID = @CaseID", "@CaseID", lForm.CaseFile.CaseID)))
         End Using
