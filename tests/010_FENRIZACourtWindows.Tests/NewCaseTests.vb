@@ -245,3 +245,75 @@ Public Class NewCaseSession11Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class NewCaseSession16Tests
+
+    ''' <summary>Types an event type in the events grid; the messages come back, and the event selection it may open is cancelled.</summary>
+    Private Shared Function EditEvent(ByVal pForm As frmNewCase, ByVal pType As Object) As List(Of String)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm As frmNextEvent2 In Application.OpenForms.OfType(Of frmNextEvent2).Where(Function(f) f.Visible).ToList
+                                        lForm.DialogResult = DialogResult.Cancel
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            pForm.fgCaseEvents(1, 1) = pType
+            Return CourtFixture.MessagesOf(Sub() pForm.GetType.GetMethod("fgCaseEvents_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, {pForm.fgCaseEvents, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)}))
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub AnEventTypeOnAnEmptyCalendarSaysSoAndSearchesAllJudges()
+        ' The calendar is emptied for the test: every event is moved back out of the search's two months.
+        ExportsTests.Scalar("UPDATE tblEvent SET StartDateTime = DATEADD(year, -20, StartDateTime) WHERE @Years = 20", "@Years", 20)
+        Try
+            Using lForm As New frmNewCase(False)
+                lForm.Show()
+                Application.DoEvents()
+                lForm.CaseFile.JudgeID = 0
+                Dim lHearing As cEventType = CourtGlobal.Globals.EventTypes.Cast(Of cEventType).First(Function(t) t.EventTypeCode = "HRG")
+                Assert.Contains("No Events Scheduled: There are no events scheduled for event type ""HRG"" AND Judge """" All Judges will be searched now.",
+                                EditEvent(lForm, lHearing.EventTypeID))
+            End Using
+        Finally
+            ExportsTests.Scalar("UPDATE tblEvent SET StartDateTime = DATEADD(year, 20, StartDateTime) WHERE @Years = 20", "@Years", 20)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FinishDropsTheEventRowOfARefusedEventType()
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            ' The grid makes a case event for the row it is typed on; a type that is not found leaves it without an event.
+            EditEvent(lForm, "ZZZ")
+            Assert.Equal(0, Assert.Single(lForm.CaseFile.CaseEvents).EventID)
+            Assert.True(CBool(lForm.GetType.GetMethod("FinishCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)))
+            Assert.Equal(0, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseEvent WHERE CaseID = @CaseID", "@CaseID", lForm.CaseFile.CaseID)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub APartyRelationshipTakesATypeFromItsList()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "KIN"
+        lParty.PartyRelationships.CreateNew().RelatedPartyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+        lParty.Save()
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = CType(lForm.pnlPartyRelationship.Controls(0), ucPartyRelationshipGrid).fgPartyRelationships
+            Assert.Contains("PARENT", CType(lGrid.Cols("RelationshipType").DataMap, Collections.IDictionary).Keys.Cast(Of String))
+            Assert.True(lGrid.StartEditing(1, 3))
+            lGrid.Editor.Text = "PARENT"
+            Assert.True(lGrid.FinishEditing())
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Assert.Equal("PARENT", CStr(ExportsTests.Scalar("SELECT RelationshipType FROM tblPartyRelationship WHERE PartyID = @ID", "@ID", lParty.PartyID)))
+    End Sub
+
+End Class

@@ -5909,3 +5909,7 @@ INSERT INTO tblRight (RightName, RightDescription)
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
+-- session 16 (newcase): the party editor's Party Relationship tab lists its relationship types (lookup group RelationshipType).
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
+    ('RelationshipType', 'PARENT', 'Parent', 1, 1), ('RelationshipType', 'SPOUSE', 'Spouse', 1, 2)
+GO
