@@ -493,11 +493,14 @@ namespace C1.Win.C1FlexGrid
             _listSel.Clear();
             foreach (Column c in Cols) if (c.Filter != null) { ApplyFilters(); break; }
             StructureChanged();
+            bool found = false;
             if (currentItem != null && _list != null)
             {
                 int i = DataIndexOf(currentItem);
-                if (i >= 0) { _row = _rowSel = i + Rows.Fixed; Invalidate(); }
+                if (i >= 0) { _row = _rowSel = i + Rows.Fixed; Invalidate(); found = true; }
             }
+            // a list reloaded without the current item (a table read again) starts on its first row, and the binding follows
+            if (!found && currentItem != null && (change == null || change.ListChangedType != ListChangedType.ItemDeleted) && Rows.Count > Rows.Fixed) _row = _rowSel = Rows.Fixed;
             if (currentItem == null && _cm != null && _cm.Position >= 0 && _cm.Position + Rows.Fixed < Rows.Count) _row = _rowSel = _cm.Position + Rows.Fixed;
             // a cursor past the rows that are left moves to the last of them (none: -1)
             if (_row >= Rows.Count) _row = _rowSel = Rows.Count > Rows.Fixed ? Rows.Count - 1 : -1;

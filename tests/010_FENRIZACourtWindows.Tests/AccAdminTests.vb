@@ -106,3 +106,51 @@ Public Class AccAdminTests
         Assert.Equal("admin", CourtGlobal.DataLayer.LoginUser("admin", "************", True, True, False)?.UserLogin)
     End Sub
 End Class
+
+''' <summary>Session 16 (rowsel): the grid stand-in's cursor as the screens expect it after a fill or a reload.</summary>
+<Collection("Court")>
+Public Class RowSelTests
+
+    ''' <summary>A left click, as a user gives it, at the middle of a cell.</summary>
+    Private Shared Sub ClickCell(ByVal pGrid As C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer)
+        Dim lCell As Drawing.Rectangle = pGrid.GetCellRect(pRow, pCol)
+        Dim lClick As New MouseEventArgs(MouseButtons.Left, 1, lCell.Left + lCell.Width \ 2, lCell.Top + lCell.Height \ 2, 0)
+        For Each lName As String In {"OnMouseDown", "OnMouseUp"}
+            pGrid.GetType.GetMethod(lName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pGrid, {lClick})
+        Next
+    End Sub
+
+    ''' <summary>Tools > View MyCourt: the newest notification, under the cursor as the list loads, opens when it is clicked.</summary>
+    <Fact>
+    Public Sub MyCourtsNotificationUnderTheCursorOpensWhenClicked()
+        Exec("INSERT INTO tblPartyNotification (NotificationSeverity, PartyID, NotificationTitle, CreateDate, CreateByUserID, NotificationMessage) VALUES ('0', @p0, 'Newest', @p1, @p0, 'Read me first.')", CourtGlobal.CurrentUser.PartyID, Date.Now.AddYears(30))
+        Using lMyCourt As New frmMyCourt
+            lMyCourt.Show()
+            Application.DoEvents()
+            Dim lPane = lMyCourt.pnlNotifications.Controls.OfType(Of ucMyNotifications).Single
+            Dim lGrid = lPane.sc.Panel1.Controls.OfType(Of ucNotificationsGrid).Single.fg
+            Dim lMessage = lPane.sc.Panel2.Controls.OfType(Of ucNotificationMessage).Single
+            Assert.Equal(1, lGrid.Row)
+            ClickCell(lGrid, 1, lGrid.Col)
+            Assert.Equal("Read me first.", lMessage.lblMessage.Text)
+        End Using
+    End Sub
+
+    ''' <summary>Admin > Fees: Copy on a fee's disbursement lists the copy under the fee at once.</summary>
+    <Fact>
+    Public Sub ACopiedChildRowIsListedUnderItsParentAtOnce()
+        Const lCost As String = "(SELECT FeeID FROM tblFee WHERE FeeCode = 'COST')"
+        Scalar("DELETE FROM tblFeeDisbursement WHERE FeeID = " & lCost & " AND FeeDisbursementID > (SELECT MIN(FeeDisbursementID) FROM tblFeeDisbursement WHERE FeeID = " & lCost & ")")
+        Using lForm As New frmAdmin("Admin_tblFee_3")
+            lForm.Show()
+            Application.DoEvents()
+            Dim lView = CType(lForm.bsAdmin.List, DataView)
+            lForm.bsAdmin.Position = Enumerable.Range(0, lView.Count).First(Function(i) CStr(lView(i)("FeeCode")) = "COST")
+            Assert.Equal(1, lForm.fgChildren.Rows.Count - lForm.fgChildren.Rows.Fixed)
+            lForm.fgChildren.Row = lForm.fgChildren.Rows.Fixed
+            lForm.btnCopyChild.PerformClick()
+            Assert.Equal(2, lForm.fgChildren.Rows.Count - lForm.fgChildren.Rows.Fixed)
+        End Using
+        Scalar("DELETE FROM tblFeeDisbursement WHERE FeeID = " & lCost & " AND FeeDisbursementID > (SELECT MIN(FeeDisbursementID) FROM tblFeeDisbursement WHERE FeeID = " & lCost & ")")
+    End Sub
+End Class
