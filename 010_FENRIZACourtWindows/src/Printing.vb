@@ -788,8 +788,8 @@ Public NotInheritable Class Printing
     End Sub
 
     ''' <summary>
-    ''' Non-modal MDI child window. The form disposes the report, and the title needs at least
-    ''' one report object.
+    ''' Non-modal MDI child window. The form disposes the report; the title names its first
+    ''' report object, if any (a query printed to "screen" on its own fields has none).
     ''' </summary>
     Private Shared Sub DisplayReportScreen(preport As IReport)
         If TypeOf preport Is cWordReport Then
@@ -798,7 +798,7 @@ Public NotInheritable Class Printing
             Dim frmR As New frmReport(preport) With {
                 .DisposeReport = True,
                 .MdiParent = CourtGlobal.HandleToMainForm,
-                .Text = preport.Query.Description & vbCrLf & preport.ReportObjects(0).ToString
+                .Text = preport.Query.Description & vbCrLf & preport.ReportObjects.FirstOrDefault()?.ToString
             }
             frmR.DisplayReport()
             frmR.Show()

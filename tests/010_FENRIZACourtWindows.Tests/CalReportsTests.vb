@@ -571,3 +571,89 @@ Public Class CalendarsSession15Tests
     End Sub
 
 End Class
+
+''' <summary>Session 16 (reports): the label reports that the code prints by their keys, each shown on screen.</summary>
+<Collection("Court")>
+Public Class LabelReportsSession16Tests
+
+    ''' <summary>The text of the report window that pAction opens, modal or not, which is closed; its message boxes and error windows (closed) must be none.</summary>
+    Private Shared Function ShownReport(ByVal pAction As Action) As String
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lBefore As List(Of frmReport) = Application.OpenForms.OfType(Of frmReport).ToList
+        Dim lShown As New List(Of String)
+        Dim lTake As Action = Sub()
+                                  For Each lReport In Application.OpenForms.OfType(Of frmReport).Except(lBefore).Where(Function(f) f.Visible).ToList
+                                      lShown.Add(String.Join(vbLf, CalReportsTests.Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines))
+                                      lReport.Close()
+                                  Next
+                                  For Each lError In Application.OpenForms.OfType(Of FENRIZA.Court.CourtControls.frmExceptionMessage).Where(Function(f) f.Visible).ToList
+                                      lShown.Add("Error: " & lError.Text)
+                                      lError.Close()
+                                  Next
+                              End Sub
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub() lTake()
+        lTimer.Start()
+        Try
+            Assert.Empty(CourtFixture.MessagesOf(pAction))
+        Finally
+            lTimer.Dispose()
+        End Try
+        lTake()
+        Return Assert.Single(lShown)
+    End Function
+
+    Private Shared Function Inside(Of T As Control)(ByVal pControl As Control) As T
+        For Each lChild As Control In pControl.Controls
+            Dim lFound As T = If(TryCast(lChild, T), Inside(Of T)(lChild))
+            If lFound IsNot Nothing Then Return lFound
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub AnExhibitsPrintLabelShowsItsEvidenceRecordsLabel()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucCaseEvidences = CaseTabsTests.Tab(Of ucCaseEvidences)(lCase, "ucCaseEvidences", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnAddExhibit, "utmCaseEvidence_ToolClick")
+            Dim lDetail As ucCaseEvidence = Inside(Of ucCaseEvidence)(lTab)
+            lDetail.utmEvidence.Tools("New").PerformClick()
+            Dim lText As String = ShownReport(Sub() lDetail.utmEvidence.Tools("PrintLabel").PerformClick())
+            Assert.Contains(CStr(lDetail.CaseEvidence.EvidenceID), lText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ACaseLabelIsPrintedToTheLabelPrinter()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lPrinter As String = FENRIZA.Court.Windows.My.MySettings.Default.LabelPrinter
+        FENRIZA.Court.Windows.My.MySettings.Default.LabelPrinter = "Screen"
+        Try
+            Assert.Contains(lCase.CaseNumber, ShownReport(Sub() Printing.PrintCaseLabel(lCase)))
+        Finally
+            FENRIZA.Court.Windows.My.MySettings.Default.LabelPrinter = lPrinter
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ADocketAddedUnderACodeThatPrintsItsLabelShowsTheDocketLabel()
+        Dim lCode As String = "L" & Now.Ticks Mod 100000000
+        Exec("INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCodeGroup, CourtTypeID, AutoPrintDocketLabel) VALUES (@p0, @p0, 'LABELLED FILING', 1, '', 1, 1)", lCode)
+        CourtGlobal.Globals.ReloadGlobals("tblDocketCode")
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+        Application.DoEvents()
+        Dim lGrid As ucCaseDocketGrid2 = Inside(Of ucCaseDocketGrid2)(lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage)
+        Dim lText As String = ShownReport(Sub()
+                                              lGrid.fgNewDocket.Select(1, 5)
+                                              lGrid.fgNewDocket.StartEditing(1, 5)
+                                              lGrid.DocketTextBox.Text = lCode
+                                              If Not lGrid.DocketTextBox.CheckDocketCode(New KeyEventArgs(Keys.Return)) Then lGrid.fgNewDocket.FinishEditing()
+                                          End Sub)
+        Assert.Contains(lCase.CaseNumber, lText)
+        Assert.Contains("LABELLED FILING", lText)
+    End Sub
+
+End Class

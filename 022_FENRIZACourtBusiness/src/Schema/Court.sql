@@ -4696,6 +4696,21 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseProcessActionID', 'Int32', '11', 'Process Action', 1, 'cCaseProcessAction', 'CaseProcessActionID' FROM tblQuery WHERE QueryKey = 'WAR'
 GO
+-- session 16 (reports): the label reports that the code prints by key, each a plain layout under Reports/:
+-- CaseLabel (Tools > Print Label and the new case screens, to the label printer), EvidenceLabel (Evidences >
+-- Print Label; an empty Printer shows it on screen) and CaseDocketBarcode (a docket's label, from a docket added
+-- under a code that prints its label and from the scan batch), shown on screen.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Case Label', 'CaseLabel', 'Report', '', 'Label', 1,
+    'SELECT c.CaseNumber, c.CaseStyle, n.LastOrBusinessName, n.FirstName FROM tblCase c LEFT JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID AND n.PartyNameType = ''0'' WHERE c.CaseID = @CaseID')
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Evidence Label', 'EvidenceLabel', 'Report', '', '', 1,
+    'SELECT c.CaseNumber, ce.Exhibit, e.EvidenceID, e.Description FROM tblEvidence e LEFT JOIN tblCaseEvidence ce ON ce.EvidenceID = e.EvidenceID LEFT JOIN tblCase c ON c.CaseID = ce.CaseID WHERE e.EvidenceID = @EvidenceID')
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Docket Label', 'CaseDocketBarcode', 'Report', '', 'Screen', 1,
+    'SELECT c.CaseNumber, d.CaseDocketID, d.DocketDate, d.DocketText FROM tblCaseDocket d JOIN tblCase c ON c.CaseID = d.CaseID WHERE d.CaseDocketID = @CaseDocketID')
+INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
+    SELECT QueryID, 'CaseID', 'Int32', '11', 'Case', 1, 'cCase', 'CaseID' FROM tblQuery WHERE QueryKey = 'CaseLabel'
+    UNION ALL SELECT QueryID, 'EvidenceID', 'Int32', '11', 'Evidence', 1, 'cEvidence', 'EvidenceID' FROM tblQuery WHERE QueryKey = 'EvidenceLabel'
+    UNION ALL SELECT QueryID, 'CaseDocketID', 'Int32', '11', 'Docket', 1, 'cCaseDocket', 'CaseDocketID' FROM tblQuery WHERE QueryKey = 'CaseDocketBarcode'
+GO
 CREATE TABLE tblJudgeAssignmentCounter (
     JudgeAssignmentCounterID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CourtTypeID INT NULL,
