@@ -4697,7 +4697,7 @@ INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQues
     SELECT QueryID, 'CaseProcessActionID', 'Int32', '11', 'Process Action', 1, 'cCaseProcessAction', 'CaseProcessActionID' FROM tblQuery WHERE QueryKey = 'WAR'
 GO
 -- session 16 (reports): the label reports that the code prints by key, each a plain layout under Reports/:
--- CaseLabel (Tools > Print Label and the new case screens, to the label printer), EvidenceLabel (Evidences >
+-- CaseLabel (the new case screens with the option to print a case label, to the label printer), EvidenceLabel (Evidences >
 -- Print Label; an empty Printer shows it on screen) and CaseDocketBarcode (a docket's label, from a docket added
 -- under a code that prints its label and from the scan batch), shown on screen.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Case Label', 'CaseLabel', 'Report', '', 'Label', 1,
