@@ -641,6 +641,7 @@ Public Class LabelReportsSession16Tests
         Dim lCode As String = "L" & Now.Ticks Mod 100000000
         Exec("INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, DocketCodeGroup, CourtTypeID, AutoPrintDocketLabel) VALUES (@p0, @p0, 'LABELLED FILING', 1, '', 1, 1)", lCode)
         CourtGlobal.Globals.ReloadGlobals("tblDocketCode")
+        CourtGlobal.Globals.ReloadGlobals("tblCourtType")
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
         lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
