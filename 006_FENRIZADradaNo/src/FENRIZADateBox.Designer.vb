@@ -49,6 +49,7 @@ Partial MustInherit Class FENRIZADateBox
         Me.txtDate.Location = New System.Drawing.Point(0, 0)
         Me.txtDate.Mask = "##S##S####"
         Me.txtDate.Multiline = True
+        Me.txtDate.WordWrap = False
         Me.txtDate.Name = "txtDate"
         Me.txtDate.SelTxtOnEnter = FENRIZA.DradaNo.FENRIZATextBox.SelectTxt.Always
         Me.txtDate.SetFormatString = "MM/dd/yyyy"

@@ -209,3 +209,36 @@ Public Class MainMenuSession15Tests
     End Sub
 
 End Class
+
+' A case's Dockets tab tried as a user in session 17: the new docket's date cell.
+<Collection("Court")>
+Public Class DocketDateSession17Tests
+
+    <Fact>
+    Public Sub LettersTypedAmongADatesDigitsInTheNewDocketsDateCellAreLeftOut()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.Activate()
+        lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+        Application.DoEvents()
+        Dim lAll As New List(Of Control) From {lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage}
+        For i As Integer = 0 To Integer.MaxValue
+            If i >= lAll.Count Then Exit For
+            lAll.AddRange(lAll(i).Controls.Cast(Of Control))
+        Next
+        Dim lGrid As ucCaseDocketGrid2 = lAll.OfType(Of ucCaseDocketGrid2).First
+        lGrid.fgNewDocket.Select(1, 4)
+        Assert.True(lGrid.fgNewDocket.StartEditing(1, 4))
+        ' The date box opens on the row's date, all of it selected; each key goes to its text box.
+        Dim lBox As TextBox = CType(lGrid.fgNewDocket.Editor, FENRIZA.DradaNo.FENRIZADateBox).TextBox
+        Dim lPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Assert.Empty(CourtFixture.MessagesOf(Sub()
+                                                 For Each lKey As Char In "01ab02x2020"
+                                                     lPress.Invoke(lBox, {New KeyPressEventArgs(lKey)})
+                                                 Next
+                                                 Assert.Equal("01/02/2020", lBox.Text)
+                                                 lGrid.fgNewDocket.FinishEditing()
+                                             End Sub))
+        Assert.Equal(New Date(2020, 1, 2), CDate(lGrid.fgNewDocket(1, 4)))
+    End Sub
+
+End Class
