@@ -231,3 +231,79 @@ Public Class InCourtTests
     End Sub
 
 End Class
+
+' Session 16 (incourt): the Details tabs worked on a hearing's case as frmMain opens them.
+Public Class InCourtDetailsTests
+    Implements IClassFixture(Of InCourtFixture)
+
+    Private ReadOnly _F As InCourtFixture
+
+    Public Sub New(ByVal pFixture As InCourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+        Return CType(pParent.Controls.Find(pName, True).First, T)
+    End Function
+
+    ''' <summary>The window on a new hearing's case with one charge (and an assessed fee), its Details tab picked.</summary>
+    Private Function OpenOnNewCase(ByRef pCase As cCase, Optional ByVal pFee As Decimal = 0D) As frmMain
+        pCase = _F.NewCase(1)
+        If pFee > 0D Then
+            Dim lFee As cCaseFee = pCase.CaseFees.CreateNew()
+            lFee.FeeID = 1
+            lFee.TotalFee = pFee
+            lFee.Assessed = True
+            lFee.Recalculate()
+        End If
+        Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddHours(9), .EventTypeDescription = "ARRAIGNMENT"}
+        lHearing.Save()
+        pCase.ScheduleCaseEvent(lHearing)
+        pCase.Save()
+        Dim lDocket As New cCourtDocketManager
+        lDocket.LoadEvents({lHearing})
+        lDocket.AddCase(pCase)
+        Dim lMain As New frmMain(lDocket)
+        lMain.Show()
+        Application.DoEvents()
+        Dim lCases As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgCaseInfo")
+        Dim lNumber As String = pCase.CaseNumber
+        Dim lRow As Integer = Enumerable.Range(lCases.Rows.Fixed, lCases.Rows.Count - lCases.Rows.Fixed).Single(Function(r) CStr(lCases(r, "CaseNumber")) = lNumber)
+        lCases.Rows(lRow).Selected = True
+        lCases.Row = lRow
+        Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(lMain, "utcMain")
+        lTabs.SelectedTab = lTabs.Tabs("Details")
+        Return lMain
+    End Function
+
+    <Fact>
+    Public Sub SentencingTermIsKeyedInYearsMonthsAndDays()
+        Dim lCase As cCase = Nothing
+        Using lMain As frmMain = OpenOnNewCase(lCase)
+            Find(Of Button)(lMain, "SentencingButton").PerformClick()
+            Dim lSentencing As Infragistics.Win.UltraWinTabControl.UltraTabControl = Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(lMain, "utcSentencing")
+            lSentencing.SelectedTab = lSentencing.Tabs("Community Control")
+            Application.DoEvents()
+            Dim lPanel As Control = Find(Of Control)(lMain, "CommunityControl")
+            Find(Of Button)(lPanel, "btn_5").PerformClick()
+            Find(Of Button)(lPanel, "btn_Months").PerformClick()
+        End Using
+        Assert.Equal(5, _F.Reloaded(lCase.CaseCharges.Items(0)).CommunityControlMonths)
+    End Sub
+
+    <Fact>
+    Public Sub FeesWaivedPaidAndOutstandingStandUnderTheAssessedBox()
+        Dim lCase As cCase = Nothing
+        Using lMain As frmMain = OpenOnNewCase(lCase, 80D)
+            Find(Of Button)(lMain, "FeesButton").PerformClick()
+            Application.DoEvents()
+            Dim lAssessed As Control = Find(Of Control)(lMain, "btnAssessed")
+            For Each lName As String In {"btnWaived", "btnPaid", "btnOutstanding"}
+                Dim lButton As Control = Find(Of Control)(lMain, lName)
+                Assert.Equal(lAssessed.Left, lButton.Left)
+                Assert.Equal(lAssessed.Width, lButton.Width)
+            Next
+        End Using
+    End Sub
+
+End Class

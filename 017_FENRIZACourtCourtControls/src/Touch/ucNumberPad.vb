@@ -7,14 +7,14 @@ Public Class ucNumberPad
         CommunityService
         CourtCosts
         Numbers
-        ' The in-court screens' names: days and term dialogs enter a term, hours and fees community
-        ' service, money costs and fines, the rest a plain number.
+        ' The in-court screens' names: days, dates (a sentence's length) and term dialogs enter a
+        ' term, hours and fees community service, money costs and fines, the rest a plain number.
         Days = TermLength
         TermDialog = TermLength
         HoursOnly = CommunityService
         FeesAndHours = CommunityService
         Money = CourtCosts
-        [Date] = Numbers
+        [Date] = TermLength
         All = Numbers
         WithNegativeMinus = Numbers
     End Enum
