@@ -101,6 +101,12 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>Stores the current statute's description with the charge (CurrentPhaseStatuteDescription), which screens and queries read.</summary>
+        Public Overrides Sub Save()
+            If CurrentPhaseStatute IsNot Nothing AndAlso CurrentPhaseStatuteDescription <> SummaryDescription Then CurrentPhaseStatuteDescription = SummaryDescription
+            MyBase.Save()
+        End Sub
+
         ''' <summary>Links the charge to its citation.</summary>
         Public Sub SetCitation(ByVal pCitation As cCitation)
             CitationID = If(pCitation Is Nothing, 0, pCitation.CitationID)

@@ -256,6 +256,11 @@ Public Class InCourtDetailsTests
             lFee.Assessed = True
             lFee.Recalculate()
         End If
+        Return OpenOnCase(pCase)
+    End Function
+
+    ''' <summary>The window on a hearing of the given case, its Details tab picked.</summary>
+    Private Function OpenOnCase(ByVal pCase As cCase) As frmMain
         Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddHours(9), .EventTypeDescription = "ARRAIGNMENT"}
         lHearing.Save()
         pCase.ScheduleCaseEvent(lHearing)
@@ -303,6 +308,27 @@ Public Class InCourtDetailsTests
                 Assert.Equal(lAssessed.Left, lButton.Left)
                 Assert.Equal(lAssessed.Width, lButton.Width)
             Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ComplianceNamesItsChargeByTheChargesStatute()
+        Dim lCase As cCase = _F.NewCase(1)
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.Items(0)
+        lCharge.ChargePhase = "P"
+        lCharge.ProsecutorStatuteID = 1
+        lCharge.Save()
+        Dim lCompliance As cCaseCompliance = lCase.CaseCompliances.CreateNew()
+        lCompliance.ComplianceType = "CS"
+        lCompliance.CaseChargeID = lCharge.CaseChargeID
+        lCase.Save()
+        Using lMain As frmMain = OpenOnCase(lCase)
+            Find(Of Button)(lMain, "CompliancesButton").PerformClick()
+            Application.DoEvents()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgCompliance")
+            Dim lTexts As List(Of String) = (From r In Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed)
+                                             From c In Enumerable.Range(0, lGrid.Cols.Count) Select CStr(lGrid(r, c))).ToList
+            Assert.Contains("1. " & lCharge.ProsecutorStatute.StatuteDescription, lTexts)
         End Using
     End Sub
 
