@@ -3,6 +3,9 @@
 ' its own case and works the window's screens as the program joins them.
 Imports System.Reflection
 
+' The test classes share the window's static globals (CourtGlobals.Globals), so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class InCourtFixture
     Implements IDisposable
 
