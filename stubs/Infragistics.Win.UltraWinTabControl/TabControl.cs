@@ -228,6 +228,14 @@ namespace Infragistics.Win.UltraWinTabControl
                 foreach (var c in SharedControls.Concat(_shared).Distinct().ToList()) { if (c.Parent != page) { page.Controls.Add(c); } c.BringToFront(); }
                 page.Visible = true;
                 page.BringToFront();
+                // Mono does not bring up a page shown while its MDI child is behind another: it is shown again once that child is activated
+                if (FindForm() is Form f && f.IsMdiChild && f.MdiParent.ActiveMdiChild != f)
+                {
+                    var mdi = f.MdiParent;
+                    EventHandler h = null;
+                    h = (s, e) => { if (mdi.ActiveMdiChild != f && !f.IsDisposed) return; mdi.MdiChildActivate -= h; if (!f.IsDisposed && _selected?.TabPage == page) { var a = f.ActiveControl; page.Visible = false; page.Visible = true; if (a != null && page.Contains(a)) f.ActiveControl = a; } };
+                    mdi.MdiChildActivate += h;
+                }
             }
             ResumeLayout(true);
             UpdateHeader();

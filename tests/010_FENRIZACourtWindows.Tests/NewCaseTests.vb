@@ -317,3 +317,53 @@ Public Class NewCaseSession16Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class NewCaseFinishAddTests
+
+    ''' <summary>
+    ''' Finish/Add with "Open in tabs" on a later page opens the case in its tab over the new case screen,
+    ''' which starts the next case on its Case Information page: that page is drawn once the New Case
+    ''' tab is brought back.
+    ''' </summary>
+    <Fact>
+    Public Sub TheNextCasesInformationPageIsDrawnWhenItsTabIsBroughtBack()
+        Dim lMain As frmMain = CaseSearchTests.MainForm()
+        lMain.AddNewCase()
+        Application.DoEvents()
+        Dim lForm As frmNewCase = lMain.MdiChildren.OfType(Of frmNewCase).Last
+        Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = lForm.Controls.Find("utcNewCase", True).Cast(Of Infragistics.Win.UltraWinTabControl.UltraTabControl).First
+        Dim lCases As Form() = lMain.MdiChildren.OfType(Of frmCaseInformation).ToArray
+        Try
+            lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lTabs.Tabs("events").Selected = True))
+            Application.DoEvents()
+            Assert.True(lForm.chkOpenInTabs.Checked)
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnFinishAdd.PerformClick))
+            Application.DoEvents()
+            Assert.IsType(Of frmCaseInformation)(lMain.ActiveMdiChild)
+
+            ' What the screen shows of the court type group: its caption and labels are drawn in dark text.
+            lMain.Activate()
+            lForm.Activate()
+            Dim lUntil As Date = Date.Now.AddSeconds(2)
+            Do Until Date.Now > lUntil
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Equal("caseinfo", lTabs.SelectedTab.Key)
+            Dim lStep As Control = lForm.Controls.Find("ugbStep1", True).First
+            Using lShot As New Drawing.Bitmap(lStep.Width, lStep.Height)
+                Using lGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(lShot)
+                    lGraphics.CopyFromScreen(lStep.PointToScreen(Drawing.Point.Empty), Drawing.Point.Empty, lStep.Size)
+                End Using
+                Assert.True(Enumerable.Range(0, lShot.Width * lShot.Height).Any(Function(i) lShot.GetPixel(i Mod lShot.Width, i \ lShot.Width).GetBrightness < 0.3), "The Case Information page is blank.")
+            End Using
+        Finally
+            For Each lOpened As Form In lMain.MdiChildren.Where(Function(f) f Is lForm OrElse (TypeOf f Is frmCaseInformation AndAlso Not lCases.Contains(f))).ToList
+                CourtFixture.MessagesOf(AddressOf lOpened.Close)
+            Next
+        End Try
+    End Sub
+
+End Class
