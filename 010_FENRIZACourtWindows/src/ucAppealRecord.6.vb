@@ -253,6 +253,15 @@ Partial Public Class ucAppealRecord
             fgEntry.ResumeLayout()
         End Try
     End Sub
+    ''' <summary>An entry taken out of the record takes its grid row with it; the rows after it are numbered again.</summary>
+    Private Sub HandleEntryRemoved(ByVal pEntry As cIndexEntry) Handles _TheRecord.EntryRemoved
+        If fgEntry.IsDisposed OrElse fgEntry.Disposing Then Return
+        Dim lrow As C1.Win.C1FlexGrid.Row = fgEntry.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().FirstOrDefault(Function(r) r.UserData Is pEntry)
+        If lrow Is Nothing Then Return
+        Dim lIndex As Integer = lrow.Index
+        fgEntry.Rows.Remove(lrow)
+        refreshGridIndex(lIndex)
+    End Sub
     Private Function GetVolNumberForRowBlockSelection(ByVal rowSelection As List(Of Row)) As Integer
         Dim lvolNumber As Integer = 0
         If rowSelection IsNot Nothing AndAlso rowSelection.Count > 0 Then

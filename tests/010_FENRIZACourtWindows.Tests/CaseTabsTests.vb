@@ -877,3 +877,37 @@ Public Class CaseTabsSession16Tests
     End Sub
 
 End Class
+
+''' <summary>Session 17: the Appeal tab's record tried again as a user.</summary>
+<Collection("Court")>
+Public Class AppealRecordSession17Tests
+
+    ''' <summary>Of two entries inserted into the record, the one deleted with Delete Entry leaves the grid with its row, and its stored entry goes.</summary>
+    <Fact>
+    Public Sub AnInsertedEntryDeletedLeavesTheGridAndTheDatabase()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = New Date(2026, 3, 4), .DocketText = "MOTION FILED"}
+        lDocket.Save()
+        ExportsTests.Scalar("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())", "@ID", lDocket.CaseDocketID)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = CaseTabsTests.Tab(Of ucAppeal)(lCase, "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.utmAppeal.Tools("Record").PerformClick()
+            Dim lRecord As ucAppealRecord = lTab.Controls.Find("ucAppealRecord", True).OfType(Of ucAppealRecord).Single
+            Dim lStored = Function() CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblAppealRecordEntry WHERE AppealID = @ID", "@ID", lRecord.Appeal.AppealID))
+            ' Choosing an entry shows its page; the docket's page has no image here, which is said and answered.
+            Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub()
+                                                                        lRecord.fgEntry.Select(1, 5)
+                                                                        lRecord.utmRecord.Tools("InsertNormal").PerformClick()
+                                                                        lRecord.utmRecord.Tools("InsertNormal").PerformClick()
+                                                                        Assert.Equal({4, 2}, {lRecord.fgEntry.Rows.Count, lStored()})
+                                                                        lRecord.fgEntry.Row = 2
+                                                                        lRecord.utmRecord.Tools("DeleteEntry").PerformClick()
+                                                                    End Sub, DialogResult.Yes)
+            Assert.Contains("Confirm delete: Are you sure you want to delete this entry?", lShown)
+            ' The entry after it moves up and is numbered by its new row.
+            Assert.Equal({3, 2, 1, 2}, {lRecord.fgEntry.Rows.Count, lRecord.TheRecord.IndexEntries.Count, lStored(), CInt(lRecord.fgEntry(2, 0))})
+        End Using
+    End Sub
+
+End Class

@@ -38,6 +38,7 @@ Namespace FENRIZA.Court.Business
         Public Event DeleteAppealRecordEntry(ByVal pAppealRecordEntryID As Integer)
         Public Event StartEndPageChanged(ByVal pIndex As Integer)
         Public Event EntryAdded(ByVal pEntry As cIndexEntry, ByVal pIndex As Integer)
+        Public Event EntryRemoved(ByVal pEntry As cIndexEntry)
 
 #Region "Settings and title page"
         Public Property UseArabicNumbersForVolumes As Boolean
@@ -140,12 +141,13 @@ Namespace FENRIZA.Court.Business
             RaiseEvent EntryAdded(pEntry, pEntry.Index)
         End Sub
 
-        ''' <summary>Takes the entry out of the index; with pDelete its own scanned pages' row is deleted too (DeleteAppealRecordEntry).</summary>
+        ''' <summary>Takes the entry out of the index (EntryRemoved); with pDelete its own scanned pages' row is deleted too (DeleteAppealRecordEntry).</summary>
         Public Sub RemoveEntry(ByVal pIndex As Integer, ByVal pDelete As Boolean)
             If pIndex < 0 OrElse pIndex >= IndexEntries.Count Then Exit Sub
             Dim lEntry As cIndexEntry = IndexEntries(pIndex)
             IndexEntries.RemoveAt(pIndex)
             Reindex()
+            RaiseEvent EntryRemoved(lEntry)
             For Each lDocument As cRecordDocument In lEntry.Documents
                 lDocument.Used = False
             Next
