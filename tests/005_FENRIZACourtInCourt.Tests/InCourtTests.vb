@@ -44,6 +44,28 @@ Public Class InCourtFixture
         Return lCharge
     End Function
 
+    ''' <summary>The window on a new hearing of the given case, the user having picked the case and its Details tab.</summary>
+    Public Function OpenOnCase(ByVal pCase As cCase) As frmMain
+        Dim lHearing As New cEvent(G.Database, G) With {.StartDateTime = Date.Today.AddHours(9), .EventTypeDescription = "ARRAIGNMENT"}
+        lHearing.Save()
+        pCase.ScheduleCaseEvent(lHearing)
+        pCase.Save()
+        Dim lDocket As New cCourtDocketManager
+        lDocket.LoadEvents({lHearing})
+        lDocket.AddCase(pCase)
+        Dim lMain As New frmMain(lDocket)
+        lMain.Show()
+        Application.DoEvents()
+        Dim lCases As C1.Win.C1FlexGrid.C1FlexGrid = CType(lMain.Controls.Find("fgCaseInfo", True).Single, C1.Win.C1FlexGrid.C1FlexGrid)
+        Dim lNumber As String = pCase.CaseNumber
+        Dim lRow As Integer = Enumerable.Range(lCases.Rows.Fixed, lCases.Rows.Count - lCases.Rows.Fixed).Single(Function(r) CStr(lCases(r, "CaseNumber")) = lNumber)
+        lCases.Rows(lRow).Selected = True
+        lCases.Row = lRow
+        Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = CType(lMain.Controls.Find("utcMain", True).Single, Infragistics.Win.UltraWinTabControl.UltraTabControl)
+        lTabs.SelectedTab = lTabs.Tabs("Details")
+        Return lMain
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         DataLayer.Dispose()
     End Sub
@@ -128,29 +150,13 @@ Public Class InCourtTests
     <Fact>
     Public Sub WindowOpensOnTheHearingsCaseAndAddsAnEventForIt()
         Dim lCase As cCase = _F.NewCase(1)
-        Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddHours(9), .EventTypeDescription = "ARRAIGNMENT"}
-        lHearing.Save()
-        lCase.ScheduleCaseEvent(lHearing)
-        lCase.Save()
         Dim lNext As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddDays(14).AddHours(9), .EventTypeDescription = "TRIAL"}
         lNext.Save()
-        Dim lDocket As New cCourtDocketManager
-        lDocket.LoadEvents({lHearing})
-        lDocket.AddCase(lCase)
 
-        Using lMain As New frmMain(lDocket)
+        ' The hearing's case is listed, and the user picks it.
+        Using lMain As frmMain = _F.OpenOnCase(lCase)
             ' The program's handler asks for the hearing and puts the case on it.
             AddHandler lMain.ShowAddCaseEvent, Sub(c) c.ScheduleCaseEvent(lNext).Save()
-            lMain.Show()
-            Application.DoEvents()
-            Dim lCases As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgCaseInfo")
-            ' The hearing's case is listed; the user picks it.
-            Dim lRow As Integer = Enumerable.Range(lCases.Rows.Fixed, lCases.Rows.Count - lCases.Rows.Fixed).Single(Function(r) CStr(lCases(r, "CaseNumber")) = lCase.CaseNumber)
-            lCases.Rows(lRow).Selected = True
-            lCases.Row = lRow
-            Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(lMain, "utcMain")
-            lTabs.SelectedTab = lTabs.Tabs("Details")
-
             Find(Of Button)(lMain, "EventsButton").PerformClick()
             Dim lEvents As ucEvents = FindOfType(Of ucEvents)(lMain)
             Find(Of Button)(lEvents, "btnAddEvent").PerformClick()
@@ -259,29 +265,7 @@ Public Class InCourtDetailsTests
             lFee.Assessed = True
             lFee.Recalculate()
         End If
-        Return OpenOnCase(pCase)
-    End Function
-
-    ''' <summary>The window on a hearing of the given case, its Details tab picked.</summary>
-    Private Function OpenOnCase(ByVal pCase As cCase) As frmMain
-        Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddHours(9), .EventTypeDescription = "ARRAIGNMENT"}
-        lHearing.Save()
-        pCase.ScheduleCaseEvent(lHearing)
-        pCase.Save()
-        Dim lDocket As New cCourtDocketManager
-        lDocket.LoadEvents({lHearing})
-        lDocket.AddCase(pCase)
-        Dim lMain As New frmMain(lDocket)
-        lMain.Show()
-        Application.DoEvents()
-        Dim lCases As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgCaseInfo")
-        Dim lNumber As String = pCase.CaseNumber
-        Dim lRow As Integer = Enumerable.Range(lCases.Rows.Fixed, lCases.Rows.Count - lCases.Rows.Fixed).Single(Function(r) CStr(lCases(r, "CaseNumber")) = lNumber)
-        lCases.Rows(lRow).Selected = True
-        lCases.Row = lRow
-        Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(lMain, "utcMain")
-        lTabs.SelectedTab = lTabs.Tabs("Details")
-        Return lMain
+        Return _F.OpenOnCase(pCase)
     End Function
 
     <Fact>
@@ -325,7 +309,7 @@ Public Class InCourtDetailsTests
         lCompliance.ComplianceType = "CS"
         lCompliance.CaseChargeID = lCharge.CaseChargeID
         lCase.Save()
-        Using lMain As frmMain = OpenOnCase(lCase)
+        Using lMain As frmMain = _F.OpenOnCase(lCase)
             Find(Of Button)(lMain, "CompliancesButton").PerformClick()
             Application.DoEvents()
             Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgCompliance")
