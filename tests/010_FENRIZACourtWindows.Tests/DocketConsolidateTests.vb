@@ -220,12 +220,7 @@ Public Class DocketDateSession17Tests
         lForm.Activate()
         lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
         Application.DoEvents()
-        Dim lAll As New List(Of Control) From {lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage}
-        For i As Integer = 0 To Integer.MaxValue
-            If i >= lAll.Count Then Exit For
-            lAll.AddRange(lAll(i).Controls.Cast(Of Control))
-        Next
-        Dim lGrid As ucCaseDocketGrid2 = lAll.OfType(Of ucCaseDocketGrid2).First
+        Dim lGrid As ucCaseDocketGrid2 = CaseDocumentsTests.Every(lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage).OfType(Of ucCaseDocketGrid2).First
         lGrid.fgNewDocket.Select(1, 4)
         Assert.True(lGrid.fgNewDocket.StartEditing(1, 4))
         ' The date box opens on the row's date, all of it selected; each key goes to its text box.
