@@ -1,6 +1,7 @@
 ' A cashier's transaction (receipt): the payments taken (tblTransactionPayment) and the amounts
 ' they apply to fees and case fees (tblTransactionDetail). Saving a completed transaction
-' applies its details to the case fees: a Normal entry pays, a Reverse entry takes back.
+' applies its details to the case fees: a Normal entry pays, a Reverse entry takes back; each
+' entry's GL details (tblGLDetail) record what it gave each of the fee's disbursements.
 Namespace FENRIZA.Court.Business
 
     Public Enum eEntryType
@@ -135,7 +136,10 @@ Namespace FENRIZA.Court.Business
             For Each lGroup In TransactionDetails.Where(Function(d) d.CaseFeeID > 0 AndAlso d.VoidDate = Date.MinValue).GroupBy(Function(d) d.CaseFeeID)
                 Dim lCaseFee As New cCaseFee(_DB)
                 If lCaseFee.Load(lGroup.Key) = 0 Then Continue For
-                lCaseFee.ApplyPayment(lGroup.Sum(Function(d) d.SignedAmount))
+                For Each lDetail As cTransactionDetail In lGroup
+                    lDetail.ApplyToCaseFee(lCaseFee, lDetail.SignedAmount, CashierDate)
+                    lDetail.GLDetails.Save()
+                Next
                 lCaseFee.Save()
             Next
         End Sub

@@ -49,7 +49,8 @@ Public Class ChecksPlansTests
             Assert.Equal({"Confirm Create Checks: Create checks for all selected parties?", ": Checks are created!"}, CourtFixture.MessagesOf(Sub() lUc.CreateChecks(), DialogResult.Yes))
         End Using
         Assert.Equal(150D, CDec(Scalar("SELECT SUM(CheckAmount) FROM tblCheck WHERE CheckName IN ('County Sheriff', 'City Police') AND CheckNumber = '0'")))
-        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM tblGLDetail WHERE CheckDetailID IS NULL")))
+        ' Last month's GL details are paid (receipts posted today by other tests are this month's).
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM tblGLDetail WHERE CheckDetailID IS NULL AND CreateDate < '" & Date.Today.AddDays(1 - Date.Today.Day).ToString("yyyy-MM-dd") & "'")))
 
         Using lChecks As New frmChecks
             lChecks.Show()
@@ -419,6 +420,58 @@ Public Class AccountingSession16Tests
         Assert.Equal(150D, CDec(CaseActionsTests.Scalar(lSql, lCase.CaseID)))
         lCashier.CurrentTransaction.TransactionPayments.Single.VoidPayment(Date.MinValue, 1, False)
         Assert.Equal(0D, CDec(CaseActionsTests.Scalar(lSql, lCase.CaseID)))
+    End Sub
+
+End Class
+
+''' <summary>Session 18's tries of Create Agency Checks: what the cashier's receipts owe the agencies of their fees' GL accounts.</summary>
+<Collection("Court")>
+Public Class AgencyChecksSession18Tests
+
+    ''' <summary>The GL details of a receipt's entries: what each disbursement took and the check detail that paid it.</summary>
+    Private Shared Function GLOf(ByVal pTransactionID As Integer) As DataRow()
+        Return CourtGlobal.Database.GetDataSet("SELECT g.DisburseAmount, g.CheckDetailID, g.CaseFeeDisbursementID FROM tblGLDetail g JOIN tblTransactionDetail d ON d.TransactionDetailID = g.TransactionDetailID WHERE d.TransactionID = " & pTransactionID, False).Tables(0).Rows.Cast(Of DataRow).ToArray
+    End Function
+
+    ''' <summary>A receipt posted at the cashier on a case owing 150.</summary>
+    Private Shared Function Posted() As cTransaction
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(CashierTests.CaseOwing().CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        Return lCashier.CurrentTransaction
+    End Function
+
+    ''' <summary>A posted receipt's GL details hold what its fine and cost disbursements took; Create Agency Checks for this month, the County Sheriff (the agency of their GL account) ticked, pays them by its check.</summary>
+    <Fact>
+    Public Sub AReceiptPostedIsPaidToTheAgencyOfItsGLAccount()
+        Dim lID As Integer = Posted().TransactionID
+        Assert.Equal({50D, 100D}, GLOf(lID).Select(Function(r) CDec(r(0))).OrderBy(Function(a) a))
+        Using lCreate As New frmCreateChecks
+            lCreate.Show()
+            Dim lUc As ucCreateChecks = CType(lCreate.pnlBase.Controls("ucCreateChecks"), ucCreateChecks)
+            lUc.cdbEndDate.Value = Date.Today.AddDays(1)
+            lUc.cdbStartDate.Value = Date.Today.AddDays(1 - Date.Today.Day)
+            lUc.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) r.Index >= lUc.fg.Rows.Fixed AndAlso CStr(r(2)) = "County Sheriff")(1) = True
+            CourtFixture.MessagesOf(Sub() lUc.CreateChecks(), DialogResult.Yes)
+        End Using
+        Dim lCheckDetailID As Integer = CInt(GLOf(lID)(0)(1))
+        Assert.All(GLOf(lID), Sub(r) Assert.Equal(lCheckDetailID, CInt(r(1))))
+        Dim lCheckID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT CheckID FROM tblCheckDetail WHERE CheckDetailID = " & lCheckDetailID))
+        Assert.Equal("County Sheriff", CourtGlobal.Database.ExecuteScalar("SELECT CheckName FROM tblCheck WHERE CheckID = " & lCheckID))
+        Assert.Equal(CDec(CourtGlobal.Database.ExecuteScalar("SELECT SUM(DisburseAmount) FROM tblGLDetail WHERE CheckDetailID = " & lCheckDetailID)), CDec(CourtGlobal.Database.ExecuteScalar("SELECT CheckAmount FROM tblCheck WHERE CheckID = " & lCheckID)))
+        ' The seeded agency checks' test counts the sheriff's pending checks: this one goes.
+        CourtGlobal.Database.ExecuteNonQuery("DELETE FROM tblCheck WHERE CheckID = " & lCheckID)
+    End Sub
+
+    ''' <summary>A receipt reversed (voided by Edit) takes back what each disbursement took: its GL details net to nothing, so no agency is paid for it.</summary>
+    <Fact>
+    Public Sub AReversedReceiptsGLDetailsNetToNothing()
+        Dim lTransaction As cTransaction = Posted()
+        Assert.Equal("", lTransaction.ReverseTransaction(Date.MinValue, 1, True).ToString)
+        Dim lRows As DataRow() = GLOf(lTransaction.TransactionID)
+        Assert.Equal(4, lRows.Length)
+        Assert.All(lRows.GroupBy(Function(r) CInt(r(2))), Sub(g) Assert.Equal(0D, g.Sum(Function(r) CDec(r(0)))))
     End Sub
 
 End Class

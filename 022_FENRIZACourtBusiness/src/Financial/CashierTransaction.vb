@@ -242,7 +242,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' Voids the entry on pDate by the user and takes what it applied back from its case fee
-        ''' (stored at once); a voided entry is left as it is.
+        ''' (stored at once), with GL details dated pGLDate; a voided entry is left as it is.
         ''' </summary>
         Public Sub ReverseEntries(ByVal pDate As Date, ByVal pUserID As Integer, ByVal pGLDate As Date, ByVal pTag As Object)
             If VoidDate <> Date.MinValue Then Exit Sub
@@ -251,10 +251,26 @@ Namespace FENRIZA.Court.Business
             If CaseFeeID > 0 AndAlso Not IsNew Then
                 Dim lCaseFee As New cCaseFee(_DB)
                 If lCaseFee.Load(CaseFeeID) Then
-                    lCaseFee.ApplyPayment(-SignedAmount)
+                    ApplyToCaseFee(lCaseFee, -SignedAmount, pGLDate)
                     lCaseFee.Save()
                 End If
             End If
+        End Sub
+
+        ''' <summary>
+        ''' Applies pAmount (negative takes back) to the case fee, and adds to the entry a GL detail
+        ''' for each of the fee's disbursements that it changes, with what that disbursement took;
+        ''' they are stored with the entry.
+        ''' </summary>
+        Friend Sub ApplyToCaseFee(ByVal pCaseFee As cCaseFee, ByVal pAmount As Decimal, ByVal pCashierDate As Date)
+            Dim lBefore As List(Of Decimal) = pCaseFee.CaseFeeDisbursements.Select(Function(d) d.AmountPaid).ToList
+            pCaseFee.ApplyPayment(pAmount)
+            For i As Integer = 0 To lBefore.Count - 1
+                Dim lDisbursement As cCaseFeeDisbursement = pCaseFee.CaseFeeDisbursements.Items(i)
+                If lDisbursement.AmountPaid = lBefore(i) Then Continue For
+                GLDetails.Add(New cGLDetail(_DB) With {.DisburseAmount = lDisbursement.AmountPaid - lBefore(i), .CaseFeeDisbursementID = lDisbursement.CaseFeeDisbursementID,
+                    .FeeDisbursementID = lDisbursement.FeeDisbursementID, .TransactionPaymentID = TransactionPaymentID, .CashierDate = pCashierDate})
+            Next
         End Sub
 
     End Class
@@ -279,8 +295,10 @@ Namespace FENRIZA.Court.Business
                 If lCaseFee.Load(lDetail.CaseFeeID) = 0 Then Continue For
                 Dim lPart As Decimal = Math.Min(lLeft, lDetail.AmountPaid - lTransaction.TransactionDetails.Where(Function(d) d.CaseFeeID = lDetail.CaseFeeID AndAlso d.eEntryType = eEntryType.Reverse AndAlso d.VoidDate = Date.MinValue).Sum(Function(d) d.AmountPaid))
                 If lPart <= 0D Then Continue For
-                lTransaction.AddCaseFeeDetail(lPart, lCaseFee, eEntryType.Reverse, Nothing, 0, "Payment voided").TransactionPaymentID = TransactionPaymentID
-                lCaseFee.ApplyPayment(-lPart)
+                With lTransaction.AddCaseFeeDetail(lPart, lCaseFee, eEntryType.Reverse, Nothing, 0, "Payment voided")
+                    .TransactionPaymentID = TransactionPaymentID
+                    .ApplyToCaseFee(lCaseFee, -lPart, lTransaction.CashierDate)
+                End With
                 lCaseFee.Save()
                 lLeft -= lPart
             Next

@@ -4843,12 +4843,12 @@ INSERT INTO tblTransactionDetail (TransactionID, CaseID, FeeID, AmountPaid, Entr
     SELECT (SELECT MAX(TransactionID) FROM tblTransaction), c.CaseID, f.FeeID, CASE c.CaseNumber WHEN '2026-CT-900001' THEN 100 ELSE 50 END, 0, 1, g.MasterGLID
     FROM tblCase c, tblFee f, tblMasterGL g WHERE f.FeeCode = 'FINE' AND ((c.CaseNumber = '2026-CT-900001' AND g.GLCode = '001-3510') OR (c.CaseNumber = '2026-CT-900002' AND g.GLCode = '001-3520'))
 GO
-INSERT INTO tblGLDetail (TransactionDetailID, CreateDate, CreateByUserID)
-    SELECT d.TransactionDetailID, t.CreateDate, 1 FROM tblTransactionDetail d JOIN tblTransaction t ON t.TransactionID = d.TransactionID WHERE d.MasterGLID IS NOT NULL
+INSERT INTO tblGLDetail (TransactionDetailID, DisburseAmount, CreateDate, CreateByUserID)
+    SELECT d.TransactionDetailID, d.AmountPaid, t.CreateDate, 1 FROM tblTransactionDetail d JOIN tblTransaction t ON t.TransactionID = d.TransactionID WHERE d.MasterGLID IS NOT NULL
 GO
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES
     (1, 'Agency checks: amounts owed to agencies', 'AgencyChecks_BMClient', 'System',
-     'SELECT g.AgencyID, g.CheckAccountID, d.GLDetailID, g.GLCode, '''' AS FundNumber, '''' AS AccountNumber, g.MasterGLDescription AS AccountDescription, td.AmountPaid AS Amount, 0 AS AgencyYearlyPayAmount, 0 AS PayAmountExceededAgencyID, 0 AS AmountPaidToAgencyThisYear, g.MasterGLID, a.AccountName FROM tblGLDetail d JOIN tblTransactionDetail td ON td.TransactionDetailID = d.TransactionDetailID JOIN tblMasterGL g ON g.MasterGLID = td.MasterGLID JOIN tblCheckAccount a ON a.CheckAccountID = g.CheckAccountID WHERE d.CheckDetailID IS NULL AND d.CreateDate >= @StartDate AND d.CreateDate < @EndDate ORDER BY g.AgencyID, d.GLDetailID'),
+     'SELECT g.AgencyID, g.CheckAccountID, d.GLDetailID, g.GLCode, '''' AS FundNumber, '''' AS AccountNumber, g.MasterGLDescription AS AccountDescription, d.DisburseAmount AS Amount, 0 AS AgencyYearlyPayAmount, 0 AS PayAmountExceededAgencyID, 0 AS AmountPaidToAgencyThisYear, g.MasterGLID, a.AccountName FROM tblGLDetail d JOIN tblTransactionDetail td ON td.TransactionDetailID = d.TransactionDetailID LEFT JOIN tblCaseFeeDisbursement cfd ON cfd.CaseFeeDisbursementID = d.CaseFeeDisbursementID JOIN tblMasterGL g ON g.MasterGLID = COALESCE(cfd.MasterGLID, td.MasterGLID) JOIN tblCheckAccount a ON a.CheckAccountID = g.CheckAccountID WHERE d.CheckDetailID IS NULL AND d.CreateDate >= @StartDate AND d.CreateDate < @EndDate ORDER BY g.AgencyID, d.GLDetailID'),
     (1, 'Agency checks: GL details paid by a check', 'AgencyChecks_Update', 'System', 'UPDATE tblGLDetail SET CheckDetailID = @CheckDetailID WHERE GLDetailID IN (@GLDetailIDs)'),
     (1, 'Check search', 'CheckSearch', 'Checks', 'SELECT DISTINCT chk.* FROM tblCheck chk LEFT JOIN tblCheckDetail cd ON cd.CheckID = chk.CheckID @Predicate'),
     (1, 'Receipts of issued bonds', 'ReceiptNumberForBondsISSUED', 'System',
@@ -5927,4 +5927,9 @@ GO
 -- session 16 (newcase): the party editor's Party Relationship tab lists its relationship types (lookup group RelationshipType).
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('RelationshipType', 'PARENT', 'Parent', 1, 1), ('RelationshipType', 'SPOUSE', 'Spouse', 1, 2)
+GO
+-- session 18 (gl): the court's fines and costs GL is paid to the County Sheriff by agency check,
+-- so Create Agency Checks pays what the cashier posts on the seeded fines.
+UPDATE tblMasterGL SET AgencyID = (SELECT PartyID FROM tblParty WHERE PartyCode = 'AGENCY1'),
+    CheckAccountID = (SELECT CheckAccountID FROM tblCheckAccount WHERE AccountName = 'Agency Disbursement') WHERE GLCode = '001-3510-100'
 GO
