@@ -245,7 +245,9 @@ Partial Public Class ucAppealRecord
             ' ReindexAfterDrag relies on the same one-row offset.
             Dim lrow As C1.Win.C1FlexGrid.Row = fgEntry.Rows.Insert(pIndex + 1)
             lrow.AllowMerging = True
-            RefreshRow(lrow, pEntry)
+            ' The rows after it are numbered again, as when an entry is removed.
+            lrow.UserData = pEntry
+            refreshGridIndex(lrow.Index)
             SetHideButtonColor(pEntry.Hide)
         Catch ex As Exception
             ShowError(ex, "")

@@ -911,3 +911,62 @@ Public Class AppealRecordSession17Tests
     End Sub
 
 End Class
+
+''' <summary>Session 18: the entries inserted into the Appeal tab's record.</summary>
+<Collection("Court")>
+Public Class AppealRecordSession18Tests
+
+    ''' <summary>An inserted Normal and Transcript entry show their date and take a typed text, and the include-all box skips them with the docket's entry.</summary>
+    <Fact>
+    Public Sub InsertedNormalAndTranscriptEntriesShowAndAreEditedAndSkippedWithTheOthers()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = New Date(2026, 3, 4), .DocketText = "MOTION FILED"}
+        lDocket.Save()
+        ExportsTests.Scalar("INSERT INTO tblDocument (SourceTableName, SourceTableID, DocumentExtension, DocumentSequence, PageSequence, CreateDate) VALUES ('tblCaseDocket', @ID, '.png', 1, 1, GETDATE())", "@ID", lDocket.CaseDocketID)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = CaseTabsTests.Tab(Of ucAppeal)(lCase, "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.utmAppeal.Tools("Record").PerformClick()
+            Dim lRecord As ucAppealRecord = lTab.Controls.Find("ucAppealRecord", True).OfType(Of ucAppealRecord).Single
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lRecord.fgEntry
+            CourtFixture.MessagesOf(Sub()
+                                        lGrid.Select(1, 5)
+                                        lRecord.utmRecord.Tools("InsertNormal").PerformClick()
+                                        lGrid.Select(2, 5)
+                                        lRecord.utmRecord.Tools("InsertTranscript").PerformClick()
+                                    End Sub)
+            Assert.Equal({Date.Today.ToShortDateString, Date.Today.ToShortDateString}, {CStr(lGrid(2, 4)), CStr(lGrid(3, 4))})
+            For lRow As Integer = 2 To 3
+                Assert.True(lGrid.StartEditing(lRow, 5))
+                lGrid.Editor.Text = "ENTRY " & lRow
+                lGrid.FinishEditing()
+            Next
+            Assert.Equal({"ENTRY 2", "ENTRY 3"}, {CStr(lGrid(2, 5)), CStr(lGrid(3, 5))})
+            Assert.Equal({"ENTRY 2", "ENTRY 3"}, lRecord.TheRecord.IndexEntries.Skip(1).Select(Function(e) e.Text))
+            lRecord.chkToggleSkipAll.Checked = False
+            Assert.All(lRecord.TheRecord.IndexEntries, Sub(e) Assert.True(e.Hide))
+            ' Marked as a transcript, the Normal entry is taken out and put back; the rows keep their numbers.
+            lGrid.Row = 2
+            lRecord.utmRecord.Tools("Transcript").PerformClick()
+            Assert.All(lRecord.TheRecord.IndexEntries.Skip(1), Sub(e) Assert.Equal(cIndexEntry.enumRecordEntryType.TranscriptDocket, e.EntryType))
+            Assert.Equal({1, 2, 3}, Enumerable.Range(1, 3).Select(Function(r) CInt(lGrid(r, 0))))
+        End Using
+    End Sub
+
+    ''' <summary>Create/View Record on an appeal whose record was saved shows the saved entries.</summary>
+    <Fact>
+    Public Sub ASavedRecordShowsItsEntries()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lAppeal As New cAppeal(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID}
+        lAppeal.TheRecord.AddEntry(-1, Nothing, cIndexEntry.enumRecordEntryType.Document, False)
+        lAppeal.TheRecord.IndexEntries(0).Text = "NOTICE OF APPEAL"
+        lAppeal.SaveRecord()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = CaseTabsTests.Tab(Of ucAppeal)(lCase, "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("Record").PerformClick()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lTab.Controls.Find("ucAppealRecord", True).OfType(Of ucAppealRecord).Single.fgEntry
+            Assert.Equal({"2", "NOTICE OF APPEAL"}, {CStr(lGrid.Rows.Count), CStr(lGrid(1, 5))})
+        End Using
+    End Sub
+
+End Class

@@ -10,21 +10,23 @@ Namespace FENRIZA.Court.Business
     Public Class cIndexEntry
 
         Public Enum enumRecordEntryType
-            None = 0
-            Header = 1
-            HeaderExtra = 2
+            None = -1
+            ''' <summary>The index's lines of pages (0 and 6, which the screen's include-all and number-all boxes change): date, text and pages.</summary>
+            Header = 0
+            HeaderExtra = 6
             SubHeader = 3
             SubHeaderExtra = 4
             SubHeaderFirner = 5
-            Footer = 6
+            Footer = 2
             Report = 7
             Index = 8
             IndexWithDate = 9
-            Document = 10
-            ''' <summary>An entry of a docket's documents, as the record builds it: a header of the index.</summary>
+            ''' <summary>An entry of a docket's documents, as the record builds it, or one inserted as Normal: a header of the index.</summary>
+            Document = Header
             DocumentEntry = Header
             DocketEntry = 12
-            TranscriptDocket = 13
+            ''' <summary>An entry inserted as a transcript, or a document entry marked as one.</summary>
+            TranscriptDocket = HeaderExtra
             HearingTranscript = 14
             HearingTranscriptLine = 15
             Volume = 16

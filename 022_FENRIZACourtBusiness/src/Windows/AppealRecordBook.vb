@@ -237,8 +237,11 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>Drops the pages of a saved record whose documents were deleted since; True when any were.</summary>
+        ''' <summary>Tells the screen of each entry of a saved record (EntryAdded), and drops the pages whose documents were deleted since; True when any were.</summary>
         Public Function FillGrid(ByVal pGlobals As cGlobal) As Boolean
+            For Each lEntry As cIndexEntry In IndexEntries
+                RaiseEvent EntryAdded(lEntry, lEntry.Index)
+            Next
             Dim lIDs As List(Of Integer) = IndexEntries.SelectMany(Function(e) e.Documents).Select(Function(d) d.DocumentID).Where(Function(i) i > 0).Distinct.ToList
             If lIDs.Count = 0 OrElse pGlobals Is Nothing Then Return False
             Dim lExisting As New HashSet(Of Integer)
