@@ -543,7 +543,8 @@ namespace C1.Win.C1FlexGrid
 
         void SyncCurrency()
         {
-            if (_cm == null || _row < Rows.Fixed || _row - Rows.Fixed >= _cm.Count || _cm.Position == _row - Rows.Fixed) return;
+            // Mono's currency manager keeps its old position until it has seen a shorter list itself; it then moves on its own.
+            if (_cm == null || _row < Rows.Fixed || _row - Rows.Fixed >= _cm.Count || _cm.Position == _row - Rows.Fixed || _cm.Position >= _cm.Count) return;
             _syncing = true;
             try { _cm.Position = _row - Rows.Fixed; } finally { _syncing = false; }
         }

@@ -911,3 +911,41 @@ Public Class AppealRecordSession17Tests
     End Sub
 
 End Class
+
+''' <summary>Session 18 (officer): the Evidences tab's evidence records and their storage.</summary>
+<Collection("Court")>
+Public Class EvidenceSession18Tests
+
+    ''' <summary>Create New Evidence Record gives the evidence its storage item (type EVIDENCE, on the exhibit's case), so the exhibit offers a home location.</summary>
+    <Fact>
+    Public Sub ANewEvidenceRecordGetsItsStorageItem()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucCaseEvidences = CaseTabsTests.Tab(Of ucCaseEvidences)(lCase, "ucCaseEvidences", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnAddExhibit, "utmCaseEvidence_ToolClick")
+            Dim lDetail As ucCaseEvidence = lTab.Controls.Find("ucCaseEvidence", True).OfType(Of ucCaseEvidence).First
+            lDetail.utmEvidence.Tools("New").PerformClick()
+            Application.DoEvents()
+            Assert.True(lDetail.btnSelectLocation.Visible)
+            Assert.Equal(lCase.CaseID, CInt(ExportsTests.Scalar("SELECT i.CaseID FROM tblStorageItem i INNER JOIN tblStorageItemType t ON t.StorageItemTypeID = i.StorageItemTypeID WHERE t.ApplicationKey = 'EVIDENCE' AND i.EvidenceID = @ID", "@ID", lDetail.Evidence.EvidenceID)))
+        End Using
+    End Sub
+
+    ''' <summary>A location added in Tracking > Management's Storage Management is active (no screen sets it), as the item checkout lists only active locations.</summary>
+    <Fact>
+    Public Sub ALocationAddedInStorageManagementIsActive()
+        Dim lName As String = "EVIDENCE ROOM " & Now.Ticks
+        Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.Management)
+            lForm.Show()
+            Application.DoEvents()
+            Dim lStorage As ucStorageMaintenance = lForm.tpcStorage.Controls.OfType(Of ucStorageMaintenance).Single
+            CaseTabsTests.OnDialog(Of frmAddLocation)(Sub() lStorage.utmStorage.Tools("addlocation").PerformClick(),
+                                                      Sub(d)
+                                                          d.txtDescription.Text = lName
+                                                          d.btnOK.PerformClick()
+                                                      End Sub)
+        End Using
+        Assert.True(CBool(ExportsTests.Scalar("SELECT Active FROM tblStorageLocation WHERE Description = @D", "@D", lName)))
+    End Sub
+
+End Class

@@ -299,7 +299,7 @@ Public Class CaseListsSession15Tests
     <Fact>
     Public Sub OfficerSchedulesImportedAsAvailableTimesAndAnEndBeforeItsStartRefused()
         Dim lPartyID As Integer = CalReportsData.NewParty("OFF", "Officer")
-        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], [Start Time], [End Time]) VALUES (@p0, '12/20/2026', '900', '1130'), (@p0, '12/21/2026', '1400', '1300')", lPartyID)
+        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/20/2026', '900', '1130'), (@p0, '12/21/2026', '1400', '1300')", lPartyID)
         Dim lRefused As Integer = CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID))
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
@@ -400,5 +400,56 @@ Public Class CaseListsSession15Tests
                                  lPlan.BeginInvoke(New Action(Sub() lPlan.DialogResult = DialogResult.Cancel))
                              End Sub, "Unsaved Payment Plan")
         Assert.Equal(lCases.Select(Function(c) c.CaseNumber).OrderBy(Function(n) n), lPlanCases.OrderBy(Function(n) n))
+    End Sub
+End Class
+
+''' <summary>Session 18 (officer): Case > By List > "Officer schedules" edited from the list.</summary>
+<Collection("Court")>
+Public Class OfficerSchedulesSession18Tests
+
+    ''' <summary>Edit Source Table on a row opens the detail dialog; its OK writes the times to the row (the dialog's UPDATE names the table's columns as they are), which the list then shows under the names Import Officer Schedule reads.</summary>
+    <Fact>
+    Public Sub AnOfficerScheduleRowEditedFromTheList()
+        Dim lPartyID As Integer = CalReportsData.NewParty("OFF", "Officer")
+        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/22/2026', '800', '1000')", lPartyID)
+        Dim lID As Integer = CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID))
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Try
+            Assert.True(lList.btnEditSourceTable.Available)
+            Dim lRow = Function() lList.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) r.Index >= lList.fgList.Rows.Fixed AndAlso CInt(r("OfficerScheduleID")) = lID)
+            lList.fgList.Row = lRow().Index
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              SetField(d, "StartTime", "830") : SetField(d, "EndTime", "1200")
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() CaseTabsTests.ToolClick(lList, lList.btnEditSourceTable, "ToolStrip_ItemClicked"))
+            Assert.Equal("12/22/2026 830-1200", ExportsTests.Scalar("SELECT [Date] + ' ' + StartTime + '-' + EndTime FROM OfficerSchedule WHERE OfficerScheduleID = @ID", "@ID", lID))
+            Assert.Equal({"830", "1200"}, {CStr(lRow()("Start Time")), CStr(lRow()("End Time"))})
+        Finally
+            lList.Close()
+            CalReportsData.Exec("DELETE FROM OfficerSchedule WHERE OfficerScheduleID = @p0", lID)
+        End Try
+    End Sub
+
+    ''' <summary>The list shown again after Import Officer Schedule has fewer rows than the one the user stood on; it shows them with no error.</summary>
+    <Fact>
+    Public Sub TheListShrunkByAnImportShowsAgainWithoutAnError()
+        Dim lPartyID As Integer = CalReportsData.NewParty("OFF", "Officer")
+        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/23/2026', '800', '900'), (@p0, '12/24/2026', '800', '900')", lPartyID)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Try
+            Dim lRows = lList.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Where(Function(r) r.Index >= lList.fgList.Rows.Fixed AndAlso CInt(r("PartyID")) = lPartyID).ToList
+            lList.fgList.Row = lRows.Last.Index
+            lRows.ForEach(Sub(r) r.Selected = True)
+            Dim lCount As Integer = lList.fgList.Rows.Count
+            Dim lShown = CashierTests.Through(Sub() lList.mnuListActions2.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Import Officer Schedule").PerformClick())
+            Assert.Equal({"Are you sure?: Import these officer availability times?", "Records Imported: 2 records imported!"}, lShown)
+            Assert.Equal(lCount - 2, lList.fgList.Rows.Count)
+        Finally
+            lList.Close()
+        End Try
     End Sub
 End Class

@@ -93,12 +93,18 @@ Namespace FENRIZA.Court.Business
             Return _DB.CurrentUser IsNot Nothing AndAlso _DB.CurrentUser.Rights.CanAccess("evidencesecurity_" & Evidence.EvidenceSecurity.ToString)
         End Function
 
-        ''' <summary>Files a new evidence record, with the exhibit's description and comment, and links the exhibit to it.</summary>
+        ''' <summary>Files a new evidence record, with the exhibit's description and comment, and links the exhibit to it.
+        ''' The evidence gets its storage item (type EVIDENCE, on the exhibit's case), which the Evidences tab's location and Item Management act on.</summary>
         Public Sub CreateNewEvidenceRecord()
             Dim lEvidence As New cEvidence(_DB)
             lEvidence.Description = Description
             lEvidence.Comment = Comment
             lEvidence.Save()
+            Dim lGlobals As cGlobal = TryCast(GlobalClass, cGlobal)
+            Dim lItem As New cStorageItem(_DB, lGlobals) With {.EvidenceID = lEvidence.EvidenceID, .CaseID = CaseID, .CaseNumber = cCase.CaseNumberFromCaseID(CaseID, _DB),
+                .StorageItemTypeID = lGlobals.StorageItemTypes.GetByApplicationKey("EVIDENCE").StorageItemTypeID, .Description = Description}
+            lEvidence.StorageItems.Add(lItem)
+            lItem.Save()
             EvidenceID = lEvidence.EvidenceID
             If Not IsNew Then Save()
         End Sub

@@ -3646,7 +3646,7 @@ CREATE TABLE tblStorageLocation (
     City NVARCHAR(255) NULL,
     State NVARCHAR(255) NULL,
     Zip NVARCHAR(255) NULL,
-    Active BIT NULL,
+    Active BIT NULL DEFAULT 1,
     Contact NVARCHAR(255) NULL,
     Phone NVARCHAR(255) NULL,
     AvailableOnWeb BIT NULL
@@ -3955,8 +3955,8 @@ CREATE TABLE OfficerSchedule (
     OfficerScheduleID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PartyID INT NULL,
     [Date] NVARCHAR(50) NULL,
-    [Start Time] NVARCHAR(50) NULL,
-    [End Time] NVARCHAR(50) NULL
+    StartTime NVARCHAR(50) NULL,
+    EndTime NVARCHAR(50) NULL
 )
 GO
 CREATE TABLE MLParty (
@@ -5421,13 +5421,18 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUE
 -- Officers' hours read from a workbook into OfficerSchedule (Case > Import List > "Officer schedules
 -- from a spreadsheet": the officer's PartyID, date, start and end time as 0000 - 2359 in the columns A
 -- to D) and their list (Case > By List > "Officer schedules", ProgramControl ImportOfficerSchedule),
--- whose Import Officer Schedule makes each selected row the officer's available time.
+-- whose Import Officer Schedule makes each selected row the officer's available time and Edit Source
+-- Table edits a row in the detail dialog (its fields by tblFieldDefault; the dialog's UPDATE takes
+-- column names as they are, so the table's have no spaces and the list names them as the import reads them).
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, SkipRowCount, QueryText) VALUES (1, 'Officer schedules from a spreadsheet', 'OfficerSchedule', 'ImportList', 0, '')
 INSERT INTO tblQueryField (QueryID, FieldName, FieldQuestion)
-    SELECT QueryID, f.FieldName, f.FieldQuestion FROM tblQuery, (VALUES ('A', 'PartyID'), ('B', 'Date'), ('C', 'Start Time'), ('D', 'End Time')) f (FieldName, FieldQuestion)
+    SELECT QueryID, f.FieldName, f.FieldQuestion FROM tblQuery, (VALUES ('A', 'PartyID'), ('B', 'Date'), ('C', 'StartTime'), ('D', 'EndTime')) f (FieldName, FieldQuestion)
     WHERE QueryKey = 'OfficerSchedule'
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder, FieldVisible, IsRequired) VALUES
+    ('OfficerSchedule', 'PartyID', 'int', 1, 1, 1), ('OfficerSchedule', 'Date', 'string', 2, 1, 1),
+    ('OfficerSchedule', 'StartTime', 'string', 3, 1, 1), ('OfficerSchedule', 'EndTime', 'string', 4, 1, 1)
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Officer schedules', 'OfficerSchedules', 'CaseList', 'ImportOfficerSchedule',
-    'SELECT s.OfficerScheduleID, s.PartyID, p.PartyCode, s.[Date], s.[Start Time], s.[End Time] FROM OfficerSchedule s LEFT JOIN tblParty p ON p.PartyID = s.PartyID ORDER BY s.OfficerScheduleID')
+    'SELECT s.OfficerScheduleID, s.PartyID, p.PartyCode, s.[Date], s.StartTime AS [Start Time], s.EndTime AS [End Time], ''OfficerSchedule'' AS UpdateTableName, s.OfficerScheduleID AS UpdateTableID FROM OfficerSchedule s LEFT JOIN tblParty p ON p.PartyID = s.PartyID ORDER BY s.OfficerScheduleID')
 -- The cases with a compliance past its date and not complete (Case > By List > "Overdue compliances",
 -- ProgramControl OverdueCompliances), whose Send All To Collections sends the selected cases.
 INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, QueryText) VALUES (1, 'Overdue compliances', 'OverdueCompliances', 'CaseList', 'OverdueCompliances',
