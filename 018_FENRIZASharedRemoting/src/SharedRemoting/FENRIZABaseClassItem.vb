@@ -211,14 +211,45 @@ Namespace FENRIZA.SharedRemoting
                 lCmd.CommandText = "UPDATE " & GetTableName() & " SET " & String.Join(", ", lColumns.Select(Function(c, i) "[" & c & "] = @p" & i)) & " WHERE " & IDFieldName & " = @ID"
                 lCmd.Parameters.Add(pDB.Param("@ID", ID))
                 pDB.ExecuteNonQuery(lCmd)
+                WriteAudit(pDB, lColumns, False, lNow, lUserID)
             End If
+        End Sub
+
+        ''' <summary>
+        ''' Writes the audit of the stored row (tblAudit): one row a field whose value changed, from
+        ''' the value it was loaded with to the new one; a deleted row's fields go from their values to
+        ''' NULL. The stamps (Create/Modify date and user) are not audited, nor an object whose
+        ''' NeedsAudit is False.
+        ''' </summary>
+        Private Sub WriteAudit(ByVal pDB As FENRIZADataBase, ByVal pFields As IEnumerable(Of String), ByVal pDeleted As Boolean, ByVal pNow As Date, ByVal pUserID As Integer)
+            If String.Equals(GetTableName(), "tblAudit", StringComparison.OrdinalIgnoreCase) OrElse Not FENRIZALib.Conversion.CBoolFromObj(If(GetValue("NeedsAudit"), True)) Then Exit Sub
+            Dim lCmd As DbCommand = pDB.GetCommand()
+            Dim lRows As New List(Of String)
+            Dim lText As Func(Of Object, String) = Function(v) If(v Is Nothing OrElse TypeOf v Is DBNull, Nothing, v.ToString)
+            For Each lName As String In pFields
+                If String.Equals(lName, IDFieldName, StringComparison.OrdinalIgnoreCase) OrElse {"CreateDate", "CreateByUserID", "ModifyDate", "ModifyByUserID", "ModifiedByDisplayName"}.Contains(lName, StringComparer.OrdinalIgnoreCase) Then Continue For
+                Dim lOld As Object = If(pDeleted, GetValue(lName), GetFieldOriginalValue(lName))
+                Dim lNew As Object = If(pDeleted, Nothing, GetValue(lName))
+                If If(lText(lOld), "") = If(lText(lNew), "") Then Continue For
+                Dim i As Integer = lRows.Count
+                lCmd.Parameters.Add(pDB.Param("@f" & i, lName))
+                lCmd.Parameters.Add(pDB.Param("@o" & i, lText(lOld)))
+                lCmd.Parameters.Add(pDB.Param("@n" & i, lText(lNew)))
+                lRows.Add("(@Table, @ID, @f" & i & ", @o" & i & ", @n" & i & ", @Date, @UserID)")
+            Next
+            If lRows.Count = 0 Then Exit Sub
+            lCmd.CommandText = "INSERT INTO tblAudit (SourceTable, SourceTableID, FieldName, OldValue, NewValue, CreateDate, CreateByUserID) VALUES " & String.Join(", ", lRows)
+            For Each lParam As DbParameter In {pDB.Param("@Table", GetTableName()), pDB.Param("@ID", ID), pDB.Param("@Date", pNow), pDB.Param("@UserID", pUserID)}
+                lCmd.Parameters.Add(lParam)
+            Next
+            pDB.ExecuteNonQuery(lCmd)
         End Sub
 
         Private Sub DeleteRow(ByVal pDB As FENRIZADataBase)
             If IsNew Then Exit Sub
             Dim lCmd As DbCommand = pDB.GetCommand("DELETE FROM " & GetTableName() & " WHERE " & IDFieldName & " = @ID")
             lCmd.Parameters.Add(pDB.Param("@ID", ID))
-            pDB.ExecuteNonQuery(lCmd)
+            If pDB.ExecuteNonQuery(lCmd) > 0 Then WriteAudit(pDB, _Fields.Keys.ToList, True, pDB.GetCurrentDateTime, If(pDB.CurrentUser Is Nothing, 0, pDB.CurrentUser.PartyID))
         End Sub
 
         ''' <summary>

@@ -1,0 +1,51 @@
+' The audit of the case screen's records as the program shows it: a case's changed field in its
+' Case History and a deleted note in the case's audit tree.
+Imports System.Windows.Forms
+Imports FENRIZA.Court.Business
+Imports FENRIZA.Court.Windows
+Imports Xunit
+
+<Collection("Court")>
+Public Class CaseAuditTests
+
+    ''' <summary>A case's field changed and saved shows in the case screen's Case History, from its old value to the new.</summary>
+    <Fact>
+    Public Sub ACasesChangedFieldIsInItsCaseHistory()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.CaseObject.CaseStyle = "State v. Before"
+        lForm.CaseObject.Save()
+        lForm.CaseObject.CaseStyle = "State v. After"
+        lForm.CaseObject.Save()
+        Dim lRows As New List(Of String)
+        AdminTesting.WithDialog(Of frmCaseHistory)(Sub(d)
+                                                      Application.DoEvents()
+                                                      For r As Integer = 1 To d.fgHistory.Rows.Count - 1
+                                                          lRows.Add(String.Join(" ", {"Field", "Changed From", "Changed To"}.Select(Function(c) Convert.ToString(d.fgHistory(r, c)))))
+                                                      Next
+                                                      d.Close()
+                                                  End Sub, Sub() GetType(frmCaseInformation).GetMethod("ToolStrip_ItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.utbMainToolbar, New ToolStripItemClickedEventArgs(lForm.btnCaseHistory)}))
+        Assert.Equal({"CaseStyle State v. Before State v. After", "CaseStyle  State v. Before"}, lRows)
+    End Sub
+
+    ''' <summary>A note deleted on the Notes tab is listed as deleted under the notes of the case's audit tree.</summary>
+    <Fact>
+    Public Sub ANoteDeletedOnItsTabIsDeletedInTheCasesAuditTree()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("ucNotes").Selected = True
+        Dim lNotes As ucNotes = lForm.pnlNotes.Controls.OfType(Of ucNotes).Single
+        Dim lClick = GetType(ucNotes).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnAdd)})
+        lNotes.fg.Row = 1
+        Dim lNoteID As Integer = CType(lNotes.fg.Rows(1).UserData, cCaseNote).CaseNoteID
+        CourtFixture.MessagesOf(Sub() lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnDelete)}), DialogResult.Yes)
+        Dim lDeleted As String() = Nothing
+        AdminTesting.WithDialog(Of frmViewAuditTree)(Sub(d)
+                                                        Dim lGrid = d.ucAudit.ugAudit
+                                                        lGrid.ActiveRow = lGrid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) CStr(CType(r.ListObject, DataRowView)("Table Name")) = "tblCaseNote")
+                                                        lDeleted = CType(lGrid.DataSource, DataSet).Tables("child_tblCaseNote").Rows.Cast(Of DataRow).Select(Function(r) r("ID").ToString & " " & r("Data").ToString).ToArray
+                                                        d.Close()
+                                                    End Sub, Sub() CourtGlobal.ShowAuditTree(lForm.CaseObject))
+        Assert.Equal({lNoteID & " (DELETED)"}, lDeleted)
+    End Sub
+
+End Class
