@@ -225,3 +225,53 @@ Public Class PasswordRuleTests
         Assert.True(cPartyUser.PasswordMatches("plain", "plain", 0))
     End Sub
 End Class
+
+''' <summary>The support window as frmMain opens it (Ctrl+Shift+S): its Activity and App Log tabs.</summary>
+<Collection("Court")>
+Public Class SupportTests
+
+    Private Shared Function OpenSupport(ByVal pTab As String) As frmSupport
+        CaseSearchTests.MainForm.ShowSupportForm(pTab)
+        Dim lSupport As frmSupport = Application.OpenForms.OfType(Of frmSupport).Single
+        Application.DoEvents()
+        Return lSupport
+    End Function
+
+    <Fact>
+    Public Sub AChangeOnTheActivityTabOpensItsAudit()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Exec("INSERT INTO tblAudit (SourceTable, SourceTableID, FieldName, OldValue, NewValue, CreateDate, CreateByUserID) VALUES ('tblCase', @p0, 'Support', 'a', 'b', @p1, 1)", lCase.CaseID, Date.Now.AddYears(50))
+        CourtGlobal.InDebugMode = True ' the Activity tab shows in debug mode (-debug) alone
+        Try
+            Dim lSupport As frmSupport = OpenSupport("tabActivity")
+            Dim lUntil As Date = Date.Now.AddSeconds(15)
+            Do Until lSupport.fgActivity.DataSource IsNot Nothing OrElse Date.Now > lUntil
+                Application.DoEvents()
+            Loop
+            lSupport.fgActivity.Row = lSupport.fgActivity.Rows.Fixed
+            Dim lAudited As String = Nothing
+            WithDialog(Of frmViewAuditTree)(Sub(d)
+                                                lAudited = d.ParentObject.GetTableName & " " & d.ParentObject.ID
+                                                d.Close()
+                                            End Sub, Sub() lSupport.GetType.GetMethod("fgActivity_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lSupport, {lSupport.fgActivity, EventArgs.Empty}))
+            Assert.Equal("tblCase " & lCase.CaseID, lAudited)
+        Finally
+            Application.OpenForms.OfType(Of frmSupport).SingleOrDefault?.Close()
+            CourtGlobal.InDebugMode = False
+            Exec("DELETE FROM tblAudit WHERE FieldName = 'Support' AND SourceTableID = @p0", lCase.CaseID)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnItemLoggedWhileTheWindowIsOpenIsListed()
+        Dim lSupport As frmSupport = OpenSupport("tabLog")
+        Try
+            Dim lBefore As Integer = CourtGlobal.LogItems.Count
+            CourtGlobal.LogMessage("Support window test", New ApplicationException("Support"), Diagnostics.TraceEventType.Information)
+            Assert.Equal("App Log (" & (lBefore + 1) & ")", lSupport.tabLog.Text)
+            Assert.False(lSupport.fgLogItems.Cols("Exception").Visible)
+        Finally
+            lSupport.Close()
+        End Try
+    End Sub
+End Class

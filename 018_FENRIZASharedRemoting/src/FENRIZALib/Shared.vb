@@ -328,21 +328,28 @@ Namespace FENRIZALib
     Public Class FENRIZALogItem
         Public Property Message As String
         Public Property Exception As Exception
-        Public Property EventType As TraceEventType
+        Public Property ItemType As TraceEventType
         Public Property StackTrace As String
         Public Property ReportID As String
         Public Property Time As Date = Date.Now
 
+        ''' <summary>The exception's full text (message and stack); "" without one.</summary>
+        Public ReadOnly Property ExceptionText As String
+            Get
+                Return If(Exception Is Nothing, "", Exception.ToString)
+            End Get
+        End Property
+
         Public Sub New(ByVal pMessage As String, ByVal pException As Exception, ByVal pEventType As TraceEventType, ByVal pStackTrace As String, ByVal pReportID As String)
             Message = pMessage
             Exception = pException
-            EventType = pEventType
+            ItemType = pEventType
             StackTrace = pStackTrace
             ReportID = pReportID
         End Sub
 
         Public Overrides Function ToString() As String
-            Return Time.ToString("G") & " " & EventType.ToString & " " & ReportID & ": " & Message
+            Return Time.ToString("G") & " " & ItemType.ToString & " " & ReportID & ": " & Message
         End Function
     End Class
 
