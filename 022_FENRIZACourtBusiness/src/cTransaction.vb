@@ -1,7 +1,8 @@
 ' A cashier's transaction (receipt): the payments taken (tblTransactionPayment) and the amounts
 ' they apply to fees and case fees (tblTransactionDetail). Saving a completed transaction
 ' applies its details to the case fees: a Normal entry pays, a Reverse entry takes back; each
-' entry's GL details (tblGLDetail) record what it gave each of the fee's disbursements.
+' entry's GL details (tblGLDetail) record what it gave each of the fee's disbursements, or the
+' bond that a bond's entry took in.
 Namespace FENRIZA.Court.Business
 
     Public Enum eEntryType
@@ -141,6 +142,11 @@ Namespace FENRIZA.Court.Business
                     lDetail.GLDetails.Save()
                 Next
                 lCaseFee.Save()
+            Next
+            ' A bond's own entry (a bond posted on the receipt) names its bond in a GL detail, by which Open Existing finds the bond's case.
+            For Each lDetail As cTransactionDetail In TransactionDetails.Where(Function(d) d.CaseBondID > 0 AndAlso d.CaseFeeID = 0 AndAlso d.VoidDate = Date.MinValue AndAlso d.GLDetails.Count = 0)
+                lDetail.ApplyToCaseBond(lDetail.SignedAmount, CashierDate)
+                lDetail.GLDetails.Save()
             Next
         End Sub
 

@@ -493,3 +493,30 @@ Public Class CashierSession14Tests
         End Using
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class BondGLSession18Tests
+
+    ''' <summary>A cash bond posted on its case writes its receipt's GL detail naming the bond, so Open Existing on that receipt lists the bond's case; its post undone takes the GL detail back.</summary>
+    <Fact>
+    Public Sub APostedBondsReceiptOpenedListsItsCaseAndItsUndoTakesTheGLBack()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseNumber = "CT-" & Guid.NewGuid.ToString("N").Substring(0, 10), .CourtTypeID = 1}
+        Dim lBond As New cCaseBond(CourtGlobal.Database, CourtGlobal.Globals) With {.BondNumber = lCase.CaseNumber, .BondAmount = 200, .DepositorName = "Jane Roe",
+            .BondTypeID = CourtGlobal.Globals.BondTypes.Single(Function(t) t.BondTypeCode = "CASH").BondTypeID}
+        lCase.CaseBonds.Add(lBond)
+        lCase.Save()
+        lBond.Post(Nothing, Date.Today)
+        Dim lReceipt As String = lBond.PostTransaction.ReceiptNumber
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnOpenExisting), Sub(f)
+                                                                                     CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
+                                                                                     CType(f, frmOpenReceipt).btnSearch.PerformClick()
+                                                                                 End Sub)
+        Application.DoEvents()
+        Assert.Contains(lCashier.pnlCases.Controls.OfType(Of ucRecieptCase), Function(c) c.CaseObject IsNot Nothing AndAlso c.CaseObject.CaseID = lCase.CaseID)
+        CashierTests.Through(AddressOf lCashier.Close)
+        lBond.UndoPost(False)
+        Dim lGL = Function(pSql As String) CDec(CourtGlobal.Database.ExecuteScalar(pSql & " FROM tblGLDetail WHERE CaseBondID = " & lBond.CaseBondID))
+        Assert.Equal({2D, 0D}, {lGL("SELECT COUNT(*)"), lGL("SELECT SUM(DisburseAmount)")})
+    End Sub
+End Class

@@ -242,7 +242,8 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' Voids the entry on pDate by the user and takes what it applied back from its case fee
-        ''' (stored at once), with GL details dated pGLDate; a voided entry is left as it is.
+        ''' (stored at once), or from its bond's GL detail, with GL details dated pGLDate; a voided
+        ''' entry is left as it is.
         ''' </summary>
         Public Sub ReverseEntries(ByVal pDate As Date, ByVal pUserID As Integer, ByVal pGLDate As Date, ByVal pTag As Object)
             If VoidDate <> Date.MinValue Then Exit Sub
@@ -254,7 +255,14 @@ Namespace FENRIZA.Court.Business
                     ApplyToCaseFee(lCaseFee, -SignedAmount, pGLDate)
                     lCaseFee.Save()
                 End If
+            ElseIf CaseBondID > 0 AndAlso Not IsNew AndAlso GLDetails.Any(Function(g) g.CaseBondID = CaseBondID) Then
+                ApplyToCaseBond(-SignedAmount, pGLDate)
             End If
+        End Sub
+
+        ''' <summary>Adds to the bond's entry a GL detail of pAmount (negative takes back) naming its bond; stored with the entry.</summary>
+        Friend Sub ApplyToCaseBond(ByVal pAmount As Decimal, ByVal pCashierDate As Date)
+            GLDetails.Add(New cGLDetail(_DB) With {.CaseBondID = CaseBondID, .DisburseAmount = pAmount, .CashierDate = pCashierDate})
         End Sub
 
         ''' <summary>
