@@ -21,6 +21,7 @@ Public Class frmCreateChecks
         ' Adds the screen only when pnlBase has no control named ucCreateChecks.
         If Not pnlBase.Controls.ContainsKey("ucCreateChecks") Then
             Dim ucCreateChecks As New FENRIZA.Court.Windows.ucCreateChecks
+            ucCreateChecks.Dock = DockStyle.Fill
             pnlBase.Controls.Add(ucCreateChecks)
         End If
     End Sub

@@ -1008,3 +1008,28 @@ Public Class EvidenceSession18Tests
     End Sub
 
 End Class
+
+''' <summary>Session 18 (gridcol): a storage location added in Tracking > Management's Storage Management, offered at once.</summary>
+<Collection("Court")>
+Public Class StorageLocationSession18Tests
+
+    ''' <summary>The new location, active by its column's default, is offered in a checkout's To Location list without a restart.</summary>
+    <Fact>
+    Public Sub ALocationAddedIsOfferedAtCheckOut()
+        Dim lName As String = "LOCKER " & Now.Ticks
+        Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.Management)
+            lForm.Show()
+            Application.DoEvents()
+            Dim lStorage As ucStorageMaintenance = lForm.tpcStorage.Controls.OfType(Of ucStorageMaintenance).Single
+            CaseTabsTests.OnDialog(Of frmAddLocation)(Sub() lStorage.utmStorage.Tools("addlocation").PerformClick(),
+                                                      Sub(d)
+                                                          d.txtDescription.Text = lName
+                                                          d.btnOK.PerformClick()
+                                                      End Sub)
+        End Using
+        Using lCheckOut As New frmCheckOutItem(New cStorageItem(CourtGlobal.Database, CourtGlobal.Globals) With {.Description = "Box"}, 0)
+            Assert.Contains(lName, lCheckOut.cboLocation.Items.Cast(Of FENRIZA.Court.Business.cComboItem).Select(Function(i) i.Display))
+        End Using
+    End Sub
+
+End Class

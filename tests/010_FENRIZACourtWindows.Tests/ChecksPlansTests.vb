@@ -475,3 +475,27 @@ Public Class AgencyChecksSession18Tests
     End Sub
 
 End Class
+
+''' <summary>Session 18 (gridcol): the Create Agency Checks window as the Accounting menu opens it.</summary>
+<Collection("Court")>
+Public Class CreateChecksWindowSession18Tests
+
+    ''' <summary>Both grids' last column, Amount, ends inside the window: the screen fills the window, whatever size its controls were scaled to.</summary>
+    <Fact>
+    Public Sub BothGridsAmountColumnEndsInsideTheWindow()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        GetType(frmMain).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {lMain.mnuAccounting, New ToolStripItemClickedEventArgs(lMain.btnCreateAgencyChecks)})
+        Dim lCreate As frmCreateChecks = lMain.MdiChildren.OfType(Of frmCreateChecks).Last
+        Try
+            Application.DoEvents()
+            Dim lUc As ucCreateChecks = CType(lCreate.pnlBase.Controls("ucCreateChecks"), ucCreateChecks)
+            For Each lGrid As C1.Win.C1FlexGrid.C1FlexGrid In {lUc.fg, lUc.fgDisburse}
+                Dim lAmount As Drawing.Rectangle = lGrid.GetCellRect(0, lGrid.Cols.Count - 1)
+                Assert.InRange(lCreate.PointToClient(lGrid.PointToScreen(New Drawing.Point(lAmount.Right, 0))).X, 1, lCreate.ClientSize.Width)
+            Next
+        Finally
+            lCreate.Close()
+        End Try
+    End Sub
+
+End Class

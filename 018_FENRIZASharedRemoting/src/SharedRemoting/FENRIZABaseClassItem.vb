@@ -207,6 +207,14 @@ Namespace FENRIZA.SharedRemoting
                 Dim lValues As String = String.Join(", ", lColumns.Select(Function(c, i) "@p" & i))
                 lCmd.CommandText = If(lColumns.Count = 0, "INSERT INTO " & GetTableName() & " DEFAULT VALUES", "INSERT INTO " & GetTableName() & " (" & lNames & ") VALUES (" & lValues & ")") & "; SELECT CAST(SCOPE_IDENTITY() AS int)"
                 _Fields(IDFieldName) = FENRIZALib.Conversion.CIntFromObj(pDB.ExecuteScalar(lCmd))
+                ' The columns left unset hold what the table gave them (its defaults), as the stored row does.
+                Dim lRead As DbCommand = pDB.GetCommand("SELECT * FROM " & GetTableName() & " WHERE " & IDFieldName & " = @ID")
+                lRead.Parameters.Add(pDB.Param("@ID", ID))
+                For Each lRow As DataRow In pDB.GetDataSet(lRead, False).Tables(0).Rows
+                    For Each lCol As DataColumn In lRow.Table.Columns
+                        If GetValue(lCol.ColumnName) Is Nothing AndAlso Not lRow.IsNull(lCol) Then _Fields(lCol.ColumnName) = lRow(lCol)
+                    Next
+                Next
             ElseIf lColumns.Count > 0 Then
                 lCmd.CommandText = "UPDATE " & GetTableName() & " SET " & String.Join(", ", lColumns.Select(Function(c, i) "[" & c & "] = @p" & i)) & " WHERE " & IDFieldName & " = @ID"
                 lCmd.Parameters.Add(pDB.Param("@ID", ID))
