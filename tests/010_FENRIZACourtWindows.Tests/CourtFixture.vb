@@ -29,14 +29,16 @@ Public Class CourtFixture
 
     ''' <summary>
     ''' Runs pAction and answers each message box that it shows with pAnswer, handing back the
-    ''' captions and texts of those boxes in the order shown.
+    ''' captions and texts of those boxes in the order shown. A box answered stays visible until its
+    ''' own loop ends, and a later tick can come first (a handler's DoEvents), so each box counts once.
     ''' </summary>
     Public Shared Function MessagesOf(ByVal pAction As Action, Optional ByVal pAnswer As DialogResult = DialogResult.OK) As List(Of String)
         Dim lShown As New List(Of String)
+        Dim lAnswered As New HashSet(Of Form)
         Dim lTimer As New Timer With {.Interval = 50}
         AddHandler lTimer.Tick, Sub()
                                     For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList
-                                        If lForm.GetType.Name = "MessageBoxForm" AndAlso lForm.Visible Then
+                                        If lForm.GetType.Name = "MessageBoxForm" AndAlso lForm.Visible AndAlso lAnswered.Add(lForm) Then
                                             lShown.Add(lForm.Text & ": " & CStr(lForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm)))
                                             lForm.DialogResult = pAnswer
                                         End If
