@@ -457,3 +457,34 @@ Public Class CaseToolsSession15Tests
     End Sub
 
 End Class
+
+' Session 19: the case tabs tried again as a user.
+<Collection("Court")>
+Public Class CaseTabsSession19Tests
+
+    ''' <summary>A bond released on its case's fee and the release undone (a supervisor's reason given) lists the fee it paid no more: the payment was voided.</summary>
+    <Fact>
+    Public Sub AnUndoneReleaseListsTheFeeItPaidNoMore()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Call New cCaseFee(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .FeeID = 1, .Assessed = True, .TotalFee = 100, .AmountOutstanding = 100}.Save()
+        Dim lListed As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CaseTabsTests.Tab(Of ucBondManagement)(lCase, "ucBondManagement", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnStartNewBond)
+            Dim lBond As ucCaseBond = CType(GetType(ucBondManagement).GetProperty("_ucCaseBond", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lTab), ucCaseBond)
+            lBond.txtBondAmount.Text = "300"
+            lBond.txtBondAmount.DataBindings(0).WriteValue()
+            CaseTabsTests.ToolClick(lTab, lTab.btnPost)
+            CaseTabsTests.OnDialog(Of frmReleaseBond)(Sub() CourtFixture.MessagesOf(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnRelease), DialogResult.No), Sub(f) f.btnOK.PerformClick())
+            CaseTabsTests.OnDialog(Of frmOverride)(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnUndoRelease), Sub(f)
+                                                                                                                f.txtOverrideReason.Text = "Released in error"
+                                                                                                                f.btnOK.PerformClick()
+                                                                                                            End Sub)
+            For r As Integer = 1 To lBond.fgTransactions.Rows.Count - 1
+                lListed.Add(CStr(lBond.fgTransactions(r, "DisburseType")))
+            Next
+        End Using
+        Assert.DoesNotContain("Paid Fee", lListed)
+    End Sub
+
+End Class

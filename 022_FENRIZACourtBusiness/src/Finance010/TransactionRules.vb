@@ -102,11 +102,11 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cTransactionPayment
 
-        ''' <summary>The case fees the payment (a bond's) paid: case number, fee code, cashier date and amount (negative when reversed).</summary>
+        ''' <summary>The case fees the payment (a bond's) paid and not voided: case number, fee code, cashier date and amount (negative when reversed).</summary>
         Public Function CaseFeesPaid() As DataTable
             Return Table(_DB, "SELECT c.CaseNumber, f.FeeCode, t.CashierDate, CASE WHEN d.EntryType IN (1, 3) THEN -d.AmountPaid ELSE d.AmountPaid END AS AmountPaid " &
                 "FROM tblTransactionDetail d INNER JOIN tblTransaction t ON t.TransactionID = d.TransactionID LEFT JOIN tblCase c ON c.CaseID = d.CaseID LEFT JOIN tblFee f ON f.FeeID = d.FeeID " &
-                "WHERE d.TransactionID = @TransactionID AND d.CaseFeeID > 0 ORDER BY d.TransactionDetailID", "@TransactionID", TransactionID)
+                "WHERE d.TransactionID = @TransactionID AND d.CaseFeeID > 0 AND d.VoidDate IS NULL ORDER BY d.TransactionDetailID", "@TransactionID", TransactionID)
         End Function
 
     End Class
