@@ -520,3 +520,44 @@ Public Class BondGLSession18Tests
         Assert.Equal({2D, 0D}, {lGL("SELECT COUNT(*)"), lGL("SELECT SUM(DisburseAmount)")})
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class CashierSession19Tests
+
+    ''' <summary>Add Non-Case Fee lists the seeded non-case fee (court type NONCASE had none); ticked, paid and posted, the receipt holds it.</summary>
+    <Fact>
+    Public Sub ANonCaseFeeIsListedAndPostedOnTheReceipt()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnAddFee), Sub(f)
+                                                                               Dim lAdd As frmAddFees = CType(f, frmAddFees)
+                                                                               Dim lRow As Integer = lAdd.fg.FindRow("COPIES", lAdd.fg.Rows.Fixed, 1, False, True, False)
+                                                                               If lRow > 0 Then lAdd.fg(lRow, 0) = True
+                                                                               lAdd.btnOK.PerformClick()
+                                                                           End Sub)
+        CashierTests.Pay(lCashier, "CASH", "5.00", "")
+        CashierTests.Post(lCashier)
+        Assert.Equal(5D, CDec(CourtGlobal.Database.ExecuteScalar("SELECT SUM(d.AmountPaid) FROM tblTransactionDetail d JOIN tblFee f ON f.FeeID = d.FeeID WHERE f.FeeCode = 'COPIES' AND d.TransactionID = " & lCashier.CurrentTransaction.TransactionID)))
+    End Sub
+
+    ''' <summary>Add Fee To All Cases on a receipt of two cases: each case owes the fee on the receipt, and posting stores it on both (paid or not).</summary>
+    <Fact>
+    Public Sub AFeeAddedToAllCasesIsOwedOnEachAndStoredWhenPosted()
+        Dim lCases As cCase() = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        For Each lCase As cCase In lCases
+            CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        Next
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnAddFeeToAllCases), Sub(f)
+                                                                                         Dim lAdd As frmAddFees = CType(f, frmAddFees)
+                                                                                         lAdd.fg(lAdd.fg.FindRow("FINE", lAdd.fg.Rows.Fixed, 1, False, True, False), 0) = True
+                                                                                         lAdd.btnOK.PerformClick()
+                                                                                     End Sub)
+        Application.DoEvents()
+        Assert.Equal("500.00", lCashier.lblTotalFees.Text)
+        CashierTests.Pay(lCashier, "CASH", "300.00", "")
+        CashierTests.Post(lCashier)
+        For Each lCase As cCase In lCases
+            Assert.Equal(3, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblCaseFee WHERE Assessed = 1 AND CaseID = " & lCase.CaseID)))
+        Next
+    End Sub
+End Class

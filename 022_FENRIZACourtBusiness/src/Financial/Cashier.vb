@@ -291,9 +291,11 @@ Namespace FENRIZA.Court.Business
         Friend Event FeeRemoved(ByVal pFee As cFeeThumbnail)
 
         Private _Max As Decimal
+        Private ReadOnly _PaymentPlan As cPaymentPlan
 
         Public Sub New(ByVal pCase As cCase, ByVal pPaymentPlan As cPaymentPlan, ByVal pUseBonds As Boolean)
             [Case] = pCase
+            _PaymentPlan = pPaymentPlan
             CaseID = pCase.CaseID
             UseBonds = pUseBonds
             If CaseID > 0 Then
@@ -465,6 +467,13 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Tells the receipt's screens to show the case's amounts again (the case and pUpdateItems as the receipt passes them).</summary>
         Public Sub Refresh(Optional ByVal pCase As cCase = Nothing, Optional ByVal pUpdateItems As Boolean = True)
+            ' A fee assessed on the case since (Add Fee To All Cases) comes onto the receipt too.
+            If pCase IsNot Nothing AndAlso CaseID > 0 Then
+                For Each lCaseFee As cCaseFee In pCase.CaseFees.Where(Function(f) f.Assessed AndAlso (_PaymentPlan Is Nothing OrElse f.PaymentPlanID = _PaymentPlan.PaymentPlanID) AndAlso Not Fees.Any(Function(t) t.CaseFee Is f OrElse (f.CaseFeeID > 0 AndAlso t.CaseFeeID = f.CaseFeeID))).ToList
+                    Fees.Add(New cFeeThumbnail(lCaseFee))
+                    If Not MaxSet AndAlso _PaymentPlan Is Nothing Then _Max = Fees.TotalAmountOustanding
+                Next
+            End If
             RaiseEvent Update()
             If pUpdateItems Then RaiseEvent UpdateCaseItems()
         End Sub

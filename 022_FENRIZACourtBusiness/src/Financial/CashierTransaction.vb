@@ -163,6 +163,10 @@ Namespace FENRIZA.Court.Business
                     End If
                     lCase.Amount += lEntry.Fees.Where(Function(f) f.TransactionDetailID = 0).Sum(Function(f) f.AmountApplied)
                 End If
+                ' A fee added on the case at the cashier (Add Fee To All Cases) is stored with its disbursements.
+                For Each lNew As cCaseFee In lEntry.Fees.Where(Function(f) f.CaseFee IsNot Nothing AndAlso f.CaseFee.IsNew).Select(Function(f) f.CaseFee)
+                    lNew.Save() : lNew.CaseFeeDisbursements.Save()
+                Next
                 For Each lFee As cFeeThumbnail In lEntry.Fees.Where(Function(f) f.AmountApplied <> 0 AndAlso f.TransactionDetailID = 0)
                     Dim lDetail As cTransactionDetail
                     If lFee.CaseFee IsNot Nothing Then

@@ -5938,3 +5938,7 @@ GO
 UPDATE tblMasterGL SET AgencyID = (SELECT PartyID FROM tblParty WHERE PartyCode = 'AGENCY1'),
     CheckAccountID = (SELECT CheckAccountID FROM tblCheckAccount WHERE AccountName = 'Agency Disbursement') WHERE GLCode = '001-3510-100'
 GO
+-- session 19 (cashier): a non-case fee (court type NONCASE), which the cashier's Add Non-Case Fee lists.
+INSERT INTO tblFee (FeeType, Active, FeeBaseAmount, FeeCode, FeeDescription, FeeShortDescription, CourtTypeID, DisplayOrder)
+    SELECT 0, 1, 5, 'COPIES', 'Copies', 'Copies', CourtTypeID, 1 FROM tblCourtType WHERE CourtTypeCode = 'NONCASE'
+GO
