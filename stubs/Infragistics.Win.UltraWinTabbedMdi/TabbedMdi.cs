@@ -145,11 +145,29 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         {
             var f = _parent.ActiveMdiChild;
             if (f == null) return;
+            if (_active != null && _active.Form != f && _active.Form != _closed && !_active.Form.IsDisposed) LeaveChild(_active.Form);
             var tab = TabOf(f);
             _active = tab;
             foreach (var t in TabGroups[0].Tabs) if (t.Button != null) t.Button.Checked = t == tab;
             TabActivated?.Invoke(this, new MdiTabEventArgs(tab));
         }
+
+        // Windows moves the focus out of the child left: its focused control is validated, and it and the
+        // controls around it up to the child raise Leave; Mono raises neither when another MDI child is
+        // activated. The validation comes first, so that the child's Leave (a case window saves its case)
+        // takes the value just entered.
+        static void LeaveChild(Form form)
+        {
+            Control c = form;
+            while (c is ContainerControl cc && cc.ActiveControl != null) c = cc.ActiveControl;
+            var args = new CancelEventArgs();
+            if (c != form) Raise(c, "OnValidating", args);
+            if (c != form && !args.Cancel) Raise(c, "OnValidated", EventArgs.Empty);
+            for (; c != null; c = c == form ? null : c.Parent) Raise(c, "OnLeave", EventArgs.Empty);
+        }
+
+        static void Raise(Control c, string method, EventArgs e) =>
+            typeof(Control).GetMethod(method, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(c, new object[] { e });
 
         MdiTab TabOf(Form f)
         {
