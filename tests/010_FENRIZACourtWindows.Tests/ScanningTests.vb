@@ -11,7 +11,7 @@ Imports Xunit
 Public Class ScanningTests
 
     ''' <summary>Runs pAction, fills the dialog of type T that it shows with pFill, and answers its message boxes.</summary>
-    Private Shared Function WithDialog(Of T As Form)(ByVal pAction As Action, ByVal pFill As Action(Of T)) As List(Of String)
+    Friend Shared Function WithDialog(Of T As Form)(ByVal pAction As Action, ByVal pFill As Action(Of T)) As List(Of String)
         Dim lTimer As New Timer With {.Interval = 100}
         AddHandler lTimer.Tick, Sub()
                                     Dim lDialog As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
@@ -551,6 +551,35 @@ Public Class CitationsSession15Tests
         lTimer.Dispose()
         Assert.Equal(0, lOverrides)
         Assert.NotEqual(FENRIZA.Court.CivilTraffic.ucCitationGrid.CitationNumberValidationAnswer.RevertCitationNumber, lAnswer)
+    End Sub
+
+End Class
+
+' Session 19: Image Docket Entry's Reject Document.
+<Collection("Court")>
+Public Class ScanSession19Tests
+
+    <Fact>
+    Public Sub RejectDocumentMarksTheDocketWithTheChosenReason()
+        Dim lBatch As Integer
+        Using lScan As New frmScanBatch
+            lBatch = ScanningTests.ScanNewBatch(lScan).ScanBatchID
+        End Using
+        Using lEntry As New frmBatchDocketEntry
+            lEntry.Show()
+            ScanningTests.WithDialog(Of frmOpenBatch)(Sub() lEntry.utmMain.Tools("openbatch").PerformClick(),
+                Sub(o)
+                    o.fg.Row = Enumerable.Range(1, o.fg.Rows.Count - 1).First(Function(r) CInt(o.fg(r, 0)) = lBatch)
+                    o.GetType.GetMethod("fg_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o, {o.fg, EventArgs.Empty})
+                End Sub)
+            Dim lDocket As Integer = lEntry.CaseDocket.CaseDocketID
+            Assert.Equal({"All Documents Complete: No More Documents"}, ScanningTests.WithDialog(Of frmRejectDocument)(Sub() lEntry.utmMain.Tools("rejectdocument").PerformClick(),
+                Sub(d)
+                    d.luRejectReason.SelectedCode = "REJ"
+                    d.cmdOk.PerformClick()
+                End Sub))
+            Assert.Equal("REJ", ExportsTests.Scalar("SELECT KeyedStatus FROM tblCaseDocket WHERE CaseDocketID = @ID", "@ID", lDocket))
+        End Using
     End Sub
 
 End Class

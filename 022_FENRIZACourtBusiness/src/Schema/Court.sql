@@ -5171,6 +5171,9 @@ GO
 -- The reason that the document queue shows for a warrant waiting for the judge's signature.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('ProcessActionReason', 'FTA', 'Failure to appear', 1)
 GO
+-- The reason that Image Docket Entry's Reject Document offers; its code becomes the docket's KeyedStatus.
+INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('ScanBatchStatusCode', 'REJ', 'Rejected', 1)
+GO
 CREATE TABLE tblExportTypeCourtType (
     ExportTypeCourtTypeID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ExportTypeID INT NULL,
