@@ -299,7 +299,7 @@ Partial Public Class frmScanBatch
             conv2 = Grid.Rows(intSelectedRow - 1).UserData
             Dim ctd2 As cCaseDocket = ScanBatch.CaseDockets.Item(conv2.SourceTableID)
             If Not ctd2 Is Nothing Then
-                conv2 = ctd2.Documents(0).Item(conv2.DocumentID)
+                conv2 = ctd2.Documents(0).GetByDocumentID(conv2.DocumentID)
             End If
 
             If Not conv2 Is Nothing Then

@@ -582,4 +582,24 @@ Public Class ScanSession19Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MergeDocketJoinsADocketStartedAtAPageOntoTheOneBefore()
+        Using lScan As New frmScanBatch
+            Dim lBatch As Integer = ScanningTests.ScanNewBatch(lScan).ScanBatchID
+            Dim lClick As Action(Of ToolStripItem) = Sub(t) lScan.GetType.GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lScan.utmMain, New ToolStripItemClickedEventArgs(t)})
+            Dim lDockets As Func(Of Integer) = Function() CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE ScanBatchID = @ID", "@ID", lBatch))
+            lScan.fg.Row = 2
+            lClick(lScan.btnStartDocket)
+            Assert.Equal(2, lDockets())
+            lScan.fg.Row = 2
+            CourtGlobal.Globals.DontShowError = True
+            Try
+                lClick(lScan.btnMergeDocket)
+            Finally
+                CourtGlobal.Globals.DontShowError = False
+            End Try
+            Assert.Equal(1, lDockets())
+        End Using
+    End Sub
+
 End Class
