@@ -603,3 +603,22 @@ Public Class ScanSession19Tests
     End Sub
 
 End Class
+
+' Start Docket moves pages from one docket's list to another's; saving the batch keeps them.
+<Collection("Court")>
+Public Class ScanPagesTests
+
+    <Fact>
+    Public Sub StartDocketKeepsEveryPageWhenTheBatchIsSaved()
+        Using lScan As New frmScanBatch
+            Dim lBatch As Integer = ScanningTests.ScanNewBatch(lScan).ScanBatchID
+            lScan.fg.Row = 2
+            lScan.GetType.GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lScan.utmMain, New ToolStripItemClickedEventArgs(lScan.btnStartDocket)})
+            lScan.ScanBatch.Save()
+            Dim lPages As Func(Of String, Integer) = Function(c) CInt(ExportsTests.Scalar("SELECT " & c & " FROM tblDocument d INNER JOIN tblCaseDocket cd ON cd.CaseDocketID = d.SourceTableID WHERE d.SourceTableName = 'tblCaseDocket' AND cd.ScanBatchID = @ID", "@ID", lBatch))
+            Assert.Equal(3, lPages("COUNT(*)"))
+            Assert.Equal(2, lPages("COUNT(DISTINCT d.SourceTableID)"))
+        End Using
+    End Sub
+
+End Class

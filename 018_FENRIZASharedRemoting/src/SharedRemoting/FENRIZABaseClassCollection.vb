@@ -169,6 +169,9 @@ Namespace FENRIZA.SharedRemoting
         Public Overridable Sub Add(ByVal pItem As T)
             ' An item already held (CreateNew adds the item it makes) is not added twice.
             If _Items.Contains(pItem) Then Exit Sub
+            ' An item that its collection took out to delete moves here instead: its row stays.
+            Dim lFrom As FENRIZABaseClassCollection(Of T) = TryCast(pItem.ParentCollection, FENRIZABaseClassCollection(Of T))
+            If lFrom IsNot Nothing AndAlso lFrom._Removed.Remove(pItem) Then pItem.IsDeleted = False
             AddSilent(pItem)
             Dim lArgs As New ItemAddedEventArgs(pItem)
             RaiseEvent ItemAdded(Me, lArgs)
@@ -182,7 +185,10 @@ Namespace FENRIZA.SharedRemoting
             _NextSequence += 1
         End Sub
 
-        ''' <summary>Takes the item out; a stored item's row is deleted when the collection is saved.</summary>
+        ''' <summary>
+        ''' Takes the item out; a stored item's row is deleted when the collection is saved, unless the
+        ''' item is added to a collection or already filed under another record (it moved there).
+        ''' </summary>
         Public Overridable Sub Remove(ByVal pItem As T)
             RemoveItem(pItem, True)
         End Sub
@@ -191,7 +197,7 @@ Namespace FENRIZA.SharedRemoting
             Dim lItem As T = TryCast(pItem, T)
             If lItem Is Nothing OrElse Not _Items.Remove(lItem) Then Exit Sub
             _Sequence.Remove(lItem)
-            If pDeleteOnSave AndAlso Not lItem.IsNew Then
+            If pDeleteOnSave AndAlso Not lItem.IsNew AndAlso Not FiledElsewhere(lItem) Then
                 lItem.IsDeleted = True
                 _Removed.Add(lItem)
             End If
@@ -199,6 +205,11 @@ Namespace FENRIZA.SharedRemoting
             RaiseEvent ItemRemoved(Me, lArgs)
             If ParentItem IsNot Nothing Then ParentItem.OnChildRemoved(Me, lArgs)
         End Sub
+
+        ''' <summary>Whether the item's SourceTableName and SourceTableID name another record of ParentItem's table.</summary>
+        Private Function FiledElsewhere(ByVal pItem As T) As Boolean
+            Return ParentItem IsNot Nothing AndAlso pItem.FieldExists("SourceTableID") AndAlso String.Equals(CStr(pItem.FieldByName("SourceTableName")), ParentItem.GetTableName, StringComparison.OrdinalIgnoreCase) AndAlso FENRIZALib.Conversion.CIntFromObj(pItem.FieldByName("SourceTableID")) <> ParentItem.ID
+        End Function
 
         Public Sub Clear()
             _Items.Clear()
