@@ -248,7 +248,8 @@ namespace C1.Win.C1FlexGrid
         {
             Row r = Rows[row];
             Column c = Cols[col];
-            if (coerce && row >= Rows.Fixed) value = Coerce(value, DataTypeOf(row, col));
+            // Fixed cells hold captions, such as a question grid's question in a row typed for its answer: they are not coerced.
+            if (coerce && row >= Rows.Fixed && col >= Cols.Fixed) value = Coerce(value, DataTypeOf(row, col));
             if (c.Bound != null && r.DataSource != null && row >= Rows.Fixed)
             {
                 _inSetData = true;

@@ -367,3 +367,33 @@ Public Class NewCaseFinishAddTests
     End Sub
 
 End Class
+
+''' <summary>Session 19 (new cases): the simple new case screen that the setting NewCaseStyle 1 opens.</summary>
+<Collection("Court")>
+Public Class NewCaseSimpleSession19Tests
+
+    ''' <summary>Create saves the case with its defendant; the case questions, drawn again as the defendant is set, show no error.</summary>
+    <Fact>
+    Public Sub ASimpleNewCaseIsCreatedWithItsDefendant()
+        Dim lMain As frmMain = CaseSearchTests.MainForm()
+        Dim lCases As Form() = lMain.MdiChildren
+        Try
+            Using lForm As New frmNewCaseSimple(False, 0)
+                lForm.Show()
+                Application.DoEvents()
+                lForm.CaseFile.CourtTypeID = CourtGlobal.Globals.CourtTypes.First(Function(t) t.CourtTypeCode = "CT").CourtTypeID
+                lForm.DoCourtType()
+                lForm.fgParties(1, 1) = "DEF"
+                Assert.Empty(NewCaseTests.WithNewParty("Simpledefendant", Sub() GetType(frmNewCaseSimple).GetMethod("fgParties_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.fgParties, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)})))
+                Dim lCase As cCase = lForm.CaseFile
+                Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnFinishAdd.PerformClick))
+                Assert.Equal("SIMPLEDEFENDANT", CStr(CalReportsData.Exec("SELECT n.LastOrBusinessName FROM tblCase c JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID WHERE c.CaseID = @p0", lCase.CaseID)))
+            End Using
+        Finally
+            For Each lOpened As Form In lMain.MdiChildren.Except(lCases).ToList
+                CourtFixture.MessagesOf(AddressOf lOpened.Close)
+            Next
+        End Try
+    End Sub
+
+End Class
