@@ -58,16 +58,21 @@ Public Class Case010Tests
         Dim lCaseTypeID As Integer = New Random().Next(100000, 999999)
         Dim lPartyType As New cCasePartyType(_DL.DataBase, _DL.Globals) With {.CourtTypeID = 1, .CaseTypeID = lCaseTypeID, .CasePartyType = "WIT", .Description = "Witness", .Required = True, .Active = True}
         lPartyType.Save()
-        Dim lCase As cCase = NewCase()
-        lCase.CaseTypeID = lCaseTypeID
-        lCase.CourtType.CasePartyTypes.Refresh()
-        Assert.Equal("Witness", lCase.MissingRequiredPartyTypes())
+        ' The party type is deleted at the end: the shared database's other tests (010's new case screens) would require it.
+        Try
+            Dim lCase As cCase = NewCase()
+            lCase.CaseTypeID = lCaseTypeID
+            lCase.CourtType.CasePartyTypes.Refresh()
+            Assert.Equal("Witness", lCase.MissingRequiredPartyTypes())
 
-        lCase.CaseParties.CreateDefaultParties(False)
-        Dim lWitness As cCaseParty = lCase.CaseParties.Single(Function(p) p.CasePartyType = "WIT")
-        Assert.False(lCase.RequiredPartiesPresent)
-        lWitness.PartyID = 1
-        Assert.True(lCase.RequiredPartiesPresent)
+            lCase.CaseParties.CreateDefaultParties(False)
+            Dim lWitness As cCaseParty = lCase.CaseParties.Single(Function(p) p.CasePartyType = "WIT")
+            Assert.False(lCase.RequiredPartiesPresent)
+            lWitness.PartyID = 1
+            Assert.True(lCase.RequiredPartiesPresent)
+        Finally
+            lPartyType.Delete()
+        End Try
     End Sub
 
     ''' <summary>Giving a charge a citation tells CitationAdded with it; taking it off tells CitationRemoved.</summary>
