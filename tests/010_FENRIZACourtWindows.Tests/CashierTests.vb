@@ -530,13 +530,12 @@ Public Class CashierSession19Tests
         Dim lCashier As frmCashier2 = CashierTests.Cashier()
         CashierTests.Through(Sub() CashierTests.Click(lCashier.btnAddFee), Sub(f)
                                                                                Dim lAdd As frmAddFees = CType(f, frmAddFees)
-                                                                               Dim lRow As Integer = lAdd.fg.FindRow("COPIES", lAdd.fg.Rows.Fixed, 1, False, True, False)
-                                                                               If lRow > 0 Then lAdd.fg(lRow, 0) = True
+                                                                               lAdd.fg(lAdd.fg.FindRow("COPIES", lAdd.fg.Rows.Fixed, 1, False, True, False), 0) = True
                                                                                lAdd.btnOK.PerformClick()
                                                                            End Sub)
         CashierTests.Pay(lCashier, "CASH", "5.00", "")
         CashierTests.Post(lCashier)
-        Assert.Equal(5D, CDec(CourtGlobal.Database.ExecuteScalar("SELECT SUM(d.AmountPaid) FROM tblTransactionDetail d JOIN tblFee f ON f.FeeID = d.FeeID WHERE f.FeeCode = 'COPIES' AND d.TransactionID = " & lCashier.CurrentTransaction.TransactionID)))
+        Assert.Equal(5D, CDec(ExportsTests.Scalar("SELECT SUM(d.AmountPaid) FROM tblTransactionDetail d JOIN tblFee f ON f.FeeID = d.FeeID WHERE f.FeeCode = 'COPIES' AND d.TransactionID = @Code", "@Code", lCashier.CurrentTransaction.TransactionID)))
     End Sub
 
     ''' <summary>Add Fee To All Cases on a receipt of two cases: each case owes the fee on the receipt, and posting stores it on both (paid or not).</summary>
@@ -557,7 +556,7 @@ Public Class CashierSession19Tests
         CashierTests.Pay(lCashier, "CASH", "300.00", "")
         CashierTests.Post(lCashier)
         For Each lCase As cCase In lCases
-            Assert.Equal(3, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblCaseFee WHERE Assessed = 1 AND CaseID = " & lCase.CaseID)))
+            Assert.Equal(3, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseFee WHERE Assessed = 1 AND CaseID = @Code", "@Code", lCase.CaseID)))
         Next
     End Sub
 End Class
