@@ -158,20 +158,26 @@ Namespace FENRIZA.Court.Business
         End Function
 
         ''' <summary>
-        ''' The description of a column's value through its field default: a lookup of its group, or
-        ''' the description column of its lookup table; pWithCode puts the value's code first;
+        ''' The description of a column's value through its field default: a party's name (lookup
+        ''' table tblParty), a lookup of its group, or the description column of its lookup table; pWithCode puts the value's code first;
         ''' pDefault when nothing is found.
         ''' </summary>
         Public Function GetDescriptionForFieldValue(ByVal pValue As Object, ByVal pTableName As String, ByVal pFieldName As String, Optional ByVal pWithCode As Boolean = False, Optional ByVal pDefault As String = "", Optional ByVal pCodeOnly As Boolean = False) As String
             If pValue Is Nothing OrElse IsDBNull(pValue) OrElse CStr(pValue) = "" Then Return pDefault
             Dim lDefault As cFieldDefault = FieldDefaults_GetByTableNameFieldName(pTableName, pFieldName)
             If lDefault Is Nothing Then Return CStr(pValue)
+            Dim lTable As String = lDefault.LookupTable
+            If String.Equals(lTable, "tblParty", StringComparison.OrdinalIgnoreCase) Then
+                ' A party's field default names its party group in LookupGroup, not a lookup group.
+                Dim lParty As New cParty(Database)
+                If lParty.Load(CIntFromObj(pValue)) = 0 Then Return pDefault
+                Return If(pCodeOnly, lParty.PartyCode, If(pWithCode AndAlso lParty.PartyCode <> "", lParty.PartyCode & " - ", "") & lParty.DisplayName)
+            End If
             If Not String.IsNullOrEmpty(lDefault.LookupGroup) Then
                 Dim lLookup As cLookup = Lookups.GetLookups(lDefault.LookupGroup).Cast(Of cLookup).FirstOrDefault(Function(l) String.Equals(l.Code, CStr(pValue), StringComparison.OrdinalIgnoreCase) OrElse (IsNumeric(pValue) AndAlso l.ID = CIntFromObj(pValue)))
                 If lLookup Is Nothing Then Return pDefault
                 Return If(pCodeOnly, lLookup.Code, If(pWithCode, lLookup.Code & " - ", "") & lLookup.Description)
             End If
-            Dim lTable As String = lDefault.LookupTable
             If String.IsNullOrEmpty(lTable) OrElse Not Text.RegularExpressions.Regex.IsMatch(lTable, "^\w+$") Then Return CStr(pValue)
             Dim lKey As String = lTable.Substring(3) & "ID"
             Dim lDisplay As String = If(String.IsNullOrEmpty(lDefault.LookupDisplayField), lKey, lDefault.LookupDisplayField)

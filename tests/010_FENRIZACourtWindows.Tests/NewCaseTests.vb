@@ -397,3 +397,27 @@ Public Class NewCaseSimpleSession19Tests
     End Sub
 
 End Class
+
+''' <summary>Session 20 (new cases): the charges grid names the arresting agency that a charge takes from the case.</summary>
+<Collection("Court")>
+Public Class NewCaseChargeAgencyTests
+
+    ''' <summary>The Agency cell is drawn with the agency's code and name (its field default names a party group, not a lookup group).</summary>
+    <Fact>
+    Public Sub AChargeShowsTheCaseAgencyAsItsArrestingAgency()
+        Dim lFlags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            Dim lAgency As cPartyAgency = CourtGlobal.Globals.PartyAgencies.First
+            lForm.CaseFile.AgencyID = lAgency.PartyID
+            lForm.fgCaseCharges.Row = 1
+            lForm.fgCaseCharges(1, 1) = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "THEFT").StatuteID
+            GetType(frmNewCase).GetMethod("fgCaseCharges_AfterEdit", lFlags).Invoke(lForm, {lForm.fgCaseCharges, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)})
+            Dim lDraw As C1.Win.C1FlexGrid.OwnerDrawCellEventArgs = CType(Activator.CreateInstance(GetType(C1.Win.C1FlexGrid.OwnerDrawCellEventArgs), lFlags, Nothing, {lForm.fgCaseCharges, Nothing, 1, 7, Drawing.Rectangle.Empty, Nothing, "", Nothing}, Nothing), C1.Win.C1FlexGrid.OwnerDrawCellEventArgs)
+            GetType(frmNewCase).GetMethod("fgCaseCharges_OwnerDrawCell", lFlags).Invoke(lForm, {lForm.fgCaseCharges, lDraw})
+            Assert.Equal(lAgency.PartyCode & " - " & lAgency.DisplayName, lDraw.Text)
+        End Using
+    End Sub
+
+End Class
