@@ -101,6 +101,8 @@ Public Class ucAppeal
             If mbFormLoaded Then
                 mbLoading = True
                 cboDisposition.SelectedValue = pAppeal.AppealDisposition
+                ' A disposition not in the list, or none, shows no item (Mono's combo falls back to its first).
+                If Not Equals(cboDisposition.SelectedValue, pAppeal.AppealDisposition) Then cboDisposition.SelectedIndex = -1
                 mbLoading = False
             End If
             ' Date.MinValue means no disposition date and is shown as empty text. The

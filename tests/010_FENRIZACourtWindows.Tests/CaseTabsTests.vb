@@ -1033,3 +1033,20 @@ Public Class StorageLocationSession18Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class AppealSession20Tests
+
+    ''' <summary>Moving from an appeal with a disposition to one without shows an empty disposition box.</summary>
+    <Fact>
+    Public Sub AnAppealWithoutDispositionShowsAnEmptyBox()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = CaseTabsTests.Tab(Of ucAppeal)(CaseTabsTests.NewCase(), "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.cboDisposition.SelectedIndex = 1
+            lTab.fgAppeal.Row = 2
+            Assert.Equal("", lTab.cboDisposition.Text)
+        End Using
+    End Sub
+End Class
