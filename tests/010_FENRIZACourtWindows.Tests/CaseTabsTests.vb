@@ -1050,3 +1050,24 @@ Public Class AppealSession20Tests
         End Using
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class SentencingSession20Tests
+
+    ''' <summary>On the Charges tab, the second charge picked shows its own sentence (the court type's sentencing format, Criminal).</summary>
+    <Fact>
+    Public Sub TheSecondChargePickedShowsItsOwnSentence()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        lCase.CaseCharges.CreateNew().ChargeCount = 1
+        lCase.CaseCharges.CreateNew().ChargeCount = 2
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        Dim lCharges As ucCharges = lForm.Controls.Find("ucCharges", True).OfType(Of ucCharges).Single
+        lCharges.fgCharges.Row = lCharges.fgCharges.Rows.Fixed + 1
+        Application.DoEvents()
+        Dim lDetails As ucChargeDetails = lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single
+        Assert.Equal({2, 2}, {lDetails.CaseCharge.ChargeCount, lDetails.SentencingControl.CaseCharge.ChargeCount})
+    End Sub
+End Class

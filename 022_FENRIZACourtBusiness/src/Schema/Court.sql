@@ -5080,14 +5080,15 @@ GO
 INSERT INTO tblStatuteFee (StatuteID, FeeID, AutoAssess)
     SELECT s.StatuteID, f.FeeID, 0 FROM tblStatute s, tblFee f WHERE s.UserDefinedCode = 'THEFT' AND f.FeeCode IN ('FINE', 'COST')
 GO
--- The court type's presentation (made here unless another seed made it) shows the criminal new case layout.
+-- The court type's presentation (made here unless another seed made it) shows the criminal new case layout
+-- and sentencing.
 INSERT INTO tblCourtTypePresentation (General, Parties, Charges, Dockets, Fees, CaseNotes, General_Parties, General_Charges, General_Events, General_Dockets)
 SELECT 1, 1, 1, 1, 1, 1, 1, 1, 1, 1 WHERE NOT EXISTS (SELECT 1 FROM tblCourtType WHERE CourtTypeCode = 'CT' AND CourtTypePresentationID IS NOT NULL)
 GO
 UPDATE tblCourtType SET AutoAssignCaseNumber = 1, CourtTypePresentationID = COALESCE(CourtTypePresentationID, (SELECT MAX(CourtTypePresentationID) FROM tblCourtTypePresentation)) WHERE CourtTypeCode = 'CT'
 GO
 UPDATE tblCourtTypePresentation SET NewCase_CaseTypeDetailFormat = 'CRIMINAL', NewCase_ShowCaseCharges = 1, NewCase_ShowEvents = 1, NewCase_ShowCaseFees = 1,
-    NewCase_ShowAttorneys = 1, NewCase_ShowOBTS = 1, NewCase_ShowStatusDate = 1, General_Events_AppearanceReason = 'True'
+    NewCase_ShowAttorneys = 1, NewCase_ShowOBTS = 1, NewCase_ShowStatusDate = 1, General_Events_AppearanceReason = 'True', SentencingFormat = 'Criminal'
 WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeCode = 'CT')
 GO
 -- What the new case screen's lookup boxes list and show.
