@@ -1033,3 +1033,41 @@ Public Class StorageLocationSession18Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class AppealSession20Tests
+
+    ''' <summary>Moving from an appeal with a disposition to one without shows an empty disposition box.</summary>
+    <Fact>
+    Public Sub AnAppealWithoutDispositionShowsAnEmptyBox()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucAppeal = CaseTabsTests.Tab(Of ucAppeal)(CaseTabsTests.NewCase(), "ucAppeal", lHost)
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.utmAppeal.Tools("NewAppeal").PerformClick()
+            lTab.cboDisposition.SelectedIndex = 1
+            lTab.fgAppeal.Row = 2
+            Assert.Equal("", lTab.cboDisposition.Text)
+        End Using
+    End Sub
+End Class
+
+<Collection("Court")>
+Public Class SentencingSession20Tests
+
+    ''' <summary>On the Charges tab, the second charge picked shows its own sentence (the court type's sentencing format, Criminal).</summary>
+    <Fact>
+    Public Sub TheSecondChargePickedShowsItsOwnSentence()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        lCase.CaseCharges.CreateNew().ChargeCount = 1
+        lCase.CaseCharges.CreateNew().ChargeCount = 2
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        Dim lCharges As ucCharges = lForm.Controls.Find("ucCharges", True).OfType(Of ucCharges).Single
+        lCharges.fgCharges.Row = lCharges.fgCharges.Rows.Fixed + 1
+        Application.DoEvents()
+        Dim lDetails As ucChargeDetails = lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single
+        Assert.Equal({2, 2}, {lDetails.CaseCharge.ChargeCount, lDetails.SentencingControl.CaseCharge.ChargeCount})
+    End Sub
+End Class
