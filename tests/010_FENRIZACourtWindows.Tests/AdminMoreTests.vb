@@ -352,3 +352,30 @@ Public Class AdminSession16Tests
         End Using
     End Sub
 End Class
+
+' Session 20's admin sweep.
+<Collection("Court")>
+Public Class AdminSession20Tests
+
+    ''' <summary>Admin > Parties > Edit on the judge opens the party editor for editing (not read-only), so its login can be given.</summary>
+    <Fact>
+    Public Sub AJudgeFoundInAdminPartiesOpensForEditing()
+        Dim lReadOnly As Boolean = True
+        Using lForm As New frmSearchParty(True, True)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.txtLastOrBusinessName.Text = "BAKER"
+            lForm.btnSearch.PerformClick()
+            Dim lThread = CType(GetType(frmSearchParty).GetField("_RetrieveThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm), Threading.Thread)
+            While lThread.IsAlive
+                Application.DoEvents()
+            End While
+            Application.DoEvents()
+            WithDialog(Of frmEditParty)(Sub(d)
+                                            lReadOnly = d.ReadOnly
+                                            d.DialogResult = DialogResult.Cancel
+                                        End Sub, Sub() CourtFixture.MessagesOf(AddressOf lForm.btnEditParty.PerformClick, DialogResult.Yes))
+        End Using
+        Assert.False(lReadOnly)
+    End Sub
+End Class

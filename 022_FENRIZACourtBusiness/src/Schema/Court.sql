@@ -5051,12 +5051,13 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABSuspended', 'True')
 GO
 -- Seed rows for 010's new-case, party and copy/transfer screens: their menu rights (granted to the
--- Administrator), the party types a new case takes and charges to file.
+-- Administrator, with the party types of the court's users and judges that Admin > Parties edits), the
+-- party types a new case takes and charges to file.
 INSERT INTO tblRight (RightName, RightDescription)
 SELECT n, n FROM (SELECT 'Menu_btnNewCase' AS n UNION ALL SELECT 'MenuCategory_btnNewCase' UNION ALL SELECT 'Menu_btnNewPendingCase'
     UNION ALL SELECT 'MenuCategory_btnNewPendingCase' UNION ALL SELECT 'Menu_btnCopyCase' UNION ALL SELECT 'MenuCategory_btnCopyCase'
     UNION ALL SELECT 'Menu_btnTransferCase' UNION ALL SELECT 'MenuCategory_btnTransferCase' UNION ALL SELECT 'AccessPartyType_'
-    UNION ALL SELECT 'AccessPartyType_DEF') v WHERE NOT EXISTS (SELECT 1 FROM tblRight r WHERE r.RightName = v.n)
+    UNION ALL SELECT 'AccessPartyType_DEF' UNION ALL SELECT 'AccessPartyType_USER' UNION ALL SELECT 'AccessPartyType_JDG') v WHERE NOT EXISTS (SELECT 1 FROM tblRight r WHERE r.RightName = v.n)
 GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
 SELECT 1, RightID, 5 FROM tblRight r WHERE (RightName LIKE 'Menu%btn%Case' OR RightName LIKE 'AccessPartyType%')
