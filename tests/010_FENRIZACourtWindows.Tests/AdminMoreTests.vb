@@ -357,10 +357,10 @@ End Class
 <Collection("Court")>
 Public Class AdminSession20Tests
 
-    ''' <summary>Admin > Parties > Edit on the judge opens the party editor for editing (not read-only), so its login can be given.</summary>
+    ''' <summary>Admin > Parties > Edit on the judge opens the party editor for editing (not read-only), so its login can be given, and OK saves it.</summary>
     <Fact>
     Public Sub AJudgeFoundInAdminPartiesOpensForEditing()
-        Dim lReadOnly As Boolean = True
+        Dim lReadOnly As Boolean = True, lShown As List(Of String) = Nothing
         Using lForm As New frmSearchParty(True, True)
             lForm.Show()
             Application.DoEvents()
@@ -373,9 +373,11 @@ Public Class AdminSession20Tests
             Application.DoEvents()
             WithDialog(Of frmEditParty)(Sub(d)
                                             lReadOnly = d.ReadOnly
-                                            d.DialogResult = DialogResult.Cancel
-                                        End Sub, Sub() CourtFixture.MessagesOf(AddressOf lForm.btnEditParty.PerformClick, DialogResult.Yes))
+                                            d.btnOK.PerformClick()
+                                            If d.Visible Then d.DialogResult = DialogResult.Cancel
+                                        End Sub, Sub() lShown = CourtFixture.MessagesOf(AddressOf lForm.btnEditParty.PerformClick))
         End Using
         Assert.False(lReadOnly)
+        Assert.Empty(lShown)
     End Sub
 End Class

@@ -5064,6 +5064,8 @@ SELECT 1, RightID, 5 FROM tblRight r WHERE (RightName LIKE 'Menu%btn%Case' OR Ri
     AND NOT EXISTS (SELECT 1 FROM tblRoleRight rr WHERE rr.RoleID = 1 AND rr.RightID = r.RightID)
 GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'DEF', 'Defendant', 'AccessPartyType_DEF', 1, 1)
+INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'USER', 'Court user', 'AccessPartyType_USER', 1, 2),
+    ('PrimaryPartyType', 'JDG', 'Judge', 'AccessPartyType_JDG', 1, 3)
 GO
 INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtTypeID, SearchByPartyType, AllowAttorney, PresentationOrder, Active) VALUES
     ('DEF', 'Defendant', '1', 1, 0, 1, 1, 1),
