@@ -499,3 +499,41 @@ Public Class CreateChecksWindowSession18Tests
     End Sub
 
 End Class
+
+''' <summary>Session 20's tries of the Checks screen.</summary>
+<Collection("Court")>
+Public Class ChecksSession20Tests
+
+    ''' <summary>Two pending checks of one account, to payees typed apart (as a split's share is typed with no party), highlighted and combined: the check clicked takes the other's amount and the other is void.</summary>
+    <Fact>
+    Public Sub PendingChecksOfOneAccountCombineIntoTheCheckClicked()
+        Dim lAccountID As Integer = CInt(ExportsTests.Scalar("SELECT CheckAccountID FROM tblCheckAccount WHERE AccountName = @Name", "@Name", "Agency Disbursement"))
+        Dim lChecks As New List(Of cCheck)
+        For Each lShare In {New With {.Name = "Combine Target", .Amount = 60D}, New With {.Name = "Combine Target Share", .Amount = 40D}}
+            Dim lCheck As New cCheck(CourtGlobal.Database) With {.CheckAccountID = lAccountID, .Status = eCheckStatus.Pending, .CheckNumber = "0", .CheckDate = Date.Today, .CheckName = lShare.Name}
+            lCheck.AddDetail(0, 0, 0, lShare.Amount, "Refund", 0, 0, 0, "")
+            lCheck.Save()
+            lChecks.Add(lCheck)
+        Next
+        Try
+            Using lScreen As New frmChecks
+                lScreen.Show()
+                lScreen.cbCheckAccount.SelectedItem = "Agency Disbursement"
+                Dim lItems = lScreen.pnlCheckItems.Controls.OfType(Of ucCheckItem).Where(Function(c) lChecks.Any(Function(k) k.CheckID = c.Check.CheckID)).ToList
+                Dim lTarget As ucCheckItem = lItems.Single(Function(c) c.Check.CheckID = lChecks(0).CheckID)
+                GetType(frmChecks).GetMethod("HandleCheckRowSelectionChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScreen, {lTarget, EventArgs.Empty})
+                lItems.ForEach(Sub(c) c.Highlight = True)
+                Dim lShown = CourtFixture.MessagesOf(Sub() GetType(frmChecks).GetMethod("mnuCombineChecks_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScreen, {Nothing, EventArgs.Empty}), DialogResult.Yes)
+                Assert.StartsWith("Combine Checks: 2 out of 2 selected checks will be combined", lShown.Single)
+            End Using
+            Assert.Equal(100D, CDec(ExportsTests.Scalar("SELECT CheckAmount FROM tblCheck WHERE CheckID = @ID", "@ID", lChecks(0).CheckID)))
+            Assert.NotNull(ExportsTests.Scalar("SELECT VoidDate FROM tblCheck WHERE CheckID = @ID", "@ID", lChecks(1).CheckID))
+        Finally
+            ' The seeded agency checks' test counts the agency account's checks: these go.
+            For Each lCheck In lChecks
+                ExportsTests.Scalar("DELETE FROM tblCheckDetail WHERE CheckID = @ID; DELETE FROM tblCheck WHERE CheckID = @ID", "@ID", lCheck.CheckID)
+            Next
+        End Try
+    End Sub
+
+End Class

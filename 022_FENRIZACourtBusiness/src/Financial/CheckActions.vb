@@ -1,5 +1,5 @@
 ' What the check screens do with a check: its amount from its valid details, voiding (details
-' made invalid) and reissuing, combining checks of one payee and account, bonds told of a void,
+' made invalid) and reissuing, combining checks of one account and approval status, bonds told of a void,
 ' and the search for a payer's earlier NSF checks.
 Namespace FENRIZA.Court.Business
 
@@ -50,13 +50,13 @@ Namespace FENRIZA.Court.Business
             Return pMessage = ""
         End Function
 
-        ''' <summary>Whether pCheck can be combined into this one: same account and payee.</summary>
+        ''' <summary>Whether pCheck can be combined into this one: same account and approval status (the combined check is made out to this one's payee).</summary>
         Public Function IsMatchApprovalStatus(ByVal pCheck As cCheck, ByRef pMessage As String) As Boolean
             pMessage = ""
             If pCheck.CheckAccountID <> CheckAccountID Then
                 pMessage = "Check " & pCheck.CheckNumberString & " is from another account."
-            ElseIf Not String.Equals(pCheck.CheckName.Trim, CheckName.Trim, StringComparison.OrdinalIgnoreCase) OrElse pCheck.PartyID <> PartyID Then
-                pMessage = "Check " & pCheck.CheckNumberString & " is made out to another payee."
+            ElseIf pCheck.StatusWithPrintApproval <> StatusWithPrintApproval Then
+                pMessage = "Check " & pCheck.CheckNumberString & " does not match the approval status of this check."
             End If
             Return pMessage = ""
         End Function
