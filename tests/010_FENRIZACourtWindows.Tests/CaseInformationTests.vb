@@ -49,3 +49,31 @@ Public Class CaseAuditTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class CaseTabsSession20Tests
+
+    ''' <summary>Dockets entered one after another on the Dockets tab are numbered in the grid's first column from the newest down.</summary>
+    <Fact>
+    Public Sub DocketsEnteredOnTheDocketsTabAreNumberedFromTheNewestDown()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+        Application.DoEvents()
+        Dim lAll As New List(Of Control) From {lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage}
+        For i As Integer = 0 To Integer.MaxValue
+            If i >= lAll.Count Then Exit For
+            lAll.AddRange(lAll(i).Controls.Cast(Of Control))
+        Next
+        Dim lGrid As ucCaseDocketGrid2 = lAll.OfType(Of ucCaseDocketGrid2).First
+        For i As Integer = 1 To 3
+            CourtFixture.MessagesOf(Sub()
+                                        lGrid.fgNewDocket.Select(1, 5)
+                                        lGrid.fgNewDocket.StartEditing(1, 5)
+                                        lGrid.DocketTextBox.Text = "Motion filed"
+                                        If Not lGrid.DocketTextBox.CheckDocketCode(New KeyEventArgs(Keys.Return)) Then lGrid.fgNewDocket.FinishEditing()
+                                    End Sub)
+        Next
+        Assert.Equal({"3 3", "2 2", "1 1"}, Enumerable.Range(0, lGrid.fgDockets.Rows.Count).Select(Function(r) Convert.ToString(lGrid.fgDockets.Rows(r).Item("Counter")) & " " & CType(lGrid.fgDockets.Rows(r).UserData, cCaseDocket).DocketSequenceNumber))
+    End Sub
+
+End Class
