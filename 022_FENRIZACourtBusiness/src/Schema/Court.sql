@@ -5057,7 +5057,8 @@ INSERT INTO tblRight (RightName, RightDescription)
 SELECT n, n FROM (SELECT 'Menu_btnNewCase' AS n UNION ALL SELECT 'MenuCategory_btnNewCase' UNION ALL SELECT 'Menu_btnNewPendingCase'
     UNION ALL SELECT 'MenuCategory_btnNewPendingCase' UNION ALL SELECT 'Menu_btnCopyCase' UNION ALL SELECT 'MenuCategory_btnCopyCase'
     UNION ALL SELECT 'Menu_btnTransferCase' UNION ALL SELECT 'MenuCategory_btnTransferCase' UNION ALL SELECT 'AccessPartyType_'
-    UNION ALL SELECT 'AccessPartyType_DEF' UNION ALL SELECT 'AccessPartyType_USER' UNION ALL SELECT 'AccessPartyType_JDG') v WHERE NOT EXISTS (SELECT 1 FROM tblRight r WHERE r.RightName = v.n)
+    UNION ALL SELECT 'AccessPartyType_DEF' UNION ALL SELECT 'AccessPartyType_USER' UNION ALL SELECT 'AccessPartyType_JDG'
+    UNION ALL SELECT 'AccessPartyType_OFF' UNION ALL SELECT 'AccessPartyType_AGCY' UNION ALL SELECT 'AccessPartyType_AGENCY' UNION ALL SELECT 'AccessPartyType_BONDSMAN') v WHERE NOT EXISTS (SELECT 1 FROM tblRight r WHERE r.RightName = v.n)
 GO
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
 SELECT 1, RightID, 5 FROM tblRight r WHERE (RightName LIKE 'Menu%btn%Case' OR RightName LIKE 'AccessPartyType%')
@@ -5065,7 +5066,9 @@ SELECT 1, RightID, 5 FROM tblRight r WHERE (RightName LIKE 'Menu%btn%Case' OR Ri
 GO
 INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'DEF', 'Defendant', 'AccessPartyType_DEF', 1, 1)
 INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'USER', 'Court user', 'AccessPartyType_USER', 1, 2),
-    ('PrimaryPartyType', 'JDG', 'Judge', 'AccessPartyType_JDG', 1, 3)
+    ('PrimaryPartyType', 'JDG', 'Judge', 'AccessPartyType_JDG', 1, 3), ('PrimaryPartyType', 'OFF', 'Officer', 'AccessPartyType_OFF', 1, 4),
+    ('PrimaryPartyType', 'AGCY', 'Agency', 'AccessPartyType_AGCY', 1, 5), ('PrimaryPartyType', 'AGENCY', 'Agency (payee)', 'AccessPartyType_AGENCY', 1, 6),
+    ('PrimaryPartyType', 'BONDSMAN', 'Bondsman', 'AccessPartyType_BONDSMAN', 1, 7)
 GO
 INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtTypeID, SearchByPartyType, AllowAttorney, PresentationOrder, Active) VALUES
     ('DEF', 'Defendant', '1', 1, 0, 1, 1, 1),
