@@ -421,3 +421,29 @@ Public Class NewCaseChargeAgencyTests
     End Sub
 
 End Class
+
+' Session 20: the party search's own instruction, Enter on a highlighted row.
+<Collection("Court")>
+Public Class PartySearchEnterTests
+
+    ''' <summary>Enter in the found parties' grid picks the highlighted party (StartEdit is Enter).</summary>
+    <Fact>
+    Public Sub EnterOnAFoundPartyPicksIt()
+        Using lForm As New frmSearchParty(True, True)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.txtLastOrBusinessName.Text = "DOE"
+            lForm.btnSearch.PerformClick()
+            Dim lThread = CType(GetType(frmSearchParty).GetField("_RetrieveThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm), Threading.Thread)
+            While lThread.IsAlive
+                Application.DoEvents()
+            End While
+            Application.DoEvents()
+            lForm.ug.Focus()
+            Application.DoEvents()
+            GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {New KeyEventArgs(Keys.Return)})
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Assert.Equal(CInt(lForm.ug.ActiveRow.Cells("PartyID").Value), lForm.SelectedParties.Single)
+        End Using
+    End Sub
+End Class

@@ -4599,7 +4599,7 @@ INSERT INTO tblCommandMap (CommandCategory, CommandName, CommandDescription, Def
     ('Grid', 'DeleteRowForce', 'Delete a row without asking', '0', '0'),
     ('Grid', 'DuplicateRow', 'Duplicate the row', '0', '0'),
     ('Grid', 'ShowDetail', 'Show the row in detail', '0', '0'),
-    ('Grid', 'StartEdit', 'Edit the cell', '0', '0'),
+    ('Grid', 'StartEdit', 'Edit the cell', '13', '13'),
     ('Grid', 'ViewAudit', 'Audit history of the cell', '0', '0'),
     ('Grid', 'ViewAuditTree', 'Audit history of the record', '0', '0'),
     ('Grid', 'FieldInfo', 'Field information', '0', '0'),
