@@ -169,8 +169,8 @@ Namespace FENRIZA.Court.Business
             Dim lTable As String = lDefault.LookupTable
             If String.Equals(lTable, "tblParty", StringComparison.OrdinalIgnoreCase) Then
                 ' A party's field default names its party group in LookupGroup, not a lookup group.
-                Dim lParty As New cParty(Database)
-                If lParty.Load(CIntFromObj(pValue)) = 0 Then Return pDefault
+                Dim lParty As cParty = cParty.LoadById(CIntFromObj(pValue), Database)
+                If lParty Is Nothing Then Return pDefault
                 Return If(pCodeOnly, lParty.PartyCode, If(pWithCode AndAlso lParty.PartyCode <> "", lParty.PartyCode & " - ", "") & lParty.DisplayName)
             End If
             If Not String.IsNullOrEmpty(lDefault.LookupGroup) Then

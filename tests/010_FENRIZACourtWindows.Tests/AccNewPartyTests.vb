@@ -8,20 +8,25 @@ Imports Xunit
 <Collection("Court")>
 Public Class AccNewPartyTests
 
+    ''' <summary>Runs the party search for a last name and waits until its background search has bound the rows.</summary>
+    Friend Shared Sub Search(ByVal pForm As frmSearchParty, ByVal pLastName As String)
+        pForm.txtLastOrBusinessName.Text = pLastName
+        pForm.btnSearch.PerformClick()
+        Dim lThread = CType(GetType(frmSearchParty).GetField("_RetrieveThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm), Threading.Thread)
+        While lThread.IsAlive
+            Application.DoEvents()
+        End While
+        Application.DoEvents()
+    End Sub
+
     <Fact>
     Public Sub PartySearchFromTheAdminMenuListsThePartiesFound()
         Using lForm As New frmSearchParty(True, True)
             lForm.Show()
             Application.DoEvents()
-            lForm.txtLastOrBusinessName.Text = "DOE"
             lForm.SelectType = Infragistics.Win.UltraWinGrid.SelectType.Extended
             lForm.ShowMerge = True
-            lForm.btnSearch.PerformClick()
-            Dim lThread = CType(GetType(frmSearchParty).GetField("_RetrieveThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm), Threading.Thread)
-            While lThread.IsAlive
-                Application.DoEvents()
-            End While
-            Application.DoEvents()
+            Search(lForm, "DOE")
             Assert.Equal("Doe", lForm.ug.Rows(0).Cells("Last/Business").Value)
             Assert.True(lForm.btnEditParty.Enabled)
         End Using

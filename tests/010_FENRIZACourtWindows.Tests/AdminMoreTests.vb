@@ -364,13 +364,7 @@ Public Class AdminSession20Tests
         Using lForm As New frmSearchParty(True, True)
             lForm.Show()
             Application.DoEvents()
-            lForm.txtLastOrBusinessName.Text = "BAKER"
-            lForm.btnSearch.PerformClick()
-            Dim lThread = CType(GetType(frmSearchParty).GetField("_RetrieveThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm), Threading.Thread)
-            While lThread.IsAlive
-                Application.DoEvents()
-            End While
-            Application.DoEvents()
+            AccNewPartyTests.Search(lForm, "BAKER")
             WithDialog(Of frmEditParty)(Sub(d)
                                             lReadOnly = d.ReadOnly
                                             d.btnOK.PerformClick()

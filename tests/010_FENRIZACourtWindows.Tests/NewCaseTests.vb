@@ -432,13 +432,7 @@ Public Class PartySearchEnterTests
         Using lForm As New frmSearchParty(True, True)
             lForm.Show()
             Application.DoEvents()
-            lForm.txtLastOrBusinessName.Text = "DOE"
-            lForm.btnSearch.PerformClick()
-            Dim lThread = CType(GetType(frmSearchParty).GetField("_RetrieveThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm), Threading.Thread)
-            While lThread.IsAlive
-                Application.DoEvents()
-            End While
-            Application.DoEvents()
+            AccNewPartyTests.Search(lForm, "DOE")
             lForm.ug.Focus()
             Application.DoEvents()
             GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {New KeyEventArgs(Keys.Return)})
