@@ -5051,8 +5051,8 @@ INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue)
 INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES ('', 'InCourt', 'ICTABSuspended', 'True')
 GO
 -- Seed rows for 010's new-case, party and copy/transfer screens: their menu rights (granted to the
--- Administrator, with the party types of the court's users and judges that Admin > Parties edits), the
--- party types a new case takes and charges to file.
+-- Administrator, with the party types that Admin > Parties edits), the party types a new case takes
+-- and charges to file.
 INSERT INTO tblRight (RightName, RightDescription)
 SELECT n, n FROM (SELECT 'Menu_btnNewCase' AS n UNION ALL SELECT 'MenuCategory_btnNewCase' UNION ALL SELECT 'Menu_btnNewPendingCase'
     UNION ALL SELECT 'MenuCategory_btnNewPendingCase' UNION ALL SELECT 'Menu_btnCopyCase' UNION ALL SELECT 'MenuCategory_btnCopyCase'
@@ -5064,8 +5064,8 @@ INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
 SELECT 1, RightID, 5 FROM tblRight r WHERE (RightName LIKE 'Menu%btn%Case' OR RightName LIKE 'AccessPartyType%')
     AND NOT EXISTS (SELECT 1 FROM tblRoleRight rr WHERE rr.RoleID = 1 AND rr.RightID = r.RightID)
 GO
-INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'DEF', 'Defendant', 'AccessPartyType_DEF', 1, 1)
-INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'USER', 'Court user', 'AccessPartyType_USER', 1, 2),
+INSERT INTO tblLookup (LookupGroup, Code, Description, LookupKey, Active, DisplayOrder) VALUES ('PrimaryPartyType', 'DEF', 'Defendant', 'AccessPartyType_DEF', 1, 1),
+    ('PrimaryPartyType', 'USER', 'Court user', 'AccessPartyType_USER', 1, 2),
     ('PrimaryPartyType', 'JDG', 'Judge', 'AccessPartyType_JDG', 1, 3), ('PrimaryPartyType', 'OFF', 'Officer', 'AccessPartyType_OFF', 1, 4),
     ('PrimaryPartyType', 'AGCY', 'Agency', 'AccessPartyType_AGCY', 1, 5), ('PrimaryPartyType', 'AGENCY', 'Agency (payee)', 'AccessPartyType_AGENCY', 1, 6),
     ('PrimaryPartyType', 'BONDSMAN', 'Bondsman', 'AccessPartyType_BONDSMAN', 1, 7)
