@@ -785,6 +785,8 @@ Public Class FENRIZAClassAssigner
         'We also don't want to call this as an extender change
         If Me.DesignMode Then Exit Sub
 
+        ' Under Mono a cleared binding still writes the control's value to its old object on Validating, so it is stopped first.
+        For Each oldBinding As Binding In pControl.DataBindings : oldBinding.DataSourceUpdateMode = DataSourceUpdateMode.Never : Next
         pControl.DataBindings.Clear()
         Dim pUCITem As FENRIZABaseSingleUC = TryCast(Container, FENRIZABaseSingleUC)
         ' Unlike GetUCITemFromComponent, this walk starts at the control itself, so a UC

@@ -1071,3 +1071,34 @@ Public Class SentencingSession20Tests
         Assert.Equal({2, 2}, {lDetails.CaseCharge.ChargeCount, lDetails.SentencingControl.CaseCharge.ChargeCount})
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class SentencingSession21Tests
+
+    ''' <summary>An imposed date typed on a charge stays on it when the next charge is clicked in the grid at once.</summary>
+    <Fact>
+    Public Sub AnImposedDateTypedStaysOnItsChargeWhenTheNextIsClicked()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        For c As Integer = 1 To 2
+            With lCase.CaseCharges.CreateNew()
+                .ChargeCount = c : .CourtStatuteID = 1 : .CourtChargeStatus = "DISP" : .CourtFinalPlea = "G" : .CourtActionTaken = "ADJ" : .CourtDecisionDate = #12/1/2026# : .DispositionPartyNameID = 1
+            End With
+        Next
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lForm.Controls.Find("ucCharges", True).OfType(Of ucCharges).Single.fgCharges
+        Dim lDetails As Control = lForm.Controls.Find("ucChargeDetails", True).Single
+        CType(lDetails.Controls.Find("utcCharge", True).Single, Infragistics.Win.UltraWinTabControl.UltraTabControl).Tabs("sentencing").Selected = True
+        Dim lBox As FENRIZA.GalsaLix.CourtDateBox = lDetails.Controls.Find("ptdSentenceImposedDate", True).OfType(Of FENRIZA.GalsaLix.CourtDateBox).Single
+        ' Typed, then the other charge clicked: the grid takes the focus, then the row.
+        For Each lStep In {(2, "01/21/2026"), (1, "12/15/2026"), (2, "")}
+            Do Until lBox.DataBindings.Count > 0 : Application.DoEvents() : Loop
+            If lStep.Item2 <> "" Then lBox.TextBox.Focus() : lBox.TextBox.Text = lStep.Item2
+            Dim lRect As Drawing.Rectangle = lGrid.GetCellRect(lGrid.Rows.Fixed + lStep.Item1 - 1, lGrid.Cols.Fixed + 1)
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {New MouseEventArgs(MouseButtons.Left, 1, lRect.X + 2, lRect.Y + 2, 0)})
+        Next
+        Assert.Equal({#1/21/2026#, #12/15/2026#}, lForm.CaseObject.CaseCharges.OrderBy(Function(c) c.ChargeCount).Select(Function(c) c.SentenceImposedDate).ToArray)
+    End Sub
+End Class
