@@ -9,14 +9,14 @@ Imports Xunit
 <Collection("Court")>
 Public Class CaseDocumentsTests
 
-    Private Shared Function Docket(ByVal pCase As cCase, ByVal pText As String) As cCaseDocket
+    Friend Shared Function Docket(ByVal pCase As cCase, ByVal pText As String) As cCaseDocket
         Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = pCase.CaseID, .DocketDate = Now, .DocketText = pText}
         lDocket.Save()
         Return lDocket
     End Function
 
     ''' <summary>The viewer's Import tool clicked and its open-file dialog answered with pFile.</summary>
-    Private Shared Sub AttachFile(ByVal pViewer As ucImage, ByVal pFile As String)
+    Friend Shared Sub AttachFile(ByVal pViewer As ucImage, ByVal pFile As String)
         Dim lTimer As New Timer With {.Interval = 100}
         AddHandler lTimer.Tick, Sub()
                                     For Each f In Application.OpenForms.OfType(Of FENRIZA.DradaNo.frmShowError).ToList
@@ -316,6 +316,35 @@ Public Class NoteAttachmentsSession15Tests
         Dim lCmd = CourtGlobal.Database.GetCommand("SELECT d.DocumentName FROM tblCaseNoteDocument d JOIN tblCaseNote n ON n.CaseNoteID = d.CaseNoteID WHERE n.CaseID = @CaseID")
         lCmd.Parameters.Add(CourtGlobal.Database.Param("@CaseID", lCase.CaseID))
         Assert.Equal({CStr(CourtGlobal.Database.ExecuteScalar(lCmd))}, lTexts)
+    End Sub
+
+End Class
+
+' Session 21: the Dockets tab's viewer as frmMain opens the case.
+<Collection("Court")>
+Public Class DocketViewerSession21Tests
+
+    ''' <summary>A page redacted in the viewer keeps its original, so Tools > Send To Redaction warns of it.</summary>
+    <Fact>
+    Public Sub SendToRedactionWarnsOfAPageRedactedInTheViewer()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CaseDocumentsTests.Docket(lCase, "MOTION FILED")
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
+        Dim lTab As ucCaseDocketGridControl = lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage.Controls(0).Controls.OfType(Of ucCaseDocketGridControl).Single
+        lTab.CaseDocketGrid.fgDockets.Row = lTab.CaseDocketGrid.fgDockets.Rows.Fixed
+        Dim lFile As String = IO.Path.Combine(IO.Path.GetTempPath, "DocketViewerSession21Tests.png")
+        Using lPage As New Drawing.Bitmap(200, 260)
+            lPage.Save(lFile, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        CaseDocumentsTests.AttachFile(lTab.ImageControl, lFile)
+        lTab.ImageControl.RubberBandEnabled = True
+        lTab.ImageControl.IXView.Rubberband.Start(New Drawing.Point(10, 10), False)
+        lTab.ImageControl.IXView.Rubberband.Update(New Drawing.Point(60, 40))
+        lTab.ImageControl.utmMain.Tools("redact").PerformClick()
+        Dim lSend = GetType(ucCaseDocketGridControl).GetMethod("utmDockets_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() lSend.Invoke(lTab, {lTab.mnuTools, New ToolStripItemClickedEventArgs(lTab.btnSendToRedaction)}), DialogResult.No)
+        Assert.Contains("One or more images on this docket have originals.", String.Join(" ", lShown))
     End Sub
 
 End Class
