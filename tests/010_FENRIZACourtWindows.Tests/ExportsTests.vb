@@ -197,6 +197,8 @@ Public Class ExportsTests
             Assert.Equal(DialogResult.OK, lReview.DialogResult)
         End Using
         Assert.False(cEfile.Pending(lEfile.ID))
+        ' Accepted, its entry is docketed on the case with the code chosen (2), its page filed under that docket.
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM tblDocument d JOIN tblCaseDocket k ON d.SourceTableName = 'tblCaseDocket' AND d.SourceTableID = k.CaseDocketID WHERE k.DocketCodeID = 2 AND k.CaseID = @CaseID", "@CaseID", lEfile.CaseID)))
     End Sub
 
     <Fact>

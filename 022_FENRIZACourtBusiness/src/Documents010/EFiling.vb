@@ -10,9 +10,22 @@ Namespace FENRIZA.Court.Business
             Return CIntFromObj(Scalar(DB(pDB), "SELECT COUNT(*) FROM tblEfile WHERE EfileID = @EfileID AND AcceptedDate IS NULL AND RejectedDate IS NULL", "@EfileID", pEfileID)) > 0
         End Function
 
+        ''' <summary>
+        ''' Accepts the filing into its case: each entry is docketed there with the docket code and
+        ''' text chosen in the review, and its pages are filed under that docket.
+        ''' </summary>
         Public Sub AcceptFiling()
             AcceptedDate = _DB.GetCurrentDateTime
             Save()
+            If CaseID <= 0 Then Exit Sub
+            For Each lEntry As cEfileDocument In EfileDocuments
+                Dim lDocket As New cCaseDocket(_DB, TryCast(GlobalClass, cGlobal)) With {.CaseID = CaseID, .DocketCodeID = CIntFromObj(lEntry.DocketCodeID), .DocketText = lEntry.DocketText, .DocketDate = AcceptedDate, .SourceTableName = lEntry.GetTableName, .SourceTableID = lEntry.ID}
+                lDocket.Save()
+                For Each lPage As cDocument In lEntry.Documents
+                    lPage.SourceTableName = lDocket.GetTableName : lPage.SourceTableID = lDocket.ID
+                    lPage.Save()
+                Next
+            Next
         End Sub
 
         Public Sub RejectFiling(ByVal pReason As String)
