@@ -658,3 +658,17 @@ Public Class LabelReportsSession16Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class ReportsMenuSession21Tests
+
+    <Fact>
+    Public Sub TheReportsMenuListsOnlyReportsItHandsWhatTheyNeed()
+        ' frmMain.PrintReport hands a report the open case (and docket event) for these program controls;
+        ' a tab's report (a hearing's, a bond's, a plan's) gets what it needs from its tab's Print menu.
+        Dim lItems = CaseSearchTests.MainForm.mnuReports.DropDownItems.Cast(Of ToolStripItem).Where(Function(i) i.AccessibleName = "Report").ToList
+        Assert.Contains(lItems, Function(i) i.Text = "Court Events")
+        Assert.Empty(lItems.Where(Function(i) Not {"", "case", "caselist", "courtdocket"}.Contains(CourtGlobal.Globals.Queries(CInt(i.Name.Split("_"c)(2))).ProgramControl.ToLower)).Select(Function(i) i.Text))
+    End Sub
+
+End Class

@@ -4676,15 +4676,16 @@ INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQues
     UNION ALL SELECT QueryID, 'InCourtPlea', 'String', '16', 'Plea', 0, 'cCaseEvent', 'InCourtPlea' FROM tblQuery WHERE QueryKey = 'PleaForm'
 GO
 -- A case event's notice to appear (layout Reports/NoticeToAppearCaseEvent.rpt): the Print menu of the
--- case's Events and the court docket's Batch Print (reports of ProgramControl CaseEvents), one a selected hearing.
-INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES (1, 'Hearing Notice', 'NoticeToAppearCaseEvent', 'Report', 'CaseEvents', 'Screen',
+-- case's Events and the court docket's Batch Print (reports of ProgramControl CaseEvents), one a selected hearing;
+-- not on the Reports menu, which hands it no hearing.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Hearing Notice', 'NoticeToAppearCaseEvent', 'Report', 'CaseEvents', 'Screen', 1,
     'SELECT c.CaseNumber, n.LastOrBusinessName, n.FirstName, ce.CaseStartDateTime, e.EventTypeDescription, e.CourtRoomCode FROM tblCaseEvent ce JOIN tblCase c ON c.CaseID = ce.CaseID LEFT JOIN tblEvent e ON e.EventID = ce.EventID LEFT JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID AND n.PartyNameType = ''0'' WHERE ce.CaseEventID = @CaseEventID')
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseEventID', 'Int32', '11', 'Hearing', 1, 'cCaseEvent', 'CaseEventID' FROM tblQuery WHERE QueryKey = 'NoticeToAppearCaseEvent'
 GO
 -- The bond issued (layout Reports/BondIssued.rpt), the report that the Bonds tab's Print menu (reports of
--- ProgramControl CaseBonds) names "bondissued": the selected bond, its case and defendant.
-INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES (1, 'Bond Issued', 'BondIssued', 'Report', 'CaseBonds', 'Screen',
+-- ProgramControl CaseBonds) names "bondissued": the selected bond, its case and defendant; not on the Reports menu.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES (1, 'Bond Issued', 'BondIssued', 'Report', 'CaseBonds', 'Screen', 1,
     'SELECT c.CaseNumber, b.BondNumber, b.BondAmount, b.DateIssued, n.LastOrBusinessName, n.FirstName FROM tblCaseBond b LEFT JOIN tblCase c ON c.CaseID = b.CaseID LEFT JOIN tblPartyName n ON n.PartyID = b.DefendantPartyID AND n.PartyNameType = ''0'' WHERE b.CaseBondID = @CaseBondID')
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseBondID', 'Int32', '11', 'Bond', 1, 'cCaseBond', 'CaseBondID' FROM tblQuery WHERE QueryKey = 'BondIssued'
@@ -5757,11 +5758,12 @@ INSERT INTO tblPaymentPlanStatusAction (PaymentPlanStatusID, PaymentPlanActionID
 GO
 -- The plan screen's Print menu lists the reports of ProgramControl ManagePaymentPlan, a case's
 -- Payment Plans tab those of PaymentPlans (layouts Reports/<QueryKey>.rpt): the plan's agreement
--- and its coupons, each installment with its due date and amount, shown on screen.
-INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, QueryText) VALUES
-    (1, 'Payment Plan Agreement', 'PaymentPlanAgreement', 'Report', 'ManagePaymentPlan', 'Screen',
+-- and its coupons, each installment with its due date and amount, shown on screen; not on the Reports menu,
+-- which hands them no plan.
+INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, Printer, HideOnMainMenu, QueryText) VALUES
+    (1, 'Payment Plan Agreement', 'PaymentPlanAgreement', 'Report', 'ManagePaymentPlan', 'Screen', 1,
      'SELECT p.PaymentPlanID, p.Status, p.TotalAmount, s.PaymentDueDate, s.AmountDue, s.PaidAmount FROM tblPaymentPlan p JOIN tblPaymentPlanSchedule s ON s.PaymentPlanID = p.PaymentPlanID WHERE p.PaymentPlanID = @PaymentPlanID ORDER BY s.PaymentDueDate'),
-    (1, 'Payment Plan Coupons', 'CourtPaymentCouponPerPlan', 'Report', 'PaymentPlans', 'Screen',
+    (1, 'Payment Plan Coupons', 'CourtPaymentCouponPerPlan', 'Report', 'PaymentPlans', 'Screen', 1,
      'SELECT s.PaymentPlanScheduleID, p.PaymentPlanID, s.PaymentDueDate, s.AmountDue FROM tblPaymentPlan p JOIN tblPaymentPlanSchedule s ON s.PaymentPlanID = p.PaymentPlanID WHERE p.PaymentPlanID = @PaymentPlanID ORDER BY s.PaymentDueDate')
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required)
     SELECT QueryID, 'PaymentPlanID', 'Integer', '11', 'Payment Plan', 1 FROM tblQuery WHERE QueryKey IN ('PaymentPlanAgreement', 'CourtPaymentCouponPerPlan')
