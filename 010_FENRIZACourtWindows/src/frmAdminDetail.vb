@@ -509,9 +509,9 @@ Public Class frmAdminDetail
             If cFieldDefault IsNot Nothing AndAlso _
                         cFieldDefault.IsRequired Then
 
-                ' A DBNull value gives String.Empty from ToString, so a null required field counts
-                ' as missing.
-                If fgRow.Item(1).ToString = String.Empty Then
+                ' A DBNull value, or a typed cell the user emptied (Nothing), gives String.Empty,
+                ' so a null required field counts as missing.
+                If Convert.ToString(fgRow.Item(1)) = String.Empty Then
                     ' On the first save of a new user, triggered from the password row, an empty
                     ' Password is allowed. The password can only be set once the record has been
                     ' saved.

@@ -237,3 +237,33 @@ Public Class DocketDateSession17Tests
     End Sub
 
 End Class
+
+' Case > By List tried as a user in session 21.
+<Collection("Court")>
+Public Class ListsSession21Tests
+
+    ''' <summary>Edit Source Table on an imported payment whose amount the user empties: OK names the required field (the emptied decimal cell holds Nothing).</summary>
+    <Fact>
+    Public Sub AnImportedPaymentsAmountEmptiedInEditSourceTableIsRefused()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CalReportsData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 7.25, 'S21')", lCase.CaseNumber)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "ImportedPayments").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Try
+            lList.fgList.Row = lList.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) r.Index >= lList.fgList.Rows.Fixed AndAlso CStr(r("CaseNumber")) = lCase.CaseNumber).Index
+            Dim lRefused As List(Of String) = Nothing
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              SetField(d, "PaymentAmount", "")
+                                              lRefused = CourtFixture.MessagesOf(Sub() d.btnOK.PerformClick())
+                                              d.btnCancel.PerformClick()
+                                          End Sub, Sub() CaseTabsTests.ToolClick(lList, lList.btnEditSourceTable, "ToolStrip_ItemClicked"))
+            Assert.Equal({"Cannot Save: The following fields must be entered before saving:" & vbCrLf & "PaymentAmount"}, lRefused)
+            Assert.Equal(7.25D, CDec(ExportsTests.Scalar("SELECT PaymentAmount FROM ImportedPayment WHERE CaseNumber = @CaseNumber", "@CaseNumber", lCase.CaseNumber)))
+        Finally
+            lList.Close()
+            CalReportsData.Exec("DELETE FROM ImportedPayment WHERE CaseNumber = @p0", lCase.CaseNumber)
+        End Try
+    End Sub
+
+End Class
