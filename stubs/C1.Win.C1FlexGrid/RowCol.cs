@@ -184,6 +184,7 @@ namespace C1.Win.C1FlexGrid
             set
             {
                 if (value < 0) value = 0;
+                if (_fixed > value) _fixed = value; // fewer rows than fixed ones: the fixed rows go too
                 while (List.Count < value) Put(List.Count, Make());
                 while (List.Count > value) Take(List.Count - 1);
                 Grid.StructureChanged();

@@ -266,4 +266,29 @@ Public Class ListsSession21Tests
         End Try
     End Sub
 
+    ''' <summary>Add Case To List on "Imported payments": the detail dialog's first field, the case number, is typed in its cell like the others (the dialog's grid has no header row) and the row is stored.</summary>
+    <Fact>
+    Public Sub AnImportedPaymentAddedToTheListTakesItsTypedCaseNumber()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CalReportsData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 1, 'LISTED')", lCase.CaseNumber)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "ImportedPayments").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Try
+            lList.fgList.Row = lList.fgList.Rows.Fixed
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              Dim lRow As Integer = d.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) CStr(r.UserData) = "CaseNumber").Index
+                                              Assert.True(d.fg.StartEditing(lRow, 1))
+                                              d.fg.Editor.Text = lCase.CaseNumber
+                                              d.fg.FinishEditing()
+                                              SetField(d, "PaymentAmount", 3.5D)
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() CaseTabsTests.ToolClick(lList, lList.btnAddCaseToList, "ToolStrip_ItemClicked"))
+            Assert.Equal(3.5D, CDec(ExportsTests.Scalar("SELECT PaymentAmount FROM ImportedPayment WHERE CaseNumber = @CaseNumber AND ReferenceNumber IS NULL", "@CaseNumber", lCase.CaseNumber)))
+        Finally
+            lList.Close()
+            CalReportsData.Exec("DELETE FROM ImportedPayment WHERE CaseNumber = @p0", lCase.CaseNumber)
+        End Try
+    End Sub
+
 End Class
