@@ -77,3 +77,15 @@ Public Class CaseTabsSession20Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class CaseTabsSession21Tests
+
+    ''' <summary>A case of the seeded court type shows its Petitions and Emails tabs, which its presentation names.</summary>
+    <Fact>
+    Public Sub ACaseOfTheSeededCourtTypeShowsItsPetitionsAndEmailsTabs()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        Assert.Equal({True, True}, {lForm.utcCase.Tabs("ucPetitions").Visible, lForm.utcCase.Tabs("ucCaseEmails").Visible})
+    End Sub
+
+End Class

@@ -5273,7 +5273,7 @@ GO
 -- The seed court type's presentation (above): the further case screen tabs it shows; the
 -- process action screen (frmAddEditWarrant) reads its ActiveProcessFormat (none: the standard one);
 -- the General tab shows the case's process actions (warrants) with General_ActiveProcess.
-UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1, General_ActiveProcess = 1
+UPDATE tblCourtTypePresentation SET PartiesHistory = 1, Bonds = 1, Motions = 1, Tasks = 1, Evidence = 1, General_ActiveProcess = 1, Petitions = 1, Emails = 1
 WHERE CourtTypePresentationID IN (SELECT CourtTypePresentationID FROM tblCourtType WHERE CourtTypeID = 1)
 GO
 -- Court type CT allows codefendant cases (Add Codefendants on the case toolbar) and shows the case's
