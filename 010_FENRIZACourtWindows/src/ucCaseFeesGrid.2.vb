@@ -20,6 +20,8 @@ Partial Public Class ucCaseFeesGrid
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
+        ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utmMain.OverflowButton.DropDown.ItemClicked, AddressOf utmMain_ToolClick
         fgTransactions.SendToBack()
         pnlWorkArea.BringToFront()
         pnlWorkArea.Update()

@@ -88,4 +88,19 @@ Public Class CaseTabsSession21Tests
         Assert.Equal({True, True}, {lForm.utcCase.Tabs("ucPetitions").Visible, lForm.utcCase.Tabs("ucCaseEmails").Visible})
     End Sub
 
+    ''' <summary>Manage Liens clicked in the Fees tab's toolbar overflow (a narrow window) opens the lien dialog.</summary>
+    <Fact>
+    Public Sub ManageLiensInTheFeesToolbarOverflowOpensItsDialog()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(CaseTabsTests.NewCase(), "ucCaseFeesGrid", lHost)
+            Dim lShown As Boolean = False
+            CaseTabsTests.OnDialog(Of frmLienJudgement)(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid.utmMain.OverflowButton.DropDown, {New ToolStripItemClickedEventArgs(lGrid.Lien)}),
+                                                        Sub(f)
+                                                            lShown = True
+                                                            f.Close()
+                                                        End Sub)
+            Assert.True(lShown)
+        End Using
+    End Sub
+
 End Class
