@@ -20,8 +20,14 @@ Partial Public Class ucCaseFeesGrid
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler utmMain.OverflowButton.DropDown.ItemClicked, AddressOf utmMain_ToolClick
+        ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow,
+        ' and leaves the overflow open over the dialog that the item shows
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            AddHandler utmMain.OverflowButton.DropDown.ItemClicked, Sub(sender, e)
+                                                                         utmMain.OverflowButton.DropDown.Close()
+                                                                         utmMain_ToolClick(sender, e)
+                                                                     End Sub
+        End If
         fgTransactions.SendToBack()
         pnlWorkArea.BringToFront()
         pnlWorkArea.Update()
