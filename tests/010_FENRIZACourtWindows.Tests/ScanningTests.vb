@@ -622,3 +622,23 @@ Public Class ScanPagesTests
     End Sub
 
 End Class
+
+' Move To > New Batch files the selected docket under the other batch; saving this batch keeps it.
+<Collection("Court")>
+Public Class ScanMoveTests
+
+    <Fact>
+    Public Sub MoveToAnotherBatchKeepsTheDocketWithItsPages()
+        Using lScan As New frmScanBatch
+            Dim lTarget As Integer = ScanningTests.ScanNewBatch(lScan).ScanBatchID
+            ScanningTests.ScanNewBatch(lScan)
+            lScan.fg.Row = 2
+            lScan.GetType.GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lScan.utmMain, New ToolStripItemClickedEventArgs(lScan.btnStartDocket)})
+            lScan.fg.Row = 2
+            CourtFixture.MessagesOf(Sub() lScan.GetType.GetMethod("MoveDocToBatch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lTarget}), DialogResult.Yes)
+            lScan.ScanBatch.Save()
+            Assert.Equal(5, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblDocument d INNER JOIN tblCaseDocket cd ON cd.CaseDocketID = d.SourceTableID WHERE d.SourceTableName = 'tblCaseDocket' AND cd.ScanBatchID = @ID", "@ID", lTarget)))
+        End Using
+    End Sub
+
+End Class

@@ -206,8 +206,9 @@ Namespace FENRIZA.SharedRemoting
             If ParentItem IsNot Nothing Then ParentItem.OnChildRemoved(Me, lArgs)
         End Sub
 
-        ''' <summary>Whether the item's SourceTableName and SourceTableID name another record of ParentItem's table.</summary>
+        ''' <summary>Whether the item's key of ParentItem (a docket's ScanBatchID), or its SourceTableName and SourceTableID, name another record of ParentItem's table.</summary>
         Private Function FiledElsewhere(ByVal pItem As T) As Boolean
+            If ParentItem IsNot Nothing AndAlso Not String.Equals(pItem.IDFieldName, ParentItem.IDFieldName, StringComparison.OrdinalIgnoreCase) AndAlso pItem.FieldExists(ParentItem.IDFieldName) AndAlso FENRIZALib.Conversion.CIntFromObj(pItem.FieldByName(ParentItem.IDFieldName)) <> ParentItem.ID Then Return True
             Return ParentItem IsNot Nothing AndAlso pItem.FieldExists("SourceTableID") AndAlso String.Equals(CStr(pItem.FieldByName("SourceTableName")), ParentItem.GetTableName, StringComparison.OrdinalIgnoreCase) AndAlso FENRIZALib.Conversion.CIntFromObj(pItem.FieldByName("SourceTableID")) <> ParentItem.ID
         End Function
 
