@@ -151,7 +151,7 @@ End Class
 <Collection("Court")>
 Public Class ListsTests
 
-    Private Shared Function OpenList(ByVal pQueryKey As String) As frmCaseInformation
+    Friend Shared Function OpenList(ByVal pQueryKey As String) As frmCaseInformation
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = pQueryKey).QueryID)
         Return lMain.MdiChildren.OfType(Of frmCaseInformation).Last

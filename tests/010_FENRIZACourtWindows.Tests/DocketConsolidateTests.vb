@@ -247,9 +247,7 @@ Public Class ListsSession21Tests
     Public Sub AnImportedPaymentsAmountEmptiedInEditSourceTableIsRefused()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         CalReportsData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 7.25, 'S21')", lCase.CaseNumber)
-        Dim lMain As frmMain = CaseSearchTests.MainForm
-        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "ImportedPayments").QueryID)
-        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Dim lList As frmCaseInformation = ListsTests.OpenList("ImportedPayments")
         Try
             lList.fgList.Row = lList.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) r.Index >= lList.fgList.Rows.Fixed AndAlso CStr(r("CaseNumber")) = lCase.CaseNumber).Index
             Dim lRefused As List(Of String) = Nothing
@@ -271,9 +269,7 @@ Public Class ListsSession21Tests
     Public Sub AnImportedPaymentAddedToTheListTakesItsTypedCaseNumber()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         CalReportsData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 1, 'LISTED')", lCase.CaseNumber)
-        Dim lMain As frmMain = CaseSearchTests.MainForm
-        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "ImportedPayments").QueryID)
-        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Dim lList As frmCaseInformation = ListsTests.OpenList("ImportedPayments")
         Try
             lList.fgList.Row = lList.fgList.Rows.Fixed
             WithDialog(Of frmAdminDetail)(Sub(d)
