@@ -642,3 +642,31 @@ Public Class ScanMoveTests
     End Sub
 
 End Class
+
+' Citation entry's Party step: a party with no last or business name is refused (seeded required
+' on tblPartyName), a named one is taken and the wizard moves on to the charge.
+<Collection("Court")>
+Public Class CitationPartyTests
+
+    <Fact>
+    Public Sub PartyStepRefusesAnEmptyLastNameAndTakesANamedParty()
+        CourtGlobal.Database.ExecuteNonQuery(CourtGlobal.Database.GetCommand("INSERT INTO tblBatch (Agency, CreateDate, Sequence, ScanCompleteDate) VALUES ('PARTY', GETDATE(), 1, GETDATE()); " &
+            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, TemplateID) SELECT MAX(BatchID), 'P1', '7', (SELECT TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC') FROM tblBatch"))
+        Dim lBatch As New cBatch(CourtGlobal.Database, CourtGlobal.Globals)
+        lBatch.Load(CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(BatchID) FROM tblBatch"))))
+        Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+            lEntry.Show()
+            lEntry.CurrentBatch = lBatch
+            Dim lWizard = CType(lEntry.GetType.GetProperty("_wizard", lFlags).GetValue(lEntry, Nothing), FENRIZA.Court.CivilTraffic.ucCitationWizard)
+            Assert.Equal({"Party Information Missing: Some fields are missing data." & vbLf & "Field LastOrBusinessName must have a value" & Environment.NewLine}, CourtFixture.MessagesOf(AddressOf lWizard.NextTab))
+            Assert.Equal(FENRIZA.Court.CivilTraffic.ucCitationWizard.WizardStep.StepParty, lWizard.CurrentStep)
+            Dim lGrid = lWizard.GetType.GetField("_partyGrid", lFlags).GetValue(lWizard)
+            lGrid.GetType.GetProperty("LastName", lFlags).SetValue(lGrid, "CITED", Nothing)
+            lWizard.NextTab()
+            Assert.Equal(FENRIZA.Court.CivilTraffic.ucCitationWizard.WizardStep.StepCharge, lWizard.CurrentStep)
+            lEntry.CurrentBatch = Nothing
+        End Using
+    End Sub
+
+End Class

@@ -4870,11 +4870,11 @@ CREATE TABLE tblPartyAgencyJurisdiction (
 )
 GO
 -- The party grid of the citation entry (ucPartyGrid) shows one row per field default of the
--- party's fields, all shown and none required until a court changes them.
+-- party's fields, all shown; only the last or business name is required until a court changes them.
 INSERT INTO tblFieldDefault (FieldTableName, FieldName, DisplayOrder, FieldVisible, IsRequired) VALUES
     ('tblParty', 'SSN', 1, 1, 0), ('tblParty', 'DriversLicenseState', 2, 1, 0), ('tblParty', 'DriversLicenseNumber', 3, 1, 0),
     ('tblParty', 'DriversLicenseClass', 4, 1, 0), ('tblParty', 'DriversLicenseExpirationYear', 5, 1, 0),
-    ('tblPartyName', 'LastOrBusinessName', 6, 1, 0), ('tblPartyName', 'FirstName', 7, 1, 0), ('tblPartyName', 'MiddleName', 8, 1, 0),
+    ('tblPartyName', 'LastOrBusinessName', 6, 1, 1), ('tblPartyName', 'FirstName', 7, 1, 0), ('tblPartyName', 'MiddleName', 8, 1, 0),
     ('tblPartyName', 'SuffixName', 9, 1, 0), ('tblParty', 'DOB', 10, 1, 0), ('tblParty', 'Gender', 11, 1, 0), ('tblParty', 'Race', 12, 1, 0),
     ('tblParty', 'Height', 13, 1, 0), ('tblParty', 'Weight', 14, 1, 0), ('tblParty', 'EyeColor', 15, 1, 0), ('tblParty', 'HairColor', 16, 1, 0),
     ('tblPartyAddress', 'Address1', 17, 1, 0), ('tblPartyAddress', 'Address2', 18, 1, 0), ('tblPartyAddress', 'City', 19, 1, 0),
