@@ -152,17 +152,20 @@ namespace Infragistics.Win.UltraWinTabbedMdi
             TabActivated?.Invoke(this, new MdiTabEventArgs(tab));
         }
 
-        // Windows moves the focus out of the child left: its focused control is validated, and it and the
-        // controls around it up to the child raise Leave; Mono raises neither when another MDI child is
-        // activated. The validation comes first, so that the child's Leave (a case window saves its case)
-        // takes the value just entered.
+        // Windows moves the focus out of the child left: its focused control and the controls around it up
+        // to the child are validated (a date box writes the date typed in its text box), and they and the
+        // child raise Leave; Mono raises neither when another MDI child is activated. The validation comes
+        // first, so that the child's Leave (a case window saves its case) takes the value just entered.
         static void LeaveChild(Form form)
         {
             Control c = form;
             while (c is ContainerControl cc && cc.ActiveControl != null) c = cc.ActiveControl;
             var args = new CancelEventArgs();
-            if (c != form) Raise(c, "OnValidating", args);
-            if (c != form && !args.Cancel) Raise(c, "OnValidated", EventArgs.Empty);
+            for (var v = c; v != null && v != form && !args.Cancel; v = v.Parent)
+            {
+                Raise(v, "OnValidating", args);
+                if (!args.Cancel) Raise(v, "OnValidated", EventArgs.Empty);
+            }
             for (; c != null; c = c == form ? null : c.Parent) Raise(c, "OnLeave", EventArgs.Empty);
         }
 
