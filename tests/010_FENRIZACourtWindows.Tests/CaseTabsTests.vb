@@ -1102,3 +1102,20 @@ Public Class SentencingSession21Tests
         Assert.Equal({#1/21/2026#, #12/15/2026#}, lForm.CaseObject.CaseCharges.OrderBy(Function(c) c.ChargeCount).Select(Function(c) c.SentenceImposedDate).ToArray)
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class ToolbarOverflowSession22Tests
+
+    ''' <summary>Horizontal and Vertical Split View clicked in the Notes tab's toolbar overflow (a narrow window) turn the notes' split.</summary>
+    <Fact>
+    Public Sub TheNotesSplitViewsInTheToolbarOverflowTurnTheSplit()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("ucNotes").Selected = True
+        Dim lNotes As ucNotes = lForm.pnlNotes.Controls.OfType(Of ucNotes).Single
+        For Each lItem As ToolStripItem In {lNotes.btnLandscape, lNotes.btnPortrait}
+            GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lNotes.utmMain.OverflowButton.DropDown, {New ToolStripItemClickedEventArgs(lItem)})
+            Assert.Equal(If(lItem Is lNotes.btnPortrait, Orientation.Vertical, Orientation.Horizontal), lNotes.Orientation)
+        Next
+    End Sub
+
+End Class
