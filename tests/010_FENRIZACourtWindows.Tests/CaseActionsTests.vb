@@ -488,3 +488,28 @@ Public Class CaseTabsSession19Tests
     End Sub
 
 End Class
+
+' Session 22: the in-court Summary of a case's charges.
+<Collection("Court")>
+Public Class InCourtSummarySession22Tests
+
+    ''' <summary>Two charges added on the Charges tab show their counts 1 and 2 on the in-court Summary, which reads the prosecutor's sequence number.</summary>
+    <Fact>
+    Public Sub TheSummaryShowsTheCountsOfChargesAddedOnTheChargesTab()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCounts As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lCharges As ucCharges = CaseTabsTests.Tab(Of ucCharges)(lCase, "ucCharges", lHost)
+            CaseTabsTests.ToolClick(lCharges, lCharges.AddCharge)
+            CaseTabsTests.ToolClick(lCharges, lCharges.AddCharge)
+            Dim lReloaded As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+            lReloaded.Load(lCase.CaseID)
+            Dim lSummary As New FENRIZA.Court.InCourt.ucSummaryCaseItem With {.CaseObject = lReloaded}
+            For Each lItem As Control In lSummary.Controls.Find("lblCount", True)
+                lCounts.Add(lItem.Text)
+            Next
+        End Using
+        Assert.Equal({"1", "2"}, lCounts.OrderBy(Function(c) c).ToArray)
+    End Sub
+
+End Class

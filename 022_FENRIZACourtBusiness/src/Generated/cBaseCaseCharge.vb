@@ -80,6 +80,8 @@ Namespace FENRIZA.Court.Business
             End Get
             Set(ByVal value As Integer)
                 SetValue("ChargeCount", value)
+                ' The count is the prosecutor's sequence number, which the in-court screens read.
+                SetValue("ProsecutorSequenceNumber", value)
             End Set
         End Property
 
