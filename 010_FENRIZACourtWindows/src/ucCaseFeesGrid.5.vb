@@ -367,10 +367,10 @@ Partial Public Class ucCaseFeesGrid
             frm.ShowDialog()
         End Using
 
-        ' The flag is set before LoadDisbursements, so interest disbursements reload after liens
-        ' may have changed.
+        ' The flag is set before BindData, which shows each fee's lien and loads the disbursements
+        ' last, so interest disbursements reload after liens may have changed.
         _reloadInterestDisbusrements = True
-        LoadDisbursements()
+        BindData()
     End Sub
 
     Private Sub ShowPayoffCalculator()

@@ -104,3 +104,38 @@ Public Class CaseTabsSession21Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class CaseFeesLienTests
+
+    ''' <summary>A judgment made from the Fees tab's Manage Liens on a fee other than the selected one shows at once in that fee's Lien column.</summary>
+    <Fact>
+    Public Sub AJudgmentMadeInManageLiensShowsInTheFeesLienColumn()
+        Dim lNew As cCase = CaseSearchTests.NewCase()
+        For Each lCode As String In {"FINE", "COST"}
+            With lNew.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode(lCode).FeeID)
+                .CreateDisbursements(Nothing)
+                .Assessed = True
+            End With
+        Next
+        lNew.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lNew.CaseID)
+        lForm.utcCase.Tabs("ucCaseFeesGrid").Selected = True
+        Application.DoEvents()
+        Dim lGrid As ucCaseFeesGrid = lForm.pnlGridFeesControl.Controls.OfType(Of ucCaseFeesGrid).Single
+        Dim lFees As cCaseFee() = lForm.CaseObject.CaseFees.Cast(Of cCaseFee).OrderBy(Function(f) f.CaseFeeID).ToArray
+        Dim lRowOf = Function(pGrid As C1.Win.C1FlexGrid.C1FlexGrid, pFee As cCaseFee) pGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) r.UserData Is pFee)
+        lGrid.fgFees.Row = lRowOf(lGrid.fgFees, lFees(0)).Index
+        CaseTabsTests.OnDialog(Of frmLienJudgement)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Lien),
+                                                    Sub(f)
+                                                        CaseTabsTests.OnDialog(Of frmAddLien)(Sub() CaseTabsTests.ToolClick(f.CaseLienControl, f.CaseLienControl.btnAdd),
+                                                                                              Sub(a)
+                                                                                                  lRowOf(a.fg, lFees(1))(0) = True
+                                                                                                  a.btnOK.PerformClick()
+                                                                                              End Sub)
+                                                        f.btnOK.PerformClick()
+                                                    End Sub)
+        Assert.Equal({0D, lFees(1).TotalFee}, lFees.Select(Function(f) CDec(lRowOf(lGrid.fgFees, f)(ucCaseFeesGrid.FeeCols.LienAmount))))
+    End Sub
+
+End Class

@@ -95,6 +95,11 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>A lien made on the fee saves its interest source here: the lien is read again.</summary>
+        Private Sub ReadLienAgain(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Handles MyBase.NewChildSaved
+            _LienLoaded = False
+        End Sub
+
         Public ReadOnly Property LienDate As Date
             Get
                 Return If(LienRow Is Nothing, Date.MinValue, CDateFromObj(LienRow("LienDate")))
