@@ -138,4 +138,27 @@ Public Class CaseFeesLienTests
         Assert.Equal({0D, lFees(1).TotalFee}, lFees.Select(Function(f) CDec(lRowOf(lGrid.fgFees, f)(ucCaseFeesGrid.FeeCols.LienAmount))))
     End Sub
 
+    ''' <summary>A judgment vacated from the Fees tab's Manage Liens leaves the fee's Lien column at once.</summary>
+    <Fact>
+    Public Sub AJudgmentVacatedInManageLiensLeavesTheFeesLienColumn()
+        Dim lNew As cCase = CaseSearchTests.NewCase()
+        Dim lNewFee As cCaseFee = lNew.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID)
+        lNewFee.CreateDisbursements(Nothing)
+        lNewFee.Assessed = True
+        lNew.Save()
+        lNew.CaseLiens.AddLien(Date.Today, Date.Today, New List(Of cCaseFee) From {lNewFee}, Nothing, 0.05D, "", False)
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lNew.CaseID)
+        lForm.utcCase.Tabs("ucCaseFeesGrid").Selected = True
+        Application.DoEvents()
+        Dim lGrid As ucCaseFeesGrid = lForm.pnlGridFeesControl.Controls.OfType(Of ucCaseFeesGrid).Single
+        Dim lRow = Function() lGrid.fgFees.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) TypeOf r.UserData Is cCaseFee AndAlso CType(r.UserData, cCaseFee).CaseFeeID = lNewFee.CaseFeeID)
+        Dim lShown As Decimal = CDec(lRow()(ucCaseFeesGrid.FeeCols.LienAmount))
+        CaseTabsTests.OnDialog(Of frmLienJudgement)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Lien),
+                                                    Sub(f)
+                                                        CourtFixture.MessagesOf(Sub() CaseTabsTests.ToolClick(f.CaseLienControl, f.CaseLienControl.btnVacate), DialogResult.Yes)
+                                                        f.btnOK.PerformClick()
+                                                    End Sub)
+        Assert.Equal({lNewFee.TotalFee, 0D}, {lShown, CDec(lRow()(ucCaseFeesGrid.FeeCols.LienAmount))})
+    End Sub
+
 End Class

@@ -89,14 +89,14 @@ Namespace FENRIZA.Court.Business
                 If Not _LienLoaded AndAlso CaseFeeID > 0 Then
                     _LienLoaded = True
                     Dim lTable As DataTable = Table(_DB, "SELECT l.LienDate, l.LienPercentage, l.LienAmount FROM tblCaseLien l INNER JOIN tblCaseLienCaseFee c ON c.CaseLienID = l.CaseLienID WHERE c.CaseFeeID = @ID AND l.VacatedDate IS NULL ORDER BY l.CaseLienID DESC", "@ID", CaseFeeID)
-                    If lTable.Rows.Count > 0 Then _Lien = lTable.Rows(0)
+                    _Lien = If(lTable.Rows.Count > 0, lTable.Rows(0), Nothing)
                 End If
                 Return _Lien
             End Get
         End Property
 
-        ''' <summary>A lien made on the fee saves its interest source here: the lien is read again.</summary>
-        Private Sub ReadLienAgain(ByVal sender As Object, ByVal e As ItemAddedEventArgs) Handles MyBase.NewChildSaved
+        ''' <summary>The lien is read again: a lien made on the fee saves its interest source here, or its case vacates or deletes a lien.</summary>
+        Friend Sub ReadLienAgain() Handles MyBase.NewChildSaved
             _LienLoaded = False
         End Sub
 

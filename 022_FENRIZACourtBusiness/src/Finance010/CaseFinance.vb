@@ -209,6 +209,7 @@ Namespace FENRIZA.Court.Business
             pLien.VacatedDate = _DB.GetCurrentDateTime
             pLien.CaseLienCaseFees.SuspendInterest()
             pLien.Save()
+            CaseFees.ToList.ForEach(Sub(f) f.ReadLienAgain())
         End Sub
 
         ''' <summary>Deletes the lien, its fee links and its interest on the fees.</summary>
@@ -219,6 +220,7 @@ Namespace FENRIZA.Court.Business
             End If
             CaseLiens.Remove(pLien)
             CaseLiens.Save()
+            CaseFees.ToList.ForEach(Sub(f) f.ReadLienAgain())
         End Sub
 #End Region
 
