@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Updates a case's fees: whether each is assessed, its total and its due date. OK checks the
-''' totals against what was paid and waived, recalculates what is outstanding and saves the fees
+''' totals against what was paid and waived (a paid or waived fee's total is locked, as on the
+''' Fees grid), recalculates what is outstanding and saves the fees
 ''' that changed.
 ''' </summary>
 Public Class frmUpdateFees
@@ -28,6 +29,13 @@ Public Class frmUpdateFees
             If Not Decimal.TryParse(CStr(lRow.Cells(colTotal.Index).Value), lTotal) OrElse lTotal < lFee.AmountPaid + lFee.WaivedAmount Then
                 MessageBox.Show(String.Format("The total of {0} must be an amount no less than what was paid and waived ({1:C}).", lRow.Cells(colFee.Index).Value, lFee.AmountPaid + lFee.WaivedAmount),
                                 "Update Fees", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                dgvFees.CurrentCell = lRow.Cells(colTotal.Index)
+                Exit Sub
+            End If
+            ' As on the Fees grid's Total Fee cell: after any payment or waiver the total is locked, drawdown fees aside.
+            If lTotal <> lFee.TotalFee AndAlso (lFee.AmountPaid > 0 OrElse lFee.WaivedAmount > 0) AndAlso Not lFee.DrawdownFee Then
+                lRow.Cells(colTotal.Index).Value = lFee.TotalFee.ToString("0.00")
+                MessageBox.Show("Total fee cannot be changed after a payment has been applied or has been waived.", "Cannot Edit Total Fee", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 dgvFees.CurrentCell = lRow.Cells(colTotal.Index)
                 Exit Sub
             End If

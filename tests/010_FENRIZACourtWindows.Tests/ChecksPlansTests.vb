@@ -537,3 +537,32 @@ Public Class ChecksSession20Tests
     End Sub
 
 End Class
+
+''' <summary>Session 22's tries of the Fees tab's Update Fees dialog.</summary>
+<Collection("Court")>
+Public Class UpdateFeesSession22Tests
+
+    ''' <summary>Update Fees refuses a new total on a waived fee with the message of the Fees grid's Total Fee cell, and stores nothing.</summary>
+    <Fact>
+    Public Sub AWaivedFeesTotalIsRefusedAsOnTheFeesGrid()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("COST").FeeID).Assessed = True
+        lCase.CaseFees.Save()
+        lCase.CaseFees.DeterminePreviewWaiveOrder()
+        lCase.CaseFees.DeterminePreview(1, 10D, False)
+        lCase.CaseFees.CommitNewWaives()
+        Dim lShown As New List(Of String)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            CaseTabsTests.OnDialog(Of frmUpdateFees)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.UpdateFees),
+                                                     Sub(f)
+                                                         f.dgvFees.Rows(0).Cells(f.colTotal.Index).Value = "60.00"
+                                                         lShown = CourtFixture.MessagesOf(Sub() f.btnOK.PerformClick())
+                                                         f.btnCancel.PerformClick()
+                                                     End Sub)
+        End Using
+        Assert.Equal({"Cannot Edit Total Fee: Total fee cannot be changed after a payment has been applied or has been waived."}, lShown)
+        Assert.Equal(50D, CDec(ExportsTests.Scalar("SELECT TotalFee FROM tblCaseFee WHERE CaseID = @ID", "@ID", lCase.CaseID)))
+    End Sub
+
+End Class
