@@ -586,7 +586,7 @@ Partial Public Class ucCitationWizard
     ''' <remarks></remarks>
     Public Sub OpenCitation(ByRef cit As cCitation)
         ' Check the citation in, if it was checked out and is opened elsewhere
-        If (Citation IsNot Nothing) AndAlso (Citation.CheckOutByUserID > 0) Then
+        If (Citation IsNot Nothing) AndAlso (Citation IsNot cit) AndAlso (Citation.CheckOutByUserID > 0) Then
             ' A citation is checked in only when it is checked out, that is when CheckOutByUserID
             ' is greater than 0.
             bCitation.CheckInCitation(Citation, False)

@@ -100,11 +100,11 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' The next citation to enter: scanned (it has a document), not complete, in no case, and
-        ''' checked out to nobody else than the user; by batch and citation. A new one
-        ''' (CitationID 0) when there is none.
+        ''' checked out to nobody else than the user; by batch and citation, the user's own (the one
+        ''' open now) last, so that Next moves on. A new one (CitationID 0) when there is none.
         ''' </summary>
         Public Shared Function GetNextCitation(ByVal pUserID As Integer) As cCitation
-            Return LoadOne("SELECT TOP 1 * FROM tblCitation WHERE ISNULL(DocumentID, 0) > 0 AND CompleteDate IS NULL AND ISNULL(CaseID, 0) = 0 AND (ISNULL(CheckOutByUserID, 0) = 0 OR CheckOutByUserID = @UserID) ORDER BY BatchID, CitationID", "@UserID", pUserID)
+            Return LoadOne("SELECT TOP 1 * FROM tblCitation WHERE ISNULL(DocumentID, 0) > 0 AND CompleteDate IS NULL AND ISNULL(CaseID, 0) = 0 AND (ISNULL(CheckOutByUserID, 0) = 0 OR CheckOutByUserID = @UserID) ORDER BY CASE WHEN CheckOutByUserID = @UserID THEN 1 ELSE 0 END, BatchID, CitationID", "@UserID", pUserID)
         End Function
 
         ''' <summary>The citations not complete yet.</summary>

@@ -103,3 +103,27 @@ Public Class AccScanRepTests
     End Sub
 
 End Class
+
+' Citation entry's queue (Case > New From Batch > Citation Entry, Next Citation): the citation
+' that Next opens stays checked out to the user, so the next Next moves on to another one.
+<Collection("Court")>
+Public Class CitationQueueTests
+
+    <Fact>
+    Public Sub NextCitationMovesOnToAnotherCitation()
+        ScanSession11Tests.UploadedBatch("N" & Environment.TickCount Mod 100000)
+        Dim lFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+            lEntry.Show()
+            lEntry.Mode = FENRIZA.Court.CivilTraffic.frmCitationEntry.eCitationMode.Queue
+            Dim lNext = Function()
+                            Dim lTool = CType(lEntry.GetType.GetProperty("NextCitation", lFlags).GetValue(lEntry), Infragistics.Win.UltraWinToolbars.ToolBase)
+                            lEntry.GetType.GetMethod("utmMain_ToolClick", lFlags).Invoke(lEntry, {lEntry, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(lTool, Nothing)})
+                            Return CType(lEntry.GetType.GetProperty("CurrentCitation", lFlags).GetValue(lEntry), cCitation).CitationID
+                        End Function
+            Dim lFirst As Integer = lNext()
+            Assert.NotEqual(lFirst, lNext())
+        End Using
+    End Sub
+
+End Class
