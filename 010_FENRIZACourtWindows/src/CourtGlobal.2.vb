@@ -476,6 +476,19 @@ Partial Public Module CourtGlobal
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow, and
+    ''' leaves the overflow open over the dialog that the item shows: there the overflow closes and
+    ''' hands the click to the toolbar's own handler.
+    ''' </summary>
+    Public Sub HandleOverflowClicks(ByVal toolbar As ToolStrip, ByVal handler As ToolStripItemClickedEventHandler)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        AddHandler toolbar.OverflowButton.DropDown.ItemClicked, Sub(sender, e)
+                                                                     toolbar.OverflowButton.DropDown.Close()
+                                                                     handler(sender, e)
+                                                                 End Sub
+    End Sub
+
 #End Region
 
 #Region "Helper Functions"

@@ -20,14 +20,7 @@ Partial Public Class ucCaseFeesGrid
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow,
-        ' and leaves the overflow open over the dialog that the item shows
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then
-            AddHandler utmMain.OverflowButton.DropDown.ItemClicked, Sub(sender, e)
-                                                                         utmMain.OverflowButton.DropDown.Close()
-                                                                         utmMain_ToolClick(sender, e)
-                                                                     End Sub
-        End If
+        HandleOverflowClicks(utmMain, AddressOf utmMain_ToolClick)
         fgTransactions.SendToBack()
         pnlWorkArea.BringToFront()
         pnlWorkArea.Update()

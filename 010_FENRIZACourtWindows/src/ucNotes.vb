@@ -62,14 +62,7 @@ Public Class ucNotes
         _loading = True
         _popupMode = popupMode
         InitializeComponent()
-        ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow,
-        ' and leaves the overflow open over the dialog that the item shows
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then
-            AddHandler utmMain.OverflowButton.DropDown.ItemClicked, Sub(sender, e)
-                                                                         utmMain.OverflowButton.DropDown.Close()
-                                                                         utmMain_ToolClick(sender, e)
-                                                                     End Sub
-        End If
+        HandleOverflowClicks(utmMain, AddressOf utmMain_ToolClick)
         InitControls()
         AdjustControlPositions()
         _loading = False
