@@ -108,6 +108,13 @@ End Class
 <Collection("Court")>
 Public Class CaseFeesLienTests
 
+    ''' <summary>The Fees tab of a case opened from the case search, selected as the user clicks it.</summary>
+    Private Shared Function FeesTab(ByVal pForm As frmCaseInformation) As ucCaseFeesGrid
+        pForm.utcCase.Tabs("ucCaseFeesGrid").Selected = True
+        Application.DoEvents()
+        Return pForm.pnlGridFeesControl.Controls.OfType(Of ucCaseFeesGrid).Single
+    End Function
+
     ''' <summary>A judgment made from the Fees tab's Manage Liens on a fee other than the selected one shows at once in that fee's Lien column.</summary>
     <Fact>
     Public Sub AJudgmentMadeInManageLiensShowsInTheFeesLienColumn()
@@ -120,9 +127,7 @@ Public Class CaseFeesLienTests
         Next
         lNew.Save()
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lNew.CaseID)
-        lForm.utcCase.Tabs("ucCaseFeesGrid").Selected = True
-        Application.DoEvents()
-        Dim lGrid As ucCaseFeesGrid = lForm.pnlGridFeesControl.Controls.OfType(Of ucCaseFeesGrid).Single
+        Dim lGrid As ucCaseFeesGrid = FeesTab(lForm)
         Dim lFees As cCaseFee() = lForm.CaseObject.CaseFees.Cast(Of cCaseFee).OrderBy(Function(f) f.CaseFeeID).ToArray
         Dim lRowOf = Function(pGrid As C1.Win.C1FlexGrid.C1FlexGrid, pFee As cCaseFee) pGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) r.UserData Is pFee)
         lGrid.fgFees.Row = lRowOf(lGrid.fgFees, lFees(0)).Index
@@ -147,10 +152,7 @@ Public Class CaseFeesLienTests
         lNewFee.Assessed = True
         lNew.Save()
         lNew.CaseLiens.AddLien(Date.Today, Date.Today, New List(Of cCaseFee) From {lNewFee}, Nothing, 0.05D, "", False)
-        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lNew.CaseID)
-        lForm.utcCase.Tabs("ucCaseFeesGrid").Selected = True
-        Application.DoEvents()
-        Dim lGrid As ucCaseFeesGrid = lForm.pnlGridFeesControl.Controls.OfType(Of ucCaseFeesGrid).Single
+        Dim lGrid As ucCaseFeesGrid = FeesTab(CaseSearchTests.OpenCase(lNew.CaseID))
         Dim lRow = Function() lGrid.fgFees.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) TypeOf r.UserData Is cCaseFee AndAlso CType(r.UserData, cCaseFee).CaseFeeID = lNewFee.CaseFeeID)
         Dim lShown As Decimal = CDec(lRow()(ucCaseFeesGrid.FeeCols.LienAmount))
         CaseTabsTests.OnDialog(Of frmLienJudgement)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Lien),

@@ -650,10 +650,8 @@ Public Class CitationPartyTests
 
     <Fact>
     Public Sub PartyStepRefusesAnEmptyLastNameAndTakesANamedParty()
-        CourtGlobal.Database.ExecuteNonQuery(CourtGlobal.Database.GetCommand("INSERT INTO tblBatch (Agency, CreateDate, Sequence, ScanCompleteDate) VALUES ('PARTY', GETDATE(), 1, GETDATE()); " &
-            "INSERT INTO tblCitation (BatchID, CitationNumber, CheckDigit, TemplateID) SELECT MAX(BatchID), 'P1', '7', (SELECT TemplateID FROM tblTemplate WHERE TemplateKey = 'UTC') FROM tblBatch"))
         Dim lBatch As New cBatch(CourtGlobal.Database, CourtGlobal.Globals)
-        lBatch.Load(CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(BatchID) FROM tblBatch"))))
+        lBatch.Load(ScanSession11Tests.UploadedBatch("P" & Environment.TickCount Mod 100000))
         Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
             lEntry.Show()
