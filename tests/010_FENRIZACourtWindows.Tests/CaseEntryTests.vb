@@ -105,18 +105,13 @@ Public Class CaseSwitchDateTests
     Public Sub AProbationStartTypedIsStoredWhenAnotherCasesTabIsClicked()
         Dim lA As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
         Dim lB As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
-        Dim lClick = Sub(pForm As Form)
-                         Dim lTab = CaseSearchTests.MainForm.Controls.OfType(Of ToolStrip).SelectMany(Function(s) s.Items.Cast(Of ToolStripItem)).First(Function(i) TypeOf i.Tag Is Infragistics.Win.UltraWinTabbedMdi.MdiTab AndAlso CType(i.Tag, Infragistics.Win.UltraWinTabbedMdi.MdiTab).Form Is pForm)
-                         GetType(ToolStripItem).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-                         Application.DoEvents()
-                     End Sub
-        lClick(lA)
+        CaseTabSwitchTests.ClickCaseTab(lA)
         lA.utcCase.Tabs("General").Selected = True
         Dim lBox As TextBox = CaseDocumentsTests.Every(lA).OfType(Of ucCaseGeneralHeader).First.pdbProbationStartDate.Controls.OfType(Of TextBox).First
         lBox.Focus()
         Application.DoEvents()
         lBox.Text = "01/05/2026"
-        lClick(lB)
+        CaseTabSwitchTests.ClickCaseTab(lB)
         Assert.Equal(Of Object)(#1/5/2026#, ExportsTests.Scalar("SELECT ProbationStartDate FROM tblCase WHERE CaseID = @Code", "@Code", lA.CaseID))
     End Sub
 

@@ -245,24 +245,25 @@ End Class
 <Collection("Court")>
 Public Class CaseTabSwitchTests
 
+    ''' <summary>Clicks the main window's tab of an open case, as the user does.</summary>
+    Friend Shared Sub ClickCaseTab(ByVal pForm As Form)
+        Dim lTab = CaseSearchTests.MainForm.Controls.OfType(Of ToolStrip).SelectMany(Function(s) s.Items.Cast(Of ToolStripItem)).First(Function(i) TypeOf i.Tag Is Infragistics.Win.UltraWinTabbedMdi.MdiTab AndAlso CType(i.Tag, Infragistics.Win.UltraWinTabbedMdi.MdiTab).Form Is pForm)
+        GetType(ToolStripItem).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A Booking # typed on a case's General page is stored when the user clicks another case's tab (the case saves as it is left).</summary>
     <Fact>
     Public Sub ABookingNumberTypedIsStoredWhenAnotherCasesTabIsClicked()
         Dim lA As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
         Dim lB As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
-        Dim lStrip As ToolStrip = CaseSearchTests.MainForm.Controls.OfType(Of ToolStrip).First(Function(s) s.Items.Cast(Of ToolStripItem).Any(Function(i) TypeOf i.Tag Is Infragistics.Win.UltraWinTabbedMdi.MdiTab))
-        Dim lClick = Sub(pForm As Form)
-                         Dim lTab = lStrip.Items.Cast(Of ToolStripItem).First(Function(i) TypeOf i.Tag Is Infragistics.Win.UltraWinTabbedMdi.MdiTab AndAlso CType(i.Tag, Infragistics.Win.UltraWinTabbedMdi.MdiTab).Form Is pForm)
-                         GetType(ToolStripItem).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTab, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-                         Application.DoEvents()
-                     End Sub
-        lClick(lA)
+        ClickCaseTab(lA)
         lA.utcCase.Tabs("General").Selected = True
         Dim lBox As TextBox = CaseDocumentsTests.Every(lA).OfType(Of ucCaseGeneralHeader).First.txtBookingNumber
         lBox.Focus()
         Application.DoEvents()
         lBox.Text = "B" & lA.CaseID
-        lClick(lB)
+        ClickCaseTab(lB)
         Assert.Same(lB, CaseSearchTests.MainForm.ActiveMdiChild)
         Assert.Equal("B" & lA.CaseID, ExportsTests.Scalar("SELECT BookingNumber FROM tblCase WHERE CaseID = @Code", "@Code", lA.CaseID))
     End Sub
