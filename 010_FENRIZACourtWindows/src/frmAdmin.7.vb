@@ -155,12 +155,12 @@ Partial Public Class frmAdmin
 
     ''' <summary>
     ''' Moving to another row saves what was edited in the row left behind; a new parent row also
-    ''' loads its child rows.
+    ''' saves the child rows edited under the row left behind and loads its own.
     ''' </summary>
     Private Sub bsAdmin_CurrentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles bsAdmin.CurrentChanged
         If _bLoading Then Exit Sub
         SaveChanges(bsAdmin)
-        If _sChildTable <> String.Empty Then LoadChildren()
+        If _sChildTable <> String.Empty Then SaveChanges(bsChildren) : LoadChildren()
     End Sub
 
     Private Sub bsChildren_CurrentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles bsChildren.CurrentChanged

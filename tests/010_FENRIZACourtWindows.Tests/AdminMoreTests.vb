@@ -375,3 +375,22 @@ Public Class AdminSession20Tests
         Assert.Empty(lShown)
     End Sub
 End Class
+
+' Session 23's admin sweep.
+<Collection("Court")>
+Public Class AdminSession23Tests
+
+    ''' <summary>A fee's disbursement edited in the child grid is stored when another fee is chosen, before the other fee's disbursements are loaded.</summary>
+    <Fact>
+    Public Sub AChildRowEditedInTheGridIsStoredWhenAnotherParentRowIsChosen()
+        Scalar("DELETE FROM tblFee WHERE FeeCode = 'SPLIT'; INSERT INTO tblFee (FeeCode, FeeDescription, Active) VALUES ('SPLIT', 'Split fee', 1)")
+        Dim lFeeID As Integer = CInt(Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'SPLIT'"))
+        Scalar("INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode) VALUES (" & lFeeID & ", 'CITY')")
+        Using lForm = AdminMoreTests.Opened("Admin_tblFee_3", "FeeCode", "SPLIT")
+            CType(lForm.bsChildren.Current, DataRowView)("FeePercentage") = 100
+            lForm.bsAdmin.Position = If(lForm.bsAdmin.Position = 0, 1, 0)
+            Assert.Equal(100D, CDec(Scalar("SELECT ISNULL(FeePercentage, 0) FROM tblFeeDisbursement WHERE FeeID = " & lFeeID)))
+        End Using
+        Scalar("DELETE FROM tblFeeDisbursement WHERE FeeID = " & lFeeID & "; DELETE FROM tblFee WHERE FeeID = " & lFeeID)
+    End Sub
+End Class
