@@ -367,6 +367,17 @@ Public Class frmManageWaives
         SetupCombos()
     End Sub
 
+    ''' <summary>
+    ''' The designer's font scales the dialog (AutoScaleMode.Font), and Mono's substitute font is
+    ''' wider: its 1158 pixels become 1351, past a 1280-pixel screen, as does a size stored from such
+    ''' an opening. Once the stored size is applied, the dialog is kept within the screen: Windows
+    ''' Forms holds a form's size to the screen's, Mono does not.
+    ''' </summary>
+    Protected Overrides Sub OnLoad(e As EventArgs)
+        MyBase.OnLoad(e)
+        Bounds = Rectangle.Intersect(Bounds, Screen.FromControl(Me).WorkingArea)
+    End Sub
+
     Private Sub SetupCombos()
         SetupcboMultipleWaiveReason()
     End Sub

@@ -109,7 +109,7 @@ End Class
 Public Class CaseFeesLienTests
 
     ''' <summary>The Fees tab of a case opened from the case search, selected as the user clicks it.</summary>
-    Private Shared Function FeesTab(ByVal pForm As frmCaseInformation) As ucCaseFeesGrid
+    Friend Shared Function FeesTab(ByVal pForm As frmCaseInformation) As ucCaseFeesGrid
         pForm.utcCase.Tabs("ucCaseFeesGrid").Selected = True
         Application.DoEvents()
         Return pForm.pnlGridFeesControl.Controls.OfType(Of ucCaseFeesGrid).Single
@@ -161,6 +161,25 @@ Public Class CaseFeesLienTests
                                                         f.btnOK.PerformClick()
                                                     End Sub)
         Assert.Equal({lNewFee.TotalFee, 0D}, {lShown, CDec(lRow()(ucCaseFeesGrid.FeeCols.LienAmount))})
+    End Sub
+
+End Class
+
+<Collection("Court")>
+Public Class ManageWaivesScreenTests
+
+    ''' <summary>Manage Waives from the Fees tab opens whole on the screen, its OK and Cancel buttons on it.</summary>
+    <Fact>
+    Public Sub ManageWaivesFitsTheScreen()
+        Dim lGrid As ucCaseFeesGrid = CaseFeesLienTests.FeesTab(CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID))
+        Dim lScreen As Drawing.Rectangle, lShown As New List(Of Drawing.Rectangle)
+        CaseTabsTests.OnDialog(Of frmManageWaives)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.managewaives),
+                                                   Sub(f)
+                                                       lScreen = Screen.FromControl(f).WorkingArea
+                                                       lShown.AddRange({f.Bounds, f.btnOK.RectangleToScreen(f.btnOK.ClientRectangle), f.btnCancel.RectangleToScreen(f.btnCancel.ClientRectangle)})
+                                                       f.btnCancel.PerformClick()
+                                                   End Sub)
+        Assert.All(lShown, Sub(r) Assert.True(lScreen.Contains(r), r.ToString))
     End Sub
 
 End Class
