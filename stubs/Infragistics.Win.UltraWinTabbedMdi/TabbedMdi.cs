@@ -195,6 +195,17 @@ namespace Infragistics.Win.UltraWinTabbedMdi
             var b = new ToolStripButton(tab.Form.Text) { Tag = tab };
             b.MouseUp += (s, e) =>
             {
+                // a tab picked from the overflow list closes the list, and what it covered is redrawn, before
+                // its window is activated, which takes a while (Mono closes the list only after this handler)
+                if (b.IsOnOverflow) { _strip.OverflowButton.DropDown.Close(); Application.DoEvents(); }
+                // a right-clicked tab is selected before its menu, whose handlers act on the active tab
+                if (tab != _active)
+                {
+                    var sel = new CancelableMdiTabEventArgs(tab);
+                    TabSelecting?.Invoke(this, sel);
+                    if (sel.Cancel) return;
+                    tab.Form.Activate();
+                }
                 if (e.Button == MouseButtons.Right)
                 {
                     var menu = new ContextMenu();
@@ -202,12 +213,7 @@ namespace Infragistics.Win.UltraWinTabbedMdi
                     var c = new MdiTabContextMenuEventArgs(tab, menu);
                     InitializeContextMenu?.Invoke(this, c);
                     if (!c.Cancel) menu.Show(_strip, _strip.PointToClient(Control.MousePosition));
-                    return;
                 }
-                if (tab == _active) return;
-                var sel = new CancelableMdiTabEventArgs(tab);
-                TabSelecting?.Invoke(this, sel);
-                if (!sel.Cancel) tab.Form.Activate();
             };
             tab.Button = b;
             _strip.Items.Add(b);
