@@ -20,12 +20,12 @@ Partial Public Class ucCaseFeesGrid
             If fgFees Is Nothing OrElse fgFees.Cols Is Nothing OrElse fgFees.Cols.Count < amtCol Then
                 Return False
             End If
-            Return fgFees.Cols(amtCol).Visible
+            Return fgFees.Cols(FeeCols.InterestDue).Visible
         End Get
 
         Set(value As Boolean)
             If value Then
-                fgFees.Cols(FeeCols.InterestDue + 1).Visible = True
+                fgFees.Cols(FeeCols.InterestDue).Visible = True
                 ' The flag keeps the shift from repeating, so setting True twice moves the labels
                 ' 70 pixels only once and a later False moves them back exactly once.
                 If Not _labelsmovedrightforInterest Then
@@ -36,7 +36,7 @@ Partial Public Class ucCaseFeesGrid
                     _labelsmovedrightforInterest = True
                 End If
             Else
-                fgFees.Cols(FeeCols.InterestDue + 1).Visible = False
+                fgFees.Cols(FeeCols.InterestDue).Visible = False
                 If _labelsmovedrightforInterest Then
                     MoveLabelsBy70Pixels("LEFT", FeeCols.InterestDue)
                     _labelsmovedrightforInterest = False

@@ -513,3 +513,54 @@ Public Class InCourtSummarySession22Tests
     End Sub
 
 End Class
+
+' Session 23: the Fees tab's Lien and Paid columns, and Transfer Fees on a fee under a lien.
+<Collection("Court")>
+Public Class FeesTabSession23Tests
+
+    ''' <summary>A stored case with FINE and COST assessed and one judgment on both.</summary>
+    Private Shared Function CaseWithALienOnTwoFees() As cCase
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        For Each lCode As String In {"FINE", "COST"}
+            With lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode(lCode).FeeID)
+                .CreateDisbursements(Nothing)
+                .Assessed = True
+            End With
+        Next
+        lCase.Save()
+        lCase.CaseLiens.AddLien(Date.Today, Date.Today, lCase.CaseFees.Cast(Of cCaseFee).ToList, Nothing, 0.05D, "", False)
+        Return lCase
+    End Function
+
+    ''' <summary>Transfer Fees on a fee under the case's lien takes the fee and its lien interest off that lien; the lien keeps the other fee.</summary>
+    <Fact>
+    Public Sub ATransferredFeeLeavesTheSourceCasesLien()
+        Dim lFrom As cCase = CaseWithALienOnTwoFees()
+        Dim lCost As Integer = lFrom.CaseFees.Single(Function(f) f.FeeCode = "COST").CaseFeeID
+        lFrom.TransferCaseFeesToNewCase(CaseSearchTests.NewCase(), New List(Of Integer) From {lCost})
+        Assert.Equal({0, 0, 1}, {CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseLienCaseFee WHERE CaseFeeID = @CaseID", lCost)),
+                                 CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseFeeInterest WHERE CaseLienID IS NOT NULL AND CaseFeeID = @CaseID", lCost)),
+                                 CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseLienCaseFee k INNER JOIN tblCaseLien l ON l.CaseLienID = k.CaseLienID WHERE l.CaseID = @CaseID", lFrom.CaseID))})
+    End Sub
+
+    ''' <summary>Each fee under one judgment shows its own share in the Fees tab's Lien column, not the whole lien's amount.</summary>
+    <Fact>
+    Public Sub EachFeeUnderOneLienShowsItsOwnShare()
+        Dim lCase As cCase = CaseWithALienOnTwoFees()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            Assert.Equal(lCase.CaseFees.Select(Function(f) f.AmountOutstanding).ToArray,
+                         lCase.CaseFees.Select(Function(f) CDec(lGrid.fgFees.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) r.UserData Is f)(ucCaseFeesGrid.FeeCols.LienAmount))).ToArray)
+        End Using
+    End Sub
+
+    ''' <summary>On a case with no interest the Fees tab hides the Interest column and shows Paid.</summary>
+    <Fact>
+    Public Sub TheFeesTabShowsPaidAndHidesInterestWhenNoFeeHasInterest()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(CaseSearchTests.NewCase(), "ucCaseFeesGrid", lHost)
+            Assert.Equal({True, False}, {lGrid.fgFees.Cols(ucCaseFeesGrid.FeeCols.AmountPaid).Visible, lGrid.fgFees.Cols(ucCaseFeesGrid.FeeCols.InterestDue).Visible})
+        End Using
+    End Sub
+
+End Class

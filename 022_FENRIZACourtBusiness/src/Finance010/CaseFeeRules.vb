@@ -88,7 +88,7 @@ Namespace FENRIZA.Court.Business
             Get
                 If Not _LienLoaded AndAlso CaseFeeID > 0 Then
                     _LienLoaded = True
-                    Dim lTable As DataTable = Table(_DB, "SELECT l.LienDate, l.LienPercentage, l.LienAmount FROM tblCaseLien l INNER JOIN tblCaseLienCaseFee c ON c.CaseLienID = l.CaseLienID WHERE c.CaseFeeID = @ID AND l.VacatedDate IS NULL ORDER BY l.CaseLienID DESC", "@ID", CaseFeeID)
+                    Dim lTable As DataTable = Table(_DB, "SELECT l.LienDate, l.LienPercentage FROM tblCaseLien l INNER JOIN tblCaseLienCaseFee c ON c.CaseLienID = l.CaseLienID WHERE c.CaseFeeID = @ID AND l.VacatedDate IS NULL ORDER BY l.CaseLienID DESC", "@ID", CaseFeeID)
                     _Lien = If(lTable.Rows.Count > 0, lTable.Rows(0), Nothing)
                 End If
                 Return _Lien
@@ -112,9 +112,10 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
+        ''' <summary>The fee's own share of its lien: what the fee still owes (a lien's amount is what its fees still owe).</summary>
         Public ReadOnly Property LienAmount As Decimal
             Get
-                Return If(LienRow Is Nothing, 0D, CDecFromObj(LienRow("LienAmount")))
+                Return If(LienRow Is Nothing, 0D, AmountOutstanding)
             End Get
         End Property
 #End Region

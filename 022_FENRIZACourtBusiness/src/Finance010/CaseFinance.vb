@@ -148,13 +148,17 @@ Namespace FENRIZA.Court.Business
             Return lFee
         End Function
 
-        ''' <summary>Moves the case fees (by case fee ID, as Transfer Fees ticks them) that nothing was paid on to the other case (stored).</summary>
+        ''' <summary>Moves the case fees (by case fee ID, as Transfer Fees ticks them) that nothing was paid on to the other case (stored); they leave this case's liens.</summary>
         Public Sub TransferCaseFeesToNewCase(ByVal pCase As cCase, ByVal pFeeIDs As List(Of Integer))
             For Each lFee As cCaseFee In CaseFees.Where(Function(f) pFeeIDs.Contains(f.CaseFeeID) AndAlso f.AmountPaid = 0).ToList
                 lFee.RemoveFromRelatedPaymentPlans()
                 lFee.CaseID = pCase.CaseID
                 lFee.CaseChargeID = 0
                 lFee.Save()
+                For Each lLien As cCaseLien In CaseLiens
+                    lLien.CaseLienCaseFees.Where(Function(l) l.CaseFeeID = lFee.CaseFeeID).ToList.ForEach(Sub(l) TakeFeeOffLien(lLien, l))
+                    lLien.CaseLienCaseFees.Save()
+                Next
             Next
             RefreshCaseFees()
             pCase.RefreshCaseFees()
@@ -186,8 +190,7 @@ Namespace FENRIZA.Court.Business
             pLien.ChangeInterestStartDate(pInterestStartDate)
             Dim lIDs As List(Of Integer) = pCaseFees.Select(Function(f) f.CaseFeeID).ToList
             For Each lLink As cCaseLienCaseFee In pLien.CaseLienCaseFees.Where(Function(l) Not lIDs.Contains(l.CaseFeeID)).ToList
-                _DB.ExecuteNonQuery(Command(_DB, "DELETE FROM tblCaseFeeInterest WHERE CaseLienID = @Lien AND CaseFeeID = @Fee", "@Lien", pLien.CaseLienID, "@Fee", lLink.CaseFeeID))
-                pLien.CaseLienCaseFees.Remove(lLink)
+                TakeFeeOffLien(pLien, lLink)
             Next
             For Each lFee As cCaseFee In pCaseFees.Where(Function(f) Not pLien.CaseLienCaseFees.Any(Function(l) l.CaseFeeID = f.CaseFeeID))
                 pLien.CaseLienCaseFees.Add(New cCaseLienCaseFee(_DB) With {.CaseLienID = pLien.CaseLienID, .CaseFeeID = lFee.CaseFeeID})
@@ -197,6 +200,12 @@ Namespace FENRIZA.Court.Business
             _DB.ExecuteNonQuery(Command(_DB, "UPDATE tblCaseFeeInterest SET InterestTypeID = @Type, PercentageRate = @Rate WHERE CaseLienID = @Lien", "@Type", pLien.InterestTypeID, "@Rate", pPercentageRate, "@Lien", pLien.CaseLienID))
             pLien.CaseLienCaseFees.Save()
             pLien.Save()
+        End Sub
+
+        ''' <summary>Takes the fee off the lien: the link goes (when the lien's fees are saved) with the lien's interest on the fee.</summary>
+        Private Sub TakeFeeOffLien(ByVal pLien As cCaseLien, ByVal pLink As cCaseLienCaseFee)
+            _DB.ExecuteNonQuery(Command(_DB, "DELETE FROM tblCaseFeeInterest WHERE CaseLienID = @Lien AND CaseFeeID = @Fee", "@Lien", pLien.CaseLienID, "@Fee", pLink.CaseFeeID))
+            pLien.CaseLienCaseFees.Remove(pLink)
         End Sub
 
         ''' <summary>Suspends or resumes the lien's interest on one of its fees.</summary>
