@@ -554,6 +554,25 @@ Public Class FeesTabSession23Tests
         End Using
     End Sub
 
+    ''' <summary>Recalculate Disbursements on a fee whose total was updated splits its disbursements again to the new total.</summary>
+    <Fact>
+    Public Sub RecalculateDisbursementsSplitsAnUpdatedTotalAgain()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID)
+        lCase.Save()
+        lFee.TotalFee = 250D
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            lGrid.fgFees.Row = lGrid.fgFees.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) r.UserData Is lFee).Index
+            CourtFixture.MessagesOf(Sub() CaseTabsTests.OnDialog(Of frmOverride)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.RecalculateDisbursements),
+                                                                                Sub(f)
+                                                                                    f.txtOverrideReason.Text = "Total updated"
+                                                                                    f.btnOK.PerformClick()
+                                                                                End Sub), DialogResult.Yes)
+        End Using
+        Assert.Equal({250D, 250D}, {lFee.CaseFeeDisbursements.Sum(Function(d) d.DisburseAmount), lFee.CaseFeeDisbursements.Sum(Function(d) d.AmountOutstanding)})
+    End Sub
+
     ''' <summary>On a case with no interest the Fees tab hides the Interest column and shows Paid.</summary>
     <Fact>
     Public Sub TheFeesTabShowsPaidAndHidesInterestWhenNoFeeHasInterest()

@@ -56,11 +56,20 @@ Namespace FENRIZA.Court.Business
     Partial Public Class cCaseFee
 
         ''' <summary>
-        ''' A fee without a total takes its fee's base amount as its total; then what is
-        ''' outstanding is worked out again.
+        ''' A fee without a total takes its fee's base amount as its total; its disbursements
+        ''' (interest aside) are split again as their shares of the total, as CreateDisbursements
+        ''' splits it, and what is outstanding is worked out again.
         ''' </summary>
         Public Sub Recalculate(ByVal pSource As Object, ByVal pComment As String)
             If TotalFee <= 0 AndAlso Fee IsNot Nothing Then TotalFee = Fee.FeeBaseAmount
+            Dim lLines As List(Of cCaseFeeDisbursement) = CaseFeeDisbursements.Where(Function(d) d.FeeDisbursementType <> FeeDisbursementTypes.Interest).OrderBy(Function(d) d.DisbursementPriority).ToList
+            Dim lLeft As Decimal = TotalFee
+            For i As Integer = 0 To lLines.Count - 1
+                Dim lLine As cFeeDisbursement = If(Fee Is Nothing, Nothing, Fee.FeeDisbursements.GetByID(lLines(i).FeeDisbursementID))
+                lLines(i).DisburseAmount = If(i = lLines.Count - 1, lLeft, Math.Round(TotalFee * If(lLine Is Nothing, 0D, lLine.FeePercentage) / 100D, 2))
+                lLeft -= lLines(i).DisburseAmount
+                lLines(i).AmountOutstanding = lLines(i).DisburseAmount - lLines(i).AmountPaid - lLines(i).WaivedAmount
+            Next
             Recalculate()
         End Sub
 
