@@ -119,11 +119,13 @@ Public Class frmBatchDocketEntry
         End Get
         Set(ByVal value As cCase)
             _case = value
-            ' Requires CaseDocket to be set; the case ID is written and saved at once. Setting
+            ' Requires CaseDocket to be set; the case ID and the docket's number of its day are
+            ' written and saved at once, also when the docket text was keyed first. Setting
             ' Nothing leaves the docket's CaseID and the caption unchanged.
             If Not _case Is Nothing Then
                 CaseInfo = "Case Info: " & _case.CaseStyle & "  (" & _case.CaseOpenDate.ToShortDateString & ")"
                 CaseDocket.CaseID = _case.CaseID
+                CaseDocket.DocketSequenceNumber = _case.CaseDockets.NextSequenceNumber(CaseDocket.DocketDate.Date, CaseDocket.CaseDocketID)
                 ' assign case to the document; if blank, still saved though
                 CaseDocket.Save()
             End If

@@ -668,3 +668,28 @@ Public Class CitationPartyTests
     End Sub
 
 End Class
+
+' Image Docket Entry: a document whose docket text is keyed before its case is found (Next
+' Document's case search) takes its number of the day on the case, as one keyed case first does.
+<Collection("Court")>
+Public Class DocketEntryNumberTests
+
+    <Fact>
+    Public Sub ADocketKeyedBeforeItsCaseIsNumberedOnTheCase()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Using lScan As New frmScanBatch
+            ScanningTests.ScanNewBatch(lScan)
+        End Using
+        Using lEntry As New frmBatchDocketEntry
+            lEntry.Show()
+            CourtFixture.MessagesOf(Sub() lEntry.utmMain.Tools("nextdocument").PerformClick())
+            lEntry.fgNewDocket.StartEditing(1, 3)
+            lEntry.fgNewDocket.Editor.Text = "Answer filed"
+            lEntry.fgNewDocket.FinishEditing()
+            ' As the case search's pick sets it.
+            lEntry.CaseObject = lCase
+            Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT ISNULL(DocketSequenceNumber, 0) FROM tblCaseDocket WHERE CaseDocketID = @ID", "@ID", lEntry.CaseDocket.CaseDocketID)))
+        End Using
+    End Sub
+
+End Class
