@@ -327,13 +327,14 @@ Public Class frmEditCaseNumber
             ' case number back afterwards.
             oldUCN = _case.UniformCaseNumber
 
-            _case.CaseNumber = newCaseNumber
             _case.CourtTypeID = _tempCase.CourtTypeID
             _case.CountyBranchID = _tempCase.CountyBranchID
             _case.CaseTypeID = _tempCase.CaseTypeID
             _case.CaseOpenYear = _tempCase.CaseOpenYear
             _case.CaseSequenceNumber = _tempCase.CaseSequenceNumber
             _case.DefendantIdentifier = _tempCase.DefendantIdentifier
+            ' Set after the fields, which build a numbered case's number as they change: the free text wins.
+            _case.CaseNumber = newCaseNumber
             _case.Save()
             ' Runs after the new number has been saved.
             _case.StorageItems.ResetStorageItemDescriptions()

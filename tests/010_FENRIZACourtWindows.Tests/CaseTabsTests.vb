@@ -1119,3 +1119,23 @@ Public Class ToolbarOverflowSession22Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class EditCaseNumberSession23Tests
+
+    ''' <summary>Edit Case Number: a free-text number typed after the sequence was changed is the number stored, not the one the fields build.</summary>
+    <Fact>
+    Public Sub AFreeTextNumberTypedAfterTheSequenceIsStored()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lText As String = "FT-" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        Using lForm As New frmEditCaseNumber(lCase, False)
+            lForm.Show()
+            lForm.btnUnlockAllFields.PerformClick()
+            lForm.txtSequenceNumber.Text = (900000 + lCase.CaseSequenceNumber).ToString
+            lForm.cbFreeTextCaseNumber.Checked = True
+            lForm.txtFreeTextCaseNumber.Text = lText
+            lForm.btnOK.PerformClick()
+        End Using
+        Assert.Equal(lText, CStr(CaseActionsTests.Scalar("SELECT CaseNumber FROM tblCase WHERE CaseID = @CaseID", lCase.CaseID)))
+    End Sub
+End Class
