@@ -1,6 +1,6 @@
 ' What a case carries while the screens work on it and that is not stored: the importer's figures,
-' the consolidation's choices, the multi-case entry's primary case, a pending redaction; whether
-' its disposition is complete; and a child object found by its class and ID.
+' the consolidation's choices, the multi-case entry's primary case; whether its disposition is
+' complete; and a child object found by its class and ID.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCase
@@ -22,8 +22,6 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>The case whose entries the other cases of a multi-case entry copy.</summary>
         Public Property PrimaryMultiCase As Boolean
-        ''' <summary>Set when a change calls for the case's documents to be redacted.</summary>
-        Public Property RedactionNeeded As Boolean
 
         ''' <summary>The case's disposition code, date and judge are all filled in.</summary>
         Public ReadOnly Property DispositionFieldsAreSet As Boolean

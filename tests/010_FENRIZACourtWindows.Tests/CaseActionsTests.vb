@@ -583,3 +583,15 @@ Public Class FeesTabSession23Tests
     End Sub
 
 End Class
+<Collection("Court")>
+Public Class RedactionFlagSession23Tests
+
+    ''' <summary>Tools > Flag For Redaction on the case window is stored with the case, where scanning onto the case reads it.</summary>
+    <Fact>
+    Public Sub AFlagForRedactionIsStoredWithTheCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        GetType(frmCaseInformation).GetMethod("ToolStrip_ItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.btnFlagForRedaction.Owner, New ToolStripItemClickedEventArgs(lForm.btnFlagForRedaction)})
+        Assert.True(CBool(CaseActionsTests.Scalar("SELECT RedactionNeeded FROM tblCase WHERE CaseID = @CaseID", lForm.CaseObject.CaseID)))
+    End Sub
+
+End Class

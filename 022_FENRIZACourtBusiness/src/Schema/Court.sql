@@ -256,6 +256,7 @@ CREATE TABLE tblCase (
     PIACallDate DATETIME NULL,
     ProbationEndDate DATETIME NULL,
     WaiveSpeedyTrial BIT NULL,
+    RedactionNeeded BIT NULL,
     D6ClearanceFormPrinted BIT NULL,
     ExcludeFromBCCS BIT NULL
 )

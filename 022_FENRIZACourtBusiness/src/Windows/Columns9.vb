@@ -73,6 +73,17 @@ Namespace FENRIZA.Court.Business
             End Set
         End Property
 
+        ''' <summary>Set when a change calls for the case's documents to be redacted (Flag For Redaction); scanning onto the case warns of it.</summary>
+        <DBColumn("bit")>
+        Public Property RedactionNeeded As Boolean
+            Get
+                Return CBoolFromObj(GetValue("RedactionNeeded"))
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("RedactionNeeded", value)
+            End Set
+        End Property
+
         <DBColumn("bit")>
         Public Property D6ClearanceFormPrinted As Boolean
             Get
