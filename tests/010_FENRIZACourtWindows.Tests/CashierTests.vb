@@ -560,3 +560,28 @@ Public Class CashierSession19Tests
         Next
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class CashierSession23Tests
+
+    ''' <summary>A posted receipt edited (its payments voided), then a payment's void undone with a click on its first cell: the payment stands again and the receipt posts on the fees with it.</summary>
+    <Fact>
+    Public Sub AVoidUndoneOnAnEditedReceiptPostsWithThePayment()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        CashierTests.Post(lCashier)
+        CashierTests.Through(Sub() CashierTests.Click(lCashier.btnEditTransaction))
+        Dim lGrid = CType(GetType(frmCashier2).GetProperty("fgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lCashier), C1.Win.C1FlexGrid.C1FlexGrid)
+        lGrid.Row = 1
+        Dim lCell As Drawing.Rectangle = lGrid.GetCellRect(1, 0)
+        ' The payment was taken on today's open accounting date, so its void may be undone.
+        Assert.Equal({"Confirm Undo Void: Are you sure you wish to undo this void?"}, CashierTests.Through(Sub() GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {New MouseEventArgs(MouseButtons.Left, 1, lCell.X + 2, lCell.Y + 2, 0)})))
+        Assert.Equal(DBNull.Value, ExportsTests.Scalar("SELECT VoidDate FROM tblTransactionPayment WHERE TransactionID = @Code", "@Code", lCashier.CurrentTransaction.TransactionID))
+        CashierTests.Post(lCashier)
+        Assert.Equal(150D, CDec(ExportsTests.Scalar("SELECT SUM(AmountPaid) FROM tblCaseFee WHERE CaseID = @Code", "@Code", lCase.CaseID)))
+        Assert.Empty(CashierTests.Through(Sub() CashierTests.Click(lCashier.btnNew)))
+        Assert.Equal("PENDING", lCashier.lblReceiptNumber.Text)
+    End Sub
+End Class

@@ -785,6 +785,9 @@ Namespace FENRIZA.Court.Business
             Refund = pTransactionPayment.Refund
             Overage = pTransactionPayment.Overage
             If pTransactionPayment.PaymentType IsNot Nothing Then PaymentCategory = pTransactionPayment.PaymentType.PaymentCategory
+            ' The payment's cashier date is its receipt's, which undoing its void checks is open.
+            Dim lTransaction As cTransaction = TryCast(pTransactionPayment.ParentTransactionPayments?.ParentItem, cTransaction)
+            If lTransaction IsNot Nothing Then CashierDate = lTransaction.CashierDate
         End Sub
 
         ''' <summary>Set on payments that are shown but not applied to the fees (interest payments and the like).</summary>
