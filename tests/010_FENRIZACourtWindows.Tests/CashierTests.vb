@@ -207,23 +207,7 @@ Public Class CashierTests
     Public Sub PlansInstallmentsPaidAtTheCashierArePaidOnThePlanAndItsFees()
         ' A case owes 150, its fees on a plan of three installments of 50 made on the plan screen.
         Dim lCase As cCase = CaseOwing()
-        Dim lManage As frmManagePaymentPlan = Nothing
-        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCase.CaseID), DialogResult.Yes)
-        Dim lPlanID As Integer
-        Using lManage
-            lManage.Show()
-            Dim lCall = Sub(pName As String, pArgs As Object()) GetType(frmManagePaymentPlan).GetMethod(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, pArgs)
-            Dim lFees = lManage.fgCaseFee
-            For i As Integer = lFees.Rows.Fixed To lFees.Rows.Count - 1
-                lFees(i, 0) = True
-                lCall("fgCaseFee_AfterEdit", {lFees, New C1.Win.C1FlexGrid.RowColEventArgs(i, 0)})
-            Next
-            lManage.radNumberMonths.Checked = True
-            lManage.txtMonths.Text = "3"
-            lCall("CalculateAmountsAndPopulatefgPayments", {})
-            CourtFixture.MessagesOf(Sub() lManage.btnSavePaymentPlan.PerformClick(), DialogResult.Yes)
-            lPlanID = lManage.PaymentPlan.PaymentPlanID
-        End Using
+        Dim lPlanID As Integer = PlanReceiptSession12Tests.NewPlan(lCase)
         Dim lCashier As frmCashier2 = Cashier()
         For lPaid As Integer = 1 To 2
             ' Open Existing by the plan's number; Add Payment offers the installment due.
@@ -331,13 +315,10 @@ End Class
 <Collection("Court")>
 Public Class PlanReceiptSession12Tests
 
-    ''' <summary>A plan's installment saved for later, opened again with Open Existing, asks for the installment, not the case's whole balance, and posts on the plan.</summary>
-    <Fact>
-    Public Sub APlansReceiptSavedForLaterOpensAgainOnItsInstallment()
-        Dim lCase As cCase = CashierTests.CaseOwing()
+    ''' <summary>A three-month plan on all of the case's fees, saved in Payment Plans; its ID.</summary>
+    Friend Shared Function NewPlan(ByVal pCase As cCase) As Integer
         Dim lManage As frmManagePaymentPlan = Nothing
-        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(lCase.CaseID), DialogResult.Yes)
-        Dim lPlanID As Integer
+        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan(pCase.CaseID), DialogResult.Yes)
         Using lManage
             lManage.Show()
             For i As Integer = lManage.fgCaseFee.Rows.Fixed To lManage.fgCaseFee.Rows.Count - 1
@@ -348,8 +329,14 @@ Public Class PlanReceiptSession12Tests
             lManage.txtMonths.Text = "3"
             GetType(frmManagePaymentPlan).GetMethod("CalculateAmountsAndPopulatefgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lManage, {})
             CourtFixture.MessagesOf(Sub() lManage.btnSavePaymentPlan.PerformClick(), DialogResult.Yes)
-            lPlanID = lManage.PaymentPlan.PaymentPlanID
+            Return lManage.PaymentPlan.PaymentPlanID
         End Using
+    End Function
+
+    ''' <summary>A plan's installment saved for later, opened again with Open Existing, asks for the installment, not the case's whole balance, and posts on the plan.</summary>
+    <Fact>
+    Public Sub APlansReceiptSavedForLaterOpensAgainOnItsInstallment()
+        Dim lPlanID As Integer = NewPlan(CashierTests.CaseOwing())
         Dim lCashier As frmCashier2 = CashierTests.Cashier()
         Dim lOpen = Sub(pBox As Func(Of frmOpenReceipt, TextBox), pValue As String) CashierTests.Through(Sub() CashierTests.Click(lCashier.btnOpenExisting), Sub(f)
                                                                                                                                                         pBox(CType(f, frmOpenReceipt)).Text = pValue
@@ -584,4 +571,22 @@ Public Class CashierSession23Tests
         Assert.Empty(CashierTests.Through(Sub() CashierTests.Click(lCashier.btnNew)))
         Assert.Equal("PENDING", lCashier.lblReceiptNumber.Text)
     End Sub
+End Class
+<Collection("Court")>
+Public Class PlanScheduleOrderSession23Tests
+
+    ''' <summary>A plan read again after its first installment is paid keeps its installments in the order stored, in which the plan details list them.</summary>
+    <Fact>
+    Public Sub APlansInstallmentsStayInTheirOrderAfterOneIsPaid()
+        Dim lPlanID As Integer = PlanReceiptSession12Tests.NewPlan(CashierTests.CaseOwing())
+        Dim lCmd = CourtGlobal.Database.GetCommand("UPDATE tblPaymentPlanSchedule SET PaidAmount = 1 WHERE PaymentPlanScheduleID = (SELECT MIN(PaymentPlanScheduleID) FROM tblPaymentPlanSchedule WHERE PaymentPlanID = @ID)")
+        lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lPlanID))
+        CourtGlobal.Database.ExecuteNonQuery(lCmd)
+        Using lPlan As New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals)
+            lPlan.Load(lPlanID)
+            Dim lDue As List(Of Date) = lPlan.PaymentPlanSchedules.Cast(Of cPaymentPlanSchedule).Select(Function(s) s.PaymentDueDate).ToList
+            Assert.Equal(lDue.OrderBy(Function(d) d), lDue)
+        End Using
+    End Sub
+
 End Class

@@ -453,8 +453,9 @@ Namespace FENRIZA.SharedRemoting
             LoadBySQL("SELECT * FROM " & GetTableName())
         End Sub
 
+        ''' <summary>Loads the rows whose field holds the value, in the order they were stored (by ID), as SQL Server reads its clustered key.</summary>
         Public Sub LoadByFieldValue(ByVal pFieldName As String, ByVal pValue As Object)
-            LoadBySQL("SELECT * FROM " & GetTableName() & " WHERE [" & pFieldName & "] = @Value", _DB.Param("@Value", pValue))
+            LoadBySQL("SELECT * FROM " & GetTableName() & " WHERE [" & pFieldName & "] = @Value ORDER BY [" & New T().IDFieldName & "]", _DB.Param("@Value", pValue))
         End Sub
 
         ''' <summary>Loads the children of ParentItem: the rows whose parent ID column holds its ID.</summary>
