@@ -522,6 +522,11 @@ Public Class ucCaseFeeWaive
                     Me.CurrentCaseFeeWaive.SetWaiveAmounts_Article5(Me.CaseFee.CaseFeeDisbursements, waiveamt)
 
             End Select
+            ' The amount splits the waive into new disbursement lines, so the lower grid is loaded again.
+            If e.Col = eColCFW.WaiveAmount_Article5 Then
+                Call ClearfgDISB()
+                Call LoadfgDISB(Me.CurrentCaseFeeWaive)
+            End If
             MyBase.BringToFront()
         End If
     End Sub

@@ -595,3 +595,24 @@ Public Class RedactionFlagSession23Tests
     End Sub
 
 End Class
+<Collection("Court")>
+Public Class ManageWaivesSession23Tests
+
+    ''' <summary>A new waive's amount shows its split over the fee's disbursements in the lower grid at once.</summary>
+    <Fact>
+    Public Sub ANewWaivesAmountShowsItsDisbursementLines()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID)
+        lFee.CreateDisbursements(Nothing)
+        lCase.Save()
+        Using lWaive As New ucCaseFeeWaive(lFee)
+            Dim lFlags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            GetType(ucCaseFeeWaive).GetMethod("utmMain_ToolClick", lFlags).Invoke(lWaive, {lWaive.utmMain, New ToolStripItemClickedEventArgs(lWaive.btnAdd)})
+            ' Column 1 of the waives is their amount; column 6 of the disbursement lines is theirs.
+            lWaive.fgCFW(lWaive.fgCFW.Row, 1) = 40D
+            GetType(ucCaseFeeWaive).GetMethod("fgCFW_AfterEdit", lFlags).Invoke(lWaive, {lWaive.fgCFW, New C1.Win.C1FlexGrid.RowColEventArgs(lWaive.fgCFW.Row, 1)})
+            Assert.Equal(40D, CDec(lWaive.fgDISB(lWaive.fgDISB.Rows.Fixed, 6)))
+        End Using
+    End Sub
+
+End Class
