@@ -598,7 +598,7 @@ End Class
 <Collection("Court")>
 Public Class ManageWaivesSession23Tests
 
-    ''' <summary>A new waive's amount shows its split over the fee's disbursements in the lower grid at once.</summary>
+    ''' <summary>A new waive's amount shows its split over the fee's disbursements, each named by its GL account's description, in the lower grid at once.</summary>
     <Fact>
     Public Sub ANewWaivesAmountShowsItsDisbursementLines()
         Dim lCase As cCase = CaseSearchTests.NewCase()
@@ -608,10 +608,11 @@ Public Class ManageWaivesSession23Tests
         Using lWaive As New ucCaseFeeWaive(lFee)
             Dim lFlags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
             GetType(ucCaseFeeWaive).GetMethod("utmMain_ToolClick", lFlags).Invoke(lWaive, {lWaive.utmMain, New ToolStripItemClickedEventArgs(lWaive.btnAdd)})
-            ' Column 1 of the waives is their amount; column 6 of the disbursement lines is theirs.
+            ' Column 1 of the waives is their amount; columns 0 and 6 of the disbursement lines are their description and amount.
             lWaive.fgCFW(lWaive.fgCFW.Row, 1) = 40D
             GetType(ucCaseFeeWaive).GetMethod("fgCFW_AfterEdit", lFlags).Invoke(lWaive, {lWaive.fgCFW, New C1.Win.C1FlexGrid.RowColEventArgs(lWaive.fgCFW.Row, 1)})
             Assert.Equal(40D, CDec(lWaive.fgDISB(lWaive.fgDISB.Rows.Fixed, 6)))
+            Assert.Equal("Court fines and costs", lWaive.fgDISB(lWaive.fgDISB.Rows.Fixed, 0))
         End Using
     End Sub
 

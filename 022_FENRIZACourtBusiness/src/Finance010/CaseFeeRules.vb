@@ -159,7 +159,7 @@ Namespace FENRIZA.Court.Business
 #End Region
 
 #Region "Disbursements and waives"
-        ''' <summary>Makes the fee's disbursements from its fee's list (pFee, else the fee's own), each its share of the total.</summary>
+        ''' <summary>Makes the fee's disbursements from its fee's list (pFee, else the fee's own), each its share of the total, with its GL account and that account's description.</summary>
         Public Sub CreateDisbursements(ByVal pFee As cFee)
             Dim lFee As cFee = If(pFee, Fee)
             If lFee Is Nothing Then Exit Sub
@@ -169,6 +169,7 @@ Namespace FENRIZA.Court.Business
                 Dim lAmount As Decimal = If(i = lList.Count - 1, lLeft, Math.Round(TotalFee * lList(i).FeePercentage / 100D, 2))
                 lLeft -= lAmount
                 CaseFeeDisbursements.Add(New cCaseFeeDisbursement(_DB) With {.CaseFeeID = CaseFeeID, .FeeDisbursementID = lList(i).FeeDisbursementID, .MasterGLID = lList(i).MasterGLID,
+                    .GLDescription = TryCast(GlobalClass, cGlobal)?.MasterGLs.GetByID(lList(i).MasterGLID)?.GLDescription,
                     .DisburseAmount = lAmount, .AmountOutstanding = lAmount, .DisbursementPriority = i + 1})
             Next
         End Sub

@@ -122,6 +122,7 @@ Namespace FENRIZA.Court.Business
                         Dim lAmount As Decimal = If(i = lList.Count - 1, lLeft, Math.Round(lOutstanding * lList(i).FeePercentage / 100D, 2))
                         lLeft -= lAmount
                         lCaseFee.CaseFeeDisbursements.Add(New cCaseFeeDisbursement(lDB) With {.CaseFeeID = lCaseFee.CaseFeeID, .FeeDisbursementID = lList(i).FeeDisbursementID,
+                            .MasterGLID = lList(i).MasterGLID, .GLDescription = pGlobals.MasterGLs.GetByID(lList(i).MasterGLID)?.GLDescription,
                             .DisburseAmount = lAmount, .AmountOutstanding = lAmount, .DisbursementPriority = i + 1})
                     Next
                     lCaseFee.CaseFeeDisbursements.Save()

@@ -5911,9 +5911,12 @@ GO
 UPDATE tblFeeDisbursement SET MasterGLID = (SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100')
     WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode IN ('FINE', 'COST', 'REST'))
 GO
--- The seeded cases' fine disbursements take their fee disbursement's GL, as a fee added on a case does.
+-- The seeded cases' fine disbursements take their fee disbursement's GL and its description, as a fee added on a case does.
 UPDATE tblCaseFeeDisbursement SET MasterGLID = (SELECT fd.MasterGLID FROM tblFeeDisbursement fd WHERE fd.FeeDisbursementID = tblCaseFeeDisbursement.FeeDisbursementID)
     WHERE MasterGLID IS NULL
+GO
+UPDATE tblCaseFeeDisbursement SET GLDescription = (SELECT m.GLDescription FROM tblMasterGL m WHERE m.MasterGLID = tblCaseFeeDisbursement.MasterGLID)
+    WHERE GLDescription IS NULL
 GO
 -- Bond Management's Post All tells ready bonds from bonds not ready by their status's step; the
 -- seeded cases' bonds are cash bonds, posted (and the second forfeited), with that status.
