@@ -441,3 +441,31 @@ Public Class PartySearchEnterTests
         End Using
     End Sub
 End Class
+
+' Session 23: a charge typed straight into the simple new case screen's charge cell.
+<Collection("Court")>
+Public Class NewCaseSimpleChargeTypedTests
+
+    ''' <summary>The key that starts the edit and the keys after it reach the charge box inside the cell's editor.</summary>
+    <Fact>
+    Public Sub AChargeTypedIntoTheChargeCellIsTheCasesCharge()
+        Using lForm As New frmNewCaseSimple(False, 0)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.CaseFile.CourtTypeID = CourtGlobal.Globals.CourtTypes.First(Function(t) t.CourtTypeCode = "CT").CourtTypeID
+            lForm.DoCourtType()
+            lForm.fgCaseCharges.Select(1, 1)
+            lForm.fgCaseCharges.Focus()
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm.fgCaseCharges, {New KeyPressEventArgs("D"c)})
+            ' The keys after the first go to the control that has the focus.
+            Dim lFocused As Control = lForm.ActiveControl
+            While TypeOf lFocused Is ContainerControl AndAlso CType(lFocused, ContainerControl).ActiveControl IsNot Nothing
+                lFocused = CType(lFocused, ContainerControl).ActiveControl
+            End While
+            Assert.IsAssignableFrom(Of TextBoxBase)(lFocused).SelectedText = "UI"
+            lForm.fgCaseCharges.FinishEditing()
+            Assert.Equal("DUI", Assert.Single(lForm.CaseFile.CaseCharges).InitialStatute.UserDefinedCode)
+        End Using
+    End Sub
+
+End Class
