@@ -299,6 +299,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         UltraGridRow ViewRow(int index) => index >= 0 && _list != null && index < _list.Count && index < View.RowCount ? RowFor(_list[index]) : null;
         UltraGridColumn ColumnOf(int viewIndex) => viewIndex >= 0 && viewIndex < View.Columns.Count ? View.Columns[viewIndex].Tag as UltraGridColumn : null;
+        internal ValueList ListAt(int row, int col) => CellAt(row, col)?.ValueList ?? ColumnOf(col)?.ValueList;
         UltraGridCell CellAt(int row, int col) { var r = ViewRow(row); var c = ColumnOf(col); return r != null && c != null ? r.Cells[c] : null; }
         DataGridViewColumn ViewColumn(UltraGridColumn c) => View.Columns.Cast<DataGridViewColumn>().FirstOrDefault(v => v.Tag == c);
 
@@ -324,7 +325,7 @@ namespace Infragistics.Win.UltraWinGrid
                     DataGridViewColumn v;
                     if (c.Style == ColumnStyle.Button) v = new DataGridViewButtonColumn();
                     else if (c.Style == ColumnStyle.CheckBox || (c.DataType == typeof(bool) && c.ValueList == null)) v = new DataGridViewCheckBoxColumn();
-                    else v = new DataGridViewTextBoxColumn();
+                    else v = new DataGridViewTextBoxColumn { CellTemplate = new ValueListCell() };
                     v.Tag = c;
                     v.Name = c.Key;
                     if (c.Property != null) v.DataPropertyName = c.Property.Name;
@@ -763,4 +764,22 @@ namespace Infragistics.Win.UltraWinGrid
         }
     }
     public enum ColumnDisplayOrder { Alphabetical, SameAsGrid }
+
+    // A cell with a value list (its own or its column's) edits in a drop-down of the list's display texts and stores the item's DataValue.
+    class ValueListCell : DataGridViewTextBoxCell
+    {
+        ValueList List => DataGridView?.Parent is UltraGridBase g && RowIndex >= 0 ? g.ListAt(RowIndex, ColumnIndex) : null;
+        public override Type EditType => List != null ? typeof(DataGridViewComboBoxEditingControl) : base.EditType;
+
+        public override void InitializeEditingControl(int rowIndex, object initialFormattedValue, DataGridViewCellStyle style)
+        {
+            if (!(DataGridView.EditingControl is ComboBox box) || List == null) { base.InitializeEditingControl(rowIndex, initialFormattedValue, style); return; }
+            box.Items.Clear();
+            box.Items.AddRange(List.ValueListItems.Select(i => (object)i.DisplayText).ToArray());
+            box.Text = initialFormattedValue as string;
+        }
+
+        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle style, TypeConverter formattedConverter, TypeConverter valueConverter)
+            => List?.GetValue(formattedValue as string) ?? base.ParseFormattedValue(formattedValue, style, formattedConverter, valueConverter);
+    }
 }

@@ -1139,3 +1139,26 @@ Public Class EditCaseNumberSession23Tests
         Assert.Equal(lText, CStr(CaseActionsTests.Scalar("SELECT CaseNumber FROM tblCase WHERE CaseID = @CaseID", lCase.CaseID)))
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class RelateCasesSession23Tests
+
+    ''' <summary>Relate Cases: the Relationship cell edits in a drop-down of the list's descriptions, and the code of the one picked is stored.</summary>
+    <Fact>
+    Public Sub TheRelationshipCellPicksFromItsListAndStoresTheCode()
+        Dim lOther As cCase = CaseSearchTests.NewCase()
+        Using lForm As New frmRelateCases(CaseSearchTests.NewCase())
+            lForm.Show()
+            Dim lRow = lForm.NewRelatedCasesUltraDataSource.Rows.Add
+            lRow("CaseID") = lOther.CaseID
+            lRow("CaseNumber") = lOther.CaseNumber
+            Dim lView As DataGridView = lForm.NewRelatedCasesUltraGrid.Controls.OfType(Of DataGridView).Single
+            lView.CurrentCell = lView.Rows(0).Cells("Relationship")
+            lView.BeginEdit(True)
+            Dim lBox As ComboBox = Assert.IsAssignableFrom(Of ComboBox)(lView.EditingControl)
+            lBox.SelectedIndex = lBox.Items.IndexOf("Prior case")
+            lView.EndEdit()
+            Assert.Equal("PRIOR", lRow("Relationship"))
+        End Using
+    End Sub
+End Class
