@@ -520,14 +520,7 @@ Public Class FeesTabSession23Tests
 
     ''' <summary>A stored case with FINE and COST assessed and one judgment on both.</summary>
     Private Shared Function CaseWithALienOnTwoFees() As cCase
-        Dim lCase As cCase = CaseSearchTests.NewCase()
-        For Each lCode As String In {"FINE", "COST"}
-            With lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode(lCode).FeeID)
-                .CreateDisbursements(Nothing)
-                .Assessed = True
-            End With
-        Next
-        lCase.Save()
+        Dim lCase As cCase = CaseFeesLienTests.CaseWithTwoFees()
         lCase.CaseLiens.AddLien(Date.Today, Date.Today, lCase.CaseFees.Cast(Of cCaseFee).ToList, Nothing, 0.05D, "", False)
         Return lCase
     End Function

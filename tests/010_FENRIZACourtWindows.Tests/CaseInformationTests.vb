@@ -115,17 +115,23 @@ Public Class CaseFeesLienTests
         Return pForm.pnlGridFeesControl.Controls.OfType(Of ucCaseFeesGrid).Single
     End Function
 
-    ''' <summary>A judgment made from the Fees tab's Manage Liens on a fee other than the selected one shows at once in that fee's Lien column.</summary>
-    <Fact>
-    Public Sub AJudgmentMadeInManageLiensShowsInTheFeesLienColumn()
-        Dim lNew As cCase = CaseSearchTests.NewCase()
+    ''' <summary>A stored case with FINE and COST assessed.</summary>
+    Friend Shared Function CaseWithTwoFees() As cCase
+        Dim lCase As cCase = CaseSearchTests.NewCase()
         For Each lCode As String In {"FINE", "COST"}
-            With lNew.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode(lCode).FeeID)
+            With lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode(lCode).FeeID)
                 .CreateDisbursements(Nothing)
                 .Assessed = True
             End With
         Next
-        lNew.Save()
+        lCase.Save()
+        Return lCase
+    End Function
+
+    ''' <summary>A judgment made from the Fees tab's Manage Liens on a fee other than the selected one shows at once in that fee's Lien column.</summary>
+    <Fact>
+    Public Sub AJudgmentMadeInManageLiensShowsInTheFeesLienColumn()
+        Dim lNew As cCase = CaseWithTwoFees()
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lNew.CaseID)
         Dim lGrid As ucCaseFeesGrid = FeesTab(lForm)
         Dim lFees As cCaseFee() = lForm.CaseObject.CaseFees.Cast(Of cCaseFee).OrderBy(Function(f) f.CaseFeeID).ToArray

@@ -74,6 +74,15 @@ Public Class CashierTests
         Return lCashier
     End Function
 
+    ''' <summary>The cashier with a receipt of 150.00 cash on the case posted.</summary>
+    Friend Shared Function PostedCash(ByVal pCase As cCase) As frmCashier2
+        Dim lCashier As frmCashier2 = Cashier()
+        Through(Sub() lCashier.AddCase(pCase.CaseID, True))
+        Pay(lCashier, "CASH", "150.00", "")
+        Post(lCashier)
+        Return lCashier
+    End Function
+
     ''' <summary>Add Payment: the payment dialog filled and OK clicked.</summary>
     Friend Shared Function Pay(ByVal pCashier As frmCashier2, ByVal pType As String, ByVal pAmount As String, ByVal pReference As String) As List(Of String)
         Return Through(Sub() Click(pCashier.btnAddPayment),
@@ -283,10 +292,7 @@ Public Class CashierSession11Tests
     <Fact>
     Public Sub CloseoutsListTheCashierByLogin()
         Dim lCase As cCase = CashierTests.CaseOwing()
-        Dim lCashier As frmCashier2 = CashierTests.Cashier()
-        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-        CashierTests.Pay(lCashier, "CASH", "150.00", "")
-        CashierTests.Post(lCashier)
+        Dim lCashier As frmCashier2 = CashierTests.PostedCash(lCase)
         ' Cashier Closeout as frmMain opens it (its own window here, so the menu's tab stays free for the other tests).
         Using lCloseout As New frmCloseout(False)
             lCloseout.Show()
@@ -297,10 +303,7 @@ Public Class CashierSession11Tests
     <Fact>
     Public Sub APostedReceiptOpenedOffersNewAndLeavesWithoutAsking()
         Dim lCase As cCase = CashierTests.CaseOwing()
-        Dim lCashier As frmCashier2 = CashierTests.Cashier()
-        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-        CashierTests.Pay(lCashier, "CASH", "150.00", "")
-        CashierTests.Post(lCashier)
+        Dim lCashier As frmCashier2 = CashierTests.PostedCash(lCase)
         Dim lReceipt As String = lCashier.CurrentTransaction.ReceiptNumber
         CashierTests.Through(Sub() CashierTests.Click(lCashier.btnOpenExisting), Sub(f)
                                                                                      CType(f, frmOpenReceipt).txtReceiptNumber.Text = lReceipt
@@ -358,10 +361,7 @@ Public Class PlanReceiptSession12Tests
     <Fact>
     Public Sub APostedReceiptEditedIsReversedAndPostsAgain()
         Dim lCase As cCase = CashierTests.CaseOwing()
-        Dim lCashier As frmCashier2 = CashierTests.Cashier()
-        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-        CashierTests.Pay(lCashier, "CASH", "150.00", "")
-        CashierTests.Post(lCashier)
+        Dim lCashier As frmCashier2 = CashierTests.PostedCash(lCase)
         Assert.Contains("Transaction Edit Warning: All accounting entries for this transaction will be reversed.", CashierTests.Through(Sub() CashierTests.Click(lCashier.btnEditTransaction)).Last)
         Dim lFees = Function() CourtGlobal.Database.GetDataSet("SELECT AmountPaid FROM tblCaseFee WHERE CaseID = " & lCase.CaseID & " ORDER BY FeeID", False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray
         Assert.Equal({0D, 0D}, lFees())
@@ -555,10 +555,7 @@ Public Class CashierSession23Tests
     <Fact>
     Public Sub AVoidUndoneOnAnEditedReceiptPostsWithThePayment()
         Dim lCase As cCase = CashierTests.CaseOwing()
-        Dim lCashier As frmCashier2 = CashierTests.Cashier()
-        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-        CashierTests.Pay(lCashier, "CASH", "150.00", "")
-        CashierTests.Post(lCashier)
+        Dim lCashier As frmCashier2 = CashierTests.PostedCash(lCase)
         CashierTests.Through(Sub() CashierTests.Click(lCashier.btnEditTransaction))
         Dim lGrid = CType(GetType(frmCashier2).GetProperty("fgPayments", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lCashier), C1.Win.C1FlexGrid.C1FlexGrid)
         lGrid.Row = 1

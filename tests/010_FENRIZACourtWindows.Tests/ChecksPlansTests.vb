@@ -412,10 +412,7 @@ Public Class AccountingSession16Tests
     <Fact>
     Public Sub APaymentIsPaidOnTheFeesDisbursementsAndAVoidTakesItBack()
         Dim lCase As cCase = CashierTests.CaseOwing()
-        Dim lCashier As frmCashier2 = CashierTests.Cashier()
-        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
-        CashierTests.Pay(lCashier, "CASH", "150.00", "")
-        CashierTests.Post(lCashier)
+        Dim lCashier As frmCashier2 = CashierTests.PostedCash(lCase)
         Const lSql As String = "SELECT SUM(d.AmountPaid) FROM tblCaseFeeDisbursement d JOIN tblCaseFee f ON f.CaseFeeID = d.CaseFeeID WHERE f.CaseID = @CaseID"
         Assert.Equal(150D, CDec(CaseActionsTests.Scalar(lSql, lCase.CaseID)))
         lCashier.CurrentTransaction.TransactionPayments.Single.VoidPayment(Date.MinValue, 1, False)
@@ -435,10 +432,7 @@ Public Class AgencyChecksSession18Tests
 
     ''' <summary>A receipt posted at the cashier on a case owing 150.</summary>
     Private Shared Function Posted() As cTransaction
-        Dim lCashier As frmCashier2 = CashierTests.Cashier()
-        CashierTests.Through(Sub() lCashier.AddCase(CashierTests.CaseOwing().CaseID, True))
-        CashierTests.Pay(lCashier, "CASH", "150.00", "")
-        CashierTests.Post(lCashier)
+        Dim lCashier As frmCashier2 = CashierTests.PostedCash(CashierTests.CaseOwing())
         Return lCashier.CurrentTransaction
     End Function
 
