@@ -159,20 +159,27 @@ Namespace FENRIZA.Court.Business
 #End Region
 
 #Region "Disbursements and waives"
-        ''' <summary>Makes the fee's disbursements from its fee's list (pFee, else the fee's own), each its share of the total, with its GL account and that account's description.</summary>
-        Public Sub CreateDisbursements(ByVal pFee As cFee)
+        ''' <summary>Makes the fee's disbursements from its fee's list (pFee, else the fee's own), each its share of pAmount (else the total), with its GL account and that account's description.</summary>
+        Public Sub CreateDisbursements(ByVal pFee As cFee, Optional ByVal pAmount As Decimal? = Nothing)
             Dim lFee As cFee = If(pFee, Fee)
             If lFee Is Nothing Then Exit Sub
             Dim lList As List(Of cFeeDisbursement) = lFee.FeeDisbursements.ToList
-            Dim lLeft As Decimal = TotalFee
+            Dim lAmounts As List(Of Decimal) = Shares(If(pAmount, TotalFee), lList.Select(Function(d) d.FeePercentage).ToList)
             For i As Integer = 0 To lList.Count - 1
-                Dim lAmount As Decimal = If(i = lList.Count - 1, lLeft, Math.Round(TotalFee * lList(i).FeePercentage / 100D, 2))
-                lLeft -= lAmount
                 CaseFeeDisbursements.Add(New cCaseFeeDisbursement(_DB) With {.CaseFeeID = CaseFeeID, .FeeDisbursementID = lList(i).FeeDisbursementID, .MasterGLID = lList(i).MasterGLID,
                     .GLDescription = TryCast(GlobalClass, cGlobal)?.MasterGLs.GetByID(lList(i).MasterGLID)?.GLDescription,
-                    .DisburseAmount = lAmount, .AmountOutstanding = lAmount, .DisbursementPriority = i + 1})
+                    .DisburseAmount = lAmounts(i), .AmountOutstanding = lAmounts(i), .DisbursementPriority = i + 1})
             Next
         End Sub
+
+        ''' <summary>pAmount split by the percentages, each share to the cent; the last share takes what is left.</summary>
+        Friend Shared Function Shares(ByVal pAmount As Decimal, ByVal pPercentages As List(Of Decimal)) As List(Of Decimal)
+            Dim lShares As New List(Of Decimal)
+            For i As Integer = 0 To pPercentages.Count - 1
+                lShares.Add(If(i = pPercentages.Count - 1, pAmount - lShares.Sum, Math.Round(pAmount * pPercentages(i) / 100D, 2)))
+            Next
+            Return lShares
+        End Function
 
         ''' <summary>Waives all that is outstanding on the fee for the reason (a waive reason's code or description).</summary>
         Public Sub WaiveAllDisbursements(ByVal pWaiveReason As String, ByVal pWaiveInterest As Boolean, ByVal pSave As Boolean)

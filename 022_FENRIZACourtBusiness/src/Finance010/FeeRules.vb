@@ -116,15 +116,7 @@ Namespace FENRIZA.Court.Business
                         If lOld.DisburseAmount = 0 Then lOld.InactivePerStatuteFeeChange = lNow
                     Next
                     If lOutstanding = 0 Then Continue For
-                    Dim lList As List(Of cFeeDisbursement) = lFee.FeeDisbursements.ToList
-                    Dim lLeft As Decimal = lOutstanding
-                    For i As Integer = 0 To lList.Count - 1
-                        Dim lAmount As Decimal = If(i = lList.Count - 1, lLeft, Math.Round(lOutstanding * lList(i).FeePercentage / 100D, 2))
-                        lLeft -= lAmount
-                        lCaseFee.CaseFeeDisbursements.Add(New cCaseFeeDisbursement(lDB) With {.CaseFeeID = lCaseFee.CaseFeeID, .FeeDisbursementID = lList(i).FeeDisbursementID,
-                            .MasterGLID = lList(i).MasterGLID, .GLDescription = pGlobals.MasterGLs.GetByID(lList(i).MasterGLID)?.GLDescription,
-                            .DisburseAmount = lAmount, .AmountOutstanding = lAmount, .DisbursementPriority = i + 1})
-                    Next
+                    lCaseFee.CreateDisbursements(lFee, lOutstanding)
                     lCaseFee.CaseFeeDisbursements.Save()
                 Next
             Next

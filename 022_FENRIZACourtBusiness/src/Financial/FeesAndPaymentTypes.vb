@@ -63,11 +63,9 @@ Namespace FENRIZA.Court.Business
         Public Sub Recalculate(ByVal pSource As Object, ByVal pComment As String)
             If TotalFee <= 0 AndAlso Fee IsNot Nothing Then TotalFee = Fee.FeeBaseAmount
             Dim lLines As List(Of cCaseFeeDisbursement) = CaseFeeDisbursements.Where(Function(d) d.FeeDisbursementType <> FeeDisbursementTypes.Interest).OrderBy(Function(d) d.DisbursementPriority).ToList
-            Dim lLeft As Decimal = TotalFee
+            Dim lAmounts As List(Of Decimal) = Shares(TotalFee, lLines.Select(Function(d) If(Fee?.FeeDisbursements.GetByID(d.FeeDisbursementID)?.FeePercentage, 0D)).ToList)
             For i As Integer = 0 To lLines.Count - 1
-                Dim lLine As cFeeDisbursement = If(Fee Is Nothing, Nothing, Fee.FeeDisbursements.GetByID(lLines(i).FeeDisbursementID))
-                lLines(i).DisburseAmount = If(i = lLines.Count - 1, lLeft, Math.Round(TotalFee * If(lLine Is Nothing, 0D, lLine.FeePercentage) / 100D, 2))
-                lLeft -= lLines(i).DisburseAmount
+                lLines(i).DisburseAmount = lAmounts(i)
                 lLines(i).AmountOutstanding = lLines(i).DisburseAmount - lLines(i).AmountPaid - lLines(i).WaivedAmount
             Next
             Recalculate()
