@@ -360,15 +360,21 @@ Partial Public Class frmCaseInformation
     End Sub
 
 
+    Private Sub OverflowItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+        CType(sender, ToolStripDropDown).Close()
+        ToolStrip_ItemClicked(sender, e)
+    End Sub
+
     Private Sub frmCaseInformation_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         Try
             btnMultiEdit.Visible = False
-            ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow
-            ' (joined once: Refresh runs this handler again)
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked : AddHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbCourtDocket.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked : AddHandler utbCourtDocket.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbList.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked : AddHandler utbList.OverflowButton.DropDown.ItemClicked, AddressOf ToolStrip_ItemClicked
+            ' Mono raises only the overflow's ItemClicked for a toolbar item clicked in its overflow,
+            ' and leaves the overflow open over the window that the item opens (joined once: Refresh
+            ' runs this handler again)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf OverflowItemClicked : AddHandler utbMainToolbar.OverflowButton.DropDown.ItemClicked, AddressOf OverflowItemClicked
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbCourtDocket.OverflowButton.DropDown.ItemClicked, AddressOf OverflowItemClicked : AddHandler utbCourtDocket.OverflowButton.DropDown.ItemClicked, AddressOf OverflowItemClicked
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then RemoveHandler utbList.OverflowButton.DropDown.ItemClicked, AddressOf OverflowItemClicked : AddHandler utbList.OverflowButton.DropDown.ItemClicked, AddressOf OverflowItemClicked
 
             If Me.MdiParent Is Nothing Then
                 ' this occurs from celililte when you make a calendar remove event and the 

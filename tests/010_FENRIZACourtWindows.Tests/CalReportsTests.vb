@@ -672,3 +672,29 @@ Public Class ReportsMenuSession21Tests
     End Sub
 
 End Class
+
+' Session 24: a hearing day walked across the docket, the in-court window and the case window.
+<Collection("Court")>
+Public Class HearingDaySession24Tests
+
+    ''' <summary>In Court clicked in the court docket toolbar's overflow closes the overflow (under Mono it stayed drawn over the next window).</summary>
+    <Fact>
+    Public Sub InCourtInTheDocketToolbarsOverflowClosesTheOverflow()
+        Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(10))
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
+        Dim lDocket = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
+        Dim lOverflow As ToolStripDropDown = lDocket.utbCourtDocket.OverflowButton.DropDown
+        lOverflow.Show()
+        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lOverflow, {New ToolStripItemClickedEventArgs(lDocket.btnInCourt)})
+        Dim lInCourt As Form = Application.OpenForms.OfType(Of FENRIZA.Court.InCourt.frmMain).Last
+        Try
+            Assert.False(lOverflow.Visible)
+        Finally
+            CourtFixture.MessagesOf(Sub() lInCourt.Close())
+        End Try
+    End Sub
+
+End Class
