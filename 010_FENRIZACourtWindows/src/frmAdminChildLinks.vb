@@ -126,8 +126,9 @@ Public Class frmAdminChildLinks
             End If
         Next
         ' All additions, reactivations and deletions are written by this single Save after the
-        ' loop.
+        ' loop. The linked items' global list loads anew, so their lists (a court type's fees) show the change.
         _JoinCollection.Save()
+        CourtGlobal.Globals.ClearGlobals(_DisplayCollection.GetTableName)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 

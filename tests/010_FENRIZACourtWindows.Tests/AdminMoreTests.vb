@@ -394,3 +394,33 @@ Public Class AdminSession23Tests
         Scalar("DELETE FROM tblFeeDisbursement WHERE FeeID = " & lFeeID & "; DELETE FROM tblFee WHERE FeeID = " & lFeeID)
     End Sub
 End Class
+
+' Session 24: an administrator's jobs followed onto the screens that read them.
+<Collection("Court")>
+Public Class AdminSession24Tests
+
+    ''' <summary>A fee linked to court type CT in Admin > Fees > Set Court Types is offered at once by Add Fees on a CT case (the court types kept the fee lists read before the link).</summary>
+    <Fact>
+    Public Sub AFeeLinkedToACourtTypeIsOfferedAtOnceByItsCasesAddFees()
+        Dim lDelete As String = "DELETE FROM tblCourtTypeFee WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode = 'FILING'); DELETE FROM tblFee WHERE FeeCode = 'FILING'"
+        Scalar(lDelete & "; INSERT INTO tblFee (FeeCode, FeeDescription, FeeBaseAmount, Active) VALUES ('FILING', 'Filing fee', 25, 1)")
+        CourtGlobal.Globals.ClearGlobals("tblFee")
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lOffered = Function()
+                           Using lAdd As New frmAddFees(lCase.CaseFees)
+                               lAdd.Show()
+                               Return Enumerable.Range(1, lAdd.fg.Rows.Count - 1).Select(Function(r) CStr(lAdd.fg.Rows(r).Item(1))).ToList
+                           End Using
+                       End Function
+        Assert.DoesNotContain("FILING", lOffered())
+        Using lForm = AdminMoreTests.Opened("Admin_tblFee_3", "FeeCode", "FILING")
+            WithDialog(Of frmAdminChildLinks)(Sub(d)
+                                                  d.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) CStr(r(1)) = "CT")(0) = True
+                                                  d.btnOK.PerformClick()
+                                              End Sub, Sub() lForm.btnChildLinks.PerformClick())
+        End Using
+        Assert.Contains("FILING", lOffered())
+        Scalar(lDelete)
+        CourtGlobal.Globals.ClearGlobals("")
+    End Sub
+End Class

@@ -52,6 +52,11 @@ Namespace FENRIZA.Court.Business
         <ForeignKeyTable("tblFee")>
         Public ReadOnly Property Fees As cFees
             Get
+                ' Admin > Fees > Set Court Types links a fee to its court types in tblCourtTypeFee.
+                If _Fees Is Nothing AndAlso Not IsNew Then
+                    _Fees = New cFees(Me)
+                    _Fees.LoadBySQL("SELECT * FROM tblFee WHERE CourtTypeID = @CourtTypeID OR FeeID IN (SELECT FeeID FROM tblCourtTypeFee WHERE CourtTypeID = @CourtTypeID)", _DB.Param("@CourtTypeID", CourtTypeID))
+                End If
                 Return ChildList(_Fees, Me)
             End Get
         End Property
