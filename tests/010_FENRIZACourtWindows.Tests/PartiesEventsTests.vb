@@ -80,3 +80,33 @@ Public Class PartiesEventsTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class PartyIdentifiersSession24Tests
+
+    ''' <summary>A date of birth typed on the party editor's Party Information tab and ended with Enter is saved with the party.</summary>
+    <Fact>
+    Public Sub ADateOfBirthTypedOnThePartyEditorIsSaved()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "DOBSON"
+        lParty.Save()
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            Application.DoEvents()
+            Dim lGrid As FENRIZA.Court.CourtControls.PTGQAGrid = lForm.Controls.Find("qagParty", True).OfType(Of FENRIZA.Court.CourtControls.PTGQAGrid).Single
+            Dim lRow As Integer = Enumerable.Range(1, lGrid.Rows.Count - 1).Single(Function(r) CStr(lGrid(r, 0)) = "Date of Birth")
+            lGrid.Select(lRow, 1)
+            Assert.True(lGrid.StartEditing(lRow, 1))
+            Dim lBox As TextBox = CType(lGrid.Editor, FENRIZA.DradaNo.FENRIZADateBox).TextBox
+            Dim lPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            For Each lKey As Char In "01151980"
+                lPress.Invoke(lBox, {New KeyPressEventArgs(lKey)})
+            Next
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lBox, {New KeyEventArgs(Keys.Return)})
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Assert.Equal(New Date(1980, 1, 15), CDate(ExportsTests.Scalar("SELECT DOB FROM tblParty WHERE PartyID = @PartyID", "@PartyID", lParty.PartyID)))
+    End Sub
+
+End Class

@@ -3720,7 +3720,7 @@ CREATE TABLE tblTemplateObject (
     DisplayDescriptionField NVARCHAR(255) NULL,
     LookupClass NVARCHAR(255) NULL,
     DisplayClass NVARCHAR(255) NULL,
-    RestrictionMaxDate DATETIME NULL,
+    RestrictionMaxDate DATETIME NULL DEFAULT '99971231',
     RestrictionMinDate DATETIME NULL,
     ObjectType NVARCHAR(255) NULL,
     FieldReadOnly BIT NULL,
