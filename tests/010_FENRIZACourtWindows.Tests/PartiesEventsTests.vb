@@ -110,3 +110,39 @@ Public Class PartyIdentifiersSession24Tests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class PartyCasesSession24Tests
+
+    ''' <summary>Case Search by party lists the party's cases, and the cases selected give their Total Amount Owed.</summary>
+    <Fact>
+    Public Sub CasesOfAPartySelectedGiveTheAmountTheyOwe()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        Dim lName As String = "OWING" & Date.Now.Ticks
+        lParty.PartyNames.Add().LastOrBusinessName = lName
+        lParty.Save()
+        Dim lOwed As Decimal = 0
+        For lCount As Integer = 1 To 2
+            Dim lCase As cCase = CaseFeesLienTests.CaseWithTwoFees()
+            lCase.CaseParties.CreateNew("DEF").Party = lParty
+            lCase.Save()
+            lOwed += lCase.CaseFees.Cast(Of cCaseFee).Sum(Function(f) f.AmountOutstanding)
+        Next
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.utcSearchCase.Tabs("searchparty").Selected = True
+            lSearch.txtLastOrBusinessName.Text = lName
+            lSearch.btnSearch.PerformClick()
+            Dim lUntil As Date = Date.Now.AddSeconds(20)
+            Do Until lSearch.btnSearch.Enabled OrElse Date.Now > lUntil
+                Application.DoEvents()
+            Loop
+            Assert.Equal(2, lSearch.ug.Rows.Count)
+            For Each lRow In lSearch.ug.Rows
+                lRow.Selected = True
+            Next
+            Assert.Equal(String.Format("Total Amount Owed:  ${0}", Format(lOwed, "N")), lSearch.lblTotalAmountOutstanding.Text)
+        End Using
+    End Sub
+
+End Class
