@@ -97,7 +97,8 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Marks the case as having an active process (a warrant or summons still out) when one of its process actions has no execute status yet.</summary>
         Public Sub SetActiveProcessFlag()
-            ActiveProcess = CaseProcessActions.Any(Function(p) Not p.IsDeleted AndAlso p.ActiveProcess)
+            Dim lActive As Boolean = CaseProcessActions.Any(Function(p) Not p.IsDeleted AndAlso p.ActiveProcess)
+            If ActiveProcess <> lActive Then ActiveProcess = lActive
         End Sub
     End Class
 
