@@ -80,3 +80,98 @@ Public Class PartiesEventsTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class PartyIdentifiersSession24Tests
+
+    ''' <summary>A date of birth typed on the party editor's Party Information tab and ended with Enter is saved with the party.</summary>
+    <Fact>
+    Public Sub ADateOfBirthTypedOnThePartyEditorIsSaved()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "DOBSON"
+        lParty.Save()
+        Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            Application.DoEvents()
+            Dim lGrid As FENRIZA.Court.CourtControls.PTGQAGrid = lForm.Controls.Find("qagParty", True).OfType(Of FENRIZA.Court.CourtControls.PTGQAGrid).Single
+            Dim lRow As Integer = Enumerable.Range(1, lGrid.Rows.Count - 1).Single(Function(r) CStr(lGrid(r, 0)) = "Date of Birth")
+            lGrid.Select(lRow, 1)
+            Assert.True(lGrid.StartEditing(lRow, 1))
+            Dim lBox As TextBox = CType(lGrid.Editor, FENRIZA.DradaNo.FENRIZADateBox).TextBox
+            Dim lPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            For Each lKey As Char In "01151980"
+                lPress.Invoke(lBox, {New KeyPressEventArgs(lKey)})
+            Next
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lBox, {New KeyEventArgs(Keys.Return)})
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Assert.Equal(New Date(1980, 1, 15), CDate(ExportsTests.Scalar("SELECT DOB FROM tblParty WHERE PartyID = @PartyID", "@PartyID", lParty.PartyID)))
+    End Sub
+
+End Class
+
+<Collection("Court")>
+Public Class PartyCasesSession24Tests
+
+    ''' <summary>Case Search by party lists the party's cases, and the cases selected give their Total Amount Owed.</summary>
+    <Fact>
+    Public Sub CasesOfAPartySelectedGiveTheAmountTheyOwe()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        Dim lName As String = "OWING" & Date.Now.Ticks
+        lParty.PartyNames.Add().LastOrBusinessName = lName
+        lParty.Save()
+        Dim lOwed As Decimal = 0
+        For lCount As Integer = 1 To 2
+            Dim lCase As cCase = CaseFeesLienTests.CaseWithTwoFees()
+            lCase.CaseParties.CreateNew("DEF").Party = lParty
+            lCase.Save()
+            lOwed += lCase.CaseFees.Cast(Of cCaseFee).Sum(Function(f) f.AmountOutstanding)
+        Next
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.utcSearchCase.Tabs("searchparty").Selected = True
+            lSearch.txtLastOrBusinessName.Text = lName
+            lSearch.btnSearch.PerformClick()
+            Dim lUntil As Date = Date.Now.AddSeconds(20)
+            Do Until lSearch.btnSearch.Enabled OrElse Date.Now > lUntil
+                Application.DoEvents()
+            Loop
+            Assert.Equal(2, lSearch.ug.Rows.Count)
+            For Each lRow In lSearch.ug.Rows
+                lRow.Selected = True
+            Next
+            Assert.Equal(String.Format("Total Amount Owed:  ${0}", Format(lOwed, "N")), lSearch.lblTotalAmountOutstanding.Text)
+        End Using
+    End Sub
+
+End Class
+
+<Collection("Court")>
+Public Class ActiveProcessSession24Tests
+
+    ''' <summary>A warrant added from the General tab's Active Process is stored with the case as its active process (the flag that Case Search, the cashier and in court read) once the case is saved.</summary>
+    <Fact>
+    Public Sub AWarrantAddedOnTheGeneralTabMarksTheCaseAsHavingAnActiveProcess()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("General").Selected = True
+        Dim lGrid As ucProcessActionGrid = CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid).Single
+        Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
+        CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Add, "toolClick"),
+                                                     Sub(f)
+                                                         Dim lTypeBox = CType(f.ucCaseProcessAction, ucCaseProcessAction).ttbProcessActionTypeID
+                                                         For i As Integer = 1 To 100
+                                                             If lTypeBox.DataBindings.Count > 0 Then Exit For
+                                                             Threading.Thread.Sleep(20)
+                                                             Application.DoEvents()
+                                                         Next
+                                                         lTypeBox.Value = lType.ProcessActionTypeID
+                                                         lTypeBox.DataBindings(0).WriteValue()
+                                                         f.btnOk.PerformClick()
+                                                     End Sub)
+        GetType(frmCaseInformation).GetMethod("frmCaseInformation_Leave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm, EventArgs.Empty})
+        Assert.True(CBool(ExportsTests.Scalar("SELECT ActiveProcess FROM tblCase WHERE CaseID = @CaseID", "@CaseID", lCase.CaseID)))
+    End Sub
+
+End Class

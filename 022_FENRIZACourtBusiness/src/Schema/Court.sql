@@ -3720,7 +3720,7 @@ CREATE TABLE tblTemplateObject (
     DisplayDescriptionField NVARCHAR(255) NULL,
     LookupClass NVARCHAR(255) NULL,
     DisplayClass NVARCHAR(255) NULL,
-    RestrictionMaxDate DATETIME NULL,
+    RestrictionMaxDate DATETIME NULL DEFAULT '99971231',
     RestrictionMinDate DATETIME NULL,
     ObjectType NVARCHAR(255) NULL,
     FieldReadOnly BIT NULL,
@@ -5815,7 +5815,7 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, 
     (1, 'Cases of an attorney file number', 'AttorneyFileNumber', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCaseForeclosure.AttorneyFileNumber, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase JOIN tblCaseForeclosure ON tblCaseForeclosure.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID'),
     (1, 'Cases of a party', 'CasePartySearch', 'CaseSearch', 1,
-     'SELECT DISTINCT c.CaseNumber, vp.LastOrBusinessName, vp.FirstName, vp.MiddleName, vp.DOB, vp.Gender, vp.DriversLicenseNumber, cp.CasePartyType, c.ActiveProcess, c.CaseID FROM tblCase c JOIN tblCaseParty cp ON cp.CaseID = c.CaseID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vp ON vp.PartyID = cp.PartyID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vpo ON vpo.PartyID = cp.PartyID')
+     'SELECT DISTINCT c.CaseNumber, vp.LastOrBusinessName, vp.FirstName, vp.MiddleName, vp.DOB, vp.Gender, vp.DriversLicenseNumber, cp.CasePartyType, (SELECT SUM(f.AmountOutstanding) FROM tblCaseFee f WHERE f.CaseID = c.CaseID) AS [Outstanding Amount], c.ActiveProcess, c.CaseID FROM tblCase c JOIN tblCaseParty cp ON cp.CaseID = c.CaseID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vp ON vp.PartyID = cp.PartyID JOIN (SELECT p.PartyID, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, p.DOB, p.Gender, p.DriversLicenseNumber, p.SSN, p.InmateID, p.DOCNumber, p.FamilyCode FROM tblParty p LEFT JOIN tblPartyName pn ON pn.PartyID = p.PartyID) vpo ON vpo.PartyID = cp.PartyID')
 GO
 -- By case number (year, sequence, court and case type, offense and file dates) and by citation #,
 -- SAO case #, booking # and OBTS # (sub-types with no query of their own take CaseNumberSearch): the
