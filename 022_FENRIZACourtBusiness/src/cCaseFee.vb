@@ -74,10 +74,11 @@ Namespace FENRIZA.Court.Business
             Return lWaive
         End Function
 
-        ''' <summary>Takes the staged waives' amounts off what is outstanding and stores the fee with them.</summary>
+        ''' <summary>Takes the staged waives' amounts off what is outstanding, the fee's and its disbursements', and stores the fee with them.</summary>
         Public Sub CommitNewWaives()
             For Each lWaive As cCaseFeeWaive In _NewWaives
                 WaivedAmount += lWaive.WaiveAmount
+                WaiveDisbursements(lWaive, 1)
             Next
             _NewWaives.Clear()
             Recalculate()
@@ -90,15 +91,20 @@ Namespace FENRIZA.Court.Business
             pWaive.UnWaiveDate = _DB.GetCurrentDateTime
             pWaive.UnWaiveByPartyID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
             WaivedAmount -= pWaive.WaiveAmount
+            WaiveDisbursements(pWaive, -1)
+            Recalculate()
+            If pSave Then Save()
+        End Sub
+
+        ''' <summary>Takes a waive's lines off its disbursements (pSign 1), or puts them back (pSign -1).</summary>
+        Private Sub WaiveDisbursements(ByVal pWaive As cCaseFeeWaive, ByVal pSign As Integer)
             For Each lSplit As cCaseFeeWaiveDisbursement In pWaive.CaseFeeWaiveDisbursements
                 Dim lDisbursement As cCaseFeeDisbursement = CaseFeeDisbursements.GetByID(lSplit.CaseFeeDisbursementID)
                 If lDisbursement IsNot Nothing Then
-                    lDisbursement.WaivedAmount -= lSplit.AmountWaived_Article5
-                    lDisbursement.AmountOutstanding += lSplit.AmountWaived_Article5
+                    lDisbursement.WaivedAmount += pSign * lSplit.AmountWaived
+                    lDisbursement.AmountOutstanding -= pSign * lSplit.AmountWaived
                 End If
             Next
-            Recalculate()
-            If pSave Then Save()
         End Sub
 #End Region
 
@@ -149,17 +155,17 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' Waives pAmount, spread over the fee's disbursements in their priority order, each up to
-        ''' what it has outstanding.
+        ''' what it has outstanding, in place of the lines set before; the disbursements take them
+        ''' when the waive is committed.
         ''' </summary>
         Public Sub SetWaiveAmounts_Article5(ByVal pDisbursements As cCaseFeeDisbursements, ByVal pAmount As Decimal)
             WaiveAmount = pAmount
+            CaseFeeWaiveDisbursements.Clear()
             Dim lLeft As Decimal = pAmount
             For Each lDisbursement As cCaseFeeDisbursement In pDisbursements.OrderBy(Function(d) d.DisbursementPriority).ThenBy(Function(d) d.CaseFeeDisbursementID)
                 If lLeft <= 0 Then Exit For
                 Dim lPart As Decimal = Math.Min(lLeft, Math.Max(0D, lDisbursement.AmountOutstanding))
                 If lPart <= 0 Then Continue For
-                lDisbursement.WaivedAmount += lPart
-                lDisbursement.AmountOutstanding -= lPart
                 CaseFeeWaiveDisbursements.Add(New cCaseFeeWaiveDisbursement(_DB) With {.CaseFeeDisbursementID = lDisbursement.CaseFeeDisbursementID, .AmountWaived_Article5 = lPart})
                 lLeft -= lPart
             Next

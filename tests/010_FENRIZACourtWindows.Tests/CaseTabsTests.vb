@@ -1162,3 +1162,45 @@ Public Class RelateCasesSession23Tests
         End Using
     End Sub
 End Class
+
+<Collection("Court")>
+Public Class ManageWaivesSession24Tests
+
+    Private Shared Function WaiveOf(ByVal pAmounts As Decimal()) As ucCaseFeeWaive
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID)
+        lFee.CreateDisbursements(Nothing)
+        lCase.Save()
+        Dim lWaive As New ucCaseFeeWaive(lFee)
+        CaseTabsTests.ToolClick(lWaive, lWaive.btnAdd)
+        For Each lAmount As Decimal In pAmounts
+            lWaive.fgCFW(lWaive.fgCFW.Row, 1) = lAmount
+            GetType(ucCaseFeeWaive).GetMethod("fgCFW_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lWaive, {lWaive.fgCFW, New C1.Win.C1FlexGrid.RowColEventArgs(lWaive.fgCFW.Row, 1)})
+        Next
+        Return lWaive
+    End Function
+
+    ''' <summary>Before a waive is committed its line shows the disbursement's outstanding amount, and its Balance that amount less the pending waive, taken off once.</summary>
+    <Fact>
+    Public Sub APendingWaivesBalanceTakesItsAmountOffOnce()
+        Using lWaive As ucCaseFeeWaive = WaiveOf({40D})
+            ' Columns 4 and 7 of the disbursement lines are Outstanding and Balance.
+            Dim lRow As Integer = lWaive.fgDISB.Rows.Fixed
+            Assert.Equal({lWaive.CaseFee.TotalFee, lWaive.CaseFee.TotalFee - 40D}, {CDec(lWaive.fgDISB(lRow, 4)), CDec(lWaive.fgDISB(lRow, 7))})
+        End Using
+    End Sub
+
+    ''' <summary>A pending waive's amount typed again replaces its disbursement lines, and the commit stores that amount once on the fee, its disbursement and its line.</summary>
+    <Fact>
+    Public Sub APendingWaivesAmountTypedAgainReplacesItsLines()
+        Using lWaive As ucCaseFeeWaive = WaiveOf({40D, 60D})
+            Assert.Equal({1D, 60D}, {CDec(lWaive.fgDISB.Rows.Count - lWaive.fgDISB.Rows.Fixed), CDec(lWaive.fgDISB(lWaive.fgDISB.Rows.Fixed, 6))})
+            lWaive.CurrentCaseFeeWaive.WaiveReasonID = CourtGlobal.Globals.WaiveReasons.GetByCode("IND").WaiveReasonID
+            lWaive.CommitChanges()
+            Assert.Equal({60D, 60D, 60D}, {CDec(CaseActionsTests.Scalar("SELECT WaivedAmount FROM tblCaseFee WHERE CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID)),
+                                            CDec(CaseActionsTests.Scalar("SELECT SUM(WaivedAmount) FROM tblCaseFeeDisbursement WHERE CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID)),
+                                            CDec(CaseActionsTests.Scalar("SELECT SUM(CAST(d.AmountWaived_Article5 AS decimal(18, 2))) FROM tblCaseFeeWaiveDisbursement d JOIN tblCaseFeeWaive w ON w.CaseFeeWaiveID = d.CaseFeeWaiveID WHERE w.CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID))})
+        End Using
+    End Sub
+
+End Class

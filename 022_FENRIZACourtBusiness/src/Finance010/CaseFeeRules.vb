@@ -196,6 +196,7 @@ Namespace FENRIZA.Court.Business
                     CommitNewWaives()
                 Else
                     WaivedAmount += lWaive.WaiveAmount
+                    WaiveDisbursements(lWaive, 1)
                     _NewWaives.Clear()
                     Recalculate()
                 End If
@@ -205,16 +206,9 @@ Namespace FENRIZA.Court.Business
             OnCaseFeeDoneChanging()
         End Sub
 
-        ''' <summary>Drops the waives staged on the fee, putting back what they took off its disbursements.</summary>
+        ''' <summary>Drops the waives staged on the fee (their disbursements take nothing until a commit).</summary>
         Public Sub CancelNewWaives()
             For Each lWaive As cCaseFeeWaive In _NewWaives
-                For Each lSplit As cCaseFeeWaiveDisbursement In lWaive.CaseFeeWaiveDisbursements
-                    Dim lDisbursement As cCaseFeeDisbursement = CaseFeeDisbursements.GetByID(lSplit.CaseFeeDisbursementID)
-                    If lDisbursement IsNot Nothing Then
-                        lDisbursement.WaivedAmount -= lSplit.AmountWaived_Article5
-                        lDisbursement.AmountOutstanding += lSplit.AmountWaived_Article5
-                    End If
-                Next
                 CaseFeeWaives.Remove(lWaive)
             Next
             _NewWaives.Clear()
