@@ -210,7 +210,9 @@ Partial Public Class ucEfileReview
     Private Sub ucEfileReview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
-    Private Sub fgDocs_ValidateEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgDocs.ValidateEdit
+    Private Sub fgDocs_ValidateEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs) Handles fgDocs.ValidateEdit
+        ' Only the Docket Code column holds a code; the Docket Text column is free text (AfterEdit).
+        If e.Col <> 1 Then Exit Sub
         Dim docketCode As String = fgDocs.Editor.Text
         Dim efDoc As cEfileDocument = Nothing
         If fgDocs.Row >= fgDocs.Rows.Fixed AndAlso fgDocs.Row < fgDocs.Rows.Count Then

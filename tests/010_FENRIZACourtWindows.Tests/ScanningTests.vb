@@ -693,3 +693,31 @@ Public Class DocketEntryNumberTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class EfileDocketTextTests
+
+    <Fact>
+    Public Sub DocketTextTypedInTheReviewIsTheAcceptedDocketsText()
+        CaseSearchTests.MainForm()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lEfile As New cEfile(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseID = lCase.CaseID, .CaseNumber = lCase.CaseNumber, .CrossRefNumber = "EFD-" & lCase.CaseID, .FACCSubmissionDate = Date.Now}
+        lEfile.Save()
+        Dim lEntry As cEfileDocument = lEfile.EfileDocuments.CreateNew
+        lEntry.Type = eImageOrText.Image : lEntry.FileType = "image/tiff" : lEntry.EFileDescription = "Motion" : lEntry.DocketCodeID = "2"
+        lEfile.Save()
+        Dim lLoaded As New cEfile(Nothing, Nothing)
+        lLoaded.Load(lEfile.ID)
+        Using lReview As New frmEFileReview(lLoaded)
+            lReview.Show()
+            Dim lDocs = CaseDocumentsTests.Every(lReview).OfType(Of ucEfileReview).Single.fgDocs
+            lDocs.StartEditing(1, 2)
+            lDocs.Editor.Text = "Motion to continue"
+            ' Free text, not a docket code: taken with no message.
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lDocs.FinishEditing()))
+            CourtFixture.MessagesOf(Sub() lReview.btnAccept.PerformClick())
+        End Using
+        Assert.Equal("MOTION TO CONTINUE", ExportsTests.Scalar("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @CaseID AND DocketCodeID = 2", "@CaseID", lCase.CaseID))
+    End Sub
+
+End Class
