@@ -458,6 +458,9 @@ Partial Public Class frmNewCase
 
     Private Sub frmNewCase_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyData
+            Case Keys.None
+                ' Wizard keys left unset are Keys.None, which Mono raises for keys it cannot map, such
+                ' as the Windows key: no page is finished or turned by them.
             Case CourtGlobal.CourtKeys.WizardFinish
                 FinishAndOpen()
                 e.Handled = True

@@ -171,7 +171,9 @@ Partial Public Class frmNewCaseSimple
     End Sub
 
     Private Sub frmNewCaseSimple_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.KeyData = CourtGlobal.CourtKeys.WizardFinish Then
+        ' A finish key left unset (Keys.None) is no key: Mono raises KeyDown with Keys.None for keys it
+        ' cannot map, such as the Windows key.
+        If e.KeyData <> Keys.None AndAlso e.KeyData = CourtGlobal.CourtKeys.WizardFinish Then
             e.Handled = True
             ' The finish key does nothing until every required party type is on the case.
             If Me.AllRequiredPartyTypesPresent = True Then

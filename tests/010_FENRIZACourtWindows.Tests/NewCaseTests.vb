@@ -469,3 +469,42 @@ Public Class NewCaseSimpleChargeTypedTests
     End Sub
 
 End Class
+
+' Session 24: the wizard keys, seeded unset ('0', Keys.None); Mono raises KeyDown with Keys.None for keys
+' that it cannot map, such as the Windows key.
+<Collection("Court")>
+Public Class NewCaseUnsetFinishKeyTests
+
+    ''' <summary>The key pressed on a button (a field would show its own field information, also bound to no key).</summary>
+    Private Shared Function KeyNone(ByVal pForm As Form, ByVal pButton As Button) As List(Of String)
+        pButton.Focus()
+        Application.DoEvents()
+        Return CourtFixture.MessagesOf(Sub() GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pForm, {New KeyEventArgs(Keys.None)}))
+    End Function
+
+    ''' <summary>On the simple new case screen a key of no code does not create the case (Create would refuse it with no court type).</summary>
+    <Fact>
+    Public Sub AKeyOfNoCodeDoesNotCreateTheSimpleNewCase()
+        Assert.Equal(Keys.None, CourtGlobal.CourtKeys.WizardFinish)
+        Using lForm As New frmNewCaseSimple(False, 0)
+            lForm.Show()
+            Application.DoEvents()
+            Assert.Empty(KeyNone(lForm, lForm.btnClear))
+            Assert.False(lForm.IsDisposed)
+        End Using
+    End Sub
+
+    ''' <summary>On New Case a key of no code does not finish the case, which would save it and close the screen.</summary>
+    <Fact>
+    Public Sub AKeyOfNoCodeDoesNotFinishTheNewCase()
+        Dim lCount As Integer = CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCase"))
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            KeyNone(lForm, lForm.btnCancel)
+            Assert.False(lForm.IsDisposed)
+            Assert.Equal(lCount, CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCase")))
+        End Using
+    End Sub
+
+End Class
