@@ -85,13 +85,15 @@ Namespace FENRIZA.Court.Business
             Save()
         End Sub
 
-        ''' <summary>Undoes a waive: it is dated undone and its amount is outstanding again (stored when pSave).</summary>
+        ''' <summary>Undoes a waive: it is dated undone and its amount is outstanding again (stored when pSave); a staged waive, which took nothing yet, is only dropped from the staged ones.</summary>
         Public Sub UndoWaiveRecord(ByVal pWaive As cCaseFeeWaive, ByVal pSave As Boolean)
             If pWaive Is Nothing OrElse pWaive.UnWaiveDate <> Date.MinValue Then Exit Sub
             pWaive.UnWaiveDate = _DB.GetCurrentDateTime
             pWaive.UnWaiveByPartyID = If(_DB.CurrentUser Is Nothing, 0, _DB.CurrentUser.PartyID)
-            WaivedAmount -= pWaive.WaiveAmount
-            WaiveDisbursements(pWaive, -1)
+            If Not _NewWaives.Remove(pWaive) Then
+                WaivedAmount -= pWaive.WaiveAmount
+                WaiveDisbursements(pWaive, -1)
+            End If
             Recalculate()
             If pSave Then Save()
         End Sub

@@ -1166,7 +1166,7 @@ End Class
 <Collection("Court")>
 Public Class ManageWaivesSession24Tests
 
-    Private Shared Function WaiveOf(ByVal pAmounts As Decimal()) As ucCaseFeeWaive
+    Friend Shared Function WaiveOf(ByVal pAmounts As Decimal()) As ucCaseFeeWaive
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID)
         lFee.CreateDisbursements(Nothing)
@@ -1200,6 +1200,21 @@ Public Class ManageWaivesSession24Tests
             Assert.Equal({60D, 60D, 60D}, {CDec(CaseActionsTests.Scalar("SELECT WaivedAmount FROM tblCaseFee WHERE CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID)),
                                             CDec(CaseActionsTests.Scalar("SELECT SUM(WaivedAmount) FROM tblCaseFeeDisbursement WHERE CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID)),
                                             CDec(CaseActionsTests.Scalar("SELECT SUM(CAST(d.AmountWaived_Article5 AS decimal(18, 2))) FROM tblCaseFeeWaiveDisbursement d JOIN tblCaseFeeWaive w ON w.CaseFeeWaiveID = d.CaseFeeWaiveID WHERE w.CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID))})
+        End Using
+    End Sub
+
+End Class
+
+<Collection("Court")>
+Public Class ManageWaivesPendingDeleteSession24Tests
+
+    ''' <summary>A waive deleted before it is committed takes nothing off the fee's waived amount or its disbursements', which never held it.</summary>
+    <Fact>
+    Public Sub APendingWaiveDeletedLeavesTheWaivedAmounts()
+        Using lWaive As ucCaseFeeWaive = ManageWaivesSession24Tests.WaiveOf({40D})
+            CourtFixture.MessagesOf(Sub() CaseTabsTests.ToolClick(lWaive, lWaive.btnDelete), DialogResult.Yes)
+            Assert.Equal({0D, 0D}, {CDec(CaseActionsTests.Scalar("SELECT ISNULL(WaivedAmount, 0) FROM tblCaseFee WHERE CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID)),
+                                    CDec(CaseActionsTests.Scalar("SELECT ISNULL(SUM(WaivedAmount), 0) FROM tblCaseFeeDisbursement WHERE CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID))})
         End Using
     End Sub
 
