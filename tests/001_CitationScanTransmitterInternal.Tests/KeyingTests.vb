@@ -50,3 +50,24 @@ Partial Public Class ProgramTests
     End Sub
 
 End Class
+
+' Session 24 (cit001): a citation uploaded with its batch carries the batch's agency, which
+' citation entry in the court program reads as the citation's AgencyID.
+Public Class CstSession24Tests
+
+    Public Sub New()
+        Dim setup As New ProgramTests
+    End Sub
+
+    <Fact>
+    Public Sub UploadingACitationStoresItsBatchsAgency()
+        Dim batch As CitationScanTransmitter.Core.cBatch = bBatch.CreateBatch("SO", "clerk", 0, 0, False, True)
+        Dim c As New CitationScanTransmitter.Core.cCitation With {.CitationNumber = "AG" & Guid.NewGuid.ToString("N").Substring(0, 8)}
+        batch.Citations.Add(c)
+        bBatch.UploadBatch(batch)
+        Dim cmd As Data.Common.DbCommand = CSTGlobal.Database.GetCommand("SELECT p.PartyCode FROM tblCitation c JOIN tblParty p ON p.PartyID = c.AgencyID WHERE c.CitationID = @CitationID")
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@CitationID", c.CitationID))
+        Assert.Equal("SO", CStr(CSTGlobal.Database.ExecuteScalar(cmd)))
+    End Sub
+
+End Class

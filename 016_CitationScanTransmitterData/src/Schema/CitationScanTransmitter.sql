@@ -62,8 +62,10 @@ CREATE PROCEDURE dbo.CreateCitationFromBatchEx @citationNumber NVARCHAR(255), @c
     @templateID INT, @templateHighlightID INT, @citationID INT OUTPUT, @casedocketID INT OUTPUT, @startpagesequence INT OUTPUT
 AS
 BEGIN
-    INSERT INTO tblCitation (CitationNumber, CheckDigit, BatchID, OfficerID, TemplateID, TemplateHighlightID, ECitationSkip)
-    VALUES (@citationNumber, @checkDigit, @batchId, @officerID, @templateID, @templateHighlightID, 0)
+    DECLARE @agencyID INT
+    SELECT @agencyID = PartyID FROM tblParty WHERE PartyCode = @agency AND PrimaryPartyType = 'AGCY'
+    INSERT INTO tblCitation (CitationNumber, CheckDigit, BatchID, OfficerID, TemplateID, TemplateHighlightID, ECitationSkip, AgencyID)
+    VALUES (@citationNumber, @checkDigit, @batchId, @officerID, @templateID, @templateHighlightID, 0, @agencyID)
     SET @citationID = SCOPE_IDENTITY()
     SET @casedocketID = 0
     SET @startpagesequence = 1
