@@ -333,6 +333,7 @@ Partial Public Class ucCaseFeesGrid
                         oCasefee.Assessed = True
                     End If
                 Next
+                BindData()
             End If
         End Using
     End Sub

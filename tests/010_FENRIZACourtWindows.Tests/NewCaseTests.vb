@@ -508,3 +508,31 @@ Public Class NewCaseUnsetFinishKeyTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class FeesTabStatuteFeesTests
+
+    ''' <summary>The fees ticked in Add Statute Fees show in the Fees grid at once, as those of Add Fee do.</summary>
+    <Fact>
+    Public Sub StatuteFeesAddedShowInTheFeesGrid()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew
+        lCharge.InitialStatuteID = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "THEFT").StatuteID
+        lCharge.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As ucCaseFeesGrid = CaseTabsTests.Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+            CaseTabsTests.OnDialog(Of frmAddStatuteFees)(Sub() lGrid.mnuAddFees.DropDownItems("AddStatuteFees").PerformClick(),
+                                    Sub(f)
+                                        f.CurrentCharge = lCharge
+                                        For r As Integer = 1 To f.fg.Rows.Count - 1
+                                            f.fg(r, 0) = True
+                                            f.GetType.GetMethod("fg_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.fg, New C1.Win.C1FlexGrid.RowColEventArgs(r, 0)})
+                                        Next
+                                        f.btnOK.PerformClick()
+                                    End Sub)
+            Assert.Equal(2, lCase.CaseFees.Count)
+            Assert.Equal(2, lGrid.fgFees.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Count(Function(r) TypeOf r.UserData Is cCaseFee))
+        End Using
+    End Sub
+
+End Class
