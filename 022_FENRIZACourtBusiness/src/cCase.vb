@@ -19,11 +19,10 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>Stores the case; one that has no first defendant or plaintiff yet (FirstDefendantID, FirstPlaintiffID) takes them from its parties, and its ActiveProcess follows its process actions.</summary>
+        ''' <summary>Stores the case; one that has no first defendant or plaintiff yet (FirstDefendantID, FirstPlaintiffID) takes them from its parties.</summary>
         Public Overrides Sub Save()
             If FirstDefendantID <= 0 Then FirstDefendantID = If(FirstDefendant?.PartyID, 0)
             If FirstPlaintiffID <= 0 Then FirstPlaintiffID = If(FirstPlaintiff?.PartyID, 0)
-            SetActiveProcessFlag()
             MyBase.Save()
         End Sub
 

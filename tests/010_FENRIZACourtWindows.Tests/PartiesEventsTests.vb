@@ -146,32 +146,3 @@ Public Class PartyCasesSession24Tests
     End Sub
 
 End Class
-
-<Collection("Court")>
-Public Class ActiveProcessSession24Tests
-
-    ''' <summary>A warrant added from the General tab's Active Process is stored with the case as its active process (the flag that Case Search, the cashier and in court read) once the case is saved.</summary>
-    <Fact>
-    Public Sub AWarrantAddedOnTheGeneralTabMarksTheCaseAsHavingAnActiveProcess()
-        Dim lCase As cCase = CaseSearchTests.NewCase()
-        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
-        lForm.utcCase.Tabs("General").Selected = True
-        Dim lGrid As ucProcessActionGrid = CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid).Single
-        Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
-        CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Add, "toolClick"),
-                                                     Sub(f)
-                                                         Dim lTypeBox = CType(f.ucCaseProcessAction, ucCaseProcessAction).ttbProcessActionTypeID
-                                                         For i As Integer = 1 To 100
-                                                             If lTypeBox.DataBindings.Count > 0 Then Exit For
-                                                             Threading.Thread.Sleep(20)
-                                                             Application.DoEvents()
-                                                         Next
-                                                         lTypeBox.Value = lType.ProcessActionTypeID
-                                                         lTypeBox.DataBindings(0).WriteValue()
-                                                         f.btnOk.PerformClick()
-                                                     End Sub)
-        GetType(frmCaseInformation).GetMethod("frmCaseInformation_Leave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm, EventArgs.Empty})
-        Assert.True(CBool(ExportsTests.Scalar("SELECT ActiveProcess FROM tblCase WHERE CaseID = @CaseID", "@CaseID", lCase.CaseID)))
-    End Sub
-
-End Class

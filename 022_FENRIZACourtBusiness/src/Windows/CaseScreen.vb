@@ -97,8 +97,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>Marks the case as having an active process (a warrant or summons still out) when one of its process actions has no execute status yet.</summary>
         Public Sub SetActiveProcessFlag()
-            Dim lActive As Boolean = CaseProcessActions.Any(Function(p) Not p.IsDeleted AndAlso p.ActiveProcess)
-            If ActiveProcess <> lActive Then ActiveProcess = lActive
+            ActiveProcess = CaseProcessActions.Any(Function(p) Not p.IsDeleted AndAlso p.ActiveProcess)
         End Sub
     End Class
 
