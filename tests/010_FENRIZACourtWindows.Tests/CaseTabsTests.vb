@@ -1169,7 +1169,6 @@ Public Class ManageWaivesSession24Tests
     Friend Shared Function WaiveOf(ByVal pAmounts As Decimal()) As ucCaseFeeWaive
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("FINE").FeeID)
-        lFee.CreateDisbursements(Nothing)
         lCase.Save()
         Dim lWaive As New ucCaseFeeWaive(lFee)
         CaseTabsTests.ToolClick(lWaive, lWaive.btnAdd)
