@@ -610,3 +610,29 @@ Public Class ManageWaivesSession23Tests
     End Sub
 
 End Class
+<Collection("Court")>
+Public Class ActiveProcessSession25Tests
+
+    ''' <summary>A warrant added from the General tab's Active Process marks the case as having an active process, stored with the case (the flag that Case Search, the cashier and in court read).</summary>
+    <Fact>
+    Public Sub AWarrantAddedOnTheGeneralTabMarksTheCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("General").Selected = True
+        Dim lGrid As ucProcessActionGrid = CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid).Single
+        Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
+        CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Add, "toolClick"),
+                                                     Sub(f)
+                                                         Dim lTypeBox = CType(f.ucCaseProcessAction, ucCaseProcessAction).ttbProcessActionTypeID
+                                                         For i As Integer = 1 To 100
+                                                             If lTypeBox.DataBindings.Count > 0 Then Exit For
+                                                             Threading.Thread.Sleep(20)
+                                                             Application.DoEvents()
+                                                         Next
+                                                         lTypeBox.Value = lType.ProcessActionTypeID
+                                                         lTypeBox.DataBindings(0).WriteValue()
+                                                         f.btnOk.PerformClick()
+                                                     End Sub)
+        Assert.True(CBool(CaseActionsTests.Scalar("SELECT ActiveProcess FROM tblCase WHERE CaseID = @CaseID", lForm.CaseObject.CaseID)))
+    End Sub
+
+End Class

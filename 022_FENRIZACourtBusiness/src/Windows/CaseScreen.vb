@@ -99,6 +99,11 @@ Namespace FENRIZA.Court.Business
         Public Sub SetActiveProcessFlag()
             ActiveProcess = CaseProcessActions.Any(Function(p) Not p.IsDeleted AndAlso p.ActiveProcess)
         End Sub
+
+        ''' <summary>A process action's type or execute status changed (as the General tab's warrant screen sets them): the case's flag follows its process actions.</summary>
+        Private Sub FollowProcessActions(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Handles Me.ChildChanged
+            If TypeOf e.Item Is cCaseProcessAction AndAlso (e.PropertyName = "ExecuteStatusCode" OrElse e.PropertyName = "ProcessActionTypeID") Then SetActiveProcessFlag()
+        End Sub
     End Class
 
 End Namespace
