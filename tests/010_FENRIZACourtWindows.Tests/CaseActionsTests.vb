@@ -636,3 +636,29 @@ Public Class ActiveProcessSession25Tests
     End Sub
 
 End Class
+<Collection("Court")>
+Public Class ActiveProcessCancelSession25Tests
+
+    ''' <summary>A new warrant given a type and then closed from its title bar (Cancel is hidden once it is saved) leaves the case with no active process.</summary>
+    <Fact>
+    Public Sub ACancelledNewWarrantLeavesTheCaseWithoutAnActiveProcess()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("General").Selected = True
+        Dim lGrid As ucProcessActionGrid = CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid).Single
+        Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
+        CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Add, "toolClick"),
+                                                     Sub(f)
+                                                         Dim lTypeBox = CType(f.ucCaseProcessAction, ucCaseProcessAction).ttbProcessActionTypeID
+                                                         For i As Integer = 1 To 100
+                                                             If lTypeBox.DataBindings.Count > 0 Then Exit For
+                                                             Threading.Thread.Sleep(20)
+                                                             Application.DoEvents()
+                                                         Next
+                                                         lTypeBox.Value = lType.ProcessActionTypeID
+                                                         lTypeBox.DataBindings(0).WriteValue()
+                                                         f.Close()
+                                                     End Sub)
+        Assert.False(lForm.CaseObject.ActiveProcess)
+    End Sub
+
+End Class

@@ -104,6 +104,11 @@ Namespace FENRIZA.Court.Business
         Private Sub FollowProcessActions(ByVal sender As Object, ByVal e As BaseItemChangedEventArgs) Handles Me.ChildChanged
             If TypeOf e.Item Is cCaseProcessAction AndAlso (e.PropertyName = "ExecuteStatusCode" OrElse e.PropertyName = "ProcessActionTypeID") Then SetActiveProcessFlag()
         End Sub
+
+        ''' <summary>A process action deleted (or a new one cancelled): the case's flag follows the actions left.</summary>
+        Private Sub FollowRemovedProcessAction(ByVal sender As Object, ByVal e As ItemRemovedEventArgs) Handles Me.ChildRemoved
+            If TypeOf e.ItemRemoved Is cCaseProcessAction Then SetActiveProcessFlag()
+        End Sub
     End Class
 
 End Namespace
