@@ -658,6 +658,9 @@ Public Class FENRIZAClassAssigner
     ''' through GetFocus, so a control only reacts when it is itself a key in assignedClasses.
     ''' </summary>
     Private Sub HandleLookup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        ' Keys left unset are Keys.None, which Mono raises for keys it cannot map, such as the
+        ' Windows key: no audit, lookup or field information is opened by them.
+        If e.KeyData = Keys.None Then Exit Sub
         'Handle audit
         If e.KeyData = StaticInfo.GetKeybindByName("ViewAudit") AndAlso StaticInfo.delShowAudit IsNot Nothing Then
             'Get Fenriza item

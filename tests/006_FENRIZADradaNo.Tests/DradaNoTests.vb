@@ -5,9 +5,12 @@ Imports FENRIZA.Court.Business
 Imports FENRIZA.SharedRemoting
 Imports FENRIZALib
 
+' The test classes show forms, which Mono's Windows Forms drives from one thread at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class DradaNoTests
 
-    Private Class LookupEditor
+    Friend Class LookupEditor
         Inherits FENRIZABaseSingleUC
         Friend WithEvents Assigner As New FENRIZAClassAssigner
         Friend ReadOnly txtCode As New TextBox With {.Name = "txtCode"}
@@ -184,6 +187,28 @@ Public Class DradaNoTests
         Assert.Equal("WEB", lRow("RoleType"))
         Assert.Equal(30, lRow("WebTimeout"))
         lSecurity.DeleteRole(lRoleID, 0)
+    End Sub
+
+End Class
+
+Public Class ClassAssignerKeyTests
+
+    <Fact>
+    Public Sub AKeyOfNoCodeOpensNoFieldInformation()
+        ' The seeded keys are unset (Keys.None), and Mono raises Keys.None for the Windows key.
+        Dim lRequests As Integer = 0
+        Using lForm As New Form, lEditor As New DradaNoTests.LookupEditor
+            AddHandler lEditor.Assigner.ClassInfoRequested, Sub(s, e)
+                                                                lRequests += 1
+                                                                e.ShowClassInfo = False
+                                                            End Sub
+            lForm.Controls.Add(lEditor)
+            lForm.Show()
+            lEditor.ClassObject = New cLookup With {.Code = "FTA"}
+            lEditor.txtCode.Focus()
+            lEditor.DoParentKeyDown(lForm, New KeyEventArgs(Keys.None))
+        End Using
+        Assert.Equal(0, lRequests)
     End Sub
 
 End Class
