@@ -529,6 +529,9 @@ Partial Public Class frmMain
         End If
 
         Select Case e.KeyData
+            Case Keys.None
+                ' Keys left unset are Keys.None, which Mono raises for keys it cannot map, such as
+                ' the Windows key: no case is opened, made or closed by them.
             Case CourtKeys.OpenCase
                 e.Handled = True
                 OpenSingleCase()

@@ -721,3 +721,33 @@ Public Class EfileDocketTextTests
     End Sub
 
 End Class
+
+' Session 25: frmMain's case keys, seeded unset ('0', Keys.None) as the wizard keys are (NewCaseUnsetFinishKeyTests).
+<Collection("Court")>
+Public Class MainUnsetCaseKeyTests
+
+    ''' <summary>A key of no code on the main window opens no case (Open Case's key, unset, would show its search).</summary>
+    <Fact>
+    Public Sub AKeyOfNoCodeOpensNoCase()
+        Assert.Equal(Keys.None, CourtGlobal.CourtKeys.OpenCase)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Dim lCount As Integer = lMain.MdiChildren.Length
+        Dim lShown As New List(Of Form)
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToList
+                                        lShown.Add(lForm)
+                                        lForm.DialogResult = DialogResult.Cancel
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {New KeyEventArgs(Keys.None)})
+        Finally
+            lTimer.Dispose()
+        End Try
+        Assert.Empty(lShown)
+        Assert.Equal(lCount, lMain.MdiChildren.Length)
+    End Sub
+
+End Class
