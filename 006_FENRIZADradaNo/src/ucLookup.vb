@@ -571,6 +571,9 @@ Public Class ucLookup
    Private Sub ucLookup_ParentKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.ParentKeyDown
       ' Keybinds are compared with the full KeyData, including modifiers. If two names map to the
       ' same keys, the first Case wins.
+      ' Keys left unset are Keys.None, which Mono raises for keys it cannot map, such as the
+      ' Windows key: the lookup is not closed, searched or focused by them.
+      If e.KeyData = Keys.None Then Exit Sub
       Select Case e.KeyData
          Case StaticInfo.GetKeybindByName("CancelOperation")
             ' Closes the whole hosting form, not just this control.

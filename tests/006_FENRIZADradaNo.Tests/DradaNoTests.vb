@@ -212,3 +212,20 @@ Public Class ClassAssignerKeyTests
     End Sub
 
 End Class
+
+Public Class LookupKeyTests
+
+    <Fact>
+    Public Sub AKeyOfNoCodeLeavesTheLookupOpen()
+        ' Cancel Operation's key, seeded unset, is Keys.None too.
+        Dim lTable As New DataTable
+        lTable.Columns.Add("Code", GetType(String))
+        lTable.Rows.Add("FTA")
+        Using lForm As New frmLookup With {.DataSource = lTable, .ValueFieldName = "Code"}
+            lForm.Show()
+            lForm.LookupControl.DoParentKeyDown(lForm, New KeyEventArgs(Keys.None))
+            Assert.True(lForm.Visible)
+        End Using
+    End Sub
+
+End Class
