@@ -424,3 +424,22 @@ Public Class AdminSession24Tests
         CourtGlobal.Globals.ClearGlobals("")
     End Sub
 End Class
+
+' Session 25: frmMain's Accounting, Scanning and Admin menus checked again from a fresh start.
+<Collection("Court")>
+Public Class AdminSession25Tests
+
+    ''' <summary>A key typed in Central Scanning's new batch (its Batch Type box) writes no row to tblErrorLog: the translated box reads the TemplateEdit command on every key, which tblCommandMap lacked.</summary>
+    <Fact>
+    Public Sub AKeyTypedInANewBatchsTypeLogsNoError()
+        Using lForm As New frmScanBatchDate()
+            lForm.Show()
+            lForm.pittScanBatchType.Focus()
+            Application.DoEvents()
+            Dim lBefore As Integer = CInt(Scalar("SELECT COUNT(*) FROM tblErrorLog"))
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {New KeyEventArgs(Keys.G)})
+            Assert.True(lForm.pittScanBatchType.Focused)
+            Assert.Equal(lBefore, CInt(Scalar("SELECT COUNT(*) FROM tblErrorLog")))
+        End Using
+    End Sub
+End Class

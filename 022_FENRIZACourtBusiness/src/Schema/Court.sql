@@ -4595,6 +4595,7 @@ INSERT INTO tblCommandMap (CommandCategory, CommandName, CommandDescription, Def
     ('General', 'RefreshScreen', 'Refresh the screen', '116', '116'),
     ('General', 'Print', 'Print', '0', '0'),
     ('General', 'FocusOnSearch', 'Move to the search or the other grid', '0', '0'),
+    ('General', 'TemplateEdit', 'Edit the field''s template', '0', '0'),
     ('Grid', 'AddRow', 'Add a row', '0', '0'),
     ('Grid', 'DeleteRow', 'Delete a row (Ctrl) or clear the cell', '0', '0'),
     ('Grid', 'DeleteRowForce', 'Delete a row without asking', '0', '0'),
