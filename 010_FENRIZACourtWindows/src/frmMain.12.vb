@@ -200,6 +200,8 @@ Partial Public Class frmMain
                 Globals.PreserveUserEnteredValues = False
 
                 Printing.Print(currentQuery, col.ToArray, Nothing, Nothing, Nothing, printerName, copies, True)
+                ' The query is shared: a report built on it next fills at once with the values left in it.
+                currentQuery.ClearQueryFieldValues(False)
 
                 Globals.InCourtPrinting = InCourtPrint
                 Globals.PreserveUserEnteredValues = PreserveUserEnteredValues

@@ -189,3 +189,29 @@ Public Class ManageWaivesScreenTests
     End Sub
 
 End Class
+
+<Collection("Court")>
+Public Class PrintMenuSecondCaseTests
+
+    ''' <summary>Print > Case Events on a second case, the first case's report still open, shows the second case's events.</summary>
+    <Fact>
+    Public Sub ThePrintMenusReportOfASecondCaseShowsItsOwnEvents()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lJudge As Integer = NewParty("JDG", "Secondjudge")
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        Dim lShown As New List(Of String)
+        For Each lEvent In {"Arraignment", "Pretrial"}
+            NewCase("P2-" & lEvent.Length & "-" & lJudge, "OPEN", lJudge, #7/2/2031 9:00:00 AM#, lEvent)
+            CaseSearchTests.OpenCase(CInt(Exec("SELECT CaseID FROM tblCase WHERE CaseNumber = @p0", "P2-" & lEvent.Length & "-" & lJudge)))
+            Dim lItem As ToolStripItem = lMain.mnuPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Case Events")
+            Assert.Empty(CourtFixture.MessagesOf(Sub() GetType(ToolStripDropDownItem).GetMethod("OnDropDownItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lMain.mnuPrint, {New ToolStripItemClickedEventArgs(lItem)})))
+            lShown.Add(String.Join(vbLf, CalReportsTests.Viewer(Application.OpenForms.OfType(Of frmReport).Last).Controls.OfType(Of TextBox).Single.Lines))
+        Next
+        For Each lReport In Application.OpenForms.OfType(Of frmReport).ToList
+            lReport.Dispose()
+        Next
+        Assert.Contains("Pretrial", lShown(1))
+        Assert.DoesNotContain("Arraignment", lShown(1))
+    End Sub
+
+End Class
