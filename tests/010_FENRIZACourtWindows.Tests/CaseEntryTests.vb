@@ -116,3 +116,35 @@ Public Class CaseSwitchDateTests
     End Sub
 
 End Class
+
+' A criminal charge disposed on the Charges tab, as a clerk enters it.
+<Collection("Court")>
+Public Class ChargeDispositionTests
+
+    ''' <summary>The disposition name that the charge details show, when a charge with none is picked, is stored when the charge is disposed and saved (it was set while the charge loaded, and so never saved).</summary>
+    <Fact>
+    Public Sub TheDispositionNameShownIsStoredWithTheDisposedCharge()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "DOE"
+        lParty.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParties.CreateNew("DEF").Party = lParty
+        lCase.CaseCharges.CreateNew().ChargeCount = 1
+        lCase.CaseCharges.CreateNew().ChargeCount = 2
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        Dim lCharges As ucCharges = lForm.Controls.Find("ucCharges", True).OfType(Of ucCharges).Single
+        Dim lPhases As Object = CType(lCharges.Details, Control).Controls.Find("utcCharge", True)(0)
+        lPhases.Tabs(2).Selected = True
+        lCharges.fgCharges.Row = lCharges.fgCharges.Rows.Fixed + 1
+        Application.DoEvents()
+        Dim lCharge As cCaseCharge = lCharges.Details.CaseCharge
+        Assert.Equal("DOE", CType(lCharges.Details, ucChargeDetails).cboDispositionPartyName.Text)
+        lCharge.CourtChargeStatus = "DISP"
+        lForm.CaseObject.Save()
+        Assert.Equal(Of Object)(lParty.PartyNames.Items(0).PartyNameID, ExportsTests.Scalar("SELECT DispositionPartyNameID FROM tblCaseCharge WHERE CaseChargeID = @Code", "@Code", lCharge.CaseChargeID))
+    End Sub
+
+End Class

@@ -56,7 +56,7 @@ Namespace FENRIZA.SharedRemoting
         Private _Loading As Boolean
 
         Public Property IsDeleted As Boolean
-        ''' <summary>While True, changed values neither mark the object dirty nor raise the change events.</summary>
+        ''' <summary>While True, changed values neither mark the object dirty nor raise the change events; they are stored when the object is next saved.</summary>
         Public Property SuppressDirty As Boolean
         ''' <summary>While True, changed values do not mark the object dirty, but the changed columns are still listed (and saved).</summary>
         Public Property SuppressDirtyButAllowFieldChangedCollectionToBeModified As Boolean
@@ -196,7 +196,7 @@ Namespace FENRIZA.SharedRemoting
             If FieldAttributes("ModifiedByDisplayName") IsNot Nothing Then SetValue("ModifiedByDisplayName", If(pDB.CurrentUser Is Nothing, "", pDB.CurrentUser.UserName))
             Dim lCmd As DbCommand = pDB.GetCommand()
             Dim lColumns As New List(Of String)
-            For Each lName As String In If(pIsNew, CType(_Fields.Keys, IEnumerable(Of String)), _DirtyFields)
+            For Each lName As String In If(pIsNew, CType(_Fields.Keys, IEnumerable(Of String)), _DirtyFields.Union(_OriginalValues.Keys.Where(Function(k) Not Object.Equals(_OriginalValues(k), _Fields(k)))))
                 If String.Equals(lName, IDFieldName, StringComparison.OrdinalIgnoreCase) Then Continue For
                 If pIsNew AndAlso _Fields(lName) Is Nothing Then Continue For
                 lCmd.Parameters.Add(pDB.Param("@p" & lColumns.Count, _Fields(lName)))
