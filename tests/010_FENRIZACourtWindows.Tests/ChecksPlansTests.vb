@@ -560,3 +560,36 @@ Public Class UpdateFeesSession22Tests
     End Sub
 
 End Class
+
+''' <summary>Session 25's try of the cashier's Import Payment File through its own file dialog.</summary>
+<Collection("Court")>
+Public Class PaymentFileSession25Tests
+
+    ''' <summary>An agency's file of two lines, picked in the file dialog: each case is listed with its line and the file's amount, which its receipt applies.</summary>
+    <Fact>
+    Public Sub EachCaseOfAnAgencysPaymentFileTakesTheAmountOfItsLine()
+        Dim lCases As cCase() = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
+        Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, "session25_agency_payments.csv")
+        IO.File.WriteAllText(lPath, "CaseNumber,Amount" & vbCrLf & lCases(0).CaseNumber & ",40.00" & vbCrLf & lCases(1).CaseNumber & ",25.00" & vbCrLf)
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        Using lSelect As New frmSelectImportFile("Imports.Payments")
+            lSelect.Show()
+            Dim lShown = CashierTests.Through(Sub() lCashier.ImportPaymentFile(lSelect.lookup),
+                                              Sub(f)
+                                                  Dim lControls As New List(Of Control) From {f}
+                                                  For i As Integer = 0 To Integer.MaxValue
+                                                      If i >= lControls.Count Then Exit For
+                                                      lControls.AddRange(lControls(i).Controls.Cast(Of Control))
+                                                  Next
+                                                  lControls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = lPath
+                                                  f.BeginInvoke(New Action(AddressOf lControls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick))
+                                              End Sub)
+            Assert.Empty(lShown)
+        End Using
+        Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lCashier.fgCases2
+        Assert.Equal({"2|" & lCases(0).CaseNumber & "|40.00", "3|" & lCases(1).CaseNumber & "|25.00"},
+                     Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed).Select(Function(r) lGrid(r, "Line").ToString & "|" & lGrid(r, "CaseNumber").ToString & "|" & lGrid(r, "Amount").ToString))
+        lCashier.Close()
+    End Sub
+
+End Class

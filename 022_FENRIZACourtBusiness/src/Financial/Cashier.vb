@@ -43,7 +43,6 @@ Namespace FENRIZA.Court.Business
         AppendCases
         BatchCashier
         FileReceipt
-        PaymentFile
         FromPaymentPlan
         FromEarlyPaidInFull
         FullCitation
@@ -70,6 +69,8 @@ Namespace FENRIZA.Court.Business
         NewReceipt = NewTransaction
         ' Edit on a posted receipt reverses it and takes it up again to be posted anew (New and Open Existing wait for that post).
         OtherPayor = PostedUnsavedChangesToNew
+        ' An imported payment file starts the receipt: its cases are listed with the file's lines and amounts.
+        PaymentFile = InitialReceipt
     End Enum
 
     ''' <summary>The special use codes of court type fees that the cashier looks for.</summary>
