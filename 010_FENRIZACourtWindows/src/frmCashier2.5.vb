@@ -142,7 +142,7 @@ Partial Public Class frmCashier2
                 mnuInfo.Enabled = False
 
                 btnCreatePaymentPlan.Enabled = False
-            Case ReceiptMode.NewTransaction, ReceiptMode.NewTransactionFromRavOrGav
+            Case ReceiptMode.NewTransaction, ReceiptMode.NewTransactionFromRavOrGav, ReceiptMode.PaymentFile
                 btnOpenExisting.Enabled = True
                 btnNew.Enabled = True
                 btnSearchNSF.Enabled = True

@@ -459,7 +459,7 @@ Partial Public Class frmCashier2
 
         ' In these modes the receipt is treated as unposted. Exit Sub returns before
         ' btnPostTransaction is disabled, so that button is disabled only in the other modes.
-        If Mode = ReceiptMode.Closed OrElse Mode = ReceiptMode.ModifyClosedTransaction OrElse Mode = ReceiptMode.OpenTransaction OrElse Mode = ReceiptMode.NewTransaction Then
+        If Mode = ReceiptMode.Closed OrElse Mode = ReceiptMode.ModifyClosedTransaction OrElse Mode = ReceiptMode.OpenTransaction OrElse Mode = ReceiptMode.NewTransaction OrElse Mode = ReceiptMode.PaymentFile Then
             lblReceiptNumber.Text = "PENDING"
 
             lblStatus.Text = String.Format("Status: {0}", "Unposted")
