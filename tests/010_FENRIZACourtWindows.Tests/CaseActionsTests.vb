@@ -613,9 +613,8 @@ End Class
 <Collection("Court")>
 Public Class ActiveProcessSession25Tests
 
-    ''' <summary>A warrant added from the General tab's Active Process marks the case as having an active process, stored with the case (the flag that Case Search, the cashier and in court read).</summary>
-    <Fact>
-    Public Sub AWarrantAddedOnTheGeneralTabMarksTheCase()
+    ''' <summary>A new case's General tab > Active Process > Add, the warrant screen given the type WAR and then pFinish.</summary>
+    Private Shared Function WarrantTyped(ByVal pFinish As Action(Of frmAddEditWarrant)) As frmCaseInformation
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
         lForm.utcCase.Tabs("General").Selected = True
         Dim lGrid As ucProcessActionGrid = CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid).Single
@@ -630,34 +629,22 @@ Public Class ActiveProcessSession25Tests
                                                          Next
                                                          lTypeBox.Value = lType.ProcessActionTypeID
                                                          lTypeBox.DataBindings(0).WriteValue()
-                                                         f.btnOk.PerformClick()
+                                                         pFinish(f)
                                                      End Sub)
+        Return lForm
+    End Function
+
+    ''' <summary>A warrant added from the General tab's Active Process marks the case as having an active process, stored with the case (the flag that Case Search, the cashier and in court read).</summary>
+    <Fact>
+    Public Sub AWarrantAddedOnTheGeneralTabMarksTheCase()
+        Dim lForm As frmCaseInformation = WarrantTyped(Sub(f) f.btnOk.PerformClick())
         Assert.True(CBool(CaseActionsTests.Scalar("SELECT ActiveProcess FROM tblCase WHERE CaseID = @CaseID", lForm.CaseObject.CaseID)))
     End Sub
-
-End Class
-<Collection("Court")>
-Public Class ActiveProcessCancelSession25Tests
 
     ''' <summary>A new warrant given a type and then closed from its title bar (Cancel is hidden once it is saved) leaves the case with no active process.</summary>
     <Fact>
     Public Sub ACancelledNewWarrantLeavesTheCaseWithoutAnActiveProcess()
-        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
-        lForm.utcCase.Tabs("General").Selected = True
-        Dim lGrid As ucProcessActionGrid = CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid).Single
-        Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
-        CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() CaseTabsTests.ToolClick(lGrid, lGrid.Add, "toolClick"),
-                                                     Sub(f)
-                                                         Dim lTypeBox = CType(f.ucCaseProcessAction, ucCaseProcessAction).ttbProcessActionTypeID
-                                                         For i As Integer = 1 To 100
-                                                             If lTypeBox.DataBindings.Count > 0 Then Exit For
-                                                             Threading.Thread.Sleep(20)
-                                                             Application.DoEvents()
-                                                         Next
-                                                         lTypeBox.Value = lType.ProcessActionTypeID
-                                                         lTypeBox.DataBindings(0).WriteValue()
-                                                         f.Close()
-                                                     End Sub)
+        Dim lForm As frmCaseInformation = WarrantTyped(Sub(f) f.Close())
         Assert.False(lForm.CaseObject.ActiveProcess)
     End Sub
 

@@ -566,7 +566,7 @@ End Class
 Public Class PaymentFileSession25Tests
 
     ''' <summary>Import Payment File on a new receipt: AGENCYCSV picked, the file of the cases' lines (case number, amount) chosen in the file dialog.</summary>
-    Friend Shared Function Imported(ByVal pCases As cCase(), ByVal pAmounts As String()) As frmCashier2
+    Private Shared Function Imported(ByVal pCases As cCase(), ByVal pAmounts As String()) As frmCashier2
         Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, "session25_agency_payments.csv")
         IO.File.WriteAllText(lPath, "CaseNumber,Amount" & vbCrLf & String.Concat(pCases.Select(Function(c, i) c.CaseNumber & "," & pAmounts(i) & vbCrLf)))
         Dim lCashier As frmCashier2 = CashierTests.Cashier()
@@ -587,27 +587,14 @@ Public Class PaymentFileSession25Tests
         Return lCashier
     End Function
 
-    ''' <summary>An agency's file of two lines, picked in the file dialog: each case is listed with its line and the file's amount, which its receipt applies.</summary>
+    ''' <summary>An agency's file of two lines, picked in the file dialog: each case is listed with its line and the file's amount; with its payment added the receipt can be posted (Post Receipt enabled), and the post pays each case the amount of its line.</summary>
     <Fact>
-    Public Sub EachCaseOfAnAgencysPaymentFileTakesTheAmountOfItsLine()
+    Public Sub AnImportedPaymentFileIsPostedOnItsCasesOnceItsPaymentIsAdded()
         Dim lCases As cCase() = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
         Dim lCashier As frmCashier2 = Imported(lCases, {"40.00", "25.00"})
         Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lCashier.fgCases2
         Assert.Equal({"2|" & lCases(0).CaseNumber & "|40.00", "3|" & lCases(1).CaseNumber & "|25.00"},
                      Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed).Select(Function(r) lGrid(r, "Line").ToString & "|" & lGrid(r, "CaseNumber").ToString & "|" & lGrid(r, "Amount").ToString))
-        lCashier.Close()
-    End Sub
-
-End Class
-
-<Collection("Court")>
-Public Class PaymentFilePostSession25Tests
-
-    ''' <summary>An imported file with its payment added can be posted (Post Receipt enabled), and the post pays each case the amount of its line.</summary>
-    <Fact>
-    Public Sub AnImportedPaymentFileIsPostedOnItsCasesOnceItsPaymentIsAdded()
-        Dim lCases As cCase() = {CashierTests.CaseOwing(), CashierTests.CaseOwing()}
-        Dim lCashier As frmCashier2 = PaymentFileSession25Tests.Imported(lCases, {"40.00", "25.00"})
         CashierTests.Pay(lCashier, "CASH", "65.00", "")
         Assert.True(lCashier.btnPostTransaction.Enabled)
         Assert.Contains(CashierTests.Post(lCashier), Function(m) m.StartsWith("Complete: Receipt Complete."))

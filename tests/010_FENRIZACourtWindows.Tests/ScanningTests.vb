@@ -733,19 +733,11 @@ Public Class MainUnsetCaseKeyTests
         Dim lMain As frmMain = CaseSearchTests.MainForm
         Dim lCount As Integer = lMain.MdiChildren.Length
         Dim lShown As New List(Of Form)
-        Dim lTimer As New Timer With {.Interval = 100}
-        AddHandler lTimer.Tick, Sub()
-                                    For Each lForm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToList
-                                        lShown.Add(lForm)
-                                        lForm.DialogResult = DialogResult.Cancel
-                                    Next
-                                End Sub
-        lTimer.Start()
-        Try
-            GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {New KeyEventArgs(Keys.None)})
-        Finally
-            lTimer.Dispose()
-        End Try
+        Assert.Empty(CashierTests.Through(Sub() GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lMain, {New KeyEventArgs(Keys.None)}),
+                                          Sub(f)
+                                              lShown.Add(f)
+                                              f.DialogResult = DialogResult.Cancel
+                                          End Sub))
         Assert.Empty(lShown)
         Assert.Equal(lCount, lMain.MdiChildren.Length)
     End Sub
