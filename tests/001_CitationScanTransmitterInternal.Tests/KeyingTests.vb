@@ -51,9 +51,9 @@ Partial Public Class ProgramTests
 
 End Class
 
-' Session 24 (cit001): a citation uploaded with its batch carries the batch's agency, which
+' A citation uploaded with its batch carries the batch's agency, which
 ' citation entry in the court program reads as the citation's AgencyID.
-Public Class CstSession24Tests
+Public Class CitationUploadAgencyTests
 
     Public Sub New()
         Dim setup As New ProgramTests

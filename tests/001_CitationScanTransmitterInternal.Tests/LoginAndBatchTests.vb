@@ -129,8 +129,8 @@ Partial Public Class ProgramTests
 
 End Class
 
-' Session 16 (cst): the transmitter's screens as its own main window opens them.
-Public Class CstSession16Tests
+' The transmitter's screens as its own main window opens them.
+Public Class ECitationBatchTests
 
     Public Sub New()
         Dim setup As New ProgramTests

@@ -241,7 +241,7 @@ Public Class InCourtTests
 
 End Class
 
-' Session 16 (incourt): the Details tabs worked on a hearing's case as frmMain opens them.
+' The Details tabs worked on a hearing's case as frmMain opens them.
 Public Class InCourtDetailsTests
     Implements IClassFixture(Of InCourtFixture)
 

@@ -1,4 +1,4 @@
-' Regressions of the Admin and Tools menus' screens found in the acceptance sweep, each through its
+' Regressions of the Admin and Tools menus' screens, each through its
 ' screen as frmMain opens it (frmAdmin with its settings, the party editor's user login).
 Imports System.Windows.Forms
 Imports C1.Win.C1FlexGrid
@@ -107,7 +107,7 @@ Public Class AccAdminTests
     End Sub
 End Class
 
-''' <summary>Session 16 (rowsel): the grid stand-in's cursor as the screens expect it after a fill or a reload.</summary>
+''' <summary>The grid stand-in's cursor as the screens expect it after a fill or a reload.</summary>
 <Collection("Court")>
 Public Class RowSelTests
 

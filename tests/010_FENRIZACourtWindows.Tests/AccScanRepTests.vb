@@ -111,7 +111,7 @@ Public Class CitationQueueTests
 
     <Fact>
     Public Sub NextCitationMovesOnToAnotherCitation()
-        ScanSession11Tests.UploadedBatch("N" & Environment.TickCount Mod 100000)
+        CitationEntryBatchTests.UploadedBatch("N" & Environment.TickCount Mod 100000)
         Dim lFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
         Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
             lEntry.Show()

@@ -167,9 +167,9 @@ Public Class AdminMoreTests
     End Sub
 End Class
 
-' Session 11's admin sweep: Roles and Rights as the Admin menu opens it.
+' Roles and Rights as the Admin menu opens it, and a required field emptied in the admin grid.
 <Collection("Court")>
-Public Class AdminSession11Tests
+Public Class RightsEditorAndRequiredFieldTests
 
     <Fact>
     Public Sub ARightsValueIsPickedFromItsListOfPermissions()
@@ -220,9 +220,9 @@ Public Class AdminSession11Tests
     End Sub
 End Class
 
-' Session 12's admin sweep: the Admin menu's screens after the shared pieces changed.
+' The Admin menu's screens: a query's court types and a setting's category.
 <Collection("Court")>
-Public Class AdminSession12Tests
+Public Class AdminQueriesAndSettingsTests
 
     ''' <summary>Admin > Queries > Set Court Types links the chosen query to the court type ticked.</summary>
     <Fact>
@@ -252,9 +252,9 @@ Public Class AdminSession12Tests
     End Sub
 End Class
 
-' Session 13's admin sweep: the fee groups' admin screen and the admin screen's child rows.
+' The fee groups' admin screen and the admin screen's child rows.
 <Collection("Court")>
-Public Class AdminSession13Tests
+Public Class AdminFeeGroupChildRowsTests
 
     ''' <summary>An admin query on tblFeeGroup (as Admin > Queries makes it) lists a group's fees as its child rows; a fee added there is one of the group's fees.</summary>
     <Fact>
@@ -284,9 +284,9 @@ Public Class AdminSession13Tests
     End Sub
 End Class
 
-' Session 14's admin sweep: the template editors, admin queries, user options, password reset and Help.
+' The templates' admin screen and their questions as its child rows.
 <Collection("Court")>
-Public Class AdminSession14Tests
+Public Class AdminTemplatesTests
 
     ''' <summary>Admin > Templates, whose query has one space before ORDER BY, lists the party question templates and a template's questions.</summary>
     <Fact>
@@ -297,9 +297,9 @@ Public Class AdminSession14Tests
     End Sub
 End Class
 
-' Session 15: the grid stand-ins as the program's screens use them.
+' The grid stand-ins as the program's screens use them.
 <Collection("Court")>
-Public Class GridsSession15Tests
+Public Class CaseFileDeleteRequestTests
 
     ''' <summary>Quick Request on a volume offers Delete Request at once (and no second request), and Delete Request takes the request back.</summary>
     <Fact>
@@ -309,7 +309,7 @@ Public Class GridsSession15Tests
         lLocation.Active = True
         lLocation.Save()
         Dim lOffered As New List(Of Boolean)
-        StorageSession14Tests.OnStorageItems(CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID), lLocation.Description,
+        CaseFileLocationTests.OnStorageItems(CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID), lLocation.Description,
                                              Sub(t)
                                                  t.utmMain.Tools("addvolume").PerformClick()
                                                  t.utmMain.Tools("QuickRequest").PerformClick()
@@ -322,9 +322,9 @@ Public Class GridsSession15Tests
     End Sub
 End Class
 
-' Session 16's admin sweep: the admin grids' own editors.
+' The admin grids' own editors.
 <Collection("Court")>
-Public Class AdminSession16Tests
+Public Class AdminGridEditorsTests
 
     ''' <summary>A notification type added with Add has no message yet; editing its Message cell opens the HTML editor, whose text is stored.</summary>
     <Fact>
@@ -353,9 +353,9 @@ Public Class AdminSession16Tests
     End Sub
 End Class
 
-' Session 20's admin sweep.
+' Admin > Parties: a party edited from the party search.
 <Collection("Court")>
-Public Class AdminSession20Tests
+Public Class AdminPartiesEditTests
 
     ''' <summary>Admin > Parties > Edit on the judge opens the party editor for editing (not read-only), so its login can be given, and OK saves it.</summary>
     <Fact>
@@ -376,9 +376,9 @@ Public Class AdminSession20Tests
     End Sub
 End Class
 
-' Session 23's admin sweep.
+' The admin screen's child grid: a row edited there is stored.
 <Collection("Court")>
-Public Class AdminSession23Tests
+Public Class AdminChildRowSavedTests
 
     ''' <summary>A fee's disbursement edited in the child grid is stored when another fee is chosen, before the other fee's disbursements are loaded.</summary>
     <Fact>
@@ -395,9 +395,9 @@ Public Class AdminSession23Tests
     End Sub
 End Class
 
-' Session 24: an administrator's jobs followed onto the screens that read them.
+' An administrator's jobs followed onto the screens that read them.
 <Collection("Court")>
-Public Class AdminSession24Tests
+Public Class FeeCourtTypeLinkTests
 
     ''' <summary>A fee linked to court type CT in Admin > Fees > Set Court Types is offered at once by Add Fees on a CT case (the court types kept the fee lists read before the link).</summary>
     <Fact>
@@ -425,9 +425,9 @@ Public Class AdminSession24Tests
     End Sub
 End Class
 
-' Session 25: frmMain's Accounting, Scanning and Admin menus checked again from a fresh start.
+' Central Scanning's new batch: a key typed in its Batch Type box.
 <Collection("Court")>
-Public Class AdminSession25Tests
+Public Class ScanBatchTypeKeyTests
 
     ''' <summary>A key typed in Central Scanning's new batch (its Batch Type box) writes no row to tblErrorLog: the translated box reads the TemplateEdit command on every key, which tblCommandMap lacked.</summary>
     <Fact>

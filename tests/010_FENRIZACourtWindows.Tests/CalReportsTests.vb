@@ -285,9 +285,9 @@ Public Class CalReportsTests
 
 End Class
 
-' Session 12: the calendars, reports, dashboard, options and in-court screens swept again.
+' The calendars, reports, dashboard, options and in-court screens.
 <Collection("Court")>
-Public Class CalRepSession12Tests
+Public Class CalendarsReportsAndInCourtTests
 
     <Fact>
     Public Sub TheCourtEventsReportListsTheWholeDaysEventsWhenItsDatesCarryTheTimeOfDay()
@@ -378,9 +378,9 @@ Public Class CalRepSession12Tests
 
 End Class
 
-' Session 12: the court docket's Plea Form and the calendar grid.
+' The court docket's Plea Form and the calendar grid.
 <Collection("Court")>
-Public Class PleaFormSession12Tests
+Public Class PleaFormAndCalendarGridTests
 
     <Fact>
     Public Sub TheCourtDocketsPleaFormFilesThePleasEnteredAndShowsTheForm()
@@ -427,9 +427,9 @@ Public Class PleaFormSession12Tests
 
 End Class
 
-' Session 14: the in-court window's court results, statute lookup, dispositions and sentencing codes.
+' The in-court window's court results, statute lookup, dispositions and sentencing codes.
 <Collection("Court")>
-Public Class InCourtSession14Tests
+Public Class InCourtWindowTests
 
     Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
         Return pParent.Controls.Find(pName, True).OfType(Of T).First(Function(c) c.Visible)
@@ -549,14 +549,14 @@ Public Class InCourtSession14Tests
 
 End Class
 
-' Session 15: the calendars and the in-court window from a docket.
+' The calendars and the in-court window from a docket.
 <Collection("Court")>
-Public Class CalendarsSession15Tests
+Public Class InCourtProsecutorChargeTests
 
     <Fact>
     Public Sub InCourtAChargeTheProsecutorAddsShowsItsCaseNumber()
         Dim lCase As cCase = Nothing
-        Dim lInCourt As Form = InCourtSession14Tests.OpenInCourt(lCase, "ProsecutorPhaseButton")
+        Dim lInCourt As Form = InCourtWindowTests.OpenInCourt(lCase, "ProsecutorPhaseButton")
         Try
             Dim lShown = Function(pName As String) lInCourt.Controls.Find(pName, True).First(Function(c) c.Visible)
             WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
@@ -572,9 +572,9 @@ Public Class CalendarsSession15Tests
 
 End Class
 
-''' <summary>Session 16 (reports): the label reports that the code prints by their keys, each shown on screen.</summary>
+''' <summary>The label reports that the code prints by their keys, each shown on screen.</summary>
 <Collection("Court")>
-Public Class LabelReportsSession16Tests
+Public Class LabelReportsTests
 
     ''' <summary>The text of the report window that pAction opens, modal or not, which is closed; its message boxes and error windows (closed) must be none.</summary>
     Private Shared Function ShownReport(ByVal pAction As Action) As String
@@ -660,7 +660,7 @@ Public Class LabelReportsSession16Tests
 End Class
 
 <Collection("Court")>
-Public Class ReportsMenuSession21Tests
+Public Class ReportsMenuTests
 
     <Fact>
     Public Sub TheReportsMenuListsOnlyReportsItHandsWhatTheyNeed()
@@ -673,9 +673,9 @@ Public Class ReportsMenuSession21Tests
 
 End Class
 
-' Session 24: a hearing day walked across the docket, the in-court window and the case window.
+' A hearing day walked across the docket, the in-court window and the case window.
 <Collection("Court")>
-Public Class HearingDaySession24Tests
+Public Class DocketToolbarOverflowTests
 
     ''' <summary>In Court clicked in the court docket toolbar's overflow closes the overflow (under Mono it stayed drawn over the next window).</summary>
     <Fact>

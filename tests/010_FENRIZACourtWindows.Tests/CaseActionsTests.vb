@@ -137,9 +137,9 @@ Public Class CaseActionsTests
 
 End Class
 
-' Session 11: the case Tools menu's copies, the custom case list's toolbar and the Dockets tab, tried as a user.
+' The case Tools menu's copies, the custom case list's toolbar and the Dockets tab.
 <Collection("Court")>
-Public Class CaseToolsSession11Tests
+Public Class CaseCopiesAndDocketTextTests
 
     <Fact>
     Public Sub CopyCaseLeavesOutADocketUntickedInItsGrid()
@@ -195,9 +195,9 @@ Public Class CaseToolsSession11Tests
 
 End Class
 
-' Session 12: the Fees tab's fee groups and the judge and documents that Copy Case, Transfer Case and Copy Dockets carry.
+' The Fees tab's fee groups and the judge and documents that Copy Case, Transfer Case and Copy Dockets carry.
 <Collection("Court")>
-Public Class FeesJudgeSession12Tests
+Public Class FeeGroupsAndCopiesTests
 
     <Fact>
     Public Sub AddFeeGroupListsTheCourtTypesGroupsAndAddsTheChosenGroupsFees()
@@ -268,9 +268,9 @@ Public Class FeesJudgeSession12Tests
 
 End Class
 
-' Session 15: the case screen's Tools menu and toolbar items not tried before, clicked as a user clicks them.
+' The case screen's Tools menu and toolbar items, clicked as a user clicks them.
 <Collection("Court")>
-Public Class CaseToolsSession15Tests
+Public Class CaseToolsMenuTests
 
     ''' <summary>The case toolbar's item clicked on the case window, with its dialog handled by pOnDialog (a supervisor override given a reason); the message boxes shown meanwhile, answered Yes; no error window or request for another user's rights may show.</summary>
     Private Shared Function Click(Of T As Form)(ByVal pForm As frmCaseInformation, ByVal pItem As ToolStripItem, ByVal pOnDialog As Action(Of T)) As List(Of String)
@@ -458,9 +458,9 @@ Public Class CaseToolsSession15Tests
 
 End Class
 
-' Session 19: the case tabs tried again as a user.
+' The case tabs: a bond's release undone.
 <Collection("Court")>
-Public Class CaseTabsSession19Tests
+Public Class BondReleaseUndoTests
 
     ''' <summary>A bond released on its case's fee and the release undone (a supervisor's reason given) lists the fee it paid no more: the payment was voided.</summary>
     <Fact>
@@ -489,9 +489,9 @@ Public Class CaseTabsSession19Tests
 
 End Class
 
-' Session 22: the in-court Summary of a case's charges.
+' The in-court Summary of a case's charges.
 <Collection("Court")>
-Public Class InCourtSummarySession22Tests
+Public Class InCourtSummaryTests
 
     ''' <summary>Two charges added on the Charges tab show their counts 1 and 2 on the in-court Summary, which reads the prosecutor's sequence number.</summary>
     <Fact>
@@ -514,9 +514,9 @@ Public Class InCourtSummarySession22Tests
 
 End Class
 
-' Session 23: the Fees tab's Lien and Paid columns, and Transfer Fees on a fee under a lien.
+' The Fees tab's Lien and Paid columns, and Transfer Fees on a fee under a lien.
 <Collection("Court")>
-Public Class FeesTabSession23Tests
+Public Class FeesTabLienAndPaidTests
 
     ''' <summary>A stored case with FINE and COST assessed and one judgment on both.</summary>
     Private Shared Function CaseWithALienOnTwoFees() As cCase
@@ -577,7 +577,7 @@ Public Class FeesTabSession23Tests
 
 End Class
 <Collection("Court")>
-Public Class RedactionFlagSession23Tests
+Public Class RedactionFlagTests
 
     ''' <summary>Tools > Flag For Redaction on the case window is stored with the case, where scanning onto the case reads it.</summary>
     <Fact>
@@ -589,7 +589,7 @@ Public Class RedactionFlagSession23Tests
 
 End Class
 <Collection("Court")>
-Public Class ManageWaivesSession23Tests
+Public Class ManageWaivesDisbursementLinesTests
 
     ''' <summary>A new waive's amount shows its split over the fee's disbursements, each named by its GL account's description, in the lower grid at once.</summary>
     <Fact>
@@ -611,7 +611,7 @@ Public Class ManageWaivesSession23Tests
 
 End Class
 <Collection("Court")>
-Public Class ActiveProcessSession25Tests
+Public Class ActiveProcessTests
 
     ''' <summary>A new case's General tab > Active Process > Add, the warrant screen given the type WAR and then pFinish.</summary>
     Private Shared Function WarrantTyped(ByVal pFinish As Action(Of frmAddEditWarrant)) As frmCaseInformation

@@ -174,10 +174,10 @@ Public Class CaseDocumentsTests
 
 End Class
 
-' Session 14: the case screen's Case File Location (storage items, check out and in), note
+' The case screen's Case File Location (storage items, check out and in), note
 ' attachments, the Documents tab and process actions, as frmMain opens the case.
 <Collection("Court")>
-Public Class StorageSession14Tests
+Public Class CaseFileLocationTests
 
     ''' <summary>Clicks the case toolbar's Case File Location and runs pAct on its Storage Items window, answering the check-out dialog with pLocation.</summary>
     Friend Shared Sub OnStorageItems(ByVal pForm As frmCaseInformation, ByVal pLocation As String, ByVal pAct As Action(Of ucCaseTracking))
@@ -275,7 +275,7 @@ Public Class StorageSession14Tests
 End Class
 
 <Collection("Court")>
-Public Class NoteAttachmentsSession15Tests
+Public Class NoteAttachmentsTests
 
     ''' <summary>Notes tab: a file added from the file system to a note is listed by View Attachments under its name, not its class name.</summary>
     <Fact>
@@ -320,9 +320,9 @@ Public Class NoteAttachmentsSession15Tests
 
 End Class
 
-' Session 21: the Dockets tab's viewer as frmMain opens the case.
+' The Dockets tab's viewer as frmMain opens the case.
 <Collection("Court")>
-Public Class DocketViewerSession21Tests
+Public Class DocketViewerRedactionTests
 
     ''' <summary>A page redacted in the viewer keeps its original, so Tools > Send To Redaction warns of it.</summary>
     <Fact>
@@ -333,7 +333,7 @@ Public Class DocketViewerSession21Tests
         lForm.utcCase.Tabs("ucCaseDocketGridControl").Selected = True
         Dim lTab As ucCaseDocketGridControl = lForm.utcCase.Tabs("ucCaseDocketGridControl").TabPage.Controls(0).Controls.OfType(Of ucCaseDocketGridControl).Single
         lTab.CaseDocketGrid.fgDockets.Row = lTab.CaseDocketGrid.fgDockets.Rows.Fixed
-        Dim lFile As String = IO.Path.Combine(IO.Path.GetTempPath, "DocketViewerSession21Tests.png")
+        Dim lFile As String = IO.Path.Combine(IO.Path.GetTempPath, "DocketViewerRedactionTests.png")
         Using lPage As New Drawing.Bitmap(200, 260)
             lPage.Save(lFile, Drawing.Imaging.ImageFormat.Png)
         End Using

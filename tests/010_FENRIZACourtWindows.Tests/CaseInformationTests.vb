@@ -51,7 +51,7 @@ Public Class CaseAuditTests
 End Class
 
 <Collection("Court")>
-Public Class CaseTabsSession20Tests
+Public Class DocketNumberingTests
 
     ''' <summary>Dockets entered one after another on the Dockets tab are numbered in the grid's first column from the newest down.</summary>
     <Fact>
@@ -79,7 +79,7 @@ Public Class CaseTabsSession20Tests
 End Class
 
 <Collection("Court")>
-Public Class CaseTabsSession21Tests
+Public Class PetitionsTabsAndLiensOverflowTests
 
     ''' <summary>A case of the seeded court type shows its Petitions and Emails tabs, which its presentation names.</summary>
     <Fact>

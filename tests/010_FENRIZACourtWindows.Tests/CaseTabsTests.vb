@@ -380,9 +380,9 @@ Public Class CaseTabsTests
 
 End Class
 
-''' <summary>Session 11: the Bond Management and Fees tabs tried again as a user.</summary>
+''' <summary>The Bond Management and Fees tabs.</summary>
 <Collection("Court")>
-Public Class BondsFeesSession11Tests
+Public Class BondsAndFeesTabsTests
 
     ''' <summary>A bond started on the case, posted and forfeited lists both actions, with the clerk, in its history.</summary>
     <Fact>
@@ -485,9 +485,9 @@ Public Class BondsFeesSession11Tests
 
 End Class
 
-''' <summary>Session 12: the case tabs, and the party merge, tried again as a user.</summary>
+''' <summary>The case tabs, and the party merge.</summary>
 <Collection("Court")>
-Public Class CaseTabsSession12Tests
+Public Class PartyMergeChargeAndWarrantTests
 
     ''' <summary>A party merged in the merge window hands its names to the party kept as aliases and is no longer active, so the party search drops it.</summary>
     <Fact>
@@ -561,9 +561,9 @@ Public Class CaseTabsSession12Tests
 
 End Class
 
-''' <summary>Session 13: the case screen's less-tried tabs and dialogs, tried as a user.</summary>
+''' <summary>The case screen's other tabs and dialogs.</summary>
 <Collection("Court")>
-Public Class CaseTabsSession13Tests
+Public Class CaseScreenTabsAndDialogsTests
 
     Private Shared Function Inside(Of T As Control)(ByVal pControl As Control) As T
         For Each lChild As Control In pControl.Controls
@@ -712,7 +712,7 @@ Public Class CaseTabsSession13Tests
 
 End Class
 <Collection("Court")>
-Public Class CaseTabsSession14Tests
+Public Class CodefendantsFieldsAndSearchTests
 
     Private Shared Function Inside(Of T As Control)(ByVal pControl As Control) As T
         For Each lChild As Control In pControl.Controls
@@ -833,7 +833,7 @@ Public Class CaseTabsSession14Tests
 End Class
 
 <Collection("Court")>
-Public Class CaseTabsSession16Tests
+Public Class PartiesHistoryAndMotionsTests
 
     ''' <summary>The Parties History tab lists the case's defendant (a party type that allows party history) and the defendant's other cases.</summary>
     <Fact>
@@ -878,9 +878,9 @@ Public Class CaseTabsSession16Tests
 
 End Class
 
-''' <summary>Session 17: the Appeal tab's record tried again as a user.</summary>
+''' <summary>The Appeal tab's record.</summary>
 <Collection("Court")>
-Public Class AppealRecordSession17Tests
+Public Class AppealRecordDeleteEntryTests
 
     ''' <summary>Of two entries inserted into the record, the one deleted with Delete Entry leaves the grid with its row, and its stored entry goes.</summary>
     <Fact>
@@ -912,9 +912,9 @@ Public Class AppealRecordSession17Tests
 
 End Class
 
-''' <summary>Session 18: the entries inserted into the Appeal tab's record.</summary>
+''' <summary>The entries inserted into the Appeal tab's record.</summary>
 <Collection("Court")>
-Public Class AppealRecordSession18Tests
+Public Class AppealRecordInsertedEntriesTests
 
     ''' <summary>An inserted Normal and Transcript entry show their date and take a typed text, and the include-all box skips them with the docket's entry.</summary>
     <Fact>
@@ -971,9 +971,9 @@ Public Class AppealRecordSession18Tests
 
 End Class
 
-''' <summary>Session 18 (officer): the Evidences tab's evidence records and their storage.</summary>
+''' <summary>The Evidences tab's evidence records and their storage.</summary>
 <Collection("Court")>
-Public Class EvidenceSession18Tests
+Public Class EvidenceStorageTests
 
     ''' <summary>Create New Evidence Record gives the evidence its storage item (type EVIDENCE, on the exhibit's case), so the exhibit offers a home location.</summary>
     <Fact>
@@ -1009,9 +1009,9 @@ Public Class EvidenceSession18Tests
 
 End Class
 
-''' <summary>Session 18 (gridcol): a storage location added in Tracking > Management's Storage Management, offered at once.</summary>
+''' <summary>A storage location added in Tracking > Management's Storage Management, offered at once.</summary>
 <Collection("Court")>
-Public Class StorageLocationSession18Tests
+Public Class StorageLocationOfferedTests
 
     ''' <summary>The new location, active by its column's default, is offered in a checkout's To Location list without a restart.</summary>
     <Fact>
@@ -1035,7 +1035,7 @@ Public Class StorageLocationSession18Tests
 End Class
 
 <Collection("Court")>
-Public Class AppealSession20Tests
+Public Class AppealDispositionTests
 
     ''' <summary>Moving from an appeal with a disposition to one without shows an empty disposition box.</summary>
     <Fact>
@@ -1052,7 +1052,7 @@ Public Class AppealSession20Tests
 End Class
 
 <Collection("Court")>
-Public Class SentencingSession20Tests
+Public Class ChargeSentenceTests
 
     ''' <summary>On the Charges tab, the second charge picked shows its own sentence (the court type's sentencing format, Criminal).</summary>
     <Fact>
@@ -1073,7 +1073,7 @@ Public Class SentencingSession20Tests
 End Class
 
 <Collection("Court")>
-Public Class SentencingSession21Tests
+Public Class ImposedDateTests
 
     ''' <summary>An imposed date typed on a charge stays on it when the next charge is clicked in the grid at once.</summary>
     <Fact>
@@ -1104,7 +1104,7 @@ Public Class SentencingSession21Tests
 End Class
 
 <Collection("Court")>
-Public Class ToolbarOverflowSession22Tests
+Public Class NotesToolbarOverflowTests
 
     ''' <summary>Horizontal and Vertical Split View clicked in the Notes tab's toolbar overflow (a narrow window) turn the notes' split.</summary>
     <Fact>
@@ -1121,7 +1121,7 @@ Public Class ToolbarOverflowSession22Tests
 End Class
 
 <Collection("Court")>
-Public Class EditCaseNumberSession23Tests
+Public Class EditCaseNumberTests
 
     ''' <summary>Edit Case Number: a free-text number typed after the sequence was changed is the number stored, not the one the fields build.</summary>
     <Fact>
@@ -1141,7 +1141,7 @@ Public Class EditCaseNumberSession23Tests
 End Class
 
 <Collection("Court")>
-Public Class RelateCasesSession23Tests
+Public Class RelateCasesTests
 
     ''' <summary>Relate Cases: the Relationship cell edits in a drop-down of the list's descriptions, and the code of the one picked is stored.</summary>
     <Fact>
@@ -1164,7 +1164,7 @@ Public Class RelateCasesSession23Tests
 End Class
 
 <Collection("Court")>
-Public Class ManageWaivesSession24Tests
+Public Class PendingWaiveTests
 
     Friend Shared Function WaiveOf(ByVal pAmounts As Decimal()) As ucCaseFeeWaive
         Dim lCase As cCase = CaseSearchTests.NewCase()
@@ -1205,12 +1205,12 @@ Public Class ManageWaivesSession24Tests
 End Class
 
 <Collection("Court")>
-Public Class ManageWaivesPendingDeleteSession24Tests
+Public Class PendingWaiveDeleteTests
 
     ''' <summary>A waive deleted before it is committed takes nothing off the fee's waived amount or its disbursements', which never held it.</summary>
     <Fact>
     Public Sub APendingWaiveDeletedLeavesTheWaivedAmounts()
-        Using lWaive As ucCaseFeeWaive = ManageWaivesSession24Tests.WaiveOf({40D})
+        Using lWaive As ucCaseFeeWaive = PendingWaiveTests.WaiveOf({40D})
             CourtFixture.MessagesOf(Sub() CaseTabsTests.ToolClick(lWaive, lWaive.btnDelete), DialogResult.Yes)
             Assert.Equal({0D, 0D}, {CDec(CaseActionsTests.Scalar("SELECT ISNULL(WaivedAmount, 0) FROM tblCaseFee WHERE CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID)),
                                     CDec(CaseActionsTests.Scalar("SELECT ISNULL(SUM(WaivedAmount), 0) FROM tblCaseFeeDisbursement WHERE CaseFeeID = @CaseID", lWaive.CaseFee.CaseFeeID))})

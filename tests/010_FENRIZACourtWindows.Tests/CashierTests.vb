@@ -216,7 +216,7 @@ Public Class CashierTests
     Public Sub PlansInstallmentsPaidAtTheCashierArePaidOnThePlanAndItsFees()
         ' A case owes 150, its fees on a plan of three installments of 50 made on the plan screen.
         Dim lCase As cCase = CaseOwing()
-        Dim lPlanID As Integer = PlanReceiptSession12Tests.NewPlan(lCase)
+        Dim lPlanID As Integer = PlanReceiptTests.NewPlan(lCase)
         Dim lCashier As frmCashier2 = Cashier()
         For lPaid As Integer = 1 To 2
             ' Open Existing by the plan's number; Add Payment offers the installment due.
@@ -240,7 +240,7 @@ Public Class CashierTests
 End Class
 
 <Collection("Court")>
-Public Class CashierSession11Tests
+Public Class CashierReceiptsAndCloseoutsTests
 
     ''' <summary>
     ''' The setting ExcludeZeroBalanceFeesFromCashierThreshold is a count of fees: a case with fewer
@@ -316,7 +316,7 @@ Public Class CashierSession11Tests
 End Class
 
 <Collection("Court")>
-Public Class PlanReceiptSession12Tests
+Public Class PlanReceiptTests
 
     ''' <summary>A three-month plan on all of the case's fees, saved in Payment Plans; its ID.</summary>
     Friend Shared Function NewPlan(ByVal pCase As cCase) As Integer
@@ -375,7 +375,7 @@ Public Class PlanReceiptSession12Tests
 End Class
 
 <Collection("Court")>
-Public Class CashierSession13Tests
+Public Class InterestLiensAndPaymentFileTests
 
     ''' <summary>A fee's Interest > Add Interest Source offers the seeded sources; Judgment Interest takes the day's statutory rate and is listed in the interest grid's columns.</summary>
     <Fact>
@@ -447,7 +447,7 @@ Public Class CashierSession13Tests
 End Class
 
 <Collection("Court")>
-Public Class CashierSession14Tests
+Public Class NewReceiptAndPlanPrintTests
 
     ''' <summary>A payment on two cases posted, then New: the posted receipt is no transaction in progress, so New starts a receipt without asking.</summary>
     <Fact>
@@ -482,7 +482,7 @@ Public Class CashierSession14Tests
 End Class
 
 <Collection("Court")>
-Public Class BondGLSession18Tests
+Public Class BondReceiptGLTests
 
     ''' <summary>A cash bond posted on its case writes its receipt's GL detail naming the bond, so Open Existing on that receipt lists the bond's case; its post undone takes the GL detail back.</summary>
     <Fact>
@@ -509,7 +509,7 @@ Public Class BondGLSession18Tests
 End Class
 
 <Collection("Court")>
-Public Class CashierSession19Tests
+Public Class NonCaseAndAllCasesFeeTests
 
     ''' <summary>Add Non-Case Fee lists the seeded non-case fee (court type NONCASE had none); ticked, paid and posted, the receipt holds it.</summary>
     <Fact>
@@ -549,7 +549,7 @@ Public Class CashierSession19Tests
 End Class
 
 <Collection("Court")>
-Public Class CashierSession23Tests
+Public Class EditedReceiptVoidUndoTests
 
     ''' <summary>A posted receipt edited (its payments voided), then a payment's void undone with a click on its first cell: the payment stands again and the receipt posts on the fees with it.</summary>
     <Fact>
@@ -570,12 +570,12 @@ Public Class CashierSession23Tests
     End Sub
 End Class
 <Collection("Court")>
-Public Class PlanScheduleOrderSession23Tests
+Public Class PlanScheduleOrderTests
 
     ''' <summary>A plan read again after its first installment is paid keeps its installments in the order stored, in which the plan details list them.</summary>
     <Fact>
     Public Sub APlansInstallmentsStayInTheirOrderAfterOneIsPaid()
-        Dim lPlanID As Integer = PlanReceiptSession12Tests.NewPlan(CashierTests.CaseOwing())
+        Dim lPlanID As Integer = PlanReceiptTests.NewPlan(CashierTests.CaseOwing())
         Dim lCmd = CourtGlobal.Database.GetCommand("UPDATE tblPaymentPlanSchedule SET PaidAmount = 1 WHERE PaymentPlanScheduleID = (SELECT MIN(PaymentPlanScheduleID) FROM tblPaymentPlanSchedule WHERE PaymentPlanID = @ID)")
         lCmd.Parameters.Add(CourtGlobal.Database.Param("@ID", lPlanID))
         CourtGlobal.Database.ExecuteNonQuery(lCmd)

@@ -258,9 +258,9 @@ Public Class ChecksPlansTests
 
 End Class
 
-''' <summary>Session 15's tries of the Accounting menu and a case's money tools.</summary>
+''' <summary>The Accounting menu and a case's money tools.</summary>
 <Collection("Court")>
-Public Class AccountingSession15Tests
+Public Class TransferFeesAndRestitutionTests
 
     ''' <summary>A left click on the grid at the cell's check box, as a user ticks it.</summary>
     Private Shared Sub ClickCheck(ByVal pGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer)
@@ -364,9 +364,9 @@ Public Class AccountingSession15Tests
 
 End Class
 
-''' <summary>Session 16's tries of the Accounting menu: what the cashier's payments do to a victim's restitution.</summary>
+''' <summary>The Accounting menu: what the cashier's payments do to a victim's restitution.</summary>
 <Collection("Court")>
-Public Class AccountingSession16Tests
+Public Class PaymentsOnDisbursementsTests
 
     ''' <summary>Accounting > Cashier: a payment on a charge's restitution fee is paid to its victim (the restitution detail's amount paid and outstanding, as its tab lists them) and shows as the fee's restitution paid.</summary>
     <Fact>
@@ -421,9 +421,9 @@ Public Class AccountingSession16Tests
 
 End Class
 
-''' <summary>Session 18's tries of Create Agency Checks: what the cashier's receipts owe the agencies of their fees' GL accounts.</summary>
+''' <summary>Create Agency Checks: what the cashier's receipts owe the agencies of their fees' GL accounts.</summary>
 <Collection("Court")>
-Public Class AgencyChecksSession18Tests
+Public Class AgencyChecksTests
 
     ''' <summary>The GL details of a receipt's entries: what each disbursement took and the check detail that paid it.</summary>
     Private Shared Function GLOf(ByVal pTransactionID As Integer) As DataRow()
@@ -470,9 +470,9 @@ Public Class AgencyChecksSession18Tests
 
 End Class
 
-''' <summary>Session 18 (gridcol): the Create Agency Checks window as the Accounting menu opens it.</summary>
+''' <summary>The Create Agency Checks window as the Accounting menu opens it.</summary>
 <Collection("Court")>
-Public Class CreateChecksWindowSession18Tests
+Public Class CreateChecksWindowTests
 
     ''' <summary>Both grids' last column, Amount, ends inside the window: the screen fills the window, whatever size its controls were scaled to.</summary>
     <Fact>
@@ -494,9 +494,9 @@ Public Class CreateChecksWindowSession18Tests
 
 End Class
 
-''' <summary>Session 20's tries of the Checks screen.</summary>
+''' <summary>The Checks screen.</summary>
 <Collection("Court")>
-Public Class ChecksSession20Tests
+Public Class CombineChecksTests
 
     ''' <summary>Two pending checks of one account, to payees typed apart (as a split's share is typed with no party), highlighted and combined: the check clicked takes the other's amount and the other is void.</summary>
     <Fact>
@@ -532,9 +532,9 @@ Public Class ChecksSession20Tests
 
 End Class
 
-''' <summary>Session 22's tries of the Fees tab's Update Fees dialog.</summary>
+''' <summary>The Fees tab's Update Fees dialog.</summary>
 <Collection("Court")>
-Public Class UpdateFeesSession22Tests
+Public Class UpdateFeesTests
 
     ''' <summary>Update Fees refuses a new total on a waived fee with the message of the Fees grid's Total Fee cell, and stores nothing.</summary>
     <Fact>
@@ -561,13 +561,13 @@ Public Class UpdateFeesSession22Tests
 
 End Class
 
-''' <summary>Session 25's try of the cashier's Import Payment File through its own file dialog.</summary>
+''' <summary>The cashier's Import Payment File through its own file dialog.</summary>
 <Collection("Court")>
-Public Class PaymentFileSession25Tests
+Public Class PaymentFileDialogTests
 
     ''' <summary>Import Payment File on a new receipt: AGENCYCSV picked, the file of the cases' lines (case number, amount) chosen in the file dialog.</summary>
     Private Shared Function Imported(ByVal pCases As cCase(), ByVal pAmounts As String()) As frmCashier2
-        Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, "session25_agency_payments.csv")
+        Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, "imported_agency_payments.csv")
         IO.File.WriteAllText(lPath, "CaseNumber,Amount" & vbCrLf & String.Concat(pCases.Select(Function(c, i) c.CaseNumber & "," & pAmounts(i) & vbCrLf)))
         Dim lCashier As frmCashier2 = CashierTests.Cashier()
         Using lSelect As New frmSelectImportFile("Imports.Payments")

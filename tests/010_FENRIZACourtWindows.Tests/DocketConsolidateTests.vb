@@ -124,9 +124,9 @@ Public Class DocketConsolidateTests
 
 End Class
 
-' The Tools menu's wizards and lists tried as a user in session 13.
+' The Tools menu's wizards and lists.
 <Collection("Court")>
-Public Class ToolsSession13Tests
+Public Class ToolsWizardsAndEmailsTests
 
     <Fact>
     Public Sub TheConsolidationWizardNamesEachBondAndWarrantOfACase()
@@ -174,9 +174,9 @@ Public Class ToolsSession13Tests
 
 End Class
 
-' The main window's File, Case, Tools, Tracking and Help menus tried as a user in session 15.
+' The main window's File, Case, Tools, Tracking and Help menus.
 <Collection("Court")>
-Public Class MainMenuSession15Tests
+Public Class SendEmailTests
 
     <Fact>
     Public Sub SendEmailCarriesTheDocumentsAddedToTheAttachments()
@@ -210,9 +210,9 @@ Public Class MainMenuSession15Tests
 
 End Class
 
-' A case's Dockets tab tried as a user in session 17: the new docket's date cell.
+' A case's Dockets tab: the new docket's date cell.
 <Collection("Court")>
-Public Class DocketDateSession17Tests
+Public Class NewDocketDateCellTests
 
     <Fact>
     Public Sub LettersTypedAmongADatesDigitsInTheNewDocketsDateCellAreLeftOut()
@@ -238,9 +238,9 @@ Public Class DocketDateSession17Tests
 
 End Class
 
-' Case > By List tried as a user in session 21.
+' Case > By List.
 <Collection("Court")>
-Public Class ListsSession21Tests
+Public Class ImportedPaymentsListTests
 
     ''' <summary>Edit Source Table on an imported payment whose amount the user empties: OK names the required field (the emptied decimal cell holds Nothing).</summary>
     <Fact>

@@ -258,10 +258,10 @@ Public Class TrackingTests
     End Sub
 End Class
 
-' The case screen's lists and their actions (session 15): the payments imported from a workbook
+' The case screen's lists and their actions: the payments imported from a workbook
 ' posted from their list (Case > By List > Imported payments, List Actions > Post Transactions In List).
 <Collection("Court")>
-Public Class CaseListsSession15Tests
+Public Class CaseListActionsTests
 
     ''' <summary>The item of that text that the list's own toolbar offers under List Actions.</summary>
     Private Shared Function ListAction(ByVal pList As frmCaseInformation, ByVal pText As String) As ToolStripItem
@@ -405,9 +405,9 @@ Public Class CaseListsSession15Tests
     End Sub
 End Class
 
-''' <summary>Session 18 (officer): Case > By List > "Officer schedules" edited from the list.</summary>
+''' <summary>Case > By List > "Officer schedules" edited from the list.</summary>
 <Collection("Court")>
-Public Class OfficerSchedulesSession18Tests
+Public Class OfficerSchedulesListTests
 
     ''' <summary>Edit Source Table on a row opens the detail dialog; its OK writes the times to the row (the dialog's UPDATE names the table's columns as they are), which the list then shows under the names Import Officer Schedule reads.</summary>
     <Fact>

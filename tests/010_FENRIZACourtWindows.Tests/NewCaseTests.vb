@@ -146,7 +146,7 @@ Public Class NewCaseTests
 End Class
 
 <Collection("Court")>
-Public Class NewCaseSession11Tests
+Public Class NewCaseChargesAndPartiesTests
 
     <Fact>
     Public Sub ANewCaseIsOpen()
@@ -247,7 +247,7 @@ Public Class NewCaseSession11Tests
 End Class
 
 <Collection("Court")>
-Public Class NewCaseSession16Tests
+Public Class NewCaseEventsAndRelationshipsTests
 
     ''' <summary>Types an event type in the events grid; the messages come back, and the event selection it may open is cancelled.</summary>
     Private Shared Function EditEvent(ByVal pForm As frmNewCase, ByVal pType As Object) As List(Of String)
@@ -368,9 +368,9 @@ Public Class NewCaseFinishAddTests
 
 End Class
 
-''' <summary>Session 19 (new cases): the simple new case screen that the setting NewCaseStyle 1 opens.</summary>
+''' <summary>The simple new case screen that the setting NewCaseStyle 1 opens.</summary>
 <Collection("Court")>
-Public Class NewCaseSimpleSession19Tests
+Public Class NewCaseSimpleTests
 
     ''' <summary>Create saves the case with its defendant; the case questions, drawn again as the defendant is set, show no error.</summary>
     <Fact>
@@ -398,7 +398,7 @@ Public Class NewCaseSimpleSession19Tests
 
 End Class
 
-''' <summary>Session 20 (new cases): the charges grid names the arresting agency that a charge takes from the case.</summary>
+''' <summary>The charges grid names the arresting agency that a charge takes from the case.</summary>
 <Collection("Court")>
 Public Class NewCaseChargeAgencyTests
 
@@ -422,7 +422,7 @@ Public Class NewCaseChargeAgencyTests
 
 End Class
 
-' Session 20: the party search's own instruction, Enter on a highlighted row.
+' The party search's own instruction, Enter on a highlighted row.
 <Collection("Court")>
 Public Class PartySearchEnterTests
 
@@ -442,7 +442,7 @@ Public Class PartySearchEnterTests
     End Sub
 End Class
 
-' Session 23: a charge typed straight into the simple new case screen's charge cell.
+' A charge typed straight into the simple new case screen's charge cell.
 <Collection("Court")>
 Public Class NewCaseSimpleChargeTypedTests
 
@@ -470,7 +470,7 @@ Public Class NewCaseSimpleChargeTypedTests
 
 End Class
 
-' Session 24: the wizard keys, seeded unset ('0', Keys.None); Mono raises KeyDown with Keys.None for keys
+' The wizard keys, seeded unset ('0', Keys.None); Mono raises KeyDown with Keys.None for keys
 ' that it cannot map, such as the Windows key.
 <Collection("Court")>
 Public Class NewCaseUnsetFinishKeyTests

@@ -82,7 +82,7 @@ Public Class PartiesEventsTests
 End Class
 
 <Collection("Court")>
-Public Class PartyIdentifiersSession24Tests
+Public Class PartyDateOfBirthTests
 
     ''' <summary>A date of birth typed on the party editor's Party Information tab and ended with Enter is saved with the party.</summary>
     <Fact>
@@ -112,7 +112,7 @@ Public Class PartyIdentifiersSession24Tests
 End Class
 
 <Collection("Court")>
-Public Class PartyCasesSession24Tests
+Public Class PartyCasesAmountOwedTests
 
     ''' <summary>Case Search by party lists the party's cases, and the cases selected give their Total Amount Owed.</summary>
     <Fact>

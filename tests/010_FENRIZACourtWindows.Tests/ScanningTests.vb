@@ -258,7 +258,7 @@ End Class
 ' Citation entry (Case > New From Batch > Citation Entry) on the batches that the transmitter
 ' uploads: a citation's number and check digit stored apart, each citation with its page.
 <Collection("Court")>
-Public Class ScanSession11Tests
+Public Class CitationEntryBatchTests
 
     Private Shared Function Friendly(ByVal pObject As Object, ByVal pName As String) As Object
         Return pObject.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pObject, Nothing)
@@ -314,9 +314,9 @@ Public Class ScanSession11Tests
 
 End Class
 
-' Session 12: the citation and scanning screens as frmMain's Case menu opens them.
+' The citation and scanning screens as frmMain's Case menu opens them.
 <Collection("Court")>
-Public Class CitScanSession12Tests
+Public Class CaseMenuCitationScreensTests
 
     ''' <summary>The Case menu's item clicked, as its submenu hands the click on to frmMain.</summary>
     Private Shared Sub CaseMenu(ByVal pMenu As ToolStripItem, ByVal pItem As ToolStripItem)
@@ -370,7 +370,7 @@ End Class
 
 ' The scan batch's viewer after Delete Page, and the citation template combo of citation entry.
 <Collection("Court")>
-Public Class ScanViewSession12Tests
+Public Class DeletePageAndCitationTemplateTests
 
     Private Shared Function Friendly(ByVal pObject As Object, ByVal pName As String) As Object
         Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
@@ -403,9 +403,9 @@ Public Class ScanViewSession12Tests
 
 End Class
 
-' Session 13: Open Citation in citation entry (Case > New From Batch > Citation Entry).
+' Open Citation in citation entry (Case > New From Batch > Citation Entry).
 <Collection("Court")>
-Public Class CitationsSession13Tests
+Public Class OpenCitationAndEditTemplatesTests
 
     Private Shared Function Friendly(ByVal pObject As Object, ByVal pName As String) As Object
         Return pObject.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pObject, Nothing)
@@ -432,7 +432,7 @@ Public Class CitationsSession13Tests
     <Fact>
     Public Sub OpenCitationCountsTheCitationsOfItsBatch()
         Dim lNumber As String = "Q" & Environment.TickCount Mod 100000
-        ScanSession11Tests.UploadedBatch(lNumber)
+        CitationEntryBatchTests.UploadedBatch(lNumber)
         Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
             lEntry.Show()
             Assert.Equal("1 of 2", OpenCitation(lEntry, lNumber & "27"))
@@ -443,8 +443,8 @@ Public Class CitationsSession13Tests
     Public Sub OpenCitationAfterABatchLeavesThatBatch()
         Dim lNumber As String = "R" & Environment.TickCount Mod 100000
         Dim lOpen As New cBatch(CourtGlobal.Database, CourtGlobal.Globals)
-        lOpen.Load(ScanSession11Tests.UploadedBatch(lNumber & "A"))
-        ScanSession11Tests.UploadedBatch(lNumber & "B")
+        lOpen.Load(CitationEntryBatchTests.UploadedBatch(lNumber & "A"))
+        CitationEntryBatchTests.UploadedBatch(lNumber & "B")
         Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
             lEntry.Show()
             lEntry.CurrentBatch = lOpen
@@ -467,7 +467,7 @@ Public Class CitationsSession13Tests
     ''' <summary>What pRead finds on Edit Templates opened for a new uploaded citation, as citation entry opens it.</summary>
     Private Shared Function OnEditTemplates(ByVal pRead As Func(Of Form, Object)) As Object
         Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals)
-        lCitation.Load(CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(CitationID) FROM tblCitation WHERE BatchID = " & ScanSession11Tests.UploadedBatch("E" & Environment.TickCount Mod 100000)))))
+        lCitation.Load(CInt(CourtGlobal.Database.ExecuteScalar(CourtGlobal.Database.GetCommand("SELECT MAX(CitationID) FROM tblCitation WHERE BatchID = " & CitationEntryBatchTests.UploadedBatch("E" & Environment.TickCount Mod 100000)))))
         Dim lRead As Object = Nothing
         CourtFixture.MessagesOf(Sub()
                                     Using lEdit As New FENRIZA.Court.CivilTraffic.frmEditTemplate(lCitation)
@@ -490,9 +490,9 @@ Public Class CitationsSession13Tests
 
 End Class
 
-' The libraries' screens as 010 and 001 reach them (session 15).
+' The libraries' screens as 010 and 001 reach them.
 <Collection("Court")>
-Public Class CitationsSession15Tests
+Public Class LibraryScreensTests
 
     <Fact>
     Public Sub TextAdministrationReplacesTheTextOfAControlOnTheFocusedForm()
@@ -555,9 +555,9 @@ Public Class CitationsSession15Tests
 
 End Class
 
-' Session 19: Image Docket Entry's Reject Document.
+' Image Docket Entry's Reject Document and Merge Docket.
 <Collection("Court")>
-Public Class ScanSession19Tests
+Public Class RejectAndMergeDocketTests
 
     <Fact>
     Public Sub RejectDocumentMarksTheDocketWithTheChosenReason()
@@ -651,7 +651,7 @@ Public Class CitationPartyTests
     <Fact>
     Public Sub PartyStepRefusesAnEmptyLastNameAndTakesANamedParty()
         Dim lBatch As New cBatch(CourtGlobal.Database, CourtGlobal.Globals)
-        lBatch.Load(ScanSession11Tests.UploadedBatch("P" & Environment.TickCount Mod 100000))
+        lBatch.Load(CitationEntryBatchTests.UploadedBatch("P" & Environment.TickCount Mod 100000))
         Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
             lEntry.Show()
@@ -722,7 +722,7 @@ Public Class EfileDocketTextTests
 
 End Class
 
-' Session 25: frmMain's case keys, seeded unset ('0', Keys.None) as the wizard keys are (NewCaseUnsetFinishKeyTests).
+' frmMain's case keys, seeded unset ('0', Keys.None) as the wizard keys are (NewCaseUnsetFinishKeyTests).
 <Collection("Court")>
 Public Class MainUnsetCaseKeyTests
 

@@ -59,7 +59,7 @@ Public Class WordReportsTests
 End Class
 
 <Collection("Court")>
-Public Class ReportsSession13Tests
+Public Class ReportQueueTests
 
     ''' <summary>A case that a docket's print shows in the report queue stays on file once the queue is closed and the case is saved again (the queue takes its cases out of its list).</summary>
     <Fact>
@@ -107,7 +107,7 @@ Public Class ReportsSession13Tests
 End Class
 
 <Collection("Court")>
-Public Class ReportsSession14Tests
+Public Class PrintMenusTests
 
     ''' <summary>The court docket's Batch Print lists the hearings' reports (ProgramControl CaseEvents) and shows the selected case's hearing notice in the report queue.</summary>
     <Fact>

@@ -4699,7 +4699,7 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, ProgramControl, 
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseProcessActionID', 'Int32', '11', 'Process Action', 1, 'cCaseProcessAction', 'CaseProcessActionID' FROM tblQuery WHERE QueryKey = 'WAR'
 GO
--- session 16 (reports): the label reports that the code prints by key, each a plain layout under Reports/:
+-- The label reports that the code prints by key, each a plain layout under Reports/:
 -- CaseLabel (the new case screens with the option to print a case label, to the label printer), EvidenceLabel (Evidences >
 -- Print Label; an empty Printer shows it on screen) and CaseDocketBarcode (a docket's label, from a docket added
 -- under a code that prints its label and from the scan batch), shown on screen.
@@ -5078,7 +5078,7 @@ INSERT INTO tblCasePartyType (CasePartyType, Description, SpecialUseCode, CourtT
     ('PLTF', 'Plaintiff', '2', 1, 0, 1, 2, 1),
     ('MAIL', 'Mailing List Recipient', '0', 1, 0, 0, 99, 1)
 GO
--- session 16 (casetabs): the Parties History tab lists the defendant's other cases.
+-- The Parties History tab lists the defendant's other cases.
 UPDATE tblCasePartyType SET AllowPartyHistory = 1 WHERE CasePartyType = 'DEF'
 GO
 INSERT INTO tblStatute (UserDefinedCode, StatuteShortDescription, StatuteDescription, StatuteNumber, DefaultCourtTypeID, Active, CaseEventRequired) VALUES
@@ -5534,7 +5534,7 @@ GO
 -- The seeded cases as the case search finds them: a case type (0, none, as new cases get) their sequence and uniform numbers.
 UPDATE tblCase SET CaseTypeID = 0, CaseSequenceNumber = CAST(RIGHT(CaseNumber, 6) AS INT), UniformCaseNumber = CaseNumber WHERE CaseNumber IN ('2026-CT-900001', '2026-CT-900002')
 GO
--- Seed of the Accounting menu's sweep (010): the fines of the two seeded plan cases get their
+-- Seed of the Accounting menu (010): the fines of the two seeded plan cases get their
 -- disbursements, without which the cashier refuses to take a payment on them.
 INSERT INTO tblCaseFeeDisbursement (CaseFeeID, FeeDisbursementID, DisburseAmount, AmountPaid, WaivedAmount, AmountOutstanding, DisbursementPriority)
     SELECT cf.CaseFeeID, fd.FeeDisbursementID, cf.TotalFee, 0, 0, cf.AmountOutstanding, 1
@@ -5659,7 +5659,7 @@ INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CaseStat
 -- A closed case is reopened from its status box (REOP) for a reason of the General tab's ReOpen Reason box.
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES ('CaseStatus', 'REOP', 'Reopened', 1), ('ReopenReason', 'NEWEV', 'New evidence', 1), ('ReopenReason', 'MOTION', 'Motion granted', 1)
 GO
--- Session 8's admin and scanning sweep: roles 1 and 2 are the built-in roles that the role editor keeps (it removes only RoleID > 2);
+-- The admin and scanning screens: roles 1 and 2 are the built-in roles that the role editor keeps (it removes only RoleID > 2);
 -- the batch monitor's Delete Batch asks for the right DeleteBatch, which the Administrator has.
 INSERT INTO tblRole (RoleName, RoleDescription, Active) VALUES ('User', 'User', 1)
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES ('RoleType', 'COURT', 'Court staff', 1, 1), ('RoleType', 'WEB', 'Web user', 1, 2)
@@ -5705,7 +5705,7 @@ INSERT INTO tblLookup (LookupGroup, Code, Description, Active, ICPEnabled) VALUE
     ('ProbationLengthCode', 'STD', 'Standard term', 1, 1), ('ProbationCondition', 'NOCON', 'No contact with the victim', 1, 1),
     ('ConfinementType', 'JAIL', 'County jail', 1, 1), ('ConfinementLengthCode', 'TS', 'Time served', 1, 1)
 GO
--- Seed rows of the bond and issued-bond screens (session 8): the bond statuses that the bond
+-- Seed rows of the bond and issued-bond screens: the bond statuses that the bond
 -- screens and cCaseBond look up by code (EnumBondStatus is cCaseBond.eBondStatus: a bond is
 -- editable below FilingPending, posted from Posted on), the payment type that Issued Bonds posts
 -- each bond with, and the bondsman's payment on the seeded pending receipt of issued bonds.
@@ -5825,7 +5825,7 @@ INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, HideOnMainMenu, 
     (1, 'Cases of a case number', 'CaseNumberSearch', 'CaseSearch', 1,
      'SELECT DISTINCT tblCase.CaseNumber, pn.LastOrBusinessName, pn.FirstName, pn.MiddleName, tblCase.ActiveProcess, tblCase.CaseID FROM tblCase LEFT JOIN tblCaseCharge ON tblCaseCharge.CaseID = tblCase.CaseID LEFT JOIN tblCitation ON tblCitation.CaseID = tblCase.CaseID LEFT JOIN tblPartyName pn ON pn.PartyID = tblCase.FirstDefendantID')
 GO
--- Session 8 sweep (reports, print and tools menus): seed rows that Court.sql lacks.
+-- Seed rows of the reports, print and tools menus.
 -- The Case Events layout's header formula CaseNumber is filled from the query field of that name, taken from the case.
 INSERT INTO tblQueryField (QueryID, FieldName, FieldType, FieldDBType, FieldQuestion, Required, FieldObject, ObjectFieldName)
     SELECT QueryID, 'CaseNumber', 'String', '16', 'Case Number', 0, 'cCase', 'CaseNumber' FROM tblQuery WHERE QueryKey = 'CaseEvents'
@@ -5932,7 +5932,7 @@ INSERT INTO tblDocketCode (DocketCode, Description, DocketText, Active, AutoDock
 GO
 UPDATE tblBondType SET PostDocketCodeID = (SELECT MAX(DocketCodeID) FROM tblDocketCode WHERE DocketCode = 'BONDPOST') WHERE BondTypeCode = 'CASH'
 GO
--- session 16 (lists): the warrant list (Case > By List > "Warrants", QueryKey WarrantsMaster), which
+-- The warrant list (Case > By List > "Warrants", QueryKey WarrantsMaster), which
 -- the list screen filters by its Execute Status box and From/To dates (it keeps the text before
 -- WHERE), and the attorneys' web registrations not yet active (ProgramControl AttorneyRegistration:
 -- Accept Registration activates the selected parties' logins, Reject Registration rejects them).
@@ -5946,16 +5946,16 @@ INSERT INTO tblRight (RightName, RightDescription)
 INSERT INTO tblRoleRight (RoleID, RightID, RightPermission)
     SELECT 1, RightID, 5 FROM tblRight WHERE RightID NOT IN (SELECT RightID FROM tblRoleRight WHERE RoleID = 1)
 GO
--- session 16 (newcase): the party editor's Party Relationship tab lists its relationship types (lookup group RelationshipType).
+-- The party editor's Party Relationship tab lists its relationship types (lookup group RelationshipType).
 INSERT INTO tblLookup (LookupGroup, Code, Description, Active, DisplayOrder) VALUES
     ('RelationshipType', 'PARENT', 'Parent', 1, 1), ('RelationshipType', 'SPOUSE', 'Spouse', 1, 2)
 GO
--- session 18 (gl): the court's fines and costs GL is paid to the County Sheriff by agency check,
+-- The court's fines and costs GL is paid to the County Sheriff by agency check,
 -- so Create Agency Checks pays what the cashier posts on the seeded fines.
 UPDATE tblMasterGL SET AgencyID = (SELECT PartyID FROM tblParty WHERE PartyCode = 'AGENCY1'),
     CheckAccountID = (SELECT CheckAccountID FROM tblCheckAccount WHERE AccountName = 'Agency Disbursement') WHERE GLCode = '001-3510-100'
 GO
--- session 19 (cashier): a non-case fee (court type NONCASE), which the cashier's Add Non-Case Fee lists.
+-- A non-case fee (court type NONCASE), which the cashier's Add Non-Case Fee lists.
 INSERT INTO tblFee (FeeType, Active, FeeBaseAmount, FeeCode, FeeDescription, FeeShortDescription, CourtTypeID, DisplayOrder)
     SELECT 0, 1, 5, 'COPIES', 'Copies', 'Copies', CourtTypeID, 1 FROM tblCourtType WHERE CourtTypeCode = 'NONCASE'
 GO
