@@ -82,6 +82,18 @@ Public Class CaseEntryTests
     End Sub
 
     <Fact>
+    Public Sub ANewCaseHasNoWeaponsLicenseNumberUntilGetLicenseNumberGivesItOne()
+        Dim lHeader As ucCaseGeneralHeader = Tab(Of ucCaseGeneralHeader)(CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID), "General")
+        Assert.True(lHeader.pnlGetLicenseNumber.Enabled)
+        Assert.Equal({"Error: Cannot submit weapons license application before getting a license number."}, CourtFixture.MessagesOf(Sub() lHeader.btnPrintLicense.PerformClick()))
+        Dim lShown = CourtFixture.MessagesOf(Sub() lHeader.btnGetLicenseNumber.PerformClick())
+        Dim lNumber As String = lHeader.CaseObject.UniformCaseNumber
+        Assert.Equal({"Success!: New license number: " & lNumber}, lShown)
+        Assert.Equal(Date.Now.ToString("yy") & "-F-" & lNumber.Substring(6), lHeader.CaseObject.CaseNumber)
+        Assert.True(lHeader.CaseObject.IsUCNValidWeaponsLicenseNumber)
+    End Sub
+
+    <Fact>
     Public Sub TheChargesGridShowsTheStatusOfTheChargesCurrentPhase()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         With lCase.CaseCharges.CreateNew()

@@ -288,10 +288,12 @@ Namespace FENRIZA.Court.Business
             End Get
         End Property
 
-        ''' <summary>The case got its weapons license number: its uniform case number was replaced by the license's.</summary>
+        ''' <summary>The case got its weapons license number: its uniform case number is the license's, and its case number
+        ''' the two-digit year, "-F-" and the license number from its seventh character.</summary>
         Public ReadOnly Property IsUCNValidWeaponsLicenseNumber As Boolean
             Get
-                Return Not String.IsNullOrWhiteSpace(UniformCaseNumber) AndAlso Not String.Equals(UniformCaseNumber.Trim, If(CaseNumber, "").Trim, StringComparison.OrdinalIgnoreCase)
+                Dim lcUCN As String = If(UniformCaseNumber, "").Trim
+                Return lcUCN.Length > 6 AndAlso If(CaseNumber, "").Trim Like "##-F-*" AndAlso CaseNumber.Trim.Substring(5) = lcUCN.Substring(6)
             End Get
         End Property
 

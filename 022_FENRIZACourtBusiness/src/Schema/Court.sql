@@ -5959,3 +5959,15 @@ GO
 INSERT INTO tblFee (FeeType, Active, FeeBaseAmount, FeeCode, FeeDescription, FeeShortDescription, CourtTypeID, DisplayOrder)
     SELECT 0, 1, 5, 'COPIES', 'Copies', 'Copies', CourtTypeID, 1 FROM tblCourtType WHERE CourtTypeCode = 'NONCASE'
 GO
+-- The county's weapons carry licence service that the case header's Get License #, Print License
+-- and Reprint License call (010, through 015): the web-service stand-in on this machine, its
+-- login, the county's number, training mode (no card printed), and the licence's term in months.
+INSERT INTO tblSetting (SettingGroup, SettingCategory, SettingKey, SettingValue) VALUES
+    ('', 'WeaponsLicense', 'WLServiceEndpoint', 'http://127.0.0.1:8730/weaponslicense'),
+    ('', 'WeaponsLicense', 'WLServiceUsername', 'court'),
+    ('', 'WeaponsLicense', 'WLServicePassword', 'court'),
+    ('', 'WeaponsLicense', 'WLCountyCode', '060'),
+    ('', 'WeaponsLicense', 'WLServiceUseTrainingMode', 'True'),
+    ('', 'WeaponsLicense', 'WLAllowEditingApplicationDataBeforeSubmission', 'False'),
+    ('', 'WeaponsLicense', 'WLTermDuration', '60')
+GO
