@@ -87,7 +87,7 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' Takes a new image into the row: the first one also becomes the original (and so does
-        ''' any when pAsOriginal); a later one is kept beside it (HasOriginalImage). pPageCount above 0 is stored; pSave stores the row now.
+        ''' any when pAsOriginal, unless an original is kept); a later one is kept beside it (HasOriginalImage). pPageCount above 0 is stored; pSave stores the row now.
         ''' False, with LastError set, when the image could not be read or stored.
         ''' </summary>
         Public Function SaveImage(ByVal pStream As IO.Stream, Optional ByVal pAsOriginal As Boolean = False, Optional ByVal pPageCount As Integer = 0, Optional ByVal pSave As Boolean = True, Optional ByVal pComment As String = "", Optional ByVal pAutoSave As Boolean = True, Optional ByVal pKeepOriginal As Boolean = True) As Boolean
@@ -99,7 +99,7 @@ Namespace FENRIZA.Court.Business
                     pStream.CopyTo(lCopy)
                     lBytes = lCopy.ToArray
                 End Using
-                If pAsOriginal OrElse OriginalDocumentImage Is Nothing Then
+                If (pAsOriginal AndAlso Not HasOriginalImage) OrElse OriginalDocumentImage Is Nothing Then
                     OriginalDocumentImage = lBytes
                     OriginalDocumentExtension = DocumentExtension
                 Else

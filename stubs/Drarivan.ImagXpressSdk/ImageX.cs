@@ -157,6 +157,15 @@ namespace Drarivan.ImagXpressSdk
             return dib;
         }
 
+        /// <summary>Takes the pixels back from a DIB that ToHdib made, at the given depth.</summary>
+        internal void FromHdib(IntPtr dib, int bitsPerPixel)
+        {
+            int w = Marshal.ReadInt32(dib, 4), h = Marshal.ReadInt32(dib, 8);
+            int[] px = new int[w * h];
+            for (int y = 0; y < h; y++) Marshal.Copy(dib + 40 + y * w * 4, px, (h - 1 - y) * w, w);
+            Replace(Pixels.Make(px, w, h, Bitmap.HorizontalResolution, Bitmap.VerticalResolution), bitsPerPixel);
+        }
+
         public void Save(string fileName, SaveOptions options)
         {
             using (var fs = File.Create(fileName)) SaveStream(fs, options);
@@ -213,6 +222,7 @@ namespace Drarivan.ImagXpressSdk
         {
             Bitmap?.Dispose();
             Bitmap = null;
+            BitsPerPixel = 0;
         }
     }
 }

@@ -1,5 +1,6 @@
 // Stand-in for the imaging toolkit's ImageXView: a scrollable Windows Forms control that shows an ImageX
-// at a zoom factor, fits it to the window, and draws a rubber band that reports its area in image pixels.
+// at a zoom factor, fits it to the window, draws a rubber band that reports its area in image pixels, and lends
+// its image to the annotation engine that brands annotations into it.
 using System;
 using System.ComponentModel;
 using System.Drawing;
@@ -104,6 +105,16 @@ namespace Drarivan.ImagXpressSdk
         {
             base.OnResize(e);
             if (_autoResize == AutoResizeType.BestFit && _image != null) ZoomToFit(ZoomToFitType.Best);
+        }
+
+        /// <summary>The annotation engine (stubs/DrarivanWorker), given this view's window, brands its annotations
+        /// into the image through two messages: the first hands it the image as a DIB, the second takes the DIB back
+        /// at the depth in wParam.</summary>
+        protected override void WndProc(ref Message m)
+        {
+            if (m.Msg == 0x7B00) m.Result = _image?.Bitmap == null ? IntPtr.Zero : _image.ToHdib(false);
+            else if (m.Msg == 0x7B01 && _image?.Bitmap != null) _image.FromHdib(m.LParam, (int)m.WParam);
+            else base.WndProc(ref m);
         }
 
         protected override void OnPaint(PaintEventArgs e)

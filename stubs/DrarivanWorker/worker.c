@@ -2,7 +2,8 @@
  * the kernel32 calls that their loader and the bridge's pipes make, and the TwainPRO and
  * NotateXpress workers. Every object keeps the values set on it; the scanner hands back, as
  * pages, the files of the folder that the environment variable DRARIVAN_SCANNER names, in name
- * order. Unlocking always refuses, so the components stay in their evaluation mode.
+ * order; Brand burns the viewers' filled rectangles into the image. Unlocking always refuses, so the
+ * components stay in their evaluation mode.
  * Built with gcc by DrarivanWorker.targets; Mono reaches it through the dllmap in worker.dll.config. */
 #define _GNU_SOURCE
 #include <dirent.h>
@@ -150,24 +151,39 @@ typedef struct { unsigned short arch, reserved; unsigned page; void *min, *max, 
 /* user32's GetSystemMetrics, which the signature forms call to ask whether this is a tablet PC:
  * this machine has one monitor and a three-button mouse, and is no tablet. */
 int GetSystemMetrics(int index) { return index == 19 || index == 80 ? 1 : index == 43 ? 3 : 0; }
-/* user32's GetFocus, which 006's forms ask on each key: Mono's windows are not user32's, so the
- * focused window is asked of Mono's own Windows Forms (XplatUI.GetFocus) through its embedding API. */
+/* A method of Mono's Windows Forms driver (XplatUI), reached through Mono's embedding API, since
+ * Mono's windows are not user32's; and a call of it that answers a handle (0 when it throws). */
+static void *xplatui(const char *name, int params)
+{
+    void *(*image_loaded)(const char *) = dlsym(RTLD_DEFAULT, "mono_image_loaded");
+    void *(*class_from_name)(void *, const char *, const char *) = dlsym(RTLD_DEFAULT, "mono_class_from_name");
+    void *(*method_from_name)(void *, const char *, int) = dlsym(RTLD_DEFAULT, "mono_class_get_method_from_name");
+    void *image = image_loaded ? image_loaded("System.Windows.Forms") : 0;
+    void *xplat = image ? class_from_name(image, "System.Windows.Forms", "XplatUI") : 0;
+    return xplat ? method_from_name(xplat, name, params) : 0;
+}
+static void *xplatui_call(void *method, void **args)
+{
+    void *(*invoke)(void *, void *, void **, void **) = dlsym(RTLD_DEFAULT, "mono_runtime_invoke");
+    void *(*unbox)(void *) = dlsym(RTLD_DEFAULT, "mono_object_unbox");
+    void *exc = 0, *handle = method && invoke && unbox ? invoke(method, 0, args, &exc) : 0;
+    return handle && !exc ? *(void **)unbox(handle) : 0;
+}
+/* user32's GetFocus, which 006's forms ask on each key: the focused window, as Mono's Windows
+ * Forms knows it (XplatUI.GetFocus). */
 void *GetFocus(void)
 {
     static void *method;
-    void *(*invoke)(void *, void *, void **, void **) = dlsym(RTLD_DEFAULT, "mono_runtime_invoke");
-    void *(*unbox)(void *) = dlsym(RTLD_DEFAULT, "mono_object_unbox");
-    if (!method) {
-        void *(*image_loaded)(const char *) = dlsym(RTLD_DEFAULT, "mono_image_loaded");
-        void *(*class_from_name)(void *, const char *, const char *) = dlsym(RTLD_DEFAULT, "mono_class_from_name");
-        void *(*method_from_name)(void *, const char *, int) = dlsym(RTLD_DEFAULT, "mono_class_get_method_from_name");
-        void *image = image_loaded && invoke && unbox ? image_loaded("System.Windows.Forms") : 0;
-        void *xplatui = image ? class_from_name(image, "System.Windows.Forms", "XplatUI") : 0;
-        method = xplatui ? method_from_name(xplatui, "GetFocus", 0) : 0;
-        if (!method) return 0;
-    }
-    void *handle = invoke(method, 0, 0, 0);
-    return handle ? *(void **)unbox(handle) : 0;
+    if (!method) method = xplatui("GetFocus", 0);
+    return xplatui_call(method, 0);
+}
+/* user32's SendMessage to one of Mono's windows, answered by its control's WndProc (XplatUI.SendMessage). */
+static void *send_message(void *hwnd, int msg, void *wparam, void *lparam)
+{
+    static void *method;
+    void *args[] = { &hwnd, &msg, &wparam, &lparam };
+    if (!method) method = xplatui("SendMessage", 4);
+    return xplatui_call(method, args);
 }
 void GetNativeSystemInfo(SYSTEM_INFO *si)
 {
@@ -361,7 +377,38 @@ int WorkerLoadSettings(void *id, const wchar *file) { return NOT_SUPPORTED; }
 int WrkrCreateANotate(void **n) { *n = new_obj(NULL); return 0; }
 int WrkrDestroyNotate(ll n) { free_obj(NX(n)); return 0; }
 int WrkrSetDesignRun(ll n, void *proc, void *user) { return 0; }
-OK(WrkrSetupContextPtr, ()) OK(WrkrForceAllUpdate, ()) OK(WrkrBrand, (, int bpp))
+OK(WrkrSetupContextPtr, ()) OK(WrkrForceAllUpdate, ())
+/* Brand burns the annotations into the image of the client window, the imaging stand-in's view
+ * (stubs/Drarivan.ImagXpressSdk), which hands it over as a packed 32 bpp bottom-up DIB for message
+ * 0x7B00 and takes it back for 0x7B01 with the depth as wParam. What is burnt is what the viewers
+ * draw: the visible rectangles with an opaque back style, filled with their fill colour (a
+ * COLORREF, red in the low byte). The image then takes the depth asked: at 1 bpp each pixel is
+ * black or white at mid grey, at 8 bpp grey; other depths keep the colours. */
+#define FT_RECTANGLE 4098
+#define BACK_OPAQUE 3002
+#define NX_NOT_CONNECTED 7100
+int WrkrBrand(ll n, int bpp)
+{
+    void *hwnd = (void *)(ll)num(NX(n), "ClientWindow", 0);
+    unsigned *dib = hwnd ? send_message(hwnd, 0x7B00, 0, 0) : NULL;
+    if (!dib) return NX_NOT_CONNECTED;
+    int w = dib[1], h = dib[2];
+    unsigned *px = dib + 10;
+    for (obj *layer = NX(n)->kids; layer; layer = layer->next)
+        for (obj *e = layer->id > 0 && num(layer, "a21", 1) ? layer->kids : NULL; e; e = e->next) {
+            if (e->id <= 0 || num(e, "a128", 0) != FT_RECTANGLE || num(e, "a16", 0) != BACK_OPAQUE || !num(e, "a21", 1)) continue;
+            unsigned c = (unsigned)num(e, "a4", 0), argb = 0xFF000000 | (c & 255) << 16 | (c & 0xFF00) | (c >> 16 & 255);
+            for (int y = fmax(num(e, "t", 0), 0); y < fmin(num(e, "b", 0), h); y++)
+                for (int x = fmax(num(e, "l", 0), 0); x < fmin(num(e, "r", 0), w); x++) px[(h - 1 - y) * w + x] = argb;
+        }
+    for (int i = 0; i < w * h && (bpp == 1 || bpp == 8); i++) {
+        unsigned l = ((px[i] >> 16 & 255) * 299 + (px[i] >> 8 & 255) * 587 + (px[i] & 255) * 114) / 1000;
+        px[i] = bpp == 8 ? 0xFF000000 | l << 16 | l << 8 | l : l < 128 ? 0xFF000000 : 0xFFFFFFFF;
+    }
+    send_message(hwnd, 0x7B01, (void *)(ll)bpp, dib);
+    free(dib);
+    return 0;
+}
 int WrkrSetLayersCollectionProc(ll n, void *proc, int user) { NX(n)->notify = proc; return 0; }
 #define EVENT(N) int WrkrSet##N##Event(ll n, int slot, void *proc, int user) { setnum(NX(n), k("event%d", slot), (ll)proc); return 0; }
 EVENT(Runmode) EVENT(GetLayerPassword) EVENT(UserDraw) EVENT(Stamping) EVENT(CurrentLayerChange) EVENT(ItemChanged)

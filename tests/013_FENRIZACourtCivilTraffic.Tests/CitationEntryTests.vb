@@ -204,4 +204,72 @@ Public Class CitationEntryTests
         Assert.Equal("5:45 PM", lGrid.txtViolationTime.Text)
     End Sub
 
+    ''' <summary>A page of known pixels: black and white squares of 4, shifted by the page number.</summary>
+    Private Shared Function Squares(ByVal pPage As Integer) As Drawing.Bitmap
+        Dim lBitmap As New Drawing.Bitmap(240, 160)
+        For y As Integer = 0 To 159
+            For x As Integer = 0 To 239
+                lBitmap.SetPixel(x, y, If(((x + pPage) \ 4 + y \ 4) Mod 2 = 0, Color.Black, Color.White))
+            Next
+        Next
+        Return lBitmap
+    End Function
+
+    ''' <summary>The pixels of an image that are not as on the page of squares, with the box black.</summary>
+    Private Shared Function Differing(ByVal pImage As Drawing.Image, ByVal pPage As Integer, ByVal pBlack As Rectangle) As Integer
+        Differing = 0
+        Using lImage As New Drawing.Bitmap(pImage), lSquares As Drawing.Bitmap = Squares(pPage)
+            For y As Integer = 0 To 159
+                For x As Integer = 0 To 239
+                    If (pBlack.Contains(x, y) OrElse lSquares.GetPixel(x, y).R = 0) <> (lImage.GetPixel(x, y).GetBrightness < 0.5) Then Differing += 1
+                Next
+            Next
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub RedactionSavedInTheViewerBlacksOutTheBoxOnlyAndTheNextPageOpens()
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals) With {.CitationNumber = "R" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper}
+        lCitation.Save()
+        For lPage As Integer = 1 To 2
+            Using lTiff As New IO.MemoryStream, lSquares As Drawing.Bitmap = Squares(lPage)
+                lSquares.Save(lTiff, Drawing.Imaging.ImageFormat.Tiff)
+                Dim lDocument As New cDocument(_DL.DataBase) With {.SourceTableName = "tblCitation", .SourceTableID = lCitation.CitationID, .DocumentExtension = ".tif", .DocumentSequence = 1, .PageSequence = lPage}
+                Assert.True(lDocument.SaveImage(lTiff, True, 1, True, "", False, False))
+            End Using
+        Next
+        Dim lDocuments As New cDocuments(_DL.DataBase)
+        lDocuments.LoadBySourceTableIDSourceTableName(lCitation.CitationID, "tblCitation")
+        Using lForm As New Form With {.ShowInTaskbar = False, .Size = New Size(700, 600)}
+            Dim lViewer As New ImageViewer With {.Dock = DockStyle.Fill}
+            lForm.Controls.Add(lViewer)
+            lForm.Show()
+            lViewer.Documents = lDocuments
+            Application.DoEvents()
+
+            ' Redact Image, a box dragged over the page, Save Redaction.
+            lViewer.utmMain.Tools("btnRedact").PerformClick()
+            Dim lZoom As Double = lViewer.IXView.ZoomFactor
+            For Each lMouse In {("OnMouseDown", 50, 40), ("OnMouseMove", 130, 100), ("OnMouseUp", 130, 100)}
+                GetType(Control).GetMethod(lMouse.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lViewer.IXView,
+                    {New MouseEventArgs(MouseButtons.Left, 1, CInt(lMouse.Item2 * lZoom), CInt(lMouse.Item3 * lZoom), 0)})
+            Next
+            Dim lBox As Rectangle = lViewer.IXNotate.Layers(0).Elements(0).BoundingRectangle
+            lViewer.utmMain.Tools("btnRedact").PerformClick()
+
+            ' The stored page is black inside the box and as it was outside it; the original is kept.
+            Dim lStored As New cDocument(_DL.DataBase)
+            lStored.Load(lDocuments.GetByDocumentSequencePageSequence(1, 1).DocumentID)
+            Assert.True(lStored.HasOriginalImage)
+            Assert.Equal(0, Differing(Drawing.Image.FromStream(New IO.MemoryStream(lStored.DocumentImage)), 1, lBox))
+            Assert.Equal(0, Differing(Drawing.Image.FromStream(New IO.MemoryStream(lStored.OriginalDocumentImage)), 1, Rectangle.Empty))
+
+            ' The viewer shows the stored page, and the next page opens.
+            Assert.Equal(0, Differing(lViewer.IXView.Image.ToBitmap(False), 1, lBox))
+            lViewer.NextPage()
+            Assert.Equal(2, lViewer.PageNumber)
+            Assert.Equal(0, Differing(lViewer.IXView.Image.ToBitmap(False), 2, Rectangle.Empty))
+        End Using
+    End Sub
+
 End Class
