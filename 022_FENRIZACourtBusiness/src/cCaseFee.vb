@@ -110,6 +110,18 @@ Namespace FENRIZA.Court.Business
         End Sub
 #End Region
 
+        ''' <summary>A new total carries through to the disbursements' shares and to what is outstanding.</summary>
+        Public Overrides Property TotalFee As Decimal
+            Get
+                Return MyBase.TotalFee
+            End Get
+            Set(ByVal value As Decimal)
+                Dim lOld As Decimal = MyBase.TotalFee
+                MyBase.TotalFee = value
+                If value <> lOld Then ShareTotal()
+            End Set
+        End Property
+
         ''' <summary>Sets AmountOutstanding to the total less what was paid and waived.</summary>
         Public Sub Recalculate()
             AmountOutstanding = TotalFee - AmountPaid - WaivedAmount

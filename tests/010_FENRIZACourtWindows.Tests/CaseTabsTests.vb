@@ -232,6 +232,28 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>An unassessed fee's Fine and a new Total Fee typed on the fees tab are stored, and the new total is what the fee and its disbursement owe.</summary>
+    <Fact>
+    Public Sub AFeesFineAndNewTotalTypedOnTheFeesTabAreStoredAndOwed()
+        Dim lCase As cCase = NewCase()
+        Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("COST").FeeID)
+        lCase.CaseFees.Save()
+        ' An error is not shown (its dialog would wait for a user).
+        CourtGlobal.Globals.DontShowError = True
+        Try
+            Using lHost As New Form With {.Width = 1400, .Height = 900}
+                Dim lGrid As ucCaseFeesGrid = Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost)
+                Edit(lGrid, lGrid.fgFees, 1, 5, 75D)
+                Edit(lGrid, lGrid.fgFees, 1, 6, 80D)
+            End Using
+        Finally
+            CourtGlobal.Globals.DontShowError = False
+        End Try
+        Dim lStored As New cCaseFee(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lFee.CaseFeeID)
+        Assert.Equal({75D, 80D, 80D, 80D}, {lStored.BaseFineAmount, lStored.TotalFee, lStored.AmountOutstanding, lStored.CaseFeeDisbursements.Single.AmountOutstanding})
+    End Sub
+
     ''' <summary>The sentencing panel that the charge details show, bound once its timer has run.</summary>
     Private Shared Function Sentencing(ByVal pCharge As cCaseCharge, ByVal pHost As Form) As ucCriminalSentencing
         Dim lPanel As ucCriminalSentencing = CType(ControlService.GetSentencingControl("", pCharge), ucCriminalSentencing)

@@ -57,11 +57,18 @@ Namespace FENRIZA.Court.Business
 
         ''' <summary>
         ''' A fee without a total takes its fee's base amount as its total; its disbursements
-        ''' (interest aside) are split again as their shares of the total, as CreateDisbursements
-        ''' splits it, and what is outstanding is worked out again.
+        ''' and what is outstanding are worked out again (ShareTotal).
         ''' </summary>
         Public Sub Recalculate(ByVal pSource As Object, ByVal pComment As String)
-            If TotalFee <= 0 AndAlso Fee IsNot Nothing Then TotalFee = Fee.FeeBaseAmount
+            If TotalFee <= 0 AndAlso Fee IsNot Nothing Then MyBase.TotalFee = Fee.FeeBaseAmount
+            ShareTotal()
+        End Sub
+
+        ''' <summary>
+        ''' The disbursements (interest aside) split again as their shares of the total, as
+        ''' CreateDisbursements splits it, and what is outstanding worked out again.
+        ''' </summary>
+        Private Sub ShareTotal()
             Dim lLines As List(Of cCaseFeeDisbursement) = CaseFeeDisbursements.Where(Function(d) d.FeeDisbursementType <> FeeDisbursementTypes.Interest).OrderBy(Function(d) d.DisbursementPriority).ToList
             Dim lAmounts As List(Of Decimal) = Shares(TotalFee, lLines.Select(Function(d) If(Fee?.FeeDisbursements.GetByID(d.FeeDisbursementID)?.FeePercentage, 0D)).ToList)
             For i As Integer = 0 To lLines.Count - 1
