@@ -35,16 +35,20 @@ Partial Public Class frmAdmin
             End If
             Dim cmd As Common.DbCommand = Database.GetCommand()
             Dim sSet As New Text.StringBuilder
+            Dim lColumns As New List(Of String)
             For Each dc As DataColumn In dt.Columns
                 If String.Compare(dc.ColumnName, sIDField, True) = 0 OrElse Globals.FieldDefaults_GetByTableNameFieldName(sTable, dc.ColumnName) Is Nothing AndAlso (dc.ColumnName = "Sort" OrElse dr(dc, DataRowVersion.Original).Equals(dr(dc))) Then Continue For
                 If sSet.Length > 0 Then sSet.Append(",")
                 sSet.Append(dc.ColumnName & "=@p" & cmd.Parameters.Count.ToString)
                 cmd.Parameters.Add(Database.Param("@p" & cmd.Parameters.Count.ToString, dr(dc)))
+                lColumns.Add(dc.ColumnName)
             Next
             If sSet.Length = 0 Then Continue For
             cmd.CommandText = "UPDATE " & sTable & " SET " & sSet.ToString & " WHERE " & sIDField & "=@id"
             cmd.Parameters.Add(Database.Param("@id", dr(sIDField)))
             Database.ExecuteNonQuery(cmd)
+            ' Each changed field is audited as a business object's save audits it, so View Audit lists the edit.
+            FENRIZA.SharedRemoting.FENRIZABaseClassItem.WriteAudit(Database, sTable, CInt(dr(sIDField)), lColumns, Function(f) dr(f, DataRowVersion.Original), Function(f) dr(f), Database.GetCurrentDateTime, CurrentUser.PartyID)
         Next
         ' Accepting raises the list's reset, and the binding's row change saves again: only when there was something.
         If dt.GetChanges() IsNot Nothing Then dt.AcceptChanges()
@@ -67,7 +71,8 @@ Partial Public Class frmAdmin
 
         Dim cmd As Common.DbCommand = Database.GetCommand("DELETE FROM " & sTable & " WHERE " & sIDField & "=@id")
         cmd.Parameters.Add(Database.Param("@id", iID))
-        Database.ExecuteNonQuery(cmd)
+        Dim drDeleted As DataRow = DirectCast(bs.Current, DataRowView).Row
+        If Database.ExecuteNonQuery(cmd) > 0 Then FENRIZA.SharedRemoting.FENRIZABaseClassItem.WriteAudit(Database, sTable, iID, drDeleted.Table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).Where(Function(c) String.Compare(c, sIDField, True) <> 0), Function(f) drDeleted(f), Function(f) Nothing, Database.GetCurrentDateTime, CurrentUser.PartyID)
         _bJustDeleted = True
         bs.RemoveCurrent()
         DirectCast(If(isChild, dsChildren, dsAdmin), DataSet).AcceptChanges()

@@ -721,6 +721,8 @@ Public Class frmAdminDetail
         ' Every shown non-ID field is written back in one UPDATE keyed on _iID.
         sSQL &= sUpdateList & " WHERE " & psIDFieldName & "=" & _iID.ToString
         CourtGlobal.Database.ExecuteScalar(sSQL)
+        ' A stored row's changed fields are audited as a business object's save audits them.
+        If _dr.HasVersion(DataRowVersion.Original) Then FENRIZABaseClassItem.WriteAudit(CourtGlobal.Database, _sTableName, _iID, _dr.Table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName), Function(f) _dr(f, DataRowVersion.Original), Function(f) _dr(f), CourtGlobal.Database.GetCurrentDateTime(), CourtGlobal.CurrentUser.PartyID)
     End Sub
 
     ''' <summary>

@@ -506,7 +506,7 @@ namespace Infragistics.Win.UltraWinGrid
         public object Tag { get; set; }
         public object DefaultCellValue { get; set; }
         public ButtonDisplayStyle ButtonDisplayStyle { get; set; }
-        public object Editor { get; set; }
+        public object Editor { get; set; } = new EmbeddableEditorBase();
         public object EditorComponent { get; set; }
         public SortComparisonType SortComparisonType { get; set; }
         public bool IsVisibleInLayout => !Hidden;

@@ -447,10 +447,24 @@ namespace Infragistics.Win.UltraWinGrid
             }
             var vl = (cell != null ? cell.ValueList : null) ?? c.ValueList;
             if (vl != null && e.Value != null && e.Value != DBNull.Value) { var t = vl.GetText(e.Value); if (t != null) { e.Value = t; e.FormattingApplied = true; } }
+            var shown = e.Value;
+            if (Filtered(c, ref shown)) { e.Value = shown; e.FormattingApplied = true; }
+        }
+
+        // The column editor's data filter, when it handles the value, gives the text shown (the owner's value to the editor).
+        static bool Filtered(UltraGridColumn c, ref object value)
+        {
+            var filter = (c.Editor as EmbeddableEditorBase)?.DataFilter;
+            if (filter == null) return false;
+            var args = new EditorDataFilterConvertArgs(ConversionDirection.OwnerToEditor, value);
+            var converted = filter.Convert(args);
+            if (args.Handled) value = converted;
+            return args.Handled;
         }
 
         internal string FormatValue(UltraGridColumn c, object value, ValueList cellList)
         {
+            if (Filtered(c, ref value)) return value?.ToString() ?? "";
             if (value == null || value == DBNull.Value) return c.NullText ?? "";
             var vl = cellList ?? c.ValueList;
             var t = vl?.GetText(value);

@@ -150,6 +150,29 @@ Public Class AdminMoreTests
         End Using
     End Sub
 
+    ''' <summary>A row edited in the grid and then in its detail dialog: View Audit on the cell lists both edits.</summary>
+    <Fact>
+    Public Sub EachEditOfARowIsListedInItsAudit()
+        Scalar("DELETE FROM tblAudit WHERE SourceTable = 'tblFee' AND FieldName = 'FeeDescription'")
+        Using lForm = Opened("Admin_tblFee_3", "FeeCode", "COST")
+            CType(lForm.bsAdmin.Current, DataRowView)("FeeDescription") = "Court cost, civil"
+            Dim lRow As Integer = lForm.bsAdmin.Position
+            lForm.bsAdmin.Position = If(lRow = 0, 1, 0)
+            lForm.bsAdmin.Position = lRow
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              SetField(d, "FeeDescription", "Court Cost")
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() lForm.btnEdit.PerformClick())
+            lForm.fg.Col = lForm.fg.Cols("FeeDescription").Index
+            Dim lListed As IEnumerable(Of String) = Nothing
+            WithDialog(Of frmSingleFieldAuditView)(Sub(d)
+                                                       lListed = CType(d.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("Changed From").ToString & " > " & r("Changed To").ToString).ToList
+                                                       d.Close()
+                                                   End Sub, Sub() lForm.ViewAudit(False))
+            Assert.Equal({"Court Cost > Court cost, civil", "Court cost, civil > Court Cost"}, lListed)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheCategoryTreeListsOnlyTheChosenGroup()
         Using lForm As New frmAdmin("Admin_tblLookup_4")

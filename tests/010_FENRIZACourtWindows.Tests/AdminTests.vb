@@ -85,17 +85,51 @@ Public Class AdminTableTests
             ' A disbursement of the filing fee.
             lForm.bsAdmin.Position = FeeRowOf(lForm, "FILING")
             WithDialog(Of frmAdminDetail)(Sub(d)
-                                              SetField(d, "DisbursementCode", "STATE") : SetField(d, "FeePercentage", 60D)
+                                              SetField(d, "DisbursementCode", "STATE") : SetField(d, "FeePercentage", 60D) : SetField(d, "MasterGLID", Scalar("SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100'"))
                                               d.btnOK.PerformClick()
                                           End Sub, Sub() lForm.btnAddChild.PerformClick())
             Assert.Equal(Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'FILING'"), Scalar("SELECT FeeID FROM tblFeeDisbursement WHERE DisbursementCode = 'STATE'"))
             Assert.Equal(1, lForm.bsChildren.Count)
 
-            ' Delete, once the user says yes.
+            ' Delete, once the user says yes; the audit keeps the deleted row's fields.
             lForm.bsAdmin.Position = FeeRowOf(lForm, "COPY")
+            Dim lCopyID As Object = Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'COPY'")
             CourtFixture.MessagesOf(Sub() lForm.btnDelete.PerformClick(), DialogResult.Yes)
             Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM tblFee WHERE FeeCode = 'COPY'")))
+            Assert.Equal("COPY", Scalar("SELECT OldValue FROM tblAudit WHERE SourceTable = 'tblFee' AND FieldName = 'FeeCode' AND NewValue IS NULL AND SourceTableID = " & lCopyID.ToString))
             Assert.Equal(-1, FeeRowOf(lForm, "COPY"))
+        End Using
+    End Sub
+
+    ''' <summary>A fee made on the screen, with a disbursement given its code, percentage and GL account in the child dialog, is calculated by Validate Fee with that account.</summary>
+    <Fact>
+    Public Sub AFeeMadeOnTheScreenIsCalculatedWithItsDisbursementsGLAccount()
+        Scalar("DELETE FROM tblFeeDisbursement WHERE DisbursementCode = 'CLERK'; DELETE FROM tblFee WHERE FeeCode = 'RECORDS'")
+        Using lForm As New frmAdmin("Admin_tblFee_3")
+            lForm.Show()
+            Application.DoEvents()
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              SetField(d, "FeeCode", "RECORDS") : SetField(d, "FeeDescription", "Records fee") : SetField(d, "FeeBaseAmount", 20D)
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() lForm.btnAdd.PerformClick())
+            lForm.bsAdmin.Position = FeeRowOf(lForm, "RECORDS")
+            Dim lRefused As List(Of String) = Nothing
+            WithDialog(Of frmAdminDetail)(Sub(d)
+                                              SetField(d, "DisbursementCode", "CLERK") : SetField(d, "FeePercentage", 100D)
+                                              lRefused = CourtFixture.MessagesOf(Sub() d.btnOK.PerformClick())
+                                              SetField(d, "MasterGLID", Scalar("SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100'"))
+                                              d.btnOK.PerformClick()
+                                          End Sub, Sub() lForm.btnAddChild.PerformClick())
+            Assert.Equal({"Cannot Save: The following fields must be entered before saving:" & vbCrLf & "MasterGLID"}, lRefused)
+            Dim lCalculated As String = Nothing
+            WithDialog(Of Form)(Sub(d)
+                                    Dim lCheck = d.Controls.OfType(Of ucFeeValidation).Single
+                                    lCheck.btnCalculate.PerformClick()
+                                    Dim lRow As Integer = lCheck.fgFeeDisbursements.Rows.Fixed
+                                    lCalculated = lCheck.fgFeeDisbursements(lRow, 1) & " " & lCheck.fgFeeDisbursements(lRow, 2) & " " & lCheck.fgFeeDisbursements(lRow, 3)
+                                    d.Close()
+                                End Sub, Sub() lForm.btnValidateFee.PerformClick())
+            Assert.Equal("CLERK 001-3510 Court fines and costs", lCalculated)
         End Using
     End Sub
 End Class

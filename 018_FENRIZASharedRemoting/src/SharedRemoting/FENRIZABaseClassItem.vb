@@ -230,14 +230,20 @@ Namespace FENRIZA.SharedRemoting
         ''' NeedsAudit is False.
         ''' </summary>
         Private Sub WriteAudit(ByVal pDB As FENRIZADataBase, ByVal pFields As IEnumerable(Of String), ByVal pDeleted As Boolean, ByVal pNow As Date, ByVal pUserID As Integer)
-            If String.Equals(GetTableName(), "tblAudit", StringComparison.OrdinalIgnoreCase) OrElse Not FENRIZALib.Conversion.CBoolFromObj(If(GetValue("NeedsAudit"), True)) Then Exit Sub
+            If Not FENRIZALib.Conversion.CBoolFromObj(If(GetValue("NeedsAudit"), True)) Then Exit Sub
+            WriteAudit(pDB, GetTableName(), ID, pFields.Where(Function(f) Not String.Equals(f, IDFieldName, StringComparison.OrdinalIgnoreCase)), Function(f) If(pDeleted, GetValue(f), GetFieldOriginalValue(f)), Function(f) If(pDeleted, Nothing, GetValue(f)), pNow, pUserID)
+        End Sub
+
+        ''' <summary>The same audit for a row of pTable saved without its object (the admin screens): pOld and pNew give a field's two values.</summary>
+        Public Shared Sub WriteAudit(ByVal pDB As FENRIZADataBase, ByVal pTable As String, ByVal pID As Integer, ByVal pFields As IEnumerable(Of String), ByVal pOld As Func(Of String, Object), ByVal pNew As Func(Of String, Object), ByVal pNow As Date, ByVal pUserID As Integer)
+            If String.Equals(pTable, "tblAudit", StringComparison.OrdinalIgnoreCase) Then Exit Sub
             Dim lCmd As DbCommand = pDB.GetCommand()
             Dim lRows As New List(Of String)
             Dim lText As Func(Of Object, String) = Function(v) If(v Is Nothing OrElse TypeOf v Is DBNull, Nothing, v.ToString)
             For Each lName As String In pFields
-                If String.Equals(lName, IDFieldName, StringComparison.OrdinalIgnoreCase) OrElse {"CreateDate", "CreateByUserID", "ModifyDate", "ModifyByUserID", "ModifiedByDisplayName"}.Contains(lName, StringComparer.OrdinalIgnoreCase) Then Continue For
-                Dim lOld As Object = If(pDeleted, GetValue(lName), GetFieldOriginalValue(lName))
-                Dim lNew As Object = If(pDeleted, Nothing, GetValue(lName))
+                If {"CreateDate", "CreateByUserID", "ModifyDate", "ModifyByUserID", "ModifiedByDisplayName"}.Contains(lName, StringComparer.OrdinalIgnoreCase) Then Continue For
+                Dim lOld As Object = pOld(lName)
+                Dim lNew As Object = pNew(lName)
                 If If(lText(lOld), "") = If(lText(lNew), "") Then Continue For
                 Dim i As Integer = lRows.Count
                 lCmd.Parameters.Add(pDB.Param("@f" & i, lName))
@@ -247,7 +253,7 @@ Namespace FENRIZA.SharedRemoting
             Next
             If lRows.Count = 0 Then Exit Sub
             lCmd.CommandText = "INSERT INTO tblAudit (SourceTable, SourceTableID, FieldName, OldValue, NewValue, CreateDate, CreateByUserID) VALUES " & String.Join(", ", lRows)
-            For Each lParam As DbParameter In {pDB.Param("@Table", GetTableName()), pDB.Param("@ID", ID), pDB.Param("@Date", pNow), pDB.Param("@UserID", pUserID)}
+            For Each lParam As DbParameter In {pDB.Param("@Table", pTable), pDB.Param("@ID", pID), pDB.Param("@Date", pNow), pDB.Param("@UserID", pUserID)}
                 lCmd.Parameters.Add(lParam)
             Next
             pDB.ExecuteNonQuery(lCmd)

@@ -103,8 +103,8 @@ Namespace FENRIZA.Court.Business
             Dim lTable As New DataTable("audit")
             lTable.Columns.Add("Modified", GetType(Date))
             lTable.Columns.Add("Modified By", GetType(String))
-            lTable.Columns.Add("From", GetType(String))
-            lTable.Columns.Add("To", GetType(String))
+            lTable.Columns.Add("Changed From", GetType(String))
+            lTable.Columns.Add("Changed To", GetType(String))
             For Each lRow As DataRow In AuditRows(pTableName, pID, pFieldName).Rows
                 lTable.Rows.Add(CDateFromObj(lRow("CreateDate")), cParty.GetPartyDisplayName(CIntFromObj(lRow("CreateByUserID")), Database), CStrFromObj(lRow("OldValue")), CStrFromObj(lRow("NewValue")))
             Next

@@ -5912,6 +5912,10 @@ GO
 UPDATE tblFeeDisbursement SET MasterGLID = (SELECT MAX(MasterGLID) FROM tblMasterGL WHERE GLCode = '001-3510-100')
     WHERE FeeID IN (SELECT FeeID FROM tblFee WHERE FeeCode IN ('FINE', 'COST', 'REST'))
 GO
+-- The admin screen's fee disbursements pick their GL account (one of an account number) by its code; every reader of a disbursement takes it.
+INSERT INTO tblFieldDefault (FieldTableName, FieldName, FieldType, DisplayOrder, FieldVisible, IsRequired, ComboListValue) VALUES
+    ('tblFeeDisbursement', 'MasterGLID', 'int', 5, 1, 1, '-tblMasterGL|MasterGLID|GLCode|WHERE MasterAccountID IS NOT NULL')
+GO
 -- The seeded cases' fine disbursements take their fee disbursement's GL and its description, as a fee added on a case does.
 UPDATE tblCaseFeeDisbursement SET MasterGLID = (SELECT fd.MasterGLID FROM tblFeeDisbursement fd WHERE fd.FeeDisbursementID = tblCaseFeeDisbursement.FeeDisbursementID)
     WHERE MasterGLID IS NULL
