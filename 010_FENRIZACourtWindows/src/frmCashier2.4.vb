@@ -220,6 +220,11 @@ Partial Public Class frmCashier2
 
                 _transaction.eStatus = eTransactionStatus.Modified
                 CType(_transaction, cTransaction).Save()
+                ' Fees are refreshed so that a case another screen keeps open owes again what the
+                ' reversal took back when it is added below.
+                For Each aCase In _transactionCases
+                    If aCase.CaseID > 0 Then aCase.RefreshCaseFees()
+                Next aCase
             Catch
                 Throw
             Finally

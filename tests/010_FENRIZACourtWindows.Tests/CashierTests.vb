@@ -151,6 +151,25 @@ Public Class CashierTests
         Assert.NotEqual(DBNull.Value, CourtGlobal.Database.GetDataSet("SELECT VoidDate FROM tblTransactionPayment WHERE TransactionID = " & lReceipt, False).Tables(0).Rows(0)(0))
     End Sub
 
+    ''' <summary>A posted receipt over two cases, the first open in its case window, modified and paid again: both cases are paid as before, with the change due back.</summary>
+    <Fact>
+    Public Sub AModifiedReceiptPaysEachOfItsCasesAgain()
+        Dim lCases As cCase() = {CaseOwing(), CaseOwing()}
+        Dim lCashier As frmCashier2 = Cashier()
+        CaseSearchTests.OpenCase(lCases(0).CaseID)
+        For Each lCase As cCase In lCases
+            Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        Next
+        Pay(lCashier, "CASH", "350.00", "")
+        Post(lCashier)
+        Through(Sub() Click(lCashier.btnEditTransaction))
+        Pay(lCashier, "CASH", "350.00", "")
+        Post(lCashier)
+        Assert.Equal({100D, 50D}, Fees(lCases(0)))
+        Assert.Equal({100D, 50D}, Fees(lCases(1)))
+        Assert.Equal(50D, CDec(CourtGlobal.Database.ExecuteScalar("SELECT Change FROM tblTransactionPayment WHERE VoidDate IS NULL AND TransactionID = " & lCashier.CurrentTransaction.TransactionID)))
+    End Sub
+
     <Fact>
     Public Sub CashierCloseoutTotalsTheCashiersPayments()
         Assert.Empty(Through(Sub() Main.btnCashierCloseout.PerformClick()))
