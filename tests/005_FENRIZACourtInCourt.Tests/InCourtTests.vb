@@ -284,6 +284,21 @@ Public Class InCourtDetailsTests
     End Sub
 
     <Fact>
+    Public Sub DispositionSetsTheChargesStatuteAndStatusAndIsStored()
+        Dim lCase As cCase = _F.NewCase(1)
+        lCase.CaseCharges.Items(0).InitialStatuteID = 1
+        lCase.Save()
+        Using lMain As frmMain = _F.OpenOnCase(lCase)
+            Find(Of Button)(lMain, "SentencingButton").PerformClick()
+            Application.DoEvents()
+            Dim lGuilty As cLookup = _F.G.Lookups.GetByCode("ADJ", "CourtActionTaken")
+            GetType(frmMain).GetMethod("Disposition_Changed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lMain, {lGuilty, EventArgs.Empty})
+        End Using
+        Dim lStored As cCaseCharge = _F.Reloaded(lCase.CaseCharges.Items(0))
+        Assert.Equal({"ADJ", "1", "S"}, {lStored.CourtActionTaken, CStr(lStored.CourtStatuteID), lStored.CourtChargeStatus})
+    End Sub
+
+    <Fact>
     Public Sub FeesWaivedPaidAndOutstandingStandUnderTheAssessedBox()
         Dim lCase As cCase = Nothing
         Using lMain As frmMain = OpenOnNewCase(lCase, 80D)
