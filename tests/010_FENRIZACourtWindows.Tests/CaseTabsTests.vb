@@ -323,6 +323,24 @@ Public Class CaseTabsTests
         Assert.Equal("ROE", lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single.cboDispositionPartyName.Text)
     End Sub
 
+    ''' <summary>The lookup of a charge's disposition judge (Court phase) lists each judge with the values of the columns its definition names.</summary>
+    <Fact>
+    Public Sub TheDispositionJudgesLookupShowsTheJudgesCodeAndName()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseCharges.CreateNew().ChargeCount = 1
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        Dim lShown As String() = Nothing
+        AdminTesting.WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
+                                                                  Dim lGrid As Infragistics.Win.UltraWinGrid.UltraGrid = l.LookupControl.GridObject
+                                                                  lShown = lGrid.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).Select(Function(c) CStr(lGrid.Rows(0).Cells(c.Key).Value)).ToArray
+                                                                  l.Close()
+                                                              End Sub, Sub() lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single.pttbDispositionJudgeID.HandleLookupClick(Nothing, EventArgs.Empty))
+        Assert.Equal({"JUDGE1", "Baker, Ann"}, lShown)
+    End Sub
+
     ''' <summary>A party's phone saved names the user who changed it, as the Parties tab's detail shows it ("Modified ... By").</summary>
     <Fact>
     Public Sub APartysPhoneSavedNamesTheUserWhoChangedIt()

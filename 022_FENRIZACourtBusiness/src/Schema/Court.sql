@@ -5959,3 +5959,9 @@ GO
 INSERT INTO tblFee (FeeType, Active, FeeBaseAmount, FeeCode, FeeDescription, FeeShortDescription, CourtTypeID, DisplayOrder)
     SELECT 0, 1, 5, 'COPIES', 'Copies', 'Copies', CourtTypeID, 1 FROM tblCourtType WHERE CourtTypeCode = 'NONCASE'
 GO
+-- A lookup whose definition lists no columns shows its display and description fields (the lookup
+-- screen adds its value, display and description fields hidden, so they alone would show nothing).
+UPDATE tblFieldDefault SET LookupColumns = '<ArrayOfAnyType xmlns:i="http://www.w3.org/2001/XMLSchema-instance"><anyType i:type="FENRIZAColumnInfo"><DataField>' + LookupDisplayField + '</DataField><Caption>Code</Caption></anyType>'
+    + CASE WHEN ISNULL(LookupDescriptionField, '') = '' THEN '' ELSE '<anyType i:type="FENRIZAColumnInfo"><DataField>' + LookupDescriptionField + '</DataField><Caption>Description</Caption></anyType>' END + '</ArrayOfAnyType>'
+WHERE LookupColumns = '<ArrayOfAnyType />' AND ISNULL(LookupDisplayField, '') <> ''
+GO
