@@ -232,6 +232,19 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>The mouse moved onto a posted transaction's Receipt cell shows the hand that ucCaseFeesGrid sets there.</summary>
+    <Fact>
+    Public Sub TheHandShowsOverATransactionsReceiptCell()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        CashierTests.PostedCash(lCase)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTransactions As C1.Win.C1FlexGrid.C1FlexGrid = Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost).fgTransactions
+            Dim lCell As Drawing.Rectangle = lTransactions.GetCellRect(1, 9)
+            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTransactions, {New MouseEventArgs(MouseButtons.None, 0, lCell.X + lCell.Width \ 2, lCell.Y + lCell.Height \ 2, 0)})
+            Assert.Equal(Cursors.Hand, lTransactions.Cursor)
+        End Using
+    End Sub
+
     ''' <summary>The sentencing panel that the charge details show, bound once its timer has run.</summary>
     Private Shared Function Sentencing(ByVal pCharge As cCaseCharge, ByVal pHost As Form) As ucCriminalSentencing
         Dim lPanel As ucCriminalSentencing = CType(ControlService.GetSentencingControl("", pCharge), ucCriminalSentencing)
