@@ -79,9 +79,9 @@ Namespace FENRIZA.Court.Business
                 Case "tblparty"
                     Select Case If(pSubType, "").Trim.ToLower
                         Case "user", "users" : Return PartyUsers
-                        Case "judge", "judges" : Return PartyJudges
+                        Case "judge", "judges", "jdg" : Return PartyJudges
                         Case "officer", "officers" : Return PartyOfficers
-                        Case "agency", "agencies" : Return PartyAgencies
+                        Case "agency", "agencies", "agcy" : Return PartyAgencies
                         Case "attorney", "attorneys" : Return PartyAttorneys
                     End Select
                 Case "tbllookup"

@@ -336,7 +336,7 @@ Public Class CaseTabsTests
         Assert.Equal("ROE", lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single.cboDispositionPartyName.Text)
     End Sub
 
-    ''' <summary>The lookup of a charge's disposition judge (Court phase) lists each judge with the values of the columns its definition names.</summary>
+    ''' <summary>The lookup of a charge's disposition judge (Court phase) lists each judge (the seeded JUDGE1 among them) with the values of the columns its definition names.</summary>
     <Fact>
     Public Sub TheDispositionJudgesLookupShowsTheJudgesCodeAndName()
         Dim lCase As cCase = CaseSearchTests.NewCase()
@@ -345,10 +345,14 @@ Public Class CaseTabsTests
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
         lForm.utcCase.Tabs("ucCharges").Selected = True
         Application.DoEvents()
+        ' The session has listed the agencies (as New Case's Agency box does) before the judges.
+        CourtGlobal.Globals.ClearGlobals("tblParty")
+        Assert.NotEmpty(CourtGlobal.Globals.PartyAgencies)
         Dim lShown As String() = Nothing
         AdminTesting.WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
                                                                   Dim lGrid As Infragistics.Win.UltraWinGrid.UltraGrid = l.LookupControl.GridObject
-                                                                  lShown = lGrid.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).Select(Function(c) CStr(lGrid.Rows(0).Cells(c.Key).Value)).ToArray
+                                                                  Dim lJudge As Infragistics.Win.UltraWinGrid.UltraGridRow = lGrid.Rows.First(Function(r) CStr(r.Cells("PartyCode").Value) = "JUDGE1")
+                                                                  lShown = lGrid.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).Select(Function(c) CStr(lJudge.Cells(c.Key).Value)).ToArray
                                                                   l.Close()
                                                               End Sub, Sub() lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single.pttbDispositionJudgeID.HandleLookupClick(Nothing, EventArgs.Empty))
         Assert.Equal({"JUDGE1", "Baker, Ann"}, lShown)
