@@ -254,6 +254,19 @@ Public Class CaseTabsTests
         Assert.Equal({75D, 80D, 80D, 80D}, {lStored.BaseFineAmount, lStored.TotalFee, lStored.AmountOutstanding, lStored.CaseFeeDisbursements.Single.AmountOutstanding})
     End Sub
 
+    ''' <summary>The mouse moved onto a posted transaction's Receipt cell shows the hand that ucCaseFeesGrid sets there.</summary>
+    <Fact>
+    Public Sub TheHandShowsOverATransactionsReceiptCell()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        CashierTests.PostedCash(lCase)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTransactions As C1.Win.C1FlexGrid.C1FlexGrid = Tab(Of ucCaseFeesGrid)(lCase, "ucCaseFeesGrid", lHost).fgTransactions
+            Dim lCell As Drawing.Rectangle = lTransactions.GetCellRect(1, 9)
+            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lTransactions, {New MouseEventArgs(MouseButtons.None, 0, lCell.X + lCell.Width \ 2, lCell.Y + lCell.Height \ 2, 0)})
+            Assert.Equal(Cursors.Hand, lTransactions.Cursor)
+        End Using
+    End Sub
+
     ''' <summary>The sentencing panel that the charge details show, bound once its timer has run.</summary>
     Private Shared Function Sentencing(ByVal pCharge As cCaseCharge, ByVal pHost As Form) As ucCriminalSentencing
         Dim lPanel As ucCriminalSentencing = CType(ControlService.GetSentencingControl("", pCharge), ucCriminalSentencing)
@@ -343,6 +356,28 @@ Public Class CaseTabsTests
                                   Application.DoEvents()
                               End Sub))
         Assert.Equal("ROE", lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single.cboDispositionPartyName.Text)
+    End Sub
+
+    ''' <summary>The lookup of a charge's disposition judge (Court phase) lists each judge (the seeded JUDGE1 among them) with the values of the columns its definition names.</summary>
+    <Fact>
+    Public Sub TheDispositionJudgesLookupShowsTheJudgesCodeAndName()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseCharges.CreateNew().ChargeCount = 1
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        ' The session has listed the agencies (as New Case's Agency box does) before the judges.
+        CourtGlobal.Globals.ClearGlobals("tblParty")
+        Assert.NotEmpty(CourtGlobal.Globals.PartyAgencies)
+        Dim lShown As String() = Nothing
+        AdminTesting.WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
+                                                                  Dim lGrid As Infragistics.Win.UltraWinGrid.UltraGrid = l.LookupControl.GridObject
+                                                                  Dim lJudge As Infragistics.Win.UltraWinGrid.UltraGridRow = lGrid.Rows.First(Function(r) CStr(r.Cells("PartyCode").Value) = "JUDGE1")
+                                                                  lShown = lGrid.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).Select(Function(c) CStr(lJudge.Cells(c.Key).Value)).ToArray
+                                                                  l.Close()
+                                                              End Sub, Sub() lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single.pttbDispositionJudgeID.HandleLookupClick(Nothing, EventArgs.Empty))
+        Assert.Equal({"JUDGE1", "Baker, Ann"}, lShown)
     End Sub
 
     ''' <summary>A party's phone saved names the user who changed it, as the Parties tab's detail shows it ("Modified ... By").</summary>
