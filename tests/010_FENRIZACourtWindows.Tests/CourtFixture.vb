@@ -23,6 +23,9 @@ Public Class CourtFixture
 
     Public Sub New()
         Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+        ' Mono's file dialog opens on the desktop folder; where a new machine has none it first shows
+        ' a message box that no test answers.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Assert.True(CourtGlobal.ConfigureDataLayer(Setting))
         Assert.NotNull(CourtGlobal.DataLayer.LoginUser("admin", "admin", True, False, False))
     End Sub

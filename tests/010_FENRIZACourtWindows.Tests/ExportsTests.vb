@@ -72,6 +72,8 @@ Public Class ExportsTests
 
     <Fact>
     Public Sub MailingListImportedOnTheCasePartiesTab()
+        ' Logged in first, so the case window reads the same court type as the one changed here.
+        CaseSearchTests.MainForm()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         ' The tab offers the import for foreclosure cases only.
         lCase.CourtType.CourtTypePresentation.ForeclosureParcel = True
