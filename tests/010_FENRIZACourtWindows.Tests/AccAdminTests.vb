@@ -55,19 +55,19 @@ Public Class AccAdminTests
     ''' <summary>Admin > Settings: a Boolean setting ticked in the grid, and a setting added with the data type its value is edited in.</summary>
     <Fact>
     Public Sub ABooleanSettingTickedAndASettingAddedWithItsDataType()
-        Scalar("DELETE FROM tblSetting WHERE SettingKey IN ('SweepFlag', 'SweepText'); INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('SweepFlag', 'False', 'Boolean')")
+        Scalar("DELETE FROM tblSetting WHERE SettingKey IN ('AdminEditFlag', 'AdminEditText'); INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('AdminEditFlag', 'False', 'Boolean')")
         Using lForm As New frmAdmin("Admin_tblSetting")
             lForm.Show()
             Application.DoEvents()
-            Dim lRow As Integer = lForm.fg.FindRow("SweepFlag", lForm.fg.Rows.Fixed, lForm.fg.Cols("SettingKey").Index, False, True, False)
+            Dim lRow As Integer = lForm.fg.FindRow("AdminEditFlag", lForm.fg.Rows.Fixed, lForm.fg.Cols("SettingKey").Index, False, True, False)
             lForm.fg.SetCellCheck(lRow, lForm.fg.Cols("SettingValue").Index, CheckEnum.Checked)
             WithDialog(Of frmAdminDetail)(Sub(d)
-                                              SetField(d, "SettingKey", "SweepText") : SetField(d, "SettingDataType", "String")
+                                              SetField(d, "SettingKey", "AdminEditText") : SetField(d, "SettingDataType", "String")
                                               d.btnOK.PerformClick()
                                           End Sub, Sub() lForm.btnAdd.PerformClick())
         End Using
-        Assert.Equal("True", Scalar("SELECT SettingValue FROM tblSetting WHERE SettingKey = 'SweepFlag'"))
-        Assert.Equal("String", Scalar("SELECT SettingDataType FROM tblSetting WHERE SettingKey = 'SweepText'"))
+        Assert.Equal("True", Scalar("SELECT SettingValue FROM tblSetting WHERE SettingKey = 'AdminEditFlag'"))
+        Assert.Equal("String", Scalar("SELECT SettingDataType FROM tblSetting WHERE SettingKey = 'AdminEditText'"))
     End Sub
 
     ''' <summary>Edit User Login on the party editor: the login count shows, an active login needs a role, and OK with one asks for the password.</summary>

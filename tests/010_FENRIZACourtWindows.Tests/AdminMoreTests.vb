@@ -265,13 +265,13 @@ Public Class AdminQueriesAndSettingsTests
     ''' <summary>A column that the grid shows but no field default names (a setting's category) is stored when edited there.</summary>
     <Fact>
     Public Sub AColumnEditedInTheGridIsStoredThoughNoFieldDefaultNamesIt()
-        Scalar("DELETE FROM tblSetting WHERE SettingKey = 'SweepCategory'; INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('SweepCategory', 'x', 'String')")
-        Using lForm = AdminMoreTests.Opened("Admin_tblSetting", "SettingKey", "SweepCategory")
+        Scalar("DELETE FROM tblSetting WHERE SettingKey = 'AdminEditCategory'; INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('AdminEditCategory', 'x', 'String')")
+        Using lForm = AdminMoreTests.Opened("Admin_tblSetting", "SettingKey", "AdminEditCategory")
             CType(lForm.bsAdmin.Current, DataRowView)("SettingCategory") = "System"
             lForm.bsAdmin.Position = If(lForm.bsAdmin.Position = 0, 1, 0)
         End Using
-        Assert.Equal("System", Scalar("SELECT ISNULL(SettingCategory, '') FROM tblSetting WHERE SettingKey = 'SweepCategory'"))
-        Scalar("DELETE FROM tblSetting WHERE SettingKey = 'SweepCategory'")
+        Assert.Equal("System", Scalar("SELECT ISNULL(SettingCategory, '') FROM tblSetting WHERE SettingKey = 'AdminEditCategory'"))
+        Scalar("DELETE FROM tblSetting WHERE SettingKey = 'AdminEditCategory'")
     End Sub
 End Class
 
