@@ -18,7 +18,6 @@ Public Class CashierTests
         For Each lCode As String In {"FINE", "COST"}
             Dim lFee As cCaseFee = lCase.CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.First(Function(f) f.FeeCode = lCode).FeeID)
             lFee.Assessed = True
-            lFee.CreateDisbursements(Nothing)
         Next
         lCase.CaseFees.Save()
         Return lCase
