@@ -100,6 +100,14 @@ Partial Public Class frmNewCase
                                     pa.CreatedWithinCaseID = .CaseID
                                     pa.Save()
                                 End If
+                                ' An address made within this case is the party's address on it,
+                                ' as the simple new case screen and citations link theirs.
+                                If pa.CreatedWithinCaseID = .CaseID AndAlso cp.CasePartyAddresses.GetByPartyAddressID(pa.PartyAddressID) Is Nothing Then
+                                    With CType(cp.CasePartyAddresses.CreateNew(), cCasePartyAddress)
+                                        .PartyAddressID = pa.PartyAddressID
+                                        .Save()
+                                    End With
+                                End If
                             End If
                         End If
                     Next pa

@@ -59,6 +59,10 @@ Public Class NewCaseTests
             lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
             lForm.fgParties(1, 1) = "DEF"
             Assert.Empty(WithNewParty("Doe", Sub() Run(lForm, "fgParties_AfterEdit", lForm.fgParties, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1))))
+            With CType(lForm.CaseFile.FirstDefendant.Party.PartyAddresses.CreateNew(), cPartyAddress)
+                .Address1 = "1 Main St" : .Active = True
+                .Save()
+            End With
             lForm.fgCaseCharges(1, 1) = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "THEFT").StatuteID
             Run(lForm, "fgCaseCharges_AfterEdit", lForm.fgCaseCharges, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1))
             Assert.True(CBool(Run(lForm, "FinishCase")))
@@ -69,6 +73,8 @@ Public Class NewCaseTests
             Assert.Equal("DOE", lCase.FirstDefendant.Party.PartyNames.Items(0).LastOrBusinessName)
             Assert.Equal(lCase.FirstDefendant.PartyID, lCase.FirstDefendantID)
             Assert.Equal("THEFT", Assert.Single(lCase.CaseCharges).InitialStatute.UserDefinedCode)
+            ' The address made for the new party is its address on the case, which Print License reads.
+            Assert.Equal("1 Main St", lCase.FirstDefendant.CasePartyAddress.Address1)
         End Using
     End Sub
 
