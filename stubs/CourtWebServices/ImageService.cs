@@ -3,7 +3,8 @@
 // GetOriginalImage hand it back, GetReport hands back a file of the reports folder.
 // Files live under the folder named by env var COURT_IMAGE_STORE (default: <temp>/CourtImageStore);
 // with env var COURT_IMAGE_DB (a connection string of the court's database) set, SaveImage also files
-// the image under its tblDocument row (share, path and the has-image flags), as the real service does.
+// the image under its tblDocument row (share, path and the has-image flags), as the real service does,
+// and GetCurrentImage and GetOriginalImage answer from that row as the court's programs read it.
 using System;
 using System.IO;
 using System.Linq;
@@ -36,9 +37,11 @@ namespace CourtWebServices
                     break;
                 case "GetCurrentImage":
                 case "GetOriginalImage":
-                    string file = Directory.Exists(_store) ? Directory.GetFiles(_store, FileName(Arg("id"), call.Name.LocalName == "GetCurrentImage") + ".*").FirstOrDefault() : null;
-                    if (file == null) return Fault("No image for document " + Arg("id"));
-                    result = Convert.ToBase64String(File.ReadAllBytes(file));
+                    bool current = call.Name.LocalName == "GetCurrentImage";
+                    byte[] image = Environment.GetEnvironmentVariable("COURT_IMAGE_DB") is string court ? FromRow(court, int.Parse(Arg("id")), current) : null;
+                    string file = image == null && Directory.Exists(_store) ? Directory.GetFiles(_store, FileName(Arg("id"), current) + ".*").FirstOrDefault() : null;
+                    if (image == null && file == null) return Fault("No image for document " + Arg("id"));
+                    result = Convert.ToBase64String(image ?? File.ReadAllBytes(file));
                     break;
                 case "GetReport":
                     string report = Path.Combine(_store, "reports", Path.GetFileName(Arg("reportPath")));
@@ -68,6 +71,26 @@ namespace CourtWebServices
                 cmd.Parameters.AddWithValue("@ID", id);
                 cn.Open();
                 cmd.ExecuteNonQuery();
+            }
+        }
+
+        // The row's image (DocumentImage, or OriginalDocumentImage for the original) where it holds one, else
+        // the file at its share and path; null when there is neither.
+        static byte[] FromRow(string connection, int id, bool current)
+        {
+            string columns = current ? "DocumentImage, DocumentShare, DocumentPath" : "OriginalDocumentImage, OriginalDocumentShare, OriginalDocumentPath";
+            using (var cn = new SqlConnection(connection))
+            using (var cmd = new SqlCommand("SELECT " + columns + " FROM tblDocument WHERE DocumentID = @ID", cn))
+            {
+                cmd.Parameters.AddWithValue("@ID", id);
+                cn.Open();
+                using (var row = cmd.ExecuteReader())
+                {
+                    if (!row.Read()) return null;
+                    if (row[0] is byte[] bytes && bytes.Length > 0) return bytes;
+                    string file = row.IsDBNull(2) || row.GetString(2) == "" ? null : Path.Combine(row.IsDBNull(1) ? "" : row.GetString(1), row.GetString(2));
+                    return file != null && File.Exists(file) ? File.ReadAllBytes(file) : null;
+                }
             }
         }
 
