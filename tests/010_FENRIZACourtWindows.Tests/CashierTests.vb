@@ -167,6 +167,9 @@ Public Class CashierTests
         Assert.Equal({100D, 50D}, Fees(lCases(0)))
         Assert.Equal({100D, 50D}, Fees(lCases(1)))
         Assert.Equal(50D, CDec(CourtGlobal.Database.ExecuteScalar("SELECT Change FROM tblTransactionPayment WHERE VoidDate IS NULL AND TransactionID = " & lCashier.CurrentTransaction.TransactionID)))
+        ' Each case's amount on the receipt, and on the case's receipts, is what the new posting paid it.
+        Assert.Equal({150D, 150D}, CourtGlobal.Database.GetDataSet("SELECT Amount FROM tblTransactionCase WHERE TransactionID = " & lCashier.CurrentTransaction.TransactionID & " ORDER BY CaseID", False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray)
+        Assert.Equal(150D, CDec(lCases(0).GetTransactions(Nothing).Rows(0)("TotalFees")))
     End Sub
 
     <Fact>

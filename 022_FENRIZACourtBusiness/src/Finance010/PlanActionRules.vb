@@ -121,7 +121,7 @@ Namespace FENRIZA.Court.Business
         ''' <summary>The receipts of the case (of another case when given its ID; a database, or Nothing, for this one): ID, number, cashier date, cashier's login, name, status and what they paid on the case (TotalFees).</summary>
         Public Function GetTransactions(ByVal pDBOrCaseID As Object) As DataTable
             Return Table(If(TryCast(pDBOrCaseID, FENRIZADataBase), _DB), "SELECT t.TransactionID, t.ReceiptNumber, t.CashierDate, p.UserLogin, t.TransactionName, t.Status, " &
-                "(SELECT SUM(CASE WHEN d.EntryType IN (1, 3) THEN -d.AmountPaid ELSE d.AmountPaid END) FROM tblTransactionDetail d WHERE d.TransactionID = t.TransactionID AND d.CaseID = @CaseID) AS TotalFees " &
+                "(SELECT SUM(CASE WHEN d.EntryType IN (1, 3) THEN -d.AmountPaid ELSE d.AmountPaid END) FROM tblTransactionDetail d WHERE d.TransactionID = t.TransactionID AND d.CaseID = @CaseID AND d.VoidDate IS NULL) AS TotalFees " &
                 "FROM tblTransaction t LEFT JOIN tblParty p ON p.PartyID = t.CashierByUserID " &
                 "WHERE t.TransactionID IN (SELECT TransactionID FROM tblTransactionDetail WHERE CaseID = @CaseID) ORDER BY t.CashierDate DESC, t.TransactionID DESC", "@CaseID", If(TypeOf pDBOrCaseID Is Integer, CInt(pDBOrCaseID), CaseID))
         End Function

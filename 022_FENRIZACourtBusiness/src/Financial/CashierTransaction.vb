@@ -143,6 +143,8 @@ Namespace FENRIZA.Court.Business
                     lCase.Amount = 0D
                 Next
             End If
+            ' A receipt reversed by Modify Transaction keeps its voided details; its case amounts start again from 0.
+            If eStatus = eTransactionStatus.Modified Then TransactionCases.ToList.ForEach(Sub(c) c.Amount = 0D)
             If pReplace Then
                 For Each lDetail As cTransactionDetail In TransactionDetails.Where(Function(d) d.IsNew).ToList
                     TransactionDetails.Remove(lDetail)
