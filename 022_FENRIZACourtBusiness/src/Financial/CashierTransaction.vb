@@ -135,16 +135,18 @@ Namespace FENRIZA.Court.Business
         ''' </summary>
         Public Sub LoadFromMasterFinancial(ByVal pMF As cMasterFinancial, ByVal pReplace As Boolean)
             ' A receipt saved for later is taken in afresh: the details and case amounts that it was saved with give way.
-            If Not IsNew AndAlso CashierDate = Date.MinValue Then
+            ' A receipt reversed by Modify Transaction keeps its voided details; its case amounts start again from 0 too.
+            Dim lSavedForLater As Boolean = Not IsNew AndAlso CashierDate = Date.MinValue
+            If lSavedForLater Then
                 For Each lDetail As cTransactionDetail In TransactionDetails.Where(Function(d) Not d.IsNew).ToList
                     lDetail.Delete(False)
                 Next
+            End If
+            If lSavedForLater OrElse eStatus = eTransactionStatus.Modified Then
                 For Each lCase As cTransactionCase In TransactionCases
                     lCase.Amount = 0D
                 Next
             End If
-            ' A receipt reversed by Modify Transaction keeps its voided details; its case amounts start again from 0.
-            If eStatus = eTransactionStatus.Modified Then TransactionCases.ToList.ForEach(Sub(c) c.Amount = 0D)
             If pReplace Then
                 For Each lDetail As cTransactionDetail In TransactionDetails.Where(Function(d) d.IsNew).ToList
                     TransactionDetails.Remove(lDetail)
