@@ -17,7 +17,8 @@ Partial Public Class frmCashier2
 
 #Region " Create Receipt "
    ''' <summary>
-   ''' Modes move as follows: NewReceipt, ViewBondReceipt and RefundForOverage become ViewReceipt;
+   ''' Modes move as follows: NewReceipt, OtherPayor (a modified receipt posted again), ViewBondReceipt
+   ''' and RefundForOverage become ViewReceipt;
    ''' AddToCase and AddBondToCase become AddToCaseComplete; any other mode stays. Editing is locked
    ''' while print, open and new stay available.
    ''' </summary>
@@ -25,7 +26,7 @@ Partial Public Class frmCashier2
       Me.lblReceiptNumber.Text = receiptNumber.ToString
       Me.lblReceiptNumber.Refresh()
       SetControlsEnabled(False)
-      If Me.Mode = ReceiptMode.NewReceipt OrElse Me.Mode = ReceiptMode.ViewBondReceipt OrElse Me.Mode = ReceiptMode.RefundForOverage Then
+      If Me.Mode = ReceiptMode.NewReceipt OrElse Me.Mode = ReceiptMode.OtherPayor OrElse Me.Mode = ReceiptMode.ViewBondReceipt OrElse Me.Mode = ReceiptMode.RefundForOverage Then
          Me.Mode = ReceiptMode.ViewReceipt
       ElseIf Me.Mode = ReceiptMode.AddToCase OrElse Me.Mode = ReceiptMode.AddBondToCase Then
          Me.Mode = ReceiptMode.AddToCaseComplete

@@ -170,6 +170,9 @@ Public Class CashierTests
         ' Each case's amount on the receipt, and on the case's receipts, is what the new posting paid it.
         Assert.Equal({150D, 150D}, CourtGlobal.Database.GetDataSet("SELECT Amount FROM tblTransactionCase WHERE TransactionID = " & lCashier.CurrentTransaction.TransactionID & " ORDER BY CaseID", False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray)
         Assert.Equal(150D, CDec(lCases(0).GetTransactions(Nothing).Rows(0)("TotalFees")))
+        ' Once posted again it is a receipt viewed, also after the refresh of a tab switch.
+        lCashier.Refresh()
+        Assert.Equal({True, True, False}, {lCashier.btnNew.Enabled, lCashier.btnOpenExisting.Enabled, lCashier.btnPostTransaction.Enabled})
     End Sub
 
     <Fact>
