@@ -143,6 +143,13 @@ namespace DradaTra
             //wait for cancel
             var data = ReceiveScan().Result;
 
+            // A receive cut short by the parent exiting yields a cancelled placeholder with no value.
+            if (_cancelToken.IsCancellationRequested)
+            {
+                e.Cancel = true;
+                return;
+            }
+
             // Acknowledges the parent's cancel decision before the device continues.
             SendScan(RECEIVED).Wait();
 
