@@ -501,7 +501,7 @@ namespace Drarivan.NotateXpressSdk
 			retVal = WorkerImports.WrkrPrgSetElementAttributeString(internalNotateId
 										, ElementId
 										, (int)AttributesLong.BtnText
-										, 0L);
+										, lclText);
 			if (retVal != 0)
 			{
 				ErrorHandler.HandleNotateError(retVal);

@@ -197,6 +197,7 @@ namespace Drarivan.NotateXpressSdk
 		[DllImport(Worker)] internal static extern int WrkrPrgSetElementAttributeBool(long notateId, long elementId, int attribute, bool value);
 		[DllImport(Worker)] internal static extern int WrkrPrgSetElementAttributeLong(long notateId, long elementId, int attribute, long value);
 		[DllImport(Worker)] internal static extern int WrkrPrgSetElementAttributeString(long notateId, long elementId, int attribute, long value);
+		[DllImport(Worker)] internal static extern int WrkrPrgSetElementAttributeString(long notateId, long elementId, int attribute, string value);
 		[DllImport(Worker)] internal static extern int WrkrPrgSetItemFont(long notateId, int layerId, long elementId, IntPtr hFont);
 		[DllImport(Worker)] internal static extern int WrkrPrgSetItemPoint(long notateId, int layerId, long elementId, int index, int x, int y);
 		[DllImport(Worker)] internal static extern int WrkrPrgSetItemRect(long notateId, int layerId, long elementId, int left, int top, int right, int bottom);

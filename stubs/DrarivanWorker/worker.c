@@ -603,8 +603,8 @@ int WrkrElementAddPoint(ll n, ll e, int x, int y)
 NSET(WrkrElementSetFont, (, ll e, ll v), O((void *)e), "font")
 NSET(WrkrPrgSetElementAttributeBool, (, ll e, int a, int v), O((void *)e), "a%d", a)
 NSET(WrkrPrgSetElementAttributeLong, (, ll e, int a, ll v), O((void *)e), "a%d", a)
-/* The string setter takes no text: it empties the attribute. */
-int WrkrPrgSetElementAttributeString(ll n, ll e, int a, ll v) { setstr(O((void *)e), k("a%d", a), ""); return 0; }
+/* The string setter keeps the text it is given; a null pointer empties the attribute. */
+int WrkrPrgSetElementAttributeString(ll n, ll e, int a, const char *v) { setstr(O((void *)e), k("a%d", a), v); return 0; }
 #define A(a) "a%d", (a) == 129 ? 128 : (a)
 NSET(WrkrSetObjectAttributeBool, (, int l, ll e, int a, int v), ITEM(n, l, e), A(a)) NGET(WrkrGetObjectAttributeBool, (, int l, ll e, int a, int *v), ITEM(n, l, e), 0, A(a))
 NSET(WrkrSetObjectAttributeLong, (, int l, ll e, int a, ll v), ITEM(n, l, e), A(a)) NGET(WrkrGetObjectAttributeLong, (, int l, ll e, int a, ll *v), ITEM(n, l, e), 0, A(a))
