@@ -234,6 +234,7 @@ namespace Drarivan.NotateXpressSdk
 					}
 					// FromHfont copies the font into a managed object, so the engine handle is
 					// deleted straight after.
+					tempFont.Dispose();
 					tempFont = System.Drawing.Font.FromHfont(hFont);
 					WorkerImports.DeleteObject(hFont);
 					return tempFont;
