@@ -186,7 +186,7 @@ namespace Drarivan.NotateXpressSdk
 			get
 			{
 				// This Courier New 12 font is the fallback returned when not connected. When
-				// connected it is replaced by the native font, and this instance is not disposed.
+				// connected it is disposed and replaced by the native font.
 				System.Drawing.Font valFont = new System.Drawing.Font("Courier New", 12);
 				IntPtr hFont = new IntPtr(0);
 				int rc;
@@ -202,6 +202,7 @@ namespace Drarivan.NotateXpressSdk
 					}
 					// A GDI font handle is copied into a managed Font and the handle is then
 					// deleted, so the returned Font does not depend on hFont.
+					valFont.Dispose();
 					valFont = System.Drawing.Font.FromHfont(hFont);
 					// Deleting the handle after the copy keeps each get from leaking a GDI object.
 					WorkerImports.DeleteObject(hFont);
