@@ -80,9 +80,9 @@ namespace Drarivan.NotateXpressSdk
 				ErrorHandler.HandleNotateError(rc);
 			}
 
-			// The text attribute is sent as 0 here instead of lclText.
+			// The text attribute is sent from lclText.
 			rc = WorkerImports.WrkrPrgSetElementAttributeString(
-				internalNotateId, ElementId, 10, 0);
+				internalNotateId, ElementId, 10, lclText);
 			if (rc != 0) 
 			{
 				ErrorHandler.HandleNotateError(rc);
@@ -320,14 +320,16 @@ namespace Drarivan.NotateXpressSdk
 				if (this.NotateId != 0)
 				{
 					// The font handle from the native side is owned here. It is copied into
-					// lclLogFont and deleted before rc is checked, so a failed call still attempts
-					// the copy.
+					// lclLogFont and deleted only when the call succeeded.
 					IntPtr hFont;
 					rc = WorkerImports.WrkrPrgGetItemFont(NotateId, LayerId, ElementId, out hFont);
 					// Assigning a new Font replaces the cached one without disposing it. The
 					// caller receives the same instance that Dispose later frees.
-					lclLogFont = System.Drawing.Font.FromHfont(hFont);
-					WorkerImports.DeleteObject(hFont);
+					if (rc == 0)
+					{
+						lclLogFont = System.Drawing.Font.FromHfont(hFont);
+						WorkerImports.DeleteObject(hFont);
+					}
 		
 					if (rc != 0)
 					{
