@@ -199,7 +199,7 @@ namespace Drarivan.Loader.Net
       {
         CheckSupportedPlatform();
 
-        if (++m_iRefCount == 1)
+        if (Interlocked.Increment(ref m_iRefCount) == 1)
         {
           StringBuilder filePath = new StringBuilder((int)MAX_PATH_AND_FILENAME);
           GetSystemDirectory(filePath, MAX_PATH_AND_FILENAME);
@@ -212,8 +212,16 @@ namespace Drarivan.Loader.Net
           {
             if (!m_bInitialized)
             {
-              LoadWorkerDllFromAssemblyResource(strWorkerDllName, strGUID, strResourceName);
-              WorkerCleanUp.Initialize(GetExtractionNameAndPath(), m_hWorkerLib);
+              try
+              {
+                LoadWorkerDllFromAssemblyResource(strWorkerDllName, strGUID, strResourceName);
+                WorkerCleanUp.Initialize(GetExtractionNameAndPath(), m_hWorkerLib);
+              }
+              catch
+              {
+                Interlocked.Decrement(ref m_iRefCount);
+                throw;
+              }
               m_bInitialized = true;
             }
           }
@@ -496,8 +504,16 @@ namespace Drarivan.Loader.Net
               fs.Write(pOutputBuffer, 0, Convert.ToInt32(SSMInfo.UPSize));
             }
           }
-          catch (System.IO.IOException )
+          catch (System.Exception ex)
           {
+            if (fs != null)
+            {
+              fs.Close();
+              fs = null;
+              File.Delete(m_strWorkerLibNameAndPath);
+            }
+            if (!(ex is System.IO.IOException))
+              throw;
             // The Open might have failed because of FileAccess.ReadWrite
             // when someone else happens to be opening the same file at the
             // same time.  Relax the fudge factor on startup to accomodate
@@ -514,7 +530,10 @@ namespace Drarivan.Loader.Net
 
         // ...try to make the file available outside this process...
         if (fs != null)
+        {
           fs.Close();
+          fs = null;
+        }
         m_hWorkerLib = LoadLibrary(m_strWorkerLibNameAndPath);
 
         // ...remove this count at end after LoadLibrary if success.
