@@ -872,9 +872,10 @@ namespace Drarivan.NotateXpressSdk
 		{
 			if (index > Count-1 || index < 0)
 				throw new ArgumentOutOfRangeException(string.Format(CultureInfo.CurrentUICulture, "Bad index: {0:d}", index)); 
-			// Only the native item is deleted and the element cleared here; the entry is not taken
-			// out of the managed list by this call.
-			RemoveElement(this [index]);
+			// The native item is deleted and the element cleared; the entry is then taken out of
+			// the managed list when the native delete succeeded.
+			if (RemoveElement(this [index]))
+				List.RemoveAt(index);
 		}
 
 		public new void Clear()
@@ -884,7 +885,7 @@ namespace Drarivan.NotateXpressSdk
 			// by earlier removals.
 			for(int i=j;i>0;i--)
 				RemoveAt(i-1);
-			// The managed list is emptied afterwards because RemoveAt leaves its entries in place.
+			// The managed list is emptied afterwards because RemoveAt keeps entries whose native delete failed.
 			base.Clear();
 		}
 
@@ -1000,10 +1001,10 @@ namespace Drarivan.NotateXpressSdk
 			{
 				if (disposing)
 				{
-					// Each element is handed to RemoveAt, which deletes its native item; the list
-					// itself is not cleared here.
-					for (int i=0; i < Count; i++)
-						RemoveAt (i);
+					// Each element is handed to RemoveAt, which deletes its native item and drops
+					// its entry; removal runs from the last index down so no entry is skipped.
+					for (int i=Count; i > 0; i--)
+						RemoveAt (i-1);
 				}
 			}
 			// The flag is set even when called with disposing false, so a later Dispose(true) does
