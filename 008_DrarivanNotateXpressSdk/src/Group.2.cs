@@ -183,8 +183,8 @@ namespace Drarivan.NotateXpressSdk
 			int ret = WorkerImports.WrkrGroupGetElementIndex(NotateId, LayerId, GroupId, index, out ElementId);
 			if (ret != 0) ErrorHandler.HandleNotateError(ret);
 
-            // The return value comes from the layer's index, not from ElementId.
-            return (short)parent.Parent.Layers.IndexOf((short)LayerId);
+            // The return value comes from ElementId.
+            return (short)ElementId;
 		}
 
         /// <summary>
@@ -242,8 +242,8 @@ namespace Drarivan.NotateXpressSdk
 		}
 
 		/// <summary>
-		/// Walks the layer's groups first/next and adds this object to the parent's groups each
-		/// time. The loop runs on the GroupId field, which Unmarshal sets from the info buffer.
+		/// Walks the layer's groups first/next and adds a copy of this object to the parent's groups
+		/// each time. The loop runs on the GroupId field, which Unmarshal sets from the info buffer.
 		/// </summary>
 		internal void Reload(Layer parent, int GroupId)
 		{
@@ -264,7 +264,7 @@ namespace Drarivan.NotateXpressSdk
 
 				// Load UID from bytes
 				lclUID = new NotateUid(ref bytes_UID);
-				ret = WorkerImports.WrkrGetUidBystem(NotateId, 3, 0, bytes_UID, 1);
+				ret = WorkerImports.WrkrGetUidBystem(NotateId, 3, 0, bytes_UID, GroupId);
 				if (ret != 0) ErrorHandler.HandleNotateError(ret);
 				else lclUID.Unmarshal();
 
@@ -278,7 +278,7 @@ namespace Drarivan.NotateXpressSdk
 				SetParent(parent);
 				SetNotateID(this.NotateId);
 
-				parent.Groups.Add(this);
+				parent.Groups.Add((Group)MemberwiseClone());
 			}
 
 			// Ends when Unmarshal leaves the field at zero.
@@ -309,7 +309,7 @@ namespace Drarivan.NotateXpressSdk
 				SetParent(parent);
 				SetNotateID(this.NotateId);
 
-				parent.Groups.Add(this);
+				parent.Groups.Add((Group)MemberwiseClone());
 			}
 
 			// Unmap variables
@@ -348,7 +348,9 @@ namespace Drarivan.NotateXpressSdk
                 // Safety check
                 if (parent.LayerID != this.LayerId)
                 {
-                    parent = parent.Parent.Layers.FindLayerID(this.LayerId);
+                    Layer found = parent.Parent.Layers.FindLayerID(this.LayerId);
+                    if (found == null) return null;
+                    parent = found;
                 }
 
                 // In case the Layer still cannot be found
