@@ -724,6 +724,11 @@ namespace Drarivan.NotateXpressSdk
 				{
 					throw new System.ArgumentOutOfRangeException(String.Format(System.Globalization.CultureInfo.CurrentUICulture,"Bad index: {0:d}", index));
 				}
+				if (!AddInsertGroup(value))
+				{
+					throw new System.ArgumentException(String.Format(System.Globalization.CultureInfo.CurrentUICulture,"Could not add/insert group "));
+				}
+				RemoveGroup((Group)List[index]);
 				List[index] = value;
 			}
 		}
@@ -782,8 +787,8 @@ namespace Drarivan.NotateXpressSdk
 		public void Insert(int index, Group group)
 		{
 			int lclCount = Count;
-			// Index equal to Count or more is ignored without error, so Insert cannot append.
-			if(index < lclCount)
+			// Index greater than Count is ignored without error; index equal to Count appends.
+			if(index <= lclCount)
 			{
 				if (AddInsertGroup(group))
 				{
