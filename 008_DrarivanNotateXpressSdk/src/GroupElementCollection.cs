@@ -536,9 +536,9 @@ namespace Drarivan.NotateXpressSdk
 		public void Insert(int index, Element element)
 		{
 			int i = this.Count;
-			// An index at or past Count returns quietly instead of throwing, so Insert can never
-			// append.
-			if(index >= i)
+			// An index past Count returns quietly instead of throwing; an index equal to Count
+			// appends.
+			if(index > i)
 				return;
 			
 			if (!AddInsertElement(element))
