@@ -546,9 +546,8 @@ namespace Drarivan.NotateXpressSdk
 			}
 			
 			SetLoadOptions(loadOptions);
-			// GetBuffer returns the whole underlying buffer, which can be longer than the stream's
-			// written Length.
-			input = stream.GetBuffer();
+			// ToArray copies only the stream's written Length, not the whole underlying buffer.
+			input = stream.ToArray();
 			if (loadOptions.AllLayers)
 			{
 				result = WorkerImports.WrkrLoadStream(this.NotateId, ref input);
@@ -704,13 +703,16 @@ namespace Drarivan.NotateXpressSdk
 
 			WorkerImports.WrkrSetIsRefuseEvents(this.NotateId, true);
 
-			// The layer id and settings are applied before result is checked. On failure, SetLayer
-			// still runs with whatever id was returned.
+			// The layer id and settings are applied only when the native layer was created.
 			result = WorkerImports.WrkrCreateLayer(this.NotateId,out LayerID);
-			layer.SetLayerID(LayerID);
-			SetLayer(layer);
-			layer.SetNotateID(this.NotateId);
-			layer.Toolbar.SetToolbar();
+			if (result == 0)
+			{
+				layer.SetLayerID(LayerID);
+				SetLayer(layer);
+				layer.SetNotateID(this.NotateId);
+				layer.Toolbar.SetToolbar();
+			}
+			WorkerImports.WrkrSetIsRefuseEvents(this.NotateId, false);
 
 			if (result != 0)
 			{
@@ -719,8 +721,7 @@ namespace Drarivan.NotateXpressSdk
 			}
 			else
 			{
-				// Events are turned back on only on the success path.
-				WorkerImports.WrkrSetIsRefuseEvents(this.NotateId, false);
+				// Events were turned back on above, on both paths.
 				return true;
 			}
 		}
@@ -881,8 +882,8 @@ namespace Drarivan.NotateXpressSdk
 		public void Insert(int index, Layer layer) 
 		{
 			int count = this.Count;
-			// An index equal to or past Count returns without adding anything.
-			if (index >= count)
+			// An index past Count returns without adding anything.
+			if (index > count)
 			{
 				return;
 			}
