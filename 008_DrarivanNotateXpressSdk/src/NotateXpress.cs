@@ -208,6 +208,7 @@ namespace Drarivan.NotateXpressSdk
                 lclToolbarDefaults.ClearNotateID();
                 NotateId = 0;
             }
+            base.Dispose(disposing);
         }
 
         /// <summary>
