@@ -42,18 +42,18 @@ public class NoteTool : Element, System.IDisposable
         int result;
         // Each call's result is checked right away, so the first nonzero code goes to
         // HandleNotateError before the next attribute is written.
-        result = WorkerImports.WrkrPrgSetElementAttributeString(internalNotateId, ElementId, 10, 0L);
+        result = WorkerImports.WrkrPrgSetElementAttributeString(internalNotateId, ElementId, 10, lclText);
         if (result != 0)
             ErrorHandler.HandleNotateError(result);
         // ToHfont creates an unmanaged GDI font; it must be released with DeleteObject once the
         // native call is done with it, or each call leaks a handle.
         IntPtr logFontStruct = lclLogFont.ToHfont();
         result = WorkerImports.WrkrElementSetFont(internalNotateId, ElementId, logFontStruct);
+        // This runs before the result check, so the handle is deleted even if HandleNotateError
+        // throws.
+        WorkerImports.DeleteObject(logFontStruct);
         if (result != 0)
             ErrorHandler.HandleNotateError(result);
-        // This runs after the result check, so if HandleNotateError throws, the handle is not
-        // deleted.
-        WorkerImports.DeleteObject(logFontStruct);
         result = WorkerImports.WrkrPrgSetElementAttributeBool(internalNotateId, ElementId, 37, lclTextLocked);
         if (result != 0)
             ErrorHandler.HandleNotateError(result);
