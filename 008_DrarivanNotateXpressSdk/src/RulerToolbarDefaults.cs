@@ -108,6 +108,7 @@ namespace Drarivan.NotateXpressSdk
                     // FromHfont builds a managed Font from the GDI handle, so the handle can be
                     // released right after. The caller owns the returned Font and should dispose
                     // it.
+                    PRETURN.Dispose();
                     PRETURN = Font.FromHfont(pLogFontSave);
                     // The GDI font handle from the engine is deleted here; leaving it would leak
                     // one GDI object per read.
