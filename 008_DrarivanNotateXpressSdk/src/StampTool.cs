@@ -61,9 +61,8 @@ namespace Drarivan.NotateXpressSdk
 			{
 				ErrorHandler.HandleNotateError(ret);
 			}
-			// The text attribute is written with the literal 0 rather than lclText, so the cached
-			// text is not applied here.
-			ret = WorkerImports.WrkrPrgSetElementAttributeString(internalNotateId, base.ElementId, ((int)(ElemAttr.TEXT_STRING)), 0);
+			// The cached text is written to the text attribute.
+			ret = WorkerImports.WrkrPrgSetElementAttributeString(internalNotateId, base.ElementId, ((int)(ElemAttr.TEXT_STRING)), this.lclText);
 			if (ret != 0)
 			{
 				ErrorHandler.HandleNotateError(ret);
