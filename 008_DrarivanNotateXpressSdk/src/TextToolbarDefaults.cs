@@ -133,8 +133,8 @@ namespace Drarivan.NotateXpressSdk
 		{
 			get
 			{
-				// This Courier New 12pt font is used only on the disconnected path. When
-				// connected, it is built and never returned or disposed.
+				// This Courier New 12pt font is the fallback when disconnected or when the engine
+				// call fails. Otherwise it is disposed before the engine font is returned.
 				Font lclFont = new Font("Courier New", 12f);
 				if (this.Connected)
 				{
@@ -151,10 +151,11 @@ namespace Drarivan.NotateXpressSdk
 					if (hr != 0)
 					{
 						ErrorHandler.HandleNotateError(hr);
+						return lclFont;
 					}
+					lclFont.Dispose();
 					// The Font is built from the handle first and the handle is deleted
-					// afterwards. Deleting first would leave FromHfont an invalid handle. This
-					// also runs when hr is non-zero, using whatever handle came back.
+					// afterwards. Deleting first would leave FromHfont an invalid handle.
 					Font result = Font.FromHfont(hFont);
 					// The caller owns the handle the engine returned, so it is released here to
 					// avoid leaking a GDI object on every read.
