@@ -248,7 +248,7 @@ namespace Drarivan.NotateXpressSdk
 		[DllImport(Worker)] internal static extern int WrkrSetStampingEvent(long notateId, int slot, StampingEventProc ptrStampingEventProc, int user);
 		[DllImport(Worker)] internal static extern int WrkrSetTIFFAnnotationType(long notateId, int value);
 		[DllImport(Worker)] internal static extern int WrkrSetToolAttributeBool(long notateId, int layerId, int tool, int attribute, bool value);
-		[DllImport(Worker)] internal static extern int WrkrSetToolAttributeLong(long notateId, int layerId, int tool, int attribute, int value);
+		[DllImport(Worker)] internal static extern int WrkrSetToolAttributeLong(long notateId, int layerId, int tool, int attribute, long value);
 		[DllImport(Worker)] internal static extern int WrkrSetToolAttributeString(long notateId, int layerId, int tool, int attribute, string value);
 		[DllImport(Worker)] internal static extern int WrkrSetToolbarActivated(long notateId, bool value);
 		[DllImport(Worker)] internal static extern int WrkrSetToolbarCloseEvent(long notateId, int slot, ToolbarCloseEventProc ptrToolbarCloseEventProc, int user);
@@ -256,7 +256,7 @@ namespace Drarivan.NotateXpressSdk
 		[DllImport(Worker)] internal static extern int WrkrSetToolbarHeight(long notateId, int value);
 		[DllImport(Worker)] internal static extern int WrkrSetToolbarOpenEvent(long notateId, int slot, ToolbarOpenEventProc ptrToolbarOpenEventProc, int user);
 		[DllImport(Worker)] internal static extern int WrkrSetToolbarWidth(long notateId, int value);
-		[DllImport(Worker)] internal static extern int WrkrSetToolDefaultAttribute(long notateId, int tool, int attribute, int value);
+		[DllImport(Worker)] internal static extern int WrkrSetToolDefaultAttribute(long notateId, int tool, int attribute, long value);
 		[DllImport(Worker)] internal static extern int WrkrSetToolDefaultAttributeBool(long notateId, int tool, int attribute, bool value);
 		[DllImport(Worker)] internal static extern int WrkrSetToolDefaultAttributeString(long notateId, int tool, int attribute, string value);
 		[DllImport(Worker)] internal static extern int WrkrSetupContextPtr(long notateId);

@@ -113,11 +113,11 @@ namespace Drarivan.NotateXpressSdk {
                 {
                     if(base.LayerBased)
                     {
-                        num = WorkerImports.WrkrSetToolAttributeLong(base.NotateId, base.LayerId, (int)NotateXpressConstants.NOTATE_BTN_IMAGE, (int)NotateXpressConstants.NOTATE_IMG_DIB, (int)value);
+                        num = WorkerImports.WrkrSetToolAttributeLong(base.NotateId, base.LayerId, (int)NotateXpressConstants.NOTATE_BTN_IMAGE, (int)NotateXpressConstants.NOTATE_IMG_DIB, value.ToInt64());
                     }
                     else
                     {
-                        num = WorkerImports.WrkrSetToolDefaultAttribute(base.NotateId, (int)NotateXpressConstants.NOTATE_BTN_IMAGE, (int)NotateXpressConstants.NOTATE_IMG_DIB, (int)value);
+                        num = WorkerImports.WrkrSetToolDefaultAttribute(base.NotateId, (int)NotateXpressConstants.NOTATE_BTN_IMAGE, (int)NotateXpressConstants.NOTATE_IMG_DIB, value.ToInt64());
                     }
                     if (num == 0) {
                         return;

@@ -433,10 +433,10 @@ int WrkrSetImageMappingDimensions(ll n, int w, int h) { setnum(NX(n), "mapw", w)
 int WrkrGetImageMappingDimensions(ll n, int *w, int *h) { *w = num(NX(n), "mapw", 0); *h = num(NX(n), "maph", 0); return 0; }
 
 /* Tools: defaults on the annotation set, and a layer's own settings. */
-NSET(WrkrSetToolDefaultAttribute, (, int t, int a, int v), NX(n), "tool%d.%d", t, a) NGET(WrkrGetToolDefaultAttribute, (, int t, int a, ll *v), NX(n), 0, "tool%d.%d", t, a)
+NSET(WrkrSetToolDefaultAttribute, (, int t, int a, ll v), NX(n), "tool%d.%d", t, a) NGET(WrkrGetToolDefaultAttribute, (, int t, int a, ll *v), NX(n), 0, "tool%d.%d", t, a)
 NSET(WrkrSetToolDefaultAttributeBool, (, int t, int a, int v), NX(n), "tool%d.%d", t, a) NGET(WrkrGetToolDefaultAttributeBool, (, int t, int a, int *v), NX(n), 0, "tool%d.%d", t, a)
 SSET(WrkrSetToolDefaultAttributeString, (, int t, int a, const char *v), NX(n), "tool%d.%d", t, a) SGET(WrkrGetToolDefaultAttributeString, (, int t, int a, char **v), NX(n), "tool%d.%d", t, a)
-NSET(WrkrSetToolAttributeLong, (, int l, int t, int a, int v), LAYER(n, l), "tool%d.%d", t, a) NGET(WrkrGetToolAttributeLong, (, int l, int t, int a, ll *v), LAYER(n, l), num(NX(n), k("tool%d.%d", t, a), 0), "tool%d.%d", t, a)
+NSET(WrkrSetToolAttributeLong, (, int l, int t, int a, ll v), LAYER(n, l), "tool%d.%d", t, a) NGET(WrkrGetToolAttributeLong, (, int l, int t, int a, ll *v), LAYER(n, l), num(NX(n), k("tool%d.%d", t, a), 0), "tool%d.%d", t, a)
 NSET(WrkrSetToolAttributeBool, (, int l, int t, int a, int v), LAYER(n, l), "tool%d.%d", t, a) NGET(WrkrGetToolAttributeBool, (, int l, int t, int a, int *v), LAYER(n, l), num(NX(n), k("tool%d.%d", t, a), 0), "tool%d.%d", t, a)
 SSET(WrkrSetToolAttributeString, (, int l, int t, int a, const char *v), LAYER(n, l), "tool%d.%d", t, a) SGET(WrkrGetToolAttributeString, (, int l, int t, int a, char **v), LAYER(n, l), "tool%d.%d", t, a)
 NSET(WrkrToolbarSetTool, (, int l, int v), NX(n), "tbtool") NGET(WrkrToolbarGetTool, (, int l, int *v), NX(n), 4096, "tbtool")
