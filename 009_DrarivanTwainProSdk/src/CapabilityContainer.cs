@@ -143,16 +143,16 @@ namespace Drarivan.TwainProSdk
 		/// </summary>
 		internal void InitializeProperties(string theValue, string theDefault)
 		{
-			myValue = new CapabilityContainerOneValueString(this.Capability);
-			myDefault = new CapabilityContainerOneValueString(this.Capability);
+			myValue = IsUsingAdvancedCap() ? new CapabilityContainerOneValueString(this.Capability) : new CapabilityContainerOneValueString((Capability)this.Capability);
+			myDefault = IsUsingAdvancedCap() ? new CapabilityContainerOneValueString(this.Capability) : new CapabilityContainerOneValueString((Capability)this.Capability);
 			((CapabilityContainerOneValueString)myValue).Value = theValue;
 			((CapabilityContainerOneValueString)myDefault).Value = theDefault;
 		}
 
 		internal void InitializeProperties(float theValue, float theDefault)
 		{
-			myValue = new CapabilityContainerOneValueFloat(this.Capability);
-			myDefault = new CapabilityContainerOneValueFloat(this.Capability);
+			myValue = IsUsingAdvancedCap() ? new CapabilityContainerOneValueFloat(this.Capability) : new CapabilityContainerOneValueFloat((Capability)this.Capability);
+			myDefault = IsUsingAdvancedCap() ? new CapabilityContainerOneValueFloat(this.Capability) : new CapabilityContainerOneValueFloat((Capability)this.Capability);
 			((CapabilityContainerOneValueFloat)myValue).Value = theValue;
 			((CapabilityContainerOneValueFloat)myDefault).Value = theDefault;
 		}
@@ -211,9 +211,8 @@ namespace Drarivan.TwainProSdk
 		[Description("Gets the number of values in the collection."), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), Browsable(false)]
 		public int Count
 		{
-			// This reports the size passed at construction, which may differ from the number of
-			// items actually added.
-			get {return valueCount;}
+			// This reports the number of items actually stored in the collection.
+			get {return List.Count;}
 		}
 
 
