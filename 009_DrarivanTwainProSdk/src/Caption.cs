@@ -10,6 +10,7 @@ namespace Drarivan.TwainProSdk
 	public class Caption : IDisposable
 	{
 		private Font myFont;
+		private bool ownsFont = true;
 		private bool disposed;
 		private nint twainDeviceId = IntPtr.Zero;
 		
@@ -343,8 +344,13 @@ namespace Drarivan.TwainProSdk
 			
 			set 
 			{
-				// The replaced font is not disposed here. Dispose later disposes whichever font is
-				// current, including one supplied by the caller.
+				// The internally created font is disposed when it is replaced. A font supplied by
+				// the caller stays owned by the caller and is not disposed here.
+				if (ownsFont && !ReferenceEquals(value, myFont))
+				{
+					myFont.Dispose();
+					ownsFont = false;
+				}
 				myFont = value;
 			}
 		}
@@ -367,7 +373,7 @@ namespace Drarivan.TwainProSdk
 				// second Dispose does not retry.
 				try
 				{
-					if(disposing)
+					if(disposing && ownsFont)
 					{
 						myFont.Dispose();
 					}
