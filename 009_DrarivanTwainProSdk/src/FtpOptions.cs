@@ -27,7 +27,7 @@ namespace Drarivan.TwainProSdk
 		/// </summary>
 		private void FillData()
 		{
-			System.Uri ru = _proxySettings.Address;
+			System.Uri ru = _proxySettings != null ? _proxySettings.Address : null;
 			if (ru != null)
 			{
 				// The authority is the host plus any non-default port. For example, a proxy at
