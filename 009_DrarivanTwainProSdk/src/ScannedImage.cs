@@ -101,6 +101,8 @@ namespace Drarivan.TwainProSdk
 			int remaining = 0;
 			byte[] writeBlock;
 			int retVal = 0;
+			try
+			{
 			retVal = WorkerImports.WorkerLockBuffer(hGlobal, out pImage, out imageSize);
 			if(retVal == 0)
 			{
@@ -138,8 +140,12 @@ namespace Drarivan.TwainProSdk
 					}
 				}
 			}
-			// The buffer is freed here, so the handle passed in must not be used after this call.
-			WorkerImports.WorkerUnlockAndFreeBuffer(hGlobal);
+			}
+			finally
+			{
+				// The buffer is freed here, so the handle passed in must not be used after this call.
+				WorkerImports.WorkerUnlockAndFreeBuffer(hGlobal);
+			}
 		}
 
 		/// <summary>
@@ -578,9 +584,10 @@ namespace Drarivan.TwainProSdk
 			if(fSupported == false)
 			{
 				// Code 7040 is reported when the device does not support the requested item; null
-				// is returned without restoring the original values.
+				// is returned after restoring the original values.
+				//Set back capabilities before reporting, since reporting may throw
+				SetOriginalCapValues(origCapability, origCapAdvanced);
 				ErrorHandler.HandleError(twainDeviceId, 7040);
-				//Shouldn't need to set back capabilities here since it was not really supported
 				return null;
 			}
 			int containerType = 0;
