@@ -366,6 +366,29 @@ namespace Drarivan.TwainProSdk
         private ApplicationIdentity myAppId;
         private Caption myCaption;
         private WorkerImports.NOTIFYPROC notifyProcCallback;
+        private IntPtr captionFontHandle = IntPtr.Zero;
+        private Font captionFontSource;
+
+        [DllImport("gdi32.dll")]
+        private static extern bool DeleteObject(IntPtr hObject);
+
+        /// <summary>
+        /// Returns the caption font handle, creating it only when the caption font changes.
+        /// </summary>
+        private int GetCaptionFontHandle()
+        {
+            Font font = Caption.Font;
+            if (captionFontHandle == IntPtr.Zero || !font.Equals(captionFontSource))
+            {
+                if (captionFontHandle != IntPtr.Zero)
+                {
+                    DeleteObject(captionFontHandle);
+                }
+                captionFontHandle = font.ToHfont();
+                captionFontSource = font;
+            }
+            return captionFontHandle.ToInt32();
+        }
         #endregion
 
         #region public methods
@@ -1314,7 +1337,7 @@ namespace Drarivan.TwainProSdk
 				case WM_POSTSCAN:
 					return OnPostScan();
 				case WM_GETFONT:
-					return Caption.Font.ToHfont().ToInt32();
+					return GetCaptionFontHandle();
 
 				default:
 					return 0;
@@ -1408,6 +1431,11 @@ namespace Drarivan.TwainProSdk
                 // From here on, every wrapper call on this object passes IntPtr.Zero to the
                 // worker.
                 twainDeviceId = IntPtr.Zero;
+            }
+            if (captionFontHandle != IntPtr.Zero)
+            {
+                DeleteObject(captionFontHandle);
+                captionFontHandle = IntPtr.Zero;
             }
         }
         #endregion
