@@ -561,9 +561,10 @@ namespace Drarivan.TwainProSdk
 		{
 			lock(typeof(WorkerImports))
 			{
-				// A new loader is stored on every call, even when the engine is already loaded.
+				// A new loader is stored only when the engine is not already loaded.
 				// UnloadWorkerDll terminates whichever loader was stored last.
-				workerLoader = new Drarivan.Loader.Net.WorkerLoader();
+				if(!workerDllLoaded)
+					workerLoader = new Drarivan.Loader.Net.WorkerLoader();
 			
 				try
 				{ 
