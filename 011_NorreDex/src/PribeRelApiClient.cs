@@ -35,7 +35,11 @@ namespace NorreDex
             request.AddHeader("Accept", "application/json");
             request.AddQueryParameter("apiKey", _apiKey);
             var response = pribeRelApirestClient.Execute<PribeRelApiToken>(request);
-            return response?.Data?.result;
+            if (response == null || !response.IsSuccessful)
+            {
+                return null;
+            }
+            return response.Data?.result;
         }
 
         private RestClient GetPribeRelApiRestClient()
@@ -43,6 +47,10 @@ namespace NorreDex
             // The token is fetched once per instance and never refreshed, so later calls reuse it
             // for the client's lifetime.
             string apiToken = GetApiToken();
+            if (string.IsNullOrEmpty(apiToken))
+            {
+                throw new InvalidOperationException("Unable to obtain an API token from the portal.");
+            }
             RestClient pribeRelApirestClient = GetBasicRestClient(_endpoint, _timeout);
             pribeRelApirestClient.Authenticator = new JwtAuthenticator(apiToken);
             return pribeRelApirestClient;
