@@ -283,10 +283,18 @@ namespace NorreDex {
                         _confirmationWaitCancel = false;
                         // The poll starts before the payer page opens, so the confirmation wait is
                         // already running while the handler shows the URL. If the handler throws,
-                        // the outer catch returns without waiting for the task.
+                        // the wait is cancelled and the task ends before the outer catch reports it.
                         Task<ReturnPaymentAndCalcFeeStatus> paymentConfirmationTask = Task<ReturnPaymentAndCalcFeeStatus>.Factory.StartNew(() =>
                           PayCasesAndCalcFeeWork(ppApiClient, pendingPaymentResponse, cancelSource, cancelToken), cancelToken);
-                        GoToPaymentWebsite?.Invoke(endUserPaymentUrl);
+                        try {
+                            GoToPaymentWebsite?.Invoke(endUserPaymentUrl);
+                        }
+                        catch {
+                            _confirmationWaitCancel = true;
+                            cancelSource.Cancel();
+                            try { paymentConfirmationTask.Wait(); } catch (AggregateException) { }
+                            throw;
+                        }
                         try {
                             // Blocks the calling thread until polling ends by confirmation,
                             // cancellation or error. Without a call to
