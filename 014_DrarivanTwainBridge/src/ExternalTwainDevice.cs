@@ -167,7 +167,7 @@ namespace DrarivanTwainBridge
             using (var cancel = CancellationTokenSource.CreateLinkedTokenSource(_cancel.Token))
             {
                 SendEmpty();
-                Task.Run(() =>
+                var session = Task.Run(() =>
                 {
                     Receive();
                     cancel.Cancel();
@@ -189,6 +189,8 @@ namespace DrarivanTwainBridge
                     // Stops reading pages after the caller cancels.
                     if (data.Value.Cancel) break;
                 }
+
+                session.GetAwaiter().GetResult();
             }
         }
 
@@ -325,14 +327,14 @@ namespace DrarivanTwainBridge
         }
 
         /// <summary>
-        /// Raised on a thread-pool thread, so the exception thrown here does not reach the caller
-        /// of a device method.
+        /// Raised on a thread-pool thread, so the unexpected exit is only logged here and does not
+        /// reach the caller of a device method.
         /// </summary>
         private void Process_Exited(object sender, EventArgs e)
         {
             if (_disposed) return;
             ReInitialize();
-            throw new DrarivanTwainBridgeException("Twain scan process closed unexpectedly.");
+            Debug.WriteLine("Twain scan process closed unexpectedly.");
         }
 
         public void Dispose()
