@@ -52,13 +52,18 @@ namespace DrarivanTwainBridge
 
         public void ReInitialize()
         {
+            var hadCollection = _collection != null;
             if (_twainPro != null && !_disposed)
             {
                 Dispose();
-                _disposed = false;
             }
 
+            _disposed = false;
             Initialize();
+            if (hadCollection)
+            {
+                _collection = new Drarivan.TwainProSdk.DataSourceCollection(_twainDevice);
+            }
         }
 
         /// <summary>
