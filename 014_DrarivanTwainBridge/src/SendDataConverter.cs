@@ -38,7 +38,10 @@ namespace DrarivanTwainBridge
 
         public override void Write(Utf8JsonWriter writer, SendData value, JsonSerializerOptions options)
         {
-            JsonSerializer.Serialize(writer, value, options);
+            // Serialize with a copy of the options that lacks this converter, so it is not called again.
+            var innerOptions = new JsonSerializerOptions(options);
+            innerOptions.Converters.Remove(this);
+            JsonSerializer.Serialize(writer, value, value.GetType(), innerOptions);
         }
     }
 }
