@@ -127,6 +127,7 @@ namespace DrarivanTwainBridge
             if (bufferLength == 0) throw new DrarivanTwainBridgeException("No data received.");
             if (bufferLength > MAXSTRING) throw new DrarivanTwainBridgeException("Data is too large.");
             var result = await ReadBytes(bufferLength, token).ConfigureAwait(false);
+            if (result.Canceled) return CANCEL;
             return Encoding.UTF8.GetString(result.Buffer);
         }
 
@@ -149,9 +150,18 @@ namespace DrarivanTwainBridge
             if (await WithCancellation(bufferExist, token).ConfigureAwait(false))
                 return new ReadBytesResult() { Canceled = true };
             
-            // A single ReadAsync may return fewer bytes than asked; the buffer is used whole
-            // regardless.
-            await WithCancellation(_pipeIn.ReadAsync(inBuffer, 0, size), token).ConfigureAwait(false);
+            // A single ReadAsync may return fewer bytes than asked, so reads repeat until the
+            // buffer is full.
+            var total = 0;
+            while (total < size)
+            {
+                var readTask = _pipeIn.ReadAsync(inBuffer, total, size - total);
+                if (await WithCancellation(readTask, token).ConfigureAwait(false))
+                    return new ReadBytesResult() { Canceled = true };
+                var read = await readTask.ConfigureAwait(false);
+                if (read == 0) throw new DrarivanTwainBridgeException("No data received.");
+                total += read;
+            }
             return new ReadBytesResult() { Buffer = inBuffer };
         }
 
