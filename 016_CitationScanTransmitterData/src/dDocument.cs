@@ -105,6 +105,7 @@ namespace CitationScanTransmitter.Data
                 catch (Exception ex)
                 {
                     saved = false;
+                    return saved;
                 }
             }
 
