@@ -465,6 +465,8 @@ Public Class BatchInfo
                                 ' Citations with no template or no template highlight are never
                                 ' stamped.
                                 If dbCurrCitation.TemplateID > 0 AndAlso dbCurrCitation.TemplateHighlightID > 0 Then
+                                    left = 0
+                                    top = 0
                                     oTemplateHighlightTemplateObject = CSTGlobal.Globals.Templates.Item(dbCurrCitation.TemplateID).TemplateHighlights.Item(dbCurrCitation.TemplateHighlightID).TemplateHighlightTemplateObjects.GetByTableNameFieldName("tblCitation", "magistratesignature")
                                     If oTemplateHighlightTemplateObject IsNot Nothing Then
                                         left = oTemplateHighlightTemplateObject.FieldLocationX
@@ -508,7 +510,9 @@ Public Class BatchInfo
                                                         Dim fontSizeType As Single = 45
                                                         If tempalateFontObject.FontName IsNot Nothing AndAlso tempalateFontObject.FontName <> "" Then
                                                             Try
+                                                                Dim defaultFamily As FontFamily = fontFamilyType
                                                                 fontFamilyType = New FontFamily(tempalateFontObject.FontName)
+                                                                defaultFamily.Dispose()
                                                             Catch ex As Exception
 
                                                             End Try
@@ -533,9 +537,12 @@ Public Class BatchInfo
                                                                 fontStyleType = FontStyle.Underline
                                                             End If
                                                         End If
+                                                        sigFont.Dispose()
                                                         sigFont = New Font(fontFamilyType, fontSizeType, fontStyleType)
+                                                        fontFamilyType.Dispose()
                                                     End If
                                                     grphcsDocs.DrawString(cstDBBatch.SwornByDate.ToString("MM/dd/yyyy"), sigFont, Brushes.Black, left, top)
+                                                    sigFont.Dispose()
                                                 End If
                                             End If
                                             strmCitImage = New IO.MemoryStream
@@ -546,20 +553,14 @@ Public Class BatchInfo
                                             MyEncoderParameters = New Imaging.EncoderParameters(1)
                                             MyEncoderParameter = New Imaging.EncoderParameter(MyEncoder, 4L)
                                             MyEncoderParameters.Param(0) = MyEncoderParameter
-                                            bmpStampedImageDoc.Save(strmCitImage, info, MyEncoderParameters)
+                                            Using bmpBilevelDoc As Bitmap = bmpStampedImageDoc.Clone(New Rectangle(0, 0, bmpStampedImageDoc.Width, bmpStampedImageDoc.Height), Imaging.PixelFormat.Format1bppIndexed)
+                                                bmpBilevelDoc.Save(strmCitImage, info, MyEncoderParameters)
+                                            End Using
 
                                             ' This writes the stamped image back over the citation
                                             ' document in the database.
                                             dbDocument.SaveImage(strmCitImage, True, 0, True, "", True, True)
 
-                                            bmpCitation.Dispose()
-                                            bmpCitation = Nothing
-                                            bmpMagistrateSignature.Dispose()
-                                            bmpMagistrateSignature = Nothing
-                                            bmpStampedImageDoc.Dispose()
-                                            bmpStampedImageDoc = Nothing
-                                            grphcsDocs.Dispose()
-                                            grphcsDocs = Nothing
                                         Catch ex As Exception
                                             Dim errorMessage As String = "Please check Both Magistrate stamp field positions/size, they are not setup properly for this Citation Template and one or both will not appear on the image."
                                             ' Only GDI+ "Parameter is not valid" errors, found by
@@ -571,6 +572,27 @@ Public Class BatchInfo
                                                 CSTGlobal.Globals.LogMessage(errorMessage, ex, TraceEventType.Error, False)
                                             Else
                                                 CSTGlobal.Globals.LogMessage("Error in StampSignatureOnImage", ex, TraceEventType.Error, False)
+                                            End If
+                                        Finally
+                                            If grphcsDocs IsNot Nothing Then
+                                                grphcsDocs.Dispose()
+                                                grphcsDocs = Nothing
+                                            End If
+                                            If bmpCitation IsNot Nothing Then
+                                                bmpCitation.Dispose()
+                                                bmpCitation = Nothing
+                                            End If
+                                            If bmpMagistrateSignature IsNot Nothing Then
+                                                bmpMagistrateSignature.Dispose()
+                                                bmpMagistrateSignature = Nothing
+                                            End If
+                                            If bmpStampedImageDoc IsNot Nothing Then
+                                                bmpStampedImageDoc.Dispose()
+                                                bmpStampedImageDoc = Nothing
+                                            End If
+                                            If strmCitImage IsNot Nothing Then
+                                                strmCitImage.Dispose()
+                                                strmCitImage = Nothing
                                             End If
                                         End Try
                                     End If
@@ -585,6 +607,12 @@ Public Class BatchInfo
                             dbCurrCitationOfficerDocs.Dispose()
                             dbCurrCitationOfficerDocs = Nothing
                         End If
+                        If dbCurrCitationOfficerDocs IsNot Nothing Then
+                            dbCurrCitationOfficerDocs.Dispose()
+                            dbCurrCitationOfficerDocs = Nothing
+                        End If
+                        dbCurrCitation.Dispose()
+                        dbCurrCitation = Nothing
                     End If
                 Next
                 ' This is Nothing while no handler is attached, and then the event is not raised.
@@ -668,9 +696,12 @@ Public Class BatchInfo
                         frmStatus.pbStatus.Value = CInt(counter / totalRecs * 100)
                         frmStatus.Refresh()
                         currentCase = CSTGlobal.Globals.OpenGlobalCase(currentCitation.CaseID)
-                        currentCase.CreateNewCase()
-                        currentCase.AddCitationImageToCase()
-                        CSTGlobal.Globals.CloseGlobalCase(currentCase, False)
+                        Try
+                            currentCase.CreateNewCase()
+                            currentCase.AddCitationImageToCase()
+                        Finally
+                            CSTGlobal.Globals.CloseGlobalCase(currentCase, False)
+                        End Try
                     Next
                     ' The date is set on the in-memory batch as well, so a later call to
                     ' AutoFinalizeECitationBatch on the same object stops at the completed check.
