@@ -107,7 +107,7 @@ Module CSTGlobal
             _ActiveSetting = pSetting
             If _ActiveSetting.ItemType = FENRIZALib.FENRIZAAppSetting.FENRIZAAppSettingItemTypes.WS Then
                 ' This is thrown inside the outer Try, so it lands in the final Catch and the
-                ' function returns False without showing a message.
+                ' function shows its message and returns False.
                 Throw New ArgumentException("Remoting/WCF connections are no longer supported. Please use a direct connect.")
             End If
 
@@ -148,7 +148,7 @@ Module CSTGlobal
             ' Reached only after every check above has passed.
             DataLayer.DataBase.EnableTransactionHandling = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Configuration Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
         Return True
