@@ -114,9 +114,9 @@ Public Class CitationGrid
         ' get the first and last numeric character
         Dim i As Integer
         Dim charCount As Integer = _autoCitationNumber.Length()
-        Dim firstNumberPosition As Integer = 0
+        Dim firstNumberPosition As Integer = charCount
         Dim numberLength As Integer = 0
-        Dim lastNumberPosition As Integer = 0
+        Dim lastNumberPosition As Integer = -1
         For i = 0 To charCount - 1
             Dim c As String = _autoCitationNumber.Substring(i, 1)
             If c = "0" OrElse _
@@ -152,9 +152,9 @@ Public Class CitationGrid
             End If
         Next
 
-        ' Zero here means no non-digit followed the digit run, so the run extends to the end of
+        ' Minus one here means no non-digit followed the digit run, so the run extends to the end of
         ' the string.
-        If lastNumberPosition = 0 Then
+        If lastNumberPosition = -1 Then
             lastNumberPosition = charCount - 1
         End If
 
@@ -367,11 +367,14 @@ Public Class CitationGrid
         ' when nothing was deleted.
         If cg.Selection.r1 > 0 Then
             r = cg.Rows(cg.Selection.r1)
+            Dim removedIndex As Integer = r.Index
             cg.Rows.Remove(r)
             _citation = Nothing
             ' Keeps column 0 sequential after a row is removed.
             Call RenumberDocuments()
-            cg.Row = r.Index - 1
+            If cg.Rows.Count > cg.Rows.Fixed Then
+                cg.Row = Math.Min(Math.Max(removedIndex - 1, cg.Rows.Fixed), cg.Rows.Count - 1)
+            End If
             cg.Col = 4
             r = Nothing
         End If
