@@ -45,6 +45,9 @@ Public Class ImageViewer
             ' Assigning Nothing only clears the field; the view keeps the picture it already
             ' shows.
             If _image IsNot Nothing Then
+                If IXView.Image IsNot Nothing Then
+                    IXView.Image.Dispose()
+                End If
                 IXView.Image = ImageX.FromBitmap(IXXP, _image)
                 IXView.ZoomToFit(ZoomToFitType.BestFit)
             End If
@@ -82,6 +85,7 @@ Public Class ImageViewer
                     utmMain.Tools("imagenotavailable").SharedProps.Visible = True
                     IXView.Image = Nothing
                     RaiseEvent CitationImageNotFound(Me, EventArgs.Empty)
+                    Nav_Initalize()
                     Exit Sub
                 End Try
 
@@ -98,6 +102,7 @@ Public Class ImageViewer
                     IXView.ZoomFactor = zoomFactor
                 End If
             Else
+                _pageNumber = 0
                 utmMain.Tools("imagenotavailable").SharedProps.Visible = True
                 IXView.Image = Nothing
                 RaiseEvent CitationImageNotFound(Me, EventArgs.Empty)
@@ -250,9 +255,15 @@ Public Class ImageViewer
         If Images Is Nothing Then
             txtPosition.Text = "0 of 0"
             _pageNumber = 0
+            btnMoveNext.Enabled = False
+            btnMovePrevious.Enabled = False
+            btnMoveFirst.Enabled = False
+            btnMoveLast.Enabled = False
         Else
             txtPosition.Text = String.Format(CultureInfo.CurrentCulture(), "{0} of {1}", _pageNumber.ToString(CultureInfo.CurrentCulture()), Me.Images.Count.ToString(CultureInfo.CurrentCulture()))
             btnMovePrevious.Enabled = False
+            btnMoveFirst.Enabled = Me.Images.Count > 0
+            btnMoveLast.Enabled = Me.Images.Count > 0
             If _pageNumber = Me.Images.Count Then
                 btnMoveNext.Enabled = False
             Else
