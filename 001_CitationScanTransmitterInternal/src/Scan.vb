@@ -134,20 +134,23 @@ Public Class Scan
                                 so.Format = Drarivan.ImagXpressSdk.ImageXFormat.Tiff
                                 so.Tiff.Compression = Drarivan.ImagXpressSdk.Compression.CcittGroup4
                                 Dim file As String = System.IO.Path.GetTempFileName
-                                pp.Image.Save(file, so)
-                                Using newImage As System.Drawing.Image = System.Drawing.Image.FromFile(file)
-                                    ' The image is disposed as soon as the handlers return, so a
-                                    ' handler that keeps the page must copy it first. An exception
-                                    ' thrown by a handler ends up in the catch below.
-                                    RaiseEvent PageScanned(newImage, EventArgs.Empty)
-                                End Using
-                                ' Image.FromFile holds the file open until the image is disposed,
-                                ' so the delete has to come after the Using block. If the delete
-                                ' fails, the temp file is left behind and the page still counts as
-                                ' delivered.
                                 Try
-                                    System.IO.File.Delete(file)
-                                Catch
+                                    pp.Image.Save(file, so)
+                                    Using newImage As System.Drawing.Image = System.Drawing.Image.FromFile(file)
+                                        ' The image is disposed as soon as the handlers return, so a
+                                        ' handler that keeps the page must copy it first. An exception
+                                        ' thrown by a handler ends up in the catch below.
+                                        RaiseEvent PageScanned(newImage, EventArgs.Empty)
+                                    End Using
+                                Finally
+                                    ' Image.FromFile holds the file open until the image is disposed,
+                                    ' so the delete has to come after the Using block. If the delete
+                                    ' fails, the temp file is left behind and the page still counts as
+                                    ' delivered.
+                                    Try
+                                        System.IO.File.Delete(file)
+                                    Catch
+                                    End Try
                                 End Try
                             End Using
                         End Using
