@@ -174,7 +174,11 @@ Public Class frmCreateBatch
             If fgAgency.Rows.Count = fgAgency.Rows.Fixed + 1 Then
                 fgAgency.Row = -1
                 fgAgency.Row = fgAgency.Rows.Fixed
-                spMainHorizontal.Panel1Collapsed = True
+                If Globals.Settings.CSTSelectOfficer Then
+                    splitTopAgyAndOff.Panel1Collapsed = True
+                Else
+                    spMainHorizontal.Panel1Collapsed = True
+                End If
             Else
                 fgAgency.Row = -1
             End If
