@@ -86,6 +86,9 @@ Public Class frmMain
                 Return
             End If
         End If
+        If _batch Is Nothing Then
+            Return
+        End If
         Dim addNewCitation As Boolean = False
         Dim addCitationImage As Boolean = False
         Dim readBarCode As Boolean = False
@@ -308,7 +311,7 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' The server report is used only when exactly one query keyed "citationbatchsummary" exists
+    ''' The server report is used only for a batch with an ID when exactly one query keyed "citationbatchsummary" exists
     ''' (trimmed, case-insensitive) and it is a Report. Otherwise, or when no one handles
     ''' PrintReport, the local summary is printed.
     ''' </summary>
@@ -335,7 +338,7 @@ Public Class frmMain
                     End If
 
                     If reallyPrint Then
-                        If (From t In CSTGlobal.Globals.Queries Where t.QueryKey.Trim.ToLower = "citationbatchsummary").Count = 1 Then
+                        If (From t In CSTGlobal.Globals.Queries Where t.QueryKey.Trim.ToLower = "citationbatchsummary").Count = 1 AndAlso batchId > 0 Then
                             If CSTGlobal.Globals.Queries.GetByQueryKeyQueryType("citationbatchsummary", "Report") Is Nothing Then
                                 MessageBox.Show("Citation Batch Summary Report is not setup.", "Missing Query", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Return
@@ -692,6 +695,7 @@ Public Class frmMain
         CitationGrid1.StartNewBatch()
         scMain.Visible = False
         txtTargetCount.Text = String.Empty
+        UseTargetCount = False
         UpdateCitationCount()
     End Sub
 
@@ -791,6 +795,7 @@ Public Class frmMain
                 RemoveHandler u.CitationExists, AddressOf CitationExists
             End Using
         Catch ex As System.Exception
+            MessageBox.Show(ex.Message, "Upload Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Enabled = True
         End Try
@@ -936,6 +941,7 @@ Public Class frmMain
                 ShowUploadedBatch()
                 Toolbars.SetupToolbars(Toolbars.ToolbarOptions.BatchOpened)
                 Application.UseWaitCursor = False
+                Return
             End If
         End If
         SetupDisplay()
