@@ -39,6 +39,7 @@ Public Class frmSignature
         Me.lblExpectedSignature.Text = Me.ExpectedSignature
         Me.InitSignature()
         Me.SetDefaultSig()
+        ms.Dispose()
     End Sub
 
 #Region "SigPad Properties"
@@ -242,6 +243,11 @@ Public Class frmSignature
         If Me.pnlSignature.Controls.ContainsKey("SigPlusNET1") Then
             Me.pnlSignature.Controls.RemoveByKey("SigPlusNET1")
         End If
+        If myInkCollector IsNot Nothing Then
+            myInkCollector.Enabled = False
+            myInkCollector.Dispose()
+            myInkCollector = Nothing
+        End If
     End Sub
 
     Private Sub frmSignature_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -284,6 +290,7 @@ Public Class frmSignature
             End Using
         End If
         ' Cleared so Signature returns the ink captured at OK, not the preloaded image.
+        If _signature IsNot Nothing Then _signature.Dispose()
         _signature = Nothing
     End Sub
 
