@@ -110,9 +110,11 @@ Public Class frmUploadBatch
             RaiseEvent DisplayMessage("Connecting / Uploading to Court", True)
             Dim summary = bBatch.UploadBatch(_batch)
 
-            If summary IsNot Nothing Then RaiseEvent DisplayMessage("Processing Batch Summary", True)
-            Singleton.Instance.Summarys.Add(summary)
-            _batch.ScanCompleteDate = summary.UploadDate
+            If summary IsNot Nothing Then
+                RaiseEvent DisplayMessage("Processing Batch Summary", True)
+                Singleton.Instance.Summarys.Add(summary)
+                _batch.ScanCompleteDate = summary.UploadDate
+            End If
 
             RaiseEvent DisplayMessage("Upload Complete", True)
 
@@ -123,9 +125,9 @@ Public Class frmUploadBatch
         Catch ex As Exception
             _errors.AppendLine(ex.Message)
             _errors.AppendLine(ex.StackTrace)
-            ' The exception is rethrown so the Shown handler reports it, and the recorded text
-            ' makes the dialog close with Cancel.
-            Throw
+            ' The exception is reported here, and the recorded text makes the dialog close
+            ' with Cancel.
+            ShowErrors()
         End Try
     End Sub
 
