@@ -202,9 +202,9 @@ Public NotInheritable Class bCitation
                 detectedBarcodes = bcEngine.Reader.Analyze(IntPtr)
             Catch
                 Try
-                    Dim bmp As System.Drawing.Bitmap
-                    bmp = img.ToBitmap(False)
-                    detectedBarcodes = bcEngine.Reader.Analyze(bmp)
+                    Using bmp As System.Drawing.Bitmap = img.ToBitmap(False)
+                        detectedBarcodes = bcEngine.Reader.Analyze(bmp)
+                    End Using
                 Catch
 
                 End Try
@@ -269,6 +269,7 @@ Public NotInheritable Class bCitation
         If Not (byt Is Nothing) Then
             Using mstream As New System.IO.MemoryStream(byt, 0, byt.Length)
                 mstream.Write(byt, 0, byt.Length)
+                mstream.Position = 0
                 Img = Image.FromStream(mstream)
             End Using
         End If
@@ -283,10 +284,11 @@ Public NotInheritable Class bCitation
         Dim Img As List(Of Image) = New List(Of Image)
         If Not (byt Is Nothing) Then
             For Each bit In byt
-                Using mstream As New System.IO.MemoryStream(bit, 0, bit.Length)
-                    mstream.Write(bit, 0, bit.Length)
-                    Img.Add(Image.FromStream(mstream))
-                End Using
+                ' The stream stays open because the image reads from it for its whole lifetime.
+                Dim mstream As New System.IO.MemoryStream(bit, 0, bit.Length)
+                mstream.Write(bit, 0, bit.Length)
+                mstream.Position = 0
+                Img.Add(Image.FromStream(mstream))
             Next
         End If
         Return Img
@@ -370,7 +372,7 @@ Public NotInheritable Class bCitation
         '' PREDIPOD CODES 
         '' See if we get a valid predipod number.
         ' Pad the number
-        ProtoNumber = citationNumber.Substring(0, ProtoNumber.Length - 1)
+        ProtoNumber = ProtoNumber.Substring(0, ProtoNumber.Length - 1)
         ' Example: "12AP" gives "12A" and is padded to "00012A".
         ProtoNumber = ProtoNumber.PadLeft(6, Convert.ToChar("0"))
 
