@@ -217,7 +217,7 @@ Public Class cCitation
             ' and raises no event.
             If String.Compare(_citationNumber, value, True) <> 0 Then
                 _citationNumber = value
-                RaiseEvent CitationChanged(Me, EventArgs.Empty)
+                RaiseEvent CitationNumberChanged(Me, EventArgs.Empty)
             End If
         End Set
     End Property
@@ -291,10 +291,11 @@ Public Class cCitation
         If _violationdate = Date.MinValue OrElse _dob = Date.MinValue Then
             years = 0
         Else
-            ' DateDiff by year counts only changes of the year number and ignores whether the
-            ' birthday has passed. Born on 31 December and cited on 1 January of the next year
-            ' gives 1. A DOB after the violation date gives a negative age.
+            ' DateDiff by year counts only changes of the year number, so one year is taken off
+            ' when the birthday has not yet come in the violation year. A DOB after the violation
+            ' date gives a negative age.
             years = CInt(DateDiff(DateInterval.Year, _dob, _violationdate))
+            If _dob.AddYears(years) > _violationdate Then years -= 1
         End If
 
         Return years
