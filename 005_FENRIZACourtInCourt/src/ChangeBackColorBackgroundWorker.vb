@@ -17,9 +17,9 @@ Public Class ChangeBackColorBackgroundWorker
   ''' afterward.
   ''' </summary>
   Private Sub StartWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-    Dim colorSave As Color = mycontrol.BackColor
+    Dim colorSave As Color = CType(mycontrol.Invoke(New Func(Of Color)(Function() mycontrol.BackColor)), Color)
     Try
-      mycontrol.BackColor = Color.Yellow
+      mycontrol.Invoke(New Windows.Forms.MethodInvoker(Sub() mycontrol.BackColor = Color.Yellow))
     Catch
     End Try
     Dim timer As New Stopwatch
@@ -31,11 +31,11 @@ Public Class ChangeBackColorBackgroundWorker
     Loop
     timer.Stop()
     Try
-      mycontrol.BackColor = colorSave
+      mycontrol.Invoke(New Windows.Forms.MethodInvoker(Sub() mycontrol.BackColor = colorSave))
     Catch
     End Try
 
-    mycontrol.Refresh()
+    mycontrol.Invoke(New Windows.Forms.MethodInvoker(Sub() mycontrol.Refresh()))
 
   End Sub
 
