@@ -87,7 +87,7 @@ Public Class FENRIZA_Date_String_Converter_WithTimeEditor
             If (pdate = Date.MinValue) Then
                 pdate = Me.DateValue
             End If
-            Dim datestring As String = If(pdate > Date.MinValue, pdate.ToString("MM/dd/yyyy"), "") & GetTimeString()
+            Dim datestring As String = If(pdate > Date.MinValue, pdate.ToString("MM/dd/yyyy"), "") & " " & GetTimeString()
             Dim tempDateTime As DateTime = Date.MinValue
             If (Date.TryParse(datestring, tempDateTime)) Then
                 Me.DateValue = tempDateTime
@@ -99,7 +99,7 @@ Public Class FENRIZA_Date_String_Converter_WithTimeEditor
 
     Private Sub HandleValidatingTimeHours(sender As Object, e As System.ComponentModel.CancelEventArgs)
         Dim hoursControl As System.Windows.Forms.TextBox = TryCast(sender, System.Windows.Forms.TextBox)
-        If (hoursControl IsNot Nothing) Then
+        If (hoursControl IsNot Nothing AndAlso sender IsNot Me.AMPM_Control) Then
             Dim Hours As Integer = -1
             If (Integer.TryParse(hoursControl.Text, Hours) = False) Then
                 hoursControl.Text = "01"
@@ -107,7 +107,7 @@ Public Class FENRIZA_Date_String_Converter_WithTimeEditor
                 Dim amPM As Boolean = False
                 ' An entry of 14 becomes "02" and AM/PM is set to "PM". Values above 23 are
                 ' reduced by 12 until at most 12 but leave AM/PM alone.
-                If (Hours >= 13 AndAlso Hours <= 23) Then
+                If (Hours >= 13 AndAlso Hours <= 23 AndAlso Me.AMPM_Control IsNot Nothing) Then
                     Me.AMPM_Control.Text = "PM"
                 End If
                 While Hours > 12
@@ -211,7 +211,7 @@ Public Class FENRIZA_Date_String_Converter_WithTimeEditor
             End If
 
             settingdate = True
-            Dim dateString As String = tempDate.ToString("MM/dd/yyyy")
+            Dim dateString As String = tempDate.ToString(FormatString)
             If (TypeOf (MyBindControl) Is Windows.Forms.TextBox) Then
                 DirectCast(MyBindControl, Windows.Forms.TextBox).Text = dateString
             ElseIf TypeOf (MyBindControl) Is Windows.Forms.Label Then
@@ -252,10 +252,10 @@ Public Class FENRIZA_Date_String_Converter_WithTimeEditor
         If (Me.MyBox IsNot Nothing) Then
             RemoveHandler (DirectCast(MyBindControl, System.Windows.Forms.TextBox)).Validating, New System.ComponentModel.CancelEventHandler(AddressOf HandleValidating)
         End If
-        If Me.Hours_Ten_Control IsNot Nothing Then
+        If TypeOf (Me.Hours_Ten_Control) Is Windows.Forms.TextBox Then
             RemoveHandler (DirectCast(Me.Hours_Ten_Control, Windows.Forms.TextBox)).Validating, New System.ComponentModel.CancelEventHandler(AddressOf HandleValidatingTimeHours)
         End If
-        If Me.Minutes_Ten_Control IsNot Nothing Then
+        If TypeOf (Me.Minutes_Ten_Control) Is Windows.Forms.TextBox Then
             RemoveHandler (DirectCast(Me.Minutes_Ten_Control, Windows.Forms.TextBox)).Validating, New System.ComponentModel.CancelEventHandler(AddressOf HandleValidatingTimeMinutes)
         End If
         If Me.AMPM_Control IsNot Nothing Then
