@@ -72,7 +72,7 @@ Partial Public Class ucCaseBond
             Return
         End If
 
-        If CaseBond.Depositor IsNot Nothing AndAlso (CaseBond.BondType Is Nothing OrElse CaseBond.BondType.RequireDefendantParty) Then
+        If CaseBond.Depositor IsNot Nothing AndAlso (CaseBond.BondType Is Nothing OrElse CaseBond.BondType.RequireDepositorParty) Then
             lblDepositorPartyID.Text = $"PartyID: {CaseBond.Depositor.PartyID.ToString()}"
 
             lpParty = New cParty(Globals.Database, Globals)
@@ -322,7 +322,7 @@ Partial Public Class ucCaseBond
         Dim loList As New List(Of List(Of FENRIZABaseClassItem))({loActionItems, loUndoActionItems})
         Dim loLabels As New List(Of String)({"BondAction", "UndoBondAction"})
         Dim loDescriptions As New List(Of String)({"BondActionDescription", "UndoBondActionDescription"})
-        Dim loLookups = ucProcessAction_Touch.CreateLookups(loList, loLabels, loDescriptions)
+        Using loLookups = ucProcessAction_Touch.CreateLookups(loList, loLabels, loDescriptions)
 
         Dim loCurrentBondActions = ucProcessAction_Touch.PopLookups("Bond Actions", loLookups, New List(Of cLookup), False, False)
 
@@ -344,7 +344,7 @@ Partial Public Class ucCaseBond
                 ' The message says "delete" only for a delete and "update" for every other action.
                 If Not HasRightsTo(lsAction) Then
                     Dim lsPermission = IIf(lsAction = "delete", lsAction, "update").ToString()
-                    Dim lsCaseBondType = CaseBond.BondType.BondTypeCode
+                    Dim lsCaseBondType = CaseBond.BondType?.BondTypeCode
 
                     MessageBox.Show($"You do not have permission to {lsPermission} {lsCaseBondType} bonds.",
                                     "InsufficientPermissions", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -383,6 +383,7 @@ Partial Public Class ucCaseBond
                 ' through PerformAction.
                 If (lsAction = "issue" OrElse
                     lsAction = "post") AndAlso
+                    CaseBond.BondType IsNot Nothing AndAlso
                     CaseBond.BondType.RequireCourtEvent AndAlso
                     CaseBond.CaseEventID = 0 Then
                     RaiseEvent ShowAddCaseEvent(CaseBond.ParentCase, CaseBond)
@@ -427,6 +428,7 @@ Partial Public Class ucCaseBond
                 Throw
             End Try
         End If
+        End Using
 
     End Sub
 
