@@ -33,9 +33,9 @@ Partial Public Class frmEditPresentTimes
 			If cbox.SelectedItem Is Nothing = False Then
 				defchanged = True 'if the person has entered something in the control mark this text as changed.
 			Else
-				' When a box is emptied, the entry stays marked as changed only while some other
-				' control in the same group still holds a value.
-				defchanged = CheckControlsForValue("def", "any")
+				' When a box is emptied, the entry stays marked as changed so that a cleared
+				' time is written.
+				defchanged = True
 			End If
 		End If
 	End Sub
@@ -46,7 +46,7 @@ Partial Public Class frmEditPresentTimes
 			If cbox.SelectedItem Is Nothing = False Then
 				defattychanged = True 'if the person has entered something in the control mark this text as changed.
 			Else
-				defattychanged = CheckControlsForValue("defatty", "any")
+				defattychanged = True
 			End If
 		End If
 	End Sub
@@ -57,7 +57,7 @@ Partial Public Class frmEditPresentTimes
 			If cbox.SelectedItem Is Nothing = False Then
 				pltfattychanged = True 'if the person has entered something in the control mark this text as changed.
 			Else
-				pltfattychanged = CheckControlsForValue("pltfatty", "any")
+				pltfattychanged = True
 			End If
 		End If
 	End Sub
@@ -170,7 +170,7 @@ Partial Public Class frmEditPresentTimes
 		If d <> Date.MinValue Then
 			' Converts the 24-hour clock to the 12-hour items; for example 14:37 gives hour "2",
 			' tens "3", ones "7" and "PM".
-			cboHour.SelectedItem = If(d.Hour > 12, d.Hour - 12, d.Hour).ToString
+			cboHour.SelectedItem = If(d.Hour = 0, 12, If(d.Hour > 12, d.Hour - 12, d.Hour)).ToString
 			Dim m As Integer = Math.Floor(d.Minute / 10)
 			cboMinute10.SelectedItem = m.ToString
 			cboMinute1.SelectedItem = (d.Minute - (m * 10)).ToString
@@ -237,17 +237,17 @@ Partial Public Class frmEditPresentTimes
 	Private Function ValidateCheckinTime() As String
 		Dim sMsg As New System.Text.StringBuilder
 
-		If defchanged = True Then
+		If defchanged = True AndAlso CheckControlsForValue("def", "any") Then
 			If CheckControlsForValue("def", "all") = False Then
 				sMsg.AppendLine("Not all defendant variables have been selected.  Please correct.")
 			End If
 		End If
-		If defattychanged = True Then
+		If defattychanged = True AndAlso CheckControlsForValue("defatty", "any") Then
 			If CheckControlsForValue("defatty", "all") = False Then
 				sMsg.AppendLine("Not all defendant attorney variables have been selected.  Please correct.")
 			End If
 		End If
-		If pltfattychanged = True Then
+		If pltfattychanged = True AndAlso CheckControlsForValue("pltfatty", "any") Then
 			If CheckControlsForValue("pltfatty", "all") = False Then
 				sMsg.AppendLine("Not all plaintiff attorney variables have been selected.  Please correct.")
 			End If
