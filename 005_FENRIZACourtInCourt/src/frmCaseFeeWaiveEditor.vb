@@ -73,6 +73,7 @@ Public Class frmCaseFeeWaiveEditor
 
         ' Add any initialization after the InitializeComponent() call.
         _title = title
+        Me.Text = _title
 
         Call SetupDisplay()
 
