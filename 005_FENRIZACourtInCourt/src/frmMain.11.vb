@@ -42,6 +42,7 @@ Partial Public Class frmMain
         ' Each charge's rows are rebuilt from the current selection and the charge saved, so the
         ' flat fields and the rows are stored together.
         For Each oCharge In cases
+            iCount = 0
             'delete the current provisions
             oCharge.CaseChargeSentenceProvisions.DeleteAllItemsInCollection(True)
             'add the new provisions
@@ -104,6 +105,7 @@ Partial Public Class frmMain
         iCount = 0
 
         For Each oCharge In cases
+            iCount = 0
             'delete the current provisions
             oCharge.CaseChargeSpecialSentenceProvisions.DeleteAllItemsInCollection(True)
             'add the new provisions
@@ -257,6 +259,8 @@ Partial Public Class frmMain
 
             Catch ex As Exception
                 'do not throw exception
+                ExceptionCatch = True
+                MessageBox.Show(ex.Message, "Court Result", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 ' Chosen events are disposed and cleared even when a save fails.
                 _calendarEventFormCanceled = False
@@ -273,8 +277,10 @@ Partial Public Class frmMain
             End Try
 
             'Handle printing
-            DisplayDocumentsForNewlyCreatedCases(enumFinalizeStatus.Pending, False)
-            _ucCaseInfo.UpdateGrid()
+            If Not ExceptionCatch Then
+                DisplayDocumentsForNewlyCreatedCases(enumFinalizeStatus.Pending, False)
+                _ucCaseInfo.UpdateGrid()
+            End If
             RaiseEvent ClearChosenEvents()
 
         Finally
@@ -456,7 +462,7 @@ Partial Public Class frmMain
                         If casedefendant.Attorneys.Count > 0 Then
                             'Inactivate current
                             caseattorney = casedefendant.Attorneys(0)
-                            If caseattorney.PartyID = iNewAttorneyID Then Exit Sub
+                            If caseattorney.PartyID = iNewAttorneyID Then Continue For
                             caseattorney.DeactivateDate = CourtGlobals.Globals.Database.GetCurrentDateTime
                             caseattorney.Save()
                             If Not iNewAttorneyID = 0 Then
