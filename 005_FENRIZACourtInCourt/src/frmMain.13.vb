@@ -255,6 +255,8 @@ Partial Public Class frmMain
                     ' Row 0 is skipped as the header row.
                     If row.Index > 0 Then
 
+                        oChargeCurr = Nothing
+                        nCaseID = 0
                         If Not row.UserData Is Nothing Then oChargeCurr = TryCast(row.UserData, cCaseCharge)
                         If Not oChargeCurr Is Nothing Then
                             nCaseID = oChargeCurr.CaseID
@@ -290,7 +292,11 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-
+            System.Diagnostics.Trace.WriteLine(ex.ToString())
+            If _selectionChanging Then
+                _selectionChanging = False
+                SelectedChargesChanged(_ucCaseInfo, Nothing)
+            End If
         End Try
     End Sub
 
