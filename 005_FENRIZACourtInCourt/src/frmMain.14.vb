@@ -61,6 +61,7 @@ Partial Public Class frmMain
             End If
         End If
         If courtTypeQueries Is Nothing Then
+            _loadedFormsCourtTypeID = Nothing
             ' A Nothing toolbar manager makes PopulateForms only clear pnlForms.
             PopulateForms(Nothing, Nothing, Nothing, 0, Nothing)
         Else
@@ -149,7 +150,7 @@ Partial Public Class frmMain
                             For Each tmpCase As cCase In _ucCaseInfo.SelectedCases
                                 If tmpCase IsNot Nothing Then
                                     'Added ICPEvent and ICPCaseEvent to make the data accessable for the ReportLib Generate Function
-                                    tmpCase.ICPCaseEvent = tmpCase.CaseEvents.GetByEventID(CourtDocketManager.SelectedEvent.EventID)
+                                    tmpCase.ICPCaseEvent = If(CourtDocketManager.SelectedEvent Is Nothing, Nothing, tmpCase.CaseEvents.GetByEventID(CourtDocketManager.SelectedEvent.EventID))
                                     tmpCase.ICPEvent = CourtDocketManager.SelectedEvent
 
                                     ' Reset for each form and case pair so a header from an
