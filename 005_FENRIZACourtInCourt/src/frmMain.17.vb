@@ -437,7 +437,11 @@ Partial Public Class frmMain
                     filter.Value = crtType.CourtType
                 End If
             Else
-                filter.Value = GetSelectedCharge().ParentCase.CourtTypeCode
+                Dim selCharge As cCaseCharge = GetSelectedCharge()
+
+                If selCharge IsNot Nothing AndAlso selCharge.ParentCase IsNot Nothing Then
+                    filter.Value = selCharge.ParentCase.CourtTypeCode
+                End If
             End If
 
             Using frm As frmLookup = StaticInfo.delInitLookupForm.Invoke("tblCaseCharge", "CourtStatuteID")
