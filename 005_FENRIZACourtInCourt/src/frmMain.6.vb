@@ -44,7 +44,9 @@ Partial Public Class frmMain
 
     Private Sub Cases_SelectRow(ByVal sender As Object, ByVal e As EventArgs) Handles _ucCaseInfo.SelectRow
         Dim currentEvent As cCaseEvent
-        If Me._ucCaseInfo.GetSelectedCase() IsNot Nothing Then
+        If Me._ucCaseInfo.GetSelectedCase() IsNot Nothing _
+            AndAlso Me.CourtDocketManager IsNot Nothing _
+            AndAlso Me.CourtDocketManager.SelectedEvent IsNot Nothing Then
             currentEvent = Me._ucCaseInfo.GetSelectedCase().CaseEvents.FirstOrDefault(Function(x) x.EventID = Me.CourtDocketManager.SelectedEvent.EventID)
         Else
             currentEvent = Nothing
