@@ -115,9 +115,10 @@ Partial Public Class frmMain
                 defaultCodes.Add(detail)
             End If
         End If
-        ' On cancel, PopLookups returns the preselected default unchanged, so that default plea is
-        ' still written to the charges below. Only an OK with nothing selected leads to the empty
+        ' On cancel, PopLookups returns the preselected list itself, so nothing is written to the
+        ' charges below. Only an OK with nothing selected leads to the empty
         ' placeholder.
+        Dim preselectedCodes As List(Of cLookup) = defaultCodes
         defaultCodes = PopLookups("Plea", pleaLookups, defaultCodes, False)
         If (defaultCodes.Count > 0) Then
             detail = defaultCodes.Item(0)
@@ -125,7 +126,7 @@ Partial Public Class frmMain
             detail = New cLookup(Globals.Database, Globals)
             detail.Code = String.Empty
         End If
-        Plea_Changed(detail, EventArgs.Empty)
+        If defaultCodes IsNot preselectedCodes Then Plea_Changed(detail, EventArgs.Empty)
         pleaLookups.Dispose()
         pleaLookups = Nothing
         ' Only the placeholder made here is disposed on its own. A chosen item came from the
@@ -315,7 +316,8 @@ Partial Public Class frmMain
             If selectedCharge.CaseChargeSentenceStatuses.Count() > 0 Then
                 tab.Appearance.Image = My.Resources.Check2_24
                 tab.ActiveAppearance.Image = My.Resources.Check2_24
-                Dim status As cLookup = Globals.Lookups.GetLookups("SentenceStatus", String.Empty, String.Empty).Where(Function(x) x.Code = selectedCharge.CaseChargeSentenceStatuses.ElementAt(0).SentenceStatus).FirstOrDefault
+                Dim statusLookups As cLookups = Globals.Lookups.GetLookups("SentenceStatus", String.Empty, String.Empty)
+                Dim status As cLookup = statusLookups.Where(Function(x) x.Code = selectedCharge.CaseChargeSentenceStatuses.ElementAt(0).SentenceStatus).FirstOrDefault
                 If status IsNot Nothing Then
                     tab.Tag = status.Description & " with count " & selectedCharge.CaseChargeSentenceStatuses.ElementAt(0).ChargeCount.ToString
                 Else
@@ -323,6 +325,9 @@ Partial Public Class frmMain
                     ' matching entry.
                     tab.Tag = selectedCharge.CaseChargeSentenceStatuses.ElementAt(0).SentenceStatus & " with count " & selectedCharge.CaseChargeSentenceStatuses.ElementAt(0).ChargeCount.ToString
                 End If
+                status = Nothing
+                statusLookups.Dispose()
+                statusLookups = Nothing
                 If _currentICPButtons IsNot Nothing Then
                     tab.Text = _currentICPButtons.SentencingTabText(tab.Key) & vbNewLine & tab.Tag.ToString
                 Else
