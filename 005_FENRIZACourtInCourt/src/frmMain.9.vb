@@ -44,6 +44,8 @@ Partial Public Class frmMain
                 Call SetRecordButtons(_previousCase)
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Start Recording", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Call SetRecordButtons(_previousCase)
         End Try
     End Sub
 
@@ -275,7 +277,7 @@ Partial Public Class frmMain
             'Let's go through and set the buttons as needed.
             For i As Integer = 0 To bbuttons.Count - 1
                 Dim bbutton As Business.QuickLinkButton = bbuttons.Item(i)
-                tabButton = _tabButtons.FirstOrDefault(Function(x) x.Tag Is bbutton.ControlName)
+                tabButton = _tabButtons.FirstOrDefault(Function(x) Object.Equals(x.Tag, bbutton.ControlName))
                 If tabButton IsNot Nothing AndAlso bbutton.Visible Then
                     If _firstVisibleTabButton Is Nothing Then _firstVisibleTabButton = tabButton
                     tabButton.Visible = True
@@ -285,7 +287,7 @@ Partial Public Class frmMain
                     ' visible button (ypos 2) sits at y = 116.
                     tabButton.Location = New Point(3, 4 + (ypos * 56))
                     ypos += 1
-                Else
+                ElseIf tabButton IsNot Nothing Then
                     tabButton.Visible = False
                     ' This flags that the tab now open in utc belongs to a button being hidden.
                     ' The click after the loop then moves the user to the first visible button, so
@@ -402,7 +404,9 @@ Partial Public Class frmMain
                 tab = utcSentencing.Tabs(bButton.TabName)
 
                 tab.Visible = bButton.Visible
-                tab.Text = If(bButton.Caption.Trim.Length > 0, bButton.Caption, tab.Text) & vbNewLine & FENRIZALib.Conversion.CStrFromObj(tab.Tag)
+                Dim tagSuffix As String = vbNewLine & FENRIZALib.Conversion.CStrFromObj(tab.Tag)
+                Dim baseText As String = If(tab.Text.EndsWith(tagSuffix, StringComparison.Ordinal), tab.Text.Substring(0, tab.Text.Length - tagSuffix.Length), tab.Text)
+                tab.Text = If(bButton.Caption.Trim.Length > 0, bButton.Caption, baseText) & tagSuffix
                 tab.ToolTipText = bButton.Sequence.ToString
             Next
 
