@@ -169,7 +169,7 @@ Partial Public Class frmMain
                                 Dim par As New FENRIZAParser(False, False) With {.Text = dc.DocketDateDefault, .OwnerObject = party}
                                 Dim prError As Boolean = False
                                 Dim parResult As String = par.Run(prError, True)
-                                If Not prError Then Date.TryParse(parResult, dateActivePhase)
+                                If Not prError AndAlso Not Date.TryParse(parResult, dateActivePhase) Then dateActivePhase = DateTime.Now
                             Catch
                                 dateActivePhase = DateTime.Now
                             End Try
@@ -228,7 +228,8 @@ Partial Public Class frmMain
                 AddHandler statutesLookup.Shown, AddressOf HandleFormShown
                 ' The statute filter applies only when the case's court type has FilterStatutes
                 ' and the caller did not override it.
-                If currentCharge.ParentCase.CourtType.FilterStatutes AndAlso (Not overrideFilterStatutes) Then
+                If currentCharge IsNot Nothing AndAlso currentCharge.ParentCase IsNot Nothing AndAlso _
+                    currentCharge.ParentCase.CourtType.FilterStatutes AndAlso (Not overrideFilterStatutes) Then
                     statutesLookup.FENRIZAFilter = saf
                 End If
                 If statutesLookup.ShowDialog() = Windows.Forms.DialogResult.OK Then
