@@ -63,6 +63,7 @@ Partial Public Class ucCaseBond
             If Me.CaseBond.NonCase = False AndAlso Me.CaseBond.CaseID <= 0 Then
                 msg.Append("This Bond has not been assigned to a case and cannot be forfeited.")
                 MessageBox.Show(msg.ToString, "Cannot Forfeit", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
             End If
 
             ' These Date fields count as unset when they equal Nothing, the default Date value.
