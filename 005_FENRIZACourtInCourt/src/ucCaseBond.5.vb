@@ -270,12 +270,11 @@ Partial Public Class ucCaseBond
                 If Globals.Database.CurrentUser.Rights.CanAdd(String.Format("{0}Bonds", CType(tBondType, CourtEntities.cBaseBondType).BondTypeCode)) Then
                     defaultBondTypeID = CType(tBondType, CourtEntities.cBaseBondType).BondTypeID
                     Exit For
-                Else
-                    If defaultBondTypeID = 0 Then
-                        MessageBox.Show("You do not have permission to add any bond types.", "Cannot Perform Operation", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    End If
                 End If
             Next
+            If defaultBondTypeID = 0 Then
+                MessageBox.Show("You do not have permission to add any bond types.", "Cannot Perform Operation", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End If
         ' 0 means no default type, or no type the user may add.
         Return defaultBondTypeID
@@ -313,10 +312,6 @@ Partial Public Class ucCaseBond
             newbond.HashCode = newbond.GetHashCode()
             ' A new GUID on every call, so no two new bonds share this value.
             newbond.BondNumberHashCode = Guid.NewGuid.ToString()
-
-            If newbond.CaseID > 0 Then
-                Me._Case.CaseBonds.Add(newbond)
-            End If
 
             If newbond.CaseID > 0 Then
                 Me.PopulatePartyFields(newbond, Me._Case)
@@ -448,7 +443,7 @@ Partial Public Class ucCaseBond
                     End If
                     ' A related row on this bond's own case takes its case number through the
                     ' loaded bond's parent case.
-                    If x.CaseID = Me._Case.CaseID Then
+                    If Me._Case IsNot Nothing AndAlso x.CaseID = Me._Case.CaseID Then
                         Dim relatedBond As New CourtEntities.cCaseBond(Globals.Database, Globals)
                         relatedBond.Load(x.CaseBondID)
                         caseNumberText = relatedBond.ParentCase.CaseNumber
