@@ -15,6 +15,7 @@ Public Class ucCaseFee
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
+        _cf = pcCaseFee
     End Sub
 
     Public Event RemoveFee(ByVal sender As Object, ByVal e As EventArgs)
@@ -101,12 +102,16 @@ Public Class ucCaseFee
         With CaseFee
             Me.lblFeeDetail.Text = .Fee.FeeShortDescription
 
+            Dim oldImg As System.Drawing.Image = Me.btnAssessed.Image
             If .Assessed Then
                 Me.btnAssessed.Image = My.Resources.Check2_24
                 Me.btnAssessed.ImageAlign = System.Drawing.ContentAlignment.MiddleCenter
             Else
                 Dim img As New Bitmap(1, 1)
                 Me.btnAssessed.Image = img
+            End If
+            If oldImg IsNot Nothing AndAlso oldImg IsNot Me.btnAssessed.Image Then
+                oldImg.Dispose()
             End If
 
             ' The amount row is shown only for fees whose type is Amount.
@@ -139,7 +144,7 @@ Public Class ucCaseFee
             End If
 
             ' Without a parent case, the victim row keeps its current visibility.
-            If CaseFee.ParentCaseFees.ParentCase IsNot Nothing Then
+            If CaseFee.ParentCaseFees IsNot Nothing AndAlso CaseFee.ParentCaseFees.ParentCase IsNot Nothing Then
                 If CourtGlobals.Globals.CourtTypeFees.IsRestitutionFeeID(.FeeID, CaseFee.ParentCaseFees.ParentCase.CourtTypeID) = True Then
                     lblVictim.Visible = True
                     btnVictim.Visible = True
@@ -249,12 +254,16 @@ Public Class ucCaseFee
                 If CaseFee.ParentCaseFees.ParentCase.CourtType.RestitutionFeeID = CaseFee.FeeID Then
                     CaseFee.RestitutionTotalFee = CaseFee.TotalFee
                     CaseFee.RestitutionAmountOutstanding = CaseFee.TotalFee
-                    CaseFee.RestitutionDetail.RestitutionAmount = CaseFee.TotalFee
-                    CaseFee.RestitutionDetail.AmountOutstanding = CaseFee.TotalFee
+                    If CaseFee.RestitutionDetail IsNot Nothing Then
+                        CaseFee.RestitutionDetail.RestitutionAmount = CaseFee.TotalFee
+                        CaseFee.RestitutionDetail.AmountOutstanding = CaseFee.TotalFee
+                    End If
                     CaseFee.Restitution.TotalRestitutionAmount = CaseFee.TotalFee
                     CaseFee.Restitution.TotalAmountOutstanding = CaseFee.TotalFee
                     CaseFee.Restitution.Save()
-                    CaseFee.RestitutionDetail.Save()
+                    If CaseFee.RestitutionDetail IsNot Nothing Then
+                        CaseFee.RestitutionDetail.Save()
+                    End If
                 End If
 
                 CaseFee.Save()
@@ -315,7 +324,9 @@ Public Class ucCaseFee
         Using dlg As New frmDueDateCalculator(effectiveDate, CourtGlobals.Globals)
             If dlg.ShowDialog = DialogResult.OK Then
                 CaseFee.DueDate = dlg.DueDate
+                CaseFee.Save()
                 SetupDisplay()
+                RaiseEvent FeeChange(CaseFee, Nothing)
             End If
         End Using
     End Sub
