@@ -231,8 +231,6 @@ Partial Public Class ucCaseFees
                     Application.UseWaitCursor = False
                     Return
                 End If
-                ' For example, 15 fees at 6 per column gives Ceiling(2.5) = 3 pages.
-                _pages = Math.Ceiling(CaseFees.Count / controlsPerPanel)
                 Dim ButtonCount As Integer = 0
                 For Each fee As cCaseFee In CaseFees
                     ' The starting filter is an empty string, not "ALL". It falls through to the
@@ -311,6 +309,8 @@ Partial Public Class ucCaseFees
                         xy = New Drawing.Point(y, 3)
                     End If
                 Next
+                ' For example, 15 fees shown at 6 per column gives Ceiling(2.5) = 3 pages.
+                _pages = Math.Ceiling(ButtonCount / controlsPerPanel)
                 SetPaging()
                 SetTotalFeesAmount()
                 pnlFees.ResumeLayout()
@@ -318,7 +318,7 @@ Partial Public Class ucCaseFees
 
                 Dim controlCount As Integer = pnlFees.Controls.Count
                 If controlCount > 0 Then
-                    Dim button As Touch.LookupButton = TryCast(pnlFees.Controls(If(SelectLast, controlCount - 1, 0)), Touch.LookupButton)
+                    Dim button As Touch.LookupButton = TryCast(pnlFees.Controls(If(SelectLast, controlCount - 2, 0)), Touch.LookupButton)
                     If button IsNot Nothing Then
                         button.PerformClick()
                         button.Selected = True
@@ -353,7 +353,7 @@ Partial Public Class ucCaseFees
     End Sub
 
     Private Sub RemoveControlsFrom_pnlFees()
-        For Each ctrl As Control In pnlFees.Controls
+        For Each ctrl As Control In pnlFees.Controls.Cast(Of Control)().ToList()
             ctrl.Tag = Nothing
             If TypeOf ctrl Is PictureBox Then
                 RemoveHandler TryCast(ctrl, PictureBox).Click, AddressOf HandleProbationButtonClicked
