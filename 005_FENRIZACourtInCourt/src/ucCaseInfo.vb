@@ -176,10 +176,11 @@ Public Class ucCaseInfo
             ' If the event is not in the case, get the earliest event and check if the result is continued.
             caseEvent = tcase.CaseEvents.GetByCaseEventID(_cdm.GetFirstCaseEventIDForCase(tcase))
         End If
+        If caseEvent Is Nothing Then Return False
         ' A match is "continued" anywhere in the trimmed, lowercased code or description. For
         ' example, a description of "Continued - Defense Request" counts even when the code does
         ' not contain the word.
-        isContinuedByEventID = caseEvent.CourtResult.Trim.ToLower.IndexOf("continued") > -1 OrElse caseEvent.CourtResultDescription.Trim.ToLower.IndexOf("continued") > -1
+        isContinuedByEventID = If(caseEvent.CourtResult, "").Trim.ToLower.IndexOf("continued") > -1 OrElse If(caseEvent.CourtResultDescription, "").Trim.ToLower.IndexOf("continued") > -1
         Return isContinuedByEventID
     End Function
 
@@ -1004,8 +1005,8 @@ Public Class ucCaseInfo
                         cse = chg.ParentCase
                         chg = Nothing
 
-                    Else
-                        Dim csenumber As String = CStrFromObj(fgCaseInfo.Rows(fgCaseInfo.Row).Item(fgCaseIDIndex))
+                    ElseIf fgCaseNumberIndex >= 0 Then
+                        Dim csenumber As String = CStrFromObj(fgCaseInfo.Rows(fgCaseInfo.Row).Item(fgCaseNumberIndex))
                         For Each c As cCase In (_cases)
                             If c.CaseNumber = csenumber Then
                                 Return c
@@ -1238,8 +1239,8 @@ Public Class ucCaseInfo
                 Dim routingCode As String = CStrFromObj(fgCaseInfo.Rows(fgCaseInfo.Row).Item(colName))
                 Dim routing As cLookup = (From x In CourtGlobals.Globals.Lookups _
                                           Where x.LookupGroup = "CaseEventRouting" _
-                                          And x.Code = routingCode).FirstOrDefault
-                If Not routing Is Nothing Then
+                                          And (x.Code = routingCode OrElse x.Description = routingCode)).FirstOrDefault
+                If Not routing Is Nothing OrElse String.IsNullOrWhiteSpace(routingCode) Then
                     For Each cEv As cCaseEvent In selectedEvents
                         If Not routing Is Nothing Then
                             cEv.Routing = routing.Code
@@ -1252,7 +1253,7 @@ Public Class ucCaseInfo
 
                     For Each r As Row In fgCaseInfo.Rows
                         If r.Selected Then
-                            r.Item(fgRoutingIndex) = routing.Code
+                            r.Item(fgRoutingIndex) = If(routing Is Nothing, String.Empty, routing.Code)
                         End If
                         If Not routing Is Nothing Then
                             currentRow.Item(fgRoutingIndex) = routing.Code
@@ -1452,7 +1453,7 @@ Public Class ucCaseInfo
         If IndexOutOfRange(index) Then Exit Sub
         ' The case event ID is read from the newly current row. The value 0 is passed when the
         ' cell is empty.
-        If fgCaseEventIDIndex > 0 Then
+        If fgCaseEventIDIndex >= 0 Then
             Dim cid As Integer = 0
             With fgCaseInfo
                 cid = CIntFromObj(.Rows(index).Item(fgCaseEventIDIndex))
@@ -1774,7 +1775,7 @@ Public Class ucCaseInfo
                 ' The ultimate row visibility = (showAll flag OR the court result is checked in) AND the visibility setting for all the column grid filters
 
                 ' Court Result filter
-                Dim courtResult As String = CStrFromObj(r("CourtResult"))
+                Dim courtResult As String = CStrFromObj(r(fgCourtResultIndex))
 
                 ' Set row visibility
                 r.Visible = (showAll _
