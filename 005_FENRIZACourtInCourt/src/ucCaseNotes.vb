@@ -28,7 +28,10 @@ Public Class ucCaseNotes
         Set(value As cCaseNote)
             ' The outgoing note is saved before the switch, even when the same note is assigned
             ' again.
-            If Not _currentNote Is Nothing Then _currentNote.Save()
+            If Not _currentNote Is Nothing Then
+                _currentNote.NoteText = txtNoteText.Text
+                _currentNote.Save()
+            End If
 
             _currentNote = value
             LoadNote()
