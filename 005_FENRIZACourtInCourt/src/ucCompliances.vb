@@ -415,6 +415,7 @@ Public Class ucCompliances
         If Not OrderDateConverter Is Nothing Then OrderDateConverter.Dispose() : OrderDateConverter = Nothing
         If Not IssueDateConverter Is Nothing Then IssueDateConverter.Dispose() : IssueDateConverter = Nothing
         If Not RequiredByConverter Is Nothing Then RequiredByConverter.Dispose() : RequiredByConverter = Nothing
+        If Not CompletedOnConverter Is Nothing Then CompletedOnConverter.Dispose() : CompletedOnConverter = Nothing
     End Sub
 
     Private Sub HandleDateChosen(sender As System.Object, e As System.EventArgs) _
