@@ -305,9 +305,11 @@ Public Class ucCourtAppearance
     ''' Also runs when a lookup row is ticked, because codes are read back from the grid every time.
     ''' </summary>
     Private Sub SaveCourtAppearance()
-        _caseEvent.CourtAppearanceLookupCodes = GetAppearanceCodes()
-        _caseEvent.CourtAppearancePartyIDs = GetAppearanceIDs()
-        _caseEvent.Save()
+        If _caseEvent IsNot Nothing Then
+            _caseEvent.CourtAppearanceLookupCodes = GetAppearanceCodes()
+            _caseEvent.CourtAppearancePartyIDs = GetAppearanceIDs()
+            _caseEvent.Save()
+        End If
 
         If _updateTab IsNot Nothing Then
             _updateTab.Invoke()
@@ -480,6 +482,7 @@ Public Class ucCourtAppearance
                     If frm.Def_Changed Then AfterEdit(FindRow("DefendantPresentDate", e), fgCol.Present, True)
                     If frm.DefAtty_Changed Then AfterEdit(FindRow("DefAttyPresentDate", e), fgCol.Present, True)
                     If frm.PltfAtty_Changed Then AfterEdit(FindRow("PltfAttyPresentDate", e), fgCol.Present, True)
+                    If frm.Def_Changed OrElse frm.DefAtty_Changed OrElse frm.PltfAtty_Changed Then SaveCourtAppearance()
                 End If
             End Using
         Finally
