@@ -142,8 +142,11 @@ Public Class ucDockets
         End Get
         Set(value As Business.cCase)
             ' Only a Nothing value is ever skipped here. The CaseID comparison is reached only
-            ' when value is Nothing, so assigning the same case again always reloads. ForceReload
-            ' lets Nothing through as well.
+            ' when value is Nothing, so assigning the same case again always reloads. Nothing is
+            ' skipped even when ForceReload is set.
+            If value Is Nothing Then
+                Exit Property
+            End If
             If (value Is Nothing AndAlso
                 _docketCase IsNot Nothing AndAlso
                 (value Is Nothing OrElse
@@ -272,6 +275,10 @@ Public Class ucDockets
             RemoveHandler bkg.RunWorkerCompleted, AddressOf Handle_WorkCompleted_SetupDisplay
             bkg.Dispose()
         End If
+        ' A load cut short by the screen closing has no grid left to show its error on.
+        If e.Error IsNot Nothing AndAlso Not fgDockets.IsDisposed Then
+            MessageBox.Show(e.Error.Message, "Dockets", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
     End Sub
 
     Public Sub SetupDisplay()
@@ -356,12 +363,19 @@ Public Class ucDockets
     End Sub
 
     Public Sub ClearFlowLayoutPanel()
+        Dim oldButtons As New List(Of CourtControls.Touch.GlassButton)
         For Each ctl As Control In FlowLayoutPanel1.Controls
-            If TypeOf ctl Is CourtControls.Touch.LookupButton Then
+            If TypeOf ctl Is CourtControls.Touch.GlassButton Then
                 RemoveHandler ctl.Click, AddressOf FlowLayoutPanel1Button_Click
+                oldButtons.Add(DirectCast(ctl, CourtControls.Touch.GlassButton))
             End If
         Next
         FlowLayoutPanel1.Controls.Clear()
+        For Each oldBtn As CourtControls.Touch.GlassButton In oldButtons
+            Dim oldFont As System.Drawing.Font = oldBtn.Font
+            oldBtn.Dispose()
+            oldFont.Dispose()
+        Next
     End Sub
 
 #End Region
@@ -687,6 +701,8 @@ Public Class ucDockets
             ElseIf e.KeyCode = Windows.Forms.Keys.Delete Or e.KeyCode = Windows.Forms.Keys.Back Then
                 ' Delete and Backspace are left to KeyUp, which refreshes the suggestions.
                 Exit Sub
+            ElseIf e.KeyCode = Windows.Forms.Keys.ShiftKey Then
+                Exit Sub
             ElseIf e.KeyValue < 48 OrElse
                 ((e.KeyValue >= 58 AndAlso e.KeyValue <= 64) OrElse
                  (e.KeyValue >= 91 AndAlso e.KeyValue <= 96)) OrElse
@@ -837,7 +853,7 @@ Public Class ucDockets
     Private Sub fgDockets_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles fgDockets.MouseClick
         Dim ht As C1.Win.C1FlexGrid.HitTestInfo = fgDockets.HitTest(New Point(e.X, e.Y))
 
-        If ht.Column = 2 Then
+        If ht.Column = 2 AndAlso ht.Row >= 0 Then
             Dim docketNumber As Integer = FENRIZALib.Conversion.CIntFromObj(fgDockets.Rows(ht.Row).Item(0))
 
             ' Column 2 is the Images column. The value in column 0 is used as the key into
