@@ -463,12 +463,13 @@ Public Class ucEvents : Inherits System.Windows.Forms.UserControl
     Private Sub btnDeleteEvent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteEvent.Click
         If Not CurrentEvent Is Nothing Then
             If MessageBox.Show("Are you sure you wish to delete this event?", "Confirm Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                ' The row deleted is the grid's cursor row. Moving the cursor before RemoveItem
+                ' The row deleted is the row of the current event. Moving the cursor before RemoveItem
                 ' makes the preceding data row current, or else the next one, or else none.
-                Dim R As C1.Win.C1FlexGrid.Row = EventsGrid.Rows.Item(EventsGrid.Row)
+                Dim R As C1.Win.C1FlexGrid.Row = FindRow(CurrentEvent)
                 Dim I As Integer = R.Index
                 Dim theEvent As cCaseEvent = TryCast(R.UserData, cCaseEvent)
                 If theEvent IsNot Nothing Then
+                    RemoveHandler theEvent.PropertyChanged, AddressOf HandlePropertyChanged
                     R.UserData = Nothing
                     If I - 1 >= EventsGrid.Rows.Fixed Then
                         EventsGrid.Row = I - 1
