@@ -39,10 +39,10 @@ Public Class ucMotions
             Return _case
         End Get
         Set(value As cCase)
-            ' Setting the same case again, or setting Nothing, does nothing unless ForceReload is
-            ' true. The editors are filled before the grid is rebuilt, so the combos already have
+            ' Setting Nothing does nothing. Setting the same case again does nothing unless
+            ' ForceReload is true. The editors are filled before the grid is rebuilt, so the combos already have
             ' their items when the first row is selected and its values are copied into them.
-            If Not (value Is Nothing OrElse (_case IsNot Nothing AndAlso _case.CaseID = value.CaseID)) OrElse ForceReload Then
+            If Not (value Is Nothing OrElse (_case IsNot Nothing AndAlso _case.CaseID = value.CaseID)) OrElse (ForceReload AndAlso value IsNot Nothing) Then
                 ClearAddEdit()
                 _case = value
                 SetupEditors()
@@ -108,13 +108,13 @@ Public Class ucMotions
                 me1.Motion.Delete(True)
                 ' Update the tab with how many motions,
                 ' update the screen without clearing add/edit, and
-                ' clear add/edit after display updated;
+                ' clear add/edit before the display is updated so the reselected row fills it;
                 ' therefore removing the motion from the motions screen.
                 _updateTab()
+                ClearAddEdit()
                 ' The list was already changed in place and still holds its blank row, so it is
                 ' neither rebuilt nor given another blank row.
                 SetupDisplay(False, False)
-                ClearAddEdit()
             End If
         End If
     End Sub
