@@ -286,11 +286,11 @@ Public Class ucMuniSentencing
                     Next
 
                     If String.Compare(e.PropertyName, "CourtActionTaken", True) = 0 Then
-                        RaiseEvent CaseChargeChanged(Me.CurrentCharge, e)
+                        RaiseEvent CaseChargeChanged(charge, e)
                     End If
                 End If
             Case "CourtFinalPlea"
-                RaiseEvent CaseChargeChanged(Me.CurrentCharge, e)
+                RaiseEvent CaseChargeChanged(TryCast(sender, cCaseCharge), e)
         End Select
 
     End Sub
