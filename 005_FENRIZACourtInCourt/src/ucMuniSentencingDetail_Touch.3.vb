@@ -339,6 +339,15 @@ Partial Public Class ucMuniSentencingDetail_Touch
         txtSentencingSchoolHours.Text = String.Empty
         txtProbationStartDate.Text = String.Empty
         txtProbationEndDate.Text = String.Empty
+        txtSuspendConfinementYears.Text = String.Empty
+        txtSuspendConfinementMonths.Text = String.Empty
+        txtSuspendConfinementDays.Text = String.Empty
+        chkADISchool.Checked = False
+        chkBDISchool.Checked = False
+        chkDLReExam.Checked = False
+        chkIDISchool.Checked = False
+        chkChildRestraintSchool.Checked = False
+        chkVictimImpactPanel.Checked = False
 
         txtRequiredBy.Text = String.Empty
 
@@ -464,6 +473,7 @@ Partial Public Class ucMuniSentencingDetail_Touch
         For Each Charge As cCaseCharge In charges
             ' Existing provision rows are deleted and rebuilt from the current selection, so the
             ' collection always mirrors the lookup exactly.
+            j = 0
             Charge.CaseChargeSentenceProvisions.DeleteAllItemsInCollection(True)
             For Each lkpi As cLookup In lkpProvisions.SelectedItems
                 CCCSP = Charge.CaseChargeSentenceProvisions.CreateNew
@@ -511,6 +521,7 @@ Partial Public Class ucMuniSentencingDetail_Touch
         Dim CCCSSP As cCaseChargeSpecialSentenceProvision = Nothing
         Dim j As Integer = 0
         For Each Charge As cCaseCharge In charges
+            j = 0
             Charge.CaseChargeSpecialSentenceProvisions.DeleteAllItemsInCollection(True)
             For Each lkpi As cLookup In lkpSpecialProvisions.SelectedItems
                 CCCSSP = Charge.CaseChargeSpecialSentenceProvisions.CreateNew
