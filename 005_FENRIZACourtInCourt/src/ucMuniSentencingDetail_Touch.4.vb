@@ -421,10 +421,12 @@ Partial Public Class ucMuniSentencingDetail_Touch
             MessageBox.Show("Please enter a valid money amount.", "Invalid Amount", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtBondAmount.SelectAll()
             txtBondAmount.Focus()
+            e.Cancel = True
         ElseIf amt < 0 Then
             MessageBox.Show("Please enter an amount greater than zero.", "Invalid Amount", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtBondAmount.SelectAll()
             txtBondAmount.Focus()
+            e.Cancel = True
         Else
             Me.CurrentCharge.SetBondAmount = amt
             ' This runs on every successful validation, even when the amount has not changed.
