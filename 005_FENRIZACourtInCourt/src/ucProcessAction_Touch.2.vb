@@ -165,6 +165,8 @@ Partial Public Class ucProcessAction_Touch
                 If CourtGlobals.Globals.ProcessActionTypes.Contains(ProcessAction.ProcessActionTypeID) Then
                     If CourtGlobals.Globals.ProcessActionTypes.Item(ProcessAction.ProcessActionTypeID).RequireCaseEvent Then
                         pnlEvent.Visible = True
+                    Else
+                        pnlEvent.Visible = False
                     End If
                 Else
                     pnlEvent.Visible = False
@@ -430,6 +432,7 @@ Partial Public Class ucProcessAction_Touch
     Private Sub RefreshRow_MultiCase(ByVal index As Integer, ByRef row As C1.Win.C1FlexGrid.Row, ByVal caseCharge As Business.cCaseCharge)
         ' Opened here and closed at the end of this method. Every path must reach the close.
         Dim tCase As Business.cCase = CourtGlobals.Globals.OpenGlobalCase(caseCharge.CaseID)
+        Try
         Dim cpa As Business.cCaseProcessAction = RetrieveRelatedCaseProcessActionForCase(tCase.CaseID)
         If cpa Is Nothing Then
             cpa = ProcessAction
@@ -446,21 +449,33 @@ Partial Public Class ucProcessAction_Touch
             If cpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode.Trim = String.Empty Then
                 row.Item(7) = String.Empty
             Else
-                ' These lookups expect the code to exist in its group.
-                row.Item(7) = CourtGlobals.Globals.Lookups.GetByCodeLookupGroup(cpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions").Description
+                ' An unknown code is shown as text in the cell rather than left blank.
+                Dim rto As Business.cLookup = CourtGlobals.Globals.Lookups.GetByCodeLookupGroup(cpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions")
+                If rto IsNot Nothing Then
+                    row.Item(7) = rto.Description
+                Else
+                    row.Item(7) = "missing lookup for ReleaseOptions code = " & cpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
+                End If
             End If
             If cpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode.Trim = String.Empty Then
                 row.Item(8) = String.Empty
             Else
-                row.Item(8) = CourtGlobals.Globals.Lookups.GetByCodeLookupGroup(cpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius").Description
+                Dim ext As Business.cLookup = CourtGlobals.Globals.Lookups.GetByCodeLookupGroup(cpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius")
+                If ext IsNot Nothing Then
+                    row.Item(8) = ext.Description
+                Else
+                    row.Item(8) = "missing lookup for ExtraditionRadius code = " & cpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
+                End If
             End If
         Else
             row.Item(6) = 0
             row.Item(7) = String.Empty
             row.Item(8) = String.Empty
         End If
+        Finally
         CourtGlobals.Globals.CloseGlobalCase(tCase, False)
         tCase = Nothing
+        End Try
     End Sub
 
     ''' <summary>
