@@ -128,11 +128,13 @@ Partial Public Class ucProcessAction_Touch
     Dim selectedLookups As New List(Of Business.cLookup)
     ' A stored code missing from the filtered list (inactive or not ICP-enabled) is looked up in
     ' the full list so it still shows as the current selection.
+    Dim allLookups As Business.cLookups = Nothing
     If cpacc.ReleaseOptionCode.Trim.Length > 0 Then
       If Not controlAttachedLookups.Where(Function(c) c.Code = cpacc.ReleaseOptionCode).FirstOrDefault Is Nothing Then
         selectedLookups.Add(controlAttachedLookups.Where(Function(c) c.Code = cpacc.ReleaseOptionCode).FirstOrDefault)
       Else
-        selectedLookup = CourtGlobals.Globals.Lookups.GetLookups("ReleaseOptions", "", "").Where(Function(c) c.Code = cpacc.ReleaseOptionCode).FirstOrDefault
+        allLookups = CourtGlobals.Globals.Lookups.GetLookups("ReleaseOptions", "", "")
+        selectedLookup = allLookups.Where(Function(c) c.Code = cpacc.ReleaseOptionCode).FirstOrDefault
         If Not selectedLookup Is Nothing Then
           selectedLookups.Add(selectedLookup)
         End If
@@ -147,6 +149,10 @@ Partial Public Class ucProcessAction_Touch
       cpacc.ReleaseOptionCode = selectedLookups(0).Code
     Else
       cpacc.ReleaseOptionCode = ""
+    End If
+    If Not allLookups Is Nothing Then
+      allLookups.Dispose()
+      allLookups = Nothing
     End If
     ' Each edit is saved as soon as it is picked.
     cpacc.Save()
@@ -175,11 +181,13 @@ Partial Public Class ucProcessAction_Touch
     lookups = Nothing
     Dim selectedLookup As Business.cLookup = Nothing
     Dim selectedLookups As New List(Of Business.cLookup)
+    Dim allLookups As Business.cLookups = Nothing
     If cpacc.ExtraditionRadiusCode.Trim.Length > 0 Then
       If Not controlAttachedLookups.Where(Function(c) c.Code = cpacc.ExtraditionRadiusCode).FirstOrDefault Is Nothing Then
         selectedLookups.Add(controlAttachedLookups.Where(Function(c) c.Code = cpacc.ExtraditionRadiusCode).FirstOrDefault)
       Else
-        selectedLookup = CourtGlobals.Globals.Lookups.GetLookups("ExtraditionRadius", "", "").Where(Function(c) c.Code = cpacc.ExtraditionRadiusCode).FirstOrDefault
+        allLookups = CourtGlobals.Globals.Lookups.GetLookups("ExtraditionRadius", "", "")
+        selectedLookup = allLookups.Where(Function(c) c.Code = cpacc.ExtraditionRadiusCode).FirstOrDefault
         If Not selectedLookup Is Nothing Then
           selectedLookups.Add(selectedLookup)
         End If
@@ -193,6 +201,10 @@ Partial Public Class ucProcessAction_Touch
     Else
       cpacc.ExtraditionRadiusCode = ""
     End If
+    If Not allLookups Is Nothing Then
+      allLookups.Dispose()
+      allLookups = Nothing
+    End If
     cpacc.Save()
     controlAttachedLookups.Dispose()
     controlAttachedLookups = Nothing
@@ -203,9 +215,15 @@ Partial Public Class ucProcessAction_Touch
     'Removes a case from the case grid
     Dim Index As Integer = fgCases.Row
     Dim selectedIndex As Integer
+    If Index < 0 Then
+      Exit Sub
+    End If
     Dim row As C1.Win.C1FlexGrid.Row = fgCases.Rows(Index)
     'get case from row
     Dim tCase As Business.cCase = TryCast(row.UserData, Business.cCase)
+    If tCase Is Nothing Then
+      Exit Sub
+    End If
     Dim bPrimaryCase As Boolean = False
     ' The parent case and any case with a process action on the same warrant number cannot be
     ' removed.
@@ -447,8 +465,8 @@ Partial Public Class ucProcessAction_Touch
     row.Item(0) = tCase.CaseNumber
     ' A case with no first defendant leaves the name cell empty.
     row.Item(1) = tCase.FirstDefendant?.DisplayName
-    ' Rows.Count includes fixed rows, so one header row plus two cases gives 3.
-    CaseCount = fgCases.Rows.Count
+    ' Rows.Count includes fixed rows, so they are subtracted to count only the cases.
+    CaseCount = fgCases.Rows.Count - fgCases.Rows.Fixed
   End Sub
 
 #End Region
