@@ -306,7 +306,7 @@ Partial Public Class ucProcessAction_Touch
         ' Does nothing when no process action is loaded.
         If ProcessAction Is Nothing Then Return
         Dim lks As New cLookups(Globals.Database, Globals)
-        lks = CreateLookups(Globals.ProcessActionTypes.OrderBy(Function(x) x.ProcessActionTypeDescription).Select(Function(y) y.ToBaseItem()).ToList, "ProcessActionTypeCode", "ProcessActionTypeCode")
+        lks = CreateLookups(Globals.ProcessActionTypes.OrderBy(Function(x) x.ProcessActionTypeDescription).Select(Function(y) y.ToBaseItem()).ToList, "ProcessActionTypeCode", "ProcessActionTypeDescription")
         Dim selLk As cLookup = Nothing
         Dim selected As New List(Of cLookup)
         If ProcessAction.ProcessActionTypeID > 0 Then
