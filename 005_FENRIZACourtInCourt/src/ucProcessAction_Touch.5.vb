@@ -98,7 +98,8 @@ Partial Public Class ucProcessAction_Touch
                 oDefaultLK.ICPEnabled = True
                 oDefaultLK.ID = Me.ProcessAction.IssuedToPartyAddressID
                 oDefaultLK.Code = Me.ProcessAction.IssuedToPartyAddressID.ToString
-                oDefaultLK.Description = Me.ProcessAction.IssuedToParty.PartyAddresses(Me.ProcessAction.IssuedToPartyAddressID).DisplayAddress
+                Dim oIssuedAddr = (From x In Me.ProcessAction.IssuedToParty.PartyAddresses Where x.PartyAddressID = Me.ProcessAction.IssuedToPartyAddressID).FirstOrDefault
+                oDefaultLK.Description = If(oIssuedAddr Is Nothing, oDefaultLK.Code, oIssuedAddr.DisplayAddress)
                 oReturnLKs.Add(oDefaultLK)
             End If
         End If
@@ -141,7 +142,8 @@ Partial Public Class ucProcessAction_Touch
                 oDefaultLK.ICPEnabled = True
                 oDefaultLK.ID = Me.ProcessAction.RequestedByPartyID
                 oDefaultLK.Code = Me.ProcessAction.RequestedByPartyID.ToString
-                oDefaultLK.Description = (From x In Me.ProcessAction.ParentCase.CaseParties Where x.PartyID = Me.ProcessAction.RequestedByPartyID).FirstOrDefault.DisplayName
+                Dim oReqParty = (From x In Me.ProcessAction.ParentCase.CaseParties Where x.PartyID = Me.ProcessAction.RequestedByPartyID).FirstOrDefault
+                oDefaultLK.Description = If(oReqParty Is Nothing, oDefaultLK.Code, oReqParty.DisplayName)
                 oReturnLKs.Add(oDefaultLK)
             End If
         End If
@@ -198,7 +200,8 @@ Partial Public Class ucProcessAction_Touch
                 oDefaultLK.ICPEnabled = True
                 oDefaultLK.ID = Me.ProcessAction.RequestedByAddressID
                 oDefaultLK.Code = Me.ProcessAction.RequestedByAddressID.ToString
-                oDefaultLK.Description = oParty.PartyAddresses(Me.ProcessAction.RequestedByAddressID).DisplayAddress
+                Dim oReqAddr = (From x In oParty.PartyAddresses Where x.PartyAddressID = Me.ProcessAction.RequestedByAddressID).FirstOrDefault
+                oDefaultLK.Description = If(oReqAddr Is Nothing, oDefaultLK.Code, oReqAddr.DisplayAddress)
                 oReturnLKs.Add(oDefaultLK)
             End If
         End If
