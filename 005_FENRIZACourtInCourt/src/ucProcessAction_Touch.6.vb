@@ -180,7 +180,7 @@ Partial Public Class ucProcessAction_Touch
 
         ' Reasons are appended as descriptions rather than replacing the text. Existing "A"
         ' plus picks "B" and "C" gives "A", CRLF, "B", CRLF, "C", CRLF.
-        selectedLookupList = PopLookups("Release Options", lookups, selectedLookupList, True, False)
+        selectedLookupList = PopLookups("Process Action Reason", lookups, selectedLookupList, True, False)
         ' If nothing is picked, the existing reason text is left as it is.
         If selectedLookupList.Count > 0 Then
             Dim reasonCode As String = ProcessAction.ProcessActionReasonCode
