@@ -148,11 +148,13 @@ Public Class FENRIZA_Translation_Converter
     Private disposedValue As Boolean ' To detect redundant calls
 
     ' IDisposable
-    Protected Overridable Sub Dispose(disposing As Boolean)
+    Protected Overrides Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
                 ' free other state (managed objects).
+                If _dataBindings IsNot Nothing Then _dataBindings.Clear()
             End If
+            MyBase.Dispose(disposing)
 
             ' free your own state (unmanaged objects).
             ' set large fields to null.
@@ -162,7 +164,7 @@ Public Class FENRIZA_Translation_Converter
     End Sub
 
     ' This code added by Visual Basic to correctly implement the disposable pattern.
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overloads Sub Dispose() Implements IDisposable.Dispose
         ' Do not change this code.  Put cleanup code in Dispose(disposing As Boolean) above.
         Dispose(True)
         GC.SuppressFinalize(Me)
