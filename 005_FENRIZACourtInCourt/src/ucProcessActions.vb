@@ -292,6 +292,7 @@ Public Class ucProcessActions
                     End If
                 Next
                 If Not found Then
+                    AddHandler pa.PropertyChanged, AddressOf HandlePropertyChanged
                     Dim row As Row = PAGrid.Rows.Add
                     row.UserData = pa
                     RefreshRow(row, True)
