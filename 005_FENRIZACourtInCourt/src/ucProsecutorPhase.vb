@@ -606,7 +606,7 @@ Public Class ucProsecutorPhase
 
                     Lookup.FENRIZAFilter = Filter
 
-                ElseIf CourtGlobals.Globals.CourtTypes(courtTypeID).FilterStatutes AndAlso Not overrideFilterStatutes Then
+                ElseIf courtTypeID > 0 AndAlso CourtGlobals.Globals.CourtTypes(courtTypeID).FilterStatutes AndAlso Not overrideFilterStatutes Then
 
                     Lookup.FENRIZAFilter = Filter
 
