@@ -53,6 +53,10 @@ Public Class ucSearchGrid
     Private Property Fields() As cLookups = Nothing
     Private Property SelectedFields() As List(Of Integer) = Nothing
     Private Property SearchResults() As List(Of GridSearchResult) = Nothing
+    ' Text of the last search run, and whether a search from Validating, as focus left the box for
+    ' NEXT, already showed match 0 so that NEXT's click should not move past it.
+    Private _lastSearchText As String = Nothing
+    Private _showFirstOnNext As Boolean = False
 
     ''' <summary>
     ''' -2 means no search has run, -1 means the last search found nothing, and 0 or more is an
@@ -95,6 +99,7 @@ Public Class ucSearchGrid
     Private Sub SetupDisplay()
 
         txtSearch.Text = String.Empty
+        _lastSearchText = Nothing
         If SearchResults IsNot Nothing Then
             SearchResults.Clear()
             SearchResults = Nothing
@@ -136,7 +141,7 @@ Public Class ucSearchGrid
                         .BaseObjectReadOnly = True
                         .LookupID = col + 2
                         .Code = col.ToString
-                        .Description = fg.Cols(col).Name
+                        .Description = fg.Cols(col).Caption
                         .Active = True
                         .ICPEnabled = True
                         .DisplayOrder = 2
@@ -156,6 +161,7 @@ Public Class ucSearchGrid
 
     Private Sub SearchGrid(ByVal searchText As String)
 
+        _lastSearchText = searchText
         If SearchResults IsNot Nothing Then
             SearchResults.Clear()
             SearchResults = Nothing
@@ -311,6 +317,10 @@ Public Class ucSearchGrid
     End Sub
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
 
+        If _showFirstOnNext Then
+            _showFirstOnNext = False
+            Exit Sub
+        End If
         Dim gsr As GridSearchResult = Nothing
         If CurrentResultIndex = SearchResults.Count - 1 Then
             gsr = SearchResults(0)
@@ -333,6 +343,7 @@ Public Class ucSearchGrid
     End Sub
     Private Sub btnPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrevious.Click
 
+        _showFirstOnNext = False
         Dim gsr As GridSearchResult = Nothing
         If CurrentResultIndex = 0 Then
             gsr = SearchResults(SearchResults.Count - 1)
@@ -396,6 +407,7 @@ Public Class ucSearchGrid
             ' An empty selection falls back to StartsWith.
             SearchType = eSearchType.StartsWith
         End If
+        lus.Dispose()
 
     End Sub
     ' ** Private Handlers **
@@ -414,6 +426,7 @@ Public Class ucSearchGrid
     Private Sub txtSearch_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSearch.Validating
         ' Runs whenever the text box validates as focus leaves it, so leaving the box repeats the
         ' search and returns to the first match.
+        _showFirstOnNext = (txtSearch.Text <> _lastSearchText) AndAlso Me.ActiveControl Is btnNext
         SearchGrid(txtSearch.Text)
     End Sub
 End Class
