@@ -122,9 +122,16 @@ Public Class ucSentenceStatus_Touch
         ' The handler fills the list by reference, and only the first result is used.
         RaiseEvent ShowSearchCase(0, listResults)
         If listResults IsNot Nothing AndAlso listResults.Count > 0 Then
+            If Me.TargetCase IsNot Nothing Then CourtGlobals.Globals.CloseGlobalCase(Me.TargetCase)
             Me.TargetCase = CourtGlobals.Globals.OpenGlobalCase(listResults(0))
+            If Me.CaseChargeSentenceStatus.CaseID <> Me.TargetCase.CaseID Then
+                Me.CaseChargeSentenceStatus.ChargeCount = 0
+                Me.CaseChargeSentenceStatus.TargetCaseChargeID = 0
+            End If
             Me.CaseChargeSentenceStatus.CaseID = Me.TargetCase.CaseID
             Me.CaseChargeSentenceStatus.CaseNumber = Me.TargetCase.CaseNumber
+            Me.Populate_btnCaseNumber()
+            Me.Populate_btnCount()
         End If
     End Sub
 
@@ -196,6 +203,7 @@ Public Class ucSentenceStatus_Touch
                 End If
 
             End If
+            If selectedCase IsNot Nothing Then CourtGlobals.Globals.CloseGlobalCase(selectedCase)
         End If
 
         ' Codes are matched case-insensitively against the global lookups of the same group. A
