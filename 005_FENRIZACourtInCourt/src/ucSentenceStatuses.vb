@@ -170,9 +170,11 @@ Public Class ucSentenceStatuses
         Next
     End Sub
     Private Sub fg_AfterRowColChange(sender As Object, e As RangeEventArgs) Handles fg.AfterRowColChange
-        If IndexOutOfRange(fg.Row) Then Exit Sub
-        ' The current row's status is what Edit and Delete act on. Fixed or invalid rows leave it
-        ' unchanged.
+        If IndexOutOfRange(fg.Row) Then
+            SentenceStatus = Nothing
+            Exit Sub
+        End If
+        ' The current row's status is what Edit and Delete act on. Fixed or invalid rows clear it.
         SentenceStatus = TryCast(fg.Rows(fg.Row).UserData, cCaseChargeSentenceStatus)
     End Sub
 
