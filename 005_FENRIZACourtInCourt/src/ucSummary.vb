@@ -194,6 +194,7 @@ Partial Public Class ucSummary
 
         For Each summaryItem As ucSummaryCaseItem In _summaryCaseItems
             RemoveHandler summaryItem.ReleaseBondClick, AddressOf Me.ReleaseBondClick_EventHandler2
+            summaryItem.Dispose()
         Next
         _summaryCaseItems.Clear()
         Me.ChargesPanel.Controls.Clear()
@@ -328,7 +329,7 @@ Partial Public Class ucSummary
                             pEvent = Nothing
                             Dim firstCase As cCase = Nothing
                             Dim pCaseEvent As cCaseEvent = Nothing
-                            For Each pcase As cCase In Me.Cases
+                            For Each pcase As cCase In Me.Cases.Where(Function(x) x.FirstDefendantID = DefendantID)
 
                                 If firstCase Is Nothing Then firstCase = pcase
 
