@@ -116,6 +116,8 @@ Public Class ucSummaryCaseItem
             If size > 200 Then
                 Me.PnlMinutesText.AutoScrollMinSize = New Size(0, size)
                 size = 200
+            Else
+                Me.PnlMinutesText.AutoScrollMinSize = New Size(0, 0)
             End If
             Me.pnlMinutesBase.Height += (size + 10)
             Me.Height += (size + 10)
@@ -152,7 +154,7 @@ Public Class ucSummaryCaseItem
         Dim oldButton As GlassButton
 
         ' dispose of existing state controls
-        For Each wControl As Control In Me.pnlChargeControls.Controls
+        For Each wControl As Control In Me.pnlChargeControls.Controls.Cast(Of Control)().ToList()
             wControl.Dispose()
         Next wControl
         Me.pnlChargeControls.Controls.Clear()
@@ -161,7 +163,7 @@ Public Class ucSummaryCaseItem
 
         ' dispose of bond buttons
         oldButton = Nothing
-        For Each oControl As Control In Me.flpBondButtons.Controls
+        For Each oControl As Control In Me.flpBondButtons.Controls.Cast(Of Control)().ToList()
             oldButton = TryCast(oControl, GlassButton)
             If Not (oldButton Is Nothing) Then
                 ' Detach the handler before disposing so no click can reach a released button.
