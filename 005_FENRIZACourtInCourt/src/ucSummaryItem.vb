@@ -130,7 +130,7 @@ Public Class ucSummaryItem
         If (Not isFee) AndAlso (Not _caseCharge Is Nothing) AndAlso (Not _caseCharge.ParentCase Is Nothing) Then
             Dim amountOutstanding As Decimal = Me.AmountOutstanding
             Dim totalAmount As Decimal = Me.TotalAmount
-            Dim amountPaid As Decimal = Me.AmountPaid
+            Dim amountPaid As Decimal = 0
             AddCaseFees(amountOutstanding, totalAmount, amountPaid, False, _caseCharge.ParentCase.CaseFees.ToArray)
 
             Me.AmountPaid = amountPaid
