@@ -53,6 +53,11 @@ Public Class FENRIZABaseCollectionUC : Inherits FENRIZAUserControl
             Return _ClassObject
         End Get
         Set(ByVal value As IPTGBaseClassCollection)
+            If _ClassObject IsNot Nothing AndAlso _ClassObject IsNot value Then
+                RemoveHandler _ClassObject.BaseItemChanged, AddressOf _ClassObject_BaseItemChanged
+                RemoveHandler _ClassObject.ItemAdded, AddressOf _ClassObject_ItemAdded
+                RemoveHandler _ClassObject.ItemRemoved, AddressOf _ClassObject_ItemRemoved
+            End If
             _ClassObject = value
             If _ClassObject IsNot Nothing Then
                 RemoveHandler _ClassObject.BaseItemChanged, AddressOf _ClassObject_BaseItemChanged
@@ -89,7 +94,7 @@ Public Class FENRIZABaseCollectionUC : Inherits FENRIZAUserControl
     Public Overridable ReadOnly Property ClassName() As String
         Get
             If _ClassType IsNot Nothing Then
-                If _ClassType Is GetType(FENRIZABaseClassItem) Then
+                If _ClassType Is GetType(FENRIZABaseClassItem) OrElse _ClassType Is GetType(IPTGBaseClassCollection) Then
                     Return "(Please Set ClassType First)"
                 Else
                     ' ClassType must carry a FENRIZATableInfo attribute, its own or inherited;
@@ -269,6 +274,7 @@ Public Class FENRIZABaseCollectionUC : Inherits FENRIZAUserControl
         End If
         Dim lbCancel As Boolean = False
         Dim lArgs As New ReadOnlyBeingSetEventArgs(pControl, pReadOnly)
+        RaiseEvent ReadOnlyBeingSet(Me, lArgs)
         pReadOnly = lArgs.ReadOnly
         If Not lArgs.Cancel Then
             ' The first True case wins, so the more specific entries must stay above the broader
