@@ -30,12 +30,13 @@ Partial Class FENRIZABaseSingleUC
 
 			If _ClassObject IsNot Nothing Then _ClassObject = Nothing
 
-			components.Dispose()
+			If components IsNot Nothing Then components.Dispose()
+		Catch ex As Exception
+		Finally
 			Try
 				MyBase.Dispose(disposing)
 			Catch ex As System.NullReferenceException
 			End Try
-		Catch ex As Exception
 		End Try
 	End Sub
 
