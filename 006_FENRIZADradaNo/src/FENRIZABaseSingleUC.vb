@@ -587,7 +587,7 @@ Public Class FENRIZABaseSingleUC
 					Dim dbc As DBColumn = pItem.FieldAttributes(pinfo.FieldName)
 					' MaxLength is copied only for string fields with a positive column
 					' length. Otherwise the TextBox default stays.
-					If dbc IsNot Nothing AndAlso dbc.MaxLength > 0 AndAlso pItem.FieldByName(pinfo.FieldName).GetType Is GetType(String) Then
+					If dbc IsNot Nothing AndAlso dbc.MaxLength > 0 AndAlso TypeOf pItem.FieldByName(pinfo.FieldName) Is String Then
 						myTextBox.MaxLength = dbc.MaxLength
 					End If
 				End If
@@ -777,11 +777,12 @@ Public Class FENRIZABaseSingleUC
 		Dim sPrefix As String = String.Empty
 		Dim sName As String = String.Empty
 
-		' There is no length check here, unlike PopulateControl. Every control in the tree
-		' needs a name of at least three characters, and ClassObject must be set, or this
-		' throws.
-		sPrefix = pcControl.Name.Substring( 0, 3 ).ToLower
-		sName = pcControl.Name.Substring(3)
+		' As in PopulateControl, names of three characters or fewer are not saved, though
+		' their children still are. ClassObject must be set, or this throws.
+		If pcControl.Name.Length > 3 Then
+			sPrefix = pcControl.Name.Substring( 0, 3 ).ToLower
+			sName = pcControl.Name.Substring(3)
+		End If
 
 
 		If pcControl.Controls.Count > 0 Then
@@ -792,7 +793,7 @@ Public Class FENRIZABaseSingleUC
 
 
 		'''  MUST HAVE AN OBJECT FOR THIS TO WORK !!
-		If Not ClassObject.FieldExists(sName) Then Return iCounter
+		If sName = "" OrElse Not ClassObject.FieldExists(sName) Then Return iCounter
 
 		Select Case True
 			' Labels match but are never written back.
@@ -802,8 +803,13 @@ Public Class FENRIZABaseSingleUC
 				iCounter += 1
 
 			Case TypeOf pcControl Is ComboBox
-				' Saves the displayed Text, whereas PopulateControl loads SelectedValue.
-				ClassObject.FieldByName(sName) = DirectCast(pcControl, ComboBox).Text
+				' Saves SelectedValue when a ValueMember is set, matching PopulateControl;
+				' otherwise the displayed Text.
+				If DirectCast(pcControl, ComboBox).ValueMember <> "" Then
+					ClassObject.FieldByName(sName) = DirectCast(pcControl, ComboBox).SelectedValue
+				Else
+					ClassObject.FieldByName(sName) = DirectCast(pcControl, ComboBox).Text
+				End If
 				iCounter += 1
 
 			Case TypeOf pcControl Is DateTimePicker
