@@ -54,7 +54,7 @@ Public Class FENRIZAClassAssigner
         ' not disposing is True.
         If assignedClasses IsNot Nothing Then
             For Each pControl As Control In assignedClasses.Keys
-                Dim pUC As FENRIZABaseSingleUC = TryCast(pControl, FENRIZABaseSingleUC)
+                Dim pUC As FENRIZABaseSingleUC = Me.GetUCITemFromComponent(Of FENRIZABaseSingleUC)(pControl)
                 If pUC IsNot Nothing Then
                     RemoveEventHandlers(pUC)
                 End If
@@ -514,8 +514,8 @@ Public Class FENRIZAClassAssigner
             assignedClasses.Remove(pControl)
 
             Dim ui As FENRIZABaseSingleUC = Me.GetUCITemFromComponent(Of FENRIZABaseSingleUC)(pControl)
-            If ui IsNot Nothing Then
-                RemoveHandler ui.ClassLoadBegin, AddressOf ClassLoadBeginHandler
+            If ui IsNot Nothing AndAlso Not IsUCInUse(ui) Then
+                RemoveEventHandlers(ui)
             End If
         End If
 
@@ -677,7 +677,8 @@ Public Class FENRIZAClassAssigner
 
                         ' Table name and ID come from the object resolved at the time of the
                         ' key press.
-                        If args.ShowAudit Then StaticInfo.delShowAudit.Invoke(pinfo.GetFENRIZAClassObject(pUc).GetTableName, pinfo.FieldName, pinfo.GetFENRIZAClassObject(pUc).ID)
+                        Dim pObj As FENRIZABaseClassItem = pinfo.GetFENRIZAClassObject(pUc)
+                        If args.ShowAudit AndAlso pObj IsNot Nothing Then StaticInfo.delShowAudit.Invoke(pObj.GetTableName, pinfo.FieldName, pObj.ID)
                     End If
                 End If
             End If
@@ -748,6 +749,7 @@ Public Class FENRIZAClassAssigner
             ' Layout is suspended so each LoadControl does not trigger its own relayout;
             ' ResumeLayout(True) performs one pending layout at the end.
             pUCItem.SuspendLayout()
+            Try
             For Each myObject As Control In myCollection
                 Dim info As FENRIZAClassInfo = CType(assignedClasses.Item(myObject), FENRIZAClassInfo)
                 Try
@@ -758,7 +760,9 @@ Public Class FENRIZAClassAssigner
                     Throw New ApplicationException("Could not Load " & errString & " to field " & info.PropertyName & "." & info.FieldName & " " & ex.Message, ex)
                 End Try
             Next
+            Finally
             pUCItem.ResumeLayout(True)
+            End Try
         End If
     End Sub
 
@@ -859,7 +863,7 @@ Public Class FENRIZAClassAssigner
             assignedClasses.Remove(Pcontrol)
 
             Dim ui As FENRIZABaseSingleUC = Me.GetUCITemFromComponent(Of FENRIZABaseSingleUC)(Pcontrol)
-            If ui IsNot Nothing Then
+            If ui IsNot Nothing AndAlso Not IsUCInUse(ui) Then
                 RemoveEventHandlers(ui)
             End If
         End If
@@ -875,6 +879,13 @@ Public Class FENRIZAClassAssigner
         Dim pinfo As FENRIZAClassInfo = CType(assignedClasses.Item(pComponent), FENRIZAClassInfo)
         Return pinfo
 
+    End Function
+
+    Private Function IsUCInUse(ByVal pUC As FENRIZABaseSingleUC) As Boolean
+        For Each pCtrl As Control In assignedClasses.Keys
+            If Me.GetUCITemFromComponent(Of FENRIZABaseSingleUC)(pCtrl) Is pUC Then Return True
+        Next
+        Return False
     End Function
 
 #Region " Show Info and lookups "
@@ -899,6 +910,7 @@ Public Class FENRIZAClassAssigner
                 If args.ShowClassInfo Then pFrm.ShowDialog()
 
             End If
+            pFrm.Dispose()
 
         End If ' Info is nothing
     End Sub
