@@ -258,7 +258,11 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
             e.Graphics.DrawRectangle(yPen, New Rectangle(e.Bounds.Width - yWidth, e.Bounds.Y + (e.Bounds.Height \ 2), e.Bounds.Width, 1))
 
             ' text for the group
-            e.Graphics.DrawString(yDivider, yFont, New SolidBrush(yFontColor), yWidth, e.Bounds.Top)
+            Using yBrush As New SolidBrush(yFontColor)
+                e.Graphics.DrawString(yDivider, yFont, yBrush, yWidth, e.Bounds.Top)
+            End Using
+            yPen.Dispose()
+            yFont.Dispose()
         Else
             'normally we draw the background of the selected item.
             'but if mRedrawingUnselected is true, then we draw the unselect item.
@@ -327,6 +331,7 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
                 mGraphics_t = e.Graphics
                 mBounds_t = e.Bounds
                 mIndex_t = e.Index
+                If mTimer1 IsNot Nothing Then mTimer1.Dispose()
                 mTimer1 = New System.Windows.Forms.Timer
                 mTimer1.Interval = 5
                 mTimer1.Enabled = True
@@ -359,7 +364,7 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
                     desiredPosition = desiredPosition - (Me.Size.Height + 1)
                 End If
                 'and get the selected index
-                mHoverIndex = desiredPosition / Me.ItemHeight
+                mHoverIndex = CLng(Math.Floor(desiredPosition / Me.ItemHeight))
 
                 'exit early if not far enough down
                 If mHoverIndex < 0 Then
@@ -392,7 +397,7 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
                     MyBase.WndProc(m)
                     Exit Sub
                 End If
-                If mDividerFormat.Length > 0 AndAlso Me.Items.Count > 0 AndAlso Convert.ToString(Me.Items(CInt(mHoverIndex))).Contains(mDividerFormat) Then
+                If mDividerFormat.Length > 0 AndAlso Me.Items.Count > 0 AndAlso mHoverIndex >= 0 AndAlso mHoverIndex < Me.Items.Count AndAlso Convert.ToString(Me.Items(CInt(mHoverIndex))).Contains(mDividerFormat) Then
                     MyBase.WndProc(m)
                     Exit Sub
                 End If
@@ -609,7 +614,7 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
             Dim i As Integer
             For i = 0 To Me.Items.Count - 1
                 If ItemsChecks(i) Then
-                    Result.Append(Me.Items(i))
+                    Result.Append(Me.GetItemText(Me.Items(i)))
                     Result.Append(mItemSeparator1)
                 End If
             Next
