@@ -56,6 +56,7 @@ Public Module FENRIZAControlGlobal
 
                 ' Show our custom error handler
                 frm.ShowDialog()
+                frm.Dispose()
 
             End If
         Catch e As Exception
@@ -70,7 +71,7 @@ Public Module FENRIZAControlGlobal
         ' Only the message is carried over. The original exception type and stack trace are not
         ' passed on.
         Dim ex As Exception = New Exception(e.Message)
-        ShowError(ex, "Win32Exception Thrown")
+        ShowError(ex, If(String.IsNullOrEmpty(psExtraText), "Win32Exception Thrown", psExtraText))
     End Sub
 
 End Module
