@@ -262,7 +262,7 @@ Partial Public MustInherit Class FENRIZADateBox
                 ' restored while the box is empty.
                 If _DateValue <> Nothing Then
                     dtpDate.Value = _DateValue
-                    Me.txtDate.Text = _DateValue.ToString("MM/dd/yy")
+                    Me.txtDate.Text = _DateValue.ToString("MM/dd/yyyy")
                     Me.Value = _DateValue
                 End If
                 Me.OnKeyDown(e)
@@ -318,7 +318,7 @@ Partial Public MustInherit Class FENRIZADateBox
         End If
         ' An empty value clears the text instead of showing the minimum date.
         If Me.Value <> DateTime.MinValue Then
-            txtDate.Text = newDate.ToString("MM/dd/yyyy")
+            txtDate.Text = Me.Value.ToString("MM/dd/yyyy")
         Else
             txtDate.Text = ""
         End If
