@@ -635,22 +635,22 @@ Public Class FENRIZAForm
     End Sub
 
     ''' <summary>
-    ''' The lists, toolstrip handlers and persist data are cleaned even when disposing is False.
+    ''' The toolstrip list and handlers and the persist data are cleaned even when disposing is False.
     ''' RemoveHandlers runs before the base Dispose because it walks child controls that must
     ''' still exist.
     ''' </summary>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
-        'clean up the infragistics references
-        DisposeInfragisticsObjects()
         'Remove toolstrip handlers
         RemoveToolStripEventHandlers()
         'Remove the persist data.
         If _UIPersistData IsNot Nothing Then _UIPersistData.Clear()
         If disposing Then
+            'clean up the infragistics references
+            DisposeInfragisticsObjects()
             RemoveHandlers()
-            MyBase.Dispose(disposing)
         End If
+        MyBase.Dispose(disposing)
     End Sub
 
     ''' <remarks>Added new Dispose Method </remarks>
@@ -856,11 +856,13 @@ Public Class FENRIZAForm
                     Catch ex As Exception
                     End Try
                 ElseIf currentControl.ControlType = "ToolStripSeparator" Then
-                    ' This branch has no Try. A missing item, or a located control that is not
-                    ' a ToolStrip, throws out of the method and the remaining records are not
-                    ' applied.
-                    If currentControl.TextReplacement.Trim.Length > 0 Then TryCast(theControl, ToolStrip).Items(currentControl.ControlName).Text = currentControl.TextReplacement
-                    If currentControl.Hidden Then TryCast(theControl, ToolStrip).Items(currentControl.ControlName).Visible = Not currentControl.Hidden
+                    ' A missing item, or a located control that is not a ToolStrip, is
+                    ' skipped and the remaining records are still applied.
+                    Try
+                        If currentControl.TextReplacement.Trim.Length > 0 Then TryCast(theControl, ToolStrip).Items(currentControl.ControlName).Text = currentControl.TextReplacement
+                        If currentControl.Hidden Then TryCast(theControl, ToolStrip).Items(currentControl.ControlName).Visible = Not currentControl.Hidden
+                    Catch ex As Exception
+                    End Try
                 Else
                     If currentControl.TextReplacement.Trim.Length > 0 Then theControl.Text = currentControl.TextReplacement
                     If currentControl.Hidden Then
