@@ -157,7 +157,7 @@ Public Class FENRIZAIndexListBox
 
         ' NoWrap and NoClip keep the number on one line even if it is wider than the padded
         ' area.
-        Dim stringFormat As New StringFormat(StringFormatFlags.FitBlackBox Or StringFormatFlags.NoWrap Or StringFormatFlags.NoClip)
+        Using stringFormat As New StringFormat(StringFormatFlags.FitBlackBox Or StringFormatFlags.NoWrap Or StringFormatFlags.NoClip)
         stringFormat.Alignment = StringAlignment.Center
         ' draw the index
         Using textBrush As New SolidBrush(SystemColors.ControlText)
@@ -200,6 +200,7 @@ Public Class FENRIZAIndexListBox
         If (e.State And DrawItemState.Focus) = DrawItemState.Focus Then
             ControlPaint.DrawFocusRectangle(e.Graphics, bounds, e.ForeColor, e.BackColor)
         End If
+        End Using
     End Sub
 
     Protected Overrides Sub OnDrawItem(ByVal e As System.Windows.Forms.DrawItemEventArgs)
@@ -252,6 +253,7 @@ Public Class FENRIZAIndexListBox
         Me.Items.RemoveAt(selectedIndex)
         Me.Items.Insert(selectedIndex - 1, selectedObject)
         Me.SelectedIndex = selectedIndex - 1
+        Return selectedIndex - 1
 
     End Function
     ''' <summary>
@@ -273,6 +275,7 @@ Public Class FENRIZAIndexListBox
         Me.Items.RemoveAt(selectedIndex)
         Me.Items.Insert(selectedIndex + 1, selectedObject)
         Me.SelectedIndex = selectedIndex + 1
+        Return selectedIndex + 1
 
 
     End Function
