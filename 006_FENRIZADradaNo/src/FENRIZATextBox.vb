@@ -1232,7 +1232,11 @@ Partial Public Class FENRIZATextBox
                 e.Handled = True
                 Exit Sub
             ElseIf e.KeyCode = Keys.V Then
-                PasteClipBoard()
+                If MyClass.ReadOnly Then
+                    If _bBeepOnError Then Beep()
+                Else
+                    PasteClipBoard()
+                End If
                 e.Handled = True
                 Exit Sub
             End If
@@ -1405,7 +1409,7 @@ Partial Public Class FENRIZATextBox
                _iFieldType = _FieldType.NUMERIC AndAlso _
                Me.SelectionStart <= NegValue() Then
                 If _bBeepOnError Then Beep()
-            ElseIf iKey = _iDecimalSeperator AndAlso _
+            ElseIf iKey = _iDecimalSeperator AndAlso iKey <> _CONSTiAsci_iDecPoint AndAlso _
                 _iFieldType = _FieldType.NUMERIC AndAlso _iDecPoint > 0 Then    ' Numeric and key pressed is decpoint (,or.)
                 ToDecPoint()
             ElseIf iKey = _CONSTiAsci_iDecPoint AndAlso _
@@ -1590,7 +1594,7 @@ Partial Public Class FENRIZATextBox
                 End Try
             Else
                 Try
-                    Return String.Format(_sFormatString, sFormatStr)
+                    Return String.Format(sFormatStr, sStr2Format)
                 Catch
                     Return sStr2Format
                 End Try
@@ -2061,7 +2065,7 @@ Partial Public Class FENRIZATextBox
         Get
             ' True when the trimmed entry differs from the trimmed original or the flag was set;
             ' setting False cannot hide a real difference.
-            Return _sOriginalValue.Trim <> Me.GetText.Trim OrElse _bModified = True
+            Return (_sOriginalValue & "").Trim <> Me.GetText.Trim OrElse _bModified = True
         End Get
         Set(ByVal Value As Boolean)
             _bModified = Value
@@ -2379,9 +2383,9 @@ Partial Public Class FENRIZATextBox
 
             If Me.DesignMode Then
                 ' A value starting with 'FENRIZATextBox' reads as empty in design mode. The
-                ' length check guards Substring(0, 15).
+                ' length check guards Substring(0, 14).
                 If _sOriginalValue <> Nothing AndAlso _sOriginalValue.Length > 14 AndAlso _
-                _sOriginalValue.Substring(0, 15) = "FENRIZATextBox" Then
+                _sOriginalValue.Substring(0, 14) = "FENRIZATextBox" Then
                     Return ""
                 Else
                     Return _sOriginalValue
