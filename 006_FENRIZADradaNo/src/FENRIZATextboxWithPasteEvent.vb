@@ -63,10 +63,10 @@ Public Class FENRIZATextboxWithPasteEvent
         Select Case (m.Msg)
             Case FENRIZATextboxWithPasteEvent.WM_PASTE
                 Dim ceaPaste As New System.ComponentModel.CancelEventArgs()
-                ' Handlers run first and may cancel. The numeric checks below still run
-                ' afterwards, and they can only set Cancel, never clear it.
+                ' Handlers run first and may cancel. A cancelled paste skips the numeric checks
+                ' below, and they can only set Cancel, never clear it.
                 RaiseEvent PasteRequested(Me, ceaPaste)
-                If NumericOnly Then
+                If NumericOnly AndAlso Not ceaPaste.Cancel Then
                     'could throw a non-numeric error for them or auto fix this
                     Dim TextFromClipBoard As String
                     TextFromClipBoard = System.Windows.Forms.Clipboard.GetText()
@@ -87,8 +87,9 @@ Public Class FENRIZATextboxWithPasteEvent
                         If AllowFloatingPoint = False Then
                             ' Integer-only mode replaces the value with the CIntFromObj
                             ' result.
-                            TextFromClipBoard = FENRIZALib.Conversion.CIntFromObj(s).ToString()
-                            IsError = True
+                            Dim IntText As String = FENRIZALib.Conversion.CIntFromObj(s).ToString()
+                            If IntText <> TextFromClipBoard Then IsError = True
+                            TextFromClipBoard = IntText
                         End If
                         If IsError = True Then
                             ' An adjusted value replaces the whole text rather than being
