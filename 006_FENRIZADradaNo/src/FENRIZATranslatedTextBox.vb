@@ -79,6 +79,7 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
     Private _FENRIZADisplayMember As String
     Private _FENRIZADisplayClass As String
     Private _FENRIZAValueMember As String
+    Private _SubscribedParentPage As FENRIZABaseSingleUC = Nothing
 
 
     <Description("Turns of/on the lookup button generated to the right of the textbox!"), DefaultValue(True), Category("FENRIZA TransText")> _
@@ -267,6 +268,8 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
                     If baseType IsNot Nothing Then
                         newValue = FENRIZALib.[Shared].FilterDBNull(baseType.Name, Nothing)
                         _Value = FENRIZALib.StringUtils.GetString(newValue, "")
+                    Else
+                        _Value = ""
                     End If
                 Else
                     _Value = FENRIZALib.StringUtils.GetString(newValue, "")
@@ -327,7 +330,9 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
             End If
             ErrorProvider1 = Nothing
             If _ErrorText <> "" Then
-                Beep()
+                If BeepOnError Then
+                    Beep()
+                End If
                 ErrorProvider1 = New ErrorProvider()
                 If RemoveErrorTimer Is Nothing Then
                     RemoveErrorTimer = New System.Windows.Forms.Timer()
@@ -584,7 +589,7 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
             ' restore.
             Dim strtemp As String = DoConversion(True)
 
-            If BeepOnError Then
+            If BeepOnError AndAlso ShowMessageBoxOnError Then
                 Beep()
             End If
 
@@ -675,6 +680,15 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
     ''' fresh autocomplete data.
     ''' </summary>
     Protected Sub TextBox_ParentChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ParentChanged
+        If _AttachedLookupButton IsNot Nothing Then
+            If Me.Parent IsNot Nothing Then
+                Me.Parent.Controls.Add(_AttachedLookupButton)
+                _AttachedLookupButton.Top = Me.Top + 1
+                _AttachedLookupButton.Left = Me.Left + Me.Width + BUTTON_PADDING
+            ElseIf _AttachedLookupButton.Parent IsNot Nothing Then
+                _AttachedLookupButton.Parent.Controls.Remove(_AttachedLookupButton)
+            End If
+        End If
         RedoAutoComplete()
     End Sub
 
@@ -782,10 +796,15 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
     Public Sub RedoAutoComplete()
         ' Skipped at design time and during disposal.
         If Me.Site Is Nothing AndAlso Not Me.Disposing AndAlso Not Me.IsDisposed Then
+            If _SubscribedParentPage IsNot Nothing Then
+                RemoveHandler _SubscribedParentPage.ParentKeyDown, AddressOf HandleParentKeyDown
+                _SubscribedParentPage = Nothing
+            End If
             If ParentUCSingleItem() IsNot Nothing Then
                 ' Removing first keeps repeated calls from subscribing the handler twice.
                 RemoveHandler ParentUCSingleItem().ParentKeyDown, AddressOf HandleParentKeyDown
                 AddHandler ParentUCSingleItem().ParentKeyDown, AddressOf HandleParentKeyDown
+                _SubscribedParentPage = ParentUCSingleItem()
                 InitLookupButton()
             End If
 
