@@ -50,7 +50,7 @@ Public MustInherit Class FENRIZAColumnChooserButton
     ''' <summary>
     ''' This edits the column collection in place through the modal form and always returns the
     ''' same instance. The designer learns of the change only through OnComponentChanged, which
-    ''' runs only when the form closes with OK.
+    ''' runs when the form closes with OK or when the dialog throws.
     ''' </summary>
     Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
         Dim ColumnObjectType As Type = Nothing
@@ -109,14 +109,17 @@ Public MustInherit Class FENRIZAColumnChooserButton
                 ' template path gave a type.
                 oFrm.SourceType = ColumnObjectType
 
-                ' If the dialog throws, the exception is discarded, no change is reported, and
-                ' the value is returned untouched.
+                ' If the dialog throws, a change is reported and the exception is passed on.
+                ' The form is disposed in every case.
                 Try
                     If editorService.ShowDialog(oFrm) = Windows.Forms.DialogResult.OK Then
                         context.OnComponentChanged()
                     End If
                 Catch ex As Exception
-
+                    context.OnComponentChanged()
+                    Throw
+                Finally
+                    oFrm.Dispose()
                 End Try
 
             End If
@@ -174,7 +177,7 @@ Public Class FENRIZAColumnChooserTypeConverter
         If (destinationType Is GetType(String)) Then
             Return True
         Else
-            Return MyBase.CanConvertFrom(context, destinationType)
+            Return MyBase.CanConvertTo(context, destinationType)
         End If
     End Function
 
