@@ -117,7 +117,7 @@ Public Class ctlDBSettings
             txtService.Enabled = bTemp
             txtProtocol.Enabled = bTemp
 
-            If sender.ToString.IndexOf("cboDbType") >= 0 Then
+            If sender Is cboDbType Then
                 If _DBSettings.DatabaseType <> DBTypeEnum.SQLServer Then
                     _bServersPopulated = False
                     cboServer.Items.Clear()
@@ -164,7 +164,7 @@ Public Class ctlDBSettings
 
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
                 Try
-                    Dim oCon As New SqlClient.SqlConnection(_DBSettings.GetConnectionString(True))
+                    Using oCon As New SqlClient.SqlConnection(_DBSettings.GetConnectionString(True))
                     oCon.Open()
                     Dim oCmd As New SqlClient.SqlCommand("SELECT NAME from master.dbo.sysdatabases ORDER BY name", oCon)
                     Dim oDR As SqlClient.SqlDataReader
@@ -175,6 +175,7 @@ Public Class ctlDBSettings
                     Loop
                     oDR.Close()
                     oCon.Close()
+                    End Using
                 Catch ex As Exception
                     ' do nothing - problems with permissions
                 End Try
