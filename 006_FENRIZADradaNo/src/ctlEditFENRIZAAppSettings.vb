@@ -104,6 +104,7 @@ Public Class ctlEditFENRIZAAppSettings
 
     Private Sub radDirect_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles radDirect.CheckedChanged
 
+        If Not radDirect.Checked Then Return
         ' Keeps the typed URL so that switching back to remoting restores it.
         Me._sRemoteURL = txtRemoteURL.Text
         Me.DatabaseSettingsVisible = True
@@ -112,9 +113,12 @@ Public Class ctlEditFENRIZAAppSettings
     End Sub
 
     Private Sub radRemoting_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles radRemoting.CheckedChanged
+        If Not radRemoting.Checked Then Return
         Me.DatabaseSettingsVisible = False
-        txtRemoteURL.Text = Me._sRemoteURL
         Me._ActiveFENRIZASetting.ItemType = FENRIZALib.FENRIZAAppSetting.FENRIZAAppSettingItemTypes.Remoting
+        txtRemoteURL.Text = Me._sRemoteURL
+        ' An unchanged text raises no TextChanged, so the URL shown is stored here too.
+        Me._ActiveFENRIZASetting.UrlOrConnectionString = txtRemoteURL.Text
     End Sub
 
     Private Sub lbSettingItems_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles lbSettingItems.SelectedIndexChanged
@@ -155,7 +159,7 @@ Public Class ctlEditFENRIZAAppSettings
         ' name.
         If _ActiveFENRIZASetting Is Nothing Then Return
         _ActiveFENRIZASetting.FriendlyName = txtName.Text
-        Me.lbSettingItems.Text = txtName.Text
+        Me.lbSettingItems.Items(lbSettingItems.SelectedIndex) = txtName.Text
     End Sub
  
     Private Sub txtSettingGroup_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtSettingGroup.TextChanged
