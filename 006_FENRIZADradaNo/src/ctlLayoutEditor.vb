@@ -129,7 +129,10 @@ Public Class ctlLayoutEditor
 
     Private Sub LayoutColumnChooser_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LayoutColumnChooser.MouseClick
         Dim uiElement As Infragistics.Win.UIElement
-        uiElement = LayoutGrid.DisplayLayout.UIElement.ElementFromPoint(New Point(e.X, e.Y))
+        uiElement = LayoutColumnChooser.DisplayLayout.UIElement.ElementFromPoint(New Point(e.X, e.Y))
+        If uiElement Is Nothing Then
+            Return
+        End If
         Dim cell As UltraGridCell
         cell = CType(uiElement.GetContext(GetType(Infragistics.Win.UltraWinGrid.UltraGridCell)), Infragistics.Win.UltraWinGrid.UltraGridCell)
         If Not cell Is Nothing Then
@@ -138,6 +141,9 @@ Public Class ctlLayoutEditor
 
         Dim header As Infragistics.Win.UltraWinGrid.ColumnHeader
         header = CType(uiElement.GetContext(GetType(Infragistics.Win.UltraWinGrid.ColumnHeader)), Infragistics.Win.UltraWinGrid.ColumnHeader)
+        If Not header Is Nothing Then
+            PropertyGrid1.SelectedObject = header.Column
+        End If
     End Sub
 
 End Class
