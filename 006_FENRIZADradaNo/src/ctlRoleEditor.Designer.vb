@@ -156,7 +156,7 @@ Partial Class ctlRoleEditor
         Me.ulvRoleList.MainColumn.Width = 120
         Me.ulvRoleList.Name = "ulvRoleList"
         Me.ulvRoleList.Size = New System.Drawing.Size(283, 209)
-        UltraListViewSubItemColumn1.DataType = GetType(System.UInt16)
+        UltraListViewSubItemColumn1.DataType = GetType(String)
         UltraListViewSubItemColumn1.Key = "Description"
         UltraListViewSubItemColumn1.Text = "Description"
         UltraListViewSubItemColumn1.VisiblePositionInDetailsView = 2
