@@ -330,12 +330,12 @@ Public Class ctlRoleRights
             Dim pOldPermission As FENRIZALib.FENRIZARight.PermissionEnum
             Dim pRight As FENRIZARight = SelectedRight()
 
-            If Not IsNothing(pRight) Then
+            If Not IsNothing(pRight) AndAlso CType(sender, RadioButton).Checked Then
                 Dim sn As UltraTreeNode = RightsTree.SelectedNodes(0)
                 ' Captured before the sender overwrites it.
                 pOldPermission = pRight.RightPermission
 
-                ' The level comes from the sender's Name alone, whether or not it is now checked.
+                ' The level comes from the sender's Name, and only a radio that is now checked gets here.
                 ' A renamed radio matches no case, so nothing is saved.
                 Select Case CType(sender, RadioButton).Name.ToLower
                     Case "raddeny"
@@ -350,9 +350,9 @@ Public Class ctlRoleRights
                         pRight.RightPermission = FENRIZARight.PermissionEnum.Add
                 End Select
 
-                ' CheckedChanged fires for the radio losing its check as well as the one gaining
-                ' it, and also when SetRadios runs on a new selection. A save happens only when
-                ' the sender's level differs from the right's stored one.
+                ' Only the radio gaining the check gets here, also when SetRadios runs on a new
+                ' selection. A save happens only when the sender's level differs from the
+                ' right's stored one.
                 If pOldPermission <> pRight.RightPermission Then
 
                     If pRight.RightType = "method" Then
