@@ -175,7 +175,7 @@ Public Class frmColumnChooser
     End Sub
 
     Private Sub radDescending_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radDescending.CheckedChanged
-        If radAscending.Checked Then _SortDirection = ComponentModel.ListSortDirection.Descending
+        If radDescending.Checked Then _SortDirection = ComponentModel.ListSortDirection.Descending
     End Sub
 
     Private Sub btnAddLookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddLookup.Click
