@@ -45,7 +45,8 @@ Public Class frmFENRIZAAppSettingsEditor
 
 	Private Sub btnInsertGenerator_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInsertGenerator.Click
 		' Passes the database selected at click time.
-		Dim frmI As New frmInsertGenerator(CtlEditFENRIZAAppSettings1.SelectedDatabase)
-		frmI.ShowDialog()
+		Using frmI As New frmInsertGenerator(CtlEditFENRIZAAppSettings1.SelectedDatabase)
+			frmI.ShowDialog()
+		End Using
 	End Sub
 End Class
