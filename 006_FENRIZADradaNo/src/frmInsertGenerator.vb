@@ -163,9 +163,10 @@ Public Class frmInsertGenerator
             oFileDialog.Filter = "SQL files (*.sql)|*.sql|All files (*.*)|*.*"
             oFileDialog.Title = "Save Result SQL to a file"
             If oFileDialog.ShowDialog() = DialogResult.OK Then
-                Dim writer As New System.IO.StreamWriter(oFileDialog.FileName.Trim, False)
-                writer.Write(Me.ScintillaControl2.Text)
-                writer.Close()
+                Using writer As New System.IO.StreamWriter(oFileDialog.FileName.Trim, False)
+                    writer.Write(Me.ScintillaControl2.Text)
+                    writer.Close()
+                End Using
             End If
         Catch ex As Exception
             MsgBox("Could not save" & ex.ToString)
