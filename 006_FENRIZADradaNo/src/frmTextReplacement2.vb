@@ -393,12 +393,12 @@ Public Class frmTextReplacement2
                     TypeOf sci Is Button OrElse _
                     TypeOf sci Is Infragistics.Win.Misc.UltraGroupBox OrElse _
                     TypeOf sci Is ToolStrip OrElse _
-                    TypeOf pcontrol Is TextBox OrElse _
-                    TypeOf pcontrol Is Infragistics.Win.UltraControlBase OrElse _
-                    TypeOf pcontrol Is ComboBox OrElse _
-                    TypeOf pcontrol Is MaskedTextBox OrElse _
-                     TypeOf pcontrol Is DateTimePicker OrElse _
-                    TypeOf pcontrol Is C1.Win.C1FlexGrid.C1FlexGrid Then
+                    TypeOf sci Is TextBox OrElse _
+                    TypeOf sci Is Infragistics.Win.UltraControlBase OrElse _
+                    TypeOf sci Is ComboBox OrElse _
+                    TypeOf sci Is MaskedTextBox OrElse _
+                     TypeOf sci Is DateTimePicker OrElse _
+                    TypeOf sci Is C1.Win.C1FlexGrid.C1FlexGrid Then
                     If sci.GetType.Name.ToLower.Contains("translated") = False AndAlso sci.Text.Contains("{") = False AndAlso clist.Contains(sci) = False Then
                         clist.Add(sci)
                     End If
@@ -491,7 +491,9 @@ Public Class frmTextReplacement2
         If _loadingDetail = False AndAlso CurrentPersistText IsNot Nothing Then
             CurrentPersistText.TextReplacement = txtReplace.Text
             ' Index 3 is the replacement sub-item as built in LoadList.
-            lstControls.SelectedItems(0).SubItems(3).Text = txtReplace.Text
+            For Each lvi As System.Windows.Forms.ListViewItem In lstControls.Items
+                If lvi.Tag Is CurrentPersistText Then lvi.SubItems(3).Text = txtReplace.Text
+            Next
 
         End If
 
@@ -508,7 +510,9 @@ Public Class frmTextReplacement2
                 CurrentPersistText.TextReplacement = CurrentPersistText.CurrentText
             End If
             ' Index 4 is the hidden sub-item as built in LoadList.
-            lstControls.SelectedItems(0).SubItems(4).Text = chkHidden.Checked.ToString
+            For Each lvi As System.Windows.Forms.ListViewItem In lstControls.Items
+                If lvi.Tag Is CurrentPersistText Then lvi.SubItems(4).Text = chkHidden.Checked.ToString
+            Next
         End If
 
     End Sub
