@@ -107,9 +107,11 @@ System.ComponentModel.Browsable(False)> _
             If pInfo Is Nothing Then pInfo = oType.GetProperty(SelectedField)
             If pInfo Is Nothing Then
                 Me.txtFieldName.ForeColor = Drawing.Color.Red
+                Me.txtType.Text = "(N/A)"
                 Me.txtDescription.Text = SelectedField & " was not found in class!"
             Else
                 Me.txtType.Text = pInfo.PropertyType.Name
+                Me.chkOBTS.Checked = False
                 Dim oAttribs As Object() = pInfo.GetCustomAttributes(GetType(DBColumn), True)
                 If oAttribs.Length > 0 Then
                     ' Only the first DBColumn attribute is used. For example, a String property
@@ -144,6 +146,11 @@ System.ComponentModel.Browsable(False)> _
             Me.txtIdValue.Text = DirectCast(SelectedObject, FENRIZABaseClassItem).ID.ToString
             Me.lblIdFieldName.Visible = True
             Me.txtIdValue.Visible = True
+        Else
+            Me.lblIdFieldName.Text = ""
+            Me.txtIdValue.Text = ""
+            Me.lblIdFieldName.Visible = False
+            Me.txtIdValue.Visible = False
         End If
     End Sub
 
@@ -157,14 +164,17 @@ System.ComponentModel.Browsable(False)> _
             Dim oDisplayGrid As New frmGenericPropertyGrid
             oDisplayGrid.GridSelectedObject = SourceControl
             oDisplayGrid.ShowDialog()
+            oDisplayGrid.Dispose()
         End If
         If StaticInfo.InDebugMode AndAlso e.KeyData = Keys.Control + Keys.Shift + Keys.O AndAlso Not SourceControl Is Nothing Then
             Dim oDisplayGrid As New frmGenericPropertyGrid
             oDisplayGrid.GridSelectedObject = SelectedObject
             oDisplayGrid.ShowDialog()
+            oDisplayGrid.Dispose()
         End If
     End Sub
     Private _bLoaded As Boolean = False
+    Private _oKeyDownForm As System.Windows.Forms.Form = Nothing
     ''' <summary>
     ''' PopulateData runs before _bLoaded is set, so it runs only once during Load. The handler is
     ''' also attached to the parent form's KeyDown, so ParentForm must already be set when Load
@@ -172,8 +182,15 @@ System.ComponentModel.Browsable(False)> _
     ''' </summary>
     Private Sub ucClassPropertyInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         PopulateData()
-        AddHandler Me.ParentForm.KeyDown, AddressOf ucClassPropertyInfo_KeyDown
+        _oKeyDownForm = Me.ParentForm
+        AddHandler _oKeyDownForm.KeyDown, AddressOf ucClassPropertyInfo_KeyDown
         _bLoaded = True
+    End Sub
+    Private Sub ucClassPropertyInfo_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If Not _oKeyDownForm Is Nothing Then
+            RemoveHandler _oKeyDownForm.KeyDown, AddressOf ucClassPropertyInfo_KeyDown
+            _oKeyDownForm = Nothing
+        End If
     End Sub
     Private Sub llbClassName_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llbClassName.LinkClicked
         Dim ofrm As New frmGenericGrid
@@ -185,6 +202,7 @@ System.ComponentModel.Browsable(False)> _
             ofrm.DataSource = Me.SelectedObject
         End If
         ofrm.ShowDialog()
+        ofrm.Dispose()
 
     End Sub
 
