@@ -71,9 +71,9 @@ Public Class ucSearchBox
     End Sub
     Private Sub ddlSearchType_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddlSearchType.SelectedValueChanged
         If ddlSearchType.SelectedIndex = -1 Then
-            ' A cleared drop-down resets the comparison to Equals, not to the StartsWith default,
-            ' so emptying the text leaves Equals.
-            Me.ComparisonType = FilterComparisionOperator.Equals
+            ' A cleared drop-down resets the comparison to the StartsWith default,
+            ' so emptying the text leaves StartsWith.
+            Me.ComparisonType = FilterComparisionOperator.StartsWith
             Exit Sub
         End If
         Me.ComparisonType = CType(ddlSearchType.SelectedItem, FilterComparisionOperator)
@@ -83,16 +83,16 @@ Public Class ucSearchBox
     Private Sub txtSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearch.TextChanged
         'if text has changed but is empty set our stuff to default values
         If txtSearch.Text = String.Empty Then
-            ' This fires SelectedValueChanged, which sets ComparisonType to Equals.
+            ' This fires SelectedValueChanged, which sets ComparisonType to StartsWith.
             ddlSearchType.SelectedIndex = -1
             ddlSearchType.TabStop = False
             Exit Sub
         End If
         'else set the values appropriately
         Dim ct As Infragistics.Win.UltraWinGrid.FilterComparisionOperator = _ComparisonType
-        If Not ColumnInfo Is Nothing Then
-            ' The column's saved comparison wins over this control's own value on every text
-            ' change.
+        If Not ColumnInfo Is Nothing AndAlso ddlSearchType.SelectedIndex = -1 Then
+            ' The column's saved comparison wins over this control's own value when the
+            ' drop-down has no selection yet.
             ct = ColumnInfo.ComparisonType
         End If
         ddlSearchType.DataSource = System.Enum.GetValues(GetType(Infragistics.Win.UltraWinGrid.FilterComparisionOperator))
