@@ -163,6 +163,11 @@ Public Class AppealGeneration
                     Return
                 End If
 
+                If tempFirst < 1 OrElse tempSecond > TheRecord.Documents.Count Then
+                    MessageBox.Show(String.Format("Please enter a range of documents between 1 and {0}.", TheRecord.Documents.Count), "Invalid format", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Return
+                End If
+
                 If tempFirst > tempSecond Then
                     MessageBox.Show("Please enter a range starting with the smallest document you wish to finalize.", "Invalid format", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
@@ -236,6 +241,7 @@ Public Class AppealGeneration
 
         If selection.Count = 0 Then
             MessageBox.Show("No selections made, please make sure dockets have been selected before using this option.", "Finalize Selection", MessageBoxButtons.OK)
+            Return
         End If
 
         TheRecord.VolumesToFinalize.Clear()
@@ -1318,7 +1324,7 @@ Public Class AppealGeneration
                                             ' 7" it is "Volume2Page5xxx7", because spaces and
                                             ' dashes each become "x".
                                             Dim bookmark As String = String.Format("Volume{0}Page{1}", entry.VolNumber.ToString, entry.PageText.Replace(" ", "x").Replace("-", "x").Trim)
-                                            Dim volumeDesc As String = row.Cells(1).Paragraphs(0).Runs(0).Text
+                                            Dim volumeDesc As String = entry.Text
 
                                             SetCellText(row.Cells(1), "", False)
                                             builder.MoveTo(row.Cells(1).FirstChild)
@@ -2881,7 +2887,7 @@ Public Class AppealGeneration
                     batchCount += 1
                     ' Later batches get "_n" before the dot. For example, "record.docx" becomes
                     ' "record_1.docx", and for PDF output "record_1.pdf".
-                    outputFilename = tempFilename.Replace(".", String.Format("_{0}.", batchCount))
+                    outputFilename = Path.Combine(Path.GetDirectoryName(tempFilename), Path.GetFileNameWithoutExtension(tempFilename) & String.Format("_{0}", batchCount) & Path.GetExtension(tempFilename))
                     DeleteFile(outputFilename)
 
                     builder = New Aspose.Words.DocumentBuilder(wordDocument)
