@@ -213,8 +213,8 @@ Partial Public Class frmChecks
           Decimal.TryParse(rec("Amount").Value, vAmount)
           Date.TryParse(rec("Date").Value, vDate)
           ' Math.Round uses banker's rounding by default, so 2.345 becomes 2.34 and 2.355 becomes
-          ' 2.36. The pay date is written with the current culture's short date format.
-          CourtGlobal.Database.ExecuteNonQuery(String.Format(sql.ToString, Math.Round(vAmount, 2), vDate.ToShortDateString, Conversion.CIntFromString(rec("CheckNumber").Value)))
+          ' 2.36. The amount and pay date are written in culture-independent formats.
+          CourtGlobal.Database.ExecuteNonQuery(String.Format(sql.ToString, Math.Round(vAmount, 2).ToString(System.Globalization.CultureInfo.InvariantCulture), vDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture), Conversion.CIntFromString(rec("CheckNumber").Value)))
         Next
         ' The source file is filed only after all updates have run, and is opened read-only while
         ' other readers are still allowed.
