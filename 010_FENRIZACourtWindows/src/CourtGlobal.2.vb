@@ -510,7 +510,9 @@ Partial Public Module CourtGlobal
             frm.ParentObject = pItem
 
             frm.WindowState = FormWindowState.Maximized
-            frm.Text = "Viewing Audit for " & pItem.GetTableName & " : " & pItem.ToString
+            If Not pItem Is Nothing Then
+                frm.Text = "Viewing Audit for " & pItem.GetTableName & " : " & pItem.ToString
+            End If
             frm.ShowDialog()
         End Using
     End Sub
