@@ -120,7 +120,7 @@ Partial Public Module CourtGlobal
                 ' Read-only
                 If oColumnDefault.FieldReadOnly = True Then
                     oColumn.CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
-                    oColumn.CellAppearance.ForeColor = Colors.ReadOnlyBackground
+                    oColumn.CellAppearance.BackColor = Colors.ReadOnlyBackground
                 End If
                 oColumn.Hidden = Not oColumnDefault.FieldVisible
                 If oColumnDefault.ComboListValue <> String.Empty Then
@@ -169,7 +169,7 @@ Partial Public Module CourtGlobal
             .PrintParameters.HeaderFont = New Font("Arial", 10, System.Drawing.FontStyle.Bold)
             .PrintParameters.FooterFont = New Font("Arial", 8)
             ' The grid fills "Page {0} of {1}" with the page number and the page count.
-            .PrintGrid(psHeaderText, PrintCtrl.FitToPage, psHeaderText, "Page {0} of {1}")
+            .PrintGrid(sDocName, PrintCtrl.FitToPage, psHeaderText, "Page {0} of {1}")
             If pbAlternateRowColors = True Then
                 .Styles("Normal").BackColor = oNormalBackcolor
                 .Styles("Alternate").BackColor = oAlternateBackcolor
@@ -250,8 +250,17 @@ Partial Public Module CourtGlobal
             End If
         Else
             ' Searches column 0 from row 1 for text equal to the field name, ignoring case and
-            ' with no wrap. When no row matches, nothing is written.
+            ' with no wrap, then rows whose UserData holds the field name. When no row matches,
+            ' nothing is written.
             Dim iRow As Integer = pFlexGrid.FindRow(sFieldDefault, 1, 0, False, True, False)
+            If iRow <= 0 Then
+                For i As Integer = 1 To pFlexGrid.Rows.Count - 1
+                    If String.Compare(TryCast(pFlexGrid.Rows(i).UserData, String), sFieldDefault, True) = 0 Then
+                        iRow = i
+                        Exit For
+                    End If
+                Next
+            End If
             If iRow > 0 Then
                 ocrRow = pFlexGrid.Rows.Item(iRow)
             End If
@@ -414,7 +423,9 @@ Partial Public Module CourtGlobal
             'sort the columns by setting DisplayIndex from the ElementData
             Dim parts() As String = up.ElementData.Split(","c)
             For i As Integer = 0 To parts.Length - 1
-                fg.Cols(parts(i)).Move(i)
+                If Not fg.Cols(parts(i)) Is Nothing Then
+                    fg.Cols(parts(i)).Move(i)
+                End If
             Next
 
         End If
