@@ -42,7 +42,7 @@ Partial Public Module CourtGlobal
                 Dim dtOptions As DataTable = Nothing
                 ' When key and display are the same expression, one DISTINCT column is enough.
                 If parts(1) = parts(2) Then
-                    dtOptions = Database.GetDataSet("SELECT DISTINCT " & parts(1) & " FROM " & parts(0) & " " & parts(3) & " ORDER BY " & parts(2), True).Tables(0)
+                    dtOptions = Database.GetDataSet("SELECT DISTINCT " & parts(1) & " FROM " & parts(0) & " " & parts(3) & " ORDER BY " & col, True).Tables(0)
                 Else
                     dtOptions = Database.GetDataSet("SELECT " & parts(1) & "," & parts(2) & " FROM " & parts(0) & " " & parts(3) & " ORDER BY " & col, True).Tables(0)
                 End If
@@ -123,6 +123,8 @@ Partial Public Module CourtGlobal
     Public Function ExportGridToExcel(ByVal flexGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal query As cQuery) As Integer
         Dim xlApp As Excel.Application = CreateObject("Excel.Application")
         Dim xlWorkBook As Excel.Workbook = Nothing
+        Dim cntr As Integer = 0
+        Try
 
         If query.DefaultDirectory.EndsWith(".xlsx") OrElse query.DefaultDirectory.EndsWith(".xls") Then
             Try
@@ -133,7 +135,6 @@ Partial Public Module CourtGlobal
         Else
             xlWorkBook = xlApp.Workbooks.Add()
         End If
-        Dim cntr As Integer = 0
 
         If xlWorkBook.Worksheets.Count > 0 Then
             Dim xlWorkSheet1 As Excel.Worksheet = DirectCast(xlWorkBook.Worksheets(1), Excel.Worksheet)
@@ -189,13 +190,11 @@ Partial Public Module CourtGlobal
             cntr = 0
         End If
 
-        If xlApp IsNot Nothing Then
-            For Each proc As Process In Process.GetProcessesByName("Excel")
-                If proc.MainWindowHandle.ToInt32 = 0 Then
-                    proc.Kill()
-                End If
-            Next
-        End If
+        Finally
+            If xlApp IsNot Nothing Then
+                xlApp.Quit()
+            End If
+        End Try
         xlApp = Nothing
         Return cntr
     End Function
@@ -253,6 +252,9 @@ Partial Public Module CourtGlobal
             If b IsNot Nothing Then
                 If exportFilenameCol < 0 Then
                     fileName = Parse(Settings.DefaultExportFileNamingConvention, tCase, tCaseDocket, tDocumentIsOurs)
+                    If tDocumentIsOurs Then
+                        fileName = String.Empty
+                    End If
                 Else
                     fileName = CStrFromObj(flexGrid(r, exportFilenameCol))
                 End If
