@@ -330,20 +330,24 @@ Partial Public Module CourtGlobal
 		' With no form given, the main form is printed.
 		If tForm Is Nothing Then tForm = FENRIZA.Court.Windows.CourtGlobal.HandleToMainForm
 		Dim g As Graphics = tForm.CreateGraphics()
+		Dim memoryGraphics2 As Graphics = Nothing
+		Try
 		Dim lSize As Size = tForm.Size
+		Dim lLocation As Point = tForm.Location
 		If Not tForm.MdiParent Is Nothing Then
 			' An MDI child is captured at its parent's client size rather than its own size.
 			lSize = tForm.MdiParent.ClientSize
+			lLocation = tForm.Parent.PointToScreen(tForm.Location)
 		End If
 
 		' Passing the form's Graphics gives the bitmap the screen's resolution.
 		_MemoryImage = New Bitmap(lSize.Width, lSize.Height, g)
 
 
-		Dim memoryGraphics2 As Graphics = Graphics.FromImage(_MemoryImage)
+		memoryGraphics2 = Graphics.FromImage(_MemoryImage)
 		' This copies screen pixels, not the form's own drawing, so any window covering the form
 		' appears in the print.
-		memoryGraphics2.CopyFromScreen(tForm.Location.X, tForm.Location.Y, 0, 0, lSize)
+		memoryGraphics2.CopyFromScreen(lLocation.X, lLocation.Y, 0, 0, lSize)
 		lopPrintDialog = New PrintDialog()
 		Using lopPrintDialog
 			If lopPrintDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
@@ -358,10 +362,18 @@ Partial Public Module CourtGlobal
 				_GlobalPrintDocument = Nothing
 			End If
 		End Using
-		_MemoryImage.Dispose()
-		_MemoryImage = Nothing
-		memoryGraphics2.Dispose()
+		Finally
+		If _GlobalPrintDocument IsNot Nothing Then
+			_GlobalPrintDocument.Dispose()
+			_GlobalPrintDocument = Nothing
+		End If
+		If _MemoryImage IsNot Nothing Then
+			_MemoryImage.Dispose()
+			_MemoryImage = Nothing
+		End If
+		If memoryGraphics2 IsNot Nothing Then memoryGraphics2.Dispose()
 		g.Dispose()
+		End Try
 
 	End Sub
 
@@ -403,6 +415,7 @@ Partial Public Module CourtGlobal
 					pageGraphics.DrawImage(bmpNew, New Point(e.MarginBounds.X, e.MarginBounds.Y))
 				End Using
 			End Using
+			m.Dispose()
 		End Using
 		e.HasMorePages = False
 	End Sub
