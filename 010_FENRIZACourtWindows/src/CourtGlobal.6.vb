@@ -184,7 +184,7 @@ Partial Public Module CourtGlobal
                         If oRow("QueryGroup").ToString.Replace(vbCrLf, " ").Trim = String.Empty Then
                             catTool = Nothing
                         Else
-                            catTool = DirectCast(printMenu.DropDownItems.Item("ReportCategory_" & oRow("QueryGroup").ToString.Replace(vbCrLf, " ")), System.Windows.Forms.ToolStripMenuItem)
+                            catTool = DirectCast(printMenu.DropDownItems.Item("ReportCategory_" & oRow("QueryGroup").ToString.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ").Replace(vbTab, " ")), System.Windows.Forms.ToolStripMenuItem)
 
                         End If
 
@@ -304,7 +304,7 @@ Partial Public Module CourtGlobal
                     If oRow("QueryGroup").ToString.Trim = String.Empty Then
                         catTool = Nothing
                     Else
-                        catTool = DirectCast(printMenu.DropDownItems.Item("ReportCategory_" & oRow("QueryGroup").ToString), System.Windows.Forms.ToolStripMenuItem)
+                        catTool = DirectCast(printMenu.DropDownItems.Item("ReportCategory_" & oRow("QueryGroup").ToString.Replace(vbCrLf, " ")), System.Windows.Forms.ToolStripMenuItem)
 
                     End If
 
@@ -423,9 +423,9 @@ Partial Public Module CourtGlobal
         Dim cResults As New Microsoft.VisualBasic.Collection
 
         Try
-            ' Any row with children is treated as a group-by row. If the cast fails, the error is
-            ' shown and that branch adds no rows.
-            If pRow.HasChild Then
+            ' Only a group-by row with children is descended into. Any other row, even a data row
+            ' with child rows, is added as it is.
+            If pRow.HasChild AndAlso TypeOf pRow Is UltraGridGroupByRow Then
                 Dim lRows As Infragistics.Win.UltraWinGrid.RowsCollection = DirectCast(pRow, UltraGridGroupByRow).Rows
                 Dim oRow As UltraGridRow
                 Dim lColl As Collection
