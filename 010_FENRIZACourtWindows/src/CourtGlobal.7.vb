@@ -78,6 +78,8 @@ Partial Public Module CourtGlobal
                    ' refused.
                    System.Windows.Forms.Application.UseWaitCursor = False
                    lReturn = False
+               Else
+                   lReturn = True
                End If
            End Using
        End If
@@ -277,15 +279,18 @@ Partial Public Module CourtGlobal
                report.AddBaseItem(BaseItems(IndexNum), BaseITemFieldNames(IndexNum))
            Next
 
-           report.LoadQueryFieldsAsNecessary(pCase, Nothing)
+           Try
+               report.LoadQueryFieldsAsNecessary(pCase, Nothing)
 
-           report.FillReport()
-           Dim lstream As System.IO.Stream
-           lstream = report.ExportToStream(IReport.ExportFormatType.PortableDocFormat)
-           ' The report is disposed once exported. The returned stream belongs to the caller, who
-           ' must dispose it.
-           report.Dispose()
-           Return lstream
+               report.FillReport()
+               Dim lstream As System.IO.Stream
+               lstream = report.ExportToStream(IReport.ExportFormatType.PortableDocFormat)
+               Return lstream
+           Finally
+               ' The report is disposed once exported or on failure. The returned stream belongs to
+               ' the caller, who must dispose it.
+               report.Dispose()
+           End Try
 
        End If
        Return Nothing
