@@ -41,6 +41,7 @@ Partial Public Module CourtGlobal
 
         Dim f As New frmSentenceTemplateChooser(courtTypeID, statuteID)
         If f.ShowDialog <> DialogResult.OK Then
+            f.Dispose()
             Return Nothing
         Else
             Dim t As Business.cSentenceTemplate = f.GetSelectedTemplate
@@ -436,7 +437,7 @@ Partial Public Module CourtGlobal
 
                 dotNetPerformanceCounter = New PerformanceCounter(".NET CLR Memory", "% Time in GC", instanceName)
                 ' This counter is read with NextValue rather than RawValue.
-                sb.AppendLine("% Time in GC: " & dotNetPerformanceCounter.NextValue.ToString("0.0%"))
+                sb.AppendLine("% Time in GC: " & dotNetPerformanceCounter.NextValue.ToString("0.0") & "%")
                 dotNetPerformanceCounter.Dispose()
 
                 ' The networking category may register the bare assembly name even when the memory
@@ -606,6 +607,9 @@ Partial Public Module CourtGlobal
             End If
 
         Catch ex As Exception
+            If Globals Is Nothing Then
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Database Connection Error")
+            End If
             ShowError(ex)
             Return False
         End Try
