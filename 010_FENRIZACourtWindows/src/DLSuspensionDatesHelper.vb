@@ -48,6 +48,13 @@ Public Class DLSuspensionDatesHelper
                 Next
             End If
 
+            Dim shiftFromY As Integer = groupBox.Controls(BaseControl).Location.Y + groupBox.Controls(BaseControl).Height
+            For Each child As Control In groupBox.Controls
+                If child.Location.Y > shiftFromY AndAlso (child.Anchor And AnchorStyles.Bottom) = 0 Then
+                    child.Top += Me.TotalXToMoveExistingControls
+                End If
+            Next
+
             groupBox.Height += Me.TotalXToMoveExistingControls
 
             ' With no bind item the fields are shown unbound.
@@ -55,8 +62,9 @@ Public Class DLSuspensionDatesHelper
             For Each ctrl In Me.Controls
                 groupBox.Controls.Add(ctrl)
 
-                ' Existing controls are never moved here, so the new ones may overlap them.
-                ' Bringing them to the front keeps them visible.
+                ' Existing controls below the anchor row that are not anchored to the
+                ' bottom are moved down above; the group box's growth moves the others.
+                ' Bringing the new ones to the front keeps them visible.
                 ctrl.BringToFront()
             Next
 
@@ -74,6 +82,13 @@ Public Class DLSuspensionDatesHelper
             Next
 
             Me.UnBindControls()
+
+            Dim shiftFromY As Integer = groupBox.Controls(BaseControl).Location.Y + groupBox.Controls(BaseControl).Height
+            For Each child As Control In groupBox.Controls
+                If child.Location.Y > shiftFromY AndAlso (child.Anchor And AnchorStyles.Bottom) = 0 Then
+                    child.Top -= Me.TotalXToMoveExistingControls
+                End If
+            Next
 
             groupBox.Height -= Me.TotalXToMoveExistingControls
 
