@@ -156,7 +156,7 @@ Public Class DashboardResult
         End Get
         Set(value As String)
             _userText = value
-            RaisePropertyChanged("UserText")
+            RaisePropertyChanged("Users")
         End Set
     End Property
 
@@ -212,8 +212,8 @@ Public Class DashboardResult
     End Property
 
     ''' <summary>
-    ''' These counters are never cleared by ClearGroupings, so every further run of the query
-    ''' adds to the totals from earlier runs.
+    ''' These counters are cleared by ClearGroupings, so every run of the query starts the
+    ''' totals from zero.
     ''' </summary>
     Private _oneday As Integer = 0
     Private _twoday As Integer = 0
@@ -324,6 +324,7 @@ Public Class DashboardResult
         ' failure prefix, and AsyncComplete is set so callers polling it stop waiting.
         Try
             _bg = New BackgroundWorker
+            _bg.WorkerSupportsCancellation = True
             AddHandler _bg.RunWorkerCompleted, AddressOf HandleWorkComplete
             AddHandler _bg.DoWork, AddressOf StartWork
             _bg.RunWorkerAsync()
@@ -343,6 +344,7 @@ Public Class DashboardResult
         If _data Is Nothing Then
             _data = New DataSet
         End If
+        _data.Clear()
         Using conn As New SqlClient.SqlConnection(ConnectionString)
             conn.Open()
             Using cmd As New SqlClient.SqlCommand(QueryText, conn)
@@ -394,17 +396,26 @@ Public Class DashboardResult
         If _data Is Nothing Then
             _data = New DataSet
         End If
-        Using conn As New SqlClient.SqlConnection(ConnectionString)
-            conn.Open()
-            Using cmd As New SqlClient.SqlCommand(QueryText, conn)
-                cmd.CommandText = QueryText
-                cmd.CommandType = CommandType.Text
-                Using adapter As New SqlClient.SqlDataAdapter(cmd)
-                    adapter.Fill(_data)
+        _data.Clear()
+        ' A failed query gets the failure prefix here, on the worker thread, because callers poll
+        ' on the thread that runs the completion handler.
+        Try
+            Using conn As New SqlClient.SqlConnection(ConnectionString)
+                conn.Open()
+                Using cmd As New SqlClient.SqlCommand(QueryText, conn)
+                    cmd.CommandText = QueryText
+                    cmd.CommandType = CommandType.Text
+                    Using adapter As New SqlClient.SqlDataAdapter(cmd)
+                        adapter.Fill(_data)
+                    End Using
                 End Using
+                conn.Close()
             End Using
-            conn.Close()
-        End Using
+        Catch
+            Description = "Failed To Execute " & Description
+            AsyncComplete = True
+            Return
+        End Try
         SetProperties()
         ' Set last, under the write lock, so a caller polling GetAsyncComplete only sees True
         ' after the counts and groupings are built.
@@ -591,6 +602,10 @@ Public Class DashboardResult
     Private Sub ClearGroupings()
         Groupings.Clear()
         LowerGridItems.Clear()
+        _oneday = 0
+        _twoday = 0
+        _threeday = 0
+        _gresterthree = 0
     End Sub
 
 #End Region
