@@ -51,6 +51,7 @@ Public Class DataAccess
             UpdateCmd.Dispose()
         Catch ex As Exception
             clsConnection.Close()
+            Throw
         End Try
     End Sub
 
@@ -75,6 +76,7 @@ Public Class DataAccess
             UpdateCmd.Dispose()
         Catch ex As Exception
             clsConnection.Close()
+            Throw
         End Try
     End Sub
 
@@ -99,6 +101,7 @@ Public Class DataAccess
             UpdateCmd.Dispose()
         Catch ex As Exception
             clsConnection.Close()
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -141,6 +144,7 @@ Public Class DataAccess
             InsertCmd.Dispose()
         Catch ex As Exception
             clsConnection.Close()
+            Throw
         End Try
     End Sub
 
