@@ -80,6 +80,8 @@ Public NotInheritable Class Email
             Else
                 Dim m As New FENRIZA.Shared.Email.Mapi()
                 m.Logon(handle)
+                Dim sent As Boolean = False
+                Try
                 Dim mailRecips As New Text.StringBuilder
                 For Each s As String In recipients
                     m.AddRecip(s, Nothing, False)
@@ -106,10 +108,12 @@ Public NotInheritable Class Email
                     subject = subject.Substring(0, 118) & "..."
                 End If
 
-                Dim sent As Boolean = m.Send(subject, body.ToString(), False)
+                sent = m.Send(subject, body.ToString(), False)
                 ' Read before Logoff so it reports this Send.
                 err = m.Error()
-                m.Logoff()
+                Finally
+                    m.Logoff()
+                End Try
 
                 ' A cancel reported as "User Abort" shows no message.
                 If sent = False AndAlso err.Contains("User Abort") = False Then
