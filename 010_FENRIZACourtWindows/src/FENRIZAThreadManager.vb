@@ -12,18 +12,29 @@ Public Class FENRIZAThreadManager(Of T)
     Private Event OnScheduleThread As ThreadScheduler
     Private _nextThreadWork As T = Nothing
     Private _mainThread As System.Threading.Thread = Nothing
+    Private ReadOnly _syncRoot As New Object()
 
     Public Sub SetNext(nextValue As T)
-        _nextThreadWork = nextValue
+        SyncLock _syncRoot
+            _nextThreadWork = nextValue
+        End SyncLock
         ThreadStarter()
     End Sub
 
     Private Sub ThreadStarter()
-        If _mainThread Is Nothing Then
+        Dim worker As System.Threading.Thread = Nothing
+        Dim workValue As T = Nothing
+        SyncLock _syncRoot
+            If _mainThread Is Nothing Then
+                _mainThread = New System.Threading.Thread(AddressOf WorkerThread)
+                worker = _mainThread
+                workValue = _nextThreadWork
+                _nextThreadWork = Nothing
+            End If
+        End SyncLock
+        If worker IsNot Nothing Then
             RaiseEvent OnBusy(True)
-            _mainThread = New System.Threading.Thread(AddressOf WorkerThread)
-            _mainThread.Start(_nextThreadWork)
-            _nextThreadWork = Nothing
+            worker.Start(workValue)
         End If
     End Sub
 
@@ -44,8 +55,12 @@ Public Class FENRIZAThreadManager(Of T)
     ''' Reached from the worker thread, so OnBusy(False) and the next start also happen there.
     ''' </summary>
     Public Sub PerformThreadScheduling() Handles Me.OnScheduleThread
-        _mainThread = Nothing
-        If _nextThreadWork IsNot Nothing Then
+        Dim hasNext As Boolean
+        SyncLock _syncRoot
+            _mainThread = Nothing
+            hasNext = _nextThreadWork IsNot Nothing
+        End SyncLock
+        If hasNext Then
             ThreadStarter()
         Else
             RaiseEvent OnBusy(False)
