@@ -38,6 +38,7 @@ Public NotInheritable Class InCourt
 		' anything, and it is cleared only at the end of this block.
 		If Not AddingEvent Then
 			AddingEvent = True
+			Try
 
 			If selectedEvents.Count = 0 Then
 				Dim lOffID As Integer = 0
@@ -111,7 +112,7 @@ Public NotInheritable Class InCourt
 									' Add the event only to cases that do not already have it, so
 									' a case never gets it twice.
 									If Not lCase.CaseEvents.Any(Function(x) x.EventID = lEvent.EventID) Then
-										selectedEvents.Add(lEvent)
+										If Not selectedEvents.Contains(lEvent) Then selectedEvents.Add(lEvent)
 
 										lCaseEvent = lCase.CaseEvents.CreateNew
 										lCaseEvent.EventID = lEvent.EventID
@@ -182,7 +183,9 @@ Public NotInheritable Class InCourt
 				pcase.CaseEvents.Refresh()
 				pcase.Save()
 			End If
-			AddingEvent = False
+			Finally
+				AddingEvent = False
+			End Try
 		End If
 	End Sub
 
@@ -194,12 +197,13 @@ Public NotInheritable Class InCourt
 		Dim lPartiesCases As List(Of cCase) = cCases.GetCasesWithSamePartyToCase(pcCase.CaseID)
 		' The dialog appears only if at least one related case is not a warrant case type.
 		If lPartiesCases.Any(Function(x) Not x.IsAWarrantCaseType()) Then
-			Dim lRelatedCases As New frmContinue(pcCase, lPartiesCases)
+			Using lRelatedCases As New frmContinue(pcCase, lPartiesCases)
 			If lRelatedCases.ShowDialog = DialogResult.OK Then
 				For Each lCase As cCase In lRelatedCases.Result()
 					lCases.Add(lCase)
 				Next
 			End If
+			End Using
 		End If
 		Return lCases
 	End Function
@@ -237,6 +241,7 @@ Public NotInheritable Class InCourt
 				End If
 			End Using
 		Else
+			lSelectEventFrm.Dispose()
 			lNextEvent = multiEvent
 			lNewCaseEvent = pcCase.ScheduleCaseEvent(lNextEvent)
 
