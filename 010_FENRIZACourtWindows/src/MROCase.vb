@@ -218,6 +218,7 @@ Public Class MROCases
             p2.ElementData = FENRIZALib.Shared.SerializeObjectToXML(Me, Me.GetType())
             p2.Save()
         End Using
+        Return True
 
     End Function
 
