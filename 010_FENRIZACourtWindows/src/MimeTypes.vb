@@ -18,7 +18,7 @@ Public Class MimeTypes
     Private Shared ReadOnly XML As FileType = New FileType(New Byte() {114, 115, 105, 111, 110, 61, 34, 49, 46, 48, 34, 63, 62}, "xml", "text/xml")
     Private Shared ReadOnly JPEG As FileType = New FileType(New Byte() {255, 216, 255}, "jpg", "image/jpeg")
     Private Shared ReadOnly PNG As FileType = New FileType(New Byte() {137, 80, 78, 71, 13, 10, 26, 10}, "png", "image/png")
-    Private Shared ReadOnly GIF As FileType = New FileType(New Byte() {71, 73, 70, 56, 0, 97}, "gif", "image/gif")
+    Private Shared ReadOnly GIF As FileType = New FileType(New Byte() {71, 73, 70, 56}, "gif", "image/gif")
     Private Shared ReadOnly BMP As FileType = New FileType(New Byte() {66, 77}, "bmp", "image/bmp")
     Private Shared ReadOnly ZIP As FileType = New FileType(New Byte() {80, 75, 3, 4}, "zip", "application/x-compressed")
 
@@ -26,7 +26,7 @@ Public Class MimeTypes
 
     Public Shared Function GetFileType(file As String) As FileType
         InitializeHeaders()
-        ' Holds maxSize + 1 bytes, while the read below fills at most maxSize.
+        ' Holds maxSize + 1 bytes, and the read below fills at most maxSize + 1.
         Dim header As Byte() = New Byte(maxSize) {}
         Dim fileSizeRead As Integer
 
@@ -34,7 +34,7 @@ Public Class MimeTypes
         Using fileReader As FileStream = New FileStream(file, FileMode.Open, FileAccess.Read)
             ' Read may return fewer bytes than asked. An empty file reads 0 and falls through to
             ' TXT.
-            fileSizeRead = fileReader.Read(header, 0, maxSize)
+            fileSizeRead = fileReader.Read(header, 0, maxSize + 1)
         End Using
 
         ' The first match wins, so list order decides between overlapping headers.
