@@ -100,13 +100,15 @@ Namespace My
 
                 str = System.Configuration.ConfigurationManager.AppSettings("Force32BitScanning")
                 Dim blnForce32BitScanning As Boolean = FENRIZA.Court.Business.cGlobal.Force32BitScanning
-                Boolean.TryParse(str, blnForce32BitScanning)
-                FENRIZA.Court.Business.cGlobal.Force32BitScanning = blnForce32BitScanning
+                If Boolean.TryParse(str, blnForce32BitScanning) Then
+                    FENRIZA.Court.Business.cGlobal.Force32BitScanning = blnForce32BitScanning
+                End If
 
                 str = System.Configuration.ConfigurationManager.AppSettings("PDFViewerDisplayToolbar")
                 Dim blnDisplayToolbar As Boolean = FENRIZA.Court.CourtControls.CefBrowser.DisplayToolbar
-                Boolean.TryParse(str, blnDisplayToolbar)
-                FENRIZA.Court.CourtControls.CefBrowser.DisplayToolbar = blnDisplayToolbar
+                If Boolean.TryParse(str, blnDisplayToolbar) Then
+                    FENRIZA.Court.CourtControls.CefBrowser.DisplayToolbar = blnDisplayToolbar
+                End If
 
             Catch ex As Exception
             End Try
