@@ -117,8 +117,12 @@ Friend NotInheritable Class NativeMethods
     ''' <summary>
     ''' Returns 0 on success and the original handle on failure.
     ''' </summary>
-    <DllImport("kernel32.dll")> _
     Friend Shared Function GlobalFree(ByVal hMem As Int64) As Int64
+        Return NativeGlobalFree(New IntPtr(hMem)).ToInt64()
+    End Function
+
+    <DllImport("kernel32.dll", EntryPoint:="GlobalFree")> _
+    Private Shared Function NativeGlobalFree(ByVal hMem As IntPtr) As IntPtr
     End Function
 
     ''' <summary>
