@@ -318,7 +318,9 @@ Public NotInheritable Class Printing
         ' HandleMissingItems.
         If Not Items Is Nothing Then
             For Each item As FENRIZABaseClassItem In Items
-                tReport.AddBaseItem(item, False)
+                If Not tReport.ReportObjects.Contains(item) Then
+                    tReport.AddBaseItem(item, False)
+                End If
             Next
         End If
 
@@ -422,6 +424,8 @@ Public NotInheritable Class Printing
 
         Dim cReport As IReport = Nothing
         cReport = bReport.CreateReport(objQuery)
+        Dim stream As System.IO.Stream = Nothing
+        Try
         cReport.BypassCaseReadOnly = True
 
         ' The case's report objects are added first, then the case itself, then any extra
@@ -439,7 +443,6 @@ Public NotInheritable Class Printing
         ' report.
         cReport.RunReport(objCase, objEvent, overrideDefaultJudgeParty, paramValues, judgeSignatureCondition)
         cReport.RefillReport(Nothing)
-        Dim stream As System.IO.Stream = Nothing
         stream = cReport.ExportToStream(exportFormat)
 
         ' Finalizing happens after the export, so the returned stream shows the report as it
@@ -451,10 +454,12 @@ Public NotInheritable Class Printing
             cReport.FinalizeReport(True, True, False)
         End If
 
-        Try
-            ' Errors on dispose are swallowed so the exported stream is still returned.
-            cReport.Dispose()
-        Catch ex As Exception
+        Finally
+            Try
+                ' Errors on dispose are swallowed so the exported stream is still returned.
+                cReport.Dispose()
+            Catch ex As Exception
+            End Try
         End Try
 
         Return stream
@@ -545,7 +550,7 @@ Public NotInheritable Class Printing
                                 End Try
                                 If missingItem Is Nothing Then
                                     Try
-                                        missingItem = CallByName(pCase, Name.Substring(1).TrimEnd("y".ToCharArray) & "ies", CallType.Get).ToIPTGBaseCollection
+                                        missingItem = CallByName(tItem, Name.Substring(1).TrimEnd("y".ToCharArray) & "ies", CallType.Get).ToIPTGBaseCollection
                                     Catch
                                     End Try
                                 End If
@@ -600,7 +605,10 @@ Public NotInheritable Class Printing
             pcReport.RunReport(pCase, pEvent)
 
             'If user cancelled during RunReport then return
-            If pcReport.UserCancelledDuringRunReport Then Return
+            If pcReport.UserCancelledDuringRunReport Then
+                pcReport.Dispose()
+                Return
+            End If
             Dim bIsReady As Boolean = False
             Dim bAutoFinalize As Boolean = False
             ' Auto-finalize queries print unless signatures are still required, in which case
