@@ -311,7 +311,7 @@ Public Class Scan
         If twainDevice.IsCapabilitySupported(DUPLEX) Then
             Dim duplexCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
             duplexCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.AdvancedCapability.CapDuplexEnabled)
-            duplexCap.Value = CSng(settingvalue)
+            duplexCap.Value = If(settingvalue, 1, 0)
 
             twainDevice.SetCapability(duplexCap)
         End If
