@@ -98,6 +98,7 @@ Public Class ValidReportsPerSelectedCaseForBatchPrintButton
                 _QueryIdOfReport.Add(query.QueryID, String.Empty)
             End If
         Next
+        queries.Dispose()
 
         'lets add the reports for the courtdocket, which are always available
         If _ReportsOfTypeCourtDocket.Count = 0 Then
