@@ -29,11 +29,13 @@ Public NotInheritable Class cDocketReport
                 c = Nothing
             End If
 
-            Dim dc As FENRIZA.Court.Business.cDocketCode
+            Dim dc As FENRIZA.Court.Business.cDocketCode = Nothing
             ' A docketCodeId of 0 selects the court type's default code for "undefinedwordreport".
             ' If no code is found, FREETYPE is used instead.
             If docketCodeId = 0 Then
-                dc = FENRIZA.Court.Windows.Globals.DocketCodes.GetByDefaultImage("undefinedwordreport", c.CourtTypeCode)
+                If c IsNot Nothing Then
+                    dc = FENRIZA.Court.Windows.Globals.DocketCodes.GetByDefaultImage("undefinedwordreport", c.CourtTypeCode)
+                End If
             Else
                 dc = FENRIZA.Court.Windows.Globals.DocketCodes(docketCodeId)
             End If
@@ -154,7 +156,7 @@ Public NotInheritable Class cDocketReport
     ''' Converts the docket's PDF to TIFF, then endorses or stamps each document. Returns False when
     ''' the conversion fails or reports errors.
     ''' </summary>
-    Private Shared Function StampTiffs(ByVal cd As FENRIZA.Court.Business.cCaseDocket, ByVal errors As String) As Boolean
+    Private Shared Function StampTiffs(ByVal cd As FENRIZA.Court.Business.cCaseDocket, ByRef errors As String) As Boolean
         If cd.Documents.ConvertPDFToTiffSynchronous(errors) = False Then
             Return False
         ElseIf errors.Length > 0 Then
