@@ -173,9 +173,14 @@ Public Class cFileLineField
                 ' Hunt and seek takes the value to start right after KeyText, colon included,
                 ' and to end at the next space. A space between label and value gives an empty
                 ' value, and the value must be followed by a space somewhere on the line.
-                Dim startPos As Integer = pFileLine.IndexOf(pTemplate.KeyText) + pTemplate.KeyText.Length
-                Dim length As Integer = pFileLine.IndexOf(" ", startPos) - startPos
-                Me.Value = pFileLine.Substring(startPos, length).Trim
+                Dim keyPos As Integer = pFileLine.IndexOf(pTemplate.KeyText)
+                If keyPos < 0 Then
+                    Me.Value = String.Empty
+                Else
+                    Dim startPos As Integer = keyPos + pTemplate.KeyText.Length
+                    Dim length As Integer = pFileLine.IndexOf(" ", startPos) - startPos
+                    Me.Value = pFileLine.Substring(startPos, length).Trim
+                End If
             Case eFileLayout.NOTSET
         End Select
         ' Formatting runs after extraction because both converters read the trimmed Me.Value
