@@ -1,3 +1,4 @@
+using System.ComponentModel;
 using System.Drawing;
 using Drarivan.NotateXpressSdk;
 using Xunit;
@@ -32,6 +33,69 @@ namespace DrarivanNotateXpressSdk.Tests
                 Assert.Equal(Color.Yellow.ToArgb(), read.FillColor.ToArgb());
                 Assert.Equal(BackStyle.Transparent, read.BackStyle);
                 Assert.Equal(3, read.PenWidth);
+            }
+        }
+
+        [Fact]
+        public void TextSetBeforeTheElementIsAddedIsKept()
+        {
+            using (var notate = new NotateXpress())
+            {
+                var layer = new Layer();
+                notate.Layers.Add(layer);
+                var text = new TextTool { Text = "Paid" };
+                layer.Elements.Add(text);
+
+                Assert.Equal("Paid", ((TextTool)layer.Elements[0]).Text);
+            }
+        }
+
+        [Fact]
+        public void RemovedElementLeavesTheLayer()
+        {
+            using (var notate = new NotateXpress())
+            {
+                var layer = new Layer();
+                notate.Layers.Add(layer);
+                var first = new RectangleTool { BoundingRectangle = new Rectangle(0, 0, 10, 10) };
+                var second = new RectangleTool { BoundingRectangle = new Rectangle(20, 20, 10, 10) };
+                layer.Elements.Add(first);
+                layer.Elements.Add(second);
+
+                layer.Elements.RemoveAt(0);
+
+                Assert.Same(second, Assert.Single(layer.Elements));
+            }
+        }
+
+        [Fact]
+        public void LayerInsertedAtTheEndIsAdded()
+        {
+            using (var notate = new NotateXpress())
+            {
+                var layer = new Layer();
+                notate.Layers.Insert(0, layer);
+
+                Assert.Same(layer, Assert.Single(notate.Layers));
+            }
+        }
+
+        /// <summary>
+        /// As the image viewer holds it: in its form's components, which dispose it with the form.
+        /// </summary>
+        [Fact]
+        public void DisposedComponentLeavesItsContainer()
+        {
+            using (var container = new Container())
+            {
+                var notate = new NotateXpress(container);
+                var disposed = false;
+                notate.Disposed += (s, e) => disposed = true;
+
+                notate.Dispose();
+
+                Assert.True(disposed);
+                Assert.Empty(container.Components);
             }
         }
     }
