@@ -914,9 +914,8 @@ namespace Drarivan.NotateXpressSdk
 		//	Parameters:		Element element
 		public void Insert(int index,Element element)
 		{
-			// An index at or past the end is silently ignored, so Insert cannot append; use Add
-			// for that.
-			if (index >= Count)
+			// An index past the end is silently ignored; an index equal to Count appends.
+			if (index > Count)
 				return;
 			if (!AddInsertElement(element))
 				throw new ArgumentException(string.Format(CultureInfo.CurrentUICulture, "Could not add/insert element ")); 
