@@ -512,11 +512,11 @@ namespace Drarivan.NotateXpressSdk
 			retVal = WorkerImports.WrkrElementSetFont(internalNotateId
 												, ElementId
 										        , hFont);
+			WorkerImports.DeleteObject(hFont);
 			if (retVal != 0)
 			{
 				ErrorHandler.HandleNotateError(retVal);
 			}
-			WorkerImports.DeleteObject(hFont);
 
 			//Set text color
 			retVal = WorkerImports.WrkrPrgSetElementAttributeLong(internalNotateId
