@@ -88,16 +88,16 @@ namespace Drarivan.NotateXpressSdk
 				ErrorHandler.HandleNotateError(rc);
 			}
 
-			// The temporary GDI handle is deleted only after WrkrElementSetFont returns, whether
-			// it succeeded or not.
+			// The temporary GDI handle is deleted once WrkrElementSetFont returns, before its
+			// result is checked, whether it succeeded or not.
 			IntPtr hFont = lclLogFont.ToHfont();
 			rc = WorkerImports.WrkrElementSetFont(
 				internalNotateId, ElementId, hFont);
+			WorkerImports.DeleteObject(hFont);
 			if (rc != 0) 
 			{
 				ErrorHandler.HandleNotateError(rc);
 			}
-			WorkerImports.DeleteObject(hFont);
 			
 			rc = WorkerImports.WrkrPrgSetElementAttributeBool(
 				internalNotateId, ElementId, 8, lclHighlightBack);
