@@ -67,15 +67,15 @@ namespace Drarivan.NotateXpressSdk
 			{
 				ErrorHandler.HandleNotateError(ret);
 			}
-		    // Owned GDI handle: created, passed to the engine, then deleted below even when the
-		    // call failed.
+		    // Owned GDI handle: created, passed to the engine, then deleted before the result is
+		    // checked, so it goes even when the call failed.
 		    IntPtr pLogFont = lclLogFont.ToHfont();
 			ret = WorkerImports.WrkrElementSetFont(internalNotateId, base.ElementId, pLogFont);
+            WorkerImports.DeleteObject(pLogFont);
 			if (ret != 0)
 			{
 				ErrorHandler.HandleNotateError(ret);
 			}
-            WorkerImports.DeleteObject(pLogFont);
 			ret = WorkerImports.WrkrPrgSetElementAttributeBool(internalNotateId, base.ElementId, ((int)(ElemAttr.TEXT_HIGHLIGHT_BACK)), this.lclHighlightBack);
 			if (ret != 0)
 			{
