@@ -198,9 +198,9 @@ namespace Drarivan.NotateXpressSdk
 		{
 			get
 			{
-				// This fallback font is built on every get. It is returned when not connected, and
-				// replaced by the engine's font when connected. In both cases the caller receives
-				// a new Font and owns it.
+				// This fallback font is built on every get. It is returned when not connected or
+				// when the engine call fails, and else replaced by the engine's font. In each case
+				// the caller receives a new Font and owns it.
 				System.Drawing.Font tempFont = new System.Drawing.Font("Courier New", 12);
 				if(base.Connected == true)
 				{
@@ -217,6 +217,7 @@ namespace Drarivan.NotateXpressSdk
 						if (retVal != 0)
 						{
 							ErrorHandler.HandleNotateError(retVal);
+							return tempFont;
 						}
 					}
 					else //we are working with layer-based
@@ -230,6 +231,7 @@ namespace Drarivan.NotateXpressSdk
 						if (retVal != 0)
 						{
 							ErrorHandler.HandleNotateError(retVal);
+							return tempFont;
 						}
 					}
 					// FromHfont copies the font into a managed object, so the engine handle is
