@@ -185,8 +185,8 @@ namespace Drarivan.NotateXpressSdk
 		{
 			get
 			{
-				// This Courier New 12 font is the fallback returned when not connected. When
-				// connected it is disposed and replaced by the native font.
+				// This Courier New 12 font is the fallback returned when not connected or when the
+				// native call fails. Else it is disposed and replaced by the native font.
 				System.Drawing.Font valFont = new System.Drawing.Font("Courier New", 12);
 				IntPtr hFont = new IntPtr(0);
 				int rc;
@@ -199,6 +199,7 @@ namespace Drarivan.NotateXpressSdk
 					if (rc != 0)
 					{
 						ErrorHandler.HandleNotateError(rc);
+						return valFont;
 					}
 					// A GDI font handle is copied into a managed Font and the handle is then
 					// deleted, so the returned Font does not depend on hFont.
