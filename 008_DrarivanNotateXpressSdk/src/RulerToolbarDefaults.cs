@@ -99,11 +99,12 @@ namespace Drarivan.NotateXpressSdk
                     {
                         ret = WorkerImports.WrkrGetDefaultRulerFont(this.NotateId, out pLogFontSave);
                     }
-                    // The error check comes before the handle is converted, but if the handler
-                    // does not throw, FromHfont still runs on whatever handle came back.
+                    // The error check comes before the handle is converted; if the handler does
+                    // not throw, the default font is returned.
                     if (ret != 0)
                     {
                         ErrorHandler.HandleNotateError(ret);
+                        return PRETURN;
                     }
                     // FromHfont builds a managed Font from the GDI handle, so the handle can be
                     // released right after. The caller owns the returned Font and should dispose
