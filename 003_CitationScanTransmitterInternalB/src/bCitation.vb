@@ -267,11 +267,11 @@ Public NotInheritable Class bCitation
         Dim Img As Image = Nothing
 
         If Not (byt Is Nothing) Then
-            Using mstream As New System.IO.MemoryStream(byt, 0, byt.Length)
-                mstream.Write(byt, 0, byt.Length)
-                mstream.Position = 0
-                Img = Image.FromStream(mstream)
-            End Using
+            ' The stream stays open because the image reads from it for its whole lifetime.
+            Dim mstream As New System.IO.MemoryStream(byt, 0, byt.Length)
+            mstream.Write(byt, 0, byt.Length)
+            mstream.Position = 0
+            Img = Image.FromStream(mstream)
         End If
         Return Img
 
