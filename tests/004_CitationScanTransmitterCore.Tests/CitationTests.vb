@@ -6,7 +6,7 @@ Public Class CitationTests
     <Fact>
     Public Sub AgeCountsYearsBetweenBirthAndViolation()
         Dim c As New cCitation With {.DOB = New Date(1990, 6, 1), .ViolationDate = New Date(2020, 3, 1), .MinAgeRequired = 21}
-        Assert.Equal(30, c.Age())
+        Assert.Equal(29, c.Age())
         Assert.False(c.UnderStatuteAge())
         c.MinAgeRequired = 31
         Assert.True(c.UnderStatuteAge())
