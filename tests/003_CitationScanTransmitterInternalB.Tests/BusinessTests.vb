@@ -72,6 +72,12 @@ Public Class BusinessTests
     End Sub
 
     <Fact>
+    Public Sub PredipodNumbersMayBeKeyedWithDashesAndSpaces()
+        Assert.True(bCitation.ValidateCitationNumber2("12-A P"))
+        Assert.True(bCitation.ValidateCitationNumber2("1a-2P"))
+    End Sub
+
+    <Fact>
     Public Sub ABatchIsValidWhenItHasCitationsAndAllAreValid()
         Dim batch As New cBatch
         Assert.False(bBatch.Valid(batch))
