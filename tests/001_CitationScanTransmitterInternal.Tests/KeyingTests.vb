@@ -49,6 +49,40 @@ Partial Public Class ProgramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AutoNumbersCountOnFromTheDigitsAndKeepTheLetters()
+        Using host As New Form, grid As New CitationGrid
+            grid.Connectionstring = ConnectionString
+            host.Controls.Add(grid)
+            host.Show()
+            grid.StartNewBatch()
+            Dim citations = {bCitation.CreateCitation(Page()), bCitation.CreateCitation(Page())}
+            For Each c In citations
+                grid.AddCitation(c)
+            Next
+            grid.cg.Row = 1
+            grid.SetAutoCitationNumber("1AB")
+            Assert.Equal({"1AB", "2AB"}, citations.Select(Function(c) c.CitationNumber))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletingACitationSelectsTheOneAboveIt()
+        Using host As New Form, grid As New CitationGrid
+            grid.Connectionstring = ConnectionString
+            host.Controls.Add(grid)
+            host.Show()
+            grid.StartNewBatch()
+            For i As Integer = 1 To 3
+                grid.AddCitation(bCitation.CreateCitation(Page()))
+            Next
+            grid.cg.Row = 3
+            grid.DeleteCitation()
+            Assert.Equal(3, grid.cg.Rows.Count)
+            Assert.Equal(2, grid.cg.Row)
+        End Using
+    End Sub
+
 End Class
 
 ' A citation uploaded with its batch carries the batch's agency, which

@@ -31,7 +31,19 @@ Partial Public Class ProgramTests
         Assert.Equal("BAY", CSTGlobal.DataLayer.SettingsGroup)
         Assert.Same(CSTGlobal.DataLayer.DataBase, CSTModule.Database)
         Dim ws As New FENRIZALib.FENRIZAAppSetting With {.ItemType = FENRIZALib.FENRIZAAppSetting.FENRIZAAppSettingItemTypes.WS, .UrlOrConnectionString = "http://127.0.0.1/"}
-        Assert.False(CSTGlobal.ConfigureDataLayer(ws))
+        ' The refusal is told to the user in a message box, which is answered here.
+        Dim caption As String = Nothing
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
+                                       caption = f.Text
+                                       f.DialogResult = DialogResult.OK
+                                   Next
+                               End Sub
+            t.Start()
+            Assert.False(CSTGlobal.ConfigureDataLayer(ws))
+        End Using
+        Assert.Equal("Configuration Error", caption)
     End Sub
 
     <Fact>
@@ -40,6 +52,17 @@ Partial Public Class ProgramTests
             frm.Show()
             Assert.Equal("SO", frm.SelectedAgency.PartyCode)
             Assert.Equal("MAIN", frm.SelectedBranch.CountyBranchCode)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CreatingABatchWithOfficersShowsTheOfficersBesideTheOnlyAgency()
+        CSTGlobal.Globals.Settings.Add(New FENRIZA.Court.Business.cSetting With {.SettingKey = "CSTSelectOfficer", .SettingValue = "True"})
+        Using frm As New frmCreateBatch
+            frm.Show()
+            Assert.Equal("SO", frm.SelectedAgency.PartyCode)
+            Assert.False(frm.spMainHorizontal.Panel1Collapsed)
+            Assert.False(frm.splitTopAgyAndOff.Panel2Collapsed)
         End Using
     End Sub
 
