@@ -67,7 +67,7 @@ Public Class FENRIZA_Date_String_Converter_WithTimeEditor
             Else
                 ' Puts back the last good date, or empty text when none is set, and cancels so
                 ' focus stays in the box.
-                MyBox.Text = GetText("MM/dd/yyyy")
+                MyBox.Text = GetText(FormatString)
                 Dim FocusWorker As New ChangeBackColorBackgroundWorker(MyBox)
                 CourtGlobals.Globals.AddWorker(FocusWorker)
                 FocusWorker.RunWorkerAsync()
