@@ -239,6 +239,47 @@ Public Class InCourtTests
         Assert.False(lTab.IsModified(lCase, Nothing, New Date(2024, 5, 6)))
     End Sub
 
+    <Fact>
+    Public Sub ClearingAPresentTimeStoresTheDefendantAsNotPresent()
+        Dim lCase As cCase = _F.NewCase(0)
+        Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddHours(9)}
+        lHearing.Save()
+        Dim lCaseEvent As cCaseEvent = lCase.ScheduleCaseEvent(lHearing)
+        lCaseEvent.DefendantPresentDate = Date.Today.AddHours(9).AddMinutes(5)
+        lCaseEvent.Present = True
+        lCase.Save()
+        Using lForm As New frmEditPresentTimes(lCaseEvent)
+            lForm.Show()
+            Find(Of Button)(lForm, "btnDefClear").PerformClick()
+            Find(Of Button)(lForm, "btnOK").PerformClick()
+        End Using
+        Dim lStored As New cCaseEvent(_F.G.Database, _F.G)
+        Assert.Equal(1, lStored.Load(lCaseEvent.CaseEventID))
+        Assert.Equal(Date.MinValue, lStored.DefendantPresentDate)
+        Assert.False(lStored.Present)
+    End Sub
+
+    <Fact>
+    Public Sub DateTypedForTheCaseEventKeepsItsTime()
+        Dim lCase As cCase = _F.NewCase(0)
+        Dim lHearing As New cEvent(_F.G.Database, _F.G) With {.StartDateTime = Date.Today.AddHours(9)}
+        lHearing.Save()
+        Dim lCaseEvent As cCaseEvent = lCase.ScheduleCaseEvent(lHearing)
+        lCase.Save()
+        Using lForm As New Form, lEvent As New ucEvent_Touch(Nothing)
+            lForm.Controls.Add(lEvent)
+            lForm.Show()
+            lEvent.CaseEvent = lCaseEvent
+            Dim lDate As TextBox = Find(Of TextBox)(lEvent, "txtCaseStartDateTime")
+            lDate.Text = "03/07/2024"
+            GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lDate, {New System.ComponentModel.CancelEventArgs})
+            ' The box's converter carries the date to the case event.
+            Dim lConverter As FENRIZA_Date_String_Converter_WithTimeEditor = CType(GetType(ucEvent_Touch).GetField("CaseStartDateTimeConverter", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lEvent), FENRIZA_Date_String_Converter_WithTimeEditor)
+            lConverter.DataBindings(0).WriteValue()
+        End Using
+        Assert.Equal(New Date(2024, 3, 7, 9, 0, 0), lCaseEvent.CaseStartDateTime)
+    End Sub
+
 End Class
 
 ' The Details tabs worked on a hearing's case as frmMain opens them.
@@ -332,6 +373,28 @@ Public Class InCourtDetailsTests
                                              From c In Enumerable.Range(0, lGrid.Cols.Count) Select CStr(lGrid(r, c))).ToList
             Assert.Contains("1. " & lCharge.ProsecutorStatute.StatuteDescription, lTexts)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancellingThePleaKeepsTheChargesPlea()
+        Dim lCase As cCase = _F.NewCase(1)
+        lCase.CaseCharges.Items(0).CourtFinalPlea = "NG"
+        lCase.Save()
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lPicker As Form = Application.OpenForms.OfType(Of FENRIZA.Court.CourtControls.frmPopLookups).FirstOrDefault
+                                    If lPicker Is Nothing Then Exit Sub
+                                    lTimer.Stop()
+                                    lPicker.Close()
+                                End Sub
+        Using lMain As frmMain = _F.OpenOnCase(lCase)
+            Find(Of Button)(lMain, "SentencingButton").PerformClick()
+            Application.DoEvents()
+            lTimer.Start()
+            Find(Of Button)(lMain, "btnPlea").PerformClick()
+        End Using
+        lTimer.Dispose()
+        Assert.Equal("NG", _F.Reloaded(lCase.CaseCharges.Items(0)).CourtFinalPlea)
     End Sub
 
 End Class
