@@ -82,6 +82,34 @@ Public Class DradaNoTests
     End Sub
 
     <Fact>
+    Public Sub RenamingASettingRenamesItsListEntry()
+        Dim lSettings As New FENRIZAAppSettings
+        lSettings.Add(New FENRIZAAppSetting With {.FriendlyName = "Live", .SettingsGroup = "COUNTY", .UrlOrConnectionString = "Data Source=db1;Initial Catalog=Court"})
+        lSettings.Add(New FENRIZAAppSetting With {.FriendlyName = "Test", .SettingsGroup = "COUNTY", .UrlOrConnectionString = "Data Source=db2;Initial Catalog=Court"})
+        Using lForm As New frmFENRIZAAppSettingsEditor With {.FenrizaAppSettingsClass = lSettings}
+            lForm.Show()
+            Dim lList = Find(Of ListBox)(lForm, "lbSettingItems")
+            Find(Of TextBox)(lForm, "txtName").Text = "Te"
+            Find(Of TextBox)(lForm, "txtName").Text = "Training"
+            Assert.Equal(0, lList.SelectedIndex)
+            Assert.Equal({"Training", "Test"}, lList.Items.Cast(Of String).ToArray)
+            Assert.Equal("Training", lSettings(0).FriendlyName)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ADatabaseSettingSwitchedToRemotingKeepsTheURLShown()
+        Dim lSettings As New FENRIZAAppSettings
+        lSettings.Add(New FENRIZAAppSetting With {.FriendlyName = "Live", .SettingsGroup = "COUNTY", .UrlOrConnectionString = "Data Source=db1;Initial Catalog=Court"})
+        Using lForm As New frmFENRIZAAppSettingsEditor With {.FenrizaAppSettingsClass = lSettings}
+            lForm.Show()
+            Find(Of RadioButton)(lForm, "radRemoting").PerformClick()
+            Assert.Equal(FENRIZAAppSetting.FENRIZAAppSettingItemTypes.Remoting, lSettings(0).ItemType)
+            Assert.Equal(Find(Of TextBox)(lForm, "txtRemoteURL").Text, lSettings(0).UrlOrConnectionString)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DatabaseSettingsWithoutSettingsAreDisabled()
         Using lForm As New Form, lCtl As New ctlDBSettings
             lForm.Controls.Add(lCtl)
