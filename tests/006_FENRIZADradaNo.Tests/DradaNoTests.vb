@@ -46,6 +46,32 @@ Public Class DradaNoTests
     End Sub
 
     <Fact>
+    Public Sub AComboSavedByHandKeepsTheChosenCode()
+        Dim lCodes As New DataTable
+        lCodes.Columns.Add("Code", GetType(String))
+        lCodes.Columns.Add("Description", GetType(String))
+        lCodes.Rows.Add("FTA", "Failure to appear")
+        lCodes.Rows.Add("DUI", "Driving under the influence")
+        Dim lItem As New cLookup With {.Code = "FTA", .Description = "Failure to appear"}
+        Using lForm As New Form, lEditor As New LookupEditor
+            Dim cboCode As New ComboBox With {.Name = "cboCode", .Top = 60, .DropDownStyle = ComboBoxStyle.DropDownList}
+            lEditor.Controls.Add(cboCode)
+            lEditor.Assigner.SetFENRIZAClassProperty(cboCode, "ClassObject")
+            lEditor.Assigner.SetFENRIZAClassField(cboCode, "Code")
+            lEditor.Assigner.SetAutoBind(cboCode, False)
+            lForm.Controls.Add(lEditor)
+            lForm.Show()
+            cboCode.DisplayMember = "Description"
+            cboCode.ValueMember = "Code"
+            cboCode.DataSource = lCodes
+            lEditor.ClassObject = lItem
+            cboCode.SelectedValue = "DUI"
+            lEditor.SaveControl(cboCode, lEditor.GetClassInfoForControl(cboCode))
+            Assert.Equal("DUI", lItem.Code)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AFieldTheObjectLacksFailsToLoadByName()
         Using lForm As New Form, lEditor As New LookupEditor
             lEditor.Assigner.SetFENRIZAClassField(lEditor.txtCode, "CourtCode")
