@@ -398,3 +398,86 @@ Public Class InCourtDetailsTests
     End Sub
 
 End Class
+
+' Edits on the Details tabs and their dialogs, kept as the user leaves them.
+Public Class InCourtEditsTests
+    Implements IClassFixture(Of InCourtFixture)
+
+    Private ReadOnly _F As InCourtFixture
+
+    Public Sub New(ByVal pFixture As InCourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+        Return CType(pParent.Controls.Find(pName, True).First, T)
+    End Function
+
+    <Fact>
+    Public Sub NoteTextEditedIsSavedWhenAnotherNoteIsPicked()
+        Dim lCase As cCase = _F.NewCase(0)
+        Dim lEdited As cCaseNote = lCase.CaseNotes.CreateNew()
+        lEdited.NoteText = "FIRST"
+        lEdited.NoteDate = Date.Today
+        Dim lOther As cCaseNote = lCase.CaseNotes.CreateNew()
+        lOther.NoteText = "SECOND"
+        lOther.NoteDate = Date.Today.AddDays(-1)
+        lCase.Save()
+        Using lForm As New frmCaseNotes
+            lForm.CaseNotes = lCase.CaseNotes.GetViewableNotesAsList()
+            lForm.Show()
+            ' The newest note is shown first; the user edits it and picks the older one.
+            Find(Of TextBox)(lForm, "txtNoteText").Text = "FIRST, EDITED"
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lForm, "fgNotes")
+            lGrid.Row = lGrid.Rows.Fixed + 1
+        End Using
+        Dim lStored As New cCaseNote(_F.G.Database, _F.G)
+        Assert.Equal(1, lStored.Load(lEdited.CaseNoteID))
+        Assert.Equal("FIRST, EDITED", lStored.NoteText)
+    End Sub
+
+    <Fact>
+    Public Sub FeeListSelectingTheLastPicksTheLastFee()
+        Dim lCase As cCase = _F.NewCase(0)
+        For Each lFeeID As Integer In {1, 2}
+            Dim lFee As cCaseFee = lCase.CaseFees.CreateNew()
+            lFee.FeeID = lFeeID
+            lFee.TotalFee = 20D * lFeeID
+            lFee.Assessed = True
+        Next
+        lCase.Save()
+        Using lForm As New Form, lFees As New ucCaseFees(lCase.CaseFees)
+            lFees.Dock = DockStyle.Fill
+            lForm.Controls.Add(lFees)
+            lForm.Show()
+            ' As the window does once the user has added fees.
+            lFees.SelectLast = True
+            lFees.CaseFees = lCase.CaseFees
+            lFees.SelectLast = False
+            Assert.Same(lCase.CaseFees.Last, lFees.CaseFee)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAMotionShowsTheMotionLeftInTheEditors()
+        Dim lCase As cCase = _F.NewCase(0)
+        For Each lComment As String In {"DROPPED", "KEPT"}
+            Dim lMotion As cCaseMotion = lCase.CaseMotions.CreateNew()
+            lMotion.MotionTypeID = 1
+            lMotion.Comment = lComment
+        Next
+        lCase.Save()
+        Using lMain As frmMain = _F.OpenOnCase(lCase)
+            Find(Of Button)(lMain, "MotionsButton").PerformClick()
+            Application.DoEvents()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgMotions")
+            Dim lRow As Integer = Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed).Single(Function(r) CStr(lGrid(r, "Comment")) = "DROPPED")
+            lGrid.Row = lRow
+            Find(Of Button)(lMain, "RemoveButton").PerformClick()
+            ' The row now selected is the motion left, and the editors show it.
+            Assert.Equal("KEPT", CStr(lGrid(lGrid.Row, "Comment")))
+            Assert.Equal("KEPT", Find(Of TextBox)(lMain, "CommentTextBox").Text)
+        End Using
+    End Sub
+
+End Class
