@@ -651,6 +651,28 @@ Public Class CaseScreenTabsAndDialogsTests
         Assert.Equal({"WEAPON", ""}, lStored.CaseEvidences.Cast(Of cCaseEvidence).OrderBy(Function(e) e.CaseEvidenceID).Select(Function(e) If(e.Evidence Is Nothing, "", e.Evidence.EvidenceType_Code)))
     End Sub
 
+    ''' <summary>A user whose role may not add evidence adds an exhibit once a supervisor's override is given with its reason.</summary>
+    <Fact>
+    Public Sub AnExhibitIsAddedWithoutTheRightOnceASupervisorOverridesIt()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lRight As FENRIZALib.FENRIZARight = CourtGlobal.CurrentUser.Rights("Evidence")
+        Dim lPermission = lRight.RightPermission
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucCaseEvidences = CaseTabsTests.Tab(Of ucCaseEvidences)(lCase, "ucCaseEvidences", lHost)
+            lRight.RightPermission = FENRIZALib.FENRIZARight.PermissionEnum.Update
+            Try
+                AdminTesting.WithDialog(Of frmOverrideRights)(Sub(d)
+                                                                  d.txtOverrideReason.Text = "Clerk's exhibit"
+                                                                  d.btnOK.PerformClick()
+                                                              End Sub, Sub() CaseTabsTests.ToolClick(lTab, lTab.btnAddExhibit, "utmCaseEvidence_ToolClick"))
+            Finally
+                lRight.RightPermission = lPermission
+            End Try
+            Assert.Equal(1, lTab.fg.Rows.Count - lTab.fg.Rows.Fixed)
+        End Using
+        Assert.Equal("Clerk's exhibit", CStr(Scalar("SELECT OverrideReason FROM tblOverride WHERE OverrideType = 'Add Evidence' AND SourceTableID = " & lCase.CaseID)))
+    End Sub
+
     ''' <summary>A task added on the Tasks tab takes its type from the task types, which its grid shows under Type.</summary>
     <Fact>
     Public Sub ATaskAddedOnTheTasksTabTakesItsTypeFromTheList()
