@@ -307,6 +307,23 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>The licence suspension dates shown on a traffic sentence push the Terms fields below them down, all still inside the grown group.</summary>
+    <Fact>
+    Public Sub SuspensionDatesShownPushTheTermsBelowThemDownInsideTheirGroup()
+        Dim lCase As cCase = NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCase.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lPanel As New ucTrafficSentencing(lCharge)
+            lHost.Controls.Add(lPanel)
+            lHost.Show()
+            lPanel.DLSusepnsionDates.InsertControls(lPanel.GroupBoxLength, Nothing)
+            Dim lBox As GroupBox = lPanel.GroupBoxLength
+            Assert.True(lPanel.chkVictimImpactPanel.Top >= lBox.Controls.OfType(Of Label).Where(Function(l) l.Text.Trim.StartsWith("DL M")).Max(Function(l) l.Bottom))
+            Assert.All(lBox.Controls.Cast(Of Control), Sub(c) Assert.True(c.Bottom <= lBox.Height, c.Name))
+        End Using
+    End Sub
+
     ''' <summary>The case window, closing, lets go of each appeal's record; the record saved stays.</summary>
     <Fact>
     Public Sub AnAppealsRecordStaysStoredWhenTheCaseWindowLetsItGo()
