@@ -184,13 +184,13 @@ Public Class frmEditPresentTimes
     ''' </summary>
     Private Function ValidateCheckinTime() As String
         Dim sb As New System.Text.StringBuilder
-        If Me.defchanged AndAlso Not CheckControlsForValue("def", "all") Then
+        If Me.defchanged AndAlso CheckControlsForValue("def", "any") AndAlso Not CheckControlsForValue("def", "all") Then
             sb.AppendLine("Not all defendant variables have been selected.  Please correct.")
         End If
-        If Me.defattychanged AndAlso Not CheckControlsForValue("defatty", "all") Then
+        If Me.defattychanged AndAlso CheckControlsForValue("defatty", "any") AndAlso Not CheckControlsForValue("defatty", "all") Then
             sb.AppendLine("Not all defendant attorney variables have been selected.  Please correct.")
         End If
-        If Me.pltfattychanged AndAlso Not CheckControlsForValue("pltfatty", "all") Then
+        If Me.pltfattychanged AndAlso CheckControlsForValue("pltfatty", "any") AndAlso Not CheckControlsForValue("pltfatty", "all") Then
             sb.AppendLine("Not all plaintiff attorney variables have been selected.  Please correct.")
         End If
         Return sb.ToString
@@ -251,14 +251,14 @@ Public Class frmEditPresentTimes
     End Sub
 
     Private Sub cboDefHour_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDefAMPM.SelectedValueChanged, cboDefHour.SelectedValueChanged, cboDefMinute1.SelectedValueChanged, cboDefMinute10.SelectedValueChanged, cboDefHour.SelectedValueChanged
-        ' A selection marks the party as changed. Clearing one combo keeps it changed only while
-        ' another of its fields still holds a value.
+        ' A selection marks the party as changed, and so does clearing a combo, so that a cleared
+        ' time is written.
         If Not _loading AndAlso TypeOf sender Is ComboBox Then
             Dim cbo As ComboBox = CType(sender, ComboBox)
             If cbo.SelectedItem IsNot Nothing Then
                 Me.defchanged = True
             Else
-                Me.defchanged = Me.CheckControlsForValue("def", "any")
+                Me.defchanged = True
             End If
         End If
     End Sub
@@ -269,7 +269,7 @@ Public Class frmEditPresentTimes
             If cbo.SelectedItem IsNot Nothing Then
                 Me.defattychanged = True
             Else
-                Me.defattychanged = Me.CheckControlsForValue("defatty", "any")
+                Me.defattychanged = True
             End If
         End If
     End Sub
@@ -280,7 +280,7 @@ Public Class frmEditPresentTimes
             If cbo.SelectedItem IsNot Nothing Then
                 Me.pltfattychanged = True
             Else
-                Me.pltfattychanged = Me.CheckControlsForValue("pltfatty", "any")
+                Me.pltfattychanged = True
             End If
         End If
     End Sub
