@@ -472,12 +472,11 @@ Partial Public Class ucBondManagement
                 If CourtGlobal.Database.CurrentUser.Rights.CanAdd($"{oBT.BondTypeCode}Bonds") Then
                     GetDefaultBondTypeID = oBT.BondTypeID
                     Exit For
-                Else
-                    If GetDefaultBondTypeID = 0 Then
-                        MessageBox.Show($"You do not have permission to add any bond types.", "Cannot Perform Operation", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    End If
                 End If
             Next
+            If GetDefaultBondTypeID = 0 Then
+                MessageBox.Show($"You do not have permission to add any bond types.", "Cannot Perform Operation", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End If
     End Function
 #End Region
