@@ -481,3 +481,98 @@ Public Class InCourtEditsTests
     End Sub
 
 End Class
+
+' The pick buttons of the process action and sentence status screens, and the grid search, as a user works them.
+Public Class InCourtPickAndSearchTests
+    Implements IClassFixture(Of InCourtFixture)
+
+    Private ReadOnly _F As InCourtFixture
+
+    Public Sub New(ByVal pFixture As InCourtFixture)
+        _F = pFixture
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+        Return CType(pParent.Controls.Find(pName, True).Single, T)
+    End Function
+
+    <Fact>
+    Public Sub PickingAnotherCaseForASentenceStatusShowsItAndReleasesTheFirst()
+        Dim lFirst As cCase = _F.NewCase(1), lOther As cCase = _F.NewCase(1)
+        Dim lStatus As cCaseChargeSentenceStatus = lFirst.CaseCharges.Items(0).CaseChargeSentenceStatuses.CreateNew()
+        lStatus.CaseID = lFirst.CaseID
+        lStatus.CaseNumber = lFirst.CaseNumber
+        Using lForm As New frmSentenceStatus
+            AddHandler lForm.ShowSearchCase, Sub(p As Integer, ByRef r As List(Of Integer)) r.Add(lOther.CaseID)
+            lForm.CaseChargeSentenceStatus = lStatus
+            lForm.Show()
+            Dim lCaseButton As Button = Find(Of Button)(lForm, "btnCaseNumber")
+            lCaseButton.PerformClick()
+            Assert.Equal(lOther.CaseNumber, lCaseButton.Text)
+        End Using
+        Assert.False(_F.G.CaseIsReferenced(lFirst.CaseID))
+        Assert.False(_F.G.CaseIsReferenced(lOther.CaseID))
+    End Sub
+
+    <Fact>
+    Public Sub RequestedByPickerOpensForAPartyNotOnTheCase()
+        Dim lCase As cCase = _F.NewCase(1)
+        Dim lParty As New cParty(_F.G.Database, _F.G)
+        With lParty.PartyNames.CreateNew()
+            .LastOrBusinessName = "REQUESTER" : .FirstName = "ANN" : .PartyNameType = CStr(cPartyName.enumPartyNameType.Person)
+        End With
+        lParty.Save()
+        Dim lAction As cCaseProcessAction = lCase.CaseProcessActions.CreateNew()
+        lAction.RequestedByPartyID = lParty.PartyID
+        ' The picker is modal: it is cancelled as soon as it shows, keeping the current choice.
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lPicker As FENRIZA.Court.CourtControls.frmPopLookups = Application.OpenForms.OfType(Of FENRIZA.Court.CourtControls.frmPopLookups).FirstOrDefault
+                                    If lPicker Is Nothing Then Exit Sub
+                                    lTimer.Stop()
+                                    lPicker.DialogResult = DialogResult.Cancel
+                                End Sub
+        lTimer.Start()
+        Using lForm As New Form, lScreen As New ucProcessAction_Touch
+            lForm.Controls.Add(lScreen)
+            lForm.Show()
+            lScreen.ProcessAction = lAction
+            Find(Of Button)(lScreen, "btnRequestedByPartyID").PerformClick()
+        End Using
+        lTimer.Dispose()
+        Assert.Equal(lParty.PartyID, lAction.RequestedByPartyID)
+    End Sub
+
+    <Fact>
+    Public Sub NextAfterNewSearchTextShowsTheFirstMatch()
+        Using lForm As New Form, lGrid As New C1.Win.C1FlexGrid.C1FlexGrid, lSearch As New ucSearchGrid
+            lGrid.Cols.Count = 2
+            lGrid.Cols(1).Caption = "Name"
+            lGrid.Rows.Count = 5
+            For Each lCell In {"apple", "pear one", "apple two", "pear two"}.Select(Function(s, i) New With {s, .r = i + 1})
+                lGrid(lCell.r, 1) = lCell.s
+            Next
+            lGrid.Dock = DockStyle.Fill
+            lSearch.Dock = DockStyle.Top
+            lForm.Controls.Add(lGrid)
+            lForm.Controls.Add(lSearch)
+            lForm.Show()
+            lSearch.fg = lGrid
+            Dim lText As TextBox = Find(Of TextBox)(lSearch, "txtSearch"), lNext As Button = Find(Of Button)(lSearch, "btnNext")
+            ' A first search, left for the grid, brings up NEXT.
+            lText.Focus()
+            lText.Text = "apple"
+            lGrid.Focus()
+            Application.DoEvents()
+            ' New text, then NEXT clicked instead of Enter.
+            lText.Focus()
+            lText.Text = "pear"
+            lNext.Focus()
+            lNext.PerformClick()
+            Assert.Equal(2, lGrid.Row)
+            lNext.PerformClick()
+            Assert.Equal(4, lGrid.Row)
+        End Using
+    End Sub
+
+End Class
