@@ -49,6 +49,25 @@ namespace DrarivanTwainBridge.Tests
             }
         }
 
+        [Fact]
+        public void AMessageThatArrivesInTwoPartsIsReadWhole()
+        {
+            using (var server = new TwoWayPipeCommunication())
+            using (var sender = new FileStream(server.GetClientHandles().Split(' ')[0], FileMode.Open, FileAccess.Write))
+            {
+                var line = JsonSerializer.Serialize(new ReceiveData<List<string>>(new List<string> { "Scanner one", "Scanner two" }));
+                var bytes = System.Text.Encoding.UTF8.GetBytes(line);
+                var received = server.ReceiveLine(CancellationToken.None);
+                sender.Write(BitConverter.GetBytes(bytes.Length), 0, 4);
+                sender.Write(bytes, 0, 10);
+                sender.Flush();
+                Thread.Sleep(300);
+                sender.Write(bytes, 10, bytes.Length - 10);
+                sender.Flush();
+                Assert.Equal(line, received.Result);
+            }
+        }
+
         /// <summary>
         /// The scan screen's sequence against the stand-in scanner, through the helper process.
         /// </summary>
