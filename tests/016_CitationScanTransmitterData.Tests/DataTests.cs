@@ -66,6 +66,25 @@ public class DataTests
     }
 
     [Fact]
+    public void ACitationIsNotLinkedToADocumentWhoseSaveFails()
+    {
+        var db = new dBatch(Db);
+        cBatch batch = db.CreateBatch(_agency, "clerk", 0, 7, false, false);
+        string number = "C" + Guid.NewGuid().ToString("N").Substring(0, 8);
+        int id = InsertCitation(db, number, "X", batch);
+
+        var documents = new dDocument(Db);
+        cDocument doc = documents.GetNewDocument();
+        doc.SourceTableName = "tblCitation";
+        doc.SourceTableID = id;
+        // No ModifyDate: the server refuses the date, so the document update fails.
+        Assert.False(documents.SaveImage(doc));
+        int found = 0;
+        Assert.False(new dCitation(Db).CheckCitation(number, "X", ref found));
+        Assert.Equal(id, found);
+    }
+
+    [Fact]
     public void BatchesAreFoundByAgencyOfficerAndWhoHasSworn()
     {
         var db = new dBatch(Db);
