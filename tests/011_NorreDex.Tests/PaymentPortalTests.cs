@@ -1,5 +1,8 @@
+using System;
 using System.Collections.Generic;
+using System.Diagnostics;
 using System.Net;
+using System.Threading;
 using BMCreditCardInterface;
 using NorreDex;
 using Xunit;
@@ -42,6 +45,30 @@ public class PaymentPortalTests
         Assert.False(result.Err, result.ErrMsg);
         Assert.True(result.AuthorizationSuccess);
         Assert.Equal("APPROVED", result.AuthorizationMessage);
+    }
+
+    [Fact]
+    public void APaymentPageThatFailsEndsTheWaitAndNoConfirmationFollows()
+    {
+        var provider = Provider();
+        bool confirmed = false;
+        provider.PaymentConfirmed += () => confirmed = true;
+        provider.GoToPaymentWebsite += url =>
+        {
+            new WebClient().UploadString(Portal + "/test/paid?ReferenceNumber=" + url.Substring(url.LastIndexOf('/') + 1), "");
+            throw new InvalidOperationException("The payment page could not be shown.");
+        };
+        var watch = Stopwatch.StartNew();
+        var result = provider.PayCasesAndCalcFee(new PaySubmission
+        {
+            CaseDetails = new List<CaseDetail> { new CaseDetail { LastName = "Doe", FirstName = "Jo" } },
+            Pay = new Payment { ReceiptNumber = "78", PayAmount = 40 }
+        });
+        Assert.True(result.Err);
+        Assert.Contains("The payment page could not be shown.", result.ErrMsg);
+        // Past the first status poll, which comes 10 seconds after the wait starts.
+        Thread.Sleep((int)Math.Max(0, 12000 - watch.ElapsedMilliseconds));
+        Assert.False(confirmed);
     }
 
     [Fact]
