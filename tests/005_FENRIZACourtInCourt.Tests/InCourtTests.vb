@@ -80,7 +80,7 @@ Public Class InCourtTests
         _F = pFixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+    Friend Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
         Return CType(pParent.Controls.Find(pName, True).Single, T)
     End Function
 
@@ -292,7 +292,7 @@ Public Class InCourtDetailsTests
         _F = pFixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
+    Friend Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
         Return CType(pParent.Controls.Find(pName, True).First, T)
     End Function
 
@@ -409,10 +409,6 @@ Public Class InCourtEditsTests
         _F = pFixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
-        Return CType(pParent.Controls.Find(pName, True).First, T)
-    End Function
-
     <Fact>
     Public Sub NoteTextEditedIsSavedWhenAnotherNoteIsPicked()
         Dim lCase As cCase = _F.NewCase(0)
@@ -427,8 +423,8 @@ Public Class InCourtEditsTests
             lForm.CaseNotes = lCase.CaseNotes.GetViewableNotesAsList()
             lForm.Show()
             ' The newest note is shown first; the user edits it and picks the older one.
-            Find(Of TextBox)(lForm, "txtNoteText").Text = "FIRST, EDITED"
-            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lForm, "fgNotes")
+            InCourtDetailsTests.Find(Of TextBox)(lForm, "txtNoteText").Text = "FIRST, EDITED"
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = InCourtDetailsTests.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lForm, "fgNotes")
             lGrid.Row = lGrid.Rows.Fixed + 1
         End Using
         Dim lStored As New cCaseNote(_F.G.Database, _F.G)
@@ -468,15 +464,15 @@ Public Class InCourtEditsTests
         Next
         lCase.Save()
         Using lMain As frmMain = _F.OpenOnCase(lCase)
-            Find(Of Button)(lMain, "MotionsButton").PerformClick()
+            InCourtDetailsTests.Find(Of Button)(lMain, "MotionsButton").PerformClick()
             Application.DoEvents()
-            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgMotions")
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = InCourtDetailsTests.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lMain, "fgMotions")
             Dim lRow As Integer = Enumerable.Range(lGrid.Rows.Fixed, lGrid.Rows.Count - lGrid.Rows.Fixed).Single(Function(r) CStr(lGrid(r, "Comment")) = "DROPPED")
             lGrid.Row = lRow
-            Find(Of Button)(lMain, "RemoveButton").PerformClick()
+            InCourtDetailsTests.Find(Of Button)(lMain, "RemoveButton").PerformClick()
             ' The row now selected is the motion left, and the editors show it.
             Assert.Equal("KEPT", CStr(lGrid(lGrid.Row, "Comment")))
-            Assert.Equal("KEPT", Find(Of TextBox)(lMain, "CommentTextBox").Text)
+            Assert.Equal("KEPT", InCourtDetailsTests.Find(Of TextBox)(lMain, "CommentTextBox").Text)
         End Using
     End Sub
 
@@ -492,10 +488,6 @@ Public Class InCourtPickAndSearchTests
         _F = pFixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal pParent As Control, ByVal pName As String) As T
-        Return CType(pParent.Controls.Find(pName, True).Single, T)
-    End Function
-
     <Fact>
     Public Sub PickingAnotherCaseForASentenceStatusShowsItAndReleasesTheFirst()
         Dim lFirst As cCase = _F.NewCase(1), lOther As cCase = _F.NewCase(1)
@@ -506,7 +498,7 @@ Public Class InCourtPickAndSearchTests
             AddHandler lForm.ShowSearchCase, Sub(p As Integer, ByRef r As List(Of Integer)) r.Add(lOther.CaseID)
             lForm.CaseChargeSentenceStatus = lStatus
             lForm.Show()
-            Dim lCaseButton As Button = Find(Of Button)(lForm, "btnCaseNumber")
+            Dim lCaseButton As Button = InCourtTests.Find(Of Button)(lForm, "btnCaseNumber")
             lCaseButton.PerformClick()
             Assert.Equal(lOther.CaseNumber, lCaseButton.Text)
         End Using
@@ -537,7 +529,7 @@ Public Class InCourtPickAndSearchTests
             lForm.Controls.Add(lScreen)
             lForm.Show()
             lScreen.ProcessAction = lAction
-            Find(Of Button)(lScreen, "btnRequestedByPartyID").PerformClick()
+            InCourtTests.Find(Of Button)(lScreen, "btnRequestedByPartyID").PerformClick()
         End Using
         lTimer.Dispose()
         Assert.Equal(lParty.PartyID, lAction.RequestedByPartyID)
@@ -558,7 +550,7 @@ Public Class InCourtPickAndSearchTests
             lForm.Controls.Add(lSearch)
             lForm.Show()
             lSearch.fg = lGrid
-            Dim lText As TextBox = Find(Of TextBox)(lSearch, "txtSearch"), lNext As Button = Find(Of Button)(lSearch, "btnNext")
+            Dim lText As TextBox = InCourtTests.Find(Of TextBox)(lSearch, "txtSearch"), lNext As Button = InCourtTests.Find(Of Button)(lSearch, "btnNext")
             ' A first search, left for the grid, brings up NEXT.
             lText.Focus()
             lText.Text = "apple"
