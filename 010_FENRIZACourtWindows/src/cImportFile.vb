@@ -156,6 +156,7 @@ Public Class cImportFile
         Dim ApWorkBook As Microsoft.Office.Interop.Excel.Workbook = ApExcel.Workbooks.Open(_FileName)
         Dim EndOfFile As Boolean = False
 
+        Try
         If ApWorkBook.Worksheets.Count > 0 Then
             Dim ApWorkSheet As Microsoft.Office.Interop.Excel.Worksheet = CType(ApWorkBook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
             ' Excel rows are 1-based, so a SkipRowCount of 2 starts reading at row 3.
@@ -186,9 +187,9 @@ Public Class cImportFile
                             Continue While
                         Else
                             MyReturnCellValuesAsString &= CType(RowContent, String).ToString.Trim
-                            ColumnCounter += 1
                         End If
                     End If
+                    ColumnCounter += 1
                 Next
 
                 ' The first row whose cells are all empty ends the import, so nothing after a
@@ -198,14 +199,17 @@ Public Class cImportFile
                 ''get values from datatable and import to query table
                 If Not EndOfFile Then
                     SQLValues = String.Empty
+                    ColumnCounter = 0
                     For Each RowContent As String In MyReturnCellValues
                         ' Empty cells still add '' so the number of values stays equal to the
-                        ' width of the column range.
-                        If RowContent Is Nothing Then
+                        ' number of columns in the range not marked skip.
+                        If String.Compare(_Query.QueryFields.ElementAt(ColumnCounter).FieldQuestion, "skip", True) = 0 Then
+                        ElseIf RowContent Is Nothing Then
                             SQLValues &= ",''"
                         Else
                             SQLValues &= "," & "'" & CType(RowContent, String).ToString.Trim.Replace("'", "''") & "'"
                         End If
+                        ColumnCounter += 1
                     Next
 
 
@@ -241,8 +245,9 @@ Public Class cImportFile
 
         End If ''ApWorkBook.Worksheets.Count
 
+        Finally
         ' Close the workbook
-        ApWorkBook.Close(_FileName)
+        ApWorkBook.Close(False)
 
         'Cleanup
         If Not ApExcel Is Nothing Then
@@ -262,6 +267,7 @@ Public Class cImportFile
         End If
 
         ApExcel = Nothing
+        End Try
 
         ''report total number of rows imported
         Return ReturnValue
@@ -293,6 +299,7 @@ Public Class cImportFile
                 If Rowcount >= _Query.SkipRowCount Then
                     SQLValues = String.Empty
                     For Each qf As Business.cQueryField In _Query.QueryFields
+                        If String.Compare(qf.FieldQuestion, "skip", True) = 0 Then Continue For
                         InsiteArray = qf.FieldName.Split(":"c)
 
 
