@@ -471,7 +471,7 @@ Public Class cImportPaymentFile
 
                                     If FeeTypeEnabled Then
                                         For Each Lookup In LookupsFeeType
-                                            Dim pAmount As Decimal = CDecFromObj(FindFieldValue("Amount", ReadLineRecord))
+                                            Dim pAmount As Decimal = CDecFromObj(FindFieldValue(String.Format("FeeType{0}Amount", Lookup.Code), ReadLineRecord))
                                             If pAmount > 0 Then
                                                 If ImportPaymentRecord.ImportPayments.Contains(CIntFromObj(Lookup.Code)) = False Then
                                                     lImportPayment = New cImportPayment
@@ -500,15 +500,22 @@ Public Class cImportPaymentFile
                                             If CDecFromObj(lTotalPaymentAmount) > 0 Then
                                                 pTotalPaymentAmount = CDecFromObj(lTotalPaymentAmount) / 100
                                             End If
+                                        Else
+                                            pTotalPaymentAmount = CDecFromObj(lTotalPaymentAmount)
                                         End If
-                                        ImportPaymentRecord.TotalPaymentAmount = pTotalPaymentAmount
-                                        lImportPayment = New cImportPayment
-                                        ' One payment per line carries the whole amount with its
-                                        ' reference number and payment type; its FeeType stays -1.
-                                        lImportPayment.PaymentAmount = ImportPaymentRecord.TotalPaymentAmount
-                                        lImportPayment.ReferenceNumber = FindFieldValue("ReferenceNumber", ReadLineRecord)
-                                        lImportPayment.PaymentType = FindFieldValue("PaymentType", ReadLineRecord)
-                                        ImportPaymentRecord.ImportPayments.Add(lImportPayment)
+                                        ImportPaymentRecord.TotalPaymentAmount += pTotalPaymentAmount
+                                        ' One payment per case carries the amounts of its lines with the
+                                        ' first line's reference number and payment type; its FeeType stays
+                                        ' -1, so a later line adds to it.
+                                        If ImportPaymentRecord.ImportPayments.Contains(-1) Then
+                                            ImportPaymentRecord.ImportPayments.Item(-1).PaymentAmount += pTotalPaymentAmount
+                                        Else
+                                            lImportPayment = New cImportPayment
+                                            lImportPayment.PaymentAmount = pTotalPaymentAmount
+                                            lImportPayment.ReferenceNumber = FindFieldValue("ReferenceNumber", ReadLineRecord)
+                                            lImportPayment.PaymentType = FindFieldValue("PaymentType", ReadLineRecord)
+                                            ImportPaymentRecord.ImportPayments.Add(lImportPayment)
+                                        End If
 
                                     End If
 
@@ -535,6 +542,8 @@ Public Class cImportPaymentFile
                 If (Not (SkipFirstLine And LineNumber = 1)) AndAlso ReadLineRecord.Length > 0 Then
                     If String.Compare(Delimeter, "tab", StringComparison.OrdinalIgnoreCase) = 0 Then
                         FileRecordArray = ReadLineRecord.Split(vbTab)
+                    ElseIf String.Compare(Delimeter, "pipe", StringComparison.OrdinalIgnoreCase) = 0 Then
+                        FileRecordArray = ReadLineRecord.Split("|")
                     Else
                         FileRecordArray = ReadLineRecord.Split(Delimeter.ToCharArray)
                     End If
