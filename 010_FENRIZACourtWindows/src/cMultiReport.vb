@@ -144,7 +144,7 @@ Public Class cMultiReport
         If pqueryField.MultiPrintGlobalProperty.Trim.Length > 0 Then
             Dim pco As IPTGBaseClassCollection
             If pqueryField.MultiPrintGlobalProperty.Contains("{{") Then
-                Dim pp As New FENRIZALib.FENRIZAParser(False, False)
+                Using pp As New FENRIZALib.FENRIZAParser(False, False)
                 pp.OwnerObject = pqueryField.SourceObject
                 pp.Text = pqueryField.MultiPrintGlobalProperty
                 Dim tmp As Object = pp.Eval(False, "", Nothing)
@@ -155,7 +155,7 @@ Public Class cMultiReport
                         retlist.Add(item)
                     Next
                 End If
-                pp.Dispose()
+                End Using
             Else
                 pco = pqueryField.GlobalClass.GetGlobalCollection(pqueryField.MultiPrintGlobalProperty)
 
