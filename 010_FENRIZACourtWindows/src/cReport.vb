@@ -121,8 +121,6 @@ Public Class cReport
 	Public Sub New(ByVal pcQuery As pb.cQuery, ByVal pDestinationObject As FENRIZABaseClassItem, Optional ByVal icpGlobal As pb.cGlobal = Nothing, Optional ByVal pquerysaveheader As pb.cQuerySaveHeader = Nothing)
 		Dim ixTmp As Integer
 
-		Me.QuerySaveHeader = pquerysaveheader
-
         If Not icpGlobal Is Nothing Then
             Globals = icpGlobal
         Else
@@ -139,6 +137,7 @@ Public Class cReport
 
 		_Query = pcQuery
 		_DestinationObject = pDestinationObject
+		Me.QuerySaveHeader = pquerysaveheader
 		'Load the appropriate report
 		_ReportPath = Globals.Settings.DefaultReportPath & _
 		   pcQuery.QueryKey & ".rpt"
@@ -360,11 +359,13 @@ Public Class cReport
 			End If
 
 			_ReportObjects = Value
+			ReportObjectsDispose.Clear()
 
 			' Items set here are already in the list, so AddBaseItem only loads them into the
-			' query and adds no dispose flag. Assigning Nothing yields an empty list through the
-			' getter.
+			' query, and each gets a False dispose flag here. Assigning Nothing yields an empty
+			' list through the getter.
 			For Each ReportObject As FENRIZABaseClassItem In Me.ReportObjects
+				ReportObjectsDispose.Add(False)
 				Me.AddBaseItem(ReportObject, False)
 			Next
 		End Set
@@ -591,10 +592,14 @@ Public Class cReport
 				If (pDT Is Nothing) Then
 					SetValuesFromMultiPrintAllList(MultiReportObject.MultiPrintAllList)
 
-					' The retry runs the query with no multi-print list and no selection, after
+					' The retry runs the query with the same multi-print list and selection, after
 					' the 100 ms pause above. A failure in RunQuery or the calls before it reaches
 					' the outer Catch and becomes an ApplicationException.
-					ds1 = Query.RunQuery(Nothing, Nothing)
+					If MultiReportObject.Enabled Then
+						ds1 = Query.RunQuery(MultiReportObject.MultiPrintAllList, MultiReportObject.SelectedItems(CurrentRun))
+					Else
+						ds1 = Query.RunQuery(MultiReportObject.MultiPrintAllList, Nothing)
+					End If
 
 					AddReportVariables(Me)
 
@@ -1019,13 +1024,15 @@ Public Class cReport
         ' the query saves that need that destination, then the case and event IDs.
         LoadQueryFieldsAsNecessary(pCase)
         SetDestinationObject(pCase)
+        'an auto docket is only new to this run when no header was found for it
+        Dim bNewAutoDocket As Boolean = QuerySaveHeader Is Nothing
         ManageQuerySaves(pCase, pEvent)
         SetQuerySaveHeaderCaseIDEventID(pCase, pEvent)
 
         Dim nAutoDocketID As Integer = 0
         ' nAutoDocketID is only above zero when pCase is set, so the delete below always has a
         ' case.
-        If Not pCase Is Nothing AndAlso Not Query.QueryAutoDocket Is Nothing Then
+        If bNewAutoDocket AndAlso Not pCase Is Nothing AndAlso Not Query.QueryAutoDocket Is Nothing Then
             nAutoDocketID = Query.QueryAutoDocket.CaseDocketID
         End If
 
@@ -1033,8 +1040,7 @@ Public Class cReport
 
         'if the user cancelled, delete the auto docket that was created for this run
         If UserCancelledDuringRunReport AndAlso Not nAutoDocketID <= 0 Then
-            ' This deletes whichever docket Query.QueryAutoDocket named before the dialog;
-            ' SetDestinationObject may have created it or found it.
+            ' This deletes the docket that SetDestinationObject created in this run.
             pCase.CaseDockets(nAutoDocketID).Delete(True)
         End If
 
@@ -1080,7 +1086,7 @@ Public Class cReport
                                     qs = qsh.QuerySaves.Items(i)
                                     qs.Delete(True)
                                 Next
-                                qs.Dispose()
+                                If Not qs Is Nothing Then qs.Dispose()
                                 qs = Nothing
                                 qsh.Delete(True)
                             End If
@@ -1291,14 +1297,14 @@ Public Class cReport
                                 AddBaseItem(OverrideJudgeParty.ToBaseItem, qfTmp.FieldName, True, True)
                             Else
                                 ' The judge is chosen as in GetJudgeSignature: the previous judge
-                                ' for this field, when different, otherwise the case judge. pCase
-                                ' must be set.
+                                ' for this field, when different, otherwise the case judge when
+                                ' there is a case.
                                 Dim intLastSourceTableID As Integer = GetLastSourceTableID(If(Not pCase Is Nothing, pCase.CaseID, 0), Query.DocketCodeID, Query.QueryID, qfTmp.QueryFieldID)
                                 Party = New cParty(Globals.Database, Globals)
 
-                                If intLastSourceTableID > 0 AndAlso Not intLastSourceTableID = pCase.JudgeID Then
+                                If intLastSourceTableID > 0 AndAlso (pCase Is Nothing OrElse Not intLastSourceTableID = pCase.JudgeID) Then
                                     Party.Load(intLastSourceTableID)
-                                Else
+                                ElseIf Not pCase Is Nothing Then
                                     Party.Load(pCase.JudgeID)
                                 End If
 
@@ -1869,15 +1875,13 @@ Public Class cReport
                             For Each s As String In saAppendTo
                                 dcs = From x In dcc Where x.DocketCode = s Order By x.DocketDate
                                 For Each dc As pb.cCaseDocket In dcs
-                                    ' Query.QueryAutoDocket must be set here. The auto docket's
-                                    ' own pages are never appended to themselves.
-                                    If Not dc.CaseDocketID = Query.QueryAutoDocket.CaseDocketID Then
-                                        ' The second OrderBy re-sorts the whole sequence by
-                                        ' PageSequence. DocumentSequence only breaks ties because
-                                        ' LINQ ordering is stable. For example, pages (document 2,
-                                        ' page 1) and (document 1, page 2) come out as the page 1
-                                        ' item first.
-                                        For Each d As pb.cDocument In dc.Documents(0).OrderBy(Function(x) x.DocumentSequence).OrderBy(Function(x) x.PageSequence)
+                                    ' Without Query.QueryAutoDocket the destination docket is used
+                                    ' in its place. The auto docket's own pages are never appended
+                                    ' to themselves.
+                                    If Not dc.CaseDocketID = If(Query.QueryAutoDocket Is Nothing, DirectCast(DestinationObject, cCaseDocket).CaseDocketID, Query.QueryAutoDocket.CaseDocketID) Then
+                                        ' Pages are ordered by DocumentSequence, then by
+                                        ' PageSequence within each document.
+                                        For Each d As pb.cDocument In dc.Documents(0).OrderBy(Function(x) x.DocumentSequence).ThenBy(Function(x) x.PageSequence)
                                             If d.DocumentExtension.ToLower = "tif" Then
                                                 dsDocuments.Add(d)
                                             End If
@@ -2387,8 +2391,12 @@ Public Class cReport
 
 
     Public Sub RemoveBaseItem(ByVal pbaseitem As FENRIZABaseClassItem)
-        ' This removes only from ReportObjects; ReportObjectsDispose is left unchanged.
-        ReportObjects.Remove(pbaseitem)
+        ' The dispose flag at the same index is removed together with the item.
+        Dim ix As Integer = ReportObjects.IndexOf(pbaseitem)
+        If ix >= 0 Then
+            ReportObjects.RemoveAt(ix)
+            If ix < ReportObjectsDispose.Count Then ReportObjectsDispose.RemoveAt(ix)
+        End If
     End Sub
 
     ''' <summary>
