@@ -307,6 +307,7 @@ Public Class cScanFunctions
       Dim Files As String() = Nothing
       Using dlg As New OpenFileDialog()
         dlg.Title = "Please navigate to the source file."
+        dlg.Multiselect = True
         If dlg.ShowDialog() = DialogResult.OK Then
           Files = dlg.FileNames
         End If
@@ -437,11 +438,12 @@ Public Class cScanFunctions
             docTemp.SaveImage(oStream, True, 0, True, "", True, True)
             docTemp.Save()
             docTemp = Nothing
+            pageNumber += 1
           End Using
         End If
 
-        ' pageNumber only counts pages and media files added in the loop. The merged PDF does
-        ' not raise it.
+        ' pageNumber counts pages and media files added in the loop. The merged PDF also
+        ' raises it.
         If pageNumber = 1 Then
           retval = False
         End If
@@ -467,9 +469,10 @@ Public Class cScanFunctions
     Dim oStream As System.IO.Stream = Nothing
     Using theDoc As New WebSupergoo.ABCpdf11.Doc
       For Each sfile As String In listFilenames
-        Dim susedoc As New WebSupergoo.ABCpdf11.Doc
-        susedoc.Read(sfile)
-        theDoc.Append(susedoc)
+        Using susedoc As New WebSupergoo.ABCpdf11.Doc
+          susedoc.Read(sfile)
+          theDoc.Append(susedoc)
+        End Using
       Next
       'now change it to PDF/A if specified
       Dim documentData() As Byte
