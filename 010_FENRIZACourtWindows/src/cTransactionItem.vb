@@ -118,13 +118,13 @@ Public Class cTransactionItem
 
     Public Sub New(pcFeethumbnail As FENRIZA.Court.Business.cFeeThumbnail)
         _itemFee = pcFeethumbnail.EffectiveAmountOutstanding
-        _paid = pcFeethumbnail.Balance
+        _paid = pcFeethumbnail.AmountApplied
         ' The description is indented by eight spaces, giving "        (code) description".
         Dim str As String = String.Format("{2}({0}) {1}", pcFeethumbnail.FeeCode, pcFeethumbnail.FeeDescription, Space(8))
         _itemDesc = str
         _feeId = pcFeethumbnail.FeeID
         _caseFeeId = pcFeethumbnail.CaseFeeID
-        _itemBalance = pcFeethumbnail.AmountApplied
+        _itemBalance = pcFeethumbnail.Balance
 
 
     End Sub
@@ -162,6 +162,7 @@ Public Class cTransactionItem
             _endBalance = 0
         Else
             _paid = _startBalance
+            If _caseFee IsNot Nothing Then _caseFee.TempAmountPaid += _paid
             _itemBalance = _itemFee - _paid
             _endBalance = 0
         End If
