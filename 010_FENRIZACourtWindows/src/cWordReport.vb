@@ -447,7 +447,12 @@ Partial Public Class cWordReport
                 Me.WordApp.NormalTemplate.Saved = True
             End If
         Catch e As Exception
-
+            If Not _app Is Nothing Then
+                _app.Quit(False)
+                _app = Nothing
+                _doc = Nothing
+            End If
+            Throw
         End Try
     End Sub
 
@@ -1002,10 +1007,14 @@ Partial Public Class cWordReport
                                 shape.ScaleWidth = 50
                                 shape.ScaleHeight = 50
                                 shape.AlternativeText = fieldDefault.FieldName
+                                Try
+                                    IO.File.Delete(Signature)
+                                Catch ex3 As Exception
+                                End Try
                                 field.Delete()
                                 filled = True
                             End If
-                        Else
+                        ElseIf Not selectedFieldValue Is Nothing Then
                             If fieldDefault.FieldFormat.Length > 0 Then
                                 Select Case fieldDefault.FieldType.ToLower
                                     Case "integer"
@@ -1171,6 +1180,10 @@ Partial Public Class cWordReport
                                         .ScaleWidth = 50
                                         .ScaleHeight = 50
                                     End With
+                                    Try
+                                        IO.File.Delete(fieldName)
+                                    Catch ex4 As Exception
+                                    End Try
                                     ff.Delete()
                                     ' Only the first matching placeholder receives the
                                     ' signature.
@@ -1634,7 +1647,7 @@ Partial Public Class cWordReport
                 If cqf.FieldObject.Length > 0 AndAlso cqf.SourceObject Is Nothing Then
                     ' A party field takes the logged-in user when its default says so.
                     ' Otherwise it takes the case judge.
-                    If String.Compare(cqf.FieldObject, "FENRIZA.Court.Business.cParty", True) = 0 Then
+                    If String.Compare(cqf.FieldObject, "FENRIZA.Court.Business.cParty", True) = 0 AndAlso (pCase IsNot Nothing OrElse String.Compare(cqf.FieldDefault, "loggedinuserpartyid", True) = 0) Then
                         'Check Fields
                         If String.Compare(cqf.FieldDefault, "loggedinuserpartyid", True) = 0 Then
                             'Set to logged in Party
@@ -1761,7 +1774,11 @@ Partial Public Class cWordReport
             _app = New Microsoft.Office.Interop.Word.Application
             _doc = Me.WordApp.Documents.Open(tempFile)
         End If
-        Me.WordDocument.PrintOut(Copies:=nCopies, Collate:=collated)
+        If startPageN > 0 AndAlso endPageN > 0 Then
+            Me.WordDocument.PrintOut(Range:=WdPrintOutRange.wdPrintRangeOfPages, Pages:=String.Format("{0}-{1}", startPageN, endPageN), Copies:=nCopies, Collate:=collated)
+        Else
+            Me.WordDocument.PrintOut(Copies:=nCopies, Collate:=collated)
+        End If
         ' The three-second wait lets the print job reach the spooler before Word is quit.
         System.Threading.Thread.Sleep(3000)
         Me.AlreadyPrintedInPrintingFunction = False
@@ -1839,6 +1856,7 @@ Partial Public Class cWordReport
                         ms.Write(imageData, 0, readByte)
                         readByte = fs.Read(imageData, 0, imageData.Length)
                     End While
+                    ms.Position = 0
                     Dim wDoc As Aspose.Words.Document = New Aspose.Words.Document(ms)
                     Using pdfMS As New System.IO.MemoryStream()
                         wDoc.Save(pdfMS, Aspose.Words.SaveFormat.Pdf)

@@ -24,6 +24,7 @@ namespace Microsoft.Office.Interop.Word
     public enum WdStatistic { wdStatisticPages = 2 }
     public enum WdOrientation { wdOrientPortrait = 0, wdOrientLandscape = 1 }
     public enum WdPaperSize { wdPaperLetter = 2, wdPaperLegal = 4, wdPaperA4 = 7 }
+    public enum WdPrintOutRange { wdPrintRangeOfPages = 4 }
 
     public delegate void ApplicationEvents4_DocumentBeforeSaveEventHandler(Document Doc, ref bool SaveAsUI, ref bool Cancel);
 
