@@ -91,7 +91,6 @@ Public Class frmAddEditWarrant
                 ' the case list are disposed once the report dialog closes.
                 reportForm = New frmReport(queryHeaderList.Where(Function(x) x IsNot Nothing AndAlso CType(x, cBaseQuerySaveHeader).QueryID > 0).ToArray, cases)
                 reportForm.ShowDialog()
-                cases.Dispose()
 
                 For Each queryHeader In queryHeaderList
                     If queryHeader IsNot Nothing Then
@@ -102,6 +101,7 @@ Public Class frmAddEditWarrant
                 queryHeaderList.Clear()
                 reportForm.Dispose()
             End If
+            cases.Dispose()
         End If
     End Sub
 
@@ -160,7 +160,6 @@ Public Class frmAddEditWarrant
                (CType(Globals.ProcessActionTypes(CType(_ucAction.CaseProcessAction, cBaseCaseProcessAction).ProcessActionTypeID), cBaseProcessActionType).RequireCaseCharge) AndAlso
                (_ucAction.GetCaseChargesCount > 0) AndAlso
                (CType(_ucAction.CaseProcessAction.ParentCase.CourtTypePresentation, cBaseCourtTypePresentation).Charges) AndAlso
-               (_ucAction.GetCaseChargesCount = 0) AndAlso
                (CType(_ucAction.CaseProcessAction, cBaseCaseProcessAction).CaseProcessActionCaseCharges.Count <= 0) Then
 
                 MessageBox.Show("You must choose a Case Charge.", "Unable To Complete", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
