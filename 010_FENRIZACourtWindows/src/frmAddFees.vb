@@ -121,7 +121,7 @@ Public Class frmAddFees
                 ' Unchecking the only checked row leaves no row checked.
                 If CBoolFromObj(fg.Rows(e.Row).Item(0)) = True Then
                     For Each r As C1.Win.C1FlexGrid.Row In fg.Rows
-                        If r.Index <> e.Row Then
+                        If r.Index <> e.Row AndAlso r.Index >= fg.Rows.Fixed Then
                             r.Item(0) = False
                         End If
                     Next
@@ -277,16 +277,13 @@ Public Class frmAddFees
 
             Next
         End If
-        If lFee IsNot Nothing Then
-            lFee.Dispose()
-        End If
         lFee = Nothing
     End Sub
 
 
     Private Sub txtFeeCodes_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFeeCodes.TextChanged
         ' The flag turns on at the first character and off when the box is emptied.
-        If txtFeeCodes.Text.Length = 1 Then
+        If txtFeeCodes.Text.Length > 0 Then
             bTypingInTextBox = True
         ElseIf txtFeeCodes.Text.Length = 0 Then
             bTypingInTextBox = False
