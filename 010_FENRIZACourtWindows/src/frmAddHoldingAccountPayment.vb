@@ -182,7 +182,7 @@ Public Class frmAddHoldingAccountPayment
             Dim CHA As Business.cCaseHoldingAccount = TryCast(pRow.UserData, Business.cCaseHoldingAccount)
             If CHA Is Nothing = False Then
                 With CHA
-                    usedAmount = If(Me._usedAmounts.ContainsKey(CHA.CaseHoldingAccountID), Me._usedAmounts(CHA.ID), 0D)
+                    usedAmount = If(Me._usedAmounts.ContainsKey(CHA.CaseHoldingAccountID), Me._usedAmounts(CHA.CaseHoldingAccountID), 0D)
                     pRow(ecol.Available) = .AmountAvailable
                     pRow(ecol.CaseNumber) = .CaseNumber
                     pRow(ecol.MGLCode) = CourtGlobal.Globals.MasterGLs.Item(CHA.MasterGLID).GLCode
@@ -213,7 +213,7 @@ Public Class frmAddHoldingAccountPayment
             If pRow Is Nothing = False Then
                 Dim CHA As Business.cCaseHoldingAccount = TryCast(pRow.UserData, Business.cCaseHoldingAccount)
                 If CHA Is Nothing = False Then
-                    Dim usedAmount As Decimal = If(Me._usedAmounts.ContainsKey(CHA.CaseHoldingAccountID), Me._usedAmounts(CHA.ID), 0D)
+                    Dim usedAmount As Decimal = If(Me._usedAmounts.ContainsKey(CHA.CaseHoldingAccountID), Me._usedAmounts(CHA.CaseHoldingAccountID), 0D)
                     Dim dEdit As Decimal = FENRIZALib.Conversion.CDecFromObj(pRow.Item(ecol.Used))
                     ' Keeps an edited amount between 0 and the account's AmountAvailable.
                     If dEdit > CHA.AmountAvailable Then
