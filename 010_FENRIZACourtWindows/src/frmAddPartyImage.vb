@@ -62,15 +62,22 @@ Public Class frmAddPartyImage
             dlg.Multiselect = False
             ' Cancelling the file dialog leaves both the previous picture and its flag unchanged.
             If dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+                Dim previous As Image
                 Select Case index
                     Case 1
+                        previous = Me.pic1.Image
                         Me.pic1.Image = New System.Drawing.Bitmap(dlg.FileName)
+                        If Me._img1 AndAlso previous IsNot Nothing Then previous.Dispose()
                         Me._img1 = True
                     Case 2
+                        previous = Me.pic2.Image
                         Me.pic2.Image = New System.Drawing.Bitmap(dlg.FileName)
+                        If Me._img2 AndAlso previous IsNot Nothing Then previous.Dispose()
                         Me._img2 = True
                     Case 3
+                        previous = Me.pic3.Image
                         Me.pic3.Image = New System.Drawing.Bitmap(dlg.FileName)
+                        If Me._img3 AndAlso previous IsNot Nothing Then previous.Dispose()
                         Me._img3 = True
                 End Select
             End If
