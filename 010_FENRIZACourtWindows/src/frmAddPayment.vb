@@ -156,8 +156,8 @@ Public Class frmAddPayment
 		_lastName = txtLastName.Text
 		_firstName = txtFirstName.Text
 
-		Select Case paymentType.PaymentCategory
-			Case "CREDIT"
+		Select Case paymentType.PaymentCategory.ToUpper
+			Case "CREDIT", "CREDITONLINE"
 				' In reader mode the card fields stay empty and the month and year stay 0. The
 				' split assumes the masked "MM/YYYY" text, which validation checks first.
 				If radSecureCreditEntry.Checked = False Then
@@ -526,6 +526,9 @@ Public Class frmAddPayment
 				If String.Equals(paymentProvider.ProviderType, "ncourtsecure", StringComparison.CurrentCultureIgnoreCase) OrElse hasClover = True Then
 					pnlCreditCardInputOptions.Visible = Not cardReaderOnly
 					radSecureCreditEntry.Checked = True
+				Else
+					pnlCreditCardInputOptions.Visible = False
+					radManualCreditEntry.Checked = True
 				End If
 
 				' This runs after the line above, so it overrides it. Both card panels are hidden
@@ -537,6 +540,7 @@ Public Class frmAddPayment
 				End If
 			Else
 				pnlCreditCardInputOptions.Visible = False
+				radManualCreditEntry.Checked = True
 			End If
 
 			pnlNSF.Visible = paymentType.EnableNSF
