@@ -109,7 +109,7 @@ Public Class frmAddRegistryOrGarnishmentPayment
                         'REGISTRY
                         rgTotal = (From r In rallist Where r.SpecialUseCode = 8 AndAlso r.FeeID = feeid Select r.Amount - r.PendingCheckAmount).Sum
                         Dim pl As Decimal = (From p In CMF.GlobalPayments Where p.CaseFee IsNot Nothing AndAlso
-                                                            p.CaseFee.FeeID = feeid Select p.PaymentAmount).Sum
+                                                            p.CaseFee.FeeID = feeid AndAlso p.CaseFee.CaseID = c.CaseID Select p.PaymentAmount).Sum
                         ' Only a positive remainder gets a row, so zero or overdrawn accounts are
                         ' not listed.
                         If (rgTotal - pl) > 0 Then
@@ -133,7 +133,7 @@ Public Class frmAddRegistryOrGarnishmentPayment
                         'GARNISHMENT
                         rgTotal = (From r In rallist Where r.SpecialUseCode = 19 AndAlso r.FeeID = feeid Select r.Amount - r.PendingCheckAmount).Sum
                         Dim pl As Decimal = (From p In CMF.GlobalPayments Where p.CaseFee IsNot Nothing AndAlso
-                                                            p.CaseFee.FeeID = feeid Select p.PaymentAmount).Sum
+                                                            p.CaseFee.FeeID = feeid AndAlso p.CaseFee.CaseID = c.CaseID Select p.PaymentAmount).Sum
                         If (rgTotal - pl) > 0 Then
                             rg = New RGGridClass()
                             With rg
@@ -220,14 +220,15 @@ Public Class frmAddRegistryOrGarnishmentPayment
         Select Case e.Col
             Case fgCol.PaymentAmount
                 Dim amt As Decimal = FENRIZALib.Conversion.CDecFromObj(fg.Rows(e.Row).Item(fgCol.PaymentAmount))
-                ' A rejected amount resets the cell to "0" but leaves the row's stored
-                ' PaymentAmount as it was.
+                ' A rejected amount resets both the cell and the row's stored
+                ' PaymentAmount to 0.
                 If amt < 0 Then
                     MessageBox.Show("Payments must be positive amounts!", "Invalid Amount",
                                     System.Windows.Forms.MessageBoxButtons.OK,
                                     System.Windows.Forms.MessageBoxIcon.Information)
                     e.Cancel = True
                     fg.Rows(e.Row).Item(fgCol.PaymentAmount) = "0"
+                    rgr.PaymentAmount = 0
                     Return
                 End If
                 ' An amount equal to the available balance is accepted.
@@ -237,6 +238,7 @@ Public Class frmAddRegistryOrGarnishmentPayment
                                     System.Windows.Forms.MessageBoxIcon.Information)
                     e.Cancel = True
                     fg.Rows(e.Row).Item(fgCol.PaymentAmount) = "0"
+                    rgr.PaymentAmount = 0
                     Return
                 End If
                 rgr.PaymentAmount = amt
