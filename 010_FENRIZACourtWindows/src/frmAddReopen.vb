@@ -25,6 +25,7 @@ Public Class frmAddReopen
         If _case Is Nothing Then
             MessageBox.Show("No case supplied.", "Cannot Reopen", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
+            Return
         End If
 
         ' The three reason combos share one location, and only this one is visible; bringing it to
@@ -124,7 +125,10 @@ Public Class frmAddReopen
     End Function
 
     Private Sub ValidateRearrest(ByVal sb As StringBuilder)
-        ' Only the rearrest date is checked here.
+        ' The rearrest reason and the rearrest date are checked here.
+        If luRearrestReason.SelectedItem Is Nothing Then
+            sb.AppendLine("Please select a rearrest reason.")
+        End If
         If pdbRearrestDate.Value = Date.MinValue Then
             sb.Append("Please select a rearrest date")
         End If
@@ -247,7 +251,7 @@ Public Class frmAddReopen
         End If
 
         'Was Rearrest instantiated, but unused?
-        If Not chkRearrest.Checked AndAlso _caseRearrest IsNot Nothing Then
+        If err.Length = 0 AndAlso Not chkRearrest.Checked AndAlso _caseRearrest IsNot Nothing Then
             _caseRearrest.Dispose()
         End If
 
