@@ -104,7 +104,7 @@ Partial Public Class frmAdmin
                         If FlexGrid.Editor IsNot Nothing Then Exit Sub
                         ' Clipboard.SetText throws on an empty string, so an empty cell is neither
                         ' copied nor cleared. The clipboard keeps its previous text.
-                        If FlexGrid.Rows(FlexGrid.Row)(FlexGrid.Col).ToString <> String.Empty Then
+                        If StringUtils.GetString(FlexGrid.Rows(FlexGrid.Row)(FlexGrid.Col), "") <> String.Empty Then
                             My.Computer.Clipboard.SetText(FlexGrid.Rows(FlexGrid.Row)(FlexGrid.Col).ToString())
                             FlexGrid.Rows(FlexGrid.Row)(FlexGrid.Col) = String.Empty
                         End If
@@ -135,7 +135,10 @@ Partial Public Class frmAdmin
             Case Keys.Control Or Keys.Insert
                 If Me.FlexGrid Is Nothing Then Exit Select
                 If Me.FlexGrid.Editor IsNot Nothing Then Exit Sub
-                My.Computer.Clipboard.SetText(Me.FlexGrid.Rows(Me.FlexGrid.Row)(Me.FlexGrid.Col).ToString)
+                Dim sText As String = StringUtils.GetString(Me.FlexGrid.Rows(Me.FlexGrid.Row)(Me.FlexGrid.Col), "")
+                If sText <> "" Then
+                    My.Computer.Clipboard.SetText(sText)
+                End If
                 e.Handled = True
 
             Case Keys.Shift Or Keys.Insert
@@ -177,8 +180,11 @@ Partial Public Class frmAdmin
                 If Not CellEditable() Then Exit Select
                 If Me.FlexGrid Is Nothing Then Exit Select
                 If Me.FlexGrid.Editor IsNot Nothing Then Exit Sub
-                My.Computer.Clipboard.SetText(Me.FlexGrid.Rows(Me.FlexGrid.Row)(Me.FlexGrid.Col).ToString)
-                Me.FlexGrid.Rows(Me.FlexGrid.Row)(Me.FlexGrid.Col) = String.Empty
+                Dim sText As String = StringUtils.GetString(Me.FlexGrid.Rows(Me.FlexGrid.Row)(Me.FlexGrid.Col), "")
+                If sText <> "" Then
+                    My.Computer.Clipboard.SetText(sText)
+                    Me.FlexGrid.Rows(Me.FlexGrid.Row)(Me.FlexGrid.Col) = String.Empty
+                End If
                 e.Handled = True
         End Select
 
@@ -263,7 +269,9 @@ Partial Public Class frmAdmin
                 LoadChildren()
 
                 ' Set Column Defaults
-                _dvChildFieldDefaults = CourtGlobal.Globals.FieldDefaults_GetByTablename(_sChildTable).GetDataViewFiltered("FieldTableName='" + _sChildTable + "'")
+                If CourtGlobal.Globals.FieldDefaults_GetByTablename(_sChildTable) IsNot Nothing Then
+                    _dvChildFieldDefaults = CourtGlobal.Globals.FieldDefaults_GetByTablename(_sChildTable).GetDataViewFiltered("FieldTableName='" + _sChildTable + "'")
+                End If
                 SetColumnDefaults2(fgChildren, _dvChildFieldDefaults)
             End If
 
@@ -314,8 +322,9 @@ Partial Public Class frmAdmin
         Catch ex As Exception
             ShowError(ex, "")
         Finally
-            ' Clears the loading flag even when a step throws.
+            ' Clears the loading flag and the wait cursor even when a step throws or exits early.
             _bLoading = False
+            Application.UseWaitCursor = False
         End Try
 
         Application.UseWaitCursor = False
