@@ -188,10 +188,12 @@ Partial Public Class frmAdmin
                         ' LookupSortOrder holds the sort field with an optional " DESC"
                         ' suffix. "CaseNumber DESC" gives field "CaseNumber" and Descending;
                         ' the suffix is added back when the dialog's result is saved.
-                        cols.DefaultSortField = StringUtils.GetString(Me.fg.Rows(e.Row).Item("LookupSortOrder"), "").Replace(
-                            "DESC", "").Trim
-                        If StringUtils.GetString(Me.fg.Rows(e.Row).Item("LookupSortOrder"), "").ToLower.Contains("desc") Then
+                        Dim sSortOrder As String = StringUtils.GetString(Me.fg.Rows(e.Row).Item("LookupSortOrder"), "").Trim
+                        If sSortOrder.EndsWith(" DESC", StringComparison.OrdinalIgnoreCase) Then
+                            cols.DefaultSortField = sSortOrder.Substring(0, sSortOrder.Length - 5).Trim
                             cols.SortDirection = ComponentModel.ListSortDirection.Descending
+                        Else
+                            cols.DefaultSortField = sSortOrder
                         End If
                         frm.ColumnsCollection = cols
                         Dim sourceTable As String = StringUtils.GetString(Me.fg.Rows(e.Row).Item("LookupTable"))
@@ -292,9 +294,9 @@ Partial Public Class frmAdmin
                         Using frm As New frmSelectContainer
                             If frm.ShowDialog = DialogResult.OK Then
                                 iContainerID = frm.SelectedContainer.StorageContainerID
+                                fg.Rows(e.Row).Item(e.Col) = iContainerID.ToString
                             End If
                         End Using
-                        fg.Rows(e.Row).Item(e.Col) = iContainerID.ToString
                         e.Cancel = True
                     Case "allowdispsonnullpros"
                         MessageBox.Show(
@@ -420,6 +422,8 @@ Partial Public Class frmAdmin
             tvCategoryFilter.AddCategory(CourtGlobal.DataLayer.GetDistinctListOfFieldInTable(_sActiveFilter, _sTable))
         Catch ex As Exception
             CourtGlobal.LogMessage("Could Not Load Filter Tree: " & ex.Message, ex, TraceEventType.Warning, False)
+            tvCategoryFilter.Tree.EndUpdate()
+            tvCategoryFilter.ResumeLayout(True)
             Return False
         End Try
         tvCategoryFilter.Tree.EndUpdate()
