@@ -163,6 +163,7 @@ Partial Public Class frmAdmin
         Dim frm As New frmEditNotificationType(sTable, iID, dr, pbNewRecord)
 
         Dim diagRes As DialogResult = frm.ShowDialog
+        frm.Dispose()
         ' A new type is stored with no row of the grid behind it, so the list is read again.
         If diagRes = System.Windows.Forms.DialogResult.OK AndAlso dr Is Nothing Then
             GetData()
@@ -348,11 +349,11 @@ Partial Public Class frmAdmin
 
         c1s = fg.Styles.Add("Date")
         c1s.Format = "MM/dd/yyyy"
-        c1s.DataType = Type.GetType("System.Date")
+        c1s.DataType = Type.GetType("System.DateTime")
 
         c1s = fg.Styles.Add("DateTime")
         c1s.Format = "MM/dd/yyyy h:mm:ss tt"
-        c1s.DataType = Type.GetType("System.Date")
+        c1s.DataType = Type.GetType("System.DateTime")
 
         _passwordEditor.PasswordChar = "*"c
         ' Styles.Contains keeps the password style from being added twice.
@@ -477,7 +478,7 @@ Partial Public Class frmAdmin
             ' before the start cell is still found when nothing follows it.
             For iRow As Integer = Me.fg.Rows.Fixed To iScanRow
                 For iCol As Integer = Me.fg.Cols.Fixed To Me.fg.Cols.Count - 1
-                    If FENRIZALib.StringUtils.GetString(Me.fg.GetDataDisplay(iRow, iCol), "").ToLower.Contains(txtFind.Text.ToLower) Then
+                    If Me.fg.Cols(iCol).Name.ToLower <> "sort" AndAlso FENRIZALib.StringUtils.GetString(Me.fg.GetDataDisplay(iRow, iCol), "").ToLower.Contains(txtFind.Text.ToLower) Then
                         Me.fg.Row = iRow
                         Me.fg.Col = iCol
                         _FindRowCol.X = iCol
