@@ -181,7 +181,7 @@ Partial Public Class frmAdmin
                 ' stay available.
                 d3.SetText(FENRIZA.SharedRemoting.FENRIZADataBase.DataTableToClipboardHTML(oNewDatatable), TextDataFormat.Html)
 
-                System.Windows.Forms.Clipboard.SetDataObject(d3)
+                System.Windows.Forms.Clipboard.SetDataObject(d3, True)
                 ms.Close()
                 ms.Dispose()
             End If
@@ -250,7 +250,7 @@ Partial Public Class frmAdmin
                 d3.SetData("FENRIZAAdminFormRow", False, oContainer)
                 d3.SetText(FENRIZA.SharedRemoting.FENRIZADataBase.DataTableToClipboardHTML(oNewDatatable), TextDataFormat.Html)
 
-                System.Windows.Forms.Clipboard.SetDataObject(d3)
+                System.Windows.Forms.Clipboard.SetDataObject(d3, True)
                 ms.Close()
                 ms.Dispose()
             End If
