@@ -86,7 +86,7 @@ Public Class frmAdminDetail
                             End If
 
                             Dim frm As New frmResetPassword
-                            frm.PartyID = CIntFromObj(_dr.Item("UserID"))
+                            frm.PartyID = _iID
                             If frm.ShowDialog = DialogResult.OK Then
                                 Dim sNewPassword As String = frm.NewPassword
                                 Dim iGUID As Integer = 0
@@ -452,11 +452,11 @@ Public Class frmAdminDetail
 
             cs = fg.Styles.Add("Date")
             cs.Format = "MM/dd/yyyy"
-            cs.DataType = System.Type.GetType("System.Date")
+            cs.DataType = System.Type.GetType("System.DateTime")
 
             cs = fg.Styles.Add("DateTime")
             cs.Format = "MM/dd/yyyy h:mm:ss tt"
-            cs.DataType = System.Type.GetType("System.Date")
+            cs.DataType = System.Type.GetType("System.DateTime")
 
             cs = fg.Styles(_dr.Item("SettingDataType").ToString)
 
