@@ -198,12 +198,11 @@ Public Class frmAttachCurrentWarrantImage
             Dim courtTypeProcessActionType As cCourtTypeProcessActionType = CourtGlobal.Globals.CourtTypeProcessActionTypes.GetByCourtTypeIDProcessActionTypeID(CaseProcessAction.ParentCase.CourtTypeID, CaseProcessAction.ProcessActionTypeID)
             If courtTypeProcessActionType IsNot Nothing Then
                 Dim scanDocketCodes() As String
-                scanDocketCodes = courtTypeProcessActionType.ScanDocketCodes.Split(",")
+                scanDocketCodes = courtTypeProcessActionType.ScanDocketCodes.Split(",").Select(Function(s) s.Trim()).ToArray()
                 If scanDocketCodes IsNot Nothing AndAlso scanDocketCodes.Count > 0 Then
                     ' Entries are ordered by the position of their docket code in the configured
                     ' list, then by CreateDate. Codes not in the list get -1 and sort first. The
-                    ' list is split on commas without trimming, so "WAR, RET" yields " RET", and
-                    ' an entry coded RET then sorts first.
+                    ' list is split on commas and each code is trimmed, so "WAR, RET" yields "RET".
                     listCaseDockets = (From x In listCaseDockets Order By Array.IndexOf(scanDocketCodes, x.DocketCode), x.CreateDate).ToList
                     scanDocketCodes = Nothing
                 End If
@@ -254,10 +253,9 @@ Public Class frmAttachCurrentWarrantImage
             If (CaseProcessAction IsNot Nothing) AndAlso (CaseProcessAction.ParentCase IsNot Nothing) AndAlso (CourtGlobal.Globals.CourtTypeProcessActionTypes.GetByCourtTypeIDProcessActionTypeID(CaseProcessAction.ParentCase.CourtTypeID, CaseProcessAction.ProcessActionTypeID) IsNot Nothing) AndAlso (CourtGlobal.Globals.CourtTypeProcessActionTypes.GetByCourtTypeIDProcessActionTypeID(CaseProcessAction.ParentCase.CourtTypeID, CaseProcessAction.ProcessActionTypeID).FinalizeStatusCode <> String.Empty) Then
                 sFinalizeStatusCode = CourtGlobal.Globals.CourtTypeProcessActionTypes.GetByCourtTypeIDProcessActionTypeID(CaseProcessAction.ParentCase.CourtTypeID, CaseProcessAction.ProcessActionTypeID).FinalizeStatusCode
             End If
-            ' VB treats Nothing as an empty string here. If no finalize code is configured, a
-            ' non-empty ExecuteStatusCode is replaced with Nothing. ExecuteDate changes only when
-            ' the code changes and comes from the database clock.
-            If CaseProcessAction.ExecuteStatusCode <> sFinalizeStatusCode Then
+            ' If no finalize code is configured, the existing ExecuteStatusCode is kept. ExecuteDate
+            ' changes only when the code changes and comes from the database clock.
+            If sFinalizeStatusCode IsNot Nothing AndAlso CaseProcessAction.ExecuteStatusCode <> sFinalizeStatusCode Then
                 CaseProcessAction.ExecuteStatusCode = sFinalizeStatusCode
                 CaseProcessAction.ExecuteDate = CourtGlobal.Globals.Database.GetCurrentDateTime()
             End If
