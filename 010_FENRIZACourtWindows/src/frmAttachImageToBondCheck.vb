@@ -129,6 +129,10 @@ Public Class frmAttachImageToBondCheck
         If Not _splitter.Panel1.Controls.Contains(lNewPan) Then
             lNewPan.Dock = DockStyle.None
             Me.Controls.Remove(lNewPan)
+            ' The label and button were moved into the new panel above, so any earlier panel is empty.
+            Do While _splitter.Panel1.Controls.Count > 0
+                _splitter.Panel1.Controls(0).Dispose()
+            Loop
             _splitter.Panel1.Controls.Add(lNewPan)
             lNewPan.Dock = DockStyle.Fill
         End If
