@@ -34,6 +34,7 @@ Public Class frmBatchDocketEntry
     Private WithEvents _viewer As New ImageViewer()
     Private WithEvents _caseDocket As cCaseDocket
     Private _case As cCase
+    Private _lookupThread As System.Threading.Thread
 
     Private WithEvents _dateBoxEditor As New FENRIZA.GalsaLix.CourtDateBox
     Private WithEvents _docketTextBox As FENRIZA.Court.CourtControls.DocketEntryTextBox
@@ -392,6 +393,8 @@ Public Class frmBatchDocketEntry
     Private Sub GetNextDocument()
         Dim sbi As cScanBatch.ScanBatchItem
 
+        If _lookupThread IsNot Nothing Then _lookupThread.Join()
+
         If Not CaseDocket Is Nothing Then
             ' do some quick data validations
 
@@ -539,7 +542,9 @@ Public Class frmBatchDocketEntry
     Private Sub ValidateCaseNumber(ByVal caseNumber As String)
         ' The lookup runs on a new thread, and GetCaseFromCaseNumber sets grid styles and
         ' CaseObject from that thread.
+        If _lookupThread IsNot Nothing Then _lookupThread.Join()
         Dim fileThread As New System.Threading.Thread(AddressOf Me.GetCaseFromCaseNumber)
+        _lookupThread = fileThread
         fileThread.Start(caseNumber)
     End Sub
 
