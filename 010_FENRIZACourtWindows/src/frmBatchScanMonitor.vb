@@ -781,7 +781,7 @@ Public Class frmBatchScanMonitor
       ' told there are no results instead.
       If pred = "WHERE" & vbCrLf Then
         Dim s As New System.Text.StringBuilder()
-        s.AppendFormat("The combination of BatchType {0} and QueueType {1} produces no results.{2}", Globals.ScanBatchTypes(ScanBatchTypeID).ScanBatchTypeCode, QueueTypeKey, ControlChars.Lf)
+        s.AppendFormat("The combination of BatchType {0} and QueueType {1} produces no results.{2}", If(ScanBatchTypeID = 0, "ALL", Globals.ScanBatchTypes(ScanBatchTypeID).ScanBatchTypeCode), QueueTypeKey, ControlChars.Lf)
         System.Windows.Forms.MessageBox.Show(s.ToString(), "No Results", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Exit Sub
       End If
@@ -1007,16 +1007,16 @@ Public Class frmBatchScanMonitor
             .Item(CInt(gCol.TotalDocuments)) = Batch.CaseDockets.Count
 
             Try
-              ' Creator text is cached in colUsers by user ID for the life of the form. The Catch
+              ' Creator name is cached in colUsers by user ID for the life of the form. The Catch
               ' falls back to the raw user ID.
               If colUsers.ContainsKey(Batch.CreateByUserID) = False Then
                 If Globals.PartyUsers.Contains(Batch.CreateByUserID) Then
-                  colUsers.Add(Batch.CreateByUserID, String.Format(UserDispStr, Globals.PartyUsers(Batch.CreateByUserID).DisplayName, Batch.CreateDate.ToShortDateString))
+                  colUsers.Add(Batch.CreateByUserID, Globals.PartyUsers(Batch.CreateByUserID).DisplayName)
                 Else
-                  colUsers.Add(Batch.CreateByUserID, String.Format(UserDispStr, Batch.CreateByUserID.ToString(), Batch.CreateDate.ToShortDateString))
+                  colUsers.Add(Batch.CreateByUserID, Batch.CreateByUserID.ToString())
                 End If
               End If
-              .Item(CInt(gCol.CreatedBy)) = colUsers(Batch.CreateByUserID)
+              .Item(CInt(gCol.CreatedBy)) = String.Format(UserDispStr, colUsers(Batch.CreateByUserID), Batch.CreateDate.ToShortDateString)
             Catch
               .Item(CInt(gCol.CreatedBy)) = String.Format(UserDispStr, Batch.CreateByUserID.ToString(), Batch.CreateDate.ToShortDateString)
             End Try
