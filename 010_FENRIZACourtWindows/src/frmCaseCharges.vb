@@ -83,6 +83,7 @@ Public Class frmCaseCharges
     End Sub
 
     Private Sub SelectCaseCharge()
+        If fg.Row < 1 Then Exit Sub
         Me.CaseCharge = fg.Rows(fg.Row).UserData
         ' btnOK has no DialogResult of its own, so this is the only place the dialog returns OK.
         Me.DialogResult = DialogResult.OK
