@@ -48,14 +48,16 @@ Public Class frmCaseHistory
     End Sub
     ''' <summary>
     ''' Autosizing and sorting start from clicks on the header. The flag swallows the double-click
-    ''' that follows them, so a header double-click does not pick a row. Each flag absorbs one
-    ''' double-click only.
+    ''' that follows them on the header, so a header double-click does not pick a row. Each flag
+    ''' lasts for one double-click only.
     ''' </summary>
     Private Sub fgHistory_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgHistory.DoubleClick
         If _beforeFlexGridAction Then
             _beforeFlexGridAction = False
-            Exit Sub
+            If fgHistory.MouseRow < fgHistory.Rows.Fixed Then Exit Sub
         End If
+
+        If fgHistory.RowSel < fgHistory.Rows.Fixed OrElse fgHistory.RowSel >= fgHistory.Rows.Count Then Exit Sub
 
         ' Reads the hidden CaseID column of the selected row. The history source must supply it.
         _caseId = Convert.ToInt32(fgHistory.Rows(fgHistory.RowSel).Item("CaseID"))
@@ -71,6 +73,7 @@ Public Class frmCaseHistory
         Dim sTitle As String = Me.Text
         System.Windows.Forms.Application.UseWaitCursor = True
 
+        Try
         If Not _caseObj Is Nothing Then
             Me.Text = sTitle & " - Loading History..."
             LoadGrid(_caseObj)
@@ -80,8 +83,9 @@ Public Class frmCaseHistory
                 Me.Text = sTitle & " - (No Defendant Listed)"
             End If
         End If
-
-        System.Windows.Forms.Application.UseWaitCursor = False
+        Finally
+            System.Windows.Forms.Application.UseWaitCursor = False
+        End Try
     End Sub
 
 #End Region
