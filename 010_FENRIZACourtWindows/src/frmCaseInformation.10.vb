@@ -285,10 +285,10 @@ Partial Public Class frmCaseInformation
             For Each rw As DataRow In CType(bsList.DataSource, DataTable).Rows
 
                 c = Globals.OpenGlobalCase(Convert.ToInt32(rw("CaseID")))
-                currentCaseEventID = CIntFromObj(rw("CaseEventID"))
+                currentCaseEventID = If(rw.Table.Columns.Contains("CaseEventID"), CIntFromObj(rw("CaseEventID")), 0)
                 ce = c.CaseEvents.GetByCaseEventID(currentCaseEventID)
                 CourtDocketManager.AddEvent(CIntFromObj(rw("EventID")), Database, Globals)
-                CourtDocketManager.AddCaseEevent(ce)
+                If ce IsNot Nothing Then CourtDocketManager.AddCaseEevent(ce)
                 CourtDocketManager.AddCase(c)
                 If Not mCurrentListCases.Contains(c.CaseID.ToString) Then
                     Me.mCurrentListCases.Add(c.CaseID.ToString, c)
