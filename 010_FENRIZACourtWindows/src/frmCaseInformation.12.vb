@@ -43,7 +43,7 @@ Partial Public Class frmCaseInformation
                     Dim c = CIntFromObj(fgList.Rows(e.Row)("CaseID"))
                     Dim ccase As cCase = CType(mCurrentListCases(c.ToString), cCase)
                     Dim caseTaskID As Integer = CIntFromObj(fgList.Rows(e.Row)("tblCaseTask.CaseTaskID"))
-                    caseTask = ccase.CaseTasks.Item(caseTaskID)
+                    If ccase IsNot Nothing Then caseTask = ccase.CaseTasks.Item(caseTaskID)
 
                     Dim complete As Boolean = CBoolFromObj(fgList.Rows(e.Row)(e.Col))
                     ' A CaseTaskID of 0 does not raise this error. Only a positive ID missing from
@@ -52,6 +52,7 @@ Partial Public Class frmCaseInformation
                         DisplayCourtException("Case Task Error", "Case Task no longer exists.")
                         Exit Sub
                     End If
+                    If caseTask Is Nothing Then Exit Sub
                     '#6333  Just update the task complete field.  If event updates for hearings create activities they need to
                     '       happen on a command not on a simple field change
                     caseTask.Complete = complete
@@ -79,6 +80,7 @@ Partial Public Class frmCaseInformation
                 If cEvent Is Nothing Then
                     DisplayCourtException("Event Error", "Case Event no longer exists.")
                     BindSource(_dt, _query)
+                    Exit Sub
                 End If
                 ' The match is on the lower-cased field, so the Case labels must be lower case. VB
                 ' takes the first matching Case, so the time column branch is reached only when
@@ -234,6 +236,7 @@ Partial Public Class frmCaseInformation
                                             UpdateCell(row.Index, str, courtResult)
                                         Next
                                     Catch ex As Exception
+                                        ShowError(ex)
                                     Finally
                                         Application.UseWaitCursor = False
                                         DisplayDocuments(enumFinalizeStatus.eFinalized, False)
