@@ -110,9 +110,10 @@ Partial Public Class frmCaseInformation
     ''' When newAttorneyID is 0, the current attorney is deactivated and the cell is cleared.
     ''' </summary>
     Private Sub UpdateCasePartyAttorney(ByVal rowIndex As Integer, ByVal colName As String, ByVal casePartyType As String, ByVal newAttorneyID As Integer)
-        Dim casep As cCaseParty = _case.CaseParties.GetByCasePartyType(casePartyType)
+        Dim casep As cCaseParty = Nothing
+        If _case IsNot Nothing Then casep = _case.CaseParties.GetByCasePartyType(casePartyType)
         Dim attorneyCP As cCaseParty = Nothing
-        If newAttorneyID <> casep.PartyID Then
+        If casep IsNot Nothing AndAlso newAttorneyID <> casep.PartyID Then
             If _case IsNot Nothing AndAlso _case.ID > 0 Then
                 If casep.Attorneys.Count > 0 Then
                     attorneyCP = CType(casep.Attorneys.Item(0), cCaseParty)
@@ -175,12 +176,14 @@ Partial Public Class frmCaseInformation
         ' it once. The Finally block resets both flags even if a handler throws.
         _skipFlasherTillLater = True
         Try
+            Dim rowIndex As Integer = e.NewRange.r1
             If LastButtonClicked.Length > 0 Then
                 ' Runs first, so a navigation button that landed on a hidden row moves to a
                 ' visible one before that row's case is loaded.
                 NavigateByRow(LastButtonClicked)
+                If Not Me.fgList.Rows(rowIndex).IsVisible Then rowIndex = Me.fgList.Row
             End If
-            fgList_RowChange(e.NewRange.r1)
+            fgList_RowChange(rowIndex)
             fgList_RowColChange(Me, EventArgs.Empty)
             ExecuteFlasherLogic()
         Finally
@@ -237,7 +240,7 @@ Partial Public Class frmCaseInformation
                     Next
                 End If
             Case "bnList2MovePreviousItem"
-                If Not Me.fgList.Rows(Me.fgList.Row).IsVisible AndAlso Me.fgList.Row > Me.fgList.Rows.Fixed + 1 Then
+                If Not Me.fgList.Rows(Me.fgList.Row).IsVisible AndAlso Me.fgList.Row > Me.fgList.Rows.Fixed Then
                     For i As Integer = Me.fgList.Row - 1 To Me.fgList.Rows.Fixed Step -1
                         If Me.fgList.Rows(i).IsVisible Then
                             Me.fgList.Row = i
@@ -342,6 +345,7 @@ Partial Public Class frmCaseInformation
                 Using searchPartyWindow As New frmSearchParty("", "ATT")
                     If searchPartyWindow.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                         Dim currentCase As cCase = CType(mCurrentListCases(CIntFromObj(Me.fgList.Rows(Me.fgList.Row)("CaseID")).ToString), cCase)
+                        If currentCase Is Nothing Then Exit Sub
                         caseParty = Nothing
                         Select Case colCaption
                             Case "ProsecutingAttorney"
@@ -408,7 +412,7 @@ Partial Public Class frmCaseInformation
         ElseIf e.KeyCode = Keys.Delete AndAlso OpenMode = eOpenMode.CourtDocket AndAlso _
                 Me.fgList.Cols(Me.fgList.Col).Name.ToLower.IndexOf("attorney") > -1 Then
             Me.fgList.Rows(Me.fgList.Row)(Me.fgList.Col) = String.Empty
-            Select Case Me.fgList.Cols(Me.fgList.Col).Name.ToLower
+            Select Case If(_case IsNot Nothing, Me.fgList.Cols(Me.fgList.Col).Name.ToLower, String.Empty)
                 Case "defendingattorney"
                     _case.DefendantAttorneyID = 0
                 Case "prosecutingattorney"
