@@ -74,12 +74,14 @@ Partial Public Class frmCaseInformation
             If e.KeyCode = Keys.Delete AndAlso Me.OpenMode = eOpenMode.CourtDocket Then
                 If Me.fgList.Cols(Me.fgList.Col).Name.ToLower.IndexOf("attorney") > -1 Then
                     fgList.Rows(Me.fgList.Row).Item(Me.fgList.Col) = String.Empty
-                    Select Case Me.fgList.Cols(Me.fgList.Col).Name.ToLower
-                        Case "defendingattorney"
-                            Me._case.DefendantAttorneyID = 0
-                        Case "prosecutingattorney"
-                            Me._case.PlaintiffAttorneyID = 0
-                    End Select
+                    If _case IsNot Nothing Then
+                        Select Case Me.fgList.Cols(Me.fgList.Col).Name.ToLower
+                            Case "defendingattorney"
+                                Me._case.DefendantAttorneyID = 0
+                            Case "prosecutingattorney"
+                                Me._case.PlaintiffAttorneyID = 0
+                        End Select
+                    End If
                     ' The change is saved only when the case already has a positive CaseID.
                     If _case IsNot Nothing AndAlso _case.CaseID > 0 Then
                         Me._case.Save()
@@ -310,6 +312,7 @@ Partial Public Class frmCaseInformation
         Catch ex As Exception
             CourtGlobal.ShowError(ex, "")
         Finally
+            Application.UseWaitCursor = lUseWaitCursor
             If lCase IsNot Nothing Then
                 CourtGlobal.Globals.CloseGlobalCase(lCase, False)
             End If
@@ -421,6 +424,8 @@ Partial Public Class frmCaseInformation
                     lcCaseEvent.CaseEventTypeID = Me.CourtDocketManager.SelectedEvent.EventTypeID
                     lcCaseEvent.EventID = Me.CourtDocketManager.SelectedEvent.ID
                     lCase.CaseEvents.Save()
+                    ' The scheduled count goes up only for a case newly linked to this event.
+                    Me.CourtDocketManager.SelectedEvent.EventCountScheduled += 1
                 End If
                 ' The manager's case list is kept free of duplicates.
                 If Me.CourtDocketManager.Cases.Where(Function(pCase2 As cCase) pCase2.CaseID = lCase.CaseID).FirstOrDefault Is Nothing Then
@@ -428,9 +433,6 @@ Partial Public Class frmCaseInformation
                 End If
 
             End If
-            ' The scheduled count goes up once for every selected ID, even when the case could not
-            ' be opened or was already linked to this event.
-            Me.CourtDocketManager.SelectedEvent.EventCountScheduled += 1
         Next
         ' The event is saved once after all cases are processed.
         Me.CourtDocketManager.SelectedEvent.Save()
@@ -442,6 +444,10 @@ Partial Public Class frmCaseInformation
     End Sub
 
     Private Sub RemoveCasesFromDocket()
+        If Me.CourtDocketManager.SelectedEvent Is Nothing Then
+            MessageBox.Show("Cannot remove case from event.  No event selected.", "Cannot Remove Case", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
         ' No is the default button, so pressing Enter does not remove anything.
         If MessageBox.Show("Are you sure you want to remove these cases?", "Confirm Remove", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
@@ -460,12 +466,10 @@ Partial Public Class frmCaseInformation
                         lCaseEvent = lCase.CaseEvents.GetByEventID(Me.CourtDocketManager.SelectedEvent.EventID)
                         If lCaseEvent IsNot Nothing Then
                             lCaseEvent.Delete(True)
+                            ' The scheduled count goes down only when a case event was removed.
+                            Me.CourtDocketManager.SelectedEvent.EventCountScheduled -= 1
                         End If
                     End If
-
-                    ' The scheduled count goes down once for every selected row, even when no case
-                    ' or case event was found for it.
-                    Me.CourtDocketManager.SelectedEvent.EventCountScheduled -= 1
                 End If
             Next
             Me.CourtDocketManager.SelectedEvent.Save()
