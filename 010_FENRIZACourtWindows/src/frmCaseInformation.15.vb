@@ -374,7 +374,7 @@ Partial Public Class frmCaseInformation : Inherits FENRIZA.DradaNo.FENRIZAForm
         ' Each DATEADD(dd,0,DATEDIFF(dd,0,x)) cuts x back to midnight, so the range is compared by
         ' whole days and includes both ends. An ExecuteDate in the afternoon of the To Date still
         ' matches.
-        queryText = queryText & " DATEADD(dd,0,DATEDIFF(dd,0,cpa.ExecuteDate)) >= DATEADD(dd,0,DATEDIFF(dd,0,'" & _warrantListFromDate.ToString() & "')) AND DATEADD(dd,0,DATEDIFF(dd,0,cpa.ExecuteDate)) <= DATEADD(dd,0,DATEDIFF(dd,0,'" & _warrantListToDate.ToString() & "')) ORDER BY cpa.ExecuteDate ASC"
+        queryText = queryText & " DATEADD(dd,0,DATEDIFF(dd,0,cpa.ExecuteDate)) >= DATEADD(dd,0,DATEDIFF(dd,0,'" & _warrantListFromDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "')) AND DATEADD(dd,0,DATEDIFF(dd,0,cpa.ExecuteDate)) <= DATEADD(dd,0,DATEDIFF(dd,0,'" & _warrantListToDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "')) ORDER BY cpa.ExecuteDate ASC"
         ' The query is stored and flagged for the next list display rather than run here.
         _newWarrantQueryText = queryText
         _changedWarrantListQuery = True
