@@ -97,6 +97,7 @@ Partial Public Class frmCaseInformation
         End Get
         Set(ByVal value As Boolean)
 
+            Dim wasJuvenile As Boolean = _bJuvenile
             _bJuvenile = value
 
             SetV_pnl_utbJuvenile_utbCaseSecurity_utbRedactionNeeded(_bJuvenile)
@@ -110,7 +111,7 @@ Partial Public Class frmCaseInformation
                     lblJuvenile.Text = "       PARTY UNDER 18"
                 End If
             End If
-            If value <> _bJuvenile Then
+            If value <> wasJuvenile Then
                 If value = True Then
                     StartFlasher()
                 End If
@@ -233,12 +234,13 @@ Partial Public Class frmCaseInformation
         Set(ByVal value As List(Of cCase))
 
             Dim blnRefreshed As Boolean = False
+            Dim listOfPartyLocksToRemove As New List(Of cCaseListPartyTracker)
             If _ListOfSelectedCases IsNot Nothing Then
                 ' Reloads the tracker so the delete works on current rows, not a cached copy.
                 Globals.CaseListPartyTracker.Refresh()
                 ' Only rows owned by CurrentUser for this query and for cases in the old selection
                 ' are removed. Other parties' rows are left alone.
-                Dim listOfPartyLocksToRemove As List(Of cCaseListPartyTracker) = (From x In Globals.CaseListPartyTracker
+                listOfPartyLocksToRemove = (From x In Globals.CaseListPartyTracker
                                                                                   Where x.QueryID = ListQueryID _
                                                                                       AndAlso x.PartyID = CurrentUser.PartyID _
                                                                                       AndAlso _ListOfSelectedCases.Any(Function(b) b.CaseID = x.CaseID)).ToList
@@ -283,8 +285,19 @@ Partial Public Class frmCaseInformation
                                 End If
                             Else
                                 ' Answering No leaves _ListOfSelectedCases unchanged. The old
-                                ' selection's tracker rows have already been deleted above, and no
-                                ' new rows are added.
+                                ' selection's tracker rows deleted above are added back when no
+                                ' row exists for that case, and no rows for the new selection are added.
+                                Globals.CaseListPartyTracker.Refresh()
+                                For Each oldLock In listOfPartyLocksToRemove
+                                    If Not Globals.CaseListPartyTracker.Any(Function(cls) cls.CaseID = oldLock.CaseID) Then
+                                        Dim clpt = New cCaseListPartyTracker(Globals.Database, Globals)
+                                        clpt.PartyID = oldLock.PartyID
+                                        clpt.QueryID = oldLock.QueryID
+                                        clpt.CaseID = oldLock.CaseID
+                                        Globals.CaseListPartyTracker.Add(clpt)
+                                    End If
+                                Next
+                                Globals.CaseListPartyTracker.Save()
                                 _cancelDisplay = True
                                 Exit Property
                             End If
