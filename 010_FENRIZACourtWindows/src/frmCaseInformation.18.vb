@@ -77,6 +77,17 @@ Partial Public Class frmCaseInformation
 
         _formClosing = True 'set flag because Leave event could fire during the save causing a recursive call!!!
         Try
+            ' Ensure that we have no pending Edit affecting the Grid 'Fees'
+            If utcCase.SelectedTab IsNot Nothing AndAlso String.Compare(utcCase.SelectedTab.Key, "ucCaseFeesGrid", True) = 0 Then
+                ' Cancelling here happens before any save or cleanup, so the form stays open as it was.
+                Dim feeMissingDates As Boolean = DirectCast(pnlGridFeesControl.Controls(0), ucCaseFeesGrid).EffectiveDatesMissing(True)
+                If feeMissingDates Then
+                    _formClosing = False
+                    e.Cancel = True
+                    Exit Sub
+                End If
+            End If
+
             ' The event is reached through the type, so it is Shared and its delegate would keep
             ' this form alive. It is detached before any save work starts.
             RemoveHandler frmManagePaymentPlan.PaymentPlanCreated, AddressOf HandlePaymentPlanCreated
@@ -119,16 +130,6 @@ Partial Public Class frmCaseInformation
 
                 End If
 
-                ' Ensure that we have no pending Edit affecting the Grid 'Fees'
-                If String.Compare(utcCase.SelectedTab.Key, "ucCaseFeesGrid", True) = 0 Then
-                    ' By this point SaveCase(True) has already run, so cancelling here leaves the
-                    ' case saved but the form open.
-                    Dim feeMissingDates As Boolean = DirectCast(pnlGridFeesControl.Controls(0), ucCaseFeesGrid).EffectiveDatesMissing(True)
-                    If feeMissingDates Then
-                        e.Cancel = True
-                        Exit Sub
-                    End If
-                End If
                 SaveCollectionControl(utcCase.SelectedTab.Key)
             End If
 
