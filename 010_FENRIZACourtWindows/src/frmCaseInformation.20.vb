@@ -156,7 +156,7 @@ Partial Public Class frmCaseInformation
 
         Try
 
-            CourtGlobal.DataLayer.Security.UpdatePartyTracker(CurrentUser.PartyTrackerID, "casedetails|divorce", "tblCase", CaseID.ToString)
+            CourtGlobal.DataLayer.Security.UpdatePartyTracker(CurrentUser.PartyTrackerID, "casedetails|marriage", "tblCase", CaseID.ToString)
 
             Me.pnlMarriage.SuspendLayout()
 
