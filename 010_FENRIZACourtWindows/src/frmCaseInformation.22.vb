@@ -95,7 +95,7 @@ Partial Public Class frmCaseInformation
                     OpenCase(0)
                 Case "Exit", "CloseCase" 'menu
                     Exit Sub
-                Case "Save" 'menu
+                Case "Save".ToLower 'menu
                     If Me.ReadOnly = True Then Exit Sub
                     SaveCase(True)
                 Case "btnList".ToLower 'toolbar
@@ -307,10 +307,10 @@ Partial Public Class frmCaseInformation
                 Case "Remove Citation Update".ToLower,
                         "btnRemoveCitationUpdate".ToLower,
                         "btnRemoveCitationUpdate2".ToLower
-                    ' The _case checks apply in list mode too, so a Nothing _case throws here and
-                    ' ends in the outer Catch even when rows are selected.
+                    ' The _case read-only check is skipped when no case is loaded, so list mode
+                    ' can still process the selected rows.
                     If Me.ReadOnly Then Exit Sub
-                    If _case.IsReadOnly Then Exit Sub
+                    If _case IsNot Nothing AndAlso _case.IsReadOnly Then Exit Sub
                     Dim objCitation As cCitation = Nothing
                     Select Case Me.ViewMode
                         Case eViewMode.Detail
@@ -359,7 +359,7 @@ Partial Public Class frmCaseInformation
                         "btnRemoveDispositionUpdate".ToLower,
                         "btnRemoveDispositionUpdate2".ToLower
                     If Me.ReadOnly Then Exit Sub
-                    If _case.IsReadOnly Then Exit Sub
+                    If _case IsNot Nothing AndAlso _case.IsReadOnly Then Exit Sub
                     Dim objCitation As cCitation = Nothing
                     Select Case Me.ViewMode
                         Case eViewMode.Detail
@@ -405,11 +405,11 @@ Partial Public Class frmCaseInformation
                             Next
                         Case Else
                     End Select
-                Case "Remove D6",
+                Case "Remove D6".ToLower,
                         "btnRemoveD6".ToLower,
                         "btnRemoveD62".ToLower
                     If Me.ReadOnly Then Exit Sub
-                    If _case.IsReadOnly Then Exit Sub
+                    If _case IsNot Nothing AndAlso _case.IsReadOnly Then Exit Sub
                     Select Case Me.ViewMode
                         Case eViewMode.Detail
                             For Each objCompliance In _case.CaseCompliances
@@ -644,6 +644,7 @@ Partial Public Class frmCaseInformation
                     Dim frmGeneralNotes As New frmGeneralNotes(CaseObject)
                     frmGeneralNotes.ReadOnly = Me.ReadOnly
                     frmGeneralNotes.ShowDialog()
+                    frmGeneralNotes.Dispose()
                 Case "FlagForRedaction".ToLower,
                         "btnFlagForRedaction".ToLower
                     If _case Is Nothing OrElse Me.ReadOnly = True Then Exit Sub
