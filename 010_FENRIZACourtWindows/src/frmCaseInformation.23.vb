@@ -41,6 +41,7 @@ Partial Public Class frmCaseInformation
           ' one.
           Try
             tmpCase = Nothing
+            tmpCaseEmail = Nothing
             ' A CaseID of zero or less leaves tmpCase as Nothing and the row is skipped.
             If CIntFromObj(drow.Item("CaseID")) > 0 Then tmpCase = Globals.OpenGlobalCase(CIntFromObj(drow.Item("CaseID")))
             If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then
@@ -53,10 +54,11 @@ Partial Public Class frmCaseInformation
                 tmpCaseEmail.Dispose()
                 tmpCaseEmail = Nothing
               End If
-              Globals.CloseGlobalCase(tmpCase, False)
             End If
           Catch ex As Exception
             LogMessage(ex.Message, ex, TraceEventType.Error, False)
+          Finally
+            If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then Globals.CloseGlobalCase(tmpCase, False)
           End Try
         End If
       Next
@@ -86,6 +88,7 @@ Partial Public Class frmCaseInformation
         If drow.Selected AndAlso drow.IsVisible AndAlso fgList.Cols.Contains("CaseID") Then
           Try
             tmpCase = Nothing
+            tmpCaseNotification = Nothing
             If CIntFromObj(drow.Item("CaseID")) > 0 Then tmpCase = Globals.OpenGlobalCase(CIntFromObj(drow.Item("CaseID")))
             If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then
               If fgList.Cols.Contains("CaseNotificationID") AndAlso CIntFromObj(drow.Item("CaseNotificationID")) > 0 Then
@@ -95,10 +98,11 @@ Partial Public Class frmCaseInformation
                 tmpCaseNotification.Dispose()
                 tmpCaseNotification = Nothing
               End If
-              Globals.CloseGlobalCase(tmpCase, False)
             End If
           Catch ex As Exception
             LogMessage(ex.Message, ex, TraceEventType.Error, False)
+          Finally
+            If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then Globals.CloseGlobalCase(tmpCase, False)
           End Try
         End If
       Next
@@ -127,6 +131,7 @@ Partial Public Class frmCaseInformation
         If drow.Selected AndAlso drow.IsVisible AndAlso fgList.Cols.Contains("CaseID") Then
           Try
             tmpCase = Nothing
+            tmpCaseEmail = Nothing
             If CIntFromObj(drow.Item("CaseID")) > 0 Then tmpCase = Globals.OpenGlobalCase(CIntFromObj(drow.Item("CaseID")))
             If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then
               If fgList.Cols.Contains("CaseEmailID") AndAlso CIntFromObj(drow.Item("CaseEmailID")) > 0 Then
@@ -137,10 +142,11 @@ Partial Public Class frmCaseInformation
                 tmpCaseEmail.Dispose()
                 tmpCaseEmail = Nothing
               End If
-              Globals.CloseGlobalCase(tmpCase, False)
             End If
           Catch ex As Exception
             LogMessage(ex.Message, ex, TraceEventType.Error, False)
+          Finally
+            If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then Globals.CloseGlobalCase(tmpCase, False)
           End Try
         End If
       Next
@@ -169,6 +175,7 @@ Partial Public Class frmCaseInformation
         If drow.Selected AndAlso drow.IsVisible AndAlso fgList.Cols.Contains("CaseID") Then
           Try
             tmpCase = Nothing
+            tmpCaseNotification = Nothing
             If CIntFromObj(drow.Item("CaseID")) > 0 Then tmpCase = Globals.OpenGlobalCase(CIntFromObj(drow.Item("CaseID")))
             If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then
               If fgList.Cols.Contains("CaseNotificationID") AndAlso CIntFromObj(drow.Item("CaseNotificationID")) > 0 Then
@@ -179,10 +186,11 @@ Partial Public Class frmCaseInformation
                 tmpCaseNotification.Dispose()
                 tmpCaseNotification = Nothing
               End If
-              Globals.CloseGlobalCase(tmpCase, False)
             End If
           Catch ex As Exception
             LogMessage(ex.Message, ex, TraceEventType.Error, False)
+          Finally
+            If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then Globals.CloseGlobalCase(tmpCase, False)
           End Try
         End If
       Next
@@ -261,8 +269,8 @@ Partial Public Class frmCaseInformation
       formSelectDate.StartPosition = FormStartPosition.Manual
       formSelectDate.Location = utbList.PointToScreen(New Point(locX, locY))
       Dim tmpMaxDate As DateTime = DateTime.MaxValue
-      ' This string is parsed with the current culture's date format.
-      DateTime.TryParse("12/31/9998", tmpMaxDate)
+      ' This string is parsed with the invariant culture's date format.
+      DateTime.TryParse("12/31/9998", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, tmpMaxDate)
       formSelectDate.dtpDate.MaxDate = tmpMaxDate
       Dim diagRes As DialogResult = formSelectDate.ShowDialog()
       If diagRes = System.Windows.Forms.DialogResult.OK Then
