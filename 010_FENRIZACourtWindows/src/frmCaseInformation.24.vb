@@ -22,6 +22,17 @@ Partial Public Class frmCaseInformation
 
 #Region "Private Methods"
 
+    Private Function RowCaseIsReadOnly(ByVal r As C1.Win.C1FlexGrid.Row) As Boolean
+        Dim cs As cCase = CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(r.Item("CaseID")))
+        Try
+            Return cs.IsReadOnly()
+        Finally
+            If cs IsNot Nothing Then
+                CourtGlobal.Globals.CloseGlobalCase(cs, False)
+            End If
+        End Try
+    End Function
+
     Private Sub PerformDocumentTemplateListAction(ByVal action As cAction)
         Dim alCases As New List(Of FENRIZABaseClassItem)
         Try
@@ -31,7 +42,7 @@ Partial Public Class frmCaseInformation
                 ' skipped.
                 If r.Index >= fgList.Rows.Fixed AndAlso r.Selected = True _
                 AndAlso r.IsVisible = True _
-                AndAlso CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(r.Item("CaseID"))).IsReadOnly() = False Then
+                AndAlso RowCaseIsReadOnly(r) = False Then
                     'add list of row#'s to a list so we can process them which will change fgList.Row
                     alRows.Add(r.Index)
                 End If
@@ -82,7 +93,7 @@ Partial Public Class frmCaseInformation
         For Each r As C1.Win.C1FlexGrid.Row In fgList.Rows
             If r.Index >= fgList.Rows.Fixed AndAlso r.Selected = True _
                 AndAlso r.IsVisible = True _
-                AndAlso CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(r.Item("CaseID"))).IsReadOnly() = False Then
+                AndAlso RowCaseIsReadOnly(r) = False Then
                 'add list of row#'s to a list so we can process them which will change fgList.Row
                 rows.Add(r.Index)
             End If
@@ -213,7 +224,7 @@ Partial Public Class frmCaseInformation
                     For Each r As C1.Win.C1FlexGrid.Row In fgList.Rows
                         If r.Index >= fgList.Rows.Fixed AndAlso r.Selected = True _
                         AndAlso r.IsVisible = True _
-                        AndAlso CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(r.Item("CaseID"))).IsReadOnly() = False Then
+                        AndAlso RowCaseIsReadOnly(r) = False Then
                             'add list of row#'s to a list so we can process them which will change fgList.Row
                             rows.Add(r.Index)
                         End If
@@ -244,7 +255,7 @@ Partial Public Class frmCaseInformation
                     For Each row As C1.Win.C1FlexGrid.Row In fgList.Rows
                         If row.Selected AndAlso fgList.Cols.Contains("CaseID") _
                         AndAlso row.IsVisible = True _
-                        AndAlso CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(row.Item("CaseID"))).IsReadOnly() = False Then
+                        AndAlso RowCaseIsReadOnly(row) = False Then
                             'add the case#
                             c = CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(row.Item("CaseID")))
                             If (c IsNot Nothing) Then
@@ -459,6 +470,7 @@ Partial Public Class frmCaseInformation
         ' Read once, so every case in the batch shares the same compliance dates.
         ' SentToCollectionDate is read fresh for each case.
         Dim dtCurrent As DateTime = CourtGlobal.Database.GetCurrentDateTime
+        Dim nFailed As Integer = 0
         Try
             Dim c As cCase
             Dim nFeeID As Integer
@@ -466,8 +478,9 @@ Partial Public Class frmCaseInformation
 
             For i As Integer = 1 To fgList.Rows.Count - 1
                 If fgList.Rows(i).Selected Then
-                    ' Each case is handled on its own. Failures are logged, not shown, and the
-                    ' completion message appears regardless.
+                    ' Each case is handled on its own. Failures are logged and counted, and the
+                    ' completion message reports how many failed.
+                    c = Nothing
                     Try
                         c = CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(fgList.Rows(i).Item("CaseID")))
                         c.SentToCollectionDate = CourtGlobal.DataLayer.DataBase.GetCurrentDateTime
@@ -486,7 +499,7 @@ Partial Public Class frmCaseInformation
                         If colAction IsNot Nothing Then
                             For n = 0 To c.CaseCompliances.Count - 1
                                 'handle only those not already completed
-                                If c.CaseCompliances.Items(n).RequiredBy < dtCurrent Then 'not completed yet, send to collections
+                                If c.CaseCompliances.Items(n).RequiredBy < dtCurrent AndAlso Not c.CaseCompliances.Items(n).Complete Then 'not completed yet, send to collections
                                     With c.CaseCompliances.Items(n)
                                         .ComplianceAction = colAction.Code
                                         .DateActionOrdered = dtCurrent
@@ -499,21 +512,33 @@ Partial Public Class frmCaseInformation
                         End If
 
                         c.Save()
-                        CourtGlobal.Globals.CloseGlobalCase(c, False)
                     Catch ex As Exception
+                        nFailed += 1
                         CourtGlobal.LogMessage(ex.Message, ex, TraceEventType.Error, False)
+                    Finally
+                        If c IsNot Nothing Then
+                            CourtGlobal.Globals.CloseGlobalCase(c, False)
+                        End If
                     End Try
                 End If
             Next i
         Catch ex As Exception
+            nFailed += 1
             CourtGlobal.LogMessage(ex.Message, ex, TraceEventType.Error, False)
         Finally
             fgList.Enabled = True
             Application.UseWaitCursor = False
-            MessageBox.Show(String.Format("List Action 'Send Cases to Collections' Complete"),
-                "List Action",
-                MessageBoxButtons.OK,
-                MessageBoxIcon.Information)
+            If nFailed > 0 Then
+                MessageBox.Show(String.Format("List Action 'Send Cases to Collections' Complete. {0} case(s) could not be sent to collections; see the log for details.", nFailed),
+                    "List Action",
+                    MessageBoxButtons.OK,
+                    MessageBoxIcon.Warning)
+            Else
+                MessageBox.Show(String.Format("List Action 'Send Cases to Collections' Complete"),
+                    "List Action",
+                    MessageBoxButtons.OK,
+                    MessageBoxIcon.Information)
+            End If
         End Try
 
     End Sub
