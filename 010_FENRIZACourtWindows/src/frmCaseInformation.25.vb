@@ -139,12 +139,15 @@ Partial Public Class frmCaseInformation
                     End If
                 ElseIf newWarrant Then
                     ' Cancelling a newly created action deletes it and clears CaseProcessActionID
-                    ' on every charge of the case, not only the charges linked to this action.
+                    ' on the charges linked to this action.
+                    Dim deletedActionID As Integer = processAction.CaseProcessActionID
                     processAction.Delete(True)
                     currentCase.CaseProcessActions.Save()
                     For Each cc As cCaseCharge In currentCase.CaseCharges
-                        cc.CaseProcessActionID = 0
-                        cc.Save()
+                        If cc.CaseProcessActionID = deletedActionID Then
+                            cc.CaseProcessActionID = 0
+                            cc.Save()
+                        End If
                     Next
                 End If
                 ' The case is saved whether the dialog was accepted or cancelled.
@@ -321,7 +324,7 @@ Partial Public Class frmCaseInformation
             ' Any path without a chosen payment type, including a zero bond amount, shows the
             ' pending-transaction message instead of a receipt prompt.
             If caseBond.BondType.SavePayEstreatureTransaction = False AndAlso paymentTypeID > 0 Then
-                If tran.eStatus = eTransactionStatus.Failure Then
+                If tran IsNot Nothing AndAlso tran.eStatus = eTransactionStatus.Failure Then
                     MessageBox.Show(tran.Comment, "Failed Payment", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf Not tran Is Nothing AndAlso MessageBox.Show("Print Receipt?", "Print Receipt?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     Printing.Print(Globals.Queries.GetQueryByKey("Receipt"), New List(Of SharedRemoting.FENRIZABaseClassItem)({tran.ToBaseItem}).ToArray, caseBond.ParentCase, Nothing, Nothing, "", 1S, True, False, False, Nothing)
