@@ -16,7 +16,7 @@ Partial Public Class frmCaseInformation
             Dim override As Boolean = False
             If caseBond.BondType IsNot Nothing Then
                 If caseBond.BondType.RequireChargesDisposedToRelease Then
-                    If caseBond.ChargeIsDisposed(True) Then
+                    If Not caseBond.ChargeIsDisposed(False) Then
                         ' AndAlso binds tighter than OrElse, so this holds when the bond type
                         ' requires a charge link, or whenever the bond has a case charge.
                         If caseBond.BondType IsNot Nothing AndAlso caseBond.BondType.RequireChargeLink OrElse caseBond.CaseCharge IsNot Nothing Then
@@ -147,8 +147,9 @@ Partial Public Class frmCaseInformation
 
             If caseBond.Check IsNot Nothing Then
                 If MessageBox.Show("Do you want to attach an image to this bond check?", "Attach Image to Bond?", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-                    Dim frm As New frmAttachImageToBondCheck(caseBond.ParentCase, caseBond)
-                    frm.ShowDialog()
+                    Using frm As New frmAttachImageToBondCheck(caseBond.ParentCase, caseBond)
+                        frm.ShowDialog()
+                    End Using
                 End If
             End If
             ' trans is only set on the cash path, and the receipt prompt appears only when the
@@ -470,12 +471,16 @@ Partial Public Class frmCaseInformation
                 For rowIndex As Integer = 1 To fgList.Rows.Count - 1
                     ' Each case has its own Try, so one failure is logged and the remaining cases
                     ' still run.
+                    pcase = Nothing
                     Try
                         pcase = CourtGlobal.Globals.OpenGlobalCase(FENRIZALib.Conversion.CIntFromObj(fgList.Rows(rowIndex)("CaseID")))
                         pcase.SendD6Notice("", False)
-                        CourtGlobal.Globals.CloseGlobalCase(pcase, False)
                     Catch ex As Exception
                         LogMessage(ex.Message, ex, TraceEventType.Error, False)
+                    Finally
+                        If pcase IsNot Nothing Then
+                            CourtGlobal.Globals.CloseGlobalCase(pcase, False)
+                        End If
                     End Try
 
                 Next
