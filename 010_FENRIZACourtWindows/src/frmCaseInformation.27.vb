@@ -133,6 +133,8 @@ Partial Public Class frmCaseInformation
                                         If c.Name.StartsWith("AddNonCaseFeeCode") AndAlso If(r(c.Name), "").ToString.Trim.Length > 0 Then
                                             tFee = Globals.Fees.GetByFeeCode(If(r(c.Name), "").ToString)
                                             If tFee IsNot Nothing Then
+                                                tTotalFee = 0D
+                                                tQuantity = 1
                                                 If fgList.Cols.Contains("SetTotalFee" & tFee.FeeCode) Then
                                                     If tFee.RequiresFeeBaseAmountToCalculate Then
                                                         tTotalFee = CDecFromObj(r("SetTotalFee" & tFee.FeeCode))
@@ -186,10 +188,10 @@ Partial Public Class frmCaseInformation
                                             Try
                                                 SkipAffadavit = True
                                                 If Globals.Lookups.GetByLookupGroupLookupKey("SchoolElection", "schoolelect") IsNot Nothing Then
-                                                    _case.SilentSchoolElect = True
-                                                    _case.SchoolElection = Globals.Lookups.GetByLookupGroupLookupKey("SchoolElection", "schoolelect").Code
-                                                    _case.Save()
-                                                    _case.SilentSchoolElect = False
+                                                    tCase.SilentSchoolElect = True
+                                                    tCase.SchoolElection = Globals.Lookups.GetByLookupGroupLookupKey("SchoolElection", "schoolelect").Code
+                                                    tCase.Save()
+                                                    tCase.SilentSchoolElect = False
                                                 End If
                                             Finally
                                                 SkipAffadavit = False
@@ -250,10 +252,16 @@ Partial Public Class frmCaseInformation
                             End Using
 
                             Globals.CloseGlobalCase(tCase, False)
+                            tCase = Nothing
                         Catch ex As Exception
                             ' A failure is logged per row and the loop goes on; rows posted
                             ' earlier keep their results.
                             LogMessage(ex.Message, ex, TraceEventType.Error, False)
+                        Finally
+                            If tCase IsNot Nothing Then
+                                Globals.CloseGlobalCase(tCase, False)
+                                tCase = Nothing
+                            End If
                         End Try
                     End If
                 Next
@@ -525,6 +533,9 @@ Partial Public Class frmCaseInformation
                 Dim lPart1 As String = start.Substring(0, 2)
                 Dim lPart2 As String = start.Substring(2, 2)
                 If Not Integer.TryParse(lPart1, lHour) Then
+                    Return "Record recordid: Invalid *. (0000 - 2359)"
+                End If
+                If lHour < 0 OrElse lHour > 23 Then
                     Return "Record recordid: Invalid *. (0000 - 2359)"
                 End If
                 If Not Integer.TryParse(lPart2, lMinutes) Then
