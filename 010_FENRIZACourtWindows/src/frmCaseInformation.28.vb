@@ -44,9 +44,8 @@ Partial Public Class frmCaseInformation
             sUpdateTableName = fgList.Rows(fgList.Row)("UpdateTableName").ToString
 
             'Insert a new record into the UPDATE TABLE
-            Database.ExecuteScalar("INSERT INTO " & sUpdateTableName & " (ImportDate,ImportByUserID) VALUES (GetDate()," & Database.CurrentUser.PartyID.ToString & ")")
-            'Get the latest record
-            iUpdateTableID = CIntFromObj(Database.ExecuteScalar("SELECT MAX(" & sUpdateTableName & "ID) FROM " & sUpdateTableName & " WITH(NOLOCK)"))
+            'Get the ID of the record just inserted
+            iUpdateTableID = CIntFromObj(Database.ExecuteScalar("INSERT INTO " & sUpdateTableName & " (ImportDate,ImportByUserID) VALUES (GetDate()," & Database.CurrentUser.PartyID.ToString & "); SELECT SCOPE_IDENTITY()"))
 
             dsUpdateRecord = Database.GetDataSet("SELECT * FROM " & sUpdateTableName & " WITH (NOLOCK) WHERE " & sUpdateTableName & "ID=" & iUpdateTableID.ToString, True)
             drUpdate = Nothing
@@ -57,9 +56,12 @@ Partial Public Class frmCaseInformation
             If drUpdate IsNot Nothing Then
                 Dim echeckDetail As New frmAdminDetail(sUpdateTableName, iUpdateTableID, drUpdate, False)
 
-                ' On cancel nothing from the dialog is saved, but the row inserted above stays in
-                ' the table.
+                ' On cancel nothing from the dialog is saved, and the row inserted above is
+                ' removed from the table.
                 If echeckDetail.ShowDialog <> System.Windows.Forms.DialogResult.OK Then
+                    Dim cmdDelete As Common.DbCommand = Database.GetCommand("DELETE FROM " & sUpdateTableName & " WHERE " & sUpdateTableName & "ID=@id")
+                    cmdDelete.Parameters.Add(Database.Param("@id", iUpdateTableID))
+                    Database.ExecuteNonQuery(cmdDelete)
                 Else
                     CourtGlobal.DataLayer.UpdateGenericDataSet(dsUpdateRecord, sUpdateTableName)
                     ' The changes are written first and then accepted, so the dataset no longer
@@ -291,12 +293,13 @@ Partial Public Class frmCaseInformation
                             frmCashier.Close()
                             frmCashier.Dispose()
                         End Using
-                        'Done with the transaction
-                        CourtGlobal.Globals.CloseGlobalCase(aCase, False)
                     Catch ex As Exception
                         ' A failure on one row is logged and the loop moves on to the next
                         ' selected row.
                         LogMessage(ex.Message, ex, TraceEventType.Error, False)
+                    Finally
+                        'Done with the transaction
+                        If aCase IsNot Nothing Then CourtGlobal.Globals.CloseGlobalCase(aCase, False)
                     End Try
                 End If
             Next
@@ -339,6 +342,7 @@ Partial Public Class frmCaseInformation
                     Try
                         ' The CaseID is not checked. If the case cannot be opened or saved, the
                         ' error is logged and the next row is tried.
+                        aCase = Nothing
                         aCase = CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(fgList.Rows(i)("CaseID")))
                         If Not oLookup Is Nothing Then
                             aCase.SchoolElection = oLookup.Code
@@ -346,9 +350,10 @@ Partial Public Class frmCaseInformation
                             aCase.FailedToCompleteTrafficSchool(False)
                         End If
                         aCase.Save()
-                        CourtGlobal.Globals.CloseGlobalCase(aCase, False)
                     Catch ex As Exception
                         LogMessage(ex.Message, ex, TraceEventType.Error, False)
+                    Finally
+                        If aCase IsNot Nothing Then CourtGlobal.Globals.CloseGlobalCase(aCase, False)
                     End Try
                 End If
             Next
@@ -393,6 +398,7 @@ Partial Public Class frmCaseInformation
                 If r.Index = 0 Then Continue For
                 Try
                     'Active or non-active case
+                    oCase = Nothing
                     oCase = CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(r("CaseID")))
                     'Set the Citations to send to TCATS to TRUE - if committing to send
 
@@ -440,9 +446,10 @@ Partial Public Class frmCaseInformation
                         r("TCATSApprovalStatus") = "APPROVED TO SEND TO TCATS"
                     End If
 
-                    CourtGlobal.Globals.CloseGlobalCase(oCase, False)
                 Catch ex As Exception
                     LogMessage(ex.Message, ex, TraceEventType.Error, False)
+                Finally
+                    If oCase IsNot Nothing Then CourtGlobal.Globals.CloseGlobalCase(oCase, False)
                 End Try
             Next r
         Catch ex As Exception
@@ -480,6 +487,7 @@ Partial Public Class frmCaseInformation
                 If r.Selected AndAlso CType(r, C1.Win.C1FlexGrid.Row).IsVisible AndAlso fgList.Cols.Contains("CaseID") Then
                     Try
                         aCase = Nothing
+                        aDocket = Nothing
                         If CIntFromObj(r("CaseID")) > 0 Then
                             aCase = CourtGlobal.Globals.OpenGlobalCase(CIntFromObj(r("CaseID")))
                         End If
@@ -504,9 +512,10 @@ Partial Public Class frmCaseInformation
                             aDocket = Nothing
                         End If
 
-                        CourtGlobal.Globals.CloseGlobalCase(aCase, False)
                     Catch ex As Exception
                         LogMessage(ex.Message, ex, TraceEventType.Error, False)
+                    Finally
+                        If aCase IsNot Nothing Then CourtGlobal.Globals.CloseGlobalCase(aCase, False)
                     End Try
                 End If
             Next
