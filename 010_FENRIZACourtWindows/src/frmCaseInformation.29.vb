@@ -25,6 +25,7 @@ Partial Public Class frmCaseInformation
             ' DoEvents lets the wait cursor paint before the loop blocks the UI thread.
             Application.DoEvents()
             Me.fgList.Enabled = False
+            Dim failedRows As Integer = 0
             ' The outer Try only wraps the loop. Each row has its own Try, so a failing row is
             ' logged and the loop moves on to the next row.
             Try
@@ -61,6 +62,7 @@ Partial Public Class frmCaseInformation
                                 p.SendRegistrationEmail(False)
                             End Using
                         Catch ex As Exception
+                            failedRows += 1
                             LogMessage(ex.Message, ex, TraceEventType.Error, False)
                         End Try
                     End If
@@ -70,11 +72,15 @@ Partial Public Class frmCaseInformation
                 LogMessage(ex.Message, ex, TraceEventType.Error, False)
             Finally
                 ' This runs even after an error. The grid is enabled again and "Complete" is
-                ' shown whether or not every row succeeded; failures show up only in the log.
+                ' shown with the number of rows that failed, if any; details are in the log.
                 Me.fgList.Enabled = True
                 Application.UseWaitCursor = False
                 Application.DoEvents()
-                MessageBox.Show(String.Format("List Action 'Activate Attorney Registration' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If failedRows > 0 Then
+                    MessageBox.Show(String.Format("List Action 'Activate Attorney Registration' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Else
+                    MessageBox.Show(String.Format("List Action 'Activate Attorney Registration' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
 
             End Try
             ' The list reloads only when the query asks for a refresh after list actions.
@@ -90,6 +96,7 @@ Partial Public Class frmCaseInformation
             Application.UseWaitCursor = True
             Application.DoEvents()
             Me.fgList.Enabled = False
+            Dim failedRows As Integer = 0
             Try
                 Dim selRow As C1.Win.C1FlexGrid.Row = Nothing
                 For i As Integer = 1 To Me.fgList.Rows.Count - 1
@@ -97,15 +104,9 @@ Partial Public Class frmCaseInformation
                     If selRow.Selected AndAlso CType(selRow, C1.Win.C1FlexGrid.RowCol).IsVisible AndAlso Me.fgList.Cols.Contains("PartyID") AndAlso CIntFromObj(selRow("PartyID")) > 0 Then
                         'Reject selected attorney registration here..
                         Try
-                            ' Here the email goes out before the rejection procedure runs. If
-                            ' loading the party or sending the email throws, the catch skips
-                            ' the procedure and that row stays unrejected.
-                            Using p As New cParty(Globals.Database, Globals)
-                                p.Load(CIntFromObj(selRow("PartyID")))
-                                'FCXX-218 Use notifications instead of modal messages here.. if this uses frmNewNotification we'll be printing to ptgsmtp first, which will circumvent the notifications. 
-                                p.SendRegistrationEmail(True)
-                            End Using
-
+                            ' The rejection procedure runs before the email goes out. If the
+                            ' procedure throws, the catch skips the email and that row stays
+                            ' unrejected.
                             Using cn As New System.Data.SqlClient.SqlConnection(Globals.Database.GetConnectionStringFull)
                                 cn.Open()
                                 Using command As SqlClient.SqlCommand = New SqlClient.SqlCommand("Win_RejectAttorneyRegistration", cn)
@@ -120,7 +121,14 @@ Partial Public Class frmCaseInformation
                                 End Using
                             End Using
 
+                            Using p As New cParty(Globals.Database, Globals)
+                                p.Load(CIntFromObj(selRow("PartyID")))
+                                'FCXX-218 Use notifications instead of modal messages here.. if this uses frmNewNotification we'll be printing to ptgsmtp first, which will circumvent the notifications. 
+                                p.SendRegistrationEmail(True)
+                            End Using
+
                         Catch ex As Exception
+                            failedRows += 1
                             LogMessage(ex.Message, ex, TraceEventType.Error, False)
                         End Try
                     End If
@@ -132,7 +140,11 @@ Partial Public Class frmCaseInformation
                 Me.fgList.Enabled = True
                 Application.UseWaitCursor = False
                 Application.DoEvents()
-                MessageBox.Show(String.Format("List Action 'Reject Attorney Registration' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If failedRows > 0 Then
+                    MessageBox.Show(String.Format("List Action 'Reject Attorney Registration' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Else
+                    MessageBox.Show(String.Format("List Action 'Reject Attorney Registration' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
 
             End Try
             If Me._query IsNot Nothing AndAlso Me._query.RefreshAfterListAction Then Me.DisplayLists(False, True)
@@ -207,11 +219,11 @@ Partial Public Class frmCaseInformation
                         aCase = CourtDocketManager.GetCase(CIntFromObj((row("CaseID"))))
                         If aCase IsNot Nothing Then
                             aCase.ScheduleCaseEvent(evnt)
-                            evnt.Dispose()
                             aCase.CaseEvents.Save()
                         End If
                     End If
                 Next
+                evnt.Dispose()
 #End Region
             End If
         End Using

@@ -185,7 +185,8 @@ Public Class ListsTests
         For Each lRow As C1.Win.C1FlexGrid.Row In lList.fgList.Rows
             lRow.Selected = lRow.Index > 0 AndAlso CInt(lRow("PartyID")) = lPartyID
         Next
-        Assert.Equal({"Are you sure?: Activate Registrations for selected rows?", "List Action: List Action 'Activate Attorney Registration' Complete"},
+        ' The party has no e-mail address, so the registration is activated but its e-mail fails.
+        Assert.Equal({"Are you sure?: Activate Registrations for selected rows?", "List Action: List Action 'Activate Attorney Registration' Complete. 1 row(s) failed; see the log for details."},
                      CashierTests.Through(Sub() lList.btnAcceptRegistration2.PerformClick()))
         Assert.True(CBool(CalReportsData.Exec("SELECT UserActive FROM tblParty WHERE PartyID = @p0", lPartyID)))
         Assert.DoesNotContain(lPartyID.ToString, Column(lList, "PartyID"))
