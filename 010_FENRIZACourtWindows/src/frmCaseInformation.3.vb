@@ -84,9 +84,10 @@ Partial Public Class frmCaseInformation
                 localAfterSplitter.Name = "after_citationverify_control"
                 localAfterSplitter.Dock = DockStyle.Left
                 Me.pnlImageControl.Controls.Add(localAfterSplitter)
-                ' This keeps the verification panel ahead of its splitter in z-order, so the
+                ' This keeps the verification panel behind its splitter in z-order, so the
                 ' splitter docks beside it and resizes it.
-                _citationVerify.BringToFront()
+                localAfterSplitter.SendToBack()
+                _citationVerify.SendToBack()
             End If
             Return _citationVerify
         End Get
