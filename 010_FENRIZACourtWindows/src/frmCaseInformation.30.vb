@@ -348,11 +348,13 @@ Partial Public Class frmCaseInformation
                                 ElseIf dialogResult1 = System.Windows.Forms.DialogResult.Cancel Then
                                     ' On Cancel, if the e-filing's case no longer loads (CaseID
                                     ' 0), the display is cancelled and the lists are shown.
-                                    Dim newTempEfileCase As New cCase(CourtGlobal.Globals.Database, CourtGlobal.Globals)
-                                    newTempEfileCase.Load(aCase.CaseID)
-                                    If newTempEfileCase.CaseID = 0 Then
-                                        _cancelDisplay = True
-                                        DisplayLists(True, False)
+                                    If aCase IsNot Nothing Then
+                                        Dim newTempEfileCase As New cCase(CourtGlobal.Globals.Database, CourtGlobal.Globals)
+                                        newTempEfileCase.Load(aCase.CaseID)
+                                        If newTempEfileCase.CaseID = 0 Then
+                                            _cancelDisplay = True
+                                            DisplayLists(True, False)
+                                        End If
                                     End If
 
                                 ElseIf dialogResult1 = System.Windows.Forms.DialogResult.Abort Then
@@ -404,6 +406,7 @@ Partial Public Class frmCaseInformation
                             ElseIf result = System.Windows.Forms.DialogResult.Cancel Then
                                 ' Cancel ends this call without the status-based read-only check,
                                 ' the tools menu or the flasher.
+                                _loadingCase = False
                                 Exit Sub
                             ElseIf result = System.Windows.Forms.DialogResult.Abort Then
                                 _bookingId = -1
@@ -426,8 +429,8 @@ Partial Public Class frmCaseInformation
 
 
             Me.StartFlasher()
-            _loadingCase = False
         End If
+        _loadingCase = False
     End Sub
 
     ''' <summary>
