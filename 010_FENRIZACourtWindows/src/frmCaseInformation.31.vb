@@ -27,7 +27,7 @@ Partial Public Class frmCaseInformation
             Case "uccasetasks"
                 trackDetails = "casedetails|tasks"
             Case "ucappeal"
-                trackDetails = "casedetails|citations"
+                trackDetails = "casedetails|appeal"
             Case "uccaseevidences"
                 trackDetails = "casedetails|evidence"
             Case "uccasemotions"
@@ -190,6 +190,9 @@ Partial Public Class frmCaseInformation
 
     Private Sub LoadCaseAlerts(Optional ByVal refreshAlerts As Boolean = False)
         CaseAlertControl.CaseObject = _case
+        If refreshAlerts Then
+            LoadCaseAlertsGridRows(True)
+        End If
         UpdateCaseAlertsLabel()
     End Sub
     Private Sub UpdateCaseAlertsLabel()
