@@ -38,7 +38,7 @@ Partial Public Class frmCaseInformation
         ' Any overflow button from the previous call is disposed before the lists are rebuilt.
         If Me.utbOtherActiveProcess.Items.ContainsKey("btnOverflow") Then
             tbtn = TryCast(Me.utbOtherActiveProcess.Items("btnOverflow"), ToolStripButton)
-            Me.utbActiveProcess.Items.RemoveByKey("btnOverflow")
+            Me.utbOtherActiveProcess.Items.RemoveByKey("btnOverflow")
             tbtn.Dispose()
             tbtn = Nothing
         End If
