@@ -48,9 +48,8 @@ Partial Public Class frmCaseInformation
                     CourtGlobal.Globals.CloseGlobalCase(_case, False)
                   End If
                   Dim sMessage As String = String.Empty
-                  ' When no case is loaded yet, the access check is skipped and the chosen case
-                  ' opens directly.
-                  If _case Is Nothing OrElse cCase.UserCanAccessCase(_case.CaseID, CourtGlobal.CurrentUser, CourtGlobal.Rights.CanAccess("AllowViewSealedCase"), CourtGlobal.Rights.CanAccess("AllowViewExpungedCase"), sMessage) Then
+                  ' The chosen case opens only when the user may access it.
+                  If cCase.UserCanAccessCase(frm.CaseFile.CaseID, CourtGlobal.CurrentUser, CourtGlobal.Rights.CanAccess("AllowViewSealedCase"), CourtGlobal.Rights.CanAccess("AllowViewExpungedCase"), sMessage) Then
                     _case = frm.CaseFile
 
                     OpenCase2()
@@ -327,6 +326,7 @@ Partial Public Class frmCaseInformation
     ' When a Word template is used, the per-row print is skipped and base items build up across
     ' all selected rows. They go to a single Word call after the loop.
     Dim __WORDTEMPLATE As Boolean = (query.DocumentTemplateID > 0)
+    Dim strQueryText As String = query.QueryText
 
     Select Case query.ProgramControl
       Case "CaseEvents"
@@ -340,6 +340,7 @@ Partial Public Class frmCaseInformation
 
         For Each row As Row In fgList.Rows
           qs = Nothing
+          case_event = Nothing
           If row.Selected Then
 
             If Integer.TryParse(Convert.ToString(row("CaseID")), rowCaseID) Then
@@ -366,6 +367,9 @@ Partial Public Class frmCaseInformation
                         c_case.Add(Kase)
                       End If
 
+                    Else
+                      qs.Dispose()
+                      qs = Nothing
                     End If
                   End If
 
@@ -396,7 +400,6 @@ Partial Public Class frmCaseInformation
         c_case.Dispose()
         c_case = Nothing
       Case Else
-        Dim strQueryText As String = query.QueryText
         ' The placeholder is replaced only for this print. QueryText is put back afterwards so the
         ' placeholder is there for the next substitution.
         If query.QueryText.Contains("@EventIDs") Then
@@ -418,13 +421,13 @@ Partial Public Class frmCaseInformation
           Printing.Print(query, baseItems.ToArray, Kase, Nothing, Nothing, "", 1, True, query.Printer.ToLower() = "form", False, Nothing)
         End If
         CourtGlobal.Globals.PreserveUserEnteredValues = False
-        query.QueryText = strQueryText
 
     End Select
 
     If __WORDTEMPLATE Then
       frmWordForm.HandleWordQuery(query, baseItems.ToArray(), Nothing, Nothing)
     End If
+    query.QueryText = strQueryText
 
     query = Nothing
   End Sub
@@ -601,10 +604,11 @@ Partial Public Class frmCaseInformation
 
         dsDeleteCase = _case.ToBaseItem()
 
-        Dim frm2 As New frmOverride(dsDeleteCase, "Delete Case")
-        If frm2.ShowDialog() = DialogResult.OK Then
-          iActivateOverride = True
-        End If
+        Using frm2 As New frmOverride(dsDeleteCase, "Delete Case")
+          If frm2.ShowDialog() = DialogResult.OK Then
+            iActivateOverride = True
+          End If
+        End Using
 
     End Select
 
