@@ -477,6 +477,8 @@ Partial Public Class frmCaseInformation
                                     .btnHideFromWeb.Text = "Hide From Web"
                                     .btnConfidential.Enabled = True
                                     .btnConfidential.Text = "Set Confidential"
+                                    .btnVORRequired.Enabled = True
+                                    .btnVORRequired.Text = "Set VOR Required"
                                 Case CourtConstants.CaseSecurity.Expunged
                                     .btnSeal.Enabled = False
                                     .btnSeal.Text = "Seal"
@@ -518,7 +520,7 @@ Partial Public Class frmCaseInformation
                                     .btnHideFromWeb.Enabled = True
                                     .btnHideFromWeb.Text = "Hide From Web"
                                     .btnConfidential.Enabled = True
-                                    .btnConfidential.Text = "Set Public"
+                                    .btnConfidential.Text = "Set Confidential"
                                     .btnVORRequired.Enabled = True
                                     .btnVORRequired.Text = "Remove VOR Required"
                             End Select
