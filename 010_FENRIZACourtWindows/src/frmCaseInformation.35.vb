@@ -391,6 +391,8 @@ Partial Public Class frmCaseInformation
             End Using
         Catch ex As Exception
             Throw New ApplicationException("Could not View Case history from Case# " & CaseObject.ToString & ": " & ex.Message, ex)
+        Finally
+            Application.UseWaitCursor = False
         End Try
     End Sub
 
