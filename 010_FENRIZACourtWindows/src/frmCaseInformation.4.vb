@@ -20,6 +20,14 @@ Partial Public Class frmCaseInformation
     ''' paymentAmount; every other value ignores it.
     ''' </summary>
     Private Sub SetToolVisibilityForQueryProgramControl(ByVal queryProgramControl As String, ByVal paymentAmount As Decimal)
+        ' Every other program gives the remove-from-TCATS menu back the court type's setting,
+        ' which the resend button carries; the case's flags decide the TCATS labels. The
+        ' pending-email buttons are hidden for every program other than the one that shows them.
+        If queryProgramControl.ToLower <> "sendcitationstotcats" Then mnuRemoveFromTCATS.Visible = btnResendToTCATS.Available
+        If queryProgramControl.ToLower <> "pendingemails" Then
+            SetVisibiltyInListActions(btnSendPendingEmail.Name, False)
+            SetVisibiltyInListActions(btnCancelPendingEmail.Name, False)
+        End If
         Select Case queryProgramControl.ToLower
             ' These two values hand off to helper methods, and their settings live there rather
             ' than in this Select. The block after End Select still runs for them.
