@@ -178,17 +178,26 @@ Partial Public Class frmCaseInformation
                 End If
             End If
             Dim selectedCase As FENRIZABusinessLayer.cCase = Nothing
-            CurrentCaseSelection = SelectedCases(Me.fgList)
-            ' SelectedCases has already rebuilt the selection and its handlers when this
-            ' cancel takes effect.
-            If _cancelDisplay Then Exit Sub
             Dim errmsg As String = String.Empty
-            ' Access is checked before anything is displayed. On denial, the previous case
+            ' Access is checked for the current row and every selected row before the
+            ' selection is replaced or anything is displayed. On denial, the previous case
             ' remains on screen.
             If CanAccessCase(intPreviousCaseID, errmsg) = False Then
                 ShowAccessDeniedBox(errmsg)
                 Exit Sub
             End If
+            If Me.fgList.Cols.Contains("CaseID") Then
+                For Each row As Row In Me.fgList.Rows
+                    If row.Selected AndAlso row.IsVisible AndAlso CanAccessCase(CIntFromObj(row.Item("CaseID")), errmsg) = False Then
+                        ShowAccessDeniedBox(errmsg)
+                        Exit Sub
+                    End If
+                Next
+            End If
+            CurrentCaseSelection = SelectedCases(Me.fgList)
+            ' SelectedCases has already rebuilt the selection and its handlers when this
+            ' cancel takes effect.
+            If _cancelDisplay Then Exit Sub
             If CurrentCaseSelection.Count > 0 Then
                 selectedCase = CurrentCaseSelection(0)
             Else
@@ -523,6 +532,7 @@ Partial Public Class frmCaseInformation
             If Globals.AutoDocketing Then
                 Return False
             ElseIf TypeOf (pItemToAdd) Is cCaseDocket _
+                AndAlso CType(pItemToAdd, cCaseDocket).DocketCodeObject IsNot Nothing _
                 AndAlso CType(pItemToAdd, cCaseDocket).DocketCodeObject.AutoDocket Then
                 Return False
             ElseIf pItemToAdd.ID <= 0 _
@@ -540,6 +550,7 @@ Partial Public Class frmCaseInformation
 
         Catch ex As Exception
             ShowError(ex, "")
+            Return False
         End Try
         Return True
     End Function
