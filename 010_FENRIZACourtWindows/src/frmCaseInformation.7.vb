@@ -88,10 +88,10 @@ Partial Public Class frmCaseInformation
                                     pcParentItem = DisplayItemsForUserToChoose(plstMatchingBaseItems)
                             End Select
 
-                            ' Returns from the whole handler, so the remaining cases in the
-                            ' selection are not updated either.
+                            ' Skips only this case, so the remaining cases in the
+                            ' selection are still updated.
                             If pcParentItem Is Nothing Then
-                                Exit Sub
+                                Continue For
                             End If
 
                             'check if this is another image being added
@@ -111,7 +111,7 @@ Partial Public Class frmCaseInformation
 
                                 'if the document added to multiple cases is a high page sequence number than there are images in another case
                                 'the append behavior should be assumed
-                                If piImageCount >= pDocument.PageSequence Then
+                                If piImageCount >= pDocument.PageSequence AndAlso _eventLastImageOperation IsNot Nothing Then
                                     Select Case _eventLastImageOperation.ActionMode
                                         Case ucImage.eActionMode.NewDocument
                                             ' The warning is shown only for page 1 of a
@@ -184,11 +184,10 @@ Partial Public Class frmCaseInformation
                                     ' not at the values copied from the displayed case.
                                     .SourceTableName = .ImageParent.GetTableName
                                     .SourceTableID = pcParentItem.ID
-                                    ' Append puts the new page at the collection's Count. That is
-                                    ' the whole collection's count, not the count for this
+                                    ' Append puts the new page at the count of documents in this
                                     ' DocumentSequence.
                                     If _eventLastImageOperation IsNot Nothing AndAlso _eventLastImageOperation.ActionMode = ucImage.eActionMode.Append Then
-                                        .PageSequence = pcChildItemCollection.Count
+                                        .PageSequence = DirectCast(pcChildItemCollection, Court.Business.cDocuments).Count(.DocumentSequence)
                                     End If
                                     ' The record is saved before the image is attached from the
                                     ' temp file, and saved again afterwards.
@@ -418,9 +417,9 @@ Partial Public Class frmCaseInformation
                 End If
             Next
             pcDocuments.Save()
-            ' DocumentCount becomes the page count of this one DocumentSequence after the
+            ' DocumentCount becomes the count of all documents in the collection after the
             ' deletions are saved.
-            DirectCast(pcDocuments.ParentItem, Court.Business.IImageClass).DocumentCount = pcDocuments.Count(piDocumentSequence)
+            DirectCast(pcDocuments.ParentItem, Court.Business.IImageClass).DocumentCount = pcDocuments.Count
         Catch ex As Exception
             CourtGlobal.ShowError(ex, "")
         End Try
