@@ -29,7 +29,7 @@ Partial Public Class frmCaseInformation
             ' Nothing to choose from, so no dialog is shown.
             If mchooseList.Count = 0 Then Return Nothing
 
-            Dim mfrmChooseItem As New frmChooseItem
+            Using mfrmChooseItem As New frmChooseItem
             mfrmChooseItem.Text = "Which Item Should Be Updated?"
             With mfrmChooseItem.tvItems
                 For Each mitem As FENRIZABaseClassItem In mchooseList
@@ -57,7 +57,6 @@ Partial Public Class frmCaseInformation
                     End Select
 
                     mnode.Tag = mitem
-                    mnode = .Nodes.Add(mitem.GetTableName.Replace("tbl", "") & mitem.ID, "")
                 Next
 
             End With
@@ -75,6 +74,7 @@ Partial Public Class frmCaseInformation
             Else
                 Return Nothing
             End If
+            End Using
 
         Catch ex As Exception
             Call ShowError(ex, "")
@@ -87,7 +87,7 @@ Partial Public Class frmCaseInformation
         Dim mResultItem As FENRIZABaseClassItem = Nothing
         Try
 
-            Dim mfrmChooseItem As New frmChooseItem
+            Using mfrmChooseItem As New frmChooseItem
             mfrmChooseItem.Text = "Which Item Should Be Updated?"
             With mfrmChooseItem.tvItems
                 For Each mFENRIZABaseClassitem As FENRIZABaseClassItem In pListOfBaseItems
@@ -134,8 +134,9 @@ Partial Public Class frmCaseInformation
                                         Case TypeOf myFENRIZABaseClassItem Is cCaseEvent
                                             instr = "EventID"
                                             Dim myEvent As New cEvent(Database, Globals)
-                                            myEvent.Load(CIntFromObj(mFENRIZABaseClassitem.FieldByName(instr)))
+                                            myEvent.Load(CIntFromObj(myFENRIZABaseClassItem.FieldByName(instr)))
                                             displayNode = mnode.Nodes.Add(myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & myFENRIZABaseClassItem.ID, myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & ": " & myEvent.EventTypeCode & " Judge: " & myEvent.JudgeName)
+                                            myEvent.Dispose()
 
                                         Case TypeOf myFENRIZABaseClassItem Is cCaseCharge
                                             instr = "CurrentPhaseStatuteID"
@@ -148,7 +149,7 @@ Partial Public Class frmCaseInformation
                                             displayNode = .Nodes.Add(myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & myFENRIZABaseClassItem.ID, myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & ": " & myFENRIZABaseClassItem.FieldByName(instr).ToString)
                                         Case TypeOf myFENRIZABaseClassItem Is cCaseParty
                                             instr = "DisplayName"
-                                            displayNode = .Nodes.Add(myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & myFENRIZABaseClassItem.ID, myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & ": " & (CType(myFENRIZABaseClassItem, cCaseParty)).Party.DisplayName)
+                                            displayNode = mnode.Nodes.Add(myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & myFENRIZABaseClassItem.ID, myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & ": " & (CType(myFENRIZABaseClassItem, cCaseParty)).Party.DisplayName)
                                         Case Else
                                             displayNode = mnode.Nodes.Add(myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & myFENRIZABaseClassItem.ID, myFENRIZABaseClassItem.GetTableName.Replace("tbl", "") & ": " & myFENRIZABaseClassItem.ID.ToString)
                                     End Select
@@ -189,6 +190,7 @@ NextFENRIZABaseItem:
             Else
                 Return Nothing
             End If
+            End Using
 
         Catch ex As Exception
             Call ShowError(ex, "")
