@@ -84,9 +84,8 @@ Partial Public Class frmCaseInformation
                                 If fgList.Cols.Contains("Remark") Then
                                     remarkText = CStrFromObj(fgRow("Remark"))
                                     If remarkID = tempCaseEvent.CaseEventID Then
-                                        ' The cell is written only when the text differs other
-                                        ' than by letter case.
-                                        If Not String.Equals(tempCaseEvent.Remark, remarkText, StringComparison.CurrentCultureIgnoreCase) Then
+                                        ' The cell is written only when the text differs.
+                                        If Not String.Equals(tempCaseEvent.Remark, remarkText, StringComparison.Ordinal) Then
                                             UpdateCell(fgRow.Index, "Remark", tempCaseEvent.Remark)
                                         End If
                                     End If
@@ -392,12 +391,12 @@ Partial Public Class frmCaseInformation
                                                         ' This is the only place the collected reports are
                                                         ' shown. All four conditions must hold: every
                                                         ' selected case has been handled, this is the last
-                                                        ' report for the result, this report produced
-                                                        ' headers, and the grid still has selected cases.
+                                                        ' report for the result, headers have been
+                                                        ' collected, and the grid still has selected cases.
                                                         ' For example, with 3 cases and 2 reports each, it
                                                         ' opens on the third case's second report, holding
                                                         ' the headers from all 6 prints.
-                                                        If _casesHandled >= selectedCaseCount AndAlso intReports = ctcr.CourtTypeCourtResultReports.Count() AndAlso headers.Count > 0 AndAlso casesSelected.Count > 0 Then
+                                                        If _casesHandled >= selectedCaseCount AndAlso intReports = ctcr.CourtTypeCourtResultReports.Count() AndAlso _reportsToPrint.Count > 0 AndAlso casesSelected.Count > 0 Then
 
                                                             '
                                                             'Load cases to save into collection for save
@@ -512,12 +511,12 @@ Partial Public Class frmCaseInformation
                 Select Case e.PropertyName
                     Case "ExecuteStatusCode", "ProcessActionTypeID"
 
-                        ' The flash text is read before ActiveProcess is assigned on the parent
-                        ' case below.
-                        Me._FlashTimerText = Me._case.ActiveProcessText
                         ' The action's parent item must be a cCase. Anything else throws and is
                         ' reported through ShowError.
                         DirectCast(tempCaseProcessAction.ParentCollection.ParentItem, cCase).ActiveProcess = tempCaseProcessAction.ActiveProcess
+                        ' The flash text is read after ActiveProcess is assigned on the parent
+                        ' case above.
+                        Me._FlashTimerText = Me._case.ActiveProcessText
 
                 End Select
 
@@ -574,11 +573,13 @@ Partial Public Class frmCaseInformation
                         'Save changes to the CPA
                         pCPA.Save()
                     Else
-                        ' Every charge of the parent case is unlinked and saved before the action
-                        ' is deleted, removed from the collection and saved out.
+                        ' Charges of the parent case linked to this action are unlinked and saved
+                        ' before the action is deleted, removed from the collection and saved out.
                         For Each cd In pCPA.ParentCase.CaseCharges
-                            cd.CaseProcessActionID = 0
-                            cd.Save()
+                            If cd.CaseProcessActionID = pCPA.CaseProcessActionID Then
+                                cd.CaseProcessActionID = 0
+                                cd.Save()
+                            End If
                         Next
                         pCPA.Delete(False)
                         pCPA.ParentCase.CaseProcessActions.Remove(pCPA)
@@ -672,7 +673,7 @@ Partial Public Class frmCaseInformation
                 'Add CheckIn as a new style to the collection
                 checkInCellStyle = fgList.Styles.Add("CheckInStyle", "Normal")
                 checkInCellStyle.DataType = GetType(DateTime)
-                checkInCellStyle.Format = "hh:mm  :ss  tt"
+                checkInCellStyle.Format = "hh:mm:ss tt"
 
                 fgList.Cols(checkInFldName).AllowEditing = False
 
