@@ -29,6 +29,10 @@ Public Class frmCaseTracker
     Private Sub RemoveCase()
         ' Row 0 is the header and is never removed.
         If FG.Row > 0 Then
+            Dim o As cCase = TryCast(FG.Rows(FG.Row).UserData, cCase)
+            If Not o Is Nothing Then
+                Globals.CloseGlobalCase(o, False)
+            End If
             FG.Rows.Remove(FG.Row)
             If FG.Rows.Count > 0 Then
                 FG.Row = FG.Rows.Count - 1
@@ -246,6 +250,11 @@ Public Class frmCaseTracker
             End If
             r.Item(fgkiCaseNumber) = c
             Dim caseId As Integer = cCase.CaseIDByCaseNumber(c)
+            Dim oldCase As cCase = TryCast(r.UserData, cCase)
+            If Not oldCase Is Nothing Then
+                Globals.CloseGlobalCase(oldCase, False)
+                r.UserData = Nothing
+            End If
             If caseId > 0 Then
                 Dim thisCase As cCase = Globals.OpenGlobalCase(caseId)
                 ' With no volume typed, a case that has volume entries on its file trail gets its
@@ -311,6 +320,10 @@ Public Class frmCaseTracker
                 MessageBox.Show("Please select a location to Send To", "Location Not Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
+        End If
+        If _mode = TrackMode.None Then
+            MessageBox.Show("Please select Check In or Check Out", "Mode Not Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
         End If
 
         Save()
