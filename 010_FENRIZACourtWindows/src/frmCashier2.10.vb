@@ -174,7 +174,7 @@ Partial Public Class frmCashier2
                 Exit Sub
             End If
             Dim lMatchingPayments = From p As cPayment In lPayments
-                                    Where p Is x
+                                    Where p IsNot Nothing AndAlso p.VoidDate = Date.MinValue AndAlso p.PaymentTypeID = x.PaymentTypeID AndAlso p.PaymentAmount = x.PaymentAmount AndAlso p.ReferenceNumber = x.ReferenceNumber
             If lMatchingPayments.Count > 0 Then
                 If MessageBox.Show("This appears to be a duplicate payment, are you sure you want to add this payment?", "Add Duplicate Payment?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
                     Exit Sub
@@ -474,6 +474,7 @@ Partial Public Class frmCashier2
                     If lResult Then
                         pOK = False
                         If pShowMessage = True Then
+                            sb.Length = 0
                             sb.AppendLine("Case # " & c.CaseNumber & " has undisposed charges.")
                             sb.AppendLine("This transaction cannot be " & pmessage & " until all the charges are disposed.")
 
