@@ -134,7 +134,8 @@ Partial Public Class frmCashier2
 
                                 changeOnNextCase = nAmount + CType(pnlCases.Controls(iSmallCase), ucRecieptCase).PortionAppliedToPay
                                 If changeOnNextCase <= 0 Then
-                                    nAmount = nAmount - (changeOnNextCase - 1)
+                                    If CType(pnlCases.Controls(iSmallCase), ucRecieptCase).PortionAppliedToPay <= 1 Then Exit Do
+                                    nAmount = changeOnNextCase - 1
                                     CType(pnlCases.Controls(iSmallCase), ucRecieptCase).PortionAppliedToPay = 1
                                 Else
                                     CType(pnlCases.Controls(iSmallCase), ucRecieptCase).PortionAppliedToPay = changeOnNextCase
@@ -148,7 +149,7 @@ Partial Public Class frmCashier2
                             ' Share per case rounded to cents with the default banker's rounding.
                             ' The last share is capped at what remains. Example: 10 over 3 cases
                             ' is 3.33 each, and the last 0.01 goes to one case.
-                            Dim nAmountPerCase As Decimal = Math.Round(nAmount / numCases, 2)
+                            Dim nAmountPerCase As Decimal = Math.Max(Math.Round(nAmount / numCases, 2), 0.01D)
                             Dim changeOnNextCase As Decimal = 0
                             Dim iCS As Integer = 0
                             Dim ready As Boolean = True
@@ -257,7 +258,7 @@ Partial Public Class frmCashier2
     Public Function DivideBy(numerator As Decimal, divisor As Integer) As Decimal
 
         Dim result As Decimal = Math.Round(numerator / divisor, 3, MidpointRounding.AwayFromZero)
-        Dim resultText As String = result.ToString()
+        Dim resultText As String = result.ToString("0.000")
 
         If Not resultText.Contains(".") Then resultText &= ".000"
 
