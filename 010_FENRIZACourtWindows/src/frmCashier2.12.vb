@@ -172,12 +172,15 @@ Partial Public Class frmCashier2
 							RaiseEvent UpdateProgress(cntr)
 							frmP.Hide()
 						Catch ex As Exception
-							'eat the error..for now allow the process continue....pre 1.2 this was in the subs but now uses functions to get
+							'an error here stops the post before anything is saved....pre 1.2 this was in the subs but now uses functions to get
 							' the number of charges
+							Me.Cursor = Cursors.Default
+							If Not _PostSilent Then ShowError(ex, "")
+							Exit Sub
 						Finally
 							' The portal handler is attached only for the card run. It is removed
-							' here even when the Catch above swallows an exception and posting
-							' continues.
+							' here even when the Catch above handles an exception and the sub
+							' exits.
 							RemoveHandler _transaction.GoToPaymentWebsite, AddressOf ShowPaymentPortal
 						End Try
 					End If
@@ -402,6 +405,7 @@ Partial Public Class frmCashier2
 						' Only payments whose case has a row in fgCases2 are written. Others are
 						' dropped from the stored file.
 						Dim cntRows As Integer = ImportFile.ImportPaymentRecords.Count
+						Dim cntLine As Integer = 0
 						RaiseEvent RestartProgress(String.Format("Saving Import File ({0} Lines)", cntRows), cntRows, 0)
 						frmP.Show()
 						cDelim = ImportFile.Delimeter
@@ -411,7 +415,8 @@ Partial Public Class frmCashier2
 						status = String.Empty
 						For Each pay As cImportPaymentRecord In ImportFile.ImportPaymentRecords
 							RaiseEvent UpdateProgress(1)
-							RaiseEvent UpdateMessage(String.Format("Now Saving Line {0} of {1}", currentRow, cntRows))
+							cntLine += 1
+							RaiseEvent UpdateMessage(String.Format("Now Saving Line {0} of {1}", cntLine, cntRows))
 							'eventually we may want to check the cases that already exist....if not on the grid then we want
 							' to insert them here.
 							currentRow = FindfgCases2RowIndex(pay.CaseID)
@@ -506,9 +511,9 @@ Partial Public Class frmCashier2
 							With ImportDocument
 								If cPayStrm IsNot Nothing Then
 									cPayStrm.Position = 0
-									cDoc.SaveImage(cPayStrm, True, 0, True, "", True, True)
+									.SaveImage(cPayStrm, True, 0, True, "", True, True)
 								End If
-								cDoc.Save()
+								.Save()
 							End With
 						End Using
 						frmP.Hide()
