@@ -37,6 +37,7 @@ Partial Public Class frmCashier2
             If (Not plistCaseIDs Is Nothing) AndAlso plistCaseIDs.Count > 0 Then lNumberOfCases = plistCaseIDs.Count
 
             If lNumberOfCases > 0 Then
+                Dim reporting As IReport = Nothing
                 Try
 
                     Dim lQuery As cQuery = Globals.Queries.GetByQueryKeyQueryType("ReceiptByCaseID", "Report")
@@ -49,7 +50,6 @@ Partial Public Class frmCashier2
                     ' its own fields on top of them.
                     lQuery.LoadQueryFieldsFromItem(_transaction.ToBaseItem)
 
-                    Dim reporting As IReport = Nothing
                     Dim lactionNumber As Integer = 0
 
                     RaiseEvent RestartProgress(String.Format("Creating Dockets For {0} Cases...", lNumberOfCases), lNumberOfCases, 0)
@@ -94,11 +94,13 @@ Partial Public Class frmCashier2
                                             Dim ldisposeDateTime As DateTime = Globals.Database.GetCurrentDateTime
                                             lclosedByAutoDisposeTransaction = True
                                             Try
-                                                ' Disposal errors are swallowed. The case still
-                                                ' counts as closed here, which skips the D6
-                                                ' clearance step below.
+                                                ' A disposal error is reported, and the case then
+                                                ' does not count as closed, so the D6 clearance
+                                                ' step below still runs.
                                                 lCase.AutoDisposeCase(True, False, _AutoDispositionType)
                                             Catch ex As Exception
+                                                lclosedByAutoDisposeTransaction = False
+                                                If Not _PostSilent Then ShowError(ex) Else LogMessage(ex.Message, ex, TraceEventType.[Error], False)
                                             End Try
                                             Try
 
@@ -128,6 +130,7 @@ Partial Public Class frmCashier2
                                                     If lquerySaveHeaders.Count > 0 Then
                                                         Dim lfrmReport As New frmReport(lquerySaveHeaders.ToArray, lcases)
                                                         lfrmReport.ShowDialog()
+                                                        lfrmReport.Dispose()
                                                     End If
                                                     ' ShowDialog is modal, so the cases are disposed
                                                     ' only after the report window closes.
@@ -150,6 +153,8 @@ Partial Public Class frmCashier2
                                                     Try
                                                         lCase.AutoDisposeCase(False, False, lAutoDisposition.AutoDispositionType)
                                                     Catch ex As Exception
+                                                        lclosedByAutoDisposeTransaction = False
+                                                        If Not _PostSilent Then ShowError(ex) Else LogMessage(ex.Message, ex, TraceEventType.[Error], False)
                                                     End Try
                                                 End If
                                                 lAutoDisposition = Nothing
@@ -176,6 +181,8 @@ Partial Public Class frmCashier2
                                                     Try
                                                         lCase.AutoDisposeCase(False, False, lAutoDisposition.AutoDispositionType)
                                                     Catch ex As Exception
+                                                        lclosedByAutoDisposeTransaction = False
+                                                        If Not _PostSilent Then ShowError(ex) Else LogMessage(ex.Message, ex, TraceEventType.[Error], False)
                                                     End Try
                                                 End If
                                                 lAutoDisposition = Nothing
@@ -213,6 +220,7 @@ Partial Public Class frmCashier2
                                                 If lquerySaveHeaders.Count > 0 Then
                                                     Dim lfrmReport As New frmReport(lquerySaveHeaders.ToArray, lcases)
                                                     lfrmReport.ShowDialog()
+                                                    lfrmReport.Dispose()
                                                 End If
                                                 lcases.Dispose()
                                                 lcases = Nothing
@@ -354,7 +362,7 @@ Partial Public Class frmCashier2
 
                                             .Save()
                                         End With
-                                        _reportStream.Dispose()
+                                        If _reportStream IsNot Nothing Then _reportStream.Dispose()
                                         _reportStream = Nothing
 
                                         ldocument = Nothing
@@ -370,7 +378,6 @@ Partial Public Class frmCashier2
                             End If
                         End If
                     Next
-                    If Not reporting Is Nothing Then reporting.Dispose()
                     lQuery = Nothing
                 Catch ex As Exception
                     ' The message names the case of the last docket started, which may not be the
@@ -381,6 +388,10 @@ Partial Public Class frmCashier2
                         If Not _PostSilent Then DisplayCourtException("Failed to link receipt to docket", "Failed to attach the receipt image to docket.")
                     End If
                     LogMessage(ex.Message, ex, TraceEventType.[Error], False)
+                Finally
+                    If Not reporting Is Nothing Then reporting.Dispose()
+                    If _reportStream IsNot Nothing Then _reportStream.Dispose()
+                    _reportStream = Nothing
                 End Try
                 ' The progress form is hidden after both a normal finish and an error handled
                 ' above.
