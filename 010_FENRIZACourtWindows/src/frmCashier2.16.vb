@@ -88,7 +88,7 @@ Partial Public Class frmCashier2
   End Sub
 
   Private Sub PaymentLocFenrizaTranslatedTextBox_ValueChanged(sender As Object, e As EventArgs) Handles PaymentLocFenrizaTranslatedTextBox.ValueChanged
-    If String.IsNullOrEmpty(PaymentLocFenrizaTranslatedTextBox.Value.ToString) Then PaymentLocation = String.Empty : Return
+    If PaymentLocFenrizaTranslatedTextBox.Value Is Nothing OrElse String.IsNullOrEmpty(PaymentLocFenrizaTranslatedTextBox.Value.ToString) Then PaymentLocation = String.Empty : Return
     ' A code not found in the CashierPaymentLocations group leaves PaymentLocation at its earlier
     ' value.
     If Globals.Lookups.GetByCodeLookupGroup(PaymentLocFenrizaTranslatedTextBox.Value.ToString, "CashierPaymentLocations") Is Nothing Then Return
