@@ -366,6 +366,7 @@ Partial Public Class frmCashier2
             If MessageBox.Show(mcPendingTransactions.ToString, "Cannot Save Transaction", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             Dim mcTransaction As cTransaction = Nothing
             For i As Integer = 0 To llstPendingTransactions.Count - 1
+                If mcTransaction IsNot Nothing Then mcTransaction.Dispose()
                 mcTransaction = New cTransaction(Database, Globals)
                 mcTransaction.Load(llstPendingTransactions(i))
                 mcTransaction.Delete(True)
