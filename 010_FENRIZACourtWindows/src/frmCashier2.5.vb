@@ -315,7 +315,7 @@ Partial Public Class frmCashier2
                         txtCity.Text = ""
                         txtState.Text = ""
                         txtZip.Text = ""
-                        If bFormLoaded Then
+                        If bFormLoaded AndAlso cboFromCaseParty.Items.Count > 0 Then
                             cboFromCaseParty.SelectedIndex = 0
                         End If
                     End If
@@ -405,6 +405,10 @@ Partial Public Class frmCashier2
 
         If cMF.Item(-1).Fees.Count > 0 Then
             ' add the total line
+            ' Any existing total line is replaced so its amount matches the current fees.
+            If pnlNonCases.Controls.ContainsKey("TOTAL") Then
+                pnlNonCases.Controls("TOTAL").Dispose()
+            End If
             If pnlNonCases.Controls.ContainsKey("TOTAL") = False Then
                 ' The total line has no fee ID, is disabled and gets no RemoveFee handler, so a
                 ' user cannot remove it.
@@ -418,8 +422,7 @@ Partial Public Class frmCashier2
                 item.BringToFront()
             Else
                 ' An existing total line is brought to the front again so it stays below any fee
-                ' added in this pass. Its amount is taken once, when the line is created; this
-                ' branch only reorders it.
+                ' added in this pass.
                 pnlNonCases.Controls("TOTAL").BringToFront()
             End If
         Else
