@@ -38,6 +38,8 @@ Partial Public Class frmCashier2
                 ' one set by an earlier case.
                 HoldAccountsEnabled = HoldAccountsEnabled OrElse cfx.HoldAccountMoneyEnabled 'Dont want to set it to false.
                 RGAccountsEnabled = RGAccountsEnabled OrElse cfx.RorGAccountMoneyEnabled 'Dont want to set it to false.
+            Else
+                Return False
             End If
             If Mode = ReceiptMode.Cashier OrElse Mode = ReceiptMode.BatchCashier OrElse Mode = ReceiptMode.Group Then
                 If cfx.PaymentPlans.Count > 0 AndAlso cfx.PaymentPlans.TotalOutstandingOnAllPlans > 0 Then
@@ -106,6 +108,7 @@ Partial Public Class frmCashier2
 
                             End If
                         Else
+                            Globals.CloseGlobalCase(cfx, False)
                             Return False
                         End If
 
@@ -113,7 +116,7 @@ Partial Public Class frmCashier2
                         Dim planCase As cCase = Nothing
                         cMF.PaymentPlan = cfx.PaymentPlans(PaymentPlanID)
                         For i As Integer = cMF.PaymentPlan.PaymentPlanCases.Count - 1 To 0 Step -1
-                            If Not TransactionCasesContains(cMF.PaymentPlan.PaymentPlanCases.Items(i).CaseID) Then
+                            If Not TransactionCasesContains(cMF.PaymentPlan.PaymentPlanCases.Items(i).CaseID) AndAlso cMF.PaymentPlan.PaymentPlanCases.Items(i).CaseID <> cfx.CaseID Then
                                 planCase = Globals.OpenGlobalCase(cMF.PaymentPlan.PaymentPlanCases.Items(i).CaseID)
                                 _transactionCases.Add(planCase)
                             End If
@@ -144,6 +147,7 @@ Partial Public Class frmCashier2
                             End If
                         Else
                             'The case does not contain enough Payment Plan money to add the case to this receipt.
+                            Globals.CloseGlobalCase(cfx, False)
                             Return False
                         End If
                     End If
@@ -152,6 +156,7 @@ Partial Public Class frmCashier2
                     ' A plan is open but this case owes nothing on any plan, so it is refused.
                     If PaymentPlanID > 0 Then
                         'The case does not contain enough Payment Plan money to add the case to this receipt.
+                        Globals.CloseGlobalCase(cfx, False)
                         Return False
                     End If
                 End If
