@@ -151,8 +151,8 @@ Partial Public Class frmCashier2
                                 End If
                                 lTransactionPayment.Delete(False)
                                 lTransactionPayment.Save()
-                                lTransactionPayment.Dispose()
                             End If
+                            lTransactionPayment.Dispose()
 
                         End If
 
