@@ -74,6 +74,7 @@ Partial Public Class frmCashier2
                 _transaction.Load(pTransactionID)
 
                 'need to lock before set payment plan
+                Dim bViewOnly As Boolean = False
                 If _transaction.LockTransaction = False Then
                     'The lock failed because:
                     _transaction.Refresh()
@@ -89,6 +90,7 @@ Partial Public Class frmCashier2
                     MessageBox.Show(String.Format("This transaction is currently checked out by {0}.", p.UserLogin), "Cannot Open Receipt", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                     Mode = ReceiptMode.ViewTransaction
+                    bViewOnly = True
                 End If
 
                 If _transaction.EscrowAccountID > 0 Then
@@ -97,22 +99,8 @@ Partial Public Class frmCashier2
                     End If
                 End If
 
-                ' Only cases already in _transactionCases at this point are searched. Cases
-                ' opened from the details and payments below are added later.
-                If _transaction.PaymentPlanID > 0 Then 'find case with payment plan
-                    For Each c As cCase In _transactionCases
-                        If c.PaymentPlans.Contains(_transaction.PaymentPlanID) = True Then
-                            _transaction.SetPaymentPlan(c.PaymentPlans.Item(_transaction.PaymentPlanID))
-                            cMF.PaymentPlan = _transaction.PaymentPlan
-
-                            Exit For
-                        End If
-                    Next
-                End If
-
-
                 'if there is no cashier date then it's a temp receipt
-                If _transaction.CashierDate = Nothing Then
+                If _transaction.CashierDate = Nothing AndAlso bViewOnly = False Then
                     Mode = ReceiptMode.NewTransaction
 
                     SetControlsEnabled(True)
@@ -262,6 +250,19 @@ Partial Public Class frmCashier2
                         Next
                     End If
                 Next
+
+                ' Cases opened from the details and payments above are all in
+                ' _transactionCases at this point and are searched.
+                If _transaction.PaymentPlanID > 0 Then 'find case with payment plan
+                    For Each c As cCase In _transactionCases
+                        If c.PaymentPlans.Contains(_transaction.PaymentPlanID) = True Then
+                            _transaction.SetPaymentPlan(c.PaymentPlans.Item(_transaction.PaymentPlanID))
+                            cMF.PaymentPlan = _transaction.PaymentPlan
+
+                            Exit For
+                        End If
+                    Next
+                End If
 
                 '*************** End open of transaction
                 frmProg.Show()
