@@ -141,7 +141,9 @@ Partial Public Class frmChecks : Inherits FENRIZA.DradaNo.FENRIZAForm
             LockComboBoxes(False)
             pnlReprint.Visible = False
         Else
-            _checks = New cChecks(Globals.Database, Globals)
+            If _checks IsNot Nothing AndAlso _checks IsNot _printedchecks Then
+                _checks.Dispose()
+            End If
             ' On a reprint the grid shows the printed set again instead of reloading from the
             ' database.
             _checks = _printedchecks
