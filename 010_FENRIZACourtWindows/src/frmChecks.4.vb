@@ -407,10 +407,10 @@ Partial Public Class frmChecks
             Dim noAccessCount As Integer = 0
             Dim comments As String = ""
 
-            ' The comment dialog is shown once and its text goes on every selected check. The
-            ' dialog result is not checked, so whatever f.Comments holds is saved.
+            ' The comment dialog is shown once and its text goes on every selected check. If the
+            ' dialog is cancelled or closed, nothing is saved.
             Using f As New frmComments
-                f.ShowDialog()
+                If f.ShowDialog() = DialogResult.Cancel Then Return
                 comments = f.Comments
             End Using
 
