@@ -73,11 +73,11 @@ Partial Public Class frmChecks
                 combo = CType(ctl, ComboBox)
                 ' Only "true" and "false" produce a criterion, as 1 and 0. Any other text skips
                 ' the combo.
-                If String.Compare(combo.SelectedText, "none", True) = 0 Then Continue For
+                If String.Compare(combo.Text, "none", True) = 0 Then Continue For
 
-                If String.Compare(combo.SelectedText, "true", True) = 0 Then
+                If String.Compare(combo.Text, "true", True) = 0 Then
                     tmpValue = "1"
-                ElseIf String.Compare(combo.SelectedText, "false", True) = 0 Then
+                ElseIf String.Compare(combo.Text, "false", True) = 0 Then
                     tmpValue = "0"
                 Else
                     Continue For
@@ -124,6 +124,8 @@ Partial Public Class frmChecks
                         ' and the search becomes a range. Otherwise the search is an exact numeric
                         ' match.
                         rangeTxt = TryCast(ugbSearchCriteria.Controls("txt" & tmpField & "Range"), TextBox)
+                        tmpRangeValue = String.Empty
+                        tmpSearchType = Business.SearchType.numeric_equal
                         If rangeTxt IsNot Nothing Then
                             If rangeTxt.Text.Length > 0 Then
                                 tmpRangeValue = rangeTxt.Text
@@ -564,7 +566,7 @@ Partial Public Class frmChecks
     Private Sub EnableAllCheckTools(ByVal bNeedsApproval As Boolean, ByVal bNeedsMultipleApprovals As Boolean)
         Dim approve As Boolean = CurrentUser.Rights.CanAccess("ApproveChecks") AndAlso bNeedsApproval AndAlso bNeedsMultipleApprovals = False
         Dim disapprove As Boolean = CurrentUser.Rights.CanAccess("DisapproveChecks") AndAlso bNeedsApproval AndAlso bNeedsMultipleApprovals = False
-        Dim mnuprint As Boolean = CurrentUser.Rights.CanAccess("ApproveChecks") AndAlso Globals.Settings.EnableCheckPrintApprovals AndAlso bNeedsMultipleApprovals AndAlso bNeedsApproval = False AndAlso Globals.Settings.EnableCheckPrintApprovals = True
+        Dim mnuprint As Boolean = CurrentUser.Rights.CanAccess("ApproveChecks") AndAlso Globals.Settings.EnableCheckPrintApprovals AndAlso bNeedsMultipleApprovals AndAlso bNeedsApproval AndAlso Globals.Settings.EnableCheckPrintApprovals = True
 
         If CheckAccountID <> 0 OrElse approve Or disapprove OrElse mnuprint = True Then
             btnApprove.Visible = approve
