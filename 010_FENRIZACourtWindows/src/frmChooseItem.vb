@@ -13,8 +13,8 @@ Public Class frmChooseItem
         Set(ByVal Value As Object)
             ' The type check is exact, so subclasses are rejected. The message drops the first
             ' character of the type name, e.g. "cCase" gives "Please choose a Case". Only this
-            ' setter checks the type. The click handlers assign the field directly.
-            If mcSelectType Is Nothing = False AndAlso Value.GetType.Equals(mcSelectType) = False Then
+            ' setter checks the type. The OK handler goes through it; the node click handlers assign the field directly.
+            If mcSelectType Is Nothing = False AndAlso Value Is Nothing = False AndAlso Value.GetType.Equals(mcSelectType) = False Then
                 MessageBox.Show("Please choose a " & mcSelectType.Name.Substring(1), "Incorrect Item", System.Windows.Forms.MessageBoxButtons.OK)
                 mcSelectedItem = Nothing
             Else
@@ -38,7 +38,7 @@ Public Class frmChooseItem
         Try
             ' Uses the highlighted node, or else the last clicked one. If both are empty, no
             ' result is set and the dialog stays open.
-            If tvItems.SelectedNode Is Nothing = False Then mcSelectedItem = tvItems.SelectedNode.Tag
+            If tvItems.SelectedNode Is Nothing = False Then Me.SelectedItem = tvItems.SelectedNode.Tag
             If mcSelectedItem Is Nothing = False Then
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
             End If
