@@ -25,10 +25,13 @@ Public Class frmCloseOpenReopens
         End Get
     End Property
     ''' <summary>
-    ''' Returns the value passed to the constructor; the judge picked in the combo is not read here.
+    ''' Returns the judge picked in the combo, or the value passed to the constructor when none is selected.
     ''' </summary>
     Public ReadOnly Property JudgeID() As Integer
         Get
+            If Me.cboDispositionJudge.SelectedValue IsNot Nothing Then
+                Return CInt(Me.cboDispositionJudge.SelectedValue)
+            End If
             Return Me._JudgeID
         End Get
     End Property
