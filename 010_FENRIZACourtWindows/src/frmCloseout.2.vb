@@ -391,9 +391,9 @@ Partial Public Class frmCloseout
     End Sub
 
     Private Sub frmCloseout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Formatting the server time to a date string drops the time of day.
+        ' Taking the date part of the server time drops the time of day.
         Me.pdbCloseoutDate.Value = CDate(CourtGlobal.DataLayer.DataBase.GetCurrentDateTime() _
-                .ToString("MM/dd/yyyy"))
+                .Date)
 
         ' Button visibility follows the same rights rule CloseDay uses to decide who may close
         ' the day.
