@@ -153,9 +153,10 @@ Partial Public Class frmCloseout
     Private Sub UpdateCloseoutStatus()
         With utmMain
             If .Tools.Contains("lblCloseoutStatus") Then
-                If Closeouts.Count() = 0 Then .Tools("lblCloseoutStatus").SharedProps.Caption = "No Closeouts to Reconcile"
                 ' Finance reconciliation takes precedence over the cashier's own.
-                If _Closeout.SupervisorReconciled Then
+                If Closeouts.Count() = 0 Then
+                    .Tools("lblCloseoutStatus").SharedProps.Caption = "No Closeouts to Reconcile"
+                ElseIf _Closeout.SupervisorReconciled Then
                     .Tools("lblCloseoutStatus").SharedProps.Caption = "Finance Reconciled"
                 ElseIf _Closeout.CashierReconciled Then
                     .Tools("lblCloseoutStatus").SharedProps.Caption = "User Reconciled"
