@@ -14,7 +14,7 @@ Public Class frmColorTest
             GetType(Infragistics.Win.Office2007ColorTable))
 
         ' Orders the strips by display name.
-        oPropertyCollection.Sort(New String() {"DisplayName", Nothing})
+        oPropertyCollection = oPropertyCollection.Sort(New String() {"DisplayName", Nothing})
 
         For Each oProperty As PropertyDescriptor In oPropertyCollection
 
@@ -40,9 +40,9 @@ Public Class frmColorTest
 
         ocolorLabel.Dock = DockStyle.Top
 
-        ocolorLabel.BringToFront()
-
         Me.Controls.Add(ocolorLabel)
+
+        ocolorLabel.BringToFront()
 
 
     End Sub
