@@ -65,7 +65,7 @@ Public Class frmConsolidateMultipleCase
             Dim c As cCase = CourtGlobal.Globals.OpenGlobalCase(caseID)
             ' This is a reference comparison, so the target is skipped only when OpenGlobalCase
             ' returns the same instance.
-            If c Is _targetCase Then
+            If c Is Nothing OrElse c Is _targetCase Then
                 Continue For
             End If
             Dim lvi As New ListViewItem(" ")
@@ -113,6 +113,8 @@ Public Class frmConsolidateMultipleCase
                     c.ConsolidateTo(_targetCase)
                 Catch ex As System.Exception
                     CourtGlobal.LogMessage("Error Consolidating Cases From " & c.CaseNumber & "(" & c.CaseID.ToString() & ")", ex, System.Diagnostics.TraceEventType.Error, False)
+                Finally
+                    RemoveHandler c.PercentDoneNotification, AddressOf _case_PercentDoneNotification
                 End Try
             Next
         Catch ex As System.Exception
