@@ -48,11 +48,11 @@ Public Class frmConvertFeesTemp
                 sql.Append("CaseChargeID=" & CaseChargeID.ToString & ",")
                 sql.Append("SentenceID=0,")
                 sql.Append("FeeID=" & CType(CType(CourtGlobal.Globals.Fees, cBaseFees).GetByFeeCode(r("fee_group").ToString.Trim), cBaseFee).FeeID.ToString & ",")
-                sql.Append("TotalFee=" & FENRIZALib.Conversion.CIntFromObj(r("assessment_total")).ToString & ",")
+                sql.Append("TotalFee=" & FENRIZALib.Conversion.CDecFromObj(r("assessment_total")).ToString(System.Globalization.CultureInfo.InvariantCulture) & ",")
                 sql.Append("BaseFineAmount=0,")
-                sql.Append("AmountPaid=" & FENRIZALib.Conversion.CIntFromObj(r("assessment_ptd")).ToString & ",")
+                sql.Append("AmountPaid=" & FENRIZALib.Conversion.CDecFromObj(r("assessment_ptd")).ToString(System.Globalization.CultureInfo.InvariantCulture) & ",")
                 ' Outstanding is total minus paid, for example 150 - 40 = 110.
-                sql.Append("AmountOutstanding=" & (FENRIZALib.Conversion.CIntFromObj(r("assessment_total")) - FENRIZALib.Conversion.CIntFromObj(r("assessment_ptd"))).ToString & ",")
+                sql.Append("AmountOutstanding=" & (FENRIZALib.Conversion.CDecFromObj(r("assessment_total")) - FENRIZALib.Conversion.CDecFromObj(r("assessment_ptd"))).ToString(System.Globalization.CultureInfo.InvariantCulture) & ",")
                 sql.Append("Assessed=1,")
                 'assessment_date
                 If FENRIZALib.Conversion.CDateFromObj(r("assessment_date")) = System.DateTime.MinValue Then
