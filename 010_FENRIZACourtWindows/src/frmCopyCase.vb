@@ -139,6 +139,7 @@ Public Class frmCopyCase
                     cboJudge.DataSource = newJudges
                     cboJudge.Enabled = True
                 Else
+                    _judge = Nothing
                     cboJudge.Text = "NO JUDGES ASSIGNED"
                     cboJudge.Enabled = False
                 End If
@@ -173,6 +174,7 @@ Public Class frmCopyCase
                     lblBranch.Visible = True
                     cboBranch.Visible = True
                 Else
+                    Me.cboBranch.SelectedIndex = -1
                     lblBranch.Visible = False
                     cboBranch.Visible = False
                 End If
@@ -380,7 +382,8 @@ Public Class frmCopyCase
             Next
 
             ' The dialog offers only active target types, sorted by name. CasePartyTypeMapping is
-            ' set only when the user accepts; when no mapping is needed it is left as it was.
+            ' set only when the user accepts; when no mapping is needed it is left as Nothing.
+            Me.CasePartyTypeMapping = Nothing
             If needsMapping Then
                 Using frm As New frmMapCasePartyTypes(caseMapping, (From x In casePartyTypes
                                                                     Where x.Active
@@ -536,7 +539,7 @@ Public Class frmCopyCase
         Dim check As Boolean = False
         ' The header box ends up ticked only if every data row is ticked, and with no data rows
         ' check stays False. Ticking it raises CheckedChanged, which marks every row and adds each
-        ' row's ID to _selectedCharges.
+        ' row's ID not yet listed to _selectedCharges.
         For i As Integer = 1 To fgCharges.Rows.Count - 1
             r = fgCharges.Rows(i)
             If Convert.ToBoolean(r.Item("Select")) Then
@@ -711,7 +714,7 @@ Public Class frmCopyCase
                 For i As Integer = 1 To fgCharges.Rows.Count - 1 ' Do Not include headings
                     r = fgCharges.Rows(i)
                     r.Item("Select") = True
-                    _selectedCharges.Add(Convert.ToInt32(r.UserData))
+                    If Not _selectedCharges.Contains(Convert.ToInt32(r.UserData)) Then _selectedCharges.Add(Convert.ToInt32(r.UserData))
                 Next
             Else
                 ' Only a user's untick of the header clears the rows. When SelectCharge unticked
@@ -743,7 +746,7 @@ Public Class frmCopyCase
                 For i As Integer = 1 To fgDockets.Rows.Count - 1 ' Do Not include headings
                     r = fgDockets.Rows(i)
                     r.Item("Select") = True
-                    _selectedDockets.Add(Convert.ToInt32(r.Item("CaseDocketID")))
+                    If Not _selectedDockets.Contains(Convert.ToInt32(r.Item("CaseDocketID"))) Then _selectedDockets.Add(Convert.ToInt32(r.Item("CaseDocketID")))
                 Next
             Else
                 If _unCheckAllDockets Then
@@ -772,7 +775,7 @@ Public Class frmCopyCase
                 For i As Integer = 1 To fgParties.Rows.Count - 1 ' Do Not include headings
                     r = fgParties.Rows(i)
                     r.Item("Select") = True
-                    _selectedParties.Add(Convert.ToInt32(r.Item("CasePartyID")))
+                    If Not _selectedParties.Contains(Convert.ToInt32(r.Item("CasePartyID"))) Then _selectedParties.Add(Convert.ToInt32(r.Item("CasePartyID")))
                 Next
             Else
                 If _unCheckAllParties Then
@@ -801,7 +804,7 @@ Public Class frmCopyCase
                 For i As Integer = 1 To fgBonds.Rows.Count - 1 ' Do Not include headings
                     r = fgBonds.Rows(i)
                     r.Item("Select") = True
-                    _selectedBonds.Add(Convert.ToInt32(r.Item("CaseBondID")))
+                    If Not _selectedBonds.Contains(Convert.ToInt32(r.Item("CaseBondID"))) Then _selectedBonds.Add(Convert.ToInt32(r.Item("CaseBondID")))
                 Next
             Else
                 If _unCheckAllBonds Then
@@ -831,7 +834,7 @@ Public Class frmCopyCase
                 For i As Integer = 1 To fgWarrants.Rows.Count - 1 ' Do Not include headings
                     r = fgWarrants.Rows(i)
                     r.Item("Select") = True
-                    _selectedWarrants.Add(Convert.ToInt32(r.Item("CaseProcessActionID")))
+                    If Not _selectedWarrants.Contains(Convert.ToInt32(r.Item("CaseProcessActionID"))) Then _selectedWarrants.Add(Convert.ToInt32(r.Item("CaseProcessActionID")))
                 Next
             Else
                 If _unCheckAllWarrants Then
