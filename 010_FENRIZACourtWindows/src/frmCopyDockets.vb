@@ -172,7 +172,7 @@ Public Class frmCopyDockets
 
                     If ReturnedeRecord.RecordDate > Date.MinValue Then
                         img = My.Resources.RecordedDocument_16
-                    ElseIf ReturnedeRecord.DateSubmitted >= DateTime.MinValue Then
+                    ElseIf ReturnedeRecord.DateSubmitted > DateTime.MinValue Then
                         img = My.Resources.RecordedDocument_Submitted_16
                     End If
                 End If
@@ -236,11 +236,13 @@ Public Class frmCopyDockets
             End If
         Next
 
-        ' A failed copy is only logged; the dialog still closes with OK.
+        ' A failed copy is logged and shown; the dialog stays open without an OK result.
         Try
             FromCase.CopyDockets(_selectedDockets, _toCases)
         Catch ex As Exception
             CourtGlobal.LogMessage(ex.Message, ex, TraceEventType.Error, False)
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         Finally
             btnOk.Enabled = True
             btnCancel.Enabled = True
