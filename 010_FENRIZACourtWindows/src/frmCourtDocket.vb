@@ -272,13 +272,13 @@ Public Class frmCourtDocket
         If Me.ptgdbDateFrom.Value <> Nothing AndAlso Me.ptgdbDateTo.Value <> Nothing Then
             ' The upper bound is the start of the day after To, so the whole To day is included.
             ' From 3/1 To 3/2 covers 3/1 00:00 up to, but not including, 3/3 00:00.
-            lsDateLine = " e.StartDatetime >= '" & Me.ptgdbDateFrom.Value.ToShortDateString & "' AND e.StartDatetime < DATEADD(day,1,'" & Me.ptgdbDateTo.Value.ToShortDateString & "')"
+            lsDateLine = " e.StartDatetime >= '" & Me.ptgdbDateFrom.Value.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "' AND e.StartDatetime < DATEADD(day,1,'" & Me.ptgdbDateTo.Value.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "')"
         Else
             If Me.ptgdbDateFrom.Value <> Nothing Then
-                lsDateLine = " e.StartDatetime >= '" & Me.ptgdbDateFrom.Value.ToShortDateString & "'"
+                lsDateLine = " e.StartDatetime >= '" & Me.ptgdbDateFrom.Value.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'"
             End If
             If Me.ptgdbDateTo.Value <> Nothing Then
-                lsDateLine = " e.StartDatetime < DATEADD(day,1,'" & Me.ptgdbDateTo.Value.ToShortDateString & "')"
+                lsDateLine = " e.StartDatetime < DATEADD(day,1,'" & Me.ptgdbDateTo.Value.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "')"
             End If
         End If
 
