@@ -183,10 +183,15 @@ Public Class frmDocumentQueue
     End Sub
 
     ''' <summary>
-    ''' Expects an opened item, because _current and _selectedItem are read without checks. Any
+    ''' Expects an opened item; without one the judge is told to open a document first. Any
     ''' exception is logged rather than shown to the judge.
     ''' </summary>
     Private Sub SignDocument_FromOnFile()
+
+        If Me._current Is Nothing OrElse Me._selectedItem Is Nothing Then
+            MessageBox.Show("Please open a document from the queue before signing.", "Sign Document", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
 
         Application.UseWaitCursor = True
 
