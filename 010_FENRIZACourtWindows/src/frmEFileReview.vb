@@ -225,11 +225,11 @@ Public Class frmEFileReview
 
                 If Globals.Settings.StoreDocumentsAsPdfA Then
                     System.Windows.Forms.Application.UseWaitCursor = True
-                    ' requiresOcr is set once per entry and never reset inside the loop. After one
-                    ' PDF fails the check, every later pdf page of the same entry that is not yet
-                    ' OCRed is also rewritten through Ghostscript.
+                    ' requiresOcr is reset for each page, so only a page that fails the check
+                    ' itself is rewritten through Ghostscript.
                     Dim requiresOcr As Boolean = False
                     For Each d As cDocument In doc.Documents(False)
+                        requiresOcr = False
                         If d.eDocumentExtension = eImageType.PDF Then
                             If Globals.Settings.OCRDocumentsSavedAsPdfA AndAlso d.OCRed = False Then
                                 'check to see if pdf can be made searchable.
@@ -605,6 +605,7 @@ Public Class frmEFileReview
     ''' only pages that fail again. Retries are collected in batches of 5.
     ''' </summary>
     Private Sub RetryStampFailures(efiledoc As cEfileDocument)
+        RetryFailList.Clear()
         For Each fail As Integer In FailList
             RetryFailList.Add(fail)
         Next
@@ -648,5 +649,6 @@ Public Class frmEFileReview
             MessageBox.Show(message.ToString, "Stamping Failure", MessageBoxButtons.OK, MessageBoxIcon.Information)
             message = Nothing
         End If
+        FailList.Clear()
     End Sub
 End Class
