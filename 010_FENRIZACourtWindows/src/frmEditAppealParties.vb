@@ -28,6 +28,7 @@ Public Class frmEditAppealParties
         If Me.Appeal Is Nothing Then
             MessageBox.Show(String.Format("Passed Appeal is nothing.{0}  Unable to continue.", vbLf), "Missing Appeal", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
+            Exit Sub
         End If
 
         Me.ClearFgParties()
