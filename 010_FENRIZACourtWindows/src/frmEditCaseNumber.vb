@@ -204,6 +204,8 @@ Public Class frmEditCaseNumber
                         cboCourtType.Enabled = (CourtGlobal.Globals.SequenceNumbers(.CourtType.SequenceNumberID).UsedByCourtTypes.Count > 1)
                         cboCourtType.SelectedValue = _tempCase.CourtTypeID
                     ElseIf (.CourtType.AutoAssignCaseNumber = False AndAlso .CaseSequenceNumber = 0) Then
+                        cboCourtType.DataSource = Nothing
+                        cboCourtType.Items.Clear()
                         cboCourtType.Items.Add(_tempCase.CourtType)
                         cboCourtType.DisplayMember = "CourtType"
                         cboCourtType.ValueMember = "CourtTypeID"
@@ -269,7 +271,6 @@ Public Class frmEditCaseNumber
                                 cboDefendantIdentifier.Text = _tempCase.DefendantIdentifier.Substring(0, 1)
                                 cboDefendantIdentifier2.Text = _tempCase.DefendantIdentifier.Substring(1, 1)
                             End If
-                            cboDefendantIdentifier.Text = _tempCase.DefendantIdentifier
                             cboDefendantIdentifier.Enabled = False
                             cboDefendantIdentifier2.Enabled = False
                         End If
@@ -345,6 +346,8 @@ Public Class frmEditCaseNumber
                 _case.UniformCaseNumber = oldUCN
                 _case.Save()
             End If
+        ElseIf cbFreeTextCaseNumber.Checked Then
+            _tempCase.CaseNumber = newCaseNumber
         End If
         ' Setting DialogResult closes the modal dialog.
         Me.DialogResult = DialogResult.OK
