@@ -43,8 +43,13 @@ Public Class frmEditCloseout
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
-        ' A field that will not convert throws here, so fields set before it stay changed in
-        ' memory and Save is not reached.
+        ' A field that will not convert stops here before any field is changed, and Save is not
+        ' reached.
+        If Not (IsNumeric(txtStartingCashAmount.Text) AndAlso IsNumeric(txtEndingCashAmount.Text) _
+                AndAlso IsNumeric(txtCheckCount.Text) AndAlso IsNumeric(txtCheckAmount.Text)) Then
+            MessageBox.Show("Please enter numeric cash amounts, check count and check amount.")
+            Exit Sub
+        End If
         With _Closeout
             .StartingCash = CDec(txtStartingCashAmount.Text)
             .EndingCash = CDec(txtEndingCashAmount.Text)
