@@ -48,14 +48,14 @@ Public Class frmEditDocketText
                     nIndex = Me.txtDT.Text.IndexOf("@")
                 End If
 
-                If nIndex > 0 Then
-                    Dim asteriskPoint As System.Drawing.Point = Me.txtDT.GetPositionFromCharIndex(nIndex)
+                If nIndex >= 0 Then
+                    Dim asteriskPoint As System.Drawing.Point = Me.txtDT.PointToScreen(Me.txtDT.GetPositionFromCharIndex(nIndex))
                     Me.txtDT.SelectionStart = nIndex
                     Me.txtDT.SelectionLength = 1
                     Cursor.Position = asteriskPoint
                 End If
 
-                If nIndex <= 0 Then
+                If nIndex < 0 Then
                     Me.ReturnText = Me.txtDT.Text
                     Me.DialogResult = System.Windows.Forms.DialogResult.OK
                     Me.Close()
