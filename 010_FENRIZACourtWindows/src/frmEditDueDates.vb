@@ -55,9 +55,8 @@ Public Class frmEditDueDates
 
         If tb IsNot Nothing Then
             Dim i As Integer = 0
-            ' Empty text passes and leaves the stored amount as it was.
-            If tb.Text.Length > 0 Then
-                If Not Int32.TryParse(tb.Text, i) Then
+            ' Empty text passes and sets the stored amount to zero.
+                If tb.Text.Length > 0 AndAlso Not Int32.TryParse(tb.Text, i) Then
                     MessageBox.Show(String.Format("{0} is not a valid integer.", tb.Text), "Invalid Data", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     tb.SelectAll()
                     tb.Focus()
@@ -78,7 +77,6 @@ Public Class frmEditDueDates
 
                 End If
 
-            End If
         End If
     End Sub
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
