@@ -27,9 +27,9 @@ Public Class frmEditLien
 #Region "Constructor"
     Public Sub New(ByVal pCase As cCase, ByVal plien As cCaseLien, Optional ByVal cglobals As cGlobal = Nothing)
 
-        ' Shared, so each new dialog replaces it for all instances. The Load handler and OK use it
-        ' to look up the interest type.
-        Globals = cglobals
+        ' Shared, so each new dialog replaces it for all instances; without one, the program's
+        ' globals serve. The Load handler and OK use it to look up the interest type.
+        Globals = If(cglobals, CourtGlobal.Globals)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
