@@ -144,6 +144,7 @@ Public Class frmEditPaymentPlanSchedule
 
     Private Sub radNumberMonths_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radNumberMonths.CheckedChanged
         ClearFG()
+        _forecast = Nothing
         CalculatedTotalLabel.ForeColor = Color.Black
         CalculatedTotalTxt.ForeColor = Color.Black
         TotalAmountLabel.Visible = False
@@ -161,6 +162,7 @@ Public Class frmEditPaymentPlanSchedule
 
     Private Sub radPaymentAmount_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radPaymentAmount.CheckedChanged
         ClearFG()
+        _forecast = Nothing
         CalculatedTotalLabel.ForeColor = Color.Black
         CalculatedTotalTxt.ForeColor = Color.Black
         TotalAmountLabel.Visible = False
