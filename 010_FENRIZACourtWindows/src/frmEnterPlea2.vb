@@ -326,7 +326,7 @@ Public Class frmEnterPlea2
                         sProsChargeStatusValue = String.Empty
                     End If
 
-                    If String.Compare(objCharge.ChargeStatus, sProsChargeStatusValue, True) <> 0 Then
+                    If String.Compare(objCharge.ProsecutorChargeStatus, sProsChargeStatusValue, True) <> 0 Then
                         objCharge.ProsecutorChargeStatus = sProsChargeStatusValue
                     End If
 
