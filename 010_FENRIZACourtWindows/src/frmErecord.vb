@@ -370,6 +370,7 @@ Public Class frmErecord
                     Dim temp As String = fgPlaintiffs.Rows(e.Row)(1).ToString
                     fgPlaintiffs.Rows(e.Row)(1) = temp.ToUpper.Trim
                     fgPlaintiffs.Rows(e.Row)(2) = True
+                    fgPlaintiffs.Rows(e.Row)(3) = False
                 ' Columns 2 and 3 are kept exclusive, so a row is never collected as both
                 ' plaintiff and defendant.
                 Case 2
@@ -391,6 +392,7 @@ Public Class frmErecord
                     Dim temp As String = fgDefendants.Rows(e.Row)(1).ToString
                     fgDefendants.Rows(e.Row)(1) = temp.ToUpper.Trim
                     fgDefendants.Rows(e.Row)(3) = True
+                    fgDefendants.Rows(e.Row)(2) = False
                 Case 2
                     If Convert.ToBoolean(fgDefendants.Rows(e.Row)(e.Col)) Then
                         fgDefendants.Rows(e.Row)(3) = False
