@@ -76,6 +76,7 @@ Public Class frmEvents
             For i = 0 To lb
                 aGroups(i) = ugEvents.DisplayLayout.Bands(0).Groups(i)
                 If ugEvents.DisplayLayout.Bands(0).Groups(i).Equals(e.Header.Group) Then
+                    ReDim Preserve aGroups(i)
                     Exit For
                 End If
             Next
@@ -229,7 +230,7 @@ Public Class frmEvents
                 End If
             Else
                 ' Reached only when the comma is the last character.
-                FirstName = JudgeName.Substring(0, JudgeName.Length - 2) ' Last name is missing a comma before the First name
+                FirstName = JudgeName.Substring(0, JudgeName.Length - 1) ' Last name is missing a comma before the First name
             End If
 
             pJudge = CourtGlobal.Globals.PartyJudges.GetByName(FirstName, LastName, MiddleName)
@@ -279,7 +280,7 @@ Public Class frmEvents
 
             End If
         Catch ex As Exception
-            ShowError(ex, "")
+            Throw
         End Try
     End Sub
 
