@@ -205,11 +205,13 @@ Public Class frmExport
         Dim lsReportExport As String = String.Empty
         Dim laExportTypes As New ArrayList
         Dim lbSuccess As Boolean = True
+        Dim lbFileOpen As Boolean = False
 
         Try
             If Not loExportOBTS.GetExportReports(laExportTypes) Then
                 MessageBox.Show("Unable to load the export reports!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 lblProcessing.Text = "Exporting OBTS report data terminated!"
+                lbSuccess = False
                 Return False
             End If
 
@@ -217,6 +219,7 @@ Public Class frmExport
             If Not loExportOBTS.StartExportReport() Then
                 MessageBox.Show("Unable to start export report!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 lblProcessing.Text = "Exporting OBTS report data terminated!"
+                lbSuccess = False
                 Return False
             End If
 
@@ -227,7 +230,7 @@ Public Class frmExport
 
             'run the DB query
             loExportOBTS.sReportType = laExportTypes.Item(0).ToString
-            lblProcessing.Text = "Loading " & lsReportExport & " Report Data..."
+            lblProcessing.Text = "Loading " & loExportOBTS.sReportType & " Report Data..."
             lblProcessing.Refresh()
 
             Application.DoEvents()
@@ -235,6 +238,7 @@ Public Class frmExport
             If Not loExportOBTS.LoadExportReportData(loExportOBTS.sReportType) Then
                 MessageBox.Show("Unable to load export report data!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 lblProcessing.Text = "Exporting OBTS report data terminated!"
+                lbSuccess = False
                 Return False
             End If
 
@@ -243,6 +247,7 @@ Public Class frmExport
             If Not loExportOBTS.GetExportReportDataByReportType(loExportOBTS.sReportType) Then
                 lblProcessing.Text = "Unable to run the query for OBTS reporting!"
                 MessageBox.Show("Unable to run the query for OBTS reporting!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                lbSuccess = False
                 Return False
             End If
 
@@ -255,8 +260,9 @@ Public Class frmExport
             If Not loExportOBTS.GetQuery Then
                 'Unable to locate citation export report % query
                 MessageBox.Show("Unable to locate report " & loExportOBTS.sReportType & vbNewLine & " Unable to Export!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ' Exit Try skips opening any file, but lbSuccess stays True, so Finally still
-                ' shows "Finished Export of OBTS."
+                ' Exit Try skips opening any file, and lbSuccess is cleared, so Finally shows
+                ' "Errors Exporting OBTS."
+                lbSuccess = False
                 Exit Try
             End If
 
@@ -267,6 +273,7 @@ Public Class frmExport
             ' The file is opened only after the query and file name are known, so a missing query
             ' leaves no empty file behind.
             loExportOBTS.OpenFile()
+            lbFileOpen = True
 
             ' Each row moves the bar to iReadTotal, so iReadTotal must never exceed the Maximum
             ' taken from GetExportReportCount. Otherwise setting Value throws, and the Catch
@@ -284,6 +291,7 @@ Public Class frmExport
                 End If
             End While
             loExportOBTS.CloseFile()
+            lbFileOpen = False
 
         Catch ex As Exception
             lbSuccess = False
@@ -296,6 +304,7 @@ Public Class frmExport
                 lblProcessing.Text = "Errors Exporting OBTS."
             End If
 
+            If lbFileOpen Then loExportOBTS.CloseFile()
             loExportOBTS = Nothing
         End Try
     End Function
@@ -314,11 +323,13 @@ Public Class frmExport
         Dim lsReportExport As String = String.Empty
         Dim lsReportExports As New ArrayList
         Dim lbSuccess As Boolean = True
+        Dim lbFileOpen As Boolean = False
 
         Try
             If Not loExportCCIS.GetExportReports(lsReportExports) Then
                 MessageBox.Show("Unable to load the export reports!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 lblProcessing.Text = "Exporting CCIS report data terminated!"
+                lbSuccess = False
                 Return False
             End If
 
@@ -326,6 +337,7 @@ Public Class frmExport
             If Not loExportCCIS.StartExportReport() Then
                 MessageBox.Show("Unable to start export report!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 lblProcessing.Text = "Exporting CCIS report data terminated!"
+                lbSuccess = False
                 Return False
             End If
 
@@ -347,12 +359,14 @@ Public Class frmExport
                 If Not loExportCCIS.LoadExportReportData(loExportCCIS.sReportType) Then
                     MessageBox.Show("Unable to load export report data!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     lblProcessing.Text = "Exporting CCIS report data terminated!"
+                    lbSuccess = False
                     Return False
                 End If
 
                 If Not loExportCCIS.GetExportReportDataByReportType(loExportCCIS.sReportType) Then
                     lblProcessing.Text = "Unable to run the query for CCIS reporting!"
                     MessageBox.Show("Unable to run the query for CCIS reporting!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    lbSuccess = False
                     Return False
                 End If
 
@@ -376,6 +390,7 @@ Public Class frmExport
 
                 loExportCCIS.FormatFileName(loExportCCIS.sReportType)
                 loExportCCIS.OpenFile()
+                lbFileOpen = True
 
                 While loExportCCIS.ReadData
                     loExportCCIS.ExportReportData()
@@ -390,6 +405,7 @@ Public Class frmExport
                 ' OBTS writes no trailer.
                 loExportCCIS.WriteTrailerRecord()
                 loExportCCIS.CloseFile()
+                lbFileOpen = False
 
             Next lsReportExport
 
@@ -404,6 +420,7 @@ Public Class frmExport
                 lblProcessing.Text = "Errors Exporting CCIS."
             End If
 
+            If lbFileOpen Then loExportCCIS.CloseFile()
             loExportCCIS = Nothing
         End Try
     End Function
@@ -422,11 +439,13 @@ Public Class frmExport
         Dim lsReportExport As String = String.Empty
         Dim lsReportExports As New ArrayList
         Dim lbSuccess As Boolean = True
+        Dim lbFileOpen As Boolean = False
 
         Try
             If Not loExportTCATS.GetExportReports(lsReportExports) Then
                 MessageBox.Show("Unable to load the export reports!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 lblProcessing.Text = "Exporting TCATS report data terminated!"
+                lbSuccess = False
                 Return False
             End If
 
@@ -434,6 +453,7 @@ Public Class frmExport
             If Not loExportTCATS.StartExportReport() Then
                 MessageBox.Show("Unable to start export report!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 lblProcessing.Text = "Exporting TCATS report data terminated!"
+                lbSuccess = False
                 Return False
             End If
 
@@ -452,12 +472,14 @@ Public Class frmExport
                 If Not loExportTCATS.LoadExportReportData(loExportTCATS.sReportType) Then
                     MessageBox.Show("Unable to load export report data!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     lblProcessing.Text = "Exporting TCATS report data terminated!"
+                    lbSuccess = False
                     Return False
                 End If
 
                 If Not loExportTCATS.GetExportReportDataByReportType(loExportTCATS.sReportType) Then
                     lblProcessing.Text = "Unable to run the query for TCATS reporting!"
                     MessageBox.Show("Unable to run the query for TCATS reporting!", "Court", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    lbSuccess = False
                     Return False
                 End If
 
@@ -479,6 +501,7 @@ Public Class frmExport
 
                 loExportTCATS.FormatFileName(loExportTCATS.sReportType)
                 loExportTCATS.OpenFile()
+                lbFileOpen = True
 
                 While loExportTCATS.ReadData
                     loExportTCATS.ExportReportData()
@@ -493,6 +516,7 @@ Public Class frmExport
                 ' instance writes a file for each type.
                 loExportTCATS.WriteTrailerRecord(loExportTCATS.sReportType)
                 loExportTCATS.CloseFile()
+                lbFileOpen = False
 
             Next lsReportExport
 
@@ -507,6 +531,7 @@ Public Class frmExport
                 lblProcessing.Text = "Errors Exporting TCATS."
             End If
 
+            If lbFileOpen Then loExportTCATS.CloseFile()
             loExportTCATS = Nothing
         End Try
     End Function
