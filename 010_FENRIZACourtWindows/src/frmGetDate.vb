@@ -49,7 +49,7 @@ Public Class frmGetDate
             _AllowFutureDates = value
             ' This only ever raises the limit; setting False does not restore the earlier MaxDate.
             If (_AllowFutureDates) Then
-                dtpDate.MaxDate = "12/31/9998 12:00:00 AM"
+                dtpDate.MaxDate = New Date(9998, 12, 31)
             End If
         End Set
     End Property
