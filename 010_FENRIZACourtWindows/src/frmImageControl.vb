@@ -80,9 +80,11 @@ Public Class frmImageControl
         If _ImageControl IsNot Nothing AndAlso _ImageControl.CurrentDocument IsNot Nothing Then
             If _provideRestampeRecordOption Then
                 ' In e-recording mode the dialog only closes once the current page is the last
-                ' one, i.e. its page sequence equals the page count of the first document (e.g.
-                ' page 5 of 5); otherwise the close is cancelled.
-                If Me._ImageControl.CurrentDocument.PageSequence <> _ImageControl.CurrentImageClass.Documents(1).Count Then
+                ' one, i.e. its page (the viewer page for TIF files) equals the page count of the
+                ' first document (e.g. page 5 of 5); otherwise the close is cancelled.
+                Dim iPage As Int32 = Me._ImageControl.CurrentDocument.PageSequence
+                If Me._ImageControl.CurrentDocument.eDocumentExtension = eImageType.eTIF Then iPage = Me._ImageControl.CurrentPage
+                If iPage <> _ImageControl.CurrentImageClass.Documents(1).Count Then
                     MessageBox.Show("All pages must be reviewed before closing screen.  Please view all pages to ensure the recording stamp has been applied.", "All Pages Not Reviewed", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     e.Cancel = True
                 Else
@@ -93,6 +95,9 @@ Public Class frmImageControl
                         If resp = System.Windows.Forms.DialogResult.Yes Then
                             ' A No answer cancels the close; a Yes answer here lets a close from
                             ' the title bar count as OK.
+                            Me.ImageObject = Me._ImageControl.CurrentImageClass
+                            Me.DocSeq = Me._ImageControl.CurrentDocument.DocumentSequence
+                            Me.PageSeq = iPage
                             Me.DialogResult = System.Windows.Forms.DialogResult.OK
                         Else
                             ' ver 2.2.14.1 12/20/11 fix form closing event (set to Cancel)
@@ -101,7 +106,7 @@ Public Class frmImageControl
                     End If
                 End If
             End If
-            _ImageControl.CurrentDocument.DisposeOfImageStream()
+            If Not e.Cancel Then _ImageControl.CurrentDocument.DisposeOfImageStream()
         End If
     End Sub
     Private Sub frmImageControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -134,8 +139,9 @@ Public Class frmImageControl
                 ' The default is the first image class with a ClassID above zero, the same rule
                 ' BindCombo uses to fill the list.
                 For Each ocls As Object In colImageClasses.Values
-                    oSelectedClass = TryCast(ocls, IImageClass)
-                    If oSelectedClass IsNot Nothing AndAlso oSelectedClass.ClassID > 0 Then
+                    Dim oCandidate As IImageClass = TryCast(ocls, IImageClass)
+                    If oCandidate IsNot Nothing AndAlso oCandidate.ClassID > 0 Then
+                        oSelectedClass = oCandidate
                         Exit For
                     End If
                 Next
@@ -178,7 +184,10 @@ Public Class frmImageControl
     Private Sub CreateImageControl()
         Try
 
+            Dim oOldControl As ucImage = _ImageControl
+            If oOldControl IsNot Nothing AndAlso oOldControl.CurrentDocument IsNot Nothing Then oOldControl.CurrentDocument.DisposeOfImageStream()
             pnlControl.Controls.Clear()
+            If oOldControl IsNot Nothing Then oOldControl.Dispose()
 
             _ImageControl = New ucImage(Me.colImageClasses)
             _ImageControl.Name = "ucImage"
