@@ -2,7 +2,7 @@ Imports FENRIZA.Court.Business
 
 
 Public Class frmInCourt
-    Private _ctrl As ucInCourtJudgement
+    Private _ctrl As ucInCourt
 
 #Region "Standard Constructor"
     Public Sub New(ByVal charges As FENRIZA.Court.Business.cCaseCharges)
@@ -10,6 +10,7 @@ Public Class frmInCourt
         InitializeComponent()
 
         'Add _ctrl to the panel
+        _ctrl = New ucInCourt(charges)
         _ctrl.Dock = DockStyle.Fill
 
         ' pnlMain scrolls, so a control taller than the fixed window still fits.
