@@ -139,7 +139,9 @@ Public Class frmIssuedBonds
     End Sub
 
     Private Sub frmIssuedBonds_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-
+        If _selectedCasebond IsNot Nothing Then
+            _selectedCasebond.Save()
+        End If
     End Sub
 
     Private Sub frmIssuedBonds_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -301,7 +303,7 @@ Public Class frmIssuedBonds
                 If _transactionStatus = "PENDINGTRANS" Then
                     item = New cComboItem(String.Format("TRANSID: {0}   CREATEDATE: {1}", rept.TransactionID.ToString, rept.CreateDate.ToShortDateString), rept.TransactionID)
                 Else
-                    item = New cComboItem(String.Format("TRANSID: {0}   RCPT#: {1}   CSHRDATE: {2}", rept.TransactionID.ToString, rept.ReceiptNumber.ToString, rept.CreateDate.ToShortDateString), rept.TransactionID)
+                    item = New cComboItem(String.Format("TRANSID: {0}   RCPT#: {1}   CSHRDATE: {2}", rept.TransactionID.ToString, rept.ReceiptNumber.ToString, rept.CashierDate.ToShortDateString), rept.TransactionID)
                 End If
 
                 cbi.Add(item)
@@ -383,6 +385,8 @@ Public Class frmIssuedBonds
                 ' bonds.
                 If CType(cboReceipts.DataSource, List(Of cComboItem)).Count > 0 Then
                     cboReceipts.SelectedIndex = 0
+                Else
+                    cboReceipts_SelectedIndexChanged(cboReceipts, EventArgs.Empty)
                 End If
             End If
         Catch ex As Exception
@@ -406,6 +410,8 @@ Public Class frmIssuedBonds
                 cboReceipts.SelectedIndex = -1
                 If CType(cboReceipts.DataSource, List(Of cComboItem)).Count > 0 Then
                     cboReceipts.SelectedIndex = 0
+                Else
+                    cboReceipts_SelectedIndexChanged(cboReceipts, EventArgs.Empty)
                 End If
             End If
         Catch ex As Exception
@@ -604,8 +610,10 @@ Public Class frmIssuedBonds
 
             If transdetailscount > 0 Then
                 ' The receipt total is the first detail's TotalFee only. With no details,
-                ' ReceiptTotal keeps its previous value.
+                ' ReceiptTotal is 0.
                 ReceiptTotal = SelectedReceipt.TransactionDetails.Items(0).TotalFee
+            Else
+                ReceiptTotal = 0
             End If
 
             ' Selecting row 0 and then row 1 forces AfterRowColChange even if row 1 was already
@@ -621,6 +629,10 @@ Public Class frmIssuedBonds
 
             End If
 
+        Else
+            ClearCaseBonds()
+            ComputeBondTotal()
+            ReceiptTotal = 0
         End If
 
     End Sub
@@ -813,6 +825,7 @@ Public Class frmIssuedBonds
         Dim qry As cQuery = CourtGlobal.Globals.Queries.GetQueryByKey("System_SearchIssuedBonds")
         If qry Is Nothing Then
             MessageBox.Show("Missing query ""System_SearchIssuedBonds"".  Cannot search for Issued bonds to add to this batch.  Please contact Contoso Support.", "Cannot Add Issued Bond", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bnds.Dispose()
             Exit Sub
         End If
 
@@ -860,6 +873,15 @@ Public Class frmIssuedBonds
                 End If
             End If
         End Using
+
+        For idx As Integer = bnds.Count - 1 To 0 Step -1
+            b = bnds.Items(idx)
+            If Not CaseBonds.Contains(b) Then
+                b.Dispose()
+            End If
+        Next
+        bnds.Clear()
+        bnds.Dispose()
 
     End Sub
 
