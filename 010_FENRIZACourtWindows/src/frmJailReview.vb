@@ -39,6 +39,7 @@ Public Class frmJailReview
     End Structure
 
     Private _bAllPassed As Boolean = False
+    Private _bAccepted As Boolean = False
     Private Sub SetupDisplay()
         DialogResult = System.Windows.Forms.DialogResult.Abort
         DisplayForm()
@@ -165,8 +166,9 @@ Public Class frmJailReview
             Try
                 SalinityCheck()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Accept Failed", MessageBoxButtons.OK)
             End Try
+            If Not _bAccepted Then Exit Sub
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
         Me.Close()
@@ -235,6 +237,11 @@ Public Class frmJailReview
             Exit Sub
         End If
 
+        _review.lblPending.Text = i1.ItemCheck & vbCrLf _
+            & i2.ItemCheck & vbCrLf _
+            & i3.ItemCheck & vbCrLf
+        scMain.Panel1.Controls.Add(_review)
+
         Dim bProceed As Boolean = True
         'Newly added code.
         'A number of warrants have not been updated, so there is no reliance on the jail interface to update the
@@ -257,6 +264,7 @@ Public Class frmJailReview
             ' Reached only when all three checks passed and the warrant prompt, if shown, was
             ' answered Yes.
             _booking.AcceptPendingCase()
+            _bAccepted = True
             Me.Close()
         End If
     End Sub
