@@ -18,8 +18,8 @@ Public Class frmJudgementTerm
     ''' </summary>
     Private _typeSelected As String = String.Empty
     ''' <summary>
-    ''' An empty string means no code is selected. A selected code bypasses the length checks in
-    ''' ValidateData.
+    ''' An empty string means no code is selected. A selected code does not bypass the length
+    ''' checks in ValidateData.
     ''' </summary>
     Private _codeSelected As String = String.Empty
     Private _entryMode As eEntryMode = eEntryMode.None
@@ -166,8 +166,8 @@ Public Class frmJudgementTerm
 
             ' Buttons are laid out three per row. With 179-pixel buttons and 6-pixel gaps, X runs
             ' 9, 194, 379. The next row starts 29 pixels lower, at Y 32.
-            For index As Integer = 0 To table.Rows.Count - 1
-                rowData = table.Rows(index)
+            For index As Integer = 0 To table.DefaultView.Count - 1
+                rowData = table.DefaultView(index).Row
                 btn = GetSelectionButton(rowData.Item("Code").ToString, _
                                          rowData.Item("Description").ToString, _
                                          "Type")
@@ -223,26 +223,31 @@ Public Class frmJudgementTerm
     ''' </summary>
     Private Function ValidateData() As Boolean
 
-        ' Only the three length fields are checked. When a code is selected, they are not checked
-        ' at all.
+        ' The three length fields, the cost and the hours are checked whether or not a code is
+        ' selected, because all of them are converted when OK is pressed.
         Dim isValid As Boolean = True
+        Dim parsedInteger As Integer
+        Dim parsedDecimal As Decimal
 
         Dim sYears As String = Me.Years.Text.Trim
         Dim sMonths As String = Me.Months.Text.Trim
         Dim sDays As String = Me.Days.Text.Trim
 
-        ' if a code has been selected then skip the validation.
-        If _codeSelected.Length <= 0 Then
-            ' all the values must not be blank and contain numeric values.
-            If sYears.Length <= 0 OrElse Not IsNumeric(sYears) Then
-                isValid = False
-            End If
-            If sMonths.Length <= 0 OrElse Not IsNumeric(sMonths) Then
-                isValid = False
-            End If
-            If sDays.Length <= 0 OrElse Not IsNumeric(sDays) Then
-                isValid = False
-            End If
+        ' all the values must not be blank and contain whole numbers.
+        If sYears.Length <= 0 OrElse Not Integer.TryParse(sYears, parsedInteger) Then
+            isValid = False
+        End If
+        If sMonths.Length <= 0 OrElse Not Integer.TryParse(sMonths, parsedInteger) Then
+            isValid = False
+        End If
+        If sDays.Length <= 0 OrElse Not Integer.TryParse(sDays, parsedInteger) Then
+            isValid = False
+        End If
+        If Not Decimal.TryParse(Me.Cost.Text, parsedDecimal) Then
+            isValid = False
+        End If
+        If Not Integer.TryParse(Me.Hours.Text, parsedInteger) Then
+            isValid = False
         End If
 
         Return isValid

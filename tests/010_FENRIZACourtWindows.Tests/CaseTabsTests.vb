@@ -307,6 +307,17 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>A fractional length typed into a sentence's judgement term is refused with the dialog's message, which is left open.</summary>
+    <Fact>
+    Public Sub AJudgementTermRefusesAFractionalLength()
+        Using lTerm As New frmJudgementTerm(cInCourtJudgementTerm.eTermType.Probation, Nothing)
+            lTerm.Show()
+            lTerm.Controls.Find("Years", True)(0).Text = "1.5"
+            OnDialog(Of FENRIZA.Court.CourtControls.frmExceptionMessage)(Sub() CType(lTerm.Controls.Find("btnOk", True)(0), Button).PerformClick(), Sub(d) d.Close())
+            Assert.True(lTerm.Visible)
+        End Using
+    End Sub
+
     ''' <summary>The licence suspension dates shown on a traffic sentence push the Terms fields below them down, all still inside the grown group.</summary>
     <Fact>
     Public Sub SuspensionDatesShownPushTheTermsBelowThemDownInsideTheirGroup()
