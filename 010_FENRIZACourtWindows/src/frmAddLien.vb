@@ -74,9 +74,9 @@ Public Class frmAddLien
 #Region " Control Methods "
     Public Sub New(ByVal pcase As cCase, Optional ByVal cglobals As cGlobal = Nothing)
         ' Globals is Shared, so each new instance replaces it for every open instance. Load and
-        ' the combo handlers read it without a null check, so it must be passed in before the form
-        ' is shown.
-        Globals = cglobals
+        ' the combo handlers read it without a null check; without one passed, the program's
+        ' globals serve.
+        Globals = If(cglobals, CourtGlobal.Globals)
         Me.InitializeComponent() 'creates the controls
 
         ' CaseObject's setter fills the grid, so this has to run after InitializeComponent has
