@@ -39,14 +39,14 @@ Public Class ucCaseLien
     End Enum
 
     ''' <summary>
-    ''' Shared by every instance. Each constructor overwrites it, including with Nothing when no
-    ''' globals are passed.
+    ''' Shared by every instance. Each constructor overwrites it, with the program's globals when
+    ''' none are passed.
     ''' </summary>
     Private Shared Globals As cGlobal = Nothing
 
     Public Sub New(ByVal pCase As cCase, Optional ByVal cglobals As cGlobal = Nothing)
 
-        Globals = cglobals
+        Globals = If(cglobals, CourtGlobal.Globals)
         ' This call is required by the Windows Form Designer. 
         InitializeComponent()
         ' Assigned after InitializeComponent because the setter fills fg, which must already
