@@ -248,14 +248,14 @@ Partial Public Class ucCaseDocket
         SelectNextTarget = False
         Dim iIndex As Integer = txtDocketText.Text.IndexOf("@")
         If iIndex <= 0 Then iIndex = txtDocketText.Text.IndexOf("@")
-        If iIndex > 0 Then
+        If iIndex >= 0 Then
           SelectNextTarget = True
           ' Selects the single @ character and moves the mouse pointer onto it, so typing replaces
           ' the placeholder.
           Dim oPoint As Point = txtDocketText.GetPositionFromCharIndex(iIndex)
           txtDocketText.SelectionStart = iIndex
           txtDocketText.SelectionLength = 1
-          Cursor.Position = PointToScreen(oPoint)
+          Cursor.Position = txtDocketText.PointToScreen(oPoint)
         End If
       Catch ex As Exception
         ShowError(ex, "")
