@@ -183,6 +183,29 @@ Public Class ChecksPlansTests
     End Sub
 
     <Fact>
+    Public Sub TheScheduleDialogsApplyNoValueTheUserTookBack()
+        ' A shift typed and then cleared moves no due date.
+        Using lDates As New frmEditDueDates(New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals))
+            lDates.Show()
+            Dim lWeeks As TextBox = Member(lDates, "txtWeek")
+            For Each lText In {"3", ""}
+                lWeeks.Text = lText
+                Member(lDates, "txtYear_Validating", lWeeks, New System.ComponentModel.CancelEventArgs)
+            Next
+            Assert.Equal(0, lDates.Weeks)
+        End Using
+        ' A forecast made in one mode is not applied once the user has switched to another.
+        Using lEdit As New frmEditPaymentPlanSchedule(New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals))
+            lEdit.Show()
+            Member(lEdit, "txtPaymentAmount").Text = "250"
+            Member(lEdit, "EstablishForecast")
+            Member(lEdit, "radNumberMonths").Checked = True
+            Member(lEdit, "btnOK").PerformClick()
+            Assert.Equal(DialogResult.Cancel, lEdit.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BondsIssuedToABondsmanAndForfeitedAreListedAndEmptyChoicesRefused()
         Using lIssued As New frmIssuedBonds
             lIssued.Show()
