@@ -415,6 +415,24 @@ Public Class PleaFormAndCalendarGridTests
     End Sub
 
     <Fact>
+    Public Sub APleaFormsProsecutorStatusIsSavedAlsoWhenItIsTheChargesCourtStatus()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        With lCase.CaseCharges.CreateNew()
+            .ChargeCount = 1
+            .InitialStatuteID = CourtGlobal.Globals.Statutes.First.StatuteID
+            .ChargeStatus = "FILED"
+        End With
+        lCase.Save()
+        Using lPlea As New frmEnterPlea2(lCase.CaseCharges)
+            lPlea.Show()
+            ' The prosecutor charge status column.
+            lPlea.fgCharges(1, 5) = "FILED"
+            lPlea.btnOk.PerformClick()
+        End Using
+        Assert.Equal("FILED", Exec("SELECT ProsecutorChargeStatus FROM tblCaseCharge WHERE CaseID = @p0", lCase.CaseID).ToString)
+    End Sub
+
+    <Fact>
     Public Sub TheCalendarGridShowsEachEventsTypeByItsDescription()
         Dim lEvent As cEvent = PartiesEventsTests.NewEvent(#9/10/2031 9:00:00 AM#)
         Dim lMain As frmMain = CaseSearchTests.MainForm
