@@ -112,7 +112,7 @@ Public Class frmMultiEditDocket
                     ' icons chosen above.
                     If o.RecordDate > Date.MinValue Then 'Show that this document has been recorded
                         f = My.Resources.RecordedDocument_16
-                    ElseIf o.DateSubmitted >= Date.MinValue Then 'Show that this document has been submitted
+                    ElseIf o.DateSubmitted > Date.MinValue Then 'Show that this document has been submitted
                         f = My.Resources.RecordedDocument_Submitted_16
                     End If
                 End If
