@@ -60,9 +60,9 @@ Public Class frmScanBatchDate
 
     Public ReadOnly Property FileDate() As Date
         Get
-            ' Joins the date from dtp with the time from dtpTime as text and parses it back. The
-            ' time uses 12-hour format with AM/PM and no seconds, so 15:07:42 becomes 03:07 PM.
-            Return CDate(dtp.Value.ToString("MM/dd/yyyy") & " " & dtpTime.Value.ToString("hh:mm tt"))
+            ' Joins the date from dtp with the hour and minute from dtpTime; the seconds are
+            ' dropped, so 15:07:42 becomes 15:07.
+            Return dtp.Value.Date.AddHours(dtpTime.Value.Hour).AddMinutes(dtpTime.Value.Minute)
         End Get
     End Property
 
