@@ -157,6 +157,23 @@ Public Class CaseCopiesAndDocketTextTests
         Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE CaseID = @CaseID", lCopy)))
     End Sub
 
+    ''' <summary>Ticking the docket again ticks the whole grid; unticking it once more leaves it out of the copy.</summary>
+    <Fact>
+    Public Sub CopyCaseLeavesOutADocketTickedAgainThenUnticked()
+        Dim lCase As cCase = CaseActionsTests.NewCaseWithDockets("KEPT ENTRY", "LEFT ENTRY")
+        CaseSearchTests.OpenCase(lCase.CaseID).Activate()
+        Assert.Empty(CaseActionsTests.ToolDialog(Of frmCopyCase)(Function(m) m.btnCopyCase, Sub(d)
+                                                                                               d.cboCourtType.SelectedValue = lCase.CourtTypeID
+                                                                                               Dim lRow As C1.Win.C1FlexGrid.Row = d.fgDockets.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) CStr(r("DocketText")) = "LEFT ENTRY")
+                                                                                               For lClick As Integer = 1 To 3
+                                                                                                   d.fgDockets.StartEditing(lRow.Index, d.fgDockets.Cols("Select").Index)
+                                                                                               Next
+                                                                                               d.btnOk.PerformClick()
+                                                                                           End Sub))
+        Dim lCopy As Integer = CType(CaseSearchTests.MainForm.utMDI.ActiveTab.Form, frmCaseInformation).CaseID
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE CaseID = @CaseID", lCopy)))
+    End Sub
+
     <Fact>
     Public Sub ACustomCaseListsListButtonInItsToolbarOverflowTurnsBetweenCaseAndList()
         Dim lMain As frmMain = CaseSearchTests.MainForm
