@@ -58,6 +58,15 @@ Public Class CloseoutTests
         End Using
     End Sub
 
+    ''' <summary>Finance Closeout moved on to a day without closeouts says so in its status.</summary>
+    <Fact>
+    Public Sub ADayWithoutCloseoutsShowsThatInTheStatus()
+        Using lForm As frmCloseout = Closeout(True, DayWithPayments(100000 + New Random().Next(800000), 2000))
+            lForm.pdbCloseoutDate.Value = New Date(1999, 1, 1)
+            Assert.Equal("No Closeouts to Reconcile", lForm.utmMain.Tools("lblCloseoutStatus").SharedProps.Caption)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PaymentPlanAddCaseTakesTheCasesPickedInTheCaseSearch()
         Using lPlan As New frmManagePaymentPlan
