@@ -1177,10 +1177,11 @@ Partial Public Class ucCaseEventsGrid
                 If frm.ShowDialog = DialogResult.OK Then
                     pCPA.Save()
                 Else
-                    ' On cancel, every charge of the case is unlinked (CaseProcessActionID = 0),
-                    ' not only charges of this process action. This happens before the process
-                    ' action is deleted and removed.
+                    ' On cancel, the charges of this process action are unlinked
+                    ' (CaseProcessActionID = 0). This happens before the process action is
+                    ' deleted and removed.
                     For Each oCharge As cCaseCharge In pCPA.ParentCase.CaseCharges
+                        If oCharge.CaseProcessActionID <> pCPA.CaseProcessActionID Then Continue For
                         oCharge.CaseProcessActionID = 0
                         oCharge.Save()
                     Next
