@@ -334,6 +334,25 @@ Public Class CaseListActionsTests
     End Sub
 
     <Fact>
+    Public Sub ACompletedComplianceKeptWhenItsCaseIsSentToCollections()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CalReportsData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType, ComplianceAction) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY', NULL), (@p0, 1, DATEADD(day, -2, GETDATE()), 'PAY', 'PAID')", lCase.CaseID)
+        CalReportsData.Exec("INSERT INTO tblLookup (LookupGroup, Code, LookupKey, Active) VALUES ('ComplianceAction', 'COL', 'COLLECTIONFEE', 1)")
+        CourtGlobal.Globals.ClearGlobals("tblLookup")
+        Try
+            Dim lMain As frmMain = CaseSearchTests.MainForm
+            lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OverdueCompliances").QueryID)
+            Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+            lList.fgList.Rows(lList.fgList.FindRow(lCase.CaseNumber, 1, lList.fgList.Cols("CaseNumber").Index, False, True, False)).Selected = True
+            CashierTests.Through(Sub() lList.btnSendAllToCollections.PerformClick())
+            Assert.Equal({"COL", "PAID"}, {"COL", "PAID"}.Where(Function(a) CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCaseCompliance WHERE CaseID = @p0 AND ComplianceAction = @p1", lCase.CaseID, a)) = 1))
+        Finally
+            CalReportsData.Exec("DELETE FROM tblLookup WHERE LookupKey = 'COLLECTIONFEE'")
+            CourtGlobal.Globals.ClearGlobals("tblLookup")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheOverdueCompliancesOfTheD6CasesReportedToTheState()
         Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
         For Each lCase As cCase In lCases
