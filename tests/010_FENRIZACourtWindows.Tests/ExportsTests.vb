@@ -293,6 +293,17 @@ Public Class CaseListActionsTests
     End Sub
 
     <Fact>
+    Public Sub ARecordAddedToImportedPaymentsAndCancelledLeavesNoRow()
+        CalReportsData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 10, '')", CaseSearchTests.NewCase().CaseNumber)
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "ImportedPayments").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Dim lCount As Object = CalReportsData.Exec("SELECT COUNT(*) FROM ImportedPayment")
+        WithDialog(Of frmAdminDetail)(Sub(d) d.btnCancel.PerformClick(), Sub() CaseTabsTests.ToolClick(lList, lList.btnAddCaseToList, "ToolStrip_ItemClicked"))
+        Assert.Equal(lCount, CalReportsData.Exec("SELECT COUNT(*) FROM ImportedPayment"))
+    End Sub
+
+    <Fact>
     Public Sub TheImportPaymentAmountShowsOnlyOnAPostingList()
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "DocketDocuments").QueryID)
