@@ -665,4 +665,15 @@ Public Class ActiveProcessTests
         Assert.False(lForm.CaseObject.ActiveProcess)
     End Sub
 
+    ''' <summary>A new warrant opened from in court and cancelled unlinks only its own charges: a charge of the case's other warrant keeps its link.</summary>
+    <Fact>
+    Public Sub ANewWarrantCancelledFromInCourtLeavesTheOtherWarrantsCharge()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ExecuteStatusCode) VALUES (@p0, 'ACT')", lCase.CaseID)
+        CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CaseProcessActionID) SELECT @p0, 1, MAX(CaseProcessActionID) FROM tblCaseProcessAction WHERE CaseID = @p0", lCase.CaseID)
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() GetType(frmCaseInformation).GetMethod("InCourt_ShowProcessAction", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.CaseObject, -1, 0}), Sub(f) f.Close())
+        Assert.NotEqual(0, CInt(CalReportsData.Exec("SELECT ISNULL(CaseProcessActionID, 0) FROM tblCaseCharge WHERE CaseID = @p0", lCase.CaseID)))
+    End Sub
+
 End Class
