@@ -209,6 +209,21 @@ Public Class CashierTests
     End Sub
 
     <Fact>
+    Public Sub ASecondCheckOfTheSameNumberAndAmountIsAskedAboutAsADuplicate()
+        Dim lCashier As frmCashier2 = Cashier()
+        Through(Sub() lCashier.AddCase(CaseOwing().CaseID, True))
+        Pay(lCashier, "CHECK", "50.00", "1001")
+        Assert.Equal({"Add Duplicate Payment?: This appears to be a duplicate payment, are you sure you want to add this payment?"}, Pay(lCashier, "CHECK", "50.00", "1001"))
+    End Sub
+
+    ''' <summary>A plan's term is split among its cases to the cent, e.g. 5.00 over two is 2.50 each.</summary>
+    <Fact>
+    Public Sub APlansTermIsSplitAmongItsCasesToTheCent()
+        Dim lCashier As frmCashier2 = Cashier()
+        Assert.Equal({2.5D, 33.33D}, {lCashier.DivideBy(5D, 2), lCashier.DivideBy(100D, 3)})
+    End Sub
+
+    <Fact>
     Public Sub PartialPaymentPostsOnceTheCasesPortionAppliedIsLowered()
         Dim lCase As cCase = CaseOwing()
         Dim lCashier As frmCashier2 = Cashier()
