@@ -283,7 +283,7 @@ Partial Public Class ucCaseFeesGrid
             Dim csEffectiveDateReadOnly As CellStyle = fgFees.Styles.Add("EffectiveDateReadOnly")
             csEffectiveDateReadOnly.Border.Style = BorderStyleEnum.None
             csEffectiveDateReadOnly.BackColor = Color.AliceBlue
-            csEffectiveDateReadOnly.DataType = Type.GetType("System.Date")
+            csEffectiveDateReadOnly.DataType = Type.GetType("System.DateTime")
             csEffectiveDateReadOnly.Format = "MM/dd/yyyy"
             csEffectiveDateReadOnly.TextAlign = TextAlignEnum.RightCenter
 
@@ -346,7 +346,7 @@ Partial Public Class ucCaseFeesGrid
             Dim csNoEditDate As CellStyle = fgFees.Styles.Add("NoEditDate")
             csNoEditDate.Border.Style = BorderStyleEnum.None
             csNoEditDate.BackColor = Color.AliceBlue
-            csNoEditDate.DataType = Type.GetType("System.Date")
+            csNoEditDate.DataType = Type.GetType("System.DateTime")
             csNoEditDate.Format = "MM/dd/yyyy"
             csNoEditDate.TextAlign = TextAlignEnum.RightCenter
 
