@@ -804,6 +804,21 @@ Public Class CaseScreenTabsAndDialogsTests
         Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseReopen WHERE CaseID = @Code", "@Code", lCase.CaseID)))
     End Sub
 
+    ''' <summary>Add Reopen with Rearrest ticked and no rearrest reason asks for the reason and stores no reopen.</summary>
+    <Fact>
+    Public Sub AReopenWithARearrestButNoReasonAsksForItAndStoresNothing()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lShown As List(Of String)
+        Using lReopen As New frmAddReopen(lCase)
+            lReopen.Show()
+            lReopen.luReopenReason.SelectedValue = "NEWEV"
+            lReopen.chkRearrest.Checked = True
+            lShown = CourtFixture.MessagesOf(Sub() lReopen.btnOK.PerformClick())
+        End Using
+        Assert.Equal({"Cannot Create Reopen: Please select a rearrest reason." & Environment.NewLine}, lShown)
+        Assert.Equal(0, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseReopen WHERE CaseID = @Code", "@Code", lCase.CaseID)))
+    End Sub
+
     ''' <summary>The judge history dialog lists each assignment with the judge's name in its Judge column, not in the row header.</summary>
     <Fact>
     Public Sub TheJudgeHistoryListsEachJudgeInItsJudgeColumn()
