@@ -631,8 +631,8 @@ End Class
 Public Class ActiveProcessTests
 
     ''' <summary>A new case's General tab > Active Process > Add, the warrant screen given the type WAR and then pFinish.</summary>
-    Private Shared Function WarrantTyped(ByVal pFinish As Action(Of frmAddEditWarrant)) As frmCaseInformation
-        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+    Private Shared Function WarrantTyped(ByVal pFinish As Action(Of frmAddEditWarrant), Optional ByVal pCase As cCase = Nothing) As frmCaseInformation
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(If(pCase, CaseSearchTests.NewCase()).CaseID)
         lForm.utcCase.Tabs("General").Selected = True
         Dim lGrid As ucProcessActionGrid = CaseDocumentsTests.Every(lForm).OfType(Of ucProcessActionGrid).Single
         Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
@@ -656,6 +656,26 @@ Public Class ActiveProcessTests
     Public Sub AWarrantAddedOnTheGeneralTabMarksTheCase()
         Dim lForm As frmCaseInformation = WarrantTyped(Sub(f) f.btnOk.PerformClick())
         Assert.True(CBool(CaseActionsTests.Scalar("SELECT ActiveProcess FROM tblCase WHERE CaseID = @CaseID", lForm.CaseObject.CaseID)))
+    End Sub
+
+    ''' <summary>A warrant whose type requires a charge, on a case with a charge and none ticked, asks for one.</summary>
+    <Fact>
+    Public Sub AWarrantWhoseTypeNeedsAChargeAsksForOneWhenNoneIsTicked()
+        Dim lType As cProcessActionType = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR")
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseCharges.CreateNew().ChargeCount = 1
+        lCase.Save()
+        Dim lShown As List(Of String) = Nothing
+        lType.RequireCaseCharge = True
+        Try
+            WarrantTyped(Sub(f)
+                             lShown = CourtFixture.MessagesOf(Sub() f.btnOk.PerformClick())
+                             f.Close()
+                         End Sub, lCase)
+        Finally
+            lType.RequireCaseCharge = False
+        End Try
+        Assert.Equal({"Unable To Complete: You must choose a Case Charge."}, lShown)
     End Sub
 
     ''' <summary>A new warrant given a type and then closed from its title bar (Cancel is hidden once it is saved) leaves the case with no active process.</summary>
