@@ -106,7 +106,7 @@ Partial Public Class frmSearchCase
             ' filter.
             sb.Append(" tblCase.CaseID IN (SELECT DISTINCT temp_cc.CaseID FROM tblCaseCharge temp_cc WITH(NOLOCK) WHERE ")
             If dtOffenseDate > Nothing Then
-                sb.Append(" temp_cc.OffenseDate >= '" & dtOffenseDate.ToShortDateString & "' ")
+                sb.Append(" temp_cc.OffenseDate >= '" & dtOffenseDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "' ")
             End If
             If dtOffenseDate > Nothing AndAlso dtOffenseDateEnd > Nothing Then
                 sb.Append(" AND ")
@@ -115,7 +115,7 @@ Partial Public Class frmSearchCase
                 ' The end date is made exclusive of the next day so the whole end day counts. An
                 ' end of 3/5/2024 becomes OffenseDate < 3/6/2024, which still matches an offense
                 ' at 3/5/2024 14:30.
-                sb.Append(" temp_cc.OffenseDate < DATEADD(d,1,'" & dtOffenseDateEnd.ToShortDateString & "') ")
+                sb.Append(" temp_cc.OffenseDate < DATEADD(d,1,'" & dtOffenseDateEnd.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "') ")
             End If
             sb.Append(") ")
             Return sb.ToString
@@ -144,7 +144,7 @@ Partial Public Class frmSearchCase
         Else
             Dim sb As New System.Text.StringBuilder
             If dtCaseOpenDate > Nothing Then
-                sb.Append(" tblCase.CaseOpenDate >= '" & dtCaseOpenDate.ToShortDateString & "' ")
+                sb.Append(" tblCase.CaseOpenDate >= '" & dtCaseOpenDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "' ")
             End If
             If dtCaseOpenDate > Nothing AndAlso dtCaseOpenDateEnd > Nothing Then
                 sb.Append(" AND ")
@@ -152,7 +152,7 @@ Partial Public Class frmSearchCase
             If dtCaseOpenDateEnd > Nothing Then
                 ' Next-day exclusive bound, so cases opened at any time on the end date are
                 ' included.
-                sb.Append(" tblCase.CaseOpenDate < DATEADD(d,1,'" & dtCaseOpenDateEnd.ToShortDateString & "')")
+                sb.Append(" tblCase.CaseOpenDate < DATEADD(d,1,'" & dtCaseOpenDateEnd.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "')")
             End If
             Return sb.ToString
         End If
