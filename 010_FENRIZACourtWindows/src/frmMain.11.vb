@@ -185,6 +185,7 @@ Partial Public Class frmMain
 									' screens failed to refresh.
 									bRetVal = True
 								End If
+								frmOver.Dispose()
 							End If
 						Case CaseSecurity.Expunged
 							MessageBox.Show("Case# " & aCase.CaseNumber & " is currently expunged and must be un-expunged before it can be sealed.", "Cannot Seal Case", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -293,6 +294,7 @@ Partial Public Class frmMain
 									End Try
 									bRetVal = True
 								End If
+								frmOver.Dispose()
 							End If
 						Case CaseSecurity.Confidential
 							MessageBox.Show("Case# " & aCase.CaseNumber & " is currently set as confidential and must be set as public before it can be expunged.", "Cannot Expunge Case", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -393,6 +395,7 @@ Partial Public Class frmMain
 								End Try
 								bRetVal = True
 							End If
+							frmOver.Dispose()
 						End If
 					Case CaseSecurity.HideFromWeb
 						MessageBox.Show("Case# " & aCase.CaseNumber & " is currently hidden from web and must be un-hidden from web before it can be set as confidential.", "Cannot Set Case as Confidential", MessageBoxButtons.OK, MessageBoxIcon.Information)
