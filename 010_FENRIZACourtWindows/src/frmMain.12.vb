@@ -127,6 +127,7 @@ Partial Public Class frmMain
                                 btnVORRequired.Text = "Set VOR Required"
                                 success = True
                             End If
+                            dialog.Dispose()
                         End If
                     ' A case cannot be both hidden from web and VOR Required; it must be un-hidden
                     ' first.
