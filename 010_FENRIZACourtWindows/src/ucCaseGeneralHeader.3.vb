@@ -99,12 +99,13 @@ Partial Public Class ucCaseGeneralHeader
                     If result = DialogResult.Yes Then
                         ' Answering Yes is not enough on its own: the election is kept only if
                         ' the override dialog returns OK.
-                        Dim fOverride As New frmOverride(_case.ToBaseItem(), "Allow school election multiple times within same year")
-                        If fOverride.ShowDialog() <> Global.System.Windows.Forms.DialogResult.OK Then
-                            'Dont' save!!!
-                            _case.SchoolElection = String.Empty
-                            Exit Sub
-                        End If
+                        Using fOverride As New frmOverride(_case.ToBaseItem(), "Allow school election multiple times within same year")
+                            If fOverride.ShowDialog() <> Global.System.Windows.Forms.DialogResult.OK Then
+                                'Dont' save!!!
+                                _case.SchoolElection = String.Empty
+                                Exit Sub
+                            End If
+                        End Using
 
                     Else
                         _case.SchoolElection = String.Empty
