@@ -648,16 +648,17 @@ Public Class ucCaseFeeDisbursementsGrid
             ' Clearing a reason without the WaiveFees right needs a supervisor override; if it is
             ' cancelled, the cell is put back from the object.
             If sNewWaivedReason.Length = 0 AndAlso Database.CurrentUser.Rights.CanAccess("WaiveFees") = False Then
-                Dim oOverrideForm As New frmOverride(oCaseFeeDisbursement.ToBaseItem, "Undo Waive Fee")
+                Using oOverrideForm As New frmOverride(oCaseFeeDisbursement.ToBaseItem, "Undo Waive Fee")
 
-                If oOverrideForm.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
-                    oRow(eCol.WaivedReason) = oCaseFeeDisbursement.WaivedReason
-                    oRow(eCol.WaivedDate) = oCaseFeeDisbursement.WaivedDate
+                    If oOverrideForm.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                        oRow(eCol.WaivedReason) = oCaseFeeDisbursement.WaivedReason
+                        oRow(eCol.WaivedDate) = oCaseFeeDisbursement.WaivedDate
 
-                    _bUpdating = False
+                        _bUpdating = False
 
-                    Exit Sub
-                End If
+                        Exit Sub
+                    End If
+                End Using
             End If
 
             If sNewWaivedReason = String.Empty Then
