@@ -286,8 +286,10 @@ Partial Public Class ucCaseFeesGrid
                             End If
                             caseFee.TotalFee = feeAmount
                         Else
+                            frm.Dispose()
                             Exit Sub
                         End If
+                        frm.Dispose()
                     End If
                 Case "interest"
                     If [ReadOnly] Then Exit Sub
