@@ -180,7 +180,7 @@ Partial Public Class frmMain
                                                             ' Results are kept only when the query prints to
                                                             ' Screen (compared ignoring case) or needs a
                                                             ' signature. Other results are not shown in the
-                                                            ' combined view.
+                                                            ' combined view and are disposed at once.
                                                             If String.Equals(query.Printer, "Screen", StringComparison.CurrentCultureIgnoreCase) OrElse singleQuery.QuerySaves.RequiresSignature Then
                                                                 listOfQueries.Add(singleQuery)
                                                                 ' Contains keeps each case once in the collection
@@ -189,6 +189,8 @@ Partial Public Class frmMain
                                                                 If Not caseIDs.Contains(currentCase) Then
                                                                     caseIDs.Add(currentCase)
                                                                 End If
+                                                            Else
+                                                                singleQuery.Dispose()
                                                             End If
                                                         End If
 
