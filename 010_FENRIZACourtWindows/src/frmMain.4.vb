@@ -570,8 +570,8 @@ Partial Public Class frmMain
                     btnConfidential.Text = "Set Confidential"
                     btnVORRequired.Enabled = True
                     btnVORRequired.Text = "Set VOR Required"
-                ' A confidential case shows the hide button as "Un-Hide From Web", and both
-                ' Confidential and VOR Required cases show "Set Public".
+                ' A confidential case shows the hide button as "Un-Hide From Web" and the
+                ' Confidential button as "Set Public".
                 Case CaseSecurity.Confidential
                     btnSeal.Enabled = True
                     btnSeal.Text = "Seal"
@@ -591,7 +591,7 @@ Partial Public Class frmMain
                     btnHideFromWeb.Enabled = True
                     btnHideFromWeb.Text = "Hide From Web"
                     btnConfidential.Enabled = True
-                    btnConfidential.Text = "Set Public"
+                    btnConfidential.Text = "Set Confidential"
                     btnVORRequired.Enabled = True
                     btnVORRequired.Text = "Remove VOR Required"
             End Select
