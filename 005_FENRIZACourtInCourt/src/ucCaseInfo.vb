@@ -518,7 +518,7 @@ Public Class ucCaseInfo
     End Sub
     ''' <summary>
     ''' The check-in column is always read-only. Its values come only from the check-in function.
-    ''' With "hh:mm  :ss  tt", 14:05:30 shows as "02:05  :30  PM".
+    ''' With "hh:mm:ss tt", 14:05:30 shows as "02:05:30 PM".
     ''' </summary>
     Private Sub InitializeCheckInStyle()
         Dim haveColumn As Boolean = False
@@ -538,7 +538,7 @@ Public Class ucCaseInfo
                 rStyle = fgCaseInfo.Styles.Add("CheckInStyle", "Normal")
                 With rStyle
                     .DataType = GetType(System.DateTime)
-                    .Format = "hh:mm  :ss  tt"
+                    .Format = "hh:mm:ss tt"
                 End With
                 fgCaseInfo.Cols(colName).AllowEditing = False
             Else
