@@ -27,6 +27,7 @@ Partial Public Class frmCaseInformation
     Application.DoEvents()
     ' Disables the grid so the selection cannot change while rows are being processed.
     Me.fgList.Enabled = False
+    Dim failedRows As Integer = 0
     Try
       Dim tmpCase As cCase = Nothing
       Dim tmpCaseEmail As cCaseEmail = Nothing
@@ -56,6 +57,7 @@ Partial Public Class frmCaseInformation
               End If
             End If
           Catch ex As Exception
+            failedRows += 1
             LogMessage(ex.Message, ex, TraceEventType.Error, False)
           Finally
             If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then Globals.CloseGlobalCase(tmpCase, False)
@@ -68,7 +70,11 @@ Partial Public Class frmCaseInformation
       Me.fgList.Enabled = True
       Application.UseWaitCursor = False
       Application.DoEvents()
-      MessageBox.Show(String.Format("List Action 'Send Pending Emails' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      If failedRows > 0 Then
+        MessageBox.Show(String.Format("List Action 'Send Pending Emails' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+      Else
+        MessageBox.Show(String.Format("List Action 'Send Pending Emails' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      End If
     End Try
   End Sub
 
@@ -77,6 +83,7 @@ Partial Public Class frmCaseInformation
     Application.UseWaitCursor = True
     Application.DoEvents()
     Me.fgList.Enabled = False
+    Dim failedRows As Integer = 0
     Try
       Dim tmpCase As cCase = Nothing
       Dim tmpCaseNotification As cCaseNotification = Nothing
@@ -100,6 +107,7 @@ Partial Public Class frmCaseInformation
               End If
             End If
           Catch ex As Exception
+            failedRows += 1
             LogMessage(ex.Message, ex, TraceEventType.Error, False)
           Finally
             If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then Globals.CloseGlobalCase(tmpCase, False)
@@ -112,7 +120,11 @@ Partial Public Class frmCaseInformation
       Me.fgList.Enabled = True
       Application.UseWaitCursor = False
       Application.DoEvents()
-      MessageBox.Show(String.Format("List Action 'Send Pending Notifications' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      If failedRows > 0 Then
+        MessageBox.Show(String.Format("List Action 'Send Pending Notifications' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+      Else
+        MessageBox.Show(String.Format("List Action 'Send Pending Notifications' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      End If
     End Try
   End Sub
 
@@ -121,6 +133,7 @@ Partial Public Class frmCaseInformation
     Application.UseWaitCursor = True
     Application.DoEvents()
     Me.fgList.Enabled = False
+    Dim failedRows As Integer = 0
     Try
       Dim tmpCase As cCase = Nothing
       Dim tmpCaseEmail As cCaseEmail = Nothing
@@ -144,6 +157,7 @@ Partial Public Class frmCaseInformation
               End If
             End If
           Catch ex As Exception
+            failedRows += 1
             LogMessage(ex.Message, ex, TraceEventType.Error, False)
           Finally
             If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then Globals.CloseGlobalCase(tmpCase, False)
@@ -156,7 +170,11 @@ Partial Public Class frmCaseInformation
       Me.fgList.Enabled = True
       Application.UseWaitCursor = False
       Application.DoEvents()
-      MessageBox.Show(String.Format("List Action 'Cancel Pending Emails' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      If failedRows > 0 Then
+        MessageBox.Show(String.Format("List Action 'Cancel Pending Emails' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+      Else
+        MessageBox.Show(String.Format("List Action 'Cancel Pending Emails' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      End If
     End Try
   End Sub
 
@@ -165,6 +183,7 @@ Partial Public Class frmCaseInformation
     Application.UseWaitCursor = True
     Application.DoEvents()
     Me.fgList.Enabled = False
+    Dim failedRows As Integer = 0
     Try
       Dim tmpCase As cCase = Nothing
       Dim tmpCaseNotification As cCaseNotification = Nothing
@@ -188,6 +207,7 @@ Partial Public Class frmCaseInformation
               End If
             End If
           Catch ex As Exception
+            failedRows += 1
             LogMessage(ex.Message, ex, TraceEventType.Error, False)
           Finally
             If tmpCase IsNot Nothing AndAlso tmpCase.CaseID > 0 Then Globals.CloseGlobalCase(tmpCase, False)
@@ -200,7 +220,11 @@ Partial Public Class frmCaseInformation
       Me.fgList.Enabled = True
       Application.UseWaitCursor = False
       Application.DoEvents()
-      MessageBox.Show(String.Format("List Action 'Cancel Pending Notifications' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      If failedRows > 0 Then
+        MessageBox.Show(String.Format("List Action 'Cancel Pending Notifications' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+      Else
+        MessageBox.Show(String.Format("List Action 'Cancel Pending Notifications' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      End If
     End Try
   End Sub
 #End Region
