@@ -464,6 +464,7 @@ Partial Public Class frmCaseInformation
             Application.DoEvents()
             ' The grid is disabled so its rows cannot change while they are walked.
             fgList.Enabled = False
+            Dim failedRows As Integer = 0
             Try
                 'we know the type of list
                 Dim pcase As cCase
@@ -476,6 +477,7 @@ Partial Public Class frmCaseInformation
                         pcase = CourtGlobal.Globals.OpenGlobalCase(FENRIZALib.Conversion.CIntFromObj(fgList.Rows(rowIndex)("CaseID")))
                         pcase.SendD6Notice("", False)
                     Catch ex As Exception
+                        failedRows += 1
                         LogMessage(ex.Message, ex, TraceEventType.Error, False)
                     Finally
                         If pcase IsNot Nothing Then
@@ -489,9 +491,13 @@ Partial Public Class frmCaseInformation
             Finally
                 fgList.Enabled = True
                 Application.UseWaitCursor = False
-                ' The completion message is in Finally. It appears even when cases failed, and
-                ' those failures are only in the log.
-                MessageBox.Show(String.Format("List Action 'Process D6 for All Cases' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                ' The completion message is in Finally. It appears even when cases failed and
+                ' then tells how many failed; details are in the log.
+                If failedRows > 0 Then
+                    MessageBox.Show(String.Format("List Action 'Process D6 for All Cases' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Else
+                    MessageBox.Show(String.Format("List Action 'Process D6 for All Cases' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
             End Try
         End If
 
