@@ -15,6 +15,7 @@ Partial Public Class frmCaseInformation
     ''' </summary>
     Private Sub PostTransactionsInList(Optional AutoPost As Boolean = False)
         If AutoPost OrElse MessageBox.Show("Post receipt for all selected payments?", "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            Dim failedRows As Integer = 0
             Try
                 Application.UseWaitCursor = True
                 Application.DoEvents()
@@ -256,6 +257,7 @@ Partial Public Class frmCaseInformation
                         Catch ex As Exception
                             ' A failure is logged per row and the loop goes on; rows posted
                             ' earlier keep their results.
+                            failedRows += 1
                             LogMessage(ex.Message, ex, TraceEventType.Error, False)
                         Finally
                             If tCase IsNot Nothing Then
@@ -269,12 +271,16 @@ Partial Public Class frmCaseInformation
                 LogMessage(ex.Message, ex, TraceEventType.Error, False)
             Finally
                 ' The grid and cursor are restored even when the loop throws, and the
-                ' completion message is shown even if some rows failed.
+                ' completion message is shown even if some rows failed, with their count.
                 fgList.Enabled = True
                 Application.UseWaitCursor = False
                 Application.DoEvents()
                 If Not AutoPost Then
-                    MessageBox.Show(String.Format("List Action 'Post Transactions In List' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    If failedRows > 0 Then
+                        MessageBox.Show(String.Format("List Action 'Post Transactions In List' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Else
+                        MessageBox.Show(String.Format("List Action 'Post Transactions In List' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
                 End If
             End Try
 
