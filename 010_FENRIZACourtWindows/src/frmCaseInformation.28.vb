@@ -188,6 +188,7 @@ Partial Public Class frmCaseInformation
         Application.DoEvents()
         fgList.Enabled = False
 
+        Dim failedRows As Integer = 0
         Try
             Dim aCase As cCase = Nothing
             Dim r As Row = Nothing
@@ -296,6 +297,7 @@ Partial Public Class frmCaseInformation
                     Catch ex As Exception
                         ' A failure on one row is logged and the loop moves on to the next
                         ' selected row.
+                        failedRows += 1
                         LogMessage(ex.Message, ex, TraceEventType.Error, False)
                     Finally
                         'Done with the transaction
@@ -312,7 +314,11 @@ Partial Public Class frmCaseInformation
             Application.DoEvents()
             ' This runs in Finally, so the completion message appears even after an error or when
             ' nothing was selected.
-            MessageBox.Show(String.Format("List Action 'Post Transactions In List' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If failedRows > 0 Then
+                MessageBox.Show(String.Format("List Action 'Post Transactions In List' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Else
+                MessageBox.Show(String.Format("List Action 'Post Transactions In List' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End Try
 
     End Sub
@@ -327,6 +333,7 @@ Partial Public Class frmCaseInformation
         fgList.Enabled = False
         Application.DoEvents()
 
+        Dim failedRows As Integer = 0
         Try
             Dim aCase As cCase = Nothing
             ' The first lookup key is preferred and the second is the fallback. If neither exists,
@@ -351,6 +358,7 @@ Partial Public Class frmCaseInformation
                         End If
                         aCase.Save()
                     Catch ex As Exception
+                        failedRows += 1
                         LogMessage(ex.Message, ex, TraceEventType.Error, False)
                     Finally
                         If aCase IsNot Nothing Then CourtGlobal.Globals.CloseGlobalCase(aCase, False)
@@ -363,7 +371,11 @@ Partial Public Class frmCaseInformation
         Finally
             fgList.Enabled = True
             Application.UseWaitCursor = False
-            MessageBox.Show(String.Format("List Action 'Failed to Complete School' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If failedRows > 0 Then
+                MessageBox.Show(String.Format("List Action 'Failed to Complete School' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Else
+                MessageBox.Show(String.Format("List Action 'Failed to Complete School' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End Try
 
     End Sub
@@ -390,6 +402,7 @@ Partial Public Class frmCaseInformation
         Dim bSendToTCATS As Boolean = False
         Dim oCitation As cCitation = Nothing
 
+        Dim failedRows As Integer = 0
         Try
             ' Rows includes the fixed header row at index 0, so it is skipped below.
             Dim rows As RowCollection = fgList.Rows.Selected
@@ -447,6 +460,7 @@ Partial Public Class frmCaseInformation
                     End If
 
                 Catch ex As Exception
+                    failedRows += 1
                     LogMessage(ex.Message, ex, TraceEventType.Error, False)
                 Finally
                     If oCase IsNot Nothing Then CourtGlobal.Globals.CloseGlobalCase(oCase, False)
@@ -457,7 +471,11 @@ Partial Public Class frmCaseInformation
         Finally
             fgList.Enabled = True
             Application.UseWaitCursor = False
-            MessageBox.Show(String.Format("List Action 'Send Citations to TCATS' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If failedRows > 0 Then
+                MessageBox.Show(String.Format("List Action 'Send Citations to TCATS' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Else
+                MessageBox.Show(String.Format("List Action 'Send Citations to TCATS' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End Try
 
     End Sub
@@ -475,6 +493,7 @@ Partial Public Class frmCaseInformation
         Application.DoEvents()
         fgList.Enabled = False
 
+        Dim failedRows As Integer = 0
         Try
             Dim aCase As cCase = Nothing
             Dim r As Row = Nothing
@@ -513,6 +532,7 @@ Partial Public Class frmCaseInformation
                         End If
 
                     Catch ex As Exception
+                        failedRows += 1
                         LogMessage(ex.Message, ex, TraceEventType.Error, False)
                     Finally
                         If aCase IsNot Nothing Then CourtGlobal.Globals.CloseGlobalCase(aCase, False)
@@ -525,7 +545,11 @@ Partial Public Class frmCaseInformation
             fgList.Enabled = True
             Application.UseWaitCursor = False
             Application.DoEvents()
-            MessageBox.Show(String.Format("List Action 'Complete VOR Requests' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If failedRows > 0 Then
+                MessageBox.Show(String.Format("List Action 'Complete VOR Requests' Complete. {0} row(s) failed; see the log for details.", failedRows), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Else
+                MessageBox.Show(String.Format("List Action 'Complete VOR Requests' Complete"), "List Action", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End Try
 
     End Sub
