@@ -459,6 +459,21 @@ Public Class InterestLiensAndPaymentFileTests
             Assert.Equal({100D, 50D}, lFile.ImportPaymentRecords.Select(Function(r) r.TotalPaymentAmount).ToArray)
         End Using
     End Sub
+
+    ''' <summary>A fixed-width file without fee types: a case's two lines, one amount with a decimal point and one in cents, add up.</summary>
+    <Fact>
+    Public Sub AFixedWidthFilesLinesForOneCaseAddUp()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, "cashier_fixed_payments.txt")
+        IO.File.WriteAllText(lPath, lCase.CaseNumber.PadRight(20) & "   12.50" & vbCrLf & lCase.CaseNumber.PadRight(20) & "00001000" & vbCrLf)
+        Dim lLookup As New cLookup(CourtGlobal.Database, CourtGlobal.Globals) With {.Code = "FIXED", .Description = "Delimeter=fixed|CaseNumber:1,20|Amount:21,8"}
+        Using lFile As New cImportPaymentFile(lLookup) With {.FilePath = lPath}
+            lFile.ValidateFile(Nothing)
+            Dim lRecord As cImportPaymentRecord = lFile.ImportPaymentRecords.Single
+            Assert.Equal(22.5D, lRecord.TotalPaymentAmount)
+            Assert.Equal({22.5D}, lRecord.ImportPayments.Select(Function(p) p.PaymentAmount).ToArray)
+        End Using
+    End Sub
     ''' <summary>Bond Management's disbursement grid: a right click on a printed check of the bond (its number is the reference) offers Attach Image to Bond Check.</summary>
     <Fact>
     Public Sub APrintedBondCheckOffersToAttachAnImage()
