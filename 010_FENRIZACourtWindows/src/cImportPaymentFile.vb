@@ -407,10 +407,9 @@ Public Class cImportPaymentFile
 
                                         Next
                                     Else  'No fee type then create just one detail record for the case for the total amount
-                                        ' The total is assigned, not added, so a later line for
-                                        ' the same case replaces it; no payment item is created
-                                        ' here.
-                                        ImportPaymentRecord.TotalPaymentAmount = SumFeeType("-1", FileRecordArray, LineNumber)
+                                        ' A later line for the same case adds to the total; no
+                                        ' payment item is created here.
+                                        ImportPaymentRecord.TotalPaymentAmount += SumFeeType("-1", FileRecordArray, LineNumber)
                                     End If
 
                                     ImportPaymentRecord = Nothing
@@ -586,7 +585,7 @@ Public Class cImportPaymentFile
 
                                 Next
                             Else  'No fee type then create just one detail record for the case for the total amount
-                                ImportPaymentRecord.TotalPaymentAmount = SumFeeType("-1", FileRecordArray, LineNumber)
+                                ImportPaymentRecord.TotalPaymentAmount += SumFeeType("-1", FileRecordArray, LineNumber)
                             End If
 
                             ImportPaymentRecord = Nothing
