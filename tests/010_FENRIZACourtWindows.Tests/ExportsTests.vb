@@ -152,6 +152,20 @@ Public Class ExportsTests
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM tblImportedCase WHERE FileName = @File", "@File", lFile)))
     End Sub
 
+    ''' <summary>A column whose field is marked skip is left out of the row inserted.</summary>
+    <Fact>
+    Public Sub AWorkbookColumnMarkedSkipIsLeftOut()
+        Dim lFile As String = Workbook({"IMP-3", "Not read", "OPEN"})
+        Dim lField As cQueryField = QueryOf("tblImportedCase").QueryFields.GetByFieldName("B")
+        lField.FieldQuestion = "skip"
+        Try
+            Assert.Equal(1, New cImportFile(QueryOf("tblImportedCase"), lFile).ImportFile())
+        Finally
+            lField.FieldQuestion = "PartyName"
+        End Try
+        Assert.Equal("OPEN", Scalar("SELECT CaseStatus FROM tblImportedCase WHERE CaseNumber = 'IMP-3' AND PartyName IS NULL AND FileName = @File", "@File", lFile))
+    End Sub
+
     ''' <summary>A Word document (.docx) of the paragraphs given.</summary>
     Private Shared Function WordFile(ParamArray pParagraphs As String()) As MemoryStream
         Dim lStream As New MemoryStream
