@@ -1800,7 +1800,11 @@ Partial Public Class cWordReport
             _app = New Microsoft.Office.Interop.Word.Application
             _doc = Me.WordApp.Documents.Open(tempFile)
         End If
-        Me.WordDocument.PrintOut(Copies:=nCopies, Collate:=collated)
+        If startPageN > 0 AndAlso endPageN > 0 Then
+            Me.WordDocument.PrintOut(Range:=WdPrintOutRange.wdPrintRangeOfPages, Pages:=String.Format("{0}-{1}", startPageN, endPageN), Copies:=nCopies, Collate:=collated)
+        Else
+            Me.WordDocument.PrintOut(Copies:=nCopies, Collate:=collated)
+        End If
         System.Threading.Thread.Sleep(3000)
         Me.AlreadyPrintedInPrintingFunction = False
     End Sub
