@@ -40,7 +40,13 @@ Partial Public Class cWordReport
             _initialSave = True
             DisplayWordform()
         Catch e As Exception
-
+            If Not _app Is Nothing Then
+                If Me.MultiPrintApps.Remove(_app) Then Me.MultiPrintDocs.Remove(_doc)
+                _app.Quit(False)
+                _app = Nothing
+                _doc = Nothing
+            End If
+            Throw
         End Try
     End Sub
 
