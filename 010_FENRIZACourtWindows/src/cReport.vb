@@ -1135,7 +1135,7 @@ Public Class cReport
                                 qs = qsh.QuerySaves.Items(i)
                                 qs.Delete(True)
                             Next
-                            qs.Dispose()
+                            If Not qs Is Nothing Then qs.Dispose()
                             qs = Nothing
 
                             qsh.Delete(True)
