@@ -1236,11 +1236,11 @@ Public Class cReport
         Dim signature As Byte() = Nothing
 
         judge = New pb.cParty(Globals.Database, Globals)
-        ' Requires pCase. A previous judge different from the case judge is kept; otherwise the
-        ' case judge is used.
-        If intLastSourceTableID > 0 AndAlso Not intLastSourceTableID = pCase.JudgeID Then
+        ' A previous judge different from the case judge is kept; otherwise the case judge is
+        ' used when there is a case.
+        If intLastSourceTableID > 0 AndAlso (pCase Is Nothing OrElse Not intLastSourceTableID = pCase.JudgeID) Then
             judge.Load(intLastSourceTableID)
-        Else
+        ElseIf Not pCase Is Nothing Then
             judge.Load(pCase.JudgeID)
         End If
 
