@@ -696,4 +696,18 @@ Public Class ActiveProcessTests
         Assert.NotEqual(0, CInt(CalReportsData.Exec("SELECT ISNULL(CaseProcessActionID, 0) FROM tblCaseCharge WHERE CaseID = @p0", lCase.CaseID)))
     End Sub
 
+    ''' <summary>Cancelling the details of one of a case's two warrants, as the court result's process does, unlinks only that warrant's charge.</summary>
+    <Fact>
+    Public Sub ACancelledWarrantLeavesTheOtherWarrantsChargeLinked()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        For i As Integer = 1 To 2
+            CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber) SELECT @p0, ProcessActionTypeID, @p1 FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'", lCase.CaseID, "W-" & i)
+            CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CaseProcessActionID) SELECT @p0, @p1, MAX(CaseProcessActionID) FROM tblCaseProcessAction WHERE CaseID = @p0", lCase.CaseID, i)
+        Next
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lFirst As cCaseProcessAction = lForm.CaseObject.CaseProcessActions.OrderBy(Function(p) p.CaseProcessActionID).First
+        CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() GetType(frmCaseInformation).GetMethod("ShowCaseProcessActionDetails", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lFirst}), Sub(f) f.Close())
+        Assert.Equal(1, CInt(CaseActionsTests.Scalar("SELECT COUNT(*) FROM tblCaseCharge WHERE CaseID = @CaseID AND CaseProcessActionID > 0", lCase.CaseID)))
+    End Sub
+
 End Class
