@@ -92,14 +92,13 @@ Partial Public Class frmCashier2
                                             ' CreateDate >= this value and is picked up for
                                             ' printing below.
                                             Dim ldisposeDateTime As DateTime = Globals.Database.GetCurrentDateTime
-                                            lclosedByAutoDisposeTransaction = True
                                             Try
                                                 ' A disposal error is reported, and the case then
                                                 ' does not count as closed, so the D6 clearance
                                                 ' step below still runs.
                                                 lCase.AutoDisposeCase(True, False, _AutoDispositionType)
+                                                lclosedByAutoDisposeTransaction = True
                                             Catch ex As Exception
-                                                lclosedByAutoDisposeTransaction = False
                                                 If Not _PostSilent Then ShowError(ex) Else LogMessage(ex.Message, ex, TraceEventType.[Error], False)
                                             End Try
                                             Try
@@ -149,11 +148,10 @@ Partial Public Class frmCashier2
                                             lDialogResult = If(_PostSilent, System.Windows.Forms.DialogResult.Yes, MessageBox.Show("Are you sure you want to close case " & lCase.ToString() & "?", "Close Case?", MessageBoxButtons.YesNo, MessageBoxIcon.Question))
                                             If lDialogResult = System.Windows.Forms.DialogResult.Yes Then
                                                 If Not lAutoDisposition Is Nothing Then
-                                                    lclosedByAutoDisposeTransaction = True
                                                     Try
                                                         lCase.AutoDisposeCase(False, False, lAutoDisposition.AutoDispositionType)
+                                                        lclosedByAutoDisposeTransaction = True
                                                     Catch ex As Exception
-                                                        lclosedByAutoDisposeTransaction = False
                                                         If Not _PostSilent Then ShowError(ex) Else LogMessage(ex.Message, ex, TraceEventType.[Error], False)
                                                     End Try
                                                 End If
@@ -177,11 +175,10 @@ Partial Public Class frmCashier2
                                                     lDialogResult = If(_PostSilent, System.Windows.Forms.DialogResult.Yes, MessageBox.Show("Are you sure you want to close case " & lCase.ToString() & "?", "Close Case?", MessageBoxButtons.YesNo, MessageBoxIcon.Question))
                                                 End If
                                                 If lDialogResult = System.Windows.Forms.DialogResult.Yes Then
-                                                    lclosedByAutoDisposeTransaction = True
                                                     Try
                                                         lCase.AutoDisposeCase(False, False, lAutoDisposition.AutoDispositionType)
+                                                        lclosedByAutoDisposeTransaction = True
                                                     Catch ex As Exception
-                                                        lclosedByAutoDisposeTransaction = False
                                                         If Not _PostSilent Then ShowError(ex) Else LogMessage(ex.Message, ex, TraceEventType.[Error], False)
                                                     End Try
                                                 End If
