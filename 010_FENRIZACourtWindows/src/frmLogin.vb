@@ -269,12 +269,11 @@ Public Class frmLogin
             lblLoginProgress.Text = "Connecting to Database..."
             Application.DoEvents()
 
-            ' The combo position is used directly as the index into _Settings. The two agree only
-            ' while no setting with a blank connection string comes before the chosen one, because
-            ' PopulateConnectionCombobox leaves those out of the list.
+            ' The combo position is mapped to the index into _Settings, because
+            ' PopulateConnectionCombobox leaves settings with a blank connection string out of the list.
             If cboConnection.SelectedIndex >= 0 Then
                 Me.Text = sOriginalCaption & " - Connecting"
-                If Not CourtGlobal.ConfigureDataLayer(_Settings.Item(cboConnection.SelectedIndex)) Then
+                If Not CourtGlobal.ConfigureDataLayer(_Settings.Item(SettingsIndexOf(cboConnection.SelectedIndex))) Then
                     pbLoginStatus.Visible = False
                     pbLoginStatus.Value = 0
                     lblLoginProgress.Text = ""
@@ -419,6 +418,9 @@ Public Class frmLogin
                             oParty.UserPassword = newPassword
                             oParty.Save()
                         Else
+                            changePwd.Dispose()
+                            Me.Text = sOriginalCaption
+                            Application.UseWaitCursor = False
                             pbLoginStatus.Visible = False
                             pbLoginStatus.Value = 0
                             lblLoginProgress.Text = ""
@@ -490,6 +492,11 @@ Public Class frmLogin
                 CourtGlobal.Database.RollbackTransNow()
                 MessageBox.Show("Could not Log in!" & vbCrLf & _
                 "Error on Updating Login History: " & ExA.ToString(), "Error Logging In", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Text = sOriginalCaption
+                pbLoginStatus.Visible = False
+                pbLoginStatus.Value = 0
+                lblLoginProgress.Text = ""
+                Application.UseWaitCursor = False
                 EnableLogin(True)
                 Exit Sub
             End Try
@@ -501,8 +508,8 @@ Public Class frmLogin
             lblLoginProgress.Text = "Preloading Globals.."
 
             'Set Default Connection if Changed
-            If cboConnection.SelectedIndex <> _Settings.DefaultIndex Then
-                _Settings.DefaultIndex = cboConnection.SelectedIndex
+            If SettingsIndexOf(cboConnection.SelectedIndex) <> _Settings.DefaultIndex Then
+                _Settings.DefaultIndex = SettingsIndexOf(cboConnection.SelectedIndex)
                 FENRIZALib.Shared.SaveFENRIZAAppSettings(_sSettingsPath, _Settings)
             End If
             Me.Text = sOriginalCaption & " - Connecting..."
@@ -535,9 +542,26 @@ Public Class frmLogin
         Catch ExA As Exception
             CourtGlobal.ShowError(ExA, "")
             Me.Text = sOriginalCaption
+            pbLoginStatus.Visible = False
+            pbLoginStatus.Value = 0
+            lblLoginProgress.Text = ""
+            Application.UseWaitCursor = False
             EnableLogin(True)
         End Try
     End Sub
+
+    Private Function SettingsIndexOf(ByVal comboIndex As Integer) As Integer
+        Dim iSetting As Integer = -1
+        Dim iCombo As Integer = -1
+        For Each pConnection As FENRIZALib.FENRIZAAppSetting In _Settings
+            iSetting += 1
+            If pConnection.UrlOrConnectionString.Trim <> "" Then
+                iCombo += 1
+                If iCombo = comboIndex Then Return iSetting
+            End If
+        Next
+        Return comboIndex
+    End Function
 
     ''' <summary>
     ''' Text boxes are made ReadOnly rather than disabled, so the Enabled state chosen by the
@@ -589,9 +613,9 @@ Public Class frmLogin
 
         ' The stored default is applied only when it falls within the listed entries. Otherwise
         ' nothing is selected.
-        If _Settings.DefaultIndex < cboConnection.Items.Count AndAlso _Settings.DefaultIndex >= 0 Then
-            cboConnection.SelectedIndex = _Settings.DefaultIndex
-        End If
+        For iCombo As Integer = 0 To cboConnection.Items.Count - 1
+            If SettingsIndexOf(iCombo) = _Settings.DefaultIndex Then cboConnection.SelectedIndex = iCombo
+        Next
 
     End Sub
 
