@@ -356,7 +356,9 @@ Partial Public Class frmMain
         Dim g = e.Graphics
         Dim currentContext = BufferedGraphicsManager.Current
         Dim buffer = currentContext.Allocate(g, clientHandle.ClientRectangle)
-        buffer.Graphics.Clip = New Region(clientHandle.ClientRectangle)
+        Using lClip As New Region(clientHandle.ClientRectangle)
+            buffer.Graphics.Clip = lClip
+        End Using
 
         Dim textY As Integer
         Dim textX As Integer
@@ -373,7 +375,9 @@ Partial Public Class frmMain
             If _BackgroundImage IsNot Nothing Then
                 buffer.Graphics.DrawImage(_BackgroundImage, 0, 0, clientHandle.ClientRectangle.Width, clientHandle.ClientRectangle.Height)
             Else
-                buffer.Graphics.FillRectangle(New System.Drawing.SolidBrush(My.Settings.BackgroundColor), clientHandle.ClientRectangle)
+                Using lFillBrush As New System.Drawing.SolidBrush(My.Settings.BackgroundColor)
+                    buffer.Graphics.FillRectangle(lFillBrush, clientHandle.ClientRectangle)
+                End Using
 
             End If
         Else
@@ -429,7 +433,7 @@ Partial Public Class frmMain
             MeasuredString = e.Graphics.MeasureString(lVersion, _verFont, 0, Drawing.StringFormat.GenericTypographic)
             Dim lBrush As Brush = Brushes.DarkGray
 
-            g.DrawString(lVersion, _verFont, lBrush, clientHandle.ClientRectangle.Width - MeasuredString.Width - 5, clientHandle.ClientRectangle.Height - MeasuredString.Height - 5)
+            buffer.Graphics.DrawString(lVersion, _verFont, lBrush, clientHandle.ClientRectangle.Width - MeasuredString.Width - 5, clientHandle.ClientRectangle.Height - MeasuredString.Height - 5)
 
             If My.Settings.ShowLogoOnBackground Then
                 ' Here textY holds the horizontal position and textX the drawn width. The logo
@@ -477,7 +481,7 @@ Partial Public Class frmMain
             Else
                 textY = 100
                 textX = clientHandle.ClientSize.Width - 200
-                bottomY = CInt(My.Resources.CourtLogo.Height / My.Resources.CourtLogo.Width * (textX - textY))
+                bottomY = CInt(My.Resources.CourtLogo.Height / My.Resources.CourtLogo.Width * textX)
 
                 ' Above 290 px high the court image is fixed at 1918 x 290 and centred.
                 If bottomY > 290 Then
@@ -493,7 +497,7 @@ Partial Public Class frmMain
         buffer.Render(g)
         buffer.Dispose()
         currentContext.Dispose()
-        g.Dispose()
+        captionFont.Dispose()
     End Sub
 
     Public Sub ShowBackground()
