@@ -22,7 +22,9 @@ Partial Public Class frmMain
             sc = New ServiceController()
             sc.MachineName = "."
             sc.ServiceName = "stisvc"
-            sc.Stop()
+            If sc.Status <> ServiceControllerStatus.Stopped Then
+                sc.Stop()
+            End If
             ' WaitForStatus has no timeout here, so this blocks until the service reports Stopped.
             ' If Stop throws, the wait and the start are skipped and the outer Catch swallows the
             ' error.
@@ -34,6 +36,7 @@ Partial Public Class frmMain
             End Try
         Catch ex As Exception
         Finally
+            If sc IsNot Nothing Then sc.Dispose()
             sc = Nothing
         End Try
         Application.UseWaitCursor = True
@@ -60,6 +63,7 @@ Partial Public Class frmMain
             End Select
         Catch ex As Exception
         Finally
+            If sc IsNot Nothing Then sc.Dispose()
             sc = Nothing
         End Try
     End Sub
