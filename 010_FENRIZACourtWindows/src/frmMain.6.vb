@@ -83,6 +83,11 @@ Partial Public Class frmMain
                     mnuNewMuni.DropDownItems.Remove(newchild)
                     newchild.Dispose()
                 End If
+                If mnuSearchItem.DropDownItems.ContainsKey("SearchCase_" + courtType.CourtType + "_" + courtType.CourtTypeID.ToString) Then
+                    newchild = mnuSearchItem.DropDownItems("SearchCase_" + courtType.CourtType + "_" + courtType.CourtTypeID.ToString)
+                    mnuSearchItem.DropDownItems.Remove(newchild)
+                    newchild.Dispose()
+                End If
 
             End If
         Next
@@ -114,8 +119,8 @@ Partial Public Class frmMain
                         End If
                     End If
                     newChildMenuItem = Nothing
-                    ' Search entries are kept and reused, not removed and rebuilt, so a second
-                    ' call adds no duplicates; unlike New Case, they only need the
+                    ' Search entries are removed in the first loop and rebuilt here from the
+                    ' current rights; unlike New Case, they only need the
                     ' AccessCourtType right to exist, not CanAdd.
                     If mnuSearchItem.DropDownItems.ContainsKey("SearchCase_" + courtType.CourtType + "_" + courtType.CourtTypeID.ToString) Then
                         newChildMenuItem = mnuSearchItem.DropDownItems("SearchCase_" + courtType.CourtType + "_" + courtType.CourtTypeID.ToString)
@@ -425,12 +430,6 @@ Partial Public Class frmMain
         'this must be the first line, as we don't know where the cancel is coming from
 
         If e.Cancel Then Return
-        ' Party locks on case lists are released only when a data layer and a current user
-        ' exist.
-        If CourtGlobal.DataLayer IsNot Nothing AndAlso
-        CurrentUser IsNot Nothing Then 'if case lists not in any way configured, likely a secondary logged in window - don't kill the other one!
-            Globals.RemoveCaseListPartyLocks(CurrentUser.PartyID)
-        End If
 
         ' The exit prompt is shown only when the user closes the window, never for shutdown or
         ' Application.Exit; No is the default button.
@@ -441,6 +440,13 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
             End If
+        End If
+
+        ' Party locks on case lists are released only when a data layer and a current user
+        ' exist.
+        If CourtGlobal.DataLayer IsNot Nothing AndAlso
+        CurrentUser IsNot Nothing Then 'if case lists not in any way configured, likely a secondary logged in window - don't kill the other one!
+            Globals.RemoveCaseListPartyLocks(CurrentUser.PartyID)
         End If
 
         ' Errors while closing tabs are ignored so that cleanup below still runs.
@@ -505,8 +511,8 @@ Partial Public Class frmMain
                 Case Keys.O
                     Dim tmp As String
                     tmp = InputBox("Number of times")
-                    If Not String.IsNullOrEmpty(tmp) Then
-                        Dim tmpx As Integer = Integer.Parse(tmp)
+                    Dim tmpx As Integer
+                    If Not String.IsNullOrEmpty(tmp) AndAlso Integer.TryParse(tmp, tmpx) Then
                         Dim i As Integer = 1
                         ' The loop runs from 0 to the entered number inclusive, so entering 3
                         ' runs four passes.
