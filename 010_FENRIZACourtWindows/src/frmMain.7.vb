@@ -55,12 +55,14 @@ Partial Public Class frmMain
 
             End While
 
-            ' This replaces any preload wait, error or timeout text set above.
-            StatusBarText = "Welcome to " + My.Application.Info.ProductName + " v" + My.Application.Info.Version.ToString
+            ' Once preload has completed, this replaces the preload wait text set above.
+            If CourtGlobal.PreLoadComplete Then
+                StatusBarText = "Welcome to " + My.Application.Info.ProductName + " v" + My.Application.Info.Version.ToString
 
-            ' A test version replaces the welcome text entirely.
-            If CourtGlobal.IsTestVersion Then
-                StatusBarText = "**** Welcome to this TEST VERSION (" + My.Application.Info.Version.ToString + ") ****"
+                ' A test version replaces the welcome text entirely.
+                If CourtGlobal.IsTestVersion Then
+                    StatusBarText = "**** Welcome to this TEST VERSION (" + My.Application.Info.Version.ToString + ") ****"
+                End If
             End If
 
             Try
@@ -96,6 +98,7 @@ Partial Public Class frmMain
             Try
                 AddNewCaseMenuItems()
             Catch ex As Exception
+                CourtGlobal.LogMessage("Could not add New Case Menu Items: " + ex.Message, ex, Diagnostics.TraceEventType.Warning, False)
             End Try
 
             Try
@@ -336,8 +339,8 @@ Partial Public Class frmMain
                         If (myICPPresentation Is Nothing AndAlso myCase.CaseParties.HasEMailAddresses()) OrElse (myICPPresentation IsNot Nothing AndAlso myICPPresentation.IncludePartyEmails AndAlso myCase.CaseParties.HasEMailAddresses()) Then
                             myCase.CaseParties.Sort("CasePartyType")
                             Using frmSel = New frmSelectCaseParty(myCase.CaseParties)
+                                frmSel.StartPosition = FormStartPosition.CenterScreen
                                 If frmSel.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                                    frmSel.StartPosition = FormStartPosition.CenterScreen
                                     For Each r As Row In frmSel.fgParties.Rows
                                         ' Row 0 is the grid's header row, so only data rows
                                         ' are read.
@@ -465,7 +468,7 @@ Partial Public Class frmMain
                     End If
                     ' The temp files must exist until this returns, because the Finally block
                     ' deletes them afterwards.
-                    CType(aMail, Microsoft.Office.Interop.Outlook._MailItem).Display(Missing.Value) ' this blocks return until the mail form is closed
+                    CType(aMail, Microsoft.Office.Interop.Outlook._MailItem).Display(True) ' this blocks return until the mail form is closed
 
                     ' now that we are back let's store the information based on the attachments to the case activity record
                     CreateCaseEmailItemsForOutlook(myCase, Subject, Body, aMail)
