@@ -49,9 +49,9 @@ Partial Public Class frmMain
                         tCase.CaseParties.Sort("CasePartyType")
 
                         Using fSelectParty As New frmSelectCaseParty(tCase.CaseParties)
+                            fSelectParty.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
                             Dim dr As System.Windows.Forms.DialogResult = fSelectParty.ShowDialog
                             If dr = System.Windows.Forms.DialogResult.OK Then
-                                fSelectParty.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 
                                 For Each lrow As Row In fSelectParty.fgParties.Rows
                                     ' Row 0 is the grid's header row and is skipped.
@@ -178,7 +178,8 @@ Partial Public Class frmMain
                     ' The count is the number of attachments written to temp files.
                     tCase.EmailAttachmentCount = i.ToString
                 End If
-                If Settings.UseEmbeddedDocumentLinkWithinEmailBody Then
+                Dim lEmailFiles As List(Of String) = lTempFiles
+                If Settings.UseEmbeddedDocumentLinkWithinEmailBody AndAlso tCase IsNot Nothing Then
                     ' One email record is shared by all linked documents. Each document gets its
                     ' own service record under it.
                     Dim mCaseEmail As cCaseEmail = tCase.CaseEmails.CreateNew()
@@ -213,13 +214,13 @@ Partial Public Class frmMain
                     Next
                     ' With embedded links the documents are not attached: frmSendEmail gets an
                     ' empty file list and the body carries one link per document.
-                    lTempFiles = New List(Of String)
+                    lEmailFiles = New List(Of String)
                 End If
 
 
                 Dim Ccs As String = String.Empty
                 Dim blnSent As Boolean = False
-                Using oEmail As New frmSendEmail(sSubject, sEmailAdresses, body, lTempFiles)
+                Using oEmail As New frmSendEmail(sSubject, sEmailAdresses, body, lEmailFiles)
                     oEmail.Size = New Size(700, 540)
                     Dim dr As System.Windows.Forms.DialogResult = oEmail.ShowDialog(Me)
                     If dr = System.Windows.Forms.DialogResult.OK Then
@@ -234,7 +235,7 @@ Partial Public Class frmMain
                 End Using
 
                 If Not String.IsNullOrWhiteSpace(Ccs) Then
-                    sEmailAdresses += Ccs
+                    sEmailAdresses += ";" & Ccs
                 End If
 
                 If blnSent Then
@@ -247,7 +248,7 @@ Partial Public Class frmMain
                         CreateCaseEmailItemsForOutlookStlyeBenchmark(tCase, sSubject, body, sEmailAdresses.Split(";").ToList)
                     End If
                 Else
-                    If Settings.UseEmbeddedDocumentLinkWithinEmailBody Then
+                    If Settings.UseEmbeddedDocumentLinkWithinEmailBody AndAlso tCase IsNot Nothing Then
                         For Each id In lCaseAttachments
                             Dim email = tCase.CaseEmails(id.CaseEmailID)
                             Dim CaseDocumentservice = email.CaseDocumentServices(id.CaseDocumentServiceID)
@@ -410,10 +411,10 @@ Partial Public Class frmMain
                     If CurrentEmailAttachments_CaseDocketIDs.Count > 0 Then
                         For Each i In CurrentEmailAttachments_CaseDocketIDs
                             Dim mdocket = tcase.CaseDockets.GetByCaseDocketID(i)
-                            If mdocket IsNot Nothing Then
-                                .CreateCaseEmailDocumentRecords(mdocket)
+                            If mdocket IsNot Nothing AndAlso i = m.CaseDocketID Then
+                                caseEmailDocumentId = .CreateCaseEmailDocumentRecords(mdocket).CaseEmailDocumentID
                                 ' in case of record was passed
-                                If mdocket IsNot Nothing Then
+                                If mdocket IsNot Nothing AndAlso caseEmailDocumentId <= 0 Then
                                     ' insert docket description
                                     With tcase.CaseEmailDocuments.CreateNew
                                         .Save()
@@ -439,10 +440,10 @@ Partial Public Class frmMain
                                 If lTo IsNot Nothing AndAlso lTo.Count > 0 Then
                                     For Each e In lTo
                                         If Not String.IsNullOrEmpty(e) Then
-                                            ' Every non-empty address is written to the same
-                                            ' service record, so only the last non-empty address
-                                            ' in the list stays on it.
-                                            With .CaseDocumentServices(m.CaseDocumentServiceID)
+                                            ' The first non-empty address goes on the link's
+                                            ' service record, and each later address gets its
+                                            ' own new service record.
+                                            With If(String.IsNullOrWhiteSpace(.CaseDocumentServices(m.CaseDocumentServiceID).ToEmailAddress), .CaseDocumentServices(m.CaseDocumentServiceID), .CaseDocumentServices.CreateNew)
                                                 .Save()
                                                 .ToEmailAddress = e
                                                 ' The document link is set only once a document
