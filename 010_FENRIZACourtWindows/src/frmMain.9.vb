@@ -206,9 +206,11 @@ Partial Public Class frmMain
 				ButtonList.Add(eButtonType.ActionModeAppend)
 				ButtonList.Add(eButtonType.ReplaceAll)
 				Using fSelectMode As New frmSelectMode2(ButtonList, ucImage.eDocSource.None)
-					' Unlike the docket paste, cancelling here keeps the default Append.
+					' Cancelling here pastes nothing.
 					If fSelectMode.ShowDialog <> System.Windows.Forms.DialogResult.Cancel Then
 						eAction = CType(fSelectMode.SelectedActionMode, ucImage.eActionMode)
+					Else
+						Exit Sub
 					End If
 				End Using
 
@@ -455,7 +457,7 @@ Partial Public Class frmMain
 		e.ContextMenu.MenuItems.Add(1, tPrintMLMenu)
 		'
 		'check and see if the form is the case information screen...
-		If TypeOf (e.Tab.Form) Is frmCaseInformation Then
+		If Me.utMDI.ActiveTab IsNot Nothing AndAlso TypeOf (Me.utMDI.ActiveTab.Form) Is frmCaseInformation Then
 			'
 			Dim oForm As frmCaseInformation = CType(Me.utMDI.ActiveTab.Form, frmCaseInformation)
 			'
@@ -542,6 +544,7 @@ Partial Public Class frmMain
                         oForm.DisplayTopMostCaseTab(oForm.CaseObject)
                         oForm.General.Refresh(ucGeneralScreen.GeneralArea.Parties)
                     End If
+                    .Dispose()
                 End With
             End If
         End If
