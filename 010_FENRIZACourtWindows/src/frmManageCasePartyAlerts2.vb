@@ -286,7 +286,10 @@ Public Class frmManageCasePartyAlerts2
         ' The new alert is saved at once, before the user picks a code.
         CurrentCaseParty.Save()
         LoadFgAlert()
-        fgAlert.Row = fgAlert.Rows.Count - 1
+        Dim newRow As Integer = fgAlert.Rows.Count - 1
+        ' The standing-alert row, when present, is always last; the new alert sits just above it.
+        If newRow > fgAlert.Rows.Fixed AndAlso TypeOf fgAlert.Rows(newRow).UserData Is cParty Then newRow -= 1
+        fgAlert.Row = newRow
     End Sub
 
     Private Sub picDelete_Click(sender As Object, e As EventArgs) Handles picDelete.Click
