@@ -27,6 +27,7 @@ Partial Public Class frmManagePaymentPlan
         chkSentToCollections.Text = "Send To Collections"
         fgCases.Rows.Count = 1
         fgSchedule.Rows.Count = 1
+        CreateStyles()
         SetupDisplay()
     End Sub
     Public Sub New(ByVal plan As cPaymentPlan)
@@ -161,6 +162,8 @@ Partial Public Class frmManagePaymentPlan
             ' When the button panel is shown, the separate save button is hidden.
             If _ShowPnlButtons Then
                 Me.btnSavePaymentPlan.Visible = False
+            Else
+                Me.btnSavePaymentPlan.Visible = True
             End If
         End Set
     End Property
@@ -415,7 +418,7 @@ Partial Public Class frmManagePaymentPlan
                     End If
                     fgCaseFee.Rows(index).Item(3) = .EffectiveAmountOutstanding
                     ' The silver style is set only for fees that need no check payee. It comes
-                    ' from CreateStyles, which the parameterless constructor does not call.
+                    ' from CreateStyles, which every constructor calls.
                     If Not .RequiresCheckPayeeSelected Then
                         fgCaseFee.SetCellStyle(index, 5, "DoNotSelectPayee")
                         fgCaseFee.SetCellStyle(index, 4, "DoNotSelectPayee")
