@@ -129,7 +129,7 @@ Partial Public Class frmManagePaymentPlan
                 chkApplyInterest.Checked = (PaymentPlan.InterestRate > 0)
                 Me.txtInterestRate.Enabled = Me.chkApplyInterest.Checked
 
-                txtInterestRate.Text = (PaymentPlan.InterestRate * 100).ToString("%0.00")
+                txtInterestRate.Text = PaymentPlan.InterestRate.ToString("%0.00")
 
                 chkSentToCollections.Checked = PaymentPlan.SentToCollections
 
@@ -321,6 +321,12 @@ Partial Public Class frmManagePaymentPlan
                     title = title.Replace("Payment Plan", lblReplacePaymentPlanWithThisText.Text)
 
                     If MessageBox.Show(msg.ToString, title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> System.Windows.Forms.DialogResult.Yes Then
+                        RemoveHandler pcase.ChildChanged, AddressOf HandleCaseChildChanged
+                        RemoveHandler pcase.NewChildSaved, AddressOf HandleCaseNewChildSaved
+                        RemoveHandler pcase.ChildAdded, AddressOf HandleCaseChildAdded
+                        RemoveHandler pcase.ChildRemoved, AddressOf HandleCaseChildRemoved
+                        _globalCases.Remove(pcase.CaseID)
+                        Globals.CloseGlobalCase(pcase)
                         Exit Sub
                     End If
 
