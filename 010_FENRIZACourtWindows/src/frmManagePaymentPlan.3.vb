@@ -218,6 +218,8 @@ Partial Public Class frmManagePaymentPlan
     ''' </summary>
     Private Sub OpenSearchCaseForm(Optional pbClearPaymentPlan As Boolean = True)
         If pbClearPaymentPlan Then ClearPaymentPlan()
+        ' A new plan whose save did not complete is kept, so no new search starts over it.
+        If pbClearPaymentPlan AndAlso OpenMode = PlanOpenMode.New Then Exit Sub
 
         Dim frmSearch As New frmSearchCase(Nothing)
         AddHandler frmSearch.ShowCases, AddressOf AddCasesToList

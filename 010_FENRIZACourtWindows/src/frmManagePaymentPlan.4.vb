@@ -59,7 +59,7 @@ Partial Public Class frmManagePaymentPlan
             If PaymentPlan Is Nothing = False Then
                 .Item("AmountOutstanding") = pCase.CaseFees.PaymentPlanTotalAmountOutstanding(PaymentPlan.FakePaymentPlanCaseFees.GetCaseFees(pCase.CaseID))
             Else
-                .Item("AmountOutstanding") = pCase.CaseFees.PaymentPlanTotalAmountOutstanding(Me.PaymentPlan.FakePaymentPlanCaseFees.GetCaseFees(pCase.CaseID))
+                .Item("AmountOutstanding") = Nothing
             End If
 
             .Item("CaseStatus") = pCase.CaseStatus
@@ -249,8 +249,9 @@ Partial Public Class frmManagePaymentPlan
                 response = MessageBox.Show(sMsg.ToString, sTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If response = DialogResult.Yes Then
                     ' The save happens before the plan is disposed below. Answering No discards
-                    ' it.
+                    ' it. If the save does not complete, the plan is kept and nothing is cleared.
                     Call SaveNewPaymentPlan()
+                    If OpenMode = PlanOpenMode.[New] Then Exit Sub
                 End If
             End If
         End If
