@@ -117,10 +117,11 @@ Partial Public Class frmManagePaymentPlan
 					caseDocket.Documents.CreateNew()
 					caseDocket.Save()
 
-					caseDocket.Documents.Items(0).SaveImage(sender.ExportToStream(IReport.ExportFormatType.PortableDocFormat), True, 0, True, "", True, True)
+					caseDocket.Documents.Items(caseDocket.Documents.Count() - 1).SaveImage(sender.ExportToStream(IReport.ExportFormatType.PortableDocFormat), True, 0, True, "", True, True)
 				Next
 			Next
-		Catch
+		Catch ex As Exception
+			CourtGlobal.ShowError(ex, "")
 		Finally
 			RemoveHandler sender.QueryAutoDocketFinalized, AddressOf AutoDocketAdditionalCases
 
@@ -177,7 +178,7 @@ Partial Public Class frmManagePaymentPlan
 
 	Private Sub radPaymentAmount_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles radPaymentAmount.CheckedChanged
 		txtPaymentAmount.Visible = radPaymentAmount.Checked
-		If radNumberMonths.Checked = False Then
+		If radPaymentAmount.Checked = False Then
 			txtPaymentAmount.Text = String.Empty
 		End If
 	End Sub
@@ -514,7 +515,7 @@ Partial Public Class frmManagePaymentPlan
 					For Each row As Row In fgCases.Rows
 						bCase = TryCast(row.UserData, cCase)
 
-						If bCase IsNot Nothing AndAlso bCase.CaseID = caseFee.CaseID Then
+						If bCase IsNot Nothing AndAlso caseFee IsNot Nothing AndAlso bCase.CaseID = caseFee.CaseID Then
 							RefreshCaseRow(row.Index)
 
 							Exit For
@@ -616,7 +617,7 @@ Partial Public Class frmManagePaymentPlan
 				dialog.RecurrenceControl.NumberMonths = months
 			ElseIf radPaymentAmount.Checked Then
 				Dim payment As Decimal = 0
-				Decimal.TryParse(txtPaymentAmount.Text, payment)
+				Decimal.TryParse(txtPaymentAmount.Text.Replace("$", ""), payment)
 				dialog.RecurrenceControl.PaymentAmount = payment
 			End If
 
