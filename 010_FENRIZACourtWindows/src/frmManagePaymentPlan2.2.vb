@@ -356,7 +356,7 @@ Partial Public Class frmManagePaymentPlan2
 
                     End With
 
-                    With Me.fgPaymentPlans.Styles.Add("PlanType", "Normal")
+                    With Me.fgPaymentPlans.Styles.Add("PlanType" & rowIndex.ToString(), "Normal")
 
                         .Editor = cb
 
@@ -364,7 +364,7 @@ Partial Public Class frmManagePaymentPlan2
 
                     ' The editor is applied to one cell (column 3 of this row), so each plan row
                     ' gets its own type list.
-                    Me.fgPaymentPlans.SetCellStyle(rowIndex, 3, Me.fgPaymentPlans.Styles("PlanType"))
+                    Me.fgPaymentPlans.SetCellStyle(rowIndex, 3, Me.fgPaymentPlans.Styles("PlanType" & rowIndex.ToString()))
 
                 End If
 
