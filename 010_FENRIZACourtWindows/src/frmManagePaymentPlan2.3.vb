@@ -62,9 +62,11 @@ Partial Public Class frmManagePaymentPlan2
 
                 x.CaseFeeID = fee.CaseFeeID
 
-                ' While cents remain, new plans round up like the original. After that they round
-                ' down, so the fee in the example gets 33.33 and 33.3%.
-                If cents > 0 Then
+                ' While this fee still has cents left after the original's share, new plans round
+                ' up like the original. After that they round down, so the fee in the example gets
+                ' 33.33 and 33.3%.
+                Dim feeCents As Integer = CInt(Math.Round(fee.CaseFee.EffectiveAmountOutstanding * 100) Mod splitCount)
+                If i < feeCents - 1 Then
                     x.TotalAmount = CDec(Math.Ceiling(CDbl(fee.CaseFee.EffectiveAmountOutstanding * (defaultPercent / 100)) * (10 ^ 2)) / (10 ^ 2))
                     x.Percentage = CDec(Math.Ceiling(CDbl((x.TotalAmount / fee.CaseFee.EffectiveAmountOutstanding) * 100) * (10 ^ 1)) / (10 ^ 1))
                 Else
