@@ -121,7 +121,7 @@ Partial Public Class frmManagePaymentPlan2
     row(3) = appCase.FirstDefendantID
     row(4) = appCase.FirstDefendantName
     row(5) = appCase.TotalAmountOutstanding
-    row(5) = appCase.CaseStatus
+    row(6) = appCase.CaseStatus
   End Sub
 
 #End Region
