@@ -157,7 +157,7 @@ Partial Public Class frmManagePaymentPlan2
             'deselect logic
             'we are unchecking
             If bIsDistribuatedPlan Then
-                If dCurrentPercent > 0 Then
+                If dCurrentPercent > 0 AndAlso lastIndex > 0 Then
                     ' Spreads the freed share over the other fees. With 30% freed and 4 linked
                     ' fees, each gets 30 / 3 = 10.
                     Dim equalDivisor As Decimal = dCurrentPercent / System.Convert.ToDecimal(lastIndex)  'trying to get us to 100% again
@@ -195,10 +195,12 @@ Partial Public Class frmManagePaymentPlan2
                 Dim validInput As Boolean = False
                 Dim splitCount As Integer = 0
 
-                ' Asks again until the input parses as an integer above 1, so the check below
-                ' always passes once the loop exits.
+                ' Asks again until the input parses as an integer above 1, or stops when the
+                ' prompt is cancelled or left empty, so the check below can still fail.
                 Do Until validInput
                     Dim splitStr As String = ShowPaymentPlanInputBox("How many Payment Plans would you like to split to?", "Split Payment Responsibility")
+
+                    If String.IsNullOrEmpty(splitStr) Then Exit Do
 
                     If Integer.TryParse(splitStr, splitCount) AndAlso splitCount > 1 Then
                         validInput = True
