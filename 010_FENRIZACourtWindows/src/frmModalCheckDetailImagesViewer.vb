@@ -100,8 +100,8 @@ Public Class frmModalCheckDetailImagesViewer
 
     ''' <summary>
     ''' Fills the PageCount and Source cells for one row. The whole group is described by its first
-    ''' document. Fixed header rows, and rows whose UserData is not a non-empty cDocuments, are left
-    ''' as they are.
+    ''' document. Fixed header rows, and rows whose UserData is neither a cDocument nor a non-empty
+    ''' cDocuments, are left as they are.
     ''' </summary>
     Private Sub RefreshRow(ByVal i As Integer)
         Dim caseDocket As cCaseDocket = Nothing
@@ -113,15 +113,16 @@ Public Class frmModalCheckDetailImagesViewer
         Dim bRow As C1.Win.C1FlexGrid.Row = Me._fgDocsGrid.Rows.Item(i)
 
         Dim docs As cDocuments = TryCast(bRow.UserData, cDocuments)
-        If Not docs Is Nothing AndAlso docs.Count > 0 Then
+        Dim doc As cDocument = TryCast(bRow.UserData, cDocument)
+        If doc Is Nothing AndAlso Not docs Is Nothing AndAlso docs.Count > 0 Then doc = docs.ElementAt(0)
+        If Not doc Is Nothing Then
             caseDocket = Nothing
             transaction = Nothing
-            Dim doc As cDocument = docs.ElementAt(0)
             Dim sourceRecord As FENRIZABaseClassItem = Nothing
 
             sourceRecord = doc.ImageParent
 
-            bRow.Item("PageCount") = docs.PageCount.ToString
+            bRow.Item("PageCount") = If(docs Is Nothing, doc.PageCount, docs.PageCount).ToString
 
             ' Table names compare case-insensitively. Any other source table leaves the Source
             ' cell blank.
@@ -155,8 +156,14 @@ Public Class frmModalCheckDetailImagesViewer
         ' Row is -1 when nothing is selected.
         If Me.fgDocsGrid.Row >= 0 AndAlso Me.fgDocsGrid.Row < Me.fgDocsGrid.Rows.Count Then
             Dim docs As cDocuments = TryCast(Me.fgDocsGrid.Rows(Me.fgDocsGrid.Row).UserData, cDocuments)
+            Dim singleDoc As cDocument = TryCast(Me.fgDocsGrid.Rows(Me.fgDocsGrid.Row).UserData, cDocument)
 
-            If Not docs Is Nothing Then
+            If Not singleDoc Is Nothing Then
+                Me._viewer.Documents = Nothing
+                Me._viewer.CurrentDocument = Nothing
+                Me._viewer.CurrentDocument = singleDoc
+                Me._viewer.FirstPage()
+            ElseIf Not docs Is Nothing Then
                 ' Both are reset before one of them is set, so the previous group's documents or
                 ' single document is not left assigned.
                 Me._viewer.Documents = Nothing
