@@ -25,10 +25,10 @@ Partial Public Class frmMyCourt
 
     Private Sub _Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
 
-        ' Assumes this form is an MDI child of frmMain; its active tab is taken to be this
-        ' form's tab.
+        ' Assumes this form is an MDI child of frmMain; the tab is looked up from this
+        ' form itself.
         Dim oTab As MdiTab =
-            CType(MdiParent, frmMain).utMDI.ActiveTab
+            CType(MdiParent, frmMain).utMDI.TabFromForm(Me)
 
         If oTab Is Nothing Then
             Return

@@ -137,7 +137,9 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         }
 
         public MdiTab TabFromKey(string key) => TabGroups.SelectMany(g => g.Tabs).FirstOrDefault(t => string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase));
-        public MdiTab TabFromForm(Form f) => TabGroups.SelectMany(g => g.Tabs).FirstOrDefault(t => t.Form == f);
+        // A shown MDI child has its tab, also in its first Activated.
+        public MdiTab TabFromForm(Form f) => f != null && _parent != null && f.MdiParent == _parent && f.Visible && f != _closed && !f.IsDisposed ? TabOf(f) : FindTab(f);
+        MdiTab FindTab(Form f) => TabGroups.SelectMany(g => g.Tabs).FirstOrDefault(t => t.Form == f);
         public void BeginInit() { }
         public void EndInit() { }
 
@@ -174,7 +176,7 @@ namespace Infragistics.Win.UltraWinTabbedMdi
 
         MdiTab TabOf(Form f)
         {
-            var tab = TabFromForm(f);
+            var tab = FindTab(f);
             if (tab == null)
             {
                 var group = TabGroups[0];
