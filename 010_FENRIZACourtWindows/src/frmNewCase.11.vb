@@ -584,7 +584,7 @@ Partial Public Class frmNewCase
 
 
             'Search the bonds table looking for bonds with the same booking
-            Dim cp As New cCaseBonds(CourtGlobal.Database, CourtGlobal.Globals)
+            Using cp As New cCaseBonds(CourtGlobal.Database, CourtGlobal.Globals)
 
             'Search the bonds table for bonds with the same booking number.
             'Exclude any booking number that are already assigned to another case
@@ -634,14 +634,14 @@ Partial Public Class frmNewCase
                         cb.MergeWithNewCase(_case)
                     Next cb
 
-                    'Remove any rows with charges that aren't populated with charges.
+                    'Remove the charge rows, empty or not; they are rebuilt from the case's charges below.
                     aIndexMap = New System.Collections.ObjectModel.Collection(Of Integer)
 
                     ' Walks from the bottom up so a removal does not shift rows not yet visited.
                     ' It stops at Rows.Fixed so header rows are kept.
                     For x = fgCaseCharges.Rows.Count - 1 To fgCaseCharges.Rows.Fixed Step -1
-                        'If the row is empty 
-                        If fgCaseCharges.Rows(x).UserData Is Nothing Then
+                        'If the row is empty or holds a charge
+                        If fgCaseCharges.Rows(x).UserData Is Nothing OrElse TypeOf fgCaseCharges.Rows(x).UserData Is cCaseCharge Then
                             fgCaseCharges.Rows.Remove(x)
                         End If
                     Next
@@ -659,7 +659,7 @@ Partial Public Class frmNewCase
                     AddCaseChargeRow(Nothing)
                 End If
             End Using
-            cp.Dispose()
+            End Using
 
         Catch ex As Exception
             CourtGlobal.ShowError(ex, "")
