@@ -73,10 +73,10 @@ Partial Public Class frmNewCase
 
             county = Nothing
 
-            ' The untrimmed text is stored, although the length checks use the trimmed length.
+            ' The trimmed text is stored, matching the length the checks use.
             ' This line is also reached when the county is missing, so the value is saved without
             ' validation.
-            _case.BookingNumber = txtBookingNumber.Text
+            _case.BookingNumber = txtBookingNumber.Text.Trim
             If propEventArgs IsNot Nothing Then
                 _case.RaiseThePropertyChangedEvent(_case, propEventArgs)
             End If
