@@ -132,13 +132,16 @@ Partial Public Class frmNewCase
                         ' link attorneys to parties already in the new case.
                         For Each i As Integer In lstIDs
                             Dim cpSourceCopy As cCaseParty = sourceCase.CaseParties(i)
+                            Dim newType As String = lstTypes(lstIDs.IndexOf(i))
+                            If String.IsNullOrEmpty(newType) Then newType = cpSourceCopy.CasePartyType
                             If Not String.Equals(cpSourceCopy.CasePartyType, "ATT", StringComparison.CurrentCultureIgnoreCase) Then
                                 ' A party with the same PartyID and type already in the new case
                                 ' is skipped, so picking it again adds no duplicate.
-                                Dim cpDest As cCaseParty = _case.CaseParties.GetByPartyIDCasePartyType(cpSourceCopy.PartyID, cpSourceCopy.CasePartyType)
+                                Dim cpDest As cCaseParty = _case.CaseParties.GetByPartyIDCasePartyType(cpSourceCopy.PartyID, newType)
                                 If cpDest Is Nothing Then
                                     newCaseParty = _case.CaseParties.CreateNew()
                                     cpSourceCopy.CopyTo(newCaseParty, cpCopyIgnoreProperties)
+                                    newCaseParty.CasePartyType = newType
                                     ' The parent link is kept only if the parent's PartyID and
                                     ' type already exist in the new case. Otherwise the copy has
                                     ' no parent.
@@ -159,11 +162,14 @@ Partial Public Class frmNewCase
                         ' found.
                         For Each i As Integer In lstIDs
                             Dim cpSourceCopy As cCaseParty = sourceCase.CaseParties(i)
+                            Dim newType As String = lstTypes(lstIDs.IndexOf(i))
+                            If String.IsNullOrEmpty(newType) Then newType = cpSourceCopy.CasePartyType
                             If String.Equals(cpSourceCopy.CasePartyType, "ATT", StringComparison.CurrentCultureIgnoreCase) Then
-                                Dim cpDest As cCaseParty = _case.CaseParties.GetByPartyIDCasePartyType(cpSourceCopy.PartyID, cpSourceCopy.CasePartyType)
+                                Dim cpDest As cCaseParty = _case.CaseParties.GetByPartyIDCasePartyType(cpSourceCopy.PartyID, newType)
                                 If cpDest Is Nothing Then
                                     newCaseParty = _case.CaseParties.CreateNew()
                                     cpSourceCopy.CopyTo(newCaseParty, cpCopyIgnoreProperties)
+                                    newCaseParty.CasePartyType = newType
                                     If cpSourceCopy.ParentCasePartyID > 0 Then
                                         Dim sourceCaseParty As cCaseParty = sourceCase.CaseParties.FirstOrDefault(Function(x) x.CasePartyID = cpSourceCopy.ParentCasePartyID)
                                         If sourceCaseParty IsNot Nothing Then
