@@ -7,6 +7,8 @@ Partial Public Class frmNewCase
     Inherits FENRIZA.DradaNo.FENRIZAForm
 
 #Region "Helper Methods"
+    Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
+
     Private Shared Sub ReleaseObject(obj As Object)
         If obj IsNot Nothing Then
             Try
@@ -32,6 +34,7 @@ Partial Public Class frmNewCase
         Dim xlWorkbook As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim newImports As New List(Of MailImport)
 
+        Try
         Using fileDialog As New OpenFileDialog
             fileDialog.Filter = "Supported Document Files (xls,xlsx)|*.xls;*.xlsx|Excel Documents (*.xls;*.xlsx)|*.xls;*.xlsx|All files (*.*)|*.*"
             fileDialog.Title = "Please navigate to the mailing list."
@@ -49,9 +52,11 @@ Partial Public Class frmNewCase
             ' The case is saved before any MailImport is built from CaseFile.CaseID.
             CaseFile.Save()
             For Each filename As String In filenames
+                Dim excelPid As Integer = 0
                 Try
                     xlApp = New Microsoft.Office.Interop.Excel.Application
                     xlApp.Visible = False
+                    If xlApp.Hwnd <> 0 Then GetWindowThreadProcessId(New IntPtr(xlApp.Hwnd), excelPid)
                     xlWorkbooks = xlApp.Workbooks
                     ' Each workbook is opened read-only and written to the temp file as CSV, so
                     ' the source spreadsheet is never changed.
@@ -73,7 +78,7 @@ Partial Public Class frmNewCase
                         Dim myprocesses As System.Diagnostics.Process() = System.Diagnostics.Process.GetProcessesByName("EXCEL")
 
                         For Each myprocess As System.Diagnostics.Process In myprocesses
-                            If myprocess.MainWindowTitle.Length = 0 Then myprocess.Kill()
+                            If excelPid > 0 AndAlso myprocess.Id = excelPid AndAlso myprocess.MainWindowTitle.Length = 0 Then myprocess.Kill()
                         Next
                     Catch ex As Exception
                     End Try
@@ -175,6 +180,12 @@ Partial Public Class frmNewCase
             _mailingListImported = True
             UpdateGridWithMailingListParties()
         End If
+        Finally
+            Try
+                System.IO.File.Delete(tempFilename)
+            Catch ex As Exception
+            End Try
+        End Try
     End Sub
 
 #Region "Member Variables"

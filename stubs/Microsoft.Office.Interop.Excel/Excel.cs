@@ -25,6 +25,7 @@ namespace Microsoft.Office.Interop.Excel
     public class Application
     {
         public bool Visible { get; set; }
+        public int Hwnd => 0;
         public Workbooks Workbooks { get; } = new Workbooks();
         public void Quit() => Workbooks.Close();
     }
