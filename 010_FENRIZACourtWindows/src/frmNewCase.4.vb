@@ -303,13 +303,14 @@ Partial Public Class frmNewCase
         Dim Charge As cCaseCharge = Nothing
         ' The charge is found from the bottom row of the selection (r2). A row with no UserData is
         ' the blank entry row, and nothing is deleted for it.
-        Dim objChargeToDelete As Object = fgCaseCharges.Rows(fgCaseCharges.Selection.r2).UserData
+        Dim iRowToDelete As Integer = fgCaseCharges.Selection.r2
+        Dim objChargeToDelete As Object = fgCaseCharges.Rows(iRowToDelete).UserData
         If objChargeToDelete IsNot Nothing Then
             Charge = CType(objChargeToDelete, cCaseCharge)
             If MessageBox.Show("Are you sure you wish to delete the charge """ & Charge.ToString & """?", "Confirm Delete Charge", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 Charge.Delete(True)
                 Me._case.CaseCharges.ResequenceCharges()
-                fgCaseCharges.Rows.Remove(fgCaseCharges.Row)
+                fgCaseCharges.Rows.Remove(iRowToDelete)
                 ' This moves the cursor to the first row after the single fixed row.
                 fgCaseCharges.Row = 1
 
