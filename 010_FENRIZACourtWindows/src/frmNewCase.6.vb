@@ -282,11 +282,18 @@ Partial Public Class frmNewCase
                                 ' warning, so they are set whether or not the user accepts.
                                 fgCaseCharges.Rows(fgCaseCharges.Row)(1) = sol.UserDefinedCode
                                 fgCaseCharges.Rows(fgCaseCharges.Row)(2) = sol.StatuteShortDescription
-                                ' A charge created here does not read chkDirectFile. It keeps the
-                                ' DirectFiling value that CreateNew gives it.
+                                ' A charge created here takes its DirectFiling value from
+                                ' chkDirectFile, as in AfterEdit.
                                 If CType(fgCaseCharges.Rows(fgCaseCharges.Row), RowCol).UserData Is Nothing Then
                                     cc = CaseFile.CaseCharges.CreateNew
+                                    cc.DirectFiling = chkDirectFile.Checked
                                     CType(fgCaseCharges.Rows(fgCaseCharges.Row), RowCol).UserData = cc
+                                    CurrentChargeForCopyPrevious = cc
+                                    If cc.DirectFiling = False Then
+                                        fgCaseCharges.SetCellStyle(fgCaseCharges.Row, 3, fgCaseCharges.Styles("InitialChargeStatus"))
+                                    Else
+                                        fgCaseCharges.SetCellStyle(fgCaseCharges.Row, 3, fgCaseCharges.Styles("ProsecutorChargeStatus"))
+                                    End If
                                 End If
 
                                 ' cc is Nothing here only when the row holds UserData that is not
