@@ -265,6 +265,7 @@ Partial Public Class frmNewCase
                     End If
                 End Using
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Benchmark", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             End Try
         End If
