@@ -129,7 +129,7 @@ Partial Public Class frmNewCase
                         ' They can add a party if they want right here too
                         ' but check if they already selected one.
                         If objNewCaseParty.PartyID <= 0 Then
-                            Dim frmSearch As New frmSearchParty("", partyTypeCode)
+                            Using frmSearch As New frmSearchParty("", partyTypeCode)
                             frmSearch.IsCaseNew = True
                             If frmSearch.ShowDialog = DialogResult.OK Then
                                 Dim errMsg As String
@@ -175,6 +175,7 @@ Partial Public Class frmNewCase
                                 Exit Sub
 
                             End If
+                            End Using
                         End If
 
                     End If
@@ -430,7 +431,7 @@ Partial Public Class frmNewCase
                                 Dim objNewCaseParty As cCaseParty = TryCast(grid.Rows(grid.Row).UserData, cCaseParty)
                                 If Not objNewCaseParty Is Nothing Then
                                     objNewCaseParty.ParentCollection = _case.CaseParties
-                                    objNewCaseParty.AddAttorney(frmSearch.Party.PartyID)
+                                    If objNewCaseParty.Attorneys.Count = 0 Then objNewCaseParty.AddAttorney(frmSearch.Party.PartyID)
                                 End If
 
                                 Dim attName As String
@@ -467,6 +468,7 @@ Partial Public Class frmNewCase
         ' Mailing list recipients
         For Each mailinglistcaseparty As cCaseParty In CaseFile.CaseParties.Where(Function(xMail) xMail.PartyID <> 0 AndAlso
                                                                                                     xMail.CasePartyType = "MAIL")
+            matchFound = False
             If Not matchFound Then
 
                 ' Check all current court case parties
