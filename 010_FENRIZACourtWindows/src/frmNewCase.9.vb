@@ -148,6 +148,7 @@ Partial Public Class frmNewCase
 					MessageBox.Show("All required Party Types must be entered before continuing case creation." & Environment.NewLine & "Please enter the following missing party types:  " & _case.MissingRequiredPartyTypes(), "Missing Required Parties", MessageBoxButtons.OK, MessageBoxIcon.Information)
 					e.Cancel = True
 					SelectCaseParties()
+					Exit Sub
 				End If
 
 				' During ActiveTabChanging SelectedTab is still the tab being left. Its grid
