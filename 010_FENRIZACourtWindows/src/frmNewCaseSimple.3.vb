@@ -311,8 +311,10 @@ Partial Public Class frmNewCaseSimple
                 cboCaseType.DropDownStyle = ComboBoxStyle.DropDown
                 cboCaseType.Text = caseBase.GetNextAvailableCaseNumberLetter(defIdentifier)
                 _case.DefendantIdentifier = cboCaseType.Text
-                _case.CaseNumber = _case.CourtType.AssignCaseNumber(_case, False)
-                _case.UniformCaseNumber = _case.CourtType.AssignCaseNumber(_case, True)
+                If Not _case.CourtType Is Nothing Then
+                    _case.CaseNumber = _case.CourtType.AssignCaseNumber(_case, False)
+                    _case.UniformCaseNumber = _case.CourtType.AssignCaseNumber(_case, True)
+                End If
                 'appropriate case number is assigned in the database layer when the case is saved (based 
                 'on base case ID specified above) as long as the appropriate Court Type Settings have been established.
                 cboCaseType.Enabled = False
@@ -400,7 +402,7 @@ Partial Public Class frmNewCaseSimple
                 ' grid matches the renumbered charges.
                 _case.CaseCharges.ResequenceCharges()
 
-                fgCaseCharges.Rows.Remove(fgCaseCharges.Row)
+                fgCaseCharges.Rows.Remove(fgCaseCharges.Selection.r2)
                 fgCaseCharges.Row = 1
                 For Each row As C1.Win.C1FlexGrid.Row In fgCaseCharges.Rows
                     If Not row.UserData Is Nothing Then
@@ -424,11 +426,11 @@ Partial Public Class frmNewCaseSimple
             Dim sCount As String = InputBox("How many times would you like to copy this charge?", "Duplicate " & charge.ToString)
             ' An empty answer, including a cancelled InputBox, does nothing.
             If sCount.Length > 0 Then
-                If Not IsNumeric(sCount.Trim) Then
+                Dim iNumberOfCounts As Int32
+                If Not Int32.TryParse(sCount.Trim, iNumberOfCounts) Then
                     MessageBox.Show("Value Must Be Numeric", "Invalid Value", MessageBoxButtons.OK)
                     Exit Sub
                 End If
-                Dim iNumberOfCounts As Int32 = Convert.ToInt32(sCount)
                 Dim newcharge As FENRIZA.Court.Business.cCaseCharge = Nothing
 
                 ' A count of zero or less skips the loop entirely.
@@ -471,7 +473,6 @@ Partial Public Class frmNewCaseSimple
                     UpdateCaseChargeRow(chargeRow)
                     AddCaseChargeRow(Nothing)
                 Next
-                AddCaseChargeRow(Nothing)
             End If
         End If
     End Sub
@@ -498,7 +499,7 @@ Partial Public Class frmNewCaseSimple
         Me.FinishAndOpen()
     End Sub
     Protected Function FinishAndOpen() As Boolean
-        Me.FinishCase()
+        If Not Me.FinishCase() Then Return False
         ' Marked as finished before closing, so the unsaved-case prompt in FormClosing is skipped.
         _FinishedOrCanceled = True
         Me.Close()
