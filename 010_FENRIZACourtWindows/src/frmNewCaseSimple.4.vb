@@ -540,7 +540,7 @@ Partial Public Class frmNewCaseSimple
 				' If CheckForBonds returns Nothing, the cell is emptied and reselected, and
 				' the edit is canceled. Otherwise the formatted amount is appended, so an
 				' entry of 500 for a bond of 1234.5 becomes "500 ($1,234.50)".
-				Dim sBondAmount As String = Me.fgCaseCharges(e.Row, 9).ToString.Trim
+				Dim sBondAmount As String = Convert.ToString(Me.fgCaseCharges(e.Row, 9)).Trim
 
 				Dim bond = Me.CheckForBonds(sBondAmount, cse)
 
