@@ -307,7 +307,7 @@ Partial Public Class frmNewCaseSimple
                 If oCPT.SearchByPartyType Then
                     searchPartyType = oCPT.CasePartyType
                 End If
-                Dim f As New frmSearchParty("", searchPartyType)
+                Using f As New frmSearchParty("", searchPartyType)
                 ' This flag stops a second search dialog from opening while one is already showing
                 ' for this edit.
                 If _onlyShowPartySearchOneAtATime = False Then
@@ -335,10 +335,12 @@ Partial Public Class frmNewCaseSimple
                             Exit Sub
                         End If
                     End If
+                    _onlyShowPartySearchOneAtATime = False
                     ' This moves to the party-type cell of the last row, which is the blank row
                     ' added after a selection.
                     fgParties.Select(fgParties.Rows.Count - 1, miPartyType)
                 End If
+                End Using
             Case miAttorney
                 Dim attorneyID As Integer = 0
                 ' An attorney code must match an active attorney. An empty or invalid code falls
