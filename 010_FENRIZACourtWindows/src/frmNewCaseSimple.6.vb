@@ -415,10 +415,10 @@ Partial Public Class frmNewCaseSimple
                     For Each baseCaseCharge As cCaseCharge In _case.CaseCharges
                         Dim newCase As New cCase(Database, Globals)
 
-                        ' Parties, events and bonds are left out here because they are copied
+                        ' Parties, events, bonds and charges are left out here because they are copied
                         ' or moved one by one below. The case is saved first so newCase.CaseID
                         ' exists before any child takes it.
-                        _case.CopyTo(newCase, "CaseParties", "CaseEvents", "CaseBonds")
+                        _case.CopyTo(newCase, "CaseParties", "CaseEvents", "CaseBonds", "CaseCharges")
                         newCase.Save()
 
                         'party
@@ -428,7 +428,7 @@ Partial Public Class frmNewCaseSimple
                             If Not newCase.CaseParties.ContainsPartyID(caseParty.PartyID) Then
                                 newCaseParty = newCase.CaseParties.CreateNew()
                                 caseParty.CopyTo(newCaseParty, Nothing)
-                                caseParty.CaseID = newCase.CaseID
+                                newCaseParty.CaseID = newCase.CaseID
                                 newCaseParty.Save()
                             End If
                         Next
@@ -437,7 +437,7 @@ Partial Public Class frmNewCaseSimple
                         For Each caseEvent As cCaseEvent In _case.CaseEvents
                             newCaseEvent = newCase.CaseEvents.CreateNew()
                             caseEvent.CopyTo(newCaseEvent, Nothing)
-                            caseEvent.CaseID = newCase.CaseID
+                            newCaseEvent.CaseID = newCase.CaseID
                             newCaseEvent.Save()
                         Next
 
@@ -489,6 +489,7 @@ Partial Public Class frmNewCaseSimple
                     Next
                 Else
                     CreateNewCase(_case)
+                    tempListSelectCase = _case.CaseID
 
                     If Globals.UserPreferences.AutoLabelPrint Then
                         Printing.PrintCaseLabel(_case)
@@ -514,7 +515,6 @@ Partial Public Class frmNewCaseSimple
                             clform = CType(CourtGlobal.HandleToMainForm.GetTabByKey("MyNewCases").Form, frmCaseInformation)
                             clform.DisplayLists(False, False)
                         End If
-                        ' In the non-split branches tempListSelectCase is still 0 here.
                         clform.SelectCaseInList(tempListSelectCase)
                         clform.ToggleListDetail("")
                     End If
@@ -545,6 +545,7 @@ Partial Public Class frmNewCaseSimple
                             clform = CType(CourtGlobal.HandleToMainForm.GetTabByKey("MyNewCases").Form, frmCaseInformation)
                             clform.DisplayLists(False, False)
                         End If
+                        tempListSelectCase = _case.CaseID
                         clform.SelectCaseInList(tempListSelectCase)
                         clform.ToggleListDetail("")
                     End If
