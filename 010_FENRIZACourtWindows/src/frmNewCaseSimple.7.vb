@@ -494,7 +494,7 @@ Partial Public Class frmNewCaseSimple
                         ' This suppresses GotoNextParty while the search dialog is open. It is
                         ' cleared before the call below so the move actually happens.
                         _SelectingParty = True
-                        Dim box As New frmSearchParty(_sChar)
+                        Using box As New frmSearchParty(_sChar)
                         If box.ShowDialog() = DialogResult.OK Then
                             tParty.Party = box.Party
 
@@ -511,6 +511,7 @@ Partial Public Class frmNewCaseSimple
                             _SelectingParty = False
                             e.Cancel = True
                         End If
+                        End Using
                     Else
                         e.Cancel = True
                     End If
