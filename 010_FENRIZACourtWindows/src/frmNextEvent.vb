@@ -17,14 +17,14 @@ Public Class frmNextEvent
 #Region "Constructors"
     Public Sub New(ByVal myEvent As cEvent)
         ' Selecting the event type below fires its change handler, which calls UpdateCalendar
-        ' because _loading is already False. _event and _selectDate are only set after that call
-        ' returns.
+        ' because _loading is already False. _event and _selectDate are set before that call so
+        ' the refresh can select the event's date.
         MyClass.New(myEvent.Judge)
 
-        cboEventType.SelectedIndex = cboEventType.FindString(myEvent.EventTypeDescription)
-        _eventType = myEvent.EventType
         _event = myEvent
         _selectDate = True
+        cboEventType.SelectedIndex = cboEventType.FindString(myEvent.EventTypeDescription)
+        _eventType = myEvent.EventType
     End Sub
 
     Public Sub New(ByVal selectedJudge As cPartyJudge)
@@ -68,6 +68,8 @@ Public Class frmNextEvent
 
             _dates.Clear()
             _events.Clear()
+            _availableEvents.Clear()
+            If Not _selectDate Then _event = Nothing
 
 
             If _judgeEvents IsNot Nothing Then
@@ -82,13 +84,19 @@ Public Class frmNextEvent
             eventCal.BoldedDates = _dates.ToArray
             eventCal.UpdateBoldedDates()
 
-            If _selectDate Then
+            If _selectDate AndAlso _event IsNot Nothing AndAlso _event.StartDateTime >= eventCal.MinDate Then
                 ' Setting the selection raises DateChanged, which refills the time list and picks
                 ' the first event on that day.
                 eventCal.SelectionStart = _event.StartDateTime
                 eventCal.SelectionEnd = _event.StartDateTime
             End If
+            _selectDate = False
         Catch ex As Exception
+            _dates.Clear()
+            _events.Clear()
+            eventCal.BoldedDates = _dates.ToArray
+            eventCal.UpdateBoldedDates()
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Warning)
         Finally
             ' This runs even after an exception, so the calendar is enabled only when events were
             ' loaded.
