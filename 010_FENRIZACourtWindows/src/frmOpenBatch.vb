@@ -81,7 +81,7 @@ Public Class frmOpenBatch
 		fg.Visible = True
 		Application.UseWaitCursor = False
 
-		_loading = True
+		_loading = False
 	End Sub
 
 	''' <summary>
