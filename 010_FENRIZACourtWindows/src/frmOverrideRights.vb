@@ -146,7 +146,7 @@ Public Class frmOverrideRights
         lOverride.OverrideReason = txtOverrideReason.Text
         lOverride.Save()
         EnteredDate = lOverride.CreateDate
-        OverrideID = lOverride.OverrideByUserID
+        OverrideID = lOverride.OverrideID
         lOverride = Nothing
         lCurrent = Nothing
         Me.DialogResult = DialogResult.OK
