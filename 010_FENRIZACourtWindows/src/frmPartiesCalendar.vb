@@ -138,8 +138,8 @@ Public Class frmPartiesCalendar
         ' before both values are reset.
         Me.dtpStartTime.MinDate = DateTimePicker.MinimumDateTime
         Me.dtpEndTime.MaxDate = DateTimePicker.MaximumDateTime
-        Me.dtpStartTime.MinDate = DateTimePicker.MinimumDateTime
-        Me.dtpEndTime.MaxDate = DateTimePicker.MaximumDateTime
+        Me.dtpStartTime.MaxDate = DateTimePicker.MaximumDateTime
+        Me.dtpEndTime.MinDate = DateTimePicker.MinimumDateTime
         Me.dtpStartTime.Value = DateTimePicker.MinimumDateTime
         Me.dtpEndTime.Value = DateTimePicker.MinimumDateTime
     End Sub
