@@ -106,9 +106,9 @@ Public Class frmPartyAddressUpdated
         End If
         _afterEditCheckChange = True
 
-        ' Rows whose court type is not allowed count as done, so they never keep the box
-        ' unchecked.
-        CheckAllCheckBox.Checked = _addessesToUpdate.All(Function(x) Not _allowedCourtTypes.Contains(x.CourtTypeID) OrElse x.Checked)
+        ' Rows locked in Load (positive court type that is not allowed) count as done, so they
+        ' never keep the box unchecked.
+        CheckAllCheckBox.Checked = _addessesToUpdate.All(Function(x) (x.CourtTypeID > 0 AndAlso Not _allowedCourtTypes.Contains(x.CourtTypeID)) OrElse x.Checked)
 
         _afterEditCheckChange = False
     End Sub
