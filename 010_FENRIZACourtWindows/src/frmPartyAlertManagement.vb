@@ -61,13 +61,14 @@ Public Class frmPartyAlertManagement
         If selectedParty IsNot Nothing AndAlso Not String.IsNullOrEmpty(selectedParty.PartyAlertCode) Then
             ' Setting SelectedValue raises SelectedIndexChanged, which writes that lookup's
             ' description into the text box.
+            Me.PartyAlertLookupsComboBox.SelectedIndex = -1
             Me.PartyAlertLookupsComboBox.SelectedValue = selectedParty.PartyAlertCode
         Else
             Me.PartyAlertLookupsComboBox.SelectedIndex = -1
             Me.LookupDescriptionTextBox.Text = String.Empty
         End If
 
-        If selectedParty IsNot Nothing AndAlso Not CourtGlobal.IsNullEmptyOrWhiteSpace(selectedParty.Party.PartyAlertCode) Then
+        If selectedParty IsNot Nothing AndAlso selectedParty.Party IsNot Nothing AndAlso Not CourtGlobal.IsNullEmptyOrWhiteSpace(selectedParty.Party.PartyAlertCode) Then
             ' This appends to the description, so it must run after the combo box has filled or
             ' cleared it above.
             Me.LookupDescriptionTextBox.Text &= vbCrLf & "Global:" & vbCrLf & Globals.Lookups.GetByCodeLookupGroup(selectedParty.Party.PartyAlertCode, "PartyAlerts").Description
