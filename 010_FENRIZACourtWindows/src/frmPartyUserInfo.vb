@@ -53,6 +53,7 @@ Public Class frmPartyUserInfo
                 f.Name = "fLoginHistoryUnderEditParty"
                 f.Controls.Add(u)
                 f.ShowDialog(Me)
+                f.Dispose()
 
         End Select
 
