@@ -225,7 +225,7 @@ Public Class frmPetitionAttributeSelection
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         ' Rows with no bound item, such as the header, are ignored.
-        If fg.Rows(fg.Row).DataSource IsNot Nothing Then
+        If fg.Row >= 0 AndAlso fg.Rows(fg.Row).DataSource IsNot Nothing Then
             If MessageBox.Show("Are you sure?", "Confirm Delete Petition Attribute", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                 Dim item = DirectCast(fg.Rows(fg.Row).DataSource, cCasePetitionAttribute)
                 Dim empty = New List(Of String)
