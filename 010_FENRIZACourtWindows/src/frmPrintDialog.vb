@@ -105,6 +105,7 @@ Public Class frmPrintDialog
         Dim selPrinter As ucPrinter = CType(sender, ucPrinter)
         If Not selPrinter Is Nothing Then
             _printerName = selPrinter.PrinterName
+            ValidateForm()
             For Each ctrl As Control In tlpPrinter.Controls
                 If TypeOf ctrl Is ucPrinter AndAlso ctrl IsNot sender Then
                     CType(ctrl, ucPrinter).Selected = False
@@ -123,6 +124,7 @@ Public Class frmPrintDialog
     ''' "5". It also records that text as the fallback restored after a failed validation.
     ''' </summary>
     Private Sub DetermineRange()
+        Dim rangeType As FENRIZAPrintRangeType = PrintRangeType
         Select Case PrintRangeType
             Case FENRIZAPrintRangeType.AllPages
                 _startPage = 1
@@ -140,6 +142,7 @@ Public Class frmPrintDialog
             txtPageRange.Text = StartPage.ToString
         End If
         _previousText = txtPageRange.Text
+        _printRangeType = rangeType
 
     End Sub
 
