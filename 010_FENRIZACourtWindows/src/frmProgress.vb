@@ -174,6 +174,7 @@ Public Class frmProgress
       ' false and update the controls directly.
       mergefailureText = _delMerge(fromParty, toParty, AddressOf StartProgress, AddressOf Increment, AddressOf ChangeMessage, loggedInID, historyID, connection)
       _allowclose = True
+      MergingCount -= 1
     End If
     Me.Show()
     Me.BringToFront()
@@ -241,9 +242,15 @@ Public Class frmProgress
     RemoveHandler worker.DoWork, AddressOf BackgroundWorker_DoWork_Merge
 
 
-    ' Only a merge window reaches the code below. A Word-document run just closes, bypassing the
-    ' user-close block.
+    If e.Error IsNot Nothing Then
+      mergefailureText = e.Error.Message
+    End If
+    ' Only a merge window reaches the code below. A Word-document run reports any error and then
+    ' closes, bypassing the user-close block.
     If _delMerge Is Nothing Then
+      If e.Error IsNot Nothing Then
+        MessageBox.Show(e.Error.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+      End If
       ForceClose()
       Exit Sub
     End If
