@@ -32,7 +32,7 @@ Public Class frmProvisions
     ''' Returns the number of selected items.
     ''' </summary>
     Protected Function SelectItems() As Integer
-        Dim selcnt As Integer = _selected.Count
+        Dim selcnt As Integer = 0
 
         _selected.Clear()
         For Each fgr As C1.Win.C1FlexGrid.Row In fg.Rows
@@ -125,7 +125,7 @@ Public Class frmProvisions
         'Exit if the click was in the header row
         Dim hdrR As New System.Drawing.Rectangle(0, 0, fg.Width, fg.Rows.MinSize)
         ' Clicks within the top MinSize (20) pixels fall on the header and do not toggle a row.
-        If Not hdrR.Contains(e.X, e.Y) Then
+        If Not hdrR.Contains(e.X, e.Y) AndAlso fg.HitTest(e.X, e.Y).Row >= fg.Rows.Fixed Then
             Try
                 Dim fgr As C1.Win.C1FlexGrid.Row = fg.Rows(fg.RowSel)
                 fgr(0) = Not CBool(fgr(0))
