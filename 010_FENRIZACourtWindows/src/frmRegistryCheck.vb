@@ -111,7 +111,8 @@ Public Class frmRegistryCheck
           lst.AddRange(y.Except(lst).ToList)
         End If
       End If
-    Catch
+    Catch ex As Exception
+      ShowError(ex, "")
     Finally
       ' Runs even after a failure, so the global case opened above is always closed.
       Globals.CloseGlobalCase(GlobalCase, False)
