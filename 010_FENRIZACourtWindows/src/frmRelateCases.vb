@@ -116,7 +116,7 @@ Public Class frmRelateCases
             Case "Add"
                 Using frmSearch As New FENRIZA.Court.Windows.frmSearchCase(Nothing)
                     If (frmSearch.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
-                        If (Not Me.HasCaseBeenRelated(frmSearch.CaseFile.CaseID)) Then
+                        If (Not Me.HasCaseBeenRelated(frmSearch.CaseFile.CaseID) AndAlso Not Me.NewRelatedCasesUltraDataSource.Rows.Cast(Of Infragistics.Win.UltraWinDataSource.UltraDataRow)().Any(Function(r) Convert.ToInt32(r.Item("CaseID")) = frmSearch.CaseFile.CaseID)) Then
                             Dim newRow As Infragistics.Win.UltraWinDataSource.UltraDataRow = Me.NewRelatedCasesUltraDataSource.Rows.Add
                             newRow.Item("CaseID") = frmSearch.CaseFile.CaseID
                             newRow.Item("CaseNumber") = frmSearch.CaseFile.CaseNumber
@@ -140,6 +140,11 @@ Public Class frmRelateCases
     Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         ' Nothing reaches the database until Ok is clicked. Grid edits and removals live only in
         ' the two data sources, so Cancel discards them all.
+        If (Me._case Is Nothing) Then
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            Me.Close()
+            Return
+        End If
         Using relations As New FENRIZA.Court.Business.cRelatedCases(CourtGlobal.DataLayer.DataBase, CourtGlobal.DataLayer.Globals)
             Dim relation As FENRIZA.Court.Business.cRelatedCase = Nothing
             relations.Load(String.Format("SELECT {0} FROM {1} WHERE ParentCaseID = {2}", relations.GetCSVListofDBFields, relations.GetTableName, Me._case.CaseID))
