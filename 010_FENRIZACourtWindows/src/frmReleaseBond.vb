@@ -366,8 +366,8 @@ Private Sub SetupDisplay()
         Me.Width = 659
         Me.Height = 429
         Me.fg.Cols(eCol.AmountOutstanding).Caption = "Outstanding"
-        Me.fg.Cols(eCol.Fines).Visible = True
-        Me.fg.Cols(eCol.Max).Visible = True
+        Me.fg.Cols(eCol.Fines).Visible = False
+        Me.fg.Cols(eCol.Max).Visible = False
 
     End If
 
@@ -680,7 +680,7 @@ Private Sub fg_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.Ro
             ''BILLABLE - BEGIN CHECK
             Dim nCaseFeeID As Integer = CIntFromObj(Me.fg.Rows(e.Row).Item(eCol.CaseFeeID)) 'we have to do this because it messes up on that event
             ' Negative entries become 0, and the cleaned value is written back to the cell.
-            Dim dValue As Decimal = Math.Max(CDecFromObj(Me.fg.Rows(e.Row).Item(eCol.Max).ToString()), 0)
+            Dim dValue As Decimal = Math.Max(CDecFromObj(Me.fg.Rows(e.Row).Item(eCol.Max)), 0)
 
             Me.fg.Rows(e.Row).Item(eCol.Max) = dValue
             Dim cMaster As cCaseMasterFinancial = Me.MasterFinancial.Where(Function(x) x.Fees.ContainsCaseFeeID(nCaseFeeID)).FirstOrDefault
@@ -765,7 +765,7 @@ Private Sub SelectAllFees(ByVal selected As Boolean)
             Next
         Next
     End If
-    Me.DisbursementManager.SelectAllFees(Me.chkSelect.Checked)
+    Me.DisbursementManager.SelectAllFees(selected)
 
     ''BILLABLE - SEE ABOVE END CHECK
 
@@ -834,10 +834,10 @@ Private Sub txtPortion_Validating(ByVal sender As Object, ByVal e As System.Comp
             Me.txtPortion.Focus()
             Return
         End If
-        ' Percentages apply to BondAmountAvailable and are rounded to cents, e.g. 25% of
-        ' 500.00 gives 125.00; the text is replaced by that amount, so a later validation
-        ' treats it as a fixed amount.
-        dAmount = Math.Round(dAmount / 100 * CaseBond.BondAmountAvailable, 2)
+        ' Percentages apply to the available amount less pending checks and are rounded to
+        ' cents, e.g. 25% of 500.00 gives 125.00; the text is replaced by that amount, so a
+        ' later validation treats it as a fixed amount.
+        dAmount = Math.Round(dAmount / 100 * (CaseBond.BondAmountAvailable - CaseBond.AmountOfPendingChecks), 2)
         Me.txtPortion.Text = dAmount.ToString()
     End If
 
@@ -930,7 +930,11 @@ Private Sub btnSplitCheck_Click(ByVal sender As System.Object, ByVal e As System
                     End If
                     sBuilder.Append("Would you like to try again ?")
 
-                    bGoodAmount = True
+                    If MessageBox.Show(sBuilder.ToString, "Invalid Check Amount", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+                        bGoodAmount = True
+                    Else
+                        bGoodAmount = False
+                    End If
                 Else
 
                     'We are done with this one
