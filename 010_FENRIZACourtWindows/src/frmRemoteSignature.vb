@@ -147,10 +147,12 @@ Public Class frmRemoteSignature
             Me.RemoteSignature = objSig
             tmrCheckWS.Start()
         Catch ex As Exception
-            ' The timer is not started on failure, so showing the review buttons lets the clerk
-            ' press Clear to try again.
+            ' The timer is stopped on failure, so showing Clear lets the clerk press it to try
+            ' again.
+            tmrCheckWS.Stop()
             lblCode.Text = "Error Generating Code"
             Me.HideShowControls(True)
+            btnOk.Visible = False
         End Try
     End Sub
 
@@ -191,7 +193,6 @@ Public Class frmRemoteSignature
                 Me.HideShowControls()
                 Me.Reset()
                 tmrCheckWS.Start()
-                Me.GenerateCode()
 
                 Try
                     Dim cmd = CourtConstants.CourtGlobal.Database.GetCommand("UPDATE tblRemoteSignature SET Complete = 0 WHERE SignatureCode = @SignatureCode")
@@ -203,6 +204,7 @@ Public Class frmRemoteSignature
                 Catch ex As Exception
                     System.Console.WriteLine(ex.ToString())
                 End Try
+                Me.GenerateCode()
             End If
         Catch ex As Exception
             System.Console.Write(ex.ToString())
@@ -231,7 +233,7 @@ Public Class frmRemoteSignature
 
 
     ''' <summary>
-    ''' Runs every 1000 ms. Any exception stops polling, which leaves the waiting state shown.
+    ''' Runs every 1000 ms. Any exception stops polling and shows Clear so polling can be restarted.
     ''' </summary>
     Private Sub tmrCheckWS_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCheckWS.Tick
         Try
@@ -244,7 +246,7 @@ Public Class frmRemoteSignature
                     byteArray = Me.RemoteSignature.GetSignatureByteArray
                     If byteArray IsNot Nothing Then
                         Using MS As New MemoryStream(byteArray)
-                            Dim sigimage As Image = Image.FromStream(MS)
+                            Dim sigimage As Image = New Bitmap(Image.FromStream(MS))
                             Me.picSignature.Image = sigimage
                             Me.HideShowControls(True)
                             tmrCheckWS.Stop()
@@ -268,6 +270,7 @@ Public Class frmRemoteSignature
         Catch ex As Exception
             System.Console.WriteLine(ex.ToString())
             tmrCheckWS.Stop()
+            btnClear.Visible = True
         End Try
     End Sub
 End Class
