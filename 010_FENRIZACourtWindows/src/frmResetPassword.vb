@@ -58,7 +58,7 @@ Public Class frmResetPassword
         If Me.PartyID > 0 Then
             Dim objParty As cPartyUser = CType(Globals.PartyUsers(Me.PartyID), cPartyUser)
             If Not objParty Is Nothing Then
-                Me.Text = Me.Text & " - " & objParty.DisplayName & " (" & objParty.DisplayName & ")"
+                Me.Text = Me.Text & " - " & objParty.DisplayName & " (" & objParty.UserLogin & ")"
                 Me.lblEnterNew1.Text = "Enter a new password for " & objParty.DisplayName & "."
             End If
         End If
