@@ -203,7 +203,7 @@ Public Class frmRestitutionAmounts
             BadNormal = fgResponsibleAmounts.Styles.Add("BadNormal", "Normal")
             BadNormal.BackColor = Color.Yellow
 
-            BadAlternate = fgResponsibleAmounts.Styles.Add("BadNormal", "Normal")
+            BadAlternate = fgResponsibleAmounts.Styles.Add("BadAlternate", "Normal")
             BadAlternate.BackColor = Color.Yellow
 
             LoadGlobalCases()
@@ -242,7 +242,7 @@ Public Class frmRestitutionAmounts
             ' Cleared before the selection change so AfterSelChange loads the amounts grid.
             mbLoadingfgVictims = False
 
-            If fgVictims.Rows.Count >= fgVictims.Rows.Fixed Then
+            If fgVictims.Rows.Count > fgVictims.Rows.Fixed Then
                 ' Going through -1 forces a selection change event even when the first data row
                 ' was already selected.
                 fgVictims.Row = -1
@@ -622,7 +622,7 @@ Public Class frmRestitutionAmounts
             For Each oFee As Business.cCaseFee In oCase.CaseFees
 
                 If oFee.RestitutionDetailID = pRDID Then
-                    ' A fee whose amount is not among the computed shares is passed over, and each
+                    ' A fee whose amount is not among the computed shares fails the test, and each
                     ' matching fee uses up one share so duplicate amounts are counted once each.
                     If oAmounts.Contains(oFee.RestitutionTotalFee) = True Then
                         Dim lNdx As Integer = -1
@@ -638,6 +638,8 @@ Public Class frmRestitutionAmounts
                             Return False
                         End If
                         lNdx = -1
+                    Else
+                        Return False
                     End If
                 End If
 
@@ -740,10 +742,10 @@ Public Class frmRestitutionAmounts
             For lRowNdx As Integer = fgResponsibleAmounts.Rows.Fixed To Me.fgResponsibleAmounts.Rows.Count - 1
                 If rowCnt = 0 Then Exit For
                 lCaseID = FENRIZALib.Conversion.CIntFromObj(fgResponsibleAmounts.Rows(lRowNdx).UserData)
+                amount = FENRIZALib.Conversion.CDecFromObj(Math.Round(oTmpTotal / rowCnt, 2, MidpointRounding.AwayFromZero))
+                oTmpTotal -= amount
+                rowCnt -= 1
                 If FindRestFee(lCaseID, lRDID) Is Nothing = False Then
-                    amount = FENRIZALib.Conversion.CDecFromObj(Math.Round(oTmpTotal / rowCnt, 2, MidpointRounding.AwayFromZero))
-                    oTmpTotal -= amount
-                    rowCnt -= 1
 
                     FindRestFee(lCaseID, lRDID).RestitutionTotalFee = amount
                 End If
