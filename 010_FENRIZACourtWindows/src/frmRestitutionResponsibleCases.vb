@@ -81,10 +81,12 @@ Public Class frmRestitutionResponsibleCases
 
 	Private Sub fgResponsibleAmounts_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgResponsibleAmounts.DoubleClick
 		' A double-click on a column edge or header raises BeforeAutosizeColumn or BeforeSort
-		' first. This flag makes that DoubleClick skip opening a case.
+		' first. This flag makes that DoubleClick skip opening a case, unless it landed on a cell.
 		If Me._beforeFlexGridAction = True Then
 			Me._beforeFlexGridAction = False
-			Exit Sub
+			If Me.fgResponsibleAmounts.HitTest(Me.fgResponsibleAmounts.PointToClient(Control.MousePosition)).Type <> HitTestTypeEnum.Cell Then
+				Exit Sub
+			End If
 		End If
 
 		OpenSelectedCase()
