@@ -98,8 +98,8 @@ Public Class frmRestitutionVictim
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         ' Reached from SearchForParty with Me as sender once a new party is chosen. The selected
         ' row is still the "New..." placeholder, so without this branch Ok would start another
-        ' search.
-        If TypeOf sender Is frmRestitutionVictim Then
+        ' search. With no row selected, the party the form was opened with is kept.
+        If TypeOf sender Is frmRestitutionVictim OrElse Me.cboVictims.SelectedItem Is Nothing Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         ElseIf CType(Me.cboVictims.SelectedItem, CourtBusinessGlobals.cCaseParty).PartyID = 0 Then
             SearchForParty()
