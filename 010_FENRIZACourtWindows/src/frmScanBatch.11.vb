@@ -52,7 +52,7 @@ Partial Public Class frmScanBatch
                         Grid.Row = -1
                         If Grid.Rows.Count - 1 >= currRow Then
                             Grid.Row = currRow
-                        ElseIf Grid.Rows.Fixed >= currRow - 1 Then
+                        ElseIf Grid.Rows.Fixed <= currRow - 1 Then
                             Grid.Row = currRow - 1
                         End If
                     Else
@@ -96,7 +96,7 @@ Partial Public Class frmScanBatch
                     Grid.Row = -1
                     If Grid.Rows.Count - 1 >= currRow Then
                         Grid.Row = currRow
-                    ElseIf Grid.Rows.Fixed >= currRow - 1 Then
+                    ElseIf Grid.Rows.Fixed <= currRow - 1 Then
                         Grid.Row = currRow - 1
                     End If
                 ElseIf MessageBox.Show("Are you sure you wish to delete this page?", "Confirm Delete Page.", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
@@ -115,7 +115,7 @@ Partial Public Class frmScanBatch
                         Viewer.RefreshPageNumber(1)
                     Else
                         Grid.Row = -1
-                        If Grid.Rows.Count > currRow + 1 Then
+                        If Grid.Rows.Count > currRow Then
                             Grid.Row = currRow
                         ElseIf Grid.Rows.Fixed <= currRow - 1 Then
                             Grid.Row = currRow - 1
@@ -311,7 +311,7 @@ Partial Public Class frmScanBatch
         End If
         If Not conv Is Nothing Then
             Grid.SetCellImage(intSelectedRow, 0, Nothing)
-            Grid.Invalidate(1, 0)
+            Grid.Invalidate(intSelectedRow, 0)
             Grid.Update()
             Dim ctd As cCaseDocket = ScanBatch.CaseDockets.Item(conv.SourceTableID)
             ' A docket missing from the batch collection is loaded and tied to this batch before
