@@ -110,12 +110,14 @@ Partial Public Class frmScanBatch
                 If CaseDocket IsNot Nothing AndAlso CaseDocket.CaseID = cf.CaseID Then
                     MessageBox.Show("This case docket is already assigned to the selected case. Please choose a different case.",
                                     "Same Case Selected", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    ReleaseSearchedCase(cf)
                     Return False
                 End If
 
                 If Not CanAssignToCase(cf) Then
                     MessageBox.Show("You do not have the neccessary right to docket to this target case. Please contact your administrator for more information.",
                        "Insufficient Rights", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    ReleaseSearchedCase(cf)
                     Return False
                 End If
 
@@ -124,6 +126,7 @@ Partial Public Class frmScanBatch
                     Dim answer As System.Windows.Forms.DialogResult = MessageBox.Show("This case is flagged for redaction.  Please open the case to review the redaction guidelines on the ""Case Notes"" tab. Have you reviewed the Case Notes?", _
                                                                                       "Flagged for Redaction", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                     If answer = System.Windows.Forms.DialogResult.No Then
+                        ReleaseSearchedCase(cf)
                         Return False
                     End If
                 End If
@@ -220,6 +223,12 @@ Partial Public Class frmScanBatch
         End Using
         Return True
     End Function
+
+    Private Sub ReleaseSearchedCase(ByVal cf As cCase)
+        Globals.CloseGlobalCase(cf, False)
+        cf.Dispose()
+        fg.ResumeLayout()
+    End Sub
 #End Region
 
 #Region " Form Setup "
@@ -408,6 +417,9 @@ Partial Public Class frmScanBatch
                             message.AppendFormat("Could not print a label for row {0}.{1}", fg.Row, ControlChars.NewLine)
                         End If
                     Next
+                End If
+                If message.Length > 0 Then
+                    MessageBox.Show(message.ToString(), "Labels Not Printed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             End If
         End If
