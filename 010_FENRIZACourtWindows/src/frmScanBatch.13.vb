@@ -493,7 +493,7 @@ Partial Public Class frmScanBatch
                         MessageBox.Show("Could not find document")
                     End If
                     ' sourceCD here is the case docket of the last cut row read in the loop above.
-                    If cd.CaseDocketID = CopyToCaseDocket.CaseDocketID OrElse cd.CaseDocketID = sourceCD.CaseDocketID Then
+                    If cd.CaseDocketID = CopyToCaseDocket.CaseDocketID OrElse (sourceCD IsNot Nothing AndAlso cd.CaseDocketID = sourceCD.CaseDocketID) Then
                         RefreshInsertRow(row)
                     End If
                 End If
