@@ -71,7 +71,7 @@ Partial Public Class frmScanBatch
 
         CreateStyles()
 
-        DisplayBatch()
+        ScanBatch = batch
 
     End Sub
 
