@@ -122,9 +122,9 @@ Partial Public Class frmScanBatch
    If doc IsNot Nothing AndAlso (Me._allowContinuousScanStamping OrElse (Not Me._allowContinuousScanStamping AndAlso Me.ScanBatch.ImprintImage AndAlso Me.MyScanMode <> ScanMode.Scan)) Then
      Dim totalcount As Integer = Me.ScanBatch.ExpectedPageCount
      If Me.ScanBatch.DefaultDocumentCount > 0 Then
-       ' The / operator divides as Double, and CInt rounds a tie to the even integer: 10 / 4 =
-       ' 2.5 gives 2, while 14 / 4 = 3.5 gives 4.
-       totalcount = CInt(Me.ScanBatch.ExpectedPageCount / Me.ScanBatch.DefaultDocumentCount)
+       ' The docket count rounds up, so a partial last docket is counted: 10 pages at 4 per
+       ' docket gives 3, and 14 pages gives 4.
+       totalcount = (Me.ScanBatch.ExpectedPageCount + Me.ScanBatch.DefaultDocumentCount - 1) \ Me.ScanBatch.DefaultDocumentCount
      End If
      ' The file date is stamped with a 12-hour clock and an AM/PM designator.
      doc.StampImageAsync(totalcount.ToString, False, Me.ScanBatch.FileDate.ToString("MM/dd/yyyy hh:mm:ss tt"))
@@ -313,7 +313,7 @@ Partial Public Class frmScanBatch
        Else
          Dim CaseDocket As cCaseDocket = Nothing
          'Try going back to the grid if we have already inserted something.
-         If CaseDocket Is Nothing Then
+         If CaseDocket Is Nothing AndAlso Me.fg.Row >= Me.fg.Rows.Fixed AndAlso Me.fg.Row < Me.fg.Rows.Count Then
            CaseDocket = TryCast(Me.fg.Rows(Me.fg.Row)(12), cCaseDocket)
          End If
          If Not CaseDocket Is Nothing Then
@@ -340,7 +340,7 @@ Partial Public Class frmScanBatch
          CaseDocket = TryCast(CurrentDocument.ImageParent, cCaseDocket)
        End If
        If CaseDocket Is Nothing AndAlso _
-       Me.fg.Row > Me.fg.Rows.Fixed AndAlso _
+       Me.fg.Row >= Me.fg.Rows.Fixed AndAlso _
        Me.fg.Row < Me.fg.Rows.Count Then
          'Try going back to the grid if we have already inserted something.
 
