@@ -550,11 +550,13 @@ Partial Public Class frmScanBatch
                   _globalCases.Add(oCase)
                 Else
                   'update the global cases reference 
-                  CourtGlobal.Globals.CloseGlobalCase(oCase, False)
+                  If oCase IsNot Nothing Then CourtGlobal.Globals.CloseGlobalCase(oCase, False)
                   oCase = (From o In _globalCases Where o.ID = vCurrentCaseDocket.CaseID).FirstOrDefault
                 End If
-                vCurrentCaseDocket.ParentCollection = oCase.CaseDockets
-                ScanBatch.CaseDockets(vCurrentCaseDocket.CaseDocketID).ParentCollection = oCase.CaseDockets
+                If oCase IsNot Nothing Then
+                  vCurrentCaseDocket.ParentCollection = oCase.CaseDockets
+                  ScanBatch.CaseDockets(vCurrentCaseDocket.CaseDocketID).ParentCollection = oCase.CaseDockets
+                End If
 
               End If
 
