@@ -153,7 +153,7 @@ Partial Public Class frmScanBatch
       End If
 
       ' If the user declined to finalize, the next-queue and check-in prompts still follow.
-      If lisDoneWithQueue And Not lhasFinalized Then
+      If lisDoneWithQueue And Not lhasFinalized AndAlso ScanBatch IsNot Nothing Then
         Dim lnextQueueType As cScanBatchQueueType = ScanBatch.GetNextQueueType(CurrentQueueType)
         Dim ldonechecking As Boolean = False
         'checking rights to access the next queue
