@@ -303,6 +303,7 @@ Partial Public Class frmScanBatch
                                 Else
                                     bCanceled = True
                                 End If
+                            End If
 
                                 ' Error styling marks all case columns so the unresolved row
                                 ' stands out.
@@ -323,7 +324,6 @@ Partial Public Class frmScanBatch
                                     btnCaseStyle.Text = "No Case Selected"
                                     btnCaseAlerts.Visible = False
                                 End If
-                            End If
                         End If ' validcase
                     Finally
                         ' remove this case from the globol collection
@@ -439,7 +439,7 @@ Partial Public Class frmScanBatch
                                 End If
 
                                 CaseDocket.ParentCollection = _case.CaseDockets
-                                If tempid > 0 AndAlso CaseDocket.DocketCodeID <> tempid Then
+                                If tempid > 0 AndAlso CaseDocket.HasFieldChanged("CaseID") Then
                                     CaseDocket.DocketCodeID = 0
                                     CaseDocket.DocketCodeID = tempid
                                 End If
