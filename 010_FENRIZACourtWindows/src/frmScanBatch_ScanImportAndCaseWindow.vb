@@ -435,7 +435,7 @@ Partial Public Class frmScanBatch
 
             If files IsNot Nothing Then
                 'TFS#15286 
-                Dim validExtensions As String = " tif doc docx pdf "
+                Dim validExtensions As String = " tif tiff doc docx pdf "
                 Dim extension As String
                 For Each filePath As String In files
                     ' A path with no dot gives LastIndexOf -1, so the whole lowercased path
@@ -447,7 +447,7 @@ Partial Public Class frmScanBatch
                         msg.Append("This file will not be imported" & vbLf)
                         msg.Append("Accepted file extensions are tif, doc, docx, and pdf" & vbLf)
                         MessageBox.Show(msg.ToString, "File Type Not Accepted", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    ElseIf String.Compare(extension, "tif", True) = 0 Then
+                    ElseIf String.Compare(extension, "tif", True) = 0 OrElse String.Compare(extension, "tiff", True) = 0 Then
                         ' Cleared per file so pages from a previous TIFF are not imported again.
                         lstPages.Clear()
                         If Tiff.PageCount(filePath) > 1 Then
