@@ -330,7 +330,7 @@ Public Class frmSearchBonds
                     End If
                 Case "boolean"
                     Dim lBoolValue As Boolean
-                    If Not Boolean.TryParse(arySearchInfo(1), lBoolValue) Then
+                    If Not Boolean.TryParse(arySearchInfo(1), lBoolValue) AndAlso arySearchInfo(1) <> "1" AndAlso arySearchInfo(1) <> "0" Then
                         lMessageForOutput.AppendLine(GetUISearchFieldName(arySearchInfo(0)) & " (" & arySearchInfo(1) & ") requires True or False.")
                     End If
             End Select
@@ -357,7 +357,7 @@ Public Class frmSearchBonds
                 Return "Depositor"
             Case "defendantname"
                 Return "Defendant"
-            Case "LastOrBusinessName"
+            Case "lastorbusinessname"
                 Return "Insurer"
             Case "postdate"
                 Return "Post Date"
@@ -428,12 +428,12 @@ Public Class frmSearchBonds
 
                 cboEntry = CType(lController, ComboBox)
 
-                If String.Compare(cboEntry.SelectedText, "none", True) = 0 Then
+                If String.Compare(cboEntry.Text, "none", True) = 0 Then
                     Continue For
                 Else
-                    If String.Compare(cboEntry.SelectedText, "true", True) = 0 Then
+                    If String.Compare(cboEntry.Text, "true", True) = 0 Then
                         lSearchValue = "1"
-                    ElseIf String.Compare(cboEntry.SelectedText, "false", True) = 0 Then
+                    ElseIf String.Compare(cboEntry.Text, "false", True) = 0 Then
                         lSearchValue = "0"
                     Else
                         Continue For
