@@ -28,8 +28,7 @@ Partial Public Class frmSearchCase
             Case Keys.Control Or Keys.Shift Or Keys.G
                 Dim ms As New IO.MemoryStream
                 ug.DisplayLayout.SaveAsXml(ms)
-                ' ASCII decoding turns any byte above 127 in the saved XML into "?".
-                InfoBox.ShowInfoBox(System.Text.Encoding.ASCII.GetString(ms.ToArray), "Layout Content")
+                InfoBox.ShowInfoBox(System.Text.Encoding.UTF8.GetString(ms.ToArray), "Layout Content")
                 ms.Close()
                 ms.Dispose()
             Case Keys.Control Or Keys.Shift Or Keys.S
@@ -44,7 +43,7 @@ Partial Public Class frmSearchCase
                     ug.DisplayLayout.SaveAsXml(ms)
                     ' The layout is written to settings every time the dialog closes, whether or
                     ' not anything was edited.
-                    Settings.CaseSearchGridLayout = System.Text.Encoding.ASCII.GetString(ms.ToArray)
+                    Settings.CaseSearchGridLayout = System.Text.Encoding.UTF8.GetString(ms.ToArray)
                     ms.Close()
                     ms.Dispose()
                     Settings.Save()
@@ -180,7 +179,7 @@ Partial Public Class frmSearchCase
             End If
         Next
         ' i stays -1 only when the combo has no items.
-        If i >= 0 Then
+        If i >= 0 AndAlso CType(cboCasePartyType.Items(i), DataRowView)("Code").ToString = My.Settings.SearchPartyTypeFilter Then
             Me.cboCasePartyType.SelectedIndex = i
         Else
             Me.cboCasePartyType.SelectedIndex = 0
@@ -253,7 +252,7 @@ Partial Public Class frmSearchCase
                     If Not _checkedNumbers.Contains(CIntFromObj(r.Cells("CaseID").Value)) Then
                         If r.Cells.Exists("Outstanding Amount") OrElse r.Cells.Exists("OutstandingAmount") Then
                             _checkedNumbers.Add(CIntFromObj(r.Cells("CaseID").Value))
-                            total += CDecFromObj(r.Cells("Outstanding Amount").Value)
+                            total += CDecFromObj(If(r.Cells.Exists("Outstanding Amount"), r.Cells("Outstanding Amount"), r.Cells("OutstandingAmount")).Value)
                         End If
                     End If
                 End If
