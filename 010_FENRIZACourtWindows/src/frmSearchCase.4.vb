@@ -125,6 +125,7 @@ Partial Public Class frmSearchCase
                                 ' item that starts with it.
                                 cboCaseType.SelectedIndex = cboCaseType.FindString(cboCaseType.Text)
                             End If
+                            If cboCaseType.SelectedValue IsNot Nothing Then
                             ' sWhere always holds at least " WHERE ", so sOperator is always
                             ' appended. It is still empty when no court type was chosen, so
                             ' nothing extra is written.
@@ -133,6 +134,7 @@ Partial Public Class frmSearchCase
                             End If
                             sWhere = sWhere & " tblCase.CaseTypeID=" & cboCaseType.SelectedValue.ToString
                             sOperator = " AND "
+                            End If
                         End If
                         ' A year that is blank, "0" or not an unsigned integer is cleared from the
                         ' box and not filtered on. Only parsed numbers are concatenated into the
@@ -526,11 +528,13 @@ Partial Public Class frmSearchCase
                             If cboCaseType.SelectedValue Is Nothing Then
                                 cboCaseType.SelectedIndex = cboCaseType.FindString(cboCaseType.Text)
                             End If
+                            If cboCaseType.SelectedValue IsNot Nothing Then
                             If sWhere.Length > 0 Then
                                 sWhere &= sOperator
                             End If
                             sWhere = sWhere & " tblCase.CaseTypeID=" & cboCaseType.SelectedValue.ToString
                             sOperator = " AND "
+                            End If
                         End If
                         If txtYear.Text.Trim <> String.Empty AndAlso txtYear.Text.Trim <> "0" AndAlso UInteger.TryParse(txtYear.Text.Trim, u) Then
                             sWhere = sWhere & sOperator & " tblCase.CaseOpenYear=" & u
@@ -566,6 +570,8 @@ Partial Public Class frmSearchCase
                     ' The attorney file number is an exact match on the text as typed, not
                     ' trimmed.
                     sWhere &= "tblCaseForeclosure.AttorneyFileNumber = @AttorneyFileNumber"
+                    sWhere = sWhere & " AND tblCase.CourtTypeID IN (" & sbCourtTypes.ToString & ")"
+                    sWhere = sWhere & " AND tblCase.CaseTypeID IN (" & sbCaseTypes.ToString & ")"
                     cmd = Database.GetCommand(sSelect & sWhere)
                     cmd.Parameters.Add(Database.Param("AttorneyFileNumber", txtAttorneyFileNumber.Text))
 
@@ -584,7 +590,7 @@ Partial Public Class frmSearchCase
 
             ' ViewerPartyID is added for every search type, after the branch has built its
             ' command.
-            cmd.Parameters.Add(Database.Param("ViewerPartyID", CourtGlobal.CurrentUser.PartyID))
+            If cmd IsNot Nothing Then cmd.Parameters.Add(Database.Param("ViewerPartyID", CourtGlobal.CurrentUser.PartyID))
             'Don't add other user parameters, we already have the current user party ID.
 
             Dim AllowViewExpunged As Boolean = CourtGlobal.Rights.CanAccess("AllowViewExpungedCase")
@@ -608,10 +614,10 @@ Partial Public Class frmSearchCase
             ' This looks for WHERE anywhere in the upper-cased text, so a WHERE inside the stored
             ' query also counts. The EndsWith check stops " WHERE AND" when no condition has been
             ' written yet.
-            If cmd.CommandText.ToUpper.IndexOf("WHERE") > 0 Then
+            If cmd IsNot Nothing AndAlso cmd.CommandText.ToUpper.IndexOf("WHERE") > 0 Then
                 cmd.CommandText &= (If(cmd.CommandText.EndsWith(" WHERE "), "", " AND ")) & " ISNULL(CaseSecurity,0) IN (" & AllowedSecurity & ") "
                 cmd.CommandText &= " AND ISNULL(CaseStatus,'') <> 'DELETED'"
-            Else
+            ElseIf cmd IsNot Nothing Then
                 cmd.CommandText &= " WHERE ISNULL(CaseSecurity,0) IN (" & AllowedSecurity & ") "
                 cmd.CommandText &= " AND ISNULL(CaseStatus,'') <> 'DELETED'"
             End If
