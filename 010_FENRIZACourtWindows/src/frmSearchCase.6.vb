@@ -97,7 +97,8 @@ Partial Public Class frmSearchCase
                     ' Reads the row cap from a "TOP (n)" clause. The text starts five
                     ' characters after "TOP" and runs to the next ")". For "SELECT TOP (500)
                     ' ..." that text is "500", so _TopMax = 500.
-                    _TopMax = CIntFromObj(_LastSQL.Substring(_LastSQL.IndexOf("TOP") + 5, (_LastSQL.IndexOf(")", _LastSQL.IndexOf(" TOP") + 5) - _LastSQL.IndexOf("TOP") - 5)))
+                    Dim tTopEnd As Integer = _LastSQL.IndexOf(")", _LastSQL.IndexOf(" TOP") + 5)
+                    _TopMax = If(tTopEnd >= _LastSQL.IndexOf("TOP") + 5, CIntFromObj(_LastSQL.Substring(_LastSQL.IndexOf("TOP") + 5, (tTopEnd - _LastSQL.IndexOf("TOP") - 5))), 0)
                     If _TopMax = 0 Then
                         ' When the first read gives 0, this retries the "TOP n " form without
                         ' parentheses. It takes the text from four characters after "TOP" up
@@ -322,9 +323,9 @@ Partial Public Class frmSearchCase
             txtYear.Text = yr.ToString
             cboCourtType.Text = tCaseNumber.Substring(tCaseNumber.Length - 4, 2)
             txtSequence.Text = tCaseNumber.Substring(3, tCaseNumber.Length - 7)
+            Return True
         End If
-        ' The dashed branch fills the fields but still returns False, as does a non-numeric
-        ' year prefix, so the caller lets the paste go ahead.
+        ' A non-numeric year prefix returns False, so the caller lets the paste go ahead.
         Return False
     End Function
 
@@ -435,14 +436,14 @@ Partial Public Class frmSearchCase
                                 If et IsNot Nothing Then
                                     dsRow("ActualEventType") = et.EventTypeCode
                                 Else
-                                    dsRow("ActualEventType") = cce.ParentEvent.EventTypeCode
+                                    If cce.ParentEvent IsNot Nothing Then dsRow("ActualEventType") = cce.ParentEvent.EventTypeCode
                                 End If
                             Else
-                                dsRow("ActualEventType") = cce.ParentEvent.EventTypeCode
+                                If cce.ParentEvent IsNot Nothing Then dsRow("ActualEventType") = cce.ParentEvent.EventTypeCode
                             End If
                             dsRow("Date") = cce.CaseStartDateTime.ToShortDateString()
                             dsRow("Time") = cce.CaseStartDateTime.ToShortTimeString
-                            dsRow("Room") = cce.ParentEvent.CourtRoomCode
+                            If cce.ParentEvent IsNot Nothing Then dsRow("Room") = cce.ParentEvent.CourtRoomCode
                             dsRow("CaseEventID") = cce.CaseEventID
                         End If
                     Next idx
