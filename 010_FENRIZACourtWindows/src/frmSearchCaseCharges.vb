@@ -291,7 +291,7 @@ Public Class frmSearchCaseCharges
 
     Private Sub fgCharges_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fgCharges.MouseDoubleClick
         Try
-            If Me.fgCharges.Row > 1 Then
+            If Me.fgCharges.Row > 0 Then
                 Dim lcCaseCharge As cCaseCharge = CType(Me.fgCharges.Rows(Me.fgCharges.Row).Item(eColumn.CaseCharge), cCaseCharge)
                 Me.SelectedCharges.Add(lcCaseCharge)
                 ' A double-click returns that charge and closes the dialog with OK.
