@@ -453,7 +453,7 @@ Public Class frmSearchEvidence
                     End If
                 Case "boolean"
                     Dim tmpBool As Boolean
-                    If Not (Boolean.TryParse(arySearchInfo(1), tmpBool)) Then
+                    If arySearchInfo(1) <> "1" AndAlso arySearchInfo(1) <> "0" AndAlso Not (Boolean.TryParse(arySearchInfo(1), tmpBool)) Then
                         ErrBuilder.AppendLine(GetUISearchFieldName(arySearchInfo(0)) & " (" & arySearchInfo(1) & ") requires True or False.")
                     End If
             End Select
@@ -480,7 +480,7 @@ Public Class frmSearchEvidence
                 Return "Depositor"
             Case "defendantname"
                 Return "Defendant"
-            Case "LastOrBusinessName"
+            Case "lastorbusinessname"
                 Return "Insurer"
             Case "postdate"
                 Return "Post Date"
@@ -539,11 +539,11 @@ Public Class frmSearchEvidence
                     ' Only combos showing none, true or false make a criterion here. The
                     ' match-type cbo lists fall through to Continue For and are read later by name
                     ' for their text box.
-                    If String.Compare(cbx.SelectedText, "none", True) = 0 Then
+                    If String.Compare(cbx.Text, "none", True) = 0 Then
                         Continue For
-                    ElseIf String.Compare(cbx.SelectedText, "true", True) = 0 Then
+                    ElseIf String.Compare(cbx.Text, "true", True) = 0 Then
                         svalue = "1"
-                    ElseIf String.Compare(cbx.SelectedText, "false", True) = 0 Then
+                    ElseIf String.Compare(cbx.Text, "false", True) = 0 Then
                         svalue = "0"
                     Else
                         Continue For
