@@ -156,7 +156,12 @@ Public Class frmSearchGrid
                             l_FieldCellStyle.DataType = GetType(Boolean)
                             Me.fgQuestions.SetCellStyle(l_Row.Index, 1, l_FieldCellStyle)
                             If QuerySaves IsNot Nothing Then
-                                l_Row.Item("Answer") = CBoolFromObj(QuerySaves.GetByQueryFieldID(l_QueryField.ID).EnteredValue)
+                                If QuerySaves.GetByQueryFieldID(l_QueryField.ID) IsNot Nothing Then
+                                    l_Row.Item("Answer") = CBoolFromObj(QuerySaves.GetByQueryFieldID(l_QueryField.ID).EnteredValue)
+                                    l_QueryField.FieldValue = CBoolFromObj(QuerySaves.GetByQueryFieldID(l_QueryField.ID).EnteredValue)
+                                Else
+                                    l_Row.Item("Answer") = False
+                                End If
                             Else
                                 l_Row.Item("Answer") = False
                             End If
@@ -170,13 +175,15 @@ Public Class frmSearchGrid
                             'Retrieve date and set the date time picker control if value exists for the QuerySaves
                             Dim ldDate As Date = DataLayer.DataBase.GetCurrentDateTime.Date 'Default to todays date
                             'First check the cQuerySaves for a previous session
-                            If QuerySaves IsNot Nothing AndAlso QuerySaves.GetByQueryFieldID(l_QueryField.ID).EnteredValue.Length > 0 Then
+                            If QuerySaves IsNot Nothing AndAlso QuerySaves.GetByQueryFieldID(l_QueryField.ID) IsNot Nothing AndAlso QuerySaves.GetByQueryFieldID(l_QueryField.ID).EnteredValue.Length > 0 Then
                                 ldDate = CDateFromObj(QuerySaves.GetByQueryFieldID(l_QueryField.ID).EnteredValue)
                                 ' A saved value that converts to Date.MinValue falls back to
                                 ' today.
                                 If ldDate = Date.MinValue Then
                                     ldDate = DataLayer.DataBase.GetCurrentDateTime.Date
                                 End If
+                                l_Row.Item("Answer") = ldDate.Date
+                                l_QueryField.FieldValue = ldDate.Date
                             ElseIf l_QueryField.FieldDefault.Length > 0 Then  'Nope...no saved session...what is the default?
                                 ' Keywords are matched case-insensitively. "today" and any unknown
                                 ' keyword leave today's date.
@@ -230,6 +237,8 @@ Public Class frmSearchGrid
                                     Case Else
                                         'Nothing happens here...should we throw an error??
                                 End Select
+                                l_Row.Item("Answer") = ldDate.Date
+                                l_QueryField.FieldValue = ldDate.Date
                             End If
                             'set the date to the combo box
                             l_DateTimePicker.Value = ldDate.Date
@@ -298,8 +307,9 @@ Public Class frmSearchGrid
                                 l_FieldCellStyle.WordWrap = True
                             End If
                             Me.fgQuestions.SetCellStyle(l_Row.Index, 1, l_FieldCellStyle)
-                            If QuerySaves IsNot Nothing Then
+                            If QuerySaves IsNot Nothing AndAlso QuerySaves.GetByQueryFieldID(l_QueryField.ID) IsNot Nothing Then
                                 l_Row.Item("Answer") = QuerySaves.GetByQueryFieldID(l_QueryField.ID).EnteredValue.ToString
+                                l_QueryField.FieldValue = QuerySaves.GetByQueryFieldID(l_QueryField.ID).EnteredValue.ToString
                             Else
                                 l_Row.Item("Answer") = String.Empty
                             End If
