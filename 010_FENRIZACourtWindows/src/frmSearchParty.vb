@@ -702,6 +702,7 @@ Public Class frmSearchParty
                     End If
                     ' The party is closed after the dialog whether or not it was saved.
                     Globals.CloseGlobalParty(_Party)
+                    _Party = Nothing
                 End Using
             Catch ex As Exception
                 Throw New ApplicationException("Failure during Showing Edit Party Form for PartyID " & lID & ": " & ex.Message, ex)
@@ -854,6 +855,7 @@ Public Class frmSearchParty
 
 #Region "Search"
     Private Sub Search()
+        If Me._RetrieveThread IsNot Nothing AndAlso Me._RetrieveThread.IsAlive Then Return
         Dim lSearchString As String = ""
         Dim lSearchCategory As String = "General"
 
@@ -879,6 +881,8 @@ Public Class frmSearchParty
         ' With no configured query text, the built-in query runs synchronously on the UI thread.
         If lSearchString = "" Then
             DoOldSearch()
+            Me.btnSearch.Text = "Search"
+            Me.btnSearch.Enabled = True
 
             Return
         End If
@@ -1071,7 +1075,7 @@ Public Class frmSearchParty
             CType(tCommand, SqlClient.SqlCommand).Connection.Dispose()
             CType(tCommand, IDisposable).Dispose()
             ' Invoke on a closed or disposed form would throw, so binding is skipped once the form
-            ' is going away. Any error from binding itself is swallowed.
+            ' is going away. An error from binding itself is reported through FailedSearch.
             If Not (Me._Closed OrElse Me.IsDisposed OrElse Me.Disposing) Then
                 Try
 
@@ -1079,10 +1083,15 @@ Public Class frmSearchParty
 
                     Me.Invoke(New MethodInvoker(AddressOf BindResults))
                 Catch ex As Exception
-                    'ignored
+                    If Not (Me._Closed OrElse Me.IsDisposed OrElse Me.Disposing) Then
+                        Me.Invoke(New delTypeFailedSearch(AddressOf FailedSearch), ex)
+                    End If
                 End Try
             End If
         Catch ex As Exception
+            CType(tCommand, SqlClient.SqlCommand).Connection.Close()
+            CType(tCommand, SqlClient.SqlCommand).Connection.Dispose()
+            CType(tCommand, IDisposable).Dispose()
             Dim nex As New ApplicationException("Could not run SQL: " & _LastSQL & " Error:" & ex.Message, ex)
             Me._SearchStopwatch.Stop()
             ' The failure is marshalled to the UI thread so the Search button and progress bar are
@@ -1363,7 +1372,7 @@ Public Class frmSearchParty
             ' Binding fires this handler during InitializeDropDowns, but Load then disables Edit
             ' again until a search returns rows.
             btnNewParty.Enabled = Globals.Database.CurrentUser.Rights.CanAdd("AccessPartyType_" & cboPartyTypeCodes.SelectedValue.ToString)
-            btnEditParty.Enabled = Globals.Database.CurrentUser.Rights.CanUpdate("AccessPartyType_" & cboPartyTypeCodes.SelectedValue.ToString)
+            btnEditParty.Enabled = Globals.Database.CurrentUser.Rights.CanUpdate("AccessPartyType_" & cboPartyTypeCodes.SelectedValue.ToString) AndAlso Me.mbs.Current IsNot Nothing
         End If
         If Not _loading Then
             If cboPartyTypeCodes.SelectedValue IsNot Nothing Then
