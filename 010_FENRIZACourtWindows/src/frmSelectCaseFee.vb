@@ -422,7 +422,7 @@ Public Class frmSelectCaseFee
 
     ''' <summary>
     ''' The first pass creates and saves one case fee per fee in the group, flagging each JustAdded.
-    ''' The second pass applies the group's default base fine to the flagged fees in CaseFees.
+    ''' The second pass applies the group's default base fine to the flagged fees in the case's fees.
     ''' </summary>
     Private Sub AddFees(ByVal pcFeeGroup As cFeeGroup, ByVal pCase As cCase)
         Dim lFee As cFee = Nothing
@@ -434,7 +434,7 @@ Public Class frmSelectCaseFee
         Next
         lFee = Nothing
 
-        For Each cf As cCaseFee In CaseFees
+        For Each cf As cCaseFee In pCase.CaseFees
             If cf.JustAdded Then
                 lFee = Globals.Fees.GetByFeeID(cf.FeeID)
                 ' Calculated fines always take the default base amount. Other fees needing a base
@@ -445,11 +445,12 @@ Public Class frmSelectCaseFee
                     cf.TotalFee = pcFeeGroup.DefaultBaseFineAmount
                 End If
                 cf.Assessed = Globals.Fees(cf.FeeID).AutoAssess
+                cf.Save()
             End If
         Next
 
         ' Every flag is cleared so that a later fee group does not reapply defaults to these fees.
-        For Each feeItem As cCaseFee In CaseFees
+        For Each feeItem As cCaseFee In pCase.CaseFees
             feeItem.JustAdded = False
         Next
         lFee = Nothing
@@ -496,21 +497,21 @@ Public Class frmSelectCaseFee
                                 Dim lintSelectedFeeGroupID As Integer
                                 Dim lintSelectedCaseFeeIDs As List(Of Integer)
 
-                                If CaseFees.Count > 0 Then
+                                If lCase.CaseFees.Count > 0 Then
                                     If MessageBox.Show("This case already contains fees.  Do you want to delete the existing fees?", "Delete Existing Fees", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                                         Dim fee As cCaseFee = Nothing
                                         ' The loop runs backwards so that deleting an item does
                                         ' not shift the indexes still to be visited. Only fees
                                         ' that are unassessed and unpaid are deleted.
-                                        For i As Integer = CaseFees.Count - 1 To 0 Step -1
-                                            fee = CaseFees.Items(i)
+                                        For i As Integer = lCase.CaseFees.Count - 1 To 0 Step -1
+                                            fee = lCase.CaseFees.Items(i)
                                             If Not fee.Assessed AndAlso fee.AmountPaid = 0 Then
                                                 fee.Delete(True)
                                             End If
                                         Next
-                                        ' Anything left in CaseFees after the loop was assessed or
-                                        ' paid.
-                                        If CaseFees.Count > 0 Then
+                                        ' Anything left in the case's fees after the loop was
+                                        ' assessed or paid.
+                                        If lCase.CaseFees.Count > 0 Then
                                             MessageBox.Show("Fees that were assessed or paid could not be deleted.", "Not All Fees Deleted", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                         End If
                                     End If
