@@ -164,7 +164,7 @@ Public Class frmSelectCaseParty
                 Me.fgParties.Update()
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 ' Clears mbLoading even when loading fails part-way. Rows added before the failure
                 ' stay in the grid.
@@ -277,6 +277,7 @@ Public Class frmSelectCaseParty
     End Sub
 
     Private Function EmailOptOut(ByVal casePartyID As Integer, ByVal casePartyEmailAddressID As Integer) As Boolean
+        If CaseParties Is Nothing Then Return False
         For Each p As cCaseParty In CaseParties
             If p.PartyID = casePartyID Then
                 For Each pea As cCasePartyEmailAddress In p.CasePartyEmailAddresss
@@ -329,30 +330,15 @@ Public Class frmSelectCaseParty
         pt = New cParty(Globals.Database, Globals)
         pt.Load(partyID)
 
-        ' Rows added here skip listemails and leave ShowState and EmailOptOut unset, so an address
-        ' already listed gets a second row.
+        ' Rows added here go through AddEmail, so an address already listed is not repeated and
+        ' the row is always shown (ShowState 1).
+        If listemails Is Nothing Then listemails = New List(Of String)
         If Not pt.EMailAddress.Trim.Length = 0 Then
-            Dim r As Row = Me.fgParties.Rows.Add
-
-            r.AllowMerging = True
-            r.Item(0) = False
-            r.Item(1) = pt.DisplayName
-            r.Item(eCol.PartyType) = casePartyType
-            r.Item(3) = pt.EMailAddress
-            r.Item(eCol.eMailType) = ""
-            r.AllowMerging = True
+            AddEmail(False, pt.DisplayName, casePartyType, pt.EMailAddress, "", 1, pt.PartyID)
         End If
         For Each p As cPartyEMail In pt.PartyEMails
             If p.EMailAddress.Trim.Length > 0 AndAlso p.Active Then
-                Dim r As Row = Me.fgParties.Rows.Add
-
-                r.AllowMerging = True
-                r.Item(0) = False
-                r.Item(1) = pt.DisplayName
-                r.Item(eCol.PartyType) = casePartyType
-                r.Item(3) = p.EMailAddress
-                r.Item(eCol.eMailType) = p.EMailType
-                r.AllowMerging = True
+                AddEmail(False, pt.DisplayName, casePartyType, p.EMailAddress, p.EMailType, 1, pt.PartyID)
             End If
         Next
 
