@@ -177,7 +177,7 @@ Public Class frmSelectCheckParty
       If casep IsNot Nothing Then
         Me.txtName.Text = casep.Party.GetFormattedCheckName(enumCheckNameFormat.FirstLastNoMiddle)
         Dim addr As cPartyAddress = casep.CurrentAddress
-        ' If the party has no current address, the address fields keep whatever was there before.
+        ' If the party has no current address, the address fields are cleared.
         If addr IsNot Nothing Then
           With addr
             Me.txtAddress1.Text = .Address1
@@ -186,6 +186,12 @@ Public Class frmSelectCheckParty
             Me.txtState.Text = .State
             Me.txtZip.Text = .Zip
           End With
+        Else
+          Me.txtAddress1.Text = ""
+          Me.txtAddress2.Text = ""
+          Me.txtCity.Text = ""
+          Me.txtState.Text = ""
+          Me.txtZip.Text = ""
         End If
       End If
     End If
