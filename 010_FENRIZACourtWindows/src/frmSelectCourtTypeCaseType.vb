@@ -158,4 +158,10 @@ Public Class frmSelectCourtTypeCaseType
                 End If
         End Select
     End Sub
+
+    Private Sub frmSelectCourtTypeCaseType_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If _case IsNot Nothing Then
+            RemoveHandler _case.PropertyChanged, AddressOf PropertyChangeHandler
+        End If
+    End Sub
 End Class
