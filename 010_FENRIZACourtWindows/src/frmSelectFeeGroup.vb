@@ -80,8 +80,8 @@ Partial Public Class frmSelectFeeGroup
             b.Dock = DockStyle.Top
             b.Text = grp.FeeGroupDescription
             b.Tag = grp
-            ' Keyed by description, so two groups with the same description make Add throw.
-            Buttons.Add(b.Text, b)
+            ' Keyed by position, so two groups with the same description each get their own entry.
+            Buttons.Add(Buttons.Count.ToString("D10"), b)
             AddHandler b.MouseClick, AddressOf Me.HandleSelected
             pnlFeegGroupButtons.Controls.Add(b)
             ' The front-most top-docked control is laid out last, so buttons run top to bottom in
