@@ -187,7 +187,7 @@ Public Class frmSelectFields
             For Each lRow In fgFields.Rows
                 ' In any mode other than ListBox, every other row is unticked, so at most one
                 ' field stays chosen.
-                If lRow.Index <> e.Row Then
+                If lRow.Index <> e.Row AndAlso lRow.Index >= fgFields.Rows.Fixed Then
                     lRow.Item(1) = False
                 End If
             Next
@@ -204,6 +204,9 @@ Public Class frmSelectFields
     Private Sub chkSelectAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSelectAll.CheckedChanged
         Dim lRow As C1.Win.C1FlexGrid.Row
         For Each lRow In fgFields.Rows
+            If lRow.Index < fgFields.Rows.Fixed Then
+                Continue For
+            End If
             If chkSelectAll.Checked Then
                 lRow.Item(1) = True
             Else
