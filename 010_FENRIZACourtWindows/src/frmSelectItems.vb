@@ -69,7 +69,7 @@ Public Class frmSelectItems
             'Sort the objects
             row = Nothing
             ' Rows are sorted here because user sorting is turned off on the grid.
-            For Each listobject As FENRIZA.SharedRemoting.FENRIZABaseClassItem In _objects.OrderBy(Function(x) x.FieldByName(_queryField.MultiPrintDisplayField))
+            For Each listobject As FENRIZA.SharedRemoting.FENRIZABaseClassItem In _objects.OrderBy(Function(x) x.FieldByName(Split(_queryField.MultiPrintDisplayField, ",")(0)))
                 row = fg.Rows.Add()
                 ' Pre-ticks the row whose ID equals the parent field's value, compared as text and
                 ' ignoring case. With no parent field or a null value, nothing is ticked.
