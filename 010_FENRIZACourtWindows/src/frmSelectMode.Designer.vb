@@ -30,16 +30,15 @@ Partial Class frmSelectMode
         '
         'lblMessage
         '
-        Me.lblMessage.AutoSize = True
-        Me.lblMessage.Location = New System.Drawing.Point(39, 22)
+        Me.lblMessage.Location = New System.Drawing.Point(12, 9)
         Me.lblMessage.Name = "lblMessage"
-        Me.lblMessage.Size = New System.Drawing.Size(0, 13)
+        Me.lblMessage.Size = New System.Drawing.Size(277, 91)
         Me.lblMessage.TabIndex = 0
         '
         'btnAppend
         '
         Me.btnAppend.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnAppend.Location = New System.Drawing.Point(12, 12)
+        Me.btnAppend.Location = New System.Drawing.Point(12, 106)
         Me.btnAppend.Name = "btnAppend"
         Me.btnAppend.Size = New System.Drawing.Size(277, 40)
         Me.btnAppend.TabIndex = 1
@@ -49,7 +48,7 @@ Partial Class frmSelectMode
         'btnReplace
         '
         Me.btnReplace.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnReplace.Location = New System.Drawing.Point(12, 69)
+        Me.btnReplace.Location = New System.Drawing.Point(12, 163)
         Me.btnReplace.Name = "btnReplace"
         Me.btnReplace.Size = New System.Drawing.Size(277, 40)
         Me.btnReplace.TabIndex = 2
@@ -59,7 +58,7 @@ Partial Class frmSelectMode
         'btnCancel
         '
         Me.btnCancel.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnCancel.Location = New System.Drawing.Point(12, 124)
+        Me.btnCancel.Location = New System.Drawing.Point(12, 218)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(277, 40)
         Me.btnCancel.TabIndex = 3
@@ -71,7 +70,7 @@ Partial Class frmSelectMode
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.AliceBlue
-        Me.ClientSize = New System.Drawing.Size(301, 176)
+        Me.ClientSize = New System.Drawing.Size(301, 270)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnReplace)
         Me.Controls.Add(Me.btnAppend)
