@@ -62,7 +62,7 @@ Public Class frmSendDocuments
                                     Select(Function(x) New With {.DisplayName = x.DisplayName,
                                                                  .PartyID = x.PartyID}).Union(
                                     CourtGlobal.Globals.PartyJudges_Active.
-                                    Where(Function(x) x.UserLogin.Trim.Length > 0).
+                                    Where(Function(x) x.UserLogin IsNot Nothing AndAlso x.UserLogin.Trim.Length > 0).
                                     Select(Function(x) New With {.DisplayName = x.DisplayName,
                                                                  .PartyID = x.PartyID})).
                                     GroupBy(Function(x) x.PartyID).Select(Function(x) x.First).
@@ -145,7 +145,7 @@ Public Class frmSendDocuments
             partyIDSelected = CIntFromObj(CType(cboToParty.SelectedItem, cComboItem).Value)
             party = New cParty(CourtGlobal.Database, CourtGlobal.Globals)
             party.Load(partyIDSelected)
-            toPartyHasLogin = party.UserLogin.Trim.Length > 0
+            toPartyHasLogin = party.UserLogin IsNot Nothing AndAlso party.UserLogin.Trim.Length > 0
         End If
 
         If Not toPartyHasLogin Then
@@ -210,10 +210,10 @@ Public Class frmSendDocuments
             End If
 
             If review Then
-                docket.ClearActionRequiredByFields()
                 ' When both boxes are ticked, the sign branch already created this package docket
                 ' and saved the docket. Review only adds its flag to that same record.
                 If pkgDocket Is Nothing Then
+                    docket.ClearActionRequiredByFields()
                     pkgDocket = package.PackageCaseDockets.CreateNew
                     pkgDocket.CaseDocketID = docket.ID
                     docket.ActionRequiredByUserID = package.ToPartyID
