@@ -9,6 +9,11 @@ Public Class frmSendEmail
     ''' </summary>
     Private _validatingEmails As Boolean = False
 
+    ''' <summary>
+    ''' True once SendEmail has handed the message to the SMTP helper.
+    ''' </summary>
+    Private _emailSent As Boolean = False
+
 #Region " Constructors "
     Public Sub New(ByVal subject As String, ByVal toLine As String, _
                    ByVal body As String, _
@@ -130,17 +135,24 @@ Public Class frmSendEmail
 
     Private Function GetAttachmentList() As List(Of System.Net.Mail.Attachment)
         Dim results As List(Of System.Net.Mail.Attachment) = New List(Of Attachment)
-        If Me.DocketFileAttachments IsNot Nothing AndAlso _
-                Me.DocketFileAttachments.Count > 0 Then
-            results.AddRange( _
-                    Me.DocketFileAttachments.Select(Function(x) New Attachment(x)))
-        End If
+        Try
+            If Me.DocketFileAttachments IsNot Nothing AndAlso _
+                    Me.DocketFileAttachments.Count > 0 Then
+                results.AddRange( _
+                        Me.DocketFileAttachments.Select(Function(x) New Attachment(x)))
+            End If
 
-        If Me.DynamicAttachments IsNot Nothing AndAlso _
-                Me.DynamicAttachments.Count > 0 Then
-            results.AddRange( _
-                    Me.DynamicAttachments.Select(Function(x) New Attachment(x)))
-        End If
+            If Me.DynamicAttachments IsNot Nothing AndAlso _
+                    Me.DynamicAttachments.Count > 0 Then
+                results.AddRange( _
+                        Me.DynamicAttachments.Select(Function(x) New Attachment(x)))
+            End If
+        Catch
+            For Each builtAttachment As Attachment In results
+                builtAttachment.Dispose()
+            Next
+            Throw
+        End Try
 
         Return results
     End Function
@@ -167,12 +179,13 @@ Public Class frmSendEmail
         If Me.ValidatePreSend Then
             Dim configuration As SMTPConfig = CourtGlobal.Globals.GetSMTPConfig
 
-            ' The from address is parsed before the configuration check. MailAddress throws on an
+            ' The from address is checked for emptiness before it is parsed. MailAddress throws on an
             ' empty or malformed value.
-            Dim from As New MailAddress(CourtGlobal.Globals.Settings.SmtpFromAddress)
+            Dim fromAddress As String = CourtGlobal.Globals.Settings.SmtpFromAddress
             ' destination e-mail
             If (configuration.IsValid AndAlso _
-                Not [String].IsNullOrEmpty(from.Address)) Then
+                Not [String].IsNullOrEmpty(fromAddress)) Then
+                Dim from As New MailAddress(fromAddress)
                 Dim toCol As New MailAddressCollection
                 If validToEmails IsNot Nothing Then
                     For Each addr As String In validToEmails
@@ -202,6 +215,7 @@ Public Class frmSendEmail
                             attachmentList, _
                             ccCol, _
                             configuration.SmtpEnableSsl)
+                    Me._emailSent = True
                 Finally
                     If attachmentList IsNot Nothing Then
                         For Each mailAttachment As Attachment In attachmentList
@@ -241,10 +255,13 @@ Public Class frmSendEmail
         Me.Body = HTMLEdit.InnerHtml
         Me.ToLine = Me.tbTo.Text
         Me.CcLine = Me.tbCc.Text
+        Me._emailSent = False
         Me.SendEmail()
-        ' Reached only if SendEmail returns without throwing. Setting DialogResult on a modal form
+        ' Set only when SendEmail actually sent the message. Setting DialogResult on a modal form
         ' closes it.
-        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        If Me._emailSent Then
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        End If
     End Sub
 
     Private Sub btnAttach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttach.Click
