@@ -48,7 +48,7 @@ Public Class frmSentenceTemplateChooser
     Private Sub btnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click
         cboCourtType.SelectedIndex = 0
         cboStatute.SelectedIndex = 0
-        cboJudge.SelectedIndex = 0
+        If cboJudge.Items.Count > 0 Then cboJudge.SelectedIndex = 0
         Search()
     End Sub
 
@@ -93,10 +93,14 @@ Public Class frmSentenceTemplateChooser
         ts.StatuteID = -1
         st.Insert(0, ts)
 
-        ' If the judge list already starts with an all-judges entry, it is relabelled rather than
-        ' given a second one. An empty list gets no ALL entry.
+        ' If the judge list already starts with an all-judges entry, it is replaced in this local list
+        ' by a new "<< ALL >>" entry rather than given a second one. An empty list gets no ALL entry.
         If p.Count > 0 AndAlso p(0).DisplayName.StartsWith("<--- ALL JUDGES --->") Then
-            p(0).PartyNames.Items(0).LastOrBusinessName = "<< ALL >>"
+            Dim pa0 As New Court.Business.cParty(CourtGlobal.Globals.Database, CourtGlobal.Globals)
+            Dim pn0 As New Court.Business.cPartyName(CourtGlobal.Globals.Database, CourtGlobal.Globals)
+            pn0.LastOrBusinessName = "<< ALL >>"
+            pa0.PartyNames.Add(pn0)
+            p(0) = pa0
         ElseIf p.Count > 0 Then
             Dim pa As New Court.Business.cParty(CourtGlobal.Globals.Database, CourtGlobal.Globals)
             Dim pn As New Court.Business.cPartyName(CourtGlobal.Globals.Database, CourtGlobal.Globals)
@@ -185,7 +189,7 @@ Public Class frmSentenceTemplateChooser
             If t.JudgeID > 0 Then
                 p = Nothing
                 p = CourtGlobal.Globals.PartyJudges_Active.GetByID(t.JudgeID)
-                r(4) = p.DisplayName
+                If p IsNot Nothing Then r(4) = p.DisplayName
             End If
 
             r.UserData = t
