@@ -28,11 +28,15 @@ Public Class frmSentenceTemplateSave
         Dim _Judges = CourtGlobal.Globals.PartyJudges_Active
         Dim _JudgesList As List(Of Court.Business.cParty) = _Judges.OrderBy(Function(t) t.DisplayName).Cast(Of Court.Business.cParty).ToList()
 
-        ' ToList copies references only, so renaming item 0 also changes that party in
-        ' PartyJudges_Active. With no judges, no all option is added.
+        ' ToList copies references only, so item 0 is replaced rather than renamed, leaving
+        ' PartyJudges_Active untouched. With no judges, no all option is added.
         If _JudgesList.Count > 0 AndAlso _JudgesList.Item(0).DisplayName.StartsWith("<--- ALL JUDGES --->") Then
             'When a template saves the id must change for the select all judges to None
-            _JudgesList.Item(0).PartyNames.Items(0).LastOrBusinessName = "None"
+            Dim _None As New Court.Business.cParty(CourtGlobal.Globals.Database, CourtGlobal.Globals)
+            Dim _NoneName As New Court.Business.cPartyName(CourtGlobal.Globals.Database, CourtGlobal.Globals)
+            _NoneName.LastOrBusinessName = "None"
+            _None.PartyNames.Add(_NoneName)
+            _JudgesList.Item(0) = _None
         ElseIf _JudgesList.Count > 0 Then
             'We need a select all judges option here it will save the partyid as 0 on the template
             Dim _Select1 As New Court.Business.cParty(CourtGlobal.Globals.Database, CourtGlobal.Globals)
