@@ -139,6 +139,7 @@ Public Class frmSetAssignedTo
                     Using frm As New frmEditParty(oParty, False, Nothing)
                         frm.LoadPartyInformation()
                         If (frm.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
+                            _PartyID = oParty.PartyID
                             With _CaseBond
                                 ' The edited party's name and current address replace the bond's,
                                 ' in the same way as in Search.
