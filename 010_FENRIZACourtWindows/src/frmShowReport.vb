@@ -21,7 +21,7 @@ Public Class frmShowReport
         Try
             ' Bound on Load, after the constructor has stored the report.
             Me.crvReportViewer.ReportSource = _Report
-            Me.crvReportViewer.CreateGraphics()
+            Me.crvReportViewer.CreateGraphics().Dispose()
             Me.crvReportViewer.Show()
         Catch ex As Exception
             CourtGlobal.ShowError(ex, "")
