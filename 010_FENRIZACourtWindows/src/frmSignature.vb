@@ -248,6 +248,11 @@ Public Class frmSignature
         ' SigPlusNET1 is the shared global control. It is detached here so that disposing the form
         ' does not dispose it along with the form's child controls.
         If Me.pnlSignature.Controls.ContainsKey("SigPlusNET1") Then Me.pnlSignature.Controls.RemoveByKey("SigPlusNET1")
+        If myInkCollector IsNot Nothing Then
+            myInkCollector.Enabled = False
+            myInkCollector.Dispose()
+            myInkCollector = Nothing
+        End If
     End Sub
     Private Sub frmSignature_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Not MySystem.TabletPC Then
