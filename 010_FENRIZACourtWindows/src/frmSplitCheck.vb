@@ -218,7 +218,7 @@ Public Class frmSplitCheck
         ' Going through -1 first makes the move to the first data row a real change, so
         ' AfterRowColChange fires and CurrentCheck follows even if that row was already selected.
         fg.Row = -1
-        If fg.Rows.Count > fg.Rows.Fixed Then fg.Row = fg.Rows.Fixed
+        If fg.Rows.Count > fg.Rows.Fixed Then fg.Row = fg.Rows.Fixed Else Me.CurrentCheck = Nothing
 
     End Sub
 
@@ -297,7 +297,9 @@ Public Class frmSplitCheck
 
     Private Sub _ucSplitInfo_AddSplitInfo(ByVal sender As Object, ByVal e As System.EventArgs) Handles _ucSplitInfo.AddSplitInfo
         If Me.CurrentCheck IsNot Nothing Then
-            CurrentSplit = CurrentCheck.CreateSplit
+            Dim s As cSplitInfo = CurrentCheck.CreateSplit
+            LoadFG2()
+            SelectRow(s)
         End If
     End Sub
 
