@@ -51,7 +51,7 @@ Partial Class frmSubmitWeaponsLicense
         '
         'btnSubmit
         '
-        Me.btnSubmit.AccessibleRole = System.Windows.Forms.AccessibleRole.ToolTip
+        Me.btnSubmit.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.btnSubmit.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right),System.Windows.Forms.AnchorStyles)
         Me.btnSubmit.Location = New System.Drawing.Point(402, 3)
         Me.btnSubmit.Name = "btnSubmit"
