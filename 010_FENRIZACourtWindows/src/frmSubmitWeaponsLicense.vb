@@ -67,7 +67,8 @@ Public Class frmSubmitWeaponsLicense
         Dim password = CourtGlobal.Globals.Settings.GetBySettingKey("WLServicePassword").SettingValue
         Dim appOut As String
         Dim UseTrainingMode As Boolean = True
-        Boolean.TryParse(CourtGlobal.Globals.Settings.GetBySettingKey("WLServiceUseTrainingMode").SettingValue, UseTrainingMode)
+        Dim parsedTrainingMode As Boolean
+        If Boolean.TryParse(CourtGlobal.Globals.Settings.GetBySettingKey("WLServiceUseTrainingMode").SettingValue, parsedTrainingMode) Then UseTrainingMode = parsedTrainingMode
 
         ' Finds the license control by its Name, so that Name must stay "ucPrintWeaponsLicense".
         Dim licenseControl As ucPrintWeaponsLicense = Me.pnlGrid.Controls.Item("ucPrintWeaponsLicense")
@@ -101,9 +102,9 @@ Public Class frmSubmitWeaponsLicense
                 MessageBox.Show(resp, "Weapons license submission error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
                 MessageBox.Show("Submitted successfully!" & vbCrLf & "Confirmation number: " & resp, "Success!", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                DialogResult = System.Windows.Forms.DialogResult.OK
                 Close()
             End If
-            DialogResult = System.Windows.Forms.DialogResult.OK
         End If
     End Sub
 
