@@ -125,6 +125,7 @@ Public Class frmSupport
     Private Sub fgOpenCases_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgOpenCases.DoubleClick
 
         ' Column 1 holds the case ID; an ID of 0 or less opens nothing.
+        If Me.fgOpenCases.Row < 0 Then Return
         Dim liID As Integer = Conversion.CIntFromObj(fgOpenCases.Rows(Me.fgOpenCases.Row).Item(1))
         If liID > 0 Then
             ' The case is opened only to show its audit tree and is closed again straight after.
@@ -140,6 +141,7 @@ Public Class frmSupport
     Private Sub fgOpenCases_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgOpenCases.KeyDown
         Select Case e.KeyData
             Case CourtGlobal.CourtKeys.ViewAudit, CourtGlobal.CourtKeys.ViewAuditTree
+                If Me.fgOpenCases.Row < 0 Then Return
                 Dim liID As Integer = Conversion.CIntFromObj(fgOpenCases.Rows(Me.fgOpenCases.Row).Item(1))
                 If liID > 0 Then
                     Dim lbCase As cCase = CourtGlobal.Globals.OpenGlobalCase(liID)
@@ -152,6 +154,7 @@ Public Class frmSupport
     End Sub
 
     Private Sub fgOpenParties_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgOpenParties.DoubleClick
+        If Me.fgOpenParties.Row < 0 Then Return
         Dim liID As Integer = Conversion.CIntFromObj(fgOpenParties.Rows(Me.fgOpenParties.Row).Item(1))
         If liID > 0 Then
             Dim lbParty As cParty = CourtGlobal.Globals.OpenGlobalParty(liID)
@@ -166,6 +169,7 @@ Public Class frmSupport
     Private Sub fgOpenParties_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgOpenParties.KeyDown
         Select Case e.KeyData
             Case CourtGlobal.CourtKeys.ViewAudit, CourtGlobal.CourtKeys.ViewAuditTree
+                If Me.fgOpenParties.Row < 0 Then Return
                 Dim liID As Integer = Conversion.CIntFromObj(fgOpenParties.Rows(Me.fgOpenParties.Row).Item(1))
                 If liID > 0 Then
                     Dim lbParty As cParty = CourtGlobal.Globals.OpenGlobalParty(liID)
