@@ -128,15 +128,18 @@ Public Class frmTranscript
                 Dim word As [Microsoft].Office.Interop.Word._Application = New [Microsoft].Office.Interop.Word.Application()
 
                 Dim doc As [Microsoft].Office.Interop.Word.Document = Nothing
+                Try
                 Dim docs As [Microsoft].Office.Interop.Word.Documents = word.Documents
                 doc = docs.Open(pEntry.TranscriptPath)
 
                 pEntry.TranscriptPageCount = doc.ComputeStatistics(WdStatistic.wdStatisticPages)
-                doc.Close()
+                Finally
+                If doc IsNot Nothing Then doc.Close()
                 doc = Nothing
 
                 ' Ends the Word instance this method started.
                 word.Quit()
+                End Try
 
             Case "pdf"
 
@@ -149,10 +152,12 @@ Public Class frmTranscript
                         Dim IndexTabs As Integer = pdfObjects.IndexOf("/T")
                         ' The count is read from the text between the first "/N" and the first
                         ' "/T". For example, "/N 12 /T" gives " 12 ", which converts to 12. If
-                        ' "/T" comes first, the count keeps its earlier value.
-                        If IndexTabs >= IndexNumPages Then
+                        ' "/T" comes first, "/N" is missing or the text is not a number, the
+                        ' count keeps its earlier value.
+                        If IndexNumPages >= 0 AndAlso IndexTabs >= IndexNumPages Then
                             Dim testNumPages As String = pdfObjects.Substring(IndexNumPages, IndexTabs - IndexNumPages).Replace("/N", "")
-                            pEntry.TranscriptPageCount = System.Convert.ToInt32(testNumPages)
+                            Dim pageCount As Integer
+                            If Integer.TryParse(testNumPages, pageCount) Then pEntry.TranscriptPageCount = pageCount
                         End If
                     Finally
                         reader.Dispose()
@@ -208,6 +213,8 @@ Public Class frmTranscript
                 End If
 
             Next
+            radManual.Checked = False
+            radImport.Checked = False
 
         Catch ex As Exception
             CourtGlobal.ShowError(ex, "")
