@@ -149,6 +149,8 @@ Public Class frmTreeViewSelect
             ' The tree is built in Load, not in the constructor, so values set between
             ' construction and ShowDialog are used.
             mucTreeView = New FENRIZATreeView(BaseCollection, TreeViewField, DisplayField)
+            mucTreeView.TreeFieldDelimiter = msTreeFieldDelimiter
+            mucTreeView.TreeNodesDelimiter = msTreeNodesDelimiter
             ' The double-click handler finds the tree by this name, so both must stay the same.
             mucTreeView.Name = "ucTreeView"
             Me.Controls.Add(mucTreeView)
