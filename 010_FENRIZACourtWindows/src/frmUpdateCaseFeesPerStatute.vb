@@ -31,15 +31,17 @@ Public Class frmUpdateCaseFeesPerStatute
 
     Private _schedules As List(Of cFeeStatuteChangeSchedule) = Nothing
     ''' <summary>
-    ''' Loaded lazily and cached. Only schedules starting now or later that have no completion time
-    ''' are kept. Clear it with RefreshSchedules after any schedule change.
+    ''' Loaded lazily and cached. Only schedules starting in the current minute or later that have no
+    ''' completion time are kept. Clear it with RefreshSchedules after any schedule change.
     ''' </summary>
     Private ReadOnly Property Schedules() As List(Of cFeeStatuteChangeSchedule)
         Get
             If _schedules Is Nothing Then
                 Globals.ReloadGlobals("tblFeeStatuteChangeSchedule")
+                Dim cutoff As DateTime = Database.GetCurrentDateTime
+                cutoff = cutoff.AddTicks(-(cutoff.Ticks Mod TimeSpan.TicksPerMinute))
                 _schedules = (From x As cFeeStatuteChangeSchedule In Globals.FeeStatuteChangeSchedules _
-                              Where x.StartDateTime >= Database.GetCurrentDateTime _
+                              Where x.StartDateTime >= cutoff _
                               AndAlso x.CompleteDateTime = Nothing).ToList
             End If
             Return _schedules
@@ -189,6 +191,7 @@ Public Class frmUpdateCaseFeesPerStatute
 
         Try
             btnOK.Enabled = False
+            btnUpdate.Enabled = False
             ' The form cannot be closed while recalculating. Finally restores the button and
             ' control box even on error or an empty selection.
             Me.ControlBox = False
@@ -219,6 +222,7 @@ Public Class frmUpdateCaseFeesPerStatute
 
         Finally
             btnOK.Enabled = True
+            btnUpdate.Enabled = True
             Me.ControlBox = True
         End Try
     End Sub
@@ -336,9 +340,9 @@ Public Class frmUpdateCaseFeesPerStatute
 
         ' This joins the date part of one picker with the time part of the other and forces the
         ' seconds to 00. For example, a time of 2:30:45 PM becomes " 02:30:00 PM".
-        Dim s As String = startDate.ToString("MM/dd/yy") & startTime.ToString(" hh:mm:00 tt")
+        Dim s As String = startDate.ToString("MM/dd/yy", System.Globalization.CultureInfo.InvariantCulture) & startTime.ToString(" hh:mm:00 tt", System.Globalization.CultureInfo.InvariantCulture)
         Dim dtStartDateTime As DateTime = Nothing
-        If Not DateTime.TryParse(s, dtStartDateTime) Then
+        If Not DateTime.TryParseExact(s, "MM/dd/yy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dtStartDateTime) Then
             MessageBox.Show("Could not construct a valid date and time from choices.", "Invalid Date and Time", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
