@@ -59,6 +59,7 @@ Public Class frmValuePrompt
                         Dim pItem2 As New ucSearchItemBoolean
                         pItem2.Dock = DockStyle.Fill
                         pItem2.Name = i.ToString
+                        pitem = pItem2
 
                     Case System.Data.DbType.Date, System.Data.DbType.DateTime
                         pitem = New ucSearchItemDateTime() With
