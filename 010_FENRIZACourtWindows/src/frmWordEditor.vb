@@ -208,7 +208,9 @@ Partial Public Class frmWordEditor
                 If Dialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
                     Dim myBytes() As Byte = Nothing
                     Using ms = New IO.MemoryStream()
-                        Dialog.OpenFile().CopyTo(ms)
+                        Using fs = Dialog.OpenFile()
+                            fs.CopyTo(ms)
+                        End Using
                         myBytes = ms.ToArray()
                         ms.Close()
                     End Using
