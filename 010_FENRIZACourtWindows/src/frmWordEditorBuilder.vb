@@ -184,13 +184,19 @@ Partial Public Class frmWordEditorBuilder
                                           ' members.
                                           n.Nodes.Add("Loading...")
                                       End If
-                                      n.Tag = x
+                                      n.Tag = CopyNodeItem(x)
                                       Return n
                                   End Function).ToArray())
         ' Sorted by display text, so properties and methods are mixed alphabetically.
         Return lst.OrderBy(Function(x) x.Text).ToArray()
     End Function
     Private _lastNode As TreeNode
+
+    Private Function CopyNodeItem(x As NodeItem) As NodeItem
+        Return New NodeItem With {.NodeType = x.NodeType, .Method = x.Method, .[Property] = x.[Property], .Type = x.Type,
+            .Name = x.Name, .NameAndType = x.NameAndType, .Parent = x.Parent,
+            .Parameters = x.Parameters.Select(Function(p) New ucWordForm.KV With {.Key = p.Key, .Value = p.Value}).ToList()}
+    End Function
 
     Private Sub ObjectTreeView_SelectionChanged(ByVal sender As System.Object, ByVal e As TreeViewEventArgs) Handles ObjectTreeView.AfterSelect
         ' With no event args, the last selected node is kept.
@@ -202,6 +208,9 @@ Partial Public Class frmWordEditorBuilder
             InputLabel.Text = If(_lastNode.ImageIndex = 0, "Property", "Method")
             ' Rebuilds the placeholder text before the argument buttons are recreated.
             InputText_TextChanged()
+            For Each c As Control In FlowLayoutPanel1.Controls.Cast(Of Control)().ToList()
+                c.Dispose()
+            Next
             FlowLayoutPanel1.Controls.Clear()
             If _lastNode.ImageIndex = 1 Then
                 Dim nodeItem = DirectCast(_lastNode.Tag, NodeItem)
@@ -314,10 +323,11 @@ Partial Public Class frmWordEditorBuilder
         ' not been loaded yet.
         If e.Node.Nodes.Count <= 1 Then
             Dim type As Type = DirectCast(e.Node.Tag, NodeItem).Type
-            ' For collections, the element type is taken from the first generic argument of the
-            ' first interface the type reports.
-            If GetType(IEnumerable).IsAssignableFrom(type) AndAlso Not type.GetInterfaces().FirstOrDefault() Is Nothing AndAlso Not type.GetInterfaces().First().GetGenericArguments().FirstOrDefault() Is Nothing Then
-                type = type.GetInterfaces().First().GetGenericArguments().First()
+            ' For collections, the element type is taken from the generic argument of the
+            ' IEnumerable(Of T) interface the type implements.
+            Dim enumType As Type = type.GetInterfaces().FirstOrDefault(Function(i) i.IsGenericType AndAlso i.GetGenericTypeDefinition() = GetType(IEnumerable(Of )))
+            If GetType(IEnumerable).IsAssignableFrom(type) AndAlso enumType IsNot Nothing Then
+                type = enumType.GetGenericArguments().First()
             End If
             ' Child levels always use the single-mode filter, whatever _multi is.
             Dim nodes = GetPropertiesAndMethods(type, False)
