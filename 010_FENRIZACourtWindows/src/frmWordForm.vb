@@ -109,8 +109,8 @@ Public Class frmWordForm
         End If
         ' Without a case, each item gets its own template unless the query yields MultiPrint
         ' items. Those items are added once, after the loop.
+        multiList = AddMultiListItems(query, multiList)
         For Each item As FENRIZABaseClassItem In Items
-            multiList = AddMultiListItems(query, multiList)
             If multiList Is Nothing OrElse multiList.Count = 0 Then
                 'Example:  Scheduling grid in courtdocket does not leave the multilist
                 Dim parentCase As cCase = GetParentCase(Nothing, item)
