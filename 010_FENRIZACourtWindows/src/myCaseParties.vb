@@ -1093,9 +1093,9 @@ Partial Public Class myCaseParties
                         .Save() 'save and get ID, necessary because same party might be added at different levels
                         Me.CaseObject.CaseParties.Add(nCaseParty)
                         If pcParentCaseParty.CasePartyType = "DEF" AndAlso Me.CaseObject.FirstDefendantID = 0 Then
-                            Me.CaseObject.FirstDefendantID = nCaseParty.PartyID
+                            Me.CaseObject.FirstDefendantID = pcParentCaseParty.PartyID
                         ElseIf pcParentCaseParty.CasePartyType = "PLTF" AndAlso Me.CaseObject.FirstPlaintiffID = 0 Then
-                            Me.CaseObject.FirstPlaintiffID = nCaseParty.PartyID
+                            Me.CaseObject.FirstPlaintiffID = pcParentCaseParty.PartyID
                         End If
                         ' Case-level attorney IDs are filled only when empty, so the first
                         ' attorney added on each side becomes the case attorney.
