@@ -83,6 +83,7 @@ Partial Public Class myCasePartiesGeneral
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub RefreshPartiesNow()
+        Dim suspended As Boolean = False
         Try
 
             ' Case events can still fire after the control is torn down, so this skips the
@@ -93,14 +94,17 @@ Partial Public Class myCasePartiesGeneral
 
             Application.UseWaitCursor = True
             Me.fg.SuspendLayout()
+            suspended = True
 
             BindData()
 
-            Me.fg.ResumeLayout()
             Application.UseWaitCursor = False
         Catch ex As Exception
-
+            CourtGlobal.ShowError(ex, "")
         Finally
+            If suspended Then
+                Me.fg.ResumeLayout()
+            End If
             Application.UseWaitCursor = False
         End Try
     End Sub
