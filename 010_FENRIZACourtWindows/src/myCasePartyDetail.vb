@@ -174,7 +174,7 @@ Public Class myCasePartyDetail
         DisplayOtherInformation()
         ' ParentCollection is checked first because CasePartyType goes through CaseObject, which
         ' needs the parent collection.
-        If Not CaseParty.ParentCollection Is Nothing AndAlso CasePartyType.AllowAttorney Then
+        If Not CaseParty.ParentCollection Is Nothing AndAlso Not CasePartyType Is Nothing AndAlso CasePartyType.AllowAttorney Then
             DisplayPartyAttorneys()
         End If
         If CaseParty.PrimaryPartyType <> "JDG" And CaseParty.PrimaryPartyType <> "ATT" Then
@@ -755,8 +755,8 @@ Public Class myCasePartyDetail
                     Dim originalRelatedParty As cCaseParty = CaseParty.ParentCaseParties(r.RelatedCasePartyID)
                     Dim originalRelationship As cCasePartyRelationship = Nothing
                     For Each rel As cCasePartyRelationship In originalRelatedParty.CasePartyRelationshipsByCasePartyID
-                        originalRelationship = rel
-                        If originalRelationship.RelatedCasePartyID = CaseParty.CasePartyID Then
+                        If rel.RelatedCasePartyID = CaseParty.CasePartyID Then
+                            originalRelationship = rel
                             Exit For
                         End If
                     Next
@@ -950,7 +950,7 @@ Public Class myCasePartyDetail
                             reciprocalRelation.RelatedCasePartyID = Me.CaseParty.ID
                             reciprocalRelation.CasePartyID = tcp.ID
                             reciprocalRelation.RelationshipType = ""
-                            relationship.Save()
+                            reciprocalRelation.Save()
                             ' The placeholder becomes a real member of this party's relationship
                             ' list.
                             If Not CaseParty.CasePartyRelationshipsByCasePartyID.Contains(relationship) Then
