@@ -69,6 +69,7 @@ Public Class ucAppeal
             ' The panel is rebuilt only when a different case object is assigned.
             If value IsNot _Case Then
                 _Case = value
+                _Appeals = Nothing
                 SetupDisplay()
             End If
         End Set
@@ -386,8 +387,8 @@ Public Class ucAppeal
 
     Private Sub cboDisposition_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDisposition.SelectedValueChanged
         If Not mbLoading AndAlso Not cboDisposition.Disposing AndAlso Not cboDisposition.IsDisposed Then
-            If CurrentAppeal IsNot Nothing Then
-                CurrentAppeal.AppealDisposition = cboDisposition.SelectedItem.ToString
+            If CurrentAppeal IsNot Nothing AndAlso cboDisposition.SelectedValue IsNot Nothing Then
+                CurrentAppeal.AppealDisposition = cboDisposition.SelectedValue.ToString
             End If
         End If
     End Sub
@@ -864,6 +865,7 @@ Public Class ucAppeal
     Private Sub CheckToAddAttorneyToRelatedCases(attorneyAppealParty As cAppealParty)
 
         ' Add the attorney to all Related cases
+        Dim lOpenedCaseIDs As New List(Of Integer)
         Try
 
             ' Get the attorney's parent AppealParty
@@ -875,6 +877,8 @@ Public Class ucAppeal
 
                 ' Load the selected Case
                 selectedCase = CourtGlobal.Globals.OpenGlobalCase(lAppealCase.CaseID)
+                If selectedCase Is Nothing Then Continue For
+                lOpenedCaseIDs.Add(lAppealCase.CaseID)
 
                 ' Get the selected caseParty
                 caseParty = selectedCase.CaseParties.GetByPartyID(attorneyAppealParty_FirstParent.PartyID)
@@ -887,10 +891,10 @@ Public Class ucAppeal
                 End If
             Next
         Finally
-            ' The cases are closed in Finally, one per appeal case, to pair with the opens in the
-            ' loop even when adding an attorney throws.
-            For Each lAppealCase As cAppealCase In CurrentAppeal.AppealCases
-                CourtGlobal.Globals.CloseGlobalCase(lAppealCase.CaseID)
+            ' The cases are closed in Finally, one per case opened in the loop, to pair with the
+            ' opens in the loop even when adding an attorney throws.
+            For Each liCaseID As Integer In lOpenedCaseIDs
+                CourtGlobal.Globals.CloseGlobalCase(liCaseID)
             Next
         End Try
 
