@@ -132,10 +132,9 @@ Partial Public Class ucAppealRecord
             If Not pcase Is Nothing Then
                 If Not listCases.Contains(pcase) Then
 
-                    ' This is taken before AddCase grows MainDocuments. Base entries are rebuilt
-                    ' only when it is above 0, so with zero or one existing document this handler
-                    ' builds none.
-                    CreateStartPos = MainDocuments.Count - 1
+                    ' This is taken before AddCase grows MainDocuments. With zero or one existing
+                    ' document the rebuild starts at the first document.
+                    CreateStartPos = Math.Max(MainDocuments.Count - 1, 0)
                     AddCase(pcase, lCase.PrimaryCase)
 
 
@@ -149,7 +148,7 @@ Partial Public Class ucAppealRecord
             lCase = Nothing
         End If
 
-        If CreateStartPos > 0 Then
+        If CreateStartPos >= 0 Then
             CreateBaseEntries(CreateStartPos, False, True)
         End If
     End Sub
@@ -343,9 +342,10 @@ Partial Public Class ucAppealRecord
         End If
 
         Dim pdoc As cDocument = Appeal.AppealRecordEntries(CurrentSelectedEntry.AppealRecordEntryID).Documents(0).GetByDocumentID(CurrentSelectedEntry.Documents.GetByPageNumber(CurrentSelectedEntryPageNumber).DocumentID)
-        Dim ms As New IO.MemoryStream
-        img.Save(ms, System.Drawing.Imaging.ImageFormat.Tiff)
-        pdoc.SaveImage(ms, True, 0, True, "", True, True)
+        Using ms As New IO.MemoryStream
+            img.Save(ms, System.Drawing.Imaging.ImageFormat.Tiff)
+            pdoc.SaveImage(ms, True, 0, True, "", True, True)
+        End Using
     End Sub
 
 
