@@ -228,7 +228,7 @@ Partial Public Class ucAppealRecord
                     IXDoc.Refresh()
                 Case "fitwidth"
                     Me.IXDoc.AutoResize = AutoResizeType.CropImage
-                    IXDoc.ZoomToFit(ZoomToFitType.FitHeightAndWidth)
+                    IXDoc.ZoomToFit(ZoomToFitType.Width)
                     IXDoc.PerformLayout()
                     IXDoc.Refresh()
                 Case "bestfit"
