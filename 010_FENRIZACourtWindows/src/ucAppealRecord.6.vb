@@ -97,6 +97,7 @@ Partial Public Class ucAppealRecord
                             ' below.
                             docImage = Drarivan.ImagXpressSdk.ImageX.FromStream(IX, docStream)
                         Catch ex As Drarivan.ImagXpressSdk.ImageXException
+                            imageType = If(CurrentSelectedEntry.AppealRecordEntryID > 0, $"Appeal Record Item with text = '{CurrentSelectedEntry.Text}' and date of {CurrentSelectedEntry.DateText} and page number {pPageNumber.ToString}", $"Docket Entry with text = '{CurrentSelectedEntry.CaseDocketText}' and date of {CurrentSelectedEntry.CaseDocketDate.ToShortDateString()} and page number {pPageNumber.ToString}")
                             If GetBaseDocuments(rd).GetByDocumentID(rd.DocumentID).eDocumentExtension = FENRIZA.Court.Business.eImageType.xPDF Then
                                 MessageBox.Show($"The image for {imageType} is still a PDF.", "Image Is Not Converted", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             Else
@@ -159,10 +160,13 @@ Partial Public Class ucAppealRecord
         ' Needs at least one record. firstDoc comes from collection order, not page order, and its
         ' DocumentID is used to load the browser.
         firstDoc = getDoc(records(0))
+        If firstDoc Is Nothing Then
+            firstDoc = records.Select(getDoc).FirstOrDefault(Function(x) x IsNot Nothing)
+        End If
 
 
         'special cases.  Optimize the case of only one document and it being a pdf document already.
-        If (firstDoc.eDocumentExtension = eImageType.xPDF) Then
+        If (firstDoc IsNot Nothing AndAlso firstDoc.eDocumentExtension = eImageType.xPDF) Then
             'Group records by documentid.  In most cases if its 1 document group its just the same document
             If records.GroupBy(Function(x) x.DocumentID).Count = 1 Then
                 Dim byt = GetDocumentBytes(TheRecord, firstDoc)
@@ -277,7 +281,7 @@ Partial Public Class ucAppealRecord
                     lvolNumber = GetVolNumberForRowIndex(lRow + 1)
                 End If
             Else
-                If fRow - 1 > fgEntry.Rows.Fixed Then
+                If fRow - 1 >= fgEntry.Rows.Fixed Then
                     lvolNumber = GetVolNumberForRowIndex(fRow - 1)
                 End If
             End If
@@ -314,7 +318,7 @@ Partial Public Class ucAppealRecord
                     If lentry.EntryType <> cIndexEntry.enumRecordEntryType.Volume Then
                         ' Non-volume rows inside the moved block take the block's volume number.
                         ' After a Volume row inside the block has been passed, every later
-                        ' non-volume row takes that volume's number as well.
+                        ' non-volume row takes that volume's number as well, up to the next Volume row.
                         If (i >= fRow AndAlso i <= lRow) OrElse lwasInMovedBlock Then
                             lentry.VolNumber = lvolNumber
                         End If
@@ -322,6 +326,8 @@ Partial Public Class ucAppealRecord
                         If i >= fRow AndAlso i <= lRow Then
                             lwasInMovedBlock = True
                             lvolNumber = lentry.VolNumber
+                        Else
+                            lwasInMovedBlock = False
                         End If
                     End If
                     TheRecord.IndexEntries(i - 1) = lentry
@@ -407,6 +413,9 @@ Partial Public Class ucAppealRecord
 
         Dim lhit As HitTestInfo = lGrid.HitTest(lPoint.X, lPoint.Y)
         Dim lrowTarget As Integer = lhit.Row
+        If SelectedDragRows Is Nothing Then
+            Return
+        End If
 
         ' Clamps the target so the whole block fits. With 20 rows and a block of 3, a target of 19
         ' becomes 17, and the block then fills rows 17-19.
@@ -423,10 +432,12 @@ Partial Public Class ucAppealRecord
     ''' <param name="targetRowIndex">This is the beginning index of the block to insert</param>
     ''' <param name="selectedMoveRows">This is a list of all of the selected rows to insert in the grid</param>
     Private Sub MoveSelectedRows(targetRowIndex As Integer, selectedMoveRows As List(Of C1.Win.C1FlexGrid.Row))
-        ' Targets inside the header are ignored. Rows are placed at target + i in list order, so
-        ' the block keeps its order.
+        ' Targets inside the header are ignored. Rows are placed at target + i, last row first
+        ' when moving down, so the block keeps its order.
         If targetRowIndex >= fgEntry.Rows.Fixed AndAlso selectedMoveRows IsNot Nothing Then
-            For i As Integer = 0 To selectedMoveRows.Count - 1
+            Dim lMovingDown As Boolean = selectedMoveRows.Count > 0 AndAlso targetRowIndex > selectedMoveRows(0).Index
+            For n As Integer = 0 To selectedMoveRows.Count - 1
+                Dim i As Integer = If(lMovingDown, selectedMoveRows.Count - 1 - n, n)
                 selectedMoveRows(i).Move(targetRowIndex + i)
             Next
         End If
