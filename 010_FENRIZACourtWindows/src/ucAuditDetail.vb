@@ -171,6 +171,7 @@ Public Class ucAuditDetail
         Dim oRow As DataRow
         Dim sRootTableName As String = Me.ParentObject.GetTableName
 
+        _TableToCollectionPropertyMap.Clear()
         odTable.Columns.Add("Table Name", GetType(String))
 
         Dim odColumn(0) As DataColumn
@@ -224,7 +225,7 @@ Public Class ucAuditDetail
                 'get the id collection and the child rows datatable
                 Dim loCollection As IPTGBaseClassCollection = ParentObject.FieldByName(_TableToCollectionPropertyMap(sTableName).ToString)
                 Dim odChildTable As DataTable = _MasterDataset.Tables("child_" & sTableName)
-                loCollection.Refresh()
+                If loCollection IsNot Nothing Then loCollection.Refresh()
                 ' The child table is filled only while it is empty. Later expansions of the same
                 ' Root row reuse the rows already built.
                 If loCollection IsNot Nothing AndAlso odChildTable.Rows.Count = 0 Then
