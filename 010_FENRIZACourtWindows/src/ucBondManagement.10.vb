@@ -84,13 +84,13 @@ Partial Public Class ucBondManagement
                         If CaseBond.CaseEventID > 0 Then
                             Dim MyCaseEvent As New cCaseEvent(Database, Globals)
                             ' The event is moved only if it loads and the bond already has a
-                            ' CaseID. The event is saved before the parent case's event
+                            ' CaseID. The event is saved before the current case's event
                             ' collection.
                             If (MyCaseEvent.Load(CaseBond.CaseEventID) > 0) AndAlso CaseBond.CaseID > 0 Then
-                                MyCaseEvent.CaseID = CaseBond.CaseID
-                                CaseBond.ParentCase.CaseEvents.Add(MyCaseEvent)
+                                MyCaseEvent.CaseID = _Case.CaseID
+                                _Case.CaseEvents.Add(MyCaseEvent)
                                 MyCaseEvent.Save()
-                                CaseBond.ParentCase.CaseEvents.Save()
+                                _Case.CaseEvents.Save()
                             End If
                         End If
 
@@ -115,7 +115,7 @@ Partial Public Class ucBondManagement
                                 iCharges = _Case.CaseCharges.ContainsCharge(CaseBond.CaseCharge.CurrentPhaseStatuteID)
                             End If
                             If iCharges = 1 Then
-                                CaseBond.MergeWithExistingCase(_Case, _Case.CaseCharges.GetChargeByInitialStatuteID(CaseBond.CaseCharge.InitialStatuteID).CaseChargeID)
+                                CaseBond.MergeWithExistingCase(_Case, _Case.CaseCharges.GetChargeByInitialStatuteID(CaseBond.CaseCharge.CurrentPhaseStatuteID).CaseChargeID)
                             Else
                                 Dim bChargePicked As Boolean = False
                                 ' Charges are offered in CaseChargeID order.
@@ -137,6 +137,7 @@ Partial Public Class ucBondManagement
                                 ' The skip notice appears only when the picker is cancelled.
                                 If Not bChargePicked Then
                                     MessageBox.Show("This bond will be skipped", "Skipping Bond", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                    Continue For
                                 End If
                             End If
                         Else
