@@ -148,7 +148,7 @@ Partial Public Class ucBondManagement
                 Me.fgCaseBonds.Row = Me.fgCaseBonds.Rows.Fixed
             Else
                 Me.fgCaseBonds.Row = Me.fgCaseBonds.Rows.Count - 1
-                If Me.fgCaseBonds.Row > 1 Then
+                If Me.fgCaseBonds.Row < Me.fgCaseBonds.Rows.Fixed Then
                     Me.DisplayBond(Nothing, False)
                 End If
             End If
@@ -213,6 +213,7 @@ Partial Public Class ucBondManagement
                     Document.DisposeOfImageStream()
                 Next
                 e.DeletedCaseBond.PostCaseDocketID = clsNewCaseDocketRecord.CaseDocketID
+                e.DeletedCaseBond.Save()
             End If
         End If
 
