@@ -58,8 +58,11 @@ Partial Public Class ucBondManagement
                         ' PropertyChanged this handler receives during the copy is not sent to the
                         ' siblings a second time.
                         bUpdateSiblings = False
-                        UpdateSiblings(tCaseBond, e.PropertyName)
-                        bUpdateSiblings = True
+                        Try
+                            UpdateSiblings(tCaseBond, e.PropertyName)
+                        Finally
+                            bUpdateSiblings = True
+                        End Try
                 End Select
 
             End If
