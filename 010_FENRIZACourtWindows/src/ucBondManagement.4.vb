@@ -11,12 +11,12 @@ Partial Public Class ucBondManagement
 
 
       ' Guards against re-entry: each MessageBox below pumps messages and can fire validation
-      ' again. Every exit path after this line must reset the flag, which is why it is cleared
-      ' before each Exit Sub.
+      ' again. The Finally below clears the flag on every exit, errors included.
       If pBookingNumber.Length = 0 OrElse mbCheckingForBonds = True Then
          Exit Sub
       End If
       mbCheckingForBonds = True
+      Try
       Dim sb As New System.Text.StringBuilder
 
       If Me._Mode = eMode.BondEntry Then
@@ -83,6 +83,9 @@ Partial Public Class ucBondManagement
 
       End If
       Me.mbCheckingForBonds = False
+      Finally
+         Me.mbCheckingForBonds = False
+      End Try
 
    End Sub
 
@@ -192,7 +195,7 @@ Partial Public Class ucBondManagement
                      End If
                   End If
                   If oCaseBond.CaseID > 0 Then
-                     If Not alCaseIDs.Contains(oCaseBond.CaseBondID) Then
+                     If Not alCaseIDs.Contains(oCaseBond.CaseID) Then
                         alCaseIDs.Add(oCaseBond.CaseID)
                      End If
                   End If
@@ -230,7 +233,7 @@ Partial Public Class ucBondManagement
                      End If
                   End If
                   If caseBond.CaseID > 0 Then
-                     If Not alCaseIDs.Contains(caseBond.CaseBondID) Then
+                     If Not alCaseIDs.Contains(caseBond.CaseID) Then
                         alCaseIDs.Add(caseBond.CaseID)
                      End If
                   End If
@@ -434,9 +437,10 @@ Partial Public Class ucBondManagement
 
    End Sub
    Private Sub DisplayBondCheckDocketsModal()
-      Dim dlg As New frmAttachImageToBondCheck(Me._Case, Me.CurrentCaseBond)
+      Using dlg As New frmAttachImageToBondCheck(Me._Case, Me.CurrentCaseBond)
 
-      dlg.ShowDialog()
+         dlg.ShowDialog()
+      End Using
    End Sub
    Public Overrides Sub RefreshControl(ByVal pCase As FENRIZA.SharedRemoting.FENRIZABaseClassItem)
 
