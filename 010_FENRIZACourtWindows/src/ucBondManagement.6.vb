@@ -81,6 +81,7 @@ Partial Public Class ucBondManagement
                         frm = New frmSearchCaseCharges(_Case)
                     End If
 
+                    Try
                     'make sure the user doesnt change the current case we are managing bonds for.
                     frm.AllowSearchCase = False
 
@@ -95,6 +96,7 @@ Partial Public Class ucBondManagement
 
                         ' One new bond is created for each charge selected. Cancelling the dialog
                         ' creates none, and newArgs stays Nothing, so nothing is saved or raised.
+                        Dim sBondNumberHashCode As String = If(CurrentCaseBond Is Nothing, Guid.NewGuid.ToString, CurrentCaseBond.BondNumberHashCode)
                         For Each oCaseCharge As cCaseCharge In frm.SelectedCharges
                             j += 1
 
@@ -104,13 +106,14 @@ Partial Public Class ucBondManagement
                                 oCurrentCase = _Case
                             End If
 
+                            If oNewCaseBond IsNot Nothing Then oNewCaseBond.Save()
                             oNewCaseBond = New cCaseBond(Database, Globals)
 
                             oNewCaseBond.CurrentBondStatus = Globals.BondStatuses.GetByBondStatus("NOTREADYTOPOST")
                             oNewCaseBond.HashCode = oNewCaseBond.GetHashCode
-                            ' New bonds take the selected bond's BondNumberHashCode. Only the
-                            ' non-case branch can start a new one from a fresh GUID.
-                            oNewCaseBond.BondNumberHashCode = CurrentCaseBond.BondNumberHashCode
+                            ' New bonds take the selected bond's BondNumberHashCode, or one fresh
+                            ' GUID for all of them when no bond is selected.
+                            oNewCaseBond.BondNumberHashCode = sBondNumberHashCode
 
                             oNewCaseBond.NewBond = True
                             AddToNewBonds(oNewCaseBond)
@@ -128,7 +131,7 @@ Partial Public Class ucBondManagement
                                     .BookingNumber = oCaseCharge.BookingNumber
                                 ElseIf BookingNumber.Trim.Length > 0 Then
                                     .BookingNumber = BookingNumber
-                                ElseIf CurrentCaseBond.BookingNumber IsNot Nothing Then
+                                ElseIf CurrentCaseBond?.BookingNumber IsNot Nothing Then
                                     .BookingNumber = CurrentCaseBond.BookingNumber
                                 End If
 
@@ -140,7 +143,7 @@ Partial Public Class ucBondManagement
                                 Else
                                     If BondNumber.Trim.Length > 0 Then
                                         .BondNumber = BondNumber
-                                    ElseIf CurrentCaseBond.BondNumber IsNot Nothing Then
+                                    ElseIf CurrentCaseBond?.BondNumber IsNot Nothing Then
                                         .BondNumber = CurrentCaseBond.BondNumber
                                     End If
                                 End If
@@ -204,7 +207,7 @@ Partial Public Class ucBondManagement
                                     ElseIf _LastDefendantFields IsNot Nothing Then
                                         .ImportDefendantAddressInfo(_LastDefendantFields, True)
                                     Else
-                                        If CurrentCaseBond.Defendant IsNot Nothing Then
+                                        If CurrentCaseBond?.Defendant IsNot Nothing Then
                                             .Defendant = CurrentCaseBond.Defendant
                                         End If
                                     End If
@@ -220,7 +223,7 @@ Partial Public Class ucBondManagement
                                 ElseIf _LastDepositorFields IsNot Nothing Then
                                     .ImportDepositorAddressInfo(_LastDepositorFields, True)
                                 Else
-                                    If CurrentCaseBond.Depositor IsNot Nothing Then
+                                    If CurrentCaseBond?.Depositor IsNot Nothing Then
                                         .Depositor = CurrentCaseBond.Depositor
                                     End If
                                 End If
@@ -232,7 +235,7 @@ Partial Public Class ucBondManagement
                                 ElseIf _LastInsurerFields IsNot Nothing Then
                                     .InsurancePartyID = _LastInsurerFields.PartyID
                                 Else
-                                    If CurrentCaseBond.Insurer IsNot Nothing Then
+                                    If CurrentCaseBond?.Insurer IsNot Nothing Then
                                         .Insurer = CurrentCaseBond.Insurer
                                     End If
                                 End If
@@ -247,7 +250,7 @@ Partial Public Class ucBondManagement
                                 ElseIf _LastAssignedToFields IsNot Nothing Then
                                     .ImportAssignedToAddressInfo(_LastAssignedToFields, True)
                                 Else
-                                    If CurrentCaseBond.AssignedTo IsNot Nothing Then
+                                    If CurrentCaseBond?.AssignedTo IsNot Nothing Then
                                         .AssignedTo = CurrentCaseBond.AssignedTo
                                     End If
                                 End If
@@ -268,7 +271,9 @@ Partial Public Class ucBondManagement
                         Next
                     End If
 
+                    Finally
                     frm.Dispose()
+                    End Try
                 Else
                     ' Without a charge link exactly one bond is created. It has CaseChargeID 0 and
                     ' a BondAmount of 0.
@@ -276,7 +281,7 @@ Partial Public Class ucBondManagement
 
                     oNewCaseBond.CurrentBondStatus = Globals.BondStatuses.GetByBondStatus("NOTREADYTOPOST")
                     oNewCaseBond.HashCode = oNewCaseBond.GetHashCode
-                    oNewCaseBond.BondNumberHashCode = CurrentCaseBond.BondNumberHashCode
+                    oNewCaseBond.BondNumberHashCode = If(CurrentCaseBond Is Nothing, Guid.NewGuid.ToString, CurrentCaseBond.BondNumberHashCode)
 
                     AddToNewBonds(oNewCaseBond)
 
@@ -287,7 +292,7 @@ Partial Public Class ucBondManagement
 
                         If BookingNumber.Trim.Length > 0 Then
                             .BookingNumber = BookingNumber
-                        ElseIf CurrentCaseBond.BookingNumber IsNot Nothing Then
+                        ElseIf CurrentCaseBond?.BookingNumber IsNot Nothing Then
                             .BookingNumber = CurrentCaseBond.BookingNumber
                         End If
 
@@ -296,7 +301,7 @@ Partial Public Class ucBondManagement
                         Else
                             If BondNumber.Trim.Length > 0 Then
                                 .BondNumber = BondNumber
-                            ElseIf CurrentCaseBond.BondNumber IsNot Nothing Then
+                            ElseIf CurrentCaseBond?.BondNumber IsNot Nothing Then
                                 .BondNumber = CurrentCaseBond.BondNumber
                             End If
                         End If
@@ -340,7 +345,7 @@ Partial Public Class ucBondManagement
                             ElseIf _LastDefendantFields IsNot Nothing Then
                                 .ImportDefendantAddressInfo(_LastDefendantFields, True)
                             Else
-                                If CurrentCaseBond.Defendant IsNot Nothing Then
+                                If CurrentCaseBond?.Defendant IsNot Nothing Then
                                     .Defendant = CurrentCaseBond.Defendant
                                 End If
                             End If
@@ -356,7 +361,7 @@ Partial Public Class ucBondManagement
                         ElseIf _LastDepositorFields IsNot Nothing Then
                             .ImportDepositorAddressInfo(_LastDepositorFields, True)
                         Else
-                            If CurrentCaseBond.Depositor IsNot Nothing Then
+                            If CurrentCaseBond?.Depositor IsNot Nothing Then
                                 .Depositor = CurrentCaseBond.Depositor
                             End If
                         End If
@@ -367,7 +372,7 @@ Partial Public Class ucBondManagement
                         ElseIf _LastInsurerFields IsNot Nothing Then
                             .InsurancePartyID = _LastInsurerFields.PartyID
                         Else
-                            If CurrentCaseBond.Insurer IsNot Nothing Then
+                            If CurrentCaseBond?.Insurer IsNot Nothing Then
                                 .Insurer = CurrentCaseBond.Insurer
                             End If
                         End If
@@ -382,7 +387,7 @@ Partial Public Class ucBondManagement
                         ElseIf _LastAssignedToFields IsNot Nothing Then
                             .ImportAssignedToAddressInfo(_LastAssignedToFields, True)
                         Else
-                            If CurrentCaseBond.AssignedTo IsNot Nothing Then
+                            If CurrentCaseBond?.AssignedTo IsNot Nothing Then
                                 .AssignedTo = CurrentCaseBond.AssignedTo
                             End If
                         End If
@@ -417,7 +422,7 @@ Partial Public Class ucBondManagement
 
                     If BookingNumber.Trim.Length > 0 Then
                         .BookingNumber = BookingNumber
-                    ElseIf CurrentCaseBond.BookingNumber IsNot Nothing Then
+                    ElseIf CurrentCaseBond IsNot Nothing AndAlso CurrentCaseBond.BookingNumber IsNot Nothing Then
                         .BookingNumber = CurrentCaseBond.BookingNumber
                     End If
 
@@ -426,7 +431,7 @@ Partial Public Class ucBondManagement
                     Else
                         If BondNumber.Trim.Length > 0 Then
                             .BondNumber = BondNumber
-                        ElseIf CurrentCaseBond.BondNumber IsNot Nothing Then
+                        ElseIf CurrentCaseBond?.BondNumber IsNot Nothing Then
                             .BondNumber = CurrentCaseBond.BondNumber
                         End If
                     End If
@@ -458,7 +463,7 @@ Partial Public Class ucBondManagement
                     ElseIf _LastDefendantFields IsNot Nothing Then
                         .ImportDefendantAddressInfo(_LastDefendantFields, True)
                     Else
-                        If CurrentCaseBond.Defendant IsNot Nothing Then
+                        If CurrentCaseBond?.Defendant IsNot Nothing Then
                             .Defendant = CurrentCaseBond.Defendant
                         End If
                     End If
@@ -473,7 +478,7 @@ Partial Public Class ucBondManagement
                     ElseIf _LastDepositorFields IsNot Nothing Then
                         .ImportDepositorAddressInfo(_LastDepositorFields, True)
                     Else
-                        If CurrentCaseBond.Depositor IsNot Nothing Then
+                        If CurrentCaseBond?.Depositor IsNot Nothing Then
                             .Depositor = CurrentCaseBond.Depositor
                         End If
                     End If
@@ -483,7 +488,7 @@ Partial Public Class ucBondManagement
                     ElseIf _LastInsurerFields IsNot Nothing Then
                         .InsurancePartyID = _LastInsurerFields.PartyID
                     Else
-                        If CurrentCaseBond.Insurer IsNot Nothing Then
+                        If CurrentCaseBond?.Insurer IsNot Nothing Then
                             .Insurer = CurrentCaseBond.Insurer
                         End If
                     End If
@@ -498,7 +503,7 @@ Partial Public Class ucBondManagement
                     ElseIf _LastAssignedToFields IsNot Nothing Then
                         .ImportAssignedToAddressInfo(_LastAssignedToFields, True)
                     Else
-                        If CurrentCaseBond.AssignedTo IsNot Nothing Then
+                        If CurrentCaseBond?.AssignedTo IsNot Nothing Then
                             .AssignedTo = CurrentCaseBond.AssignedTo
                         End If
                     End If
