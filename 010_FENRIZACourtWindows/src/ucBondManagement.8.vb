@@ -51,7 +51,7 @@ Partial Public Class ucBondManagement
             'if we have rights then if this is posted, released, forfeitd, estreatedd, see if we can 
             If Me.CurrentCaseBond IsNot Nothing AndAlso Me.CurrentCaseBond.BondType IsNot Nothing Then
                 Select Case e.ClickedItem.Name.ToLower
-                    Case "btnundopost", "btnundopayestreature", "btnundorelease", "btnundoreleaseamountpaid", "btnundoforfeit"
+                    Case "btnundopost", "btnundopayestreature", "btnundorelease", "btnundoreleasepaidamount", "btnundoforfeit"
                         ' Substring(3) drops the "btn" prefix from the caption. For example,
                         ' "btnUndoPost" on bond 123 gives "UNDOPOST For Bond# 123".
                         Using oOverride As New frmOverride(Me.CurrentCaseBond.ToBaseItem, String.Format("{0} For Bond# {1}", e.ClickedItem.Name.ToUpper.Substring(3), Me.CurrentCaseBond.BondNumber))
@@ -102,7 +102,7 @@ Partial Public Class ucBondManagement
                             ' The event defaults to the database server's current time, not the
                             ' local clock.
                             oEvent.StartDateTime = CourtGlobal.Database.GetCurrentDateTime
-                            Dim frmNextEvent As New frmNextEvent2(oEvent)
+                            Using frmNextEvent As New frmNextEvent2(oEvent)
                             frmNextEvent.DisplayMode = frmNextEvent2.eDisplayMode.SelectSingleEvent
                             frmNextEvent.CaseToScheduleEventFor = Me._Case
                             If frmNextEvent.ShowDialog = DialogResult.OK Then
@@ -134,6 +134,7 @@ Partial Public Class ucBondManagement
                                     Next
                                 End If
                             End If
+                            End Using
                         End If
                     End If
                 End If
@@ -315,7 +316,7 @@ Partial Public Class ucBondManagement
                         strBondRight = String.Concat(strBondRight, "Release")
                     Case "btnmotion", "btnundomotion"
                         strBondRight = String.Concat(strBondRight, "Motion")
-                    Case "btnreleasepaidamount", "btnundoreleaseamountpaid"
+                    Case "btnreleasepaidamount", "btnundoreleasepaidamount"
                         strBondRight = String.Concat(strBondRight, "ReleasePaidAmount")
                     Case "editcharge"
                         strBondRight = String.Concat(strBondRight, "EditCharge")
