@@ -388,7 +388,7 @@ Partial Class ucBondManagement
         'msUndoPost
         '
         Me.msUndoPost.Name = "msUndoPost"
-        Me.msUndoPost.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.D), System.Windows.Forms.Keys)
+        Me.msUndoPost.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.T), System.Windows.Forms.Keys)
         Me.msUndoPost.Size = New System.Drawing.Size(32, 26)
         Me.msUndoPost.Text = "b"
         '
@@ -616,7 +616,7 @@ Partial Class ucBondManagement
         Me.btnUndoPost.Name = "btnUndoPost"
         Me.btnUndoPost.Size = New System.Drawing.Size(272, 26)
         Me.btnUndoPost.Tag = "BondAction"
-        Me.btnUndoPost.Text = "Un&do Post"
+        Me.btnUndoPost.Text = "Undo Pos&t"
         '
         'btnUndoForfeit
         '
