@@ -344,6 +344,7 @@ Public Class ucCaseAlerts
             If alert IsNot Nothing AndAlso alert.DeactivationDate = Date.MinValue Then
                 alert.DeactivationDate = CourtGlobal.Globals.Database.GetCurrentDateTime
                 alert.DeactivateByUserID = CurrentUser.PartyID
+                alert.Active = False
                 alert.Save()
                 ' Only this row is redrawn, so the closed alert keeps its place until the next
                 ' full reload sorts the grid again.
@@ -393,7 +394,7 @@ Public Class ucCaseAlerts
     Private Sub ucCaseAlerts_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         If EditorCourtDateBox IsNot Nothing Then
             ' Remove event handlers:
-            RemoveHandler EditorCourtDateBox.KeyUp, AddressOf HandleKeyDown
+            RemoveHandler EditorCourtDateBox.KeyDown, AddressOf HandleKeyDown
 
             EditorCourtDateBox.Dispose()
             EditorCourtDateBox = Nothing
