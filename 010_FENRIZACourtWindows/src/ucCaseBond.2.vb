@@ -139,11 +139,13 @@ Partial Public Class ucCaseBond
                     ' selection events. This flag marks them as programmatic and is cleared in
                     ' Finally even if binding throws.
                     Me.mbLoadingReceiptCombo = True
+                    Dim oPrevSource As cTransactions = TryCast(Me.cboReceiptNumber.DataSource, cTransactions)
                     With Me.cboReceiptNumber
                         .DisplayMember = "ReceiptNumber"
                         .ValueMember = "ReceiptNumber"
                         .DataSource = lValue
                     End With
+                    If oPrevSource IsNot Nothing AndAlso oPrevSource IsNot lValue Then oPrevSource.Dispose()
                     If Me.CaseBond.HoldFeeReceiptNumber > 0 Then
                         Me.cboReceiptNumber.SelectedValue = CaseBond.HoldFeeReceiptNumber
                     Else
@@ -425,10 +427,10 @@ Partial Public Class ucCaseBond
                             ' raised during this release are shown through the caller's handler.
                             AddHandler cbond.PaymentError, ReleaseBond_PaymentError
                             mPayAction = cbond.Release(lDate, frmD.DisbursementManager, Nothing, pbondaction, frmD.MasterFinancial)
-                            RemoveHandler cbond.PaymentError, ReleaseBond_PaymentError
                         Catch
                             Throw
                         Finally
+                            RemoveHandler cbond.PaymentError, ReleaseBond_PaymentError
                             cursor = Cursors.Default
                         End Try
                     End If
@@ -475,8 +477,9 @@ Partial Public Class ucCaseBond
                 ' ask about attaching image to bondcheck
 
                 If MessageBox.Show("Do you want to attach an image to this bond check?", "Attach Image to Bond?", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-                    Dim frmI1 As New frmAttachImageToBondCheck(cbond.ParentCase, cbond)
-                    frmI1.ShowDialog()
+                    Using frmI1 As New frmAttachImageToBondCheck(cbond.ParentCase, cbond)
+                        frmI1.ShowDialog()
+                    End Using
                 End If
             End If
 
