@@ -152,7 +152,14 @@ Partial Public Class ucCaseBond
                                 ' Events without an ID are skipped. If several were returned, the
                                 ' last one scheduled sets CaseEventID.
                                 If oEvent.EventID > 0 Then
-                                    oNewCaseEvent = oCase.ScheduleCaseEvent(oEvent)
+                                    ' A bond with no case gets its case event on its own, with
+                                    ' CaseID -1, as the bond screen schedules it.
+                                    If oCase Is Nothing Then
+                                        oNewCaseEvent = New cCaseEvent(Globals.Database, Globals) With {.CaseID = -1, .EventID = oEvent.EventID}
+                                        oNewCaseEvent.Save()
+                                    Else
+                                        oNewCaseEvent = oCase.ScheduleCaseEvent(oEvent)
+                                    End If
                                     If oNewCaseEvent IsNot Nothing Then
                                         CaseBond.CaseEventID = oNewCaseEvent.CaseEventID
                                     End If
