@@ -80,8 +80,10 @@ Partial Public Class ucCaseBond
                 btnClearDepositor.Enabled = Not Me.ReadOnly
             Case ePartyType.Insurer
                 ''  If the bond has payments we cannot clear out the insurer.
+                bEnabled = (Not (pbReadOnly))
 
-                If CaseBond.CurrentBondStatus.EnumBondStatus >= eBondStatus.Receipted Then
+                If CaseBond IsNot Nothing AndAlso CaseBond.CurrentBondStatus IsNot Nothing AndAlso
+                    CaseBond.CurrentBondStatus.EnumBondStatus >= eBondStatus.Receipted Then
                     txtInsurerPartyCode.ReadOnly = True
                 Else
                     txtInsurerPartyCode.ReadOnly = Me.ReadOnly
@@ -580,7 +582,13 @@ Partial Public Class ucCaseBond
         ' Walks backward because RemoveAt shifts the later indexes. Only the header label stays.
         For iInt As Int32 = Me.pnlChecks.Controls.Count - 1 To 0 Step -1
             If String.Compare(Me.pnlChecks.Controls(iInt).Name, "lblCheckHeader") <> 0 Then
+                Dim ctlRemoved As Control = Me.pnlChecks.Controls(iInt)
+                Dim fntRemoved As Font = ctlRemoved.Font
                 Me.pnlChecks.Controls.RemoveAt(iInt)
+                ctlRemoved.Dispose()
+                If fntRemoved IsNot Me.pnlChecks.Font Then
+                    fntRemoved.Dispose()
+                End If
             End If
         Next
     End Sub
