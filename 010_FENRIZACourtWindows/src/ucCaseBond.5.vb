@@ -96,6 +96,7 @@ Partial Public Class ucCaseBond
                         Me.btnClearDepositor.Visible = True
                     Else
                         Me.btnEditDepositor.Visible = False
+                        Me.btnClearDepositor.Visible = False
                         Me.lblDepPartyID.Text = "PartyID: 0"
                     End If
                     Me.lblDepPartyID.Text = "PartyID: " + CaseBond.DepositorPartyID.ToString
@@ -105,6 +106,7 @@ Partial Public Class ucCaseBond
                         Me.btnClearDefendant.Visible = True
                     Else
                         Me.btnEditDefendant.Visible = False
+                        Me.btnClearDefendant.Visible = False
                     End If
                     Me.lblDefPartyID.Text = "PartyID: " + CaseBond.DefendantPartyID.ToString
                 Case "BookingNumber"
@@ -225,6 +227,7 @@ Partial Public Class ucCaseBond
                         If CaseBond IsNot Nothing AndAlso CaseBond.Check IsNot Nothing Then
 
                             'Create new MenuStrip
+                            If Me._cmsBondCheck IsNot Nothing Then Me._cmsBondCheck.Dispose()
                             Dim loTempMenuStrip As New ContextMenuStrip(components)
                             ' Assigning the WithEvents field moves the Handles _cmsBondCheck.Click
                             ' wiring onto this new strip.
@@ -360,6 +363,7 @@ Partial Public Class ucCaseBond
                     MessageBox.Show("Please only select a single case.", "Original Case Search", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else
                     Dim loCase As New cCase(DataLayer.DataBase, DataLayer.Globals)
+                    Try
                     loCase.Load(loSearchCaseForm.SelectedCases(0))
 
                     ' Nothing is copied unless the case loaded (CaseID above zero).
@@ -380,7 +384,7 @@ Partial Public Class ucCaseBond
                                     End If
                                 End If
                             End Using
-                        Else
+                        ElseIf (loCase.CaseCharges.Count() > 0) Then
                             CaseBond.OriginalCharge = loCase.CaseCharges.ElementAt(0).CurrentPhaseStatute.StatuteShortDescription
                         End If
 
@@ -389,7 +393,9 @@ Partial Public Class ucCaseBond
                         CaseBond.Save()
                     End If
 
+                    Finally
                     loCase.Dispose()
+                    End Try
                 End If
             End If
         End Using
@@ -422,8 +428,11 @@ Partial Public Class ucCaseBond
                     Printing.ClearPrintVariables()
                     ' User-entered values are preserved only for the length of PrintReport.
                     Globals.PreserveUserEnteredValues = True
-                    PrintReport(CInt(lsTokens(2)))
-                    Globals.PreserveUserEnteredValues = False
+                    Try
+                        PrintReport(CInt(lsTokens(2)))
+                    Finally
+                        Globals.PreserveUserEnteredValues = False
+                    End Try
                     ' Report tools stop here so their keys are never matched against the tool keys
                     ' below.
                     Exit Sub
