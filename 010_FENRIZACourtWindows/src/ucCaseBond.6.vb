@@ -127,7 +127,7 @@ Partial Public Class ucCaseBond
 
             Dim tmpDepositor As New cParty(Nothing, Nothing)
             tmpDepositor.LoadByPrimaryPartyTypePartyCode("BD", PartyCode)
-            If tmpDepositor.PartyID > 0 Then
+            If tmpDepositor.PartyID > 0 AndAlso CaseBond IsNot Nothing Then
                 CaseBond.DepositorPartyID = tmpDepositor.PartyID
                 CaseBond.Depositor = tmpDepositor
                 UpdateDepositor()
@@ -184,7 +184,12 @@ Partial Public Class ucCaseBond
             ' OK leaves the depositor unchanged.
             If CaseBond.CurrentBondStatus.EnumBondStatus >= cCaseBond.eBondStatus.Posted Then
                 Using loOverrideForm As New frmOverride(CaseBond.ToBaseItem, "Change Bond Depositor after bond is posted")
-                    If loOverrideForm.ShowDialog <> DialogResult.OK Then Return
+                    If loOverrideForm.ShowDialog <> DialogResult.OK Then
+                        RemoveHandler SameAsDefendantCheckBox.CheckedChanged, AddressOf SameAsDefendantCheckBox_CheckedChanged
+                        SameAsDefendantCheckBox.Checked = Not SameAsDefendantCheckBox.Checked
+                        AddHandler SameAsDefendantCheckBox.CheckedChanged, AddressOf SameAsDefendantCheckBox_CheckedChanged
+                        Return
+                    End If
                 End Using
             End If
         End If
@@ -218,7 +223,7 @@ Partial Public Class ucCaseBond
         If Not mbLoading AndAlso TypeOf (sender) Is CheckBox AndAlso (CType(sender, CheckBox)).Name = "chkBlanket" Then
             ' A bond without a bond number keeps its Blanket value. Otherwise the new value is
             ' copied to every sibling sharing that number, so they all stay alike.
-            If CaseBond.BondNumber.Length > 0 Then
+            If CaseBond IsNot Nothing AndAlso CaseBond.BondNumber.Length > 0 Then
                 CaseBond.Blanket = chkBlanket.Checked
                 For Each loCaseBond As cCaseBond In CaseBond.BondNumberSiblings()
                     loCaseBond.Blanket = CaseBond.Blanket
