@@ -355,8 +355,13 @@ Partial Public Class ucCaseCharge
         End If
         If sCourtChargeStatus = "S" Then
             With CaseCharge
-                .CourtStatuteID = .ProsecutorStatuteID
-                .ProsecutorStatute.CopyTo(.CourtStatute, Nothing)
+                If String.Compare(sProsecutorChargeStatus, "0", True) = 0 Or String.Compare(sProsecutorChargeStatus, "", True) = 0 Then
+                    .CourtStatuteID = .InitialStatuteID
+                    .InitialStatute.CopyTo(.CourtStatute, Nothing)
+                Else
+                    .CourtStatuteID = .ProsecutorStatuteID
+                    .ProsecutorStatute.CopyTo(.CourtStatute, Nothing)
+                End If
             End With
         End If
         CaseCharge.Save()
