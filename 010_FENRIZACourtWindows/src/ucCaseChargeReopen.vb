@@ -116,7 +116,7 @@ Public Class ucCaseChargeReopen
         LoadFG()
         ' Only restore the row when data rows remain beyond the header row.
         If fg.Rows.Count > 1 Then
-          fg.Row = _cur
+          fg.Row = Math.Min(_cur, fg.Rows.Count - 1)
         End If
       End If
     End If
