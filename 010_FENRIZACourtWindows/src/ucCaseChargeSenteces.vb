@@ -49,15 +49,17 @@ Partial Public Class ucCaseChargeSenteces
     Private Sub SetupDisplay()
         ' The case type is replaced only together with a zero court type, so a case type passed in
         ' with a nonzero court type is kept.
-        If _courtTypeID = 0 AndAlso Me.CaseCharge.ParentCase IsNot Nothing Then
-            _courtTypeID = Me.CaseCharge.ParentCase.CourtTypeID
-            _caseTypeID = Me.CaseCharge.ParentCase.CaseTypeID
+        Dim courtTypeID As Integer = _courtTypeID
+        Dim caseTypeID As Integer = _caseTypeID
+        If courtTypeID = 0 AndAlso Me.CaseCharge.ParentCase IsNot Nothing Then
+            courtTypeID = Me.CaseCharge.ParentCase.CourtTypeID
+            caseTypeID = Me.CaseCharge.ParentCase.CaseTypeID
         End If
 
         Dim sentenceControlToUse As String = "Criminal"
         Dim courtChargeDetailsFormat As String = ""
 
-        Dim courtType As Business.cCourtType = CourtGlobal.Globals.CourtTypes.GetByCourtTypeID(_courtTypeID)
+        Dim courtType As Business.cCourtType = CourtGlobal.Globals.CourtTypes.GetByCourtTypeID(courtTypeID)
         If courtType IsNot Nothing Then
             Dim courtPresentation As Business.cCourtTypePresentation = courtType.Presentation(CaseCharge.ParentCase)
             If courtPresentation IsNot Nothing Then
@@ -73,9 +75,15 @@ Partial Public Class ucCaseChargeSenteces
             sentenceControlToUse = courtChargeDetailsFormat
         End If
 
-        Me._sentenceControl = ControlService.GetSentencingControl(sentenceControlToUse, Me._charge)
-        Me._sentenceControl.SetReadOnlyForProvisions(Me.ReadOnly)
         If Me._sentenceControl IsNot Nothing Then
+            Dim oldControl As Control = CType(CObj(Me._sentenceControl), Control)
+            Me.pnlSentenceControl.Controls.Remove(oldControl)
+            oldControl.Dispose()
+        End If
+
+        Me._sentenceControl = ControlService.GetSentencingControl(sentenceControlToUse, Me._charge)
+        If Me._sentenceControl IsNot Nothing Then
+            Me._sentenceControl.SetReadOnlyForProvisions(Me.ReadOnly)
             Me._sentenceControl.Dock = DockStyle.Fill
             Me.pnlSentenceControl.Controls.Add(CType(CObj(Me._sentenceControl), Control))
             CType(CObj(Me._sentenceControl), Control).BringToFront()
