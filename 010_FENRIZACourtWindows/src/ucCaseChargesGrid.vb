@@ -43,7 +43,7 @@ Public Class ucCaseChargesGrid
         ' affect a node's label, so only they rebuild the tree.
         Select Case e.PropertyName
             Case "InitialStatuteID", "ProsecutorStatuteID", "CourtStatuteID", _
-                    "InitialSequenceNmber", "CourtSequenceNumber", _
+                    "InitialSequenceNumber", "CourtSequenceNumber", _
                     "ProsecutorSequenceNumber"
                 Me.LoadCaseChargesTreeView()
         End Select
@@ -56,8 +56,8 @@ Public Class ucCaseChargesGrid
         End If
     End Sub
     ''' <summary>
-    ''' Both AfterSelect handlers run on every selection. This one adds the child control only while
-    ''' the panel is empty, so it is built for the first charge selected and then left in place.
+    ''' Both AfterSelect handlers run on every selection. This one disposes any child control in the
+    ''' panel and builds a new one for the charge just selected.
     ''' </summary>
     Private Sub tvCharges_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvCaseCharges.AfterSelect
         Dim lCaseCharge As Business.cCaseCharge
@@ -66,6 +66,9 @@ Public Class ucCaseChargesGrid
                 lCaseCharge = CType(tvCaseCharges.SelectedNode.Tag, Business.cCaseCharge)
                 Call CourtGlobal.FreezePainting(Me, True)
                 Me.SuspendLayout()
+                Do While pnlCaseCharge.Controls.Count > 0
+                    pnlCaseCharge.Controls(0).Dispose()
+                Loop
                 If Me.pnlCaseCharge.Controls.Count = 0 Then
                     pnlCaseCharge.Controls.Clear()
                     Dim lControl As New ucCaseChargeGrid(lCaseCharge, "I")
@@ -195,14 +198,14 @@ Public Class ucCaseChargesGrid
             ' the key is left unhandled, so the grid gets it.
             Case 37 'Left
                 If (e.Control Or e.Shift Or e.Alt) = False Then
-                    If tvCaseCharges.SelectedNode.PrevVisibleNode Is Nothing = False Then
+                    If tvCaseCharges.SelectedNode Is Nothing = False AndAlso tvCaseCharges.SelectedNode.PrevVisibleNode Is Nothing = False Then
                         tvCaseCharges.SelectedNode = tvCaseCharges.SelectedNode.PrevVisibleNode
                         e.Handled = True
                     End If
                 End If
             Case 39 'Right
                 If (e.Control Or e.Shift Or e.Alt) = False Then
-                    If tvCaseCharges.SelectedNode.NextVisibleNode Is Nothing = False Then
+                    If tvCaseCharges.SelectedNode Is Nothing = False AndAlso tvCaseCharges.SelectedNode.NextVisibleNode Is Nothing = False Then
                         tvCaseCharges.SelectedNode = tvCaseCharges.SelectedNode.NextVisibleNode
                         e.Handled = True
                     End If
