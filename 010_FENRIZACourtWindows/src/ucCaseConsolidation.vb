@@ -179,8 +179,8 @@ Public Class ucCaseConsolidation
     ''' Fills one grid row from the party in its UserData. The target party type comes from the
     ''' first rule that applies: a mapping the user chose for this party ID, then a case-insensitive
     ''' match in the target's types (for example "defendant" matches "Defendant"), otherwise blank.
-    ''' ValidateStep rejects blank rows. DestinationCasePartyTypes must already be set by
-    ''' CreateGridStyles, because the query over it throws when it is Nothing.
+    ''' ValidateStep rejects blank rows. When CreateGridStyles left DestinationCasePartyTypes as
+    ''' Nothing, no match is found and the row is left blank unless a mapping exists.
     ''' </summary>
     Public Sub RefreshRow(index As Integer)
         If IndexOutOfRange(index) Then Exit Sub
@@ -205,13 +205,13 @@ Public Class ucCaseConsolidation
                 If Not c Is Nothing Then
                     If c.ConsolidationCaseCasePartyTypeMapping.ContainsKey(cp.ID) Then
                         r.Item(fgcol.ToPartyType) = c.ConsolidationCaseCasePartyTypeMapping(cp.ID)
-                    ElseIf Not (From ct As Business.cCasePartyType In DestinationCasePartyTypes Where String.Compare(ct.CasePartyType, cp.CasePartyType, True) = 0 Select ct).FirstOrDefault Is Nothing Then
+                    ElseIf Not DestinationCasePartyTypes Is Nothing AndAlso Not (From ct As Business.cCasePartyType In DestinationCasePartyTypes Where String.Compare(ct.CasePartyType, cp.CasePartyType, True) = 0 Select ct).FirstOrDefault Is Nothing Then
                         r.Item(fgcol.ToPartyType) = cp.CasePartyType
                     Else
                         r.Item(fgcol.ToPartyType) = ""
                     End If
                 Else
-                    If Not (From ct As Business.cCasePartyType In DestinationCasePartyTypes Where String.Compare(ct.CasePartyType, cp.CasePartyType, True) = 0 Select ct).FirstOrDefault Is Nothing Then
+                    If Not DestinationCasePartyTypes Is Nothing AndAlso Not (From ct As Business.cCasePartyType In DestinationCasePartyTypes Where String.Compare(ct.CasePartyType, cp.CasePartyType, True) = 0 Select ct).FirstOrDefault Is Nothing Then
                         r.Item(fgcol.ToPartyType) = cp.CasePartyType
                     Else
                         r.Item(fgcol.ToPartyType) = ""
@@ -630,7 +630,7 @@ Public Class ucCaseConsolidation
     End Sub
     Private Sub tvBonds_AfterCheck(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles tvBonds.AfterCheck
         If e.Node Is Nothing Then Exit Sub
-        If TypeOf e.Node.Tag Is Business.cCaseCharge Then
+        If TypeOf e.Node.Tag Is Business.cCaseBond Then
             Dim c As Business.cCase = Nothing
             Dim id As Integer = 0
             If Not e.Node.Parent Is Nothing AndAlso TypeOf e.Node.Parent.Tag Is Business.cCase Then
