@@ -560,6 +560,7 @@ Public Class ucCaseDocketGrid
         Try
             If Not pCase Is Nothing Then
                 Me.ClassObject = DirectCast(pCase, cCase).CaseDockets
+                _CaseDockets = CaseDockets
                 CaseDockets.SortByDateSequence()
                 Me.Bind()
                 MyBase.Refresh()
@@ -695,7 +696,8 @@ Public Class ucCaseDocketGrid
         Dim lBottomRow As Integer = fgDockets.BottomRow
 
         If lTopRow < _AutoResizeTop And _AutoResizeTop >= 0 Then
-            lTopRow = _AutoResizeTop
+            _AutoResizeTop = -1
+            _AutoResizeBottom = -1
         End If
 
         If lBottomRow <= _AutoResizeBottom Then
@@ -844,9 +846,9 @@ Public Class ucCaseDocketGrid
         If lCaseDocket Is Nothing Then Exit Sub
 
         CheckToRefresheRecordIcon(lCaseDocket)
-        ' Numbers run down from the collection count. For example, with 12 dockets and no header
-        ' row, row 0 shows 12 and row 11 shows 1.
-        lRow.Item("Counter") = CaseDockets.Count() - i
+        ' Numbers run down from the count of shown dockets. For example, with 12 dockets the
+        ' first data row shows 12 and the last shows 1, with or without a header row.
+        lRow.Item("Counter") = ShownDocketCount() - (i - fgDockets.Rows.Fixed)
         With lRow
             ' No ActionRequiredByUserID means no icon. A completed action with ActionTaken 3 gets
             ' the rejected image and any other completed action gets the check image. An action
@@ -948,6 +950,15 @@ Public Class ucCaseDocketGrid
         If mbLoading OrElse fgDockets.Row < 0 Then Exit Sub
         RefreshRow(fgDockets.Row)
     End Sub
+
+    Private Function ShownDocketCount() As Integer
+        If Not ShowDisburseFundsOnly Then Return CaseDockets.Count()
+        Dim lCount As Integer = 0
+        For liRow As Integer = 0 To CaseDockets.Count - 1
+            If CaseDockets.Items(liRow).DisburseFunds Then lCount += 1
+        Next
+        Return lCount
+    End Function
 
     ''' <summary>
     ''' Always returns True. No reload happens when DocketIcon is 5. Otherwise the docket is
@@ -1139,6 +1150,7 @@ Public Class ucCaseDocketGrid
             End If
             bResortNeeded = False
             Bind()
+            FreezePainting(fgDockets, False)
 
         End If
 
@@ -1393,8 +1405,8 @@ Public Class ucCaseDocketGrid
         Dim LToolTip As String = ""
 
         If fgDockets.MouseCol = 5 AndAlso fgDockets.MouseRow >= fgDockets.Rows.Fixed Then
-            Dim oCaseDocket As cCaseDocket = DirectCast(fgDockets.Rows(fgDockets.MouseRow).DataSource, cCaseDocket)
-            If Not oCaseDocket Is Nothing Then
+            Dim oCaseDocket As cCaseDocket = TryCast(fgDockets.Rows(fgDockets.MouseRow).UserData, cCaseDocket)
+            If Not oCaseDocket Is Nothing AndAlso Not oCaseDocket.DocketCodeObject Is Nothing Then
                 LToolTip = "Docket Code: " & oCaseDocket.DocketCodeObject.DocketCode
             End If
         End If
@@ -1702,6 +1714,7 @@ Public Class ucCaseDocketGrid
     Public Sub DeleteCurrentDocketRow(Optional ByVal bShowConfirmation As Boolean = True)
         If Not Me.ReadOnly AndAlso CaseDockets.Count >= fgDockets.Row - fgDockets.Rows.Fixed Then
             Dim lCaseDocket As cCaseDocket = GetActiveCasedocket()
+            If lCaseDocket Is Nothing Then Exit Sub
 
             If bShowConfirmation Then
                 Dim lMessage As New StringBuilder
@@ -2037,6 +2050,7 @@ Public Class ucCaseDocketGrid
             ' and does not resort. The ReSort a few lines below does the single rebind. While the
             ' flag is set, fgNewDocket_BeforeSort also leaves insert orders alone.
             _bJustAddedRow = True
+            Try
             fgNewDocket.SuspendLayout()
             fgNewDocket.Clear(ClearFlags.Content, 1, 0, fgNewDocket.Rows.Count - 1, fgNewDocket.Cols.Count - 1)
             ' ReSort in add-new mode sorts on "InsertOrder DESC" first, so entries committed here
@@ -2051,8 +2065,10 @@ Public Class ucCaseDocketGrid
             CaseDockets.Save()
             ReSort()
             InitAddNewRow()
-            fgNewDocket.ResumeLayout()
-            _bJustAddedRow = False
+            Finally
+                fgNewDocket.ResumeLayout()
+                _bJustAddedRow = False
+            End Try
         End If
     End Sub
 
