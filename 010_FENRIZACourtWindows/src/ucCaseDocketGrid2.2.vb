@@ -170,7 +170,7 @@ Partial Public Class ucCaseDocketGrid2
 
 
             CourtGlobal.UpdateGridWithFieldDefaults(Me.fgDockets, "tblCaseDocket")
-            CourtGlobal.UpdateGridWithFieldDefaults(Me.fgDockets, "fgNewDocket")
+            CourtGlobal.UpdateGridWithFieldDefaults(Me.fgNewDocket, "tblCaseDocket")
             RepopulateDocketGrid()
             ' Assigning the property to itself runs the setter. That applies the read-only and
             ' editing rules and lays out the new-row grid and the header row.
