@@ -95,7 +95,7 @@ Partial Public Class ucCaseDocketGrid2
             Do Until lActiveDockets.Count <= 0
                 lCaseDocket = lActiveDockets(0)
                 lActiveDockets.RemoveAt(0)
-                lCaseDocket.Documents(0).DeleteAll()
+                If lCaseDocket.Documents.Count > 0 Then lCaseDocket.Documents(0).DeleteAll()
                 lCaseDocket.Delete(True)
                 CaseDockets.Remove(lCaseDocket.ID)
                 CaseDockets.Save()
@@ -392,7 +392,7 @@ Partial Public Class ucCaseDocketGrid2
 
 
             If Not fgDockets.Rows.Count <= 1 Then
-                fgDockets.Row = 0
+                fgDockets.Row = fgDockets.Rows.Fixed
                 fgDockets.Col = CIntFromObj(eColumnNameFGCol.DocketText)
             Else
                 fgDockets.Row = -1
