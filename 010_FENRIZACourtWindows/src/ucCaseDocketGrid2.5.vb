@@ -238,7 +238,7 @@ Partial Public Class ucCaseDocketGrid2
 
         ElseIf key = Keys.Down OrElse key = Keys.Next Then
             'This is for frmMain
-            If TypeOf (sender) Is frmMain AndAlso Me.fgDockets.Row + 1 < Me.fgDockets.Rows.Count - 1 Then
+            If TypeOf (sender) Is frmMain AndAlso Me.fgDockets.Row + 1 < Me.fgDockets.Rows.Count Then
                 Me.fgDockets.Row += 1
                 e.Handled = True
             End If
@@ -390,7 +390,7 @@ Partial Public Class ucCaseDocketGrid2
         If Me.fgDockets.Row >= Me.fgDockets.Rows.Fixed Then
 
             If e.Button = MouseButtons.Right Then
-                RaiseEvent ContextMenuRequested(Me, New FENRIZA.DradaNo.Events.ContextMenuRequestedEventArgs(Me.GetActiveCaseDocket, Me.PointToScreen(e.Location)))
+                RaiseEvent ContextMenuRequested(Me, New FENRIZA.DradaNo.Events.ContextMenuRequestedEventArgs(Me.GetActiveCaseDocket, Me.fgDockets.PointToScreen(e.Location)))
 
             End If
         End If
@@ -455,6 +455,7 @@ Partial Public Class ucCaseDocketGrid2
             RaiseEvent SelectedCaseDocketChanged(fgDockets, EventArgs.Empty)
 
         Catch error_Exception As Exception
+            ShowError(error_Exception, "")
         End Try
     End Sub
 
