@@ -411,7 +411,7 @@ Partial Public Class ucCaseDocketGrid2
     End Sub
 
     Private Sub fgNewDocket_BeforeEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgNewDocket.BeforeEdit
-        Dim r As Rectangle = Me.fgDockets.GetCellRect(e.Row, e.Col)
+        Dim r As Rectangle = Me.fgNewDocket.GetCellRect(e.Row, e.Col)
         Me._cellX = r.X
         Me._cellY = r.Y + 15
 
