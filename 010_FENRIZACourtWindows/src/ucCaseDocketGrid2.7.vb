@@ -370,7 +370,11 @@ Partial Public Class ucCaseDocketGrid2
             If e.KeyData = CourtGlobal.CourtKeys.SetCurrentDate Then
                 Dim DocketData As cCaseDocket = Me.GetActiveCaseDocket()
                 DocketData.DocketDate = CDateFromObj(CourtGlobal.DataLayer.DataBase.GetCurrentDateTime.ToShortDateString())
-                Me.fgDockets.SetData(Me.fgDockets.Row, 2, DocketData.DocketDate.ToShortDateString())
+                If Me._AddNewRow Is DocketData Then
+                    Me.fgNewDocket.Rows(1).Item(4) = DocketData.DocketDate
+                Else
+                    Me.fgDockets.SetData(Me.fgDockets.Row, 2, DocketData.DocketDate.ToShortDateString())
+                End If
             End If
         Catch ex As Exception
             ShowError(ex, "")
