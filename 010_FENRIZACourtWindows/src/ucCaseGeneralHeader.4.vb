@@ -248,7 +248,8 @@ Partial Public Class ucCaseGeneralHeader
             Dim lcPassword As String = Globals.Settings.GetBySettingKey("WLServicePassword").SettingValue
             Dim lcCountyCode As String = Globals.Settings.GetBySettingKey("WLCountyCode").SettingValue
             Dim lbUseTrainingMode As Boolean = True
-            Boolean.TryParse(Globals.Settings.GetBySettingKey("WLServiceUseTrainingMode").SettingValue, lbUseTrainingMode)
+            Dim lbParsedTrainingMode As Boolean
+            If Boolean.TryParse(Globals.Settings.GetBySettingKey("WLServiceUseTrainingMode").SettingValue, lbParsedTrainingMode) Then lbUseTrainingMode = lbParsedTrainingMode
 
             Dim service As New WeaponsLicenseProvider(lcEndpoint, lcUsername, lcPassword, lcCountyCode)
             Dim lcNewLicenseNumber As String = service.GetLicenseNumber(lbUseTrainingMode)
