@@ -365,6 +365,19 @@ Public Class AdminGridEditorsTests
         Assert.Equal("<p>Your bond</p>", Scalar("SELECT Message FROM tblNotificationType WHERE NotificationType = '16'"))
     End Sub
 
+    ''' <summary>Select All in the field list that an auto field's FieldName cell opens names each field of the table, and nothing else.</summary>
+    <Fact>
+    Public Sub SelectAllInTheFieldListNamesEachFieldOfTheTable()
+        Using lForm As New frmSelectFields("tblFee", "")
+            lForm.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.ListBox
+            lForm.Show()
+            Application.DoEvents()
+            lForm.chkSelectAll.Checked = True
+            lForm.btnOK.PerformClick()
+            Assert.Equal(String.Join(",", cAdmin.GetFieldsForTable("tblFee").Rows.Cast(Of DataRow).Select(Function(r) r("name").ToString)), lForm.FieldString)
+        End Using
+    End Sub
+
     ''' <summary>The Find box keeps its width while empty (Mono sizes a tool strip's text box by its text), so it can be clicked and typed in.</summary>
     <Fact>
     Public Sub TheEmptyFindBoxCanBeClicked()
