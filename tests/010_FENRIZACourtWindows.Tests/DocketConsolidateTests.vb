@@ -208,6 +208,19 @@ Public Class SendEmailTests
         Assert.Contains(IO.Directory.GetFiles(lOutbox).Except(lBefore), Function(f) IO.File.ReadAllText(f).Contains(lAddress))
     End Sub
 
+    ''' <summary>With no mail server set, Send in the e-mail dialog sends nothing, so the dialog does not report the mail as sent.</summary>
+    <Fact>
+    Public Sub SendWithNoMailServerSetIsNotReportedAsSent()
+        Dim lResult As DialogResult = DialogResult.None
+        Using lForm As New frmSendEmail("Hearing notice", "filer@example.test", "<p>Notice</p>")
+            AdminTesting.WithDialog(Of frmSendEmail)(Sub(d)
+                                                         d.btnSendEmail.PerformClick()
+                                                         If d.Visible AndAlso d.DialogResult <> DialogResult.OK Then d.Close()
+                                                     End Sub, Sub() lResult = lForm.ShowDialog())
+        End Using
+        Assert.NotEqual(DialogResult.OK, lResult)
+    End Sub
+
 End Class
 
 ' A case's Dockets tab: the new docket's date cell.
