@@ -184,8 +184,8 @@ Public Class frmScanBatchDate
         If Not String.IsNullOrEmpty(txtExpectedCount.Text) AndAlso Not String.IsNullOrEmpty(txtCount.Text) Then
             ' Pages per document must be no more than the expected page count and must divide it
             ' evenly. For example, 3 per document passes with 12 expected but fails with 10, since
-            ' 10 Mod 3 = 1. The check runs only when both boxes hold text.
-            If Convert.ToInt32(txtCount.Text) > Convert.ToInt32(txtExpectedCount.Text) OrElse Convert.ToInt32(txtExpectedCount.Text) Mod Convert.ToInt32(txtCount.Text) <> 0 Then
+            ' 10 Mod 3 = 1. The check runs only when both boxes hold text; a count of 0 means none.
+            If Convert.ToInt32(txtCount.Text) > Convert.ToInt32(txtExpectedCount.Text) OrElse (Convert.ToInt32(txtCount.Text) <> 0 AndAlso Convert.ToInt32(txtExpectedCount.Text) Mod Convert.ToInt32(txtCount.Text) <> 0) Then
                 MessageBox.Show("Document Count is greater or does not divide into Expected Page Count!", "Incorrect Page Counts", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
