@@ -422,7 +422,7 @@ Partial Public Class ucForeclosureParcel
 
             ' Both the list and the probe are padded with spaces so only whole extensions match;
             ' "doc" gives " doc " and is found, while "do" gives " do " and InStr returns 0.
-            Const sTypes As String = " tif doc docx pdf "
+            Const sTypes As String = " tif tiff doc docx pdf "
             Dim filetype As String = filename.Substring(filename.LastIndexOf(".") + 1).ToLower
 
             ' The extension is checked before the legal docket is touched, so a rejected file
