@@ -112,6 +112,17 @@ Public Class ScanningTests
     End Sub
 
     <Fact>
+    Public Sub DeletingThePageOfTheLastRowSelectsTheRowBefore()
+        Using lScan As New frmScanBatch
+            ScanNewBatch(lScan)
+            lScan.fg.Row = 3
+            Dim lClick As Action = Sub() lScan.GetType.GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lScan, {lScan.utmMain, New ToolStripItemClickedEventArgs(lScan.btnDeletePage)})
+            CourtFixture.MessagesOf(lClick, DialogResult.Yes)
+            Assert.Equal(2, lScan.fg.Row)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewBatchRefusedWithoutABatchType()
         Using lDialog As New frmScanBatchDate(0)
             lDialog.Show()
