@@ -132,6 +132,18 @@ Public Class ScanningTests
     End Sub
 
     <Fact>
+    Public Sub NewBatchTakesADocumentCountOfZero()
+        Using lDialog As New frmScanBatchDate(0)
+            lDialog.Show()
+            lDialog.pittScanBatchType.Value = CourtGlobal.Globals.ScanBatchTypes.GetByScanBatchTypeCode("GEN").ScanBatchTypeID
+            lDialog.txtCount.Text = "0"
+            lDialog.txtExpectedCount.Text = "3"
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lDialog.cmdOk.PerformClick()))
+            Assert.Equal(DialogResult.OK, lDialog.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ScannedDocumentDocketedOnACaseThroughImageDocketEntry()
         Dim lCmd = CourtGlobal.Database.GetCommand("INSERT INTO tblCase (CaseNumber, CaseStyle, CourtTypeID, CaseOpenDate) VALUES (@Number, 'State v. Scanned', 1, GETDATE())")
         lCmd.Parameters.Add(CourtGlobal.Database.Param("@Number", "SCAN-" & Environment.TickCount))
