@@ -33,6 +33,16 @@ Public Class AccNewPartyTests
     End Sub
 
     <Fact>
+    Public Sub EditStaysOffWhenThePartyTypeChangesBeforeAnySearch()
+        Using lForm As New frmSearchParty(True, True)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.cboPartyTypeCodes.SelectedIndex = If(lForm.cboPartyTypeCodes.SelectedIndex = 0, 1, 0)
+            Assert.False(lForm.btnEditParty.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnAliasTypedOnThePartyEditorsAkaTabIsSavedAsAnAka()
         Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
         lParty.PartyNames.Add().LastOrBusinessName = "POE"
