@@ -206,7 +206,7 @@ Partial Public Class frmSearchCase
                 psbWhere.Append(sLike)
                 psbWhere.Append(" ")
                 psbWhere.Append("@")
-                psbWhere.Append(psFieldName)
+                psbWhere.Append(psFieldParameterName)
                 pCommand.Parameters.Add(Database.Param("@" & psFieldParameterName, sFirst & psValue & sLast))
             End If
         ElseIf oControl Is Nothing Then
