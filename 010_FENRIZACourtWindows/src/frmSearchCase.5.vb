@@ -398,6 +398,7 @@ Partial Public Class frmSearchCase
                 End Try
             End If
         Catch ex As Exception
+            If TypeOf tCommand Is IDisposable Then CType(tCommand, IDisposable).Dispose()
             _SearchStopwatch.Stop()
             If _Closed = False Then Invoke(New delTypeFailedSearch(AddressOf FailedSearch), ex)
         End Try
