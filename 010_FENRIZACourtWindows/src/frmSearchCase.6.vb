@@ -628,10 +628,9 @@ Partial Public Class frmSearchCase
         Dim loadedConfig As cUserPreference = Globals.UserPreferences.GetByElementName(SearchGridLayoutKey)
 
         If loadedConfig IsNot Nothing Then
-            ' Encoding.Default is the system ANSI code page. This returns Nothing when no
-            ' layout was saved, which the caller's Using accepts. The caller owns and disposes
-            ' the stream.
-            Return New MemoryStream(System.Text.Encoding.Default.GetBytes(loadedConfig.ElementData))
+            ' This returns Nothing when no layout was saved, which the caller's Using accepts.
+            ' The caller owns and disposes the stream.
+            Return New MemoryStream(System.Text.Encoding.UTF8.GetBytes(loadedConfig.ElementData))
         Else
             Return Nothing
         End If
