@@ -383,6 +383,19 @@ Public Class TransferFeesAndRestitutionTests
         Assert.Equal(250D, CDec(CaseActionsTests.Scalar("SELECT SUM(d.DisburseAmount) FROM tblCaseFeeDisbursement d JOIN tblCaseFee f ON f.CaseFeeID = d.CaseFeeID WHERE f.CaseID = @CaseID", lCase.CaseID)))
     End Sub
 
+    ''' <summary>The victim dialog opened on a victim that is not among the case's parties: Ok keeps that victim.</summary>
+    <Fact>
+    Public Sub OkOnTheVictimDialogKeepsAVictimThatIsNotOnTheCase()
+        Dim lVictim As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lVictim.Load(CInt(CaseActionsTests.Scalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'AGENCY1'", 0)))
+        Using lForm As New frmRestitutionVictim(lVictim, CaseSearchTests.NewCase())
+            lForm.Show()
+            lForm.btnOk.PerformClick()
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Assert.Equal(lVictim.PartyID, lForm.Party.PartyID)
+        End Using
+    End Sub
+
     ''' <summary>The Fees tab on a case whose fee is linked to its charge: the fee's row names the charge (the case's charges are read by CaseChargeID).</summary>
     <Fact>
     Public Sub AFeeLinkedToTheCasesChargeIsListedOnTheFeesTabWithItsCharge()
