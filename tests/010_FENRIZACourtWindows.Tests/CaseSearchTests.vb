@@ -130,6 +130,22 @@ Public Class CaseSearchTests
     End Sub
 
     <Fact>
+    Public Sub ACaseTypeTypedThatNoCaseTypeHasLeavesTheSearchByNumberToYearAndSequence()
+        Dim lCase As cCase = NewCase()
+        Using lSearch As New frmSearchCase(Nothing) With {.SearchMode = frmSearchCase.eSearchMode.Workspace}
+            lSearch.Show()
+            lSearch.txtYear.Text = lCase.CaseOpenYear.ToString
+            lSearch.txtSequence.Text = lCase.CaseSequenceNumber.ToString
+            lSearch.cboCaseType.Text = "NO SUCH TYPE"
+            Assert.Empty(CourtFixture.MessagesOf(Sub()
+                                                     lSearch.btnSearch.PerformClick()
+                                                     WaitFor(Function() lSearch.btnSearch.Enabled)
+                                                 End Sub))
+            Assert.Equal(lCase.CaseID, CInt(Assert.Single(lSearch.ug.Rows).Cells("CaseID").Value))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SearchByPropertyFindsTheCaseOfTheStreet()
         Dim lCase As cCase = NewCase()
         lCase.CaseParcels.CreateNew().PropertyAddress1 = "77 Quarry Lane " & lCase.CaseID
