@@ -487,6 +487,22 @@ Public Class BondsAndFeesTabsTests
         End Using
     End Sub
 
+    ''' <summary>The bond's charge search: a double-click on the first charge, just below the header, returns that charge.</summary>
+    <Fact>
+    Public Sub ADoubleClickOnTheFirstChargeOfTheChargeSearchReturnsIt()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCase.Save()
+        Using lForm As New frmSearchCaseCharges(lCase) With {.SelectionMode = frmSearchCaseCharges.eSelectionMode.Single}
+            lForm.Show()
+            lForm.fgCharges.Row = 1
+            GetType(frmSearchCaseCharges).GetMethod("fgCharges_MouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.fgCharges, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)})
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Assert.Equal(lCharge.CaseChargeID, Assert.Single(lForm.SelectedCharges).CaseChargeID)
+        End Using
+    End Sub
+
     ''' <summary>Add Statute Fees lists the case's charges and, for the one chosen, its statute's fees; a fee ticked is added on the charge.</summary>
     <Fact>
     Public Sub AStatuteFeeTickedIsAddedOnItsCharge()
