@@ -213,6 +213,9 @@ Partial Public Class frmMain
                                         multipleQueryView.Dispose()
                                     End If
 
+                                    For Each keptQuery As cQuerySaveHeader In listOfQueries
+                                        If keptQuery IsNot singleQuery Then keptQuery.Dispose()
+                                    Next
                                     listOfQueries = Nothing
                                     If singleQuery IsNot Nothing Then singleQuery.Dispose()
                                     singleQuery = Nothing
