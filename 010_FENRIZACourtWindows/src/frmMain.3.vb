@@ -468,6 +468,7 @@ Partial Public Class frmMain
                 'Check any open windows can the cases are checked by queues.
                 If utMDI.TabGroups.Count > 0 Then
                     MessageBox.Show("Please close all tabs before closing cases in memory.", "Cannot Close Open Cases", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Application.UseWaitCursor = False
                     Exit Sub
                 End If
                 Globals.CloseAllOpenCases()
