@@ -14,6 +14,23 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub AConnectionListedAfterOneWithNoConnectionStringIsTheOneLoggedInto()
+        ' The list leaves out the first, blank connection; the stored default names the second.
+        Dim lSettings As New FENRIZALib.FENRIZAAppSettings With {.DefaultIndex = 1}
+        lSettings.Add(New FENRIZALib.FENRIZAAppSetting With {.FriendlyName = "Retired", .SettingsGroup = "BAY"})
+        lSettings.Add(CourtFixture.Setting)
+        FENRIZALib.Shared.SaveFENRIZAAppSettings(AppDomain.CurrentDomain.BaseDirectory & "FENRIZAAppSettings.config", lSettings)
+        Using lLogin As New frmLogin
+            lLogin.Show()
+            Assert.Equal("Court", lLogin.cboConnection.Text)
+            lLogin.txtUserCode.Text = "admin"
+            lLogin.txtPassword.Text = "admin"
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lLogin.DoLogin()))
+            Assert.Equal(DialogResult.OK, lLogin.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub VersionCheckWrongPasswordAndTheAdministratorsLogin()
         ' The login offers the connections of FENRIZAAppSettings.config at the program's base directory: here, the test database.
         Dim lSettings As New FENRIZALib.FENRIZAAppSettings
