@@ -143,6 +143,22 @@ Public Class ToolsWizardsAndEmailsTests
     End Sub
 
     <Fact>
+    Public Sub ABondCheckedInTheConsolidationWizardGoesWithItsCase()
+        Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
+        CalReportsData.Exec("INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount) VALUES (@p0, 'WIZ-2', 0)", lCases(1).CaseID)
+        Dim lBondID As Integer = CInt(CalReportsData.Exec("SELECT CaseBondID FROM tblCaseBond WHERE CaseID = @p0", lCases(1).CaseID))
+        Using lDialog As New frmConsolidateMultipleCase_New(lCases(0), New List(Of Integer) From {lCases(1).CaseID})
+            Dim lWizard As ucCaseConsolidation = lDialog.ConsolidationControl
+            lWizard.LoadBonds()
+            Dim lBonds As List(Of Integer) = CType(lWizard.tvBonds.Nodes(0).Tag, cCase).ConsolidationCaseBondIDs
+            lWizard.tvBonds.Nodes(0).Nodes(0).Checked = True
+            Assert.Contains(lBondID, lBonds)
+            lWizard.tvBonds.Nodes(0).Nodes(0).Checked = False
+            Assert.DoesNotContain(lBondID, lBonds)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ImageDocketEntryHandsOutTheNextScannedDocumentWithNoBatchOpened()
         Using lScan As New frmScanBatch
             ScanningTests.ScanNewBatch(lScan)
