@@ -410,6 +410,25 @@ Public Class CaseToolsMenuTests
         Assert.Equal("VIOLENT", CaseActionsTests.Scalar("SELECT a.PartyAlertCode FROM tblCasePartyAlert a INNER JOIN tblCaseParty cp ON cp.CasePartyID = a.CasePartyID WHERE cp.CaseID = @CaseID", lCase.CaseID))
     End Sub
 
+    ''' <summary>An alert added for a party with a standing alert is the row selected, above the standing alert's row.</summary>
+    <Fact>
+    Public Sub AnAlertAddedBesideAStandingAlertIsTheOneSelected()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True, .PartyAlertCode = "ESCAPE"}
+        lParty.PartyNames.Add().LastOrBusinessName = "STANDING"
+        lParty.Save()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParties.CreateNew("DEF").Party = lParty
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lSelected As Object = Nothing
+        Click(Of frmManageCasePartyAlerts2)(lForm, lForm.lblPartyAlerts, Sub(d)
+                                                                            GetType(frmManageCasePartyAlerts2).GetMethod("picAdd_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {d.picAdd, EventArgs.Empty})
+                                                                            lSelected = d.fgAlert.Rows(d.fgAlert.Row).UserData
+                                                                            d.btnOK.PerformClick()
+                                                                        End Sub)
+        Assert.IsType(Of cCasePartyAlert)(lSelected)
+    End Sub
+
     ''' <summary>A case that another user has open shows that user's login in its Active Case Users bar (setting OtherUsersInCaseInterval, a time span).</summary>
     <Fact>
     Public Sub ACaseAnotherUserHasOpenNamesThatUser()
