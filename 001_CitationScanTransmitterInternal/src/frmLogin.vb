@@ -172,7 +172,7 @@ Public Class frmLogin
 
             If ConnectionComboBox.SelectedIndex >= 0 Then
                 Me.Text = strCurrentText & " - Connecting"
-                If Not CSTGlobal.ConfigureDataLayer(_Settings.Item(Me.ConnectionComboBox.SelectedIndex)) Then
+                If Not CSTGlobal.ConfigureDataLayer(_Settings.Item(SettingsIndexOf(Me.ConnectionComboBox.SelectedIndex))) Then
 
                     LoginStatusProgressBar.Visible = False
                     LoginStatusProgressBar.Value = 0
@@ -336,8 +336,8 @@ Public Class frmLogin
             objActiveLoginThread.Start(objUser)
 
             ''***** If change databases then save settings
-            If Me.ConnectionComboBox.SelectedIndex <> _Settings.DefaultIndex Then
-                _Settings.DefaultIndex = Me.ConnectionComboBox.SelectedIndex
+            If SettingsIndexOf(Me.ConnectionComboBox.SelectedIndex) <> _Settings.DefaultIndex Then
+                _Settings.DefaultIndex = SettingsIndexOf(Me.ConnectionComboBox.SelectedIndex)
                 FENRIZALib.Shared.SaveFENRIZAAppSettings(_sSettingsPath, _Settings)
             End If
 
@@ -455,8 +455,8 @@ Public Class frmLogin
     End Sub
 
     ''' <summary>
-    ''' Only settings with a non-blank connection string are listed. DefaultIndex is applied only
-    ''' when it falls within the listed items.
+    ''' Only settings with a non-blank connection string are listed, so a list position is mapped to
+    ''' its index in _Settings. DefaultIndex is applied only when it names a listed setting.
     ''' </summary>
     Private Sub PopulateConnectionCombobox()
         Dim ConfigItem As FENRIZALib.FENRIZAAppSetting
@@ -465,10 +465,23 @@ Public Class frmLogin
             If ConfigItem.UrlOrConnectionString.Trim <> "" Then Me.ConnectionComboBox.Items.Add(ConfigItem.FriendlyName)
         Next
 
-        If _Settings.DefaultIndex < ConnectionComboBox.Items.Count AndAlso _Settings.DefaultIndex >= 0 Then
-            ConnectionComboBox.SelectedIndex = _Settings.DefaultIndex
-        End If
+        For iCombo As Integer = 0 To ConnectionComboBox.Items.Count - 1
+            If SettingsIndexOf(iCombo) = _Settings.DefaultIndex Then ConnectionComboBox.SelectedIndex = iCombo
+        Next
     End Sub
+
+    Private Function SettingsIndexOf(ByVal comboIndex As Integer) As Integer
+        Dim iSetting As Integer = -1
+        Dim iCombo As Integer = -1
+        For Each ConfigItem As FENRIZALib.FENRIZAAppSetting In _Settings
+            iSetting += 1
+            If ConfigItem.UrlOrConnectionString.Trim <> "" Then
+                iCombo += 1
+                If iCombo = comboIndex Then Return iSetting
+            End If
+        Next
+        Return comboIndex
+    End Function
 
     Private Sub SetDefaultLoginPassword()
         ' FOR TESTING USE DEMO DATBASE WITH AUTHORIZATIONS
