@@ -318,6 +318,9 @@ Public Class frmLogin
             Catch ex As Exception
                 CSTGlobal.Database.RollbackTransNow()
                 MessageBox.Show("Could not Log in!" & vbCrLf & "Error on Updating Login History: " & ex.ToString, "Error Logging In", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                LoginStatusProgressBar.Visible = False
+                LoginStatusProgressBar.Value = 0
+                LoginProgressLabel.Text = ""
                 EnableLogin(True)
                 Exit Sub
             End Try
@@ -399,6 +402,9 @@ Public Class frmLogin
 
         Catch ex As Exception
             Me.Text = strCurrentText
+            LoginStatusProgressBar.Visible = False
+            LoginStatusProgressBar.Value = 0
+            LoginProgressLabel.Text = ""
             EnableLogin(True)
         Finally
             ' Runs on every exit, including the early Exit Sub paths, so the wait cursor never
