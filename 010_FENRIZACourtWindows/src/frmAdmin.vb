@@ -180,7 +180,7 @@ Partial Public Class frmAdmin : Inherits FENRIZA.DradaNo.FENRIZAForm
     Private Sub frmAdmin_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If Me.MdiParent IsNot Nothing AndAlso TypeOf Me.MdiParent Is frmMain Then
             Dim frmMdiParent As frmMain = CType(Me.MdiParent, frmMain)
-            Dim currentTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = frmMdiParent.utMDI.ActiveTab
+            Dim currentTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = frmMdiParent.utMDI.TabFromForm(Me)
             ' A tab image is set only when the tab has none, so an existing image is never
             ' overwritten.
             If currentTab IsNot Nothing AndAlso currentTab.Settings.TabAppearance.Image Is Nothing Then
