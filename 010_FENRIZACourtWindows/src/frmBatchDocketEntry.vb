@@ -585,7 +585,7 @@ Public Class frmBatchDocketEntry
         ' Only a non-modal form touches the tab, and the cast expects the MDI parent to be
         ' frmMain. An existing tab image is kept.
         If Not Modal Then
-            Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = DirectCast(MdiParent, frmMain).utMDI.ActiveTab
+            Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = DirectCast(MdiParent, frmMain).utMDI.TabFromForm(Me)
             If Not tab Is Nothing AndAlso tab.Settings.TabAppearance.Image Is Nothing Then
                 tab.Settings.TabAppearance.Image = My.Resources.Document_32
             End If
