@@ -1047,7 +1047,7 @@ Public Class frmBatchScanMonitor
     ' A non-modal instance is expected to be an MDI child of frmMain. DirectCast throws for any
     ' other parent.
     If Me.Modal = False Then
-      Dim tab = DirectCast(MdiParent, frmMain).utMDI.ActiveTab
+      Dim tab = DirectCast(MdiParent, frmMain).utMDI.TabFromForm(Me)
       If tab IsNot Nothing Then
         If tab.IsSelected Then
           If tab.Settings.TabAppearance.Image Is Nothing Then
