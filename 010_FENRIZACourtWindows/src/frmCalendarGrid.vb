@@ -38,7 +38,7 @@ Public Class frmCalendarGrid
     Private Sub frmCalendarGrid_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         ' Throws unless the form is shown as an MDI child of frmMain.
-        Dim mdiTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.ActiveTab
+        Dim mdiTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.TabFromForm(Me)
         If mdiTab.Settings.TabAppearance.Image Is Nothing Then
             mdiTab.Settings.TabAppearance.Image = My.Resources.Calendar_24
         End If
