@@ -217,7 +217,7 @@ Partial Public Class frmCaseInformation
     Private Sub frmCaseInformation_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         'Kludge to relye on CaseClosed being the first item in the Args.Param
         If MdiParent IsNot Nothing AndAlso TypeOf MdiParent Is frmMain Then
-            Dim activeTab As MdiTab = DirectCast(MdiParent, frmMain).utMDI.ActiveTab
+            Dim activeTab As MdiTab = DirectCast(MdiParent, frmMain).utMDI.TabFromForm(Me)
             If activeTab IsNot Nothing Then
                 If activeTab.Form IsNot Nothing Then
                     If activeTab.Form.Name.ToLower = "frmcaseinformation" Then
