@@ -162,7 +162,7 @@ Partial Public Class frmCashier2
         ' A modal form has no MdiParent, so the MDI tab lookup below would fail.
         If Me.Modal = True Then Exit Sub
 
-        Dim oTab As MdiTab = CType(Me.MdiParent, frmMain).utMDI.ActiveTab
+        Dim oTab As MdiTab = CType(Me.MdiParent, frmMain).utMDI.TabFromForm(Me)
         If oTab IsNot Nothing Then
             If oTab.Settings.TabAppearance.Image Is Nothing Then
                 oTab.Settings.TabAppearance.Image = My.Resources.Sign_Dollar_Green
