@@ -262,12 +262,12 @@ Partial Public Class frmChecks
     End Sub
 
 	''' <summary>
-	''' The image is assigned only when the active tab has none, so repeated activations leave an
+	''' The image is assigned only when the form's tab has none, so repeated activations leave an
 	''' existing image alone.
 	''' </summary>
 	Private Sub frmChecks_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
 		Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab
-		tab = CType(MdiParent, frmMain).utMDI.ActiveTab
+		tab = CType(MdiParent, frmMain).utMDI.TabFromForm(Me)
 		If tab IsNot Nothing Then
 			If tab.Settings.TabAppearance.Image Is Nothing Then
 				tab.Settings.TabAppearance.Image = My.Resources.Checkbook_32
