@@ -364,7 +364,7 @@ Partial Public Class frmCloseout
     ''' </summary>
     Private Sub frmCloseout_Activated(sender As System.Object, e As System.EventArgs) Handles Me.Activated
         If Me.MdiParent IsNot Nothing Then
-            Dim myTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = CType(Me.MdiParent, frmMain).utMDI.ActiveTab
+            Dim myTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = CType(Me.MdiParent, frmMain).utMDI.TabFromForm(Me)
             If myTab IsNot Nothing AndAlso myTab.Settings.TabAppearance.Image Is Nothing Then
                 myTab.Settings.TabAppearance.Image = My.Resources.Closeout_24
             End If
