@@ -11,7 +11,7 @@ Public Class frmCreateChecks
     Private Sub frmCreateChecks_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' DirectCast requires this form to be an MDI child of frmMain. This runs on every
         ' activation, and any icon already on the tab is kept.
-        Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.ActiveTab
+        Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.TabFromForm(Me)
         If Not tab Is Nothing AndAlso tab.Settings.TabAppearance.Image Is Nothing Then
             tab.Settings.TabAppearance.Image = My.Resources.Checkbook_32
         End If
