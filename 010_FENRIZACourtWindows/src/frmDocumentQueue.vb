@@ -338,7 +338,7 @@ Public Class frmDocumentQueue
     ''' </summary>
     Private Sub _Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
 
-        Dim mdiTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = CType(Me.MdiParent, frmMain).utMDI.ActiveTab
+        Dim mdiTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = CType(Me.MdiParent, frmMain).utMDI.TabFromForm(Me)
 
         If Not mdiTab Is Nothing Then
             If mdiTab.Settings.TabAppearance.Image Is Nothing Then
