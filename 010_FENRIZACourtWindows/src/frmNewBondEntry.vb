@@ -34,7 +34,7 @@ Public Class frmNewBondEntry
 		If (Me.MdiParent IsNot Nothing) Then
 			' Assumes the MDI parent is frmMain; any other parent type throws an
 			' InvalidCastException here.
-			Dim activeMDI As MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.ActiveTab
+			Dim activeMDI As MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.TabFromForm(Me)
 			' Sets the bond icon only when the tab has none, so an image already assigned is kept. Under
 			' Mono the form is activated before its tab exists.
 			If activeMDI IsNot Nothing AndAlso activeMDI.Settings.TabAppearance.Image Is Nothing Then
