@@ -350,7 +350,7 @@ Public Class frmReport
     ''' </summary>
     Private Sub frmReport_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If Me.MdiParent IsNot Nothing Then
-            Dim mdiTab As MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.ActiveTab
+            Dim mdiTab As MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.TabFromForm(Me)
             mdiTab.Settings.TabAppearance.FontData.SizeInPoints = Globals.Settings.CaseTabFontSize
             If mdiTab.Settings.TabAppearance.Image Is Nothing Then
                 mdiTab.Settings.TabAppearance.Image = My.Resources.Reports_24
