@@ -304,7 +304,7 @@ Partial Public Class frmSearchCase
 
             ' Workspace mode requires the form to be an MDI child of frmMain. Any other parent
             ' fails the cast, and no parent fails on utMDI.
-            Dim tab = DirectCast(MdiParent, frmMain).utMDI.ActiveTab
+            Dim tab = DirectCast(MdiParent, frmMain).utMDI.TabFromForm(Me)
 
             ' The search icon is set only when the tab has none, so an image already on the tab is
             ' kept each time the form is activated.
