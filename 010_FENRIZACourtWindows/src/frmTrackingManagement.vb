@@ -104,7 +104,7 @@ Public Class frmTrackingManagement
     Private Sub frmTrackingManagement_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' When the form is not hosted in frmMain, no MDI tab image is set.
         If (Me.MdiParent IsNot Nothing) AndAlso TypeOf Me.MdiParent Is frmMain Then
-            Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.ActiveTab
+            Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = DirectCast(Me.MdiParent, frmMain).utMDI.TabFromForm(Me)
             If tab IsNot Nothing Then
                 ' A tab image that is already set is kept.
                 If tab.Settings.TabAppearance.Image Is Nothing Then
