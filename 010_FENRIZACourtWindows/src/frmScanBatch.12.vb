@@ -288,7 +288,7 @@ Partial Public Class frmScanBatch
         ' Modal instances have no MDI tab. Otherwise MdiParent is cast directly to frmMain.
         If Not DesignMode AndAlso Not Modal Then
             Dim mdiWindow As frmMain = CType(MdiParent, frmMain)
-            Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = mdiWindow.utMDI.ActiveTab
+            Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = mdiWindow.utMDI.TabFromForm(Me)
             If tab IsNot Nothing Then
                 ' A tab image set elsewhere is kept. The scanner icon is only a default.
                 If tab.Settings.TabAppearance.Image Is Nothing Then
