@@ -227,7 +227,7 @@ Public Class frmSearchParty
         If MdiParent IsNot Nothing Then
 
             ' The MDI parent must be frmMain for this cast to succeed.
-            Dim CurrentTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = CType(MdiParent, Court.Windows.frmMain).utMDI.ActiveTab
+            Dim CurrentTab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = CType(MdiParent, Court.Windows.frmMain).utMDI.TabFromForm(Me)
 
             'only set image if it hasn't been set yet.
             If CurrentTab.Settings.TabAppearance.Image Is Nothing Then
