@@ -313,7 +313,7 @@ Partial Public Class frmManagePaymentPlan2
             ElseIf Me.radPaymentAmount.Checked Then
                 Dim amount As Decimal = CType(0, Decimal)
 
-                Decimal.TryParse(txtPaymentAmount.Text, amount)
+                Decimal.TryParse(txtPaymentAmount.Text.Replace("$", ""), amount)
                 frm.RecurrenceControl.PaymentAmount = amount
             End If
 
