@@ -202,6 +202,17 @@ Public Class ChecksPlansTests
     End Sub
 
     <Fact>
+    Public Sub ACaseDeclinedForANewPlanIsOfferedAgain()
+        Dim lCaseID As Integer = CInt(Scalar("SELECT MIN(CaseID) FROM tblCase"))
+        Using lManage As New frmManagePaymentPlan()
+            lManage.Show()
+            For Each lTry In {1, 2}
+                Assert.StartsWith("Create Payment Plan?:", Assert.Single(CourtFixture.MessagesOf(Sub() Member(lManage, "AddCase", lCaseID, False), DialogResult.No)))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheScheduleDialogsApplyNoValueTheUserTookBack()
         ' A shift typed and then cleared moves no due date.
         Using lDates As New frmEditDueDates(New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals))
