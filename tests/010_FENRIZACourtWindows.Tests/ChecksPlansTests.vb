@@ -213,6 +213,13 @@ Public Class ChecksPlansTests
     End Sub
 
     <Fact>
+    Public Sub APlansInterestRateShowsAsItsPercent()
+        Using lManage As New frmManagePaymentPlan(New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals) With {.InterestRate = 0.05D})
+            Assert.Equal("%5.00", Member(lManage, "txtInterestRate").Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheScheduleDialogsApplyNoValueTheUserTookBack()
         ' A shift typed and then cleared moves no due date.
         Using lDates As New frmEditDueDates(New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals))
