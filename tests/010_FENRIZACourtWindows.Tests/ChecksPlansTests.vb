@@ -220,6 +220,19 @@ Public Class ChecksPlansTests
     End Sub
 
     <Fact>
+    Public Sub TheSplitScreensCaseRowShowsItsAmountOutstandingAndItsStatus()
+        Dim lCaseID As Integer = CInt(Scalar("SELECT MIN(CaseID) FROM tblCase"))
+        Dim lManage As frmManagePaymentPlan2 = Nothing
+        CourtFixture.MessagesOf(Sub() lManage = New frmManagePaymentPlan2(lCaseID), DialogResult.Yes)
+        Using lManage
+            Dim lCases = Member(lManage, "fgCases")
+            Dim lCase As cCase = lCases.Rows(1).UserData
+            Assert.Equal(lCase.TotalAmountOutstanding, CDec(lCases(1, 5)))
+            Assert.Equal(lCase.CaseStatus, CStr(lCases(1, 6)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheScheduleDialogsApplyNoValueTheUserTookBack()
         ' A shift typed and then cleared moves no due date.
         Using lDates As New frmEditDueDates(New cPaymentPlan(CourtGlobal.Database, CourtGlobal.Globals))
