@@ -345,6 +345,7 @@ Partial Public Class ucBondManagement
                             ' The first bond that fails stops the loop. Bonds posted before it
                             ' stay posted, and the rest are left for a later run.
                             If sPostErrors.Length > 0 Then
+                                If Not oPay Is Nothing Then oPay.Dispose()
                                 MessageBox.Show(sPostErrors.ToString, "Unable To Post Bond", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Exit Try
                             End If
