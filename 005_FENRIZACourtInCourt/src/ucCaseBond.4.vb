@@ -278,6 +278,7 @@ Partial Public Class ucCaseBond
                         btnDepositorClearParty.Visible = True
                     Else
                         btnDepositorEditParty.Visible = False
+                        btnDepositorClearParty.Visible = False
                         lblDepositorPartyID.Text = "PartyID: 0"
                     End If
                     lblDepositorPartyID.Text = "PartyID: " & Me.CaseBond.DepositorPartyID.ToString
@@ -287,6 +288,7 @@ Partial Public Class ucCaseBond
                         btnDefendantClearParty.Visible = True
                     Else
                         btnDefendantEditParty.Visible = False
+                        btnDefendantClearParty.Visible = False
                     End If
                     lblDefendantPartyID.Text = "PartyID: " & Me.CaseBond.DefendantPartyID.ToString
 
