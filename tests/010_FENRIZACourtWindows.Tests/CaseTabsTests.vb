@@ -503,6 +503,22 @@ Public Class BondsAndFeesTabsTests
         End Using
     End Sub
 
+    ''' <summary>Undo Release Amount Paid, like the other undo actions, asks for a supervisor override first.</summary>
+    <Fact>
+    Public Sub UndoReleasePaidAmountAsksForAnOverride()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As ucBondManagement = CaseTabsTests.Tab(Of ucBondManagement)(CaseTabsTests.NewCase(), "ucBondManagement", lHost)
+            CaseTabsTests.ToolClick(lTab, lTab.btnStartNewBond)
+            Dim lAsked As Boolean = False
+            CourtFixture.MessagesOf(Sub() CaseTabsTests.OnDialog(Of frmOverride)(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnUndoReleasePaidAmount),
+                                                                                 Sub(f)
+                                                                                     lAsked = True
+                                                                                     f.Close()
+                                                                                 End Sub))
+            Assert.True(lAsked)
+        End Using
+    End Sub
+
     ''' <summary>Add Statute Fees lists the case's charges and, for the one chosen, its statute's fees; a fee ticked is added on the charge.</summary>
     <Fact>
     Public Sub AStatuteFeeTickedIsAddedOnItsCharge()
