@@ -1174,10 +1174,12 @@ Public Class ucCaseParties2
     Dim mailImport As MailImport = Nothing
 
     For Each fileToImport In listToImport
+      Dim excelPid As Integer = 0
       Try
 
         xlApp = New Excel.Application()
         xlApp.Visible = False
+        If xlApp.Hwnd <> 0 Then GetWindowThreadProcessId(New IntPtr(xlApp.Hwnd), excelPid)
         xlBooks = xlApp.Workbooks
         ' The workbook is opened read-only (third argument True), so the source file is not
         ' changed.
@@ -1197,7 +1199,7 @@ Public Class ucCaseParties2
         Try
           prcs = System.Diagnostics.Process.GetProcessesByName("EXCEL")
           For Each PrcItm In prcs
-            If PrcItm.MainWindowTitle.Length = 0 Then
+            If excelPid > 0 AndAlso PrcItm.Id = excelPid AndAlso PrcItm.MainWindowTitle.Length = 0 Then
               PrcItm.Kill()
             End If
           Next
@@ -1296,6 +1298,10 @@ Public Class ucCaseParties2
         End If
       End Using
     Next
+    Try
+      System.IO.File.Delete(tempfile)
+    Catch
+    End Try
 
     If mailImports.Count > 0 Then
       For Each mi As MailImport In mailImports
@@ -1312,6 +1318,8 @@ Public Class ucCaseParties2
     mailImports.Clear()
     mailImports = Nothing
   End Sub
+
+  Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
 
   ''' <summary>
   ''' ReleaseComObject lowers the runtime wrapper's count so Excel can exit. Release the objects in
