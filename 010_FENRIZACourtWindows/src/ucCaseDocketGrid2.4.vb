@@ -204,10 +204,10 @@ Partial Public Class ucCaseDocketGrid2
 
             With fgdRow
 
-                ' The counter counts down by grid row index, not by position in the list. With 10
-                ' dockets, grid row 1 gets 9. Filtered rows shift the numbers because i counts
-                ' only rows that were added.
-                If setRowCounter Then cd.FGRowCounter = CaseDockets.Count - i
+                ' The counter counts down by data row, below any fixed header row. With 10
+                ' dockets, the first data row gets 10. Filtered rows shift the numbers because i
+                ' counts only rows that were added.
+                If setRowCounter Then cd.FGRowCounter = CaseDockets.Count - (i - Me.fgDockets.Rows.Fixed)
 
                 If Globals.Settings.DisplayFCTCNumberInFirstColumn Then
                     .Item("Counter") = cd.CCISSequenceNumber
