@@ -563,7 +563,7 @@ Partial Public Class ucCaseDocketGrid2
 
                 ' Update the counters.
                 For iRow As Integer = newRow.Index To Me.fgDockets.Rows.Fixed Step -1
-                    Me.fgDockets.Rows(iRow).Item("Counter") = CaseDockets.Count - iRow
+                    Me.fgDockets.Rows(iRow).Item("Counter") = CaseDockets.Count - (iRow - Me.fgDockets.Rows.Fixed)
                 Next
 
                 ' Repaints column 0 down to the new row so the renumbered counters show.
