@@ -181,6 +181,26 @@ Public Class NewCaseChargesAndPartiesTests
     End Sub
 
     <Fact>
+    Public Sub LeavingTheFirstTabWithARequiredPartyTypeMissingCreatesNoCase()
+        Dim lCount As Integer = CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCase"))
+        Using lForm As New frmNewCase(False)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+            Dim lType As cCasePartyType = lForm.CaseFile.CourtType.CasePartyTypes.First(Function(t) t.Active AndAlso t.CasePartyType = "DEF")
+            lType.Required = True
+            Try
+                Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = lForm.Controls.Find("utcNewCase", True).Cast(Of Infragistics.Win.UltraWinTabControl.UltraTabControl).First
+                ' The message is followed by the party search, which the user closes.
+                Assert.StartsWith("Missing Required Parties: ", Assert.Single(ScanningTests.WithDialog(Of frmSearchParty)(Sub() lTabs.Tabs("charges").Selected = True, Sub(d) d.BeginInvoke(New Action(AddressOf d.Close)))))
+                Assert.Equal(lCount, CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCase")))
+            Finally
+                lType.Required = False
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub APlaintiffEnteredOnTheNewCaseIsItsFirstPlaintiff()
         Using lForm As New frmNewCase(False)
             lForm.Show()
