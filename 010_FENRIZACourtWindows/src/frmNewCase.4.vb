@@ -277,7 +277,7 @@ Partial Public Class frmNewCase
         If Me.MdiParent IsNot Nothing Then
             If TypeOf Me.MdiParent Is frmMain AndAlso Me.MdiParent IsNot Nothing Then
                 Dim fm As frmMain = CType(Me.MdiParent, frmMain)
-                Dim tab As MdiTab = fm.utMDI.ActiveTab
+                Dim tab As MdiTab = fm.utMDI.TabFromForm(Me)
                 If Not tab Is Nothing Then
                     tab.Settings.TabAppearance.FontData.SizeInPoints = Convert.ToSingle(CourtGlobal.Globals.Settings.CaseTabFontSize)
                 End If
