@@ -149,7 +149,7 @@ Public Class frmPartiesCalendar
         ' Set Tab Image for display
         Dim frmMDI As frmMain = DirectCast(Me.MdiParent, frmMain)
 
-        Dim thisTab As MdiTab = frmMDI.utMDI.ActiveTab
+        Dim thisTab As MdiTab = frmMDI.utMDI.TabFromForm(Me)
         ' The tab image is set only once, on the first activation.
         If thisTab.Settings.TabAppearance.Image Is Nothing Then
             thisTab.Settings.TabAppearance.Image = My.Resources.Calendar_24
