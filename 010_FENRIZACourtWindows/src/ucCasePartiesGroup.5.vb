@@ -531,9 +531,9 @@ Partial Public Class ucCasePartiesGroup
                     attorneyCaseParty.Save()
                     CaseObject.CaseParties.Add(attorneyCaseParty)
                     If pcParentCaseParty.CasePartyType = "DEF" AndAlso (CaseObject.FirstDefendantID = 0) Then
-                        CaseObject.FirstDefendantID = attorneyCaseParty.PartyID
+                        CaseObject.FirstDefendantID = pcParentCaseParty.PartyID
                     ElseIf pcParentCaseParty.CasePartyType = "PLTF" AndAlso CaseObject.FirstPlaintiffID = 0 Then
-                        CaseObject.FirstPlaintiffID = attorneyCaseParty.PartyID
+                        CaseObject.FirstPlaintiffID = pcParentCaseParty.PartyID
                     End If
                     ' Only the first attorney on each side becomes the case's DefendantAttorneyID
                     ' or PlaintiffAttorneyID. Later ones leave it unchanged.
