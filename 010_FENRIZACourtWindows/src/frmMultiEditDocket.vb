@@ -286,6 +286,7 @@ Public Class frmMultiEditDocket
         Application.UseWaitCursor = True
         Me.Enabled = False
 
+        Try
         ' Dockets are updated in ascending FGRowCounter order, so new sequence numbers are handed
         ' out in that order.
         For Each docket As FENRIZA.Court.Business.cCaseDocket In From docket1 As cCaseDocket In docklist Order By docket1.FGRowCounter
@@ -312,8 +313,10 @@ Public Class frmMultiEditDocket
         ' changed in memory.
         _case.CaseDockets.Save()
 
-        Me.Enabled = True
-        Application.UseWaitCursor = False
+        Finally
+            Me.Enabled = True
+            Application.UseWaitCursor = False
+        End Try
     End Sub
 
     ''' <summary>
