@@ -771,6 +771,22 @@ Public Class CaseScreenTabsAndDialogsTests
         End Using
     End Sub
 
+    ''' <summary>A click on the close cell of an open alert stores it closed: deactivated and no longer active.</summary>
+    <Fact>
+    Public Sub AnAlertClosedFromItsCloseCellIsStoredInactive()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        ExportsTests.Scalar("INSERT INTO tblCaseAlert (Active, CaseAlertType, ActivationDate, CaseID) VALUES (1, 'SAFETY', GETDATE(), @Code)", "@Code", lCase.CaseID)
+        Using lHost As New Form
+            Dim lList As New ucCaseAlerts(lCase) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lList)
+            lHost.Show()
+            lList.fgAlerts.Select(1, 3)
+            GetType(ucCaseAlerts).GetMethod("fgAlerts_MouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lList, {lList.fgAlerts, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        End Using
+        Assert.Equal(0, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseAlert WHERE Active = 1 AND DeactivationDate IS NOT NULL AND CaseID = @Code", "@Code", lCase.CaseID)))
+        Assert.Equal(1, CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblCaseAlert WHERE Active = 0 AND DeactivationDate IS NOT NULL AND CaseID = @Code", "@Code", lCase.CaseID)))
+    End Sub
+
     ''' <summary>Each petition added on the Petitions tab is the one shown for editing, so each keeps the type picked for it (lookup group PetitionType).</summary>
     <Fact>
     Public Sub EachPetitionAddedKeepsTheTypePickedForIt()
