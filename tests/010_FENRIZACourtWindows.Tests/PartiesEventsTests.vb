@@ -69,6 +69,20 @@ Public Class PartiesEventsTests
         Assert.Equal(1, CaseEntryTests.Count(lCount, lCase.CaseID))
     End Sub
 
+    ''' <summary>An attorney added from a defendant's menu, on a case with no first defendant recorded, records that defendant as the first defendant, not the attorney.</summary>
+    <Fact>
+    Public Sub AnAttorneyAddedToADefendantRecordsTheDefendantAsFirstDefendant()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("ucCaseParties").Selected = True
+        Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
+        NewCaseTests.WithNewParty("Defendant One", Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_DEF"), "utmMain_toolClick"))
+        Dim lDefendant As cCaseParty = lForm.CaseObject.CaseParties.GetByCasePartyType("DEF")
+        lForm.CaseObject.FirstDefendantID = 0
+        Dim lGroup As ucCasePartiesGroup = lTab.pnlCasePartyType.Controls.OfType(Of ucCasePartiesGroup).Single(Function(g) g.fg.Rows.Count > 0)
+        NewCaseTests.WithNewParty("Attorney One", Sub() lGroup.AddAttorney(lDefendant))
+        Assert.Equal(lDefendant.PartyID, lForm.CaseObject.FirstDefendantID)
+    End Sub
+
     <Fact>
     Public Sub RecentListsTheOpenedCaseByItsNumberEvenWithoutAStyle()
         Dim lCase As cCase = CaseSearchTests.NewCase()
