@@ -81,7 +81,7 @@ Partial Public Class ucCaseDocketGrid2
                 Case "IsSealed"
                     columnCounter = eColumnNameFGCol.Counter
             End Select
-            If columnCounter >= 0 AndAlso rowCounter >= 0 Then
+            If columnCounter >= 0 AndAlso rowCounter >= fgDockets.Rows.Fixed Then
                 Me.RefreshRow(rowCounter, False)
                 fgDockets.Invalidate(rowCounter, columnCounter)
                 fgDockets.Update()
@@ -116,6 +116,13 @@ Partial Public Class ucCaseDocketGrid2
         ' to Rows.Count - 1.
         If (e.OldIndex <> e.NewIndex) AndAlso e.NewIndex >= fgDockets.Rows.Fixed AndAlso e.NewIndex <= (fgDockets.Rows.Count - 1) AndAlso e.OldIndex >= fgDockets.Rows.Fixed AndAlso e.OldIndex <= (fgDockets.Rows.Count - 1) Then   'just move the row
             Try
+                Dim firstIndex As Integer = Math.Min(e.OldIndex, e.NewIndex)
+                Dim lastIndex As Integer = Math.Max(e.OldIndex, e.NewIndex)
+                Dim counters As New List(Of Integer)
+                For i As Integer = firstIndex To lastIndex
+                    Dim rowDocket As cCaseDocket = TryCast(fgDockets.Rows(i).UserData, cCaseDocket)
+                    If rowDocket IsNot Nothing Then counters.Add(rowDocket.FGRowCounter)
+                Next
                 Dim row1 As Row = fgDockets.Rows(e.OldIndex)
                 Dim row2 As Row = fgDockets.Rows(e.NewIndex)
                 If (row1.UserData IsNot Nothing) AndAlso (row2.UserData IsNot Nothing) Then
@@ -131,6 +138,15 @@ Partial Public Class ucCaseDocketGrid2
                     End If
                 End If
                 fgDockets.Rows.Move(e.OldIndex, e.NewIndex)
+                ' Every row between the old and new positions takes back the counters in grid
+                ' order, so rows shifted by the move also show their new positions.
+                If counters.Count = lastIndex - firstIndex + 1 Then
+                    For i As Integer = firstIndex To lastIndex
+                        Dim rowDocket As cCaseDocket = DirectCast(fgDockets.Rows(i).UserData, cCaseDocket)
+                        rowDocket.FGRowCounter = counters(i - firstIndex)
+                        fgDockets.Rows(i)(eColumnNameFGCol.Counter) = rowDocket.FGRowCounter
+                    Next
+                End If
             Catch
             End Try
         End If
