@@ -66,7 +66,7 @@ Partial Public Class ucCaseDocketGridControl
     Private Sub _CaseDocketGrid_ContextMenuRequested(ByVal sender As Object, ByVal e As FENRIZA.DradaNo.Events.ContextMenuRequestedEventArgs) Handles _CaseDocketGrid.ContextMenuRequested
       Dim lpcCaseDocket As cCaseDocket = CaseDocketGrid.GetActiveCaseDocket()
       ' Recall shows only while an action is assigned to a user and not yet taken.
-      If (lpcCaseDocket.ActionRequiredByUserID > 0 AndAlso lpcCaseDocket.ActionTaken = 0) Then
+      If lpcCaseDocket IsNot Nothing AndAlso (lpcCaseDocket.ActionRequiredByUserID > 0 AndAlso lpcCaseDocket.ActionTaken = 0) Then
          cmsRecallDocument.Visible = True
       Else
          cmsRecallDocument.Visible = False
