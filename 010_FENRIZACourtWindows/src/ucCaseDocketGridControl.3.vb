@@ -152,6 +152,7 @@ Partial Public Class ucCaseDocketGridControl
         End Get
         Set(ByVal value As cCaseDockets)
             'set the collection and listen for notifications
+            If _ClassObject IsNot Nothing Then RemoveHandler _ClassObject.ItemAdded, AddressOf UpdateCaseDocketsControl
             ClassObject = value
             ' Every docket added to the collection triggers a full refresh of the control.
             AddHandler _ClassObject.ItemAdded, AddressOf UpdateCaseDocketsControl
@@ -422,11 +423,11 @@ Partial Public Class ucCaseDocketGridControl
             If pTotalPages <= 0 Then Exit Sub
             m_PrintDocumentTotalPagecount = pTotalPages
             m_PrintDocument = pcDocument
-            ' Printing starts at the document's own PageSequence, not at page 1. ToPage is not
-            ' set in this overload, so the value already on the printer settings bounds the
-            ' run.
+            ' Printing starts at the document's own PageSequence, not at page 1. ToPage is set
+            ' from that start and the page total, so the run covers pTotalPages pages.
             m_PrintPageNumber = pcDocument.PageSequence
             If _DocPrinter Is Nothing Then _DocPrinter = New System.Drawing.Printing.PrintDocument
+            _DocPrinter.PrinterSettings.ToPage = m_PrintPageNumber + pTotalPages - 1
             ' Falls back to the first correspondence printer. If that name is also empty,
             ' nothing prints.
             If _DocPrinter.PrinterSettings.PrinterName.Length = 0 Then _DocPrinter.PrinterSettings.PrinterName = Printing.GetPrinterName(Printing.Printers.Form, 1)
