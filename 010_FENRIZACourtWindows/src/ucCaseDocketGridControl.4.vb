@@ -120,9 +120,12 @@ Partial Public Class ucCaseDocketGridControl
                     If Globals.AlternateErecordStoredProcedure_1.Length > 0 Then
                         Me.Cursor = Cursors.WaitCursor
                         Dim resendImages As Boolean = (Globals.AlternateErecordStoredProcedure_2.Length > 0)
-                        Dim executeErrMsg As String = DocketSelection.RestampErecordImagesFromAlternateErecordSP(resendImages)
-
-                        Me.Cursor = Cursors.Default
+                        Dim executeErrMsg As String = ""
+                        Try
+                            executeErrMsg = DocketSelection.RestampErecordImagesFromAlternateErecordSP(resendImages)
+                        Finally
+                            Me.Cursor = Cursors.Default
+                        End Try
                         If executeErrMsg.Length > 0 Then
                             MessageBox.Show(executeErrMsg, "Could Not Complete Restamp", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End If
