@@ -205,7 +205,7 @@ Partial Public Class ucCaseDocketGridControl
     Private Sub SetAssignButtons(ByVal caseDocket As cCaseDocket)
         If caseDocket Is Nothing Then
             btnAssignReferenceNumber.Visible = False
-            btnUnAssignReferenceNumber.Visible = True
+            btnUnAssignReferenceNumber.Visible = False
         Else
             btnAssignReferenceNumber.Visible = Not caseDocket.AssignReferenceNumber
             btnUnAssignReferenceNumber.Visible = caseDocket.AssignReferenceNumber
@@ -597,7 +597,11 @@ Partial Public Class ucCaseDocketGridControl
                     Next
 
                     ' Load the Grid with the default selection (Show Registries Flagged with [Disburse Funds])
-                    CaseDocketGrid.LoadCaseDocketsIntoGrid(eRegistryFlag.DisburseFunds, False, Nothing)
+                    If ShowDisburseGarnishmentFundsOnly Then
+                        CaseDocketGrid.LoadCaseDocketsIntoGrid(Nothing, False, GetSelectedGarnishmentFlagFilter)
+                    Else
+                        CaseDocketGrid.LoadCaseDocketsIntoGrid(eRegistryFlag.DisburseFunds, False, Nothing)
+                    End If
                 End With
             End If
         End If
