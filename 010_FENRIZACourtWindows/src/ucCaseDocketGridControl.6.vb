@@ -270,6 +270,7 @@ Partial Public Class ucCaseDocketGridControl
             mcQAGrid.BringToFront()
         Catch ex As Exception
 
+            LoadDataFields = False
             ShowError(ex, "")
 
         Finally
@@ -473,9 +474,9 @@ Partial Public Class ucCaseDocketGridControl
                     End If
 
                     ' The position n counts dockets by DocketDate. When originals were not chosen,
-                    ' only dockets with original images are counted. The suffix is added only when
-                    ' more than one docket is counted.
-                    Dim caseDocs As IEnumerable(Of cCaseDocket) = DocketSelection.ParentCaseDockets.Where(Function(x) CBool(If(hasOriginals, True, x.HasOriginalImage)))
+                    ' only dockets with original images, and the selected docket, are counted. The
+                    ' suffix is added only when more than one docket is counted.
+                    Dim caseDocs As IEnumerable(Of cCaseDocket) = DocketSelection.ParentCaseDockets.Where(Function(x) CBool(If(hasOriginals, True, x.HasOriginalImage)) OrElse x Is DocketSelection)
                     Dim OrderdCaseDocs As List(Of cCaseDocket) = caseDocs.OrderBy(Function(y) y.DocketDate).ToList
                     If OrderdCaseDocs.Count > 1 Then
                         'add docket item number
