@@ -572,6 +572,8 @@ Partial Public Class ucCaseDocketGridControl
     Private Sub SealDocket()
         If Not Rights.OnlyCanAccess("SealCaseDocket") Then
             CourtGlobal.ShowAccessDeniedBox("You are not allowed to seal a case docket.")
+        ElseIf DocketSelection Is Nothing Then
+            MessageBox.Show("Please select a docket before sealing.", "No Docket Selected", MessageBoxButtons.OK, MessageBoxIcon.Error)
         ElseIf DocketSelection.Documents.Count = 0 Then
             MessageBox.Show("You are not allowed to seal a case docket with 0 documents.", "Action Not Allowed", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
