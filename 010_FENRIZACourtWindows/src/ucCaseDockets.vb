@@ -108,6 +108,7 @@ Public Class ucCaseDockets
             CourtGlobal.FreezePainting(Me)
 
             Dim pCaseDocket As ucCaseDocket = SelecteducCaseDocket
+            If pCaseDocket Is Nothing Then Exit Sub
             ' Move the selection away before Delete. SelectucCaseDocket saves the outgoing row,
             ' and MoveSelectedRow finds the neighbour by the entry's index in the collection.
             MoveSelectedRow(-1)
@@ -115,6 +116,7 @@ Public Class ucCaseDockets
             ' RemoveByKey does nothing when no control has that name.
             pnlCaseDockets.Controls.RemoveByKey("spl" & pCaseDocket.Name)
             pnlCaseDockets.Controls.Remove(pCaseDocket)
+            If SelecteducCaseDocket Is pCaseDocket Then SelecteducCaseDocket = Nothing
             CaseDockets.Save()
         Catch ex As Exception
             CourtGlobal.ShowError(ex)
