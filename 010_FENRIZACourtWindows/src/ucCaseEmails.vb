@@ -76,7 +76,12 @@ Public Class ucCaseEmails
             MyBase.SuspendLayout()
 
             If Me.pnlCaseEmail.Controls.Count > 0 Then
+                Dim oldCtls(Me.pnlCaseEmail.Controls.Count - 1) As Control
+                Me.pnlCaseEmail.Controls.CopyTo(oldCtls, 0)
                 Me.pnlCaseEmail.Controls.Clear()
+                For Each oldCtl As Control In oldCtls
+                    oldCtl.Dispose()
+                Next
             End If
             If Me.CaseEmail IsNot Nothing Then
                 Dim ctl As New ucCaseEmail(Me.CaseEmail)
