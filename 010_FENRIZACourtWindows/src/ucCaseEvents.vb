@@ -31,8 +31,8 @@ Public Class ucCaseEvents
     End Sub
 
     Private Sub AddCaseEvent()
+        Dim lcCaseEvent As Business.cCaseEvent = Nothing
         Try
-            Dim lcCaseEvent As Business.cCaseEvent
             ' The new case event joins the collection before the user picks one, which is why a
             ' cancel must delete it.
             lcCaseEvent = CaseEvents.CreateNew
@@ -92,6 +92,9 @@ Public Class ucCaseEvents
             AddCaseEvent(lcCaseEvent)
 
         Catch ex As Exception
+            If lcCaseEvent IsNot Nothing Then
+                lcCaseEvent.Delete(False)
+            End If
             CourtGlobal.ShowError(ex, "")
         End Try
     End Sub
@@ -157,7 +160,12 @@ Public Class ucCaseEvents
     Public Overrides Sub Refresh()
         Try
             ' The panel is emptied and rebuilt so it matches the collection.
+            Dim laOld(pnlCaseEvents.Controls.Count - 1) As Control
+            pnlCaseEvents.Controls.CopyTo(laOld, 0)
             pnlCaseEvents.Controls.Clear()
+            For Each lOld As Control In laOld
+                lOld.Dispose()
+            Next
             LoadCaseDockets()
             MyBase.Refresh()
         Catch ex As Exception
