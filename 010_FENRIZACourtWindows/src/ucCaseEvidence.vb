@@ -262,6 +262,7 @@ Public Class ucCaseEvidence
                 _evidence.Save()
             End If
             _evidence = value
+            _lastTimeRefreshedCaseIDS = DateTime.MinValue
             Call SetEvidenceFields()
             Call SetToolsVisible()
             FenrizaClassAssigner1.ReloadAll()
@@ -595,6 +596,11 @@ Public Class ucCaseEvidence
             CaseEvidence.Save()
         End If
         UnloadControl()
+        If ClassObject IsNot Nothing Then
+            RemoveHandler DirectCast(ClassObject, cCaseEvidence).EvidenceChanged, AddressOf HandleEvidenceChanged
+            RemoveHandler DirectCast(ClassObject, cCaseEvidence).SubmitByCasePartyIDChanged, AddressOf HandleCasePartyIDChanged
+        End If
+        _case = Nothing
 
         ClassObject = Nothing
         _evidence = Nothing
