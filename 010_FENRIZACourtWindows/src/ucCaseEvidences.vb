@@ -357,7 +357,7 @@ Partial Public Class ucCaseEvidences
                     Dim et As Business.cEvidenceType = Nothing
                     ' An empty cell clears the type to 0. Any other value is resolved as a code.
                     If StringFromObject(Me.fg.Rows(e.Row).Item(e.Col)).Trim.Length > 0 Then
-                        et = CourtGlobal.Globals.EvidenceTypes.GetByDescription(StringFromObject(Me.fg.Rows(e.Row).Item(e.Col)))
+                        et = CourtGlobal.Globals.EvidenceTypes.GetByCode(StringFromObject(Me.fg.Rows(e.Row).Item(e.Col)))
                         Me.CaseEvidenceControl.Evidence.EvidenceTypeID = CInt16FromObj(CourtGlobal.Globals.EvidenceTypes.GetByCode(StringFromObject(Me.fg.Rows(e.Row).Item(e.Col))).ID)
                         Me.CaseEvidenceControl.cboEvidenceTypeID.SelectedValue = Me.CaseEvidenceControl.Evidence.EvidenceTypeID
                     Else
@@ -905,7 +905,7 @@ Partial Public Class ucCaseEvidences
                 ev.Delete(True)
                 Me.fg.Rows.Remove(rw.Index)
                 rw = Nothing
-                If ev.IsDisposed Then ev.Dispose()
+                If Not ev.IsDisposed Then ev.Dispose()
                 ev = Nothing
                 If ee IsNot Nothing Then
                     ' Storage items are deleted from last to first so removals do not shift the
