@@ -449,6 +449,7 @@ Public Class ucCaseExports
 			'we do not...so we must add all columns not setup for fields from the base, etc
 			Dim col As C1.Win.C1FlexGrid.Column
 			For Each dc As DataColumn In columns
+				If fg.Cols.Contains(dc.ColumnName) Then Continue For
 				col = fg.Cols.Add()
 				col.AllowEditing = False
 				col.Visible = True
@@ -598,11 +599,13 @@ Public Class ucCaseExports
 				'setting bit to save any user entered values during report run
 				Globals.PreserveUserEnteredValues = True
 
-				'printing form at index three after underscore
-				PrintReport(CInt(values(2)))
-
-				'setting bit to save any user entered values during report run
-				Globals.PreserveUserEnteredValues = False
+				Try
+					'printing form at index three after underscore
+					PrintReport(CInt(values(2)))
+				Finally
+					'setting bit to save any user entered values during report run
+					Globals.PreserveUserEnteredValues = False
+				End Try
 			End If
 		Catch ex As Exception
 			CourtGlobal.ShowError(ex, "")
@@ -657,6 +660,9 @@ Public Class ucCaseExports
 				'getting field object and name from index
 				Dim exportType As String = fg.Name.Replace("fg", "")
 
+				If Not fg.Cols.Contains(exportType & "ID") Then Exit Sub
+				If SelectedExportType Is Nothing OrElse SelectedExportType.FieldDefaults Is Nothing Then Exit Sub
+
 				Dim id As Integer = CInt(row(exportType & "ID"))
 				Dim colName As String = fg.Cols(e.Col).Name
 
@@ -665,6 +671,7 @@ Public Class ucCaseExports
 
 				'setting updated value
 				Dim fd As cFieldDefault = (From x In SelectedExportType.FieldDefaults Where String.Compare(x.FieldName, colName, True) = 0).FirstOrDefault
+				If fd Is Nothing Then Exit Sub
 
 				' A numeric FieldFormat is a maximum length: "10" cuts "ABCDEFGHIJKL" to
 				' "ABCDEFGHIJ". Any other FieldFormat is used as a Format pattern on the cell
@@ -712,7 +719,7 @@ Public Class ucCaseExports
 				'getting case docket based upon that id
 				Dim cd As cCaseDocket = CaseObject.CaseDockets.GetByCaseDocketID(iCaseDocketID)
 
-				If cd IsNot Nothing Then
+				If cd IsNot Nothing AndAlso cd.Documents IsNot Nothing AndAlso cd.Documents.Count > 0 Then
 					'doing same thing we do when viewing the casedockets when a user clicks on an image...this likely needs refactoring at some point down the road
 					Dim sTitle As String = String.Format("Case Docket: {0} - {1}", cd.DocketDate.ToShortDateString, cd.DocketText)
 					Using fmiv As New frmModalImageViewer(sTitle, cd.Documents(0))
