@@ -41,6 +41,7 @@ Public Class ucCaseFee
         ' recounts without this row.
         Me.Parent.Controls.Remove(Me)
         RaiseEvent CaseFeeChanged()
+        Me.Dispose()
     End Sub
 
     Private Sub cboFeeTypeID_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFeeID.SelectedIndexChanged
