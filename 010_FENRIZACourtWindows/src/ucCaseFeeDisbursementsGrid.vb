@@ -269,12 +269,15 @@ Public Class ucCaseFeeDisbursementsGrid
             Case Keys.Delete
                 Select Case fgFeeDisbursements.Col
                     Case eCol.WaivedReason
+                        If [ReadOnly] = True Then Exit Sub
                         ' Delete does not raise AfterEdit, so the object's WaivedReason is only
                         ' changed inside SetWaived.
                         fgFeeDisbursements.Rows(fgFeeDisbursements.Row)(eCol.WaivedReason) = String.Empty
                         SetWaived()
 
-                        fgFeeDisbursements.Rows(fgFeeDisbursements.Row)(eCol.WaivedDate) = Nothing
+                        If String.IsNullOrEmpty(CStr(fgFeeDisbursements.Rows(fgFeeDisbursements.Row)(eCol.WaivedReason))) Then
+                            fgFeeDisbursements.Rows(fgFeeDisbursements.Row)(eCol.WaivedDate) = Nothing
+                        End If
                 End Select
         End Select
     End Sub
@@ -320,6 +323,8 @@ Public Class ucCaseFeeDisbursementsGrid
             Case eCol.DisburseAmount
                 If [ReadOnly] = True Then
                     e.Cancel = True
+
+                    Exit Sub
                 End If
 
                 Dim oCaseFeeDisbursement As cCaseFeeDisbursement = TryCast(fgFeeDisbursements.Rows(e.Row).UserData, cCaseFeeDisbursement)
@@ -350,6 +355,12 @@ Public Class ucCaseFeeDisbursementsGrid
                 End If
 
             Case eCol.WaivedDate
+                If [ReadOnly] = True Then
+                    e.Cancel = True
+
+                    Exit Sub
+                End If
+
                 Dim oRow As Row = fgFeeDisbursements.Rows(fgFeeDisbursements.Row)
                 If oRow.UserData IsNot Nothing Then
                     ' The waived date can be edited only on a line that has a waive reason.
@@ -625,6 +636,7 @@ Public Class ucCaseFeeDisbursementsGrid
             ' Comparing a Date with Nothing compares it with the default Date, so any date that
             ' has been set makes the line show as inactive.
             If .InactivePerStatuteFeeChange > Nothing Then
+                fgFeeDisbursements.SetCellStyle(oRow.Index, eCol.Inactive, CType(Nothing, CellStyle))
                 oRow(eCol.Inactive) = .InactivePerStatuteFeeChange.ToShortDateString
             Else
                 ' The "Nothing" style paints text in the background colour, so the empty Inactive
@@ -668,7 +680,8 @@ Public Class ucCaseFeeDisbursementsGrid
             Else
                 ' The WaiveFee flag is looked up from the reason already stored on the object, so
                 ' this relies on AfterEdit having copied the new reason there first.
-                oCaseFeeDisbursement.Waived = Globals.WaiveReasons.GetByCode(oCaseFeeDisbursement.WaivedReason).WaiveFee
+                Dim oWaiveReason As cWaiveReason = Globals.WaiveReasons.GetByCode(oCaseFeeDisbursement.WaivedReason)
+                oCaseFeeDisbursement.Waived = oWaiveReason IsNot Nothing AndAlso oWaiveReason.WaiveFee
                 oCaseFeeDisbursement.WaivedByID = DataLayer.DataBase.CurrentUser.PartyID
                 oCaseFeeDisbursement.WaivedDate = DataLayer.DataBase.GetCurrentDateTime
             End If
