@@ -387,7 +387,7 @@ Public Class ucCaseFeeInterest
 
                     Try
                         Me.Cursor = Cursors.WaitCursor
-                        Me.CurrentCaseFeeInterest.PercentageRate = Math.Round(newPercentage / 100, 2)
+                        Me.CurrentCaseFeeInterest.PercentageRate = Math.Round(newPercentage / 100, 4)
                     Catch ex As Exception
                         ShowError(ex, "")
                     Finally
@@ -521,6 +521,7 @@ Public Class ucCaseFeeInterest
                     CurrentCaseFeeInterest.Delete(True)
                     LoadfgCFI()
                 Catch ex As Exception
+                    ShowError(ex, "")
                 Finally
                     Me.Cursor = Cursors.Default
                 End Try
