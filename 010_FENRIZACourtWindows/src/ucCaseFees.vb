@@ -109,10 +109,16 @@ Public Class ucCaseFees
         oUC.BringToFront()
         ' Any change in a row recalculates the footer totals.
         AddHandler oControl.CaseFeeChanged, AddressOf Me.UpdateTotals
+        Call UpdateTotals()
     End Sub
 
     Public Sub LoadCaseFees()
+        Dim aOldControls(pnlCaseFees.Controls.Count - 1) As Control
+        pnlCaseFees.Controls.CopyTo(aOldControls, 0)
         pnlCaseFees.Controls.Clear()
+        For Each oOldControl As Control In aOldControls
+            oOldControl.Dispose()
+        Next
         For Each oCaseFee As cCaseFee In Me.CaseFees
             AddCaseFee(oCaseFee)
         Next
