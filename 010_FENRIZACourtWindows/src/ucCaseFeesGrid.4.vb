@@ -260,12 +260,13 @@ Partial Public Class ucCaseFeesGrid
                         If lCaseFee IsNot Nothing AndAlso lCaseCharge IsNot Nothing AndAlso lCaseCharge.SentenceEffectiveDate <> Nothing Then
                             lSentencingOrderDate = lCaseCharge.SentenceEffectiveDate
                         End If
-                        Dim lfrmDueDateCalculator As New frmDueDateCalculator(lSentencingOrderDate, Globals)
+                        Using lfrmDueDateCalculator As New frmDueDateCalculator(lSentencingOrderDate, Globals)
                         ' If the calculator is cancelled, the effective and due dates stay unset.
                         If lfrmDueDateCalculator.ShowDialog = DialogResult.OK Then
                             lCaseFee.EffectiveDate = lfrmDueDateCalculator.EffectiveDate
                             lCaseFee.DueDate = lfrmDueDateCalculator.DueDate
                         End If
+                        End Using
                     End If
                 Else
 
