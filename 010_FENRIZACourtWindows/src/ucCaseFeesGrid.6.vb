@@ -263,10 +263,10 @@ Partial Public Class ucCaseFeesGrid
 			AddEditRow()
 			SubTotalFees()
 
-			CourtGlobal.FreezePainting(Me, False)
-
 		Catch ex As Exception
 			CourtGlobal.ShowError(ex, "")
+		Finally
+			CourtGlobal.FreezePainting(Me, False)
 		End Try
 	End Sub
 
