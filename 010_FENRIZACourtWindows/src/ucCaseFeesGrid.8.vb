@@ -53,6 +53,7 @@ Partial Public Class ucCaseFeesGrid
             ' With no charge linked, the charge cell is selectable only when the case has charges.
             If .CaseChargeID = 0 Then
                 lRow(3) = 0
+                lRow(16) = ""
                 If Me._Case.CaseCharges.Count() > 0 Then
                     fgFees.SetCellStyle(lRow.Index, 3, "ChargeCount")
                 Else
@@ -288,8 +289,11 @@ Partial Public Class ucCaseFeesGrid
                 ' SubTotalFees returns early while this flag is set, so totals are not recomputed
                 ' mid-save.
                 mbSaving = True
-                loCaseFee.Save()
-                mbSaving = False
+                Try
+                    loCaseFee.Save()
+                Finally
+                    mbSaving = False
+                End Try
             End If
         Catch ex As Exception
             ' NullReference errors are dropped silently; any other error is shown to the user.
@@ -430,6 +434,10 @@ Partial Public Class ucCaseFeesGrid
             lblTotalFee.Text = "$0.00"
             lblTotalFineAmount.Text = "$0.00"
             lblTotalAmountOutstanding.Text = "$0.00"
+            lblTotalAssessedWaivedAmount.Text = "$0.00"
+            lblTotalWaivedAmount.Text = "$0.00"
+            lblInterestDue.Text = "$0.00"
+            lblTotalAssessedInterestDue.Text = "$0.00"
 
             lblHoldingAccounts.Visible = False
             lblHoldingOutstanding.Visible = False
