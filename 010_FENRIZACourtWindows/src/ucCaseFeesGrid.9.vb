@@ -100,12 +100,12 @@ Partial Class ucCaseFeesGrid
 
 
     Private Sub BindTransactionData()
-        ' A CaseID of 0 skips loading and leaves the grid as it was.
+        ' Keeping one row keeps the fixed header row and drops the previous case's
+        ' transactions.
+        Me.fgTransactions.Rows.Count = 1
+        ' A CaseID of 0 skips loading and leaves the grid empty.
         If Me._Case.CaseID <> 0 Then
             Dim tbl As DataTable = Me._Case.GetTransactions(Nothing)
-            ' Keeping one row keeps the fixed header row and drops the previous case's
-            ' transactions.
-            Me.fgTransactions.Rows.Count = 1
 
 
             Dim r As C1.Win.C1FlexGrid.Row
@@ -171,7 +171,8 @@ Partial Class ucCaseFeesGrid
 
             lQuery = Nothing
         Catch ex As Exception
-
+            Application.UseWaitCursor = False
+            ShowError(ex, "")
         Finally
             ' Finally resets the wait cursor even when loading or printing fails.
             Application.UseWaitCursor = False
@@ -210,7 +211,8 @@ Partial Class ucCaseFeesGrid
 
             lQuery = Nothing
         Catch ex As Exception
-
+            Application.UseWaitCursor = False
+            ShowError(ex, "")
         Finally
             Application.UseWaitCursor = False
         End Try
