@@ -86,7 +86,6 @@ Partial Class ucCaseGeneralHeader
                 Else
                     pdbFileDate.MaxDate = dTimeServer.Date
                 End If
-                pdbFileDate.MaxDate = dTimeServer.Date
 
                 tip.ToolTipTitle = "Uniform Case #"
                 tip.SetToolTip(picHelp, CaseObject.UniformCaseNumber)
