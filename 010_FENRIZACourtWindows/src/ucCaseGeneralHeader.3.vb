@@ -196,8 +196,8 @@ Partial Public Class ucCaseGeneralHeader
 
             mbloading = False
             SetTextOnChkSentToCollections()
-            ResumeLayout()
         End If
+        ResumeLayout()
 
 
     End Sub
@@ -409,7 +409,7 @@ Partial Public Class ucCaseGeneralHeader
             ' type. If none of them has divisions, no dialog is shown.
             If tcase.JudgeID > 0 AndAlso tcase.Judge IsNot Nothing AndAlso DirectCast(tcase.Judge, cPartyJudge).Divisions.Count > 0 Then
                 colDivision = DirectCast(tcase.Judge, cPartyJudge).Divisions
-            ElseIf tcase.CourtType.Divisions.Count > 0 Then
+            ElseIf tcase.CourtType IsNot Nothing AndAlso tcase.CourtType.Divisions.Count > 0 Then
                 colDivision = tcase.CourtType.Divisions
             ElseIf (tcase.CaseType IsNot Nothing) AndAlso tcase.CaseType.Divisions.Count > 0 Then
                 colDivision = tcase.CaseType.Divisions
@@ -461,9 +461,8 @@ Partial Public Class ucCaseGeneralHeader
                             'We decided you could not be selected for DL or OL cases if youre the citing officer as an arrest judge
 
                             If _case.CanAssignJudge(fsearch.Party.PartyID) Then
-                                ' The judge is saved on the case before Active is checked.
-                                ' Picking an inactive judge therefore still assigns and saves
-                                ' that judge, while the function returns False.
+                                ' The judge is saved on the case only when the judge is active.
+                                If fsearch.Party.Active Then
                                 _case.JudgeID = fsearch.Party.PartyID
                                 _case.Save()
                                 ' Reuses an existing JDG case party if there is one; otherwise
@@ -485,7 +484,6 @@ Partial Public Class ucCaseGeneralHeader
                                     'automatically pick only division asssigned to judge or courttype
                                     Call SelectDivision(_case)
                                 End If
-                                If fsearch.Party.Active Then
                                     'Case was reopened and new judge selected and they have not paid yet to open case
                                     bOK = True
                                 Else
