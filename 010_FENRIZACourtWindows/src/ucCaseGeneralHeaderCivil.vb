@@ -136,7 +136,6 @@ Public Class ucCaseGeneralHeaderCivil
                 Else
                     pdbFileDate.MaxDate = Now.Date()
                 End If
-                pdbFileDate.MaxDate = Now.Date()
                 tip.ToolTipTitle = "Uniform Case #"
                 tip.SetToolTip(picHelp, CaseObject.UniformCaseNumber)
                 SetReOpenReasonLookup()
@@ -206,11 +205,10 @@ Public Class ucCaseGeneralHeaderCivil
         Catch ex As Exception
 
         End Try
-        ' A case with no close date yet gets neither the rights check nor the future-date check.
-        If CaseObject.CaseCloseDate = Nothing Then Exit Sub
+        ' A case with no close date yet skips the rights check but still gets the future-date check.
         If Not dtValue = CaseObject.CaseCloseDate Then
             ' A user without the right has the date restored and focus kept on the box.
-            If Not CourtGlobal.CheckRights(CaseObject.ToBaseItem, "Change Case Closed Date", "ChangeCloseDate") Then
+            If CaseObject.CaseCloseDate <> Nothing AndAlso Not CourtGlobal.CheckRights(CaseObject.ToBaseItem, "Change Case Closed Date", "ChangeCloseDate") Then
                 e.Cancel = True
                 DirectCast(sender, DradaNo.FENRIZADateBox).Value = CaseObject.CaseCloseDate
                 Exit Sub
@@ -551,18 +549,23 @@ Public Class ucCaseGeneralHeaderCivil
     End Sub
 
     ''' <summary>
-    ''' mbloading is not set here, so a change in the box runs the CheckedChanged send or recall
+    ''' mbloading is set here, so a change in the box does not run the CheckedChanged send or recall
     ''' logic.
     ''' </summary>
     Public Sub AdjustSentToCollections() Implements IGeneralHeader.AdjustSentToCollections
 
         ' Sets the Sent To Collection checkbox from the case's sent to collection date
         If _case Is Nothing Then Exit Sub
-        If _case.SentToCollectionDate = Nothing Then
-            chkSentToCollection.Checked = False
-        Else
-            chkSentToCollection.Checked = True
-        End If
+        Try
+            mbloading = True
+            If _case.SentToCollectionDate = Nothing Then
+                chkSentToCollection.Checked = False
+            Else
+                chkSentToCollection.Checked = True
+            End If
+        Finally
+            mbloading = False
+        End Try
     End Sub
 
     Private Sub chkSentToCollection_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSentToCollection.CheckedChanged
