@@ -106,6 +106,7 @@ Imports FENRIZA.Court.Business
 
                 If (CaseObject.FirstDefendant.Party.GetDLPhotos.Count > 0) Then
                     picDefendant.Image = CaseObject.FirstDefendant.Party.GetDLPhotos(0).GetFirstPictureInCollection
+                    picDefendant.Visible = True
                 Else
                     picDefendant.Image = Nothing
                     picDefendant.Visible = False
