@@ -439,10 +439,11 @@ Public Class ucCaseHoldingAccounts
                             End If
                         End If
                     Next
-                    ' This runs even when no row had a positive amount, so the check is saved with
-                    ' no details in that case.
-                    lcheck.SetCheckAmount()
-                    lcheck.Save()
+                    ' This runs only when at least one detail was added to the check.
+                    If ldet IsNot Nothing Then
+                        lcheck.SetCheckAmount()
+                        lcheck.Save()
+                    End If
 
                 End If
             End If
