@@ -96,9 +96,8 @@ Public Class ucCaseJudgeHistory
             PerformSave()
             AllowEditButton_Click(Nothing, Nothing)
         End If
-        ' Falls back to the first data source row when no entry is selected yet, or when no row is
-        ' given but rows exist.
-        If SelectedHistory Is Nothing OrElse (e.Row Is Nothing AndAlso JudgeHistoryUltraDataSource.Rows.Count > 0) Then
+        ' Falls back to the first data source row when no row is given but rows exist.
+        If e.Row Is Nothing AndAlso JudgeHistoryUltraDataSource.Rows.Count > 0 Then
             SelectedHistory = _currentCaseJudgeAssignementHistoryCollection.GetByID(FENRIZALib.Conversion.CIntFromObj(JudgeHistoryUltraDataSource.Rows(0).Item("CaseJudgeAssignmentHistoryID")))
         Else
             SelectedHistory = _currentCaseJudgeAssignementHistoryCollection.GetByID(FENRIZALib.Conversion.CIntFromObj(e.Row.Cells("CaseJudgeAssignmentHistoryID").Value))
