@@ -130,6 +130,10 @@ Public Class ucCaseJudgeHistory2
         If Bugoff() Then Exit Sub
 
         ClearFG()
+        If _histories IsNot Nothing Then
+            _histories.Dispose()
+            _histories = Nothing
+        End If
         If CaseObject IsNot Nothing Then
             _histories = cCaseJudgeAssignmentHistorys.ForCase(CaseObject.CaseID)
             Dim row As Row = Nothing
