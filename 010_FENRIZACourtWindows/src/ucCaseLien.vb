@@ -656,7 +656,7 @@ Public Class ucCaseLien
             CaseObject.RaiseThePropertyChangedEvent(modifiedPaymentCaseIds, New PropertyChangedEventArgs("CaseLienPaymentPlanAdd"))
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
