@@ -35,7 +35,7 @@ Public Class ucCaseMotions
 
 #Region "New, Close"
     Public Sub New(ByVal pcase As cCase)
-        MyBase.New(pcase.CaseMotions)
+        MyBase.New(If(pcase IsNot Nothing, pcase.CaseMotions, Nothing))
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
@@ -355,7 +355,7 @@ Public Class ucCaseMotions
 
     Private Sub DeleteMotion()
         If SelectedMotion Is Nothing Then
-            MessageBox.Show("Please select a motion!", "Cannot Perform Action", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+            MessageBox.Show("Please select a motion!", "Cannot Perform Action", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             If MessageBox.Show("Are you sure you wish to delete this motion?", "Confirm Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 SelectedMotion.Delete(True)
