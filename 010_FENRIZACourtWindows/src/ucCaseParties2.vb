@@ -1027,10 +1027,12 @@ Public Class ucCaseParties2
 
         Dim QtyActiveAttrysDeactivated As Integer = (From xcp In Me.CurrentCaseParty.Attorneys Where xcp.DeactivateDate = Date.MinValue).Count
         Dim AttryToDeactivate As String = String.Empty
+        Dim ActiveAttry As Business.cCaseParty = Nothing
         ' An attorney with no DeactivateDate counts as active. The deactivation prompt is offered
         ' only when exactly one is active.
         If QtyActiveAttrysDeactivated = 1 Then '--- show prompt
-          AttryToDeactivate = Me.CurrentCaseParty.Attorneys.Item(0).DisplayName
+          ActiveAttry = (From xcp In Me.CurrentCaseParty.Attorneys Where xcp.DeactivateDate = Date.MinValue).First
+          AttryToDeactivate = ActiveAttry.DisplayName
         End If
 
         Dim cp As Business.cCaseParty = CaseObject.CaseParties.CreateNew()
@@ -1059,7 +1061,7 @@ Public Class ucCaseParties2
 
           Dim actionTaken As DialogResult = MessageBox.Show(body.ToString, "Deactivate " & AttryToDeactivate & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
           If actionTaken = DialogResult.Yes Then
-            Me.CurrentCaseParty.DeactivateAttorney(Me.CurrentCaseParty.Attorneys.Item(0))
+            Me.CurrentCaseParty.DeactivateAttorney(ActiveAttry)
             Me.CurrentCaseParty.MakeAttorneyPrimaryAttorney(cp)
           End If
         End If
