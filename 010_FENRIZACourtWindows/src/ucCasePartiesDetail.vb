@@ -88,6 +88,7 @@ Public Class ucCasePartiesDetail
 #End Region
 #Region " Private Methods "
     Private Sub SetParty()
+        Me._party = Nothing
         If Me.CaseParty IsNot Nothing Then
             Dim sealed As Boolean = Me.CaseParty.IsSealed()
             Dim expunged As Boolean = Me.CaseParty.IsExpunged()
@@ -359,7 +360,7 @@ Public Class ucCasePartiesDetail
             ' Images apply only to case parties without a primary party type, and only when the
             ' court type's presentation turns them on.
             If .CaseParty IsNot Nothing AndAlso .CaseParty.Party IsNot Nothing AndAlso String.IsNullOrEmpty(.CaseParty.PrimaryPartyType) Then
-                If .CaseParty.ParentCollection IsNot Nothing AndAlso .CaseObject.CourtType.CourtTypePresentation.PartyImages Then
+                If .CaseParty.ParentCollection IsNot Nothing AndAlso .CaseObject IsNot Nothing AndAlso .CaseObject.CourtType IsNot Nothing AndAlso .CaseObject.CourtType.CourtTypePresentation.PartyImages Then
                     .PartyImageControl.Party = .CaseParty.Party
 
                     Dim cpi As FENRIZA.Court.Business.cPartyImage = Nothing
