@@ -118,6 +118,8 @@ Public Class ucCasePartiesGrid
                             Case Else : sImageIndex = "defendant"
                         End Select
                     End If
+                Case Else
+                    Continue For
             End Select
             ' Node keys take the form "caseParty|<ID>", for example "caseParty|42". The Tag holds
             ' the cCaseParty that CaseParty and DisplayCaseParty read back.
