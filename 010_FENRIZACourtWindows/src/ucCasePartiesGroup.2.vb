@@ -388,8 +388,8 @@ Partial Public Class ucCasePartiesGroup
             Loop
         ElseIf Not myActiveRow Is Nothing Then
             ' An active row rises past every deactivated row above it and stops at the first
-            ' active row or at row 0.
-            Do While Not myActiveRow.Index <= 0
+            ' active row or at the first row below the fixed rows.
+            Do While Not myActiveRow.Index <= fg.Rows.Fixed
                 If DirectCast(DirectCast(fg.Rows(myActiveRow.Index - 1), RowCol).UserData, cCaseParty).DeactivateDate > CDate(Date.MinValue) Then
                     fg.Rows.Move(myActiveRow.Index, myActiveRow.Index - 1)
                 Else
