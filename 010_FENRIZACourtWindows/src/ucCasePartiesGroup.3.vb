@@ -25,6 +25,7 @@ Partial Public Class ucCasePartiesGroup
             ' sorted by them.
             If listCP.Count >= 50 Then
                 CaseParties.PopulateMemoryDisplayNames(CaseParties.ParentCase.CaseID)
+                SyncLock casePartiesPage
                 ' A requested key that exists becomes the remembered page for later reloads.
                 If key.Trim.Length > 0 AndAlso casePartiesPage.ContainsKey(key) Then
                     _lastKey = key
@@ -42,6 +43,7 @@ Partial Public Class ucCasePartiesGroup
                         _lastKey = casePartiesPage.Keys(0)
                     End If
                 End If
+                End SyncLock
             End If
 
             ' Row styles alternate on the position within the page.
@@ -92,7 +94,7 @@ Partial Public Class ucCasePartiesGroup
 
         'sort parties by name to build alphabetical pages
         Dim sortedParties As List(Of cCaseParty) = (From x As cCaseParty In CaseParties
-                                                    Where x.CasePartyType.ToUpper = partyTypeCode.ToUpper
+                                                    Where x.CasePartyType.ToUpper = partyTypeCode.ToUpper AndAlso (x.CasePartyType.ToUpper <> "ATT" OrElse x.ParentCasePartyID = 0)
                                                     Order By x.MemoryDisplayName).ToList()
 
         ' Pages hold at most 25 parties, and the count per page is then evened out: 60 parties
@@ -109,7 +111,7 @@ Partial Public Class ucCasePartiesGroup
                 If pageList(countPerPage - 1).MemoryDisplayName.Length < 2 Then
                     pageList(countPerPage - 1).MemoryDisplayName &= "  "
                 End If
-                pageKey &= pageList(countPerPage - 1).DisplayName.Substring(0, 2)
+                pageKey &= pageList(countPerPage - 1).MemoryDisplayName.Substring(0, 2)
             End If
         Next
 
@@ -153,6 +155,7 @@ Partial Public Class ucCasePartiesGroup
         ' Runs on the worker thread. Page g starts at (g - 1) * _countPerPage, and the last page
         ' takes whatever remains: with 51 parties and 17 per page, page 2 is 17 to 33 and page 3
         ' is 34 to 50.
+        SyncLock casePartiesPage
         For g As Integer = 2 To _pages
 
             lastKey = String.Empty
@@ -198,6 +201,7 @@ Partial Public Class ucCasePartiesGroup
             Next
             casePartiesPage.Add(lastKey.Trim, listCP)
         Next
+        End SyncLock
 
     End Sub
 
