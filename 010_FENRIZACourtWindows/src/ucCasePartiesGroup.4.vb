@@ -56,7 +56,7 @@ Partial Public Class ucCasePartiesGroup
             Case 5
                 If Not CasePartyType Is Nothing Then
                     If CasePartyType.CasePartyType = "WIT" Then
-                        fg.Cols(1).ComboList = GetWitnessTypeComboList()
+                        fg.Cols(5).ComboList = GetWitnessTypeComboList()
                     Else
                         InitializeAttorneyEditor()
                         fg.Editor = ttbCourtAttorneyAndJudgeEditor
@@ -183,7 +183,7 @@ Partial Public Class ucCasePartiesGroup
                         Call RefreshPartiesNow()
                     End If
                 Else
-                    If Me.CasePartyType.AllowAttorney = True Then
+                    If Me.CasePartyType IsNot Nothing AndAlso Me.CasePartyType.AllowAttorney = True Then
                         ' The party ID is read from the editor value, not from the cell, because
                         ' column 5 shows the attorney's display name.
                         strTemp = CStrFromObj(ttbCourtAttorneyAndJudgeEditor.Value)
