@@ -201,6 +201,7 @@ Partial Public Class ucCasePartiesGroup
                         If lsReturnCasePartyType.Trim.Length > 0 Then
                             ' The type is changed before the related-case query is built, so the
                             ' stored procedure receives the new type code.
+                            Dim lsOldCasePartyType As String = loCP.CasePartyType
                             loCP.CasePartyType = lsReturnCasePartyType
                             Using loGeneric As New frmGeneric()
                                 loGeneric.Name = "frmSelectRelatedCases"
@@ -237,7 +238,7 @@ Partial Public Class ucCasePartiesGroup
                                         For Each lnCaseID As Integer In loIDs
                                             Try
                                                 loCase = Globals.OpenGlobalCase(lnCaseID)
-                                                loCaseParty = (From z As cCaseParty In loCase.CaseParties Where z.CasePartyType = loCP.CasePartyType).FirstOrDefault
+                                                loCaseParty = (From z As cCaseParty In loCase.CaseParties Where z.PartyID = loCP.PartyID AndAlso z.CasePartyType = lsOldCasePartyType).FirstOrDefault
                                                 If loCaseParty IsNot Nothing Then
                                                     loCaseParty.CasePartyType = lsReturnCasePartyType
                                                     loCaseParty.Save()
@@ -245,6 +246,7 @@ Partial Public Class ucCasePartiesGroup
                                             Finally
                                                 If loCase IsNot Nothing Then
                                                     Globals.CloseGlobalCase(loCase, False)
+                                                    loCase = Nothing
                                                 End If
                                             End Try
                                         Next
