@@ -696,7 +696,9 @@ Public Class ucCasePartyAddressGrid
                         ' them the exception is caught and shown, and no link is changed.
                         UpdateCasePartyAddress(CasePartyAddresses.ParentCaseParty.CasePartyID, partyAddress.ID, oChanged)
                         'Change the case that this address belong to if the user changed it.
-                        UpdateActivePartyAddress(partyAddress, e.Row, CasePartyAddresses.ParentCaseParty.PartyID)
+                        If oChanged Then
+                            UpdateActivePartyAddress(partyAddress, e.Row, CasePartyAddresses.ParentCaseParty.PartyID)
+                        End If
                         ' The popup shows only when the setting is on, the box was just checked,
                         ' and the right is either undefined or granted.
                         If CourtGlobal.Settings.UpdateOtherCasePartyAddresses AndAlso oChanged AndAlso (Not CourtGlobal.Rights.Exists("UpdateOtherCasePartyAddresses") OrElse
