@@ -417,7 +417,7 @@ Public Class ucCasePartyChildCollection
     ''' named single properties.
     ''' </summary>
     Private Sub _party_PropertyChanged(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs) Handles _party.PropertyChanged
-        If e.PropertyName = Me.PropertyName OrElse (e.PropertyName = "ModifyDate" AndAlso Me.fg.Rows.Count > Me.fg.Rows.Fixed) Then
+        If (e.PropertyName = Me.PropertyName OrElse e.PropertyName = "ModifyDate") AndAlso Me.fg.Rows.Count > Me.fg.Rows.Fixed Then
             Dim singleRow As C1.Win.C1FlexGrid.Row = Nothing
             Dim party As cParty = TryCast(sender, cParty)
             If Me.PropertyName.Length > 0 Then
@@ -675,8 +675,8 @@ Public Class ucCasePartyChildCollection
         Me.InitializeControl()
 
         ' lets preserve the active row so that re-adding parties is more streamline
-        Me.ClearFG()
         Dim i As Integer = Me.fg.Row
+        Me.ClearFG()
         If Me.CaseParty IsNot Nothing Then
             If Me.FENRIZACollectionType Is Nothing Then ' no  collection defined, must be single and will not support command bar
                 Select Case Me.PropertyName
@@ -1817,7 +1817,7 @@ Public Class ucCasePartyChildCollection
                                 otherrelationship.CasePartyID = fixedCaseParty.ID
                                 otherrelationship.RelationshipType = ""
 
-                                thisrelationship.Save()
+                                otherrelationship.Save()
 
                                 ' The placeholder was not in this party's collection until now, so
                                 ' it is added and the case party saved.
@@ -1925,7 +1925,7 @@ Public Class ucCasePartyChildCollection
                             ' changes nothing.
                             If attorney.PartySequence = 1 AndAlso attorney IsNot newAttorney Then
                                 newAttorney.DeactivateDate = Date.MinValue
-                                Me.CurrentAttorney.MakeAttorneyPrimaryAttorney(newAttorney)
+                                Me.CaseParty.MakeAttorneyPrimaryAttorney(newAttorney)
                                 attorney.DeactivateDate = CourtGlobal.Database.GetCurrentDateTime
                             End If
                             attorney = newAttorney
