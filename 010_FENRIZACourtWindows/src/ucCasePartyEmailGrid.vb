@@ -481,7 +481,7 @@ Public Class ucCasePartyEmailGrid
             Case CourtKeys.AddRow
                 AddEmailRow()
             Case CourtKeys.DeleteRow
-                DeleteEmailRow()
+                If Not Me.ReadOnly Then DeleteEmailRow()
             Case CourtKeys.StartEdit
                 ' SuppressKeyPress stops the key from also reaching the grid.
                 SendKeys.Send("{Tab}")
