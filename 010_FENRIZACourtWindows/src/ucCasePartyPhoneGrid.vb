@@ -221,9 +221,9 @@ Public Class ucCasePartyPhoneGrid
 
     Private Sub fgCasePhones_StartEdit(sender As Object, e As RowColEventArgs) Handles fgCasePhones.StartEdit
         Try
-            ' The header row and the phone type column are skipped. Any other edit first attaches
+            ' The header row is skipped. Any other edit first attaches
             ' a cPartyPhone to a row that has none, because AfterEdit ignores rows without one.
-            If e.Row <= 0 OrElse e.Col = ePartyPhoneCol.PhoneType Then Exit Sub
+            If e.Row <= 0 Then Exit Sub
 
             Dim oPartyPhone As cPartyPhone = Nothing
             Dim oRow As Row = fgCasePhones.Rows(e.Row)
