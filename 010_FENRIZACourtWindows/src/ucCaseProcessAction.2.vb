@@ -396,7 +396,7 @@ Partial Public Class ucCaseProcessAction
             End With
             ' Only the action found by warrant number is saved. Actions on other cases are not
             ' saved by this call.
-            If lcCaseProcessAction.CaseProcessActionID > 0 Then
+            If lcCaseProcessAction IsNot Nothing AndAlso lcCaseProcessAction.CaseProcessActionID > 0 Then
                 lcCaseProcessAction.Save()
             End If
         End If
