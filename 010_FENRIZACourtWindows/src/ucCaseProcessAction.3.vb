@@ -250,6 +250,11 @@ Partial Public Class ucCaseProcessAction
           Me.txtIssuanceNotes.Height = 68
           Me.ugbIssueInfo.Invalidate()
           Me.ugbIssueInfo.Update()
+        Else
+          Me.lblCaseEvent.Visible = False
+          Me.txtIssuanceNotes.Height = 87
+          Me.ugbIssueInfo.Invalidate()
+          Me.ugbIssueInfo.Update()
         End If
       Else
         Me.lblCaseEvent.Visible = False
@@ -384,12 +389,22 @@ Partial Public Class ucCaseProcessAction
       If tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode.Trim = String.Empty Then
         row.Item(6) = String.Empty
       Else
-        row.Item(6) = Globals.Lookups.GetByCodeLookupGroup(tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions").Description
+        Dim tempLookup As cLookup = Globals.Lookups.GetByCodeLookupGroup(tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions")
+        If tempLookup IsNot Nothing Then
+          row.Item(6) = tempLookup.Description
+        Else
+          row.Item(6) = "missing lookup for ReleaseOptions code = " & tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
+        End If
       End If
       If tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode.Trim = String.Empty Then
         row.Item(7) = String.Empty
       Else
-        row.Item(7) = Globals.Lookups.GetByCodeLookupGroup(tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius").Description
+        Dim tempLookup As cLookup = Globals.Lookups.GetByCodeLookupGroup(tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius")
+        If tempLookup IsNot Nothing Then
+          row.Item(7) = tempLookup.Description
+        Else
+          row.Item(7) = "missing lookup for ExtraditionRadius code = " & tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
+        End If
       End If
     Else
       row.Item(5) = 0
