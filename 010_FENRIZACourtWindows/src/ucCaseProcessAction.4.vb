@@ -267,9 +267,9 @@ Partial Public Class ucCaseProcessAction
                             Dim decSetBondAmount As Decimal = Math.Max(CDec(If(Not oCaseCharge.InitialStatute Is Nothing, _
                                                                             oCaseCharge.InitialStatute.MinBondAmount, 0)), _
                                                                             oCaseCharge.SetBondAmount)
-                            CaseProcessAction.SetBondAmountOnCPACC(oCaseCharge, decSetBondAmount)
+                            oCPA.SetBondAmountOnCPACC(oCaseCharge, decSetBondAmount)
 
-                            CaseProcessAction.CaseProcessActionCaseCharges.Save()
+                            oCPA.CaseProcessActionCaseCharges.Save()
                             RefreshRow(e.Row)
                             fgCharges.Refresh()
                         End If
