@@ -595,6 +595,7 @@ Partial Public Class ucCaseProcessAction
 
 
             Using oPrintReport As IReport = CreateReport()
+                If oPrintReport Is Nothing Then Return
 
                 ' The report is exported as PDF. If the stream comes back Nothing, the
                 ' document record is saved without an image.
