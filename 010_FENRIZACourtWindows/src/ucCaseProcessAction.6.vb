@@ -141,8 +141,8 @@ Partial Public Class ucCaseProcessAction
 
         ElseIf commandName = "processaction" Then
             ' Save the process action first so that CaseProcessActionID exists before related
-            ' charges are stamped with it. Any exception is only logged, so a failed save leaves
-            ' the charges unlinked and nothing printed, with no message to the user.
+            ' charges are stamped with it. Any exception is logged and reported to the user, since
+            ' a failed save leaves the charges unlinked and nothing printed.
             Try
                 System.Windows.Forms.Application.UseWaitCursor = True
                 CaseProcessAction.Save()
@@ -165,6 +165,7 @@ Partial Public Class ucCaseProcessAction
 
             Catch exp As Exception
                 CourtGlobal.LogMessage("Printing ProcessAction Failed", exp, TraceEventType.Error, False)
+                MessageBox.Show("The process action could not be saved or printed. Related charges may not have been linked.", "Printing Process Action Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 System.Windows.Forms.Application.UseWaitCursor = False
             End Try
@@ -404,6 +405,10 @@ Partial Public Class ucCaseProcessAction
 
     Private Sub RemoveBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveBtn.Click
         Dim lRowIndex = fgCases.Row
+        If lRowIndex <= 0 Then
+            ShowErrorRemovingCaseMessage()
+            Exit Sub
+        End If
 
         Dim lCase As cCase = TryCast(fgCases.Rows(lRowIndex).UserData, cCase)
         Dim bError = False
