@@ -115,7 +115,7 @@ Partial Public Class ucCaseProcessActionManualSave
 
 
         Me.CaseProcessAction.EnableAutoDocket = True
-        Me.ParentCase.SetActiveProcessFlag()
+        If Me.ParentCase IsNot Nothing Then Me.ParentCase.SetActiveProcessFlag()
     End Sub
 
 
