@@ -112,12 +112,12 @@ Partial Class ucCaseProcessActionManualSave
                         ' cell is stored as an empty code.
                         If row(6).ToString.Trim.Length = 0 Then
                             CaseProcessAction.SetReleaseOptionOnCPACC(lCaseCharge, String.Empty)
-                        Else
+                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(6)), "ReleaseOptions") IsNot Nothing Then
                             CaseProcessAction.SetReleaseOptionOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(6)), "ReleaseOptions").Code)
                         End If
                         If row(7).ToString.Trim.Length = 0 Then
                             CaseProcessAction.SetExtraditionRadiusOnCPACC(lCaseCharge, String.Empty)
-                        Else
+                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(7)), "ExtraditionRadius") IsNot Nothing Then
                             CaseProcessAction.SetExtraditionRadiusOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(7)), "ExtraditionRadius").Code)
                         End If
 
@@ -397,7 +397,7 @@ Partial Class ucCaseProcessActionManualSave
         Dim iCase As cCase = Nothing
         Dim iRow As Row
 
-        For Each i As Integer In id
+        For Each i As Integer In If(id, New List(Of Integer))
             iCase = CType(Globals.OpenGlobalCase(i), cCase)
             iRow = fgCases.Rows.Add()
             iRow.UserData = iCase
