@@ -390,8 +390,8 @@ Partial Public Class ucCaseProcessActionManualSave
                                                                       selCharge.InitialStatute.MinBondAmount, _
                                                                       0D), _
                                                                 selCharge.SetBondAmount)
-                        CaseProcessAction.SetBondAmountOnCPACC(selCharge, chargeBondAmount)
-                        CaseProcessAction.CaseProcessActionCaseCharges.Save()
+                        relatedCPA.SetBondAmountOnCPACC(selCharge, chargeBondAmount)
+                        relatedCPA.CaseProcessActionCaseCharges.Save()
                         RefreshRow(e.Row)
                         fgCharges.Refresh()
                     End If
