@@ -109,14 +109,12 @@ Partial Public Class ucCaseProcessActionManualSave
 
                     End If
 
-                    ' This runs after either branch, so the statute minimum bond is set whether
-                    ' the box was checked or unchecked. It also runs for clone CPAs. It saves the
-                    ' charge collection at once, unlike the other edits, which wait for the CPA
-                    ' save.
-                    If Not CurrentCaseCharge.InitialStatute Is Nothing Then
+                    ' This runs only when the box was checked, so the statute minimum bond is set
+                    ' for a selected charge. It also runs for clone CPAs. Like the other edits, it
+                    ' waits for the CPA save.
+                    If CBoolFromObj(row.Item(1)) AndAlso Not CurrentCaseCharge.InitialStatute Is Nothing Then
                         If CurrentCaseCharge.InitialStatute.MinBondAmount > 0 Then
                             rowCpa.SetBondAmountOnCPACC(CurrentCaseCharge, CurrentCaseCharge.InitialStatute.MinBondAmount)
-                            rowCpa.CaseProcessActionCaseCharges.Save()
                             Me.RefreshRow(e.Row)
                             fgCharges.Refresh()
 
