@@ -290,7 +290,8 @@ Partial Public Class ucCaseProcessActionManualSave
             ' The PDF is attached to the first document collection of the auto docket as page 1,
             ' with the next free document sequence.
             Using oReport As IReport = CreateReport() 'should return a new report with any necessary params set
-                Dim oStream As IO.Stream = oReport.ExportToStream(IReport.ExportFormatType.PortableDocFormat)
+                If oReport Is Nothing Then Exit Sub
+                Using oStream As IO.Stream = oReport.ExportToStream(IReport.ExportFormatType.PortableDocFormat)
                 Dim oDoc As cDocument = AutoCaseDocket.Documents(0).CreateNew
                 oDoc.DocumentSequence = AutoCaseDocket.Documents(0).GetNextDocSequence
                 oDoc.DocumentExtension = "pdf"
@@ -306,6 +307,7 @@ Partial Public Class ucCaseProcessActionManualSave
                 End If
                 oDoc.Save()
                 oDoc = Nothing
+                End Using
             End Using
         Catch ex As Exception
             CourtGlobal.ShowError(ex, "")
