@@ -94,6 +94,10 @@ Partial Public Class ucCaseProcessActionManualSave
         ' so rowToSelect still names a row afterwards.
         Dim rowToSelect As Integer
         Dim rowIndex As Integer = fgCases.Row
+        If rowIndex <= 0 Then
+            ShowErrorRemovingCaseMessage()
+            Return
+        End If
         Dim currentCase As cCase = TryCast(fgCases.Rows(rowIndex).UserData, cCase)
         Dim hasError As Boolean = False
         If currentCase.CaseID = CaseProcessAction.ParentCase.CaseID Or CheckCaseForCPAsWithWarrantNumber(currentCase, CaseProcessAction.WarrantNumber) = True Then
@@ -113,6 +117,7 @@ Partial Public Class ucCaseProcessActionManualSave
         End If
 
         fgCases.RemoveItem(fgCases.Row)
+        fgCases.Row = rowToSelect
 
         currentCase = TryCast(fgCases.Rows(rowToSelect).UserData, cCase)
         SetChargeInfoForCase(currentCase)
