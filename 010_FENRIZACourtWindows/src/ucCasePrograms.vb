@@ -475,7 +475,7 @@ Public Class ucCasePrograms
 
                     Select Case column.Name.ToUpper
                         Case "REQUIREDBY"
-                            row(column.Name) = Date.MinValue
+                            row(column.Name) = ""
                             cp.RequiredBy = Date.MinValue
                         Case "STATUS"
                             row(column.Name) = ""
@@ -483,6 +483,8 @@ Public Class ucCasePrograms
                         Case Else
                             Exit Sub
                     End Select
+
+                    cp.Save()
 
             End Select
         End If
