@@ -42,7 +42,7 @@ Public Class ucCaseReceiptItemVict
         lblVictim.Text = String.Format("VICT:  {0}", lVictimFullName)
 
         ' Height 24 fits only the victim line; 43 also fits the link row placed at y 22.
-        If pFeeThumb.RestitutionDetail.ParentRestitution.ResponsibleCases.Count > 1 Then
+        If pFeeThumb.RestitutionDetail IsNot Nothing AndAlso pFeeThumb.RestitutionDetail.ParentRestitution.ResponsibleCases.Count > 1 Then
             lblRelatedCase.Visible = True
             Me.Height = 43
         Else
