@@ -72,6 +72,9 @@ Public Class ucCaseReopens
         Me._dateEditor = New GalsaLix.CourtDateBox()
 
         Dim ipitt As C1.Win.C1FlexGrid.CellStyle = Me.fgReopens.Styles.Add("PITT")
+        If Me._dispositionTTB Is Nothing Then
+            Me._dispositionTTB = New CourtControls.FENRIZAIndTranslatedTextBox
+        End If
         ipitt.Editor = Me._dispositionTTB
         Me.fgReopens.Cols(eCol.Disposition).Style = ipitt
         ' ParentCase's setter has already loaded the rows before this style was added, so
@@ -334,7 +337,7 @@ Public Class ucCaseReopens
                 Else
                     ' Without a court-specific group, a civil court type (case-insensitive match)
                     ' uses the civil list.
-                    If String.Equals(Me.ParentCase.CourtType.Category, "civil", StringComparison.CurrentCultureIgnoreCase) Then
+                    If Me.ParentCase Is Nothing = False AndAlso Me.ParentCase.CourtType Is Nothing = False AndAlso String.Equals(Me.ParentCase.CourtType.Category, "civil", StringComparison.CurrentCultureIgnoreCase) Then
                         Me._dispositionLookupGroup = "CourtActionTakenCivil"
                     Else
                         Me._dispositionLookupGroup = "CourtActionTaken"
@@ -391,6 +394,9 @@ Public Class ucCaseReopens
             Call Me.SetupDispositionTranslation()
             Call Me.SetRearrestButtons()
 
+        ElseIf Me.Bugoff() = False Then
+            MyBase.CurrentClassObject = Nothing
+            Call Me.SetRearrestButtons()
         End If
     End Sub
 
@@ -832,10 +838,9 @@ Public Class ucCaseReopens
     Public Function PreAddReopen() As Boolean
         Dim tmpret As Boolean = False
         If IsNothing(_parentcase) = False Then
-            ' The judge checks apply only when the case uses automatic reopen judge assignment.
-            ' Otherwise this returns False without adding.
-            If _parentcase.AutoCaseReopenJudgeAssignment = True Then
-                If _parentcase.Judge IsNot Nothing AndAlso _parentcase.Judge.Active Then
+            ' A case that keeps its judge on reopening (AutoCaseReopenJudgeAssignment) is reopened
+            ' at once. Otherwise the user is asked for an active judge first, as on the General tab.
+                If _parentcase.AutoCaseReopenJudgeAssignment = True AndAlso _parentcase.Judge IsNot Nothing AndAlso _parentcase.Judge.Active Then
                     tmpret = Me.AddReopen
                 Else
                     'show message box and allow user to change judge
@@ -889,7 +894,6 @@ Public Class ucCaseReopens
                         End Using
                     End If
                 End If
-            End If
         End If
         Return tmpret
     End Function
@@ -1070,6 +1074,7 @@ Public Class ucCaseReopens
         End If
     End Sub
     Private Sub fgReopens_KeyDown(sender As Object, e As KeyEventArgs) Handles fgReopens.KeyDown
+        If Me.CurrentReopen Is Nothing Then Exit Sub
         Select Case e.KeyCode
             ' Delete clears the field under the cursor on the current reopen and saves it. For
             ' comments, SRS category and close date this is the only way to clear them, since
