@@ -435,6 +435,7 @@ Public Class ucCaseRestitution
             End If
 
             If cpVictim IsNot Nothing Then
+                Me.lblVictimType.Text = Me.RestitutionDetail.RestitutionType
                 Me.lblVictimName.Text = cpVictim.DisplayName
                 ' The address comes from the case party's security-aware label instead of the raw
                 ' party address.
@@ -588,7 +589,7 @@ Public Class ucCaseRestitution
             End Using
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Receipt Preview", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Application.UseWaitCursor = False
         End Try
@@ -685,6 +686,7 @@ Public Class ucCaseRestitution
                         "Cannot Remove Responsibility", _
                     MessageBoxButtons.OK, _
                     MessageBoxIcon.Information)
+                Globals.CloseGlobalCase(pCase, False)
                 Exit Sub
             End If
 
@@ -811,6 +813,7 @@ Public Class ucCaseRestitution
                                         MessageBoxButtons.OK, _
                                         MessageBoxIcon.Information)
                                     pChr = Nothing
+                                    Globals.CloseGlobalCase(pCase, False)
                                     Exit Sub
                                 Else
 
@@ -1198,17 +1201,20 @@ Public Class ucCaseRestitution
                                     ' outstanding balance is recomputed from it.
                                     pFee.RestitutionTotalFee = decAmount
                                     pFee.SetRestitutionAmountOutstanding()
+                                    pFee.Save()
                                 End If
                             Next
                         Next
                         rd.RestitutionAmount = decAmount
 
                     Case cRestitution.eCheckAllAmountsResult.RedoResponsibleAmounts
+                        Dim decOldAmount As Decimal = rd.RestitutionAmount
                         rd.RestitutionAmount = CDecFromObj(r.Item("Amount"))
                         If MessageBox.Show("The responsible amounts will need to be redone. Do you wish to continue?", "Must Redo Responsible Amounts", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                             rd.RestitutionAmount = decAmount
                             ShowResponsibleAmountsForm()
                         Else
+                            rd.RestitutionAmount = decOldAmount
                             r.Item("Amount") = Me.Restitution.RestitutionDetails(rd.RestitutionDetailID).RestitutionAmount
                             e.Cancel = True
                         End If
@@ -1241,11 +1247,8 @@ Public Class ucCaseRestitution
 
     Private Sub CloseGlobalCases()
         Try
-            ' Runs only when a case-party address collection with a parent is held. Otherwise
-            ' GlobalCases is left untouched.
-            If Not Me._GlobalCases Is Nothing AndAlso _
-                Not Me._CurrentCaseCasePartyAddresses Is Nothing AndAlso _
-                Not Me._CurrentCaseCasePartyAddresses.ParentCaseParty Is Nothing Then
+            ' Runs only when global cases are held. Otherwise nothing is done.
+            If Not Me._GlobalCases Is Nothing Then
 
                 Dim pCase As cCase = Nothing
 
@@ -1368,7 +1371,7 @@ Public Class ucCaseRestitution
             Exit Sub
         End If
 
-        Using oPBI As cRestitutionDetail = _
+        Dim oPBI As cRestitutionDetail = _
             Me.fgDetails.Rows.Item(Me.fgDetails.RowSel).UserData
             Dim oQuery As cQuery = CourtGlobal.Globals.Queries.Item(piQueryID)
 
@@ -1390,7 +1393,6 @@ Public Class ucCaseRestitution
             oList.Clear()
             oList = Nothing
             pcase = Nothing
-        End Using
 
 
     End Sub
