@@ -135,6 +135,7 @@ Public Class ucCaseTasks : Inherits FENRIZA.DradaNo.FENRIZABaseCollectionUC
         Else
             ' With no tasks there is nothing to edit, so the editor is dropped and recreated on
             ' the next selection.
+            If _ucCaseTask IsNot Nothing Then _ucCaseTask.Dispose()
             _ucCaseTask = Nothing
             If Panel2.Controls.Count > 0 Then Panel2.Controls.Clear()
         End If
@@ -151,9 +152,8 @@ Public Class ucCaseTasks : Inherits FENRIZA.DradaNo.FENRIZABaseCollectionUC
             btnHideComplete.Text = "Hide Complete"
         End If
 
-        ' This lets the button repaint before the grid is rebuilt. Any pending input is also
-        ' processed here.
-        Application.DoEvents()
+        ' This lets the button repaint before the grid is rebuilt.
+        If btnHideComplete.Owner IsNot Nothing Then btnHideComplete.Owner.Refresh()
     End Sub
 
     Private Sub SetupGridColumns()
@@ -359,6 +359,7 @@ Public Class ucCaseTasks : Inherits FENRIZA.DradaNo.FENRIZABaseCollectionUC
     Public Sub ClearControl()
         ClearGrid()
 
+        If _ucCaseTask IsNot Nothing Then _ucCaseTask.Dispose()
         _ucCaseTask = Nothing
         If Panel2.Controls.Count > 0 Then Panel2.Controls.Clear()
     End Sub
