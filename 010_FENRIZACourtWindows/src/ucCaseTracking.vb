@@ -229,6 +229,9 @@ Public Class ucCaseTracking
         Me.fgItems.Row = -1
         If Me.fgItems.Rows.Count > Me.fgItems.Rows.Fixed Then
             Me.fgItems.Row = Me.fgItems.Rows.Fixed
+        Else
+            Me.DetailControl.DisplayObject = Nothing
+            SetButtonsEnabled()
         End If
     End Sub
 
@@ -257,12 +260,16 @@ Public Class ucCaseTracking
             ' check-out runs only if CheckIn returns True.
             Case "Transfer"
                 If CheckIn(True) Then
-                    Me.CheckOut()
+                    Me.CheckOut(True)
                 End If
         End Select
     End Sub
 
     Private Sub DeleteRequest()
+        If Me.fgItems.Row < Me.fgItems.Rows.Fixed OrElse Me.fgItems.Row > Me.fgItems.Rows.Count - 1 Then
+            MessageBox.Show("Please select a storage item.", "No Item Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
         Dim td As cStorageItem = TryCast(Me.fgItems.Rows(Me.fgItems.Row).UserData, cStorageItem)
         If td Is Nothing Then
             MessageBox.Show("Please select a storage item.", "No Item Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
