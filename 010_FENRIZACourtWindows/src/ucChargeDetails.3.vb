@@ -148,7 +148,7 @@ Partial Public Class ucChargeDetails
             ' Dirty tracking and the selection-change flag are switched off while controls are
             ' filled, so loading values is not taken as a user edit. Both are switched back on
             ' only at the very end of the setter.
-            _selectedCharge.SuppressDirty = True
+            If _selectedCharge IsNot Nothing Then _selectedCharge.SuppressDirty = True
             _enableSelectedIndexChanged = False
 
             ' Narrows each phase's offense-activity and drug-type lists to its statute before
@@ -267,7 +267,7 @@ Partial Public Class ucChargeDetails
 
             ' Restored only after every step above, so none of the filling done in this setter
             ' marks the charge dirty.
-            _selectedCharge.SuppressDirty = False
+            If _selectedCharge IsNot Nothing Then _selectedCharge.SuppressDirty = False
             _enableSelectedIndexChanged = True
 
         End Set
