@@ -17,7 +17,7 @@ Partial Public Class ucChargeDetails
 	Private Sub SetupDisplay(Optional bDoTabChange As Boolean = True)
 		RepopulatePartyNameDropdowns()
 
-		utcCharge.Tabs("restitution").Enabled = Not CaseCharge.Temporary
+		utcCharge.Tabs("restitution").Enabled = CaseCharge IsNot Nothing AndAlso Not CaseCharge.Temporary
 
 		utcCharge.Tabs("ProsRec").Visible = DetermineVisibilityOfProsecutorRecommendationTab()
 
@@ -153,7 +153,7 @@ Partial Public Class ucChargeDetails
 			' the target case is opened and this handler stops: the display is not reset and
 			' the last focused control is not reloaded. On cancel, processing goes on to the
 			' reset below.
-			If String.Compare(CaseCharge.ProsecutorChargeStatus, "C", True) = 0 Then
+			If String.Compare(e.PropertyName, "ProsecutorChargeStatus") = 0 AndAlso String.Compare(CaseCharge.ProsecutorChargeStatus, "C", True) = 0 Then
 				Using frmC As New frmConsolidateCases(Me.CaseCharge.ParentCase)
 					If frmC.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 						CourtGlobal.HandleToMainForm.OpenSingleCase(frmC.TargetCaseID)
@@ -195,7 +195,7 @@ Partial Public Class ucChargeDetails
 
 		If Math.Ceiling(yrs) - yrs > 0 Then
 			wholeYrs = CInt(Math.Floor(yrs))
-			yrsLeftover = (Math.Ceiling(yrs) - yrs) * daysPerYr / daysPerMo
+			yrsLeftover = (yrs - Math.Floor(yrs)) * daysPerYr / daysPerMo
 		Else
 			wholeYrs = yrs
 			yrsLeftover = 0
@@ -240,7 +240,7 @@ Partial Public Class ucChargeDetails
 		' The days left over after whole 30-day months, e.g. 423 Mod 30 = 3.
 		hdTimeDays = dbl_HoursInDays Mod daysPerMo
 
-		hdTimeMonths = (dbl_HoursInDays - hdTimeDays) Mod daysPerYr
+		hdTimeMonths = ((dbl_HoursInDays - hdTimeDays) Mod daysPerYr) / daysPerMo
 		hdTimeYears = (dbl_HoursInDays - hdTimeDays - (hdTimeMonths * daysPerMo)) / daysPerYr
 
 		Dim days2 As Integer
@@ -306,7 +306,7 @@ Partial Public Class ucChargeDetails
 
 			If Math.Ceiling(yrs) - yrs > 0 Then
 				yrs2 = CInt(Math.Floor(yrs))
-				yrDays = (Math.Ceiling(yrs) - yrs) * daysPerYr
+				yrDays = (yrs - Math.Floor(yrs)) * daysPerYr
 			Else
 				yrs2 = CIntFromObj(yrs)
 			End If
