@@ -351,8 +351,12 @@ Partial Public Class ucChargeDetails
             End If
         Else
             Dim ucSentencing As ISentencing = Nothing
-            ucSentencing = ControlService.GetSentencingControl(_courtType.Presentation(pCase).SentencingFormat, pCaseCharge)
-            ucSentencing.ShowDLSuspensiondates(pCourtType.Presentation(pCase).SentencingPresentation.ShowDLSuspensionDateFields)
+            ucSentencing = ControlService.GetSentencingControl(pCourtType.Presentation(pCase).SentencingFormat, pCaseCharge)
+            If pCourtType.Presentation(pCase).SentencingPresentation IsNot Nothing Then
+                ucSentencing.ShowDLSuspensiondates(pCourtType.Presentation(pCase).SentencingPresentation.ShowDLSuspensionDateFields)
+            Else
+                ucSentencing.ShowDLSuspensiondates(False)
+            End If
 
             _ucSentencingCollection.Add(pCourtType.Presentation(pCase).SentencingFormat, ucSentencing)
         End If
@@ -371,8 +375,8 @@ Partial Public Class ucChargeDetails
             ' The suspension date fields are hidden whenever the charge, case, court type,
             ' presentation or sentencing presentation is missing.
             If pCaseCharge IsNot Nothing AndAlso pCaseCharge.ParentCase IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType IsNot Nothing Then
-                If pCaseCharge.ParentCase.CourtType.Presentation(CaseCharge.ParentCase) IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType.Presentation(CaseCharge.ParentCase).SentencingPresentation IsNot Nothing Then
-                    ucSentencing.ShowDLSuspensiondates(pCaseCharge.ParentCase.CourtType.Presentation(CaseCharge.ParentCase).SentencingPresentation.ShowDLSuspensionDateFields)
+                If pCaseCharge.ParentCase.CourtType.Presentation(pCaseCharge.ParentCase) IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType.Presentation(pCaseCharge.ParentCase).SentencingPresentation IsNot Nothing Then
+                    ucSentencing.ShowDLSuspensiondates(pCaseCharge.ParentCase.CourtType.Presentation(pCaseCharge.ParentCase).SentencingPresentation.ShowDLSuspensionDateFields)
                 Else
                     ucSentencing.ShowDLSuspensiondates(False)
                 End If
