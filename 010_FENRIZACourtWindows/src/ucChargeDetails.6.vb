@@ -23,7 +23,9 @@ Partial Public Class ucChargeDetails
         ' Holds the value stored on the charge, so the prompt appears only when the selection
         ' really differs from it.
         Dim previousValDB As String = String.Empty
-        If sender Is luInitialChargeWeapons Then
+        If Me.CaseCharge Is Nothing Then
+            ' No charge is assigned yet, so there is no stored value to compare against.
+        ElseIf sender Is luInitialChargeWeapons Then
             previousValDB = CaseCharge.InitialChargeWeapons
         ElseIf sender Is luProsecutorChargeWeapons Then
             previousValDB = CaseCharge.ProsecutorChargeWeapons
