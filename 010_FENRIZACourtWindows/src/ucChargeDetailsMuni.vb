@@ -197,8 +197,7 @@ Public Class ucChargeDetailsMuni
             End If
 
             If myTemplatePR Is Nothing = True Then
-                qa1.Visible = False
-                qa2.Visible = False
+                qaProc.Visible = False
                 MessageBox.Show("There are no Templates setup to handle this Prosecutor Recommendation.")
                 Exit Sub
             End If
@@ -486,6 +485,7 @@ Public Class ucChargeDetailsMuni
             RemoveHandler DirectCast(ClassObject, cCaseCharge).CitationAdded, AddressOf HandleCitationAdded
             RemoveHandler DirectCast(ClassObject, cCaseCharge).CitationRemoved, AddressOf HandleCitaitonRemoved
         End If
+        RemoveHandler frmCaseInformation.FocusCitationField, AddressOf FocusCitationField
         _PartyNames = Nothing
         _ucRestitution = Nothing
         _ucCitationViewer = Nothing
@@ -516,7 +516,7 @@ Public Class ucChargeDetailsMuni
 
         ' Restitution cannot be edited on a temporary charge. Only the enabled state changes; the
         ' tab is still made visible below.
-        Me.utcCharge.Tabs.Item("restitution").Enabled = Not CaseCharge.Temporary
+        If CaseCharge IsNot Nothing Then Me.utcCharge.Tabs.Item("restitution").Enabled = Not CaseCharge.Temporary
         If CaseCharge IsNot Nothing Then
             Me.Enabled = True
 
@@ -609,6 +609,7 @@ Public Class ucChargeDetailsMuni
                     If _ucCitationViewer Is Nothing = True Then
                         _ucCitationViewer = New ucCitationViewer(CaseCharge.Citation, CaseCharge.ParentCase, CaseCharge)
                         _ucCitationViewer.Dock = DockStyle.Fill
+                        _ucCitationViewer.ReadOnly = Me.ReadOnly
                         _ucCitationViewer.CitationControl.CopyAvailable = False
                         Me.pnlCitations.Controls.Add(_ucCitationViewer)
                     Else
@@ -945,7 +946,7 @@ Public Class ucChargeDetailsMuni
     ''' <remarks>
     ''' </remarks>
     Public Sub SelectATab(ByVal tab As Integer) Implements IChargeDetails.SelectATab
-        If Me.utcCharge.Tabs.Count >= tab Then
+        If Me.utcCharge.Tabs.Count > tab Then
             Me.utcCharge.Tabs(tab).Selected = True
         End If
     End Sub
@@ -968,7 +969,7 @@ Public Class ucChargeDetailsMuni
     ''' <remarks> 
     ''' </remarks>
     Public Sub SetSelectedTab(ByVal tab As Integer) Implements IChargeDetails.SetSelectedTab
-        If Me.utcCharge.Tabs.Count >= tab Then
+        If Me.utcCharge.Tabs.Count > tab Then
             Me.utcCharge.SelectedTab = Me.utcCharge.Tabs(tab)
         End If
     End Sub
