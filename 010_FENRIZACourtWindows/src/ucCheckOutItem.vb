@@ -207,6 +207,7 @@ Public Class ucCheckOutItem
 
             Me.MyEvidenceStorageItemIDs.Clear()
             Me.MyCaseFileStorageItemIDs.Clear()
+            _mycheckoutsfound = False
 
             _globalStorageItemIDS.Clear()
             Me.DetailControl.ClearControl()
@@ -878,8 +879,8 @@ Public Class ucCheckOutItem
                     item = lcolItems.Item(si.StorageItemID)
                     item.CaseNumber = si.CaseNumber
                     item.CourtType = si.CourtType
+                    AddRow(item, False)
                 End If
-                AddRow(item, False)
             Next
         Finally
             _loadingGrid = False
@@ -914,7 +915,7 @@ Public Class ucCheckOutItem
                                 If EC.Evidence IsNot Nothing Then
                                     For i = 0 To EC.Evidence.StorageItems.Count() - 1
                                         item = EC.Evidence.StorageItems.Items(i)
-                                        If Not _globalStorageItemIDS.Contains(item.StorageItemID) Then
+                                        If Not _globalStorageItemIDS.Contains(item.StorageItemID) AndAlso (Me.DisplayMode <> enumDisplayMode.MyCheckOuts OrElse pcolCaseID_StorageItems(plistCaseID(lnIndex)).Contains(item.StorageItemID)) Then
                                             _globalStorageItemIDS.Add(item.StorageItemID)
 
                                             If Me.DisplayMode = enumDisplayMode.MyCheckOuts Then
@@ -1265,8 +1266,10 @@ Public Class ucCheckOutItem
                     If Me.cboPerson.SelectedValue Is Nothing Then
                         lsMessage.AppendLine("Please select a person to check out item(s).")
                     End If
-                    sLocSpecial = String.Format("to {0} at {1}", DirectCast(Me.cboPerson.SelectedItem, cComboItem).Display, DirectCast(Me.cboLocation.SelectedItem, cComboItem).Display)
-                Else
+                    If lsMessage.Length = 0 Then
+                        sLocSpecial = String.Format("to {0} at {1}", DirectCast(Me.cboPerson.SelectedItem, cComboItem).Display, DirectCast(Me.cboLocation.SelectedItem, cComboItem).Display)
+                    End If
+                ElseIf lsMessage.Length = 0 Then
                     sLocSpecial = String.Format("to {0}", DirectCast(Me.cboLocation.SelectedItem, cComboItem).Display)
                 End If
 
@@ -1352,19 +1355,19 @@ Public Class ucCheckOutItem
                                     End If
                                 Next
                             End With
+
+                            _globalStorageItemIDS.Remove(storagedetailitem.StorageItemID)
+
+                            Dim lGroupRow As Row = Me.fgGroup.Rows.Add
+                            'reload information
+                            For lnColIndex As Integer = 0 To Me.fgGroup.Cols.Count - 1
+                                lGroupRow.Item(lnColIndex) = lRow.Item(lnColIndex)
+                            Next
+                            lGroupRow.UserData = lRow.UserData
+
+                            RefreshRowGroup(lGroupRow.Index)
+                            Me.fgItems.Rows.Remove(lRow.Index)
                         End If
-
-                        _globalStorageItemIDS.Remove(storagedetailitem.StorageItemID)
-
-                        Dim lGroupRow As Row = Me.fgGroup.Rows.Add
-                        'reload information
-                        For lnColIndex As Integer = 0 To Me.fgGroup.Cols.Count - 1
-                            lGroupRow.Item(lnColIndex) = lRow.Item(lnColIndex)
-                        Next
-                        lGroupRow.UserData = lRow.UserData
-
-                        RefreshRowGroup(lGroupRow.Index)
-                        Me.fgItems.Rows.Remove(lRow.Index)
                     End If
                 Next
 
@@ -1447,7 +1450,7 @@ Public Class ucCheckOutItem
         Me.txtComment.Text = String.Empty
 
 
-        If Me.DisplayMode = enumDisplayMode.MyCheckOuts Then
+        If Me.DisplayMode = enumDisplayMode.MyCheckOuts AndAlso ActionMode <> enumActionMode.Transfer Then
             Me.LoadMyCheckouts()
         End If
     End Sub
@@ -1473,8 +1476,7 @@ Public Class ucCheckOutItem
                 If leItem IsNot Nothing Then
                     If Not leItem.CanBeCheckedOutByUser Then
                         lsErrorMessages.AppendFormat("Could not check out item {0} (insufficient rights).{1}", leItem.Description, ControlChars.Lf)
-                    End If
-                    If Not leItem.Checkout(String.Empty, llLocationID, llPersonID, ld, lsComment) Then
+                    ElseIf Not leItem.Checkout(String.Empty, llLocationID, llPersonID, ld, lsComment) Then
                         lsErrorMessages.AppendFormat("Could not check out item {0}.{1}", leItem.Description, ControlChars.Lf)
                     End If
                     RefreshRow(lRow.Index)
@@ -1726,13 +1728,14 @@ Public Class ucCheckOutItem
                 End If
             Next
             listCaseIDsInSB = Nothing
+            If sbCaseIDs.Length = 0 AndAlso plistCaseIDs.Count > 0 Then Return
         End If
 
         Dim sbEventIDs As New StringBuilder
         If plistEventIDs IsNot Nothing Then
             Dim listEventIDsInSb As New List(Of Integer)
             For Each itm In plistEventIDs
-                If itm > 0 AndAlso Not listEventIDsInSb.Contains(itm) AndAlso Not _globalCaseIDs.Contains(itm) Then
+                If itm > 0 AndAlso Not listEventIDsInSb.Contains(itm) Then
                     sbEventIDs.AppendFormat("{0}{1}", If(sbEventIDs.Length > 0, ",", "").ToString, itm)
                     listEventIDsInSb.Add(itm)
                 End If
