@@ -112,6 +112,7 @@ Public Class ucCitation
         Exit Sub
       End If
       qagCitation.TemplateID = Me.Citation.TemplateID
+      qagCitation.SourceObjects.Clear()
       qagCitation.SourceObjects.Add(Citation)
       qagCitation.RebuildQA(False)
 
@@ -135,7 +136,7 @@ Public Class ucCitation
       ' Row is cleared first so that moving to the first row after the fixed rows counts as a
       ' change. With 1 fixed row, Row becomes 1.
       qagCitation.Row = -1
-      If qagCitation.Rows.Count >= qagCitation.Rows.Fixed Then
+      If qagCitation.Rows.Count > qagCitation.Rows.Fixed Then
         qagCitation.Row = qagCitation.Rows.Fixed
       End If
     Catch ex As Exception
@@ -216,7 +217,7 @@ Public Class ucCitation
   Private Sub qagCitation_SetupEditor(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles qagCitation.SetupEditor
     Try
       ' Only editors in columns after column 0 are adjusted. A date editor is only limited for the
-      ' ViolationDate field; any other editor is cast to TextBox and made to upper-case its input.
+      ' ViolationDate field; a TextBox editor is made to upper-case its input.
       If qagCitation.Col > 0 Then
         If TypeOf (qagCitation.Editor) Is FENRIZA.DradaNo.FENRIZADateBox Then
           Dim qai As PTGQAGrid.QAGridItemInfo = qagCitation.GetRowQAInfo(e.Row)
@@ -227,7 +228,7 @@ Public Class ucCitation
             CType(qagCitation.Editor, FENRIZA.DradaNo.FENRIZADateBox).MaxDate = CourtGlobal.DataLayer.DataBase.GetCurrentDateTime()
             CType(qagCitation.Editor, FENRIZA.DradaNo.FENRIZADateBox).BorderStyle = BorderStyle.None
           End If
-        Else
+        ElseIf TypeOf (qagCitation.Editor) Is System.Windows.Forms.TextBox Then
           CType(qagCitation.Editor, System.Windows.Forms.TextBox).CharacterCasing = CharacterCasing.Upper
         End If
       End If
