@@ -90,7 +90,7 @@ Public Class ucCitationQAGrid
                         ' Saved at once, so a citation created from a typed number exists as a
                         ' record even if the edit goes no further.
                         Citation.Save()
-                        QAGrid.SourceObjects.Add(Citation)
+                        If Not QAGrid.SourceObjects.Contains(Citation) Then QAGrid.SourceObjects.Add(Citation)
                     End If
                     ' Raised even when a citation was already bound and nothing was created.
                     RaiseEvent CitationAdded(Citation, EventArgs.Empty)
@@ -106,7 +106,7 @@ Public Class ucCitationQAGrid
                         End If
 
                         Citation.Save()
-                        QAGrid.SourceObjects.Add(Citation)
+                        If Not QAGrid.SourceObjects.Contains(Citation) Then QAGrid.SourceObjects.Add(Citation)
                     End If
                     ' The number is written for both a newly created and an already bound
                     ' citation.
@@ -175,7 +175,7 @@ Public Class ucCitationQAGrid
     End Sub
 
     Private Sub QAGrid_AfterRowColChange(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles QAGrid.AfterRowColChange
-        If Me.IsDisposed OrElse Me.Disposing Then
+        If Me.IsDisposed OrElse Me.Disposing OrElse QAGrid.Row < 0 Then
             Exit Sub
         End If
         Dim rowData As PTGQAGrid.QAGridItemInfo = TryCast(QAGrid.Rows.Item(QAGrid.Row).UserData, PTGQAGrid.QAGridItemInfo)
