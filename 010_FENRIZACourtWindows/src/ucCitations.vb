@@ -148,7 +148,7 @@ Public Class ucCitations
             End If
             Dim qagCitation As CourtControls.PTGQAGrid = aryCitations(miActiveIndex).qagCitation
             qagCitation.Row = -2
-            If qagCitation.Rows.Count >= qagCitation.Rows.Fixed Then
+            If qagCitation.Rows.Count > qagCitation.Rows.Fixed Then
                 ' Fixed header rows come first, so Rows.Fixed is the index of the first data row.
                 qagCitation.Row = qagCitation.Rows.Fixed
             End If
