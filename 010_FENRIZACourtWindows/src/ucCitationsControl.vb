@@ -71,12 +71,15 @@ Public Class ucCitationsControl
 
     Public ReadOnly Property ImageControl() As ucImage
         Get
-            ' When the case's dockets have changed, the cached viewer is dropped and removed from
+            ' When the case's dockets have changed, the cached viewer is disposed and removed from
             ' the panel by its "ucImage" name, so the code below rebuilds it from the current
             ' citations.
             If mcCase.CaseDockets.CollectionChanged Then
                 If pnlImageControl.Controls.ContainsKey("ucImage") Then
                     pnlImageControl.Controls.RemoveByKey("ucImage")
+                End If
+                If _ImageControl IsNot Nothing Then
+                    _ImageControl.Dispose()
                 End If
                 _ImageControl = Nothing
             End If
@@ -84,12 +87,15 @@ Public Class ucCitationsControl
                 Dim dictImageCollection As Collections.Specialized.ListDictionary = New Collections.Specialized.ListDictionary()
                 For Each citation As cCitation In mcCase.Citations
                     ' Only citations with a CaseDocketID above zero that resolve to a docket of
-                    ' this case add an image. ListDictionary.Add throws on a duplicate key, so two
-                    ' citations sharing one docket would raise here.
+                    ' this case add an image. ListDictionary.Add throws on a duplicate key, so a
+                    ' docket shared by several citations is added only once.
                     If citation.CaseDocketID > 0 Then
                         Dim casedocket As cCaseDocket = mcCase.CaseDockets(citation.CaseDocketID)
                         If casedocket IsNot Nothing Then
-                            dictImageCollection.Add(casedocket.GetTableName & "|" & casedocket.CaseDocketID.ToString, casedocket)
+                            Dim key As String = casedocket.GetTableName & "|" & casedocket.CaseDocketID.ToString
+                            If Not dictImageCollection.Contains(key) Then
+                                dictImageCollection.Add(key, casedocket)
+                            End If
                         End If
                     End If
                 Next
@@ -121,8 +127,7 @@ Public Class ucCitationsControl
         End Get
         Set(ByVal Value As cCitations)
             Me.ClassObject = Value
-            ' Load rebuilds the list from mcCase.Citations, not from the value just assigned to
-            ' ClassObject.
+            ' Load rebuilds the list from the value just assigned to ClassObject.
             ucCitationsControl_Load(Me, System.EventArgs.Empty)
         End Set
     End Property
@@ -145,8 +150,13 @@ Public Class ucCitationsControl
         Try
             If Not mcCase Is Nothing Then
                 ' Each Load replaces the list control and clears the panel, so the previous
-                ' ucCitations and its handlers are discarded.
-                mucCitations = New ucCitations(mcCase.Citations, Me, _citation)
+                ' ucCitations is unhooked and disposed.
+                If Not mucCitations Is Nothing Then
+                    RemoveHandler mucCitations.CitationAdded, AddressOf AddCaseDocketToImageControl
+                    RemoveHandler mucCitations.CitationDeleted, AddressOf RemoveCaseDocketFromImageControl
+                    mucCitations.Dispose()
+                End If
+                mucCitations = New ucCitations(Citations, Me, _citation)
                 mucCitations.Name = "ucCitations"
                 pnlucCitations.Controls.Clear()
                 pnlucCitations.Controls.Add(mucCitations)
@@ -194,9 +204,9 @@ Public Class ucCitationsControl
             ' Reading ImageControl may build or rebuild the viewer, so every access here can see a
             ' fresh collection.
             ImageControl.BringToFront()
-            ' Only an empty image collection triggers loading the citation's docket by ID. A
-            ' non-empty collection is used as it stands.
-            If ImageControl.TheImageCollection.Count = 0 Then
+            ' A citation with a docket whose image is not yet in the collection triggers loading
+            ' that docket by ID.
+            If CurrentucCitation.Citation.CaseDocketID > 0 AndAlso Not ImageControl.TheImageCollection.Contains("tblCaseDocket|" & CurrentucCitation.Citation.CaseDocketID.ToString) Then
                 Dim oCaseDocket As cCaseDocket = New cCaseDocket(Nothing, Nothing)
                 oCaseDocket.Load(CurrentucCitation.Citation.CaseDocketID)
                 ImageControl.TheImageCollection.Add("tblCaseDocket|" & CurrentucCitation.Citation.CaseDocketID.ToString, oCaseDocket)
