@@ -291,6 +291,7 @@ Public Class ucCivilDisposition
             If _case.DispositionFieldsAreSet Then
                 'We have a disposition date, code, & judge.  Ask to close case.
                 AskToCloseCase(_case.DispositionDate)
+                _case.Save()
             End If
 
         End If
@@ -328,6 +329,7 @@ Public Class ucCivilDisposition
         If ptdDispositionDate.Value = CDate(Nothing) Then
             'Force an update to the case...
             _case.DispositionDate = _case._DB.GetCurrentDateTime
+            _case.Save()
             _loading = True
             ptdDispositionDate.Value = _case.DispositionDate
             _loading = False
@@ -349,6 +351,7 @@ Public Class ucCivilDisposition
             If _case.DispositionFieldsAreSet Then
                 'We have a disposition date, code, & judge.  Ask to close case.
                 AskToCloseCase(_case.DispositionDate)
+                _case.Save()
             End If
 
         End If
