@@ -78,6 +78,16 @@ Public Class ucCloseouts
         Me.fgCloseouts.Rows.Count = 1
         miRow = 0
 
+        ' Closeouts from an earlier load are dropped so that each load starts empty.
+        Dim lstPrevious As New List(Of FENRIZA.Court.Business.cCloseout)
+        For Each oPrevious As FENRIZA.Court.Business.cCloseout In Me.Closeouts
+            lstPrevious.Add(oPrevious)
+        Next
+        For Each oPrevious As FENRIZA.Court.Business.cCloseout In lstPrevious
+            Me.Closeouts.Remove(oPrevious)
+            oPrevious.Dispose()
+        Next
+
         Dim oCloseout As FENRIZA.Court.Business.cCloseout = Nothing
         Using oCBEnumerator As DataSet = cCloseouts.GetCloseouts(mbSupervisorCloseout, Me.CloseoutDate, DataLayer.CurrentUserID)
             For Each dr As DataRow In oCBEnumerator.Tables(0).Rows
