@@ -29,6 +29,9 @@ Public Class ucCodefendantSelection
             _ParentCase = Value
             If bCodefendantsCleared Then
                 fgCodefendants.Clear(C1.Win.C1FlexGrid.ClearFlags.Content)
+                For Each fgRow As C1.Win.C1FlexGrid.Row In fgCodefendants.Rows
+                    If TypeOf fgRow.UserData Is Business.cParty Then fgRow.UserData = Nothing
+                Next
                 If ShowExisting Then PopulateExistingCaseNumbersAndNames()
             End If
             SetToolPermissions()
@@ -221,9 +224,9 @@ Public Class ucCodefendantSelection
     End Function
 
     Public Function GetArrayOfParties() As Business.cParty()
-        ' VB array bounds are upper indexes, so this gives count + 1 elements. With 2 parties the
-        ' array has 3 entries and the last one stays Nothing.
-        Dim rceReturn(ActiveCodefendantRowCount()) As Business.cParty
+        ' VB array bounds are upper indexes, so count - 1 gives exactly count elements. With 2
+        ' parties the array has 2 entries.
+        Dim rceReturn(ActiveCodefendantRowCount() - 1) As Business.cParty
         Dim liParties As Integer = 0
         For Each fgRow As C1.Win.C1FlexGrid.Row In fgCodefendants.Rows
             If TypeOf fgRow.UserData Is Business.cParty Then
