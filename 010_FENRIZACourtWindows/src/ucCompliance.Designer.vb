@@ -437,7 +437,7 @@ Partial Class ucCompliance
         Me.Controls.Add(Me.Label1)
         Me.Name = "ucCompliance"
         Me.Size = New System.Drawing.Size(564, 200)
-        Me.BaseTooltip.SetToolTip(Me, "Recurrence")
+        Me.BaseTooltip.SetToolTip(Me, "")
         CType(Me.pbCalculator, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlRequired.ResumeLayout(False)
         Me.pnlRequired.PerformLayout()
