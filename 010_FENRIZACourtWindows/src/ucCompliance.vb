@@ -164,6 +164,7 @@ Public Class ucCompliance
 
                 If frmDueDate.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     CaseCompliance.RequiredBy = frmDueDate.DueDate
+                    pdbRequiredBy.Value = CaseCompliance.RequiredBy
 
                 End If
             End Using
@@ -220,7 +221,7 @@ Public Class ucCompliance
             End If
             ' Puts the snapshot values back onto the item, then saves.
             _CompliancePreEdit.CopyTo(CaseCompliance, Nothing)
-            SaveItem()
+            CaseCompliance.Save()
             CaseCompliance.RevertingCompliance = False
         End If
     End Sub
