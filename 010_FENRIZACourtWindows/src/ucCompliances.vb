@@ -270,13 +270,15 @@ Partial Public Class ucCompliances
 
             ' Sorts the collection itself, putting incomplete items first and then the earliest
             ' due date, so grid rows follow the collection order.
-            Me.Compliances.Sort("Complete ASC,RequiredBy ASC")
-            For i As Integer = 0 To Me.Compliances.Count - 1
-                Dim compliance As cCaseCompliance = Me.Compliances.Items(i)
-                Dim r As C1.Win.C1FlexGrid.Row = Me.fgCompliances.Rows.Add
-                r.UserData = compliance
-                RefreshRow(r.Index)
-            Next
+            If Not Me.Compliances Is Nothing Then
+                Me.Compliances.Sort("Complete ASC,RequiredBy ASC")
+                For i As Integer = 0 To Me.Compliances.Count - 1
+                    Dim compliance As cCaseCompliance = Me.Compliances.Items(i)
+                    Dim r As C1.Win.C1FlexGrid.Row = Me.fgCompliances.Rows.Add
+                    r.UserData = compliance
+                    RefreshRow(r.Index)
+                Next
+            End If
             ' The flag is cleared before the row is selected so the selection code runs normally.
             ' Setting Row to -1 first forces a selection change even when the first data row was
             ' already current, which makes AfterSelChange set _current.
@@ -478,10 +480,12 @@ Partial Public Class ucCompliances
                 End If
             Else
                 ' A cancelled new item was made with CreateNewNoAdd and never joined the
-                ' collection, so it is detached from the case and disposed.
+                ' collection, so it is detached from the case and disposed, and the selected
+                ' row's item is current again.
                 If newItem Then
                     _current.CaseID = 0
                     _current.Dispose()
+                    _current = If(Me.fgCompliances.RowSel > 0, TryCast(Me.fgCompliances.Rows(Me.fgCompliances.RowSel).UserData, cCaseCompliance), Nothing)
                 End If
             End If
 
@@ -553,7 +557,8 @@ Partial Public Class ucCompliances
                     Else
                         lu = Globals.Lookups.GetByCodeLookupGroup(gridrow.Item("ComplianceType").ToString, ComplianceLookupGroup)
                     End If
-                    Dim ct As cComplianceType = (From x As cComplianceType In Globals.ComplianceTypes Where x.ComplianceTypeCode = currentcompliance.ComplianceType).FirstOrDefault
+                    Dim newCode As String = If(lu IsNot Nothing, lu.Code, gridrow.Item("ComplianceType").ToString)
+                    Dim ct As cComplianceType = (From x As cComplianceType In Globals.ComplianceTypes Where x.ComplianceTypeCode = newCode).FirstOrDefault
                     If lu IsNot Nothing Then
                         currentcompliance.ComplianceType = lu.Code
                         If ct IsNot Nothing Then
