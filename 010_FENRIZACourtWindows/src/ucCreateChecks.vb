@@ -115,10 +115,10 @@ Public Class ucCreateChecks
             End If
             ' Clearing first keeps replacements from an earlier load out of this one.
             q.ClearQueryReplaces()
-            ' Dates go into the SQL text as quoted short-date strings in the current culture's
-            ' format.
-            q.AddTextReplacement(New cQueryReplace("@StartDate", "'" & StartDate.ToShortDateString & "'", False))
-            q.AddTextReplacement(New cQueryReplace("@EndDate", "'" & EndDate.ToShortDateString & "'", False))
+            ' Dates go into the SQL text as quoted yyyyMMdd strings, independent of the current
+            ' culture's format.
+            q.AddTextReplacement(New cQueryReplace("@StartDate", "'" & StartDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'", False))
+            q.AddTextReplacement(New cQueryReplace("@EndDate", "'" & EndDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'", False))
             q.GetQueryText()
             ClearCheckInfos()
             Dim ds As DataSet = q.RunQuery(Nothing, Nothing)
