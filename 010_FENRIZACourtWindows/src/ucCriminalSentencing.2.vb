@@ -233,8 +233,8 @@ Partial Public Class ucCriminalSentencing
             Else
                 cboChargeCount.Text = ""
             End If
-            _loading = False
         End If
+        _loading = False
     End Sub
 
     Private Function GetCodeDropdownIndex(ByVal control As ComboBox, ByVal value As String) As Integer
