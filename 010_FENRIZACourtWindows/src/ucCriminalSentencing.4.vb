@@ -238,7 +238,7 @@ Partial Public Class ucCriminalSentencing
 
         If Decimal.Subtract(Decimal.Ceiling(yrs), yrs) > (0D) Then
             tdYrs = CType(Decimal.Floor(yrs), Integer)
-            tdMon = Decimal.Divide(Decimal.Multiply((Decimal.Subtract(Decimal.Ceiling(yrs), yrs)), CType(tiDaysInYr, Decimal)), CType(tiDaysInMon, Decimal))
+            tdMon = Decimal.Divide(Decimal.Multiply((Decimal.Subtract(yrs, Decimal.Floor(yrs))), CType(tiDaysInYr, Decimal)), CType(tiDaysInMon, Decimal))
         Else
             tdYrs = yrs
         End If
@@ -251,7 +251,7 @@ Partial Public Class ucCriminalSentencing
         End If
 
         Dim tiDays As Integer = 0
-        If Decimal.Add(Decimal.Subtract(Decimal.Ceiling(Decimal.Add(days, tdFraction)), days), tdFraction) > 0.5 Then
+        If Decimal.Subtract(Decimal.Ceiling(Decimal.Add(days, tdFraction)), Decimal.Add(days, tdFraction)) > 0.5 Then
             tiDays = CType(Decimal.Floor(Decimal.Add(days, tdFraction)), Integer)
         Else
             tiDays = CType(Decimal.Ceiling(Decimal.Add(days, tdFraction)), Integer)
@@ -279,7 +279,7 @@ Partial Public Class ucCriminalSentencing
         tdTmpDays = (0D)
 
         tdTmpDays = Decimal.Remainder(tdNumOfDays, CType(tiDaysInMon, Decimal))
-        tdTmpMonths = Decimal.Remainder(Decimal.Subtract(tdNumOfDays, tdTmpDays), CType(tiDaysInYr, Decimal))
+        tdTmpMonths = Decimal.Divide(Decimal.Remainder(Decimal.Subtract(tdNumOfDays, tdTmpDays), CType(tiDaysInYr, Decimal)), CType(tiDaysInMon, Decimal))
         tdTmpYrs = Decimal.Divide(Decimal.Subtract(Decimal.Subtract(tdNumOfDays, tdTmpDays), Decimal.Multiply(tdTmpMonths, CType(tiDaysInMon, Decimal))), CType(tiDaysInYr, Decimal))
 
 
