@@ -31,7 +31,9 @@ Public Class ucDivorce
 
             If _case IsNot value Then
                 _case = value
-                SetupDisplay()
+                If _case IsNot Nothing Then
+                    SetupDisplay()
+                End If
             End If
         End Set
     End Property
