@@ -62,7 +62,7 @@ Public Class ucDocketParseTest
                     ' Maps the table name to the class name by prefix, e.g. "tblCase" becomes
                     ' "cCase". This runs after the SelectedValue change above, so it overrides the
                     ' owner type that the change handler chose.
-                    cmbOwnerType.Text = dc.RADTableName.Replace("tbl", "c")
+                    cmbOwnerType.Text = If(dc.RADTableName.StartsWith("tbl", StringComparison.Ordinal), "c" & dc.RADTableName.Substring(3), dc.RADTableName)
                 End If
 
             End If
@@ -185,6 +185,8 @@ Public Class ucDocketParseTest
             End If
         End If
         txtDateResult.Text = tmpdate.ToShortDateString
+
+        tmpobj.Dispose()
 
     End Sub
 
