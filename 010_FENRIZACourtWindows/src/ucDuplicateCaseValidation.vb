@@ -70,9 +70,12 @@ Public Class ucDuplicateCaseValidation
 
 			Try
 				ds = CourtGlobal.Database.GetDataSet(Cmd, False)
-				Cmd.Dispose()
 			Catch ex As Exception
+			Finally
+				Cmd.Dispose()
 			End Try
+			' A failed search leaves no data set, and the duplicates grid stays empty.
+			If ds Is Nothing Then Exit Sub
 			Dim dt As DataTable = ds.Tables(0)
 
 			' This count is set only when a grantor was found and the query exists. A search with
