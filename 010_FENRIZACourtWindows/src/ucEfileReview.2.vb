@@ -22,9 +22,9 @@ Partial Public Class ucEfileReview
             If _CaseObject.CourtType IsNot Nothing Then
                 If _CaseObject.CourtType.DocketCodeGroup.Trim.Length > 0 Then
                     ' Wrapping the group list in commas makes the match whole-token only. A
-                    ' group setting "Civil, Traffic " becomes ",civil, traffic," so a code in
+                    ' group setting "Civil, Traffic " becomes ",civil,traffic," so a code in
                     ' group "civil" matches ",civil," but a code in group "civ" does not.
-                    Dim DocketCodeGroup = ("," & _CaseObject.CourtType.DocketCodeGroup.Trim & ",").ToLower
+                    Dim DocketCodeGroup = ("," & String.Join(",", _CaseObject.CourtType.DocketCodeGroup.Split(","c).Select(Function(s) s.Trim)) & ",").ToLower
                     filteredCodes = (From x In allCodes Where DocketCodeGroup.IndexOf("," & x.DocketCodeGroup.ToLower.Trim & ",") > -1 Order By x.DocketCode).ToList
                     allowedDocketCodes = (From x In filteredCodes Select x.DocketCode.Trim).ToList
                 Else
@@ -108,6 +108,7 @@ Partial Public Class ucEfileReview
                             Dim pn As New cPartyName(database, Globals)
                             pn.PartyNameType = PartyNameTypeEnum.NonStandardInput
                             pn.LastOrBusinessName = lastname
+                            pn.FirstName = firstname
                             ' These four lists stay index-aligned: the same position in each
                             ' describes one alternate name and the filed party it belongs to.
                             Me.AltNameList.Add(pn)
@@ -160,7 +161,7 @@ Partial Public Class ucEfileReview
         fgDetail.Rows.Count = 13
 
         If p.EFilePartyAddresss.Count() > 1 Then
-            fgDetail.Rows.Count += p.EFilePartyAddresss.Count() * 5
+            fgDetail.Rows.Count += (p.EFilePartyAddresss.Count() - 1) * 5
         End If
 
         ' When both IDs are set, PartyID is loaded in preference to AttorneyID.
@@ -211,27 +212,27 @@ Partial Public Class ucEfileReview
         Dim addCount As Integer = 2
         For Each address In p.EFilePartyAddresss.Skip(1)
             With fgDetail
-                .Rows.Add()
+                If .Rows.Count <= startFrom Then .Rows.Add()
                 .Rows(startFrom)(0) = addCount.ToString & " - Address"
                 .Rows(startFrom)(1) = address.Address1
                 startFrom += 1
 
-                .Rows.Add()
+                If .Rows.Count <= startFrom Then .Rows.Add()
                 .Rows(startFrom)(0) = addCount.ToString & " - Address 2"
                 .Rows(startFrom)(1) = address.Address2
                 startFrom += 1
 
-                .Rows.Add()
+                If .Rows.Count <= startFrom Then .Rows.Add()
                 .Rows(startFrom)(0) = addCount.ToString & " - City"
                 .Rows(startFrom)(1) = address.City
                 startFrom += 1
 
-                .Rows.Add()
+                If .Rows.Count <= startFrom Then .Rows.Add()
                 .Rows(startFrom)(0) = addCount.ToString & " - State"
                 .Rows(startFrom)(1) = address.State
                 startFrom += 1
 
-                .Rows.Add()
+                If .Rows.Count <= startFrom Then .Rows.Add()
                 .Rows(startFrom)(0) = addCount.ToString & " - Zip"
                 .Rows(startFrom)(1) = address.Zip
                 startFrom += 1
