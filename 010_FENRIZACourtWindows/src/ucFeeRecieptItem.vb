@@ -283,7 +283,7 @@ Public Class ucFeeRecieptItem
     ''' amount.
     ''' </summary>
     Private Sub UpdateQuantityOrBaseamount()
-        If mbLoading Then Exit Sub
+        If mbLoading OrElse FeeThumb Is Nothing Then Exit Sub
 
         Dim lnQuantity As Integer
         If Integer.TryParse(txtQty.Text, lnQuantity) Then
