@@ -97,7 +97,8 @@ Public Class ucFeeValidation
         If bAllComplete Then bAllComplete = (cboJurisdictionID.SelectedValue IsNot Nothing)
         If bAllComplete Then
             If Fee.FeeType = cFee.eFeeType.FINE Then
-                bAllComplete = (txtFine.Text.Trim.Length > 0) AndAlso IsPlainNumeric(txtFine.Text)
+                Dim dFine As Decimal
+                bAllComplete = (txtFine.Text.Trim.Length > 0) AndAlso IsPlainNumeric(txtFine.Text) AndAlso Decimal.TryParse(txtFine.Text.Replace("$", "").Trim, dFine)
             End If
         End If
         If bAllComplete Then bAllComplete = (dtpEffectiveDate.Value > Date.MinValue) AndAlso (dtpEffectiveDate.Value < Date.MaxValue)
@@ -371,7 +372,7 @@ done:
         cf.CaseChargeID = If(caseCharge Is Nothing, 0, caseCharge.ID)
         ' The picker value is used even when it is hidden; it was set to today in SetupDisplay.
         cf.UseThisDateForCalculatingFeeInstead = dtpEffectiveDate.Value
-        Decimal.TryParse(txtFine.Text, cf.UseThisFineAmountForCalculatingFeeInstead)
+        Decimal.TryParse(txtFine.Text.Replace("$", "").Trim, cf.UseThisFineAmountForCalculatingFeeInstead)
         tempCase.CaseFees.Add(cf)
 
         cf.FeeID = Fee.FeeID
