@@ -53,6 +53,7 @@ Public Class ucForeclosureCure
             ' again. The display is rebuilt only when the case object changes.
             If _case IsNot Nothing Then _case.Save()
             If _case IsNot value Then
+                CaseCure = Nothing
                 _case = value
                 SetupDisplay()
             End If
