@@ -148,6 +148,7 @@ Partial Public Class ucForeclosureParcel
     End Sub
 
     Private Sub CheckToSetFATTPartyID()
+        FATTPartyID = 0
         If CaseObject IsNot Nothing AndAlso CaseObject.CaseParties IsNot Nothing Then
             Dim fattParty As cCaseParty = CaseObject.CaseParties.GetByCasePartyType("FATT")
 
@@ -175,7 +176,7 @@ Partial Public Class ucForeclosureParcel
     Private Sub CheckForDefaultPublisher()
         ' A publisher is filled in only when none is set yet, so an existing choice is never
         ' overwritten.
-        If FATTPartyID > 0 AndAlso CaseForeclosure.PublisherPartyID <= 0 Then
+        If FATTPartyID > 0 AndAlso CaseForeclosure IsNot Nothing AndAlso CaseForeclosure.PublisherPartyID <= 0 Then
             Dim fattParty As cCaseParty = CaseObject.CaseParties.GetByCasePartyType("FATT")
 
             If fattParty IsNot Nothing AndAlso fattParty.Party IsNot Nothing AndAlso fattParty.Party.DefaultParentParty IsNot Nothing AndAlso fattParty.Party.DefaultParentParty.AgencyID > 0 Then
@@ -234,6 +235,8 @@ Partial Public Class ucForeclosureParcel
 
     Private Sub InitProperties()
         Me.ClassObject = _case.ToBaseItem
+        _CaseParcel = Nothing
+        _CaseForeclosure = Nothing
 
         If CaseObject.CaseParcels IsNot Nothing AndAlso CaseObject.CaseParcels.Count > 0 Then
             ' Only the first parcel and the first foreclosure on the case are shown.
