@@ -110,7 +110,7 @@ Partial Public Class ucForeclosureParcel
         If (Not row Is Nothing) AndAlso (Not row.UserData Is Nothing) Then
             reRecord = TryCast(row.UserData, cCaseRecording)
             If (Not reRecord Is Nothing) Then
-                reRecord.InstrumentNumber = row(eReRecordingCol.InstrumentNumber).ToString
+                reRecord.InstrumentNumber = Convert.ToString(row(eReRecordingCol.InstrumentNumber))
                 reRecord.RecordingDate = CDate(row(eReRecordingCol.RecordDate))
                 reRecord.Save()
             End If
