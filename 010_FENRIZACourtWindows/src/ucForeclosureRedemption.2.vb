@@ -199,10 +199,10 @@ Partial Public Class ucForeclosureRedemption
             Else
                 'This special entity is never blanked out, it's either added or deleted
                 Dim entityForParty = (From x In CaseObject.CaseParties
-                                        Where x.PartyID = redeemer.PartyID).FirstOrDefault
+                                        Where x.PartyID = redeemer.PartyID AndAlso x.CasePartyType = "IREDF").FirstOrDefault
 
                 If entityForParty IsNot Nothing Then
-                    ' Removes the first case party with this PartyID, whatever its type.
+                    ' Removes the first "IREDF" case party with this PartyID.
                     entityForParty.Delete(True)
                 End If
             End If
@@ -248,7 +248,7 @@ Partial Public Class ucForeclosureRedemption
                     'only one, the last one, Do the delete
                     If OldPartyCount Is Nothing Then
                         Dim entityForOldParty = (From x In CaseObject.CaseParties
-                                                Where x.PartyID = oldPartyID).FirstOrDefault
+                                                Where x.PartyID = oldPartyID AndAlso x.CasePartyType = "IREDF").FirstOrDefault
                         If entityForOldParty IsNot Nothing Then
                             entityForOldParty.Delete(True)
                         End If
@@ -547,6 +547,7 @@ Partial Public Class ucForeclosureRedemption
                 SelectedRedeemer = TryCast(row.UserData, cCaseRedemption)
                 ' Clearing the lien first lets the lien load pick the new redeemer's first lien.
                 SelectedLien = Nothing
+                SelectedHolderFee = Nothing
                 SetTableLayoutPanelFieldsForSelectedRedeemer()
                 RefreshFgLienRecordInfo()
                 RefreshFgHolderFees()
