@@ -329,6 +329,7 @@ Partial Public Class ucForeclosureRedemption
             SelectedRedeemerParty = Nothing
             SelectedRedeemerPartyCurrentAddress = Nothing
             SelectedRedeemerPartyCurrentPhone = Nothing
+            SelectedRedeemerPartyCurrentEmail = Nothing
 
             tParty.Dispose()
             tParty = Nothing
