@@ -130,7 +130,7 @@ Partial Public Class ucGarnishment
 
     Private Sub chkNeedToDisburseFunds_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNeedToDisburseFunds.CheckedChanged
         ' Every toggle saves the case immediately.
-        If _Case Is Nothing = False Then
+        If _Case Is Nothing = False AndAlso Not mbLoading Then
             _Case.NeedToDisburseGarnishmentFunds = chkNeedToDisburseFunds.Checked
             _Case.Save()
         End If
@@ -479,7 +479,7 @@ Partial Public Class ucGarnishment
                     If ch.VoidDate = Date.MinValue Then
                         Used += dAmtUsed
                     End If
-                    ch.Dispose()
+                    If row Is Nothing OrElse row.UserData IsNot ch Then ch.Dispose()
                 Else
                     '******* Regular transaction *******
                     Dim dAmtUsedOnly As Decimal = 0@
