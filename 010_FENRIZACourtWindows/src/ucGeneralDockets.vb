@@ -271,6 +271,11 @@ Public Class ucGeneralDockets
         row.UserData = pCaseDocket
 
         RefreshRow(row.Index)
+        If Not Globals.Settings.DisplayFCTCNumberInFirstColumn Then
+            For I As Integer = fgDockets.Rows.Fixed To fgDockets.Rows.Count - 1
+                fgDockets.Rows(I).Item("Counter") = Me.CaseDockets.Count - I
+            Next
+        End If
     End Sub
 
     Protected Sub InitDocketColors()
@@ -431,7 +436,11 @@ Public Class ucGeneralDockets
 
                 img = ItemImage(docket)
 
+                Dim oldImg As Image = fgDockets.GetCellImage(row.Index, 1)
                 fgDockets.SetCellImage(row.Index, 1, img)
+                If oldImg IsNot Nothing AndAlso oldImg IsNot img Then
+                    oldImg.Dispose()
+                End If
                 If docket.HideCode = eHideCode.Hidden Then
                     fgDockets.SetCellStyle(row.Index, 0, fgDockets.Styles("HiddenDocket"))
                     ' SelectedRowHeader is one style for the whole grid, so the row refreshed last
@@ -480,9 +489,9 @@ Public Class ucGeneralDockets
                 If colordocket <> Color.Transparent Then
                     row.StyleNew.BackColor = colordocket
                 End If
-                _loading = False
             End If
         End If
+        _loading = False
 
     End Sub
 
