@@ -409,7 +409,7 @@ Public Class ucGeneralScreen
     ''' <remarks></remarks>
     Private Sub RefreshAllItems()
         ' This assumes the header and presentation exist, which setting a case ensures.
-        ' Garnishment is not rebound here and keeps the case passed to its constructor.
+        ' Garnishment is rebound here along with the other sections.
         _header.CaseObject = CaseObject
 
         If Presentation.General_Parties Then
@@ -447,6 +447,12 @@ Public Class ucGeneralScreen
         If Presentation.General_Registry Then
             If _registry IsNot Nothing Then
                 _registry.CaseObject = CaseObject
+            End If
+        End If
+
+        If Presentation.General_Garnishment Then
+            If _garnishment IsNot Nothing Then
+                _garnishment.CaseObject = CaseObject
             End If
         End If
 
