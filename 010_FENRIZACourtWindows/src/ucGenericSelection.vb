@@ -45,7 +45,7 @@ Partial Public Class ucGenericSelection
 
         ' Selection and the validation read the bound rows, so edits must be copied back here to
         ' count.
-        rowview(e.Col) = CStrFromObj(row.Item(e.Col))
+        rowview(Me.fg.Cols(e.Col).Name) = CStrFromObj(row.Item(e.Col))
 
     End Sub
 
