@@ -17,6 +17,7 @@ Public Class ucInCourt
     ''' Only the keys are read. They name the fields that are shared across ticked charges.
     ''' </summary>
     Private _properties As New Specialized.NameValueCollection
+    Private Shared ReadOnly _blankImage As New Bitmap(1, 1)
 
     Public Sub New(ByVal caseCharges As cCaseCharges)
         MyBase.New(caseCharges.ToIPTGBaseCollection())
@@ -155,8 +156,7 @@ Public Class ucInCourt
                 Me.fgCharges.SetCellImage(piRow, 3, My.Resources.Resources.Check_16)
             Else
                 ' A blank 1x1 bitmap overwrites any previous check image.
-                Dim bm As New Bitmap(1, 1)
-                Me.fgCharges.SetCellImage(piRow, 3, bm)
+                Me.fgCharges.SetCellImage(piRow, 3, _blankImage)
             End If
             gridRow.Item(4) = .ChargeCount.ToString
             gridRow.Item(5) = .ChargePhase
@@ -366,6 +366,10 @@ Public Class ucInCourt
                     charge.CourtFinalPlea = frmPlea.Plea
                     charge.Save()
                 Next
+                If Me._selectedCharge IsNot Nothing Then Me._selectedCharge.CourtFinalPlea = frmPlea.Plea
+                For i As Integer = 1 To Me.fgCharges.Rows.Count - 1
+                    RefreshRow(i)
+                Next
             End If
         End Using
     End Sub
@@ -408,13 +412,13 @@ Public Class ucInCourt
             crtEvent = CType(Me.ParentForm, frmCaseInformation).CourtDocketManager.SelectedEvent
         End If
 
-        Dim caseEvent As cCaseEvent
+        Dim caseEvent As cCaseEvent = Nothing
         If crtEvent IsNot Nothing Then
             caseEvent = Me.Charges.ParentCase.CaseEvents.GetByEventID(crtEvent.EventID)
         Else
             Dim caseEvents As cCaseEvents = Me.Charges.ParentCase.CaseEvents
             caseEvents.Sort("CaseEventID DESC")
-            caseEvent = caseEvents.Items(0)
+            If caseEvents.Count > 0 Then caseEvent = caseEvents.Items(0)
         End If
         If caseEvent IsNot Nothing Then
             ' An existing court result is never overwritten. Only an empty result becomes
