@@ -5,6 +5,7 @@ Imports FENRIZA.Court.Business
 Public Class ucJailBookingDetail
 
     Private _jailBooking As cJailBooking = Nothing
+    Private _docFileName As String = Nothing
     Public Property JailBooking() As cJailBooking
         Get
             Return _jailBooking
@@ -165,7 +166,9 @@ Public Class ucJailBookingDetail
         End If
         ' The stream is left open because an Image read from a stream needs that stream for as
         ' long as the image is used.
+        Dim oldImage As System.Drawing.Image = Me.picParty.Image
         Me.picParty.Image = System.Drawing.Image.FromStream(New System.IO.MemoryStream(pi.ImageBlobBytes))
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
     Private Sub SetupCharges()
         lvCharges.Items.Clear()
@@ -198,6 +201,7 @@ Public Class ucJailBookingDetail
 
     Private Sub SetupDocuments()
         lvDocuments.Items.Clear()
+        LoadDocument(Nothing)
         lblNoDocsFound.Visible = True
         If JailBooking IsNot Nothing Then
             If JailBooking.JailBookingDocuments IsNot Nothing Then
@@ -239,7 +243,9 @@ Public Class ucJailBookingDetail
             ' The temp-file call creates an empty file under its own name. The file written here
             ' is a separate path with the document's extension added so the browser picks the
             ' viewer by type.
-            Dim fileName As String = System.IO.Path.GetTempFileName() + "." + doc.Extension
+            Dim tempName As String = System.IO.Path.GetTempFileName()
+            System.IO.File.Delete(tempName)
+            Dim fileName As String = tempName + "." + doc.Extension
             If (System.IO.File.Exists(fileName)) Then
                 ' The browser is navigated away before the delete so it is not still showing the
                 ' file being replaced.
@@ -248,7 +254,23 @@ Public Class ucJailBookingDetail
             End If
             System.IO.File.WriteAllBytes(fileName, doc.ImageBlobBytes)
             Me.webBrowser1.Navigate(fileName)
+            DeleteDocFile()
+            _docFileName = fileName
         End If
+    End Sub
+
+    Private Sub DeleteDocFile()
+        If _docFileName Is Nothing Then Return
+        Try
+            System.IO.File.Delete(_docFileName)
+        Catch ex As System.IO.IOException
+        Catch ex As UnauthorizedAccessException
+        End Try
+        _docFileName = Nothing
+    End Sub
+
+    Private Sub ucJailBookingDetail_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        DeleteDocFile()
     End Sub
 
 End Class
