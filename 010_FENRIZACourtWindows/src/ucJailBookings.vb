@@ -36,6 +36,7 @@ Public Class ucJailBookings
     Private Sub LoadBookings()
         Dim intCount As Integer = 0
         Dim jailBookings As New cJailBookings(Database, Globals)
+        fgBookings.Rows.Count = fgBookings.Rows.Fixed
         ' CaseObject must be set before this runs.
         jailBookings.LoadByCaseID(_case.CaseID)
 
