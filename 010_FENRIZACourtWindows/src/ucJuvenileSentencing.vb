@@ -281,6 +281,7 @@ Public Class ucJuvenileSentencing
 
                     End Try
                 Next
+                .CaseChargeSentenceSentenceProvisions.EditSentenceProvisions(_provisions)
                 .CaseChargeSentenceSpecialSentenceProvisions.EditSpecialSentenceProvisions(_specialProvisions)
                 .CaseChargeSentenceProbationConditions.EditProbationConditions(_probationConditions)
 
@@ -294,7 +295,7 @@ Public Class ucJuvenileSentencing
         _provisions.Clear()
         _specialProvisions.Clear()
 
-        If Not Me.CaseCharge Is Nothing OrElse Not Me._ClassObject Is Nothing Then
+        If Not Me.CaseCharge Is Nothing AndAlso Not Me._ClassObject Is Nothing Then
             Dim pccondition As String = "ProbationCondition"
             If CourtGlobal.Globals.Lookups.LookupGroupExists("ProbationCondition" & Me.CaseCharge.ParentCase.CourtTypeCode) Then
                 pccondition = "ProbationCondition" & Me.CaseCharge.ParentCase.CourtTypeCode
@@ -378,7 +379,7 @@ Public Class ucJuvenileSentencing
                 _probationConditions.Clear()
 
                 For Each l As String In frmp.SelectedItems
-                    _probationConditions.Add(l, CType(CourtGlobal.Globals.Lookups.GetByCode(l, "ProbationCondition"), FENRIZA.Court.Business.cBaseLookup).Description)
+                    _probationConditions.Add(l, CType(CourtGlobal.Globals.Lookups.GetByCode(l, s), FENRIZA.Court.Business.cBaseLookup).Description)
                 Next
             End If
         End Using
