@@ -37,6 +37,7 @@ Public Class ucLoginHistoryGrid
 
     Protected Sub PopulateGrid()
         Call fgLoginHistory.Clear(ClearFlags.UserData)
+        fgLoginHistory.DataSource = Nothing
         If PartyID > 0 Then
             fgLoginHistory.DataSource = Business.cParty.LoginHistory(PartyID)
             ' Newest first, so the returned data must have a CreateDate column.
