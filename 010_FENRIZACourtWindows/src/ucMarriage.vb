@@ -225,7 +225,7 @@ Public Class ucMarriage
             obj.Save()
         Next
 
-        MyBase.SaveControl()
+        Return MyBase.SaveControl()
     End Function
 
     Private Sub RefreshCaseObject()
@@ -270,13 +270,13 @@ Public Class ucMarriage
     ''' </summary>
     Private Sub StartEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles _brideGrid.SetupEditor, _groomGrid.SetupEditor, _generalGrid.SetupEditor
 
-        ' Column 0 and date editors are skipped. Any other editor must be a TextBox, or the cast
-        ' fails.
+        ' Column 0 and date editors are skipped. Only other editors that are a TextBox are
+        ' changed.
         If CourtGlobal.Globals.Settings.UpperCaseMarriageLicenseFields Then
             Dim gr As PTGQAGrid = TryCast(sender, PTGQAGrid)
             If gr IsNot Nothing Then
                 If gr.Col > 0 AndAlso TypeOf (gr.Editor) IsNot DradaNo.FENRIZADateBox Then
-                    CType(gr.Editor, TextBox).CharacterCasing = CharacterCasing.Upper
+                    If TypeOf gr.Editor Is TextBox Then CType(gr.Editor, TextBox).CharacterCasing = CharacterCasing.Upper
                 End If
             End If
         End If
