@@ -213,7 +213,11 @@ Public Class ucMarriageHistory
         ' Setting -1 first makes AfterRowColChange fire even if the first data row was already
         ' selected, so CurrentMarriage is always reassigned.
         fg.Row = -1
-        If fg.Rows.Count > fg.Rows.Fixed Then fg.Row = fg.Rows.Fixed
+        If fg.Rows.Count > fg.Rows.Fixed Then
+            fg.Row = fg.Rows.Fixed
+        ElseIf CurrentMarriage IsNot Nothing Then
+            CurrentMarriage = Nothing
+        End If
 
     End Sub
 
