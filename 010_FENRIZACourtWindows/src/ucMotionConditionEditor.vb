@@ -72,7 +72,7 @@
                 ByVal sender As System.Object, _
                 ByVal e As System.Windows.Forms.KeyEventArgs) _
             Handles txtCondition.KeyDown
-        If Me.txtCondition.Text.Length > 0 Then
+        If Me.txtCondition.Text.Trim.Length > 0 Then
             Select Case e.KeyCode
                 Case Keys.Enter
                     ' Duplicates are ignored, and the check is case-sensitive. The text box keeps
