@@ -246,12 +246,15 @@ Partial Public Class ucMuniCaseProcessAction
                         lblCaseEvent.Text = "Click here to choose an associated event"
                     End If
                     ' The notes box is shortened to 68 when the event link shows and set to 87
-                    ' when it is hidden. A type that needs no event leaves the height as it was.
+                    ' when it is hidden, including for a type that needs no event.
                     txtIssuanceNotes.Height = 68
                     ugbIssueInfo.Invalidate()
                     ugbIssueInfo.Update()
                 Else
                     lblCaseEvent.Visible = False
+                    txtIssuanceNotes.Height = 87
+                    ugbIssueInfo.Invalidate()
+                    ugbIssueInfo.Update()
                 End If
             Else
                 lblCaseEvent.Visible = False
@@ -882,10 +885,15 @@ Partial Public Class ucMuniCaseProcessAction
                 ' The query ID is the third "_"-separated part of the item name, so "a_b_42" gives
                 ' 42. A name with fewer than three parts throws here.
                 Dim sTestName As String() = e.ClickedItem.Name.Split("_"c)
-                Printing.ClearPrintVariables()
-                Globals.PreserveUserEnteredValues = True
-                PrintReport(CType(sTestName(2), Integer), True, False)
-                Globals.PreserveUserEnteredValues = False
+                Try
+                    Printing.ClearPrintVariables()
+                    Globals.PreserveUserEnteredValues = True
+                    PrintReport(CType(sTestName(2), Integer), True, False)
+                Catch ex As Exception
+                    CourtGlobal.ShowError(ex, "")
+                Finally
+                    Globals.PreserveUserEnteredValues = False
+                End Try
                 ' Report items stop here and never reach the name-based Select below.
                 Exit Sub
         End Select
@@ -906,6 +914,7 @@ Partial Public Class ucMuniCaseProcessAction
                     ' A failed print is logged, not shown, and the wait cursor is always cleared.
                     CourtGlobal.LogMessage("Printing ProcessAction Failed", ex, TraceEventType.Error, False)
                 Finally
+                    Globals.PreserveUserEnteredValues = False
                     Application.UseWaitCursor = False
                 End Try
 
