@@ -89,6 +89,7 @@ Partial Public Class ucMuniChargeDetails
         ' qa1 and qa2 from InitializeComponent.
         _caseCharge = pcCaseCharge
         InitializeComponent()
+        SetAllDisposed()
     End Sub
 
     Private Sub ucMuniChargeDetails_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -118,6 +119,7 @@ Partial Public Class ucMuniChargeDetails
                 MessageBox.Show("There are no Templates setup to handle this Charge Sentencing.")
                 Exit Sub
             Else
+                qa1.Visible = True
                 qa1.TemplateKey = template.TemplateKey
                 qa1.CourtTypeCode = courtTypeCode
                 ' Sources are cleared first because SetupGrids runs again on Load, Refresh and
@@ -142,6 +144,7 @@ Partial Public Class ucMuniChargeDetails
                 qa2.Visible = False
                 Exit Sub
             Else
+                qa2.Visible = True
                 qa2.TemplateKey = template.TemplateKey
                 qa2.CourtTypeCode = courtTypeCode
                 qa2.SourceObjects.Clear()
