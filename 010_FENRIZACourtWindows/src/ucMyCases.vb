@@ -91,6 +91,7 @@ Public Class ucMyCases
 #Region " Events "
 
   Private Sub fg_dblclick(ByVal sender As Object, ByVal e As EventArgs) Handles fg.DoubleClick
+    If fg.Selection.r1 < 0 Then Exit Sub
     Dim row = fg.Rows(fg.Selection.r1)
 
     System.Windows.Forms.Application.UseWaitCursor = True
