@@ -94,7 +94,7 @@ Public Class ucNote
             End If
             If CourtGlobal.CurrentUser.Rights.CanAccess("ViewEditJudgeNote") Then ds.Add(New cComboItem("Judge", CInt(cBaseCaseNote.NoteTypeEnum.NoteJudge)))
             If CourtGlobal.CurrentUser.Rights.CanAccess("ViewEditCourtNote") Then ds.Add(New cComboItem("Court", CInt(cBaseCaseNote.NoteTypeEnum.NoteCourt)))
-            If CourtGlobal.CurrentUser.Rights.CanAccess("ViewEditProsecutorNote ") Then ds.Add(New cComboItem("Prosecutor", CInt(cBaseCaseNote.NoteTypeEnum.NoteProsecutor)))
+            If CourtGlobal.CurrentUser.Rights.CanAccess("ViewEditProsecutorNote") Then ds.Add(New cComboItem("Prosecutor", CInt(cBaseCaseNote.NoteTypeEnum.NoteProsecutor)))
         End If
 
         With Me.cboNoteType

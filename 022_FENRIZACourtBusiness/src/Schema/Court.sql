@@ -4352,7 +4352,7 @@ INSERT INTO tblRight (RightName, RightDescription) VALUES
     ('ViewEditCourtNote', 'ViewEditCourtNote'),
     ('ViewEditJudgeNote', 'ViewEditJudgeNote'),
     ('ViewEditPrivateNote', 'ViewEditPrivateNote'),
-    ('ViewEditProsecutorNote ', 'ViewEditProsecutorNote '),
+    ('ViewEditProsecutorNote', 'ViewEditProsecutorNote'),
     ('ViewEditUserInfo', 'ViewEditUserInfo'),
     ('ViewOriginalImages', 'ViewOriginalImages'),
     ('ViewOtherActiveCaseUsers', 'ViewOtherActiveCaseUsers'),
