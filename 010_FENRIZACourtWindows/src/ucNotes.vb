@@ -403,7 +403,11 @@ Public Class ucNotes
             End If
             ' The tab turns black only when no note row is left to select.
             ChangeTabColor(_notesTab, fg.Row > 0)
-            CurrentNote = Nothing
+            If fg.Row > 0 Then
+                LoadNote(fg.Rows(fg.Row).UserData)
+            Else
+                CurrentNote = Nothing
+            End If
         End If
 
     End Sub
@@ -459,8 +463,9 @@ Public Class ucNotes
             Case Keys.Insert
                 AddNote()
             Case Keys.Delete
-                ' With no current note, DeleteNote shows its own nothing-selected message.
-                If _currentNote Is Nothing OrElse _currentNote.LoggedInUserCanDelete Then
+                ' With no selected note, DeleteNote shows its own nothing-selected message.
+                Dim selectedNote As cCaseNote = If(fg.Row > 0, TryCast(fg.Rows(fg.Row).UserData, cCaseNote), Nothing)
+                If selectedNote Is Nothing OrElse selectedNote.LoggedInUserCanDelete Then
                     DeleteNote()
                 Else
                     MessageBox.Show("You do not have permissions to delete this type of note.", "Insufficient Permissions", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -616,6 +621,12 @@ Public Class ucNotes
 
         Dim genericFiles As New Collections.Specialized.ListDictionary()
 
+        If CurrentNote Is Nothing Then
+            MessageBox.Show("Please select a note!", "No Note Selected",
+                            System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+
         If CurrentNote.Documents IsNot Nothing AndAlso CurrentNote.Documents.Count > 0 Then
             ' Keys take the form "table|id". ListDictionary.Add throws if a key is repeated.
             genericFiles.Add(CurrentNote.GetTableName & "|" & CurrentNote.CaseNoteID.ToString, CurrentNote)
@@ -663,11 +674,11 @@ Public Class ucNotes
             Return
         End If
 
-        ' The handler of PasteImages attaches the images. Afterwards only Documents is counted to
-        ' set the view button.
+        ' The handler of PasteImages attaches the images. Afterwards Documents and
+        ' CaseNoteDocuments are counted to set the view button.
         RaiseEvent PasteImages(CurrentNote, 1)
 
-        btnViewAttachments.Enabled = CurrentNote.Documents.Count > 0
+        btnViewAttachments.Enabled = (CurrentNote.Documents.Count > 0 OrElse CurrentNote.CaseNoteDocuments IsNot Nothing AndAlso CurrentNote.CaseNoteDocuments.Count > 0)
 
     End Sub
 
