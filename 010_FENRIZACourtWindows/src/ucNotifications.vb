@@ -342,9 +342,9 @@ Public Class ucNotifications
                     Me.CaseNotification = TryCast(row.UserData, cCaseNotification)
                     If Not Me.CaseNotification Is Nothing Then
                         ' Delete stays enabled only while the sent date is the default DateTime,
-                        ' the same value that marks a row as pending. This overrides the
-                        ' rights-based setting from SetupDisplay.
-                        Me.btnDeleteRow.Enabled = Me.CaseNotification.NotificationSentDate = New DateTime
+                        ' the same value that marks a row as pending, and the user has delete
+                        ' rights, as checked in SetupDisplay.
+                        Me.btnDeleteRow.Enabled = CourtGlobal.CurrentUser.Rights.CanDelete("Notification") AndAlso Me.CaseNotification.NotificationSentDate = New DateTime
                         ' The CaseNotification setter just above rebuilt _ucNotification for this
                         ' non-Nothing notification, so it is set at this point.
                         Me._ucNotification.ShowSubject = Me.CaseNotification.NotificationType = 2
