@@ -7,6 +7,7 @@ Public Class ucNotificationsGrid
 
     Private _current As cPartyNotification
     Private _loading As Boolean
+    Private _party As cParty
 
     Public Sub New()
         InitializeComponent()
@@ -28,7 +29,9 @@ Public Class ucNotificationsGrid
         ' before the reload.
         fg.Rows.Count = 1
 
+        If _party IsNot Nothing Then _party.Dispose()
         Dim tmp As New cParty(Globals.Database, Globals)
+        _party = tmp
         tmp.Load(Globals.Database.CurrentUser.PartyID)
 
         ' Newest notifications come first.
@@ -112,5 +115,9 @@ Public Class ucNotificationsGrid
 
     Private Sub ucNotificationsGrid_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         AutoSizeGrid()
+    End Sub
+
+    Private Sub ucNotificationsGrid_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If _party IsNot Nothing Then _party.Dispose()
     End Sub
 End Class
