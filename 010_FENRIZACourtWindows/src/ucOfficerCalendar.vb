@@ -42,8 +42,8 @@ Public Class ucOfficerCalendar
         For Each n As TreeNode In tvOfficer.Nodes
             If n.Tag Is SelectedOfficer Then
                 tvOfficer.SelectedNode = n
-                ' The click handler skips its work here: SelectedOfficer is already this node's
-                ' Tag, so the IsNot check stops any loop back into the setter.
+                ' The click handler loads this node's ranges here: SelectedOfficer is already this
+                ' node's Tag, so the setter's IsNot check stops any loop back into it.
                 tvOfficer_NodeMouseClick(tvOfficer, New TreeNodeMouseClickEventArgs(n, MouseButtons.Left, 1, 1, 1))
                 Exit Sub
             End If
@@ -195,8 +195,8 @@ Public Class ucOfficerCalendar
         If _loading Then Exit Sub
 
         ' Only officer nodes change the selection. Clicking the officer that is already selected
-        ' does not reload it.
-        If TypeOf (e.Node.Tag) Is cParty AndAlso e.Node.Tag IsNot SelectedOfficer Then
+        ' reloads its ranges.
+        If TypeOf (e.Node.Tag) Is cParty Then
             LoadNode(e.Node)
             SelectedOfficer = TryCast(e.Node.Tag, cParty)
 
@@ -285,8 +285,10 @@ Public Class ucOfficerCalendar
                     officer.ResetDateRangeNodes()
                     LoadTreeView(Nothing)
                     SelectOfficerNodeInTreeView()
-                    LoadNode(SelectedOfficer.TreeNode)
-                    SelectedOfficer.TreeNode.Expand()
+                    If Not SelectedOfficer Is Nothing Then
+                        LoadNode(SelectedOfficer.TreeNode)
+                        SelectedOfficer.TreeNode.Expand()
+                    End If
                 Else
                     MessageBox.Show("Please select a date range(s).", "No Range(s) Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -327,6 +329,7 @@ Public Class ucOfficerCalendar
     End Sub
 
     Private Sub ucOfficerCalendar_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        _selectedOfficer = Nothing
         If Not _officers Is Nothing Then
             ' Dropping the list makes the next Officers read query the active officers again.
             _officers.Clear()
