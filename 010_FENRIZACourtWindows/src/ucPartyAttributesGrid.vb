@@ -181,10 +181,16 @@ Public Class ucPartyAttributesGrid
                     Dim att As cPartyAttribute = TryCast(row.UserData, cPartyAttribute)
                     If att IsNot Nothing Then
                         If att.FieldExists(col) Then
-                            ' Each edit is saved at once. If Save throws, the exception leaves
-                            ' this handler uncaught.
-                            att.FieldByName(col) = row.Item(e.Col)
-                            att.Save()
+                            ' Each edit is saved at once. If saving fails, the error is shown and
+                            ' the field is put back to its previous value.
+                            Dim oldVal As Object = att.FieldByName(col)
+                            Try
+                                att.FieldByName(col) = row.Item(e.Col)
+                                att.Save()
+                            Catch ex As Exception
+                                att.FieldByName(col) = oldVal
+                                Call CourtGlobal.ShowError(ex, "")
+                            End Try
                             ' Refreshing redisplays what the record holds after saving, not what
                             ' was typed.
                             Me.RefreshRow(row)
