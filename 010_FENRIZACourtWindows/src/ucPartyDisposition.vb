@@ -495,15 +495,15 @@ Public Class ucPartyDisposition
                     party.Save()
 
                 Case Cols.PartyDispositionDate
-                    party.DispositionDate = strOld
+                    party.DispositionDate = If(strOld.Trim.Length > 0, CDate(strOld), Nothing)
                     party.Save()
 
                 Case Cols.AnswerDate
-                    party.AnswerDate = strOld
+                    party.AnswerDate = If(strOld.Trim.Length > 0, CDate(strOld), Nothing)
                     party.Save()
 
                 Case Cols.SatisfiedDate
-                    party.SatisfiedDate = strOld
+                    party.SatisfiedDate = If(strOld.Trim.Length > 0, CDate(strOld), Nothing)
                     party.Save()
 
                 Case Cols.PartyJudgeAtDisposition
@@ -588,12 +588,15 @@ Public Class ucPartyDisposition
 
                 Case Cols.ExaminingDoctorAssignedDate
                     party.ExaminingDoctorAssignedDate = dateeditor.Value
+                    party.Save()
 
                 Case Cols.ExaminingPsychiatristAssignedDate
                     party.ExaminingPsychiatristAssignedDate = dateeditor.Value
+                    party.Save()
 
                 Case Cols.ExaminingNeutralPartyAssignedDate
                     party.ExaminingNuetralPartyAssignedDate = dateeditor.Value
+                    party.Save()
 
             End Select
 
@@ -633,11 +636,11 @@ Public Class ucPartyDisposition
 
 
                 Case Cols.PartyDispositionDate
-                    rel.DispositionDate = strOld
+                    rel.DispositionDate = If(strOld.Trim.Length > 0, CDate(strOld), Nothing)
                     rel.Save()
 
                 Case Cols.AnswerDate
-                    rel.AnswerDate = strOld
+                    rel.AnswerDate = If(strOld.Trim.Length > 0, CDate(strOld), Nothing)
                     rel.Save()
 
                 Case Cols.PartyJudgeAtDisposition
