@@ -18,10 +18,10 @@ Public Class ucPartyEmploymentSingle
         Me.Employment = per
         If Not Me.Employment Is Nothing Then
             Dim activityLookup As FENRIZA.Court.Business.cLookup
-            ' The setter above has already set ActivityType. This exact-case match replaces it,
-            ' and if it finds nothing, the first type by display order is used.
+            ' The setter above has already set ActivityType. This match, which ignores case and
+            ' surrounding spaces, replaces it, and if it finds nothing, the first type by display order is used.
             activityLookup = (From x In CourtGlobal.Globals.Lookups _
-                            Where x.LookupGroup = "ActivityType" AndAlso x.Code = Employment.ActivityType).FirstOrDefault()
+                            Where x.LookupGroup = "ActivityType" AndAlso x.Code.ToLower.Trim = Employment.ActivityType.ToLower.Trim).FirstOrDefault()
             Me.ActivityType = activityLookup
         End If
     End Sub
@@ -164,14 +164,13 @@ Public Class ucPartyEmploymentSingle
                         Me.Employment.Name = searchParty.Party.DisplayName
                     End If
                     ' When Address1 is empty, all five address fields are overwritten. The phone
-                    ' is only filled inside this branch, so a record that already has Address1
-                    ' never gets a phone.
-                    If Me.Employment.Address1.Trim.Length = 0 Then  'Go grab the data if we don't have it
+                    ' is filled when it is empty, whether or not the record already has Address1.
+                    If Me.Employment.Address1.Trim.Length = 0 OrElse Me.Employment.Phone.Trim.Length = 0 Then  'Go grab the data if we don't have it
                         Dim p As New FENRIZA.Court.Business.cParty(CourtGlobal.Database, CourtGlobal.Globals)
                         p.Load(Me.Employment.EmployerID)
                         ' An ID of 0 or less means no party was loaded for that ID.
                         If p.ID > 0 Then
-                            If Not p.CurrentAddress Is Nothing Then
+                            If Me.Employment.Address1.Trim.Length = 0 AndAlso Not p.CurrentAddress Is Nothing Then
                                 With p.CurrentAddress
                                     Me.Employment.Address1 = .Address1
                                     Me.Employment.Address2 = .Address2
