@@ -320,6 +320,12 @@ Public Class ucPlanDetails
                             e.Cancel = True
                         End If
 
+                    ElseIf sched IsNot Nothing Then
+                        If sched.PaymentDueDate = Date.MinValue Then
+                            Me.fgSchedule.Rows(e.Row).Item(eColSched.DueDate) = ""
+                        Else
+                            Me.fgSchedule.Rows(e.Row).Item(eColSched.DueDate) = sched.PaymentDueDate
+                        End If
                     End If
                     sched = Nothing
 
@@ -337,7 +343,7 @@ Public Class ucPlanDetails
                 If Me.CurrentScheduleRecord IsNot Nothing AndAlso Me.CurrentScheduleRecord.AmountDue > 0 Then
                     Me.utmMain.Tools("AdjustPayments").SharedProps.Visible = True
                 Else
-                    Me.utmMain.Tools("AdjustPayments").SharedProps.Visible = True
+                    Me.utmMain.Tools("AdjustPayments").SharedProps.Visible = False
                 End If
 
                 'Only enable the due date tool if more than one row is 
@@ -518,7 +524,7 @@ Public Class ucPlanDetails
         If MessageBox.Show("Are you sure you wish to delete this payment plan?", "Confirm Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             ' The confirmation comes before the rights check. This control only raises
             ' DeletePaymentPlan with the plan as sender; the listener does the deleting.
-            If CourtGlobal.CheckRights(PaymentPlan.ToBaseItem, "Delete Payment Plan", "DeletePaymentPlan") Then
+            If PaymentPlan IsNot Nothing AndAlso CourtGlobal.CheckRights(PaymentPlan.ToBaseItem, "Delete Payment Plan", "DeletePaymentPlan") Then
                 RaiseEvent DeletePaymentPlan(PaymentPlan, EventArgs.Empty)
             End If
         End If
