@@ -116,8 +116,12 @@ Public Class ucPrintWeaponsLicense
                 caseImage.Images(0).Sort("DocumentSequence ASC, PageSequence ASC")
                 For Each img In caseImage.Images(0)
                     If img.DocumentSequence = 1 Then
+                        Dim previousImage As Image = Me.AppImage
                         Me.AppImage = Image.FromStream(img.ImageStream)
                         Me.pbAppImage.Image = Me.AppImage
+                        If previousImage IsNot Nothing Then
+                            previousImage.Dispose()
+                        End If
                     End If
                 Next img
             End If
@@ -194,7 +198,7 @@ Public Class ucPrintWeaponsLicense
         'Check for suffix and attach if exists
         row = Me.AppDataTable.NewRow()
         row.Item("Field") = "Last Name"
-        row.Item("Value") = If(suffix Is String.Empty, lastName, lastName + ", " + suffix)
+        row.Item("Value") = If(suffix = String.Empty, lastName, lastName + ", " + suffix)
         Me.AppDataTable.Rows.Add(row)
 
         Dim dateOfBirth As Date? = CaseParty.Party.DOB
