@@ -320,6 +320,7 @@ Public Class ucProbationCompliance
 
         ClearFG()
         ClearFGChild()
+        Me.CurrentCompliance = Nothing
 
         If Not Compliances Is Nothing Then
 
