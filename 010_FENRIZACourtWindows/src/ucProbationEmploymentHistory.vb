@@ -208,6 +208,7 @@ Public Class ucProbationEmploymentHistory
                         End If
                     Else
                         row.Item(ecol.Employer) = pemp.Name
+                        row.Item(ecol.NumberDays) = Nothing
                     End If
                 Else
                     row.Item(ecol.Employer) = ""
@@ -277,7 +278,7 @@ Public Class ucProbationEmploymentHistory
                             pemp.ActivityType = lookup.Code
                             Me._ucSingle.ActivityType = lookup
                         Else
-                            Me.fg.Rows(e.Row).Item(e.Col) = pemp.ActivityType
+                            Me.RefreshRow(e.Row)
                         End If
                 End Select
                 ' The employment is saved after every grid edit, whichever column was edited.
