@@ -22,6 +22,7 @@ Public Class ucProbationGeneral
 #Region " Constructors "
     Public Sub New(ByVal pcCase As cCase)
         MyBase.New(pcCase)
+        _case = pcCase
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
