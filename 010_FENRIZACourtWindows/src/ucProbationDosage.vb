@@ -54,7 +54,7 @@ Public Class ucProbationDosage
             Me.SetupDisplay()
         End Set
     End Property
-    Private Property ProbationCase() As cCase
+    Friend Property ProbationCase() As cCase
         Get
             Return Me._ProbationCase
         End Get

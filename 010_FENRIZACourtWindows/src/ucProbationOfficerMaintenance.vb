@@ -39,6 +39,7 @@ Public Class ucProbationOfficerMaintenance
                 ucdosage.Dock = DockStyle.Fill
                 pnlDosage.Controls.Add(ucdosage)
             Else
+                CType(pnlDosage.Controls(0), ucProbationDosage).ProbationCase = ProbationCase
                 CType(pnlDosage.Controls(0), ucProbationDosage).Dosages = ProbationCase.ParentProbationCaseCharge.CaseChargeProbationDosages
             End If
 
