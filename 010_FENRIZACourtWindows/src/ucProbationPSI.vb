@@ -67,6 +67,7 @@ Public Class ucProbationPSI
             ' Switching to a different collection saves the old one first; assigning the same one
             ' does not.
             If _psis IsNot Nothing AndAlso _psis IsNot Value Then _psis.Save()
+            If _psis IsNot Value Then _casePSI = Nothing
             _psis = Value
             SetupDisplay()
         End Set
@@ -200,7 +201,7 @@ Public Class ucProbationPSI
             Using openFileDlg As New OpenFileDialog()
                 openFileDlg.Multiselect = False
                 openFileDlg.Filter = "Supported Document Files (tif,pdf,doc,docx)|*.tif;*.pdf;*.tiff;*.doc;*.docx|Tiff files (*.tif)|*.tif" &
-                                    ";*.tif|Adobe PDF Files (*.pdf)|*.pdf|Word Documents (*.doc;*.docx)|*.doc;*.docx|All files (*.*)|*.*"
+                                    ";*.tiff|Adobe PDF Files (*.pdf)|*.pdf|Word Documents (*.doc;*.docx)|*.doc;*.docx|All files (*.*)|*.*"
                 If openFileDlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                     If Not String.IsNullOrWhiteSpace(openFileDlg.FileName) Then
                         ' In document mode this field holds a file path, in folder mode a folder
@@ -322,8 +323,8 @@ Public Class ucProbationPSI
                     r(ecol.InterviewDate) = Nothing
                 End If
 
-                ' This lookup matches group and code exactly, case and spaces included, while
-                ' SetupCombos trims and ignores case.
+                ' This lookup trims the group and ignores its case, as SetupCombos does; the code
+                ' must match exactly.
                 r(ecol.Category) = GetDescription(.PsiCategory, "PSICategory")
                 r(ecol.InterviewerPartyID) = GetInterviewer(.InterviewerPartyID)
 
@@ -338,7 +339,7 @@ Public Class ucProbationPSI
         ' An empty code or group gives an empty description; code must not be Nothing.
         If code.Length = 0 OrElse _
            lookupgroup.Trim.Length = 0 Then Return returnValue
-        Dim l As cLookup = (From lp In Globals.Lookups Where lp.LookupGroup = lookupgroup And lp.Code = code).FirstOrDefault
+        Dim l As cLookup = (From lp In Globals.Lookups Where lp.LookupGroup.Trim.ToLower = lookupgroup.Trim.ToLower And lp.Code = code).FirstOrDefault
         If l IsNot Nothing Then returnValue = l.Description
         Return returnValue
     End Function
