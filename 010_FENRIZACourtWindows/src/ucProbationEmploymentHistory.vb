@@ -60,7 +60,7 @@ Public Class ucProbationEmploymentHistory
 
     Private _ProbationCase As FENRIZA.Court.Business.cCase = Nothing
 
-    Private Property ProbationCase() As FENRIZA.Court.Business.cCase
+    Friend Property ProbationCase() As FENRIZA.Court.Business.cCase
         Get
             Return _ProbationCase
         End Get

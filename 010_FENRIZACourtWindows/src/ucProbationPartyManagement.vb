@@ -64,6 +64,7 @@ Public Class ucProbationPartyManagement
       If pnlEmploymentHistory.Controls.Count = 0 Then
         pnlEmploymentHistory.Controls.Add(New ucProbationEmploymentHistory(Me.ProbationCase.FirstDefendant.Party.PartyEmployments, Me.ProbationCase))
       Else
+        DirectCast(pnlEmploymentHistory.Controls(0), ucProbationEmploymentHistory).ProbationCase = Me.ProbationCase
         DirectCast(pnlEmploymentHistory.Controls(0), ucProbationEmploymentHistory).Employments = Me.ProbationCase.FirstDefendant.Party.PartyEmployments
       End If
 
