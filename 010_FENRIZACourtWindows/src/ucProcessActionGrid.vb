@@ -306,8 +306,11 @@ Public Class ucProcessActionGrid : Inherits FENRIZABaseCollectionUC
                 ' The flag is set only for the length of the print call and is cleared straight
                 ' after it.
                 CourtGlobal.Globals.PreserveUserEnteredValues = True
-                PrintReport(CInt(sParams(2)))
-                CourtGlobal.Globals.PreserveUserEnteredValues = False
+                Try
+                    PrintReport(CInt(sParams(2)))
+                Finally
+                    CourtGlobal.Globals.PreserveUserEnteredValues = False
+                End Try
             Case Else
                 'This handles Tools
                 Select Case e.ClickedItem.Name.ToLower
@@ -322,10 +325,10 @@ Public Class ucProcessActionGrid : Inherits FENRIZABaseCollectionUC
                             Application.UseWaitCursor = True
                             CourtGlobal.Globals.PreserveUserEnteredValues = True
                             PrintDoc.PrintDocument(_current, True)
-                            CourtGlobal.Globals.PreserveUserEnteredValues = False
                         Catch exerr As Exception
                             CourtGlobal.LogMessage("Printing ProcessAction Failed", exerr, TraceEventType.Error, False)
                         Finally
+                            CourtGlobal.Globals.PreserveUserEnteredValues = False
                             Application.UseWaitCursor = False
                         End Try
                     Case "assignpetition"
@@ -400,10 +403,10 @@ Public Class ucProcessActionGrid : Inherits FENRIZABaseCollectionUC
                 If fgProcessAction.Cols(e.Col).Editor IsNot Nothing AndAlso TypeOf (fgProcessAction.Cols(e.Col).Editor) Is ComboBox Then
                     Dim oCbo As ComboBox = CType(fgProcessAction.Cols(e.Col).Editor, ComboBox)
                     If Not oCbo Is Nothing Then
-                        sNewValue = oCbo.SelectedValue.ToString
+                        sNewValue = Convert.ToString(oCbo.SelectedValue)
                     End If
                 Else
-                    sNewValue = r.Item(e.Col).ToString
+                    sNewValue = Convert.ToString(r.Item(e.Col))
                 End If
                 Dim Field As cFieldDefault = CourtGlobal.Globals.FieldDefaults_GetByFieldNameFieldTableName(sFieldName, oAction.GetTableName)
                 If Not Field Is Nothing AndAlso Not String.IsNullOrEmpty(Field.FieldFormat) Then
