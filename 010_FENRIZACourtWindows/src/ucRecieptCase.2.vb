@@ -313,8 +313,6 @@ Partial Public Class ucRecieptCase
                 Dim nCount As Integer = 0
                 For Each citation As cCitation In _Case.Citations
                     If citation.CitationNumber.Length > 0 Then
-                        Fees.AppendFormat("{0}{1}", If(Fees.Length > 0, ", ", ""), citation.CitationNumber)
-                        nCount += 1
                         ' At most four non-blank citation numbers are listed, then "....". For
                         ' example, citations A, B, C, D and E give "Citation #  A, B, C, D....".
                         ' Blank numbers are skipped and not counted.
@@ -322,6 +320,8 @@ Partial Public Class ucRecieptCase
                             Fees.Append("....")
                             Exit For
                         End If
+                        Fees.AppendFormat("{0}{1}", If(Fees.Length > 0, ", ", ""), citation.CitationNumber)
+                        nCount += 1
                     End If
                 Next
                 ' The prefix is added only when at least one number was written, so a case whose
@@ -347,6 +347,11 @@ Partial Public Class ucRecieptCase
             If _Case IsNot Nothing Then
                 ActiveProcess = _Case.ActiveProcess
                 CaseAlerts = _Case.CaseAlerts.Where(Function(alert) alert.Active).Count()
+                If _Case.CourtType.CashierWarningFutureEvent Then
+                    FutureCourtEvent = _Case.FutureEventScheduled
+                Else
+                    FutureCourtEvent = False
+                End If
             End If
 
             SetTextOnlblCollection()
@@ -373,6 +378,8 @@ Partial Public Class ucRecieptCase
             End If
             If pcCase.CaseCharges.Count > 0 Then
                 SetMuniCaseChargeDescription(pcCase.CaseCharges.ElementAt(0).ToString)
+            Else
+                SetMuniCaseChargeDescription("")
             End If
             LoadCaseCharges()
             Dim dAmount As Decimal = Me._CaseMasterFinancial.BondAmountAvailable
@@ -441,13 +448,13 @@ Partial Public Class ucRecieptCase
                                     End If
                                 End If
                                 With Me.chkTrafficSchool
-                                    .Text &= " (Age:  " & age & ", Courses Taken To Date:  " & _Case.DrivingSchoolEventCount().ToString() & ")"
+                                    .Text = TrafficSchoolBaseText() & " (Age:  " & age & ", Courses Taken To Date:  " & _Case.DrivingSchoolEventCount().ToString() & ")"
                                 End With
                             Else
                                 If _Case.ElectedSchoolInLastYear() Then
                                     Me.chkTrafficSchool.Enabled = False
                                     With Me.chkTrafficSchool
-                                        .Text &= String.Format("  (Attended School {0})", dLastElectedSchool.ToShortDateString())
+                                        .Text = TrafficSchoolBaseText() & String.Format("  (Attended School {0})", dLastElectedSchool.ToShortDateString())
                                     End With
                                 Else
                                     Me.chkTrafficSchool.Enabled = True
@@ -462,6 +469,15 @@ Partial Public Class ucRecieptCase
             End If
         End If
     End Sub
+
+    Private Function TrafficSchoolBaseText() As String
+        Dim sText As String = Me.chkTrafficSchool.Text
+        For Each sMarker As String In {" (Age:  ", "  (Attended School "}
+            Dim nAt As Integer = sText.IndexOf(sMarker)
+            If nAt >= 0 Then sText = sText.Substring(0, nAt)
+        Next
+        Return sText
+    End Function
 
     Private Sub FlashTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles FlashTimer.Tick
         If Me.lblMissingFees.ForeColor = Color.Red Then
