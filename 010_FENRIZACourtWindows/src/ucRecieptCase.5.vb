@@ -245,6 +245,7 @@ Partial Public Class ucRecieptCase
                             CE.Save()
                         Next i
                     End If
+                    frm.Dispose()
                 End If
                 CF = Nothing
                 Dim bAddAffidavitFeeAutomatically As Boolean = False
