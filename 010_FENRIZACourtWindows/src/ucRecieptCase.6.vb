@@ -231,7 +231,7 @@ Partial Public Class ucRecieptCase
                                 lCaseFee.Save()
                                 ' save disbursements
                                 lCaseFee.CaseFeeDisbursements.Save()
-                                CMF.ReduceFine = True
+                                CMF.Dismiss = True
                             End With
                         End If
 
@@ -376,7 +376,7 @@ Partial Public Class ucRecieptCase
                                 lCaseFee.Save()
                                 ' save disbursements
                                 lCaseFee.CaseFeeDisbursements.Save()
-                                CMF.ReduceFine = True
+                                CMF.Dismiss = True
                             End With
                         End If
 
