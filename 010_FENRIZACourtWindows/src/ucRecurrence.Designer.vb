@@ -235,7 +235,7 @@ Partial Class ucRecurrence
         '
         Me.cboRecurrenceMonthDayType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboRecurrenceMonthDayType.FormattingEnabled = True
-        Me.cboRecurrenceMonthDayType.Items.AddRange(New Object() {"None", "Day", "WeekDay", "WeekendDay", "Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday", "Saturday", "Sunday"})
+        Me.cboRecurrenceMonthDayType.Items.AddRange(New Object() {"None", "Day", "WeekDay", "WeekendDay", "Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday", "Saturday"})
         Me.cboRecurrenceMonthDayType.Location = New System.Drawing.Point(148, 55)
         Me.cboRecurrenceMonthDayType.Name = "cboRecurrenceMonthDayType"
         Me.cboRecurrenceMonthDayType.Size = New System.Drawing.Size(106, 23)
