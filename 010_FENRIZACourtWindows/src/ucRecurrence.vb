@@ -310,7 +310,7 @@ Public Class ucRecurrence
 
         If Not ParentItem Is Nothing Then ParentItem.SetRecurrence(c)
 
-        Return Recurrence
+        Return c
 
     End Function
     ''' <summary>
