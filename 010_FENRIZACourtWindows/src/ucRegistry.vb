@@ -90,6 +90,8 @@ Partial Public Class ucRegistry
     Private Sub HandleCheckModified(ByVal pCheck As cCheck)
         Dim iTransactionID As Integer = pCheck.CheckDetails.Items(0).TransactionID
 
+        If _Transactions Is Nothing Then Return
+
         For Each item As cTransaction In _Transactions
             If item.TransactionID = iTransactionID Then
                 SetupDisplay()
