@@ -198,6 +198,7 @@ Public Class ucRequestManagement
                 For Each dr As DataRow In dt.Rows
                     rowIdx += 1
                     bby = False
+                    cas = Nothing
 
                     caseid = CIntFromObj(dr.Item("CaseID"))
                     itemid = CIntFromObj(dr.Item("EvidenceID"))
@@ -292,6 +293,9 @@ Public Class ucRequestManagement
                                     checkout = New cItemCheckout(Database, Globals)
                                     checkout.Load(checkoutid)
                                 End If
+                            Else
+                                checkout = New cItemCheckout(Database, Globals)
+                                checkout.Load(checkoutid)
                             End If
                         Else
                             ' A checkout whose CaseID is not above zero is loaded on its own and
@@ -312,6 +316,7 @@ Public Class ucRequestManagement
                         End If
                         checkout.ParentCollection = ic
                         If cas IsNot Nothing Then
+                            RemoveHandler cas.ChildChanged, AddressOf HandleChildChanged
                             AddHandler cas.ChildChanged, AddressOf HandleChildChanged
                         End If
                     End If
@@ -397,6 +402,7 @@ Public Class ucRequestManagement
                         End If
                     End If
                 Next
+                RemoveGroupMemberRow(requestid)
             Next
         End If
     End Sub
@@ -428,8 +434,26 @@ Public Class ucRequestManagement
                         End If
                     End If
                 Next
+                RemoveGroupMemberRow(requestid)
             Next
         End If
+    End Sub
+    Private Sub ReleaseCaseRef(ByVal ic As cItemCheckout)
+        If _itemCheckout_CaseIDRef.ContainsKey(ic.ItemCheckoutID) Then
+            RemoveGlobalRef(_itemCheckout_CaseIDRef(ic.ItemCheckoutID), ic.ItemCheckoutID)
+        End If
+    End Sub
+    Private Sub RemoveGroupMemberRow(ByVal requestid As Integer)
+        Dim ic As cItemCheckout = Nothing
+        For i As Integer = fgGroup.Rows.Count - 1 To fgGroup.Rows.Fixed Step -1
+            ic = TryCast(fgGroup.Rows(i).UserData, cItemCheckout)
+            If ic IsNot Nothing AndAlso ic.ItemCheckoutID = requestid Then
+                ReleaseCaseRef(ic)
+                ItemCheckOutGroupMembers.Remove(ic)
+                fgGroup.Rows.Remove(i)
+                Exit For
+            End If
+        Next
     End Sub
     ''' <summary>
     ''' Empty when fg is disposed. GetDeletedRequestsQuery and GetFulfilledRequestsQuery then return
@@ -685,6 +709,12 @@ Public Class ucRequestManagement
             Next
             fg.Rows.Count = fg.Rows.Fixed
         End If
+        If Not BugOffGroup() Then
+            For i = 0 To fgGroup.Rows.Count - 1
+                fgGroup.Rows(i).UserData = Nothing
+            Next
+            fgGroup.Rows.Count = fgGroup.Rows.Fixed
+        End If
         If ClearItemCheckouts Then
             For Each cc As cItemCheckout In ItemCheckOuts
                 If _itemCheckout_CaseIDRef.ContainsKey(cc.ItemCheckoutID) Then
@@ -763,8 +793,8 @@ Public Class ucRequestManagement
             Next
             btnNewItems.Visible = True
         End If
-        ' The group panel follows the last row added, otherwise the current row.
-        If iFgRow IsNot Nothing AndAlso IndexOutOfRange(iFgRow.Index) = False Then
+        ' The group panel follows the last row added when it is an fg row, otherwise the current row.
+        If iFgRow IsNot Nothing AndAlso iFgRow.Grid Is fg AndAlso IndexOutOfRange(iFgRow.Index) = False Then
             LoadGroupItems(iFgRow.Index)
         ElseIf IndexOutOfRange(fg.Row) = False Then
             LoadGroupItems(fg.Row)
@@ -1095,6 +1125,7 @@ Public Class ucRequestManagement
                             Next
                             Groups.Remove(ic.ItemCheckoutID)
                         End If
+                        ReleaseCaseRef(ic)
                         ItemCheckOuts.Remove(ic)
                     End If
                     ic.Delete(True)
@@ -1107,6 +1138,7 @@ Public Class ucRequestManagement
                 ic2 = TryCast(fgGroup.Rows(j).UserData, cItemCheckout)
                 If ic2 IsNot Nothing Then
                     If ic2.StorageItemID = itemstodelete(i) Then
+                        ReleaseCaseRef(ic2)
                         ItemCheckOutGroupMembers.Remove(ic2)
                         ic2.Delete(True)
                         fgGroup.Rows(j).UserData = Nothing
@@ -1118,11 +1150,10 @@ Public Class ucRequestManagement
             ' item's checkouts saved.
             Dim si As New cStorageItem(Database, Globals)
             si.Load(itemstodelete(i))
-            For j As Integer = 0 To si.ItemCheckouts.Count - 1
+            For j As Integer = si.ItemCheckouts.Count - 1 To 0 Step -1
                 If si.ItemCheckouts.ElementAt(j).RequestNotProcessed Then
                     If si.ItemCheckouts.ElementAt(j).RequestMadeByPartyID = CurrentUser.PartyID Then
                         si.ItemCheckouts.ElementAt(j).Delete(False)
-                        j -= 1
                     End If
                 End If
             Next
@@ -1236,7 +1267,7 @@ Public Class ucRequestManagement
                         ' fresh loads owned by this method and disposed after printing.
                         si = cas.StorageItems.Item(ic.StorageItemID)
                         si2 = New cStorageItem(Database, Globals)
-                        si2.Load(si.ID)
+                        si2.Load(ic.StorageItemID)
                     End If
                 Else
                     si2 = New cStorageItem(Database, Globals)
