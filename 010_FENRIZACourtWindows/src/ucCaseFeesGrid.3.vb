@@ -492,6 +492,8 @@ Partial Public Class ucCaseFeesGrid
                 If Fee.Check IsNot Nothing AndAlso Fee.Check.CheckID > 0 AndAlso
                     Fee.Check.CheckDate = Nothing AndAlso Fee.Check.VoidDate = Nothing Then
                     fgFees.Cursor = Cursors.Hand
+                Else
+                    fgFees.Cursor = Cursors.Default
                 End If
             Else
                 fgFees.Cursor = Cursors.Default
