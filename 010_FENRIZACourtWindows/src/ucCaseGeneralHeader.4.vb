@@ -73,7 +73,9 @@ Partial Public Class ucCaseGeneralHeader
     Public Sub AdjustSentToCollections() Implements IGeneralHeader.AdjustSentToCollections
         If _case Is Nothing Then Exit Sub
         ' The box is checked exactly when a sent-to-collection date is set.
+        mbloading = True
         chkSentToCollection.Checked = If(_case.SentToCollectionDate = Nothing, False, True)
+        mbloading = False
     End Sub
 
     Private Sub chkSentToCollection_CheckedChanged(sender As Object, e As EventArgs) Handles chkSentToCollection.CheckedChanged
