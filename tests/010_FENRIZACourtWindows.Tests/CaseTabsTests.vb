@@ -95,6 +95,24 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>Delete on a waived line's reason in a read-only disbursement grid (a user without UpdateCaseFees) leaves the stored waive.</summary>
+    <Fact>
+    Public Sub DeleteInAReadOnlyDisbursementGridLeavesTheWaive()
+        Dim lFee As cCaseFee = NewCase().CaseFees.AddCaseFee(CourtGlobal.Globals.Fees.GetByFeeCode("COST").FeeID)
+        lFee.CreateDisbursements(Nothing)
+        lFee.CaseFeeDisbursements.Items(0).WaivedReason = "IND"
+        lFee.Save()
+        Using lGrid As New ucCaseFeeDisbursementsGrid(lFee)
+            lGrid.ReadOnly = True
+            lGrid.BindData()
+            lGrid.fgFeeDisbursements.Select(1, 1)
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid.fgFeeDisbursements, {New KeyEventArgs(Keys.Delete)})
+        End Using
+        Dim lStored As New cCaseFee(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lFee.CaseFeeID)
+        Assert.Equal("IND", lStored.CaseFeeDisbursements.Items(0).WaivedReason)
+    End Sub
+
     Private Shared Sub Edit(ByVal pControl As Control, ByVal pGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer, ByVal pValue As Object)
         pGrid(pRow, pCol) = pValue
         pControl.GetType.GetMethod(pGrid.Name & "_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControl, {pGrid, New C1.Win.C1FlexGrid.RowColEventArgs(pRow, pCol)})
