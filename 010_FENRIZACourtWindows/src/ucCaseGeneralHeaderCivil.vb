@@ -314,7 +314,7 @@ Public Class ucCaseGeneralHeaderCivil
             CType(tcase.Judge, Court.Business.cPartyJudge).Divisions.Count > 0 Then
                 divisions = CType(tcase.Judge, Court.Business.cPartyJudge).Divisions
                 '  if the case type has divisions defined, open the look up to select from them
-            ElseIf tcase.CourtType.Divisions.Count > 0 Then
+            ElseIf tcase.CourtType IsNot Nothing AndAlso tcase.CourtType.Divisions.Count > 0 Then
                 divisions = tcase.CourtType.Divisions
             ElseIf tcase.CaseType IsNot Nothing AndAlso tcase.CaseType.Divisions.Count > 0 Then
                 divisions = tcase.CaseType.Divisions
@@ -361,6 +361,8 @@ Public Class ucCaseGeneralHeaderCivil
                     frm.Text = "Change Judge"
                     If frm.ShowDialog = DialogResult.OK Then
                         If _case.CanAssignJudge(frm.Party.PartyID) Then
+                            ' The judge is saved on the case only when the judge is active.
+                            If frm.Party.Active Then
                             _case.JudgeID = frm.Party.PartyID
                             ' The case is saved with the new JudgeID before its judge party row is
                             ' updated or created.
@@ -379,9 +381,6 @@ Public Class ucCaseGeneralHeaderCivil
                             If _case.DivisionID = 0 Then
                                 SelectDivision(_case)
                             End If
-                            ' An inactive judge stays assigned and saved, but the reopen is still
-                            ' refused.
-                            If frm.Party.Active Then
                                 blReOpen = True
                             Else
                                 MessageBox.Show("You selected a judge that is not active!", "Re-Open Case")
