@@ -136,12 +136,12 @@ Partial Public Class ucCasePartiesGroup
             Else
                 ' The new key is added only to find where it sorts among the existing page keys
                 ' and is removed again below. The party itself goes into the page whose key sorts
-                ' just before it.
-                Me.casePartiesPage.Add(pageKey.Trim, New List(Of cCaseParty))
+                ' just before it, or at the top of the first page when no key sorts before it.
+                Me.casePartiesPage.Add(pageKey, New List(Of cCaseParty))
                 Dim subscriptKey As Integer = Me.casePartiesPage.IndexOfKey(pageKey)
                 If subscriptKey = 0 Then
-                    Me.casePartiesPage.Item(Me.casePartiesPage.Keys(0)).Add(cp)
-                    reFetchKey = Me.casePartiesPage.Keys(0)
+                    Me.casePartiesPage.Item(Me.casePartiesPage.Keys(1)).Insert(0, cp)
+                    reFetchKey = Me.casePartiesPage.Keys(1)
                 Else
                     Me.casePartiesPage.Item(Me.casePartiesPage.Keys(subscriptKey - 1)).Add(cp)
                     ' Only this branch re-sorts the page by MemoryDisplayName. A party added to a
@@ -209,13 +209,13 @@ Partial Public Class ucCasePartiesGroup
         Try
             'if the party that the user clicked is an administrative party only the administrator should be able to change it.
             If pcCaseParty.Party IsNot Nothing Then
-                If Not pcCaseParty.Party.PrimaryPartyType = String.Empty AndAlso Not CourtGlobal.CurrentUser.Rights.OnlyCanAccess("EditCaseParty_" & pcCaseParty.Party.PrimaryPartyType) AndAlso CourtGlobal.CurrentUser.Rights.CanUpdate("Admin_tblParty") Then
+                If Not pcCaseParty.Party.PrimaryPartyType = String.Empty AndAlso Not CourtGlobal.CurrentUser.Rights.OnlyCanAccess("EditCaseParty_" & pcCaseParty.Party.PrimaryPartyType) AndAlso Not CourtGlobal.CurrentUser.Rights.CanUpdate("Admin_tblParty") Then
                     MessageBox.Show("Edits for admin party types must be performed through the party admin screen." _
                                   & vbNewLine & "Please contact a system administrator to perform the edits required for this party.", "Cannot Edit Party", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
                 'also if this is the default plaintiff prevent the user from editing, unless given rights to do so.
-                If pcCaseParty.PartyID = CaseObject.CourtType.DefaultPlaintiffPartyID AndAlso Not CourtGlobal.CurrentUser.Rights.OnlyCanAccess("EditCaseParty_DefaultPlaintiff") AndAlso CourtGlobal.CurrentUser.Rights.CanUpdate("Admin_tblParty") Then
+                If pcCaseParty.PartyID = CaseObject.CourtType.DefaultPlaintiffPartyID AndAlso Not CourtGlobal.CurrentUser.Rights.OnlyCanAccess("EditCaseParty_DefaultPlaintiff") AndAlso Not CourtGlobal.CurrentUser.Rights.CanUpdate("Admin_tblParty") Then
                     MessageBox.Show("Edits for default plaintiff  " & pcCaseParty.Party.DisplayName & " must be performed through the party admin screen." _
                                   & vbNewLine & "Please contact a system administrator to perform the edits required for this party.", "Cannot Edit Party", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
