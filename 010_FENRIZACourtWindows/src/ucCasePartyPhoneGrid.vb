@@ -314,7 +314,7 @@ Public Class ucCasePartyPhoneGrid
             Case CourtKeys.AddRow
                 AddPhoneRow()
             Case CourtKeys.DeleteRow
-                DeletePhoneRow()
+                If Not [ReadOnly] Then DeletePhoneRow()
             Case CourtKeys.StartEdit
                 SendKeys.Send("{Tab}")
                 e.SuppressKeyPress = True
