@@ -892,7 +892,7 @@ Public Class ucCasePartyAddressGrid
             Case CourtGlobal.CourtKeys.AddRow
                 AddAddressRow()
             Case CourtGlobal.CourtKeys.DeleteRow
-                DeleteAddressRow()
+                If Not [ReadOnly] Then DeleteAddressRow()
             Case CourtGlobal.CourtKeys.StartEdit
                 'This was needed for the cell to be put into edit mode.
                 SendKeys.Send("{Tab}")
