@@ -83,6 +83,33 @@ Public Class PartiesEventsTests
         Assert.Equal(lDefendant.PartyID, lForm.CaseObject.FirstDefendantID)
     End Sub
 
+    ''' <summary>Adding an attorney to a defendant whose first attorney is deactivated and second active offers to deactivate the active one (setting PromptForDeactivateOnSecondAttorney).</summary>
+    <Fact>
+    Public Sub AnotherAttorneyOffersToDeactivateTheOneActiveAttorney()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("ucCaseParties").Selected = True
+        Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
+        NewCaseTests.WithNewParty("Defendant Two", Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_DEF"), "utmMain_toolClick"))
+        Dim lDefendant As cCaseParty = lForm.CaseObject.CaseParties.GetByCasePartyType("DEF")
+        lTab.CurrentCaseParty = lDefendant
+        Dim lSetting As cSetting = If(CourtGlobal.Globals.Settings.GetBySettingKey("PromptForDeactivateOnSecondAttorney"), CourtGlobal.Globals.Settings.CreateNew)
+        lSetting.SettingKey = "PromptForDeactivateOnSecondAttorney"
+        lSetting.SettingValue = "True"
+        lSetting.Save()
+        Try
+            NewCaseTests.WithNewParty("Attorney Gone", Sub() lTab.AddAttorney(lDefendant))
+            lDefendant.Attorneys(0).DeactivateDate = Date.Today
+            lDefendant.Attorneys(0).Save()
+            NewCaseTests.WithNewParty("Attorney Kept", Sub() lTab.AddAttorney(lDefendant))
+            Dim lActive As cCaseParty = lDefendant.Attorneys.Single(Function(a) a.DeactivateDate = Date.MinValue)
+            Dim lShown As List(Of String) = NewCaseTests.WithNewParty("Attorney Third", Sub() lTab.AddAttorney(lDefendant))
+            Assert.StartsWith("Deactivate " & lActive.DisplayName & "?: ", Assert.Single(lShown))
+        Finally
+            lSetting.SettingValue = ""
+            lSetting.Save()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RecentListsTheOpenedCaseByItsNumberEvenWithoutAStyle()
         Dim lCase As cCase = CaseSearchTests.NewCase()
