@@ -110,6 +110,42 @@ Public Class PartiesEventsTests
         End Try
     End Sub
 
+    ''' <summary>Unticking the case box of a case party's address in the party editor unlinks it and leaves the party's active address as it was.</summary>
+    <Fact>
+    Public Sub UntickingAnAddressesCaseBoxKeepsTheActiveAddress()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "MOVER"
+        With lParty.PartyAddresses.Add()
+            .Address1 = "1 HOME ST"
+            .Active = True
+        End With
+        lParty.PartyAddresses.Add().Address1 = "2 CASE ST"
+        lParty.Save()
+        Dim lCaseParty As cCaseParty = lCase.CaseParties.CreateNew()
+        lCaseParty.CasePartyType = "DEF"
+        lCaseParty.Party = lParty
+        lCaseParty.CaseID = lCase.CaseID
+        lCaseParty.Save()
+        Dim lCaseAddress As cPartyAddress = lParty.PartyAddresses.Cast(Of cPartyAddress).Single(Function(a) a.Address1 = "2 CASE ST")
+        CalReportsData.Exec("INSERT INTO tblCasePartyAddress (CasePartyID, PartyAddressID) VALUES (@p0, @p1)", lCaseParty.CasePartyID, lCaseAddress.PartyAddressID)
+        Dim lOpened As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lOpened.Load(lCase.CaseID)
+        Using lForm As New frmEditParty(lOpened.CaseParties.GetByPartyID(lParty.PartyID).Party, lOpened) With {.IsCaseParty = True, .CasePartyID = lCaseParty.CasePartyID}
+            lForm.LoadPartyInformation()
+            lForm.Show()
+            Dim lGrid As ucCasePartyAddressGrid = CType(lForm.pnlPartyAddress.Controls(0), ucCasePartyAddressGrid)
+            Dim lRow As Integer = lGrid.fgCaseAddresses.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) TypeOf r.UserData Is cPartyAddress AndAlso CType(r.UserData, cPartyAddress).Address1 = "2 CASE ST").Index
+            Assert.True(CBool(lGrid.fgCaseAddresses(lRow, 1)))
+            lGrid.fgCaseAddresses(lRow, 1) = False
+            GetType(ucCasePartyAddressGrid).GetMethod("fgCaseAddresses_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid.fgCaseAddresses, New C1.Win.C1FlexGrid.RowColEventArgs(lRow, 1)})
+            Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnOK.PerformClick))
+        End Using
+        Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lSaved.Load(lParty.PartyID)
+        Assert.Equal({"1 HOME ST"}, lSaved.PartyAddresses.Cast(Of cPartyAddress).Where(Function(a) a.Active).Select(Function(a) a.Address1))
+    End Sub
+
     <Fact>
     Public Sub RecentListsTheOpenedCaseByItsNumberEvenWithoutAStyle()
         Dim lCase As cCase = CaseSearchTests.NewCase()
