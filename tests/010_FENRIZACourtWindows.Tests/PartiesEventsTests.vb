@@ -146,6 +146,24 @@ Public Class PartiesEventsTests
         Assert.Equal({"1 HOME ST"}, lSaved.PartyAddresses.Cast(Of cPartyAddress).Where(Function(a) a.Active).Select(Function(a) a.Address1))
     End Sub
 
+    ''' <summary>A case party picked in a party's Add Relationship row on the Parties tab is stored as related on both sides.</summary>
+    <Fact>
+    Public Sub ARelatedPartyPickedOnThePartiesTabIsStoredOnBothSides()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCaseParties").Selected = True
+        Dim lTab As ucCaseParties2 = lForm.pnlCaseParties.Controls.OfType(Of ucCaseParties2).Single
+        NewCaseTests.WithNewParty("Defendant Rel", Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_DEF"), "utmMain_toolClick"))
+        NewCaseTests.WithNewParty("Plaintiff Rel", Sub() ToolClick(lTab, lTab.AddParty.DropDownItems("addparty_PLTF"), "utmMain_toolClick"))
+        lTab.CurrentCaseParty = lForm.CaseObject.CaseParties.GetByCasePartyType("DEF")
+        Dim lGrid As ucCasePartyChildCollection = CaseDocumentsTests.Every(lTab).OfType(Of ucCasePartyChildCollection).Single(Function(c) c.FENRIZACollectionTypeName = "cPartyRelationships")
+        Dim lRow As Integer = lGrid.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) TypeOf r.UserData Is cCasePartyRelationship).Index
+        lGrid.fg.Row = lRow
+        lGrid.fg(lRow, 0) = lForm.CaseObject.CaseParties.GetByCasePartyType("PLTF").DisplayName
+        GetType(ucCasePartyChildCollection).GetMethod("fg_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid.fg, New C1.Win.C1FlexGrid.RowColEventArgs(lRow, 0)})
+        Assert.Equal(2, CaseEntryTests.Count("SELECT COUNT(*) FROM tblCasePartyRelationship r INNER JOIN tblCaseParty cp ON cp.CasePartyID = r.CasePartyID WHERE cp.CaseID = @CaseID AND r.RelatedCasePartyID > 0", lCase.CaseID))
+    End Sub
+
     <Fact>
     Public Sub RecentListsTheOpenedCaseByItsNumberEvenWithoutAStyle()
         Dim lCase As cCase = CaseSearchTests.NewCase()
