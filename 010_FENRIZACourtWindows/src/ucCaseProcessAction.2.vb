@@ -325,12 +325,12 @@ Partial Public Class ucCaseProcessAction
                             ' lookup list.
                             If lcRow(6).ToString.Trim.Length() = 0 Then
                                 CaseProcessAction.SetReleaseOptionOnCPACC(lcCharge, String.Empty)
-                            Else
+                            ElseIf Globals.Lookups.GetByDescription(StringFromObject(lcRow(6)), "ReleaseOptions") IsNot Nothing Then
                                 CaseProcessAction.SetReleaseOptionOnCPACC(lcCharge, Globals.Lookups.GetByDescription(StringFromObject(lcRow(6)), "ReleaseOptions").Code)
                             End If
                             If lcRow(7).ToString.Trim.Length() = 0 Then
                                 CaseProcessAction.SetExtraditionRadiusOnCPACC(lcCharge, String.Empty)
-                            Else
+                            ElseIf Globals.Lookups.GetByDescription(StringFromObject(lcRow(7)), "ExtraditionRadius") IsNot Nothing Then
                                 CaseProcessAction.SetExtraditionRadiusOnCPACC(lcCharge, Globals.Lookups.GetByDescription(StringFromObject(lcRow(7)), "ExtraditionRadius").Code)
                             End If
                         Else
@@ -380,12 +380,12 @@ Partial Public Class ucCaseProcessAction
                             lcCaseProcessAction.SetBondAmountOnCPACC(lcCharge, CDecFromObj(lcRow(5)))
                             If lcRow(6).ToString.Trim.Length() = 0 Then
                                 lcCaseProcessAction.SetReleaseOptionOnCPACC(lcCharge, String.Empty)
-                            Else
+                            ElseIf Globals.Lookups.GetByDescription(StringFromObject(lcRow(6)), "ReleaseOptions") IsNot Nothing Then
                                 lcCaseProcessAction.SetReleaseOptionOnCPACC(lcCharge, Globals.Lookups.GetByDescription(StringFromObject(lcRow(6)), "ReleaseOptions").Code)
                             End If
                             If lcRow(7).ToString.Trim.Length() = 0 Then
                                 lcCaseProcessAction.SetExtraditionRadiusOnCPACC(lcCharge, String.Empty)
-                            Else
+                            ElseIf Globals.Lookups.GetByDescription(StringFromObject(lcRow(7)), "ExtraditionRadius") IsNot Nothing Then
                                 lcCaseProcessAction.SetExtraditionRadiusOnCPACC(lcCharge, Globals.Lookups.GetByDescription(StringFromObject(lcRow(7)), "ExtraditionRadius").Code)
                             End If
                         Else
