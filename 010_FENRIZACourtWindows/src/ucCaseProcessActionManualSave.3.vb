@@ -170,12 +170,12 @@ Partial Class ucCaseProcessActionManualSave
                         lCPA.SetBondAmountOnCPACC(lCaseCharge, CDecFromObj(row(5)))
                         If row(6).ToString.Trim.Length = 0 Then
                             lCPA.SetReleaseOptionOnCPACC(lCaseCharge, String.Empty)
-                        Else
+                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(6)), "ReleaseOptions") IsNot Nothing Then
                             lCPA.SetReleaseOptionOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(6)), "ReleaseOptions").Code)
                         End If
                         If row(7).ToString.Trim.Length = 0 Then
                             lCPA.SetExtraditionRadiusOnCPACC(lCaseCharge, String.Empty)
-                        Else
+                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(7)), "ExtraditionRadius") IsNot Nothing Then
                             lCPA.SetExtraditionRadiusOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(7)), "ExtraditionRadius").Code)
                         End If
 
