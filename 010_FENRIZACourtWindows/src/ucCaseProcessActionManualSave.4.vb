@@ -50,13 +50,23 @@ Partial Public Class ucCaseProcessActionManualSave
             If relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode.Trim() = String.Empty Then
                 row(6) = String.Empty
             Else
-                row(6) = CourtGlobal.Globals.Lookups.GetByCodeLookupGroup(relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions").Description
+                Dim lLookup As cLookup = CourtGlobal.Globals.Lookups.GetByCodeLookupGroup(relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions")
+                If lLookup IsNot Nothing Then
+                    row(6) = lLookup.Description
+                Else
+                    row(6) = "missing lookup for ReleaseOptions code = " & relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
+                End If
             End If
 
             If relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode.Trim() = String.Empty Then
                 row(7) = String.Empty
             Else
-                row(7) = CourtGlobal.Globals.Lookups.GetByCodeLookupGroup(relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius").Description
+                Dim lLookup As cLookup = CourtGlobal.Globals.Lookups.GetByCodeLookupGroup(relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius")
+                If lLookup IsNot Nothing Then
+                    row(7) = lLookup.Description
+                Else
+                    row(7) = "missing lookup for ExtraditionRadius code = " & relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
+                End If
             End If
         Else
             ' Charges not on the action show no bond and blank options.
