@@ -435,6 +435,7 @@ Partial Public Class ucCaseProcessAction
         ' saved here.
         If MessageBox.Show("Are you sure you want to remove Case " & lCase.CaseNumber & " from the active process?", "Remove Case from Active Process?", MessageBoxButtons.YesNo) <> System.Windows.Forms.DialogResult.No Then
             fgCases.RemoveItem(fgCases.Row)
+            fgCases.Row = newIndex
             lCase = TryCast(fgCases.Rows(newIndex).UserData, cCase)
             SetChargeInfoForCase(lCase)
 
