@@ -132,12 +132,15 @@ Partial Public Class ucCaseProcessAction
             Dim toolSplit() As String = e.ClickedItem.Name.Split("_"c)
 
             Printing.ClearPrintVariables()
-            ' Holds user-entered values while printing. The flag is reset only if PrintReport
-            ' returns normally.
+            ' Holds user-entered values while printing. The flag is reset also when PrintReport
+            ' throws.
             CourtGlobal.Globals.PreserveUserEnteredValues = True
-            iQueryID = CInt(toolSplit(2))
-            PrintReport(iQueryID)
-            CourtGlobal.Globals.PreserveUserEnteredValues = False
+            Try
+                iQueryID = CInt(toolSplit(2))
+                PrintReport(iQueryID)
+            Finally
+                CourtGlobal.Globals.PreserveUserEnteredValues = False
+            End Try
 
         ElseIf commandName = "processaction" Then
             ' Save the process action first so that CaseProcessActionID exists before related
@@ -167,6 +170,7 @@ Partial Public Class ucCaseProcessAction
                 CourtGlobal.LogMessage("Printing ProcessAction Failed", exp, TraceEventType.Error, False)
                 MessageBox.Show("The process action could not be saved or printed. Related charges may not have been linked.", "Printing Process Action Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
+                CourtGlobal.Globals.PreserveUserEnteredValues = False
                 System.Windows.Forms.Application.UseWaitCursor = False
             End Try
         End If
