@@ -694,6 +694,25 @@ Public Class PartyMergeChargeAndWarrantTests
         Assert.Equal("SERVED", lStored.CaseProcessActions.Single.ExecuteStatusCode)
     End Sub
 
+    ''' <summary>A warrant number cleared in the Active Process grid is stored blank.</summary>
+    <Fact>
+    Public Sub AWarrantNumberClearedInTheActiveProcessGridIsStoredBlank()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        Dim lAction As cCaseProcessAction = lCase.CaseProcessActions.CreateNew
+        lAction.ProcessActionTypeID = CourtGlobal.Globals.ProcessActionTypes.Cast(Of cProcessActionType).Single(Function(t) t.ProcessActionTypeCode = "WAR").ProcessActionTypeID
+        lAction.WarrantNumber = "W-1"
+        lAction.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lGrid As New ucProcessActionGrid(lCase.CaseProcessActions) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lGrid)
+            lHost.Show()
+            Dim lCol As Integer = lGrid.fgProcessAction.Cols("WarrantNumber").Index
+            lGrid.fgProcessAction(1, lCol) = Nothing
+            GetType(ucProcessActionGrid).GetMethod("fg_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {lGrid.fgProcessAction, New C1.Win.C1FlexGrid.RowColEventArgs(1, lCol)})
+        End Using
+        Assert.Equal("", CStr(ExportsTests.Scalar("SELECT ISNULL(WarrantNumber, '') FROM tblCaseProcessAction WHERE CaseID = @Code", "@Code", lCase.CaseID)))
+    End Sub
+
 End Class
 
 ''' <summary>The case screen's other tabs and dialogs.</summary>
