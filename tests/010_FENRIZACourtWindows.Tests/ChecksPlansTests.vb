@@ -448,6 +448,30 @@ Public Class TransferFeesAndRestitutionTests
         End Try
     End Sub
 
+    ''' <summary>A victim of the case added to a charge's restitution shows its type beside its name.</summary>
+    <Fact>
+    Public Sub AVictimAddedToARestitutionShowsItsType()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.ChargeCount = 1
+        lCase.Save()
+        Dim lVictim As cCaseParty = lCase.CaseParties.CreateNew("VICT")
+        lVictim.PartyID = CInt(CaseActionsTests.Scalar("SELECT PartyID FROM tblParty WHERE PartyCode = 'AGENCY1'", 0))
+        lVictim.Save()
+        lCharge.Restitution = New cRestitution
+        Using lHost As New Form With {.Width = 1200, .Height = 700}
+            Dim lTab As New ucCaseRestitution(lCharge) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            CaseTabsTests.OnDialog(Of frmRestitutionVictim)(Sub() CaseTabsTests.ToolClick(lTab, lTab.btnAddDetail),
+                                                            Sub(f)
+                                                                f.cboVictims.SelectedIndex = 1
+                                                                f.btnOk.PerformClick()
+                                                            End Sub)
+            Assert.Equal({"County Sheriff", "VICT"}, {lTab.Controls.Find("lblVictimName", True).Single.Text, lTab.Controls.Find("lblVictimType", True).Single.Text})
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>The Accounting menu: what the cashier's payments do to a victim's restitution.</summary>
