@@ -272,6 +272,19 @@ Public Class CaseFileLocationTests
         Assert.Equal("REQUESTED", lListed)
     End Sub
 
+    ''' <summary>Deleting the only volume of the case file clears the details shown beside the list.</summary>
+    <Fact>
+    Public Sub DeletingTheOnlyVolumeClearsItsDetails()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lShown As Object = "none yet"
+        OnStorageItems(CaseSearchTests.OpenCase(lCase.CaseID), "", Sub(t)
+                                                                       t.utmMain.Tools("addvolume").PerformClick()
+                                                                       CourtFixture.MessagesOf(Sub() t.utmMain.Tools("deletevolume").PerformClick(), DialogResult.Yes)
+                                                                       lShown = t.DetailControl.DisplayObject
+                                                                   End Sub)
+        Assert.Null(lShown)
+    End Sub
+
 End Class
 
 <Collection("Court")>
