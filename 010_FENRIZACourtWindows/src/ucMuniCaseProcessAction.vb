@@ -911,8 +911,10 @@ Partial Public Class ucMuniCaseProcessAction
                     PrintDoc.PrintDocument(CaseProcessAction, True)
                     Globals.PreserveUserEnteredValues = False
                 Catch ex As Exception
-                    ' A failed print is logged, not shown, and the wait cursor is always cleared.
+                    ' A failed save or print is logged and reported to the user, and the wait cursor is
+                    ' always cleared.
                     CourtGlobal.LogMessage("Printing ProcessAction Failed", ex, TraceEventType.Error, False)
+                    MessageBox.Show("The process action could not be saved or printed. Related charges may not have been linked.", "Printing Process Action Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
                     Globals.PreserveUserEnteredValues = False
                     Application.UseWaitCursor = False
