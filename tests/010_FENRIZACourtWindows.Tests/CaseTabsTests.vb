@@ -969,6 +969,25 @@ Public Class CodefendantsFieldsAndSearchTests
         Assert.Equal({"Type", "Required By", "Complete", "Completed", "Action", "Comment"}, Enumerable.Range(1, lGrid.Cols.Count - 1).Select(Function(c) lGrid.Cols(c).Caption))
     End Sub
 
+    ''' <summary>Cancel on Edit Compliance puts back the charge that the edit picked.</summary>
+    <Fact>
+    Public Sub CancelOnEditComplianceKeepsItsCharge()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCompliance As cCaseCompliance = lCase.CaseCompliances.CreateNew()
+        lCompliance.ComplianceType = "CS"
+        lCase.CaseCharges.CreateNew().ChargeCount = 1
+        lCase.Save()
+        Using lDialog As New frmAddEditCompliance(lCompliance, lCase)
+            lDialog.Show()
+            Application.DoEvents()
+            lDialog.ucEdit.cboCharges.SelectedIndex = lDialog.ucEdit.cboCharges.Items.Count - 1
+            lDialog.Close()
+        End Using
+        Dim lSaved As New cCaseCompliance(CourtGlobal.Database, CourtGlobal.Globals)
+        lSaved.Load(lCompliance.CaseComplianceID)
+        Assert.Equal(0, lSaved.CaseChargeID)
+    End Sub
+
     ''' <summary>Edit Template on a citation of template UTC lists the template's fields.</summary>
     <Fact>
     Public Sub EditTemplateListsTheUniformTrafficCitationsFields()
