@@ -639,9 +639,9 @@ Public Class ucChargeDetailsMuni
     Handles _ClassObject.PropertyChanged
         If String.Compare(e.PropertyName, "ProsecutorChargeStatus") = 0 Or String.Compare(e.PropertyName, "CourtChargeStatus") = 0 Or String.Compare(e.PropertyName, "InitialStatuteCode") = 0 Or String.Compare(e.PropertyName, "CourtStatuteCode") = 0 Then
 
-            ' A prosecutor status of "C" (case-insensitive) opens the consolidation dialog. On OK,
-            ' the target case is opened and the display is not refreshed.
-            If String.Compare(CaseCharge.ProsecutorChargeStatus, "C", True) = 0 Then
+            ' Setting the prosecutor status to "C" (case-insensitive) opens the consolidation
+            ' dialog. On OK, the target case is opened and the display is not refreshed.
+            If String.Compare(e.PropertyName, "ProsecutorChargeStatus") = 0 AndAlso String.Compare(CaseCharge.ProsecutorChargeStatus, "C", True) = 0 Then
                 Using f As New frmConsolidateCases(CaseCharge.ParentCase)
                     If f.ShowDialog() = DialogResult.OK Then
                         CourtGlobal.HandleToMainForm.OpenSingleCase(f.TargetCaseID)
@@ -660,7 +660,7 @@ Public Class ucChargeDetailsMuni
         If Math.Ceiling(yrs) - yrs > 0 Then
             'Get Integer for years
             years = CInt(Math.Floor(yrs))
-            months_rem = (Math.Ceiling(yrs) - yrs) * iYearDays / iMonthDays
+            months_rem = (yrs - Math.Floor(yrs)) * iYearDays / iMonthDays
         Else
             years = yrs
         End If
@@ -696,7 +696,7 @@ Public Class ucChargeDetailsMuni
 
         pdays = total_days Mod CType(iMonthDays, Integer)
 
-        pmonths = (total_days - pdays) Mod CType(iYearDays, Integer)
+        pmonths = ((total_days - pdays) Mod CType(iYearDays, Integer)) / CType(iMonthDays, Integer)
 
         pyears = (total_days - pdays - (pmonths * CType(iMonthDays, Integer))) / CType(iYearDays, Integer)
 
