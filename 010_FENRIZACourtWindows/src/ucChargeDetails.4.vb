@@ -100,6 +100,7 @@ Partial Public Class ucChargeDetails
 				If _ucCitationViewer Is Nothing Then
 					_ucCitationViewer = New ucCitationViewer(CaseCharge.Citation, CaseCharge.ParentCase, CaseCharge)
 					_ucCitationViewer.Dock = DockStyle.Fill
+					_ucCitationViewer.ReadOnly = Me.ReadOnly
 					_ucCitationViewer.CitationControl.CopyAvailable = False
 					pnlCitations.Controls.Add(_ucCitationViewer)
 				Else
