@@ -272,6 +272,26 @@ Public Class TrackingTests
             Assert.Equal("NotInGroup", lGrid(lRow, 4))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub MyCheckoutsOfEvidenceListsOnlyTheItemCheckedOutToTheUser()
+        Dim lNumber As String = "TRK-" & Now.Ticks
+        CalReportsData.NewCase(lNumber, "OPEN")
+        CalReportsData.Exec("INSERT INTO tblEvidence (Description) VALUES (@p0)", lNumber)
+        CalReportsData.Exec("INSERT INTO tblCaseEvidence (EvidenceID, CaseID, Exhibit) SELECT e.EvidenceID, c.CaseID, '1' FROM tblEvidence e, tblCase c WHERE e.Description = @p0 AND c.CaseNumber = @p0", lNumber)
+        CalReportsData.Exec("INSERT INTO tblStorageItem (CaseID, EvidenceID, CaseNumber, Description, StorageItemTypeID) SELECT c.CaseID, e.EvidenceID, c.CaseNumber, d.Description, t.StorageItemTypeID FROM tblCase c, tblEvidence e, tblStorageItemType t, (SELECT 'Knife' AS Description UNION ALL SELECT 'Coat') d WHERE c.CaseNumber = @p0 AND e.Description = @p0 AND t.ApplicationKey = 'EVIDENCE'", lNumber)
+        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), 'admin' FROM tblStorageItem WHERE CaseNumber = @p0 AND Description = 'Knife'", lNumber)
+        Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.MyCheckouts)
+            lForm.Show()
+            Application.DoEvents()
+            Dim lCheckOut As ucCheckOutItem = lForm.tpcItemCheckout.Controls.OfType(Of ucCheckOutItem).Single
+            lCheckOut.btnClear.PerformClick()
+            lCheckOut.cboStorageItemType.SelectedIndex = lCheckOut.cboStorageItemType.FindStringExact("Evidence")
+            Application.DoEvents()
+            Dim lItems = lCheckOut.fgItems.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) TryCast(r.UserData, cStorageItem)).Where(Function(i) i IsNot Nothing AndAlso i.CaseNumber = lNumber)
+            Assert.Equal({"Knife"}, lItems.Select(Function(i) i.Description))
+        End Using
+    End Sub
 End Class
 
 ' The case screen's lists and their actions: the payments imported from a workbook
