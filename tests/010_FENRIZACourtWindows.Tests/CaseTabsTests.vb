@@ -1296,6 +1296,34 @@ Public Class ChargeSentenceTests
         Dim lDetails As ucChargeDetails = lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single
         Assert.Equal({2, 2}, {lDetails.CaseCharge.ChargeCount, lDetails.SentencingControl.CaseCharge.ChargeCount})
     End Sub
+
+    ''' <summary>A court status set on a charge that the prosecutor consolidated offers no merge of the case again.</summary>
+    <Fact>
+    Public Sub ACourtStatusSetOnAConsolidatedChargeOffersNoMerge()
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        lCase.CaseCharges.CreateNew().ChargeCount = 1
+        lCase.CaseCharges.Items(0).ProsecutorChargeStatus = "C"
+        lCase.Save()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        lForm.utcCase.Tabs("ucCharges").Selected = True
+        Application.DoEvents()
+        Dim lDetails As ucChargeDetails = lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single
+        Dim lOffered As Boolean = False
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lSearch As frmSearchCase In Application.OpenForms.OfType(Of frmSearchCase).Where(Function(f) f.Visible AndAlso f.Text.Contains("Consolidation")).ToList
+                                        lOffered = True
+                                        lSearch.Close()
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            lDetails.CaseCharge.CourtChargeStatus = "DISP"
+        Finally
+            lTimer.Dispose()
+        End Try
+        Assert.False(lOffered)
+    End Sub
 End Class
 
 <Collection("Court")>
