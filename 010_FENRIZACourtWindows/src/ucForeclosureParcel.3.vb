@@ -276,15 +276,15 @@ Partial Public Class ucForeclosureParcel
     End Function
 
     Private Function GetLegalDocket() As cCaseDocket
-        Dim loDocketCode As cDocketCode = GetLegalDocketCode()
+        Dim loDocketCode As cDocketCode = GetLegalOrFreeDocketCode()
         Dim loDocket As cCaseDocket = Nothing
 
         ' If there's a legal docket code and a current case object and the case has dockets
         '  then attempt to find an existing LEGAL docket.
         If Not loDocketCode Is Nothing AndAlso Not Me.CaseObject Is Nothing AndAlso Not Me.CaseObject.CaseDockets Is Nothing Then
-            ' Matches only the LEGAL code, so a docket made under the FREE fallback in
-            ' CreateLegalDocket is not returned here.
-            loDocket = Me.CaseObject.CaseDockets.Where(Function(x) x.DocketCodeID = loDocketCode.DocketCodeID).FirstOrDefault
+            ' Matches the same LEGAL or FREE fallback code that CreateLegalDocket uses; under the
+            ' FREE fallback only a docket with the legal description text is returned.
+            loDocket = Me.CaseObject.CaseDockets.Where(Function(x) x.DocketCodeID = loDocketCode.DocketCodeID AndAlso (loDocketCode.DefaultImage = "LEGAL" OrElse x.DocketText = "LEGAL DESCRIPTION")).FirstOrDefault
         End If
 
         Return loDocket
@@ -431,7 +431,7 @@ Partial Public Class ucForeclosureParcel
                 Dim MessageString As New System.Text.StringBuilder
                 MessageString.Append("The file extension ." & filetype & " does not represent an accepted filetype." & Microsoft.VisualBasic.ChrW(10))
                 MessageString.Append("This file will not be imported" & Microsoft.VisualBasic.ChrW(10))
-                MessageString.Append("Accepted file extensions are tif, doc, docx, and pdf" & Microsoft.VisualBasic.ChrW(10))
+                MessageString.Append("Accepted file extensions are tif, tiff, doc, docx, and pdf" & Microsoft.VisualBasic.ChrW(10))
                 MessageBox.Show(MessageString.ToString, "File Type Not Accepted", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
