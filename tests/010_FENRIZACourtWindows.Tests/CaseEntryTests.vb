@@ -72,6 +72,26 @@ Public Class CaseEntryTests
     End Sub
 
     <Fact>
+    Public Sub ALegalDescriptionUploadedTwiceKeepsOneDocketAndShowsReplace()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseParcels.CreateNew()
+        lCase.CaseForeclosures.CreateNew()
+        lCase.Save()
+        Dim lUpload = GetType(ucForeclosureParcel).GetMethod("GetOrCreateLegalDocketAndClearDocs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As New ucForeclosureParcel(lCase) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            lUpload.Invoke(lTab, Nothing)
+            lUpload.Invoke(lTab, Nothing)
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM tblCaseDocket WHERE CaseID = @CaseID AND DocketText = 'LEGAL DESCRIPTION'", lCase.CaseID))
+            Dim lAgain As New ucForeclosureParcel(lCase)
+            Assert.Equal("Replace", lAgain.btnUpload.Text)
+            lAgain.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ANewCaseWithNoStatusYetIsClosedFromItsStatusBox()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         lCase.FieldByName("CaseStatus") = DBNull.Value
