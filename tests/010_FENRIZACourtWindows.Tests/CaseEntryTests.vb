@@ -92,6 +92,21 @@ Public Class CaseEntryTests
     End Sub
 
     <Fact>
+    Public Sub AnOlderDocketAddedToTheCaseLeavesTheGeneralDocketsNumberedInOrder()
+        Dim lCase As cCase = CaseActionsTests.NewCaseWithDockets("FIRST ENTRY", "SECOND ENTRY")
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lDockets As ucGeneralDockets = Tab(Of ucGeneralDockets)(lForm, "General")
+        With lForm.CaseObject.CaseDockets.CreateNew()
+            .DocketDate = Date.Today.AddDays(-10)
+            .DocketText = "OLDER ENTRY"
+            .Save()
+        End With
+        Application.DoEvents()
+        Assert.Equal({"OLDER ENTRY", "1"}, {CStr(lDockets.fgDockets(2, "DocketText")), CStr(lDockets.fgDockets(2, "Counter"))})
+        Assert.Equal({"3", "2", "1"}, lDockets.fgDockets.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) CStr(r("Counter"))).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub ANewCaseWithNoStatusYetIsClosedFromItsStatusBox()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         lCase.FieldByName("CaseStatus") = DBNull.Value
