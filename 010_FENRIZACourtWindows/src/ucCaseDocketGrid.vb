@@ -840,10 +840,10 @@ Public Class ucCaseDocketGrid
     ''' <param name="i">the Docket Row</param>
     ''' <remarks></remarks>
     Private Sub RefreshRow(ByVal i As Integer)
-        mbLoading = True
         Dim lRow As Row = fgDockets.Rows(i)
         Dim lCaseDocket As cCaseDocket = TryCast(lRow.UserData, cCaseDocket)
         If lCaseDocket Is Nothing Then Exit Sub
+        mbLoading = True
 
         CheckToRefresheRecordIcon(lCaseDocket)
         ' Numbers run down from the count of shown dockets. For example, with 12 dockets the
