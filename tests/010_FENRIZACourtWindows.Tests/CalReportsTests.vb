@@ -206,6 +206,22 @@ Public Class CalReportsTests
     End Sub
 
     <Fact>
+    Public Sub TheFilteredOfficersSpanChosenInTheTreeIsDeleted()
+        Dim lOfficer As Integer = NewParty("OFF", "Spanofficer")
+        Exec("INSERT INTO tblPartyAvailability (PartyID, StartDateTime, EndDateTime) VALUES (@p0, @p1, @p2)", lOfficer, #9/4/2031 8:00:00 AM#, #9/4/2031 5:00:00 PM#)
+        Exec("INSERT INTO tblPartyAvailability (PartyID, StartDateTime, EndDateTime) VALUES (@p0, @p1, @p2)", lOfficer, #9/5/2031 8:00:00 AM#, #9/5/2031 12:00:00 PM#)
+        Using lForm As New frmOfficerCalendar
+            lForm.Show()
+            Dim lCalendar = lForm.pnlMain.Controls.OfType(Of ucOfficerCalendar).Single
+            lCalendar.cboOfficer.SelectedItem = lCalendar.cboOfficer.Items.OfType(Of cComboItem).Single(Function(i) CInt(i.Value) = lOfficer)
+            Dim lNode As TreeNode = lCalendar.tvOfficer.Nodes(0)
+            lCalendar.tvOfficer.SelectedNode = If(lNode.Nodes.Count > 0, lNode.Nodes(0), lNode)
+            CourtFixture.MessagesOf(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lCalendar.utmMain, {New ToolStripItemClickedEventArgs(lCalendar.btnDelete)}), DialogResult.Yes)
+            Assert.Equal(1, CInt(Exec("SELECT COUNT(*) FROM tblPartyAvailability WHERE PartyID = @p0", lOfficer)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheDashboardLoadsItsCountsAndRefreshesItsCases()
         NewCase("DB-1", "OPEN")
         NewCase("DB-2", "CLOS")
