@@ -1056,6 +1056,40 @@ Public Class CodefendantsFieldsAndSearchTests
         End Using
     End Sub
 
+    ''' <summary>A party type picked in Select Parties' list is the type of the party copied to the codefendant case.</summary>
+    <Fact>
+    Public Sub APartyTypePickedInSelectPartiesIsTheCopiedPartysType()
+        Dim lBase As cCase = CaseSearchTests.NewCase()
+        lBase.CaseParties.CreateNew("DEF").Party = CourtGlobal.Globals.OpenGlobalParty(2)
+        lBase.Save()
+        Dim lType As String = Nothing
+        Dim lError As Exception = Nothing
+        Using lForm As New frmNewCase(False) With {.CodefendentBaseCaseID = lBase.CaseID}
+            CourtFixture.MessagesOf(Sub()
+                                        lForm.Show()
+                                        Application.DoEvents()
+                                    End Sub)
+            CaseTabsTests.OnDialog(Of frmGeneric)(Sub() lForm.btnSelectParties.PerformClick(),
+                                                  Sub(f)
+                                                      Dim lPick As ucGenericSelection = Inside(Of ucGenericSelection)(f)
+                                                      Dim lRow As Integer = lPick.fg.Rows.Fixed
+                                                      lPick.fg(lRow, "Select") = True
+                                                      Try
+                                                          lPick.fg.StartEditing(lRow, lPick.fg.Cols("Party Type In New Case").Index)
+                                                          Dim lList = CType(lPick.fg.Editor, ComboBox)
+                                                          lType = lList.Items.Cast(Of Object).Select(Function(i) i.ToString).First(Function(i) i <> "DEF")
+                                                          lList.SelectedItem = lType
+                                                          lPick.fg.FinishEditing()
+                                                      Catch ex As Exception
+                                                          lError = ex
+                                                      End Try
+                                                      f.btnOK.PerformClick()
+                                                  End Sub)
+            Assert.Null(lError)
+            Assert.Contains(lForm.CaseParties.Cast(Of cCaseParty), Function(p) p.PartyID = 2 AndAlso p.CasePartyType = lType)
+        End Using
+    End Sub
+
 End Class
 
 <Collection("Court")>
