@@ -318,7 +318,7 @@ Public Class ucAppeal
     End Sub
 
     Protected Overrides Function SaveControl() As Integer
-        MyBase.SaveControl()
+        SaveControl = MyBase.SaveControl()
         If Appeals IsNot Nothing Then
             Appeals.Save()
         End If
