@@ -331,6 +331,33 @@ Public Class NoteAttachmentsTests
         Assert.Equal({CStr(CourtGlobal.Database.ExecuteScalar(lCmd))}, lTexts)
     End Sub
 
+    ''' <summary>Notes tab: after Delete Note, Add Attachment's From File opens its file dialog for the note left selected.</summary>
+    <Fact>
+    Public Sub AFileIsAskedForTheNoteLeftAfterADelete()
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.utcCase.Tabs("ucNotes").Selected = True
+        Dim lNotes As ucNotes = lForm.pnlNotes.Controls.OfType(Of ucNotes).Single
+        Dim lClick = GetType(ucNotes).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnAdd)})
+        lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnAdd)})
+        CourtFixture.MessagesOf(Sub() lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnDelete)}), DialogResult.Yes)
+        Dim lAsked As Boolean = False
+        Dim lTimer As New Timer With {.Interval = 100}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lDialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "DialogForm")
+                                    If lDialog Is Nothing Then Exit Sub
+                                    lAsked = True
+                                    CaseDocumentsTests.Every(lDialog).OfType(Of Button).First(Function(c) c.Text = "Cancel").PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lClick.Invoke(lNotes, {lNotes.utmMain, New ToolStripItemClickedEventArgs(lNotes.btnAddFile)})))
+        Finally
+            lTimer.Dispose()
+        End Try
+        Assert.True(lAsked)
+    End Sub
+
 End Class
 
 ' The Dockets tab's viewer as frmMain opens the case.
