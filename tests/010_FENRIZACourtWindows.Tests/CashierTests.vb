@@ -240,6 +240,19 @@ Public Class CashierTests
         Assert.Equal(60D, Fees(lCase).Sum)
     End Sub
 
+    ''' <summary>A case's four citations are listed on its receipt panel with nothing more to come ("...." only when there are more than four).</summary>
+    <Fact>
+    Public Sub ACasesFourCitationsAreListedOnItsReceiptPanel()
+        Dim lCase As cCase = CaseOwing()
+        For Each lNumber As String In {"A1", "A2", "A3", "A4"}
+            lCase.Citations.CreateNew().CitationNumber = lNumber
+        Next
+        lCase.Citations.Save()
+        Dim lCashier As frmCashier2 = Cashier()
+        Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        Assert.Equal("Citation #  A1, A2, A3, A4", lCashier.pnlCases.Controls.OfType(Of ucRecieptCase).Single.CaseChargeInfoLabel.Text)
+    End Sub
+
     <Fact>
     Public Sub OverpaymentIsChangeUpToTheCashAndOverageBeyondIt()
         ' A case owes 150: 200 by check leaves 50 of overage and no change; 100 cash with it gives the cash back as change.
