@@ -50,8 +50,8 @@ Partial Public Class ucCaseEventsGrid
 #Region "Column definitions"
     ''' <summary>
     ''' These are column positions in the ColumnInfo layout loaded from resources; column 0 is the
-    ''' fixed column. They are fields, not constants, because BindData moves columns and overwrites
-    ''' some of them with the field-default DisplayOrder. Lookups by name ("CaseEventID",
+    ''' fixed column. They are fields, not constants, because BindData moves columns and updates
+    ''' them to the columns' new positions. Lookups by name ("CaseEventID",
     ''' "ActualEventType", "Remarks", ...) depend on the column names in that layout.
     ''' </summary>
     Dim eColFixed As Integer = 0
@@ -205,8 +205,6 @@ Partial Public Class ucCaseEventsGrid
             Select Case e.KeyData
                 Case CourtKeys.ViewAudit
                     ShowEventAudit()
-                Case CourtKeys.AddRow
-                    AddCaseEvent()
                 Case CourtKeys.DoLookup
                     If row >= fgCaseEvents.Rows.Fixed Then
                         ShowCaseTypeLookup()
@@ -285,6 +283,10 @@ Partial Public Class ucCaseEventsGrid
             End If
             _Case = CType(pCase, cCase)
             AddHandler _Case.PropertyChanged, AddressOf Case_PropertyChanged
+            If Not _EventTypes Is Nothing Then
+                _EventTypes.Dispose()
+                _EventTypes = Nothing
+            End If
             ' Only a saved case (CaseID > 0) reloads its events from the database. A new case
             ' keeps its in-memory events.
             If _Case.CaseID > 0 Then
@@ -355,8 +357,8 @@ Partial Public Class ucCaseEventsGrid
                               & "INNER JOIN tblEventType et WITH(NOLOCK) ON ctet.EventTypeID = et.EventTypeID " _
                               & "WHERE ctet.CourtTypeID = " & _Case.CourtTypeID
 
-            ' Loaded once on first read and kept until dispose, so a later change of _Case or its
-            ' court type does not change this list.
+            ' Loaded once on first read and kept until RefreshControl assigns a case or the control
+            ' is disposed, so a court type change on the same case does not change this list.
             If _EventTypes Is Nothing Then
                 _EventTypes = New cEventTypes(Globals.Database, Globals)
                 _EventTypes.Load(sSQL)
@@ -443,15 +445,21 @@ Partial Public Class ucCaseEventsGrid
             End If
 
             ' For each configured column, the field default sets visibility and caption. A
-            ' DisplayOrder > 0 moves the column and makes that order the column's new index.
+            ' DisplayOrder > 0 moves the column, and every column index is taken again after it.
             Dim field As cFieldDefault
+            Dim colsByField() As C1.Win.C1FlexGrid.Column = {fgCaseEvents.Cols(eColJudge), fgCaseEvents.Cols(eColEventType), _
+                fgCaseEvents.Cols(eColActualEventType), fgCaseEvents.Cols(eColEventDate), fgCaseEvents.Cols(eColEventTime), _
+                fgCaseEvents.Cols(eColEventEndTime), fgCaseEvents.Cols(eColRoom), fgCaseEvents.Cols(eColAppearanceReason), _
+                fgCaseEvents.Cols(eColPrimaryClerkID), fgCaseEvents.Cols(eColSecondaryClerkID), fgCaseEvents.Cols(eColCourtResult), _
+                fgCaseEvents.Cols(eColCourtResultDate), fgCaseEvents.Cols(eColRemarks), fgCaseEvents.Cols(eColCancelReason), _
+                fgCaseEvents.Cols(eColJACSMotionDescription), fgCaseEvents.Cols(eColCaseEventID)}
             field = Globals.FieldDefaults_GetByTableNameFieldName("tblEvent", "PrimaryClerkID")
             If Not field Is Nothing Then
                 fgCaseEvents.Cols(eColPrimaryClerkID).Visible = field.FieldVisible
                 fgCaseEvents.Cols(eColPrimaryClerkID).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColPrimaryClerkID).Move(field.DisplayOrder)
-                    eColPrimaryClerkID = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
             field = Globals.FieldDefaults_GetByTableNameFieldName("tblEvent", "SecondaryClerkID")
@@ -460,7 +468,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColSecondaryClerkID).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColSecondaryClerkID).Move(field.DisplayOrder)
-                    eColSecondaryClerkID = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
             field = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseEvent", "JACSMotionDescription")
@@ -469,7 +477,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColJACSMotionDescription).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColJACSMotionDescription).Move(field.DisplayOrder)
-                    eColJACSMotionDescription = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
 
@@ -483,7 +491,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColJudge).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColJudge).Move(field.DisplayOrder)
-                    eColJudge = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
             field = Globals.FieldDefaults_GetByTableNameFieldName("tblEvent", "CourtRoomCode")
@@ -492,7 +500,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColRoom).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColRoom).Move(field.DisplayOrder)
-                    eColRoom = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
             field = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseEvent", "AppearanceReason")
@@ -511,7 +519,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColAppearanceReason).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColAppearanceReason).Move(field.DisplayOrder)
-                    eColAppearanceReason = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
 
@@ -522,7 +530,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColCancelReason).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColCancelReason).Move(field.DisplayOrder)
-                    eColCancelReason = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
             field = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseEvent", "CourtResult")
@@ -531,7 +539,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColCourtResult).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColCourtResult).Move(field.DisplayOrder)
-                    eColCourtResult = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
             field = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseEvent", "CourtResultDate")
@@ -540,7 +548,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColCourtResultDate).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColCourtResultDate).Move(field.DisplayOrder)
-                    eColCourtResultDate = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
 
@@ -550,7 +558,7 @@ Partial Public Class ucCaseEventsGrid
                 fgCaseEvents.Cols(eColEventEndTime).Caption = field.FieldQuestion
                 If field.DisplayOrder > 0 Then
                     fgCaseEvents.Cols(eColEventEndTime).Move(field.DisplayOrder)
-                    eColEventEndTime = field.DisplayOrder
+                    SyncColumnIndexes(colsByField)
                 End If
             End If
             PersistUI.SetCaseInformationGridColumnsWidth(fgCaseEvents)
@@ -565,6 +573,25 @@ Partial Public Class ucCaseEventsGrid
     Private Function Bugoff() As Boolean
         Return (fgCaseEvents Is Nothing OrElse fgCaseEvents.Disposing OrElse fgCaseEvents.IsDisposed)
     End Function
+
+    Private Sub SyncColumnIndexes(ByVal cols As C1.Win.C1FlexGrid.Column())
+        eColJudge = cols(0).Index
+        eColEventType = cols(1).Index
+        eColActualEventType = cols(2).Index
+        eColEventDate = cols(3).Index
+        eColEventTime = cols(4).Index
+        eColEventEndTime = cols(5).Index
+        eColRoom = cols(6).Index
+        eColAppearanceReason = cols(7).Index
+        eColPrimaryClerkID = cols(8).Index
+        eColSecondaryClerkID = cols(9).Index
+        eColCourtResult = cols(10).Index
+        eColCourtResultDate = cols(11).Index
+        eColRemarks = cols(12).Index
+        eColCancelReason = cols(13).Index
+        eColJACSMotionDescription = cols(14).Index
+        eColCaseEventID = cols(15).Index
+    End Sub
 
     ''' <summary>
     ''' True also when the grid is gone or disposing, so callers can treat both the same.
@@ -765,9 +792,8 @@ Partial Public Class ucCaseEventsGrid
         If Not [ReadOnly] Then
             Try
                 If fgCaseEvents.Row > 0 Then
-                    ' Maps the grid row to a collection index the same way SelectedEvent does, so
-                    ' it depends on the row order BindData creates.
-                    Dim cevent As cCaseEvent = CaseEvents.Items(fgCaseEvents.Row - 1)
+                    ' Takes the event that BindData stored in the row's UserData.
+                    Dim cevent As cCaseEvent = TryCast(fgCaseEvents.Rows(fgCaseEvents.Row).UserData, cCaseEvent)
                     If Not cevent Is Nothing Then
                         ' The default button is No.
                         If MessageBox.Show("Are you sure you wish to delete the Case Event """ & cevent.CaseStartDateTime.ToString & ": " & cevent.CaseEventTypeDescription _
@@ -1163,6 +1189,7 @@ Partial Public Class ucCaseEventsGrid
             End If
         Finally
             Me.fgCaseEvents.Update()
+            RemoveHandler InCourt.OnCalendarFormCanceled, AddressOf NextCalendarEventFormCanceled
             ' These are reset in Finally so the next court result starts with no chosen events and
             ' no cancel flag, even after an exception.
             _chosenEvents.Clear()
@@ -1464,7 +1491,7 @@ Partial Public Class ucCaseEventsGrid
     Public Sub SetToolPermissions()
         Me.btnAdd.Enabled = Not [ReadOnly]
         ' Delete also depends on the grid's row count.
-        Me.btnDelete.Enabled = Not [ReadOnly] AndAlso Me.fgCaseEvents.Rows.Count >= Me.fgCaseEvents.Rows.Fixed
+        Me.btnDelete.Enabled = Not [ReadOnly] AndAlso Me.fgCaseEvents.Rows.Count > Me.fgCaseEvents.Rows.Fixed
         ' Add Special Event needs both the access right and an editable grid.
         Me.btnAddSpecialEvent.Enabled = Rights.CanAccess("AddSpecialEvent") AndAlso Not [ReadOnly]
     End Sub
@@ -1483,6 +1510,7 @@ Partial Public Class ucCaseEventsGrid
     End Sub
 
     Public Sub ClearData()
+        If Not _Case Is Nothing Then RemoveHandler _Case.PropertyChanged, AddressOf Case_PropertyChanged
         _Case = Nothing
         ClearFG()
         _CaseEventType = Nothing
@@ -1510,7 +1538,7 @@ Partial Public Class ucCaseEventsGrid
                         Me.fgCaseEvents.Rows(iRow)(eColCourtResult) = eventChanged.CourtResult
                         Me.fgCaseEvents.Invalidate(iRow, eColCourtResult)
                     Case "CaseEventType"
-                        Me.fgCaseEvents.Rows(iRow)(eColCourtResult) = Globals.EventTypes(eventChanged.CaseEventTypeID).EventTypeDescription
+                        Me.fgCaseEvents.Rows(iRow)(eColActualEventType) = eventChanged.CaseEventTypeID
                         Me.fgCaseEvents.Invalidate(iRow, eColActualEventType)
                     Case "CourtResultDate"
                         If eventChanged.CourtResultDate > Nothing Then
