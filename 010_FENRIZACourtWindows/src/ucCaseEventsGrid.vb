@@ -110,15 +110,14 @@ Partial Public Class ucCaseEventsGrid
 
 
     ''' <summary>
-    ''' Grid row r maps to collection index r - 1. This assumes one fixed row and rows in the same
-    ''' order as CaseEvents, which BindData sets by sorting the collection before it fills the rows.
+    ''' The event that BindData stored in the current row's UserData.
     ''' Returns Nothing with no events or with the cursor on the header or at -1.
     ''' </summary>
     Public ReadOnly Property SelectedEvent() As cCaseEvent
         Get
             If CaseEvents IsNot Nothing AndAlso CaseEvents.Count() > 0 _
             AndAlso fgCaseEvents.Row >= fgCaseEvents.Rows.Fixed Then
-                Return CaseEvents.Items(fgCaseEvents.Row - 1)
+                Return TryCast(fgCaseEvents.Rows(fgCaseEvents.Row).UserData, cCaseEvent)
             Else
                 Return Nothing
             End If
@@ -148,7 +147,7 @@ Partial Public Class ucCaseEventsGrid
                             Me.fgCaseEvents.Rows(iRow)(eColCourtResult) = eventChanged.CourtResult
                             Me.fgCaseEvents.Invalidate(iRow, eColCourtResult)
                         Case "CaseEventType"
-                            Me.fgCaseEvents.Rows(iRow)(eColCourtResult) = Globals.EventTypes(eventChanged.CaseEventTypeID).EventTypeDescription
+                            Me.fgCaseEvents.Rows(iRow)(eColActualEventType) = eventChanged.CaseEventTypeID
                             Me.fgCaseEvents.Invalidate(iRow, eColActualEventType)
                         Case "CourtResultDate"
                             If eventChanged.CourtResultDate > Nothing Then
