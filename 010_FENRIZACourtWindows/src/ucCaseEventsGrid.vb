@@ -1347,8 +1347,11 @@ Partial Public Class ucCaseEventsGrid
                     Dim sSplit() As String = e.ClickedItem.Name.Split(New Char() {CChar("_")})
                     Printing.ClearPrintVariables()
                     Globals.PreserveUserEnteredValues = True
-                    PrintReport(CInt(sSplit(2)))
-                    Globals.PreserveUserEnteredValues = False
+                    Try
+                        PrintReport(CInt(sSplit(2)))
+                    Finally
+                        Globals.PreserveUserEnteredValues = False
+                    End Try
                 Case Else
                     Select Case e.ClickedItem.Name.ToLower
                         Case "btnadd"
