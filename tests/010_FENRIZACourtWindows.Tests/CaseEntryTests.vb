@@ -42,6 +42,22 @@ Public Class CaseEntryTests
         Assert.Equal(1, Count("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE d.CaseID = @CaseID AND c.DocketCode = 'MF' AND d.DocketSequenceNumber = 1", lCase.CaseID))
     End Sub
 
+    ''' <summary>A docket dated newer than three others moves to the top; the Counter column still counts down the rows.</summary>
+    <Fact>
+    Public Sub ADocketDatedNewerMovesToTheTopAndTheCounterStillCountsDown()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        For i As Integer = 1 To 4
+            Dim lDocket As New cCaseDocket(CourtGlobal.Database) With {.CaseID = lCase.CaseID, .DocketDate = Date.Today.AddDays(i - 5), .DocketText = "ENTRY " & i}
+            lDocket.Save()
+        Next
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+        Dim lGrid As ucCaseDocketGrid2 = Tab(Of ucCaseDocketGrid2)(lForm, "ucCaseDocketGridControl")
+        lForm.CaseObject.CaseDockets.Cast(Of cCaseDocket).Single(Function(d) d.DocketText = "ENTRY 1").DocketDate = Date.Today
+        Dim lRows As IEnumerable(Of Integer) = Enumerable.Range(lGrid.fgDockets.Rows.Fixed, 4)
+        Assert.Equal({"ENTRY 1", "ENTRY 4", "ENTRY 3", "ENTRY 2"}, lRows.Select(Function(r) CStr(lGrid.fgDockets(r, "DocketText"))))
+        Assert.Equal({4, 3, 2, 1}, lRows.Select(Function(r) CInt(lGrid.fgDockets(r, "Counter"))))
+    End Sub
+
     <Fact>
     Public Sub ChargesAddedOnTheChargesTabAreSaved()
         Dim lCase As cCase = CaseSearchTests.NewCase()
