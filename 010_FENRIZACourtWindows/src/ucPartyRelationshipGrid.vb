@@ -303,7 +303,7 @@ Public Class ucPartyRelationshipGrid
                 Case CourtKeys.AddRow
                     AddPartyRelationship()
                 Case CourtKeys.DeleteRow
-                    DeletePartyRelationship()
+                    If Not Me.ReadOnly Then DeletePartyRelationship()
                 ' This key opens the related party for editing, as a double-click does.
                 Case CourtKeys.EditChargeCountSequence
                     EditParty()
