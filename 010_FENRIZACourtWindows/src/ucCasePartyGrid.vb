@@ -388,7 +388,7 @@ Public Class ucCasePartyGrid
             Case CourtKeys.AddRow
                 Call AddPartyRow()
             Case CourtKeys.DeleteRow
-                Call DeletePartyRow()
+                If Not [ReadOnly] Then Call DeletePartyRow()
             Case CourtKeys.DoLookup
                 ' The lookup opens only from the SuffixName column.
                 If fgCaseParties.Col = ePartyNameCol.SuffixName Then Call DoSuffixLookup()
