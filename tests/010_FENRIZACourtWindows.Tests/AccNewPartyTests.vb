@@ -64,6 +64,35 @@ Public Class AccNewPartyTests
         Assert.Equal("POE", lSaved.DisplayName)
     End Sub
 
+    ''' <summary>Ctrl+Delete, where a site binds it to DeleteRow, on an alias in the AKA grid of a party opened read-only and answered Yes leaves the alias stored.</summary>
+    <Fact>
+    Public Sub DeleteOnAnAliasOfAReadOnlyPartyLeavesTheAlias()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "ROE"
+        With lParty.PartyNames.Add()
+            .LastOrBusinessName = "ROWE"
+            .PartyNameType = 1
+        End With
+        lParty.Save()
+        ExportsTests.Scalar("UPDATE tblCommandMap SET ShortCut = @Keys WHERE CommandName = 'DeleteRow'", "@Keys", CInt(Keys.Control Or Keys.Delete).ToString)
+        CourtGlobal.Globals.ClearGlobals("tblCommandMap")
+        Try
+            Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals) With {.ReadOnly = True}
+                lForm.LoadPartyInformation()
+                lForm.Show()
+                Dim lGrid As ucCasePartyGrid = lForm.Controls.Find("pnlPartyAKAs", True).Single.Controls.OfType(Of ucCasePartyGrid).Single
+                lGrid.fgCaseParties.Select(lGrid.fgCaseParties.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) TypeOf r.UserData Is cPartyName AndAlso CType(r.UserData, cPartyName).LastOrBusinessName = "ROWE").Index, 1)
+                CourtFixture.MessagesOf(Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid.fgCaseParties, {New KeyEventArgs(Keys.Control Or Keys.Delete)}), DialogResult.Yes)
+            End Using
+        Finally
+            ExportsTests.Scalar("UPDATE tblCommandMap SET ShortCut = @Keys WHERE CommandName = 'DeleteRow'", "@Keys", "0")
+            CourtGlobal.Globals.ClearGlobals("tblCommandMap")
+        End Try
+        Dim lSaved As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lSaved.Load(lParty.PartyID)
+        Assert.Single(lSaved.PartyNames.Cast(Of cPartyName).Where(Function(n) n.LastOrBusinessName = "ROWE"))
+    End Sub
+
     <Fact>
     Public Sub APrimaryPartyMergedInTheProgressWindowPointsToThePartyKept()
         Dim lParties = {"KEPT", "MERGED"}.Select(Function(n)
