@@ -248,7 +248,7 @@ Public Class ucProbationGeneral
             'First check the judge for a defined division
             If tcase.JudgeID > 0 AndAlso tcase.Judge IsNot Nothing AndAlso DirectCast(tcase.Judge, cPartyJudge).Divisions.Count > 0 Then
                 coll = DirectCast(tcase.Judge, cPartyJudge).Divisions
-            ElseIf tcase.CourtType.Divisions.Count > 0 Then
+            ElseIf tcase.CourtType IsNot Nothing AndAlso tcase.CourtType.Divisions.Count > 0 Then
                 coll = tcase.CourtType.Divisions
             ElseIf tcase.CaseType IsNot Nothing AndAlso tcase.CaseType.Divisions.Count > 0 Then
                 coll = tcase.CaseType.Divisions
@@ -282,8 +282,8 @@ Public Class ucProbationGeneral
 
     ''' <summary>
     ''' Returns True at once when judges are reassigned automatically. Otherwise it returns True
-    ''' only if the user picks an assignable judge who is active. An inactive pick is still assigned
-    ''' and saved, but the function returns False. With no case it returns False.
+    ''' only if the user picks an assignable judge who is active. An inactive pick is not assigned
+    ''' and the function returns False. With no case it returns False.
     ''' </summary>
     Private Function ValidateJudgeActive() As Boolean
         Dim returnValue As Boolean = False
@@ -301,6 +301,8 @@ Public Class ucProbationGeneral
                     frm.Text = "Change Judge"
                     If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                         If _case.CanAssignJudge(frm.Party.PartyID) Then
+                            ' The judge is saved on the case only when the judge is active.
+                            If frm.Party.Active Then
                             _case.JudgeID = frm.Party.PartyID
                             _case.Save()      'Not HoldGeneration since Judge is not a Global Variable
 
@@ -322,7 +324,6 @@ Public Class ucProbationGeneral
                                 SelectDivision(_case)
                             End If
 
-                            If frm.Party.Active Then
                                 returnValue = True
                             Else
                                 MessageBox.Show("You selected a judge that is not active!", "Re-Open Case")
