@@ -177,10 +177,8 @@ Public Class ucSentencingNotes
         End If
         Dim usc As ISentencing = Nothing
         usc = ControlService.GetSentencingControl(pFormat, pCaseCharge)
-        ' CaseCharge here reads ClassObject. When called from the setter with a new charge, that
-        ' has already been set to it.
-        If pCaseCharge IsNot Nothing AndAlso pCaseCharge.ParentCase IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType.Presentation(CaseCharge.ParentCase) IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType.Presentation(CaseCharge.ParentCase).SentencingPresentation IsNot Nothing Then
-            usc.ShowDLSuspensiondates(pCaseCharge.ParentCase.CourtType.Presentation(CaseCharge.ParentCase).SentencingPresentation.ShowDLSuspensionDateFields)
+        If pCaseCharge IsNot Nothing AndAlso pCaseCharge.ParentCase IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType.Presentation(pCaseCharge.ParentCase) IsNot Nothing AndAlso pCaseCharge.ParentCase.CourtType.Presentation(pCaseCharge.ParentCase).SentencingPresentation IsNot Nothing Then
+            usc.ShowDLSuspensiondates(pCaseCharge.ParentCase.CourtType.Presentation(pCaseCharge.ParentCase).SentencingPresentation.ShowDLSuspensionDateFields)
         Else
             usc.ShowDLSuspensiondates(False)
         End If
