@@ -420,7 +420,7 @@ Partial Public Class frmScanBatch
             Dim files() As String = Nothing
             Using dlg As OpenFileDialog = New OpenFileDialog
                 ' TFS#15286 Allow Doc, Docx file extensions on ImportFiles
-                dlg.Filter = "Supported Document Files (tif,pdf,doc,docx)|*.tif;*.pdf;*.tiff;*.doc;*.docx|Tiff files (*.tif)|*.tif;*.tif|Adobe PDF Files (*.pdf)|*.pdf|Word Documents (*.doc;*.docx)|*.doc;*.docx|All files (*.*)|*.*"
+                dlg.Filter = "Supported Document Files (tif,pdf,doc,docx)|*.tif;*.pdf;*.tiff;*.doc;*.docx|Tiff files (*.tif)|*.tif;*.tiff|Adobe PDF Files (*.pdf)|*.pdf|Word Documents (*.doc;*.docx)|*.doc;*.docx|All files (*.*)|*.*"
                 dlg.Title = "Please navigate to the source image."
                 dlg.Multiselect = True
                 If dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
