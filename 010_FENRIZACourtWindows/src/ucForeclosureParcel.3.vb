@@ -406,7 +406,7 @@ Partial Public Class ucForeclosureParcel
         Dim filename As String = Nothing
         Using fdlg As New OpenFileDialog
             fdlg.Multiselect = False
-            fdlg.Filter = "Supported Document Files (tif,pdf,doc,docx)|*.tif;*.pdf;*.tiff;*.doc;*.docx|Tiff files (*.tif)|*.tif;*.tif|Adobe PDF Files (*.pdf)|*.pdf|Word Documents (*.doc;*.docx)|*.doc;*.docx|All files (*.*)|*.*"
+            fdlg.Filter = "Supported Document Files (tif,pdf,doc,docx)|*.tif;*.pdf;*.tiff;*.doc;*.docx|Tiff files (*.tif)|*.tif;*.tiff|Adobe PDF Files (*.pdf)|*.pdf|Word Documents (*.doc;*.docx)|*.doc;*.docx|All files (*.*)|*.*"
             fdlg.Title = "Please navigate to the source image."
             If (fdlg.ShowDialog() = DialogResult.OK) Then
                 filename = fdlg.FileName
