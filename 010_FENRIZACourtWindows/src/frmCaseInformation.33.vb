@@ -338,53 +338,56 @@ Partial Public Class frmCaseInformation
         ' This flag is set only around printing and is cleared after the loop.
         CourtGlobal.Globals.PreserveUserEnteredValues = True
 
-        For Each row As Row In fgList.Rows
-          qs = Nothing
-          case_event = Nothing
-          If row.Selected Then
+        Try
+          For Each row As Row In fgList.Rows
+            qs = Nothing
+            case_event = Nothing
+            If row.Selected Then
 
-            If Integer.TryParse(Convert.ToString(row("CaseID")), rowCaseID) Then
-              If rowCaseID > 0 Then
-                Kase = CourtGlobal.Globals.OpenGlobalCase(rowCaseID)
-                Dim caseEventID As Integer = 0
-                Dim event_detail As cEvent = Nothing
-                If Integer.TryParse(Convert.ToString(row("CaseEventID")), caseEventID) Then
-                  case_event = Kase.CaseEvents(caseEventID)
-                  event_detail = case_event.ParentEvent
-                End If
-                If case_event IsNot Nothing AndAlso case_event.CaseEventID > 0 Then
-                  baseItems.Add(case_event.ToBaseItem())
-
-                  If __WORDTEMPLATE = False Then
-                    qs = Printing.Print(query, baseItems.ToArray, Kase, event_detail, Nothing, "", 1, False, query.Printer.ToLower() = "form", False, Nothing)
+              If Integer.TryParse(Convert.ToString(row("CaseID")), rowCaseID) Then
+                If rowCaseID > 0 Then
+                  Kase = CourtGlobal.Globals.OpenGlobalCase(rowCaseID)
+                  Dim caseEventID As Integer = 0
+                  Dim event_detail As cEvent = Nothing
+                  If Integer.TryParse(Convert.ToString(row("CaseEventID")), caseEventID) Then
+                    case_event = Kase.CaseEvents(caseEventID)
+                    event_detail = case_event.ParentEvent
                   End If
-                  If qs IsNot Nothing Then
-                    ' Only screen output, or results that need a signature, are collected for the
-                    ' report viewer. Each case is added once.
-                    If String.Equals(query.Printer, "Screen", StringComparison.CurrentCultureIgnoreCase) OrElse qs.QuerySaves.RequiresSignature Then
-                      lst_qs.Add(qs)
-                      If c_case.Contains(Kase) = False Then
-                        c_case.Add(Kase)
-                      End If
+                  If case_event IsNot Nothing AndAlso case_event.CaseEventID > 0 Then
+                    baseItems.Add(case_event.ToBaseItem())
 
-                    Else
-                      qs.Dispose()
-                      qs = Nothing
+                    If __WORDTEMPLATE = False Then
+                      qs = Printing.Print(query, baseItems.ToArray, Kase, event_detail, Nothing, "", 1, False, query.Printer.ToLower() = "form", False, Nothing)
                     End If
-                  End If
+                    If qs IsNot Nothing Then
+                      ' Only screen output, or results that need a signature, are collected for the
+                      ' report viewer. Each case is added once.
+                      If String.Equals(query.Printer, "Screen", StringComparison.CurrentCultureIgnoreCase) OrElse qs.QuerySaves.RequiresSignature Then
+                        lst_qs.Add(qs)
+                        If c_case.Contains(Kase) = False Then
+                          c_case.Add(Kase)
+                        End If
 
+                      Else
+                        qs.Dispose()
+                        qs = Nothing
+                      End If
+                    End If
+
+                  End If
                 End If
               End If
             End If
-          End If
-          ' Items are cleared after each row only for direct printing. For Word templates they
-          ' must survive until the combined call below.
-          If __WORDTEMPLATE = False Then
-            baseItems.Clear()
+            ' Items are cleared after each row only for direct printing. For Word templates they
+            ' must survive until the combined call below.
+            If __WORDTEMPLATE = False Then
+              baseItems.Clear()
 
-          End If
-        Next
-        CourtGlobal.Globals.PreserveUserEnteredValues = False
+            End If
+          Next
+        Finally
+          CourtGlobal.Globals.PreserveUserEnteredValues = False
+        End Try
 
         If lst_qs.Count > 0 Then
           Using frm As New frmReport(lst_qs.ToArray(), c_case)
@@ -417,10 +420,13 @@ Partial Public Class frmCaseInformation
         End If
         baseItems.Add(event_.ToBaseItem())
         CourtGlobal.Globals.PreserveUserEnteredValues = True
-        If __WORDTEMPLATE = False Then
-          Printing.Print(query, baseItems.ToArray, Kase, Nothing, Nothing, "", 1, True, query.Printer.ToLower() = "form", False, Nothing)
-        End If
-        CourtGlobal.Globals.PreserveUserEnteredValues = False
+        Try
+          If __WORDTEMPLATE = False Then
+            Printing.Print(query, baseItems.ToArray, Kase, Nothing, Nothing, "", 1, True, query.Printer.ToLower() = "form", False, Nothing)
+          End If
+        Finally
+          CourtGlobal.Globals.PreserveUserEnteredValues = False
+        End Try
 
     End Select
 
