@@ -537,14 +537,17 @@ Public Class ucCreateChecks
                 Dim c() As String = e.Tool.Key.Split("_"c)
                 Printing.ClearPrintVariables()
                 CourtGlobal.Globals.PreserveUserEnteredValues = True
-                Using Q As cQuery = CourtGlobal.Globals.Queries(CIntFromObj(c(2)))
-                    Dim paramList As New List(Of FENRIZABaseClassItem)
-                    If CurrentParty IsNot Nothing Then
-                        paramList.Add(CurrentParty.ToBaseItem())
-                    End If
-                    Printing.Print(Q, paramList.ToArray(), Nothing)
-                End Using
-                CourtGlobal.Globals.PreserveUserEnteredValues = False
+                Try
+                    Using Q As cQuery = CourtGlobal.Globals.Queries(CIntFromObj(c(2)))
+                        Dim paramList As New List(Of FENRIZABaseClassItem)
+                        If CurrentParty IsNot Nothing Then
+                            paramList.Add(CurrentParty.ToBaseItem())
+                        End If
+                        Printing.Print(Q, paramList.ToArray(), Nothing)
+                    End Using
+                Finally
+                    CourtGlobal.Globals.PreserveUserEnteredValues = False
+                End Try
 
 
             Case Else
