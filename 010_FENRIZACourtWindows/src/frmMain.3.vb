@@ -103,153 +103,155 @@ Partial Public Class frmMain
                 Dim arr() As String = e.ClickedItem.Name.Split("_".ToCharArray)
 
                 Using query As cQuery = Globals.Queries(Convert.ToInt32(arr(2)))
-                    ' A non-empty ProgramControl means the report needs case context and runs
-                    ' against a case form. An empty one opens a standalone report tab instead.
-                    If query.ProgramControl.Length > 0 Then
+                    Try
+                        ' A non-empty ProgramControl means the report needs case context and runs
+                        ' against a case form. An empty one opens a standalone report tab instead.
+                        If query.ProgramControl.Length > 0 Then
 
-                        Printing.ClearPrintVariables()
-                        ' These flags stay set for the whole print run and are reset after the
-                        ' branch, before the query is disposed.
-                        Globals.InCourtPrinting = True
-                        Globals.PreserveUserEnteredValues = True
+                            Printing.ClearPrintVariables()
+                            ' These flags stay set for the whole print run and are reset after the
+                            ' branch, before the query is disposed.
+                            Globals.InCourtPrinting = True
+                            Globals.PreserveUserEnteredValues = True
 
-                        Dim printerName As String = String.Empty
-                        ' Only Label and Check queries get a configured printer. Any other value
-                        ' leaves printerName empty.
-                        Select Case query.Printer
-                            Case "Label"
-                                printerName = Printing.GetPrinterName(Printing.Printers.Label, 1)
-                            Case "Check"
-                                printerName = Printing.GetPrinterName(Printing.Printers.Check, 1)
-                        End Select
+                            Dim printerName As String = String.Empty
+                            ' Only Label and Check queries get a configured printer. Any other value
+                            ' leaves printerName empty.
+                            Select Case query.Printer
+                                Case "Label"
+                                    printerName = Printing.GetPrinterName(Printing.Printers.Label, 1)
+                                Case "Check"
+                                    printerName = Printing.GetPrinterName(Printing.Printers.Check, 1)
+                            End Select
 
-                        If form IsNot Nothing Then
-                            ' OpenMode 0 prints once for the form's own case and selected docket
-                            ' event. Any other mode treats the form as a list and prints for each
-                            ' selected row.
-                            If form.OpenMode = 0 Then
-                                'Run Report
-                                PrintReport(query.QueryID, currentCase, currentEvent, printerName, 1)
-                            Else
-                                Dim caseID As Integer = 0
+                            If form IsNot Nothing Then
+                                ' OpenMode 0 prints once for the form's own case and selected docket
+                                ' event. Any other mode treats the form as a list and prints for each
+                                ' selected row.
+                                If form.OpenMode = 0 Then
+                                    'Run Report
+                                    PrintReport(query.QueryID, currentCase, currentEvent, printerName, 1)
+                                Else
+                                    Dim caseID As Integer = 0
 
-                                ' Without a CaseID column in the list grid, nothing is printed in
-                                ' list mode.
-                                If form.fgList.Cols.Contains("CaseID") Then
-                                    Dim listOfQueries As New List(Of cQuerySaveHeader)
-                                    Dim singleQuery As cQuerySaveHeader = Nothing
-                                    Dim caseIDs As New cCases(Globals.Database, Globals)
+                                    ' Without a CaseID column in the list grid, nothing is printed in
+                                    ' list mode.
+                                    If form.fgList.Cols.Contains("CaseID") Then
+                                        Dim listOfQueries As New List(Of cQuerySaveHeader)
+                                        Dim singleQuery As cQuerySaveHeader = Nothing
+                                        Dim caseIDs As New cCases(Globals.Database, Globals)
 
-                                    Dim singleHTMLQuery As New List(Of FENRIZA.SharedRemoting.FENRIZABaseClassItem)
+                                        Dim singleHTMLQuery As New List(Of FENRIZA.SharedRemoting.FENRIZABaseClassItem)
 
-                                    Dim formTemplates As FENRIZA.Court.Business.cDocumentTemplate = Nothing
-                                    Dim wordForms As frmWordForm = Nothing
+                                        Dim formTemplates As FENRIZA.Court.Business.cDocumentTemplate = Nothing
+                                        Dim wordForms As frmWordForm = Nothing
 
-                                    ' If the template fails to load, a message is shown and
-                                    ' wordForms stays Nothing, so each case falls back to Print.
-                                    If query.DocumentTemplateID > 0 Then
-                                        formTemplates = New FENRIZA.Court.Business.cDocumentTemplate(Globals.Database, Globals)
-                                        If formTemplates.Load(query.DocumentTemplateID) <= 0 Then
-                                            MessageBox.Show("Could not load document template, please make sure the document template exists.")
-                                        Else
-                                            wordForms = New frmWordForm
+                                        ' If the template fails to load, a message is shown and
+                                        ' wordForms stays Nothing, so each case falls back to Print.
+                                        If query.DocumentTemplateID > 0 Then
+                                            formTemplates = New FENRIZA.Court.Business.cDocumentTemplate(Globals.Database, Globals)
+                                            If formTemplates.Load(query.DocumentTemplateID) <= 0 Then
+                                                MessageBox.Show("Could not load document template, please make sure the document template exists.")
+                                            Else
+                                                wordForms = New frmWordForm
+                                            End If
                                         End If
-                                    End If
 
-                                    For Each row As Row In form.fgList.Rows
-                                        ' A row must be both selected and visible, so rows hidden
-                                        ' by a filter but still selected are skipped. Rows whose
-                                        ' CaseID is non-numeric or zero are also skipped.
-                                        If row.Selected AndAlso CType(row, C1.Win.C1FlexGrid.RowCol).Visible Then
-                                            If (Integer.TryParse(Convert.ToString(row("CaseID")), caseID)) Then
-                                                If caseID <> 0 Then
-                                                    ' The event passed to each print still comes from
-                                                    ' the active form, not from the row's case.
-                                                    currentCase = Globals.OpenGlobalCase(caseID)
-                                                    If currentCase IsNot Nothing Then
-                                                        If wordForms IsNot Nothing Then
-                                                            'Add case to the queue of Word Forms
-                                                            wordForms.AddSingleTemplates(formTemplates, query, Nothing, currentCase, currentEvent)
-                                                        Else
-                                                            singleQuery = Printing.Print(query, Nothing, currentCase, currentEvent, Nothing, "", 1, False, True, False, Nothing)
-                                                        End If
-                                                        ' With Word forms, singleQuery is never assigned, so
-                                                        ' only the Print path collects results for the
-                                                        ' combined viewer.
-                                                        If singleQuery IsNot Nothing Then
-                                                            ' Results are kept only when the query prints to
-                                                            ' Screen (compared ignoring case) or needs a
-                                                            ' signature. Other results are not shown in the
-                                                            ' combined view and are disposed at once.
-                                                            If String.Equals(query.Printer, "Screen", StringComparison.CurrentCultureIgnoreCase) OrElse singleQuery.QuerySaves.RequiresSignature Then
-                                                                listOfQueries.Add(singleQuery)
-                                                                ' Contains keeps each case once in the collection
-                                                                ' handed to frmReport, even when several rows hold
-                                                                ' the same CaseID.
-                                                                If Not caseIDs.Contains(currentCase) Then
-                                                                    caseIDs.Add(currentCase)
-                                                                End If
+                                        For Each row As Row In form.fgList.Rows
+                                            ' A row must be both selected and visible, so rows hidden
+                                            ' by a filter but still selected are skipped. Rows whose
+                                            ' CaseID is non-numeric or zero are also skipped.
+                                            If row.Selected AndAlso CType(row, C1.Win.C1FlexGrid.RowCol).Visible Then
+                                                If (Integer.TryParse(Convert.ToString(row("CaseID")), caseID)) Then
+                                                    If caseID <> 0 Then
+                                                        ' The event passed to each print still comes from
+                                                        ' the active form, not from the row's case.
+                                                        currentCase = Globals.OpenGlobalCase(caseID)
+                                                        If currentCase IsNot Nothing Then
+                                                            If wordForms IsNot Nothing Then
+                                                                'Add case to the queue of Word Forms
+                                                                wordForms.AddSingleTemplates(formTemplates, query, Nothing, currentCase, currentEvent)
                                                             Else
-                                                                singleQuery.Dispose()
+                                                                singleQuery = Printing.Print(query, Nothing, currentCase, currentEvent, Nothing, "", 1, False, True, False, Nothing)
                                                             End If
-                                                        End If
+                                                            ' With Word forms, singleQuery is never assigned, so
+                                                            ' only the Print path collects results for the
+                                                            ' combined viewer.
+                                                            If singleQuery IsNot Nothing Then
+                                                                ' Results are kept only when the query prints to
+                                                                ' Screen (compared ignoring case) or needs a
+                                                                ' signature. Other results are not shown in the
+                                                                ' combined view and are disposed at once.
+                                                                If String.Equals(query.Printer, "Screen", StringComparison.CurrentCultureIgnoreCase) OrElse singleQuery.QuerySaves.RequiresSignature Then
+                                                                    listOfQueries.Add(singleQuery)
+                                                                    ' Contains keeps each case once in the collection
+                                                                    ' handed to frmReport, even when several rows hold
+                                                                    ' the same CaseID.
+                                                                    If Not caseIDs.Contains(currentCase) Then
+                                                                        caseIDs.Add(currentCase)
+                                                                    End If
+                                                                Else
+                                                                    singleQuery.Dispose()
+                                                                End If
+                                                            End If
 
+                                                        End If
                                                     End If
                                                 End If
                                             End If
+                                        Next
+                                        ' Word forms are shown non-modally, only after every selected
+                                        ' case has been queued.
+                                        If wordForms IsNot Nothing Then
+                                            wordForms.Show()
                                         End If
-                                    Next
-                                    ' Word forms are shown non-modally, only after every selected
-                                    ' case has been queued.
-                                    If wordForms IsNot Nothing Then
-                                        wordForms.Show()
-                                    End If
 
-                                    If listOfQueries.Count > 0 Then
-                                        ' One modal viewer shows all collected results together
-                                        ' and is disposed once it closes.
-                                        Dim multipleQueryView As New frmReport(listOfQueries.ToArray, caseIDs)
-                                        multipleQueryView.ShowDialog()
-                                        multipleQueryView.Dispose()
-                                    End If
+                                        If listOfQueries.Count > 0 Then
+                                            ' One modal viewer shows all collected results together
+                                            ' and is disposed once it closes.
+                                            Dim multipleQueryView As New frmReport(listOfQueries.ToArray, caseIDs)
+                                            multipleQueryView.ShowDialog()
+                                            multipleQueryView.Dispose()
+                                        End If
 
-                                    For Each keptQuery As cQuerySaveHeader In listOfQueries
-                                        If keptQuery IsNot singleQuery Then keptQuery.Dispose()
-                                    Next
-                                    listOfQueries = Nothing
-                                    If singleQuery IsNot Nothing Then singleQuery.Dispose()
-                                    singleQuery = Nothing
-                                    ' Cases are closed only after the modal viewer returns,
-                                    ' because frmReport was given caseIDs.
-                                    For Each c As cCase In caseIDs
-                                        Globals.CloseGlobalCase(c, False)
-                                    Next
-                                    caseIDs.Dispose()
-                                    caseIDs = Nothing
-                                    Printing.ClearPrintVariables()
+                                        For Each keptQuery As cQuerySaveHeader In listOfQueries
+                                            If keptQuery IsNot singleQuery Then keptQuery.Dispose()
+                                        Next
+                                        listOfQueries = Nothing
+                                        If singleQuery IsNot Nothing Then singleQuery.Dispose()
+                                        singleQuery = Nothing
+                                        ' Cases are closed only after the modal viewer returns,
+                                        ' because frmReport was given caseIDs.
+                                        For Each c As cCase In caseIDs
+                                            Globals.CloseGlobalCase(c, False)
+                                        Next
+                                        caseIDs.Dispose()
+                                        caseIDs = Nothing
+                                        Printing.ClearPrintVariables()
+                                    End If
                                 End If
+                            Else
+                                ' Raised when a report that needs case context is run with no case
+                                ' form active.
+                                MessageBox.Show("This report can only run from the case screen.", "Report Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             End If
                         Else
-                            ' Raised when a report that needs case context is run with no case
-                            ' form active.
-                            MessageBox.Show("This report can only run from the case screen.", "Report Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            'Display New Report Window
+                            Dim newReport As New frmReport
+                            newReport.MdiParent = Me
+                            ' Removing "&" keeps the mnemonic marker out of the tab title.
+                            newReport.Text = "Report > " & e.ClickedItem.Text.Replace("&", "") 'Views and other preview do not set this
+                            newReport.Show()
+                            ' When RunReport returns False, the empty report tab is removed again.
+                            If Not newReport.RunReport(query.QueryID, False, True, "", False) Then
+                                CloseReportTab(newReport)
+                            End If
+                            Application.UseWaitCursor = False
                         End If
-                    Else
-                        'Display New Report Window
-                        Dim newReport As New frmReport
-                        newReport.MdiParent = Me
-                        ' Removing "&" keeps the mnemonic marker out of the tab title.
-                        newReport.Text = "Report > " & e.ClickedItem.Text.Replace("&", "") 'Views and other preview do not set this
-                        newReport.Show()
-                        ' When RunReport returns False, the empty report tab is removed again.
-                        If Not newReport.RunReport(query.QueryID, False, True, "", False) Then
-                            CloseReportTab(newReport)
-                        End If
-                        Application.UseWaitCursor = False
-                    End If
-
-                    Globals.InCourtPrinting = False
-                    Globals.PreserveUserEnteredValues = False
+                    Finally
+                        Globals.InCourtPrinting = False
+                        Globals.PreserveUserEnteredValues = False
+                    End Try
                 End Using
                 Application.UseWaitCursor = False
                 Exit Sub
