@@ -280,8 +280,11 @@ Public Class ucCaseHoldingAccounts
                 Dim parts As String() = e.Tool.Key.Split("_")
                 Printing.ClearPrintVariables()
                 CourtGlobal.Globals.PreserveUserEnteredValues = True
-                PrintReport(CInt(parts(2)))
-                CourtGlobal.Globals.PreserveUserEnteredValues = False
+                Try
+                    PrintReport(CInt(parts(2)))
+                Finally
+                    CourtGlobal.Globals.PreserveUserEnteredValues = False
+                End Try
                 ' Report tools return here and never reach the key check below.
                 Return
         End Select
