@@ -261,8 +261,8 @@ Partial Public Class frmCaseInformation
                                 _chosenEvents.Item(i).Dispose()
                             Next
                             _chosenEvents.Clear()
+                            Globals.PreserveUserEnteredValues = False   ' #5243, 5246, 5247 - allow images being removed
                         End Try
-                        Globals.PreserveUserEnteredValues = False   ' #5243, 5246, 5247 - allow images being removed
                     Case "present"
                         ' Convert.ToBoolean throws on a DBNull cell. The outer Catch then reports
                         ' it and nothing is saved.
