@@ -245,16 +245,18 @@ Partial Public Class frmMain
         Using listChooser As New frmPopLookups("Case List Tools", "CourtForms", False, caseListCourtTypeQueries)
             Globals.PreserveUserEnteredValues = True
 
-            If listChooser.ShowDialog() = DialogResult.OK Then
-                If listChooser.SelectedItems IsNot Nothing Then
-                    ' FirstOrDefault yields Nothing when nothing is chosen, which
-                    ' HandleCaseListByCaseQuerySelection ignores.
-                    Dim selectedLookup As cLookup = listChooser.SelectedItems.FirstOrDefault
-                    HandleCaseListByCaseQuerySelection(selectedLookup)
+            Try
+                If listChooser.ShowDialog() = DialogResult.OK Then
+                    If listChooser.SelectedItems IsNot Nothing Then
+                        ' FirstOrDefault yields Nothing when nothing is chosen, which
+                        ' HandleCaseListByCaseQuerySelection ignores.
+                        Dim selectedLookup As cLookup = listChooser.SelectedItems.FirstOrDefault
+                        HandleCaseListByCaseQuerySelection(selectedLookup)
+                    End If
                 End If
-            End If
-
-            Globals.PreserveUserEnteredValues = False
+            Finally
+                Globals.PreserveUserEnteredValues = False
+            End Try
         End Using
 
     End Sub
