@@ -35,6 +35,7 @@ Public Class ucRequestSound
             ' interval. Otherwise it gives an empty key, which cPriorityStat reads as no sound.
             Select Case True
                 Case Me.cboSoundName.Text <> "none" _
+                  AndAlso Me.cboSoundName.Items.Contains(Me.cboSoundName.Text) _
                   AndAlso CIntFromObj(Me.txtFrequency.Text) > 0
                     Return String.Format("{0}|{1}", Me.cboSoundName.Text, Me.txtFrequency.Text)
                 Case Else
