@@ -287,7 +287,7 @@ Public Class ucRetention
                     Dim doc As cDocument = Nothing
                     ' Works from the last page backwards so that deleting a page does not shift
                     ' the indexes still to be visited.
-                    For x As Integer = Viewer.Documents.Count To _scanSequence Step -1
+                    For x As Integer = Viewer.Documents.Count To _scanSequence + 1 Step -1
                         doc = Viewer.Documents.Items(x - 1)
                         CurrentPurgeItem.PurgeDocManager.DeletePage(doc, False)
                     Next
@@ -342,6 +342,8 @@ Public Class ucRetention
     ''' </summary>
     Private Sub NewPageScanned(ByVal pimage As Image)
         _scanSequence += 1
+        Dim doctypekey As String = utcDocTypes.SelectedTab.Key
+        Dim pagenumber As Integer = Viewer.PageNumber
         Select Case ScanMode
             Case enumScanMode.None
                 MessageBox.Show("No Scan Mode Identified", "Cannot Scan", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -362,6 +364,8 @@ Public Class ucRetention
             CurrentEvidence.RefreshPurgeDocumentations()
             LoadImageViewer(CurrentEvidence)
         End If
+        utcDocTypes.Tabs(doctypekey).Selected = True
+        Viewer.PageNumber = pagenumber
     End Sub
 
     ''' <summary>
@@ -665,7 +669,9 @@ Public Class ucRetention
     Private Sub RefreshRowCF(ByVal pcase As cCase)
         If Not BugOffCF() Then
             For Each rw As Row In fgCF.Rows
-                If rw.UserData Is pcase Then
+                Dim xCase As PurgeCase = TryCast(rw.UserData, PurgeCase)
+                If xCase IsNot Nothing AndAlso xCase.CaseID = pcase.CaseID Then
+                    xCase.PurgeDocumentationComplete = pcase.PurgeDocumentationComplete
                     RefreshRowCF(rw.Index)
                     Exit For
                 End If
@@ -1040,7 +1046,7 @@ Public Class ucRetention
                         End If
                         Globals.CloseGlobalCase(cf.CaseID)
                     End If
-                    cf.Dispose()
+                    If cf IsNot Nothing Then cf.Dispose()
                     cf = Nothing
                 End If
             End If
