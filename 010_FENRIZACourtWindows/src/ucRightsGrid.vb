@@ -27,7 +27,9 @@ Public Class ucRightsGrid
     ''' Only the editing flag changes here; cell background colours are set only in Refresh.
     ''' </summary>
     Private Sub ucRightsGrid_ReadOnlyChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReadOnlyChanged
-        fgRights.AllowEditing = CanEdit()
+        If _Rights IsNot Nothing Then
+            fgRights.AllowEditing = CanEdit()
+        End If
     End Sub
 
 #End Region
