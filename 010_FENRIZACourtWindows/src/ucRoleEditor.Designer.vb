@@ -156,7 +156,7 @@ Partial Class ucRoleEditor
         Me.ulvRoleList.MainColumn.Width = 120
         Me.ulvRoleList.Name = "ulvRoleList"
         Me.ulvRoleList.Size = New System.Drawing.Size(283, 388)
-        UltraListView1_Props.DataType = GetType(UShort)
+        UltraListView1_Props.DataType = GetType(String)
         UltraListView1_Props.Key = "Description"
         UltraListView1_Props.Text = "Description"
         UltraListView1_Props.VisiblePositionInDetailsView = 2
