@@ -74,6 +74,7 @@ Public Class ucRoleEditor
     Private Sub ulvRoleList_ItemSelectionChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinListView.ItemSelectionChangedEventArgs) Handles ulvRoleList.ItemSelectionChanged
 
         System.Windows.Forms.Application.UseWaitCursor = True
+        Try
 
         If e.SelectedItems.Count = 0 Then
             _Rights = Nothing
@@ -90,13 +91,15 @@ Public Class ucRoleEditor
             txtRoleInfo.Text = sb
             ' Remove is offered only for an empty role with an ID above 2, and never while
             ' read-only, so roles 1 and 2 cannot be deleted from here.
-            btnRemove.Enabled = FENRIZALib.Shared.CBoolFromObj(IIf(pRole.MemberCount = 0 AndAlso pRole.RoleID > 2, True, False)) AndAlso Not Me.ReadOnly
+            btnRemove.Enabled = FENRIZALib.Shared.CBoolFromObj(IIf(pRole.MemberCount = 0 AndAlso pRole.RoleID > 2, True, False)) AndAlso Not Me.ReadOnly AndAlso CourtGlobal.CurrentUser.Rights(_AccessRightName).CanDelete
         End If
 
         RightsTree.Display(_Rights, _SecurityObject)
 
 
+        Finally
         System.Windows.Forms.Application.UseWaitCursor = False
+        End Try
 
     End Sub
 
