@@ -104,7 +104,7 @@ Public Class ucSearchItemCombo
                     End If
                 End If
                 'Bug 5035: audit_link_id being used instead of counties, display county instead
-                If sCLisValueParts.Length > 4 AndAlso sCLisValueParts(4) <> String.Empty Then
+                If sCLisValueParts(1) <> sCLisValueParts(2) AndAlso sCLisValueParts.Length > 4 AndAlso sCLisValueParts(4) <> String.Empty Then
                     Me.cboParameter.DisplayMember = sCLisValueParts(4)
                 Else
                     Me.cboParameter.DisplayMember = sCLisValueParts(2)
