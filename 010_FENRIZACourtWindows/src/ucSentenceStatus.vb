@@ -310,7 +310,7 @@ Public Class ucSentenceStatus
             Else
                 ' The case could not be opened, so the only choice offered is the stored count.
                 If SelectedSentenceStatus.ChargeCount > 0 Then
-                    ccol.Add(New Business.cComboItem(SelectedSentenceStatus.ChargeCount.ToString, SelectedSentenceStatus.ChargeCount))
+                    ccol.Add(New Business.cComboItem(SelectedSentenceStatus.ChargeCount.ToString, SelectedSentenceStatus.TargetCaseChargeID))
                 End If
             End If
 
@@ -318,7 +318,7 @@ Public Class ucSentenceStatus
                 .DisplayMember = "Display"
                 .ValueMember = "Value"
                 .DataSource = ccol
-                .SelectedValue = pss.CaseChargeID
+                .SelectedValue = pss.TargetCaseChargeID
             End With
 
         Finally
@@ -399,7 +399,11 @@ Public Class ucSentenceStatus
                 End If
                 If _globalcases.ContainsKey(ss.CaseID) Then
                     If _globalcases(ss.CaseID).CaseCharges.Contains(ss.TargetCaseChargeID) Then
-                        row(ecol.Count) = _globalcases(ss.CaseID).CaseCharges(ss.TargetCaseChargeID).ProsecutorSequenceNumber.ToString & " - " & _globalcases(ss.CaseID).CaseCharges(ss.TargetCaseChargeID).CurrentPhaseStatute.StatuteShortDescription
+                        If _globalcases(ss.CaseID).CaseCharges(ss.TargetCaseChargeID).CurrentPhaseStatute IsNot Nothing Then
+                            row(ecol.Count) = _globalcases(ss.CaseID).CaseCharges(ss.TargetCaseChargeID).ProsecutorSequenceNumber.ToString & " - " & _globalcases(ss.CaseID).CaseCharges(ss.TargetCaseChargeID).CurrentPhaseStatute.StatuteShortDescription
+                        Else
+                            row(ecol.Count) = _globalcases(ss.CaseID).CaseCharges(ss.TargetCaseChargeID).ProsecutorSequenceNumber.ToString & " - " & "UNDEFINED"
+                        End If
                     Else
                         row(ecol.Count) = ss.ChargeCount
                     End If
