@@ -46,7 +46,7 @@ Public Class ucSentencingNotes
 
             ' Dirty tracking stays off while editors are swapped or re-bound, and is turned back
             ' on below.
-            _selectedCharge.SuppressDirty = True
+            If _selectedCharge IsNot Nothing Then _selectedCharge.SuppressDirty = True
             _enableSelectedIndexChanged = False
 
             Dim lcCase As cCase = Nothing
@@ -93,7 +93,7 @@ Public Class ucSentencingNotes
                 _sentencing.BackColor = Color.Transparent
             End If
             lcCase = Nothing
-            _selectedCharge.SuppressDirty = False
+            If _selectedCharge IsNot Nothing Then _selectedCharge.SuppressDirty = False
             _enableSelectedIndexChanged = True
 
         End Set
@@ -170,9 +170,10 @@ Public Class ucSentencingNotes
 
     Public Event TabChanged As IChargeDetails.TabChangedEventHandler Implements IChargeDetails.TabChanged
     Public Function GetSentencingControl(ByVal pFormat As String, ByVal pCaseCharge As cCaseCharge) As ISentencing
-        ' A cached editor is returned unchanged, so pCaseCharge and the DL suspension setting only
-        ' reach an editor when it is first built.
+        ' A cached editor is given pCaseCharge and returned; the DL suspension setting only
+        ' reaches an editor when it is first built.
         If _ucSentencingCollection.ContainsKey(pFormat) Then
+            _ucSentencingCollection(pFormat).CaseCharge = pCaseCharge
             Return _ucSentencingCollection(pFormat)
         End If
         Dim usc As ISentencing = Nothing
