@@ -73,6 +73,7 @@ Public Class ucSpecialCheckoutRights
     End Sub
 
     Private Sub SetRights()
+        _currentRights.Clear()
         Dim newRightID As Integer = 0
         Dim newRightName As String = String.Empty
         For Each r As Row In fg.Rows
@@ -85,8 +86,8 @@ Public Class ucSpecialCheckoutRights
                     newRightName = CType(CourtGlobal.Globals.Rights.GetByRightCategoryRightDescription(StringFromObject(r(eCol.RightName)), "Tracking.SpecialRights"), cBaseRight).RightName
                     If Not CourtGlobal.Globals.Rights.GetByRightName(newRightName) Is Nothing Then
                         newRightID = CType(CourtGlobal.Globals.Rights.GetByRightName(newRightName), cBaseRight).RightID
-                        ' IDs of zero or less and duplicates are skipped. Entries are only ever
-                        ' added here, never removed.
+                        ' IDs of zero or less and duplicates are skipped. The list is rebuilt
+                        ' from the grid on every call.
                         If newRightID > 0 AndAlso Not _currentRights.Contains(newRightID) Then
                             _currentRights.Add(newRightID)
                         End If
