@@ -150,7 +150,7 @@ Public Class ucSplitAmount
         End If
         ' Recolour after the write, then let the parent recalculate the totals of all shares.
         SetColorOnLabels()
-        If SplitInfo.Parent IsNot Nothing Then SplitInfo.Parent.UsedAmountChanged()
+        If SplitInfo IsNot Nothing AndAlso SplitInfo.Parent IsNot Nothing Then SplitInfo.Parent.UsedAmountChanged()
     End Sub
 
 
