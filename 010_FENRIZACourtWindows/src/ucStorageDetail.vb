@@ -104,6 +104,7 @@ Public Class ucStorageDetail
                     _item = DisplayObject
                     ' Evidence is checked before case, so an item with both IDs set is shown as
                     ' evidence.
+                    lblBioHazard.Visible = False
                     If _item.EvidenceID > 0 Then
                         _evidence = _item.EvidenceObject
                         lblBioHazard.Visible = _evidence.Biohazard
