@@ -327,14 +327,15 @@ Public Class ucStorageMaintenance
                             ' (ignoring case), it is rewritten with the new description, e.g.
                             ' "Main~~Shelf A" becomes "Main~~Shelf B" when the container is
                             ' renamed to "Shelf B".
-                            If sitm.Location.Substring(sitm.Location.LastIndexOf("~~") + 2).ToUpper.Equals(pnode.Text.ToUpper) Then
+                            If Not String.IsNullOrEmpty(sitm.Location) AndAlso sitm.Location.Substring(sitm.Location.LastIndexOf("~~") + 2).ToUpper.Equals(pnode.Text.ToUpper) Then
                                 sitm.Location = sitm.Location.Substring(0, sitm.Location.LastIndexOf("~~") + 2) & tmpSC.Description
                                 sitm.Save()
                             End If
 
                         Next
                     End If
-                Catch
+                Catch ex As Exception
+                    CourtGlobal.ShowError(ex, "")
                 Finally
                     Me.Cursor = Cursors.Default
                 End Try
@@ -566,7 +567,7 @@ Public Class ucStorageMaintenance
         End Select
     End Sub
     Public Sub PrintReport(ByVal piQueryID As Int32)
-        Dim pItem = TryCast(Me.tvStorage.SelectedNode.Tag, FENRIZA.SharedRemoting.FENRIZABaseClassItem)
+        Dim pItem = If(Me.tvStorage.SelectedNode Is Nothing, Nothing, TryCast(Me.tvStorage.SelectedNode.Tag, FENRIZA.SharedRemoting.FENRIZABaseClassItem))
         If pItem Is Nothing Then
             MessageBox.Show("Please select a node before printing.", "No Storage Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -854,13 +855,14 @@ Public Class ucStorageMaintenance
             For Each itm As Business.cStorageItem In Me.UnassignedItems
                 lblnCanAdd = False
                 ' Case-file items are listed only for users with the AssignHomeLocation_Casefile
-                ' right. Evidence items are always listed.
+                ' right. Evidence items are listed only for users with the
+                ' AssignHomeLocation_Evidence right.
                 If itm.CaseID > 0 Then
                     If lblnhascaseassign Then
                         lblnCanAdd = True
                     End If
                 End If
-                If itm.EvidenceID > 0 Then
+                If itm.EvidenceID > 0 AndAlso lblnhaseviassign Then
                     lblnCanAdd = True
                 End If
                 If lblnCanAdd Then
