@@ -45,6 +45,7 @@ Partial Public Class ucTrafficSentencing
         Set(value As cCaseChargeSentence)
             _selectedBaseItem = value
             Me.ClassObject = value
+            LoadProvisions()
         End Set
     End Property
 
@@ -63,7 +64,7 @@ Partial Public Class ucTrafficSentencing
 #Region "PROPERTIES"
     Public Property HideCourtCostAndFees As Boolean Implements ISentencing.HideCourtCostAndFees
         Get
-            Return Me.CourtCostFinesUltraGroupBox.Visible
+            Return Not Me.CourtCostFinesUltraGroupBox.Visible
         End Get
         Set(value As Boolean)
             Me.CourtCostFinesUltraGroupBox.Visible = Not value
@@ -196,6 +197,7 @@ Partial Public Class ucTrafficSentencing
             ' This runs after the judge-ordered check, so when both provisions are set, the
             ' fine-school lookup runs last.
             If Not String.IsNullOrWhiteSpace(CaseCharge.SentenceProvision2) Then
+                CaseCompliance = Nothing
                 SetCompliance("fineschool", "FS")
             End If
         End If
