@@ -363,7 +363,7 @@ Partial Class ucValidationEditor
         Me.btnTest.Size = New System.Drawing.Size(16, 16)
         Me.btnTest.TabIndex = 5
         Me.btnTest.TabStop = False
-        Me.ToolTip1.SetToolTip(Me.btnTest, "Save")
+        Me.ToolTip1.SetToolTip(Me.btnTest, "Test")
         '
         'ucValidationEditor
         '
