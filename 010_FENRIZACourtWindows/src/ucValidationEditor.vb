@@ -161,6 +161,9 @@ Public Class ucValidationEditor
         ClearucValidationType()
 
         If text.Trim.Length = 0 Then
+            cboType.SelectedIndex = -1
+            cboLevel.SelectedIndex = -1
+            txtMessage.Text = String.Empty
             CreateucValidationType("")
             Return
         End If
@@ -311,8 +314,8 @@ Public Class ucValidationEditor
     Private Sub btnAdd_Click(sender As Object, e As System.EventArgs) Handles btnAdd.Click
         Dim cnt As New cVal
         cnt.Tag = ""
-        ' Numbering continues from the current list length.
-        cnt.Count = lvValidations.Items.Count + 1
+        ' Numbering continues from the highest existing number.
+        cnt.Count = lvValidations.Items.Cast(Of cVal)().Select(Function(x) x.Count).DefaultIfEmpty(0).Max() + 1
 
         lvValidations.Items.Add(cnt)
         lvValidations.SelectedItem = cnt
@@ -341,6 +344,7 @@ Public Class ucValidationEditor
         If ugbText.Controls.Count = 0 OrElse CurrentValidation Is Nothing Then Return
 
         Dim classType As Type = CourtGlobal.DataLayer.GetClassTypeByTableName(FieldDefault.FieldTableName)
+        If classType Is Nothing Then Return
         Dim param As New List(Of Object)
         param.Add(CourtGlobal.Database)
         param.Add(CourtGlobal.Globals)
@@ -351,7 +355,9 @@ Public Class ucValidationEditor
         ' Defaults to the highest existing ID. The user can then type a different one.
         Dim testId As Integer = CIntFromObj(CourtGlobal.Database.ExecuteScalar("SELECT TOP 1 " & bcl.IDFieldName & " FROM " & bcl.GetTableName & " ORDER BY " & bcl.IDFieldName & " DESC"))
 
-        testId = CIntFromObj(InputBox(bcl.IDFieldName, "Select Different ID?", testId.ToString))
+        Dim answer As String = InputBox(bcl.IDFieldName, "Select Different ID?", testId.ToString)
+        If answer Is Nothing OrElse answer.Trim.Length = 0 Then Return
+        testId = CIntFromObj(answer)
 
         bcl.Load(testId)
 
