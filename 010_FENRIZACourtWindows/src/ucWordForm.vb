@@ -76,22 +76,21 @@ Public Class ucWordForm
         fenriza.Init
     End Sub
     ''' <summary>
-    ''' fileContent applies only to PDF templates, where it replaces the template's own content for
-    ''' this load. The Word branch ignores it. The Word form control is removed only when it is the
-    ''' first child of Panel1.
+    ''' When fileContent is given, it is shown in the PDF control in place of the template's own
+    ''' content for this load, for Word templates too. The Word form control is removed only when it
+    ''' is the first child of Panel1.
     ''' </summary>
     Private Sub ShowTemplate(Optional fileContent As Byte() = Nothing)
-        If _template.DocumentType.Equals(DocumentType.PDF.ToString()) Then
+        If fileContent IsNot Nothing OrElse _template.DocumentType.Equals(DocumentType.PDF.ToString()) Then
             If Panel1.Controls.Count > 0 AndAlso TypeOf Panel1.Controls(0) Is ucWordFormControl Then
                 Panel1.Controls.Clear()
             End If
-            ' The PDF control is taken from frmWordForm and added once, then reused for every
-            ' later load.
+            ' The PDF control is taken from frmWordForm once, then reused for every later load.
             If _pdfControl Is Nothing Then
                 _pdfControl = frmWordForm.PDFControls
                 _pdfControl.Dock = DockStyle.Fill
-                Panel1.Controls.Add(_pdfControl)
             End If
+            Panel1.Controls.Add(_pdfControl)
             _pdfControl.ShowLoading()
             _pdfControl.Load(_template.ID, If(fileContent, _template.FileContent), 0, 1, True)
             _pdfControl.HideLoading()
@@ -104,6 +103,7 @@ Public Class ucWordForm
                 _formControl.Dock = DockStyle.Fill
             End If
             Panel1.Controls.Add(_formControl)
+            _formControl.BringToFront()
         End If
     End Sub
     ''' <summary>
@@ -494,6 +494,8 @@ Public Class ucWordForm
     End Sub
     Private Sub AddNumberBox(singleValue As DocumentTemplateFieldAndValue, list As Boolean)
         Dim numberBox As New NumericUpDown()
+        numberBox.Minimum = Integer.MinValue
+        numberBox.Maximum = Integer.MaxValue
         numberBox.Value = If(String.IsNullOrWhiteSpace(singleValue.Value), 0D, Convert.ToDecimal(singleValue.Value, CultureInfo.CurrentCulture))
         numberBox.DecimalPlaces = 0
         numberBox.Visible = Not singleValue.Hidden
@@ -696,8 +698,9 @@ Public Class ucWordForm
 
     Private Sub RenderDocument(Optional firstTime as boolean = False, Optional force as Boolean = False, Optional highlight as boolean=true)
         ' The scroll position is taken before the reload and restored after it, so the preview
-        ' stays in place while fields are edited. This line needs _formControl, which ShowTemplate
-        ' creates only for non-PDF templates.
+        ' stays in place while fields are edited. Nothing is rendered without _formControl, which
+        ' ShowTemplate creates only for non-PDF templates.
+        If _formControl Is Nothing Then Return
         Dim scrollLocation = _formControl.TextControl1.ScrollLocation
         Dim json As String = GetFieldData(firstTime, force)
 
@@ -743,6 +746,7 @@ Public Class ucWordForm
                     ' A cancelled pad returns Nothing, and nothing is signed.
                     signatureImage = New Bitmap(sign)
                 Else
+                    If identifier IsNot Nothing Then DirectCast(sender, ToolStripMenuItem).GetCurrentParent().Enabled = True
                     Return
                 End If
             End Using
@@ -762,8 +766,8 @@ Public Class ucWordForm
         For Each item As WordFormRow In items.Where(Function(x) Not x.Template.IsSigned)
             GetFields(item.Template, item.TemplateCase, item.ID, item.TemplateType)
             Dim fileContent As Byte() = Nothing
-            _formControl.TextControl1.Save(fileContent, TXTextControl.BinaryStreamType.InternalUnicodeFormat)
-            item.Template.UpdateDocumentTemplateVersion(TitleTextBox.Text, DescriptionTextBox.Text, fileContent, item.Template.FieldList, "word", True)
+            If item.Template Is _template Then _formControl.TextControl1.Save(fileContent, TXTextControl.BinaryStreamType.InternalUnicodeFormat)
+            item.Template.UpdateDocumentTemplateVersion(TitleTextBox.Text, DescriptionTextBox.Text, If(fileContent, CObj(item.Template.FileContent)), item.Template.FieldList, "word", True)
         Next
 
         CompleteTemplate(
@@ -963,7 +967,7 @@ Public Class ucWordForm
             Dim fileContent As Byte() = Nothing
             
             _formControl.TextControl1.Save(fileContent, _pdfSaveFormat)
-            _signImage.Dispose()
+            If _signImage IsNot Nothing Then _signImage.Dispose()
             
         Finally
             ' The Finally resets the sign-save flag and the button state even when saving fails.
@@ -1112,10 +1116,9 @@ Public Class ucWordForm
     End Sub
     Private Sub OpenFile(fileContent As Byte(), ByVal extension As String)
         ' Only one opened file exists at a time, because the previous one is deleted first.
-        ' GetRandomFileName returns a bare name, so the file is written to the current working
-        ' directory.
+        ' The file is written to the temp folder under a random name.
         DeleteOpenPath()
-        _openPath = Path.GetRandomFileName + extension
+        _openPath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName + extension)
         File.WriteAllBytes(_openPath, fileContent)
         ' The file opens in whatever program is registered for its extension.
         System.Diagnostics.Process.Start(_openPath)
@@ -1125,7 +1128,9 @@ Public Class ucWordForm
             If [of].ShowDialog(Me) = DialogResult.OK
                 Dim fileContent As Byte() = Nothing
                 Using ms = New MemoryStream()
-                    [of].OpenFile().CopyTo(ms)
+                    Using fs = [of].OpenFile()
+                        fs.CopyTo(ms)
+                    End Using
                     fileContent = ms.ToArray()
                 End Using
                 
