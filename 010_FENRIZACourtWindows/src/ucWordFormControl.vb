@@ -16,6 +16,7 @@ Public Class ucWordFormControl
 
     Public Sub Load(path As String, streamType As StreamType)
 
+        ClearSearch()
         TextControl1.Load(path, streamType)
 
         Me.frames.Clear()
@@ -106,11 +107,13 @@ Public Class ucWordFormControl
     Private Sub NextResult_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NextResult.Click
         If selection IsNot Nothing Then
             ' Steps past the current match so Find does not return it again.
-            selectionIndex += selection.Length
+            selectionIndex += selection.Length - 1
         End If
-        ' Resets the offset once it has moved past the end of the current frame's text.
-        If IsPDF AndAlso selectionFrameIndex >= 0 AndAlso selectionIndex >= frames(selectionFrameIndex).TextChars.Count Then
+        ' Moves to the start of the next frame once the offset reaches the end of the current frame's text.
+        If IsPDF AndAlso selectionFrameIndex >= 0 AndAlso selectionIndex + 1 >= frames(selectionFrameIndex).TextChars.Count Then
             selectionIndex = -1
+            selectionFrameIndex += 1
+            selectionFrameIndexReverse -= 1
         End If
         FindText(False, False)
     End Sub
@@ -245,8 +248,8 @@ Public Class ucWordFormControl
             Dim bounds As Rectangle = frame.TextChars(frame.Selection.Start + 1).Bounds
             ' Scrolls so the match sits a quarter page in from the top left. With PageSize.Height
             ' 1000 and Pixel 0.5, 125 is subtracted. Character bounds are within the frame, so the
-            ' frame's vertical offset is added.
-            screenLocation = New Point(bounds.X - Convert.ToInt32(((Me.TextControl1.PageSize.Width * Pixel) / 4)), bounds.Y + frame.Location.Y - Convert.ToInt32(((Me.TextControl1.PageSize.Height * Pixel) / 4)))
+            ' frame's offset is added.
+            screenLocation = New Point(bounds.X + frame.Location.X - Convert.ToInt32(((Me.TextControl1.PageSize.Width * Pixel) / 4)), bounds.Y + frame.Location.Y - Convert.ToInt32(((Me.TextControl1.PageSize.Height * Pixel) / 4)))
         Else
             selection = New WordSearchResult() With {
                 .Start = Me.TextControl1.Selection.Start,
@@ -284,6 +287,7 @@ Public Class ucWordFormControl
         selectionFrameIndexReverse = -1
 
         ClearSelection()
+        selection = Nothing
     End Sub
 
     Public Sub Clear()
