@@ -56,13 +56,14 @@ Public Class FENRIZASingleClassObjectEditorWithGlobals
 
 
                     If Not tFENRIZABaseUC Is Nothing Then
-                        Dim tList As New PropertiesList(tControlType)
-                        tEditorService.DropDownControl(tList)
-                        ' Closing the drop-down without a choice keeps the previous value.
-                        If tList.SelectedIndices.Count >= 1 Then
-                            value = tList.SelectedItem().ToString()
-                        End If
-                        tEditorService.CloseDropDown()
+                        Using tList As New PropertiesList(tControlType)
+                            tEditorService.DropDownControl(tList)
+                            ' Closing the drop-down without a choice keeps the previous value.
+                            If tList.SelectedIndices.Count >= 1 Then
+                                value = tList.SelectedItem().ToString()
+                            End If
+                            tEditorService.CloseDropDown()
+                        End Using
                     End If
                 End If
             End If
