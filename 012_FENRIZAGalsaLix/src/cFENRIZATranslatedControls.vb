@@ -131,7 +131,7 @@ Public Class CourtTranslatedTextBox
 
         If globalClass Is Nothing Then globalClass = GetGlobalClass()
 
-        If globalClass IsNot Nothing AndAlso Me.FENRIZADisplayClass.StartsWith("tbl") Then
+        If globalClass IsNot Nothing AndAlso Me.FENRIZADisplayClass IsNot Nothing AndAlso Me.FENRIZADisplayClass.StartsWith("tbl") Then
             Dim values As String() = Me.FENRIZADisplayClass.Split(CChar("."))
 
             If values.Length = 2 Then
