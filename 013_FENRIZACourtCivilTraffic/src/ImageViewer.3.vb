@@ -370,6 +370,9 @@ Partial Public Class ImageViewer
                 If Not ImX Is Nothing AndAlso hDib <> hDib_empty Then
                     GlobalFree(hDib)
                 End If
+                If Not ImX Is Nothing Then
+                    ImX.Dispose()
+                End If
 
             Else
 
@@ -517,11 +520,13 @@ Partial Public Class ImageViewer
             End Using
         Catch ex As IOException
             MessageBox.Show(ex.Message, "File Access Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ' An IOException leaves Redacting and SettingSignature set. Other exceptions fall
-            ' through and clear both flags.
+            ' An IOException leaves Redacting and SettingSignature set. Other exceptions clear
+            ' both flags and are passed on to the caller, which shows them.
             Exit Sub
         Catch ex As Exception
-            MessageBox.Show(ex.Message, "Save Annotation PDF Eror", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Redacting = False
+            SettingSignature = False
+            Throw
         End Try
         Redacting = False
         SettingSignature = False
