@@ -387,7 +387,7 @@ Partial Public Class ImageViewer
                     IXNotate.Layers.Clear()
                     _HighlightH = 0
                     _HighlightW = 0
-                    _HighlightW = 0
+                    _HighlightX = 0
                     _HighlightY = 0
                     _HighlightChanged = True
                 Catch ex As Drarivan.NotateXpressSdk.InvalidLayerException
