@@ -41,7 +41,8 @@ Partial Public Class ImageViewer
             End Using
             RaiseEvent ImageDespeckled_Deskewed(CurrentDocument, IXView.Image, EventArgs.Empty)
         Catch ex As Drarivan.ImagXpressSdk.ImagXpressException
-
+            lblError.Text = ex.Message
+            MessageBox.Show(ex.Message, "Image Processing Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -287,7 +288,11 @@ ByVal e As System.Windows.Forms.MouseEventArgs) Handles IXView.MouseMove
                 IXNotate.ClientWindow = IXView.Handle
             End If
         Catch ex As Exception
-
+            If Redacting Then
+                utmMain.Tools("btnRedact").SharedProps.Caption = "Save Redaction"
+                utmMain.Tools("btnRedact").SharedProps.AppearancesSmall.Appearance.ForeColor = Color.Red
+            End If
+            MessageBox.Show(ex.Message, "Redaction Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -348,6 +353,7 @@ ByVal e As System.Windows.Forms.MouseEventArgs) Handles IXView.MouseMove
                     ' A failed save is turned into an exception that the outer Catch handles.
                     Throw New Exception(targetDocument.LastError.Message, targetDocument.LastError)
                 End If
+                result = True
             Catch ioEx As IO.IOException
                 MessageBox.Show(ioEx.Message, "File Access Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Exit Function still runs the Finally block, so the stream is disposed on this
@@ -408,7 +414,9 @@ ByVal e As System.Windows.Forms.MouseEventArgs) Handles IXView.MouseMove
         End If
 
         ' Status changes above are already saved before the image itself is saved.
-        SaveRedaction()
+        If Not SaveRedaction() Then
+            Throw New Exception("The redaction could not be saved.")
+        End If
 
         Try
             IXNotate.Layers.Clear()
