@@ -402,6 +402,7 @@ Partial Public Class ImageViewer
         If Me._documents Is Nothing OrElse _documents.Count = 0 Then Exit Sub
         Dim idx As Integer = 1
         Nav_First(Me, Nothing)
+        ApplyDateFiledDate(False, Nothing, "")
         idx += 1
         While idx <= Me.Documents.Count
             Nav_Next(Me, Nothing)
@@ -575,7 +576,7 @@ Partial Public Class ImageViewer
 
         ' {din} and {ccissequencenumber} get the same value and are only replaced when the parent
         ' is a case docket; otherwise they stay in the stamp as literal text.
-        If TypeOf _documents.ParentItem Is Business.cCaseDocket Then
+        If _documents IsNot Nothing AndAlso TypeOf _documents.ParentItem Is Business.cCaseDocket Then
             settingTimeStamp.Data = settingTimeStamp.Data.Replace("{din}", TryCast(_documents.ParentItem, Business.cCaseDocket).CCISSequenceNumber.ToString)
             settingTimeStamp.Data = settingTimeStamp.Data.Replace("{ccissequencenumber}", TryCast(_documents.ParentItem, Business.cCaseDocket).CCISSequenceNumber.ToString)
         End If
@@ -621,6 +622,8 @@ Partial Public Class ImageViewer
                             Using paginatedimg As Drawing.Bitmap = FENRIZALib.TiffUtilities.ApplyStamp(newimg, settingPagination, False, Nothing)
                                 Dim savepath As String = Path.Combine(Path.GetTempPath, Path.GetRandomFileName)
                                 paginatedimg.Save(savepath)
+                                ximg.Dispose()
+                                ximg = Nothing
                                 ximg = ImageX.FromFile(IXXP, savepath)
                                 Try
                                     File.Delete(savepath)
@@ -635,6 +638,8 @@ Partial Public Class ImageViewer
                         If Not imprintsNotApplied Then
                             Dim savepath As String = Path.Combine(Path.GetTempPath, Path.GetRandomFileName)
                             newimg.Save(savepath)
+                            ximg.Dispose()
+                            ximg = Nothing
                             ximg = ImageX.FromFile(IXXP, savepath)
                             Try
                                 File.Delete(savepath)
@@ -648,6 +653,10 @@ Partial Public Class ImageViewer
                 Catch
                 End Try
             End Using
+            If Not IXView.Image Is Nothing Then
+                IXView.Image.Dispose()
+                IXView.Image = Nothing
+            End If
             IXView.Image = ximg
             ' Set only when every step above succeeded.
             targetDocument.ImageStamped = True
