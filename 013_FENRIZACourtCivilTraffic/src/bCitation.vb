@@ -133,9 +133,9 @@ Public NotInheritable Class bCitation
                     Next
 
                     tempCase.CaseCharges.Save()
-                    ' The charge numbered 1 becomes caseCharge. The rest of the method uses it as
-                    ' the primary charge.
-                    caseCharge = pcharges.Where(Function(x) x.ProsecutorSequenceNumber = 1).FirstOrDefault()
+                    ' The charge with the lowest sequence number becomes caseCharge. The rest of the
+                    ' method uses it as the primary charge.
+                    caseCharge = pcharges.OrderBy(Function(x) x.ProsecutorSequenceNumber).FirstOrDefault()
                 End If
 
                 ' Update the party address row so it no longer has null CaseID
