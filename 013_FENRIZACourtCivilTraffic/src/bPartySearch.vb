@@ -97,9 +97,8 @@ Public NotInheritable Class bPartySearch
                     If sWhere.Length > 0 Then sWhere.Append(" And ")
                     sWhere.Append(" p.DOB = @DOB ")
 
-                    ' Sent as a short-date string in the current culture, for example 3/7/1985
-                    ' under en-US.
-                    cmd.Parameters.Add(CourtGlobals.Globals.Database.Param("@DOB", dtDob.ToShortDateString))
+                    ' Sent as a date value, so the server does not parse culture-specific text.
+                    cmd.Parameters.Add(CourtGlobals.Globals.Database.Param("@DOB", dtDob.Date))
                 End If
 
                 ' address
