@@ -425,7 +425,7 @@ Public Class frmBatch2
             SQLBuilder.Length() = 0
             If aryFields(1).Trim.Length > 0 Then
                 With SQLBuilder
-                    If lRows = 1 Then
+                    If Predicate.Length = 0 Then
                         .AppendLine("WHERE ")
                     Else
                         .AppendLine("  AND")
@@ -689,10 +689,9 @@ Public Class frmBatch2
         Dim curlyBracket1Location As New Point(Me.txtCheckOutDate.Location.X + Me.txtCheckOutDate.Width + 2, Me.txtCheckOutDate.Location.Y)
         Dim curlyBracketXHeight As Integer = Me.txtCompleteDate.Location.Y + Me.txtCompleteDateRange.Height - Me.txtCheckOutDateRange.Location.Y
         Dim curlyBracketXLocation As New Point(Me.txtCheckOutDateRange.Location.X - 26, Me.txtCheckOutDateRange.Location.Y)
-        Using oGraphics As Graphics = e.Graphics
-            Business.cGlobal.CurlyBracket(oGraphics, curlyBracket1Location, 24.0F, CSng(curlyBracket1Height), False)
-            Business.cGlobal.CurlyBracket(oGraphics, curlyBracketXLocation, 24.0F, CSng(curlyBracketXHeight), True)
-        End Using
+        Dim oGraphics As Graphics = e.Graphics
+        Business.cGlobal.CurlyBracket(oGraphics, curlyBracket1Location, 24.0F, CSng(curlyBracket1Height), False)
+        Business.cGlobal.CurlyBracket(oGraphics, curlyBracketXLocation, 24.0F, CSng(curlyBracketXHeight), True)
     End Sub
 
 #End Region
