@@ -50,6 +50,12 @@ Public Class frmBatchSearch
 
     ' Private Members
     Private _batch As cBatch
+    Private _skipFont As System.Drawing.Font
+
+    Private Sub frmBatchSearch_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If _skipFont IsNot Nothing Then _skipFont.Dispose()
+        _skipFont = Nothing
+    End Sub
 
     ' Private Properties
     Private Property SelectedBatch() As cBatch
@@ -176,6 +182,8 @@ Public Class frmBatchSearch
                             MessageBox.Show("The Officer and the Magistrate have not sworn this batch, please choose another.", "Batch Not Sworn", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         ElseIf batch.MagistrateSworn = False Then
                             MessageBox.Show("The Magistrate has not sworn this batch, please choose another.", "Batch Not Sworn", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        ElseIf batch.OfficerSworn = False Then
+                            MessageBox.Show("The Officer has not sworn this batch, please choose another.", "Batch Not Sworn", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                         batch = Nothing
                         Exit Sub
@@ -258,12 +266,12 @@ Public Class frmBatchSearch
                     Else
 
                         If Globals.Settings.MuniSystem Then
-                            cg.Cols(eCols.OfficerSworn).Visible = True
+                            cg.Cols(ecolsB.OfficerSworn).Visible = True
                             cg.Cols(eCols.MagistrateSworn).Visible = True
                             cg.Cols(eCols.ECitation).Visible = True
                             cg.Cols(ecolsB.ECitation).Visible = True
                         Else
-                            cg.Cols(eCols.OfficerSworn).Visible = False
+                            cg.Cols(ecolsB.OfficerSworn).Visible = False
                             cg.Cols(eCols.MagistrateSworn).Visible = False
                             cg.Cols(eCols.ECitation).Visible = False
                             cg.Cols(ecolsB.ECitation).Visible = False
@@ -328,15 +336,18 @@ Public Class frmBatchSearch
                 ' Create A New Case Object for the Global Open Method
                 tCase = Globals.OpenGlobalCase(tCitation.CaseID)
 
-                ' Create Case
-                tCase.CreateNewCase()
+                Try
+                    ' Create Case
+                    tCase.CreateNewCase()
 
 
-                ' Attach Citation Image
-                tCase.AddCitationImageToCase()
+                    ' Attach Citation Image
+                    tCase.AddCitationImageToCase()
 
-                ' Release Case
-                Globals.CloseGlobalCase(tCase, False)
+                Finally
+                    ' Release Case
+                    Globals.CloseGlobalCase(tCase, False)
+                End Try
 
             Next
 
@@ -378,7 +389,8 @@ Public Class frmBatchSearch
         ' Add a style to highlight skipped citations
         Dim style As CellStyle = Me.fgCit.Styles.Add("skipECitation")
         style.ForeColor = Color.Red
-        style.Font = New System.Drawing.Font(Me.cg.Font, FontStyle.Bold)
+        If _skipFont Is Nothing Then _skipFont = New System.Drawing.Font(Me.cg.Font, FontStyle.Bold)
+        style.Font = _skipFont
 
         For Each citation As cCitation In SelectedBatch.Citations
             Dim row = Me.fgCit.Rows.Add
