@@ -207,7 +207,7 @@ Public Class frmCitationEntry
                     _wizard.PreviousCitation = _currentcitation
                     _wizard.PreviousParty = _wizard.Party
                     If _wizard.ChargeGrid IsNot Nothing Then
-                        If _wizard.ChargeGrid.CaseCharge Is Nothing OrElse _wizard.ChargeGrid.CaseCharge.SummaryText IsNot "(Charge Not Filed)" Then
+                        If _wizard.ChargeGrid.CaseCharge Is Nothing OrElse _wizard.ChargeGrid.CaseCharge.SummaryText <> "(Charge Not Filed)" Then
                             _wizard.PreviousCaseCharge = _wizard.ChargeGrid.CaseCharge
                         End If
                     End If
@@ -440,10 +440,10 @@ Public Class frmCitationEntry
         If Me.TemplateID > 0 _
             AndAlso Globals.Templates.Contains(Me.TemplateID) _
             AndAlso Not _wizard.Citation Is Nothing _
-            AndAlso Globals.Templates.GetByID(Me.TemplateID).TemplateHighlights.Contains(_wizard.Citation.TemplateID) _
+            AndAlso Globals.Templates.GetByID(Me.TemplateID).TemplateHighlights.Contains(_wizard.Citation.TemplateHighlightID) _
             Then
 
-            Dim th As cTemplateHighlight = Globals.Templates(Me.TemplateID).TemplateHighlights.GetByID(_wizard.Citation.TemplateID)
+            Dim th As cTemplateHighlight = Globals.Templates(Me.TemplateID).TemplateHighlights.GetByID(_wizard.Citation.TemplateHighlightID)
             If Not th Is Nothing Then
                 Me._viewer.SetZoomFactor(th.DefaultZoomFactor)
                 Me._viewer.SetScrollPosition(th.DefaultScrollX, th.DefaultScrollY)
@@ -598,10 +598,11 @@ Public Class frmCitationEntry
                         _wizard.Citation.TemplateID = Me.TemplateID
                     End If
                     If _wizard.Citation.TemplateID > 0 AndAlso Globals.Templates.Contains(_wizard.Citation.TemplateID) Then
-                        Dim frm As New frmEditTemplate(_wizard.Citation)
-                        If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                            RefreshTemplates()
-                        End If
+                        Using frm As New frmEditTemplate(_wizard.Citation)
+                            If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                                RefreshTemplates()
+                            End If
+                        End Using
                     Else
                         MessageBox.Show("No template selected", "Can not Edit Template", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
@@ -874,7 +875,9 @@ Public Class frmCitationEntry
                     Me.CurrentCitation.Save()
 
                     Me.LoadBatch()
-                    Me.GetNextCitation()
+                    If fgCitations.Rows.Count <= fgCitations.Rows.Fixed Then
+                        Me.GetNextCitation()
+                    End If
                     Me._disableDisplayNavigationWarning = False
             End Select
         End If
@@ -908,7 +911,11 @@ Public Class frmCitationEntry
 
                         If Me.CurrentBatch Is Nothing OrElse CurrentBatch.CitationCountNotComplete(0) = 0 Then
                             Me._viewer.ClearViewer()
-                            Me.SetupDisplay()
+                            Me.CitationInfo.SharedProps.Visible = False
+                            Me.PartyInfo.SharedProps.Visible = False
+                            Me.ChargeInfo.SharedProps.Visible = False
+                            Me.QueueInfo.SharedProps.Visible = False
+                            Me.Agency.SharedProps.Visible = False
                         End If
                     End If
                     Me.Cursor = Cursors.Default
