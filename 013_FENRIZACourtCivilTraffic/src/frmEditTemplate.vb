@@ -142,12 +142,12 @@ Public Class frmEditTemplate
                 th = _template.TemplateHighlights.CreateNew
                 th.Initialize(_template)
                 RefreshTemplates()
-                ' Selecting the last entry picks the new highlight only if it sorts last in the
+                ' The new highlight is selected by its data value, wherever it sorts in the
                 ' ascending list.
-                cboCitationType.SelectedIndex = cboCitationType.ValueList.ValueListItems.Count - 1
+                cboCitationType.SelectedIndex = cboCitationType.ValueList.ValueListItems.IndexOf(cboCitationType.ValueList.FindByDataValue(th.TemplateHighlightID))
                 LoadTemplateFields()
             Case "Delete"
-                If MessageBox.Show(String.Format("Are you sure you want to delete template {0}?", _selectedHighlight.HighlightDescription), "Delete Template", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                If _selectedHighlight IsNot Nothing AndAlso MessageBox.Show(String.Format("Are you sure you want to delete template {0}?", _selectedHighlight.HighlightDescription), "Delete Template", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     _selectedHighlight.Delete(True)
                     RefreshTemplates()
                 End If
@@ -200,11 +200,13 @@ Public Class frmEditTemplate
             MessageBox.Show("Please enter a description for the template.", "Enter Description", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        With _selectedHighlight
-            .HighlightCode = txtKey.Text
-            .HighlightDescription = txtDescription.Text
-            .Save()
-        End With
+        If _selectedHighlight IsNot Nothing Then
+            With _selectedHighlight
+                .HighlightCode = txtKey.Text
+                .HighlightDescription = txtDescription.Text
+                .Save()
+            End With
+        End If
         ' When the form is shown with ShowDialog, this closes it. FormClosing then saves the
         ' pending rectangle and checks the fields again.
         Me.DialogResult = Windows.Forms.DialogResult.OK
