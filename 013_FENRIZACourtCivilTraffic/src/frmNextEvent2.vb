@@ -47,7 +47,7 @@ Public Class frmNextEvent2
         If _events.Rows.Count = 0 Then
 
             MessageBox.Show(String.Format("There are no events scheduled for event type ""{0}"" AND Judge ""{1}"" All Judges will be searched now.", _
-                                                eventType.EventTypeCode, selectedJudge.DisplayName), "No Events Scheduled", _
+                                                eventType?.EventTypeCode, selectedJudge?.DisplayName), "No Events Scheduled", _
                                                 MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             ' _loading is still True, so changing the combo does not reload or update _judge; that
             ' is why _judge is cleared by hand.
@@ -592,8 +592,8 @@ Public Class frmNextEvent2
 
         _eventType = CType(cboEventType.SelectedItem, Business.cEventType)
 
-        ' The event type placeholder works the same way, with EventTypeID 0.
-        If _eventType.EventTypeID = -1 Then
+        ' The event type placeholder has EventTypeID 0 and is cleared here, so no type filter applies.
+        If _eventType.EventTypeID <= 0 Then
             _eventType = Nothing
         End If
 
