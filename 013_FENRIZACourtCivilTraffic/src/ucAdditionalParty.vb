@@ -43,7 +43,7 @@ Public Class ucAdditionalParty
                 ct = CourtGlobals.Globals.CourtTypes.Items(0)
             End If
         End If
-        ct.CaseTypes.Sort("CaseTypeDescription")
+        ct.CasePartyTypes.Sort("Description")
         For Each pt As cCasePartyType In ct.CasePartyTypes
             ci = New cComboItem(pt.Description, pt.CasePartyType)
             cbi.Add(ci)
