@@ -27,6 +27,8 @@ Public Class ucCaseInformation
         Me.lblCharge.Text = ""
         Me.lblPartyName.Text = ""
         Me.lblAmountOutstanding.Text = ""
+        Me.lblCaseEvent.Text = ""
+        Me.pnlCaseEvent.Visible = False
     End Sub
 
     Public Sub DisplayInformation(ByVal caseNumber As String, _
