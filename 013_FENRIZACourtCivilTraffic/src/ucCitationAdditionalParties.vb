@@ -57,6 +57,7 @@ Public Class ucCitationAdditionalParties
             ' Detach before removing so any later RemoveMe from this row is ignored.
             RemoveHandler removeCtl.RemoveMe, AddressOf RemoveControl
             pnlParties.Controls.Remove(removeCtl)
+            removeCtl.Dispose()
         End If
         pnlParties.ResumeLayout()
     End Sub
@@ -66,6 +67,9 @@ Public Class ucCitationAdditionalParties
 #Region "Public Methods"
 
     Public Sub ClearParties()
+        For i As Integer = Me.pnlParties.Controls.Count - 1 To 0 Step -1
+            Me.pnlParties.Controls(i).Dispose()
+        Next
         Me.pnlParties.Controls.Clear()
     End Sub
 
