@@ -117,11 +117,16 @@ Partial Public Class ucCitationGrid
 
         With Citation
             If dtpViolationDate.Value > Date.MinValue Then
-                ' This call is not inside a Try, so a time that cannot be parsed throws out of
-                ' SaveCitation. It also fills an empty time box with "12:00 AM", so the check
-                ' below only matters when no date is set.
-                GetValidTimeFromSomethingRidiculous()
-                .ViolationDate = Convert.ToDateTime(FENRIZALib.Conversion.CDateFromObj(dtpViolationDate.Value).ToShortDateString & " " & txtViolationTime.Text)
+                ' A time that cannot be parsed makes SaveCitation return False. This call also
+                ' fills an empty time box with "12:00 AM", so the check below only matters when no
+                ' date is set.
+                Try
+                    GetValidTimeFromSomethingRidiculous()
+                    .ViolationDate = Convert.ToDateTime(FENRIZALib.Conversion.CDateFromObj(dtpViolationDate.Value).ToShortDateString & " " & txtViolationTime.Text)
+                Catch ex As Exception
+                    serrors = String.Concat("Invalid Time (", txtViolationTime.Text, ")")
+                    Return False
+                End Try
             End If
 
             ' The time keeps the date from ViolationDate when one is set, and otherwise today's
@@ -421,11 +426,12 @@ Partial Public Class ucCitationGrid
         End If
 
         ' A 24-hour value forces PM even if AM was typed. "1745 AM" becomes "5:45 PM". A typed
-        ' "1230" with no P stays "12:30 AM".
+        ' "1230" with no A or P becomes "12:30 PM".
         If nHour > 12 Then
             strAMPM = "PM"
             nHour = nHour - 12
         End If
+        If nHour = 12 AndAlso txtViolationTime.Text.ToUpper.IndexOf("A") < 0 Then strAMPM = "PM"
 
         ' Hour 00 is midnight. "0015" becomes "12:15 AM".
         If nHour = 0 Then nHour = 12
