@@ -641,7 +641,7 @@ Partial Public Class ucCitationWizard
                 ' Set up the case charge
                 If existingCase.CaseCharges.Count() > 0 Then
                     ' The charge shown is the one linked to this citation, falling back to the
-                    ' first item. The statute always comes from charge count 1.
+                    ' first item. The statute comes from charge count 1, else from the charge shown.
                     If existingCase.CaseCharges.GetByCitationID(bc.Citation.CitationID) IsNot Nothing OrElse
                        existingCase.CaseCharges.GetByChargeCount(1) IsNot Nothing Then
 
@@ -659,7 +659,11 @@ Partial Public Class ucCitationWizard
                         End If
 
                         ' Set up the statute
-                        Statute = existingCase.CaseCharges.GetByChargeCount(1).CurrentPhaseStatute
+                        If existingCase.CaseCharges.GetByChargeCount(1) IsNot Nothing Then
+                            Statute = existingCase.CaseCharges.GetByChargeCount(1).CurrentPhaseStatute
+                        Else
+                            Statute = _chargeGrid.CaseCharge.CurrentPhaseStatute
+                        End If
                         _chargeGrid.SetStatute(Statute)
                         QAGrid.SourceObjects.Add(Statute)
 
@@ -1333,12 +1337,12 @@ Partial Public Class ucCitationWizard
                     RaiseEvent DisplayDocuments(BatchCitation.Citation.CitationAutoDocket().Documents(0), EventArgs.Empty)
                 End If
 
-                ' Ensure the docket images are stamped with the case number
-                _case.ResaveDocketImagesIfNecessary(0)
-
                 ' The case type falls back to the statute's default only when the created case has
                 ' none, that is when CaseTypeID is 0.
                 If _case IsNot Nothing Then
+                    ' Ensure the docket images are stamped with the case number
+                    _case.ResaveDocketImagesIfNecessary(0)
+
                     If _case.CaseTypeID = 0 AndAlso Statute IsNot Nothing Then
                         _case.CaseTypeID = Statute.DefaultCaseTypeID
                     End If
@@ -1352,7 +1356,7 @@ Partial Public Class ucCitationWizard
 
                 ' The signature is stamped only in a muni system. It runs inside the Try, so the
                 ' cursor is reset even if stamping throws.
-                If CourtGlobals.Globals.Settings.MuniSystem Then
+                If CourtGlobals.Globals.Settings.MuniSystem AndAlso _case IsNot Nothing Then
                     StampSignatureOnImage()
                 End If
 
@@ -1485,20 +1489,20 @@ Partial Public Class ucCitationWizard
                                         If nLocationX > 0 AndAlso nLocationY > 0 AndAlso doc.ImageStream IsNot Nothing Then
                                             Try
                                                 'Load image
-                                                Dim cBmpModified As New System.Drawing.Bitmap(doc.ImageStream)
+                                                Using cBmpModified As New System.Drawing.Bitmap(doc.ImageStream)
 
                                                 'merge in magistrate signature if supplied
-                                                Dim cBmpStamp As Bitmap = New Bitmap(oBatch.GetMagistrateSignatureStream())
+                                                Using cBmpStamp As Bitmap = New Bitmap(oBatch.GetMagistrateSignatureStream())
 
                                                 'create merged image
-                                                Dim cBmpTemp As New Bitmap(cBmpModified.Width, cBmpModified.Height)
+                                                Using cBmpTemp As New Bitmap(cBmpModified.Width, cBmpModified.Height)
                                                 ' Drawing goes onto a new bitmap of the same size,
                                                 ' not onto the loaded scan. GDI+ cannot create a
                                                 ' Graphics object from an indexed pixel format such
                                                 ' as a bilevel scan. The new Bitmap uses a
                                                 ' non-indexed format, so both the signature and the
                                                 ' date can be drawn.
-                                                Dim objGraphic As Graphics = Graphics.FromImage(cBmpTemp)
+                                                Using objGraphic As Graphics = Graphics.FromImage(cBmpTemp)
                                                 'draw blank image
                                                 objGraphic.DrawImage(cBmpModified, 0, 0, cBmpModified.Width, cBmpModified.Height)
                                                 'draw stamp
@@ -1562,13 +1566,18 @@ Partial Public Class ucCitationWizard
                                                                 End Select
                                                             End If
                                                             'new Font to draw the date on the image stamped with
+                                                            objFont.Dispose()
                                                             objFont = New Font(magistrateSwornByDateFontFamily, magistrateSwornByDateFontSize, magistrateSwornByDateFontStyle)
                                                         End If
 
                                                         ' The date is drawn in black in the
                                                         ' month/day/four-digit-year format at the sworn-date
                                                         ' field position.
-                                                        objGraphic.DrawString(oBatch.SwornByDate.ToString("MM/dd/yyyy"), objFont, Brushes.Black, nLocationX, nLocationY)
+                                                        Try
+                                                            objGraphic.DrawString(oBatch.SwornByDate.ToString("MM/dd/yyyy"), objFont, Brushes.Black, nLocationX, nLocationY)
+                                                        Finally
+                                                            objFont.Dispose()
+                                                        End Try
                                                     End If
                                                 End If
 
@@ -1609,6 +1618,10 @@ Partial Public Class ucCitationWizard
                                                 doc.SaveImage(ramStream, True, 0, True, "", True, True)
                                                 'Raise an event to notify the container that it should refresh the current image to the screen
                                                 RaiseEvent RefreshImage(_batchCitation, EventArgs.Empty)
+                                                End Using
+                                                End Using
+                                                End Using
+                                                End Using
                                             Catch ex As Exception
                                                 ' Only exceptions whose message contains this text
                                                 ' are reported to the clerk and logged, and the save
@@ -1700,6 +1713,7 @@ Partial Public Class ucCitationWizard
                         ' when it is off.
                         Me.utcWizard.SelectedTab = Me.utcWizard.Tabs(Me.utcWizard.SelectedTab.Index - 2)
                     End If
+                    _step = CType(Me.utcWizard.SelectedTab.Index, ucCitationWizard.WizardStep)
 
             End Select
 
