@@ -35,11 +35,11 @@ Public Class ucPartyLookup
 
     ''' <summary>
     ''' Values are grid column indexes, and member names are looked up as field names in the field
-    ''' defaults. An index with no member, such as 1, yields its number as the name.
+    ''' defaults. An index with no member, such as 0, yields its number as the name.
     ''' </summary>
     Private Enum ePartyCol
         'Party Name
-        PartyID = 0
+        PartyID = 1
         LastOrBusinessName = 2
         FirstName = 3
         MiddleName = 4
@@ -70,7 +70,9 @@ Public Class ucPartyLookup
             ' Runs on the calling thread, and ShowResults is raised from inside this call.
             bPartySearch.SearchParty(sender)
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            RaiseEvent HideResults(Me, EventArgs.Empty)
+            MessageBox.Show(ex.Message)
         Finally
             Cursor = Cursors.Default
         End Try
@@ -139,7 +141,7 @@ Public Class ucPartyLookup
             fgResults.Refresh()
             fgResults.ResumeLayout()
         Catch ex As Exception
-
+            Throw
         Finally
             Cursor = Cursors.Default
         End Try
