@@ -79,7 +79,7 @@ Public Class Calendar
         btnYear.Tag = Me.SelectedDate.Year
         Dim daysInMonth As Integer = Date.DaysInMonth(Me.SelectedDate.Year, Me.SelectedDate.Month)
 
-        Dim dableCalendar As Date = Convert.ToDateTime(String.Format("{0}/{1}/{2}", Me.SelectedDate.Month.ToString(), "1", Me.SelectedDate.Year.ToString()))
+        Dim dableCalendar As Date = New Date(Me.SelectedDate.Year, Me.SelectedDate.Month, 1)
         ' DayOfWeek gives 0 for Sunday, which matches lblSunday in column 0. Row 0 holds the
         ' headers, so days start in row 1. For example, if the 1st is a Wednesday it goes in
         ' column 3 and the 5th wraps to column 0 of row 2.
@@ -95,7 +95,7 @@ Public Class Calendar
             ' in row 6, so six day rows are always enough.
             pos = New TableLayoutPanelCellPosition(day, row)
             If i <= daysInMonth Then
-                lb.Tag = Convert.ToDateTime(String.Format("{0}/{1}/{2}", Me.SelectedDate.Month.ToString, i.ToString, Me.SelectedDate.Year.ToString()))
+                lb.Tag = New Date(Me.SelectedDate.Year, Me.SelectedDate.Month, i)
                 lb.Visible = True
             Else
                 lb.Visible = False
@@ -140,7 +140,7 @@ Public Class Calendar
                         Me.btnMonth.Tag = Convert.ToInt32(CType(pop.SelectedItems.Item(0), Business.cLookup).Code)
                         ' The day is clamped to the new month's length, so the 31st moved to a
                         ' 28-day February becomes the 28th.
-                        Me.SelectedDate = Convert.ToDateTime(String.Format("{0}/{1}/{2}", Me.btnMonth.Tag.ToString, Math.Min(Me._value.Day, Date.DaysInMonth(CInt(Me.btnYear.Text), CInt(Me.btnMonth.Tag))).ToString, Me.btnYear.Text))
+                        Me.SelectedDate = New Date(CInt(Me.btnYear.Text), CInt(Me.btnMonth.Tag), Math.Min(Me._value.Day, Date.DaysInMonth(CInt(Me.btnYear.Text), CInt(Me.btnMonth.Tag))))
                     End If
                 End If
             End Using
@@ -163,7 +163,7 @@ Public Class Calendar
                     If pop.SelectedItems.Count > 0 Then
                         Me.btnYear.Text = pop.SelectedItems.Item(0).Description
                         Me.btnYear.Tag = Convert.ToInt32(CType(pop.SelectedItems.Item(0), Business.cLookup).Code)
-                        Me.SelectedDate = Convert.ToDateTime(String.Format("{0}/{1}/{2}", Me.btnMonth.Tag.ToString, Math.Min(Me._value.Day, Date.DaysInMonth(CInt(Me.btnYear.Tag), CInt(Me.btnMonth.Tag))).ToString, Me.btnYear.Text))
+                        Me.SelectedDate = New Date(CInt(Me.btnYear.Text), CInt(Me.btnMonth.Tag), Math.Min(Me._value.Day, Date.DaysInMonth(CInt(Me.btnYear.Tag), CInt(Me.btnMonth.Tag))))
                     End If
                 End If
             End Using
