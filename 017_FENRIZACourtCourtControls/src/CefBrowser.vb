@@ -26,7 +26,7 @@ Public Class CefBrowser
         ' scheme serves as /temp.
         TempPath = Path.Combine(System.AppContext.BaseDirectory, "PDFViewer", "web", "temp")
         ' Clean last time open temp files
-        CleanTemp()
+        If Not Cef.IsInitialized Then CleanTemp() Else Directory.CreateDirectory(TempPath)
 
 		' Cef is initialised once per process, so these settings take effect only for the first
 		' instance created.
@@ -219,7 +219,7 @@ Public Class CefBrowser
 	''' <param name="percent">Percentage 100% = 1</param>
 	Public Sub Zoom(percent As Decimal)
 		' 1 means 100%, so 1.5 gives 150%.
-		DoAfterInitialized($"PDFViewerApplication.pdfViewer._setScale({percent})")
+		DoAfterInitialized($"PDFViewerApplication.pdfViewer._setScale({percent.ToString(System.Globalization.CultureInfo.InvariantCulture)})")
 	End Sub
 
     ''' <summary>
@@ -260,7 +260,7 @@ Public Class CefBrowser
 		ImageAnnotations.Add(LastAnnotation)
 		' The id is the 1-based position in ImageAnnotations, which GetAnnotations reads back as
 		' id - 1. The size is converted to 96 DPI, so 300 px at 300 DPI becomes 96.
-		Browser.ExecuteScriptAsync($"addImageAnnotation({ImageAnnotations.Count},{{x: 300, y: 200, width: {annotation.Width * 96.0 / annotation.HorizontalResolution}, height: {annotation.Height * 96.0 / annotation.VerticalResolution}}}, {page})")
+		Browser.ExecuteScriptAsync($"addImageAnnotation({ImageAnnotations.Count},{{x: 300, y: 200, width: {(annotation.Width * 96.0 / annotation.HorizontalResolution).ToString(System.Globalization.CultureInfo.InvariantCulture)}, height: {(annotation.Height * 96.0 / annotation.VerticalResolution).ToString(System.Globalization.CultureInfo.InvariantCulture)}}}, {page})")
 
         Return True
 
