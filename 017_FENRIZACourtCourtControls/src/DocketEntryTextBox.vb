@@ -343,7 +343,7 @@ Partial Public Class DocketEntryTextBox
             ' earlier line are stripped from an empty box before testing.
             If Me.Text.Trim().Length = 0 Then
                 'We're on a new empty line
-                Me.Rtf = Me.Rtf.Replace("\ul", "").Replace("\ulnone", "")
+                Me.Rtf = Me.Rtf.Replace("\ulnone", "").Replace("\ul", "")
             End If
             Return Me.Rtf.IndexOf("\ul") > 0
         End Get
@@ -557,8 +557,8 @@ Partial Public Class DocketEntryTextBox
 
         If Me.Abbreviations.ContainsKey(word.ToUpper) Then
 
-            ' Selects the first occurrence of the word anywhere in the text.
-            Me.SelectionStart = Me.Text.IndexOf(word)
+            ' Selects the word just before the caret.
+            Me.SelectionStart = Me.Text.Substring(0, index).TrimEnd().Length - word.Length
             Me.SelectionLength = word.Length
             Dim abbrev As cAbbreviation = Me.Abbreviations.GetByAbbreviation(word.ToUpper())
             If Not abbrev Is Nothing Then
