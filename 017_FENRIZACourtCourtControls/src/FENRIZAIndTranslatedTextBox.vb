@@ -284,6 +284,7 @@ Public Class FENRIZAIndTranslatedTextBox
         ' Each column with SearchText becomes a case-insensitive filter that every autocomplete
         ' entry must pass. These are appended to _FieldFilters.
         oSer = New System.Xml.Serialization.XmlSerializer(GetType(FENRIZA.DradaNo.FENRIZAColumnCollection))
+        If Not pFieldDefault.LookupColumns.Trim = "" Then
         Using sr As New System.IO.StringReader(pFieldDefault.LookupColumns)
             colCols = TryCast(oSer.Deserialize(sr), FENRIZA.DradaNo.FENRIZAColumnCollection)
             For Each ci As FENRIZA.DradaNo.FENRIZAColumnInfo In CType(colCols, Collections.ArrayList)
@@ -299,6 +300,7 @@ Public Class FENRIZAIndTranslatedTextBox
             colFilterToAdd = Nothing
             colCols = Nothing
         End Using
+        End If
         oSer = Nothing
 
         _InInit = False
@@ -516,7 +518,7 @@ Public Class FENRIZAIndTranslatedTextBox
             _AllowNull = Value
         End Set
     End Property
-    <Description("Determine if lookup window should filter values based on Me.FENRIZAFilter"), Category("FENRIZA Ind TransText"), DefaultValue(True)> _
+    <Description("Determine if lookup window should filter values based on Me.FENRIZAFilter"), Category("FENRIZA Ind TransText"), DefaultValue(False)> _
     Public Property FilterLookupWindow() As Boolean
         Get
             Return _filterLookupWindow
@@ -817,7 +819,7 @@ Public Class FENRIZAIndTranslatedTextBox
             ErrorProvider1 = Nothing
             If Not _ErrorText = "" Then
                 'beep
-                Beep()
+                If BeepOnError Then Beep()
                 ErrorProvider1 = New ErrorProvider()
                 If RemoveErrorTimer Is Nothing Then
                     RemoveErrorTimer = New Timer()
@@ -1049,7 +1051,7 @@ Public Class FENRIZAIndTranslatedTextBox
                         ' The conversion of the still unchanged Value is taken first, because it
                         ' is the text to revert to.
                         Dim temp As String = DoConversion()
-                        If BeepOnError Then
+                        If BeepOnError AndAlso ShowMessageBoxOnError Then
                             Beep()
                         End If
                         ' With the message box on, e.Cancel keeps focus in the box, and
@@ -1407,7 +1409,7 @@ Public Class FENRIZAIndTranslatedTextBox
         ' Creation does not track size changes, so the button is moved here to follow the box's
         ' new right edge.
         If _AttachedLookupButton IsNot Nothing Then
-            _AttachedLookupButton.Top = Me.Top - 1
+            _AttachedLookupButton.Top = Me.Top + 1
             _AttachedLookupButton.Left = Me.Left + Me.Width + BUTTON_PADDING
         End If
     End Sub
@@ -1610,6 +1612,7 @@ Public Class FENRIZAIndTranslatedTextBox
 
     Protected Function C1EditorFormat(ByVal value As Object, ByVal mask As String) As String Implements C1.Win.C1FlexGrid.IC1EmbeddedEditor.C1EditorFormat
         ' return formatted text for display (if different from the editor)
+        If value Is Nothing Then Return ""
         Return value.ToString
     End Function
 
