@@ -73,7 +73,9 @@ Partial Public Class FENRIZAListBox
 
             End If
 
-            e.Graphics.DrawString(item.Text, e.Font, New SolidBrush(e.ForeColor), rect.Left, rect.Top)
+            Using textBrush As New SolidBrush(e.ForeColor)
+                e.Graphics.DrawString(item.Text, e.Font, textBrush, rect.Left, rect.Top)
+            End Using
 
         Catch ex As Exception
 
