@@ -61,6 +61,12 @@ Public Class FENRIZAQueryQA
         ' Reset to the two question and answer columns before rows are rebuilt.
         Me.Cols.Count = 2
         ClearGrid()
+        For Each rw As C1.Win.C1FlexGrid.Row In Me.Rows
+            If TypeOf rw.Editor Is CourtDateBox Then
+                rw.Editor.Dispose()
+                rw.Editor = Nothing
+            End If
+        Next
         _QuestionColumn = Me.Cols.Item(0)
         _AnswerColumn = Me.Cols(1)
         _AnswerColumn.Sort = C1.Win.C1FlexGrid.SortFlags.None
@@ -120,11 +126,12 @@ Public Class FENRIZAQueryQA
             Me.AutoSizeCol(0)
             Me.AutoSizeCol(1)
             ' Values are filled only after every row has its item info attached.
-            Me.RefreshAllValues()
+            If (Me.Rows.Count > 1) Then Me.RefreshAllValues()
             Me.ResumeLayout(True)
         Else
             Me.Rows.Count = 2
             Me.Rows(1).Item(1) = "Please Select a Query"
+            Me.ResumeLayout(True)
         End If
     End Sub
     Public Sub RefreshAllValues()
