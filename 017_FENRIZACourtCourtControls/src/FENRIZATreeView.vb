@@ -213,7 +213,7 @@ Public Class FENRIZATreeView
         CreateTreeView()
     End Sub
 
-    Public Sub ucTreeView_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDoubleClick
+    Public Sub ucTreeView_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDoubleClick, tvTree.MouseDoubleClick
         Try
 
             Dim tActiveNode As TreeNode = tvTree.SelectedNode
