@@ -30,6 +30,7 @@ Public Class GridPagingTrackerControl
                 ' rewritten every time. Zero or negative values are ignored.
                 If Not _maxPages = Value Then
                     _maxPages = Value
+                    If _currentPage > _maxPages Then _currentPage = _maxPages
                     Me.RefreshPageDisplay()
                 End If
                 Me.OfTotalPagesLabel.Text = "of " & Convert.ToString(_maxPages)
@@ -242,8 +243,8 @@ Public Class GridPagingTrackerControl
         ' Empty or blank text falls through and returns False, the default for a Boolean function.
         ' Out-of-range numbers clear the box.
         If Not String.IsNullOrEmpty(Me.ExactPageTextBox.Text.Trim()) Then
-            Dim pageNumber As Int32 = Convert.ToInt32(Me.ExactPageTextBox.Text)
-            If pageNumber > 0 AndAlso pageNumber <= _maxPages Then
+            Dim pageNumber As Int32
+            If Int32.TryParse(Me.ExactPageTextBox.Text.Trim(), pageNumber) AndAlso pageNumber > 0 AndAlso pageNumber <= _maxPages Then
                 Me.CurrentPage = pageNumber
                 Me.SetVisited(_currentPage)
                 Return True
@@ -291,10 +292,11 @@ Public Class GridPagingTrackerControl
         ElseIf target.Text = "..." Then
             'user clicked one of the range controls
             Me.CurrentPage = Convert.ToInt32(target.Tag)
+            SetVisited(_currentPage)
         Else
             'user clicked one of the remaining links
-            _currentPage = Convert.ToInt32(target.Text)
-            SetVisited(target)
+            Me.CurrentPage = Convert.ToInt32(target.Text)
+            SetVisited(_currentPage)
         End If
 
         RaiseEvent PageChanged(Me)
