@@ -539,7 +539,7 @@ Partial Class Keyboard
         Me.GlassButton16.Size = New System.Drawing.Size(55, 55)
         Me.GlassButton16.TabIndex = 150
         Me.GlassButton16.Tag = "clear"
-        Me.GlassButton16.Text = "C"
+        Me.GlassButton16.Text = "T"
         '
         'GlassButton15
         '
