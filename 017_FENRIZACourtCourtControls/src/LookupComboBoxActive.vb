@@ -45,7 +45,7 @@ Public Class LookupComboBoxActive
             Try
                 SetDataSources()
             Catch ex As Exception
-
+                Throw
             End Try
         End Set
     End Property
@@ -63,10 +63,13 @@ Public Class LookupComboBoxActive
             Select Case value
                 Case eDisplayMemberMode.Code
                     cboAllValues.DisplayMember = "Code"
+                    cboActiveValues.DisplayMember = "Code"
                 Case eDisplayMemberMode.Description
                     cboAllValues.DisplayMember = "Description"
+                    cboActiveValues.DisplayMember = "Description"
                 Case eDisplayMemberMode.CodeDescription
                     cboAllValues.DisplayMember = "Summary"
+                    cboActiveValues.DisplayMember = "Summary"
             End Select
             If Util.DesignMode Then Return
             SetDataSources()
