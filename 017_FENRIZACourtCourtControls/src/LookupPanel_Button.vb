@@ -308,7 +308,8 @@ Public Class LookupPanel_Button
         lcds.Add(code)
         SelectedCodes = lcds
         Dim x As New List(Of Business.cLookup)
-        x.Add(Lookups.Where(Function(l) String.Compare(l.Code, SelectedCodes(0), True) = 0).FirstOrDefault)
+        Dim found As Business.cLookup = Lookups.Where(Function(l) String.Compare(l.Code, SelectedCodes(0), True) = 0).FirstOrDefault
+        If found IsNot Nothing Then x.Add(found)
         SetValues(x)
     End Sub
 
@@ -332,7 +333,7 @@ Public Class LookupPanel_Button
         Else
 
             Dim lkp As Business.cLookup = Nothing
-            lkp = Lookups.Where(Function(x) String.Compare(x.Code, SelectedCodes(0), True) = 0).FirstOrDefault
+            If Lookups IsNot Nothing Then lkp = Lookups.Where(Function(x) String.Compare(x.Code, SelectedCodes(0), True) = 0).FirstOrDefault
             If lkp IsNot Nothing Then
                 btnDescription.Text = lkp.Description
             Else
@@ -350,7 +351,7 @@ Public Class LookupPanel_Button
                         l.Font = lblTitle.Font
                         l.Dock = DockStyle.Top
                         l.AutoEllipsis = True
-                        lkp = Lookups.Where(Function(x) String.Compare(x.Code, SelectedCodes(i), True) = 0).FirstOrDefault
+                        lkp = If(Lookups Is Nothing, Nothing, Lookups.Where(Function(x) String.Compare(x.Code, SelectedCodes(i), True) = 0).FirstOrDefault)
                         If lkp IsNot Nothing Then
                             l.Text = lkp.Description
                         Else
