@@ -1,8 +1,8 @@
 Partial Class PTGQAGrid
     Inherits C1.Win.C1FlexGrid.C1FlexGrid
 
-    Protected Shadows Sub Dispose(ByVal disposing As Boolean)
-        If Me.SourceObjects IsNot Nothing Then
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso Me.SourceObjects IsNot Nothing Then
             'Dont use foreach to iterate our delete loop, the collection of events can change underneath the enumerator and cause an error
 
             For lIndex = SourceObjects.Count - 1 To 0 Step -1
@@ -15,7 +15,7 @@ Partial Class PTGQAGrid
             Me.SourceObjects.Clear()
         End If
 
-        Me.ClearGrid()
+        If disposing Then Me.ClearGrid()
         MyBase.Dispose(disposing)
     End Sub
 
