@@ -119,6 +119,8 @@ Imports FENRIZALib
                 If _BaseObject Is Nothing OrElse _BaseObject IsNot Value Then
                     _BaseObject = Value
                     _BaseProperty = Nothing
+                    _ModifiedProperty = Nothing
+                    _displayClassObject = Nothing
                 End If
             End Set
         End Property
@@ -1025,6 +1027,7 @@ Imports FENRIZALib
                         ' Rights are checked after the template's read-only flag, so a missing
                         ' update right also locks rows the template allows.
                         Call CheckTemplateObjectRight(oItem, oRow, tQACol, cs)
+                        If Me.ReadOnly Then oRow.AllowEditing = False
 
                         cs.Trimming = StringTrimming.EllipsisCharacter
                         cs.WordWrap = True
@@ -1151,8 +1154,8 @@ Imports FENRIZALib
                 AutoSizeRows()
             End If
 
-            Me.ResumeLayout(True)
         End If
+        Me.ResumeLayout(True)
 
         'Hide/show based on Property!
 
@@ -1790,6 +1793,13 @@ Imports FENRIZALib
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Cannot Update Field", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If Me.Disposing = False AndAlso Me.IsDisposed = False Then
+                Try
+                    RefreshRow(e.Row)
+                Catch
+                End Try
+            End If
         End Try
 
         Try
@@ -1933,11 +1943,13 @@ Imports FENRIZALib
                     If eArgs.ShowLookup Then
                         If Me.ReadOnly Then
                             MessageBox.Show("Cannot launch lookup window while in read-only mode.", "Insufficient Permissions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            uLookupForm.Dispose()
                             Exit Sub
                         End If
                         If oRowItem IsNot Nothing AndAlso oRowItem.TemplateObject IsNot Nothing Then
                             If oRowItem.TemplateObject.FieldReadOnly Then
                                 MessageBox.Show("This field is marked read only and cannot be updated.", "Cannot Update Read Only Field", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                uLookupForm.Dispose()
                                 Exit Sub
                             End If
 
@@ -1945,6 +1957,7 @@ Imports FENRIZALib
 
                                 If Not Globals.Database.CurrentUser.Rights.CanUpdate(oRowItem.TemplateObject.RightName) Then
                                     MessageBox.Show("You do not have the required permissions to update this field.", "Insufficient Permissions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                    uLookupForm.Dispose()
                                     Exit Sub
                                 End If
                             End If
@@ -1956,6 +1969,7 @@ Imports FENRIZALib
                         uLookupForm.Dispose()
                     Else
                         oLookupResultValue = eArgs.ValueOverride
+                        uLookupForm.Dispose()
                     End If
                 End If
 
@@ -2038,6 +2052,7 @@ Imports FENRIZALib
             frm.ClassInfoControl.SelectedField = qinfo.FieldName
             frm.ClassInfoControl.SourceControl = Me
             frm.ShowDialog()
+            frm.Dispose()
         End If
     End Sub
 
@@ -2158,7 +2173,7 @@ Imports FENRIZALib
     End Function
 
     Public Function GetFENRIZALookupDisplayClassObject(ByVal piRow As Integer) As IPTGBaseClassCollection
-        Dim oRowItem As QAGridItemInfo = CType(Rows(Me.Row).UserData, QAGridItemInfo)
+        Dim oRowItem As QAGridItemInfo = CType(Rows(piRow).UserData, QAGridItemInfo)
         If oRowItem Is Nothing Then Return Nothing
 
         Dim bAttempt As Boolean = False
@@ -2220,6 +2235,7 @@ Imports FENRIZALib
             Me.RebuildQA()
             bRet = True
         End If
+        f.Dispose()
         Return bRet
     End Function
 
@@ -2258,10 +2274,10 @@ Imports FENRIZALib
                             End If
                             cs.TextAlign = TextAlignEnum.LeftCenter
 
-                            If oQAInfo.ValueType Is GetType(Date) = True Then
-                                EditorDateBox = New FENRIZA.GalsaLix.CourtDateBox
-                                EditorDateBox.MaxDate = oQAInfo.TemplateObject.RestrictionMaxDate
-                                EditorDateBox.MinDate = oQAInfo.TemplateObject.RestrictionMinDate
+                            If oQAInfo.ValueType Is GetType(Date) = True AndAlso TypeOf Me.Rows(e.OldRange.r1).Editor Is FENRIZADateBox Then
+                                Dim oDateBox As FENRIZADateBox = CType(Me.Rows(e.OldRange.r1).Editor, FENRIZADateBox)
+                                oDateBox.MaxDate = oQAInfo.TemplateObject.RestrictionMaxDate
+                                oDateBox.MinDate = oQAInfo.TemplateObject.RestrictionMinDate
                             End If
 
                             If oQAInfo.SupportsLookup Then
@@ -2390,7 +2406,7 @@ Imports FENRIZALib
 
         ' This builds the text as it would be after the key replaces the selection. For example,
         ' "GU" with the caret at 2 and no selection, plus "I", gives "GUI".
-        Dim sResult As String = oTextBox.Text.Substring(0, oTextBox.SelectionStart) & oTextBox.Text.Substring(oTextBox.SelectionStart + oTextBox.SelectionLength, oTextBox.Text.Length - (oTextBox.SelectionStart + oTextBox.SelectionLength)) & e.KeyChar
+        Dim sResult As String = oTextBox.Text.Substring(0, oTextBox.SelectionStart) & e.KeyChar & oTextBox.Text.Substring(oTextBox.SelectionStart + oTextBox.SelectionLength, oTextBox.Text.Length - (oTextBox.SelectionStart + oTextBox.SelectionLength))
 
 
         ' Keys that would leave no autocomplete entry starting with the text are rejected with a
