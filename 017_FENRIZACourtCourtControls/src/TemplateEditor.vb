@@ -41,6 +41,7 @@ Public Class teDisplayFields
                     ' stores the text "None" itself.
                     If PropList.SelectedIndices.Count >= 1 Then value = PropList.SelectedItem.ToString()
                     pEditorService.CloseDropDown()
+                    PropList.Dispose()
 
                 End If
 
