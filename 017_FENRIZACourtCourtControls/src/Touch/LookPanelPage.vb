@@ -165,6 +165,7 @@ Public Class LookPanelPage
                                 lookup = New cLookup(Nothing, Nothing)
                                 lookup.SuppressDirty = True
                                 With lookup
+                                    .ID = fee.ID
                                     .Active = fee.ICPEnabled
                                     .ICPEnabled = fee.ICPEnabled
                                     .Code = fee.FeeCode
