@@ -243,10 +243,10 @@ Namespace Touch
           Dim f As New Drawing.Font(Me.Font.FontFamily, Me.Font.Size, Drawing.FontStyle.Regular)
           Me.Font = f
         End If
-        Me.BackColor = Drawing.Color.DarkOrange
+        Me.BackColor = Me.SelectedColor
         Me.ForeColor = Drawing.Color.Black
         Me.GlowColor = Drawing.Color.White
-        Me.InnerBorderColor = Drawing.Color.DarkOrange
+        Me.InnerBorderColor = Me.SelectedColor
       Else
         Me.BackColor = Drawing.Color.FromArgb(55, 121, 205)
         ' ICP has no setter side effects, so a change to it shows only at the next state change.
