@@ -140,8 +140,8 @@ Public Class LookupPanel
   <Browsable(False), CategoryAttribute("Lookup Settings"), Description("")> _
   Public ReadOnly Property Lookups() As cLookups
     Get
-      ' Built once and cached until LookupGroup is set. Once the collection exists, a failure
-      ' while filling it is swallowed and the part-filled set is kept.
+      ' Built once and cached until LookupGroup is set. A failure while filling it is passed on
+      ' to the caller and no set is cached.
       If _lookups Is Nothing Then
         Try
           _lookups = New cLookups(Nothing, Nothing)
@@ -210,6 +210,8 @@ Public Class LookupPanel
             Me._lookups.Sort("DisplayOrder, Description")
           End If  'end of check to make sure that the lookup group is not blank
         Catch ex As Exception
+          _lookups = Nothing
+          Throw
         End Try  'try
       End If  'variable lookups is nothing
       Return Me._lookups
@@ -327,9 +329,9 @@ Public Class LookupPanel
     Dim _newPoint As System.Drawing.Point = _startLocation
     Select Case Me.DisplayMode
       Case PanelDisplayMode.Default, PanelDisplayMode.MultipleSelections
-        If Me.DesignMode Then Exit Sub
-        If Not Me._shown Then Exit Sub
-        If Me._lookupGroup = "" Then Exit Sub
+        If Me.DesignMode Then Exit Select
+        If Not Me._shown Then Exit Select
+        If Me._lookupGroup = "" Then Exit Select
         ' Height left for buttons after 12 pixels and the 55-pixel Other button. For a height of
         ' 138 that is 138 - 12 - 55 = 71, and 71 / 61 gives 1 button.
         Dim intVisibleSpace As Integer = Me.pnlButtons.Height - 12 - 55
@@ -545,6 +547,7 @@ Public Class LookupPanel
           If obj.Lookup IsNot Nothing AndAlso obj.Lookup.Code.Trim.ToLower = code.Trim.ToLower Then
             obj.Selected = True
             obj.Refresh()
+            Me.SelectedItem = obj.Lookup
             Exit Sub
           End If
         End If
@@ -643,6 +646,9 @@ Public Class LookupPanel
                 Me.OtherSelected = True
               End If
             Else
+              For Each item As cLookup In frm.SelectedItems
+                Me.SelectedItems.Add(item)
+              Next
               Me.OtherSelected = True
             End If
 
