@@ -254,17 +254,18 @@ Public Class ucNumberPad
     End Sub
 
     Public Sub ClearAll()
-        ' Reset and TermChanged happen only when years, months, days, fines, supervision cost or
-        ' court costs is above zero. With all of them at zero or below, nothing changes and no
-        ' event is raised. TotalCostsAndFines is neither tested nor reset here.
+        ' Reset and TermChanged happen only when years, months, days, fines, supervision cost,
+        ' court costs or the total of costs and fines is above zero. With all of them at zero or
+        ' below, nothing changes and no event is raised.
         If (Not (Years <= 0 AndAlso Months <= 0) OrElse Days > 0) _
-            Or Fines > 0 Or CostsOfSupervision > 0 Or CourtCosts > 0 Then
+            Or Fines > 0 Or CostsOfSupervision > 0 Or CourtCosts > 0 Or TotalCostsAndFines > 0 Then
             Years = 0
             Months = 0
             Days = 0
             Fines = 0
             CostsOfSupervision = 0
             CourtCosts = 0
+            TotalCostsAndFines = 0
             _temp = ""
             txtTemp.Text = ""
             lblTerm.Text = ToString()
