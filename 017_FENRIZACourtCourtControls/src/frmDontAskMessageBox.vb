@@ -11,12 +11,12 @@ Public Class frmDontAskMessageBox
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         ' OK_Button has no DialogResult of its own in the designer, so it is set here before
         ' closing.
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = If(OK_Button.Tag IsNot Nothing, CType(OK_Button.Tag, DialogResult), Windows.Forms.DialogResult.OK)
         Me.Close()
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.DialogResult = If(Cancel_Button.Tag IsNot Nothing, CType(Cancel_Button.Tag, DialogResult), Windows.Forms.DialogResult.Cancel)
         Me.Close()
     End Sub
     Public Property MessageText() As String
