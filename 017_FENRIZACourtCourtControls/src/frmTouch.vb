@@ -70,12 +70,14 @@ Public Class frmTouch
 #Region "Methods"
 #End Region
     ''' <summary>
-    ''' Runs once, on first display, and scrolls the hosted control back to the top-left. It expects
-    ''' the first child of mainPanel to be a UserControl, so the parameterless constructor leaves
-    ''' nothing for it to find.
+    ''' Runs once, on first display, and scrolls the hosted control back to the top-left. The first
+    ''' child of mainPanel is the hosted UserControl; after the parameterless constructor there is
+    ''' none, and nothing is scrolled.
     ''' </summary>
     Private Sub frmTouch_Activated(sender As Object, e As EventArgs) Handles Me.Shown
-        DirectCast(Me.mainPanel.Controls(0), UserControl).AutoScrollPosition = New Point(0, 0)
+        If Me.mainPanel.Controls.Count > 0 Then
+            DirectCast(Me.mainPanel.Controls(0), UserControl).AutoScrollPosition = New Point(0, 0)
+        End If
     End Sub
 
 End Class
