@@ -85,9 +85,8 @@ Public Class frmZipCodeChooser
             Dim height As Integer = (y2 - y1)
             Dim startPoint As Point = New Point(x, y1)
 
-            Using g As Graphics = e.Graphics
-                cGlobal.CurlyBracket(g, startPoint, 24, height, False)
-            End Using
+            Dim g As Graphics = e.Graphics
+            cGlobal.CurlyBracket(g, startPoint, 24, height, False)
         Else
             Me.AddZipCodeButton.Visible = False
             Me.AddZipCodeLabel.Visible = False
