@@ -116,6 +116,7 @@ Public Class ucFENRIZAClassFieldListing
             Array.Sort(aProperties, New FENRIZA.Shared.PropertyInfoComparer(True))
             ' The previous selection pointed at rows that were just removed.
             _PropertyInfoSelected = Nothing
+            _LastRowSelected = -1
             For Each oProperty As PropertyInfo In aProperties
                 Dim aDBColumn As DBColumn = Nothing
                 Dim aSkipColumn As Boolean = False
@@ -183,9 +184,11 @@ Public Class ucFENRIZAClassFieldListing
             Dim oprop As PropertyInfo = Nothing
             oprop = CType(fgColumns.Rows(fgColumns.Row).UserData, PropertyInfo)
             _PropertyInfoSelected = oprop
+            _LastRowSelected = fgColumns.Row
             RaiseEvent SelectedColumnChanged(Me, New SelectedColumnChangedEventArgs(_PropertyInfoSelected))
-        ElseIf Not _PropertyInfoSelected Is Nothing Then
+        ElseIf fgColumns.Row <= 0 AndAlso Not _PropertyInfoSelected Is Nothing Then
             _PropertyInfoSelected = Nothing
+            _LastRowSelected = -1
             RaiseEvent SelectedColumnChanged(Me, New SelectedColumnChangedEventArgs(_PropertyInfoSelected))
         End If
     End Sub
