@@ -6,6 +6,7 @@ Public Class ucIndTranslatedTextBox
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
+        AddHandler fenrizaTextBox.ValidateTranslation, AddressOf fenrizaTextBox_ValidateTranslation
 
     End Sub
 
