@@ -69,6 +69,7 @@ Public Class ucSentencingPanel
       Return _typeVisible
     End Get
     Set(ByVal Value As Boolean)
+      _typeVisible = Value
       lkpType.Visible = Value
     End Set
   End Property
@@ -154,6 +155,7 @@ Public Class ucSentencingPanel
       Return _codeVisible
     End Get
     Set(ByVal Value As Boolean)
+      _codeVisible = Value
       lkpCode.Visible = Value
     End Set
   End Property
