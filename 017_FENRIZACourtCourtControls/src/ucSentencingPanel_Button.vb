@@ -170,6 +170,7 @@ Public Class ucSentencingPanel_Button
             Return _typeVisible
         End Get
         Set(ByVal Value As Boolean)
+            _typeVisible = Value
             Me.lkpType.Visible = Value
         End Set
     End Property
@@ -178,9 +179,10 @@ Public Class ucSentencingPanel_Button
 System.ComponentModel.Description("")> _
     Public Property ConditionsVisible() As Boolean
         Get
-            Return _typeVisible
+            Return _conditionsVisible
         End Get
         Set(ByVal Value As Boolean)
+            _conditionsVisible = Value
             Me.lkpConditions.Visible = Value
         End Set
     End Property
@@ -235,6 +237,7 @@ System.ComponentModel.Description("")> _
             Return _codeVisible
         End Get
         Set(ByVal Value As Boolean)
+            _codeVisible = Value
             Me.lkpCode.Visible = Value
         End Set
     End Property
