@@ -353,6 +353,21 @@ Public Class CaseTabsTests
         End Using
     End Sub
 
+    ''' <summary>A traffic sentence told to hide its court costs and fines says so when asked.</summary>
+    <Fact>
+    Public Sub ATrafficSentenceToldToHideItsCostsSaysTheyAreHidden()
+        Dim lCase As cCase = NewCase()
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCase.Save()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lPanel As New ucTrafficSentencing(lCharge)
+            lHost.Controls.Add(lPanel)
+            lHost.Show()
+            lPanel.HideCourtCostAndFees = True
+            Assert.True(lPanel.HideCourtCostAndFees)
+        End Using
+    End Sub
+
     ''' <summary>The case window, closing, lets go of each appeal's record; the record saved stays.</summary>
     <Fact>
     Public Sub AnAppealsRecordStaysStoredWhenTheCaseWindowLetsItGo()
