@@ -257,6 +257,21 @@ Public Class TrackingTests
         End Using
     End Sub
 
+    ''' <summary>The biohazard warning of an evidence item goes when an item of neither evidence nor case is shown next.</summary>
+    <Fact>
+    Public Sub TheBiohazardWarningGoesWithTheNextItemShown()
+        Dim lEvidence As New cEvidence(CourtGlobal.Database, CourtGlobal.Globals) With {.Description = "Syringe", .Biohazard = True}
+        lEvidence.Save()
+        Using lHost As New Form, lDetail As New ucStorageDetail
+            lHost.Controls.Add(lDetail)
+            lHost.Show()
+            lDetail.DisplayObject = New cStorageItem(CourtGlobal.Database, CourtGlobal.Globals) With {.Description = "Syringe", .EvidenceID = lEvidence.EvidenceID}
+            Assert.True(lDetail.lblBioHazard.Visible)
+            lDetail.DisplayObject = New cStorageItem(CourtGlobal.Database, CourtGlobal.Globals) With {.Description = "Box"}
+            Assert.False(lDetail.lblBioHazard.Visible)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MyCheckoutsListsTheCaseFilesCheckedOutToTheUser()
         Dim lNumber As String = "TRK-" & Now.Ticks
