@@ -642,6 +642,7 @@ Public Class ucStorageMaintenance
         Dim lsctnr As Business.cStorageContainer = Nothing
         Dim lsloc As Business.cStorageLocation = Nothing
 
+        If Me.tvStorage.SelectedNode Is Nothing Then Exit Sub
         Select Case True
             Case TypeOf Me.tvStorage.SelectedNode.Tag Is Business.cStorageContainer
                 lsctnr = CType(Me.tvStorage.SelectedNode.Tag, Business.cStorageContainer)
