@@ -572,6 +572,7 @@ Public Class FENRIZASingleClassFieldSelectorWithGlobals
                                 value = flp1.SelectedItem.ToString
                             End If
                             editorService.CloseDropDown()
+                            flp1.Dispose()
                         End If
                     End If
                 End If
