@@ -1282,6 +1282,27 @@ Public Class EvidenceStorageTests
         Assert.True(CBool(ExportsTests.Scalar("SELECT Active FROM tblStorageLocation WHERE Description = @D", "@D", lName)))
     End Sub
 
+    ''' <summary>Storage Management offers no unassigned evidence item to assign to a user without the AssignHomeLocation_Evidence right.</summary>
+    <Fact>
+    Public Sub AnEvidenceItemIsNotOfferedToAssignWithoutTheEvidenceAssignRight()
+        Dim lName As String = "KNIFE " & Now.Ticks
+        CalReportsData.Exec("INSERT INTO tblEvidence (Description) VALUES (@p0)", lName)
+        CalReportsData.Exec("INSERT INTO tblStorageItem (EvidenceID, Description, StorageItemTypeID) SELECT e.EvidenceID, e.Description, t.StorageItemTypeID FROM tblEvidence e, tblStorageItemType t WHERE e.Description = @p0 AND t.ApplicationKey = 'EVIDENCE'", lName)
+        Dim lRight As FENRIZALib.FENRIZARight = CourtGlobal.CurrentUser.Rights("AssignHomeLocation_Evidence")
+        Dim lPermission As FENRIZALib.FENRIZARight.PermissionEnum = lRight.RightPermission
+        lRight.RightPermission = FENRIZALib.FENRIZARight.PermissionEnum.NoAccess
+        Try
+            Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.Management)
+                lForm.Show()
+                Application.DoEvents()
+                Dim lStorage As ucStorageMaintenance = lForm.tpcStorage.Controls.OfType(Of ucStorageMaintenance).Single
+                Assert.DoesNotContain(lName, lStorage.fgItems.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) TryCast(r.UserData, cStorageItem)).Where(Function(i) i IsNot Nothing).Select(Function(i) i.Description))
+            End Using
+        Finally
+            lRight.RightPermission = lPermission
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>A storage location added in Tracking > Management's Storage Management, offered at once.</summary>
