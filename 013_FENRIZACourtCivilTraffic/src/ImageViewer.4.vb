@@ -579,7 +579,8 @@ Partial Public Class ImageViewer
             End If
 
         Catch ex As ImagXpressException
-
+            lblError.Text = ex.Message
+            MessageBox.Show(ex.Message, "Image Processing Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
