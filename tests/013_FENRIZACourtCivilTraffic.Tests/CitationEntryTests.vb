@@ -272,4 +272,38 @@ Public Class CitationEntryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DeleteHighlightClearsTheWholeBoxOfATemplateField()
+        Dim lCitation As New cCitation(_DL.DataBase, _DL.Globals) With {.CitationNumber = "H" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper}
+        lCitation.Save()
+        Using lTiff As New IO.MemoryStream, lSquares As Drawing.Bitmap = Squares(1)
+            lSquares.Save(lTiff, Drawing.Imaging.ImageFormat.Tiff)
+            Dim lDocument As New cDocument(_DL.DataBase) With {.SourceTableName = "tblCitation", .SourceTableID = lCitation.CitationID, .DocumentExtension = ".tif", .DocumentSequence = 1, .PageSequence = 1}
+            Assert.True(lDocument.SaveImage(lTiff, True, 1, True, "", False, False))
+        End Using
+        Dim lDocuments As New cDocuments(_DL.DataBase)
+        lDocuments.LoadBySourceTableIDSourceTableName(lCitation.CitationID, "tblCitation")
+        Using lForm As New Form With {.ShowInTaskbar = False, .Size = New Size(700, 600)}
+            Dim lViewer As New ImageViewer With {.Dock = DockStyle.Fill, .EditTemplateMode = True}
+            lForm.Controls.Add(lViewer)
+            lForm.Show()
+            lViewer.Documents = lDocuments
+            Application.DoEvents()
+
+            ' Select Highlight, a box dragged over the field, then Delete Highlight.
+            lViewer.utmMain.Tools("Select Highlight").PerformClick()
+            Dim lZoom As Double = lViewer.IXView.ZoomFactor
+            For Each lMouse In {("OnMouseDown", 50, 40), ("OnMouseMove", 130, 100), ("OnMouseUp", 130, 100)}
+                GetType(Control).GetMethod(lMouse.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lViewer.IXView,
+                    {New MouseEventArgs(MouseButtons.Left, 1, CInt(lMouse.Item2 * lZoom), CInt(lMouse.Item3 * lZoom), 0)})
+            Next
+            Assert.NotEqual(0, lViewer.HighlightX)
+            lViewer.utmMain.Tools("Delete Highlight").PerformClick()
+
+            ' The field's box is stored from these once the field is left.
+            Assert.True(lViewer.HighlightChanged)
+            Assert.Equal({0, 0, 0, 0}, {lViewer.HighlightX, lViewer.HighlightY, lViewer.HighlightW, lViewer.HighlightH})
+        End Using
+    End Sub
+
 End Class
