@@ -511,6 +511,34 @@ Public Class OpenCitationAndEditTemplatesTests
         Assert.Equal("CIT", OnEditTemplates(Function(f) f.Controls.Find("txtKey", True).Single.Text))
     End Sub
 
+    <Fact>
+    Public Sub EditTemplatesTakesDeleteAndOKOnceItsLastHighlightIsDeleted()
+        Dim lTemplate As cTemplate = CourtGlobal.Globals.Templates.CreateNew()
+        lTemplate.TemplateKey = "NH" & Environment.TickCount Mod 100000
+        lTemplate.Save()
+        With lTemplate.TemplateHighlights.CreateNew()
+            .Initialize(lTemplate)
+            .HighlightCode = "ONE"
+            .Save()
+        End With
+        Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals) With {.TemplateID = lTemplate.TemplateID}
+        Dim lResult As DialogResult = DialogResult.None
+        Assert.Equal({"Delete Template: Are you sure you want to delete template New Template?"},
+                     CourtFixture.MessagesOf(Sub()
+                                                 Using lEdit As New FENRIZA.Court.CivilTraffic.frmEditTemplate(lCitation)
+                                                     lEdit.Show()
+                                                     Dim lDelete = CType(Friendly(lEdit, "utmMain"), Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).Tools("Delete")
+                                                     lDelete.PerformClick()
+                                                     lDelete.PerformClick()
+                                                     lEdit.Controls.Find("txtKey", True).Single.Text = "K"
+                                                     lEdit.Controls.Find("txtDescription", True).Single.Text = "Key"
+                                                     CType(lEdit.Controls.Find("btnOK", True).Single, Button).PerformClick()
+                                                     lResult = lEdit.DialogResult
+                                                 End Using
+                                             End Sub, DialogResult.Yes))
+        Assert.Equal(DialogResult.OK, lResult)
+    End Sub
+
 End Class
 
 ' The libraries' screens as 010 and 001 reach them.
