@@ -155,12 +155,13 @@ Public Class frmEditTemplate
     End Sub
     Private Sub utmMain_ToolValueChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolEventArgs) Handles utmMain.ToolValueChanged
         _selectedHighlight = _template.TemplateHighlights.Item(Convert.ToInt32(Me.cboCitationType.Value))
+        If _selectedHighlight Is Nothing Then Exit Sub
         txtKey.Text = _selectedHighlight.HighlightCode
         txtDescription.Text = _selectedHighlight.HighlightDescription
         LoadTemplateFields()
     End Sub
     Private Sub fgTemplate_RowColChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgTemplate.RowColChange
-        If _loading Then Exit Sub
+        If _loading OrElse _selectedHighlight Is Nothing Then Exit Sub
         ' The previous field's rectangle is saved before _currentTHTO moves to the new row.
         ' Otherwise the edit would be lost.
         If _currentTHTO IsNot Nothing AndAlso _viewer.HighlightChanged Then
