@@ -140,7 +140,12 @@ Partial Public Class ucCitationGrid
                 End If
                 normalDate &= " " & txtViolationTime.Text
 
-                .ViolationTime = Convert.ToDateTime(normalDate)
+                Try
+                    .ViolationTime = Convert.ToDateTime(normalDate)
+                Catch ex As Exception
+                    serrors = String.Concat("Invalid Time (", txtViolationTime.Text, ")")
+                    Return False
+                End Try
             End If
 
             .ActualSpeed = FENRIZALib.Conversion.CIntFromObj(txtActualSpeed.Text)
