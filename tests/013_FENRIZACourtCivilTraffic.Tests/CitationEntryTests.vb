@@ -95,6 +95,46 @@ Public Class CitationEntryTests
     End Sub
 
     <Fact>
+    Public Sub ACitationOfTheSameStopJoinsTheCaseWithItsCharges()
+        ' An officer with a badge, and the setting that lets one case take the citations of a stop.
+        Dim lOfficer As New cParty(_DL.DataBase, _DL.Globals) With {.PrimaryPartyType = "OFF", .BadgeNumber = "B" & Guid.NewGuid.ToString("N").Substring(0, 8)}
+        lOfficer.PartyNames.CreateNew().LastOrBusinessName = "OFFICER"
+        lOfficer.Save()
+        Dim lDefendant As New cParty(_DL.DataBase, _DL.Globals)
+        With lDefendant.PartyNames.CreateNew()
+            .LastOrBusinessName = "ROE" : .FirstName = "JANE" : .PartyNameType = CStr(cPartyName.enumPartyNameType.Person)
+        End With
+        lDefendant.Save()
+        _DL.DataBase.ExecuteNonQuery(_DL.DataBase.GetCommand("INSERT INTO tblServiceSetting (SettingName, SettingValue) VALUES ('allowMultipleCitationsPerCase', 'true')"))
+        _DL.Globals.ReloadGlobals("tblServiceSetting") : _DL.Globals.ReloadGlobals("tblParty")
+        Dim lStatute As cStatute = _DL.Globals.Statutes.CreateNew()
+        lStatute.StatuteCode = "316.074" : lStatute.DefaultCourtTypeCode = "CT" : lStatute.Active = True
+        lStatute.DefaultCourtTypeID = _DL.Globals.CourtTypes.GetByCourtType("CT").CourtTypeID
+        lStatute.Save()
+        Dim lStatuteID As Integer = lStatute.StatuteID
+        Dim lCitation As Func(Of cCitation) = Function()
+                                                  Dim c As New cCitation(_DL.DataBase, _DL.Globals) With {.CitationNumber = "J" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper, .OfficerID = lOfficer.PartyID, .ViolationDate = Date.Today}
+                                                  c.Save()
+                                                  Return c
+                                              End Function
+        Try
+            Using lCloser As Timer = CloseMessageBoxes()
+                Dim lFirst As cCase = bCitation.SaveCitationAndCreateCase(New cCaseCharge(_DL.DataBase, _DL.Globals) With {.InitialStatuteID = lStatuteID}, lDefendant, lCitation(), _DL.Globals.LoggedInParty.PartyID, _DL.Globals, 0, New List(Of cPartyInfo), New List(Of cCaseCharge))
+                Dim lSecondCitation As cCitation = lCitation()
+                Dim lCharges As New List(Of cCaseCharge) From {New cCaseCharge(_DL.DataBase, _DL.Globals) With {.InitialStatuteID = lStatuteID}, New cCaseCharge(_DL.DataBase, _DL.Globals) With {.InitialStatuteID = lStatuteID}}
+                Dim lJoined As cCase = bCitation.SaveCitationAndCreateCase(lCharges(0), lDefendant, lSecondCitation, _DL.Globals.LoggedInParty.PartyID, _DL.Globals, 0, New List(Of cPartyInfo), lCharges)
+
+                Assert.NotNull(lJoined)
+                Assert.Equal(lFirst.CaseID, lJoined.CaseID)
+                Assert.Equal(2, lJoined.CaseCharges.Items.Where(Function(c) c.CitationID = lSecondCitation.CitationID).Count)
+            End Using
+        Finally
+            _DL.DataBase.ExecuteNonQuery(_DL.DataBase.GetCommand("DELETE FROM tblServiceSetting WHERE SettingName = 'allowMultipleCitationsPerCase'"))
+            _DL.Globals.ReloadGlobals("tblServiceSetting")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BatchSearchFindsTheAgencysScannedBatchesOnly()
         Dim lAgency As String = "AG" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lBatch As New cBatch(_DL.DataBase, _DL.Globals) With {.Agency = lAgency, .CreateDate = Date.Today, .ScanCompleteDate = Date.Now}
