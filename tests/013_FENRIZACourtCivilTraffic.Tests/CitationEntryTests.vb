@@ -244,6 +244,13 @@ Public Class CitationEntryTests
         Assert.Equal("5:45 PM", lGrid.txtViolationTime.Text)
     End Sub
 
+    <Fact>
+    Public Sub NoonTypedWithoutAmOrPmIsNoon()
+        Dim lGrid As ucCitationGrid = ShowGrid(New cCitation(_DL.DataBase, _DL.Globals))
+        KeyAndLeave(lGrid.txtViolationTime, "1230", lGrid.txtViolationLocation)
+        Assert.Equal("12:30 PM", lGrid.txtViolationTime.Text)
+    End Sub
+
     ''' <summary>A page of known pixels: black and white squares of 4, shifted by the page number.</summary>
     Private Shared Function Squares(ByVal pPage As Integer) As Drawing.Bitmap
         Dim lBitmap As New Drawing.Bitmap(240, 160)
