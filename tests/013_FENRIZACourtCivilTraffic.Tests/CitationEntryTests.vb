@@ -251,6 +251,18 @@ Public Class CitationEntryTests
         Assert.Equal("12:30 PM", lGrid.txtViolationTime.Text)
     End Sub
 
+    <Fact>
+    Public Sub AnUnreadableViolationTimeFailsTheSaveWithItsReason()
+        Dim lGrid As ucCitationGrid = ShowGrid(New cCitation(_DL.DataBase, _DL.Globals))
+        lGrid.dtpViolationDate.Value = Date.Today
+        Using lCloser As Timer = CloseMessageBoxes()
+            KeyAndLeave(lGrid.txtViolationTime, "noon", lGrid.txtViolationLocation)
+        End Using
+        Dim lErrors As String = String.Empty
+        Assert.False(lGrid.SaveCitation(False, lErrors))
+        Assert.Equal("Invalid Time (noon)", lErrors)
+    End Sub
+
     ''' <summary>A page of known pixels: black and white squares of 4, shifted by the page number.</summary>
     Private Shared Function Squares(ByVal pPage As Integer) As Drawing.Bitmap
         Dim lBitmap As New Drawing.Bitmap(240, 160)
