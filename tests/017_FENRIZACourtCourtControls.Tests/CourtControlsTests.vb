@@ -207,6 +207,25 @@ Public Class CalculatorTests
 End Class
 
 <Collection("Court")>
+Public Class CalendarTests
+
+    <Fact>
+    Public Sub DaysStandUnderTheirWeekdaysWhereTheDayIsWrittenFirst()
+        Dim lCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Using lCalendar As New FENRIZA.Court.CourtControls.Calendar(New Date(2026, 4, 15))
+                Dim lFirst As Touch.LookupButton = Find(Of Touch.LookupButton)(lCalendar, "btn_01")
+                Assert.Equal(New Date(2026, 4, 15), CDate(Find(Of Touch.LookupButton)(lCalendar, "btn_15").Tag))
+                Assert.Equal(CInt(DayOfWeek.Wednesday), CType(lFirst.Parent, TableLayoutPanel).GetCellPosition(lFirst).Column)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = lCulture
+        End Try
+    End Sub
+End Class
+
+<Collection("Court")>
 Public Class PopLookupsTests
     Private ReadOnly _F As CourtFixture
 
