@@ -409,6 +409,34 @@ Public Class TemplateEditorTests
 End Class
 
 <Collection("Court")>
+Public Class DocketEntryTextBoxTests
+    Private ReadOnly _F As CourtFixture
+
+    Public Sub New(ByVal pFixture As CourtFixture)
+        _F = pFixture
+    End Sub
+
+    <Fact>
+    Public Sub ASpaceExpandsTheAbbreviationJustTyped()
+        Dim lAbbreviation As New cAbbreviation(_F.Globals.Database, _F.Globals)
+        lAbbreviation.Abbreviation = "T" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
+        lAbbreviation.Substitution = "DEFENDANT"
+        lAbbreviation.Save()
+        _F.Globals.ClearGlobals("tblAbbreviation")
+
+        Using lBox As New DocketEntryTextBox(Nothing, _F.Globals), lForm As New Form
+            lForm.Controls.Add(lBox)
+            lForm.Show()
+            ' The line already holds the abbreviation; it is typed again, then a space.
+            lBox.Text = lAbbreviation.Abbreviation & " TO " & lAbbreviation.Abbreviation & " "
+            lBox.SelectionStart = lBox.TextLength
+            GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lBox, {New KeyEventArgs(Keys.Space)})
+            Assert.Equal(lAbbreviation.Abbreviation & " TO DEFENDANT", lBox.Text.TrimEnd())
+        End Using
+    End Sub
+End Class
+
+<Collection("Court")>
 Public Class QuerySearchTests
     Private ReadOnly _F As CourtFixture
 
