@@ -587,6 +587,21 @@ Public Class LibraryScreensTests
     End Sub
 
     <Fact>
+    Public Sub AnEventTypeChosenForAJudgeWithNoEventsEndsOnTheJudgesMessage()
+        PartiesEventsTests.NewEvent(Date.Today.AddHours(10))
+        Dim lJudge As New cPartyJudge(CourtGlobal.Database, CourtGlobal.Globals)
+        lJudge.Load(NewParty("JUDGE", "Noevents" & Environment.TickCount))
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub()
+                                                                   Using lEvents As New FENRIZA.Court.CivilTraffic.frmNextEvent2(lJudge, CType(Nothing, cEventType), 0)
+                                                                       lEvents.Show()
+                                                                       lEvents.Controls.Find("cboEventType", True).OfType(Of ComboBox).Single.SelectedIndex = 1
+                                                                   End Using
+                                                               End Sub, DialogResult.No)
+        Assert.Equal("No Dates Available: There are no events scheduled for judge " & lJudge.DisplayName & ".", lShown.Last)
+        Assert.Equal(5, lShown.Count)
+    End Sub
+
+    <Fact>
     Public Sub TheAdministratorChangesACitationsNumberWithNoOverride()
         Dim lCitation As New cCitation(CourtGlobal.Database, CourtGlobal.Globals) With {.CitationNumber = "N" & Environment.TickCount}
         Dim lOverrides As Integer = 0
