@@ -1315,6 +1315,7 @@ Imports FENRIZALib
                         End If
 
                         Call CheckTemplateObjectRight(oItem, oRow, tQACol, cs)
+                        If Me.ReadOnly Then oRow.AllowEditing = False
                 End Select
 
                 If oItem.DataFormat <> "" Then
@@ -1343,8 +1344,8 @@ Imports FENRIZALib
             RefreshAllData(False)
             SetDefaults()
 
-            Me.ResumeLayout(True)
         End If
+        Me.ResumeLayout(True)
     End Sub
 
     Private Sub CheckTemplateObjectRight(ByVal tTemplateObject As cTemplateObject, ByRef tNewRow As C1.Win.C1FlexGrid.Row, ByVal tQACol As QAGridItemInfo, ByRef tCs As C1.Win.C1FlexGrid.CellStyle)
@@ -2003,14 +2004,14 @@ Imports FENRIZALib
                             If tdg = Windows.Forms.DialogResult.OK Then
                                 oRowItem.Value = oLookUpClass.SelectedValue
                             End If
-                            ' The current row is redrawn whether or not a value was chosen.
-                            Me.RefreshRow(Me.Row)
+                            ' The row is redrawn whether or not a value was chosen.
+                            Me.RefreshRow(pRow)
                         End Using
                     Catch ex As Exception
                         ' Any failure while building or showing the lookup is rethrown with the
-                        ' current row number, and the original exception is kept as the inner
+                        ' lookup row number, and the original exception is kept as the inner
                         ' exception.
-                        Throw New ApplicationException("Could not launch lookup for row #" & Me.Row & " " & ex.Message, ex)
+                        Throw New ApplicationException("Could not launch lookup for row #" & pRow & " " & ex.Message, ex)
                     End Try
                 End If
             End If
