@@ -1550,9 +1550,6 @@ Public Class FENRIZAIndTranslatedTextBox
                             'hey don't exist... change back
                             Dim entered As String = Text
                             Dim temp As String = DoConversion()
-                            If BeepOnError Then
-                                Beep()
-                            End If
                             ErrorText = "Invalid Value Entered: " & Text
                             ' When the previous value has no conversion either, the value is reset
                             ' to 0 for Int32 fields and to Nothing otherwise.
