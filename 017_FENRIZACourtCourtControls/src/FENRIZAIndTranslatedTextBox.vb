@@ -1467,14 +1467,13 @@ Public Class FENRIZAIndTranslatedTextBox
                 ' check, so deleting is never blocked.
                 If Not Asc(e.KeyChar) < 32 Then
                     Dim szWk As String
-                    ' The candidate is the text with the current selection removed and the key
-                    ' added at the end. With SuggestAppend the appended suggestion is selected, so
-                    ' typing replaces it. For example, Text "DUI" with "UI" selected (start 1,
-                    ' length 2) and key "W" gives "DW", which is rejected when no entry starts
-                    ' with "dw".
+                    ' The candidate is the text with the key in place of the current selection.
+                    ' With SuggestAppend the appended suggestion is selected, so typing replaces
+                    ' it. For example, Text "DUI" with "UI" selected (start 1, length 2) and key
+                    ' "W" gives "DW", which is rejected when no entry starts with "dw".
                     szWk = Me.Text.Substring(0, Me.SelectionStart) _
-                            & Me.Text.Substring(Me.SelectionStart + Me.SelectionLength, Me.Text.Length - (Me.SelectionStart + Me.SelectionLength)) _
-                            & e.KeyChar
+                            & e.KeyChar _
+                            & Me.Text.Substring(Me.SelectionStart + Me.SelectionLength, Me.Text.Length - (Me.SelectionStart + Me.SelectionLength))
                     If Not StartsWithOk(szWk) Then
                         'throw it away...
                         e.Handled = True
