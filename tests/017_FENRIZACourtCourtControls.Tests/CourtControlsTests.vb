@@ -226,6 +226,41 @@ Public Class CalendarTests
 End Class
 
 <Collection("Court")>
+Public Class GridPagingTrackerTests
+
+    Private Shared Sub ClickLink(ByVal pPager As GridPagingTrackerControl, ByVal pName As String)
+        Dim lLink As LinkLabel = Find(Of LinkLabel)(pPager, pName)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lLink, {New LinkLabelLinkClickedEventArgs(lLink.Links(0))})
+    End Sub
+
+    <Fact>
+    Public Sub ANeighbourPageMovesThePageWindow()
+        Using lPager As New GridPagingTrackerControl With {.MaxPages = 20, .CurrentPage = 10}, lForm As New Form
+            lForm.Controls.Add(lPager)
+            lForm.Show()
+            ' 1 ... 9 10 11 ... 20: the user clicks 9.
+            ClickLink(lPager, "ThirdLinkLabel")
+            Assert.Equal(9, lPager.CurrentPage)
+            Dim lLinks As String() = {"FirstLinkLabel", "SecondLinkLabel", "ThirdLinkLabel", "MiddleLinkLabel", "ThirdLastLinkLabel", "SecondLastLinkLabel", "LastLinkLabel"}
+            Assert.Equal({"1", "...", "8", "9", "10", "...", "20"}, lLinks.Select(Function(n) Find(Of LinkLabel)(lPager, n).Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FewerPagesBringTheCurrentPageBackToTheLast()
+        Using lPager As New GridPagingTrackerControl With {.MaxPages = 20}, lForm As New Form
+            lForm.Controls.Add(lPager)
+            lForm.Show()
+            ClickLink(lPager, "LastLinkLabel")
+            Assert.Equal(20, lPager.CurrentPage)
+            ' A larger page size leaves the host four pages.
+            lPager.MaxPages = 4
+            Assert.Equal(4, lPager.CurrentPage)
+        End Using
+    End Sub
+End Class
+
+<Collection("Court")>
 Public Class PopLookupsTests
     Private ReadOnly _F As CourtFixture
 
