@@ -472,6 +472,36 @@ Public Class DocketEntryTextBoxTests
 End Class
 
 <Collection("Court")>
+Public Class TreeViewTests
+    Private ReadOnly _F As CourtFixture
+
+    Public Sub New(ByVal pFixture As CourtFixture)
+        _F = pFixture
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickingAnItemSelectsIt()
+        Dim lQuery As New cQuery(_F.Globals.Database, _F.Globals)
+        lQuery.QueryType = "T017" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        lQuery.QueryGroup = "Civil"
+        lQuery.Description = "Open cases"
+        lQuery.Save()
+        _F.Globals.ClearGlobals("tblQuery")
+
+        Using lQueries As cQueries = _F.Globals.Queries.GetByQueryType(lQuery.QueryType), lTree As New FENRIZATreeView(lQueries, "QueryGroup", "Description"), lForm As New Form
+            lTree.Dock = DockStyle.Fill
+            lForm.Controls.Add(lTree)
+            lForm.Show()
+            Dim lChosen As Object = Nothing
+            AddHandler lTree.SelectionMade, Sub(ByRef s As Object, ByRef e As SelectionMadeEventArgs) lChosen = lTree.ReturnObject
+            lTree.BaseTree.SelectedNode = lTree.BaseTree.Nodes("Civil").Nodes(0)
+            GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lTree.BaseTree, {New MouseEventArgs(MouseButtons.Left, 2, 10, 10, 0)})
+            Assert.Equal(lQuery.ID, CType(lChosen, cQuery).ID)
+        End Using
+    End Sub
+End Class
+
+<Collection("Court")>
 Public Class QuerySearchTests
     Private ReadOnly _F As CourtFixture
 
