@@ -30,7 +30,7 @@ Public Class LookupPanel_Button
             If SelectedCodes.Count > 0 Then
                 ' Codes are matched ignoring case. A selected code that is not in Lookups gives
                 ' Nothing rather than an error.
-                Return Lookups.Where(Function(x) String.Compare(x.Code, SelectedCodes(0), True) = 0).FirstOrDefault
+                Return If(Lookups Is Nothing, Nothing, Lookups.Where(Function(x) String.Compare(x.Code, SelectedCodes(0), True) = 0).FirstOrDefault)
             Else
                 Return Nothing
             End If
@@ -287,6 +287,7 @@ Public Class LookupPanel_Button
         Get
             ' Items come back in Lookups order, not in selection order. Selected codes missing
             ' from Lookups are left out.
+            If Lookups Is Nothing Then Return New List(Of Business.cLookup)
             Return Lookups.Where(Function(x) SelectedCodes.Select(Function(y) y.ToLower).ToList.Contains(x.Code.ToLower)).ToList
         End Get
     End Property
@@ -308,7 +309,7 @@ Public Class LookupPanel_Button
         lcds.Add(code)
         SelectedCodes = lcds
         Dim x As New List(Of Business.cLookup)
-        Dim found As Business.cLookup = Lookups.Where(Function(l) String.Compare(l.Code, SelectedCodes(0), True) = 0).FirstOrDefault
+        Dim found As Business.cLookup = If(Lookups Is Nothing, Nothing, Lookups.Where(Function(l) String.Compare(l.Code, SelectedCodes(0), True) = 0).FirstOrDefault)
         If found IsNot Nothing Then x.Add(found)
         SetValues(x)
     End Sub
