@@ -373,6 +373,30 @@ Public Class ZipCodeTests
 End Class
 
 <Collection("Court")>
+Public Class DontAskMessageBoxTests
+
+    ''' <summary>Asks as the statute warnings do and presses the named button once the question is up.</summary>
+    Private Shared Function Answer(ByVal pButton As String) As DialogResult
+        Using lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim lForm As frmDontAskMessageBox = Application.OpenForms.OfType(Of frmDontAskMessageBox).FirstOrDefault
+                                        If lForm Is Nothing OrElse Not lForm.Visible Then Exit Sub
+                                        lTimer.Stop()
+                                        Click(lForm, pButton)
+                                    End Sub
+            lTimer.Start()
+            Return frmDontAskMessageBox.ShowMessage("Use the statute anyway?", "T017" & Guid.NewGuid.ToString("N").Substring(0, 10), "Court Type/Statute Mismatch", MessageBoxButtons.YesNo, "Do not &warn me about this anymore", False)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub YesAndNoAnswerYesAndNo()
+        Assert.Equal(DialogResult.Yes, Answer("OK_Button"))
+        Assert.Equal(DialogResult.No, Answer("Cancel_Button"))
+    End Sub
+End Class
+
+<Collection("Court")>
 Public Class TemplateEditorTests
     Private ReadOnly _F As CourtFixture
 
