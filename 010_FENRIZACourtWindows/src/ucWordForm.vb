@@ -787,9 +787,9 @@ Public Class ucWordForm
         Dim items = _parentForm.GetSelectedTemplates()
         For Each item As WordFormRow In items
             GetFields(item.Template, item.TemplateCase, item.ID, item.TemplateType)
-            ' In edit mode the text control's current content is saved. Otherwise the template's
-            ' stored content is saved unchanged before queueing.
-            If _editMode
+            ' In edit mode this control's template is saved with the text control's current
+            ' content. Every other template keeps its stored content before queueing.
+            If _editMode AndAlso item.Template Is _template
                 Dim fileContent As Byte() = Nothing
                 _formControl.TextControl1.Save(fileContent, TXTextControl.BinaryStreamType.InternalUnicodeFormat)
                 item.Template.UpdateDocumentTemplateVersion(TitleTextBox.Text, DescriptionTextBox.Text, fileContent, item.Template.FieldList, "word", True)
@@ -941,6 +941,7 @@ Public Class ucWordForm
     End Sub
 
     Private Sub PrintButton_Click(sender As Object, e As EventArgs) Handles PrintButton.Click
+        If _pdfControl Is Nothing Then ShowTemplate(Convert.FromBase64String(_template.FileContent))
         PrintTemplate()
     End Sub
 
