@@ -153,6 +153,7 @@ Public Class teFieldSelection
                     ' is stored as text.
                     If PropList.SelectedIndices.Count >= 1 Then value = PropList.SelectedItem.ToString()
                     pEditorService.CloseDropDown()
+                    PropList.Dispose()
 
                 End If
 
@@ -240,6 +241,7 @@ Public Class teLookupFields
                     ' No selection keeps the old value.
                     If PropList.SelectedIndices.Count >= 1 Then value = PropList.SelectedItem.ToString()
                     pEditorService.CloseDropDown()
+                    PropList.Dispose()
 
                 End If
 
@@ -341,6 +343,7 @@ Public Class teObjectTypes
                     ' keeping the old value.
                     If PropList.SelectedIndices.Count >= 1 Then value = PropList.SelectedItem.ToString()
                     pEditorService.CloseDropDown()
+                    PropList.Dispose()
 
                 End If
 
@@ -422,6 +425,7 @@ Public Class teSourceObjectSelection
                     ' The stored value is the displayed name, either a table name or a type name.
                     If PropList.SelectedIndices.Count >= 1 Then value = PropList.SelectedItem.ToString()
                     pEditorService.CloseDropDown()
+                    PropList.Dispose()
 
                 End If
 
