@@ -30,6 +30,22 @@ Public Class WordFormsTests
     End Sub
 
     <Fact>
+    Public Sub CompleteAndPrintFilesTheNoticeAndShowsItsPdfToPrint()
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("NoticeToAppear", "Report")
+        Dim lForms As Object = GetType(frmMain).Assembly.GetType("FENRIZA.Court.Windows.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        lForms.GetType.GetField("m_frmMain").SetValue(lForms, CaseSearchTests.MainForm)
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Assert.Empty(CourtFixture.MessagesOf(Sub() frmMain.PrintReport(lQuery.QueryID, lCase, Nothing)))
+        Using lForm As frmWordForm = Application.OpenForms.OfType(Of frmWordForm).Last
+            Dim lWord As ucWordForm = lForm.Panel2.Controls.OfType(Of ucWordForm).Single
+            CourtFixture.MessagesOf(Sub() lWord.CompleteAndPrintButton.PerformClick())
+            Assert.Equal(1, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblCaseDocket d JOIN tblDocketCode c ON c.DocketCodeID = d.DocketCodeID WHERE c.DocketCode = 'MF' AND d.CaseID = " & lCase.CaseID)))
+            Assert.IsType(Of FENRIZA.Court.CourtControls.CefBrowser)(lWord.Panel1.Controls(0))
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lForm.Close()))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AdminsTemplateEditorSavesTheEditedTemplate()
         Dim lID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT DocumentTemplateID FROM tblDocumentTemplate WHERE Title = 'Notice to Appear'"))
         Using lAdmin As New frmAdmin("Admin_DocumentTemplate_1")
