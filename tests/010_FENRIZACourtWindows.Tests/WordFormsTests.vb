@@ -46,6 +46,20 @@ Public Class WordFormsTests
     End Sub
 
     <Fact>
+    Public Sub NextInThePreviewsSearchFindsTheMatchRightAfterTheCurrentOne()
+        Using lForm As New Form, lPreview As New ucWordFormControl With {.Dock = DockStyle.Fill}
+            lForm.Controls.Add(lPreview)
+            lForm.Show()
+            lPreview.TextControl1.Text = "Fine due: 5050 dollars"
+            lPreview.SearchPanel.Visible = True
+            lPreview.SearchText.Text = "50"
+            Assert.Equal(10, lPreview.TextControl1.SelectionStart)
+            lPreview.NextResult.PerformClick()
+            Assert.Equal(12, lPreview.TextControl1.SelectionStart)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AdminsTemplateEditorSavesTheEditedTemplate()
         Dim lID As Integer = CInt(CourtGlobal.Database.ExecuteScalar("SELECT DocumentTemplateID FROM tblDocumentTemplate WHERE Title = 'Notice to Appear'"))
         Using lAdmin As New frmAdmin("Admin_DocumentTemplate_1")
