@@ -30,6 +30,21 @@ Public Class WordFormsTests
     End Sub
 
     <Fact>
+    Public Sub ANumberFieldAboveAHundredShowsItsValue()
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("NoticeToAppear", "Report")
+        Dim lTemplate As New cDocumentTemplate(CourtGlobal.Database, CourtGlobal.Globals)
+        lTemplate.Load(lQuery.DocumentTemplateID)
+        lTemplate.FieldList = "{""Lists"":[],""SingleValues"":[{""Display"":""Copies"",""Field"":""Copies"",""Hidden"":false,""Sign"":false,""TemplateField"":{""FieldName"":""Copies"",""FieldType"":""Number""},""Value"":""250""}]}"
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Using lForm As New frmWordForm(lTemplate, lQuery, {CType(lCase, FENRIZA.SharedRemoting.FENRIZABaseClassItem)}, lCase, Nothing)
+            lForm.Show()
+            Dim lWord As ucWordForm = lForm.Panel2.Controls.OfType(Of ucWordForm).Single
+            Assert.Equal(250D, lWord.TableLayoutPanel1.Controls.OfType(Of NumericUpDown).Single.Value)
+            Assert.Empty(CourtFixture.MessagesOf(Sub() lForm.Close()))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CompleteAndPrintFilesTheNoticeAndShowsItsPdfToPrint()
         Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("NoticeToAppear", "Report")
         Dim lForms As Object = GetType(frmMain).Assembly.GetType("FENRIZA.Court.Windows.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
