@@ -705,6 +705,7 @@ Public Class ucWordForm
         Dim json As String = GetFieldData(firstTime, force)
 
         If Not String.IsNullOrWhiteSpace(json) OrElse force
+            _formControl.ClearSearch()
             If _template.DocumentType.Equals(DocumentType.PDF.ToString()) Then
                 _formControl.TextControl1.Load(_template.FileContent, _pdfSaveFormat)
             Else

@@ -281,7 +281,7 @@ Public Class ucWordFormControl
         End If
     End Sub
 
-    Private Sub ClearSearch()
+    Friend Sub ClearSearch()
         selectionIndex = -1
         selectionFrameIndex = -1
         selectionFrameIndexReverse = -1
