@@ -61,6 +61,39 @@ Public Class WordFormsTests
     End Sub
 
     <Fact>
+    Public Sub SigningTwoSelectedNoticesFillsEachWithItsOwnCase()
+        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("NoticeToAppear", "Report")
+        Dim lTemplate As New cDocumentTemplate(CourtGlobal.Database, CourtGlobal.Globals)
+        lTemplate.Load(lQuery.DocumentTemplateID)
+        lTemplate.FieldList = "{""Lists"":[],""SingleValues"":[{""Display"":""CaseNumber"",""Field"":""CaseNumber"",""Hidden"":false,""Sign"":false,""TemplateField"":{""FieldName"":""CaseNumber"",""FieldType"":""Text""},""Value"":""""},{""Display"":""Signature"",""Field"":""Signature"",""Hidden"":false,""Sign"":true,""Value"":""""}]}"
+        Dim lFirst As cCase = CaseSearchTests.NewCase(), lSecond As cCase = CaseSearchTests.NewCase()
+        Dim lParty As Integer = CourtGlobal.Globals.LoggedInParty.PartyID
+        ' The signer's stored signature is taken, so no pad is asked for.
+        Using lImage As New Drawing.Bitmap(60, 20), lPng As New IO.MemoryStream
+            lImage.Save(lPng, Drawing.Imaging.ImageFormat.Png)
+            Exec("UPDATE tblParty SET Signature = @p0 WHERE PartyID = @p1", lPng.ToArray, lParty)
+        End Using
+        Try
+            Using lForm As New frmWordForm
+                lForm.AddSingleTemplates(lTemplate, lQuery, Nothing, lFirst, Nothing)
+                lForm.AddSingleTemplates(lTemplate, lQuery, Nothing, lSecond, Nothing)
+                lForm.Show()
+                lForm.SelectAllCheckbox.Checked = True
+                Dim lWord As ucWordForm = lForm.Panel2.Controls.OfType(Of ucWordForm).Single
+                Dim lSigner As ToolStripItem = lWord.SignButton.DropDownItems.Cast(Of ToolStripItem).First(Function(i) CStr(i.Tag) = CStr(lParty))
+                CourtFixture.MessagesOf(Sub() lSigner.PerformClick())
+                ' The last template signed is the second case's; its Word copy is what Open > As Word shows.
+                Dim lWordCopy As String = Text.Encoding.UTF8.GetString(CType(GetType(ucWordForm).GetField("_wordCompleteCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lWord), Byte()))
+                Assert.Contains(lSecond.CaseNumber, lWordCopy)
+                Assert.DoesNotContain(lFirst.CaseNumber, lWordCopy)
+                Assert.Empty(CourtFixture.MessagesOf(Sub() lForm.Close()))
+            End Using
+        Finally
+            Exec("UPDATE tblParty SET Signature = NULL WHERE PartyID = @p0", lParty)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NextInThePreviewsSearchFindsTheMatchRightAfterTheCurrentOne()
         Using lForm As New Form, lPreview As New ucWordFormControl With {.Dock = DockStyle.Fill}
             lForm.Controls.Add(lPreview)
