@@ -1330,6 +1330,51 @@ Public Class StorageLocationOfferedTests
 
 End Class
 
+''' <summary>Tracking > Management's Retention: a case file's purge documentation scanned again.</summary>
+<Collection("Court")>
+Public Class RetentionRescanTests
+
+    Private Shared Sub ScanPages(ByVal pRetention As ucRetention, ByVal pMode As String, ByVal pPages As Integer)
+        Dim lFolder As String = IO.Path.Combine(IO.Path.GetTempPath, "RetentionRescanPages" & pPages)
+        IO.Directory.CreateDirectory(lFolder)
+        For i As Integer = 1 To pPages
+            Using lPage As New Drawing.Bitmap(120, 160)
+                Drawing.Graphics.FromImage(lPage).Clear(Drawing.Color.White)
+                lPage.Save(IO.Path.Combine(lFolder, "page" & i & ".tif"), Drawing.Imaging.ImageFormat.Tiff)
+            End Using
+        Next
+        Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", lFolder)
+        GetType(ucRetention).GetMethod("PerformScan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pRetention, {pMode})
+    End Sub
+
+    ''' <summary>Rescan Document with two pages over three keeps both pages scanned and drops only the third.</summary>
+    <Fact>
+    Public Sub ARescanWithFewerPagesKeepsEveryPageScanned()
+        If CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblStorageItemTypePurgeDocumentation WHERE Code = @C", "@C", "ORD")) = 0 Then
+            ExportsTests.Scalar("INSERT INTO tblStorageItemTypePurgeDocumentation (StorageItemTypeID, Code, Description) SELECT StorageItemTypeID, @C, 'Order' FROM tblStorageItemType WHERE ApplicationKey = 'CASEFILE'", "@C", "ORD")
+        End If
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        ExportsTests.Scalar("INSERT INTO tblStorageItem (CaseID, EvidenceID, StorageItemTypeID) SELECT @ID, 0, StorageItemTypeID FROM tblStorageItemType WHERE ApplicationKey = 'CASEFILE'", "@ID", lCase.CaseID)
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lRetention As New ucRetention With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lRetention)
+            lHost.Show()
+            lRetention.utcItems.SelectedTab = lRetention.utcItems.Tabs("CASEFILE")
+            Dim lLoaded As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+            lLoaded.Load(lCase.CaseID)
+            GetType(ucRetention).GetProperty("CurrentCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lRetention, lLoaded)
+            lRetention.utcDocTypes.Tabs("ORD").Selected = True
+            ScanPages(lRetention, "Scan", 3)
+            ScanPages(lRetention, "RescanDoc", 2)
+            Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", Nothing)
+        End Using
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(lCase.CaseID)
+        Assert.Equal(2, lStored.PurgeDocManager.GetPurgeDoc("ORD").Items.Count)
+    End Sub
+
+End Class
+
 <Collection("Court")>
 Public Class AppealDispositionTests
 
