@@ -1330,12 +1330,31 @@ Public Class StorageLocationOfferedTests
 
 End Class
 
-''' <summary>Tracking > Management's Retention: a case file's purge documentation scanned again.</summary>
+''' <summary>Tracking > Management's Retention: a case file's purge documentation scanned.</summary>
 <Collection("Court")>
-Public Class RetentionRescanTests
+Public Class RetentionScanTests
+
+    ''' <summary>A new case file, of a storage item type asking for two documentation types, shown in pHost's Retention screen.</summary>
+    Private Shared Function ShowNewCaseFile(ByVal pHost As Form) As ucRetention
+        For Each lCode As String() In {New String() {"ORD", "Order"}, New String() {"AFF", "Affidavit"}}
+            If CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblStorageItemTypePurgeDocumentation WHERE Code = @C", "@C", lCode(0))) = 0 Then
+                ExportsTests.Scalar("INSERT INTO tblStorageItemTypePurgeDocumentation (StorageItemTypeID, Code, Description) SELECT StorageItemTypeID, @C, '" & lCode(1) & "' FROM tblStorageItemType WHERE ApplicationKey = 'CASEFILE'", "@C", lCode(0))
+            End If
+        Next
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        ExportsTests.Scalar("INSERT INTO tblStorageItem (CaseID, EvidenceID, StorageItemTypeID) SELECT @ID, 0, StorageItemTypeID FROM tblStorageItemType WHERE ApplicationKey = 'CASEFILE'", "@ID", lCase.CaseID)
+        Dim lRetention As New ucRetention With {.Dock = DockStyle.Fill}
+        pHost.Controls.Add(lRetention)
+        pHost.Show()
+        lRetention.utcItems.SelectedTab = lRetention.utcItems.Tabs("CASEFILE")
+        Dim lLoaded As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lLoaded.Load(lCase.CaseID)
+        GetType(ucRetention).GetProperty("CurrentCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lRetention, lLoaded)
+        Return lRetention
+    End Function
 
     Private Shared Sub ScanPages(ByVal pRetention As ucRetention, ByVal pMode As String, ByVal pPages As Integer)
-        Dim lFolder As String = IO.Path.Combine(IO.Path.GetTempPath, "RetentionRescanPages" & pPages)
+        Dim lFolder As String = IO.Path.Combine(IO.Path.GetTempPath, "RetentionScanPages" & pPages)
         IO.Directory.CreateDirectory(lFolder)
         For i As Integer = 1 To pPages
             Using lPage As New Drawing.Bitmap(120, 160)
@@ -1344,33 +1363,43 @@ Public Class RetentionRescanTests
             End Using
         Next
         Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", lFolder)
-        GetType(ucRetention).GetMethod("PerformScan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pRetention, {pMode})
+        Try
+            GetType(ucRetention).GetMethod("PerformScan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pRetention, {pMode})
+        Finally
+            Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", Nothing)
+        End Try
     End Sub
+
+    ''' <summary>The pages stored of the case shown under the documentation type pCode.</summary>
+    Private Shared Function StoredPages(ByVal pRetention As ucRetention, ByVal pCode As String) As Integer
+        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lStored.Load(CType(GetType(ucRetention).GetProperty("CurrentCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pRetention), cCase).CaseID)
+        Return lStored.PurgeDocManager.GetPurgeDoc(pCode).Items.Count
+    End Function
 
     ''' <summary>Rescan Document with two pages over three keeps both pages scanned and drops only the third.</summary>
     <Fact>
     Public Sub ARescanWithFewerPagesKeepsEveryPageScanned()
-        If CInt(ExportsTests.Scalar("SELECT COUNT(*) FROM tblStorageItemTypePurgeDocumentation WHERE Code = @C", "@C", "ORD")) = 0 Then
-            ExportsTests.Scalar("INSERT INTO tblStorageItemTypePurgeDocumentation (StorageItemTypeID, Code, Description) SELECT StorageItemTypeID, @C, 'Order' FROM tblStorageItemType WHERE ApplicationKey = 'CASEFILE'", "@C", "ORD")
-        End If
-        Dim lCase As cCase = CaseTabsTests.NewCase()
-        ExportsTests.Scalar("INSERT INTO tblStorageItem (CaseID, EvidenceID, StorageItemTypeID) SELECT @ID, 0, StorageItemTypeID FROM tblStorageItemType WHERE ApplicationKey = 'CASEFILE'", "@ID", lCase.CaseID)
         Using lHost As New Form With {.Width = 1400, .Height = 900}
-            Dim lRetention As New ucRetention With {.Dock = DockStyle.Fill}
-            lHost.Controls.Add(lRetention)
-            lHost.Show()
-            lRetention.utcItems.SelectedTab = lRetention.utcItems.Tabs("CASEFILE")
-            Dim lLoaded As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
-            lLoaded.Load(lCase.CaseID)
-            GetType(ucRetention).GetProperty("CurrentCase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lRetention, lLoaded)
-            lRetention.utcDocTypes.Tabs("ORD").Selected = True
+            Dim lRetention As ucRetention = ShowNewCaseFile(lHost)
+            Dim lCode As String = lRetention.utcDocTypes.SelectedTab.Key
             ScanPages(lRetention, "Scan", 3)
             ScanPages(lRetention, "RescanDoc", 2)
-            Environment.SetEnvironmentVariable("DRARIVAN_SCANNER", Nothing)
+            Assert.Equal(2, StoredPages(lRetention, lCode))
         End Using
-        Dim lStored As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
-        lStored.Load(lCase.CaseID)
-        Assert.Equal(2, lStored.PurgeDocManager.GetPurgeDoc("ORD").Items.Count)
+    End Sub
+
+    ''' <summary>Pages scanned on a documentation type's tab other than the first are all filed under that type.</summary>
+    <Fact>
+    Public Sub PagesScannedOnTheSecondTypeStayWithIt()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lRetention As ucRetention = ShowNewCaseFile(lHost)
+            Dim lFirst As String = lRetention.utcDocTypes.SelectedTab.Key
+            Dim lSecond As String = If(lFirst = "ORD", "AFF", "ORD")
+            lRetention.utcDocTypes.Tabs(lSecond).Selected = True
+            ScanPages(lRetention, "Scan", 2)
+            Assert.Equal({0, 2}, {StoredPages(lRetention, lFirst), StoredPages(lRetention, lSecond)})
+        End Using
     End Sub
 
 End Class
