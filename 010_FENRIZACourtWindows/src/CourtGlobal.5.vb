@@ -378,45 +378,44 @@ Partial Public Module CourtGlobal
 	End Sub
 
 	Private Sub _GlobalPrintDocument_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles _GlobalPrintDocument.PrintPage
-		Using pageGraphics As System.Drawing.Graphics = e.Graphics
-			' Rotates the shared capture a quarter turn so a wide screen runs along the page
-			' length. This changes _MemoryImage itself, which holds only because HasMorePages is
-			' always False and the page is drawn once.
-			_MemoryImage.RotateFlip(RotateFlipType.Rotate90FlipNone)
-			Dim m As Bitmap
-			' Each ratio works out to margin size over image size. For example, a rotated 768x1024
-			' image on a 650x900 margin gives 0.846 and 0.879.
-			Dim percentHeight As Double = (_MemoryImage.Size.Height - e.MarginBounds.Height) / _MemoryImage.Size.Height
-			Dim percentWidth As Double = (_MemoryImage.Size.Width - e.MarginBounds.Width) / _MemoryImage.Size.Width
-			Dim percent As Single
+		Dim pageGraphics As System.Drawing.Graphics = e.Graphics
+		' Rotates the shared capture a quarter turn so a wide screen runs along the page
+		' length. This changes _MemoryImage itself, which holds only because HasMorePages is
+		' always False and the page is drawn once.
+		_MemoryImage.RotateFlip(RotateFlipType.Rotate90FlipNone)
+		Dim m As Bitmap
+		' Each ratio works out to margin size over image size. For example, a rotated 768x1024
+		' image on a 650x900 margin gives 0.846 and 0.879.
+		Dim percentHeight As Double = (_MemoryImage.Size.Height - e.MarginBounds.Height) / _MemoryImage.Size.Height
+		Dim percentWidth As Double = (_MemoryImage.Size.Width - e.MarginBounds.Width) / _MemoryImage.Size.Width
+		Dim percent As Single
 
-			Dim Height As Single = Convert.ToSingle(1 - Convert.ToSingle(percentHeight))
-			Dim Width As Single = Convert.ToSingle(1 - Convert.ToSingle(percentWidth))
+		Dim Height As Single = Convert.ToSingle(1 - Convert.ToSingle(percentHeight))
+		Dim Width As Single = Convert.ToSingle(1 - Convert.ToSingle(percentWidth))
 
-			' Takes the smaller of the two ratios so both sides fit inside the margins and the
-			' aspect ratio is kept.
-			If Width < Height Then
-				percent = Width
-			Else
-				percent = Height
-			End If
+		' Takes the smaller of the two ratios so both sides fit inside the margins and the
+		' aspect ratio is kept.
+		If Width < Height Then
+			percent = Width
+		Else
+			percent = Height
+		End If
 
 
-			m = New Bitmap(_MemoryImage)
+		m = New Bitmap(_MemoryImage)
 
-			' The image is scaled to twice the fitted size and drawn at 200 dpi, so it prints at
-			' the fitted size with more detail. For example, a 768 px width times 0.846 times 2
-			' gives about 1300 px, which at 200 dpi is 6.5 in, the 650-hundredths margin width.
-			Using bmpNew As New Bitmap(CInt(m.Width * percent * 2), CInt(m.Height * percent * 2))
-				bmpNew.SetResolution(200, 200)
-				Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmpNew)
-					g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Bicubic
-					g.DrawImage(m, 0, 0, bmpNew.Width + 1, bmpNew.Height + 1)
-					pageGraphics.DrawImage(bmpNew, New Point(e.MarginBounds.X, e.MarginBounds.Y))
-				End Using
+		' The image is scaled to twice the fitted size and drawn at 200 dpi, so it prints at
+		' the fitted size with more detail. For example, a 768 px width times 0.846 times 2
+		' gives about 1300 px, which at 200 dpi is 6.5 in, the 650-hundredths margin width.
+		Using bmpNew As New Bitmap(CInt(m.Width * percent * 2), CInt(m.Height * percent * 2))
+			bmpNew.SetResolution(200, 200)
+			Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmpNew)
+				g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Bicubic
+				g.DrawImage(m, 0, 0, bmpNew.Width + 1, bmpNew.Height + 1)
+				pageGraphics.DrawImage(bmpNew, New Point(e.MarginBounds.X, e.MarginBounds.Y))
 			End Using
-			m.Dispose()
 		End Using
+		m.Dispose()
 		e.HasMorePages = False
 	End Sub
 
