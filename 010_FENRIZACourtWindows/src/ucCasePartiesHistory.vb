@@ -434,6 +434,9 @@ Public Class ucCasePartiesHistory
 
             ' Sizes the pager from _totalItemsReturned and binds _resultData to the case grid.
             Me.ParentBindPartyCaseData()
+            ' Fewer pages, as after a larger page size, bring the pager back to its last page, whose
+            ' rows are then fetched.
+            If MainGridPagingTrackerControl.CurrentPage * rowsPerPage < rEnd Then Me.BindPartyCaseDataThread(partyId)
         End If
 
         Me.Cursor = Cursors.Default
