@@ -1121,7 +1121,7 @@ Public Class frmCitationEntry
                 Globals.Templates(Me.CurrentCitation.TemplateID).TemplateHighlights.Contains(Me.CurrentCitation.TemplateHighlightID) = False Then
 
                 If Not sTemplateSelected Is Nothing Then
-                    If cboCitationType.ValueList.ValueListItems.Contains(sTemplateSelected) Then
+                    If cboCitationType.ValueList.FindByDataValue(sTemplateSelected) IsNot Nothing Then
                         cboCitationType.Value = sTemplateSelected
                     Else
                         found = True
