@@ -1128,6 +1128,27 @@ Public Class PartiesHistoryAndMotionsTests
         Assert.Contains(lCases(0).CaseNumber, Enumerable.Range(1, lOther.Rows.Count - 1).Select(Function(r) CStr(lOther(r, "CaseNumber"))))
     End Sub
 
+    ''' <summary>On the second page of ten of the defendant's other cases, a page size of 300 shows them all on one page, not an empty grid.</summary>
+    <Fact>
+    Public Sub ALargerPageSizeOnTheSecondPageShowsTheDefendantsCases()
+        Dim lCases As New List(Of cCase)
+        For i As Integer = 0 To 11
+            lCases.Add(CaseSearchTests.NewCase())
+            lCases(i).CaseParties.CreateNew("DEF").Party = CourtGlobal.Globals.OpenGlobalParty(2)
+            lCases(i).Save()
+        Next
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCases(11).CaseID)
+        lForm.utcCase.Tabs("ucCasePartiesHistory").Selected = True
+        Application.DoEvents()
+        Dim lPager = lForm.Controls.Find("MainGridPagingTrackerControl", True).Single
+        Dim lSizes = CType(lPager.Controls.Find("PageDisplayComboBox", True).Single, ComboBox)
+        lSizes.SelectedItem = "10"
+        CType(lPager.Controls.Find("NextButton", True).Single, Button).PerformClick()
+        lSizes.SelectedItem = "300"
+        Dim lOther = CType(lForm.Controls.Find("PartyCasesC1FlexGrid", True).Single, C1.Win.C1FlexGrid.C1FlexGrid)
+        Assert.Contains(lCases(0).CaseNumber, Enumerable.Range(1, lOther.Rows.Count - 1).Select(Function(r) CStr(lOther(r, "CaseNumber"))))
+    End Sub
+
     ''' <summary>The case screen's Motions tab shows its columns; of two motions added, the one whose type is picked from its column's list stays when the other is deleted.</summary>
     <Fact>
     Public Sub AMotionsTypeIsPickedInItsColumnAndTheOtherMotionDeleted()
