@@ -539,6 +539,32 @@ Public Class OpenCitationAndEditTemplatesTests
         Assert.Equal(DialogResult.OK, lResult)
     End Sub
 
+    ''' <summary>Citation entry rebuilds its template list, as after Edit Templates closes with OK, once the open citation's highlight is deleted.</summary>
+    <Fact>
+    Public Sub CitationEntryRefreshesItsTemplatesOnceTheCitationsHighlightIsDeleted()
+        Dim lNumber As String = "D" & Environment.TickCount Mod 100000
+        CitationEntryBatchTests.UploadedBatch(lNumber)
+        Dim lTemplate As cTemplate = CourtGlobal.Globals.Templates.CreateNew()
+        lTemplate.TemplateKey = "DH" & Environment.TickCount Mod 100000
+        lTemplate.Save()
+        Dim lHighlight As cTemplateHighlight = lTemplate.TemplateHighlights.CreateNew()
+        lHighlight.Initialize(lTemplate)
+        lHighlight.HighlightCode = "ONE"
+        lHighlight.Save()
+        Using lEntry As New FENRIZA.Court.CivilTraffic.frmCitationEntry(Nothing)
+            lEntry.Show()
+            OpenCitation(lEntry, lNumber & "27")
+            Dim lCitation = CType(Friendly(lEntry, "CurrentCitation"), cCitation)
+            lCitation.TemplateID = lTemplate.TemplateID
+            lCitation.TemplateHighlightID = lHighlight.TemplateHighlightID
+            Dim lRefresh = lEntry.GetType.GetMethod("RefreshTemplates", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            lRefresh.Invoke(lEntry, Nothing)
+            lHighlight.Delete(True)
+            lRefresh.Invoke(lEntry, Nothing)
+            Assert.Equal(-1, CType(Friendly(lEntry, "cboCitationType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedIndex)
+        End Using
+    End Sub
+
 End Class
 
 ' The libraries' screens as 010 and 001 reach them.
