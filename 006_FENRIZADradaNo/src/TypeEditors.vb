@@ -658,6 +658,7 @@ Public Class FENRIZASingleClassFieldSelectorEditor
                         End If
 
                         editorSvc.CloseDropDown()
+                        fieldList.Dispose()
                     End If
                 End If
             End If
@@ -754,6 +755,7 @@ Public Class FENRIZASingleClassObjectEditor
                     End If
 
                     editorSvc.CloseDropDown()
+                    fieldList.Dispose()
 
                 End If
             End If
