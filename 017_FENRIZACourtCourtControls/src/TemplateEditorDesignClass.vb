@@ -593,6 +593,7 @@ Public Class teDisplayClasses
                         value = pList.SelectedItem.ToString
                     End If
                     editorService.CloseDropDown()
+                    pList.Dispose()
                 End If
             End If
         End If
