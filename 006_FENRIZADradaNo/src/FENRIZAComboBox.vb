@@ -269,9 +269,11 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
             'this method is used for the timer callback.
             If mRedrawingUnselected Then
                 If mIndex Mod 2 = 0 Then
-                    e.Graphics.FillRectangle(New SolidBrush(Color.White), mBounds)
+                    e.Graphics.FillRectangle(Brushes.White, mBounds)
                 Else
-                    e.Graphics.FillRectangle(New SolidBrush(Me.mGridColor), mBounds)
+                    Using yBrush As New SolidBrush(Me.mGridColor)
+                        e.Graphics.FillRectangle(yBrush, mBounds)
+                    End Using
                 End If
             Else
                 If e.Index = Me.SelectedIndex Then
@@ -280,9 +282,11 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
                     ' Even rows are white and odd rows use GridColor, so rows 0, 2 and 4 are
                     ' white.
                     If e.Index Mod 2 = 0 Then
-                        e.Graphics.FillRectangle(New SolidBrush(Color.White), e.Bounds)
+                        e.Graphics.FillRectangle(Brushes.White, e.Bounds)
                     Else
-                        e.Graphics.FillRectangle(New SolidBrush(Me.mGridColor), e.Bounds)
+                        Using yBrush As New SolidBrush(Me.mGridColor)
+                            e.Graphics.FillRectangle(yBrush, e.Bounds)
+                        End Using
                     End If
                 End If
             End If
@@ -308,6 +312,7 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
                 yPen.DashStyle = Drawing2D.DashStyle.Dot
                 ' The box sits 15 pixels in from the right edge and 1 pixel down.
                 System.Windows.Forms.CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.Bounds.X + e.Bounds.Width - 15, e.Bounds.Y + 1), e.Bounds, "", Me.Font, False, yState)
+                yPen.Dispose()
 
             End If
 
@@ -316,7 +321,9 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
             Else
                 xBuffer = FENRIZALib.StringUtils.GetString(FENRIZALib.Shared.FieldByName(Me.Items.Item(e.Index), Me.DisplayMember), "???")
             End If
-            e.Graphics.DrawString(xBuffer, Me.Font, New SolidBrush(e.ForeColor), e.Bounds.Left, e.Bounds.Top)
+            Using yBrush As New SolidBrush(e.ForeColor)
+                e.Graphics.DrawString(xBuffer, Me.Font, yBrush, e.Bounds.Left, e.Bounds.Top)
+            End Using
         End If
 
         'do we need to redraw the previously un-selected item
@@ -337,7 +344,9 @@ System.ComponentModel.DesignerSerializationVisibility.Content)> _
                 mTimer1.Enabled = True
             End If
         End If
-        e.Graphics.DrawString(xBuffer, Me.Font, New SolidBrush(e.ForeColor), e.Bounds.Left, e.Bounds.Top)
+        Using yBrush As New SolidBrush(e.ForeColor)
+            e.Graphics.DrawString(xBuffer, Me.Font, yBrush, e.Bounds.Left, e.Bounds.Top)
+        End Using
     End Sub
 
     <System.Diagnostics.DebuggerStepThrough()> _
