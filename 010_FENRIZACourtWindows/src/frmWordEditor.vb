@@ -243,9 +243,8 @@ Partial Public Class frmWordEditor
     Private Sub OpenButton_Click(sender As Object, e As EventArgs) Handles OpenButton.Click
         ' Any earlier temporary copy is removed before a new one is written.
         DeleteOpenPath()
-        ' This is a relative file name, so the file is created in the process's current
-        ' directory.
-        _openPath = System.IO.Path.GetRandomFileName() & ".docx"
+        ' The file is written to the temp folder under a random name.
+        _openPath = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName() & ".docx")
         TextControl1.Save(_openPath, StreamType.WordprocessingML)
         System.Diagnostics.Process.Start(_openPath)
 
