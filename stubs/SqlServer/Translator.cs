@@ -280,6 +280,13 @@ sealed class Translator
                 int j = i + 2;
                 if (t[0].Is("ALTER") && k.Is("COLUMN")) o.Add(new Tok(K.Word, "TYPE"));
                 if (j < t.Count && t[j].IsName && !t[j].Is("AS")) o.AddRange(Type(t, ref j, true));
+                else if (j + 2 < t.Count && t[j].Is("AS") && t[j + 1].Is("CAST"))
+                {
+                    // a computed column, AS CAST(expression AS type): a generated column of that type
+                    int c = Lexer.Close(t, j + 2), a = t.FindLastIndex(c, c - j, x => x.Is("AS"));
+                    o.AddRange(t.GetRange(a + 1, c - a - 1)); o.AddRange(W("GENERATED ALWAYS AS (")); o.AddRange(t.GetRange(j + 1, c - j)); o.AddRange(W(") STORED"));
+                    j = c + 1;
+                }
                 i = j - 1;
             }
         }

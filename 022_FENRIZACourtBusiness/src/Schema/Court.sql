@@ -2552,7 +2552,8 @@ CREATE TABLE tblItemCheckout (
     ToLocation NVARCHAR(255) NULL,
     RequestDate DATETIME NULL,
     RequestMadeByPartyID INT NULL,
-    RequestToLocation NVARCHAR(255) NULL
+    RequestToLocation NVARCHAR(255) NULL,
+    RequestNotProcessed AS CAST(CASE WHEN RequestTo_UserLogin <> '' AND CheckOutDate IS NULL AND CheckInDate IS NULL THEN 1 ELSE 0 END AS BIT)
 )
 GO
 CREATE TABLE tblJailBooking (
