@@ -870,7 +870,7 @@ Public Class ucRequestManagement
                             ' current location.
                             ir.Item(fgCol.CheckedOut) = "NO"
                         End If
-                        ir.Item(fgCol.GroupType) = [Enum].GetName(GetType(enumGroupType), gitem.GroupType)
+                        ir.Item(fgCol.GroupType) = [Enum].GetName(GetType(enumGroupType), gitem.eGroupType)
                         ir.Item(fgCol.GroupName) = gitem.GroupName
                     Else
                         ir.Item(fgCol.StorageItemID) = "No Item Specified"
