@@ -138,6 +138,13 @@ Namespace FENRIZA.Court.Business
 
     Partial Public Class cItemCheckouts
 
+        ''' <summary>The checkout of that ID (ItemCheckoutID), as the requests screen reads an item's checkouts; Nothing if there is none.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal pItemCheckoutID As Integer) As cItemCheckout
+            Get
+                Return GetByID(pItemCheckoutID)
+            End Get
+        End Property
+
         Private Function CurrentUserLogin() As String
             Return If(_DB.CurrentUser Is Nothing, "", CStrFromObj(Scalar(_DB, "SELECT UserLogin FROM tblParty WHERE PartyID = @ID", "@ID", _DB.CurrentUser.PartyID)))
         End Function
