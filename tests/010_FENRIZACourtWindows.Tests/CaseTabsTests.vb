@@ -1425,6 +1425,30 @@ Public Class RetentionScanTests
 
 End Class
 
+''' <summary>Tracking > Management's Requests: the requests made of users, not yet fulfilled.</summary>
+<Collection("Court")>
+Public Class RequestManagementTests
+
+    ''' <summary>An open request for a case file that was checked out and in before is listed as that request, with its priority and comment.</summary>
+    <Fact>
+    Public Sub AnOpenRequestIsListed()
+        Dim lComment As String = "Needed for hearing " & Now.Ticks
+        Dim lCase As cCase = CaseTabsTests.NewCase()
+        ExportsTests.Scalar("INSERT INTO tblStorageItem (CaseID, EvidenceID, StorageItemTypeID) SELECT @ID, 0, StorageItemTypeID FROM tblStorageItemType WHERE ApplicationKey = 'CASEFILE'", "@ID", lCase.CaseID)
+        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckInDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), GETDATE(), 'admin' FROM tblStorageItem WHERE CaseID = @p0", lCase.CaseID)
+        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, RequestTo_UserLogin, RequestPriority, Comment) SELECT StorageItemID, 'admin', 2, @p1 FROM tblStorageItem WHERE CaseID = @p0", lCase.CaseID, lComment)
+        Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.Management)
+            lForm.Show()
+            Application.DoEvents()
+            lForm.utcTrack.SelectedTab = lForm.utcTrack.Tabs("Requests")
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = lForm.tpcRequests.Controls.OfType(Of ucRequestManagement).Single.fg
+            Dim lRow As C1.Win.C1FlexGrid.Row = lGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Single(Function(r) CStr(r(9)) = lComment)
+            Assert.Equal("2", CStr(lRow(0)))
+        End Using
+    End Sub
+
+End Class
+
 <Collection("Court")>
 Public Class AppealDispositionTests
 
