@@ -365,10 +365,11 @@ Partial Public Class ucChargeDetails
 
     End Function
     Public Function GetSentencingControl(pFormat As String, pCaseCharge As cCaseCharge) As ISentencing
-        ' Unlike the court type overload, this one returns a cached control as it is, without
+        ' Unlike the court type overload, this one gives a cached control pCaseCharge without
         ' reapplying the suspension date setting.
         If _ucSentencingCollection.ContainsKey(pFormat) Then
             'We do not want to add a new control
+            _ucSentencingCollection(pFormat).CaseCharge = pCaseCharge
         Else
             Dim ucSentencing As ISentencing = Nothing
             ucSentencing = ControlService.GetSentencingControl(pFormat, pCaseCharge)
