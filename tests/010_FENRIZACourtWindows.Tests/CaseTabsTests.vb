@@ -1486,6 +1486,38 @@ Public Class ChargeSentenceTests
         Assert.Equal({2, 2}, {lDetails.CaseCharge.ChargeCount, lDetails.SentencingControl.CaseCharge.ChargeCount})
     End Sub
 
+    ''' <summary>With the case's court type changed to one of another sentencing format and back, the charge picked then is the one its sentence shows.</summary>
+    <Fact>
+    Public Sub AChargePickedAfterTheCourtTypeIsChangedBackShowsItsOwnSentence()
+        ExportsTests.Scalar("INSERT INTO tblCourtTypePresentation (General, Charges, SentencingFormat, GeneralPresentationKey) VALUES (1, 1, @F, 'TR')", "@F", "Traffic")
+        ExportsTests.Scalar("INSERT INTO tblCourtType (CourtTypeCode, CourtTypeDescription, Active, CourtTypePresentationID) SELECT @C, 'Traffic', 0, MAX(CourtTypePresentationID) FROM tblCourtTypePresentation WHERE GeneralPresentationKey = @C", "@C", "TR")
+        CourtGlobal.Globals.ReloadGlobals("tblCourtTypePresentation")
+        CourtGlobal.Globals.ReloadGlobals("tblCourtType")
+        Try
+            Dim lCase As cCase = CaseTabsTests.NewCase()
+            lCase.CaseCharges.CreateNew().ChargeCount = 1
+            lCase.CaseCharges.CreateNew().ChargeCount = 2
+            lCase.Save()
+            Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
+            lForm.utcCase.Tabs("ucCharges").Selected = True
+            Application.DoEvents()
+            Dim lCharges As ucCharges = lForm.Controls.Find("ucCharges", True).OfType(Of ucCharges).Single
+            For Each lStep In {(CInt(ExportsTests.Scalar("SELECT CourtTypeID FROM tblCourtType WHERE CourtTypeCode = @C", "@C", "TR")), 2), (lCase.CourtTypeID, 1)}
+                lForm.CaseObject.CourtTypeID = lStep.Item1
+                lCharges.fgCharges.Row = lCharges.fgCharges.Rows.Fixed + lStep.Item2 - 1
+                Application.DoEvents()
+            Next
+            Dim lDetails As ucChargeDetails = lForm.Controls.Find("ucChargeDetails", True).OfType(Of ucChargeDetails).Single
+            Assert.Equal(1, lDetails.CaseCharge.ChargeCount)
+            Assert.Same(lDetails.CaseCharge, lDetails.SentencingControl.CaseCharge)
+        Finally
+            ExportsTests.Scalar("DELETE FROM tblCourtType WHERE CourtTypeCode = @C", "@C", "TR")
+            ExportsTests.Scalar("DELETE FROM tblCourtTypePresentation WHERE GeneralPresentationKey = @C", "@C", "TR")
+            CourtGlobal.Globals.ReloadGlobals("tblCourtTypePresentation")
+            CourtGlobal.Globals.ReloadGlobals("tblCourtType")
+        End Try
+    End Sub
+
     ''' <summary>A court status set on a charge that the prosecutor consolidated offers no merge of the case again.</summary>
     <Fact>
     Public Sub ACourtStatusSetOnAConsolidatedChargeOffersNoMerge()
