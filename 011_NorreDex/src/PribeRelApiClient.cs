@@ -56,9 +56,9 @@ namespace NorreDex
             return pribeRelApirestClient;
         }
 
-        internal PribeReltatusResponse GetPribeReltatus(PribeReltatusRequest statusRequest)
+        internal PribeRelStatusResponse GetPribeRelStatus(PribeRelStatusRequest statusRequest)
         {
-            PribeReltatusResponse result = null;
+            PribeRelStatusResponse result = null;
             string errorMessage = null;
 
             // Every failure, including transport errors and non-200 replies, becomes an error
@@ -68,7 +68,7 @@ namespace NorreDex
                 RestRequest request = new RestRequest("api/PaymentStatus", Method.GET);
                 // Sends the request's properties as GET parameters rather than a JSON body.
                 request.AddObject(statusRequest);
-                result = ExecuteRestRequest<PribeReltatusResponse>(request);
+                result = ExecuteRestRequest<PribeRelStatusResponse>(request);
             }
             catch (Exception e)
             {
@@ -80,7 +80,7 @@ namespace NorreDex
             {
                 // Error responses are keyed by ReferenceNumber, while create calls are keyed by
                 // RequestID.
-                result = PribeReltatusResponse.CreateErrorResponse(statusRequest.ReferenceNumber, errorMessage);
+                result = PribeRelStatusResponse.CreateErrorResponse(statusRequest.ReferenceNumber, errorMessage);
             }
             return result;
         }
@@ -165,18 +165,18 @@ namespace NorreDex
         }
 
         /// <summary>
-        /// Posts a status change; failures come back in the same error shape as GetPribeReltatus.
+        /// Posts a status change; failures come back in the same error shape as GetPribeRelStatus.
         /// </summary>
-        internal PribeReltatusResponse UpdatePaymentStatus(PribeReltatusRequest statusRequest)
+        internal PribeRelStatusResponse UpdatePaymentStatus(PribeRelStatusRequest statusRequest)
         {
-            PribeReltatusResponse result = null;
+            PribeRelStatusResponse result = null;
             string errorMessage = null;
 
             try
             {
                 RestRequest request = new RestRequest("api/UpdatePaymentStatus", Method.POST);
                 request.AddJsonBody(statusRequest);
-                result = ExecuteRestRequest<PribeReltatusResponse>(request);
+                result = ExecuteRestRequest<PribeRelStatusResponse>(request);
             }
             catch (Exception e)
             {
@@ -186,7 +186,7 @@ namespace NorreDex
             // Return or Error
             if (!string.IsNullOrWhiteSpace(errorMessage))
             {
-                result = PribeReltatusResponse.CreateErrorResponse(statusRequest.ReferenceNumber, errorMessage);
+                result = PribeRelStatusResponse.CreateErrorResponse(statusRequest.ReferenceNumber, errorMessage);
             }
             return result;
         }

@@ -345,10 +345,10 @@ namespace NorreDex {
                         cancelTokenSource.Cancel();
                         break;
                     }
-                    var pendingPaymentStatusRequest = new PribeReltatusRequest {
+                    var pendingPaymentStatusRequest = new PribeRelStatusRequest {
                         ReferenceNumber = pendingPaymentResponse.ReferenceNumber,
                     }; 
-                    var pendingPaymentStatusResponse = ppApiClient.GetPribeReltatus(pendingPaymentStatusRequest);
+                    var pendingPaymentStatusResponse = ppApiClient.GetPribeRelStatus(pendingPaymentStatusRequest);
                     // The payment counts as settled only with a successful response, a non-blank
                     // confirmation number and a status other than "pending". Any settled status
                     // ends the loop, whether approved or not.

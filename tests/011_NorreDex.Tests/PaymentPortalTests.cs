@@ -25,7 +25,7 @@ public class PaymentPortalTests
         Assert.Equal("R10", created.RequestId);
 
         var client = new PribeRelApiClient(new PribeRelApiSettings { Endpoint = Portal, ApiKey = "key", Timeout = 5 });
-        var status = client.GetPribeReltatus(new PribeReltatusRequest { ReferenceNumber = created.ReferenceNumber });
+        var status = client.GetPribeRelStatus(new PribeRelStatusRequest { ReferenceNumber = created.ReferenceNumber });
         Assert.True(status.Success);
         Assert.Equal("pending", status.PaymentStatus);
         Assert.Equal(25m, status.PaymentAmount);

@@ -3,7 +3,7 @@ using System.Runtime.Serialization;
 namespace NorreDex {
 
     [DataContract]
-    public class PribeReltatusRequest {
+    public class PribeRelStatusRequest {
 
         [DataMember(Name = nameof(ReferenceNumber))]
         public string ReferenceNumber { get; set; }

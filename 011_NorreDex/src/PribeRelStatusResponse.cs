@@ -3,7 +3,7 @@ using System.Runtime.Serialization;
 namespace NorreDex {
 
     [DataContract]
-    public class PribeReltatusResponse {
+    public class PribeRelStatusResponse {
 
         [DataMember(Name = nameof(ReferenceNumber))]
         public string ReferenceNumber { get; set; }
@@ -30,8 +30,8 @@ namespace NorreDex {
         /// Builds a failed response carrying the reference and message. Status, confirmation number
         /// and amounts keep their defaults.
         /// </summary>
-        public static PribeReltatusResponse CreateErrorResponse(string referenceNumber, string errorMessage) {
-            return new PribeReltatusResponse {
+        public static PribeRelStatusResponse CreateErrorResponse(string referenceNumber, string errorMessage) {
+            return new PribeRelStatusResponse {
                 ReferenceNumber = referenceNumber,
                 Success = false,
                 Message = errorMessage
