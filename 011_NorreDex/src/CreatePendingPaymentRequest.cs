@@ -5,7 +5,6 @@ namespace NorreDex
     // CreatePendingPaymentRequest model
     public class CreatePendingPaymentRequest
     {
-        // --- START 11535.1 Changes ---
         public string RequestID { get; set; }
 
         /// <summary>
@@ -61,7 +60,6 @@ namespace NorreDex
 
         public int? NotificationID { get; set; }
 
-        //--- START 11535.1 (HCS) Changes ---
         public decimal? FilingFeeAmount { get; set; }
 
         public string FilingFeeDescription { get; set; }
@@ -87,19 +85,12 @@ namespace NorreDex
 
         public string PaymentLocation { get; set; }
 
-        //--- END 11535.1 (HCS) Changes ---
-
-        //--- START 11535.2 (Multiple/bulk payments) Changes ---
         public int[] CaseIds { get; set; }
 
         public string[] CaseNumbers { get; set; }
 
         public decimal[] PaymentAmounts { get; set; }
-        //--- END 11535.2 (Multiple/bulk payments) Changes ---
 
-        //--- START 11535.3 (EFiling) Changes ---
         public int EFileId { get; set; }        
-        //--- END 11535.3 (EFiling) Changes ---
-        // --- END 11535.1 Changes ---
     }
 }

@@ -3,7 +3,6 @@ namespace NorreDex
     // CreatePendingPaymentResponse model
     public class CreatePendingPaymentResponse
     {
-        // --- START 11535.1 Changes ---
         public string RequestId { get; set; }
 
         public string PaymentId { get; set; }
@@ -14,11 +13,9 @@ namespace NorreDex
 
         public string Message { get; set; }
 
-        //--- START 11535.1 (HCS) Changes ---
         public string SwipeUrl { get; set; }
 
         public string WebUrl { get; set; }
-        //--- END 11535.1 (HCS) Changes ---
 
         public static CreatePendingPaymentResponse CreateErrorResponse(string requestId, string errorMessage)
         {
@@ -43,6 +40,5 @@ namespace NorreDex
                 PaymentId = paymentId
             };
         }
-        // --- END 11535.1 Changes ---
     }
 }

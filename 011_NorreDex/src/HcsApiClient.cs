@@ -5,7 +5,6 @@ using RestSharp;
 
 namespace NorreDex
 {
-    //--- START 11535.1 (HCS) Changes ---
     class HcsApiClient : ApiBaseClient
     {
         // Read-only fields
@@ -126,5 +125,4 @@ namespace NorreDex
             return hcsPaymentRequest; 
         }
     }
-    //--- END 11535.1 (HCS) Changes ---
 }

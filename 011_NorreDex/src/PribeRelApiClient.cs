@@ -114,7 +114,6 @@ namespace NorreDex
             return result;
         }
 
-        //--- START 11535.3 (EFiling) Changes ---
         internal CreatePendingPaymentResponse CreatePendingPioneerEFilePayment(CreatePendingPaymentRequest request)
         {
             CreatePendingPaymentResponse result = null;
@@ -138,7 +137,6 @@ namespace NorreDex
             }
             return result;
         }
-        //--- END 11535.3 (EFiling) Changes ---
 
         internal CreatePendingPaymentResponse CreatePendingPioneerPayment(CreatePendingPaymentRequest request)
         {
