@@ -456,7 +456,7 @@ namespace Drarivan.NotateXpressSdk
             {
                 // Deletion. AnnotationDeleted fires before the element is removed, so handlers
                 // still see it in its layer.
-                if (Type == 1003)
+                if (eventType == EventType.Delete)
                 {
                     AnnotationDeletedEventArgs deletedArgs = new AnnotationDeletedEventArgs() { Layer = Layers.FindLayerID(LayerHandle) };
                     deletedArgs.Element = deletedArgs.Layer.Elements.FindElementID(SequenceNumber);
@@ -482,7 +482,7 @@ namespace Drarivan.NotateXpressSdk
 
                 // Adds a layer the worker reports but the managed list does not yet hold. Known
                 // layers are not duplicated.
-                if (Type == 2002 && Layers.FindLayerID(LayerHandle) == null)
+                if (eventType == EventType.LayerAdd && Layers.FindLayerID(LayerHandle) == null)
                 {
                     Layer newLayer = new Layer();
                     newLayer.SetNotateID(NotateId);
@@ -492,7 +492,7 @@ namespace Drarivan.NotateXpressSdk
 
                 // Annotation added. A wrapper is created only if none exists for this sequence
                 // number, so a repeated notification does not duplicate it.
-                if (Type == 1001)
+                if (eventType == EventType.Add)
                 {
                     Layer addedLayer = Layers.FindLayerID(LayerHandle);
                     if (addedLayer.Elements.FindElementID(SequenceNumber) == null)
@@ -512,9 +512,9 @@ namespace Drarivan.NotateXpressSdk
             if (refuseEvents || !connected)
                 return;
 
-            switch (Type)
+            switch (eventType)
             {
-                case 1001:
+                case EventType.Add:
                     // AnnotationAdded is skipped when the layer or element cannot be found, for
                     // example an annotation type that CreateAnElement ignores.
                     if (AnnotationAdded != null)
@@ -530,7 +530,7 @@ namespace Drarivan.NotateXpressSdk
                     }
                     break;
 
-                case 1002:
+                case EventType.Move:
                     if (AnnotationMoved != null)
                     {
                         AnnotationMovedEventArgs movedArgs = new AnnotationMovedEventArgs() { Layer = null, Element = null };
@@ -540,7 +540,7 @@ namespace Drarivan.NotateXpressSdk
                     }
                     break;
 
-                case 1004:
+                case EventType.Select:
                     if (AnnotationSelected != null)
                     {
                         AnnotationSelectedEventArgs selectedArgs = new AnnotationSelectedEventArgs() { Layer = null, Element = null };
@@ -550,12 +550,12 @@ namespace Drarivan.NotateXpressSdk
                     }
                     break;
 
-                case 1005:
+                case EventType.EndSelect:
                     if (AnnotationEndSelected != null)
                         AnnotationEndSelected(this, new EventArgs());
                     break;
 
-                case 1017:
+                case EventType.EnterTextEdit:
                     if (TextEditStart != null)
                     {
                         TextEditStartEventArgs startArgs = new TextEditStartEventArgs() { Layer = null, Element = null };
@@ -565,7 +565,7 @@ namespace Drarivan.NotateXpressSdk
                     }
                     break;
 
-                case 1018:
+                case EventType.ExitTextEdit:
                     if (TextEditEnd != null)
                     {
                         TextEditEndEventArgs endArgs = new TextEditEndEventArgs() { Layer = null, Element = null };
@@ -575,7 +575,7 @@ namespace Drarivan.NotateXpressSdk
                     }
                     break;
 
-                case 2001:
+                case EventType.GroupSelected:
                     // Sequence number zero means the group selection was cleared. Any other value
                     // is the selected group's id.
                     if (GroupSelected != null && SequenceNumber != 0)
