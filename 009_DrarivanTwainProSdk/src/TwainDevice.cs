@@ -1238,69 +1238,69 @@ namespace Drarivan.TwainProSdk
 		{
 			// Maps 31 Capability codes to the indexes 0 to 30. For standard capabilities,
 			// WorkerSetCapability receives these indexes, not the codes.
-			switch((int)capabilityEnum)
+			switch(capabilityEnum)
 			{
-				case 4352:
+				case Capability.IcapAutoBright:
 					return 0;
-				case 4353:
+				case Capability.IcapBrightness:
 					return 1;
-				case 4355:
+				case Capability.IcapContrast:
 					return 2;
-				case 4360:
+				case Capability.IcapGamma:
 					return 3;
-				case 4369:
+				case Capability.IcapPhysicalWidth:
 					return 4;
-				case 4370:
+				case Capability.IcapPhysicalHeight:
 					return 5;
-				case 257:
+				case Capability.IcapPixelType:
 					return 6;
-				case 4385:
+				case Capability.IcapRotation:
 					return 7;
-				case 258:
+				case Capability.IcapUnits:
 					return 8;
-				case 4374:
+				case Capability.IcapXNativeResolution:
 					return 9;
-				case 4375:
+				case Capability.IcapYNativeResolution:
 					return 10;
-				case 4376:
+				case Capability.IcapXResolution:
 					return 11;
-				case 4377:
+				case Capability.IcapYResolution:
 					return 12;
-				case 4388:
+				case Capability.IcapXScaling:
 					return 13;
-				case 4389:
+				case Capability.IcapYScaling:
 					return 14;
-				case 4111:
+				case Capability.CapDeviceOnline:
 					return 15;
-				case 4107:
+				case Capability.CapIndicators:
 					return 16;
-				case 4365:
+				case Capability.IcapLampstate:
 					return 17;
-				case 4110:
+				case Capability.CapUIControllable:
 					return 18;
-				case 1:
+				case Capability.CapXferCount:
 					return 19;
-				case 4103:
+				case Capability.CapAutoFeed:
 					return 20;
-				case 4112:
+				case Capability.CapAutoScan:
 					return 21;
-				case 4104:
+				case Capability.CapClearPage:
 					return 22;
-				case 4114:
+				case Capability.CapDuplex:
 					return 23;
-				case 4115:
+				case Capability.CapDuplexEnabled:
 					return 24;
-				case 4098:
+				case Capability.CapFeederEnabled:
 					return 25;
-				case 4099:
+				case Capability.CapFeederLoaded:
 					return 26;
-				case 4105:
+				case Capability.CapFeedPage:
 					return 27;
-				case 4109:
+				case Capability.CapPaperDetectable:
 					return 28;
-				case 4395:
+				case Capability.IcapBitDepth:
 					return 29;
-				case 4386:
+				case Capability.IcapSupportedSizes:
 					return 30;
 			}
 			return 0;
