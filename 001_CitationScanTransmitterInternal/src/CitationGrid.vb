@@ -38,7 +38,7 @@ Public Class CitationGrid
         ' LoadCitations.
         cg.Cols(6).Visible = False
 
-        If (Not Me.DesignMode) AndAlso Not CSTGlobal.Globals Is Nothing AndAlso DirectCast(CSTGlobal.Globals.Settings, FENRIZA.Court.Business.cBaseSettings).CSTSelectOfficer Then
+        If (Not Me.DesignMode) AndAlso Not CSTGlobal.Globals Is Nothing AndAlso CSTGlobal.Globals.Settings.CSTSelectOfficer Then
             If Not CSTGlobal.Globals Is Nothing AndAlso Not CSTGlobal.Globals.LoggedInParty Is Nothing AndAlso Not CSTGlobal.Globals.LoggedInParty.Rights Is Nothing Then
                 ' A check column is hidden when OnlyCanAccess is true for its bypass right.
                 ' AllMagRowsVerified and AllOffRowsVerified treat that same condition as verified.
@@ -431,8 +431,8 @@ Public Class CitationGrid
     ''' </summary>
     Private Function CleanCitationNumber(ByVal citNum As String) As String
         Dim cleaned As String = String.Empty
-        If DirectCast(CSTGlobal.Globals.Settings, FENRIZA.Court.Business.cBaseSettings).CitationNumberAllowedCharacters.Trim.Length > 0 Then
-            Dim r As New System.Text.RegularExpressions.Regex(DirectCast(CSTGlobal.Globals.Settings, FENRIZA.Court.Business.cBaseSettings).CitationNumberAllowedCharacters.Trim)
+        If CSTGlobal.Globals.Settings.CitationNumberAllowedCharacters.Trim.Length > 0 Then
+            Dim r As New System.Text.RegularExpressions.Regex(CSTGlobal.Globals.Settings.CitationNumberAllowedCharacters.Trim)
             Dim i As Integer
             For i = 0 To citNum.Length - 1
                 Dim m As System.Text.RegularExpressions.Match = r.Match(citNum.Substring(i, 1))
