@@ -416,7 +416,7 @@ Public Class CitationGrid
                 ' get the value from the grid and clean it
                 cg.Rows(e.Row).Item(e.Col) = CleanCitationNumber(CStrFromObj(cg.Rows(e.Row).Item(e.Col)))
                 ' get the citation number and set it
-                Dim citation As cCitation = CType(cg.Rows(e.Row), C1.Win.C1FlexGrid.RowCol).UserData
+                Dim citation As cCitation = cg.Rows(e.Row).UserData
                 ' The citation stores the upper-cased number, while the cell keeps the cleaned
                 ' text as entered.
                 citation.CitationNumber = (CStrFromObj(cg.Rows(e.Row).Item(e.Col)).ToUpper)
@@ -497,7 +497,7 @@ Public Class CitationGrid
     Private Sub cg_AfterSelChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles cg.AfterSelChange
         If Not Loading Then
             If e.NewRange.r1 > 0 Then
-                _citation = DirectCast(Me.cg.Rows(e.NewRange.r1), C1.Win.C1FlexGrid.RowCol).UserData
+                _citation = Me.cg.Rows(e.NewRange.r1).UserData
                 If Not _citation Is Nothing Then
                     RaiseEvent ShowCitationImage(_citation, EventArgs.Empty)
                 End If
