@@ -777,11 +777,11 @@ Public Class frmMain
         Me.Enabled = False
         Try
             ' The template choices from BatchInfo1 are copied onto every citation before upload.
-            Dim os As Integer = BatchInfo1.TemplateID
-            Dim osh As Integer = BatchInfo1.TemplateHighlightID
+            Dim templateID As Integer = BatchInfo1.TemplateID
+            Dim templateHighlightID As Integer = BatchInfo1.TemplateHighlightID
             For Each item As cCitation In _batch.Citations
-                item.TemplateID = os
-                item.TemplateHighlightID = osh
+                item.TemplateID = templateID
+                item.TemplateHighlightID = templateHighlightID
             Next
             Using u As New frmUploadBatch(_batch)
                 AddHandler u.Complete, AddressOf Upload_Complete
