@@ -221,9 +221,9 @@ namespace Drarivan.NotateXpressSdk
 		
 			// AnnType comes from the engine's element type attribute; any value outside 4097 to
 			// 4109 is skipped and nothing is added.
-			switch(AnnType)
+			switch((AnnTypes)AnnType)
 			{
-				case 4097:
+				case AnnTypes.FT_TEXT:
 					newElement = new TextTool();
 					// The new element takes this group's engine id but the layer id and parent of
 					// the passed layer, not of this collection.
@@ -235,7 +235,7 @@ namespace Drarivan.NotateXpressSdk
 					// member in the engine.
 					this.AddInternal(newElement);
 					break;
-				case 4098:
+				case AnnTypes.FT_RECTANGLE:
 					newElement = new RectangleTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -243,7 +243,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4099:
+				case AnnTypes.FT_ELLIPSE:
 					newElement = new EllipseTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -251,7 +251,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4100:
+				case AnnTypes.FT_POLYGON:
 					newElement = new PolygonTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -259,7 +259,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4101:
+				case AnnTypes.FT_POLYLINE:
 					newElement = new PolyLineTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -267,7 +267,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4102:
+				case AnnTypes.FT_LINE:
 					newElement = new LineTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -275,7 +275,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4103:
+				case AnnTypes.FT_FREEHAND:
 					newElement = new FreeHandTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -283,7 +283,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4104:
+				case AnnTypes.FT_ANNSTAMP:
 					newElement = new StampTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -291,7 +291,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4105:
+				case AnnTypes.FT_IMAGE:
 					newElement = new ImageTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -299,7 +299,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4106:
+				case AnnTypes.FT_BUTTON:
 					newElement = new ButtonTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -307,7 +307,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4107:
+				case AnnTypes.FT_RULER:
 					newElement = new RulerTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -315,7 +315,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4108:
+				case AnnTypes.FT_BLOCKHIGHLIGHT:
 					newElement = new BlockHighlightTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);
@@ -323,7 +323,7 @@ namespace Drarivan.NotateXpressSdk
 					newElement.SetParent(AnnEventCurrentLayer.Elements);
 					this.AddInternal(newElement);
 					break;
-				case 4109:
+				case AnnTypes.FT_NOTE:
 					newElement = new NoteTool();
 					newElement.SetNotateID(NotateId);
 					newElement.SetLayerID(AnnEventCurrentLayer.LayerID);

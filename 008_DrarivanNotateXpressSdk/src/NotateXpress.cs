@@ -824,21 +824,21 @@ namespace Drarivan.NotateXpressSdk
         internal void CreateAnElement(int AnnType, Layer AnnEventCurrentLayer, int Data)
         {
             Element element;
-            switch (AnnType)
+            switch ((AnnTypes)AnnType)
             {
-                case 4097: element = new TextTool(); break;
-                case 4098: element = new RectangleTool(); break;
-                case 4099: element = new EllipseTool(); break;
-                case 4100: element = new PolygonTool(); break;
-                case 4101: element = new PolyLineTool(); break;
-                case 4102: element = new LineTool(); break;
-                case 4103: element = new FreeHandTool(); break;
-                case 4104: element = new StampTool(); break;
-                case 4105: element = new ImageTool(); break;
-                case 4106: element = new ButtonTool(); break;
-                case 4107: element = new RulerTool(); break;
-                case 4108: element = new BlockHighlightTool(); break;
-                case 4109: element = new NoteTool(); break;
+                case AnnTypes.FT_TEXT: element = new TextTool(); break;
+                case AnnTypes.FT_RECTANGLE: element = new RectangleTool(); break;
+                case AnnTypes.FT_ELLIPSE: element = new EllipseTool(); break;
+                case AnnTypes.FT_POLYGON: element = new PolygonTool(); break;
+                case AnnTypes.FT_POLYLINE: element = new PolyLineTool(); break;
+                case AnnTypes.FT_LINE: element = new LineTool(); break;
+                case AnnTypes.FT_FREEHAND: element = new FreeHandTool(); break;
+                case AnnTypes.FT_ANNSTAMP: element = new StampTool(); break;
+                case AnnTypes.FT_IMAGE: element = new ImageTool(); break;
+                case AnnTypes.FT_BUTTON: element = new ButtonTool(); break;
+                case AnnTypes.FT_RULER: element = new RulerTool(); break;
+                case AnnTypes.FT_BLOCKHIGHLIGHT: element = new BlockHighlightTool(); break;
+                case AnnTypes.FT_NOTE: element = new NoteTool(); break;
                 default: return;
             }
 
