@@ -7,7 +7,7 @@ Imports FENRIZA.Court.Windows
 Imports Xunit
 
 <Collection("Court")>
-Public Class AccAdminTests
+Public Class AdminScreenAndUserLoginTests
 
     <Fact>
     Public Sub AFeesCourtTypeSetIsShownCheckedWhenSetCourtTypesOpensAgain()
@@ -109,7 +109,7 @@ End Class
 
 ''' <summary>The grid stand-in's cursor as the screens expect it after a fill or a reload.</summary>
 <Collection("Court")>
-Public Class RowSelTests
+Public Class GridCursorTests
 
     ''' <summary>A left click, as a user gives it, at the middle of a cell.</summary>
     Private Shared Sub ClickCell(ByVal pGrid As C1FlexGrid, ByVal pRow As Integer, ByVal pCol As Integer)
