@@ -400,7 +400,7 @@ Public Class AdminPartiesEditTests
         Using lForm As New frmSearchParty(True, True)
             lForm.Show()
             Application.DoEvents()
-            AccNewPartyTests.Search(lForm, "BAKER")
+            PartySearchAndNewCaseChargeTests.Search(lForm, "BAKER")
             WithDialog(Of frmEditParty)(Sub(d)
                                             lReadOnly = d.ReadOnly
                                             d.btnOK.PerformClick()

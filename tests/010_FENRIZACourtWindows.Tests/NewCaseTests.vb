@@ -458,7 +458,7 @@ Public Class PartySearchEnterTests
         Using lForm As New frmSearchParty(True, True)
             lForm.Show()
             Application.DoEvents()
-            AccNewPartyTests.Search(lForm, "DOE")
+            PartySearchAndNewCaseChargeTests.Search(lForm, "DOE")
             lForm.ug.Focus()
             Application.DoEvents()
             GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {New KeyEventArgs(Keys.Return)})

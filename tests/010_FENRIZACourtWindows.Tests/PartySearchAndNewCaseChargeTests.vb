@@ -6,7 +6,7 @@ Imports FENRIZA.Court.Business
 Imports Xunit
 
 <Collection("Court")>
-Public Class AccNewPartyTests
+Public Class PartySearchAndNewCaseChargeTests
 
     ''' <summary>Runs the party search for a last name and waits until its background search has bound the rows.</summary>
     Friend Shared Sub Search(ByVal pForm As frmSearchParty, ByVal pLastName As String)
