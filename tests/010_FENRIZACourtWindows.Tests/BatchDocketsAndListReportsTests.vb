@@ -7,7 +7,7 @@ Imports FENRIZA.Court.Windows
 Imports Xunit
 
 <Collection("Court")>
-Public Class AccScanRepTests
+Public Class BatchDocketsAndListReportsTests
 
     <Fact>
     Public Sub ABatchDocketTakesTheCasePickedInTheCaseSearch()
