@@ -7,7 +7,7 @@ Imports FENRIZA.Court.Windows
 Imports Xunit
 
 <Collection("Court")>
-Public Class AdminMoreTests
+Public Class AdminScreenToolsTests
 
     ''' <summary>The admin screen of the Admin menu's item, on the row whose field holds the value.</summary>
     Friend Shared Function Opened(ByVal pKey As String, ByVal pField As String, ByVal pValue As String) As frmAdmin
@@ -252,7 +252,7 @@ Public Class AdminQueriesAndSettingsTests
     Public Sub AQuerysCourtTypeIsSetFromSetCourtTypes()
         Dim lLinks As String = "FROM tblCourtTypeQuery WHERE QueryID = (SELECT QueryID FROM tblQuery WHERE QueryKey = 'tblSetting')"
         Scalar("DELETE " & lLinks)
-        Using lForm = AdminMoreTests.Opened("Admin_tblQuery", "QueryKey", "tblSetting")
+        Using lForm = AdminScreenToolsTests.Opened("Admin_tblQuery", "QueryKey", "tblSetting")
             WithDialog(Of frmAdminChildLinks)(Sub(d)
                                                   d.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) CStr(r(1)) = "CT")(0) = True
                                                   d.btnOK.PerformClick()
@@ -266,7 +266,7 @@ Public Class AdminQueriesAndSettingsTests
     <Fact>
     Public Sub AColumnEditedInTheGridIsStoredThoughNoFieldDefaultNamesIt()
         Scalar("DELETE FROM tblSetting WHERE SettingKey = 'AdminEditCategory'; INSERT INTO tblSetting (SettingKey, SettingValue, SettingDataType) VALUES ('AdminEditCategory', 'x', 'String')")
-        Using lForm = AdminMoreTests.Opened("Admin_tblSetting", "SettingKey", "AdminEditCategory")
+        Using lForm = AdminScreenToolsTests.Opened("Admin_tblSetting", "SettingKey", "AdminEditCategory")
             CType(lForm.bsAdmin.Current, DataRowView)("SettingCategory") = "System"
             lForm.bsAdmin.Position = If(lForm.bsAdmin.Position = 0, 1, 0)
         End Using
@@ -284,7 +284,7 @@ Public Class AdminFeeGroupChildRowsTests
     Public Sub AFeeAddedToAFeeGroupOnItsAdminScreenIsOneOfTheGroupsFees()
         Scalar("DELETE FROM tblQuery WHERE QueryKey = 'tblFeeGroup'; INSERT INTO tblQuery (Active, Description, QueryKey, QueryType, QueryText) VALUES (1, 'Fee Groups', 'tblFeeGroup', 'Admin', 'SELECT * FROM tblFeeGroup  ORDER BY DisplayOrder')")
         CourtGlobal.Globals.ClearGlobals("tblQuery")
-        Using lForm = AdminMoreTests.Opened("Admin_tblFeeGroup", "FeeGroupDescription", "Court Cost")
+        Using lForm = AdminScreenToolsTests.Opened("Admin_tblFeeGroup", "FeeGroupDescription", "Court Cost")
             Assert.Equal(1, lForm.bsChildren.Count)
             WithDialog(Of frmAdminDetail)(Sub(d)
                                               SetField(d, "FeeID", Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'FINE'"))
@@ -301,7 +301,7 @@ Public Class AdminFeeGroupChildRowsTests
     ''' <summary>Deleting a fee's disbursement asks about that disbursement, not about the fee.</summary>
     <Fact>
     Public Sub DeletingAChildRowNamesTheChildTable()
-        Using lForm = AdminMoreTests.Opened("Admin_tblFee_3", "FeeCode", "FINE")
+        Using lForm = AdminScreenToolsTests.Opened("Admin_tblFee_3", "FeeCode", "FINE")
             Assert.Equal({"Delete Row: Delete the selected FeeDisbursement row?"}, CourtFixture.MessagesOf(Sub() lForm.btnDeleteChild.PerformClick(), DialogResult.No))
         End Using
     End Sub
@@ -314,7 +314,7 @@ Public Class AdminTemplatesTests
     ''' <summary>Admin > Templates, whose query has one space before ORDER BY, lists the party question templates and a template's questions.</summary>
     <Fact>
     Public Sub TheTemplatesAdminQueryListsATemplatesQuestions()
-        Using lForm = AdminMoreTests.Opened("Admin_tblTemplate", "TemplateKey", "DEF")
+        Using lForm = AdminScreenToolsTests.Opened("Admin_tblTemplate", "TemplateKey", "DEF")
             Assert.Equal(7, lForm.bsChildren.Count)
         End Using
     End Sub
@@ -353,7 +353,7 @@ Public Class AdminGridEditorsTests
     <Fact>
     Public Sub ANotificationTypesEmptyMessageIsEditedInTheHtmlEditor()
         Scalar("DELETE FROM tblNotificationType WHERE NotificationType = '16'; INSERT INTO tblNotificationType (NotificationType, Description) VALUES ('16', 'Bond reminder')")
-        Using lForm = AdminMoreTests.Opened("Admin_tblNotificationType_5", "NotificationType", "16")
+        Using lForm = AdminScreenToolsTests.Opened("Admin_tblNotificationType_5", "NotificationType", "16")
             Dim lRow As Integer = lForm.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) Convert.ToString(r("NotificationType")) = "16").Index
             WithDialog(Of frmHTMLEditor)(Sub(d)
                                              d.htmlEditor.InnerHtml = "<p>Your bond</p>"
@@ -422,7 +422,7 @@ Public Class AdminChildRowSavedTests
         Scalar("DELETE FROM tblFee WHERE FeeCode = 'SPLIT'; INSERT INTO tblFee (FeeCode, FeeDescription, Active) VALUES ('SPLIT', 'Split fee', 1)")
         Dim lFeeID As Integer = CInt(Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'SPLIT'"))
         Scalar("INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode) VALUES (" & lFeeID & ", 'CITY')")
-        Using lForm = AdminMoreTests.Opened("Admin_tblFee_3", "FeeCode", "SPLIT")
+        Using lForm = AdminScreenToolsTests.Opened("Admin_tblFee_3", "FeeCode", "SPLIT")
             CType(lForm.bsChildren.Current, DataRowView)("FeePercentage") = 100
             lForm.bsAdmin.Position = If(lForm.bsAdmin.Position = 0, 1, 0)
             Assert.Equal(100D, CDec(Scalar("SELECT ISNULL(FeePercentage, 0) FROM tblFeeDisbursement WHERE FeeID = " & lFeeID)))
@@ -449,7 +449,7 @@ Public Class FeeCourtTypeLinkTests
                            End Using
                        End Function
         Assert.DoesNotContain("FILING", lOffered())
-        Using lForm = AdminMoreTests.Opened("Admin_tblFee_3", "FeeCode", "FILING")
+        Using lForm = AdminScreenToolsTests.Opened("Admin_tblFee_3", "FeeCode", "FILING")
             WithDialog(Of frmAdminChildLinks)(Sub(d)
                                                   d.fg.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) CStr(r(1)) = "CT")(0) = True
                                                   d.btnOK.PerformClick()
