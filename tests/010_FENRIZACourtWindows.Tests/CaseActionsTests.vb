@@ -177,7 +177,7 @@ Public Class CaseCopiesAndDocketTextTests
     <Fact>
     Public Sub ACustomCaseListsListButtonInItsToolbarOverflowTurnsBetweenCaseAndList()
         Dim lMain As frmMain = CaseSearchTests.MainForm
-        lMain.OpenList(CInt(CalReportsData.Exec("SELECT QueryID FROM tblQuery WHERE QueryKey = 'CustomCaseList'")))
+        lMain.OpenList(CInt(CourtTestData.Exec("SELECT QueryID FROM tblQuery WHERE QueryKey = 'CustomCaseList'")))
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.List)
         Dim lArgs As New CaseSearchEventArgs
         lArgs.CaseIDs.AddRange({CaseSearchTests.NewCase().CaseID, CaseSearchTests.NewCase().CaseID})
@@ -453,7 +453,7 @@ Public Class CaseToolsMenuTests
     <Fact>
     Public Sub TheDocketsPrimaryClerkIsPickedFromTheUsersAndNamedOnItsButton()
         Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(10))
-        CalReportsData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, CaseSearchTests.NewCase().CaseID, lEvent.StartDateTime)
+        CourtTestData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, CaseSearchTests.NewCase().CaseID, lEvent.StartDateTime)
         Dim lMain As frmMain = CaseSearchTests.MainForm
         WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
         Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
@@ -476,7 +476,7 @@ Public Class CaseToolsMenuTests
         lCase.CaseParties.CreateNew("DEF").Party = lParty
         lCase.Save()
         Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(11))
-        CalReportsData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+        CourtTestData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
         Dim lMain As frmMain = CaseSearchTests.MainForm
         WithDialog(Of frmNextEvent2)(Sub(f) PartiesEventsTests.PickEvent(f, lEvent), Sub() lMain.btnByCourtDocket.PerformClick())
         Dim lDocket As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.CourtDocket)
@@ -708,11 +708,11 @@ Public Class ActiveProcessTests
     <Fact>
     Public Sub ANewWarrantCancelledFromInCourtLeavesTheOtherWarrantsCharge()
         Dim lCase As cCase = CaseSearchTests.NewCase()
-        CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ExecuteStatusCode) VALUES (@p0, 'ACT')", lCase.CaseID)
-        CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CaseProcessActionID) SELECT @p0, 1, MAX(CaseProcessActionID) FROM tblCaseProcessAction WHERE CaseID = @p0", lCase.CaseID)
+        CourtTestData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ExecuteStatusCode) VALUES (@p0, 'ACT')", lCase.CaseID)
+        CourtTestData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CaseProcessActionID) SELECT @p0, 1, MAX(CaseProcessActionID) FROM tblCaseProcessAction WHERE CaseID = @p0", lCase.CaseID)
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
         CaseTabsTests.OnDialog(Of frmAddEditWarrant)(Sub() GetType(frmCaseInformation).GetMethod("InCourt_ShowProcessAction", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.CaseObject, -1, 0}), Sub(f) f.Close())
-        Assert.NotEqual(0, CInt(CalReportsData.Exec("SELECT ISNULL(CaseProcessActionID, 0) FROM tblCaseCharge WHERE CaseID = @p0", lCase.CaseID)))
+        Assert.NotEqual(0, CInt(CourtTestData.Exec("SELECT ISNULL(CaseProcessActionID, 0) FROM tblCaseCharge WHERE CaseID = @p0", lCase.CaseID)))
     End Sub
 
     ''' <summary>Cancelling the details of one of a case's two warrants, as the court result's process does, unlinks only that warrant's charge.</summary>
@@ -720,8 +720,8 @@ Public Class ActiveProcessTests
     Public Sub ACancelledWarrantLeavesTheOtherWarrantsChargeLinked()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         For i As Integer = 1 To 2
-            CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber) SELECT @p0, ProcessActionTypeID, @p1 FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'", lCase.CaseID, "W-" & i)
-            CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CaseProcessActionID) SELECT @p0, @p1, MAX(CaseProcessActionID) FROM tblCaseProcessAction WHERE CaseID = @p0", lCase.CaseID, i)
+            CourtTestData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber) SELECT @p0, ProcessActionTypeID, @p1 FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'", lCase.CaseID, "W-" & i)
+            CourtTestData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CaseProcessActionID) SELECT @p0, @p1, MAX(CaseProcessActionID) FROM tblCaseProcessAction WHERE CaseID = @p0", lCase.CaseID, i)
         Next
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
         Dim lFirst As cCaseProcessAction = lForm.CaseObject.CaseProcessActions.OrderBy(Function(p) p.CaseProcessActionID).First

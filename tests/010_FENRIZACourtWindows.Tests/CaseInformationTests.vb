@@ -205,7 +205,7 @@ Public Class PrintMenuSecondCaseTests
             CaseSearchTests.OpenCase(CInt(Exec("SELECT CaseID FROM tblCase WHERE CaseNumber = @p0", "P2-" & lEvent.Length & "-" & lJudge)))
             Dim lItem As ToolStripItem = lMain.mnuPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Case Events")
             Assert.Empty(CourtFixture.MessagesOf(Sub() GetType(ToolStripDropDownItem).GetMethod("OnDropDownItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lMain.mnuPrint, {New ToolStripItemClickedEventArgs(lItem)})))
-            lShown.Add(String.Join(vbLf, CalReportsTests.Viewer(Application.OpenForms.OfType(Of frmReport).Last).Controls.OfType(Of TextBox).Single.Lines))
+            lShown.Add(String.Join(vbLf, CalendarsAndReportsTests.Viewer(Application.OpenForms.OfType(Of frmReport).Last).Controls.OfType(Of TextBox).Single.Lines))
         Next
         For Each lReport In Application.OpenForms.OfType(Of frmReport).ToList
             lReport.Dispose()

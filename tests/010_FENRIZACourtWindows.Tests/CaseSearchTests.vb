@@ -181,7 +181,7 @@ Public Class ListsTests
     Public Sub TheWarrantListShowsTodaysWarrantsOfTheChosenExecuteStatus()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         For Each lStatus As String In {"ISSUED", "SERVED"}
-            CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, WarrantNumber, ExecuteStatusCode, ExecuteDate) VALUES (@p0, @p1, @p2, GETDATE())", lCase.CaseID, "W" & lCase.CaseID & lStatus, lStatus)
+            CourtTestData.Exec("INSERT INTO tblCaseProcessAction (CaseID, WarrantNumber, ExecuteStatusCode, ExecuteDate) VALUES (@p0, @p1, @p2, GETDATE())", lCase.CaseID, "W" & lCase.CaseID & lStatus, lStatus)
         Next
         Dim lList As frmCaseInformation = OpenList("WarrantsMaster")
         Assert.True(lList.cboExecuteStatus.Available)
@@ -194,8 +194,8 @@ Public Class ListsTests
 
     <Fact>
     Public Sub AnAttorneysRegistrationAcceptedFromTheList()
-        Dim lPartyID As Integer = CalReportsData.NewParty("ATT", "Counsel")
-        CalReportsData.Exec("UPDATE tblParty SET UserLogin = @p1, UserActive = 0 WHERE PartyID = @p0", lPartyID, "att" & lPartyID)
+        Dim lPartyID As Integer = CourtTestData.NewParty("ATT", "Counsel")
+        CourtTestData.Exec("UPDATE tblParty SET UserLogin = @p1, UserActive = 0 WHERE PartyID = @p0", lPartyID, "att" & lPartyID)
         Dim lList As frmCaseInformation = OpenList("AttorneyRegistrations")
         Assert.True(lList.btnAcceptRegistration2.Available)
         For Each lRow As C1.Win.C1FlexGrid.Row In lList.fgList.Rows
@@ -204,7 +204,7 @@ Public Class ListsTests
         ' The party has no e-mail address, so the registration is activated but its e-mail fails.
         Assert.Equal({"Are you sure?: Activate Registrations for selected rows?", "List Action: List Action 'Activate Attorney Registration' Complete. 1 row(s) failed; see the log for details."},
                      CashierTests.Through(Sub() lList.btnAcceptRegistration2.PerformClick()))
-        Assert.True(CBool(CalReportsData.Exec("SELECT UserActive FROM tblParty WHERE PartyID = @p0", lPartyID)))
+        Assert.True(CBool(CourtTestData.Exec("SELECT UserActive FROM tblParty WHERE PartyID = @p0", lPartyID)))
         Assert.DoesNotContain(lPartyID.ToString, Column(lList, "PartyID"))
         lList.Close()
     End Sub

@@ -1307,8 +1307,8 @@ Public Class EvidenceStorageTests
     <Fact>
     Public Sub AnEvidenceItemIsNotOfferedToAssignWithoutTheEvidenceAssignRight()
         Dim lName As String = "KNIFE " & Now.Ticks
-        CalReportsData.Exec("INSERT INTO tblEvidence (Description) VALUES (@p0)", lName)
-        CalReportsData.Exec("INSERT INTO tblStorageItem (EvidenceID, Description, StorageItemTypeID) SELECT e.EvidenceID, e.Description, t.StorageItemTypeID FROM tblEvidence e, tblStorageItemType t WHERE e.Description = @p0 AND t.ApplicationKey = 'EVIDENCE'", lName)
+        CourtTestData.Exec("INSERT INTO tblEvidence (Description) VALUES (@p0)", lName)
+        CourtTestData.Exec("INSERT INTO tblStorageItem (EvidenceID, Description, StorageItemTypeID) SELECT e.EvidenceID, e.Description, t.StorageItemTypeID FROM tblEvidence e, tblStorageItemType t WHERE e.Description = @p0 AND t.ApplicationKey = 'EVIDENCE'", lName)
         Dim lRight As FENRIZALib.FENRIZARight = CourtGlobal.CurrentUser.Rights("AssignHomeLocation_Evidence")
         Dim lPermission As FENRIZALib.FENRIZARight.PermissionEnum = lRight.RightPermission
         lRight.RightPermission = FENRIZALib.FENRIZARight.PermissionEnum.NoAccess
@@ -1435,8 +1435,8 @@ Public Class RequestManagementTests
         Dim lComment As String = "Needed for hearing " & Now.Ticks
         Dim lCase As cCase = CaseTabsTests.NewCase()
         ExportsTests.Scalar("INSERT INTO tblStorageItem (CaseID, EvidenceID, StorageItemTypeID) SELECT @ID, 0, StorageItemTypeID FROM tblStorageItemType WHERE ApplicationKey = 'CASEFILE'", "@ID", lCase.CaseID)
-        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckInDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), GETDATE(), 'admin' FROM tblStorageItem WHERE CaseID = @p0", lCase.CaseID)
-        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, RequestTo_UserLogin, RequestPriority, Comment) SELECT StorageItemID, 'admin', 2, @p1 FROM tblStorageItem WHERE CaseID = @p0", lCase.CaseID, lComment)
+        CourtTestData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckInDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), GETDATE(), 'admin' FROM tblStorageItem WHERE CaseID = @p0", lCase.CaseID)
+        CourtTestData.Exec("INSERT INTO tblItemCheckout (StorageItemID, RequestTo_UserLogin, RequestPriority, Comment) SELECT StorageItemID, 'admin', 2, @p1 FROM tblStorageItem WHERE CaseID = @p0", lCase.CaseID, lComment)
         Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.Management)
             lForm.Show()
             Application.DoEvents()

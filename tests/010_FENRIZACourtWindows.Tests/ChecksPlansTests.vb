@@ -92,17 +92,17 @@ Public Class ChecksPlansTests
     <Fact>
     Public Sub ACheckPayeeWithNoAddressKeepsNoneOfThePartyPickedBefore()
         Dim lCaseID As Integer = CaseSearchTests.NewCase().CaseID
-        Dim lAddressed As Integer = CalReportsData.NewParty("DEF", "Addressed")
-        Dim lUnaddressed As Integer = CalReportsData.NewParty("PLT", "Unaddressed")
-        CalReportsData.Exec("INSERT INTO tblPartyAddress (PartyID, Address1, City, State, Zip, Active, CreateDate) VALUES (@p0, '1 Main St', 'Macon', 'GA', '31201', 1, GETDATE())", lAddressed)
-        CalReportsData.Exec("INSERT INTO tblCaseParty (CaseID, PartyID, CasePartyType) VALUES (@p0, @p1, 'DEF'), (@p0, @p2, 'PLT')", lCaseID, lAddressed, lUnaddressed)
+        Dim lAddressed As Integer = CourtTestData.NewParty("DEF", "Addressed")
+        Dim lUnaddressed As Integer = CourtTestData.NewParty("PLT", "Unaddressed")
+        CourtTestData.Exec("INSERT INTO tblPartyAddress (PartyID, Address1, City, State, Zip, Active, CreateDate) VALUES (@p0, '1 Main St', 'Macon', 'GA', '31201', 1, GETDATE())", lAddressed)
+        CourtTestData.Exec("INSERT INTO tblCaseParty (CaseID, PartyID, CasePartyType) VALUES (@p0, @p1, 'DEF'), (@p0, @p2, 'PLT')", lCaseID, lAddressed, lUnaddressed)
         Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
         lCase.Load(lCaseID)
         Using lForm As New frmSelectCheckParty(lCase)
             lForm.Show()
-            lForm.cboCaseParties.SelectedValue = CInt(CalReportsData.Exec("SELECT CasePartyID FROM tblCaseParty WHERE PartyID = @p0", lAddressed))
+            lForm.cboCaseParties.SelectedValue = CInt(CourtTestData.Exec("SELECT CasePartyID FROM tblCaseParty WHERE PartyID = @p0", lAddressed))
             Assert.Equal("1 Main St", lForm.Address1)
-            lForm.cboCaseParties.SelectedValue = CInt(CalReportsData.Exec("SELECT CasePartyID FROM tblCaseParty WHERE PartyID = @p0", lUnaddressed))
+            lForm.cboCaseParties.SelectedValue = CInt(CourtTestData.Exec("SELECT CasePartyID FROM tblCaseParty WHERE PartyID = @p0", lUnaddressed))
             Assert.Equal({"", "", "", ""}, {lForm.Address1, lForm.City, lForm.State, lForm.Zip})
         End Using
     End Sub

@@ -11,10 +11,10 @@ Public Class DocketConsolidateTests
     ''' <summary>Two new cases on a new hearing today (of a new judge); the hearing.</summary>
     Private Shared Function Hearing(ByRef pCases As cCase()) As cEvent
         Dim lEvent As cEvent = PartiesEventsTests.NewEvent(Date.Today.AddHours(8))
-        CalReportsData.Exec("UPDATE tblEvent SET JudgeID = @p0 WHERE EventID = @p1", CalReportsData.NewParty("JDG", "Docketjudge"), lEvent.EventID)
+        CourtTestData.Exec("UPDATE tblEvent SET JudgeID = @p0 WHERE EventID = @p1", CourtTestData.NewParty("JDG", "Docketjudge"), lEvent.EventID)
         pCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
         For Each lCase As cCase In pCases
-            CalReportsData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
+            CourtTestData.Exec("INSERT INTO tblCaseEvent (EventID, CaseID, CaseStartDateTime, EventTypeDescription) VALUES (@p0, @p1, @p2, 'Hearing')", lEvent.EventID, lCase.CaseID, lEvent.StartDateTime)
         Next
         Return lEvent
     End Function
@@ -64,9 +64,9 @@ Public Class DocketConsolidateTests
     Public Sub ConsolidateOpenCasesMovesTheListsCasesIntoTheSelectedOneAndRefusesAgain()
         Dim lMain As frmMain = CaseSearchTests.MainForm
         Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
-        CalReportsData.Exec("INSERT INTO tblCaseDocket (CaseID, DocketText, DocketDate) VALUES (@p0, 'MOVED', GETDATE())", lCases(1).CaseID)
-        CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, InitialSequenceNumber, OBTSNumber) VALUES (@p0, 1, 'MOVED')", lCases(1).CaseID)
-        lMain.OpenList(CInt(CalReportsData.Exec("SELECT QueryID FROM tblQuery WHERE QueryKey = 'CustomCaseList'")))
+        CourtTestData.Exec("INSERT INTO tblCaseDocket (CaseID, DocketText, DocketDate) VALUES (@p0, 'MOVED', GETDATE())", lCases(1).CaseID)
+        CourtTestData.Exec("INSERT INTO tblCaseCharge (CaseID, InitialSequenceNumber, OBTSNumber) VALUES (@p0, 1, 'MOVED')", lCases(1).CaseID)
+        lMain.OpenList(CInt(CourtTestData.Exec("SELECT QueryID FROM tblQuery WHERE QueryKey = 'CustomCaseList'")))
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last(Function(f) f.OpenMode = frmCaseInformation.eOpenMode.List)
         Assert.True(lMain.btnConsolidateOpenCases.Enabled)
         Assert.Equal({"Not enough cases: There are no cases to consolidate, please select more cases for the list"}, CourtFixture.MessagesOf(Sub() lMain.btnConsolidateOpenCases.PerformClick()))
@@ -105,7 +105,7 @@ Public Class DocketConsolidateTests
             Dim lTabs = CType(lInCourt.Controls.Find("utcMain", True).Single, Infragistics.Win.UltraWinTabControl.UltraTabControl)
             lTabs.SelectedTab = lTabs.Tabs("Details")
             CType(lInCourt.Controls.Find("SentencingButton", True).Single, Button).PerformClick()
-            Dim lStatute As Integer = CInt(CalReportsData.Exec("SELECT MIN(StatuteID) FROM tblStatute"))
+            Dim lStatute As Integer = CInt(CourtTestData.Exec("SELECT MIN(StatuteID) FROM tblStatute"))
             ' The statute lookup loads its statutes, sorted by what its field default names (else its error dialog would wait below).
             Using lLookup As FENRIZA.DradaNo.frmLookup = FENRIZA.DradaNo.StaticInfo.delInitLookupForm("tblCaseCharge", "CourtStatuteID")
                 lLookup.LookupControl.LoadControl(lLookup.DataSource, Nothing)
@@ -116,7 +116,7 @@ Public Class DocketConsolidateTests
                                                      End Sub, Sub() CType(lInCourt.Controls.Find("btnAddCharge", True).Single, Button).PerformClick())
             Dim lCharges = CType(lInCourt.Controls.Find("ChargesGrid", True).First, C1.Win.C1FlexGrid.C1FlexGrid)
             Assert.Equal(1, lCharges.Rows.Count - lCharges.Rows.Fixed)
-            Assert.Equal(lStatute, CInt(CalReportsData.Exec("SELECT ProsecutorStatuteID FROM tblCaseCharge WHERE CaseID = @p0", lCases(0).CaseID)))
+            Assert.Equal(lStatute, CInt(CourtTestData.Exec("SELECT ProsecutorStatuteID FROM tblCaseCharge WHERE CaseID = @p0", lCases(0).CaseID)))
         Finally
             CourtFixture.MessagesOf(Sub() lInCourt.Close())
         End Try
@@ -131,8 +131,8 @@ Public Class ToolsWizardsAndEmailsTests
     <Fact>
     Public Sub TheConsolidationWizardNamesEachBondAndWarrantOfACase()
         Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
-        CalReportsData.Exec("INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount, CurrentBondStatusID) VALUES (@p0, 'WIZ-1', 150, (SELECT BondStatusID FROM tblBondStatus WHERE BondStatus = 'POSTED'))", lCases(1).CaseID)
-        CalReportsData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber) VALUES (@p0, (SELECT MIN(ProcessActionTypeID) FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'), 'W-9')", lCases(1).CaseID)
+        CourtTestData.Exec("INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount, CurrentBondStatusID) VALUES (@p0, 'WIZ-1', 150, (SELECT BondStatusID FROM tblBondStatus WHERE BondStatus = 'POSTED'))", lCases(1).CaseID)
+        CourtTestData.Exec("INSERT INTO tblCaseProcessAction (CaseID, ProcessActionTypeID, WarrantNumber) VALUES (@p0, (SELECT MIN(ProcessActionTypeID) FROM tblProcessActionType WHERE ProcessActionTypeCode = 'WAR'), 'W-9')", lCases(1).CaseID)
         Using lDialog As New frmConsolidateMultipleCase_New(lCases(0), New List(Of Integer) From {lCases(1).CaseID})
             Dim lWizard As ucCaseConsolidation = lDialog.ConsolidationControl
             lWizard.LoadBonds()
@@ -145,8 +145,8 @@ Public Class ToolsWizardsAndEmailsTests
     <Fact>
     Public Sub ABondCheckedInTheConsolidationWizardGoesWithItsCase()
         Dim lCases As cCase() = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
-        CalReportsData.Exec("INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount) VALUES (@p0, 'WIZ-2', 0)", lCases(1).CaseID)
-        Dim lBondID As Integer = CInt(CalReportsData.Exec("SELECT CaseBondID FROM tblCaseBond WHERE CaseID = @p0", lCases(1).CaseID))
+        CourtTestData.Exec("INSERT INTO tblCaseBond (CaseID, BondNumber, BondAmount) VALUES (@p0, 'WIZ-2', 0)", lCases(1).CaseID)
+        Dim lBondID As Integer = CInt(CourtTestData.Exec("SELECT CaseBondID FROM tblCaseBond WHERE CaseID = @p0", lCases(1).CaseID))
         Using lDialog As New frmConsolidateMultipleCase_New(lCases(0), New List(Of Integer) From {lCases(1).CaseID})
             Dim lWizard As ucCaseConsolidation = lDialog.ConsolidationControl
             lWizard.LoadBonds()
@@ -174,7 +174,7 @@ Public Class ToolsWizardsAndEmailsTests
     <Fact>
     Public Sub TheCasesEmailsTabShowsAPendingEmailsAddressesAndPlainBody()
         Dim lCase As cCase = CaseSearchTests.NewCase()
-        CalReportsData.Exec("INSERT INTO tblCaseEmail (CaseID, FromAddress, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@court.test', 'filer@example.test', 'E-filing accepted', '<p>Accepted &amp; filed</p>', GETDATE())", lCase.CaseID)
+        CourtTestData.Exec("INSERT INTO tblCaseEmail (CaseID, FromAddress, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@court.test', 'filer@example.test', 'E-filing accepted', '<p>Accepted &amp; filed</p>', GETDATE())", lCase.CaseID)
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
         lForm.Activate()
         lForm.utcCase.Tabs("ucCaseEmails").Selected = True
@@ -209,10 +209,10 @@ Public Class SendEmailTests
     <Fact>
     Public Sub SendEmailGoesToTheCasePartyTickedInThePartyList()
         Dim lCase As cCase = CaseSearchTests.NewCase()
-        Dim lParty As Integer = CalReportsData.NewParty("DEF", "Mailed")
+        Dim lParty As Integer = CourtTestData.NewParty("DEF", "Mailed")
         Dim lAddress As String = "mailed" & Now.Ticks & "@example.test"
-        CalReportsData.Exec("INSERT INTO tblPartyEmail (PartyID, EmailAddress, EmailType, Active, CreateDate) VALUES (@p0, @p1, 'PRIMARY', 1, GETDATE())", lParty, lAddress)
-        CalReportsData.Exec("INSERT INTO tblCaseParty (CaseID, PartyID, CasePartyType) VALUES (@p0, @p1, 'DEF')", lCase.CaseID, lParty)
+        CourtTestData.Exec("INSERT INTO tblPartyEmail (PartyID, EmailAddress, EmailType, Active, CreateDate) VALUES (@p0, @p1, 'PRIMARY', 1, GETDATE())", lParty, lAddress)
+        CourtTestData.Exec("INSERT INTO tblCaseParty (CaseID, PartyID, CasePartyType) VALUES (@p0, @p1, 'DEF')", lCase.CaseID, lParty)
         CaseSearchTests.OpenCase(lCase.CaseID).Activate()
         Dim lOutbox As String = FENRIZA.Shared.Email.Mapi.MailPickupDirectory
         IO.Directory.CreateDirectory(lOutbox)
@@ -275,7 +275,7 @@ Public Class ImportedPaymentsListTests
     <Fact>
     Public Sub AnImportedPaymentsAmountEmptiedInEditSourceTableIsRefused()
         Dim lCase As cCase = CaseSearchTests.NewCase()
-        CalReportsData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 7.25, 'S21')", lCase.CaseNumber)
+        CourtTestData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 7.25, 'S21')", lCase.CaseNumber)
         Dim lList As frmCaseInformation = ListsTests.OpenList("ImportedPayments")
         Try
             lList.fgList.Row = lList.fgList.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) r.Index >= lList.fgList.Rows.Fixed AndAlso CStr(r("CaseNumber")) = lCase.CaseNumber).Index
@@ -289,7 +289,7 @@ Public Class ImportedPaymentsListTests
             Assert.Equal(7.25D, CDec(ExportsTests.Scalar("SELECT PaymentAmount FROM ImportedPayment WHERE CaseNumber = @CaseNumber", "@CaseNumber", lCase.CaseNumber)))
         Finally
             lList.Close()
-            CalReportsData.Exec("DELETE FROM ImportedPayment WHERE CaseNumber = @p0", lCase.CaseNumber)
+            CourtTestData.Exec("DELETE FROM ImportedPayment WHERE CaseNumber = @p0", lCase.CaseNumber)
         End Try
     End Sub
 
@@ -297,7 +297,7 @@ Public Class ImportedPaymentsListTests
     <Fact>
     Public Sub AnImportedPaymentAddedToTheListTakesItsTypedCaseNumber()
         Dim lCase As cCase = CaseSearchTests.NewCase()
-        CalReportsData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 1, 'LISTED')", lCase.CaseNumber)
+        CourtTestData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 1, 'LISTED')", lCase.CaseNumber)
         Dim lList As frmCaseInformation = ListsTests.OpenList("ImportedPayments")
         Try
             lList.fgList.Row = lList.fgList.Rows.Fixed
@@ -312,7 +312,7 @@ Public Class ImportedPaymentsListTests
             Assert.Equal(3.5D, CDec(ExportsTests.Scalar("SELECT PaymentAmount FROM ImportedPayment WHERE CaseNumber = @CaseNumber AND ReferenceNumber IS NULL", "@CaseNumber", lCase.CaseNumber)))
         Finally
             lList.Close()
-            CalReportsData.Exec("DELETE FROM ImportedPayment WHERE CaseNumber = @p0", lCase.CaseNumber)
+            CourtTestData.Exec("DELETE FROM ImportedPayment WHERE CaseNumber = @p0", lCase.CaseNumber)
         End Try
     End Sub
 

@@ -275,9 +275,9 @@ Public Class TrackingTests
     <Fact>
     Public Sub MyCheckoutsListsTheCaseFilesCheckedOutToTheUser()
         Dim lNumber As String = "TRK-" & Now.Ticks
-        CalReportsData.NewCase(lNumber, "OPEN")
-        CalReportsData.Exec("INSERT INTO tblStorageItem (CaseID, CaseNumber, StorageDescription, StorageItemTypeID) SELECT c.CaseID, c.CaseNumber, 'Case file', t.StorageItemTypeID FROM tblCase c, tblStorageItemType t WHERE c.CaseNumber = @p0 AND t.ApplicationKey = 'CASEFILE'", lNumber)
-        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), 'admin' FROM tblStorageItem WHERE CaseNumber = @p0", lNumber)
+        CourtTestData.NewCase(lNumber, "OPEN")
+        CourtTestData.Exec("INSERT INTO tblStorageItem (CaseID, CaseNumber, StorageDescription, StorageItemTypeID) SELECT c.CaseID, c.CaseNumber, 'Case file', t.StorageItemTypeID FROM tblCase c, tblStorageItemType t WHERE c.CaseNumber = @p0 AND t.ApplicationKey = 'CASEFILE'", lNumber)
+        CourtTestData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), 'admin' FROM tblStorageItem WHERE CaseNumber = @p0", lNumber)
         Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.MyCheckouts)
             lForm.Show()
             Application.DoEvents()
@@ -291,11 +291,11 @@ Public Class TrackingTests
     <Fact>
     Public Sub MyCheckoutsOfEvidenceListsOnlyTheItemCheckedOutToTheUser()
         Dim lNumber As String = "TRK-" & Now.Ticks
-        CalReportsData.NewCase(lNumber, "OPEN")
-        CalReportsData.Exec("INSERT INTO tblEvidence (Description) VALUES (@p0)", lNumber)
-        CalReportsData.Exec("INSERT INTO tblCaseEvidence (EvidenceID, CaseID, Exhibit) SELECT e.EvidenceID, c.CaseID, '1' FROM tblEvidence e, tblCase c WHERE e.Description = @p0 AND c.CaseNumber = @p0", lNumber)
-        CalReportsData.Exec("INSERT INTO tblStorageItem (CaseID, EvidenceID, CaseNumber, Description, StorageItemTypeID) SELECT c.CaseID, e.EvidenceID, c.CaseNumber, d.Description, t.StorageItemTypeID FROM tblCase c, tblEvidence e, tblStorageItemType t, (SELECT 'Knife' AS Description UNION ALL SELECT 'Coat') d WHERE c.CaseNumber = @p0 AND e.Description = @p0 AND t.ApplicationKey = 'EVIDENCE'", lNumber)
-        CalReportsData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), 'admin' FROM tblStorageItem WHERE CaseNumber = @p0 AND Description = 'Knife'", lNumber)
+        CourtTestData.NewCase(lNumber, "OPEN")
+        CourtTestData.Exec("INSERT INTO tblEvidence (Description) VALUES (@p0)", lNumber)
+        CourtTestData.Exec("INSERT INTO tblCaseEvidence (EvidenceID, CaseID, Exhibit) SELECT e.EvidenceID, c.CaseID, '1' FROM tblEvidence e, tblCase c WHERE e.Description = @p0 AND c.CaseNumber = @p0", lNumber)
+        CourtTestData.Exec("INSERT INTO tblStorageItem (CaseID, EvidenceID, CaseNumber, Description, StorageItemTypeID) SELECT c.CaseID, e.EvidenceID, c.CaseNumber, d.Description, t.StorageItemTypeID FROM tblCase c, tblEvidence e, tblStorageItemType t, (SELECT 'Knife' AS Description UNION ALL SELECT 'Coat') d WHERE c.CaseNumber = @p0 AND e.Description = @p0 AND t.ApplicationKey = 'EVIDENCE'", lNumber)
+        CourtTestData.Exec("INSERT INTO tblItemCheckout (StorageItemID, CheckOutDate, CheckOutTo_UserLogin) SELECT StorageItemID, GETDATE(), 'admin' FROM tblStorageItem WHERE CaseNumber = @p0 AND Description = 'Knife'", lNumber)
         Using lForm As New frmTrackingManagement(frmTrackingManagement.enumDisplayMode.MyCheckouts)
             lForm.Show()
             Application.DoEvents()
@@ -343,13 +343,13 @@ Public Class CaseListActionsTests
 
     <Fact>
     Public Sub ARecordAddedToImportedPaymentsAndCancelledLeavesNoRow()
-        CalReportsData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 10, '')", CaseSearchTests.NewCase().CaseNumber)
+        CourtTestData.Exec("INSERT INTO ImportedPayment (CaseNumber, PaymentAmount, ReferenceNumber) VALUES (@p0, 10, '')", CaseSearchTests.NewCase().CaseNumber)
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "ImportedPayments").QueryID)
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
-        Dim lCount As Object = CalReportsData.Exec("SELECT COUNT(*) FROM ImportedPayment")
+        Dim lCount As Object = CourtTestData.Exec("SELECT COUNT(*) FROM ImportedPayment")
         WithDialog(Of frmAdminDetail)(Sub(d) d.btnCancel.PerformClick(), Sub() CaseTabsTests.ToolClick(lList, lList.btnAddCaseToList, "ToolStrip_ItemClicked"))
-        Assert.Equal(lCount, CalReportsData.Exec("SELECT COUNT(*) FROM ImportedPayment"))
+        Assert.Equal(lCount, CourtTestData.Exec("SELECT COUNT(*) FROM ImportedPayment"))
     End Sub
 
     <Fact>
@@ -362,8 +362,8 @@ Public Class CaseListActionsTests
 
     <Fact>
     Public Sub OfficerSchedulesImportedAsAvailableTimesAndAnEndBeforeItsStartRefused()
-        Dim lPartyID As Integer = CalReportsData.NewParty("OFF", "Officer")
-        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/20/2026', '900', '1130'), (@p0, '12/21/2026', '1400', '1300')", lPartyID)
+        Dim lPartyID As Integer = CourtTestData.NewParty("OFF", "Officer")
+        CourtTestData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/20/2026', '900', '1130'), (@p0, '12/21/2026', '1400', '1300')", lPartyID)
         Dim lRefused As Integer = CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID))
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
@@ -380,7 +380,7 @@ Public Class CaseListActionsTests
     Public Sub CasesWithOverdueCompliancesSentToCollections()
         Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
         For Each lCase As cCase In lCases
-            CalReportsData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY')", lCase.CaseID)
+            CourtTestData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY')", lCase.CaseID)
         Next
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OverdueCompliances").QueryID)
@@ -389,15 +389,15 @@ Public Class CaseListActionsTests
         lList.btnSelectAll.PerformClick()
         Assert.Equal({"Are you sure?: Send selected cases in this list to collections?", "List Action: List Action 'Send Cases to Collections' Complete"}, CashierTests.Through(Sub() lList.btnSendAllToCollections.PerformClick()))
         For Each lCase As cCase In lCases
-            Assert.IsType(Of Date)(CalReportsData.Exec("SELECT SentToCollectionDate FROM tblCase WHERE CaseID = @p0", lCase.CaseID))
+            Assert.IsType(Of Date)(CourtTestData.Exec("SELECT SentToCollectionDate FROM tblCase WHERE CaseID = @p0", lCase.CaseID))
         Next
     End Sub
 
     <Fact>
     Public Sub ACompletedComplianceKeptWhenItsCaseIsSentToCollections()
         Dim lCase As cCase = CaseSearchTests.NewCase()
-        CalReportsData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType, ComplianceAction) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY', NULL), (@p0, 1, DATEADD(day, -2, GETDATE()), 'PAY', 'PAID')", lCase.CaseID)
-        CalReportsData.Exec("INSERT INTO tblLookup (LookupGroup, Code, LookupKey, Active) VALUES ('ComplianceAction', 'COL', 'COLLECTIONFEE', 1)")
+        CourtTestData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType, ComplianceAction) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY', NULL), (@p0, 1, DATEADD(day, -2, GETDATE()), 'PAY', 'PAID')", lCase.CaseID)
+        CourtTestData.Exec("INSERT INTO tblLookup (LookupGroup, Code, LookupKey, Active) VALUES ('ComplianceAction', 'COL', 'COLLECTIONFEE', 1)")
         CourtGlobal.Globals.ClearGlobals("tblLookup")
         Try
             Dim lMain As frmMain = CaseSearchTests.MainForm
@@ -405,9 +405,9 @@ Public Class CaseListActionsTests
             Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
             lList.fgList.Rows(lList.fgList.FindRow(lCase.CaseNumber, 1, lList.fgList.Cols("CaseNumber").Index, False, True, False)).Selected = True
             CashierTests.Through(Sub() lList.btnSendAllToCollections.PerformClick())
-            Assert.Equal({"COL", "PAID"}, {"COL", "PAID"}.Where(Function(a) CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCaseCompliance WHERE CaseID = @p0 AND ComplianceAction = @p1", lCase.CaseID, a)) = 1))
+            Assert.Equal({"COL", "PAID"}, {"COL", "PAID"}.Where(Function(a) CInt(CourtTestData.Exec("SELECT COUNT(*) FROM tblCaseCompliance WHERE CaseID = @p0 AND ComplianceAction = @p1", lCase.CaseID, a)) = 1))
         Finally
-            CalReportsData.Exec("DELETE FROM tblLookup WHERE LookupKey = 'COLLECTIONFEE'")
+            CourtTestData.Exec("DELETE FROM tblLookup WHERE LookupKey = 'COLLECTIONFEE'")
             CourtGlobal.Globals.ClearGlobals("tblLookup")
         End Try
     End Sub
@@ -416,7 +416,7 @@ Public Class CaseListActionsTests
     Public Sub TheOverdueCompliancesOfTheD6CasesReportedToTheState()
         Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
         For Each lCase As cCase In lCases
-            CalReportsData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY')", lCase.CaseID)
+            CourtTestData.Exec("INSERT INTO tblCaseCompliance (CaseID, Complete, RequiredBy, ComplianceType) VALUES (@p0, 0, DATEADD(day, -1, GETDATE()), 'PAY')", lCase.CaseID)
         Next
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "D6Cases").QueryID)
@@ -424,7 +424,7 @@ Public Class CaseListActionsTests
         Assert.True(lList.btnD6CasesInList.Available)
         Assert.Equal({"Are you sure?: Process D6 for all cases in this list?", "List Action: List Action 'Process D6 for All Cases' Complete"}, CashierTests.Through(Sub() lList.btnD6CasesInList.PerformClick()))
         For Each lCase As cCase In lCases
-            Assert.IsType(Of Date)(CalReportsData.Exec("SELECT DateActionIssued FROM tblCaseCompliance WHERE CaseID = @p0", lCase.CaseID))
+            Assert.IsType(Of Date)(CourtTestData.Exec("SELECT DateActionIssued FROM tblCaseCompliance WHERE CaseID = @p0", lCase.CaseID))
         Next
     End Sub
 
@@ -432,10 +432,10 @@ Public Class CaseListActionsTests
     Public Sub FlaggedCitationsApprovedForTCATSAndTheSelectedOneUnApproved()
         Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
         For Each lCase As cCase In lCases
-            CalReportsData.Exec("INSERT INTO tblCitation (CaseID, CitationNumber, TCATSFlag, SendToTCATS) VALUES (@p0, @p1, 1, 0)", lCase.CaseID, "TC-" & lCase.CaseID)
-            CalReportsData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CitationID) SELECT @p0, 1, CitationID FROM tblCitation WHERE CitationNumber = @p1", lCase.CaseID, "TC-" & lCase.CaseID)
+            CourtTestData.Exec("INSERT INTO tblCitation (CaseID, CitationNumber, TCATSFlag, SendToTCATS) VALUES (@p0, @p1, 1, 0)", lCase.CaseID, "TC-" & lCase.CaseID)
+            CourtTestData.Exec("INSERT INTO tblCaseCharge (CaseID, ChargeCount, CitationID) SELECT @p0, 1, CitationID FROM tblCitation WHERE CitationNumber = @p1", lCase.CaseID, "TC-" & lCase.CaseID)
         Next
-        Dim lSent = Function(pCase As cCase) CBool(CalReportsData.Exec("SELECT SendToTCATS FROM tblCitation WHERE CaseID = @p0", pCase.CaseID))
+        Dim lSent = Function(pCase As cCase) CBool(CourtTestData.Exec("SELECT SendToTCATS FROM tblCitation WHERE CaseID = @p0", pCase.CaseID))
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "CitationsForTCATS").QueryID)
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
@@ -453,7 +453,7 @@ Public Class CaseListActionsTests
     Public Sub TheSelectedPendingEmailsCancelled()
         Dim lCases = {CaseSearchTests.NewCase(), CaseSearchTests.NewCase(), CaseSearchTests.NewCase()}
         For Each lCase As cCase In lCases
-            CalReportsData.Exec("INSERT INTO tblCaseEmail (CaseID, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@example.org', 'Hearing', 'Notice', GETDATE())", lCase.CaseID)
+            CourtTestData.Exec("INSERT INTO tblCaseEmail (CaseID, ToAddresses, Subject, Body, CreateDate) VALUES (@p0, 'clerk@example.org', 'Hearing', 'Notice', GETDATE())", lCase.CaseID)
         Next
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "PendingEmails").QueryID)
@@ -462,7 +462,7 @@ Public Class CaseListActionsTests
             lRow.Selected = lRow.Index > 0 AndAlso lCases.Take(2).Any(Function(c) c.CaseNumber = CStr(lRow("CaseNumber")))
         Next
         Assert.Equal({"Are you sure?: Cancel Pending Emails for selected rows?", "List Action: List Action 'Cancel Pending Emails' Complete"}, CashierTests.Through(Sub() ListAction(lList, "Cancel Pending Email").PerformClick()))
-        Assert.Equal({0, 0, 1}, lCases.Select(Function(c) CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCaseEmail WHERE CaseID = @p0", c.CaseID))))
+        Assert.Equal({0, 0, 1}, lCases.Select(Function(c) CInt(CourtTestData.Exec("SELECT COUNT(*) FROM tblCaseEmail WHERE CaseID = @p0", c.CaseID))))
     End Sub
 
     <Fact>
@@ -493,8 +493,8 @@ Public Class OfficerSchedulesListTests
     ''' <summary>Edit Source Table on a row opens the detail dialog; its OK writes the times to the row (the dialog's UPDATE names the table's columns as they are), which the list then shows under the names Import Officer Schedule reads.</summary>
     <Fact>
     Public Sub AnOfficerScheduleRowEditedFromTheList()
-        Dim lPartyID As Integer = CalReportsData.NewParty("OFF", "Officer")
-        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/22/2026', '800', '1000')", lPartyID)
+        Dim lPartyID As Integer = CourtTestData.NewParty("OFF", "Officer")
+        CourtTestData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/22/2026', '800', '1000')", lPartyID)
         Dim lID As Integer = CInt(ExportsTests.Scalar("SELECT MAX(OfficerScheduleID) FROM OfficerSchedule WHERE PartyID = @PartyID", "@PartyID", lPartyID))
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
@@ -511,15 +511,15 @@ Public Class OfficerSchedulesListTests
             Assert.Equal({"830", "1200"}, {CStr(lRow()("Start Time")), CStr(lRow()("End Time"))})
         Finally
             lList.Close()
-            CalReportsData.Exec("DELETE FROM OfficerSchedule WHERE OfficerScheduleID = @p0", lID)
+            CourtTestData.Exec("DELETE FROM OfficerSchedule WHERE OfficerScheduleID = @p0", lID)
         End Try
     End Sub
 
     ''' <summary>The list shown again after Import Officer Schedule has fewer rows than the one the user stood on; it shows them with no error.</summary>
     <Fact>
     Public Sub TheListShrunkByAnImportShowsAgainWithoutAnError()
-        Dim lPartyID As Integer = CalReportsData.NewParty("OFF", "Officer")
-        CalReportsData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/23/2026', '800', '900'), (@p0, '12/24/2026', '800', '900')", lPartyID)
+        Dim lPartyID As Integer = CourtTestData.NewParty("OFF", "Officer")
+        CourtTestData.Exec("INSERT INTO OfficerSchedule (PartyID, [Date], StartTime, EndTime) VALUES (@p0, '12/23/2026', '800', '900'), (@p0, '12/24/2026', '800', '900')", lPartyID)
         Dim lMain As frmMain = CaseSearchTests.MainForm
         lMain.OpenList(CourtGlobal.Globals.Queries.Single(Function(q) q.QueryKey = "OfficerSchedules").QueryID)
         Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last

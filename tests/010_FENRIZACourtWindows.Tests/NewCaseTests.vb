@@ -182,7 +182,7 @@ Public Class NewCaseChargesAndPartiesTests
 
     <Fact>
     Public Sub LeavingTheFirstTabWithARequiredPartyTypeMissingCreatesNoCase()
-        Dim lCount As Integer = CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCase"))
+        Dim lCount As Integer = CInt(CourtTestData.Exec("SELECT COUNT(*) FROM tblCase"))
         Using lForm As New frmNewCase(False)
             lForm.Show()
             Application.DoEvents()
@@ -193,7 +193,7 @@ Public Class NewCaseChargesAndPartiesTests
                 Dim lTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = lForm.Controls.Find("utcNewCase", True).Cast(Of Infragistics.Win.UltraWinTabControl.UltraTabControl).First
                 ' The message is followed by the party search, which the user closes.
                 Assert.StartsWith("Missing Required Parties: ", Assert.Single(ScanningTests.WithDialog(Of frmSearchParty)(Sub() lTabs.Tabs("charges").Selected = True, Sub(d) d.BeginInvoke(New Action(AddressOf d.Close)))))
-                Assert.Equal(lCount, CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCase")))
+                Assert.Equal(lCount, CInt(CourtTestData.Exec("SELECT COUNT(*) FROM tblCase")))
             Finally
                 lType.Required = False
             End Try
@@ -413,7 +413,7 @@ Public Class NewCaseSimpleTests
                 Assert.Empty(NewCaseTests.WithNewParty("Simpledefendant", Sub() GetType(frmNewCaseSimple).GetMethod("fgParties_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.fgParties, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)})))
                 Dim lCase As cCase = lForm.CaseFile
                 Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnFinishAdd.PerformClick))
-                Assert.Equal("SIMPLEDEFENDANT", CStr(CalReportsData.Exec("SELECT n.LastOrBusinessName FROM tblCase c JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID WHERE c.CaseID = @p0", lCase.CaseID)))
+                Assert.Equal("SIMPLEDEFENDANT", CStr(CourtTestData.Exec("SELECT n.LastOrBusinessName FROM tblCase c JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID WHERE c.CaseID = @p0", lCase.CaseID)))
             End Using
         Finally
             For Each lOpened As Form In lMain.MdiChildren.Except(lCases).ToList
@@ -523,13 +523,13 @@ Public Class NewCaseUnsetFinishKeyTests
     ''' <summary>On New Case a key of no code does not finish the case, which would save it and close the screen.</summary>
     <Fact>
     Public Sub AKeyOfNoCodeDoesNotFinishTheNewCase()
-        Dim lCount As Integer = CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCase"))
+        Dim lCount As Integer = CInt(CourtTestData.Exec("SELECT COUNT(*) FROM tblCase"))
         Using lForm As New frmNewCase(False)
             lForm.Show()
             Application.DoEvents()
             KeyNone(lForm, lForm.btnCancel)
             Assert.False(lForm.IsDisposed)
-            Assert.Equal(lCount, CInt(CalReportsData.Exec("SELECT COUNT(*) FROM tblCase")))
+            Assert.Equal(lCount, CInt(CourtTestData.Exec("SELECT COUNT(*) FROM tblCase")))
         End Using
     End Sub
 

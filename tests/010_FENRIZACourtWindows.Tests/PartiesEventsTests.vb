@@ -128,7 +128,7 @@ Public Class PartiesEventsTests
         lCaseParty.CaseID = lCase.CaseID
         lCaseParty.Save()
         Dim lCaseAddress As cPartyAddress = lParty.PartyAddresses.Cast(Of cPartyAddress).Single(Function(a) a.Address1 = "2 CASE ST")
-        CalReportsData.Exec("INSERT INTO tblCasePartyAddress (CasePartyID, PartyAddressID) VALUES (@p0, @p1)", lCaseParty.CasePartyID, lCaseAddress.PartyAddressID)
+        CourtTestData.Exec("INSERT INTO tblCasePartyAddress (CasePartyID, PartyAddressID) VALUES (@p0, @p1)", lCaseParty.CasePartyID, lCaseAddress.PartyAddressID)
         Dim lOpened As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
         lOpened.Load(lCase.CaseID)
         Using lForm As New frmEditParty(lOpened.CaseParties.GetByPartyID(lParty.PartyID).Party, lOpened) With {.IsCaseParty = True, .CasePartyID = lCaseParty.CasePartyID}

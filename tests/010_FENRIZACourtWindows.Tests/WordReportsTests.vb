@@ -124,7 +124,7 @@ Public Class PrintMenusTests
         Dim lItem As ToolStripItem = lDocket.mnuBatchPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Hearing Notice")
         Dim lText As String = Nothing
         WithDialog(Of frmReport)(Sub(r)
-                                     lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                     lText = String.Join(vbLf, CalendarsAndReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
                                      r.Close()
                                  End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lItem, "ToolStrip_ItemClicked"))
         Assert.Contains(lCase.CaseNumber & "  Batchdefendant", lText)
@@ -146,7 +146,7 @@ Public Class PrintMenusTests
             Dim lPrint = CType(lBond.utmMain.Tools("Print"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
             Dim lTool = lPrint.Tools.Cast(Of Infragistics.Win.UltraWinToolbars.ToolBase).Single(Function(t) t.SharedProps.Caption = "Bond Issued")
             WithDialog(Of frmReport)(Sub(r)
-                                         lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                         lText = String.Join(vbLf, CalendarsAndReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
                                          r.Close()
                                      End Sub, Sub() GetType(ucCaseBond).GetMethod("utmMain_ToolClick", lFlags).Invoke(lBond, {lBond.utmMain, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(lTool, Nothing)}))
         End Using
@@ -174,7 +174,7 @@ Public Class PrintMenusTests
             Dim lItem As ToolStripItem = lTab.mnuPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Docket Events")
             ' The click as the menu hands it on (Mono's PerformClick raises no DropDownItemClicked).
             WithDialog(Of frmReport)(Sub(r)
-                                         lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                         lText = String.Join(vbLf, CalendarsAndReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
                                          r.Close()
                                      End Sub, Sub() GetType(ToolStripDropDownItem).GetMethod("OnDropDownItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lTab.mnuPrint, {New ToolStripItemClickedEventArgs(lItem)}))
             Assert.Contains(vbLf & lCase.CaseNumber & "  ", lText)
@@ -199,7 +199,7 @@ Public Class PrintMenusTests
             lHost.Show()
             lGrid.fgProcessAction.Row = lGrid.fgProcessAction.Rows.Fixed
             Dim lShown = CourtFixture.MessagesOf(Sub() WithDialog(Of frmReport)(Sub(r)
-                                                                                 lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                                                                 lText = String.Join(vbLf, CalendarsAndReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
                                                                                  r.Close()
                                                                              End Sub, Sub() PartiesEventsTests.ToolClick(lGrid, lGrid.PrintMenu.DropDownItems("ProcessAction"), "toolClick")))
             Assert.Empty(lShown)

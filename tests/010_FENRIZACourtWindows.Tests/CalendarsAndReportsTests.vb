@@ -5,7 +5,7 @@ Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Windows
 Imports Xunit
 
-Friend Module CalReportsData
+Friend Module CourtTestData
     Public Function Exec(ByVal pSql As String, ParamArray pValues() As Object) As Object
         Dim lCmd = CourtGlobal.Database.GetCommand(pSql)
         For i As Integer = 0 To pValues.Length - 1
@@ -57,7 +57,7 @@ Friend Module CalReportsData
 End Module
 
 <Collection("Court")>
-Public Class CalReportsTests
+Public Class CalendarsAndReportsTests
 
     Friend Shared Function Viewer(ByVal pControl As Control) As Control
         If TypeOf pControl Is CrystalDecisions.Windows.Forms.CrystalReportViewer Then Return pControl
@@ -311,7 +311,7 @@ Public Class CalendarsReportsAndInCourtTests
         NewCase("EVD-1", "OPEN", lJudge, #3/4/2031 9:00:00 AM#, "Arraignment")
         Dim lShown As List(Of String) = Nothing
         ' The date pickers hold the time of day at which the report was asked for.
-        Assert.Contains("EVD-1", CalReportsTests.RunReport("CourtEventsByDate", CalReportsTests.Dates("3/4/2031 2:00:00 PM", "3/4/2031 2:00:00 PM"), lShown))
+        Assert.Contains("EVD-1", CalendarsAndReportsTests.RunReport("CourtEventsByDate", CalendarsAndReportsTests.Dates("3/4/2031 2:00:00 PM", "3/4/2031 2:00:00 PM"), lShown))
     End Sub
 
     <Fact>
@@ -375,7 +375,7 @@ Public Class CalendarsReportsAndInCourtTests
         Dim lText As String = Nothing
         ' The form shows in the report viewer, as a dialog.
         WithDialog(Of frmReport)(Sub(r)
-                                     lText = String.Join(vbLf, CalReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
+                                     lText = String.Join(vbLf, CalendarsAndReportsTests.Viewer(r).Controls.OfType(Of TextBox).Single.Lines)
                                      r.Close()
                                  End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnIndigentStatusForm, "ToolStrip_ItemClicked"))
         Assert.Contains("CaseID: " & lCase.CaseID, lText)
@@ -423,7 +423,7 @@ Public Class PleaFormAndCalendarGridTests
                                      End Sub, Sub() PartiesEventsTests.ToolClick(lDocket, lDocket.btnPleaForm, "ToolStrip_ItemClicked"))
         Dim lText As String
         Using lReport As frmReport = lMain.MdiChildren.OfType(Of frmReport).Last
-            lText = String.Join(vbLf, CalReportsTests.Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines)
+            lText = String.Join(vbLf, CalendarsAndReportsTests.Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines)
         End Using
         Assert.Contains("InCourtPlea: 1 - Guilty", lText)
         Assert.Contains(lCase.CaseNumber & "  Pleadefendant", lText)
@@ -617,7 +617,7 @@ Public Class LabelReportsTests
         Dim lShown As New List(Of String)
         Dim lTake As Action = Sub()
                                   For Each lReport In Application.OpenForms.OfType(Of frmReport).Except(lBefore).Where(Function(f) f.Visible).ToList
-                                      lShown.Add(String.Join(vbLf, CalReportsTests.Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines))
+                                      lShown.Add(String.Join(vbLf, CalendarsAndReportsTests.Viewer(lReport).Controls.OfType(Of TextBox).Single.Lines))
                                       lReport.Close()
                                   Next
                                   For Each lError In Application.OpenForms.OfType(Of FENRIZA.Court.CourtControls.frmExceptionMessage).Where(Function(f) f.Visible).ToList
