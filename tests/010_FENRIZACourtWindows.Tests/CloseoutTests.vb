@@ -1,6 +1,6 @@
 ' Accounting's closeouts (frmCloseout as frmMain's Finance Closeout and Cashier Closeout open it)
 ' on a day of their own, and the payment plan's Add Case and the issued bonds' Add Bond, on the
-' rows that 022's Schema/Court.sql and Closeout010.sql seed.
+' rows that 022's Schema/Court.sql seeds.
 Imports System.Windows.Forms
 Imports FENRIZA.Court.Business
 Imports FENRIZA.Court.Windows
