@@ -1,4 +1,4 @@
-' Regressions of the Admin and Tools menus' screens, each through its
+' The Admin and Tools menus' screens, each through its
 ' screen as frmMain opens it (frmAdmin with its settings, the party editor's user login).
 Imports System.Windows.Forms
 Imports C1.Win.C1FlexGrid

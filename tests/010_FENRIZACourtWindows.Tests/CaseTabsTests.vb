@@ -1014,7 +1014,7 @@ Public Class CodefendantsFieldsAndSearchTests
         End Using
     End Sub
 
-    ''' <summary>Case Search by file date lists the cases filed that day (by query CaseNumberSearch; the default search failed on a date box).</summary>
+    ''' <summary>Case Search by file date lists the cases filed that day (by query CaseNumberSearch).</summary>
     <Fact>
     Public Sub CaseSearchByFileDateListsTheCasesFiledThatDay()
         Dim lCase As cCase = CaseSearchTests.NewCase()
