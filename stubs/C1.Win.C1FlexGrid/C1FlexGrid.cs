@@ -377,7 +377,7 @@ namespace C1.Win.C1FlexGrid
         public Row AddItem(string item) { return AddItem(item, DataEnd); }
         public Row AddItem(string item, int index)
         {
-            return AddItem((item ?? "").Split('\t'), index, Cols.Fixed > 0 && (item ?? "").StartsWith("\t") ? 0 : 0);
+            return AddItem((item ?? "").Split('\t'), index, 0);
         }
         public Row AddItem(object[] items, int rowIndex, int colIndex)
         {
