@@ -211,13 +211,13 @@ Namespace FENRIZA.Shared.ImageManipulation
         End Sub
 
         ''' <summary>Adds a page, of the image's size, for each page of the image.</summary>
-        Private Shared Sub AddImagePages(ByVal lTarget As PdfDocument, ByVal pImage As Byte())
+        Private Shared Sub AddImagePages(ByVal pTarget As PdfDocument, ByVal pImage As Byte())
             Using lImages As New MemoryStream(pImage)
                 For Each lPageOf As Bitmap In ImageConversion.Tiff.Pages(lImages)
                     Using lPage As Bitmap = lPageOf, lMs As New MemoryStream
                         lPage.Save(lMs, ImageFormat.Png)
                         Using lXImage As XImage = XImage.FromStream(lMs)
-                            Dim lPdfPage As PdfPage = lTarget.AddPage
+                            Dim lPdfPage As PdfPage = pTarget.AddPage
                             lPdfPage.Width = XUnit.FromPoint(lXImage.PointWidth)
                             lPdfPage.Height = XUnit.FromPoint(lXImage.PointHeight)
                             Using g As XGraphics = XGraphics.FromPdfPage(lPdfPage)
