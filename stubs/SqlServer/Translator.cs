@@ -310,7 +310,7 @@ sealed class Translator
             {
                 int j = i + 1; string expr;
                 if (j < t.Count && t[j].IsOp("(")) { int c = Lexer.Close(t, j); var inner = new Translator(bind); expr = "(" + inner.Render(t.GetRange(j + 1, c - j - 1)) + ")"; j = c + 1; }
-                else { expr = Render1(t[j]); j++; }
+                else { expr = RenderToken(t[j]); j++; }
                 if (j < t.Count && t[j].Is("PERCENT")) j++;
                 if (j + 1 < t.Count && t[j].Is("WITH") && t[j + 1].Is("TIES")) j += 2;
                 limits[depth] = expr; i = j - 1; continue;
@@ -318,13 +318,13 @@ sealed class Translator
             if (k.Is("AS") && i + 1 < t.Count && t[i + 1].IsName) Aliases[t[i + 1].S] = t[i + 1].S;
             if (k.IsName && !Names.ContainsKey(k.S)) Names[k.S] = k.S;
             if (k.K == K.Word && PgReserved.Contains(k.S) && !(i + 1 < t.Count && t[i + 1].IsOp("(")) && !k.Is("ILIKE")) { sb.Append(" \"").Append(k.S.ToLowerInvariant()).Append('"'); continue; }
-            sb.Append(' ').Append(Render1(k));
+            sb.Append(' ').Append(RenderToken(k));
         }
         if (limits.Remove(0, out var last)) sb.Append(" LIMIT ").Append(last);
         return sb.ToString().Trim();
     }
 
-    string Render1(Tok k) => k.K switch
+    string RenderToken(Tok k) => k.K switch
     {
         K.Ident => System.Text.RegularExpressions.Regex.IsMatch(k.S, "^[A-Za-z_][A-Za-z0-9_]*$") ? "\"" + k.S.ToLowerInvariant() + "\"" : "\"" + k.S.Replace("\"", "\"\"") + "\"",
         K.Word when k.S.Contains('#') => "\"" + k.S.ToLowerInvariant() + "\"",
