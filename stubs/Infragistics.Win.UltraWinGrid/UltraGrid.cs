@@ -124,7 +124,6 @@ namespace Infragistics.Win.UltraWinGrid
         public ContextMenuStrip ContextMenuStripGrid { get => View.ContextMenuStrip; set => View.ContextMenuStrip = value; }
         public override ContextMenuStrip ContextMenuStrip { get => View.ContextMenuStrip; set => View.ContextMenuStrip = value; }
         public override ContextMenu ContextMenu { get => View.ContextMenu; set => View.ContextMenu = value; }
-        public string Text2 { get; set; }
         public IUIElementCreationFilter CreationFilter { get; set; }
         public object DrawFilter { get; set; }
         public UpdateMode UpdateMode { get; set; }
