@@ -172,8 +172,7 @@ namespace C1.Win.C1FlexGrid
 
         internal T Make()
         {
-            var item = new T { Grid = Grid, Owner = List };
-            return item;
+            return new T { Grid = Grid, Owner = List };
         }
         internal void Put(int at, T item) { List.Insert(at, item); }
         internal void Take(int at) { List.RemoveAt(at); }
