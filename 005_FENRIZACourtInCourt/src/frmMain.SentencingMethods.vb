@@ -125,7 +125,7 @@ Partial Public Class frmMain
                 ' Clears any application wait cursor once the lookup dialog is visible.
                 AddHandler lookupForm.Shown, AddressOf HandleFormShown
                 If lookupForm.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso lookupForm.SelectedItems.Count > 0 Then
-                    ' Bug 2651 Delete Fees that are not assessed or paid for the charge
+                    ' Delete Fees that are not assessed or paid for the charge
                     If Me.ucCaseFees.CaseFees.Count > 0 Then
                         Dim question As String = "This case already contains fees.  Do you want to delete the existing fees?"
                         If (MessageBox.Show(question, "Delete Existing Fees", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes) Then
@@ -277,7 +277,7 @@ Partial Public Class frmMain
 
                             bFirstRow = False
                         Else
-                            'Bug 2521 Hide and unhide the fees panel on cases with no charges does not 
+                            ' Hide and unhide the fees panel on cases with no charges does not 
                             'populated the factype.  Need this method to unselect the charges when it is being loaded
                             'so that the chargetype does not show in the titlebar.
 
@@ -416,12 +416,10 @@ Partial Public Class frmMain
             Application.UseWaitCursor = False
             Application.DoEvents()
             Me.ucCaseFees.UpdateTab()
-            'Bug 2492 Start
             If (CheckSenderForSentencingControl(sender, Me.btnSentencingAssessAllFees)) Then
                 LoadSentencingCaseFeesGrid()
                 UpdateTabSentencingText(utcSentencing.Tabs("COSTS AND FINES"))
             End If
-            'Bug 2492 End
         End Try
     End Sub
 

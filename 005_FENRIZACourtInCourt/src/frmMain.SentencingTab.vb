@@ -154,7 +154,7 @@ Partial Public Class frmMain
         Return statuteID
     End Function
 
-    '#4672 Need to reload charges grid because it has become stale-filtered Here is where the check will be done. 
+    ' Need to reload charges grid because it has become stale-filtered Here is where the check will be done. 
     'Should it not look to see what 1 has that 2 doesn't or vis versa, this is just quick way of doing it.
     'Had it been a smaller grid or more alerted to the changes then only update then. Which this was would
     'almost certainly be a refresh on the case.
@@ -169,7 +169,7 @@ Partial Public Class frmMain
 
         If currentCharges Is Nothing Then Return True
 
-        'IN-G 2888 Alter for the passed in list of cases, to allow for the current selected charges
+        ' Alter for the passed in list of cases, to allow for the current selected charges
         'to be pared down and at least handle a scenario when the sentencing case gets refreshed.
         Dim list As List(Of cCaseCharge) =
             (From x As FENRIZA.Court.Business.cCase In cases
@@ -270,7 +270,7 @@ Partial Public Class frmMain
     ''' display reflects the pair.
     ''' </summary>
     Private Sub PopulateCommunityServiceFields(pCaseCharge As cCaseCharge)
-        'IN-G-1849-Disconnect between fields
+        ' Disconnect between fields
         If pCaseCharge IsNot Nothing Then
             Me.UcNumCommunityService.CostsOfSupervision = pCaseCharge.CostOfSupervisionRate
             Me.UcNumCommunityService.Hours = pCaseCharge.CommunityServiceHours
@@ -302,7 +302,7 @@ Partial Public Class frmMain
 
         Me.lkpCountyOfSupervision.BaseItem = charge
 
-        'IN-G-1849-Disconnect between fields
+        ' Disconnect between fields
         Me.PopulateCommunityServiceFields(charge)
 
         ' The court-type-specific group is used when it exists. For example, for a court type code
@@ -480,7 +480,7 @@ Partial Public Class frmMain
         ' The dates are stored as MM/dd/yyyy text, not as date values, so sorting or comparing
         ' these cells is textual.
         row(SentencingGridColumns.EffectiveDate) = pCaseFee.EffectiveDate.ToString("MM/dd/yyyy")
-        'IN-G- #164 Added DUE Column
+        ' Added DUE Column
         row(SentencingGridColumns.FeeDueDate) = pCaseFee.DueDate.ToString("MM/dd/yyyy")
 
     End Sub

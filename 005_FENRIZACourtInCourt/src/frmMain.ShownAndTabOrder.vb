@@ -34,7 +34,7 @@ Partial Public Class frmMain
             ' and receive the empty list.
             If firstCase IsNot Nothing Then
 
-                'added for issue ONCOURT-48 dockets showing up event. this is so the DocketCase does not change if primary case is changed.
+                'added for dockets showing up event. this is so the DocketCase does not change if primary case is changed.
                 _ucDockets = New ucDockets(AddressOf ShowDockLookups, CreateUpdateActionForAllTabs(Nothing, Nothing, DateTime.MinValue))
                 _ucDockets.Dock = DockStyle.Fill
                 _ucDockets.DocketCase = firstCase

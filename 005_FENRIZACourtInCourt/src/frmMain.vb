@@ -139,9 +139,8 @@ Partial Public Class frmMain
     Private _caseListByCaseQueries As List(Of cQuery)
 
 
-    'Part of fix to Case# 042913070, make multiple copies of a form print.
+    'Part of fix to make multiple copies of a form print.
     Private DefaultPrinterName As String
-    'end of part or fix to Case# 042913070.
 
     Private _currentICPButtons As ICPButtons
 

@@ -78,7 +78,7 @@ Partial Public Class frmMain
                 arrCodeInfo = strCodeInfo.Split("|".ToCharArray())
                 strCode = arrCodeInfo(0).Trim()
 
-                ' TTN-82: Do not allow invalidated Docket Codes
+                ' Do not allow invalidated Docket Codes
                 If CourtGlobals.Globals.DocketCodes.GetByDocketCode(strCode) IsNot Nothing Then
 
                     btn.Text = String.Format(kTextFormat, strCode.ToUpper())
@@ -256,7 +256,6 @@ Partial Public Class frmMain
         End If
 
     End Sub
-    ' TTN-508
     Private Sub HandleDateChosen(sender As Object, e As EventArgs) Handles _
         btnCourtDecisionDate.Click,
         btnDLSuspensionEndDate.Click,

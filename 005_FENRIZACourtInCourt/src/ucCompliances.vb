@@ -251,7 +251,7 @@ Public Class ucCompliances
                         'If the user changed the complete date then use the supplied date.
                         'if the user unchecks the Completed flag, then clear out the complete date.
 
-                        'Issue # 17, Default completed On date is current date 
+                        ' Default completed On date is current date 
                         If Me.CompleteButton.Selected AndAlso .CompleteDate <= DateTime.MinValue AndAlso _pastCompletedDate = False Then
                             .CompleteDate = CourtGlobals.Globals.Database.GetCurrentDateTime()
 

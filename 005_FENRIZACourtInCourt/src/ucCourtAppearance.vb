@@ -131,7 +131,7 @@ Public Class ucCourtAppearance
 		' type "XY" that group is "CourtAppearanceXY".
 		Dim lookupgroup As String = "CourtAppearance"
 		If firstCase IsNot Nothing Then
-			' 07/09/2024 Make the "Court Appearance Lookup Group" use the County Code (PG). SFJIS-3855
+			' 07/09/2024 Make the "Court Appearance Lookup Group" use the County Code (PG).
 			lookupgroup = If(CourtGlobals.Globals.Lookups.Any(Function(x) x.LookupGroup = "CourtAppearance" & firstCase.CourtType.CourtType), "CourtAppearance" & firstCase.CourtType.CourtType, "CourtAppearance")
 			If _firstEvent IsNot Nothing Then
                 ' Only the first case's event is kept; SaveCourtAppearance writes the codes and
@@ -256,7 +256,6 @@ Public Class ucCourtAppearance
                         Dim pt As String = cp.CasePartyType
                         r.Item(fgCol.PartyType) = pt
                         cp.MemoryCasePartyTypeClassification = cCaseParty.CasePartyTypeClassification.DefendantPartyType
-                        'fix for IJIS-59
                         If String.Compare(cp.CasePartyType, "def", True) = 0 Then
                             r.Item(fgCol.Present) = ce.Present
                             If ce.DefendantPresentDate > Date.MinValue Then

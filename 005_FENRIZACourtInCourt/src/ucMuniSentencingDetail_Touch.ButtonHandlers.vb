@@ -11,7 +11,7 @@ Partial Public Class ucMuniSentencingDetail_Touch
         Dim charge = CurrentCharge
         If charge Is Nothing Then Exit Sub
 
-        'UCHG-288 Need to default Court Action to Docket instead of Sentenced for traffic violations in ICP
+        ' Need to default Court Action to Docket instead of Sentenced for traffic violations in ICP
         Dim actionTypeList = "CourtActionTaken" & charge.ParentCase.CourtTypeCode
         Dim CourtActionTakenLookup = Globals.Lookups.GetLookups(actionTypeList, "", "")
         Dim lkupParkSent As cLookup = Nothing
@@ -125,7 +125,7 @@ Partial Public Class ucMuniSentencingDetail_Touch
     End Sub
 
     Private Sub btnCourtFinalPlea_Click(sender As Object, e As EventArgs) Handles btnCourtFinalPlea.Click
-        'UCHG-138 Traffic Charges Court Final Plea on Muni Touch ICP should include Not Guilty as an option
+        ' Traffic Charges Court Final Plea on Muni Touch ICP should include Not Guilty as an option
         Dim charge = CurrentCharge
         If charge Is Nothing Then Exit Sub
 
@@ -189,7 +189,7 @@ Partial Public Class ucMuniSentencingDetail_Touch
     Private Sub Populate_btnCourtFinalPlea()
         Dim charge = CurrentCharge
 
-        'UCHG-138 Traffic Charges Court Final Plea on Muni Touch ICP should include Not Guilty as an option
+        ' Traffic Charges Court Final Plea on Muni Touch ICP should include Not Guilty as an option
         If charge IsNot Nothing Then
             Dim finalPleaListName = "CourtFinalPlea" & charge.ParentCase.CourtTypeCode
             Dim finalPleaLookup = Globals.Lookups.GetLookups(finalPleaListName, "", "")
