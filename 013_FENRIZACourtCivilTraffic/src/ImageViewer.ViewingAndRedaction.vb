@@ -340,7 +340,7 @@ ByVal e As System.Windows.Forms.MouseEventArgs) Handles IXView.MouseMove
                 IXNotate.Layers.Brand(IXView.Image.BitsPerPixel)
             End If
             Using memStream As New System.IO.MemoryStream
-                ' Fix for Bug# 2759 (PDF stream not being closed)
+                ' Fix for PDF stream not being closed
                 IXView.Image.SaveStream(memStream, Drarivan.ImagXpressSdk.ImageXFormat.Tiff)
                 _redactionStream = [Shared].ImageManipulation.ImageHelper.CompressTiffToStream(memStream, Not blackAndWhite)
             End Using

@@ -40,7 +40,6 @@ Public Class cBatchCitation
         End Get
     End Property
 
-    'MS-838
     ''' <summary>
     ''' Total Number of Citations in the batch card
     ''' </summary>
