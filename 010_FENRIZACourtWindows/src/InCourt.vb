@@ -91,7 +91,7 @@ Public NotInheritable Class InCourt
 				' The current event must already be on pcase, or GetByEventID returns nothing
 				' here.
 				If CourtGlobal.Globals.Settings.MuniSystem Then
-					'vb18-364 Request:7338 Set the PONE ReSet date and status
+					' Set the PONE ReSet date and status
 					pcase.CaseEvents.GetByEventID(currentEvent.EventID).ContinuedToCaseEventID = lCaseEventID
 					pcase.CaseEvents.GetByEventID(currentEvent.EventID).Save()
 
@@ -261,7 +261,7 @@ Public NotInheritable Class InCourt
 				lUseCode = CInt16FromObj(CourtGlobal.Globals.Lookups.GetCodeFromDescription("CONTINUANCE", "QuerySpecialUseCodes"))
 			End If
 
-			' vb18-1179 Fixed. Null reference exception in Event continued
+			' Fixed. Null reference exception in Event continued
 				Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByCourtTypeSpecialUseCode(pcCase.CourtTypeID, lUseCode)
 				' Only queries whose type is "report" print; other query types skip straight to
 				' the refresh.
@@ -281,7 +281,7 @@ Public NotInheritable Class InCourt
 							.AddBaseItem(lDefAttyCaseParty.ToBaseItem, "DEFATTCasePartyID", False, True)
 						End If
 					End With
-					' VB18-2494 Added ShowDialog parameter to control whether paging dialog will be shown or not.
+					' Added ShowDialog parameter to control whether paging dialog will be shown or not.
 					If showDialogForm = False Then previousEvent = lNextEvent
 					Printing.Print(lReport, pcCase, previousEvent, showDialogForm, Nothing, False)
 					lDefCaseParty = Nothing
@@ -393,13 +393,13 @@ Public NotInheritable Class InCourt
 		Dim lUseCode As Int16
 		lUseCode = CInt16FromObj(CourtGlobal.Globals.Lookups.GetCodeFromDescription("PLEA", "QuerySpecialUseCodes"))
 		Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByCourtTypeSpecialUseCode(pcCase.CourtTypeID, lUseCode)
-		' vb18-940 fixed query error and report name with No Bond
+		' fixed query error and report name with No Bond
 		Dim lReport As IReport = bReport.CreateReport(lQuery, lCaseDocket, Nothing, Nothing)
 
 		lReport.AddBaseItem(pcCase.ToBaseItem, False)
 
 		lReport.AddBaseItem(pcCase.CaseParties.GetByPartyIDCasePartyType(pcCase.FirstDefendantID, "DEF").ToBaseItem, False)
-		' vb18-43 change to use event from interface
+		' change to use event from interface
 		lReport.AddBaseItem(pcCase.CaseEvents.GetByEventID(pEvent.EventID).ToBaseItem, False)
 
 		lReport.PrinterName = lQuery.Printer

@@ -354,7 +354,6 @@ Public Class cScanFunctions
           If String.Compare(fileType, "tif", True) = 0 Then
             Dim img As System.Drawing.Image = Nothing
 
-            'D3820 code start
             'See if single pages are available
             If FENRIZA.Shared.ImageConversion.Tiff.PageCount(myfile) > 1 Then
               'Get as List of Bitmaps
@@ -367,7 +366,6 @@ Public Class cScanFunctions
               'Clear bmList
               bm.Clear()
               bm = Nothing
-              'D3820 code end
             Else
               img = System.Drawing.Image.FromFile(myfile)
               Me.HandlePageScanned(img)

@@ -24,7 +24,7 @@ Public Class frmAddLien
             ' sync stops the interest date from following the judgment date. The interest date is
             ' also made editable again.
             _syncDates = False
-            'ISSUE 336125 - When a case is created via an import there are no values for
+            ' When a case is created via an import there are no values for
             'judgement date and or Interest start date. So we are trying to access a December 30th, 1899 date variable
             pdbInterest.Enabled = True
             If Not _selectedInterestType Is Nothing Then
@@ -152,7 +152,7 @@ Public Class frmAddLien
 
     Private Sub frmAddLien_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         InitializeInterestTypeCombo()
-        'issue 336125 - When a case is created via an import there are no values for
+        ' When a case is created via an import there are no values for
         'judgement date and or Interest start date. So we are trying to access a December 30th, 1899 date variable
         pdbJudgement.Value = Globals.Database.GetCurrentDateTime()
         ' After the combo setup has run, the interest start date always starts equal to the
@@ -181,7 +181,6 @@ Public Class frmAddLien
             ' type before the lien default below is applied.
             .DataSource = comboitems
         End With
-        'JIRA:2642
         If defaultintereset > 0 Then cboInterestType.SelectedValue = defaultintereset
     End Sub
 
@@ -313,7 +312,7 @@ Public Class frmAddLien
             ClearFG()
             Me.Description = Me.txtDescription.Text
 
-            'JIRA 2785 - This needs to be the judgment date and not inspection date
+            ' This needs to be the judgment date and not inspection date
             Me.JudgementDate = Me.pdbJudgement.Value
             Me.InterestStartDate = Me.pdbInterest.Value
             ' Converts the percent back to a fraction: "5" becomes 0.05.

@@ -129,7 +129,7 @@ Partial Public Class frmAdmin
                             ' UserGUID stays 0 when the password is not encrypted, and that 0
                             ' is written to the row below.
                             Dim iUserGUID As Integer = 0
-                            '46979 - Allow encrypting password.  The user may not need to be encrypted
+                            ' Allow encrypting password.  The user may not need to be encrypted
                             If frm.EncryptPassword Then
                                 sNewPass = cPartyUser.EncryptPassword(frm.NewPassword, iUserGUID)
                             End If

@@ -301,7 +301,6 @@ Partial Public Class frmCaseInformation
                 Me.tabGeneral.Controls.Add(Me.General)
                 Me.General.BringToFront()
             Else
-                'CASE-14387
                 If Me.CaseObject Is Nothing OrElse Me.CaseObject.CourtTypePresentation Is Nothing Then
                     ClearGeneralScreen(Me.General)
                     Me.tabGeneral.Controls.Remove(Me.General)
@@ -309,7 +308,6 @@ Partial Public Class frmCaseInformation
                 ElseIf String.Compare(Me.General.GeneralPresentationKey, Me.CaseObject.CourtTypePresentation.GeneralPresentationKey, True) = 0 AndAlso Me.tabGeneral.Contains(Me.General) Then
                     Me.General.CaseObject = Me.CaseObject
                     Me.General.BringToFront()
-                    'End CASE-14387
                 Else
 
                     ClearGeneralScreen(Me.General)
@@ -421,7 +419,6 @@ Partial Public Class frmCaseInformation
         Dim sDestFile As String
 
         Try
-            'CASE-12047
             If _eventLastImageOperation IsNot Nothing Then
 
                 If _eventLastImageOperation.ImageStream IsNot Nothing Then
@@ -439,7 +436,6 @@ Partial Public Class frmCaseInformation
                 Next
                 mCasesToSkip.Clear()
             End If
-            'End CASE-12047
 
         Catch ex As Exception
             CourtGlobal.ShowError(ex, "")
@@ -468,7 +464,7 @@ Partial Public Class frmCaseInformation
             ' for the sibling case, so "C" (67) becomes 66, "B".
             Dim prevDefendantIdentifier As Int32 = (Asc(currentCase.DefendantIdentifier.Trim().ToUpper()) - 1)
             Dim prevIdentifier As String = Chr(prevDefendantIdentifier)
-            'cases 10908 and 11881 if we are the defendant ID of A decrementing to Chr(64) will be the at sign but we want string.empty
+            ' if we are the defendant ID of A decrementing to Chr(64) will be the at sign but we want string.empty
             If prevDefendantIdentifier < 65 Then
                 prevIdentifier = String.Empty
             End If

@@ -16,7 +16,6 @@ Imports FENRIZALib
 Partial Public Class frmCaseInformation
     Inherits FENRIZA.DradaNo.FENRIZAForm
 
-    'ADMIN-3620
     Private Sub HideShowCaseInformationTabsNotRelatedToCourtType()
         If _case Is Nothing Then
             Exit Sub
@@ -24,7 +23,7 @@ Partial Public Class frmCaseInformation
 
         utcCase.Tabs("ucPaymentPlans").Visible = (_case IsNot Nothing) AndAlso _case.HasPaymentPlan
 
-        'FENRIZA-2860   show only one appeal (if any)
+        ' show only one appeal (if any)
         utcCase.Tabs("ucAppeal").Visible = (_case IsNot Nothing) AndAlso _case.Appeals.Count > 0 AndAlso CourtGlobal.Database.CurrentUser.Rights.CanAccess("AppealCase")
 
         ' A persisted text entry for frmCaseInformation/btnAppealCase can hide the appeal button.
@@ -149,7 +148,7 @@ Partial Public Class frmCaseInformation
 
         If utcCase?.SelectedTab IsNot Nothing AndAlso utcCase.SelectedTab.Key.ToLower = "uccasecharges" Then
             Dim stab As String
-            'Force Refresh of Charges Control TX 12399
+            'Force Refresh of Charges Control
             stab = utcCase.SelectedTab.Key
             ' Clearing SelectedTab first makes reselecting the same key raise SelectedTabChanged
             ' again, which reloads the charges tab.
@@ -247,13 +246,12 @@ Partial Public Class frmCaseInformation
                     Else
                         'The current tab isn't visible for this case type.  
                         'Force the select tab changed event by setting the 
-                        'selected tab to nothing and then selecting the general tab TX 9118
+                        'selected tab to nothing and then selecting the general tab
                         utcCase.SelectedTab = Nothing
                         utcCase.SelectedTab = utcCase.Tabs("General")
                     End If
                 Else
                     'nothing was selected.   default to the general tab 
-                    'TX 9118
                     utcCase.SelectedTab = Nothing
                     utcCase.SelectedTab = utcCase.Tabs("General")
                 End If
@@ -280,7 +278,7 @@ Partial Public Class frmCaseInformation
                     btnJudge.Text = "JUDGE NOT SET"
                 End If
 
-                ' TRACKER-346  DIVISION
+                ' DIVISION
                 If _case.Division IsNot Nothing Then
                     btnDistrict_Case.Text = _case.Division.DivisionName
                 Else
@@ -424,7 +422,7 @@ Partial Public Class frmCaseInformation
             mnuTools.Visible = True
 
             Me.utcCase.Tabs("ucPaymentPlans").Appearance.Image = GetFlagForPaymentPlanTab()
-            ' 11/12/2014, low effort way to reduce risk on ticket 1871
+            ' 11/12/2014, low effort way to reduce risk
             utcCase.Tabs("ucAppeal").Appearance.ForeColor = GetTextColorForAppealsTab()
 
 

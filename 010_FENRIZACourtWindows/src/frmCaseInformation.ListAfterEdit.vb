@@ -18,12 +18,12 @@ Partial Public Class frmCaseInformation
         If fgList.IsDisposed Then Exit Sub
         If fgList.Disposing Then Exit Sub
         Try
-            '#7064 Only multi-edit from court information tab
+            ' Only multi-edit from court information tab
             _disableMultiEditForCourtDocket = True
             ' InCourtPrinting is raised only in list view, and the Finally lowers it under the
             ' same test. Keep both tests in step.
             If ViewMode = eViewMode.List Then
-                '#7425 Do not display previous images
+                ' Do not display previous images
                 Globals.InCourtPrinting = True
             End If
             ' Fixed rows hold headers, not case data.
@@ -53,7 +53,7 @@ Partial Public Class frmCaseInformation
                         Exit Sub
                     End If
                     If caseTask Is Nothing Then Exit Sub
-                    '#6333  Just update the task complete field.  If event updates for hearings create activities they need to
+                    ' Just update the task complete field.  If event updates for hearings create activities they need to
                     '       happen on a command not on a simple field change
                     caseTask.Complete = complete
                     caseTask.Save()
@@ -63,8 +63,8 @@ Partial Public Class frmCaseInformation
                     Exit Sub
                 End If
             End If
-            '#5691  End if columns do not have co name in field prop. sheet for tblCaseEvent should not use datattable.
-            If OpenMode = eOpenMode.CourtDocket Then  '#4662
+            ' End if columns do not have co name in field prop. sheet for tblCaseEvent should not use datattable.
+            If OpenMode = eOpenMode.CourtDocket Then
                 Dim str As String = fgList.Cols(e.Col).Name
                 ' The mapped name only picks the branch. The raw column name in str is still used
                 ' to read and write the cell.
@@ -88,11 +88,11 @@ Partial Public Class frmCaseInformation
                 Select Case strField.ToLower
                     Case "courtresult"
                         ' Set the flag that will cause old images to be ''hidden' as ncessary. Also clear all ' print variables - for multi-case court result process
-                        Globals.PreserveUserEnteredValues = True   ' #5243, 5246, 5247 - prevent images being removed
+                        Globals.PreserveUserEnteredValues = True   ' prevent images being removed
                         ' The multi-print counters are reset before a new court result is applied.
-                        _casesHandled = 0                          '5246  Reset for multi-print
+                        _casesHandled = 0                          ' Reset for multi-print
                         _reportsToPrint.Clear()
-                        Printing.ClearPrintVariables()                      ' #5173  clear print variables on court result so old data isn't there
+                        Printing.ClearPrintVariables()                      ' clear print variables on court result so old data isn't there
 
                         Dim courtResult As String = fgList.Rows(e.Row)(str).ToString.Trim
                         Dim rowsSelect As New List(Of Row)
@@ -111,7 +111,7 @@ Partial Public Class frmCaseInformation
                             End If
                         Next
 
-                        '#6053  Case info has to be changed for each row having an address to avoid a conflict exception which would only allow one change
+                        ' Case info has to be changed for each row having an address to avoid a conflict exception which would only allow one change
                         Try
                             ' This is cleared before any row is read, so a value left from an
                             ' earlier edit does not blank results.
@@ -261,7 +261,7 @@ Partial Public Class frmCaseInformation
                                 _chosenEvents.Item(i).Dispose()
                             Next
                             _chosenEvents.Clear()
-                            Globals.PreserveUserEnteredValues = False   ' #5243, 5246, 5247 - allow images being removed
+                            Globals.PreserveUserEnteredValues = False   ' allow images being removed
                         End Try
                     Case "present"
                         ' Convert.ToBoolean throws on a DBNull cell. The outer Catch then reports
@@ -278,7 +278,7 @@ Partial Public Class frmCaseInformation
                         cEvent.Save()
                         ' The check-in cell is refreshed after the save so it reflects the stored
                         ' event.
-                        SetCheckinField(cEvent, e.Row)  '#6950
+                        SetCheckinField(cEvent, e.Row)
                     Case "defpresent"
                         Dim present As Boolean = Convert.ToBoolean(fgList.Rows(e.Row)(str))
                         cEvent.Present = present
@@ -288,7 +288,7 @@ Partial Public Class frmCaseInformation
                             cEvent.DefendantPresentDate = Date.MinValue
                         End If
                         cEvent.Save()
-                        SetCheckinField(cEvent, e.Row)  '#6950
+                        SetCheckinField(cEvent, e.Row)
                     Case "defattypresent"
                         Dim present As Boolean = Convert.ToBoolean(fgList.Rows(e.Row)(str))
                         cEvent.DefAttyPresent = present
@@ -298,7 +298,7 @@ Partial Public Class frmCaseInformation
                             cEvent.DefAttyPresentDate = Date.MinValue
                         End If
                         cEvent.Save()
-                        SetCheckinField(cEvent, e.Row) '#6950
+                        SetCheckinField(cEvent, e.Row)
                     Case "pltfattypresent"
                         Dim present As Boolean = Convert.ToBoolean(fgList.Rows(e.Row)(str))
                         cEvent.PltfAttyPresent = present
@@ -308,7 +308,7 @@ Partial Public Class frmCaseInformation
                             cEvent.PltfAttyPresentDate = Date.MinValue
                         End If
                         cEvent.Save()
-                        SetCheckinField(cEvent, e.Row) '#6950
+                        SetCheckinField(cEvent, e.Row)
 
                     Case "plea", "courtfinalplea"
                         If CourtFinalPleaEditEnabled Then
@@ -418,7 +418,7 @@ Partial Public Class frmCaseInformation
                                 End If
                             End If
                         Next
-                    Case _timeColName.ToLower '#5608
+                    Case _timeColName.ToLower
                         If cEvent IsNot Nothing Then
                             ' The event start time is set but not saved in this branch. The cell
                             ' is rewritten with the converted date so it shows what was stored on
@@ -430,7 +430,7 @@ Partial Public Class frmCaseInformation
                     Case "routing"
                         'get the code from routing 
                         Dim fullRoutingCode As String = CStrFromObj(fgList.Rows(fgList.Row)(str))
-                        Dim cLoo As cLookup = Globals.Lookups.FirstOrDefault(Function(a) a.FullCode = fullRoutingCode)  '#4490
+                        Dim cLoo As cLookup = Globals.Lookups.FirstOrDefault(Function(a) a.FullCode = fullRoutingCode)
                         If cLoo IsNot Nothing Then
                             cEvent.Routing = cLoo.Code
                             cEvent.Save()
@@ -480,7 +480,7 @@ Partial Public Class frmCaseInformation
             ShowError(ex)
         Finally
             If ViewMode = eViewMode.List Then
-                '#7425 Resume restriction of old images
+                ' Resume restriction of old images
                 Globals.InCourtPrinting = False
             End If
             _disableMultiEditForCourtDocket = False

@@ -372,7 +372,7 @@ Partial Public Class frmCaseInformation
             ' Every shared list action is hidden, and then only the send and cancel pending-email
             ' buttons are shown.
             Case "pendingemails"
-                'FENRIZA 10631 Pending Email
+                ' Pending Email
                 SetVisibiltyInListActions("btnD6CasesInList", False)
                 SetVisibiltyInListActions("btnD6CasesInList2", False)
                 SetVisibiltyInListActions("btnFailedToCompleteSchool", False)
@@ -407,8 +407,8 @@ Partial Public Class frmCaseInformation
                 ' Passing the control's Name property instead of a literal keeps this line correct
                 ' if the button is renamed in the designer. The literal names elsewhere in this
                 ' method have to be updated by hand.
-                SetVisibiltyInListActions(btnSendPendingEmail.Name, True) 'FENRIZA 10391
-                SetVisibiltyInListActions(btnCancelPendingEmail.Name, True) 'FENRIZA 11375
+                SetVisibiltyInListActions(btnSendPendingEmail.Name, True)
+                SetVisibiltyInListActions(btnCancelPendingEmail.Name, True)
             ' Any value not listed above, an empty string included, lands here and hides every
             ' named action in the list.
             Case Else
@@ -456,14 +456,14 @@ Partial Public Class frmCaseInformation
             SetVisibiltyInListActions("btnShowWaitingFinalize", False)
             SetVisibiltyInListActions("btnShowWaitingFinalize2", False)
             SetVisibiltyInListActions("btnShowWaitingFinalize3", False)
-            ToolStripLabel1.Text = "" ' FENRIZA#: 3504
+            ToolStripLabel1.Text = ""
         Else
             SetVisibiltyInListActions("btnPendingDocuments", True)
             SetVisibiltyInListActions("btnPendingDocuments2", True)
             SetVisibiltyInListActions("btnShowWaitingFinalize", True)
             SetVisibiltyInListActions("btnShowWaitingFinalize2", True)
             SetVisibiltyInListActions("btnShowWaitingFinalize3", True)
-            ToolStripLabel1.Text = "Case:" ' FENRIZA#: 3504
+            ToolStripLabel1.Text = "Case:"
         End If
 
     End Sub

@@ -19,7 +19,7 @@ Partial Public Class frmCaseInformation
 #Region "List Management Methods"
 
     Private Sub ActivateAttorneyRegistration()
-        'FCXX-177 Create new list action "Activate Attorney Registration"
+        ' Create new list action "Activate Attorney Registration"
         If MessageBox.Show("Activate Registrations for selected rows?", "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             Application.UseWaitCursor = True
             ' DoEvents lets the wait cursor paint before the loop blocks the UI thread.
@@ -91,7 +91,7 @@ Partial Public Class frmCaseInformation
 
 
     Private Sub RejectAttorneyRegistration()
-        'FCXX-183	Create new list action "Reject Attorney Registration"
+        ' Create new list action "Reject Attorney Registration"
         If MessageBox.Show("Reject Attorney Registrations for selected rows?", "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             Application.UseWaitCursor = True
             Application.DoEvents()
@@ -123,7 +123,7 @@ Partial Public Class frmCaseInformation
 
                             Using p As New cParty(Globals.Database, Globals)
                                 p.Load(CIntFromObj(selRow("PartyID")))
-                                'FCXX-218 Use notifications instead of modal messages here.. if this uses frmNewNotification we'll be printing to ptgsmtp first, which will circumvent the notifications. 
+                                ' Use notifications instead of modal messages here.. if this uses frmNewNotification we'll be printing to ptgsmtp first, which will circumvent the notifications. 
                                 p.SendRegistrationEmail(True)
                             End Using
 
@@ -155,7 +155,6 @@ Partial Public Class frmCaseInformation
 #End Region
 
     Private Sub ChangeJudgeForEvent()
-        'CaseServiceIssue #130
         'save changes in  db
 
         If CourtDocketManager.SelectedEvent IsNot Nothing Then

@@ -74,7 +74,7 @@ Partial Public Class frmCaseInformation
             If _citationVerify Is Nothing Then
                 _citationVerify = New ucCitationVerfication()
                 _citationVerify.Dock = DockStyle.Left
-                ' Issue #3946 - Swapped image and citation verify positions
+                ' Swapped image and citation verify positions
                 Me.pnlImageControl.Controls.Add(_citationVerify)
 
                 ' MoveNext from the verification panel steps the case list forward one row.

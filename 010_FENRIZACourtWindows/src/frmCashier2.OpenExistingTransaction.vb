@@ -389,7 +389,6 @@ Partial Public Class frmCashier2
                 lblPayTender.Text = Format(cMF.TotalPayment, "N")
                 lblTotalApplied.Text = Format(cMF.TotalPayApplied, "N")
 
-                'BUG 1719
                 If MainFenrizaContainerControl.ClassObject IsNot Nothing Then
                     CType(MainFenrizaContainerControl.ClassObject, cTransaction).PaymentLocation = _transaction.PaymentLocation
                     CType(MainFenrizaContainerControl.ClassObject, cTransaction).RefundReason = _transaction.RefundReason

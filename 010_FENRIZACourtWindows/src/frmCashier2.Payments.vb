@@ -6,7 +6,6 @@ Partial Public Class frmCashier2
 
 #Region "Properties"
 
-    '81050
 
 #End Region
 
@@ -41,7 +40,7 @@ Partial Public Class frmCashier2
                 ' When the query says to wait until after posting and posting has not happened
                 ' yet, nothing prints here. An "AA|<CaseID>" key goes into _delayedPrints instead,
                 ' at most once per case however many fees call this, and the method returns.
-                If q.DelayPrintingUntilAfterPost AndAlso afterPost = False Then  '12323
+                If q.DelayPrintingUntilAfterPost AndAlso afterPost = False Then
                     Dim delayKey As String = String.Format("{0}|{1}", "AA", lCase.CaseID)
                     If Not _delayedPrints.Contains(delayKey) Then
 
@@ -198,7 +197,6 @@ Partial Public Class frmCashier2
             End If
         End If
 
-        '81050 Begin
         If Mode = ReceiptMode.NonCase AndAlso cMF.Count = 1 AndAlso _transaction.TransactionDetails.Items(0).CaseBondID > 0 Then
 
             Dim CaseIDbond As Integer = cCaseBond.CaseIDFromCaseBondID(_transaction.TransactionDetails.Items(0).CaseBondID)
@@ -235,7 +233,6 @@ Partial Public Class frmCashier2
 
             End If
         End If
-        '81050 End
         cMF.AddPayment(pt, Globals)
         UpdateReceipt()
     End Sub

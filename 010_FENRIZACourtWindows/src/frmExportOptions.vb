@@ -92,7 +92,7 @@ Public Class frmExportOptions
             Return
         End If
 
-        'Bug 11742: Export List - Unable to print C1FlexGrid to File
+        ' Export List - Unable to print C1FlexGrid to File
         Application.UseWaitCursor = True
         Dim delimiter As String = String.Empty
         Select Case cboColumnDelimiter.Text

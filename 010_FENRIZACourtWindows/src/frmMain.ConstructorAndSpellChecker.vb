@@ -98,7 +98,7 @@ Partial Public Class frmMain
     Me.InitializingPerUser()
 
   End Sub
-  'Issue 3162 - this function is getting called all over the place
+  ' this function is getting called all over the place
   'instead of dealing with this  during startup which was 
   '/based at the logging in per user which is changed to default user id
   'I'm centralizing some of the ini reading into a function and calling from start up and from the places
@@ -113,7 +113,6 @@ Partial Public Class frmMain
       Me.DetermineVisibilityOfCreateChecksToolbarButton()
     End If
   End Sub
-  '#6304
   Public Sub SpellChecker_SetActiveSpellChecking(tb As TextBoxBase, active As Boolean)
 
     If active Then

@@ -103,7 +103,7 @@ Partial Public Class frmManagePaymentPlan2
         Dim lastIndex As Integer = 0
         Dim paymentPlanCaseFees As List(Of Business.cPaymentPlanCaseFee) = Nothing
 
-        ' Issue 5005 -Payment Plan CRUD operations in SplitPlan mode cause issues
+        ' Payment Plan CRUD operations in SplitPlan mode cause issues
         If Not String.IsNullOrWhiteSpace((SelectedPaymentPlan.ReferenceNumber)) Then
             ' Collects the same CaseFeeID from every plan sharing this ReferenceNumber; the
             ' list can include ppcf itself.

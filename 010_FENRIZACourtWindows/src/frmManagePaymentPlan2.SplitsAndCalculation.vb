@@ -125,7 +125,7 @@ Partial Public Class frmManagePaymentPlan2
                     ' Each fee's percentages across the plans of one group must total exactly 100
                     ' once each is rounded to 2 places. For example, 33.4 + 33.3 + 33.3 = 100.0
                     ' passes. One failing fee makes ValidSplits False for the whole check.
-                    If feeGroup.Sum(Function(x) Math.Round(x.Percentage, 2, MidpointRounding.AwayFromZero)) <> 100 Then 'I 8646 - must round each percentage before summing to get 100% total
+                    If feeGroup.Sum(Function(x) Math.Round(x.Percentage, 2, MidpointRounding.AwayFromZero)) <> 100 Then ' must round each percentage before summing to get 100% total
                         ValidSplits = False
                     End If
                 Next

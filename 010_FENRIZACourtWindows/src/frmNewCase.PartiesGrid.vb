@@ -142,10 +142,10 @@ Partial Public Class frmNewCase
                                 End If
                                 objNewCaseParty.Party = frmSearch.Party
 
-                                'defect #2212 changed to be consistent with other form
+                                ' changed to be consistent with other form
                                 UpdateCasePartyRow(grid, row)
 
-                                'defect #2212 changed to be consistent with other form
+                                ' changed to be consistent with other form
                                 AddCasePartyRow(grid)
 
                                 ' Remembered so that an attorney can be matched to the last

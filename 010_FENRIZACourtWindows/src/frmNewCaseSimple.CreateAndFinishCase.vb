@@ -322,7 +322,7 @@ Partial Public Class frmNewCaseSimple
                         defendantIdentifer = _case.CourtType.FirstDefendantIdentifier
                     End If
 
-                    'Incremental case number logic added on 9/21/2018 for #1318.
+                    'Incremental case number logic added on 9/21/2018.
                     cboCaseType.DropDownStyle = ComboBoxStyle.DropDown
                     cboCaseType.Text = currentBaseCase.GetNextAvailableCaseNumberLetter(defendantIdentifer)
                     _case.DefendantIdentifier = cboCaseType.Text

@@ -101,7 +101,7 @@ Public Class frmRequestItem
         ' only selects something if the current user is in that list.
         cboPerson.SelectedValue = CurrentUser.PartyID
 
-        'get default checkout location, TTP 5009
+        'get default checkout location
         Dim p As New cParty(Database, Globals)
         p.Load(CurrentUser.PartyID)
 

@@ -78,7 +78,7 @@ Public Class frmResetPassword
 
         If Settings.EnforceNewPasswordSecurity Then
 
-            'PITS00559: Make the "validity check" process of the new password happens recuded on the "PartyInMemory" rather the original "User".
+            ' Make the "validity check" process of the new password happens recuded on the "PartyInMemory" rather the original "User".
 
             Dim objParty As cPartyUser = CType(Globals.PartyUsers(Me.PartyID), cPartyUser)
             ' The in-memory party is preferred so the rules and history are checked against

@@ -38,7 +38,6 @@ Partial Public Class frmScanBatch
         ' if the gird is loading exit
         If _gridLoading = True Then Exit Sub
 
-        'TFS#261
         Dim testString As String = fg.Rows(e.Row)(e.Col).ToString
 
         ' Without a current docket no column is handled, but the reference number, label and
@@ -169,7 +168,7 @@ Partial Public Class frmScanBatch
                             If CaseDocket.CaseID > 0 AndAlso _
                                CaseDocket.CaseID <> _case.CaseID Then
 
-                                ' we are reassigning from a temp holding case, remove the docket from that case see Issue 949
+                                ' we are reassigning from a temp holding case, remove the docket from that case
                                 _oldCase = Globals.OpenGlobalCase(CaseDocket.CaseID)
                                 If _oldCase IsNot Nothing Then
                                     If _oldCase.CaseDockets.Contains(CaseDocket.CaseDocketID) = True Then
@@ -392,7 +391,7 @@ Partial Public Class frmScanBatch
                                 If CaseDocket.CaseID > 0 AndAlso _
                                    CaseDocket.CaseID <> _case.CaseID Then
 
-                                    ' we are reassigning from a temp holding case, remove the docket from that case see 949
+                                    ' we are reassigning from a temp holding case, remove the docket from that case
                                     _oldCase = Globals.OpenGlobalCase(CaseDocket.CaseID)
                                     If _oldCase IsNot Nothing Then
                                         If _oldCase.CaseDockets.Contains(CaseDocket.CaseDocketID) = True Then
@@ -561,7 +560,7 @@ Partial Public Class frmScanBatch
                         ' edited text is kept.
                         Dim s As String = CaseDocket.DocketText
 
-                        'TFS#648 - Property Change Event did not reset the texbox2 text as expected. It changed the DocketText as well as DocketTextbox2.Text. Thus....
+                        ' Property Change Event did not reset the texbox2 text as expected. It changed the DocketText as well as DocketTextbox2.Text. Thus....
                         CaseDocket.DocketCodeID = lDC.DocketCodeID
 
                         If CaseDocket.HasFieldChanged("DocketCodeID") Then
@@ -697,7 +696,7 @@ Partial Public Class frmScanBatch
                             ' is written down the document's pages.
                             For r As Integer = FirstBatchRow To fg.Rows.Count - 1 'Assume just until the end
 
-                                'TFS5860: Use the Userdata to check the first row instead of ptgcodes enumeration... Why the heck was i looking for equality....
+                                ' Use the Userdata to check the first row instead of ptgcodes enumeration... Why the heck was i looking for equality....
                                 If (r > FirstBatchRow) AndAlso CType(CType(fg.Rows(r), C1.Win.C1FlexGrid.RowCol).UserData, cDocument).PageSequence = 1 Then Exit For
                                 fg.Rows(r).Item(11) = CaseDocket.DocketText
                                 MaxDocketRow = MaxDocketRow + 1
@@ -746,7 +745,7 @@ Partial Public Class frmScanBatch
 
                 Case 4 ' docket date
 
-                    'Docket Date Change..... Needs to come before 3 and reset the sequence numbers # 949
+                    'Docket Date Change..... Needs to come before 3 and reset the sequence numbers
                     CaseDocket.DocketDate = CDateFromObj(fg.Rows(Grid.Row).Item(4)).Date
 
                     If CaseDocket.CaseID > 0 Then

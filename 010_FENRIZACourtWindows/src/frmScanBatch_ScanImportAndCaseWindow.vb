@@ -140,7 +140,6 @@ Partial Public Class frmScanBatch
         End If
     End Sub
 #Region "Flyout_Flyin"
-    'TFS 13560
     Private Sub AlertGrid_MouseClick(sender As Object, e As MouseEventArgs) Handles fgAlerts.MouseClick
         If [ReadOnly] Then
             'we are strictly in readonly mode and should not execute this procedure at all.
@@ -419,7 +418,7 @@ Partial Public Class frmScanBatch
 
             Dim files() As String = Nothing
             Using dlg As OpenFileDialog = New OpenFileDialog
-                ' TFS#15286 Allow Doc, Docx file extensions on ImportFiles
+                ' Allow Doc, Docx file extensions on ImportFiles
                 dlg.Filter = "Supported Document Files (tif,pdf,doc,docx)|*.tif;*.pdf;*.tiff;*.doc;*.docx|Tiff files (*.tif)|*.tif;*.tiff|Adobe PDF Files (*.pdf)|*.pdf|Word Documents (*.doc;*.docx)|*.doc;*.docx|All files (*.*)|*.*"
                 dlg.Title = "Please navigate to the source image."
                 dlg.Multiselect = True
@@ -434,7 +433,6 @@ Partial Public Class frmScanBatch
             MyScanMode = ScanMode.Scan
 
             If files IsNot Nothing Then
-                'TFS#15286 
                 Dim validExtensions As String = " tif tiff doc docx pdf "
                 Dim extension As String
                 For Each filePath As String In files

@@ -59,7 +59,6 @@ Partial Public Class frmSearchCase
             ' Sorting and currency formatting here are cosmetic, so any error is swallowed and
             ' binding carries on.
             Try
-                'M-1695
                 ug.DisplayLayout.Bands.Item(0).SortedColumns.Clear()
                 ug.DisplayLayout.Bands(0).ScrollTipField = Nothing
 
@@ -170,8 +169,7 @@ Partial Public Class frmSearchCase
                 End If
             End Using
 
-            'M-1695
-            ' Using the configured layout, check to see if the Scroll Tip has been unconfigured  and reset it.  BUG 2234 Paging shows 0 items
+            ' Using the configured layout, check to see if the Scroll Tip has been unconfigured  and reset it. Paging shows 0 items
             If ug.DisplayLayout.Bands(0).Columns.Exists(ug.DisplayLayout.Bands(0).ScrollTipField) = False Then
                 ug.DisplayLayout.Bands(0).ScrollTipField = Nothing
             End If
@@ -403,8 +401,8 @@ Partial Public Class frmSearchCase
                     Me.fgCharges.Row = -1
                     Me.fgCharges.Rows.Count = Me.fgCharges.Rows.Fixed
 
-                    'M-1233 need to set the ChargeNumber in the SummaryText and flexgrid
-                    'M-1470 and need to sort the charges in the flex grid by the CaseChargeID
+                    ' need to set the ChargeNumber in the SummaryText and flexgrid
+                    ' and need to sort the charges in the flex grid by the CaseChargeID
                     ccc.Sort("ProsecutorSequenceNumber")
                     For Each cc As cCaseCharge In ccc
                         Dim dsRow As Row = fgCharges.Rows.Add()
@@ -419,7 +417,7 @@ Partial Public Class frmSearchCase
                     ccr.LoadByCaseID(caseid)
                     ' This keeps only the first row, the header.
                     Me.fgCaseEvents.Rows.Count = 1
-                    'M-2259 Case Events not sorted By Most recent date to earliest date.
+                    ' Case Events not sorted By Most recent date to earliest date.
                     ccr.Sort("CaseStartDateTime DESC")
                     Dim cce As cCaseEvent
                     Dim dsRow As Row = Nothing
@@ -642,7 +640,7 @@ Partial Public Class frmSearchCase
         If Not _bLoadingUG AndAlso ug.Rows.Count > 0 Then
             ' Create a grid to get the XML of the layout.
             Dim saveMemStream As MemoryStream = New MemoryStream()
-            'TUBS-795: The XML created did not save the ColHidden property.
+            ' The XML created did not save the ColHidden property.
             ' Added the ColumnSizes PropertyCategory so then the column visibility is saved.
             ug.DisplayLayout.SaveAsXml(saveMemStream, Infragistics.Win.UltraWinGrid.PropertyCategories.All Or Infragistics.Win.UltraWinGrid.PropertyCategories.ColumnSizes)
 

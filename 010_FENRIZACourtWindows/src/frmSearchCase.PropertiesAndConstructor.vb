@@ -138,7 +138,6 @@ Partial Public Class frmSearchCase
         End Get
     End Property
 
-    '#7017
     <DefaultValue(SelectType.Single)> _
     Public Property SelectType As SelectType
         Get

@@ -75,7 +75,6 @@ Public Class frmSelectPaymentPlan
     ''' <remarks></remarks>
     Private Sub ClearFG()
         'Clear the Row UserData
-        'bug:3791
         For Each ro As C1.Win.C1FlexGrid.Row In Me.fg.Rows
             ' Rows hold plan objects in UserData; clearing it drops those references before the
             ' rows go.

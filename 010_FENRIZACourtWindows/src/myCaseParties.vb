@@ -1073,7 +1073,6 @@ Partial Public Class myCaseParties
             ' The duplicate check is case-wide: an attorney already on the case under any party is
             ' refused for every other party too.
             If frm.ShowDialog() = DialogResult.OK Then
-                'tf-110 Changes Start
                 If Me.CaseObject.CaseParties.ContainsPartyIDCasePartyType(frm.Party.PartyID, "ATT") Then
                     Dim sMessage As String = String.Format("{0} has already been added as a {1} on this case.", CaseObject.CaseParties.GetByPartyID(frm.Party.PartyID).DisplayName, "ATT")
                     Dim sCaption As String = String.Format("Cannot Add Duplicate {0}", "ATT")
@@ -1108,7 +1107,6 @@ Partial Public Class myCaseParties
                         RefreshPartiesNow()
                     End With
                 End If
-                'tf-110 Changes End
             End If
         End Using
     End Sub

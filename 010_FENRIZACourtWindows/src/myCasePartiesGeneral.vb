@@ -285,7 +285,6 @@ Partial Public Class myCasePartiesGeneral
 
                             For providerIndex = 0 To partiesByType.Count - 1
                                 provider = partiesByType(providerIndex)
-                                ' updated to addres bug 1015
                                 If provider.ParentCaseParties Is Nothing AndAlso Not Me.CaseParties.Contains(provider) Then
                                     Me.CaseParties.Add(provider) 'Brings in all attorneys as well
                                 End If

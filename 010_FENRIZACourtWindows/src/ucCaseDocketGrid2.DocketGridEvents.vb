@@ -10,7 +10,7 @@ Partial Public Class ucCaseDocketGrid2
 
     'PERFECT -this was added to save the current row so that we can set the row properly when editing
     'this fixes the problem in the ChangeEdit of the grid
-    'PERFECT 3520 - this is to catch when the docket code box is attempting to finish edit.
+    ' this is to catch when the docket code box is attempting to finish edit.
 
 #End Region 'Class Members
 
@@ -68,7 +68,7 @@ Partial Public Class ucCaseDocketGrid2
                         'and set the info
                         Me.fgDockets.Rows.Item(Me.fgDockets.Row).Item(5) = Me.DocketTextBox.Text
 
-                        'PERFECT 3001 - if it's not set to 0 then this has a docket code from the entry box.
+                        ' if it's not set to 0 then this has a docket code from the entry box.
                         If Me.DocketTextBox.DocketCodeID <> 0 Then
                             ' A DocketCodeID of 0 means no code was picked in the entry box, so
                             ' the existing code is kept.
@@ -76,7 +76,7 @@ Partial Public Class ucCaseDocketGrid2
                         End If
                         objCaseDocket.DocketText = Me.DocketTextBox.Text
 
-                        'PERFECT 2834 - check for the docket prompt
+                        ' check for the docket prompt
                         CheckToShowDocketPromptForDocketCodeId(objCaseDocket.DocketCodeID)
 
                         objCaseDocket.Save()
@@ -88,7 +88,7 @@ Partial Public Class ucCaseDocketGrid2
                 Case FENRIZALib.Conversion.CIntFromObj(eColumnNameIndex.DocketDate)
                     ' "Now" comes from DataLayer.DataBase, not the workstation clock.
                     Dim CurrentDocketDate As DateTime = DataLayer.DataBase.GetCurrentDateTime()
-                    'PERFECT 1912 - remove ability to add future dates.
+                    ' remove ability to add future dates.
 
                     If Me._DateBoxEditor.Value > CurrentDocketDate Then
                         MessageBox.Show("Future dates may not be entered." & Environment.NewLine & "Date reverted to previous date of " & objCaseDocket.DocketDate.ToShortDateString & ".", "Future Date Entered", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -111,7 +111,7 @@ Partial Public Class ucCaseDocketGrid2
 
                     objCaseDocket.DocketDate = Me._DateBoxEditor.Value
 
-                    'PERFECT 1887 - we need to update the sequence when the Entered Date changes.
+                    ' we need to update the sequence when the Entered Date changes.
                     Me.LoadCaseDocketsIntoGrid(Nothing, True, Nothing)
                     ' The reload re-sequences rows by date, so the edited docket can land on a
                     ' different row. It is reselected by object, not by e.Row.
@@ -142,7 +142,7 @@ Partial Public Class ucCaseDocketGrid2
 
     Private Sub fgDockets_BeforeSelChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles fgDockets.BeforeSelChange
 
-        'Perfect 2208 - wrong docket/amend is being saved
+        ' wrong docket/amend is being saved
         Try
             ' This runs before the selection moves, so GetActiveCaseDocket still returns the
             ' docket of the row being left, and that docket is the one saved.
@@ -210,13 +210,13 @@ Partial Public Class ucCaseDocketGrid2
         Dim key As Keys = e.KeyData
 
         If key = CourtKeys.StartEdit Then
-            'PERFECT 3452 - suppress the key press
+            ' suppress the key press
             e.SuppressKeyPress = True
             Exit Sub
         End If
 
         If key = CourtKeys.DoLookup Then
-            'PERFECT 3521 - show the docket lookup from this window.
+            ' show the docket lookup from this window.
             ShowDocketLookup(Me.fgDockets)
             Exit Sub
         End If
@@ -244,15 +244,15 @@ Partial Public Class ucCaseDocketGrid2
             End If
 
         ElseIf key = CourtKeys.ViewAudit Then
-            'PERFECT 3675 - show audit
+            ' show audit
             Me.ShowActiveCellAudit()
 
         ElseIf key = CourtKeys.FieldInfo Then
-            'PERFECT 3540 - show the info popup screen
+            ' show the info popup screen
             Me.ShowActiveCellFieldInfo()
 
         ElseIf key = (Keys.Up Or Keys.Control) Then
-            'PERFECT 2086 - CTRL + UP increases the docket sequence
+            ' CTRL + UP increases the docket sequence
             IncreaseSelectedDocketSequence()
             e.Handled = True
 
@@ -272,7 +272,7 @@ Partial Public Class ucCaseDocketGrid2
                 e.Handled = True
             End If
 
-            'PERFECT 2551 - added the ability to find
+            ' added the ability to find
         ElseIf key = CourtKeys.DocketFind Then
             If (TypeOf Me.ParentControl Is ucCaseDocketGridControl) Then
                 CType(Me.ParentControl, ucCaseDocketGridControl).FocusOnFind()
@@ -290,7 +290,7 @@ Partial Public Class ucCaseDocketGrid2
             Exit Sub
 
         ElseIf key = CourtKeys.SetCurrentDate Then
-            'PERFECT 2357 - set the current date for the highlighted docket
+            ' set the current date for the highlighted docket
             If [ReadOnly] Then Exit Sub
             Dim objCase As Business.cCaseDocket
             objCase = GetActiveCaseDocket()
@@ -305,7 +305,7 @@ Partial Public Class ucCaseDocketGrid2
             End If
 
         ElseIf key = CourtKeys.RefreshScreen Then
-            'PERFECT 2424 - reload the grid
+            ' reload the grid
             Me.Bind(Nothing, Nothing, True, Nothing)
             ' mbLoading is cleared after the reload so AfterEdit and RowColChange stop skipping
             ' their work.
@@ -327,7 +327,7 @@ Partial Public Class ucCaseDocketGrid2
         Dim tb As CourtControls.DocketEntryTextBox = Me.DocketTextBox
         Dim key As Keys = e.KeyData
 
-        'PERFECT 2551 - added the ability to find
+        ' added the ability to find
         If key = CourtKeys.DocketFind Then
             If (TypeOf Me.ParentControl Is ucCaseDocketGridControl) Then
                 CType(Me.ParentControl, ucCaseDocketGridControl).FocusOnFind()
@@ -345,7 +345,7 @@ Partial Public Class ucCaseDocketGrid2
             Exit Sub
 
         ElseIf key = Keys.Tab Then
-            'PERFECT 3126 - set the dont trigger key down to true so that keydown event wont fire 
+            ' set the dont trigger key down to true so that keydown event wont fire 
             _dontTriggerKeyDown = True
 
             ' Tab in the docket text column is marked handled so the grid does not move to the
@@ -360,7 +360,7 @@ Partial Public Class ucCaseDocketGrid2
     End Sub
 
     Private Sub fgDockets_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles fgDockets.MouseMove
-        'PERFECT 1917 - make the docketing column show tooltips for the docket codes.  
+        ' make the docketing column show tooltips for the docket codes.  
 
         If CBool(Me.fgDockets.IsDisposed) Then
             Exit Sub
@@ -425,7 +425,7 @@ Partial Public Class ucCaseDocketGrid2
 
         Try
             If Me.CaseDockets Is Nothing Then Exit Sub
-            'PERFECT 3106 - verify that the form is being shut down or disposed
+            ' verify that the form is being shut down or disposed
             If CBool(Me.fgDockets.IsDisposed) OrElse CBool(Me.fgDockets.Disposing) Then Exit Sub
 
             If Me.fgDockets.Row < 0 Or Me.fgDockets.Row - Me.fgDockets.Rows.Fixed > Me.fgDockets.Rows.Count - 1 Then

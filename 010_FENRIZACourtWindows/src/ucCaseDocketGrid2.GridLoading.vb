@@ -331,7 +331,7 @@ Partial Public Class ucCaseDocketGrid2
             Me.fgDockets.Styles.SelectedRowHeader.ForeColor = Color.Black
 
 
-            'It seems that sometimes the style on the row is getting set to null in the form FS: 206289
+            'It seems that sometimes the style on the row is getting set to null in the form
             'asked C1 about this
             'So need to check for it and set it to normal if thats the case
             dColorFirstCol = Color.Transparent

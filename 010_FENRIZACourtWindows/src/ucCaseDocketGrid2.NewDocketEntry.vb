@@ -409,7 +409,7 @@ Partial Public Class ucCaseDocketGrid2
                 End If
             End If
 
-            ' GBSO-213414 Prevent the user from clicking outside the entry and
+            ' Prevent the user from clicking outside the entry and
             'having the cursor do nothing visually appearing to them as an error.
             If e.Col = 5 AndAlso Me.DocketTextBox.FinishedEdit Then
                 e.Cancel = True
@@ -424,7 +424,7 @@ Partial Public Class ucCaseDocketGrid2
             ' Text with no docket code is refused unless free-text dockets are allowed. Blank text
             ' passes on.
             If Me.DocketTextBox.DocketCodeID = 0 AndAlso Not CourtGlobal.Globals.Settings.AllowFreeTextDockets AndAlso Me.DocketTextBox.Text.Trim.Length > 0 Then
-                ' GBSO-213414 Added "exclamation mark icon" graphic to messagebox for user to see the prompt that they must enter a valid docket code.
+                ' Added "exclamation mark icon" graphic to messagebox for user to see the prompt that they must enter a valid docket code.
                 MessageBox.Show("No docket code found.", "Cannot Add Docket", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 e.Cancel = True
                 Exit Sub
@@ -516,7 +516,7 @@ Partial Public Class ucCaseDocketGrid2
                 _bJustAddedRow = False
             End If
         End If
-        mbStartEditing = False 'LR-240 docket textbreak dock, this state needs to be reset.
+        mbStartEditing = False ' docket textbreak dock, this state needs to be reset.
     End Sub
 
     Private Sub AddOrInsertRow(ByVal pCaseDocket As cCaseDocket)

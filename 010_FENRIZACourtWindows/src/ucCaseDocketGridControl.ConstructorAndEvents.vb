@@ -192,7 +192,7 @@ Partial Public Class ucCaseDocketGridControl
     ''' Sets the Enabled state of the btnPrintCurrentDocument and cmsPrintCurrentDocument depending on whether the active docket has documents
     ''' </summary>
     ''' <history>
-    ''' 	12/20/2010	Added for JAT-1821
+    ''' 	12/20/2010	Added
     ''' </history>
     ''' -----------------------------------------------------------------------------
     Private Sub SetPrintCurrentDocumentButtons(pActiveDocket As cCaseDocket)
@@ -211,7 +211,7 @@ Partial Public Class ucCaseDocketGridControl
     ''' Sets the Enabled state of the btnPrintAllDocuments and cmsPrintAllDocuments depending on whether there are documents for any dockets
     ''' </summary>
     ''' <history>
-    ''' 	6/1/2010	Added for JAT-808
+    ''' 	6/1/2010	Added
     ''' </history>
     ''' -----------------------------------------------------------------------------
     Private Sub SetPrintAllDocumentsButtons()

@@ -33,7 +33,6 @@ Partial Public Class ucCaseEventsGrid
     Private _showAppearanceReason As Boolean = False
     Private _dialog As Boolean = False
 
-    ' TFS13557
     Public Property ShowAppearanceReason() As Boolean
         Get
             Return (_showAppearanceReason)
@@ -379,7 +378,6 @@ Partial Public Class ucCaseEventsGrid
             Select Case peColumnName
                 Case eColCourtResult
                 Case eColActualEventType
-                    ' TFS10106
                     Me.ttbCaseEventTypeEditor.Name = "ttbCaseEventTypeEditor"
                     Me.ttbCaseEventTypeEditor.FENRIZASelectedObject = _CaseEvent
                     Me.ttbCaseEventTypeEditor.FENRIZAValueFieldName = "CaseEventTypeID"
@@ -428,13 +426,12 @@ Partial Public Class ucCaseEventsGrid
                 If oEvent.EventID > 0 Then
                     oRow = fgCaseEvents.Rows.Add
                     oRow.UserData = oEvent
-                    ' TFS1977 created function to eliminate duplicate code
+                    ' created function to eliminate duplicate code
                     RefreshRow(oRow.Index)
                 End If
             Next
             fgCaseEvents.Cols(0).Style = fgCaseEvents.Styles.Fixed
 
-            ' TFS8071
             fgCaseEvents.Cols("CourtResult").ComboList = GetComboList(ParentCase)
 
             ' The cursor is cleared and then set to the first data row.
@@ -504,7 +501,6 @@ Partial Public Class ucCaseEventsGrid
             End If
             field = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseEvent", "AppearanceReason")
 
-            ' TFS13557
             If Not field Is Nothing Then
                 ' Shown only when the field default is visible and the court type's presentation
                 ' asks for it. A missing case, court type or presentation hides it.
@@ -713,7 +709,7 @@ Partial Public Class ucCaseEventsGrid
         Using oForm As New frmAddSpecialEvent
             ' The new special event starts with the case judge, and the list is limited to the
             ' case's court type.
-            oForm.EventObject.JudgeID = Me.ParentCase.JudgeID ' FOR TFS 3448 Judge Live
+            oForm.EventObject.JudgeID = Me.ParentCase.JudgeID ' Judge Live
             oForm.SpecialEventsControl.DisplayForCourtTypeID = Me.CaseEvents.ParentCase.CourtTypeID
             If oForm.ShowDialog() = DialogResult.OK Then
                 Dim oEvent As cEvent = oForm.EventObject
@@ -926,7 +922,7 @@ Partial Public Class ucCaseEventsGrid
                     ' CaseStartDateTime is untouched and the Refresh below rewrites the cell from
                     ' the event.
                     Case eColEventTime
-                        ' TFS 2159 Added to prompt the user before changing the event time
+                        ' Added to prompt the user before changing the event time
                         If MessageBox.Show("Change Case Event Date/Time to: " & CDateFromObj( _
                                 oEvent.CaseStartDateTime.ToShortDateString & " " & CDate(Me.fgCaseEvents(e.Row, e.Col)).ToShortTimeString), _
                                 "Confirm Time Change", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
@@ -935,7 +931,7 @@ Partial Public Class ucCaseEventsGrid
                             Me.fgCaseEvents(e.Row, e.Col) = oEvent.CaseStartDateTime.ToShortTimeString
                         End If
                     Case eColCourtResultDate
-                        ' Nullable Date datatypes do not work on BindingSources!  S10260
+                        ' Nullable Date datatypes do not work on BindingSources!
                         ' We could use a textbox in the cCaseEvent class and provide
                         ' properties as DBNull there, but as a workaround, let's just
                         ' allow them to enter a blank value.
@@ -1028,7 +1024,7 @@ Partial Public Class ucCaseEventsGrid
                     CurrentCase = EventCase
                 End If
                 If Not _calendarEventFormCanceled Then
-                    'story12038 support multiple reports to be printed when user selects court result in events window
+                    ' support multiple reports to be printed when user selects court result in events window
                     If courtresult.CourtTypeCourtResultReports.Count() > 0 Then
                         Dim pQuery As cQuery = Nothing
                         Dim pReport As cReport = Nothing
@@ -1044,7 +1040,7 @@ Partial Public Class ucCaseEventsGrid
                         Dim casePartyAttorney2 As cCaseParty = Nothing
                         casePartyAttorney2 = CurrentCase.CaseParties.GetByPartyIDCasePartyType(CurrentCase.PlaintiffAttorneyID, "ATT")
                         Try
-                            'story12241 support multiple reports to be printed
+                            ' support multiple reports to be printed
                             For Each ocurtResultReport In courtresult.CourtTypeCourtResultReports
 
                                 ' AndAlso binds tighter than OrElse, so a report runs when it is
@@ -1056,7 +1052,6 @@ Partial Public Class ucCaseEventsGrid
                                     pQuery = Globals.Queries(ocurtResultReport.QueryID)
 
                                     If Not pQuery Is Nothing Then
-                                        'story14101
                                         If pQuery.DocumentTemplateID > 0 Then
                                             frmCaseInformation.HandleCourtResultDocumentTemplate(CaseEvent, CurrentCase, pQuery, ocurtResultReport, Me._chosenEvents)
                                         Else
@@ -1179,7 +1174,7 @@ Partial Public Class ucCaseEventsGrid
                     End If
                     ' The location text takes the case ID and the ID of the case's first charge.
                     If iSequence <= 1 AndAlso courtresult.SwitchToLocation.Trim.Length > 0 Then
-                        ' TFS11786 Use case and casecharge ids to update case
+                        ' Use case and casecharge ids to update case
                         courtresult.SwitchToLocation.Trim().Replace("@CaseID", CurrentCase.CaseID.ToString()).Replace("@CaseChargeID", CurrentCase.CaseCharges.Items(0).CaseChargeID.ToString())
                     End If
                 End If
@@ -1215,7 +1210,7 @@ Partial Public Class ucCaseEventsGrid
                     pCPA.Delete()
                     pCPA.ParentCase.CaseProcessActions.Remove(pCPA)
                     pCPA.ParentCase.CaseProcessActions.Save()
-                    '2452 on cancel of Warrant make sure to clean up
+                    ' on cancel of Warrant make sure to clean up
                     pCPA.Dispose()
                 End If
             End Using
@@ -1254,7 +1249,7 @@ Partial Public Class ucCaseEventsGrid
         Try
             'Added add case event 
             'Added delete case event
-            'TFS8102 using the CourtKeys enum to remove duplicated or hard-coded keycodes
+            ' using the CourtKeys enum to remove duplicated or hard-coded keycodes
             Select Case e.KeyData
                 Case CourtKeys.AddRow
                     'Ctrl + A cannot work due to Select All behavior in grid
@@ -1325,7 +1320,7 @@ Partial Public Class ucCaseEventsGrid
                 Case eColRemarks
                 Case eColCourtResultDate
                 Case eColCancelReason
-                Case eColAppearanceReason ' TFS13557
+                Case eColAppearanceReason
                 Case Else
                     e.Cancel = True
             End Select

@@ -25,7 +25,7 @@ Partial Public Class ucCasePartiesGroup
     ''' </summary>
     ''' <param name="sender">not used</param>
     ''' <param name="e">contains the item that has a property that was changed</param>
-    ''' <remarks>For PCR 1891, added code to test whether any of the
+    ''' <remarks>Added code to test whether any of the
     ''' citations associated with the CaseParties object have not yet been sent to Tcats.  If they have
     ''' we call the function to validate the case for TCATS.</remarks>
     Private Sub HandleChildPartyChanged(ByVal sender As System.Object, ByVal e As BaseItemChangedEventArgs)
@@ -33,7 +33,7 @@ Partial Public Class ucCasePartiesGroup
         'defendant party.  If any of the listed fields of defendant party or case is changed, we need to validate
         'the citations for Tcats.
         If TypeOf e.Item Is cCaseParty OrElse TypeOf e.Item Is cParty Then
-            'PCR 1891 test for unsent Citations and return if there are no such citations.
+            ' test for unsent Citations and return if there are no such citations.
             If Not CaseObject Is Nothing AndAlso CaseObject.Citations.Count > 0 AndAlso CaseObject.Citations.CountNotSentToTCATS > 0 Then
                 Dim id As Integer
                 Dim cp As cCaseParty

@@ -212,7 +212,6 @@ Partial Public Class ucCasePartiesGroup
                                     'Enable the Defense Attorney if this is the primary Defendant and even if this is the first Defendant.
                                     If fenrizaParent.CasePartyType = "DEF" AndAlso fenrizaParent.PartyID = CaseObject.FirstDefendantID Then
 
-                                        'Fogbugz case 425
                                         If cpControl.PartyID <> CaseObject.DefendantAttorneyID Then
                                             tsItem.Visible = True
                                         End If
@@ -221,7 +220,6 @@ Partial Public Class ucCasePartiesGroup
 
                                     ' Enable the Plaintiff Attorney if this is the primary Plaintiff and even if this is the first Plaintiff.
                                     If fenrizaParent.CasePartyType = "PLTF" AndAlso fenrizaParent.PartyID = CaseObject.FirstPlaintiffID Then
-                                        'Fogbugz case 425
                                         If cpControl.PartyID <> CaseObject.PlaintiffAttorneyID Then
                                             tsItem.Visible = True
                                         End If
@@ -253,7 +251,6 @@ Partial Public Class ucCasePartiesGroup
                                 If partyTypeCode = tsItem.Tag.ToString Then
                                     Dim showItem As Boolean = True
 
-                                    'fogbegz 1029
                                     If partyTypeCode = "JDG" AndAlso tsItem.Name.Contains("AddJudge") Then
                                         ' A JudgeID of 0 means the case has no judge yet, so the
                                         ' item offers to add one instead of changing it.
@@ -280,7 +277,7 @@ Partial Public Class ucCasePartiesGroup
 
                         End If
 
-                        'Fogbugz 499 - Add an option for changing the party type
+                        ' Add an option for changing the party type
                         If tsItem.Name = Me.btnChangePartyType.Name AndAlso CourtGlobal.CurrentUser.Rights.CanAccess("ChangePartyType") Then
                             ' This block is reached only with the "ChangePartyType" right; without
                             ' that right the item keeps the visibility set above. The party type
@@ -374,7 +371,6 @@ Partial Public Class ucCasePartiesGroup
                             ' Deactivate is shown. Attorneys never get Deactivate.
                             If def IsNot Nothing AndAlso partyTypeCode <> "ATT" Then
                                 If def.AllowDeactivate Then
-                                    ' Fogbugz 1076
                                     tsItem.Visible = Not cmsMenu.Items(cmsMenu.Items.IndexOf(mnuActivate)).Visible
                                 Else
                                     tsItem.Visible = False

@@ -275,7 +275,6 @@ Partial Public Class ucCaseProcessAction
     End Sub
 
     Private Sub CheckToDisableWarrantNumber()
-        'LMP-478
         txtWarrantNumber.Enabled = True
         ' Both the action type and the court type must be set before the sequence rule can be
         ' checked.
@@ -339,7 +338,7 @@ Partial Public Class ucCaseProcessAction
             processAction.Save()
         End If
 
-        'LMP-964 Warn the user they are attempting to print a report that does not use charges
+        ' Warn the user they are attempting to print a report that does not use charges
         Dim intNumSelected As Integer = 0
         For Each chg In processAction.ParentCase.CaseCharges
             If chg.CaseProcessActionID = processAction.CaseProcessActionID Then
@@ -376,7 +375,7 @@ Partial Public Class ucCaseProcessAction
             judge.Load(processAction.ParentCase.JudgeID)
         End If
 
-        '----LMP-184 added to enable the ability to regenerate a report---
+        '----added to enable the ability to regenerate a report---
         Dim oQuerySaveHeader As cQuerySaveHeader = Nothing
         If cDockets IsNot Nothing Then
             oQuerySaveHeader = processAction.ParentCase.QuerySaveHeaders.GetBySourceTableNameSourceTableIDQueryID(cDockets.GetTableName, cDockets.ID, report.QueryID)
@@ -409,7 +408,6 @@ Partial Public Class ucCaseProcessAction
                 End If
                 oQuerySaveHeader.Save()
 
-                'LMP-587
                 cDockets.Documents.DeleteAllItemsInCollection()
                 cDockets.Documents.Save()
                 cDockets.Documents.Clear()

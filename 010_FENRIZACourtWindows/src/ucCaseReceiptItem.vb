@@ -2,7 +2,7 @@ Imports FENRIZA.Court.Business
 
 Public Class ucCaseReceiptItem
     ''' <summary>
-    ''' mantis 4293:  Pass a flag to let me know if the case has a victim or not
+    ''' Pass a flag to let me know if the case has a victim or not
     ''' </summary>
     ''' <remarks></remarks>
     Public HasVictim As Boolean = False
@@ -39,7 +39,7 @@ Public Class ucCaseReceiptItem
         _FeeThumb = Nothing
         ' Add any procedures you need to have execute when the control is
         ' disposing here.
-        '  added mantis 2165 may need to expand this to check for other types just checkboxes right now
+        ' may need to expand this to check for other types just checkboxes right now
 
         If Not IsDisposed Then
             For Each ctrdone As Control In spcMain.Panel2.Controls
@@ -207,11 +207,10 @@ Public Class ucCaseReceiptItem
     End Sub
 
     Private Sub SetupWaiveRelatedFees()
-        'mantis:2165 if the item is fully outstanding or otherwise we might 
+        ' if the item is fully outstanding or otherwise we might 
         'need to setup the components of the windows to allow for related waiving
         'comparing right now we are implying that we can waive a fee if we haven't
         ' applied some money against it
-        'mantis2371
         'i change it to 0 instead of 1 so that they can waive if a fee is fully 
         'outstanding which sometimes is the dollar amount of the fee so you
         ' might have a 20 fee and pay it so it's 0 outstanding then you would not 
@@ -273,7 +272,7 @@ Public Class ucCaseReceiptItem
         End If
     End Sub
     ''' <summary>
-    ''' mantis:2165 This method is used to handle the check changed event to determine
+    ''' This method is used to handle the check changed event to determine
     ''' if we should waive the related fee or un-waive the related fee
     ''' </summary>
     ''' <param name="sender"></param>
@@ -309,7 +308,7 @@ Public Class ucCaseReceiptItem
     Public Sub WaiveRelatedFees()
         If _FeeThumb.AmountOutstanding > 0 Then
             Dim Fees As cRelatedFee() = CourtGlobal.Globals.RelatedFees.GetRelatedFeesByFeeID(_FeeThumb.FeeID, _courtTypeID)
-            If Fees Is Nothing Then Exit Sub 'mantis:4356
+            If Fees Is Nothing Then Exit Sub
             If Fees.Count > 0 Then
                 For Each Fee As cRelatedFee In Fees
                     ' Boxes that were never created, e.g. when nothing was outstanding at

@@ -855,7 +855,7 @@ Public Class ucCaseReopens
                                     Dim oldJudgeID As Integer = _parentcase.JudgeID
                                     Dim newJudgeID As Integer = ifrm.Party.PartyID
                                     Dim oldDivisionID As Integer = _parentcase.DivisionID
-                                    'Radar 4512 & 4775:  workaround - split executioin into 2 parts so that AssignMethod = 6 and assignment counter functions throw the same code
+                                    ' workaround - split executioin into 2 parts so that AssignMethod = 6 and assignment counter functions throw the same code
                                     'part 1:  force JudgeID to become 0
                                     _parentcase.JudgeID = 0
                                     _parentcase.CheckToIncrementAssignmentCounterForManuallyAssignedAssignMethod6Case(0)

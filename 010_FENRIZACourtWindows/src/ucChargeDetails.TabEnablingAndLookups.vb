@@ -526,7 +526,7 @@ Partial Public Class ucChargeDetails
     End Sub
 
     Private Sub pdbArrestDate_SelectionChanged(sender As Object, e As System.EventArgs) Handles _selectedCharge.ArrestDateChanged
-        'Case 26564 - update the case open date to equal the arrest date
+        ' update the case open date to equal the arrest date
         If CaseCharge IsNot Nothing AndAlso CaseCharge.ParentCase IsNot Nothing AndAlso CaseCharge.ParentCase.CourtType.UpdateOnArrestDateCaseOpenDate Then
             ' The case open date follows the arrest date when the court type requests it, and
             ' the case is saved at once.

@@ -35,7 +35,6 @@ Partial Public Class ucChargeDetails
 
         Dim senderLookupCombo As LookupComboBox = DirectCast(sender, LookupComboBox)
 
-        'TTP 2453
         If previousValDB <> senderLookupCombo.SelectedValue AndAlso _
            _enableSelectedIndexChanged IsNot Nothing AndAlso _
            _enableSelectedIndexChanged.Value AndAlso _

@@ -34,11 +34,8 @@ Partial Public Class ucChargeDetails
     ''' event it exposes needs AddHandler.
     ''' </summary>
     Private _sentencing As ISentencing
-    'VJ-2273
     Private _courtType As FENRIZA.Court.Business.cCourtType
-    'VJ-2361
     Private _CaseCharges As cCaseCharges
-    'VJ-2793
 
 #End Region
 

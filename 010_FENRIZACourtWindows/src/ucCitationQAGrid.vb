@@ -35,7 +35,6 @@ Public Class ucCitationQAGrid
 
     Public Sub RebuildQA()
         If CaseCharge IsNot Nothing AndAlso CaseCharge.ParentCase IsNot Nothing Then
-            'TTP 6021
             QAGrid.ReadOnly = CaseCharge.ParentCase.IsReadOnly
         End If
         QAGrid.RebuildQA(False)
@@ -79,7 +78,7 @@ Public Class ucCitationQAGrid
                         Citation = CaseCharge.CreateCitationForCharge
                         Citation.TemplateID = Me.TemplateID
 
-                        'Bug 3489-Citation number is saved properly based upon if dealing with SIM
+                        ' Citation number is saved properly based upon if dealing with SIM
                         Citation.CitationNumber = pcitationnumber
                         ' The first highlight of the template becomes the default. TemplateID 0
                         ' means no template, and the Count check keeps Items(0) in range.
@@ -99,7 +98,7 @@ Public Class ucCitationQAGrid
                         Citation = CaseCharge.CreateCitationForCharge
                         Citation.TemplateID = Me.TemplateID
 
-                        'Bug 3489-Citation number is saved properly based upon if dealing with SIM
+                        ' Citation number is saved properly based upon if dealing with SIM
                         Citation.CitationNumber = pcitationnumber
                         If Me.TemplateID > 0 AndAlso CourtGlobal.Globals.Templates(Me.TemplateID).TemplateHighlights.Count > 0 Then
                             Citation.TemplateHighlightID = CourtGlobal.Globals.Templates(Me.TemplateID).TemplateHighlights.Items(0).TemplateHighlightID

@@ -175,7 +175,6 @@ Partial Public Class ucCriminalSentencing
     End Sub
 
     Public Sub SentencingCleared(ByVal caseCharge As cCaseCharge) Implements ISentencing.SentencingCleared
-        'Ticket 24219
         If Me._lastFocusedControl Is Nothing = False Then
             Me.FenrizaClassAssigner1.Reload(_lastFocusedControl)
             _lastFocusedControl = Nothing
@@ -200,7 +199,6 @@ Partial Public Class ucCriminalSentencing
         cboLicenseSuspendedCode.SelectedIndex = GetCodeDropdownIndex(cboLicenseSuspendedCode,
                                                                      StringFromObject(ClassObject.FieldByName("LicenseSuspendedCode")))
 
-        'Ticket 24548
         Dim mFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByFieldNameFieldTableName("ProbationStartDate", "tblCaseCharge")
         If mFieldDefault Is Nothing = False Then
             lblProbationStartDate.Visible = mFieldDefault.FieldVisible

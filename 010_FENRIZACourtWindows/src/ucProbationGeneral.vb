@@ -39,7 +39,7 @@ Public Class ucProbationGeneral
         ' With the setting on, a parent case must exist here. When the parent is this same case,
         ' the designer binding to ParentProbationCase is kept.
         If CourtGlobal.Globals.Settings.DisconnectParentProbationCase AndAlso ParentProbationCase.CaseID <> CaseObject.CaseID Then
-            'PP-580 - set the Probation Start/End Dates fields to the probation case if the probation start/end date are disconnected from the parent case
+            ' set the Probation Start/End Dates fields to the probation case if the probation start/end date are disconnected from the parent case
             FenrizaClassAssigner1.SetFENRIZAClassField(pdbProbationStartDate, "ProbationStartDate")
             ' Rebinds start and end dates from ParentProbationCase to ProbationCase, overriding
             ' the designer values.

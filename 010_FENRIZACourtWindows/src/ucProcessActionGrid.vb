@@ -457,7 +457,7 @@ Public Class ucProcessActionGrid : Inherits FENRIZABaseCollectionUC
         _loading = False
 
 
-        '16-029--For Muni--If we are on a warrant case with no actions---and it is a new case (created less than a day ago)--the let's open up the new warrant dialog
+        ' For Muni--If we are on a warrant case with no actions---and it is a new case (created less than a day ago)--the let's open up the new warrant dialog
         If CourtGlobal.Globals IsNot Nothing AndAlso CourtGlobal.Globals.Settings IsNot Nothing AndAlso CourtGlobal.Globals.Settings.MuniSystem Then
             ' DateDiff by day counts calendar-day boundaries, so 0 means the case was created on
             ' today's date, not within the last 24 hours. All four conditions must hold before the

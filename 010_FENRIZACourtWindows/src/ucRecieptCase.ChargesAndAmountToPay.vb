@@ -413,7 +413,6 @@ Partial Public Class ucRecieptCase
             Next
 
             'Alert user if zero balance fees are excluded.
-            'TFS # 265
             If ZeroBalanceFeesCount > 0 Then
                 lblZeroBalance.Text = String.Format("{0} zero balance fees", ZeroBalanceFeesCount)
                 lblZeroBalance.Visible = True
@@ -588,7 +587,7 @@ Partial Public Class ucRecieptCase
         Dim blnSuccess As Boolean = False
         If Parent IsNot Nothing Then
 
-            'TFS 3021: calc should include interest
+            ' calc should include interest
             Dim dAmountToApply As Decimal = 0
             dAmountToApply = CDecFromString(txtAmountToPay.Text)
             blnSuccess = True

@@ -103,7 +103,7 @@ Public Class ucSearchItemCombo
                         dtComboList = GlobalsShared.Database.GetDataSet("SELECT " & sCLisValueParts(1) & "," & sCLisValueParts(2) & " FROM " & sCLisValueParts(0) & " " & sCLisValueParts(3) & " ORDER BY " & sCLisValueParts(2), False).Tables(0)
                     End If
                 End If
-                'Bug 5035: audit_link_id being used instead of counties, display county instead
+                ' audit_link_id being used instead of counties, display county instead
                 If sCLisValueParts(1) <> sCLisValueParts(2) AndAlso sCLisValueParts.Length > 4 AndAlso sCLisValueParts(4) <> String.Empty Then
                     Me.cboParameter.DisplayMember = sCLisValueParts(4)
                 Else
