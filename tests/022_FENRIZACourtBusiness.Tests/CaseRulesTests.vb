@@ -1,7 +1,8 @@
-' Tests of the case rules that 010's case screens call (022 Case010/).
+' Tests of the case rules that 010's case screens call (022's src/CaseRules.vb and the party
+' and charge members beside it).
 Imports FENRIZA.Court.Business
 
-Public Class Case010Tests
+Public Class CaseRulesTests
     Implements IClassFixture(Of CourtDatabaseFixture)
 
     Private ReadOnly _DL As CourtDataLayer

@@ -1,9 +1,9 @@
 ' Tests of the sentencing and charge members that 010 calls of the business library
-' (022_FENRIZACourtBusiness/src/Sentencing010) against the SQL Server stand-in, through the
+' (022_FENRIZACourtBusiness/src/Sentencing/) against the SQL Server stand-in, through the
 ' fixture of BusinessTests.vb.
 Imports FENRIZA.Court.Business
 
-Public Class Sentencing010Tests
+Public Class ChargeAndSentencingTests
     Implements IClassFixture(Of CourtDatabaseFixture)
 
     Private ReadOnly _DL As CourtDataLayer

@@ -1,7 +1,7 @@
-' Tests of the cashier and fee rules that 010's screens call (022 Finance010/).
+' Tests of the fee rules that 010's cashier and fee screens call (022's src/Financial/).
 Imports FENRIZA.Court.Business
 
-Public Class Finance010Tests
+Public Class FeeRulesTests
     Implements IClassFixture(Of CourtDatabaseFixture)
 
     Private ReadOnly _DL As CourtDataLayer

@@ -1,7 +1,7 @@
 ' Tests of what 010's storage rights, jail and personal event screens call of the business library.
 Imports FENRIZA.Court.Business
 
-Public Class Rest010bTests
+Public Class StorageJailAndPersonalEventTests
     Implements IClassFixture(Of CourtDatabaseFixture)
 
     Private ReadOnly _DL As CourtDataLayer
