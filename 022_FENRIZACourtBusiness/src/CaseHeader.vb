@@ -1,5 +1,4 @@
-' What the case screen's header (010's ucCaseGeneralHeader) binds on the case and the first commit's
-' business classes lack.
+' A column of the case that the case screen's header (010's ucCaseGeneralHeader) binds.
 
 Namespace FENRIZA.Court.Business
 

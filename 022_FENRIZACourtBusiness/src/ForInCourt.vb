@@ -1,4 +1,5 @@
-' What the in-court window (005) calls of the business library and this part did not hold yet.
+' What the in-court window (005) calls of the business library beside InCourt/: the background
+' jobs that the globals keep.
 Namespace FENRIZA.Court.Business
 
     ''' <summary>A background job that the globals keep until it reports its work completed

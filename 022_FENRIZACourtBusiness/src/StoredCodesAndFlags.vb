@@ -1,5 +1,6 @@
 ' Members of the business objects that 010's screens (case, cashier, warrant, keyboard and admin
-' screens) call and that the library lacked.
+' screens) call: stored codes as enums, court type and process action type columns, and small
+' members of the data layer, auto dispositions, payments, lookups, field defaults and command maps.
 
 Namespace FENRIZA.Court.Business
 

@@ -1,6 +1,6 @@
-' The lists that the citation entry (013) and the case screen (010) read and that the business
-' library did not hold: jurisdictions (all, and an agency's), the service settings, and the
-' event types of each court type. Their tables are in Schema/Court.sql.
+' The lists that the citation entry (013) and the case screen (010) read: jurisdictions (all,
+' and an agency's), the service settings, and the event types of each court type. Their tables
+' are in Schema/Court.sql.
 Namespace FENRIZA.Court.Business
 
     <FENRIZATableInfo("tblJurisdiction")>

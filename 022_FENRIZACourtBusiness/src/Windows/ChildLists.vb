@@ -1,6 +1,7 @@
 ' The child lists that the main program's (010) screens use: a case's redemptions, recordings,
 ' programs, petitions, cures, liens and bankruptcies, a restitution's details, a party's images
-' and marriages (each by its parent's key), and the collections of those that had none.
+' and marriages (each by its parent's key), and the collection classes of these records
+' (Generated/ holds none).
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseRedemptions

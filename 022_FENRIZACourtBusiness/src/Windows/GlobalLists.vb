@@ -1,6 +1,6 @@
-' The global lists that the main program's (010) screens read from cGlobal and that it lacked: the
-' list actions, the export types, the document templates' prompts, and the attorneys and clerks
-' under the names the screens use.
+' The global lists that the main program's (010) screens read from cGlobal: the list actions,
+' the export types, the document templates' prompts, and the attorneys and clerks under the
+' names the screens use.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cActions

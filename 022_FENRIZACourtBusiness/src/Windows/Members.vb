@@ -1,5 +1,5 @@
-' Members of the business objects that the main program's (010) screens call and that the
-' library lacked: key bindings, party and charge look-ups, field defaults' questions.
+' Members of the business objects that the main program's (010) screens call: key bindings,
+' party and charge look-ups, field defaults' questions.
 Imports System.Windows.Forms
 
 Namespace FENRIZA.Court.Business

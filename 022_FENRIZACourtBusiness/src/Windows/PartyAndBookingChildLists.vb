@@ -1,7 +1,8 @@
 ' More child lists that the main program's (010) screens use: a party's tests, prescriptions and
 ' employment, a jail booking's parties, images, documents and charges, a redemption's holder fees
-' and recordings (each by its parent's key), and the collections of those that had none; the
-' images and documents of a booking hold their file's bytes (ImageBlobBytes).
+' and recordings (each by its parent's key), and the collection classes of these records
+' (Generated/ holds none); the images and documents of a booking hold their file's bytes
+' (ImageBlobBytes).
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cJailBookingPartys

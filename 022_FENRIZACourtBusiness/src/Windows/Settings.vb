@@ -1,5 +1,5 @@
-' The settings (tblSetting) that the main program's (010) screens read and that the generated
-' settings lacked, each a typed property of its SettingKey; and the settings' own value kinds.
+' The settings (tblSetting) that the main program's (010) screens read beside the generated
+' settings, each a typed property of its SettingKey; and the settings' own value kinds.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cBaseSettings
