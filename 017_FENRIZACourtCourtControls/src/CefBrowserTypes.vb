@@ -1,4 +1,4 @@
-' The embedded browser's fit modes and annotations, missing from the first commit.
+' The embedded browser's fit modes and annotations.
 
 ''' <summary>How CefBrowser fits a PDF page to its window.</summary>
 Public Enum PDFZoomToFitType

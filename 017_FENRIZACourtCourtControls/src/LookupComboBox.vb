@@ -1,4 +1,4 @@
-' The court's lookup combo box, missing from the first commit: it lists the lookups of one lookup
+' The court's lookup combo box: it lists the lookups of one lookup
 ' group from the court's globals (CourtControlsGlobals.Globals.Lookups), a blank choice first, and
 ' hands back the code of the chosen one. LookupTextComboBox is the same box with a typed text.
 Imports System.ComponentModel

@@ -1,4 +1,4 @@
-' The callbacks that PTGQAGrid's hosts hand it, missing from the first commit.
+' The callbacks that PTGQAGrid's hosts hand it.
 
 ''' <summary>Checks a citation number typed in the grid's row.</summary>
 Public Delegate Sub ValidateCitationNumber(ByVal pcitationnumber As String, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)

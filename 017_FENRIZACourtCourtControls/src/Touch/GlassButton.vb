@@ -1,4 +1,4 @@
-' The touch screens' button, missing from the first commit: a plain button that draws the inner
+' The touch screens' button: a plain button that draws the inner
 ' border and glow colours that the screens set.
 Namespace Touch
 
