@@ -849,7 +849,7 @@ Public Class FENRIZAForm
                         If currentControl.Hidden Then CType(CType(theControl, ToolStrip).Items(controlNames(0)), ToolStripButton).Visible = Not currentControl.Hidden
                         Dim paymentLabel As List(Of Control) = PersistText.FindControl(p, "lblReplacePaymentPlanWithThisText")
                         If paymentLabel.Count > 0 Then
-                            Dim aButton As ToolStripButton = TryCast(CType(CType(theControl, ToolStrip).Items(controlNames(0)), ToolStripButton), ToolStripButton)
+                            Dim aButton As ToolStripButton = CType(CType(theControl, ToolStrip).Items(controlNames(0)), ToolStripButton)
                             aButton.ToolTipText = aButton.ToolTipText.Replace("Payment Plan", paymentLabel(0).Text)
                             aButton.ToolTipText = aButton.ToolTipText.Replace("payment plan", paymentLabel(0).Text.ToLower)
                         End If

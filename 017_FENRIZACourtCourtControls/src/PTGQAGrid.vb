@@ -2161,8 +2161,8 @@ Imports FENRIZALib
         If row < Rows.Fixed OrElse row > Rows.Count - 1 Then Return New C1.Win.C1FlexGrid.CellRange
 
         'Merge All labels for a row, update when we get a col index changed!
-        If col = 0 AndAlso CType(Rows(row), C1.Win.C1FlexGrid.Row).UserData IsNot Nothing Then
-            If CType(CType(CType(Rows(row), C1.Win.C1FlexGrid.Row).UserData, QAGridItemInfo).TemplateObject, cTemplateObject).ObjectType.ToLower = "header" Then
+        If col = 0 AndAlso Rows(row).UserData IsNot Nothing Then
+            If CType(Rows(row).UserData, QAGridItemInfo).TemplateObject.ObjectType.ToLower = "header" Then
                 Dim oCR As C1.Win.C1FlexGrid.CellRange = Me.GetCellRange(row, col)
                 ' Header rows merge the question across both columns by extending the range to
                 ' column 1.

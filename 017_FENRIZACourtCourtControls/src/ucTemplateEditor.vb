@@ -208,7 +208,7 @@ Public Class ucTemplateEditor
                     sName = obj.GetType.Name  'Get the Name of the class we are dealing with
                 End If
             End If
-            If CStr(sName).ToLower = psName Then Return obj
+            If sName.ToLower = psName Then Return obj
         Next
         Return Nothing
     End Function
