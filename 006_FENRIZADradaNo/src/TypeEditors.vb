@@ -136,17 +136,16 @@ Public MustInherit Class FENRIZAColumnChooserButton
     Protected Function GetAssignerFromComponent(ByVal pComponent As Component) As FENRIZAClassAssigner
 
         If TypeOf pComponent Is Component Then
-            Dim oComp As Component = DirectCast(pComponent, Component)
-            If TypeOf oComp Is FENRIZAClassAssigner Then
-                Return DirectCast(oComp, FENRIZAClassAssigner)
+            If TypeOf pComponent Is FENRIZAClassAssigner Then
+                Return DirectCast(pComponent, FENRIZAClassAssigner)
             Else
                 For Each _comp As Component In pComponent.Container.Components
                     If GetType(FENRIZAClassAssigner).IsAssignableFrom(_comp.GetType) Then
                         Return DirectCast(_comp, FENRIZAClassAssigner)
                     End If
                 Next
-                If TypeOf oComp Is FENRIZAClassAssigner Then
-                    Return DirectCast(oComp, FENRIZAClassAssigner)
+                If TypeOf pComponent Is FENRIZAClassAssigner Then
+                    Return DirectCast(pComponent, FENRIZAClassAssigner)
                 End If
             End If
         End If
@@ -536,9 +535,8 @@ Public Class FENRIZASingleClassFieldSelectorEditor
 
     Protected Function GetAssignerFromComponent(ByRef pComponent As Component) As FENRIZAClassAssigner
         If TypeOf pComponent Is Component Then
-            Dim oComp As Component = DirectCast(pComponent, Component)
-            If TypeOf oComp Is FENRIZAClassAssigner Then
-                Return DirectCast(oComp, FENRIZAClassAssigner)
+            If TypeOf pComponent Is FENRIZAClassAssigner Then
+                Return DirectCast(pComponent, FENRIZAClassAssigner)
             Else
 
                 For Each _comp As Component In pComponent.Container.Components
@@ -546,8 +544,8 @@ Public Class FENRIZASingleClassFieldSelectorEditor
                         Return DirectCast(_comp, FENRIZAClassAssigner)
                     End If
                 Next
-                If TypeOf oComp Is FENRIZAClassAssigner Then
-                    Return DirectCast(oComp, FENRIZAClassAssigner)
+                If TypeOf pComponent Is FENRIZAClassAssigner Then
+                    Return DirectCast(pComponent, FENRIZAClassAssigner)
                 End If
             End If
         End If
