@@ -51,7 +51,7 @@ Public Class frmEditRole
                 btnCopyRights.Enabled = False
                 cboCopyRights.Enabled = False
             End If
-            Me.Text = "Edit Role """ & CStr(txtRoleName.Text) & """"
+            Me.Text = "Edit Role """ & txtRoleName.Text & """"
         Else
             cboCopyRights.Visible = False
             btnCopyRights.Visible = False
@@ -82,8 +82,8 @@ Public Class frmEditRole
     End Sub
 
     Private Sub btnCopyRights_Click(sender As Object, e As EventArgs) Handles btnCopyRights.Click
-        If MsgBox("Are you Sure you wish to copy rights from """ & CStr(cboCopyRights.Text) & """ this will overwrite any right settings in the current Role?" & vbCrLf & _
-               "This action takes effect immediately", MsgBoxStyle.YesNo, "Copy Rights to " & CStr(txtRoleName.Text) & "?") = MsgBoxResult.Yes Then
+        If MsgBox("Are you Sure you wish to copy rights from """ & cboCopyRights.Text & """ this will overwrite any right settings in the current Role?" & vbCrLf & _
+               "This action takes effect immediately", MsgBoxStyle.YesNo, "Copy Rights to " & txtRoleName.Text & "?") = MsgBoxResult.Yes Then
             Try
                 ' Writes straight to the stored role, whether the dialog later ends with OK or
                 ' Cancel.
