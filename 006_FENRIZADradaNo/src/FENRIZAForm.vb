@@ -354,7 +354,7 @@ Public Class FENRIZAForm
         If Not t Is Nothing AndAlso TypeOf t Is TextBox AndAlso CType(t, TextBox).Multiline Then
             captureKey = False
         End If
-        'NOTE: for ticket 24279, added the following IF statement to capture the Financial AmountToPay text box
+        'The Financial screen's AmountToPay text box keeps its Enter too.
         If Not t Is Nothing AndAlso t.Name = "txtAmountToPay" Then
             captureKey = False
         End If
@@ -566,7 +566,7 @@ Public Class FENRIZAForm
         'go ahead and run through all of the loops and change things to their management as appropriate
         'just cycle through each control, and check to see if it is one of the controls we can set the editing status for.
 
-        'UPDATE: 01/10/06 - now, if the UC is a BaseSingleControl and BaseCollectionControl, then 
+        'If the UC is a BaseSingleControl and BaseCollectionControl, then 
         ' the value is set in both the sub user controls AND in the base uc.
 
 
@@ -676,9 +676,9 @@ Public Class FENRIZAForm
             End If
         Next
 
-        'IDEAS: 09/18/07 - This was located below the disposing for all of the controls, but this was causing
-        'some exceptions to fire when disposing of the splitter panel controls.  Moved above so that 
-        'they are checked first in the call, and not disposed of on this level.
+        'The children are walked before the disposing below; walked after it, disposing the
+        'splitter panel controls threw exceptions. So they are checked first in the call, and
+        'not disposed of on this level.
 
         'Don't dispose of the actual form.
         'Error could be thrown on "Application.Run(...)" if dispose is executed on the form
