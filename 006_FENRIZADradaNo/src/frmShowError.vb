@@ -194,10 +194,6 @@ Public Class frmShowError
     Private Sub grpDetails_ExpandedStateChanging(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles grpDetails.ExpandedStateChanging
         If Not grpDetails.Expanded Then
             Me.Height = _ExpandedHeight
-        Else
-            Dim iHeight As Integer = Me.Height
-            Dim z As Integer = _CollapsedHeight
-
         End If
     End Sub
 
