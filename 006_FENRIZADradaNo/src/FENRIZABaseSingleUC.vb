@@ -297,7 +297,7 @@ Public Class FENRIZABaseSingleUC
 				Else
 					' The type must carry a FENRIZATableInfo attribute, inherited ones
 					' included. With none, indexing the empty array throws.
-					Dim theDBTableInfotttr As FENRIZATableInfo = _
+					Dim theDBTableInfoAttr As FENRIZATableInfo = _
 						( _
 							CType _
 							( _
@@ -308,7 +308,7 @@ Public Class FENRIZABaseSingleUC
 							) _
 						)
 
-					Return theDBTableInfotttr.GetSingleName
+					Return theDBTableInfoAttr.GetSingleName
 				End If
 			End If
 			Return "(Nothing)"

@@ -79,11 +79,11 @@ Public Class Calendar
         btnYear.Tag = Me.SelectedDate.Year
         Dim daysInMonth As Integer = Date.DaysInMonth(Me.SelectedDate.Year, Me.SelectedDate.Month)
 
-        Dim dableCalendar As Date = New Date(Me.SelectedDate.Year, Me.SelectedDate.Month, 1)
+        Dim firstOfMonth As Date = New Date(Me.SelectedDate.Year, Me.SelectedDate.Month, 1)
         ' DayOfWeek gives 0 for Sunday, which matches lblSunday in column 0. Row 0 holds the
         ' headers, so days start in row 1. For example, if the 1st is a Wednesday it goes in
         ' column 3 and the 5th wraps to column 0 of row 2.
-        Dim day As Integer = CInt(dableCalendar.DayOfWeek)
+        Dim day As Integer = CInt(firstOfMonth.DayOfWeek)
         Dim row As Integer = 1
         Dim lb As Touch.LookupButton
         Dim cntlContainer As Control
