@@ -76,9 +76,6 @@ Public Class CourtTranslatedTextBox
         Set(ByVal value As String)
             If value <> Me._FENRIZAValueMember Then
                 Me._FENRIZAValueMember = value
-
-                Dim target = Me.Site
-
             End If
 
         End Set
