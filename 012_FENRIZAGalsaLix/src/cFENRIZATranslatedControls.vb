@@ -169,20 +169,20 @@ Public Class CourtTranslatedTextBox
 
     End Function
     Public Overrides Function GetAutocompleteData() As System.Windows.Forms.AutoCompleteStringCollection
-        Dim FENRIZABaseClassCollection As SharedRemoting.IPTGBaseClassCollection = GetFENRIZADisplayClassObject()
+        Dim displayCollection As SharedRemoting.IPTGBaseClassCollection = GetFENRIZADisplayClassObject()
 
-        If FENRIZABaseClassCollection IsNot Nothing Then
+        If displayCollection IsNot Nothing Then
             ' Collections that implement IAutoCompleteSupport build their own list and apply
             ' the filter themselves.
-            If GetType(IAutoCompleteSupport).IsAssignableFrom(FENRIZABaseClassCollection.GetType) Then
-                Me._AutoCompleteData = CType(FENRIZABaseClassCollection, IAutoCompleteSupport).GetAutoCompleteData(Me.FENRIZADisplayMember, Me.FENRIZAFilter)
+            If GetType(IAutoCompleteSupport).IsAssignableFrom(displayCollection.GetType) Then
+                Me._AutoCompleteData = CType(displayCollection, IAutoCompleteSupport).GetAutoCompleteData(Me.FENRIZADisplayMember, Me.FENRIZAFilter)
             Else
                 Me._AutoCompleteData = New System.Windows.Forms.AutoCompleteStringCollection
 
                 ' The collection is sorted by the display member while the list is built. The
                 ' value Sort returns is handed back to Sort after the loop to reinstate the
                 ' prior ordering. An exception inside the loop skips that step.
-                Dim assignerSort = FENRIZABaseClassCollection.Sort(Me.FENRIZADisplayMember)
+                Dim assignerSort = displayCollection.Sort(Me.FENRIZADisplayMember)
                 Dim fldDef = DispayClassToFieldDefault()
                 Dim aliasCols As IEnumerable(Of Object) = Nothing
                 Dim fenrizaColumns As FENRIZA.DradaNo.FENRIZAColumnCollection = Nothing
@@ -198,7 +198,7 @@ Public Class CourtTranslatedTextBox
 
                 Dim value As String = String.Empty
                 Dim aliasValue As String = String.Empty
-                For Each listItem As FENRIZA.SharedRemoting.FENRIZABaseClassItem In FENRIZABaseClassCollection.InnerList
+                For Each listItem As FENRIZA.SharedRemoting.FENRIZABaseClassItem In displayCollection.InnerList
                     value = StringUtils.GetString(listItem.FieldByName(Me.FENRIZADisplayMember), "")
 
                     ' With no filter, or a filter whose Field is empty, every item is offered.
@@ -222,7 +222,7 @@ Public Class CourtTranslatedTextBox
                     End If
                 Next
 
-                FENRIZABaseClassCollection.Sort(assignerSort)
+                displayCollection.Sort(assignerSort)
             End If
 
             ' The list is marked populated even when the collection held no items.
