@@ -199,8 +199,6 @@ Public Class FENRIZABaseCollectionUC : Inherits FENRIZAUserControl
     ''' </summary>
     Protected Overridable Function SaveItems(ByVal pcControl As Control) As Integer
         Dim liRet As Integer = 0
-        Dim lsFieldName As String = String.Empty
-        Dim lsType As String = String.Empty
 
         If pcControl IsNot Nothing Then
             If pcControl.Controls.Count > 0 Then
@@ -272,7 +270,6 @@ Public Class FENRIZABaseCollectionUC : Inherits FENRIZAUserControl
                 End If
             Next
         End If
-        Dim lbCancel As Boolean = False
         Dim lArgs As New ReadOnlyBeingSetEventArgs(pControl, pReadOnly)
         RaiseEvent ReadOnlyBeingSet(Me, lArgs)
         pReadOnly = lArgs.ReadOnly

@@ -648,7 +648,6 @@ Partial Public MustInherit Class FENRIZATranslatedTextBox
             ' FENRIZAFilter, so a filtered-out item can still be picked here.
             p = controlClassObject.GetItemByFieldValue(FENRIZADisplayMember, tdisplayValue, Nothing)
             If p IsNot Nothing AndAlso Me.FENRIZAValueMember IsNot Nothing Then
-                Dim pPage As FENRIZABaseSingleUC = ParentUCSingleItem()
                 Return p.FieldByName(FENRIZAValueMember)
             End If
             ' Reached only when no match was returned, so it throws whenever the value field

@@ -224,8 +224,6 @@ Public Class frmShowError
     Property ErrorInfo As cErrorInfo
 
     Private Sub lnkEMailSupport_Click(sender As Object, e As EventArgs) Handles lnkEMailSupport.Click
-        Dim sSubject As String = ""
-
         Dim sbBody As New Text.StringBuilder
         sbBody.Append(ControlChars.NewLine)
         sbBody.AppendLine("")
