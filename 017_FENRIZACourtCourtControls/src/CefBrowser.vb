@@ -248,14 +248,12 @@ Public Class CefBrowser
         ' Single-page documents skip the prompt. A page below zero means the user cancelled.
         If pageCount = 1 Then page = 1 Else page = GetPageToProcess("Add annotation to page:", "Add Annotation")
 		If page < 0 Then Return False
-		Dim imgDefaultTransparent As Boolean = True
         ' Only the "pdfwhiteout" stamp keeps its white pixels opaque; every other image has white
         ' turned transparent.
         If stamp Is Nothing OrElse stamp.SRSCode.ToLower <> "pdfwhiteout" Then
 			LastAnnotation = ImageHelper.ConvertImageWhiteToTransparent(annotation)
 		Else
 			LastAnnotation = ImageHelper.ConvertImageToByteArray(annotation)
-			imgDefaultTransparent = False
 		End If
 		ImageAnnotations.Add(LastAnnotation)
 		' The id is the 1-based position in ImageAnnotations, which GetAnnotations reads back as

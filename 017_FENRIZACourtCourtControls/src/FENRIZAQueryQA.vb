@@ -91,7 +91,6 @@ Public Class FENRIZAQueryQA
                 _row.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
 
                 Dim _curstyle As C1.Win.C1FlexGrid.CellStyle = Nothing
-                Dim _range As C1.Win.C1FlexGrid.CellRange = Me.GetCellRange(_row.Index, 1)
 
                 _row.Item(0) = _qga.QueryField.FieldQuestion
                 _row.DataType = _qga.ValueType

@@ -1388,8 +1388,6 @@ Imports FENRIZALib
         'For each property where there is a default, set the default if no data is present
         Dim sCurValue As String = String.Empty
 
-        Dim bOK As Boolean = False
-
         Dim lRowsProcessed As New System.Collections.Generic.List(Of Integer)
 
         Dim oitem As cTemplateObject
@@ -2177,7 +2175,6 @@ Imports FENRIZALib
         Dim oRowItem As QAGridItemInfo = CType(Rows(piRow).UserData, QAGridItemInfo)
         If oRowItem Is Nothing Then Return Nothing
 
-        Dim bAttempt As Boolean = False
         If oRowItem.TemplateObject.LookupClass <> "" Then
             ' Same path rules as the display collection: "g." reads from Globals, and any other
             ' value is a dotted path from the row's ClassObject. The result is not cached.
@@ -2419,7 +2416,6 @@ Imports FENRIZALib
     End Sub
 
     Protected Shared Function StartsWithOk(ByVal psString As String, ByVal tControl As TextBox) As Boolean
-        Dim istr As Integer = 0
         Dim lmax As Integer = (tControl.AutoCompleteCustomSource.Count - 1)
 
         psString = psString.ToLower

@@ -624,9 +624,7 @@ Public Class LookupPanel
               'simulate a click on the all buttons in the list _SelectedItems,
               ' even thought it is possible it is already on the screen.  
               'this is to make sure the counters and everyone else is updated
-              Dim btn As LookupButton = Nothing
               Dim _found As Boolean = False
-              Dim iSelected As Integer = 0
               For Each item As cLookup In frm.SelectedItems
                 ' SelectButton only marks the button; the code check below keeps SelectedItems
                 ' free of duplicate codes whatever the button selection did.
