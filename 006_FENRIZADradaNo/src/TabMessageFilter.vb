@@ -19,8 +19,7 @@ Public Class TabMessageFilter
     Public Function PreFilterMessage(ByRef m As System.Windows.Forms.Message) As Boolean Implements System.Windows.Forms.IMessageFilter.PreFilterMessage
         If _OwnerControl IsNot Nothing Then
             If m.Msg = WM_KEYDOWN Then
-                ' 9 is the Tab virtual-key code.
-                If CInt(m.WParam) = 9 Then
+                If CInt(m.WParam) = Keys.Tab Then
                     _OwnerControl.TabHit()
                 End If
             End If
