@@ -2357,9 +2357,9 @@ Imports FENRIZALib
         Dim lCol As Integer = Me.Col
         If lRow < 0 OrElse lCol < 0 Then Exit Sub
 
-        Dim orange As CellRange = Me.GetCellRange(lRow, lCol)
+        Dim oRange As CellRange = Me.GetCellRange(lRow, lCol)
         ' Header rows and AliceBlue read-only rows are skipped in the last direction of travel.
-        If orange.Style IsNot Nothing AndAlso (orange.Style.Name.ToLower = "header" OrElse orange.Style.BackColor = Color.AliceBlue) Then
+        If oRange.Style IsNot Nothing AndAlso (oRange.Style.Name.ToLower = "header" OrElse oRange.Style.BackColor = Color.AliceBlue) Then
             Select Case _NavigationDirection
                 Case -1
                     ' Moving up from row 1 there is nothing above, so the selection goes down to
