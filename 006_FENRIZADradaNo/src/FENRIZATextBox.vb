@@ -1892,12 +1892,12 @@ Partial Public Class FENRIZATextBox
         Dim iPos As Integer
         ' Pasted chars go through InsertChar one by one from the cursor, so chars the mask rejects
         ' are dropped: '12a3' into '9999' gives '123 '. The loop index is capped at _iMaxLen.
-        Dim sew As String = CType(Clipboard.GetDataObject.GetData(DataFormats.Text), String)
+        Dim clipboardText As String = CType(Clipboard.GetDataObject.GetData(DataFormats.Text), String)
 
-        If sew <> Nothing Then
+        If clipboardText <> Nothing Then
             DeleteSelTxt()
-            For iPos = 0 To System.Math.Min(_iMaxLen, System.Math.Max(sew.Length - 1, 0))
-                Call InsertChar(Asc(sew.Chars(iPos)))
+            For iPos = 0 To System.Math.Min(_iMaxLen, System.Math.Max(clipboardText.Length - 1, 0))
+                Call InsertChar(Asc(clipboardText.Chars(iPos)))
             Next
         End If
         Exit Sub
