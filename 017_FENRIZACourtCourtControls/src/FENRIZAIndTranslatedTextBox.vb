@@ -896,9 +896,9 @@ Public Class FENRIZAIndTranslatedTextBox
         If oWk IsNot Nothing Then
             Dim piItem As FENRIZABaseClassItem = oWk.GetItemByFieldValue(FENRIZALookupValueField, Me.Value, FENRIZAFilter)
             If Not piItem Is Nothing Then
-                Dim hy As Object = piItem.FieldbyName(FENRIZALookupDisplayField)
-                If Not hy Is Nothing Then
-                    Return hy.GetType
+                Dim displayFieldValue As Object = piItem.FieldbyName(FENRIZALookupDisplayField)
+                If Not displayFieldValue Is Nothing Then
+                    Return displayFieldValue.GetType
                 End If
             End If
 
