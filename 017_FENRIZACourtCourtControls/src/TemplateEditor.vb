@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Class used to create Drop down list for TemplateEditor CustomTypeEditor
 ''' </summary>
-''' <remarks>Used in conjunction with teDesignClass</remarks>
+''' <remarks>Used in conjunction with TemplateEditorDesignClass</remarks>
 Public Class teDisplayFields
     Inherits System.Drawing.Design.UITypeEditor
 
@@ -121,7 +121,7 @@ End Class
 ''' <summary>
 ''' Class used to create Drop down list for TemplateEditor CustomTypeEditor
 ''' </summary>
-''' <remarks>Used in conjunction with teDesignClass</remarks>
+''' <remarks>Used in conjunction with TemplateEditorDesignClass</remarks>
 Public Class teFieldSelection
     Inherits System.Drawing.Design.UITypeEditor
 
@@ -210,7 +210,7 @@ End Class
 ''' <summary>
 ''' Class used to create Drop down list for TemplateEditor CustomTypeEditor
 ''' </summary>
-''' <remarks>Used in conjunction with teDesignClass</remarks>
+''' <remarks>Used in conjunction with TemplateEditorDesignClass</remarks>
 Public Class teLookupFields
     Inherits System.Drawing.Design.UITypeEditor
 
@@ -311,7 +311,7 @@ End Class
 ''' <summary>
 ''' Class used to create Drop down list for TemplateEditor CustomTypeEditor
 ''' </summary>
-''' <remarks>Used in conjunction with teDesignClass</remarks>
+''' <remarks>Used in conjunction with TemplateEditorDesignClass</remarks>
 Public Class teObjectTypes
     Inherits System.Drawing.Design.UITypeEditor
 
@@ -394,7 +394,7 @@ End Class
 ''' <summary>
 ''' Class used to create Drop down list for TemplateEditor CustomTypeEditor
 ''' </summary>
-''' <remarks>Used in conjunction with teDesignClass</remarks>
+''' <remarks>Used in conjunction with TemplateEditorDesignClass</remarks>
 Public Class teSourceObjectSelection
     Inherits System.Drawing.Design.UITypeEditor
 
