@@ -653,7 +653,6 @@ Public Class FENRIZAForm
         MyBase.Dispose(disposing)
     End Sub
 
-    ''' <remarks>Added new Dispose Method </remarks>
     Public Overloads Sub Dispose()
         ' Cleanup is already done, so the finalizer would only repeat it.
         Dispose(True)
