@@ -503,7 +503,7 @@ Partial Public Class frmCaseInformation
                 r = fgList.Rows(i)
                 ' Only rows that are both selected and visible are processed, so selected rows
                 ' hidden by a filter are left alone.
-                If r.Selected AndAlso CType(r, C1.Win.C1FlexGrid.Row).IsVisible AndAlso fgList.Cols.Contains("CaseID") Then
+                If r.Selected AndAlso r.IsVisible AndAlso fgList.Cols.Contains("CaseID") Then
                     Try
                         aCase = Nothing
                         aDocket = Nothing

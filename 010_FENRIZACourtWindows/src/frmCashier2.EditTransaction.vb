@@ -189,17 +189,17 @@ Partial Public Class frmCashier2
             Try
                 ' These handlers are removed in the inner Finally, whether or not the reversal
                 ' succeeds. The handlers added at the top are removed in the outer Finally.
-                AddHandler CType(_transaction, cTransaction).UpdateMessage, AddressOf frmP.ChangeMessage
-                AddHandler CType(_transaction, cTransaction).UpdateProgress, AddressOf frmP.Increment
-                AddHandler CType(_transaction, cTransaction).RestartProgress, AddressOf frmP.StartProgress
+                AddHandler _transaction.UpdateMessage, AddressOf frmP.ChangeMessage
+                AddHandler _transaction.UpdateProgress, AddressOf frmP.Increment
+                AddHandler _transaction.RestartProgress, AddressOf frmP.StartProgress
 
                 ' Before the reversal, the transaction takes the payment plan from whichever
                 ' case carries that plan ID.
-                If CType(_transaction, cTransaction).PaymentPlanID > 0 Then
+                If _transaction.PaymentPlanID > 0 Then
                     For Each aCase In _transactionCases
-                        If aCase.PaymentPlans.Contains(CType(_transaction, cTransaction).PaymentPlanID) Then
-                            CType(_transaction, cTransaction).SetPaymentPlan(aCase.PaymentPlans(CType(_transaction, cTransaction).PaymentPlanID))
-                            cMF.PaymentPlan = CType(_transaction, cTransaction).PaymentPlan
+                        If aCase.PaymentPlans.Contains(_transaction.PaymentPlanID) Then
+                            _transaction.SetPaymentPlan(aCase.PaymentPlans(_transaction.PaymentPlanID))
+                            cMF.PaymentPlan = _transaction.PaymentPlan
                             Exit For
                         End If
                     Next aCase
@@ -208,8 +208,8 @@ Partial Public Class frmCashier2
                 ' A non-empty result lists the reasons the reversal cannot be done. When
                 ' posting silently those reasons are not shown, and the transaction is still
                 ' marked Modified and saved.
-                sb = CType(_transaction, cTransaction).ReverseTransaction(EditTransactionDate, EditTransactionPartyID, True)
-                CType(_transaction, cTransaction).AddEscrowPaymentsFromModify()
+                sb = _transaction.ReverseTransaction(EditTransactionDate, EditTransactionPartyID, True)
+                _transaction.AddEscrowPaymentsFromModify()
 
                 If Not _PostSilent Then
                     If sb.Length > 0 Then
@@ -219,7 +219,7 @@ Partial Public Class frmCashier2
                 End If
 
                 _transaction.eStatus = eTransactionStatus.Modified
-                CType(_transaction, cTransaction).Save()
+                _transaction.Save()
                 ' Fees are refreshed so that a case another screen keeps open owes again what the
                 ' reversal took back when it is added below.
                 For Each aCase In _transactionCases
@@ -228,9 +228,9 @@ Partial Public Class frmCashier2
             Catch
                 Throw
             Finally
-                RemoveHandler CType(_transaction, cTransaction).UpdateMessage, AddressOf frmP.ChangeMessage
-                RemoveHandler CType(_transaction, cTransaction).UpdateProgress, AddressOf frmP.Increment
-                RemoveHandler CType(_transaction, cTransaction).RestartProgress, AddressOf frmP.StartProgress
+                RemoveHandler _transaction.UpdateMessage, AddressOf frmP.ChangeMessage
+                RemoveHandler _transaction.UpdateProgress, AddressOf frmP.Increment
+                RemoveHandler _transaction.RestartProgress, AddressOf frmP.StartProgress
             End Try
             frmP.Hide()
 
@@ -353,11 +353,11 @@ Partial Public Class frmCashier2
             Next aCaseID
             ' The payment plan is attached again after the cases reload, because the plan
             ' object must come from one of the reloaded cases.
-            If CType(_transaction, cTransaction).PaymentPlanID > 0 Then
+            If _transaction.PaymentPlanID > 0 Then
                 For Each aCase In _transactionCases
-                    If aCase.PaymentPlans.Contains(CType(_transaction, cTransaction).PaymentPlanID) Then
-                        CType(_transaction, cTransaction).SetPaymentPlan(aCase.PaymentPlans(CType(_transaction, cTransaction).PaymentPlanID))
-                        cMF.PaymentPlan = CType(_transaction, cTransaction).PaymentPlan
+                    If aCase.PaymentPlans.Contains(_transaction.PaymentPlanID) Then
+                        _transaction.SetPaymentPlan(aCase.PaymentPlans(_transaction.PaymentPlanID))
+                        cMF.PaymentPlan = _transaction.PaymentPlan
                         Exit For
                     End If
                 Next aCase

@@ -227,7 +227,7 @@ Partial Public Class frmChecks
         Dim queryID As Integer = CIntFromString(cboPredetermined.SelectedValue.ToString())
         Dim Query As cQuery = Globals.Queries(queryID)
         If Query.QueryFields.Count() > 0 Then
-            Using frm As New frmSearch(CType(Query, cQuery), False)
+            Using frm As New frmSearch(Query, False)
                 If frm.ShowDialog() <> DialogResult.OK Then
                     Exit Sub
                 End If
@@ -355,7 +355,7 @@ Partial Public Class frmChecks
 
             ' The item that is current when the menu opens is the target. Every other highlighted
             ' check is merged into it, and nothing happens unless the target itself is combinable.
-            If Not CType(_CurrentucCheckItem, ucCheckItem).Check.IsCombinable(msg) Then
+            If Not _CurrentucCheckItem.Check.IsCombinable(msg) Then
                 MessageBox.Show(msg, "Cannot Combine Check(s)", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
@@ -363,12 +363,12 @@ Partial Public Class frmChecks
             For Each ctl As Control In pnlCheckItems.Controls
                 If TypeOf ctl Is ucCheckItem Then
                     ctrl = DirectCast(ctl, ucCheckItem)
-                    If ctrl.Highlight AndAlso ctrl.Check.CheckID <> CType(_CurrentucCheckItem, ucCheckItem).Check.CheckID Then
+                    If ctrl.Highlight AndAlso ctrl.Check.CheckID <> _CurrentucCheckItem.Check.CheckID Then
                         Dim isCombinable As Boolean = ctrl.Check.IsCombinable(msg)
                         ' Each check must be combinable and must also match the target's approval
                         ' status. A check failing either test is listed once per failed test and
                         ' goes to badChecks.
-                        isPostCombinable = CType(_CurrentucCheckItem, ucCheckItem).Check.IsMatchApprovalStatus(ctrl.Check, postMsg)
+                        isPostCombinable = _CurrentucCheckItem.Check.IsMatchApprovalStatus(ctrl.Check, postMsg)
 
                         If Not isCombinable Then
                             combinebuilder.AppendLine(msg)
@@ -411,8 +411,8 @@ Partial Public Class frmChecks
                 ' gives "3 out of 4".
                 newmsg.AppendLine(String.Format("{0} out of {1} selected checks will be combined into one check made out to:", (combineChecks.Count + 1).ToString, (combineChecks.Count + badChecks.Count + 1).ToString))
                 newmsg.AppendLine("")
-                newmsg.AppendLine(CType(_CurrentucCheckItem, ucCheckItem).Check.CheckName)
-                newmsg.AppendLine(CType(_CurrentucCheckItem, ucCheckItem).Check.DisplayAddress)
+                newmsg.AppendLine(_CurrentucCheckItem.Check.CheckName)
+                newmsg.AppendLine(_CurrentucCheckItem.Check.DisplayAddress)
                 newmsg.AppendLine("")
                 newmsg.AppendLine("Do you wish to continue?")
                 If MessageBox.Show(newmsg.ToString, "Combine Checks", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
@@ -422,7 +422,7 @@ Partial Public Class frmChecks
                 ' Checks are merged one at a time. An exception partway jumps to ShowError and
                 ' skips the reload below.
                 For Each item In combineChecks
-                    CType(_CurrentucCheckItem, ucCheckItem).Check.CombineCheckIntoThisCheck(item.Check)
+                    _CurrentucCheckItem.Check.CombineCheckIntoThisCheck(item.Check)
                 Next
 
                 FilterResults(_LastSql)

@@ -39,7 +39,7 @@ Public Class frmCopyDockets
         ' Add any initialization after the InitializeComponent() call.
         If toCaseList.Count = 1 Then
             ' One target shows its number and style on two lines; several show only the numbers.
-            lblCaseToStyle.Text = CStr(String.Format("Case# {0}{1}{2}", toCaseList.Item(0).CaseNumber, vbCrLf, toCaseList.Item(0).CaseStyle))
+            lblCaseToStyle.Text = String.Format("Case# {0}{1}{2}", toCaseList.Item(0).CaseNumber, vbCrLf, toCaseList.Item(0).CaseStyle)
         Else
             Dim caseNumbers As StringBuilder = New StringBuilder
             For Each editCase As cCase In toCaseList
@@ -50,7 +50,7 @@ Public Class frmCopyDockets
                     IIf(caseNumbers.Length > 0, ", ", ""), _
                     editCase.CaseNumber)
             Next
-            lblCaseToStyle.Text = CStr(String.Format("Case#'s {0}", caseNumbers.ToString))
+            lblCaseToStyle.Text = String.Format("Case#'s {0}", caseNumbers.ToString)
         End If
         _fromCases = fromCaseList
         _toCases = toCaseList
@@ -135,8 +135,8 @@ Public Class frmCopyDockets
                 If img IsNot Nothing Then
                     fgDockets.SetCellImage(t.Index, 1, img)
                 End If
-                t.Item("DocketDate") = CStr(docket.DocketDate.ToShortDateString)
-                t.Item("DocketText") = CStr(docket.DocketText)
+                t.Item("DocketDate") = docket.DocketDate.ToShortDateString
+                t.Item("DocketText") = docket.DocketText
             Next
 
             ' Applies the current box state to the new rows; with the box ticked, every loaded row

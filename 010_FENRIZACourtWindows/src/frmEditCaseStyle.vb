@@ -201,7 +201,7 @@ Public Class frmEditCaseStyle
         For Each row As C1.Win.C1FlexGrid.Row In fgPlaintiff.Rows
             ' Index 0 is the header row and holds no name ID, so it is skipped.
             If row.Index >= 1 Then
-                If _FirstPlaintiffDisplayPartyNameID = CIntFromObj(CType(row, C1.Win.C1FlexGrid.Row).UserData) Then
+                If _FirstPlaintiffDisplayPartyNameID = CIntFromObj(row.UserData) Then
                     row.Item("Display") = True
                 Else
                     row.Item("Display") = False
@@ -215,7 +215,7 @@ Public Class frmEditCaseStyle
     Private Sub UpdateDefendantDisplayCheckBox()
         For Each row As C1.Win.C1FlexGrid.Row In fgDefendant.Rows
             If row.Index >= 1 Then
-                If _FirstDefendantDisplayPartyNameID = CIntFromObj(CType(row, C1.Win.C1FlexGrid.Row).UserData) Then
+                If _FirstDefendantDisplayPartyNameID = CIntFromObj(row.UserData) Then
                     row.Item("Display") = True
                 Else
                     row.Item("Display") = False

@@ -402,7 +402,7 @@ Partial Public Class frmNewCase
 
             ' The previous case-type selection is captured before the control is
             ' re-initialised, so it can be kept below if it is still permitted.
-            Dim currentCaseTypeObj As FENRIZABaseClassItem = TryCast(CType(pittCaseType, FENRIZAIndTranslatedTextBox).FENRIZASelectedObject, FENRIZABaseClassItem)
+            Dim currentCaseTypeObj As FENRIZABaseClassItem = TryCast(pittCaseType.FENRIZASelectedObject, FENRIZABaseClassItem)
             Dim caseTypes As cCaseTypes
             ' A court type with no case types shows the defendant identifier in the case-type
             ' box instead, and the box is disabled.
@@ -463,15 +463,15 @@ Partial Public Class frmNewCase
                 If _case.CaseTypeID = 0 Then
                     If lCount = 0 Then 'Select First Item In the Case Type Drop Down
                     ElseIf currentCaseTypeObj Is Nothing Then
-                        CType(pittCaseType, FENRIZAIndTranslatedTextBox).FENRIZASelectedObject = pittCaseType.FENRIZADisplayClassObject.InnerList(0)
+                        pittCaseType.FENRIZASelectedObject = pittCaseType.FENRIZADisplayClassObject.InnerList(0)
                         _case.CaseTypeID = CType(pittCaseType.FENRIZASelectedObject, cCaseType).CaseTypeID
                     ElseIf Not currentCaseTypeObj Is Nothing Then
                         Dim testCaseTypeObj As Object = pittCaseType.FENRIZADisplayClassObject.InnerList.Cast(Of Object).Where(Function(w) DirectCast(w, cCaseType).CaseTypeID = currentCaseTypeObj.ID).FirstOrDefault
                         If testCaseTypeObj Is Nothing Then
-                            CType(pittCaseType, FENRIZAIndTranslatedTextBox).FENRIZASelectedObject = pittCaseType.FENRIZADisplayClassObject.InnerList(0)
+                            pittCaseType.FENRIZASelectedObject = pittCaseType.FENRIZADisplayClassObject.InnerList(0)
                             _case.CaseTypeID = CType(pittCaseType.FENRIZASelectedObject, cCaseType).CaseTypeID
                         Else
-                            CType(pittCaseType, FENRIZAIndTranslatedTextBox).FENRIZASelectedObject = pittCaseType.FENRIZADisplayClassObject.InnerList.Cast(Of Object).Where(Function(w) DirectCast(w, cCaseType).CaseTypeID = currentCaseTypeObj.ID).FirstOrDefault
+                            pittCaseType.FENRIZASelectedObject = pittCaseType.FENRIZADisplayClassObject.InnerList.Cast(Of Object).Where(Function(w) DirectCast(w, cCaseType).CaseTypeID = currentCaseTypeObj.ID).FirstOrDefault
                             _case.CaseTypeID = CType(pittCaseType.FENRIZASelectedObject, cCaseType).CaseTypeID
                         End If
                     End If

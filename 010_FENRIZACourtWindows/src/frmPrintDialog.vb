@@ -102,7 +102,7 @@ Public Class frmPrintDialog
 #Region " Public Methods "
 
     Public Sub HandlePrinterSelected(ByVal sender As ucPrinter, ByVal e As EventArgs)
-        Dim selPrinter As ucPrinter = CType(sender, ucPrinter)
+        Dim selPrinter As ucPrinter = sender
         If Not selPrinter Is Nothing Then
             _printerName = selPrinter.PrinterName
             ValidateForm()
@@ -285,8 +285,8 @@ Public Class frmPrintDialog
                     ' Unchecking the previous button also raises this event, so only the newly
                     ' checked one is acted on. Each Tag must match a FENRIZAPrintRangeType member
                     ' name or Enum.Parse throws.
-                    If CType(btn, RadioButton).Checked Then
-                        PrintRangeType = CType([Enum].Parse(GetType(FENRIZAPrintRangeType), CType(btn, RadioButton).Tag.ToString), FENRIZAPrintRangeType)
+                    If btn.Checked Then
+                        PrintRangeType = CType([Enum].Parse(GetType(FENRIZAPrintRangeType), btn.Tag.ToString), FENRIZAPrintRangeType)
                     End If
                 End If
             Finally

@@ -592,7 +592,7 @@ Public Class frmReport
                         ' Values become Crystal string literals with embedded quotes doubled, so
                         ' He said "no" becomes "He said ""no""". Formula names absent from the
                         ' report are skipped.
-                        If Not fd Is Nothing Then fd.Text = """" & CStr((CObj(qf.FieldValue)).ToString).Replace("""", """""") & """"
+                        If Not fd Is Nothing Then fd.Text = """" & (CObj(qf.FieldValue)).ToString.Replace("""", """""") & """"
                     End If
                 Next
 
