@@ -148,12 +148,12 @@ Partial Public Class frmAdmin
                 Dim dr As DataRow = drv.Row
                 Dim sData As String = FENRIZA.SharedRemoting.FENRIZADataBase.DataRowToCSV(dr, True, ",", """")
                 Dim ms As MemoryStream = New System.IO.MemoryStream(System.Text.Encoding.Default.GetBytes(sData))
-                Dim d3 As New DataObject
+                Dim clipboardData As New DataObject
 
-                d3.SetText(sData)
+                clipboardData.SetText(sData)
                 ms.Seek(0, SeekOrigin.Begin)
 
-                d3.SetData(DataFormats.CommaSeparatedValue, True, ms)
+                clipboardData.SetData(DataFormats.CommaSeparatedValue, True, ms)
 
                 Dim oContainer As New AdminClipboardContainer()
                 oContainer.ParentTableName = _sTable
@@ -176,12 +176,12 @@ Partial Public Class frmAdmin
                 End If
 
 
-                d3.SetData("FENRIZAAdminFormRow", False, oContainer)
+                clipboardData.SetData("FENRIZAAdminFormRow", False, oContainer)
                 ' Using the HTML format here keeps the CSV plain text set earlier; both formats
                 ' stay available.
-                d3.SetText(FENRIZA.SharedRemoting.FENRIZADataBase.DataTableToClipboardHTML(oNewDatatable), TextDataFormat.Html)
+                clipboardData.SetText(FENRIZA.SharedRemoting.FENRIZADataBase.DataTableToClipboardHTML(oNewDatatable), TextDataFormat.Html)
 
-                System.Windows.Forms.Clipboard.SetDataObject(d3, True)
+                System.Windows.Forms.Clipboard.SetDataObject(clipboardData, True)
                 ms.Close()
                 ms.Dispose()
             End If
@@ -228,12 +228,12 @@ Partial Public Class frmAdmin
                 Dim dr As DataRow = drv.Row
                 Dim sData As String = FENRIZA.SharedRemoting.FENRIZADataBase.DataRowToCSV(dr, True, ",", """")
                 Dim ms As MemoryStream = New System.IO.MemoryStream(System.Text.Encoding.Default.GetBytes(sData))
-                Dim d3 As New DataObject
+                Dim clipboardData As New DataObject
 
-                d3.SetText(sData)
+                clipboardData.SetText(sData)
                 ms.Seek(0, SeekOrigin.Begin)
 
-                d3.SetData(DataFormats.CommaSeparatedValue, True, ms)
+                clipboardData.SetData(DataFormats.CommaSeparatedValue, True, ms)
                 Dim oContainer As New AdminClipboardContainer()
                 oContainer.ParentTableName = _sTable
                 oContainer.ChildTableName = _sChildTable
@@ -247,10 +247,10 @@ Partial Public Class frmAdmin
                 oContainer.ChildDataTable = oNewDatatable
 
                 oContainer.ParentIDFieldName = GetParentTableIDFieldName()
-                d3.SetData("FENRIZAAdminFormRow", False, oContainer)
-                d3.SetText(FENRIZA.SharedRemoting.FENRIZADataBase.DataTableToClipboardHTML(oNewDatatable), TextDataFormat.Html)
+                clipboardData.SetData("FENRIZAAdminFormRow", False, oContainer)
+                clipboardData.SetText(FENRIZA.SharedRemoting.FENRIZADataBase.DataTableToClipboardHTML(oNewDatatable), TextDataFormat.Html)
 
-                System.Windows.Forms.Clipboard.SetDataObject(d3, True)
+                System.Windows.Forms.Clipboard.SetDataObject(clipboardData, True)
                 ms.Close()
                 ms.Dispose()
             End If
@@ -312,8 +312,8 @@ Partial Public Class frmAdmin
     ''' </summary>
     Private Sub fg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgChildren.MouseClick, fg.MouseClick
         Dim oHTI As HitTestInfo
-        Dim fg2 As C1FlexGrid = CType(sender, C1FlexGrid)
-        oHTI = fg2.HitTest()
+        Dim clickedGrid As C1FlexGrid = CType(sender, C1FlexGrid)
+        oHTI = clickedGrid.HitTest()
         _sortColumn = oHTI.Column
 
 

@@ -350,7 +350,7 @@ Public Class frmBatchQueue
 
         If pQueueTypeKey = "ALL" Then
             'collect batches from all queue types
-            Dim sb2 As New StringBuilder()
+            Dim queueTypeIDs As New StringBuilder()
 
             ' The queue combo can hold keys from other batch types when "ALL" types is chosen, so
             ' each key is checked against this type and the user's rights.
@@ -358,15 +358,15 @@ Public Class frmBatchQueue
                 If StringFromObject(i).Length > 0 AndAlso i.ToString <> "ALL" _
                             AndAlso Globals.ScanBatchTypes(pScanBatchTypeID).QueueTypeExistsAndUserHasRights(i.ToString) Then
                     ' A comma goes before every id but the first, giving e.g. "7,9,12".
-                    sb2.AppendFormat("{0}{1}", IIf(sb2.Length = 0, "", ","), _
+                    queueTypeIDs.AppendFormat("{0}{1}", IIf(queueTypeIDs.Length = 0, "", ","), _
                                      Globals.ScanBatchTypes(pScanBatchTypeID).ScanBatchQueueTypes.GetByScanBatchQueueTypeKey(i.ToString).ScanBatchQueueTypeID)
                 End If
             Next
 
             ' If no queue qualifies, an empty string is returned and the caller leaves this type
             ' out.
-            If sb2.Length > 0 Then
-                sb.AppendFormat("sbt.ScanBatchTypeID = {0} AND sbq.ScanBatchQueueTypeID IN ({1})", pScanBatchTypeID, sb2.ToString)
+            If queueTypeIDs.Length > 0 Then
+                sb.AppendFormat("sbt.ScanBatchTypeID = {0} AND sbq.ScanBatchQueueTypeID IN ({1})", pScanBatchTypeID, queueTypeIDs.ToString)
             End If
         Else
             'collect batches from a specific queue type

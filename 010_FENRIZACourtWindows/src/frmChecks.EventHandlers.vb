@@ -47,7 +47,7 @@ Partial Public Class frmChecks
         Dim tmpRangeValue As String = String.Empty
         Dim tmpSearchType As SearchType = SearchType.none
 
-        Dim tmp As Integer = 0
+        Dim tmpSearchTypeNumber As Integer = 0
 
         '--- Go through all the text boxes and add the search criteria
         '---     based on the tag property of the control
@@ -168,10 +168,10 @@ Partial Public Class frmChecks
             End Select
 
             rangeTxt = Nothing
-            tmp = CIntFromObj(tmpSearchType)
+            tmpSearchTypeNumber = CIntFromObj(tmpSearchType)
             ' Types not listed above become none and are dropped.
             If tmpSearchType <> Business.SearchType.none Then
-                ListOfSearchFields.Add(String.Format("{0}|{1}|{2}|{3}|{4}|{5}", tmpField, tmpValue, tmpRangeValue, tmpTable, tmpType, tmp.ToString))
+                ListOfSearchFields.Add(String.Format("{0}|{1}|{2}|{3}|{4}|{5}", tmpField, tmpValue, tmpRangeValue, tmpTable, tmpType, tmpSearchTypeNumber.ToString))
             End If
             ' These are cleared so that the next control's type checks, such as the date box
             ' check, never see the previous control.
