@@ -543,9 +543,7 @@ Partial Public Class frmCaseInformation
                     End If
                 End With
 
-                Dim cf As frmCaseInformation.eViewMode = Me.ViewMode
-                Dim om As frmCaseInformation.eOpenMode = Me.OpenMode
-                frm.UpdatePrintMenu(cf, om)
+                frm.UpdatePrintMenu(Me.ViewMode, Me.OpenMode)
 
                 ' The consolidate button is only ever enabled here, never disabled.
                 If Me.OpenMode = eOpenMode.List Then

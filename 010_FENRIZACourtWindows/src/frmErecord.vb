@@ -367,8 +367,7 @@ Public Class frmErecord
             Select Case e.Col
                 Case 1
                     ' Typed names are uppercased and trimmed, and the row takes its grid's role.
-                    Dim temp As String = fgPlaintiffs.Rows(e.Row)(1).ToString
-                    fgPlaintiffs.Rows(e.Row)(1) = temp.ToUpper.Trim
+                    fgPlaintiffs.Rows(e.Row)(1) = fgPlaintiffs.Rows(e.Row)(1).ToString.ToUpper.Trim
                     fgPlaintiffs.Rows(e.Row)(2) = True
                     fgPlaintiffs.Rows(e.Row)(3) = False
                 ' Columns 2 and 3 are kept exclusive, so a row is never collected as both
@@ -389,8 +388,7 @@ Public Class frmErecord
         If Not _loading Then
             Select Case e.Col
                 Case 1
-                    Dim temp As String = fgDefendants.Rows(e.Row)(1).ToString
-                    fgDefendants.Rows(e.Row)(1) = temp.ToUpper.Trim
+                    fgDefendants.Rows(e.Row)(1) = fgDefendants.Rows(e.Row)(1).ToString.ToUpper.Trim
                     fgDefendants.Rows(e.Row)(3) = True
                     fgDefendants.Rows(e.Row)(2) = False
                 Case 2
