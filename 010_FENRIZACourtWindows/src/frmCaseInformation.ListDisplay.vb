@@ -562,8 +562,8 @@ Partial Public Class frmCaseInformation
     Private Sub SwitchView(Optional ByVal pLocationCode As String = "")
         ' A Rows.Count of 1 is the header row alone, so there is no case to switch to.
         If fgList.Rows.Count <> 1 Then
-            ' With OpenMode 0, only the print menu is updated and the view does not switch.
-            If OpenMode = 0 Then
+            ' With OpenMode SingleCase, only the print menu is updated and the view does not switch.
+            If OpenMode = eOpenMode.SingleCase Then
                 HandleToMainForm.UpdatePrintMenu(eViewMode.Detail, eOpenMode.SingleCase)
                 Exit Sub
             End If

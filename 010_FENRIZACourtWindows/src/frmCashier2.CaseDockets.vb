@@ -171,7 +171,7 @@ Partial Public Class frmCashier2
                                                 ' asked yet on this case, so the prompt appears at
                                                 ' most once. If the user already answered No, this
                                                 ' disposition is skipped without asking again.
-                                                If lDialogResult = 0 Then
+                                                If lDialogResult = System.Windows.Forms.DialogResult.None Then
                                                     lDialogResult = If(_PostSilent, System.Windows.Forms.DialogResult.Yes, MessageBox.Show("Are you sure you want to close case " & lCase.ToString() & "?", "Close Case?", MessageBoxButtons.YesNo, MessageBoxIcon.Question))
                                                 End If
                                                 If lDialogResult = System.Windows.Forms.DialogResult.Yes Then

@@ -125,10 +125,10 @@ Partial Public Class frmMain
                             End Select
 
                             If form IsNot Nothing Then
-                                ' OpenMode 0 prints once for the form's own case and selected docket
+                                ' OpenMode SingleCase prints once for the form's own case and selected docket
                                 ' event. Any other mode treats the form as a list and prints for each
                                 ' selected row.
-                                If form.OpenMode = 0 Then
+                                If form.OpenMode = frmCaseInformation.eOpenMode.SingleCase Then
                                     'Run Report
                                     PrintReport(query.QueryID, currentCase, currentEvent, printerName, 1)
                                 Else
