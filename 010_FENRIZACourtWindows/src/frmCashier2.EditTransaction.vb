@@ -47,9 +47,9 @@ Partial Public Class frmCashier2
         Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType(pReportKey, "Report")
         If lQuery IsNot Nothing Then
             lQuery.LoadQueryFieldsFromItem(_transaction.ToBaseItem, "", True)
-            Dim RptStuff As IReport
-            RptStuff = bReport.CreateReport(lQuery)
-            Dim lForm As New frmReport(RptStuff)
+            Dim lReport As IReport
+            lReport = bReport.CreateReport(lQuery)
+            Dim lForm As New frmReport(lReport)
             lForm.MdiParent = CourtGlobal.HandleToMainForm
             lForm.Text = lQuery.Description & vbNewLine & _transaction.ToString
             lForm.DisplayReport()

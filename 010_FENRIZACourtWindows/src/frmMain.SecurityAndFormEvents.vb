@@ -509,14 +509,14 @@ Partial Public Class frmMain
                     StatusBarText = "Global Cache has been reset " & DataLayer.DataBase.GetCurrentDateTime.ToString
 
                 Case Keys.O
-                    Dim tmp As String
-                    tmp = InputBox("Number of times")
-                    Dim tmpx As Integer
-                    If Not String.IsNullOrEmpty(tmp) AndAlso Integer.TryParse(tmp, tmpx) Then
+                    Dim timesText As String
+                    timesText = InputBox("Number of times")
+                    Dim times As Integer
+                    If Not String.IsNullOrEmpty(timesText) AndAlso Integer.TryParse(timesText, times) Then
                         Dim i As Integer = 1
                         ' The loop runs from 0 to the entered number inclusive, so entering 3
                         ' runs four passes.
-                        For j As Integer = 0 To tmpx
+                        For j As Integer = 0 To times
                             Try
                                 Dim tCase As New cCase(Globals.Database, Globals)
                                 ' Case IDs are probed upward from 1, skipping IDs whose Load

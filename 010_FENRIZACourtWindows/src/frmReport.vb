@@ -614,10 +614,10 @@ Public Class frmReport
                                 Next
                                 SubDT = qSub.RunQuery.Tables(0)
 
-                                Dim sub2r As ReportDocument = r.Subreports(qSub.QueryKey & ".rpt")
+                                Dim subReportDocument As ReportDocument = r.Subreports(qSub.QueryKey & ".rpt")
                                 If SubDT IsNot Nothing Then
                                     Call cGlobal.SetImageBlobsInDataSet(SubDT)
-                                    Call sub2r.SetDataSource(SubDT)
+                                    Call subReportDocument.SetDataSource(SubDT)
                                     r.OpenSubreport(qSub.QueryKey & ".rpt")
                                 Else
                                     MessageBox.Show("No Sub report data")

@@ -38,7 +38,7 @@ Partial Public Class frmScanBatch
         ' if the gird is loading exit
         If _gridLoading = True Then Exit Sub
 
-        Dim testString As String = fg.Rows(e.Row)(e.Col).ToString
+        Dim cellText As String = fg.Rows(e.Row)(e.Col).ToString
 
         ' Without a current docket no column is handled, but the reference number, label and
         ' action menu steps below still run.
@@ -51,7 +51,7 @@ Partial Public Class frmScanBatch
                 ' the text really differs keeps a plain open and close from unlinking the docket.
                 Case 6, 7, 8
                     ' needed because the combo has start type events that trigger the after edit.
-                    If testString <> _oldvalue Then
+                    If cellText <> _oldvalue Then
                         CaseDocket.CaseID = 0
                         CaseDocket.CCISSequenceNumber = 0
                         UpdateCaseFileLocation(Nothing, fg.Rows(e.Row))
@@ -753,7 +753,7 @@ Partial Public Class frmScanBatch
                         ' A new sequence number is taken when none is set or the date text differs
                         ' from the value before the edit. Dockets not linked to a case keep
                         ' theirs.
-                        If CaseDocket.DocketSequenceNumber <= 0 OrElse testString <> _oldvalue Then
+                        If CaseDocket.DocketSequenceNumber <= 0 OrElse cellText <> _oldvalue Then
                             CaseDocket.DocketSequenceNumber = _
                                 cCase.SetGetNextDocketSequenceNumber(CaseDocket.CaseID, _
                                                                       CaseDocket.DocketDate.Date, CaseDocket.CaseDocketID)
