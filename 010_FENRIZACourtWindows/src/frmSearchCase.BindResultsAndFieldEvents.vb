@@ -617,7 +617,7 @@ Partial Public Class frmSearchCase
 
         ' With AutoSearch on, switching to the tab whose index equals AutoSearchType runs the
         ' search at once.
-        If AutoSearch AndAlso CInt(e.Tab.Index) = AutoSearchType Then
+        If AutoSearch AndAlso e.Tab.Index = AutoSearchType Then
             Search()
         End If
     End Sub
