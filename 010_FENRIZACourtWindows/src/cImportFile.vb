@@ -182,11 +182,11 @@ Public Class cImportFile
                     If (RowContent IsNot Nothing) Then
                         ' A row whose cell text matches the FieldQuestion of its field is taken as
                         ' a repeated header row and skipped without being inserted.
-                        If (CType(RowContent, String).Trim = _Query.QueryFields.ElementAt(ColumnCounter).FieldQuestion) Then
+                        If (RowContent.Trim = _Query.QueryFields.ElementAt(ColumnCounter).FieldQuestion) Then
                             RowCounter += 1
                             Continue While
                         Else
-                            MyReturnCellValuesAsString &= CType(RowContent, String).ToString.Trim
+                            MyReturnCellValuesAsString &= RowContent.ToString.Trim
                         End If
                     End If
                     ColumnCounter += 1
@@ -207,7 +207,7 @@ Public Class cImportFile
                         ElseIf RowContent Is Nothing Then
                             SQLValues &= ",''"
                         Else
-                            SQLValues &= "," & "'" & CType(RowContent, String).ToString.Trim.Replace("'", "''") & "'"
+                            SQLValues &= "," & "'" & RowContent.ToString.Trim.Replace("'", "''") & "'"
                         End If
                         ColumnCounter += 1
                     Next

@@ -425,7 +425,7 @@ Partial Public Class cWordReport
             ' The cast selects the DataTable overload of FillReport. A bare Nothing converts
             ' to both Integer and DataTable.
             FillReport(CType(Nothing, System.Data.DataTable))
-            If Not CType(Me.Query, cQuery).WordAllowEditing Then
+            If Not Me.Query.WordAllowEditing Then
                 Try
                     ' Allows only form-field entry. NoReset=True keeps the values just filled
                     ' in. A protection failure is ignored, so the document may open
@@ -903,17 +903,17 @@ Partial Public Class cWordReport
 
             Select Case objectType.Name.ToLower
                 Case "ccasecharge"
-                    CType(Me.CaseObject, cCase).CaseCharges.Count()
+                    Me.CaseObject.CaseCharges.Count()
                 Case "ccasebond"
-                    CType(Me.CaseObject, cCase).CaseBonds.Count()
+                    Me.CaseObject.CaseBonds.Count()
                 Case "ccasefee"
-                    CType(Me.CaseObject, cCase).CaseFees.Count()
+                    Me.CaseObject.CaseFees.Count()
                 Case "ccaseparty"
-                    CType(Me.CaseObject, cCase).CaseParties.Count()
+                    Me.CaseObject.CaseParties.Count()
                 Case "ccasecompliance"
-                    CType(Me.CaseObject, cCase).CaseCompliances.Count()
+                    Me.CaseObject.CaseCompliances.Count()
                 Case "ccaseevent"
-                    CType(Me.CaseObject, cCase).CaseEvents.Count()
+                    Me.CaseObject.CaseEvents.Count()
             End Select
 
             ' Falls back to the case's child collection when no report object supplied one.

@@ -81,7 +81,7 @@ Public Class myCasePartyDetail
                     End If
                 End If
             End If
-            Return DirectCast(cpt, cCasePartyType)
+            Return cpt
         End Get
     End Property
 
