@@ -386,7 +386,7 @@ Partial Public Class frmMain
     Private Function CheckSenderForSentencingControl(ByVal sender As Object, compareControl As Object) As Boolean
 
         ' Reference comparison: true only when sender is that exact control instance.
-        If (CBool(sender Is compareControl) = True) Then
+        If ((sender Is compareControl) = True) Then
             Return True
         Else
             Return False

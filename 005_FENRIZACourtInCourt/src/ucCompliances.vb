@@ -539,7 +539,7 @@ Public Class ucCompliances
         Private ReadOnly Property ChargeString As String
             Get
                 Dim Charge As New cCaseCharge(CourtGlobals.Globals.Database, CourtGlobals.Globals)
-                If Charge.Load(CType(Me.Compliance, cCaseCompliance).CaseChargeID) > 0 Then
+                If Charge.Load(Me.Compliance.CaseChargeID) > 0 Then
                     _charge = String.Format("{0}. {1}", Charge.ChargeCount.ToString(), Charge.CurrentPhaseStatuteDescription)
                 Else
                     _charge = ""
@@ -555,7 +555,7 @@ Public Class ucCompliances
         Private ReadOnly Property FeeString As String
             Get
                 Dim Fee As New cCaseFee(CourtGlobals.Globals.Database, CourtGlobals.Globals)
-                If Fee.Load(CType(Me.Compliance, cCaseCompliance).CaseFeeID) > 0 Then
+                If Fee.Load(Me.Compliance.CaseFeeID) > 0 Then
                     _fee = Fee.Fee.FeeShortDescription
                 Else
                     _fee = ""
@@ -567,7 +567,7 @@ Public Class ucCompliances
         Private _type As String = String.Empty
         Private ReadOnly Property TypeString As String
             Get
-                Dim SearchType As cLookup = CourtGlobals.Globals.Lookups.Items.FirstOrDefault(Function(x As cLookup) x.Code = CType(Me.Compliance, cCaseCompliance).ComplianceType _
+                Dim SearchType As cLookup = CourtGlobals.Globals.Lookups.Items.FirstOrDefault(Function(x As cLookup) x.Code = Me.Compliance.ComplianceType _
                                                                                         AndAlso x.LookupGroup = "ComplianceType" _
                                                                                         AndAlso x.Active)
                 If SearchType IsNot Nothing Then _type = SearchType.Description
@@ -591,7 +591,7 @@ Public Class ucCompliances
         Public ReadOnly Property Type As String
             Get
                 'Place code to return actual data to be displayed in foreach below
-                If Compliance IsNot Nothing Then Return CType(Me.Compliance, cCaseCompliance).ComplianceType
+                If Compliance IsNot Nothing Then Return Me.Compliance.ComplianceType
 
                 'default values that cause no compliance to be displayed in the grid.
                 Return String.Empty
@@ -636,8 +636,8 @@ Public Class ucCompliances
             Get
                 'Place code to return actual data to be displayed in foreach below
                 If Compliance IsNot Nothing Then
-                    If CType(Me.Compliance, cCaseCompliance).DateActionOrdered > Date.MinValue Then
-                        Return CType(Me.Compliance, cCaseCompliance).DateActionOrdered.ToShortDateString()
+                    If Me.Compliance.DateActionOrdered > Date.MinValue Then
+                        Return Me.Compliance.DateActionOrdered.ToShortDateString()
                     Else
                         Return String.Empty
                     End If
@@ -652,8 +652,8 @@ Public Class ucCompliances
             Get
                 'Place code to return actual data to be displayed in foreach below
                 If Compliance IsNot Nothing Then
-                    If CType(Me.Compliance, cCaseCompliance).DateActionIssued > Date.MinValue Then
-                        Return CType(Me.Compliance, cCaseCompliance).DateActionIssued.ToShortDateString()
+                    If Me.Compliance.DateActionIssued > Date.MinValue Then
+                        Return Me.Compliance.DateActionIssued.ToShortDateString()
                     Else
                         Return String.Empty
                     End If
@@ -670,7 +670,7 @@ Public Class ucCompliances
         Public ReadOnly Property Hold As Boolean
             Get
                 'Place code to return actual data to be displayed in foreach below
-                If Compliance IsNot Nothing Then Return CType(Me.Compliance, cCaseCompliance).Hold
+                If Compliance IsNot Nothing Then Return Me.Compliance.Hold
 
                 'default values that cause no compliance to be displayed in the grid.
                 Return Nothing
@@ -680,7 +680,7 @@ Public Class ucCompliances
         Public ReadOnly Property Complete As Boolean
             Get
                 'Place code to return actual data to be displayed in foreach below
-                If Compliance IsNot Nothing Then Return CType(Me.Compliance, cCaseCompliance).Complete
+                If Compliance IsNot Nothing Then Return Me.Compliance.Complete
 
                 'default values that cause no compliance to be displayed in the grid.
                 Return Nothing
@@ -690,7 +690,7 @@ Public Class ucCompliances
         Public ReadOnly Property Comment As String
             Get
                 'Place code to return actual data to be displayed in foreach below
-                If Compliance IsNot Nothing Then Return CType(Me.Compliance, cCaseCompliance).Comment
+                If Compliance IsNot Nothing Then Return Me.Compliance.Comment
 
                 'default values that cause no compliance to be displayed in the grid.
                 Return String.Empty
@@ -701,8 +701,8 @@ Public Class ucCompliances
             Get
                 'Place code to return actual data to be displayed in foreach below
                 If Compliance IsNot Nothing Then
-                    If CType(Me.Compliance, cCaseCompliance).CompleteDate > Date.MinValue Then
-                        Return CType(Me.Compliance, cCaseCompliance).CompleteDate.ToShortDateString()
+                    If Me.Compliance.CompleteDate > Date.MinValue Then
+                        Return Me.Compliance.CompleteDate.ToShortDateString()
                     Else
                         Return String.Empty
                     End If
