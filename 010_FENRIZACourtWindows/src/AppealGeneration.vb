@@ -397,29 +397,29 @@ Public Class AppealGeneration
             Next
         Next
 
-        Dim b1, b2 As Boolean
-        b1 = False
-        b2 = False
+        Dim appellantFound, appelleeFound As Boolean
+        appellantFound = False
+        appelleeFound = False
         TheRecord.Appellants.Clear()
         TheRecord.Appellees.Clear()
         For Each obj As cAppealParty In _Appeal.AppealPartys
             If obj.ePartyType = cAppealParty.enumAppealPartyType.Appellant Then
-                If Not b1 Then
+                If Not appellantFound Then
                     TheRecord.Appellant = obj.Party.ProperName
                     ' The label is fixed by the first appellant. Trim removes the trailing space
                     ' when there is no counter wording, so it reads "APPELLANT" or "APPELLANT
                     ' (COUNTER APPELLEE)".
                     TheRecord.AppellantText = String.Format("APPELLANT {0}", IIf(obj.Counter, "(COUNTER APPELLEE)", "")).Trim
-                    b1 = True
+                    appellantFound = True
                 End If
                 ' Every appellant line carries the first appellant's label, stored as "name|label"
                 ' and split again in GetLeftSideEntries.
                 TheRecord.Appellants.Add(String.Format("{0}|{1}", obj.Party.ProperName, TheRecord.AppellantText))
             ElseIf obj.ePartyType = cAppealParty.enumAppealPartyType.Appellee Then
-                If Not b2 Then
+                If Not appelleeFound Then
                     TheRecord.Appellee = obj.Party.ProperName
                     TheRecord.AppelleeText = String.Format("APPELLEE {0}", IIf(obj.Counter, "(COUNTER APPELLANT)", "")).Trim
-                    b2 = True
+                    appelleeFound = True
                 End If
                 TheRecord.Appellees.Add(String.Format("{0}|{1}", obj.Party.ProperName, TheRecord.AppelleeText))
             End If
@@ -2614,8 +2614,8 @@ Public Class AppealGeneration
         Dim lpages As List(Of String) = GetLeftSideEntries()
         Dim rpages As List(Of String) = GetRightsideEntries()
 
-        Dim temp As Integer = Math.Max(lpages.Count, rpages.Count)
-        For n As Integer = 0 To temp - 1
+        Dim rowCount As Integer = Math.Max(lpages.Count, rpages.Count)
+        For n As Integer = 0 To rowCount - 1
             If lpages.Count - 1 < n Then lpages.Add("")
             If rpages.Count - 1 < n Then rpages.Add("")
         Next

@@ -146,9 +146,9 @@ Public Class DLSuspensionDatesHelper
             lblStartDate.Location = New Drawing.Point(myx, myy + 4)
 
             ' This is the column for input boxes. The -17 offset pulls the box left over the
-            ' label width. The second column at l4 reuses the start label's width.
-            Dim l2 As Integer = loc.X + lblStartDate.Width + xoffset
-            dteStartDate.Location = New Drawing.Point(l2, myy)
+            ' label width. The second column at endColumnX reuses the start label's width.
+            Dim inputColumnX As Integer = loc.X + lblStartDate.Width + xoffset
+            dteStartDate.Location = New Drawing.Point(inputColumnX, myy)
             dteStartDate.Size = New Drawing.Size(width, 21)
             dteStartDate.TabStop = True
             dteStartDate.TabIndex = starttab
@@ -161,8 +161,8 @@ Public Class DLSuspensionDatesHelper
 
             lblEndDate.Location = New Drawing.Point(newx, myy + 4)
 
-            Dim l4 As Integer = lblEndDate.Location.X + lblStartDate.Width + xoffset
-            dteEndDate.Location = New Drawing.Point(l4, myy)
+            Dim endColumnX As Integer = lblEndDate.Location.X + lblStartDate.Width + xoffset
+            dteEndDate.Location = New Drawing.Point(endColumnX, myy)
             dteEndDate.Size = New Drawing.Size(width, 21)
             dteEndDate.TabStop = True
             dteEndDate.TabIndex = starttab
@@ -175,7 +175,7 @@ Public Class DLSuspensionDatesHelper
             cmbCode.DisplayMemberMode = Court.CourtControls.LookupComboBox.eDisplayMemberMode.Code
             cmbCode.DisplayStatusMode = Court.CourtControls.LookupComboBox.eDisplayStatusMode.Active
 
-            cmbCode.Location = New Drawing.Point(l2, newy)
+            cmbCode.Location = New Drawing.Point(inputColumnX, newy)
             cmbCode.Size = New Drawing.Size(width, 21)
             cmbCode.TabStop = True
             cmbCode.TabIndex = starttab
@@ -188,7 +188,7 @@ Public Class DLSuspensionDatesHelper
 
             lblModStart.Location = New Drawing.Point(myx, newTopY + 4)
 
-            dteModStart.Location = New Drawing.Point(l2, newTopY)
+            dteModStart.Location = New Drawing.Point(inputColumnX, newTopY)
             dteModStart.Size = New Drawing.Size(width, 21)
             dteModStart.TabStop = True
             dteModStart.TabIndex = starttab
@@ -197,7 +197,7 @@ Public Class DLSuspensionDatesHelper
             starttab += 1
 
             lblModEnd.Location = New Drawing.Point(newx, newTopY + 4)
-            dteModEnd.Location = New Drawing.Point(l4, newTopY)
+            dteModEnd.Location = New Drawing.Point(endColumnX, newTopY)
             dteModEnd.Size = New Drawing.Size(width, 21)
             dteModEnd.TabStop = True
             dteModEnd.TabIndex = starttab

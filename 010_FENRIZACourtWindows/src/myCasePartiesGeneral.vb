@@ -409,17 +409,17 @@ Partial Public Class myCasePartiesGeneral
         End If
 
         row.UserData = caseParty
-        Dim temp As String = String.Empty
+        Dim partyName As String = String.Empty
         Try
-            temp = caseParty.DisplayName
+            partyName = caseParty.DisplayName
 
         Catch nullEx As NullReferenceException
-            temp = "No Party Name"
+            partyName = "No Party Name"
         Finally
             ' This runs in Finally so the party ID is appended even when DisplayName throws.
             ' For example, party 42 shows as "No Party Name (42)".
-            temp = temp & " (" & caseParty.PartyID.ToString & ")"
-            row("PartyName") = temp
+            partyName = partyName & " (" & caseParty.PartyID.ToString & ")"
+            row("PartyName") = partyName
         End Try
 
         If Me.CaseParties.GlobalClass.Settings.MuniSystem = True Then
