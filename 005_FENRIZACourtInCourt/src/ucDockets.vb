@@ -225,13 +225,13 @@ Public Class ucDockets
     Private Sub HandleDateChosen(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDocketDate.Click
         Dim btn As CourtControls.Touch.GlassButton = TryCast(sender, CourtControls.Touch.GlassButton)
         If btn IsNot Nothing Then
-            Dim temp As Date = Date.MinValue
+            Dim calendarDate As Date = Date.MinValue
             Dim isCasting As Boolean = False
-            ' temp is always MinValue at this test, so the calendar always opens on today.
-            If temp = Date.MinValue Then
-                temp = Date.Now
+            ' calendarDate is always MinValue at this test, so the calendar always opens on today.
+            If calendarDate = Date.MinValue Then
+                calendarDate = Date.Now
             End If
-            Using frm As New frmShowCalendar(temp, "Docket Date")
+            Using frm As New frmShowCalendar(calendarDate, "Docket Date")
                 frm.StartPosition = FormStartPosition.CenterScreen
                 frm.BackColor = Color.Gainsboro
                 If (frm.ShowDialog() = Windows.Forms.DialogResult.OK) Then

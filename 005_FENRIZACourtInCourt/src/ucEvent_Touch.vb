@@ -528,12 +528,12 @@ Partial Public Class ucEvent_Touch
     ''' tested, and the result is Nothing if no frmMain is found.
     ''' </summary>
     Private Function FindParentForm(ByVal startControl As Windows.Forms.Control) As frmMain
-        Dim test As Windows.Forms.Control = startControl.Parent
-        If test IsNot Nothing Then
-            If Not TypeOf test Is frmMain Then
-                Return FindParentForm(test)
+        Dim parentControl As Windows.Forms.Control = startControl.Parent
+        If parentControl IsNot Nothing Then
+            If Not TypeOf parentControl Is frmMain Then
+                Return FindParentForm(parentControl)
             Else
-                Return TryCast(test, frmMain)
+                Return TryCast(parentControl, frmMain)
             End If
         Else
             Return Nothing

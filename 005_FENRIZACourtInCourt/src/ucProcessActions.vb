@@ -395,23 +395,23 @@ Public Class ucProcessActions
                 End If
             Next
 
-            Dim qq = CourtGlobals.Globals.Queries.GetQueryByKey(Me.CurrentAction.ProcessActionType.ProcessActionTypeCode)
-            If qq IsNot Nothing Then
+            Dim actionTypeQuery = CourtGlobals.Globals.Queries.GetQueryByKey(Me.CurrentAction.ProcessActionType.ProcessActionTypeCode)
+            If actionTypeQuery IsNot Nothing Then
                 lk = New cLookup(CourtGlobals.Globals.Database, CourtGlobals.Globals)
                 lk.SuppressDirty = True
                 lk.Active = True
                 lk.ICPEnabled = True
-                lk.ID = qq.ID
+                lk.ID = actionTypeQuery.ID
                 ' The "~~TYPE~~" prefix marks this entry so btnPrint_Click sends it to
                 ' PrintCPA_Type rather than PrintReport.
-                lk.Code = "~~TYPE~~_" & qq.ID.ToString
-                lk.Description = qq.Description
+                lk.Code = "~~TYPE~~_" & actionTypeQuery.ID.ToString
+                lk.Description = actionTypeQuery.Description
                 lkups.Add(lk)
             End If
 
             l.Clear()
             l = Nothing
-            qq = Nothing
+            actionTypeQuery = Nothing
         End If
 
         Return lkups
