@@ -515,8 +515,8 @@ Partial Public Class ImageViewer
             If ximg IsNot Nothing Then
                 ximg.Dispose()
             End If
-            Dim xx As New Business.CourtException("Could not stamp image", Business.CourtException.ExceptionType.General, Business.CourtException.ResponseType.None)
-            CourtGlobals.Globals.ShowCourtException("Could not stamp image", Business.CourtException.MessageType.ProgramException, xx)
+            Dim stampError As New Business.CourtException("Could not stamp image", Business.CourtException.ExceptionType.General, Business.CourtException.ResponseType.None)
+            CourtGlobals.Globals.ShowCourtException("Could not stamp image", Business.CourtException.MessageType.ProgramException, stampError)
         End Try
         ' SaveRedaction still runs after a failure reported in the catch above.
         _holdRubberbandEnabled = RubberBandEnabled
@@ -665,8 +665,8 @@ Partial Public Class ImageViewer
             If ximg IsNot Nothing Then
                 ximg.Dispose()
             End If
-            Dim xx As New Business.CourtException("Could not stamp image", Business.CourtException.ExceptionType.General, Business.CourtException.ResponseType.None)
-            CourtGlobals.Globals.ShowCourtException("Could not stamp image", Business.CourtException.MessageType.ProgramException, xx)
+            Dim stampError As New Business.CourtException("Could not stamp image", Business.CourtException.ExceptionType.General, Business.CourtException.ResponseType.None)
+            CourtGlobals.Globals.ShowCourtException("Could not stamp image", Business.CourtException.MessageType.ProgramException, stampError)
         End Try
         ' SaveRedaction still runs after a failure reported in the catch above.
         _holdRubberbandEnabled = RubberBandEnabled

@@ -941,26 +941,26 @@ Public NotInheritable Class bCitation
     Public Shared Function GetBatchesForAgency(ByVal agency As String, ByVal fromDate As Date, ByVal toDate As Date) As cBatchs
 
         ' The placeholders are plain text replaced in the string, not bound parameters.
-        Dim temp As String = "SELECT *  " +
+        Dim sql As String = "SELECT *  " +
             "FROM tblBatch b WITH(NOLOCK) " +
             "WHERE"
 
         ' "ALL", the first entry returned by GetAgencies, turns off the agency filter.
         If agency <> "ALL" Then
-            temp = temp + " Agency = '@agency' AND "
+            sql = sql + " Agency = '@agency' AND "
         End If
 
         ' Display only successful batches.
-        temp = temp + " b.ScanCompleteDate IS NOT NULL" + vbTab + "AND b.CreateDate >= dbo.fnToShortDateTime('@fromDate')" + vbTab + "AND b.CreateDate < dbo.fnToShortDateTime('@toDate') + 1 ORDER BY b.BatchID DESC"
+        sql = sql + " b.ScanCompleteDate IS NOT NULL" + vbTab + "AND b.CreateDate >= dbo.fnToShortDateTime('@fromDate')" + vbTab + "AND b.CreateDate < dbo.fnToShortDateTime('@toDate') + 1 ORDER BY b.BatchID DESC"
 
         ' Single quotes in the agency are doubled so the value stays one SQL string literal. A
         ' Nothing agency becomes an empty string.
-        temp = temp.Replace("@agency", If(agency, String.Empty).Replace("'", "''"))
-        temp = temp.Replace("@fromDate", fromDate.ToShortDateString())
-        temp = temp.Replace("@toDate", toDate.ToShortDateString())
+        sql = sql.Replace("@agency", If(agency, String.Empty).Replace("'", "''"))
+        sql = sql.Replace("@fromDate", fromDate.ToShortDateString())
+        sql = sql.Replace("@toDate", toDate.ToShortDateString())
 
         Dim batchs As New cBatchs(Nothing, Nothing)
-        batchs.Load(temp)
+        batchs.Load(sql)
         Return batchs
     End Function
 
