@@ -147,9 +147,8 @@ Public Class cMultiReport
                 Using pp As New FENRIZALib.FENRIZAParser(False, False)
                 pp.OwnerObject = pqueryField.SourceObject
                 pp.Text = pqueryField.MultiPrintGlobalProperty
-                Dim tmp As Object = pp.Eval(False, "", Nothing)
                 ' An expression that does not evaluate to a collection leaves the list empty.
-                pco = TryCast(tmp, IPTGBaseClassCollection)
+                pco = TryCast(pp.Eval(False, "", Nothing), IPTGBaseClassCollection)
                 If Not pco Is Nothing Then
                     For Each item As FENRIZABaseClassItem In pco.InnerList
                         retlist.Add(item)
