@@ -2217,19 +2217,19 @@ Public Class cReport
     ''' Removes the handlers of this object from the application domain events.
     ''' </summary>
     Private Sub CleanGlobalEvents()
-        Dim Tmp As [Delegate] = Nothing
+        Dim handler As [Delegate] = Nothing
         ' Reads the private AppDomain fields behind DomainUnload and ProcessExit by reflection,
         ' then removes only the handlers whose target is this instance. A field that has no
         ' subscribers, or that the runtime names otherwise, has none to remove.
-        For Each tmp In If(CType(GetType(AppDomain).GetField("_domainUnload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(AppDomain.CurrentDomain), [Delegate])?.GetInvocationList(), {})
-            If Not tmp.Target Is Nothing AndAlso tmp.Target.Equals(Me) Then
-                RemoveHandler AppDomain.CurrentDomain.DomainUnload, CType(tmp, EventHandler)
+        For Each handler In If(CType(GetType(AppDomain).GetField("_domainUnload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(AppDomain.CurrentDomain), [Delegate])?.GetInvocationList(), {})
+            If Not handler.Target Is Nothing AndAlso handler.Target.Equals(Me) Then
+                RemoveHandler AppDomain.CurrentDomain.DomainUnload, CType(handler, EventHandler)
             End If
         Next
 
-        For Each tmp In If(CType(GetType(AppDomain).GetField("_processExit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(AppDomain.CurrentDomain), [Delegate])?.GetInvocationList(), {})
-            If Not tmp.Target Is Nothing AndAlso tmp.Target.Equals(Me) Then
-                RemoveHandler AppDomain.CurrentDomain.ProcessExit, CType(tmp, EventHandler)
+        For Each handler In If(CType(GetType(AppDomain).GetField("_processExit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(AppDomain.CurrentDomain), [Delegate])?.GetInvocationList(), {})
+            If Not handler.Target Is Nothing AndAlso handler.Target.Equals(Me) Then
+                RemoveHandler AppDomain.CurrentDomain.ProcessExit, CType(handler, EventHandler)
             End If
         Next
     End Sub
