@@ -211,7 +211,7 @@ Public Class frmBatch2
     Private Sub GetSearchInfo()
         ListOfSearchFields.Clear()
         Dim txt As System.Windows.Forms.TextBox = Nothing
-        Dim txt2 As System.Windows.Forms.TextBox = Nothing
+        Dim rangeTextBox As System.Windows.Forms.TextBox = Nothing
         Dim cbo As System.Windows.Forms.ComboBox = Nothing
 
         Dim strFieldName As String = String.Empty
@@ -292,10 +292,10 @@ Public Class frmBatch2
                         eSearchType = eSearchType.Contains
                     End If
                 Case "integer", "decimal"
-                    txt2 = TryCast(Me.pnlPanel1Base.Controls("txt" & strFieldName & "Range"), TextBox)
-                    If txt2 IsNot Nothing Then
-                        If txt2.Text.Length > 0 Then
-                            strSearchValue_to = txt2.Text
+                    rangeTextBox = TryCast(Me.pnlPanel1Base.Controls("txt" & strFieldName & "Range"), TextBox)
+                    If rangeTextBox IsNot Nothing Then
+                        If rangeTextBox.Text.Length > 0 Then
+                            strSearchValue_to = rangeTextBox.Text
                             eSearchType = eSearchType.Range
                         Else
                             eSearchType = eSearchType.SingleValue
@@ -304,10 +304,10 @@ Public Class frmBatch2
                         eSearchType = eSearchType.SingleValue
                     End If
                 Case "date"
-                    txt2 = TryCast(Me.pnlPanel1Base.Controls("txt" & strFieldName & "Range"), TextBox)
-                    If txt2 IsNot Nothing Then
-                        If txt2.Text.Length > 0 Then
-                            strSearchValue_to = txt2.Text
+                    rangeTextBox = TryCast(Me.pnlPanel1Base.Controls("txt" & strFieldName & "Range"), TextBox)
+                    If rangeTextBox IsNot Nothing Then
+                        If rangeTextBox.Text.Length > 0 Then
+                            strSearchValue_to = rangeTextBox.Text
                             eSearchType = eSearchType.DateRange
                         Else
                             strSearchValue_to = strSearchValue

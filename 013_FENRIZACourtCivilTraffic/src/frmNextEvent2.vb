@@ -423,16 +423,16 @@ Public Class frmNextEvent2
             fgEvents.SuspendLayout()
             fgEvents.Rows.Count = 1
             For Each row As DataRow In _dataRows
-                Dim d1 As Date = FENRIZALib.Conversion.CDateFromObj(row.Item("StartDateTime"))
+                Dim startDateTime As Date = FENRIZALib.Conversion.CDateFromObj(row.Item("StartDateTime"))
                 ' Shows only events that start on the calendar's selected day. A selection of the
                 ' 3rd keeps start times from 00:00 on the 3rd up to, but not including, 00:00 on
                 ' the 4th. This reads SelectionStart, not _dateSelected.
-                If d1 >= eventCal.SelectionStart AndAlso d1 < eventCal.SelectionStart.AddDays(1) Then
+                If startDateTime >= eventCal.SelectionStart AndAlso startDateTime < eventCal.SelectionStart.AddDays(1) Then
                     With fgEvents.Rows.Add
                         .UserData = row.Item("EventID")
                         .Item(flxDisplayName) = row.Item("DisplayName")
                         .Item(flxEventType) = row.Item("EventTypeDescription")
-                        .Item(flxStartDateTime) = d1
+                        .Item(flxStartDateTime) = startDateTime
                         .Item(flxEndDateTIme) = FENRIZALib.Conversion.CDateFromObj(row.Item("EndDateTime"))
                         .Item(flxCaseCount) = row.Item("CaseCount")
                         .Item(flxEventCountMax) = row.Item("EventCountMax")
@@ -492,10 +492,10 @@ Public Class frmNextEvent2
         _dates.Clear()
 
         For Each row As DataRow In _events.Rows
-            Dim d1 As Date = FENRIZALib.Conversion.CDateFromObj(row.Item("StartDateTime"))
+            Dim startDateTime As Date = FENRIZALib.Conversion.CDateFromObj(row.Item("StartDateTime"))
             ' Dates are compared with their time, so two events on one day add two entries. The
             ' calendar bolds the day either way.
-            If _dates.IndexOf(d1) < 0 Then _dates.Add(d1)
+            If _dates.IndexOf(startDateTime) < 0 Then _dates.Add(startDateTime)
         Next
 
         eventCal.BoldedDates = _dates.ToArray
@@ -509,8 +509,8 @@ Public Class frmNextEvent2
         _dates.Clear()
 
         For Each row As DataRow In rows
-            Dim d1 As Date = FENRIZALib.Conversion.CDateFromObj(row.Item("StartDateTime"))
-            If _dates.IndexOf(d1) < 0 Then _dates.Add(d1)
+            Dim startDateTime As Date = FENRIZALib.Conversion.CDateFromObj(row.Item("StartDateTime"))
+            If _dates.IndexOf(startDateTime) < 0 Then _dates.Add(startDateTime)
         Next
 
         eventCal.BoldedDates = _dates.ToArray
