@@ -590,7 +590,7 @@ Partial Public Class ImageViewer
             ' RetainReceivedImageFormat.
             Dim isbw As Boolean = FENRIZA.Shared.ImageConversion.Tiff.IsTifStreamPixelFormatBlackAndWhite(targetDocument.ImageStream)
             savetooptions.Tiff.Compression = GetTifCompression(isbw, CourtGlobals.Globals.Settings.RetainReceivedImageFormat)
-            Dim imprintsNotApplied As Boolean = False
+            Dim paginationApplied As Boolean = False
 
             ' When the document is already stamped or was stamped before, ximg stays Nothing, so
             ' the Save below throws and the catch reports "Could not stamp image".
@@ -609,7 +609,7 @@ Partial Public Class ImageViewer
 
             Redacting = True
             RubberBandEnabled = True
-            imprintsNotApplied = False
+            paginationApplied = False
             Using ms As New MemoryStream
                 Dim savepath1 As String = Path.Combine(Path.GetTempPath, Path.GetRandomFileName)
                 ximg.Save(savepath1, savetooptions)
@@ -629,13 +629,13 @@ Partial Public Class ImageViewer
                                     File.Delete(savepath)
                                 Catch
                                 End Try
-                                ' imprintsNotApplied turns True only once the paginated image is
+                                ' paginationApplied turns True only once the paginated image is
                                 ' loaded; while it is False, the time-stamped image without
                                 ' pagination is loaded instead.
-                                imprintsNotApplied = True
+                                paginationApplied = True
                             End Using
                         End If
-                        If Not imprintsNotApplied Then
+                        If Not paginationApplied Then
                             Dim savepath As String = Path.Combine(Path.GetTempPath, Path.GetRandomFileName)
                             newimg.Save(savepath)
                             ximg.Dispose()
