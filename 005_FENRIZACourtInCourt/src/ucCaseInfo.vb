@@ -1059,7 +1059,7 @@ Public Class ucCaseInfo
 
         Dim colName As String = fgCaseInfo.Cols(e.Col).Name
         Dim logicalName As String = If(CDM Is Nothing, "", CDM.MappedFieldName(fgCaseInfo.Cols(e.Col).Name))
-        Dim functionalName As String = CStr(If(logicalName.Length > 0, logicalName, colName))
+        Dim functionalName As String = If(logicalName.Length > 0, logicalName, colName)
         Dim c As cCase = Nothing
         Dim ce As cCaseEvent = Nothing
         Dim selectedCharge As cCaseCharge = Nothing
@@ -1635,7 +1635,7 @@ Public Class ucCaseInfo
     Private Sub fgCaseInfo_CellButtonClick(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgCaseInfo.CellButtonClick
         Dim colName As String = fgCaseInfo.Cols(e.Col).Name
         Dim logicalName As String = If(CDM Is Nothing, "", CDM.MappedFieldName(fgCaseInfo.Cols(e.Col).Name))
-        Dim functionalName As String = CStr(If(logicalName.Length > 0, logicalName, colName))
+        Dim functionalName As String = If(logicalName.Length > 0, logicalName, colName)
 
         Select Case functionalName.ToLower
             Case "remark"
