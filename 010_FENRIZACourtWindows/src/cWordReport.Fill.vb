@@ -30,7 +30,7 @@ Partial Public Class cWordReport
             Me.MultiPrintApps.Add(_app)
             Me.MultiPrintDocs.Add(_doc)
             FillReport(multiprintrunnumber)
-            If Not CType(Me.Query, cQuery).WordAllowEditing Then
+            If Not Me.Query.WordAllowEditing Then
                 Try
                     Me.WordDocument.Protect(WdProtectionType.wdAllowOnlyFormFields, True, String.Empty, False, False)
                 Catch e As Exception

@@ -55,7 +55,7 @@ Public Class myCasePartyDetail
     ''' </summary>
     Public ReadOnly Property CaseObject() As cCase
         Get
-            Return DirectCast(CaseParty, cCaseParty).ParentCaseParties.ParentCase
+            Return CaseParty.ParentCaseParties.ParentCase
         End Get
     End Property
 
