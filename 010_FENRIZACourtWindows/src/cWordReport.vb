@@ -569,7 +569,7 @@ Partial Public Class cWordReport
     Public Sub ManageQuerySaves(ByVal pCase As cCase, ByVal pEvent As cEvent) Implements IReport.ManageQuerySaves
         ' Does nothing when no destination object is set.
         If Not DestinationObject Is Nothing Then
-            Dim finalizedHeaderFound As Boolean = False
+            Dim reusableHeaderFound As Boolean = False
             Dim draftHeaderCreated As Boolean = False
 
             If Me.QuerySaveHeader Is Nothing Then
@@ -587,10 +587,10 @@ Partial Public Class cWordReport
                                 ' changes go to the copy the case holds.
                                 If pCase.QuerySaveHeaders.Contains(qsh.QuerySaveHeaderID) Then
                                     Me.QuerySaveHeader = pCase.QuerySaveHeaders(qsh.QuerySaveHeaderID)
-                                    ' Despite its name, finalizedHeaderFound marks that an
+                                    ' reusableHeaderFound marks that an
                                     ' existing non-finalized header was reused, so no new
                                     ' document is created below.
-                                    finalizedHeaderFound = True
+                                    reusableHeaderFound = True
                                     bFoundSelf = True
                                 End If
                             End If
@@ -601,7 +601,7 @@ Partial Public Class cWordReport
                                 'query save header object is going to alter.
                                 'Normally an object should get rid of its QuerySaveHeader as soon as it is finalized because
                                 'The finalized one is on the object itself
-                                finalizedHeaderFound = True
+                                reusableHeaderFound = True
                             End If
                             Exit For
                         End If
@@ -629,7 +629,7 @@ Partial Public Class cWordReport
 
             ' This also runs when the caller had already set QuerySaveHeader. That header is
             ' then given a new document as well.
-            If Not finalizedHeaderFound Then
+            If Not reusableHeaderFound Then
                 Dim docs As New cDocuments(Globals.Database, Globals)
                 docs.LoadBySourceTableIDSourceTableName(Me.DestinationObject.ID, Me.DestinationObject.GetTableName)
                 ' Update Imaged Document Count, so that it can be displayed correctly in Docket Collection
@@ -1285,11 +1285,10 @@ Partial Public Class cWordReport
                 Next
 
                 If Not pCase Is Nothing Then
-                    ' Despite its name, bReadOnly is True when the case is writable. It gates
-                    ' every docket write below.
-                    Dim bReadOnly As Boolean = Not pCase.IsReadOnly
+                    ' bCaseWritable gates every docket write below.
+                    Dim bCaseWritable As Boolean = Not pCase.IsReadOnly
                     'The case exists so find the docket
-                    Dim bFoundFinalizedDocument As Boolean = False
+                    Dim bFoundReusableHeader As Boolean = False
                     Dim querySaveHeaders1 As New cQuerySaveHeaders(Globals.Database, Globals)
                     Dim cd As cCaseDocket = pCase.CaseDockets.FindAutoDocket(sourceObject, _query.DocketCodeID)
                     If Not cd Is Nothing Then
@@ -1303,14 +1302,14 @@ Partial Public Class cWordReport
                                 If Not pCase Is Nothing Then
                                     If pCase.QuerySaveHeaders.Contains(qsh.QuerySaveHeaderID) Then
                                         Me.QuerySaveHeader = pCase.QuerySaveHeaders(qsh.QuerySaveHeaderID)
-                                        bFoundFinalizedDocument = True
+                                        bFoundReusableHeader = True
                                         bFoundSelf = True
                                         Exit For
                                     End If
                                 End If
                                 If Not bFoundSelf Then
                                     Me.QuerySaveHeader = qsh
-                                    bFoundFinalizedDocument = True
+                                    bFoundReusableHeader = True
                                 End If
                                 Exit For
                             Else
@@ -1318,7 +1317,7 @@ Partial Public Class cWordReport
                             End If
                         Next
                     End If
-                    If bFoundFinalizedDocument Then
+                    If bFoundReusableHeader Then
                         ' The reused header is taken out of the temporary collection before it
                         ' is disposed.
                         querySaveHeaders1.Remove(Me.QuerySaveHeader)
@@ -1341,7 +1340,7 @@ Partial Public Class cWordReport
                             oParams.Clear()
                         End If
                         If _query.AutoDocketImage Then
-                            If bReadOnly Then
+                            If bCaseWritable Then
                                 _query.QueryAutoDocket = TryCast(Me.DestinationObject, cCaseDocket)
                                 _query.QueryAutoDocket.DocumentCount = -1
                                 _query.QueryAutoDocket.Save()
@@ -1351,7 +1350,7 @@ Partial Public Class cWordReport
                     querySaveHeaders1.Dispose()
                     If (Me.QuerySaveHeader Is Nothing) Then
                         'Can not find the docket, so create a docket if we are allowed to
-                        If bReadOnly Then
+                        If bCaseWritable Then
                             'Add the AutoDocket
                             _query.QueryAutoDocket = pCase.CaseDockets.CreateNew
                             Dim docketDocketCode As cDocketCode = pCase.GlobalClass.DocketCodes(_query.DocketCodeID)
