@@ -120,8 +120,7 @@ Public Class cTransactionItem
         _itemFee = pcFeethumbnail.EffectiveAmountOutstanding
         _paid = pcFeethumbnail.AmountApplied
         ' The description is indented by eight spaces, giving "        (code) description".
-        Dim str As String = String.Format("{2}({0}) {1}", pcFeethumbnail.FeeCode, pcFeethumbnail.FeeDescription, Space(8))
-        _itemDesc = str
+        _itemDesc = String.Format("{2}({0}) {1}", pcFeethumbnail.FeeCode, pcFeethumbnail.FeeDescription, Space(8))
         _feeId = pcFeethumbnail.FeeID
         _caseFeeId = pcFeethumbnail.CaseFeeID
         _itemBalance = pcFeethumbnail.Balance

@@ -1595,8 +1595,7 @@ Partial Public Class cWordReport
                     ' Printing goes through PrintToPrinter, which may already quit Word. A
                     ' failed second Quit below is swallowed.
                     If Not cpa Is Nothing AndAlso pat.PrintOnFinalize AndAlso Not Me.AlreadyPrintedInPrintingFunction Then
-                        Dim pDevice As String = Printing.GetPrinterInfo(Printing.Printers.Form, Me)
-                        Me.PrinterName = pDevice
+                        Me.PrinterName = Printing.GetPrinterInfo(Printing.Printers.Form, Me)
                         Me.PrintReport()
                     End If
                     cpa = Nothing
