@@ -221,16 +221,13 @@ Public Class FENRIZA_Date_String_Converter_WithTimeEditor
             If Me.Hours_Ten_Control IsNot Nothing Then
                 ' "hh" is the two-digit 12-hour hour, so AM/PM must also be shown to keep the time
                 ' unambiguous.
-                Dim HoursNY As String = tempDate.ToString("hh")
-                Me.Hours_Ten_Control.Text = HoursNY
+                Me.Hours_Ten_Control.Text = tempDate.ToString("hh")
             End If
             If Me.Minutes_Ten_Control IsNot Nothing Then
-                Dim minutesN As String = tempDate.ToString("mm")
-                Me.Minutes_Ten_Control.Text = minutesN
+                Me.Minutes_Ten_Control.Text = tempDate.ToString("mm")
             End If
             If Me.AMPM_Control IsNot Nothing Then
-                Dim ampmN As String = tempDate.ToString("tt")
-                Me.AMPM_Control.Text = ampmN
+                Me.AMPM_Control.Text = tempDate.ToString("tt")
             End If
         Finally
             settingdate = False

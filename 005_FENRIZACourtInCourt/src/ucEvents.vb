@@ -428,8 +428,6 @@ Public Class ucEvents : Inherits System.Windows.Forms.UserControl
     Private Sub CreateBindings(ByVal theevent As cCaseEvent)
         ClearBindings()
         If theevent Is Nothing Then Exit Sub
-        Dim b As Binding = Nothing
-        b = Nothing
     End Sub
 
 #End Region
