@@ -102,8 +102,7 @@ Public Class cPartyParams
     ''' </summary>
     Public Sub AddParam(ByVal field As String, ByVal value As String)
 
-        Dim pFieldName As String = field
-        Select Case pFieldName
+        Select Case field
             Case "tblParty.DriversLicenseState" '0	'tblParty.DriversLicenseState As String, 
                 _dlState = value
             Case "tblParty.DriversLicenseNumber" '1	'tblParty.DriversLicenseNumber As String, 
