@@ -21,7 +21,7 @@ Public Class ucDockets
     End Enum
 
     ''' <summary>
-    ''' Grid column indices. BeforeSort, AfterEdit and MouseClick also use 2, 3 and 4 as literals.
+    ''' Grid column indices.
     ''' </summary>
     Public Enum eColumnNameFGDockets
         DocketNumber = 1
@@ -835,16 +835,16 @@ Public Class ucDockets
             Exit Sub
         End If
 
-        If e.Col = 4 Then
+        If e.Col = eColumnNameFGDockets.DocketText Then
             Dim docketNumber As Integer = FENRIZALib.Conversion.CIntFromObj(fgDockets.Rows(fgDockets.Row).Item(0))
             If DocketCase IsNot Nothing AndAlso DocketCase.CaseDockets.Contains(docketNumber) Then
                 Dim docket As Business.cCaseDocket = DocketCase.CaseDockets(docketNumber)
                 If docket IsNot Nothing Then
                     ' Edited text is saved upper-cased, keyed by the value in column 0. Only this
                     ' row is re-measured.
-                    docket.DocketText = FENRIZALib.Conversion.CStrFromObj(fgDockets.Rows(e.Row).Item(4)).ToUpper
+                    docket.DocketText = FENRIZALib.Conversion.CStrFromObj(fgDockets.Rows(e.Row).Item(eColumnNameFGDockets.DocketText)).ToUpper
                     docket.Save()
-                    fgDockets.AutoSizeRows(e.Row, 4, e.Row, 4)
+                    fgDockets.AutoSizeRows(e.Row, eColumnNameFGDockets.DocketText, e.Row, eColumnNameFGDockets.DocketText)
                 End If
             End If
         End If
@@ -853,11 +853,10 @@ Public Class ucDockets
     Private Sub fgDockets_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles fgDockets.MouseClick
         Dim ht As C1.Win.C1FlexGrid.HitTestInfo = fgDockets.HitTest(New Point(e.X, e.Y))
 
-        If ht.Column = 2 AndAlso ht.Row >= 0 Then
+        If ht.Column = eColumnNameFGDockets.Images AndAlso ht.Row >= 0 Then
             Dim docketNumber As Integer = FENRIZALib.Conversion.CIntFromObj(fgDockets.Rows(ht.Row).Item(0))
 
-            ' Column 2 is the Images column. The value in column 0 is used as the key into
-            ' CaseDockets.
+            ' The value in column 0 is used as the key into CaseDockets.
             If docketNumber > 0 AndAlso DocketCase IsNot Nothing AndAlso DocketCase.CaseDockets.Contains(docketNumber) Then
                 Dim docket As Business.cCaseDocket = DocketCase.CaseDockets(docketNumber)
                 If docket IsNot Nothing Then
@@ -876,7 +875,7 @@ Public Class ucDockets
 #End Region
 
     Private Sub fgDockets_BeforeSort(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.SortColEventArgs) Handles fgDockets.BeforeSort
-        If e.Col = 3 OrElse e.Col = 4 Then
+        If e.Col = eColumnNameFGDockets.DocketDate OrElse e.Col = eColumnNameFGDockets.DocketText Then
             ' Clicking the current sort column flips its order.
             If e.Col = _SortColumn Then
                 _SortOrder = IIf(_SortOrder = C1.Win.C1FlexGrid.SortFlags.Descending, C1.Win.C1FlexGrid.SortFlags.Ascending, C1.Win.C1FlexGrid.SortFlags.Descending)
