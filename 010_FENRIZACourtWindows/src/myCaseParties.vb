@@ -648,9 +648,9 @@ Partial Public Class myCaseParties
                     If CasePartyType.CasePartyType = "ATT" Then
                         ' Attorney rows pick a sub type from a combo in column 1, and witness rows
                         ' pick a witness type instead.
-                        fg.Cols(1).ComboList = GetComboList()
+                        fg.Cols(GridColumns.PartyType).ComboList = GetComboList()
                     ElseIf CasePartyType.CasePartyType = "WIT" Then
-                        fg.Cols(1).ComboList = GetWitnessTypeComboList()
+                        fg.Cols(GridColumns.PartyType).ComboList = GetWitnessTypeComboList()
                     Else
                         ' For other types, column 1 edits the party's attorney with the lookup
                         ' editor, which stores a PartyID.
@@ -896,14 +896,14 @@ Partial Public Class myCaseParties
                 ' looks up attorneys for types that allow them.
                 If fg.Editor Is Nothing Then
                     Select Case fg.Col
-                        Case 0
+                        Case GridColumns.PartyDetail
                             If Not CurrentCaseParty Is Nothing AndAlso CurrentCaseParty.CasePartyType = "JDG" Then
-                                fg.StartEditing(fg.Row, 0)
+                                fg.StartEditing(fg.Row, GridColumns.PartyDetail)
                                 ttbCourtAttorneyAndJudgeEditor.LaunchLookup()
                             End If
-                        Case 1
+                        Case GridColumns.PartyType
                             If Not CurrentCaseParty Is Nothing AndAlso CasePartyType.AllowAttorney Then
-                                fg.StartEditing(fg.Row, 1)
+                                fg.StartEditing(fg.Row, GridColumns.PartyType)
                                 ttbCourtAttorneyAndJudgeEditor.LaunchLookup()
                             End If
                     End Select

@@ -12,8 +12,8 @@ Imports FENRIZA.SharedRemoting
 Public Class myCasePartyDetail
     Inherits FENRIZA.DradaNo.FENRIZABaseSingleUC
     ''' <summary>
-    ''' These values (0, 1, 2) are compared directly against e.Col, and fg_AfterEdit also uses the
-    ''' literals 0 and 1. Their order must match the column order in fg.ColumnInfo.
+    ''' These values (0, 1, 2) are compared directly against e.Col. Their order must match the
+    ''' column order in fg.ColumnInfo.
     ''' </summary>
     Enum GridColumns
         PartyDetail
@@ -893,7 +893,7 @@ Public Class myCasePartyDetail
         Dim currentValue As String = Convert.ToString(fg.Rows(e.Row)(e.Col))
         Dim attorneyID As Integer
         Select Case e.Col
-            Case 1  ' <-- Attorney Type.
+            Case GridColumns.PartyType  ' <-- Attorney Type.
                 Dim lkup As cLookup = Nothing
                 If TypeOf fg.Rows(fg.Row).UserData Is cCasePartyRelationship Then
                     lkup = CourtGlobal.Globals.Lookups.GetByDescription(currentValue.ToString, "RelationshipType")
@@ -917,7 +917,7 @@ Public Class myCasePartyDetail
                         BindData()
                     End If
                 End If
-            Case 0  ' <-- Attorney Information.
+            Case GridColumns.PartyDetail  ' <-- Attorney Information.
                 If TypeOf fg.Rows(e.Row).UserData Is String Then
                     Select Case fg.Rows(e.Row).UserData.ToString
                         Case "FamilyCode"
@@ -1114,10 +1114,10 @@ Public Class myCasePartyDetail
         End If
 
         Select Case fg.Col
-            Case 2
+            Case GridColumns.OtherInfomration
                 ' Column 2 is editable only on attorney rows that already show OtherInformation
                 ' text. The add-attorney row has none, so it gets no edit button.
-                fg.Cols(2).AllowEditing = Not fg.Rows(fg.Row).UserData Is Nothing AndAlso TypeOf fg.Rows(fg.Row).UserData Is cCaseParty AndAlso CType(fg.Rows(fg.Row).UserData, cCaseParty).PrimaryPartyType = "ATT" AndAlso Not String.IsNullOrEmpty(Convert.ToString(fg.Rows(fg.Row)("OtherInformation")))
+                fg.Cols(GridColumns.OtherInfomration).AllowEditing = Not fg.Rows(fg.Row).UserData Is Nothing AndAlso TypeOf fg.Rows(fg.Row).UserData Is cCaseParty AndAlso CType(fg.Rows(fg.Row).UserData, cCaseParty).PrimaryPartyType = "ATT" AndAlso Not String.IsNullOrEmpty(Convert.ToString(fg.Rows(fg.Row)("OtherInformation")))
         End Select
     End Sub
 
