@@ -201,7 +201,7 @@ Public Class frmBatch2
             fgBatches.DataSource = (From x In BatchesList Select x.Value).ToList
             For Each row As C1.Win.C1FlexGrid.Row In fgBatches.Rows
                 If row.Index <= 0 Then Continue For
-                row.UserData = BatchesList.Item(Convert.ToInt32(row.Item(1))).UserData
+                row.UserData = BatchesList.Item(Convert.ToInt32(row.Item(eCols.BatchID))).UserData
             Next
             Me.fgBatches.BringToFront()
         Finally
