@@ -122,16 +122,16 @@ Partial Public Class frmEditPresentTimes
 			End If
 
 			' Each group title keeps its designer text when the party is missing.
-			Dim p As cCaseParty = CaseEvent.ParentCase.FirstDefendantCaseParty
-			If p IsNot Nothing Then Me.gbDefendant.Text = String.Format("Defendant  {0}", p.ProperName)
+			Dim defendant As cCaseParty = CaseEvent.ParentCase.FirstDefendantCaseParty
+			If defendant IsNot Nothing Then Me.gbDefendant.Text = String.Format("Defendant  {0}", defendant.ProperName)
 			SetTime(CaseEvent.DefendantPresentDate, "def")
 
-			Dim d As cParty = CaseEvent.ParentCase.DefendantAttorney
-			If d IsNot Nothing Then Me.gbDefAtty.Text = String.Format("Defendant Attorney  {0}", d.ProperName)
+			Dim defendantAttorney As cParty = CaseEvent.ParentCase.DefendantAttorney
+			If defendantAttorney IsNot Nothing Then Me.gbDefAtty.Text = String.Format("Defendant Attorney  {0}", defendantAttorney.ProperName)
 			SetTime(CaseEvent.DefAttyPresentDate, "defatty")
 
-			Dim da As cParty = CaseEvent.ParentCase.PlaintiffAttorney
-			If da IsNot Nothing Then Me.gbPltfAtty.Text = String.Format("Plaintiff Attorney  {0}", da.ProperName)
+			Dim plaintiffAttorney As cParty = CaseEvent.ParentCase.PlaintiffAttorney
+			If plaintiffAttorney IsNot Nothing Then Me.gbPltfAtty.Text = String.Format("Plaintiff Attorney  {0}", plaintiffAttorney.ProperName)
 			SetTime(CaseEvent.PltfAttyPresentDate, "pltfatty")
 
 		Finally
