@@ -388,22 +388,22 @@ Public Class Scan
                             twainDevice.SetCapability(YResolutionCap)
                         End If
                     Case 3 'Brightness
-                        Dim max As Integer = values(i)
-                        Dim maxCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapBrightness
-                        If twainDevice.IsCapabilitySupported(maxCapability) Then
-                            Dim maxCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            maxCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapBrightness)
-                            maxCap.Value = CType(max, Single)
-                            twainDevice.SetCapability(maxCap)
+                        Dim brightness As Integer = values(i)
+                        Dim brightnessCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapBrightness
+                        If twainDevice.IsCapabilitySupported(brightnessCapability) Then
+                            Dim brightnessCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
+                            brightnessCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapBrightness)
+                            brightnessCap.Value = CType(brightness, Single)
+                            twainDevice.SetCapability(brightnessCap)
                         End If
                     Case 4 'Contrast
-                        Dim min As Integer = values(i)
-                        Dim minCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapContrast
-                        If twainDevice.IsCapabilitySupported(minCapability) Then
-                            Dim minCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
-                            minCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapContrast)
-                            minCap.Value = CType(min, Single)
-                            twainDevice.SetCapability(minCap)
+                        Dim contrast As Integer = values(i)
+                        Dim contrastCapability As DrarivanTwainBridge.Capability = DrarivanTwainBridge.Capability.IcapContrast
+                        If twainDevice.IsCapabilitySupported(contrastCapability) Then
+                            Dim contrastCap As DrarivanTwainBridge.CapabilityContainerOneValueFloat
+                            contrastCap = New DrarivanTwainBridge.CapabilityContainerOneValueFloat(DrarivanTwainBridge.Capability.IcapContrast)
+                            contrastCap.Value = CType(contrast, Single)
+                            twainDevice.SetCapability(contrastCap)
                         End If
                     ' This runs after SetScanDuplex, so the file's duplex value wins on the
                     ' device. _scanduplex still holds the ScanDocument argument, which controls
