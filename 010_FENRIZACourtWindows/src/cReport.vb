@@ -1451,9 +1451,9 @@ Public Class cReport
                     If Not pCase Is Nothing Then
                         ' True when the case is not read-only, or when BypassCaseReadOnly is set.
                         ' Dockets are written only when it is True.
-                        Dim bCasereadOnly As Boolean = Not pCase.IsReadOnly
+                        Dim bCaseWritable As Boolean = Not pCase.IsReadOnly
                         If bBypassCaseReadOnly Then
-                            bCasereadOnly = True
+                            bCaseWritable = True
                         End If
                         'if a non finalized querysave header already exists for the auto docket, then use it
                         Dim bQuerySaveHeaderFound As Boolean = False
@@ -1503,7 +1503,7 @@ Public Class cReport
                             End If
 
                             If Query.AutoDocketImage Then
-                                If bCasereadOnly Then
+                                If bCaseWritable Then
                                     Query.QueryAutoDocket = TryCast(DestinationObject, cCaseDocket)
                                     Query.QueryAutoDocket.DocumentCount = -1
                                     Query.QueryAutoDocket.Save()
@@ -1516,7 +1516,7 @@ Public Class cReport
                         If Me.QuerySaveHeader Is Nothing Then
                             ' Creating a new auto docket needs both a writable case and an
                             ' auto-docket source.
-                            If bCasereadOnly AndAlso Not autoDocketSource Is Nothing Then
+                            If bCaseWritable AndAlso Not autoDocketSource Is Nothing Then
                                 Query.QueryAutoDocket = pCase.CaseDockets.CreateNew
                                 Dim dc As pb.cDocketCode = pCase.GlobalClass.DocketCodes(Query.DocketCodeID)
                                 With Query.QueryAutoDocket
