@@ -153,19 +153,19 @@ Partial Public Class ucCaseDocketGrid2
             fgDockets.DrawMode = DrawModeEnum.OwnerDraw
             ' Column 5 is addressed by position, so reordering the designer columns changes
             ' which column wraps.
-            fgDockets.Cols(5).StyleDisplay.WordWrap = True
-            fgDockets.Cols(5).Style.WordWrap = True
-            fgDockets.Cols(5).Style.Trimming = Drawing.StringTrimming.Word
-            fgDockets.Cols(5).StyleDisplay.Trimming = Drawing.StringTrimming.Word
+            fgDockets.Cols(eColumnNameFGCol.DocketText).StyleDisplay.WordWrap = True
+            fgDockets.Cols(eColumnNameFGCol.DocketText).Style.WordWrap = True
+            fgDockets.Cols(eColumnNameFGCol.DocketText).Style.Trimming = Drawing.StringTrimming.Word
+            fgDockets.Cols(eColumnNameFGCol.DocketText).StyleDisplay.Trimming = Drawing.StringTrimming.Word
 
 
             ' Columns 4 and 13 are given the same descending sort in both grids so the new-row
             ' grid and the list stay in step.
-            fgNewDocket.Cols(4).Sort = SortFlags.Descending
-            fgNewDocket.Cols(13).Sort = SortFlags.Descending
+            fgNewDocket.Cols(eColumnNameFGCol.DocketDate).Sort = SortFlags.Descending
+            fgNewDocket.Cols(eColumnNameFGCol.SequenceNumber).Sort = SortFlags.Descending
 
-            fgDockets.Cols(4).Sort = SortFlags.Descending
-            fgDockets.Cols(13).Sort = SortFlags.Descending
+            fgDockets.Cols(eColumnNameFGCol.DocketDate).Sort = SortFlags.Descending
+            fgDockets.Cols(eColumnNameFGCol.SequenceNumber).Sort = SortFlags.Descending
             InitDocketColors()
 
 

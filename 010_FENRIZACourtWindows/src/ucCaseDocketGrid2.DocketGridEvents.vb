@@ -21,7 +21,7 @@ Partial Public Class ucCaseDocketGrid2
 
     Private Sub fgDockets_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgDockets.AfterEdit
         '//This is to handle the auto complete box showing up
-        If _isMouseOver AndAlso e.Col = 5 AndAlso listBoxAutoComplete.Visible AndAlso _docketFinishEdit = False Then
+        If _isMouseOver AndAlso e.Col = eColumnNameFGCol.DocketText AndAlso listBoxAutoComplete.Visible AndAlso _docketFinishEdit = False Then
             ' While the mouse is over the control and the auto-complete list is open on the docket
             ' text column, the edit is cancelled so the grid stays in edit mode until the docket
             ' code box signals it is finishing. The row is remembered in _currentRowBeingEdited.
@@ -51,7 +51,7 @@ Partial Public Class ucCaseDocketGrid2
                     ' path.
                     If Me.DocketTextBox.FinishedEdit Then
                         e.Cancel = True
-                        Me.fgDockets.Rows.Item(Me.fgDockets.Row).Item(5) = objCaseDocket.DocketText
+                        Me.fgDockets.Rows.Item(Me.fgDockets.Row).Item(eColumnNameFGCol.DocketText) = objCaseDocket.DocketText
                         Exit Sub
                     Else
                         'PERFECT add cancel if they delete docket text from an entry.
@@ -66,7 +66,7 @@ Partial Public Class ucCaseDocketGrid2
                         End If
 
                         'and set the info
-                        Me.fgDockets.Rows.Item(Me.fgDockets.Row).Item(5) = Me.DocketTextBox.Text
+                        Me.fgDockets.Rows.Item(Me.fgDockets.Row).Item(eColumnNameFGCol.DocketText) = Me.DocketTextBox.Text
 
                         ' if it's not set to 0 then this has a docket code from the entry box.
                         If Me.DocketTextBox.DocketCodeID <> 0 Then
@@ -98,15 +98,15 @@ Partial Public Class ucCaseDocketGrid2
                         ' old date is used. In every case, grid column 4 is set to match the
                         ' editor.
                         Me._DateBoxEditor.Value = objCaseDocket.DocketDate
-                        Me.fgDockets.Rows.Item(e.Row).Item(4) = objCaseDocket.DocketDate
+                        Me.fgDockets.Rows.Item(e.Row).Item(eColumnNameFGCol.DocketDate) = objCaseDocket.DocketDate
                     ElseIf Me._DateBoxEditor.Value = Nothing AndAlso objCaseDocket.DocketDate = Nothing Then
                         MessageBox.Show("The date entered and the previous date entered are both invalid, they will now be reset to the current date (" & CurrentDocketDate.ToShortDateString & ").", "Invalid Date Entered", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Me._DateBoxEditor.Value = CurrentDocketDate
-                        Me.fgDockets.Rows.Item(e.Row).Item(4) = CurrentDocketDate
+                        Me.fgDockets.Rows.Item(e.Row).Item(eColumnNameFGCol.DocketDate) = CurrentDocketDate
                     ElseIf Me._DateBoxEditor.Value = Nothing Then
                         MessageBox.Show("The date entered is invalid, it will now be reset to the previous date (" & objCaseDocket.DocketDate.ToShortDateString & ").", "Invalid Date Entered", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Me._DateBoxEditor.Value = objCaseDocket.DocketDate
-                        Me.fgDockets.Rows.Item(e.Row).Item(4) = objCaseDocket.DocketDate
+                        Me.fgDockets.Rows.Item(e.Row).Item(eColumnNameFGCol.DocketDate) = objCaseDocket.DocketDate
                     End If
 
                     objCaseDocket.DocketDate = Me._DateBoxEditor.Value
@@ -301,7 +301,7 @@ Partial Public Class ucCaseDocketGrid2
             ' The new-entry docket lives in fgNewDocket, not fgDockets, so its date cell (row 1,
             ' column 4) is updated by hand.
             If Me._AddNewRow Is objCase Then
-                Me.fgNewDocket.Rows.Item(1).Item(4) = objCase.DocketDate
+                Me.fgNewDocket.Rows.Item(1).Item(eColumnNameFGCol.DocketDate) = objCase.DocketDate
             End If
 
         ElseIf key = CourtKeys.RefreshScreen Then
@@ -350,7 +350,7 @@ Partial Public Class ucCaseDocketGrid2
 
             ' Tab in the docket text column is marked handled so the grid does not move to the
             ' next cell. The docket code check gets the key instead.
-            If e.Col = 5 Then
+            If e.Col = eColumnNameFGCol.DocketText Then
                 'only if column is docket text
                 'set handled to true
                 e.Handled = True
@@ -400,7 +400,7 @@ Partial Public Class ucCaseDocketGrid2
 
         'check to see if we are drawing a case docket cell.
         'add the note indicator for this docket.
-        If e.Col = 5 Then
+        If e.Col = eColumnNameFGCol.DocketText Then
             If Me._CaseDockets IsNot Nothing AndAlso Me._CaseDockets.ParentCase IsNot Nothing Then
                 Dim docket As Business.cCaseDocket = CType(fgDockets.Rows(e.Row).UserData, Business.cCaseDocket)
                 If docket IsNot Nothing Then
@@ -460,7 +460,7 @@ Partial Public Class ucCaseDocketGrid2
     End Sub
 
     Private Sub fgDockets_SetupEditor(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgDockets.SetupEditor
-        If e.Col = 5 AndAlso GetActiveCaseDocket() IsNot Nothing Then
+        If e.Col = eColumnNameFGCol.DocketText AndAlso GetActiveCaseDocket() IsNot Nothing Then
             Me.DocketTextBox.Focus()
             If CourtGlobal.Globals.Settings.AllowEditDocketText = False Then
                 'set the docket text box

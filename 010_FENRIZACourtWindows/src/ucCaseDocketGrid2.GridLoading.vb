@@ -76,7 +76,7 @@ Partial Public Class ucCaseDocketGrid2
                 Else
                     fgNewDocket.Row = -1
                 End If
-                fgNewDocket.Col = 5
+                fgNewDocket.Col = eColumnNameFGCol.DocketText
 
             End If
         Catch e As Exception
@@ -245,7 +245,7 @@ Partial Public Class ucCaseDocketGrid2
                 .Item("DocketSequenceNumber") = cd.DocketSequenceNumber
                 .Item("CreatedStamp") = cd.CreatedStamp(_addtimetocreate)
                 .Item("ModifiedStamp") = cd.ModifiedStamp(_addtimetomodify)
-                .Item(8) = cd.ScanBatchID
+                .Item(eColumnNameFGCol.ScanBatchID) = cd.ScanBatchID
 
                 .Item(2) = cd.CCISSequenceNumber
 
@@ -286,15 +286,15 @@ Partial Public Class ucCaseDocketGrid2
                cd.ParentCaseDockets IsNot Nothing AndAlso
                cd.ParentCaseDockets.ParentCase IsNot Nothing AndAlso
                cd.ParentCaseDockets.ParentCase.CourtType.ShowReferenceNumberOnDockets Then
-                Me.fgDockets.Rows(fgdRow.Index).Item(1) = cd.FormatReferenceNumber
+                Me.fgDockets.Rows(fgdRow.Index).Item(eColumnNameFGCol.Info) = cd.FormatReferenceNumber
 
                 ' Column 1 is sized to this row with 35 extra pixels, and the new-entry grid
                 ' copies the width to stay aligned.
                 Me.fgDockets.AutoSizeCols(fgdRow.Index, 1, fgdRow.Index, 1, 35, AutoSizeFlags.None)
 
-                fgNewDocket.Cols(1).Width = fgDockets.Cols(1).Width
+                fgNewDocket.Cols(eColumnNameFGCol.Info).Width = fgDockets.Cols(eColumnNameFGCol.Info).Width
             Else
-                Me.fgDockets.Rows(fgdRow.Index).Item(1) = String.Empty
+                Me.fgDockets.Rows(fgdRow.Index).Item(eColumnNameFGCol.Info) = String.Empty
             End If
 
             ' SelectedRowHeader is one grid-wide style, so its back color is whatever the most
@@ -487,18 +487,18 @@ Partial Public Class ucCaseDocketGrid2
 
         Dim bShow As Boolean = CourtGlobal.CurrentUser.Rights.OnlyCanAccess("ViewVORStatusColumn")
         ' The VOR status column needs the ViewVORStatusColumn right in both grids.
-        Me.fgDockets.Cols(3).Visible = bShow
-        Me.fgNewDocket.Cols(3).Visible = bShow
+        Me.fgDockets.Cols(eColumnNameFGCol.VOR).Visible = bShow
+        Me.fgNewDocket.Cols(eColumnNameFGCol.VOR).Visible = bShow
 
         ' When the first column already shows the FCTC number, column 2 would repeat it, so it is
         ' hidden.
         If Globals.Settings.DisplayFCTCNumberInFirstColumn Then
-            Me.fgDockets.Cols(2).Visible = False
-            Me.fgNewDocket.Cols(2).Visible = False
+            Me.fgDockets.Cols(eColumnNameFGCol.FCTC).Visible = False
+            Me.fgNewDocket.Cols(eColumnNameFGCol.FCTC).Visible = False
             Me.fgNewDocket.Cols(0).Caption = "DIN"
         Else
-            Me.fgDockets.Cols(2).Visible = Globals.Settings.DisplayFCTCNumber
-            Me.fgNewDocket.Cols(2).Visible = Globals.Settings.DisplayFCTCNumber
+            Me.fgDockets.Cols(eColumnNameFGCol.FCTC).Visible = Globals.Settings.DisplayFCTCNumber
+            Me.fgNewDocket.Cols(eColumnNameFGCol.FCTC).Visible = Globals.Settings.DisplayFCTCNumber
             ' If the FCTC number is not displayed, the caption of column 0 is left unchanged.
             If Globals.Settings.DisplayFCTCNumber Then fgNewDocket.Cols(0).Caption = "Seq#"
         End If
@@ -516,7 +516,7 @@ Partial Public Class ucCaseDocketGrid2
         If Me.fgNewDocket.Focused Then
             fgNewDocket.Row = 1
             If fgNewDocket.Row >= 1 Then
-                fgNewDocket.Col = 5
+                fgNewDocket.Col = eColumnNameFGCol.DocketText
                 DocketTextBox.Text = String.Empty
             End If
 

@@ -176,14 +176,14 @@ Partial Public Class ucCaseDocketGrid2
 
             If Me._currentRowBeingEdited = 1 Then
                 ' add to grid
-                Me.fgNewDocket.Rows(Me._currentRowBeingEdited).Item(5) = DirectCast(Me.listBoxAutoComplete.SelectedItem, FENRIZAListBoxItem).Text
+                Me.fgNewDocket.Rows(Me._currentRowBeingEdited).Item(eColumnNameFGCol.DocketText) = DirectCast(Me.listBoxAutoComplete.SelectedItem, FENRIZAListBoxItem).Text
                 ' Running an edit cycle lets the grid's own edit handling see the value just
                 ' written to column 5.
                 Me.fgNewDocket.StartEditing(Me._currentRowBeingEdited, 5)
                 Me.fgNewDocket.FinishEditing()
 
             Else
-                fgDockets.Rows(Me._currentRowBeingEdited).Item(5) = DirectCast(listBoxAutoComplete.SelectedItem, FENRIZAListBoxItem).Text
+                fgDockets.Rows(Me._currentRowBeingEdited).Item(eColumnNameFGCol.DocketText) = DirectCast(listBoxAutoComplete.SelectedItem, FENRIZAListBoxItem).Text
                 fgDockets.StartEditing(Me._currentRowBeingEdited, 5)
                 fgDockets.FinishEditing()
             End If
@@ -211,7 +211,7 @@ Partial Public Class ucCaseDocketGrid2
         _DocketTextBox.Text = DirectCast(listBoxAutoComplete.SelectedItem, FENRIZAListBoxItem).Text
         ' Which grid receives the text depends on which BeforeEdit handler ran last.
         Dim fgNew As C1FlexGrid = If(_isNewDocketToResize, fgNewDocket, fgDockets)
-        fgNew.Rows(fgNew.Row).Item(5) = _DocketTextBox.Text
+        fgNew.Rows(fgNew.Row).Item(eColumnNameFGCol.DocketText) = _DocketTextBox.Text
 
         ' Editing is started only for a mouse pick, since keyboard navigation happens while the
         ' text box is already editing.
@@ -265,7 +265,7 @@ Partial Public Class ucCaseDocketGrid2
         Using g As Drawing.Graphics = Me._DocketTextBox.CreateGraphics
             ' The text is measured 2 px narrower than column 5 and the row gets 2 px more. A
             ' measured 47.6 rounds to 48, so the height is 50.
-            Dim s As SizeF = g.MeasureString(Me._DocketTextBox.Text, _DocketTextBox.Font, fg.Cols(5).Width - 2)
+            Dim s As SizeF = g.MeasureString(Me._DocketTextBox.Text, _DocketTextBox.Font, fg.Cols(eColumnNameFGCol.DocketText).Width - 2)
             Try
                 ' A row index left over from an earlier edit can be out of range, and the resize
                 ' is then skipped.

@@ -67,7 +67,7 @@ Partial Public Class ucCaseDocketGrid2
                 ' existing docket writes to its row in fgDockets.
                 If _AddNewRow Is DocketData Then
                     'from here the docket date is used to set sequence in the grid
-                    fgNewDocket.Rows(1).Item(4) = DocketData.DocketDate
+                    fgNewDocket.Rows(1).Item(eColumnNameFGCol.DocketDate) = DocketData.DocketDate
                 Else
                     fgDockets.SetData(fgDockets.Row, 2, DocketData.DocketDate.ToShortDateString())
                     ' When the new date is later than the last one used, a first docket with no
@@ -110,9 +110,9 @@ Partial Public Class ucCaseDocketGrid2
                 Me.fgNewDocket.Focus()
                 ' Limits the cursor to columns 4 and 5, the only ones StartEdit gives an editor.
                 If Me.fgNewDocket.Col > 5 Then
-                    Me.fgNewDocket.Col = 5
+                    Me.fgNewDocket.Col = eColumnNameFGCol.DocketText
                 ElseIf Me.fgNewDocket.Col < 4 Then
-                    Me.fgNewDocket.Col = 4
+                    Me.fgNewDocket.Col = eColumnNameFGCol.DocketDate
                 End If
             End If
         End If
@@ -133,12 +133,12 @@ Partial Public Class ucCaseDocketGrid2
         End If
         Try
             Select Case e.Col
-                Case 4
+                Case eColumnNameFGCol.DocketDate
                     Me.mbStartEditing = True
                     Me.DocketTextBox.StartEditClearVariables()
                     Me.fgNewDocket.Editor = _DateBoxEditor
 
-                Case 5
+                Case eColumnNameFGCol.DocketText
                     Me.mbStartEditing = True
                     Me.fgNewDocket.Editor = DocketTextBox
                     Me.DocketTextBox.StartEditClearVariables()
@@ -371,7 +371,7 @@ Partial Public Class ucCaseDocketGrid2
                 Dim DocketData As cCaseDocket = Me.GetActiveCaseDocket()
                 DocketData.DocketDate = CDateFromObj(CourtGlobal.DataLayer.DataBase.GetCurrentDateTime.ToShortDateString())
                 If Me._AddNewRow Is DocketData Then
-                    Me.fgNewDocket.Rows(1).Item(4) = DocketData.DocketDate
+                    Me.fgNewDocket.Rows(1).Item(eColumnNameFGCol.DocketDate) = DocketData.DocketDate
                 Else
                     Me.fgDockets.SetData(Me.fgDockets.Row, 2, DocketData.DocketDate.ToShortDateString())
                 End If
@@ -393,27 +393,27 @@ Partial Public Class ucCaseDocketGrid2
         End If
 
         If Me._AddNewRow IsNot Nothing Then
-            If e.Col = 4 Then
+            If e.Col = eColumnNameFGCol.DocketDate Then
                 Dim dtCurrent = CourtGlobal.DataLayer.DataBase.GetCurrentDateTime()
                 ' A future date is replaced with the current database time. A Date.MinValue value
                 ' marks input that did not parse.
                 If _DateBoxEditor.Value > dtCurrent Then
                     MessageBox.Show($"Future dates may not be entered.{Environment.NewLine}Date changed to {dtCurrent.ToShortDateString()}.", "Future Date Entered", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me._AddNewRow.DocketDate = dtCurrent
-                    Me.fgNewDocket.Rows.Item(1).Item(4) = dtCurrent
+                    Me.fgNewDocket.Rows.Item(1).Item(eColumnNameFGCol.DocketDate) = dtCurrent
                 ElseIf _DateBoxEditor.Value = Date.MinValue Then
                     'Reset date to current date
                     MessageBox.Show($"The date entered is invalid, it will now be reset to the current date ({dtCurrent.ToShortDateString()}).", "Invalid Date Entered", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me._AddNewRow.DocketDate = dtCurrent
-                    Me.fgNewDocket.Rows.Item(1).Item(4) = dtCurrent
+                    Me.fgNewDocket.Rows.Item(1).Item(eColumnNameFGCol.DocketDate) = dtCurrent
                 End If
             End If
 
             ' Prevent the user from clicking outside the entry and
             'having the cursor do nothing visually appearing to them as an error.
-            If e.Col = 5 AndAlso Me.DocketTextBox.FinishedEdit Then
+            If e.Col = eColumnNameFGCol.DocketText AndAlso Me.DocketTextBox.FinishedEdit Then
                 e.Cancel = True
-                Me.fgNewDocket.Rows.Item(1).Item(5) = ""
+                Me.fgNewDocket.Rows.Item(1).Item(eColumnNameFGCol.DocketText) = ""
 
                 'gets the form to acknowledge you can enter a description
                 Me.fgNewDocket.Focus()
@@ -431,7 +431,7 @@ Partial Public Class ucCaseDocketGrid2
             End If
 
             ' Taking .Date drops the time part of any date set from the database clock above.
-            _AddNewRow.DocketDate = CDateFromObj(Me.fgNewDocket.Rows(1).Item(4)).Date
+            _AddNewRow.DocketDate = CDateFromObj(Me.fgNewDocket.Rows(1).Item(eColumnNameFGCol.DocketDate)).Date
 
             If Me.CaseDockets.ParentCase IsNot Nothing Then
                 _AddNewRow.CaseID = Me.CaseDockets.ParentCase.CaseID
@@ -440,7 +440,7 @@ Partial Public Class ucCaseDocketGrid2
             ' The docket is stored only from the description column, only while it has no database
             ' ID, and only when the text is not blank. A second AfterEdit on an already-saved row
             ' therefore never inserts again.
-            If e.Col = 5 AndAlso _AddNewRow.CaseDocketID <= 0 AndAlso FENRIZALib.StringUtils.GetString(Me.fgNewDocket.Rows(1).Item(5), "").Trim.Length > 0 Then
+            If e.Col = eColumnNameFGCol.DocketText AndAlso _AddNewRow.CaseDocketID <= 0 AndAlso FENRIZALib.StringUtils.GetString(Me.fgNewDocket.Rows(1).Item(eColumnNameFGCol.DocketText), "").Trim.Length > 0 Then
 
                 _AddNewRow.DocketCodeID = Me.DocketTextBox.DocketCodeID
                 If _AddNewRow.DocketCodeID = 0 Then
@@ -448,7 +448,7 @@ Partial Public Class ucCaseDocketGrid2
                     _AddNewRow.DocketCodeID = CourtGlobal.Globals.DocketCodes.GetFreeTypeID()
                 End If
 
-                _AddNewRow.DocketText = FENRIZALib.StringUtils.GetString(Me.fgNewDocket.Rows(1).Item(5), "")
+                _AddNewRow.DocketText = FENRIZALib.StringUtils.GetString(Me.fgNewDocket.Rows(1).Item(eColumnNameFGCol.DocketText), "")
                 CheckToShowDocketPromptForDocketCodeId(_AddNewRow.DocketCodeID)
                 _AddNewRow.DocketSequenceNumber = 0
                 CaseDockets.Add(_AddNewRow)

@@ -130,7 +130,7 @@ Partial Public Class ucCaseDocketGrid2
         If Not lCaseDocket Is Nothing AndAlso lCaseDocket.ID > 0 Then
             Dim lsFieldName As String = ""
             ' Column 4 maps to DocketDate, and every other column maps to DocketText.
-            If fgDockets.Col = 4 Then
+            If fgDockets.Col = eColumnNameFGCol.DocketDate Then
                 lsFieldName = "DocketDate"
             Else
                 lsFieldName = "DocketText"
@@ -143,7 +143,7 @@ Partial Public Class ucCaseDocketGrid2
         Dim lCaseDocket As cCaseDocket = GetActiveCaseDocket()
         If Not lCaseDocket Is Nothing Then
             Dim lsFieldName As String = ""
-            If fgDockets.Col = 4 Then
+            If fgDockets.Col = eColumnNameFGCol.DocketDate Then
                 lsFieldName = "DocketDate"
             Else
                 lsFieldName = "DocketText"
@@ -182,7 +182,7 @@ Partial Public Class ucCaseDocketGrid2
 
                 ' Column 5 is selected and put into edit mode so the docket text editor is active
                 ' before the code is written.
-                pGrid.Select(pGrid.Row, 5)
+                pGrid.Select(pGrid.Row, eColumnNameFGCol.DocketText)
                 pGrid.StartEditing()
                 ' The selected value is resolved against the global code list, even when the
                 ' dialog showed court-type codes.
@@ -257,14 +257,14 @@ Partial Public Class ucCaseDocketGrid2
             ' Row 0 is the header, so row 1 is the entry row and must exist.
             If fgNewDocket.Rows.Count <= 1 Then fgNewDocket.Rows.Count = 2
             fgNewDocket.SetCellImage(1, 0, fgNewDocket.Glyphs(GlyphEnum.DBAdd))
-            fgNewDocket.Rows(1)(4) = _AddNewRow.DocketDate
-            fgNewDocket.Rows(1)(5) = ""
-            fgNewDocket.Rows(1)(1) = ""
+            fgNewDocket.Rows(1)(eColumnNameFGCol.DocketDate) = _AddNewRow.DocketDate
+            fgNewDocket.Rows(1)(eColumnNameFGCol.DocketText) = ""
+            fgNewDocket.Rows(1)(eColumnNameFGCol.Info) = ""
 
             If Not DocketTextBox Is Nothing Then DocketTextBox.StartEditClearVariables()
             fgNewDocket.Focus()
             fgNewDocket.Row = 1
-            fgNewDocket.Col = 5
+            fgNewDocket.Col = eColumnNameFGCol.DocketText
 
         Catch ex As Exception
             CourtGlobal.ShowError(ex)
@@ -369,7 +369,7 @@ Partial Public Class ucCaseDocketGrid2
             mbLoading = True
             Me.fgDockets.SuspendLayout()
             Me.fgDockets.Styles.Normal.WordWrap = True
-            fgDockets.Cols(1).Style = fgDockets.Styles.Fixed
+            fgDockets.Cols(eColumnNameFGCol.Info).Style = fgDockets.Styles.Fixed
             Dim lImageStyle As CellStyle = fgDockets.Styles.Add("Image")
             lImageStyle.DataType = Type.GetType("System.Drawing.Image")
             lImageStyle.BackColor = Color.AliceBlue
@@ -442,7 +442,7 @@ Partial Public Class ucCaseDocketGrid2
             If liBottom >= fgDockets.Rows.Count Then liBottom = fgDockets.Rows.Count - 1
             fgDockets.AutoSizeRows(liTop, 1, liBottom, 5, 0, AutoSizeFlags.None)
             ' Keeps the new-entry text column as wide as the list's text column.
-            fgNewDocket.Cols(5).Width = fgDockets.Cols(5).Width
+            fgNewDocket.Cols(eColumnNameFGCol.DocketText).Width = fgDockets.Cols(eColumnNameFGCol.DocketText).Width
 
             Dim lCD As cCaseDocket = Nothing
             Dim lDocketText As String = String.Empty
