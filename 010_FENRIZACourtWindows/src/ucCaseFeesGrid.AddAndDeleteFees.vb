@@ -162,22 +162,22 @@ Partial Public Class ucCaseFeesGrid
 					lcNewRow(0) = (fgFees.Rows.Count - 1).ToString & "."     ' seq no
 
 					' Only column 2 (fee code) stays editable on the new row.
-					fgFees.SetCellStyle(lcNewRow.Index, 1, "NoCell")
-					fgFees.SetCellStyle(lcNewRow.Index, 3, "NoCell")
-					fgFees.SetCellStyle(lcNewRow.Index, 2, "FeeCode")
-					fgFees.SetCellStyle(lcNewRow.Index, 4, "NoCell")
-					fgFees.SetCellStyle(lcNewRow.Index, 5, "NoCell")
-					fgFees.SetCellStyle(lcNewRow.Index, 8, "NoCell")
-					fgFees.SetCellStyle(lcNewRow.Index, 9, "NoCell")
-					fgFees.SetCellStyle(lcNewRow.Index, 11, "NoCell")
-					fgFees.SetCellStyle(lcNewRow.Index, 6, "NoCell")
-					fgFees.SetCellStyle(lcNewRow.Index, 12, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.Assessed, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.ChargeCount, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.FeeCode, "FeeCode")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.FeeDescription, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.FineAmount, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.InterestDue, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.AmountPaid, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.AmountOutstanding, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.TotalFee, "NoCell")
+					fgFees.SetCellStyle(lcNewRow.Index, FeeCols.EffectiveDate, "NoCell")
 
 					If drawDown Then
-						fgFees.Select(lcNewRow.Index, 2)
+						fgFees.Select(lcNewRow.Index, FeeCols.FeeCode)
 					Else
 						If Not mbChangedOnGrid Then
-							fgFees.Select(lcRow.Index, 2)
+							fgFees.Select(lcRow.Index, FeeCols.FeeCode)
 						End If
 					End If
 				End If

@@ -59,70 +59,70 @@ Partial Public Class ucCaseFeesGrid
                     ' A caption is replaced only when the configured question differs from the
                     ' field name. The column indexes are fixed positions in the grid layout.
                     If AssessedFieldDefault.FieldName <> AssessedFieldDefault.FieldQuestion Then
-                        fgFees.Cols(1).Caption = AssessedFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.Assessed).Caption = AssessedFieldDefault.FieldQuestion
                     End If
                 End If
                 Dim FineFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseFee", "BaseFineAmount")
                 If FineFieldDefault IsNot Nothing Then
                     If FineFieldDefault.FieldName <> FineFieldDefault.FieldQuestion Then
-                        fgFees.Cols(5).Caption = FineFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.FineAmount).Caption = FineFieldDefault.FieldQuestion
                     End If
                 End If
                 Dim TotalFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseFee", "TotalFee")
                 If TotalFieldDefault IsNot Nothing Then
                     If TotalFieldDefault.FieldName <> TotalFieldDefault.FieldQuestion Then
-                        fgFees.Cols(6).Caption = TotalFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.TotalFee).Caption = TotalFieldDefault.FieldQuestion
                     End If
                 End If
                 Dim PaidFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseFee", "AmountPaid")
                 If PaidFieldDefault IsNot Nothing Then
                     If PaidFieldDefault.FieldName <> PaidFieldDefault.FieldQuestion Then
-                        fgFees.Cols(9).Caption = PaidFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.AmountPaid).Caption = PaidFieldDefault.FieldQuestion
                     End If
                 End If
                 Dim OutstandingFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseFee", "AmountOutstanding")
                 If OutstandingFieldDefault IsNot Nothing Then
                     If OutstandingFieldDefault.FieldName <> OutstandingFieldDefault.FieldQuestion Then
-                        fgFees.Cols(11).Caption = OutstandingFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.AmountOutstanding).Caption = OutstandingFieldDefault.FieldQuestion
                     End If
                 End If
                 Dim WaivedFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseFee", "WaivedAmount")
                 If WaivedFieldDefault IsNot Nothing Then
                     If WaivedFieldDefault.FieldName <> WaivedFieldDefault.FieldQuestion Then
-                        fgFees.Cols(10).Caption = WaivedFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.WaivedAmount).Caption = WaivedFieldDefault.FieldQuestion
                     End If
                 End If
                 Dim EffectiveDateFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseFee", "EffectiveDate")
                 If EffectiveDateFieldDefault IsNot Nothing Then
                     If EffectiveDateFieldDefault.FieldName <> EffectiveDateFieldDefault.FieldQuestion Then
-                        fgFees.Cols(12).Caption = EffectiveDateFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.EffectiveDate).Caption = EffectiveDateFieldDefault.FieldQuestion
                     End If
                 End If
                 Dim DueDateFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseFee", "DueDate")
                 If DueDateFieldDefault IsNot Nothing Then
                     If DueDateFieldDefault.FieldName <> DueDateFieldDefault.FieldQuestion Then
-                        fgFees.Cols(13).Caption = DueDateFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.DueDate).Caption = DueDateFieldDefault.FieldQuestion
                     End If
                 End If
                 Dim LienDateDateFieldDefault As cFieldDefault = Globals.FieldDefaults_GetByTableNameFieldName("tblCaseFee", "LienDate")
                 If LienDateDateFieldDefault IsNot Nothing Then
                     If LienDateDateFieldDefault.FieldName <> LienDateDateFieldDefault.FieldQuestion Then
-                        fgFees.Cols(14).Caption = LienDateDateFieldDefault.FieldQuestion
+                        fgFees.Cols(FeeCols.LienDate).Caption = LienDateDateFieldDefault.FieldQuestion
                     End If
                 End If
 
                 ' Clears subtotal rows from an earlier bind so they don't pile up.
                 fgFees.Subtotal(AggregateEnum.Clear)
                 If drawDown Then
-                    fgFees.Cols(3).Visible = False
-                    fgFees.Cols(11).Visible = False
-                    fgFees.Cols(13).Visible = False
-                    fgFees.Cols(8).Visible = False
-                    fgFees.Cols(7).Visible = False
-                    fgFees.Cols(14).Visible = False
-                    fgFees.Cols(15).Visible = False
-                    fgFees.Cols(10).Visible = False
-                    fgFees.Cols(18).Visible = True
+                    fgFees.Cols(FeeCols.ChargeCount).Visible = False
+                    fgFees.Cols(FeeCols.AmountOutstanding).Visible = False
+                    fgFees.Cols(FeeCols.DueDate).Visible = False
+                    fgFees.Cols(FeeCols.InterestDue).Visible = False
+                    fgFees.Cols(FeeCols.LienAmount).Visible = False
+                    fgFees.Cols(FeeCols.LienDate).Visible = False
+                    fgFees.Cols(FeeCols.LienPercentage).Visible = False
+                    fgFees.Cols(FeeCols.WaivedAmount).Visible = False
+                    fgFees.Cols(FeeCols.DisburseTo).Visible = True
                     ' Subtotal groups runs of equal values in column 17, so fees must be ordered
                     ' by category first. Otherwise one category would split into several groups.
                     ' Within a category, deposit fees come first, then fees by effective date.
@@ -147,9 +147,9 @@ Partial Public Class ucCaseFeesGrid
                         Dim fileTypeGroupCollection As New SortedList(Of Integer, String)
                         Dim headerRanges As New List(Of CellRange)
                         For nRow As Integer = fgFees.Rows.Fixed To fgFees.Rows.Count - 1
-                            If Not fgFees.Rows(nRow)(17) Is Nothing Then
+                            If Not fgFees.Rows(nRow)(FeeCols.FeeCategory) Is Nothing Then
                                 'We have a subtotal row.
-                                newHeaderText = fgFees.Rows(nRow)(17).ToString
+                                newHeaderText = fgFees.Rows(nRow)(FeeCols.FeeCategory).ToString
                                 ' Only the first row of each new column 17 value is recorded,
                                 ' giving one header per category. Each nRow is a distinct key, so
                                 ' the SortedList never gets a duplicate.
@@ -160,9 +160,9 @@ Partial Public Class ucCaseFeesGrid
                             Else
                                 ' Rows with a column 9 value but nothing in column 17 are made
                                 ' non-editable. Column 9 keeps the currency format.
-                                If Not fgFees.Rows(nRow)(9) Is Nothing Then
+                                If Not fgFees.Rows(nRow)(FeeCols.AmountPaid) Is Nothing Then
                                     For nCol As Integer = 0 To fgFees.Cols.Count - 1
-                                        If nCol = 9 Then
+                                        If nCol = FeeCols.AmountPaid Then
                                             fgFees.SetCellStyle(nRow, nCol, "NoEditCurrency")
 
                                         Else
@@ -194,7 +194,7 @@ Partial Public Class ucCaseFeesGrid
                 Else
                     ' With no grouping, fees are listed in CaseFeeID order and the category column
                     ' is hidden.
-                    fgFees.Cols(18).Visible = False
+                    fgFees.Cols(FeeCols.DisburseTo).Visible = False
                     CaseFees.Sort("CaseFeeID ASC")
                     For Each fee In CaseFees
                         AddFeeRow(fee)

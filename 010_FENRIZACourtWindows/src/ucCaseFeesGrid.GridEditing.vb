@@ -158,38 +158,38 @@ Partial Public Class ucCaseFeesGrid
                 ' Styles are applied only to the edited row. Other rows keep the styles they
                 ' already have.
                 If lFee.FeeType = cBaseFee.FeeTypes.Fine Then
-                    Me.fgFees.SetCellStyle(e.Row, 5, "Currency")
-                    Me.fgFees.SetCellStyle(e.Row, 6, "Currency")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.FineAmount, "Currency")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.TotalFee, "Currency")
                 ElseIf lFee.FeeType = cBaseFee.FeeTypes.Restitution Then
                     ' With drawDown on, restitution rows keep their current styles for columns 5
                     ' and 6.
                     If Me.drawDown = False Then
-                        Me.fgFees.SetCellStyle(e.Row, 5, "Count")
-                        Me.fgFees.SetCellStyle(e.Row, 6, "NoEditCurrency")
+                        Me.fgFees.SetCellStyle(e.Row, FeeCols.FineAmount, "Count")
+                        Me.fgFees.SetCellStyle(e.Row, FeeCols.TotalFee, "NoEditCurrency")
                     End If
                 ElseIf lFee.FeeType = cBaseFee.FeeTypes.PaymentAgreement Then
-                    Me.fgFees.SetCellStyle(e.Row, 6, "CurrencyDeposit")
-                    Me.fgFees.SetCellStyle(e.Row, 9, "NoEditCurrencyDeposit")
-                    Me.fgFees.SetCellStyle(e.Row, 11, "NoEditCurrencyDeposit")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.TotalFee, "CurrencyDeposit")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.AmountPaid, "NoEditCurrencyDeposit")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.AmountOutstanding, "NoEditCurrencyDeposit")
                 ElseIf lFee.FeeType = cBaseFee.FeeTypes.Drawdown Then
-                    Me.fgFees.SetCellStyle(e.Row, 6, "CurrencyDrawdown")
-                    Me.fgFees.SetCellStyle(e.Row, 9, "NoEditCurrencyDrawdown")
-                    Me.fgFees.SetCellStyle(e.Row, 11, "NoEditCurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.TotalFee, "CurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.AmountPaid, "NoEditCurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.AmountOutstanding, "NoEditCurrencyDrawdown")
                 ElseIf lFee.FeeType = cBaseFee.FeeTypes.Voucher Then
-                    Me.fgFees.SetCellStyle(e.Row, 5, "NoCell")
-                    Me.fgFees.SetCellStyle(e.Row, 6, "CurrencyDrawdown")
-                    Me.fgFees.SetCellStyle(e.Row, 9, "NoEditCurrencyDrawdown")
-                    Me.fgFees.SetCellStyle(e.Row, 11, "NoEditCurrencyDrawdown")
-                    Me.fgFees.SetCellStyle(e.Row, 18, "DisburseTo")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.FineAmount, "NoCell")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.TotalFee, "CurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.AmountPaid, "NoEditCurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.AmountOutstanding, "NoEditCurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.DisburseTo, "DisburseTo")
 
                 ElseIf lFee.FeeType = cBaseFee.FeeTypes.Arrest Then
-                    Me.fgFees.SetCellStyle(e.Row, 5, "Count")
-                    Me.fgFees.SetCellStyle(e.Row, 6, "CurrencyDrawdown")
-                    Me.fgFees.SetCellStyle(e.Row, 9, "NoEditCurrencyDrawdown")
-                    Me.fgFees.SetCellStyle(e.Row, 11, "NoEditCurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.FineAmount, "Count")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.TotalFee, "CurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.AmountPaid, "NoEditCurrencyDrawdown")
+                    Me.fgFees.SetCellStyle(e.Row, FeeCols.AmountOutstanding, "NoEditCurrencyDrawdown")
                 Else
                     If Me.drawDown = False Then
-                        Me.fgFees.SetCellStyle(e.Row, 5, "NoCell")
+                        Me.fgFees.SetCellStyle(e.Row, FeeCols.FineAmount, "NoCell")
                     End If
                 End If
 
@@ -329,9 +329,9 @@ Partial Public Class ucCaseFeesGrid
                 If lCaseFee.Fee.FeeType = cBaseFee.FeeTypes.Voucher Then
                     'Update disburse to column based on whether this is a new fee
                     If lCaseFee.Check IsNot Nothing AndAlso lCaseFee.Check.CheckDate = Nothing AndAlso lCaseFee.Check.VoidDate = Nothing Then
-                        Me.fgFees.SetCellStyle(e.Row, 18, "DisburseTo")
+                        Me.fgFees.SetCellStyle(e.Row, FeeCols.DisburseTo, "DisburseTo")
                     Else
-                        Me.fgFees.SetCellStyle(e.Row, 18, "NoEditDisburseTo")
+                        Me.fgFees.SetCellStyle(e.Row, FeeCols.DisburseTo, "NoEditDisburseTo")
                     End If
                 End If
 

@@ -20,7 +20,7 @@ Partial Public Class ucCaseFeesGrid
             If [ReadOnly] Then Exit Sub
             ' The lookup opens only on data rows and only in column 2.
             If e.KeyData = CType(CourtKeys, cBaseCommandMaps).DoLookup AndAlso _
-                e.Row >= fgFees.Rows.Fixed AndAlso e.Col = 2 Then
+                e.Row >= fgFees.Rows.Fixed AndAlso e.Col = FeeCols.FeeCode Then
                 ShowFeesLookup()
             End If
         Catch ex As Exception
@@ -32,46 +32,46 @@ Partial Public Class ucCaseFeesGrid
         If Not mbLoading Then
             If fgFees.Row >= 1 Then
                 Select Case fgFees.Col
-                    Case 4
+                    Case FeeCols.FeeDescription
                         ' Column 4 is never left selected. Moving right lands on 5, or on 6 when 5
                         ' is styled NoCell. Moving left lands on 3.
                         If miPreviousCol < fgFees.Col Then
                             'going right - go to next column
-                            If fgFees.GetCellStyle(fgFees.Row, 5) IsNot Nothing AndAlso fgFees.GetCellStyle(fgFees.Row, 5).Equals(fgFees.Styles.Item("NoCell")) Then
-                                fgFees.Select(fgFees.Row, 6)
+                            If fgFees.GetCellStyle(fgFees.Row, FeeCols.FineAmount) IsNot Nothing AndAlso fgFees.GetCellStyle(fgFees.Row, FeeCols.FineAmount).Equals(fgFees.Styles.Item("NoCell")) Then
+                                fgFees.Select(fgFees.Row, FeeCols.TotalFee)
                             Else
-                                fgFees.Select(fgFees.Row, 5)
+                                fgFees.Select(fgFees.Row, FeeCols.FineAmount)
                             End If
                         Else
                             'going left - go to previous column
-                            fgFees.Select(fgFees.Row, 3)
+                            fgFees.Select(fgFees.Row, FeeCols.ChargeCount)
                         End If
-                    Case 5
+                    Case FeeCols.FineAmount
                         If Not mbLoading AndAlso fgFees.GetCellStyle(fgFees.Row, fgFees.Col) IsNot Nothing AndAlso (
                             fgFees.GetCellStyle(fgFees.Row, fgFees.Col).Equals(fgFees.Styles.Item("NoCell")) OrElse
                             fgFees.GetCellStyle(fgFees.Row, fgFees.Col).Equals(fgFees.Styles.Item("NoEditString"))) Then
 
                             If miPreviousCol < fgFees.Col Then
                                 'going right - go to next column
-                                fgFees.Select(fgFees.Row, 6)
+                                fgFees.Select(fgFees.Row, FeeCols.TotalFee)
                             Else
                                 'going left - go to previous column
-                                fgFees.Select(fgFees.Row, 3)
+                                fgFees.Select(fgFees.Row, FeeCols.ChargeCount)
                             End If
                         End If
                     ' Columns 9 and 11 are always skipped, to 12 going right and to 6 going left.
-                    Case 9, 11
+                    Case FeeCols.AmountPaid, FeeCols.AmountOutstanding
                         If miPreviousCol < fgFees.Col Then
                             'going right - go to next column
-                            fgFees.Select(fgFees.Row, 12)
+                            fgFees.Select(fgFees.Row, FeeCols.EffectiveDate)
                         Else
                             'going left - go to previous column
-                            fgFees.Select(fgFees.Row, 6)
+                            fgFees.Select(fgFees.Row, FeeCols.TotalFee)
                         End If
-                    Case 18
+                    Case FeeCols.DisburseTo
                         ' A non-editable column 18 sends the cursor back to 12 whichever way the
                         ' user was moving.
-                        If fgFees.GetCellStyle(fgFees.Row, 18) IsNot Nothing AndAlso fgFees.GetCellStyle(fgFees.Row, 18).Equals(fgFees.Styles.Item("NoEditString")) Then fgFees.Select(fgFees.Row, 12)
+                        If fgFees.GetCellStyle(fgFees.Row, FeeCols.DisburseTo) IsNot Nothing AndAlso fgFees.GetCellStyle(fgFees.Row, FeeCols.DisburseTo).Equals(fgFees.Styles.Item("NoEditString")) Then fgFees.Select(fgFees.Row, FeeCols.EffectiveDate)
                 End Select
 
                 ' Disbursements reload only when the row changes, so moving between columns of one

@@ -49,15 +49,15 @@ Partial Public Class ucCaseFeesGrid
                 lRow(4) = String.Empty
             End If
 
-            fgFees.SetCellStyle(lRow.Index, 2, "FeeCode")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.FeeCode, "FeeCode")
             ' With no charge linked, the charge cell is selectable only when the case has charges.
             If .CaseChargeID = 0 Then
                 lRow(3) = 0
                 lRow(16) = ""
                 If Me._Case.CaseCharges.Count() > 0 Then
-                    fgFees.SetCellStyle(lRow.Index, 3, "ChargeCount")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.ChargeCount, "ChargeCount")
                 Else
-                    fgFees.SetCellStyle(lRow.Index, 3, "NoCell")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.ChargeCount, "NoCell")
                 End If
             Else
                 Dim loCharge As cCaseCharge = Nothing
@@ -71,30 +71,30 @@ Partial Public Class ucCaseFeesGrid
                 End If
                 If loCharge Is Nothing Then
                     lRow(3) = 0
-                    fgFees.SetCellStyle(lRow.Index, 3, "ChargeCount")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.ChargeCount, "ChargeCount")
                     lRow(16) = ""
                 Else
                     lRow(3) = loCharge.CaseChargeID
-                    fgFees.SetCellStyle(lRow.Index, 3, "ChargeCount")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.ChargeCount, "ChargeCount")
                     lRow(16) = If(loCharge.CurrentPhaseStatute IsNot Nothing,
                         loCharge.CurrentPhaseStatute.UserDefinedCodeAndDescription, "")
                 End If
 
             End If
 
-            fgFees.SetCellStyle(lRow.Index, 4, "NoEditString")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.FeeDescription, "NoEditString")
 
             ' A fee not in Globals.Fees is styled like a monetary fee; rate fees are read-only,
             ' and unlisted types get no cell.
             If loFee Is Nothing OrElse loFee.FeeType = cFee.eFeeTypes.Monetary Then
-                fgFees.SetCellStyle(lRow.Index, 5, "Currency")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.FineAmount, "Currency")
             ElseIf loFee.FeeType = cFee.eFeeTypes.Count OrElse loFee.FeeType = cFee.eFeeTypes.Other Then
-                fgFees.SetCellStyle(lRow.Index, 5, "Count")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.FineAmount, "Count")
             Else
                 If loFee.FeeType = cFee.eFeeTypes.Rate Then
-                    fgFees.SetCellStyle(lRow.Index, 5, "NoEditCurrency")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.FineAmount, "NoEditCurrency")
                 Else
-                    fgFees.SetCellStyle(lRow.Index, 5, "NoCell")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.FineAmount, "NoCell")
                 End If
             End If
 
@@ -108,26 +108,26 @@ Partial Public Class ucCaseFeesGrid
                 lRow(6) = .TotalFee * If(drawDown AndAlso Not .Fee Is Nothing AndAlso .Fee.FeeType <> cFee.eFeeTypes.Restitution, -1, 1)
 
                 If loFee Is Nothing OrElse loFee.FeeType = cFee.eFeeTypes.Count Then
-                    fgFees.SetCellStyle(lRow.Index, 6, "NoEditCurrency")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.TotalFee, "NoEditCurrency")
                 Else
                     If .DepositFee Then
-                        fgFees.SetCellStyle(lRow.Index, 6, "CurrencyDeposit")
+                        fgFees.SetCellStyle(lRow.Index, FeeCols.TotalFee, "CurrencyDeposit")
                     ElseIf .DrawdownFee Then
-                        fgFees.SetCellStyle(lRow.Index, 6, "CurrencyDrawdown")
+                        fgFees.SetCellStyle(lRow.Index, FeeCols.TotalFee, "CurrencyDrawdown")
                     Else
-                        fgFees.SetCellStyle(lRow.Index, 6, "Currency")
+                        fgFees.SetCellStyle(lRow.Index, FeeCols.TotalFee, "Currency")
                     End If
                 End If
             Else
                 lRow(6) = .RestitutionTotalFee
-                fgFees.SetCellStyle(lRow.Index, 6, "NoEditCurrency")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.TotalFee, "NoEditCurrency")
             End If
 
             lRow(8) = .InterestAccrued
-            fgFees.SetCellStyle(lRow.Index, 8, "NoEditCurrency")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.InterestDue, "NoEditCurrency")
 
             lRow(10) = .WaivedAmount
-            fgFees.SetCellStyle(lRow.Index, 10, "NoEditCurrency")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.WaivedAmount, "NoEditCurrency")
 
             If .RestitutionDetailID <= 0 Then
                 ' Paid includes interest paid, so 100.00 paid plus 5.00 interest shows 105.00,
@@ -137,11 +137,11 @@ Partial Public Class ucCaseFeesGrid
                 lRow(9) = (.RestitutionAmountPaid + .InterestPaid) * If(drawDown AndAlso Not .Fee Is Nothing AndAlso .Fee.FeeType <> cFee.eFeeTypes.Restitution, -1, 1)
             End If
             If .DepositFee Then
-                fgFees.SetCellStyle(lRow.Index, 9, "NoEditCurrencyDeposit")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.AmountPaid, "NoEditCurrencyDeposit")
             ElseIf .DrawdownFee Then
-                fgFees.SetCellStyle(lRow.Index, 9, "NoEditCurrencyDrawdown")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.AmountPaid, "NoEditCurrencyDrawdown")
             Else
-                fgFees.SetCellStyle(lRow.Index, 9, "NoEditCurrency")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.AmountPaid, "NoEditCurrency")
             End If
 
             ' Runs before column 11 reads AmountOutstanding; keep this order.
@@ -152,27 +152,27 @@ Partial Public Class ucCaseFeesGrid
                 lRow(11) = .RestitutionAmountOutstanding
             End If
             If .DepositFee Then
-                fgFees.SetCellStyle(lRow.Index, 11, "NoEditCurrencyDeposit")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.AmountOutstanding, "NoEditCurrencyDeposit")
             ElseIf .DrawdownFee Then
-                fgFees.SetCellStyle(lRow.Index, 11, "NoEditCurrencyDrawdown")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.AmountOutstanding, "NoEditCurrencyDrawdown")
             Else
-                fgFees.SetCellStyle(lRow.Index, 11, "NoEditCurrency")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.AmountOutstanding, "NoEditCurrency")
             End If
 
             lRow(1) = .Assessed
-            fgFees.SetCellStyle(lRow.Index, 1, "Boolean")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.Assessed, "Boolean")
 
             ' Assessed fees get a locked effective date only for users holding this right whose
             ' role is found and is not Administrator; an unknown role keeps the date editable.
             If .Assessed AndAlso CurrentUser.Rights.CanAccess("AssessedCaseFeeEffectiveDateReadOnly") Then
                 If Not Globals.Roles.GetByRoleID(CurrentUser.RoleID) Is Nothing AndAlso Globals.Roles.GetByRoleID(CurrentUser.RoleID).RoleName <> "Administrator" Then
-                    fgFees.SetCellStyle(lRow.Index, 12, "EffectiveDateReadOnly")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.EffectiveDate, "EffectiveDateReadOnly")
                 Else
-                    fgFees.SetCellStyle(lRow.Index, 12, "EffectiveDate")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.EffectiveDate, "EffectiveDate")
                 End If
 
             Else
-                fgFees.SetCellStyle(lRow.Index, 12, "EffectiveDate")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.EffectiveDate, "EffectiveDate")
             End If
             ' Date.MinValue marks an unset date and shows as a blank cell; set dates show as
             ' MM/dd/yyyy.
@@ -182,14 +182,14 @@ Partial Public Class ucCaseFeesGrid
                 lRow(12) = .EffectiveDate.ToString("MM/dd/yyyy")
             End If
 
-            fgFees.SetCellStyle(lRow.Index, 13, "DueDate")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.DueDate, "DueDate")
             If .DueDate = Date.MinValue Then
                 lRow(13) = String.Empty
             Else
                 lRow(13) = .DueDate.ToString("MM/dd/yyyy")
             End If
 
-            fgFees.SetCellStyle(lRow.Index, 14, "NoEditDate")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.LienDate, "NoEditDate")
             If .LienDate = Date.MinValue Then
                 lRow(14) = String.Empty
             Else
@@ -202,9 +202,9 @@ Partial Public Class ucCaseFeesGrid
             Else
                 lRow(15) = .LienPercentage
             End If
-            fgFees.SetCellStyle(lRow.Index, 15, "NoEditPercentage")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.LienPercentage, "NoEditPercentage")
 
-            fgFees.SetCellStyle(lRow.Index, 7, "NoEditCurrency")
+            fgFees.SetCellStyle(lRow.Index, FeeCols.LienAmount, "NoEditCurrency")
 
             lRow(7) = .LienAmount
 
@@ -215,7 +215,7 @@ Partial Public Class ucCaseFeesGrid
 
             ' The payee column is filled only when it is visible and the fee is a disbursement
             ' fee.
-            If fgFees.Cols(18).Visible AndAlso loCaseFee.DisbursementFee Then
+            If fgFees.Cols(FeeCols.DisburseTo).Visible AndAlso loCaseFee.DisbursementFee Then
                 If Not loCaseFee.Check Is Nothing AndAlso loCaseFee.Check.CheckID > 0 Then
                     If loCaseFee.CheckPayeePartyID = 0 Then
                         lRow(18) = "Select Disburse To Party"
@@ -226,16 +226,16 @@ Partial Public Class ucCaseFeesGrid
                 ' The payee stays editable only while the check exists, has no check date and is
                 ' not voided.
                 If Not loCaseFee.Check Is Nothing AndAlso loCaseFee.Check.CheckID > 0 AndAlso loCaseFee.Check.CheckDate = Date.MinValue AndAlso loCaseFee.Check.VoidDate = Date.MinValue Then
-                    fgFees.SetCellStyle(lRow.Index, 18, "DisburseTo")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.DisburseTo, "DisburseTo")
                 Else
-                    fgFees.SetCellStyle(lRow.Index, 18, "NoEditString")
+                    fgFees.SetCellStyle(lRow.Index, FeeCols.DisburseTo, "NoEditString")
                 End If
                 If Not loCaseFee.Check Is Nothing AndAlso loCaseFee.Check.CheckID > 0 Then
                     ' The check status is appended, giving "payee - status".
                     lRow(18) = lRow(18).ToString & " - " & loCaseFee.Check.Status.ToString
                 End If
             Else
-                fgFees.SetCellStyle(lRow.Index, 18, "NoEditString")
+                fgFees.SetCellStyle(lRow.Index, FeeCols.DisburseTo, "NoEditString")
             End If
 
         End With
