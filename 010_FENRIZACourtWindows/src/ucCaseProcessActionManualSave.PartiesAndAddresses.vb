@@ -355,15 +355,15 @@ Partial Public Class ucCaseProcessActionManualSave
             If partyID > 0 Then
                 p.Load(partyID)
                 Dim maxWidth As Integer = 0
-                Dim tmp As Integer
+                Dim addressWidth As Integer
                 For Each address As cPartyAddress In p.PartyAddresses
                     ' Line breaks are flattened to spaces so a multi-line address fits on one
                     ' combo line.
                     Dim displayAddress As String = address.DisplayAddress.Replace(ControlChars.Lf, " ").Replace(ControlChars.NewLine, " ").Replace(ControlChars.Cr, " ").Replace(vbLf, " ")
                     ' The dropdown is widened to the widest address in pixels. The width is left
                     ' unchanged when the party has no addresses.
-                    tmp = TextRenderer.MeasureText(displayAddress, Me.cboIssuedToPartyAddressID.Font).Width
-                    If tmp > maxWidth Then maxWidth = tmp
+                    addressWidth = TextRenderer.MeasureText(displayAddress, Me.cboIssuedToPartyAddressID.Font).Width
+                    If addressWidth > maxWidth Then maxWidth = addressWidth
                     cbi = New cComboItem(displayAddress, (address.PartyAddressID))
                     lstCbi.Add(cbi)
                 Next
@@ -444,11 +444,11 @@ Partial Public Class ucCaseProcessActionManualSave
             If partyID > 0 Then
                 p.Load(partyID)
                 Dim maxWidth As Integer = 0
-                Dim tmp As Integer
+                Dim addressWidth As Integer
                 For Each address As cPartyAddress In p.PartyAddresses
                     Dim displayAddress As String = address.DisplayAddress.Replace(ControlChars.Lf, " ").Replace(ControlChars.NewLine, " ").Replace(ControlChars.Cr, " ").Replace(vbLf, " ")
-                    tmp = TextRenderer.MeasureText(displayAddress, Me.cboRequestedByPartyAddress.Font).Width
-                    If tmp > maxWidth Then maxWidth = tmp
+                    addressWidth = TextRenderer.MeasureText(displayAddress, Me.cboRequestedByPartyAddress.Font).Width
+                    If addressWidth > maxWidth Then maxWidth = addressWidth
                     cbi = New cComboItem(displayAddress, (address.PartyAddressID))
                     lstCbi.Add(cbi)
                 Next

@@ -836,12 +836,12 @@ Public Class ucCaseReopens
     ''' Returns True only when a reopen was actually added.
     ''' </summary>
     Public Function PreAddReopen() As Boolean
-        Dim tmpret As Boolean = False
+        Dim reopenAdded As Boolean = False
         If IsNothing(_parentcase) = False Then
             ' A case that keeps its judge on reopening (AutoCaseReopenJudgeAssignment) is reopened
             ' at once. Otherwise the user is asked for an active judge first, as on the General tab.
                 If _parentcase.AutoCaseReopenJudgeAssignment = True AndAlso _parentcase.Judge IsNot Nothing AndAlso _parentcase.Judge.Active Then
-                    tmpret = Me.AddReopen
+                    reopenAdded = Me.AddReopen
                 Else
                     'show message box and allow user to change judge
                     If MessageBox.Show("It is required when re-opening a case to assign an active judge with a correct division, either select a new judge or activate the current judge. Would you like to perform this action now?", "Re-Open Case", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.Yes Then
@@ -874,10 +874,10 @@ Public Class ucCaseReopens
                                     ' By this point the new judge and division are already saved.
                                     ' An inactive judge only blocks the reopen.
                                     If ifrm.Party.Active Then
-                                        tmpret = Me.AddReopen
+                                        reopenAdded = Me.AddReopen
                                         ' Restores the previous judge and division on the case
                                         ' object. No Save follows here.
-                                        If tmpret = False Then
+                                        If reopenAdded = False Then
                                             'if a reopen was not added then set the judgeID back so to not jeopardize 
                                             _parentcase.JudgeID = oldJudgeID
                                             _parentcase.DivisionID = oldDivisionID
@@ -895,7 +895,7 @@ Public Class ucCaseReopens
                     End If
                 End If
         End If
-        Return tmpret
+        Return reopenAdded
     End Function
     Private Sub SelectDivision()
         Using ifrm As New DradaNo.frmLookup(String.Empty, Nothing)

@@ -102,15 +102,15 @@ Partial Public Class ucCompliances
     ''' </summary>
     Private Function FindRow(ByVal pcompliance As FENRIZA.Court.Business.cCaseCompliance) As Integer
         If Me.fgCompliances.IsDisposed OrElse Me.fgCompliances.Disposing Then Return -1
-        Dim temp As FENRIZA.Court.Business.cCaseCompliance = Nothing
+        Dim rowCompliance As FENRIZA.Court.Business.cCaseCompliance = Nothing
         For Each r As C1.Win.C1FlexGrid.Row In Me.fgCompliances.Rows
-            temp = TryCast(r.UserData, cCaseCompliance)
-            If Not temp Is Nothing AndAlso (temp Is pcompliance) Then
-                temp = Nothing
+            rowCompliance = TryCast(r.UserData, cCaseCompliance)
+            If Not rowCompliance Is Nothing AndAlso (rowCompliance Is pcompliance) Then
+                rowCompliance = Nothing
                 Return r.Index
             End If
         Next
-        temp = Nothing
+        rowCompliance = Nothing
         Return -1
     End Function
 

@@ -326,8 +326,8 @@ Handles MyBase.Load
 Handles txtCommunityServiceHours.Validating
 
         Try
-            Dim temp As Decimal = 0D
-            If Not Decimal.TryParse(txtCommunityServiceHours.Text, temp) Then
+            Dim hours As Decimal = 0D
+            If Not Decimal.TryParse(txtCommunityServiceHours.Text, hours) Then
                 Dim sb As New System.Text.StringBuilder()
                 ' Name.Substring(3) drops the three-character prefix, so
                 ' "txtCommunityServiceHours" is shown as "CommunityServiceHours".

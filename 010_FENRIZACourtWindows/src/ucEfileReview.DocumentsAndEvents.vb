@@ -357,9 +357,9 @@ Partial Public Class ucEfileReview
                     ' lookup. If neither matches, the name type is left as it was.
                     Dim l As cLookup = CourtGlobal.Globals.Lookups.GetByCodeOrDescription(fgAlternateNames.Rows(e.Row).Item(e.Col).ToString, "PartyNameType")
                     If Not l Is Nothing Then
-                        Dim tmp As Short = -1
-                        Short.TryParse(l.Code, tmp)
-                        If tmp >= 0 Then _currSelectedName.PartyNameType = tmp
+                        Dim nameTypeCode As Short = -1
+                        Short.TryParse(l.Code, nameTypeCode)
+                        If nameTypeCode >= 0 Then _currSelectedName.PartyNameType = nameTypeCode
                         l = Nothing
                     End If
                 Case altNameRow.PrefixName
