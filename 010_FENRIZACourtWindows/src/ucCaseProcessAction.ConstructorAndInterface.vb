@@ -295,8 +295,7 @@ Partial Public Class ucCaseProcessAction
     Public Function GetCaseChargesCount() As Integer Implements ICaseProcessAction.GetCaseChargesCount
         ' Fixed header rows are not charges. For example, 1 fixed row plus 4 data rows gives
         ' 4.
-        Dim liReturnValue As Integer = fgCharges.Rows.Count - fgCharges.Rows.Fixed
-        Return liReturnValue
+        Return fgCharges.Rows.Count - fgCharges.Rows.Fixed
     End Function
     Public Sub SetCharges() Implements ICaseProcessAction.SetCharges
         If CType(Globals.Settings, Court.Business.cBaseSettings).AllowMultiCaseActiveProcesses _

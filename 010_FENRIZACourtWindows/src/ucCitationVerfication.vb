@@ -169,8 +169,7 @@ Public Class ucCitationVerfication
             If (_qaGrid Is Nothing OrElse Not (_qaGrid.Visible)) Then
                 Return _ucCitationControl
             Else
-                Dim ici As ICitationControl = _qaGrid
-                Return ici
+                Return _qaGrid
             End If
 
         End Get

@@ -257,8 +257,7 @@ Partial Public Class ucForeclosureParcel
 
     Private Function GetLegalDocketCode() As cDocketCode
         Dim lsDocketCodes As cDocketCodes = Globals.DocketCodes
-        Dim loDocketCode As cDocketCode = lsDocketCodes.Where(Function(x) x.DefaultImage = "LEGAL").FirstOrDefault
-        Return loDocketCode
+        Return lsDocketCodes.Where(Function(x) x.DefaultImage = "LEGAL").FirstOrDefault
     End Function
 
     ''' <summary>
