@@ -155,7 +155,7 @@ Partial Public Class ucCaseGeneralHeader
             Else
                 ' A cleared value (MinValue) passes the future check, so clearing is allowed
                 ' whenever the rights test passes.
-                CaseObject.CaseCloseDate = CDate(dateValue)
+                CaseObject.CaseCloseDate = dateValue
             End If
         Else
             ' Cancelling keeps focus in the box, and the stored close date is written back

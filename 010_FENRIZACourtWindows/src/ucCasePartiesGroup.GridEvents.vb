@@ -111,7 +111,7 @@ Partial Public Class ucCasePartiesGroup
                     ' plaintiff and plaintiff attorney, only the earlier role is reassigned here.
                     Select Case Me.CurrentCaseParty.PartyID
                         Case Me.CaseObject.JudgeID
-                            If Me.CaseObject.CanAssignJudge(CInt(intPartyID)) Then
+                            If Me.CaseObject.CanAssignJudge(intPartyID) Then
                                 Me.CaseObject.JudgeID = intPartyID
                                 Me.CaseObject.Save()
                                 ' When a judge is assigned and the case has no division yet, the

@@ -597,7 +597,7 @@ Public Class ucCaseReopens
             Dim irow As C1.Win.C1FlexGrid.Row = Nothing
             For Each ireopen As Business.cCaseReopen In Me.ParentCase.CaseReopens
                 irow = Me.fgReopens.Rows.Add
-                DirectCast(irow, C1.Win.C1FlexGrid.Row).UserData = ireopen
+                irow.UserData = ireopen
                 Call RefreshRow(irow)
             Next
         End If
@@ -605,8 +605,8 @@ Public Class ucCaseReopens
     Private Sub RefreshRow(ByVal prow As C1.Win.C1FlexGrid.Row)
         If Me.fgReopens.IsDisposed = False AndAlso Me.fgReopens.Disposing = False Then
             Dim ireopen As Business.cCaseReopen = Nothing
-            If prow Is Nothing = False AndAlso TypeOf DirectCast(prow, C1.Win.C1FlexGrid.Row).UserData Is Business.cCaseReopen Then
-                ireopen = DirectCast(prow, C1.Win.C1FlexGrid.Row).UserData
+            If prow Is Nothing = False AndAlso TypeOf prow.UserData Is Business.cCaseReopen Then
+                ireopen = prow.UserData
                 With ireopen
                     If .ReopenReason.Length > 0 Then
                         If IsNothing(ReasonLookups) = False AndAlso ReasonLookups.GetByCode(.ReopenReason, LookupGroup) Is Nothing = False Then

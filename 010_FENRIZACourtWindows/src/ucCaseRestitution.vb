@@ -582,7 +582,7 @@ Public Class ucCaseRestitution
 
                     Dim strFile As String = Printing.PrintPreview(Query, oList.ToArray, IReport.ExportFormatType.HTML40)
 
-                    Using frmP As New frmDocumentPreview(CType(strFile, String), False)
+                    Using frmP As New frmDocumentPreview(strFile, False)
                         frmP.ShowDialog()
                     End Using
                 End Using

@@ -688,17 +688,17 @@ Public Class ucChargeDetailsMuni
         Dim iMonthDays As Integer = 30
 
         Dim total_days As Decimal
-        total_days = (CType(yrs, Decimal) * CType(iYearDays, Integer)) + (CType(months, Decimal) * 30) + days
+        total_days = (yrs * iYearDays) + (months * 30) + days
         Dim pyears, pmonths, pdays As Decimal
         pyears = 0
         pmonths = 0
         pdays = 0
 
-        pdays = total_days Mod CType(iMonthDays, Integer)
+        pdays = total_days Mod iMonthDays
 
-        pmonths = ((total_days - pdays) Mod CType(iYearDays, Integer)) / CType(iMonthDays, Integer)
+        pmonths = ((total_days - pdays) Mod iYearDays) / iMonthDays
 
-        pyears = (total_days - pdays - (pmonths * CType(iMonthDays, Integer))) / CType(iYearDays, Integer)
+        pyears = (total_days - pdays - (pmonths * iMonthDays)) / iYearDays
 
         Dim int_days As Integer = 0
         If (Math.Ceiling(pdays) - pdays) > 0.5 Then

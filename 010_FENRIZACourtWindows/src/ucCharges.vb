@@ -756,7 +756,7 @@ Public Class ucCharges
                     ' grid rebound.
                     NewCharges = Convert.ToInt32(chg)
                     'Create charges
-                    For iCount As Integer = 1 To CInt(NewCharges)
+                    For iCount As Integer = 1 To NewCharges
 
                         pCC = CurrentCharge.ParentCaseCharges.CreateNew
                         Dim copyCitationID As Integer = 0

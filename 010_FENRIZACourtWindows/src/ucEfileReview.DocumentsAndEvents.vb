@@ -163,17 +163,17 @@ Partial Public Class ucEfileReview
         If Not Me.fgDetail.IsDisposed AndAlso Not fgDetail.Disposing Then
             ' Clearing UserData drops the grid's references to the business objects.
             For Each r As Row In Me.fgDetail.Rows
-                CType(r, Row).UserData = Nothing
+                r.UserData = Nothing
             Next
         End If
         If Not Me.fgDocs.IsDisposed AndAlso Not fgDocs.Disposing Then
             For Each r As Row In Me.fgDocs.Rows
-                CType(r, Row).UserData = Nothing
+                r.UserData = Nothing
             Next
         End If
         If Not Me.fgAlternateNames.IsDisposed AndAlso Not fgAlternateNames.Disposing Then
             For Each r As Row In Me.fgAlternateNames.Rows
-                CType(r, Row).UserData = Nothing
+                r.UserData = Nothing
             Next
         End If
         If Not allowedDocketCodes Is Nothing Then

@@ -6,7 +6,7 @@ Public Class ucJailBookings
     Private _case As FENRIZA.Court.Business.cCase
     Public Property CaseObject() As FENRIZA.Court.Business.cCase
         Get
-            Return CType(_case, FENRIZA.Court.Business.cCase)
+            Return _case
         End Get
         Set(ByVal Value As FENRIZA.Court.Business.cCase)
             _case = Value

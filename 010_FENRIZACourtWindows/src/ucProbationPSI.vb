@@ -61,7 +61,7 @@ Public Class ucProbationPSI
 #Region " Protected Properties "
     Public Property PSIs() As cCasePsis
         Get
-            Return CType(_psis, cCasePsis)
+            Return _psis
         End Get
         Set(ByVal Value As cCasePsis)
             ' Switching to a different collection saves the old one first; assigning the same one

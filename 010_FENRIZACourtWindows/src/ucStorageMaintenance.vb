@@ -868,7 +868,7 @@ Public Class ucStorageMaintenance
                 End If
                 If lblnCanAdd Then
                     lrw = Me.fgItems.Rows.Add
-                    CType(lrw, C1.Win.C1FlexGrid.Row).UserData = itm
+                    lrw.UserData = itm
                     Call Me.RefreshRow(lrw.Index)
 
                 End If
