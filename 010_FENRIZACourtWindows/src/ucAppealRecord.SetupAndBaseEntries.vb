@@ -180,9 +180,9 @@ Partial Public Class ucAppealRecord
             For nRow As Integer = 1 To fgEntry.Rows.Count - 1
                 theIndex = TryCast(fgEntry.Rows(nRow).UserData, cIndexEntry)
                 If theIndex IsNot Nothing Then
-                    ' Only entries of type 0 or 6 are changed. Every other entry keeps its own
-                    ' skip and numbering.
-                    If theIndex.EntryType = 0 OrElse theIndex.EntryType = 6 Then
+                    ' Only Header and HeaderExtra entries are changed. Every other entry keeps
+                    ' its own skip and numbering.
+                    If theIndex.EntryType = cIndexEntry.enumRecordEntryType.Header OrElse theIndex.EntryType = cIndexEntry.enumRecordEntryType.HeaderExtra Then
                         If colToUse = enumfgCol.SkipEntry Then
                             ' The box reads as "include", so checked means the entry is not
                             ' hidden.

@@ -368,7 +368,7 @@ Partial Public Class ucCaseDocketGrid2
 
         Dim strToolTip As String = ""
 
-        If Me.fgDockets.MouseCol = 6 Then
+        If Me.fgDockets.MouseCol = eColumnNameFGCol.DocketCode Then
             Dim lngRowID As Integer = Me.fgDockets.MouseRow
             If lngRowID >= Me.fgDockets.Rows.Fixed AndAlso lngRowID < Me.fgDockets.Rows.Count Then
                 Dim cd As Business.cCaseDocket = CType(Me.fgDockets.Rows(lngRowID).DataSource, Business.cCaseDocket)
