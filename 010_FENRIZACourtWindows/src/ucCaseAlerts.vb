@@ -80,15 +80,14 @@ Public Class ucCaseAlerts
         cs = fgAlerts.Styles.Add("AlertType", "Normal")
         cs.DataType = GetType(String)
         cs.ComboList = types
-        ' These column indices must match fgCol.
-        fgAlerts.Cols(0).Style = cs
+        fgAlerts.Cols(fgCol.AlertType).Style = cs
 
         'Date columns
         cs = fgAlerts.Styles.Add("DateEdit", "Normal")
         cs.DataType = GetType(Date)
         cs.Editor = EditorCourtDateBox
-        fgAlerts.Cols(1).Style = cs
-        fgAlerts.Cols(2).Style = cs
+        fgAlerts.Cols(fgCol.ActivationDate).Style = cs
+        fgAlerts.Cols(fgCol.FollowUpDate).Style = cs
 
         cs = fgAlerts.Styles.Add("XStyle", "Normal")
         cs.BackgroundImage = My.Resources.Delete_16
@@ -336,9 +335,10 @@ Public Class ucCaseAlerts
 
         If BugOff() Then Exit Sub
 
-        ' A single click on column 3 of an open alert closes it at once, with no confirmation.
+        ' A single click on the deactivation date of an open alert closes it at once, with no
+        ' confirmation.
         ' Alerts that already have a deactivation date ignore the click.
-        If fgAlerts.Col = 3 AndAlso Not IndexOutOfRange(fgAlerts.Row) Then
+        If fgAlerts.Col = fgCol.DeactivationDate AndAlso Not IndexOutOfRange(fgAlerts.Row) Then
             Dim alert As cCaseAlert = TryCast(fgAlerts.Rows(fgAlerts.Row).UserData, cCaseAlert)
 
             If alert IsNot Nothing AndAlso alert.DeactivationDate = Date.MinValue Then

@@ -1758,14 +1758,14 @@ Public Class ucCaseDocketGrid
     End Sub
 
     ''' <summary>
-    ''' Needs a saved docket (ID above 0). Column 2 is DocketDate, and every other column reports
-    ''' DocketText.
+    ''' Needs a saved docket (ID above 0). The DocketDate column reports DocketDate, and every other
+    ''' column reports DocketText.
     ''' </summary>
     Public Sub ShowActiveCellAudit()
         Dim oCaseDocket As cCaseDocket = GetActiveCasedocket()
         If Not oCaseDocket Is Nothing AndAlso oCaseDocket.ID > 0 Then
             Dim lFieldName As String = ""
-            If fgDockets.Col = 2 Then
+            If fgDockets.Col = eColumnNameFGCol.DocketDate Then
                 lFieldName = "DocketDate"
             Else
                 lFieldName = "DocketText"
@@ -1778,7 +1778,7 @@ Public Class ucCaseDocketGrid
         Dim oCaseDocket As cCaseDocket = Me.GetActiveCasedocket
         If Not oCaseDocket Is Nothing Then
             Dim lFieldName As String = ""
-            If fgDockets.Col = 2 Then
+            If fgDockets.Col = eColumnNameFGCol.DocketDate Then
                 lFieldName = "DocketDate"
             Else
                 lFieldName = "DocketText"
