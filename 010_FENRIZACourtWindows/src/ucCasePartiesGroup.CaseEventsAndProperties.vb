@@ -80,7 +80,7 @@ Partial Public Class ucCasePartiesGroup
                 Case "familyid"
                     ' the familyid is being updated, we need to refresh
                     ' this record in the grid when the FamilyID column is visible
-                    If Me.fg.Cols(4).Visible Then
+                    If Me.fg.Cols(GridColumns.FamilyID).Visible Then
                         For Each row As Row In fg.Rows
                             If TypeOf DirectCast(row, RowCol).UserData Is cCaseParty AndAlso _
                             DirectCast(DirectCast(row, RowCol).UserData, cCaseParty).ID = cp.ID Then
@@ -201,16 +201,15 @@ Partial Public Class ucCasePartiesGroup
         If Me.fg.Cols.Count = 0 Then
             Exit Sub
         End If
-        ' Columns 1 to 4 are DOB, DOD, Gender and FamilyID. fgHeader gets the same settings so the
-        ' header grid stays aligned with the data grid.
-        Me.fg.Cols(1).Visible = DOB
-        Me.fg.Cols(2).Visible = DOD
-        Me.fg.Cols(3).Visible = Gender
-        Me.fg.Cols(4).Visible = FamilyID
-        Me.fgHeader.Cols(1).Visible = DOB
-        Me.fgHeader.Cols(2).Visible = DOD
-        Me.fgHeader.Cols(3).Visible = Gender
-        Me.fgHeader.Cols(4).Visible = FamilyID
+        ' fgHeader gets the same settings so the header grid stays aligned with the data grid.
+        Me.fg.Cols(GridColumns.DOB).Visible = DOB
+        Me.fg.Cols(GridColumns.DOD).Visible = DOD
+        Me.fg.Cols(GridColumns.Gender).Visible = Gender
+        Me.fg.Cols(GridColumns.FamilyID).Visible = FamilyID
+        Me.fgHeader.Cols(GridColumns.DOB).Visible = DOB
+        Me.fgHeader.Cols(GridColumns.DOD).Visible = DOD
+        Me.fgHeader.Cols(GridColumns.Gender).Visible = Gender
+        Me.fgHeader.Cols(GridColumns.FamilyID).Visible = FamilyID
         Me.ParentHasDetails = hasdetails
     End Sub
 
