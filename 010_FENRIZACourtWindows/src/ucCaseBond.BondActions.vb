@@ -315,7 +315,7 @@ Partial Public Class ucCaseBond
     ''' </summary>
     Public Shared Sub ReleaseBond(pbondaction As cBondAction, ByRef cbond As cCaseBond, loadCheck As Boolean, LoadChecks As Action(Of Boolean), ByRef cursor As Cursor, ReleaseBond_PaymentError As cCaseBond.PaymentErrorEventHandler, Optional extraCaseFees As IEnumerable(Of cCaseFee) = Nothing)
         Dim sb As StringBuilder
-        Dim blnRes As DialogResult
+        Dim answer As DialogResult
         Dim lDate As Date
         Dim mFees As List(Of cCaseFee)
         Dim mPayAction As cTransaction
@@ -396,8 +396,8 @@ Partial Public Class ucCaseBond
             If cbond.NonCase = False AndAlso cbond.CaseID <= 0 Then
                 sb1.Append("This bond has not been assigned to a case. Do you still wish to release this bond?")
 
-                blnRes = MessageBox.Show(sb1.ToString(), "Bond Not Assigned", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-                If blnRes = DialogResult.No Then
+                answer = MessageBox.Show(sb1.ToString(), "Bond Not Assigned", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                If answer = DialogResult.No Then
                     ' in addition to setting CanRelease = false set CanReleaseEstreature to false which is done in Can Release 
                     ' for Surety Bonds as default value is false and no error messages are given
                     cbond.CanReleaseEstreated = False

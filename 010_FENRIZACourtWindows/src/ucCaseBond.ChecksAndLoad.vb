@@ -408,7 +408,7 @@ Partial Public Class ucCaseBond
         lblChecksPending.Visible = False
 
 
-        Dim dtTotalAmount As Integer = 0
+        Dim transactionRowCount As Integer = 0
 
         RemoveCheckLabels()
 
@@ -444,7 +444,7 @@ Partial Public Class ucCaseBond
                             r("CashierDate") = dr("CashierDate")
                             r("DisburseAmount") = dr("AmountPaid")
 
-                            dtTotalAmount += 1
+                            transactionRowCount += 1
                         Next
                     End If
                 Next
@@ -496,7 +496,7 @@ Partial Public Class ucCaseBond
 
                         r("DisburseAmount") = cd.InvoiceAmount
                         r("CheckName") = c.CheckName
-                        dtTotalAmount += 1
+                        transactionRowCount += 1
                     End If
                 Next
             Next

@@ -412,20 +412,20 @@ Partial Public Class ucCasePartiesGroup
 
             Dim colClick As Integer = fg.HitTest(e.Location).Column
 
-            Dim intSpecialUseCodeClick As Boolean = False
+            Dim isSpecialUseCodeClick As Boolean = False
 
             If Me.CasePartyType IsNot Nothing Then
                 ' Right-clicking column 5 of a party type with special use code 16 shows its own
                 ' menu instead of the shared context menu.
                 If Me.CasePartyType.SpecialUseCode = 16 AndAlso colClick = 5 Then
-                    intSpecialUseCodeClick = True
+                    isSpecialUseCodeClick = True
 
                 End If
             End If
 
             If Not Me.CurrentCaseParty Is Nothing AndAlso CurrentCaseParty.CasePartyID > 0 Then
                 'Should we check to see if we clicked the attorney?
-                If intSpecialUseCodeClick Then
+                If isSpecialUseCodeClick Then
                     cmsPROB.Show(Me.PointToScreen(e.Location))
                     Exit Sub
                     'clicked the attorney field: pick the attorney that matches the party's side
