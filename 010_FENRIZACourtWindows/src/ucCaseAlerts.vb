@@ -242,50 +242,50 @@ Public Class ucCaseAlerts
 
         Dim lookup = CourtGlobal.Globals.Lookups.GetByCodeLookupGroup(alert.CaseAlertType, "CaseAlertTypes")
         If lookup IsNot Nothing Then
-            row.Item(0) = lookup.Description
+            row.Item(fgCol.AlertType) = lookup.Description
         Else
-            row.Item(0) = ""
+            row.Item(fgCol.AlertType) = ""
         End If
 
         ' Date.MinValue means the date is unset, and the cell is left empty.
         If alert.ActivationDate > Date.MinValue Then
-            row.Item(1) = alert.ActivationDate
+            row.Item(fgCol.ActivationDate) = alert.ActivationDate
         Else
-            row.Item(1) = Nothing
+            row.Item(fgCol.ActivationDate) = Nothing
         End If
 
-        ' Column 3 holds either the deactivation date or the Delete image. The image marks an
-        ' alert that is still open, and a click on that cell closes it.
+        ' The deactivation column holds either the deactivation date or the Delete image. The image
+        ' marks an alert that is still open, and a click on that cell closes it.
         If alert.DeactivationDate > Date.MinValue Then
             'Clear image
-            fgAlerts.SetCellImage(row.Index, 3, Nothing)
-            fgAlerts.SetCellStyle(row.Index, 3, "DateEdit")
-            row.Item(3) = alert.DeactivationDate
+            fgAlerts.SetCellImage(row.Index, fgCol.DeactivationDate, Nothing)
+            fgAlerts.SetCellStyle(row.Index, fgCol.DeactivationDate, "DateEdit")
+            row.Item(fgCol.DeactivationDate) = alert.DeactivationDate
         Else
-            fgAlerts.SetCellStyle(row.Index, 3, "XStyle")
-            fgAlerts.SetCellImage(row.Index, 3, My.Resources.Delete_16)
+            fgAlerts.SetCellStyle(row.Index, fgCol.DeactivationDate, "XStyle")
+            fgAlerts.SetCellImage(row.Index, fgCol.DeactivationDate, My.Resources.Delete_16)
         End If
 
         If alert.FollowUpDate > Date.MinValue Then
-            row.Item(2) = alert.FollowUpDate
+            row.Item(fgCol.FollowUpDate) = alert.FollowUpDate
         Else
-            row.Item(2) = Nothing
+            row.Item(fgCol.FollowUpDate) = Nothing
         End If
 
         ' An unknown creator ID shows an empty login.
         Dim user = CourtGlobal.Globals.PartyUsers.Where(Function(x) x.PartyID = alert.CreateByUserID).FirstOrDefault
         If user IsNot Nothing Then
-            row.Item(4) = user.UserLogin
+            row.Item(fgCol.CreatedBy) = user.UserLogin
         Else
-            row.Item(4) = ""
+            row.Item(fgCol.CreatedBy) = ""
         End If
 
 
         user = CourtGlobal.Globals.PartyUsers.Where(Function(x) x.PartyID = alert.DeactivateByUserID).FirstOrDefault
         If user IsNot Nothing Then
-            row.Item(5) = user.UserLogin
+            row.Item(fgCol.ClosedBy) = user.UserLogin
         Else
-            row.Item(5) = ""
+            row.Item(fgCol.ClosedBy) = ""
         End If
 
     End Sub

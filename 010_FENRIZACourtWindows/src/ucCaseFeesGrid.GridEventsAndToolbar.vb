@@ -140,9 +140,9 @@ Partial Public Class ucCaseFeesGrid
     Private Sub fgFees_Click(ByVal sender As Object, ByVal e As EventArgs) Handles fgFees.Click
         Dim row As Integer = fgFees.MouseRow
         Dim col As Integer = fgFees.MouseCol
-        ' Only column 18 is handled. The payee can change only when the fee has a check with a
-        ' positive CheckID and neither a check date nor a void date.
-        If fgFees.MouseCol = 18 AndAlso row >= 0 AndAlso row < fgFees.Rows.Count Then
+        ' Only the DisburseTo column is handled. The payee can change only when the fee has a check
+        ' with a positive CheckID and neither a check date nor a void date.
+        If fgFees.MouseCol = FeeCols.DisburseTo AndAlso row >= 0 AndAlso row < fgFees.Rows.Count Then
             If fgFees.Rows(row).UserData IsNot Nothing AndAlso TypeOf fgFees.Rows(row).UserData Is cCaseFee Then
                 Dim oCaseFee As cCaseFee = fgFees.Rows(row).UserData
                 If oCaseFee.Check IsNot Nothing AndAlso _

@@ -391,11 +391,11 @@ Partial Public Class ucForeclosureRedemption
             Exit Sub
         End If
 
-        row.Item(1) = item.CaseRedemptionHolderFeeID
-        row.Item(2) = item.PartyType
-        row.Item(3) = item.FeeType
-        row.Item(4) = item.FeeAmount
-        row.Item(5) = item.Note
+        row.Item(eHolderFeeCol.CaseRedemptionHolderFeeID) = item.CaseRedemptionHolderFeeID
+        row.Item(eHolderFeeCol.PartyType) = item.PartyType
+        row.Item(eHolderFeeCol.FeeType) = item.FeeType
+        row.Item(eHolderFeeCol.FeeAmount) = item.FeeAmount
+        row.Item(eHolderFeeCol.Note) = item.Note
     End Sub
 
     Private Sub AddHolderFee()
@@ -443,13 +443,13 @@ Partial Public Class ucForeclosureRedemption
 
             If holderFee IsNot Nothing Then
                 Select Case e.Col
-                    Case 2, 3
+                    Case eHolderFeeCol.PartyType, eHolderFeeCol.FeeType
                         ' Combo columns store the editor's SelectedValue, not the cell's content.
                         Dim cb As ComboBox = TryCast(fgHolderFees.Cols(e.Col).Editor, ComboBox)
                         If cb IsNot Nothing Then
-                            If e.Col = 2 Then
+                            If e.Col = eHolderFeeCol.PartyType Then
                                 holderFee.PartyType = Convert.ToString(cb.SelectedValue)
-                            ElseIf e.Col = 3 Then
+                            ElseIf e.Col = eHolderFeeCol.FeeType Then
                                 holderFee.FeeType = Convert.ToString(cb.SelectedValue)
                             End If
                         End If

@@ -206,7 +206,7 @@ Partial Public Class ucForeclosureRedemption
 
         ' Column indexes are fixed, so reordering the grid's columns requires changing them here
         ' as well.
-        fgHolderFees.Cols(2).Style = cs2
+        fgHolderFees.Cols(eHolderFeeCol.PartyType).Style = cs2
     End Sub
 
     Private Sub SetStyleForFgHolderFeesFeeType()
@@ -220,7 +220,7 @@ Partial Public Class ucForeclosureRedemption
         Dim cs2 As C1.Win.C1FlexGrid.CellStyle = fgHolderFees.Styles.Add("RedemptionFeeType", "Normal")
         cs2.Editor = tCbo
 
-        fgHolderFees.Cols(3).Style = cs2
+        fgHolderFees.Cols(eHolderFeeCol.FeeType).Style = cs2
     End Sub
 
     Private Sub SetFgRedemptionPartiesStyles()
