@@ -275,13 +275,13 @@ Partial Public Class ucCaseDocketGrid2
             ' added the ability to find
         ElseIf key = CourtKeys.DocketFind Then
             If (TypeOf Me.ParentControl Is ucCaseDocketGridControl) Then
-                CType(Me.ParentControl, ucCaseDocketGridControl).FocusOnFind()
+                Me.ParentControl.FocusOnFind()
             End If
             Exit Sub
 
         ElseIf key = CourtKeys.DocketFindNext Then
             If (TypeOf Me.ParentControl Is ucCaseDocketGridControl) Then
-                CType(Me.ParentControl, ucCaseDocketGridControl).Find()
+                Me.ParentControl.Find()
             End If
             Exit Sub
 
@@ -330,7 +330,7 @@ Partial Public Class ucCaseDocketGrid2
         ' added the ability to find
         If key = CourtKeys.DocketFind Then
             If (TypeOf Me.ParentControl Is ucCaseDocketGridControl) Then
-                CType(Me.ParentControl, ucCaseDocketGridControl).FocusOnFind()
+                Me.ParentControl.FocusOnFind()
             End If
             Exit Sub
 
@@ -340,7 +340,7 @@ Partial Public Class ucCaseDocketGrid2
 
         ElseIf key = CourtKeys.DocketFindNext Then
             If (TypeOf Me.ParentControl Is ucCaseDocketGridControl) Then
-                CType(Me.ParentControl, ucCaseDocketGridControl).Find()
+                Me.ParentControl.Find()
             End If
             Exit Sub
 

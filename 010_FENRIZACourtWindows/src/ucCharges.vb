@@ -189,7 +189,7 @@ Public Class ucCharges
                     Panel2.Controls.Add(DirectCast(_details, Control))
                 End If
             End If
-            Return CType(_details, IChargeDetails)
+            Return _details
         End Get
     End Property
 
@@ -223,7 +223,7 @@ Public Class ucCharges
                 End If
 
             End If
-            Return CType(_notes, IChargeDetails)
+            Return _notes
         End Get
     End Property
 
