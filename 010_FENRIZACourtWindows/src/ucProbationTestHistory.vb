@@ -212,9 +212,7 @@ Public Class ucProbationTestHistory
     ''' </summary>
     Private Function Bugoff() As Boolean
 
-        Dim b As Boolean = False
-        b = (fg.IsDisposed OrElse fg.Disposing)
-        Return b
+        Return (fg.IsDisposed OrElse fg.Disposing)
 
     End Function
 
