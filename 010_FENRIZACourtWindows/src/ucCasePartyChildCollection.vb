@@ -524,7 +524,7 @@ Public Class ucCasePartyChildCollection
         ' constructor therefore sets _fenrizaType before calling CreateStyles. The property-name
         ' constructor leaves it Nothing, so no attorney combo is set there.
         If FENRIZASingleType Is GetType(cCaseParty) Then
-            Me.fg.Cols(1).ComboList = Me.AttorneyTypeComboList
+            Me.fg.Cols(GridColumns.PartyType).ComboList = Me.AttorneyTypeComboList
         End If
 
         With Me._headerStyle
@@ -1233,7 +1233,7 @@ Public Class ucCasePartyChildCollection
 
             ' A placeholder relationship row always follows the saved relationships.
             Me.AddPartyeRelationshipEditRow()
-            Me.fg.Cols(1).ComboList = Me.GetRelationshipTypeComboList
+            Me.fg.Cols(GridColumns.PartyType).ComboList = Me.GetRelationshipTypeComboList
         End If
 
     End Sub
@@ -1245,7 +1245,7 @@ Public Class ucCasePartyChildCollection
     Public Sub RefreshRelatedDropDown()
         If FENRIZACollectionTypeName = "cPartyRelationships" Then
             _casepartycombolist = String.Empty
-            Me.fg.Cols(0).ComboList = Me.GetCasePartyComboBox
+            Me.fg.Cols(GridColumns.PartyDetail).ComboList = Me.GetCasePartyComboBox
         End If
     End Sub
 
@@ -2061,8 +2061,8 @@ Public Class ucCasePartyChildCollection
             ' The cell button column is editable only on ATT rows whose OtherInformation text is
             ' not empty. This keeps the placeholder and email child rows from opening the edit
             ' form.
-            If Me.fg.Col = 2 Then  'be completely sure case party row item is editable before enabling the button
-                Me.fg.Cols(2).AllowEditing = (Not Me.fg.Rows(Me.fg.Row).UserData Is Nothing) AndAlso TypeOf (Me.fg.Rows(Me.fg.Row).UserData) Is cCaseParty AndAlso _
+            If Me.fg.Col = GridColumns.OtherInfomration Then  'be completely sure case party row item is editable before enabling the button
+                Me.fg.Cols(GridColumns.OtherInfomration).AllowEditing = (Not Me.fg.Rows(Me.fg.Row).UserData Is Nothing) AndAlso TypeOf (Me.fg.Rows(Me.fg.Row).UserData) Is cCaseParty AndAlso _
                     CType(Me.fg.Rows(Me.fg.Row).UserData, cCaseParty).PrimaryPartyType = "ATT" AndAlso Not String.IsNullOrEmpty(Convert.ToString(Me.fg.Rows(Me.fg.Row)("OtherInformation")))
             End If
         End If
