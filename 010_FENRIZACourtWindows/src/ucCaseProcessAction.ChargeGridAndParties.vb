@@ -334,7 +334,7 @@ Partial Public Class ucCaseProcessAction
             ' description.
             sList.AppendFormat("{0}{1}", IIf(sList.Length = 0, "", "|"), IIf(oLookup.Description.Length = 0, " ", oLookup.Description))
         Next
-        fgCharges.Cols(6).ComboList = sList.ToString
+        fgCharges.Cols(eChargeCol.ReleaseOptions).ComboList = sList.ToString
         oLookups.Dispose()
 
         oLookups = New cLookups(CourtGlobal.Database, CourtGlobal.Globals)
@@ -345,7 +345,7 @@ Partial Public Class ucCaseProcessAction
         For Each oLookup As cLookup In oLookups
             sList.AppendFormat("{0}{1}", IIf(sList.Length = 0, "", "|"), IIf(oLookup.Description.Length = 0, " ", oLookup.Description))
         Next
-        fgCharges.Cols(7).ComboList = sList.ToString
+        fgCharges.Cols(eChargeCol.ExtraditionRadius).ComboList = sList.ToString
         oLookups.Dispose()
         sList.Length = 0
 

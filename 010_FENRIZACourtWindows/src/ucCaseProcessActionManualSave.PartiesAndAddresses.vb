@@ -218,7 +218,7 @@ Partial Public Class ucCaseProcessActionManualSave
             sbReleaseOptions.AppendFormat("{0}{1}", IIf(sbReleaseOptions.Length = 0, "", "|"), IIf(lookup.Description.Length = 0, " ", lookup.Description))
         Next
 
-        fgCharges.Cols(6).ComboList = sbReleaseOptions.ToString
+        fgCharges.Cols(eChargeCol.ReleaseOptions).ComboList = sbReleaseOptions.ToString
         mcLookups.Dispose()
 
         mcLookups = New cLookups(CourtGlobal.Database, CourtGlobal.Globals)
@@ -230,7 +230,7 @@ Partial Public Class ucCaseProcessActionManualSave
             sbReleaseOptions.AppendFormat("{0}{1}", IIf(sbReleaseOptions.Length = 0, "", "|"), IIf(radius.Description.Length = 0, " ", radius.Description))
         Next
 
-        fgCharges.Cols(7).ComboList = sbReleaseOptions.ToString
+        fgCharges.Cols(eChargeCol.ExtraditionRadius).ComboList = sbReleaseOptions.ToString
         mcLookups.Dispose()
 
         sbReleaseOptions.Length = 0
