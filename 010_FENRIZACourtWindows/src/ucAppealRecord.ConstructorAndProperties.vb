@@ -115,13 +115,14 @@ Partial Public Class ucAppealRecord
         ' can still arrive while the grid is being torn down, and then they are dropped, as are
         ' indexes outside the data rows.
         If fgEntry.IsDisposed OrElse fgEntry.Disposing OrElse Not index + 1 >= 1 OrElse index + 1 > fgEntry.Rows.Count - 1 Then Exit Sub
-        ' Column 3 turns pink while any document of the entry is hidden and green once none are.
+        ' The hidden-image column turns pink while any document of the entry is hidden and green
+        ' once none are.
         If counthidden > 0 Then
-            fgEntry.SetCellStyle(index + 1, 3, "Hidden")
+            fgEntry.SetCellStyle(index + 1, enumfgCol.HiddenImage, "Hidden")
         Else
-            fgEntry.SetCellStyle(index + 1, 3, "Used")
+            fgEntry.SetCellStyle(index + 1, enumfgCol.HiddenImage, "Used")
         End If
-        fgEntry.Invalidate(index + 1, 3)
+        fgEntry.Invalidate(index + 1, enumfgCol.HiddenImage)
         fgEntry.Update()
     End Sub
     Private Sub HandleChildAdded(ByVal sender As Object, ByVal e As SharedRemoting.ItemAddedEventArgs) Handles _Appeal.NewChildSaved
@@ -194,7 +195,7 @@ Partial Public Class ucAppealRecord
     Private Sub UpdatePageText(ByVal pRowIndex As Integer)
         DirectCast(fgEntry.Rows(pRowIndex).UserData, cIndexEntry).SetPageText(0, 0, 0, "")
         ' Column 6 shows the entry's PageText, read back after SetPageText.
-        fgEntry.Rows(pRowIndex).Item(6) = DirectCast(fgEntry.Rows(pRowIndex).UserData, cIndexEntry).PageText
+        fgEntry.Rows(pRowIndex).Item(enumfgCol.Pages) = DirectCast(fgEntry.Rows(pRowIndex).UserData, cIndexEntry).PageText
         fgEntry.Invalidate(pRowIndex, 6)
         fgEntry.Update()
     End Sub

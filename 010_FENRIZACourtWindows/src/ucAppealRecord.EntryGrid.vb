@@ -61,8 +61,8 @@ Partial Public Class ucAppealRecord
             'Column 3 Check box for Automatically Renumber Pages
             If pEntry.RenumberPages Then
                 pRow.Item(enumfgCol.AutoNumber) = True
-                ' Column 6 is enumfgCol.Pages, so renumbering entries restyle the page cell.
-                fgEntry.SetCellStyle(pRow.Index, 6, "Renumber")
+                ' Renumbering entries restyle the page cell.
+                fgEntry.SetCellStyle(pRow.Index, enumfgCol.Pages, "Renumber")
                 fgEntry.SetCellStyle(pRow.Index, enumfgCol.AutoNumber, "Used")
             Else
                 'Manually override page then it would be empty
