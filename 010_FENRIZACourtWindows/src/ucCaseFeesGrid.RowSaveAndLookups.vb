@@ -42,18 +42,18 @@ Partial Public Class ucCaseFeesGrid
         With loCaseFee
             If Globals.Fees.Contains(.FeeID) Then
                 loFee = Globals.Fees(.FeeID)
-                lRow(2) = loFee.FeeCode()
-                lRow(4) = loFee.FeeShortDescription()
+                lRow(FeeCols.FeeCode) = loFee.FeeCode()
+                lRow(FeeCols.FeeDescription) = loFee.FeeShortDescription()
             Else
-                lRow(2) = String.Empty
-                lRow(4) = String.Empty
+                lRow(FeeCols.FeeCode) = String.Empty
+                lRow(FeeCols.FeeDescription) = String.Empty
             End If
 
             fgFees.SetCellStyle(lRow.Index, FeeCols.FeeCode, "FeeCode")
             ' With no charge linked, the charge cell is selectable only when the case has charges.
             If .CaseChargeID = 0 Then
-                lRow(3) = 0
-                lRow(16) = ""
+                lRow(FeeCols.ChargeCount) = 0
+                lRow(FeeCols.ChargeDescription) = ""
                 If Me._Case.CaseCharges.Count() > 0 Then
                     fgFees.SetCellStyle(lRow.Index, FeeCols.ChargeCount, "ChargeCount")
                 Else
@@ -70,13 +70,13 @@ Partial Public Class ucCaseFeesGrid
                     loCharge = Me.CaseFees.ParentCase.CaseCharges.Item(.CaseChargeID)
                 End If
                 If loCharge Is Nothing Then
-                    lRow(3) = 0
+                    lRow(FeeCols.ChargeCount) = 0
                     fgFees.SetCellStyle(lRow.Index, FeeCols.ChargeCount, "ChargeCount")
-                    lRow(16) = ""
+                    lRow(FeeCols.ChargeDescription) = ""
                 Else
-                    lRow(3) = loCharge.CaseChargeID
+                    lRow(FeeCols.ChargeCount) = loCharge.CaseChargeID
                     fgFees.SetCellStyle(lRow.Index, FeeCols.ChargeCount, "ChargeCount")
-                    lRow(16) = If(loCharge.CurrentPhaseStatute IsNot Nothing,
+                    lRow(FeeCols.ChargeDescription) = If(loCharge.CurrentPhaseStatute IsNot Nothing,
                         loCharge.CurrentPhaseStatute.UserDefinedCodeAndDescription, "")
                 End If
 
@@ -98,14 +98,14 @@ Partial Public Class ucCaseFeesGrid
                 End If
             End If
 
-            lRow(5) = .BaseFineAmount
+            lRow(FeeCols.FineAmount) = .BaseFineAmount
 
             ' Rows tied to a restitution detail show restitution totals and the fee amount cannot
             ' be edited.
             If .RestitutionDetailID <= 0 Then
                 ' During drawdown, non-restitution fees show negated, so a 50.00 fee shows as
                 ' -50.00; restitution fees keep their sign.
-                lRow(6) = .TotalFee * If(drawDown AndAlso Not .Fee Is Nothing AndAlso .Fee.FeeType <> cFee.eFeeTypes.Restitution, -1, 1)
+                lRow(FeeCols.TotalFee) = .TotalFee * If(drawDown AndAlso Not .Fee Is Nothing AndAlso .Fee.FeeType <> cFee.eFeeTypes.Restitution, -1, 1)
 
                 If loFee Is Nothing OrElse loFee.FeeType = cFee.eFeeTypes.Count Then
                     fgFees.SetCellStyle(lRow.Index, FeeCols.TotalFee, "NoEditCurrency")
@@ -119,22 +119,22 @@ Partial Public Class ucCaseFeesGrid
                     End If
                 End If
             Else
-                lRow(6) = .RestitutionTotalFee
+                lRow(FeeCols.TotalFee) = .RestitutionTotalFee
                 fgFees.SetCellStyle(lRow.Index, FeeCols.TotalFee, "NoEditCurrency")
             End If
 
-            lRow(8) = .InterestAccrued
+            lRow(FeeCols.InterestDue) = .InterestAccrued
             fgFees.SetCellStyle(lRow.Index, FeeCols.InterestDue, "NoEditCurrency")
 
-            lRow(10) = .WaivedAmount
+            lRow(FeeCols.WaivedAmount) = .WaivedAmount
             fgFees.SetCellStyle(lRow.Index, FeeCols.WaivedAmount, "NoEditCurrency")
 
             If .RestitutionDetailID <= 0 Then
                 ' Paid includes interest paid, so 100.00 paid plus 5.00 interest shows 105.00,
                 ' negated under the same drawdown rule.
-                lRow(9) = (.AmountPaid + .InterestPaid) * If(drawDown AndAlso Not .Fee Is Nothing AndAlso .Fee.FeeType <> cFee.eFeeTypes.Restitution, -1, 1)
+                lRow(FeeCols.AmountPaid) = (.AmountPaid + .InterestPaid) * If(drawDown AndAlso Not .Fee Is Nothing AndAlso .Fee.FeeType <> cFee.eFeeTypes.Restitution, -1, 1)
             Else
-                lRow(9) = (.RestitutionAmountPaid + .InterestPaid) * If(drawDown AndAlso Not .Fee Is Nothing AndAlso .Fee.FeeType <> cFee.eFeeTypes.Restitution, -1, 1)
+                lRow(FeeCols.AmountPaid) = (.RestitutionAmountPaid + .InterestPaid) * If(drawDown AndAlso Not .Fee Is Nothing AndAlso .Fee.FeeType <> cFee.eFeeTypes.Restitution, -1, 1)
             End If
             If .DepositFee Then
                 fgFees.SetCellStyle(lRow.Index, FeeCols.AmountPaid, "NoEditCurrencyDeposit")
@@ -147,9 +147,9 @@ Partial Public Class ucCaseFeesGrid
             ' Runs before column 11 reads AmountOutstanding; keep this order.
             .SetAmountOutstanding()
             If .RestitutionDetailID <= 0 Then
-                lRow(11) = .AmountOutstanding
+                lRow(FeeCols.AmountOutstanding) = .AmountOutstanding
             Else
-                lRow(11) = .RestitutionAmountOutstanding
+                lRow(FeeCols.AmountOutstanding) = .RestitutionAmountOutstanding
             End If
             If .DepositFee Then
                 fgFees.SetCellStyle(lRow.Index, FeeCols.AmountOutstanding, "NoEditCurrencyDeposit")
@@ -159,7 +159,7 @@ Partial Public Class ucCaseFeesGrid
                 fgFees.SetCellStyle(lRow.Index, FeeCols.AmountOutstanding, "NoEditCurrency")
             End If
 
-            lRow(1) = .Assessed
+            lRow(FeeCols.Assessed) = .Assessed
             fgFees.SetCellStyle(lRow.Index, FeeCols.Assessed, "Boolean")
 
             ' Assessed fees get a locked effective date only for users holding this right whose
@@ -177,38 +177,38 @@ Partial Public Class ucCaseFeesGrid
             ' Date.MinValue marks an unset date and shows as a blank cell; set dates show as
             ' MM/dd/yyyy.
             If .EffectiveDate = Date.MinValue Then
-                lRow(12) = String.Empty
+                lRow(FeeCols.EffectiveDate) = String.Empty
             Else
-                lRow(12) = .EffectiveDate.ToString("MM/dd/yyyy")
+                lRow(FeeCols.EffectiveDate) = .EffectiveDate.ToString("MM/dd/yyyy")
             End If
 
             fgFees.SetCellStyle(lRow.Index, FeeCols.DueDate, "DueDate")
             If .DueDate = Date.MinValue Then
-                lRow(13) = String.Empty
+                lRow(FeeCols.DueDate) = String.Empty
             Else
-                lRow(13) = .DueDate.ToString("MM/dd/yyyy")
+                lRow(FeeCols.DueDate) = .DueDate.ToString("MM/dd/yyyy")
             End If
 
             fgFees.SetCellStyle(lRow.Index, FeeCols.LienDate, "NoEditDate")
             If .LienDate = Date.MinValue Then
-                lRow(14) = String.Empty
+                lRow(FeeCols.LienDate) = String.Empty
             Else
-                lRow(14) = .LienDate.ToString("MM/dd/yyyy")
+                lRow(FeeCols.LienDate) = .LienDate.ToString("MM/dd/yyyy")
             End If
 
             ' A zero lien percentage shows as an empty cell rather than 0.
             If .LienPercentage = 0 Then
-                lRow(15) = Nothing
+                lRow(FeeCols.LienPercentage) = Nothing
             Else
-                lRow(15) = .LienPercentage
+                lRow(FeeCols.LienPercentage) = .LienPercentage
             End If
             fgFees.SetCellStyle(lRow.Index, FeeCols.LienPercentage, "NoEditPercentage")
 
             fgFees.SetCellStyle(lRow.Index, FeeCols.LienAmount, "NoEditCurrency")
 
-            lRow(7) = .LienAmount
+            lRow(FeeCols.LienAmount) = .LienAmount
 
-            lRow(17) = If(.Fee IsNot Nothing, _
+            lRow(FeeCols.FeeCategory) = If(.Fee IsNot Nothing, _
                 .Fee.FeeCategory(), "")
 
 
@@ -218,9 +218,9 @@ Partial Public Class ucCaseFeesGrid
             If fgFees.Cols(FeeCols.DisburseTo).Visible AndAlso loCaseFee.DisbursementFee Then
                 If Not loCaseFee.Check Is Nothing AndAlso loCaseFee.Check.CheckID > 0 Then
                     If loCaseFee.CheckPayeePartyID = 0 Then
-                        lRow(18) = "Select Disburse To Party"
+                        lRow(FeeCols.DisburseTo) = "Select Disburse To Party"
                     Else
-                        lRow(18) = .CheckPayeePartyDisplayName
+                        lRow(FeeCols.DisburseTo) = .CheckPayeePartyDisplayName
                     End If
                 End If
                 ' The payee stays editable only while the check exists, has no check date and is
@@ -232,7 +232,7 @@ Partial Public Class ucCaseFeesGrid
                 End If
                 If Not loCaseFee.Check Is Nothing AndAlso loCaseFee.Check.CheckID > 0 Then
                     ' The check status is appended, giving "payee - status".
-                    lRow(18) = lRow(18).ToString & " - " & loCaseFee.Check.Status.ToString
+                    lRow(FeeCols.DisburseTo) = lRow(FeeCols.DisburseTo).ToString & " - " & loCaseFee.Check.Status.ToString
                 End If
             Else
                 fgFees.SetCellStyle(lRow.Index, FeeCols.DisburseTo, "NoEditString")
@@ -283,9 +283,9 @@ Partial Public Class ucCaseFeesGrid
                 loCaseFee = CType(lRow.UserData, cCaseFee)
             End If
 
-            ' A row is saved only once a fee code shows in column 2; a row with no fee chosen
-            ' stays unsaved.
-            If lRow(2).ToString.Trim.Length > 0 Then
+            ' A row is saved only once a fee code shows in the FeeCode column; a row with no fee
+            ' chosen stays unsaved.
+            If lRow(FeeCols.FeeCode).ToString.Trim.Length > 0 Then
                 ' SubTotalFees returns early while this flag is set, so totals are not recomputed
                 ' mid-save.
                 mbSaving = True
