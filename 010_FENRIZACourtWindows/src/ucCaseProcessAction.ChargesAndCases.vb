@@ -222,8 +222,8 @@ Partial Public Class ucCaseProcessAction
     row = Me.fgCases.Rows(index)
     tempObj = TryCast(row.UserData, cCase)
     If tempObj IsNot Nothing Then
-      row.Item(0) = tempObj.CaseNumber
-      row.Item(1) = tempObj.FirstDefendant.DisplayName
+      row.Item(eCaseCol.CaseNumber) = tempObj.CaseNumber
+      row.Item(eCaseCol.DefendantName) = tempObj.FirstDefendant.DisplayName
       ' Updated on every filled row, so after a load it equals the number of rows.
       Me.CaseCount = Me.fgCases.Rows.Count
     End If
@@ -295,11 +295,11 @@ Partial Public Class ucCaseProcessAction
       Dim tempChargeAct As String
       Dim tempPhaseChar As String
 
-      row.Item(0) = caseCharge.CaseNumber
-      row.Item(2) = caseCharge.ChargeCount
+      row.Item(eChargeCol.CaseNumber) = caseCharge.CaseNumber
+      row.Item(eChargeCol.ChargeCount) = caseCharge.ChargeCount
       ' Column 3 stays empty when there is no statute number, because the rows were just added.
       If caseCharge.CurrentPhaseStatute IsNot Nothing AndAlso caseCharge.CurrentPhaseStatute.StatuteNumber IsNot Nothing Then
-        row.Item(3) = caseCharge.CurrentPhaseStatute.StatuteNumber
+        row.Item(eChargeCol.Statute) = caseCharge.CurrentPhaseStatute.StatuteNumber
       End If
       tempStr = caseCharge.SummaryDescription
       tempChargeAct = String.Empty
@@ -323,7 +323,7 @@ Partial Public Class ucCaseProcessAction
         Case Else
           ' do noting
       End Select
-      row.Item(4) = String.Format("{0}{1}", IIf(tempChargeAct.Length > 0, tempChargeAct & ": ", String.Empty), tempStr)
+      row.Item(eChargeCol.Description) = String.Format("{0}{1}", IIf(tempChargeAct.Length > 0, tempChargeAct & ": ", String.Empty), tempStr)
 
       ' The multi-case path applies only when both the global setting and this process action type
       ' allow it.
@@ -339,35 +339,35 @@ Partial Public Class ucCaseProcessAction
     ' A charge that is not linked to this process action shows unchecked, with bond 0 and blank
     ' release and radius.
     Dim _containesCharge As Boolean = Me.CaseProcessAction.CaseProcessActionCaseCharges.ContainsCaseCharge(caseCharge)
-    row.Item(1) = _containesCharge
+    row.Item(eChargeCol.Related) = _containesCharge
 
     If _containesCharge Then
-      row.Item(5) = DirectCast(Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID), cCaseProcessActionCaseCharge).BondAmount
+      row.Item(eChargeCol.BondAmount) = DirectCast(Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID), cCaseProcessActionCaseCharge).BondAmount
       If Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode.Trim = String.Empty Then
-        row.Item(6) = String.Empty
+        row.Item(eChargeCol.ReleaseOptions) = String.Empty
       Else
         Dim tempLookup As cLookup = Globals.Lookups.GetByCodeLookupGroup(Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions")
         If tempLookup IsNot Nothing Then
-          row.Item(6) = tempLookup.Description
+          row.Item(eChargeCol.ReleaseOptions) = tempLookup.Description
         Else
           ' An unknown code is shown in the cell together with its value rather than left blank.
-          row.Item(6) = "missing lookup for ReleaseOptions code = " & Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
+          row.Item(eChargeCol.ReleaseOptions) = "missing lookup for ReleaseOptions code = " & Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
         End If
       End If
       If Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode.Trim = String.Empty Then
-        row.Item(7) = String.Empty
+        row.Item(eChargeCol.ExtraditionRadius) = String.Empty
       Else
         Dim tempLookup As cLookup = Globals.Lookups.GetByCodeLookupGroup(Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius")
         If tempLookup IsNot Nothing Then
-          row.Item(7) = tempLookup.Description
+          row.Item(eChargeCol.ExtraditionRadius) = tempLookup.Description
         Else
-          row.Item(7) = "missing lookup for ExtraditionRadius code = " & Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
+          row.Item(eChargeCol.ExtraditionRadius) = "missing lookup for ExtraditionRadius code = " & Me.CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
         End If
       End If
     Else
-      row.Item(5) = 0
-      row.Item(6) = String.Empty
-      row.Item(7) = String.Empty
+      row.Item(eChargeCol.BondAmount) = 0
+      row.Item(eChargeCol.ReleaseOptions) = String.Empty
+      row.Item(eChargeCol.ExtraditionRadius) = String.Empty
     End If
   End Sub
 
@@ -382,34 +382,34 @@ Partial Public Class ucCaseProcessAction
     If tempCpa Is Nothing Then tempCpa = CaseProcessAction
 
     Dim _containesCharge As Boolean = tempCpa.CaseProcessActionCaseCharges.ContainsCaseCharge(caseCharge)
-    row.Item(1) = _containesCharge
+    row.Item(eChargeCol.Related) = _containesCharge
 
     If _containesCharge Then
-      row.Item(5) = DirectCast(tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID), cCaseProcessActionCaseCharge).BondAmount
+      row.Item(eChargeCol.BondAmount) = DirectCast(tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID), cCaseProcessActionCaseCharge).BondAmount
       If tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode.Trim = String.Empty Then
-        row.Item(6) = String.Empty
+        row.Item(eChargeCol.ReleaseOptions) = String.Empty
       Else
         Dim tempLookup As cLookup = Globals.Lookups.GetByCodeLookupGroup(tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions")
         If tempLookup IsNot Nothing Then
-          row.Item(6) = tempLookup.Description
+          row.Item(eChargeCol.ReleaseOptions) = tempLookup.Description
         Else
-          row.Item(6) = "missing lookup for ReleaseOptions code = " & tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
+          row.Item(eChargeCol.ReleaseOptions) = "missing lookup for ReleaseOptions code = " & tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
         End If
       End If
       If tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode.Trim = String.Empty Then
-        row.Item(7) = String.Empty
+        row.Item(eChargeCol.ExtraditionRadius) = String.Empty
       Else
         Dim tempLookup As cLookup = Globals.Lookups.GetByCodeLookupGroup(tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius")
         If tempLookup IsNot Nothing Then
-          row.Item(7) = tempLookup.Description
+          row.Item(eChargeCol.ExtraditionRadius) = tempLookup.Description
         Else
-          row.Item(7) = "missing lookup for ExtraditionRadius code = " & tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
+          row.Item(eChargeCol.ExtraditionRadius) = "missing lookup for ExtraditionRadius code = " & tempCpa.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
         End If
       End If
     Else
-      row.Item(5) = 0
-      row.Item(6) = String.Empty
-      row.Item(7) = String.Empty
+      row.Item(eChargeCol.BondAmount) = 0
+      row.Item(eChargeCol.ReleaseOptions) = String.Empty
+      row.Item(eChargeCol.ExtraditionRadius) = String.Empty
     End If
 
     CourtGlobal.Globals.CloseGlobalCase(tempCase, False)
