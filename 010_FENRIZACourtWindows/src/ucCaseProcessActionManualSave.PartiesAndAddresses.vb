@@ -63,35 +63,35 @@ Partial Public Class ucCaseProcessActionManualSave
             ' release option and 7 is the extradition radius. Moving a grid column breaks this
             ' routing and the ComboList setup in PopulatefgChargesComboLists.
             Select Case e.Col
-                Case 6 'Release Option
+                Case eChargeCol.ReleaseOptions
                     'If clone cpa then cpa id is < 0  only need to set value if > 0 for existing cpa
                     If rowCpa.CaseProcessActionID > 0 Then
                         rowCpa.AddCPACaseCharge(CurrentCaseCharge)
                         ' The grid cell holds the lookup description, so it is mapped back to its
                         ' code here. The trim removes the single space used for blank entries in
                         ' the combo list.
-                        rowCpa.SetReleaseOptionOnCPACC(CurrentCaseCharge, CourtGlobal.Globals.Lookups.GetByDescription(StringFromObject(row.Item(6)).Trim, "ReleaseOptions").Code)
+                        rowCpa.SetReleaseOptionOnCPACC(CurrentCaseCharge, CourtGlobal.Globals.Lookups.GetByDescription(StringFromObject(row.Item(eChargeCol.ReleaseOptions)).Trim, "ReleaseOptions").Code)
                     End If
                     ' Editing an option marks the row as selected, so an edited charge is always
                     ' treated as chosen.
-                    row.Item(1) = True
+                    row.Item(eChargeCol.Related) = True
                     fgCharges.Invalidate(e.Row, 1)
 
-                Case 7 'Extradition Radius
+                Case eChargeCol.ExtraditionRadius
                     If rowCpa.CaseProcessActionID > 0 Then
                         rowCpa.AddCPACaseCharge(CurrentCaseCharge)
-                        rowCpa.SetExtraditionRadiusOnCPACC(CurrentCaseCharge, CourtGlobal.Globals.Lookups.GetByDescription(StringFromObject(row.Item(7)).Trim, "ExtraditionRadius").Code)
+                        rowCpa.SetExtraditionRadiusOnCPACC(CurrentCaseCharge, CourtGlobal.Globals.Lookups.GetByDescription(StringFromObject(row.Item(eChargeCol.ExtraditionRadius)).Trim, "ExtraditionRadius").Code)
                     End If
 
 
-                    row.Item(1) = True
+                    row.Item(eChargeCol.Related) = True
                     fgCharges.Invalidate(e.Row, 1)
 
-                Case 1 ' Selected checkbox
+                Case eChargeCol.Related ' Selected checkbox
                     ' do not use this to change the value of the checkbox as the checkbox, even though a system checkbox is being selected or deselected by the user
                     Dim bCpaChanged As Boolean = False
 
-                    If CBoolFromObj(row.Item(1)) Then 'it is now true, add the charge to the cpa
+                    If CBoolFromObj(row.Item(eChargeCol.Related)) Then 'it is now true, add the charge to the cpa
                         If rowCpa.CaseProcessActionID > 0 Then
                             rowCpa.AddCPACaseCharge(CurrentCaseCharge)
                             bCpaChanged = True
@@ -104,7 +104,7 @@ Partial Public Class ucCaseProcessActionManualSave
                         End If
 
                         ' Unchecking a charge resets its bond cell to 0.
-                        row.Item(5) = 0
+                        row.Item(eChargeCol.BondAmount) = 0
                         fgCharges.Invalidate(e.Row, 5)
 
                     End If
@@ -112,7 +112,7 @@ Partial Public Class ucCaseProcessActionManualSave
                     ' This runs only when the box was checked, so the statute minimum bond is set
                     ' for a selected charge. It also runs for clone CPAs. Like the other edits, it
                     ' waits for the CPA save.
-                    If CBoolFromObj(row.Item(1)) AndAlso Not CurrentCaseCharge.InitialStatute Is Nothing Then
+                    If CBoolFromObj(row.Item(eChargeCol.Related)) AndAlso Not CurrentCaseCharge.InitialStatute Is Nothing Then
                         If CurrentCaseCharge.InitialStatute.MinBondAmount > 0 Then
                             rowCpa.SetBondAmountOnCPACC(CurrentCaseCharge, CurrentCaseCharge.InitialStatute.MinBondAmount)
                             Me.RefreshRow(e.Row)
@@ -128,12 +128,12 @@ Partial Public Class ucCaseProcessActionManualSave
                         FenrizaClassAssigner1.Reload(txtBondAmount)
                     End If
 
-                Case 5 ' Bond Amount
+                Case eChargeCol.BondAmount
                     If rowCpa.CaseProcessActionID > 0 Then
                         rowCpa.AddCPACaseCharge(CurrentCaseCharge)
-                        rowCpa.SetBondAmountOnCPACC(CurrentCaseCharge, CDecFromObj(row.Item(5)))
+                        rowCpa.SetBondAmountOnCPACC(CurrentCaseCharge, CDecFromObj(row.Item(eChargeCol.BondAmount)))
                     End If
-                    row.Item(1) = True
+                    row.Item(eChargeCol.Related) = True
                     fgCharges.Invalidate(e.Row, 1)
             End Select
             fgCharges.Update()
