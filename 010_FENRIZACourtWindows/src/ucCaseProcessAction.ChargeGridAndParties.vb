@@ -82,7 +82,7 @@ Partial Public Class ucCaseProcessAction
             Select Case e.Col
                 ' Only the select, bond, release option and extradition radius columns accept
                 ' edits; every other column is cancelled.
-                Case 1, 5, 6, 7 'Select, Bond, Release, Ext
+                Case eChargeCol.Related, eChargeCol.BondAmount, eChargeCol.ReleaseOptions, eChargeCol.ExtraditionRadius 'Select, Bond, Release, Ext
                     ' Allowed 
                 Case Else
                     e.Cancel = True
@@ -116,7 +116,7 @@ Partial Public Class ucCaseProcessAction
                 'if different column updated than bond amount or select then change select column = true
                 Dim blnAddChargeFromCPACC As Boolean
                 Select Case e.Col
-                    Case 5 'Bond Amount
+                    Case eChargeCol.BondAmount 'Bond Amount
                         ' Charge links are written only for a process action that already has an
                         ' ID. An unsaved action changes only the grid.
                         If CaseProcessAction.CaseProcessActionID > 0 Then
@@ -126,7 +126,7 @@ Partial Public Class ucCaseProcessAction
                         'Auto check that checkbox column when any value is entered in the row
                         oRow(1) = True
                         fgCharges.Invalidate(e.Row, 1)
-                    Case 1 'Checkbox column
+                    Case eChargeCol.Related 'Checkbox column
                         blnAddChargeFromCPACC = False
                         If CBoolFromObj(oRow(1)) Then
                             If CaseProcessAction.CaseProcessActionID > 0 Then
@@ -162,7 +162,7 @@ Partial Public Class ucCaseProcessAction
                             CaseProcessAction.ComputeSetBondAmount()
                             FenrizaClassAssigner1.Reload(txtBondAmount)
                         End If
-                    Case 6 'Text valued columns
+                    Case eChargeCol.ReleaseOptions 'Text valued columns
                         If CaseProcessAction.CaseProcessActionID > 0 Then
                             CaseProcessAction.AddCPACaseCharge(oCaseCharge)
                             ' The cell holds a description, not a code, so it is mapped back
@@ -173,7 +173,7 @@ Partial Public Class ucCaseProcessAction
                         'Auto check that checkbox column when any value is entered in the row
                         oRow(1) = True
                         fgCharges.Invalidate(e.Row, 1)
-                    Case 7 'Text valued columns
+                    Case eChargeCol.ExtraditionRadius 'Text valued columns
                         If CaseProcessAction.CaseProcessActionID > 0 Then
                             CaseProcessAction.AddCPACaseCharge(oCaseCharge)
                             CaseProcessAction.SetExtraditionRadiusOnCPACC(oCaseCharge, ( _
@@ -236,7 +236,7 @@ Partial Public Class ucCaseProcessAction
                     oCPA = CaseProcessAction
                 End If
                 Select Case e.Col
-                    Case 5 'Bond Amount
+                    Case eChargeCol.BondAmount 'Bond Amount
                         If oCPA.CaseProcessActionID > 0 Then
                             oCPA.AddCPACaseCharge(oCaseCharge)
                             oCPA.SetBondAmountOnCPACC(oCaseCharge, CDecFromObj(oRow(5)))
@@ -244,7 +244,7 @@ Partial Public Class ucCaseProcessAction
                         'Auto check that checkbox column when any value is entered in the row
                         oRow(1) = True
                         fgCharges.Invalidate(e.Row, 1)
-                    Case 1 'Checkbox column
+                    Case eChargeCol.Related 'Checkbox column
                         Dim blnAddChargeFromCPACC As Boolean = False
                         If CBoolFromObj(oRow(1)) Then
                             If oCPA.CaseProcessActionID > 0 Then
@@ -278,7 +278,7 @@ Partial Public Class ucCaseProcessAction
                             oCPA.ComputeSetBondAmount()
                             FenrizaClassAssigner1.Reload(txtBondAmount)
                         End If
-                    Case 6 'Text valued columns
+                    Case eChargeCol.ReleaseOptions 'Text valued columns
                         If oCPA.CaseProcessActionID > 0 Then
                             oCPA.AddCPACaseCharge(oCaseCharge)
                             oCPA.SetReleaseOptionOnCPACC(oCaseCharge, CourtGlobal.Globals.Lookups.GetByDescription((StringFromObject(oRow(6))).Trim, "ReleaseOptions").Code)
@@ -286,7 +286,7 @@ Partial Public Class ucCaseProcessAction
                         'Auto check that checkbox column when any value is entered in the row
                         oRow(1) = True
                         fgCharges.Invalidate(e.Row, 1)
-                    Case 7 'Text valued columns
+                    Case eChargeCol.ExtraditionRadius 'Text valued columns
                         If oCPA.CaseProcessActionID > 0 Then
                             oCPA.AddCPACaseCharge(oCaseCharge)
                             oCPA.SetExtraditionRadiusOnCPACC(oCaseCharge, ( _

@@ -42,37 +42,37 @@ Partial Public Class ucCaseProcessActionManualSave
         End If
 
         Dim blnHasCharge As Boolean = relatedCPA.CaseProcessActionCaseCharges.ContainsCaseCharge(caseCharge)
-        row(1) = blnHasCharge
+        row(eChargeCol.Related) = blnHasCharge
 
         If blnHasCharge Then
-            row(5) = relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).BondAmount
+            row(eChargeCol.BondAmount) = relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).BondAmount
             ' Blank codes show as empty cells instead of being looked up.
             If relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode.Trim() = String.Empty Then
-                row(6) = String.Empty
+                row(eChargeCol.ReleaseOptions) = String.Empty
             Else
                 Dim lLookup As cLookup = CourtGlobal.Globals.Lookups.GetByCodeLookupGroup(relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions")
                 If lLookup IsNot Nothing Then
-                    row(6) = lLookup.Description
+                    row(eChargeCol.ReleaseOptions) = lLookup.Description
                 Else
-                    row(6) = "missing lookup for ReleaseOptions code = " & relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
+                    row(eChargeCol.ReleaseOptions) = "missing lookup for ReleaseOptions code = " & relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
                 End If
             End If
 
             If relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode.Trim() = String.Empty Then
-                row(7) = String.Empty
+                row(eChargeCol.ExtraditionRadius) = String.Empty
             Else
                 Dim lLookup As cLookup = CourtGlobal.Globals.Lookups.GetByCodeLookupGroup(relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius")
                 If lLookup IsNot Nothing Then
-                    row(7) = lLookup.Description
+                    row(eChargeCol.ExtraditionRadius) = lLookup.Description
                 Else
-                    row(7) = "missing lookup for ExtraditionRadius code = " & relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
+                    row(eChargeCol.ExtraditionRadius) = "missing lookup for ExtraditionRadius code = " & relatedCPA.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
                 End If
             End If
         Else
             ' Charges not on the action show no bond and blank options.
-            row(5) = 0
-            row(6) = String.Empty
-            row(7) = String.Empty
+            row(eChargeCol.BondAmount) = 0
+            row(eChargeCol.ReleaseOptions) = String.Empty
+            row(eChargeCol.ExtraditionRadius) = String.Empty
         End If
 
         CourtGlobal.Globals.CloseGlobalCase(relatedCase, False)
@@ -301,7 +301,7 @@ Partial Public Class ucCaseProcessActionManualSave
         ' Only the included flag (1), bond (5), release option (6) and extradition radius (7) can
         ' be edited.
         Select Case e.Col
-            Case 1, 5, 6, 7
+            Case eChargeCol.Related, eChargeCol.BondAmount, eChargeCol.ReleaseOptions, eChargeCol.ExtraditionRadius
             Case Else
                 e.Cancel = True
         End Select
@@ -344,7 +344,7 @@ Partial Public Class ucCaseProcessActionManualSave
             End If
 
             Select Case e.Col
-                Case 5
+                Case eChargeCol.BondAmount
                     ' Changes reach the action's charge list only once the action has an id, but
                     ' the row is ticked either way. Editing the bond, release option or radius
                     ' marks the charge as included.
@@ -354,7 +354,7 @@ Partial Public Class ucCaseProcessActionManualSave
                     End If
                     selRow(1) = True
                     fgCharges.Invalidate(e.Row, 1)
-                Case 1
+                Case eChargeCol.Related
                     Dim CPAIsChanged As Boolean = False
                     ' Charges added here are kept in UnsavedCPACCs for this session, and removing
                     ' one takes it back out of that list.
@@ -413,7 +413,7 @@ Partial Public Class ucCaseProcessActionManualSave
                         FenrizaClassAssigner1.Reload(txtBondAmount)
                     End If
 
-                Case 6
+                Case eChargeCol.ReleaseOptions
                     If relatedCPA.CaseProcessActionID > 0 Then
                         relatedCPA.AddCPACaseCharge(selCharge)
                         ' Cells hold lookup descriptions, so the chosen text is mapped back to its
@@ -422,7 +422,7 @@ Partial Public Class ucCaseProcessActionManualSave
                     End If
                     selRow(1) = True
                     fgCharges.Invalidate(e.Row, 1)
-                Case 7
+                Case eChargeCol.ExtraditionRadius
                     If relatedCPA.CaseProcessActionID > 0 Then
                         relatedCPA.AddCPACaseCharge(selCharge)
                         relatedCPA.SetExtraditionRadiusOnCPACC(selCharge, CourtGlobal.Globals.Lookups.GetByDescription(StringFromObject(selRow(7)).Trim(), "ExtraditionRadius").Code)
@@ -452,14 +452,14 @@ Partial Public Class ucCaseProcessActionManualSave
 
         If selCharge IsNot Nothing Then
             Select Case e.Col
-                Case 5
+                Case eChargeCol.BondAmount
                     If CaseProcessAction.CaseProcessActionID > 0 Then
                         CaseProcessAction.AddCPACaseCharge(selCharge)
                         CaseProcessAction.SetBondAmountOnCPACC(selCharge, CDecFromObj(selRow(5)))
                     End If
                     selRow(1) = True
                     fgCharges.Invalidate(e.Row, 1)
-                Case 1
+                Case eChargeCol.Related
                     Dim blnIsCPAChanged As Boolean = False
                     If CBoolFromObj(selRow(1)) Then
                         ' Add this charge to the CPA
@@ -494,14 +494,14 @@ Partial Public Class ucCaseProcessActionManualSave
                         FenrizaClassAssigner1.Reload(txtBondAmount)
                     End If
 
-                Case 6
+                Case eChargeCol.ReleaseOptions
                     If CaseProcessAction.CaseProcessActionID > 0 Then
                         CaseProcessAction.AddCPACaseCharge(selCharge)
                         CaseProcessAction.SetReleaseOptionOnCPACC(selCharge, CourtGlobal.Globals.Lookups.GetByDescription(StringFromObject(selRow(6)).Trim(), "ReleaseOptions").Code)
                     End If
                     selRow(1) = True
                     fgCharges.Invalidate(e.Row, 1)
-                Case 7
+                Case eChargeCol.ExtraditionRadius
                     If CaseProcessAction.CaseProcessActionID > 0 Then
                         CaseProcessAction.AddCPACaseCharge(selCharge)
                         CaseProcessAction.SetExtraditionRadiusOnCPACC(selCharge, CourtGlobal.Globals.Lookups.GetByDescription(StringFromObject(selRow(7)).Trim(), "ExtraditionRadius").Code)
