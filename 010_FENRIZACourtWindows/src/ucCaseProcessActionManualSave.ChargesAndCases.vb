@@ -103,22 +103,22 @@ Partial Class ucCaseProcessActionManualSave
                 lCaseCharge = TryCast(row.UserData, cCaseCharge)
 
                 If (lCaseCharge IsNot Nothing) Then
-                    If CBoolFromObj(row(1)) = True Then
+                    If CBoolFromObj(row(eChargeCol.Related)) = True Then
                         CaseProcessAction.AddCPACaseCharge(lCaseCharge)
-                        CaseProcessAction.SetBondAmountOnCPACC(lCaseCharge, CDecFromObj(row(5)
+                        CaseProcessAction.SetBondAmountOnCPACC(lCaseCharge, CDecFromObj(row(eChargeCol.BondAmount)
                                                                                            ))
                         ' The grid shows lookup descriptions, the reverse of
                         ' RefreshRow_SingleCase, so each one is mapped back to its code. A blank
                         ' cell is stored as an empty code.
-                        If row(6).ToString.Trim.Length = 0 Then
+                        If row(eChargeCol.ReleaseOptions).ToString.Trim.Length = 0 Then
                             CaseProcessAction.SetReleaseOptionOnCPACC(lCaseCharge, String.Empty)
-                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(6)), "ReleaseOptions") IsNot Nothing Then
-                            CaseProcessAction.SetReleaseOptionOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(6)), "ReleaseOptions").Code)
+                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(eChargeCol.ReleaseOptions)), "ReleaseOptions") IsNot Nothing Then
+                            CaseProcessAction.SetReleaseOptionOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(eChargeCol.ReleaseOptions)), "ReleaseOptions").Code)
                         End If
-                        If row(7).ToString.Trim.Length = 0 Then
+                        If row(eChargeCol.ExtraditionRadius).ToString.Trim.Length = 0 Then
                             CaseProcessAction.SetExtraditionRadiusOnCPACC(lCaseCharge, String.Empty)
-                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(7)), "ExtraditionRadius") IsNot Nothing Then
-                            CaseProcessAction.SetExtraditionRadiusOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(7)), "ExtraditionRadius").Code)
+                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(eChargeCol.ExtraditionRadius)), "ExtraditionRadius") IsNot Nothing Then
+                            CaseProcessAction.SetExtraditionRadiusOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(eChargeCol.ExtraditionRadius)), "ExtraditionRadius").Code)
                         End If
 
                     Else
@@ -165,18 +165,18 @@ Partial Class ucCaseProcessActionManualSave
                             Continue For
                         End If
                     End If
-                    If CBoolFromObj(row(1)) = True Then
+                    If CBoolFromObj(row(eChargeCol.Related)) = True Then
                         lCPA.AddCPACaseCharge(lCaseCharge)
-                        lCPA.SetBondAmountOnCPACC(lCaseCharge, CDecFromObj(row(5)))
-                        If row(6).ToString.Trim.Length = 0 Then
+                        lCPA.SetBondAmountOnCPACC(lCaseCharge, CDecFromObj(row(eChargeCol.BondAmount)))
+                        If row(eChargeCol.ReleaseOptions).ToString.Trim.Length = 0 Then
                             lCPA.SetReleaseOptionOnCPACC(lCaseCharge, String.Empty)
-                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(6)), "ReleaseOptions") IsNot Nothing Then
-                            lCPA.SetReleaseOptionOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(6)), "ReleaseOptions").Code)
+                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(eChargeCol.ReleaseOptions)), "ReleaseOptions") IsNot Nothing Then
+                            lCPA.SetReleaseOptionOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(eChargeCol.ReleaseOptions)), "ReleaseOptions").Code)
                         End If
-                        If row(7).ToString.Trim.Length = 0 Then
+                        If row(eChargeCol.ExtraditionRadius).ToString.Trim.Length = 0 Then
                             lCPA.SetExtraditionRadiusOnCPACC(lCaseCharge, String.Empty)
-                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(7)), "ExtraditionRadius") IsNot Nothing Then
-                            lCPA.SetExtraditionRadiusOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(7)), "ExtraditionRadius").Code)
+                        ElseIf Globals.Lookups.GetByDescription(StringFromObject(row(eChargeCol.ExtraditionRadius)), "ExtraditionRadius") IsNot Nothing Then
+                            lCPA.SetExtraditionRadiusOnCPACC(lCaseCharge, Globals.Lookups.GetByDescription(StringFromObject(row(eChargeCol.ExtraditionRadius)), "ExtraditionRadius").Code)
                         End If
 
                     Else
@@ -427,8 +427,8 @@ Partial Class ucCaseProcessActionManualSave
         Dim row As Row = fgCases.Rows(index)
         Dim tcase As cCase = TryCast(row.UserData, cCase)
         If (tcase IsNot Nothing) Then
-            row(0) = tcase.CaseNumber
-            row(1) = tcase.FirstDefendant.DisplayName
+            row(eCaseCol.CaseNumber) = tcase.CaseNumber
+            row(eCaseCol.DefendantName) = tcase.FirstDefendant.DisplayName
             ' CaseCount follows the row count. For example, three listed cases give 3.
             CaseCount = fgCases.Rows.Count
         End If
@@ -493,12 +493,12 @@ Partial Class ucCaseProcessActionManualSave
         Dim row As Row = fgCharges.Rows(index)
         Dim lCharge As cCaseCharge = TryCast(row.UserData, cCaseCharge)
         If (Not lCharge Is Nothing) Then
-            row(0) = lCharge.CaseNumber
-            row(2) = lCharge.ChargeCount()
+            row(eChargeCol.CaseNumber) = lCharge.CaseNumber
+            row(eChargeCol.ChargeCount) = lCharge.ChargeCount()
             ' When there is no statute, column 3 keeps whatever it already held.
             If Not (lCharge.CurrentPhaseStatute Is Nothing) Then
                 If Not lCharge.CurrentPhaseStatute.StatuteNumber Is Nothing Then
-                    row(3) = lCharge.CurrentPhaseStatute.StatuteNumber
+                    row(eChargeCol.Statute) = lCharge.CurrentPhaseStatute.StatuteNumber
                 End If
             End If
             Dim lChargeDescription As String = lCharge.SummaryDescription
@@ -519,7 +519,7 @@ Partial Class ucCaseProcessActionManualSave
                 Case Else
 
             End Select
-            row(4) = String.Format("{0}{1}", IIf(lActionTaken.Length > 0, lActionTaken & ": ", String.Empty), lChargeDescription)
+            row(eChargeCol.Description) = String.Format("{0}{1}", IIf(lActionTaken.Length > 0, lActionTaken & ": ", String.Empty), lChargeDescription)
 
             If Globals.Settings.AllowMultiCaseActiveProcesses AndAlso CaseProcessAction.ProcessActionType IsNot Nothing AndAlso CaseProcessAction.ProcessActionType.EnableMultiCase Then
                 RefreshRow_MultiCase(index, row, lCharge)
@@ -535,36 +535,36 @@ Partial Class ucCaseProcessActionManualSave
     ''' </summary>
     Private Sub RefreshRow_SingleCase(index As Integer, ByRef row As Row, caseCharge As cCaseCharge)
         Dim lChecked As Boolean = CaseProcessAction.CaseProcessActionCaseCharges.ContainsCaseCharge(caseCharge)
-        row(1) = lChecked
+        row(eChargeCol.Related) = lChecked
         If lChecked Then
-            row(5) = CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).BondAmount
+            row(eChargeCol.BondAmount) = CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).BondAmount
             Dim lBLookup As cLookup
             If (CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode.Trim = String.Empty) Then
-                row(6) = String.Empty
+                row(eChargeCol.ReleaseOptions) = String.Empty
             Else
                 lBLookup = Globals.Lookups.GetByCodeLookupGroup(CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode, "ReleaseOptions")
                 If Not lBLookup Is Nothing Then
-                    row(6) = lBLookup.Description
+                    row(eChargeCol.ReleaseOptions) = lBLookup.Description
                 Else
-                    row(6) = "missing lookup for ReleaseOptions code = " & CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
+                    row(eChargeCol.ReleaseOptions) = "missing lookup for ReleaseOptions code = " & CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ReleaseOptionCode
                 End If
             End If
             If (CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode.Trim = String.Empty) Then
-                row(7) = String.Empty
+                row(eChargeCol.ExtraditionRadius) = String.Empty
             Else
                 Dim lRLookup As cLookup
                 lRLookup = Globals.Lookups.GetByCodeLookupGroup(CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode, "ExtraditionRadius")
 
                 If Not lRLookup Is Nothing Then
-                    row(7) = lRLookup.Description
+                    row(eChargeCol.ExtraditionRadius) = lRLookup.Description
                 Else
-                    row(7) = "missing lookup for ExtraditionRadius code = " & CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
+                    row(eChargeCol.ExtraditionRadius) = "missing lookup for ExtraditionRadius code = " & CaseProcessAction.CaseProcessActionCaseCharges.GetByCaseChargeID(caseCharge.CaseChargeID).ExtraditionRadiusCode
                 End If
             End If
         Else
-            row(5) = 0
-            row(6) = String.Empty
-            row(7) = String.Empty
+            row(eChargeCol.BondAmount) = 0
+            row(eChargeCol.ReleaseOptions) = String.Empty
+            row(eChargeCol.ExtraditionRadius) = String.Empty
         End If
     End Sub
 
