@@ -194,9 +194,9 @@ Partial Public Class ucAppealRecord
     End Sub
     Private Sub UpdatePageText(ByVal pRowIndex As Integer)
         DirectCast(fgEntry.Rows(pRowIndex).UserData, cIndexEntry).SetPageText(0, 0, 0, "")
-        ' Column 6 shows the entry's PageText, read back after SetPageText.
+        ' The pages column shows the entry's PageText, read back after SetPageText.
         fgEntry.Rows(pRowIndex).Item(enumfgCol.Pages) = DirectCast(fgEntry.Rows(pRowIndex).UserData, cIndexEntry).PageText
-        fgEntry.Invalidate(pRowIndex, 6)
+        fgEntry.Invalidate(pRowIndex, enumfgCol.Pages)
         fgEntry.Update()
     End Sub
 
