@@ -49,29 +49,29 @@ Public Class GLAmount
     ''' </summary>
     Public Function Payees() As List(Of AgencyCheckPayee)
 
-        Dim pp As New List(Of AgencyCheckPayee)
+        Dim payeeList As New List(Of AgencyCheckPayee)
 
         If Amount > 0 Then
             If PayAmountExceededAgencyID > 0 AndAlso AgencyYearlyPayAmount > 0 Then
                 If AmountPaidToAgencyThisYear >= AgencyYearlyPayAmount Then
-                    pp.Add(New AgencyCheckPayee(PayAmountExceededAgencyID, ExceedAgencyName, Amount, MasterGLID, CheckAccountID))
+                    payeeList.Add(New AgencyCheckPayee(PayAmountExceededAgencyID, ExceedAgencyName, Amount, MasterGLID, CheckAccountID))
                 Else
                     If AmountPaidToAgencyThisYear + Amount > AgencyYearlyPayAmount Then
                         Dim lastBitToAgency As Decimal = AgencyYearlyPayAmount - AmountPaidToAgencyThisYear
-                        pp.Add(New AgencyCheckPayee(AgencyID, AgencyName, lastBitToAgency, MasterGLID, CheckAccountID))
+                        payeeList.Add(New AgencyCheckPayee(AgencyID, AgencyName, lastBitToAgency, MasterGLID, CheckAccountID))
                         Dim remainder As Decimal = Amount - lastBitToAgency
-                        pp.Add(New AgencyCheckPayee(PayAmountExceededAgencyID, ExceedAgencyName, remainder, MasterGLID, CheckAccountID))
+                        payeeList.Add(New AgencyCheckPayee(PayAmountExceededAgencyID, ExceedAgencyName, remainder, MasterGLID, CheckAccountID))
                     Else
-                        pp.Add(New AgencyCheckPayee(AgencyID, AgencyName, Amount, MasterGLID, CheckAccountID))
+                        payeeList.Add(New AgencyCheckPayee(AgencyID, AgencyName, Amount, MasterGLID, CheckAccountID))
                     End If
                 End If
             Else
-                pp.Add(New AgencyCheckPayee(AgencyID, AgencyName, Amount, MasterGLID, CheckAccountID))
+                payeeList.Add(New AgencyCheckPayee(AgencyID, AgencyName, Amount, MasterGLID, CheckAccountID))
             End If
         End If
 
 
-        Return pp
+        Return payeeList
     End Function
 
 #Region "IDisposable Support"

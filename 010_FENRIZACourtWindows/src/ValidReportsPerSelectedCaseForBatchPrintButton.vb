@@ -21,15 +21,15 @@ Public Class ValidReportsPerSelectedCaseForBatchPrintButton
         '-----------------------------------
         'gather each selected row's case
         Dim objcase As cCase
-        Dim qdlgCourtTypes As New Dictionary(Of Integer, Integer)
+        Dim selectedCourtTypeIDs As New Dictionary(Of Integer, Integer)
 
         'get all selected cases
         For Each row As C1.Win.C1FlexGrid.Row In fgList.Rows
             If row.Selected Then
                 objcase = courtDocketManager.GetCase(FENRIZALib.Conversion.CIntFromObj(row("CaseID")))
                 If Not objcase Is Nothing Then
-                    If Not qdlgCourtTypes.ContainsKey(objcase.CourtTypeID) Then
-                        qdlgCourtTypes.Add(objcase.CourtTypeID, 0)
+                    If Not selectedCourtTypeIDs.ContainsKey(objcase.CourtTypeID) Then
+                        selectedCourtTypeIDs.Add(objcase.CourtTypeID, 0)
                     End If
                 End If
             End If
@@ -38,8 +38,8 @@ Public Class ValidReportsPerSelectedCaseForBatchPrintButton
 
         Dim indexoflist As Integer = 0
         ' With no selected cases this is a zero-length array.
-        Dim iCourttypes(qdlgCourtTypes.Count - 1) As Integer
-        For Each kvp As KeyValuePair(Of Integer, Integer) In qdlgCourtTypes
+        Dim iCourttypes(selectedCourtTypeIDs.Count - 1) As Integer
+        For Each kvp As KeyValuePair(Of Integer, Integer) In selectedCourtTypeIDs
             iCourttypes(indexoflist) = kvp.Key
             indexoflist += 1
         Next

@@ -74,9 +74,9 @@ Public Class cImportPaymentFile
         ' than start + length - 1 throws ArgumentOutOfRangeException.
         For Each Item In ListFileLayout
             If Item.StartsWith(FieldName) Then
-                Dim lAry As String() = Item.Split(":".ToCharArray)
-                Dim lAry2 As String() = lAry(1).Split(",".ToCharArray)
-                Return FileRecord.Substring(CIntFromObj(lAry2(0)) - 1, CIntFromObj(lAry2(1))).Trim
+                Dim nameAndRange As String() = Item.Split(":".ToCharArray)
+                Dim startAndLength As String() = nameAndRange(1).Split(",".ToCharArray)
+                Return FileRecord.Substring(CIntFromObj(startAndLength(0)) - 1, CIntFromObj(startAndLength(1))).Trim
             End If
         Next
         Return String.Empty
@@ -265,28 +265,28 @@ Public Class cImportPaymentFile
         ' The lookup code names the setting in validation messages.
         _SettingKey = _lookup.Code
         For lCount As Integer = 0 To lArray.Length - 1
-            Dim lAry1() As String = lArray(lCount).Split("=".ToCharArray)
-            Select Case lAry1(0).ToLower.Trim
+            Dim keyAndValue() As String = lArray(lCount).Split("=".ToCharArray)
+            Select Case keyAndValue(0).ToLower.Trim
                 Case "filepath"
-                    FilePath = lAry1(1).Trim
+                    FilePath = keyAndValue(1).Trim
                 Case "filetypename"
-                    FileTypeName = lAry1(1).Trim
+                    FileTypeName = keyAndValue(1).Trim
                 Case "delimeter"
-                    Delimeter = lAry1(1).Trim
+                    Delimeter = keyAndValue(1).Trim
                 Case "feetypeenabled"
-                    FeeTypeEnabled = CBoolFromObj(lAry1(1).Trim)
+                    FeeTypeEnabled = CBoolFromObj(keyAndValue(1).Trim)
                 Case "skipfirstline"
-                    SkipFirstLine = CBoolFromObj(lAry1(1).Trim)
+                    SkipFirstLine = CBoolFromObj(keyAndValue(1).Trim)
                 Case "partyid"
-                    PartyID = CIntFromObj(lAry1(1).Trim)
+                    PartyID = CIntFromObj(keyAndValue(1).Trim)
                 ' Empty segments, such as one left by a trailing "|", also become layout entries
                 ' and take a column position.
                 Case Else   'Must be part of the file record layout
-                    ListFileLayout.Add(lAry1(0).Trim)
+                    ListFileLayout.Add(keyAndValue(0).Trim)
             End Select
-            Array.Clear(lAry1, 0, lAry1.Length)
-            Array.Resize(lAry1, 0)
-            lAry1 = Nothing
+            Array.Clear(keyAndValue, 0, keyAndValue.Length)
+            Array.Resize(keyAndValue, 0)
+            keyAndValue = Nothing
         Next
 
         Array.Clear(lArray, 0, lArray.Length)
