@@ -256,23 +256,23 @@ Partial Public Class frmChecks
   ''' lookup decides ties. Nothing means the line is ignored, and a NOTSET layout never matches.
   ''' </summary>
   Private Function FindCorrectLayout(line As String, templates As List(Of cImportFileTemplate)) As cImportFileTemplate
-    For Each tmp As cImportFileTemplate In templates
-      Select Case tmp.BodyLayout
+    For Each template As cImportFileTemplate In templates
+      Select Case template.BodyLayout
         Case eFileLayout.DELIMITED
           ' The part count must equal FIELDCOUNT exactly. "a,b,c" gives 3, but "a,b,c," gives 4
           ' because of the trailing empty part.
-          If Split(line, tmp.Delimeter).Length = tmp.FieldCount Then
-            Return tmp
+          If Split(line, template.Delimeter).Length = template.FieldCount Then
+            Return template
           End If
         Case eFileLayout.FIXEDLENGTH
-          If line.Length = tmp.RecordLength Then
-            Return tmp
+          If line.Length = template.RecordLength Then
+            Return template
           End If
         Case eFileLayout.HUNTANDSEEK
           ' The test is case-sensitive and looks for the first body field's FieldName anywhere in
           ' the line.
-          If line.IndexOf(tmp.Fields.Item(0).FieldName) >= 0 Then
-            Return tmp
+          If line.IndexOf(template.Fields.Item(0).FieldName) >= 0 Then
+            Return template
           End If
       End Select
     Next

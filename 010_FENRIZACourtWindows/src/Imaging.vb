@@ -56,12 +56,11 @@ Public NotInheritable Class Imaging
             Dim pixel2 As Byte = 0
             ' The leftmost pixel of each byte is its most significant bit.
             Dim mask As Integer = 128
-            ' w holds the row count (height) and h holds the column count (width).
-            Dim w As Integer = source.Height
-            Dim h As Integer = source.Width
+            Dim height As Integer = source.Height
+            Dim width As Integer = source.Width
             Dim threshold As Integer = 500
 
-            For y As Integer = 0 To w - 1
+            For y As Integer = 0 To height - 1
                 ' Each row starts at a multiple of the stride, because rows may carry padding
                 ' bytes.
                 pixelIndex = y * bmData.Stride
@@ -69,7 +68,7 @@ Public NotInheritable Class Imaging
                 pixel2 = 0
                 mask = 128
 
-                For x As Integer = 0 To h - 1
+                For x As Integer = 0 To width - 1
                     Dim B, G, R As Integer
                     B = pixels(pixelIndex)
                     G = pixels(pixelIndex + 1)
