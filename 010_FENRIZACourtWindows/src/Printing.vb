@@ -422,42 +422,42 @@ Public NotInheritable Class Printing
             Throw New ArgumentException("The query is flagged as a word form which is not supported.")
         End If
 
-        Dim cReport As IReport = Nothing
-        cReport = bReport.CreateReport(objQuery)
+        Dim report As IReport = Nothing
+        report = bReport.CreateReport(objQuery)
         Dim stream As System.IO.Stream = Nothing
         Try
-        cReport.BypassCaseReadOnly = True
+        report.BypassCaseReadOnly = True
 
         ' The case's report objects are added first, then the case itself, then any extra
         ' items.
-        Printing.AddCaseReportObjects(cReport, objCase)
-        cReport.AddBaseItem(objCase.ToBaseItem, False)
+        Printing.AddCaseReportObjects(report, objCase)
+        report.AddBaseItem(objCase.ToBaseItem, False)
 
         If items Is Nothing = False Then
             For Each item As FENRIZABaseClassItem In items
-                cReport.AddBaseItem(item, False)
+                report.AddBaseItem(item, False)
             Next
         End If
 
         ' The report is run and refilled before the export, so the stream holds the filled
         ' report.
-        cReport.RunReport(objCase, objEvent, overrideDefaultJudgeParty, paramValues, judgeSignatureCondition)
-        cReport.RefillReport(Nothing)
-        stream = cReport.ExportToStream(exportFormat)
+        report.RunReport(objCase, objEvent, overrideDefaultJudgeParty, paramValues, judgeSignatureCondition)
+        report.RefillReport(Nothing)
+        stream = report.ExportToStream(exportFormat)
 
         ' Finalizing happens after the export, so the returned stream shows the report as it
         ' was before finalizing. Force always finalizes. SignaturesComplete finalizes only
         ' when a save header exists and all of its saves are complete.
         If finalizeCondition = FinalizeConditions.Force OrElse
-            (finalizeCondition = FinalizeConditions.SignaturesComplete AndAlso Not cReport.QuerySaveHeader Is Nothing AndAlso
-             Not cReport.QuerySaveHeader.QuerySaves Is Nothing AndAlso cReport.QuerySaveHeader.QuerySaves.IsComplete) Then
-            cReport.FinalizeReport(True, True, False)
+            (finalizeCondition = FinalizeConditions.SignaturesComplete AndAlso Not report.QuerySaveHeader Is Nothing AndAlso
+             Not report.QuerySaveHeader.QuerySaves Is Nothing AndAlso report.QuerySaveHeader.QuerySaves.IsComplete) Then
+            report.FinalizeReport(True, True, False)
         End If
 
         Finally
             Try
                 ' Errors on dispose are swallowed so the exported stream is still returned.
-                cReport.Dispose()
+                report.Dispose()
             Catch ex As Exception
             End Try
         End Try
