@@ -292,14 +292,14 @@ Module PersistUI
             If Not String.Compare(Threading.Thread.CurrentThread.Name, "CreateGeneralScreens", True) = 0 Then
                 up.Refresh()
             End If
-            Dim x As Integer = 0, y As Integer = 0
+            Dim width As Integer = 0, height As Integer = 0
             ' Empty stored data leaves the control's size as it is.
             If up.ElementData <> String.Empty Then
                 ' The stored text is Size.ToString, for example "{Width=800, Height=600}". The
                 ' second part becomes " 600", and Convert.ToInt32 accepts the leading space.
-                x = Convert.ToInt32(up.ElementData.Split(Convert.ToChar(","))(0).Replace("{Width=", ""))
-                y = Convert.ToInt32(up.ElementData.Split(Convert.ToChar(","))(1).Replace("Height=", "").Replace("}", ""))
-                c.Size = New Size(x, y)
+                width = Convert.ToInt32(up.ElementData.Split(Convert.ToChar(","))(0).Replace("{Width=", ""))
+                height = Convert.ToInt32(up.ElementData.Split(Convert.ToChar(","))(1).Replace("Height=", "").Replace("}", ""))
+                c.Size = New Size(width, height)
                 c.Refresh()
             End If
 

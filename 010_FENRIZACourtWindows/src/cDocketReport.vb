@@ -179,12 +179,12 @@ Public NotInheritable Class cDocketReport
                     If stampSettings.Count = 2 Then
                         Dim topStamp As FENRIZALib.TiffUtilities.StampSettings = stampSettings(0)
                         Dim stamp As FENRIZALib.TiffUtilities.StampSettings = stampSettings(1)
-                        Dim str As String = Globals.Settings.CustomTopStampLocation
-                        If String.IsNullOrEmpty(str) = False Then
+                        Dim topStampLocationName As String = Globals.Settings.CustomTopStampLocation
+                        If String.IsNullOrEmpty(topStampLocationName) = False Then
                             Dim location As FENRIZALib.TiffUtilities.StampLocation = 0
                             ' Enum.Parse throws if the configured text is not a StampLocation
                             ' name.
-                            location = CType([Enum].Parse(GetType(FENRIZALib.TiffUtilities.StampLocation), str), FENRIZALib.TiffUtilities.StampLocation)
+                            location = CType([Enum].Parse(GetType(FENRIZALib.TiffUtilities.StampLocation), topStampLocationName), FENRIZALib.TiffUtilities.StampLocation)
                             topStamp.Location = location
                         End If
 
