@@ -48,15 +48,15 @@ Public Class cPriorityStats
     Public Sub ClearPriorites()
         ' The keys are copied first because assigning through the indexer while enumerating Keys
         ' invalidates the enumerator in .NET Framework.
-        Dim delList As New List(Of Short)
+        Dim keysToClear As New List(Of Short)
         For Each key As Short In colCount.Keys
-            delList.Add(key)
+            keysToClear.Add(key)
         Next
-        For Each key As Short In delList
+        For Each key As Short In keysToClear
             ' Keys are kept at zero rather than removed.
             colCount(key) = 0
         Next
-        delList = Nothing
+        keysToClear = Nothing
     End Sub
     Public ReadOnly Property CurrentPriority() As cPriorityStat
         Get
