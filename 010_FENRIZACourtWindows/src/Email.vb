@@ -27,8 +27,8 @@ Public NotInheritable Class Email
 
             ' A Settings object of another type throws here and ends up in the outer Catch.
             If DirectCast(CourtGlobal.Settings, cBaseSettings).UseOutlookEMail Then
-                Dim moEMail As New Outlook.Application
-                Dim o As Outlook.MailItem = CType(moEMail.CreateItem(Outlook.OlItemType.olMailItem), Outlook.MailItem)
+                Dim outlookApplication As New Outlook.Application
+                Dim mailItem As Outlook.MailItem = CType(outlookApplication.CreateItem(Outlook.OlItemType.olMailItem), Outlook.MailItem)
 
                 Dim mailRecips As New Text.StringBuilder
                 ' recipients must not be Nothing, but cc and bcc may be. For example, {"a","b"}
@@ -51,16 +51,16 @@ Public NotInheritable Class Email
                     Next
                 End If
 
-                o.To = mailRecips.ToString
-                o.CC = mailccs.ToString
-                o.BCC = mailbccs.ToString
+                mailItem.To = mailRecips.ToString
+                mailItem.CC = mailccs.ToString
+                mailItem.BCC = mailbccs.ToString
 
                 If Not attachments Is Nothing Then
                     For Each attachmentPath As String In attachments
                         Try
                             ' A failed attachment is dropped silently, and the mail is still
                             ' shown.
-                            o.Attachments.Add(attachmentPath, Missing.Value, Missing.Value, Missing.Value)
+                            mailItem.Attachments.Add(attachmentPath, Missing.Value, Missing.Value, Missing.Value)
                         Catch ex As Exception
 
                         End Try
@@ -72,11 +72,11 @@ Public NotInheritable Class Email
                 If subject.Length >= 120 Then
                     subject = subject.Substring(0, 118) & "..."
                 End If
-                o.Subject = subject
-                o.Body = body.ToString()
-                o.BodyFormat = Outlook.OlBodyFormat.olFormatPlain
+                mailItem.Subject = subject
+                mailItem.Body = body.ToString()
+                mailItem.BodyFormat = Outlook.OlBodyFormat.olFormatPlain
                 ' Only shows the draft. The user sends it from Outlook.
-                o.Display()
+                mailItem.Display()
             Else
                 Dim m As New FENRIZA.Shared.Email.Mapi()
                 m.Logon(handle)
