@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: the program's connection settings
+' FENRIZALib: the program's connection settings
 ' (FENRIZAAppSettings.config) and the database settings that ctlDBSettings edits. The file is
 ' kept under the user's application data; the copy beside the program is read when the user
 ' has none yet.

@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: how a FENRIZAFilterValue compares.
+' FENRIZALib: how a FENRIZAFilterValue compares.
 ' The files name the plain equality under many spellings; they all stand for cEquals.
 Namespace FENRIZALib
 

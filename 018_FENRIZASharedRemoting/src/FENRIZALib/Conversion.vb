@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: the conversions its callers use
+' FENRIZALib: the conversions its callers use
 ' (FENRIZALib.Conversion.CIntFromObj and the like). Nothing, DBNull and text that does not
 ' parse give the type's empty value instead of an error.
 Imports System.Globalization

@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: the parser that fills texts (docket
+' FENRIZALib: the parser that fills texts (docket
 ' texts, e-mail subjects, questions) and checks conditions from an object's values. A
 ' [Name] or [Child.Name] (or {{Name}}) in Text is replaced by that value of OwnerObject; Eval also computes
 ' the result as an expression (comparisons, arithmetic, AND/OR, IIF, LEN ...).

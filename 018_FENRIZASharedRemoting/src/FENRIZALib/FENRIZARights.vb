@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: the signed-in user, and a role's
+' FENRIZALib: the signed-in user, and a role's
 ' rights with the permission each grants. A right the role does not list grants nothing.
 Namespace FENRIZALib
 

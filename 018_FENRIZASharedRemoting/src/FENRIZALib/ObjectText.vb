@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: the object-as-text helpers that the
+' FENRIZALib: the object-as-text helpers that the
 ' court controls call without a class name (a type's field check, an object saved to text and
 ' read back, as the template objects store their filters and lookup columns).
 Imports System.Reflection

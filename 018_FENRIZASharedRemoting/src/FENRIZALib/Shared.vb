@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: the shared helpers its callers use
+' FENRIZALib: the shared helpers its callers use
 ' (FENRIZALib.Shared / FENRIZALib.[Shared], FENRIZALib.StringUtils, FENRIZALib.ErrorUtils and
 ' the like).
 Imports System.IO

@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: the TIFF helpers that stamp filed
+' FENRIZALib: the TIFF helpers that stamp filed
 ' documents (filed date, page numbers) and store pages as compressed TIFF.
 Imports System.Drawing
 Imports System.Drawing.Imaging

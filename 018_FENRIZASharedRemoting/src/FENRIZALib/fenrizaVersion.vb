@@ -1,4 +1,4 @@
-' The product's FENRIZALib library, written from its callers: a program or database version
+' FENRIZALib: a program or database version
 ' (Major.Minor.Revision.DBRevision).
 Namespace FENRIZALib
 

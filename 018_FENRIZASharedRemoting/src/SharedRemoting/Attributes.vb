@@ -1,4 +1,4 @@
-' The product's FENRIZA.SharedRemoting library, written from its callers: the attributes that
+' FENRIZA.SharedRemoting: the attributes that
 ' business classes carry and the screens read back by reflection.
 Namespace FENRIZA.SharedRemoting.Attributes
 

@@ -1,4 +1,4 @@
-' Written from its callers: the product's data transfer objects of the jail interface
+' The product's data transfer objects of the jail interface
 ' (FENRIZA.BMDTOs): a booking with its inmate, charges and documents, as ucJail shows it.
 Namespace FENRIZA.BMDTOs
 

@@ -1,4 +1,4 @@
-' The product's FENRIZA.SharedRemoting library, written from its callers: the arguments of the
+' FENRIZA.SharedRemoting: the arguments of the
 ' business objects' change events.
 Namespace FENRIZA.SharedRemoting
 

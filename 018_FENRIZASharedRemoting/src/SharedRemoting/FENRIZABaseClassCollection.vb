@@ -1,4 +1,4 @@
-' The product's FENRIZA.SharedRemoting library, written from its callers: the base of every
+' FENRIZA.SharedRemoting: the base of every
 ' business collection. It loads its items from the item class's table, saves them in one
 ' transaction, finds and sorts them by field, and raises ItemAdded, ItemRemoved and
 ' BaseItemChanged (and, for items of child collections, ChildAdded/ChildChanged/ChildRemoved),

@@ -1,4 +1,4 @@
-' The product's FENRIZA.SharedRemoting library, written from its callers: the base of every
+' FENRIZA.SharedRemoting: the base of every
 ' business object. It holds the row's field values, tracks which of them changed, loads,
 ' saves and deletes the row through FENRIZADataBase, and tells its collection and the
 ' screens of each change.

@@ -1,4 +1,4 @@
-' The product's FENRIZA.SharedRemoting library, written from its callers: the data layer.
+' FENRIZA.SharedRemoting: the data layer.
 ' System.Data.Common over System.Data.SqlClient for the MSSQL platform; the Informix
 ' platform is kept as a choice but fails plainly, as no Informix driver is to be had here.
 ' Nested PushTrans/PopTrans share one transaction, committed by the outermost PopTrans;

@@ -1,4 +1,4 @@
-' The product's FENRIZA.SharedRemoting library, written from its callers: the filter that lookup
+' FENRIZA.SharedRemoting: the filter that lookup
 ' controls apply to a collection's items (Field, Value and how they compare). It is kept
 ' as XML in templates, so it serializes with XmlSerializer.
 Imports System.ComponentModel

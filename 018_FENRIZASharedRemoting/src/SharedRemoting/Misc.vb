@@ -1,4 +1,4 @@
-' The product's FENRIZA.SharedRemoting library, written from its callers: smaller pieces its
+' FENRIZA.SharedRemoting: smaller pieces its
 ' callers use (progress events, text replacements of screens, insert script generation,
 ' reading rows into objects).
 Imports System.Reflection

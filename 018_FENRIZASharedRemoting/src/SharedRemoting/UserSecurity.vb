@@ -1,4 +1,4 @@
-' The product's FENRIZA.SharedRemoting library, written from its callers: the administration of
+' FENRIZA.SharedRemoting: the administration of
 ' roles and their rights (tblRole, tblRight, tblRoleRight.RightPermission), whose members are
 ' counted by tblParty.UserRoleID.
 Imports System.Data.Common

@@ -1,4 +1,4 @@
-' The product's FENRIZA.Shared library, written from its callers: XML serialization of messages
+' FENRIZA.Shared: XML serialization of messages
 ' and settings as UTF-8 text.
 Imports System.IO
 Imports System.Text

@@ -1,4 +1,4 @@
-' The product's FENRIZA.Shared library, written from its callers: Windows Forms pieces (a date
+' FENRIZA.Shared: Windows Forms pieces (a date
 ' picker that can be empty, the MDI client helper), and FieldByName/GetFirstInArray for code
 ' in FENRIZA.* namespaces that writes [Shared].FieldByName (the same as FENRIZALib.Shared).
 Imports System.Reflection
