@@ -111,7 +111,7 @@ Namespace FENRIZALib
             Return Settings.GetEnumerator
         End Function
 
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+        Private Function GetNonGenericEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return Settings.GetEnumerator
         End Function
 

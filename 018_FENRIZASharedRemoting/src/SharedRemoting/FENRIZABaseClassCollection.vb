@@ -89,7 +89,7 @@ Namespace FENRIZA.SharedRemoting
         Private _LastSQL As String
         Private _LastParams As DbParameter()
 
-        Private Property ParentItem1 As FENRIZABaseClassItem Implements IPTGBaseClassCollection.ParentItem
+        Private Property InterfaceParentItem As FENRIZABaseClassItem Implements IPTGBaseClassCollection.ParentItem
             Get
                 Return ParentItem
             End Get
@@ -258,7 +258,7 @@ Namespace FENRIZA.SharedRemoting
             Return _Items.ToList.GetEnumerator
         End Function
 
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+        Private Function GetNonGenericEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return GetEnumerator()
         End Function
 #End Region

@@ -44,7 +44,7 @@ Namespace FENRIZA.Shared
             Return If(_Ascending, lResult, -lResult)
         End Function
 
-        Private Function Compare1(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+        Private Function CompareObjects(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
             Return Compare(TryCast(x, PropertyInfo), TryCast(y, PropertyInfo))
         End Function
     End Class
