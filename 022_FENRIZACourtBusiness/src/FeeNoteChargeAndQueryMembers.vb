@@ -1,4 +1,4 @@
-' Further small members the screens use: fee kinds, note kinds and who may change a note, a field
+' Members the screens use: fee kinds, note kinds and who may change a note, a field
 ' default's data type, a case party's address, a redemption's finalization, the charge grid's
 ' running number, and whether parties carry family IDs.
 Namespace FENRIZA.Court.Business

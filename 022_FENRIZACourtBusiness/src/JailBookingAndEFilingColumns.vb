@@ -1,5 +1,5 @@
 ' Columns of the booking, e-filing and attribute records that the main program's (010) screens
-' show, added in Schema/Court.sql.
+' show, with their columns in Schema/Court.sql.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cJailBooking

@@ -1,4 +1,4 @@
-' Smaller docket, scan batch and storage rules the screens call: dockets made from a code's text
+' Docket, scan batch and storage rules the screens call: dockets made from a code's text
 ' over the object that changed, hiding, icons and reports of dockets; the batch's next queue and
 ' summary; the rights of a stored item's type.
 Namespace FENRIZA.Court.Business

@@ -1,4 +1,4 @@
-' More of a bond: the defendant's address on it, what was released of it, a motion to set aside
+' A bond's details: the defendant's address on it, what was released of it, a motion to set aside
 ' its forfeiture, and the bonds issued on a general receipt.
 Namespace FENRIZA.Court.Business
 

@@ -1,4 +1,4 @@
-' More that 010's charge, probation, sentencing-presentation, storage and batch screens call: a
+' What 010's charge, probation, sentencing-presentation, storage and batch screens call: a
 ' charge's probation dosages and sanctions, a sanction's officer, the current prosecutor
 ' recommendation with its template, a presentation's provision groups, a child container's
 ' container, and a batch type's queue of a sequence.

@@ -1,4 +1,4 @@
-' More columns that the main program's (010) screens read and write (added in Schema/Court.sql):
+' Columns that the main program's (010) screens read and write (in Schema/Court.sql):
 ' the case of a redemption, recording, program, petition, cure, lien or bankruptcy, and others.
 Namespace FENRIZA.Court.Business
 

@@ -1,4 +1,4 @@
-' Case columns that the main program's (010) case screens set (added in Schema/Court.sql), and a case's
+' Case columns that the main program's (010) case screens set (in Schema/Court.sql), and a case's
 ' access by court type, its consolidation target, its loading by number.
 Namespace FENRIZA.Court.Business
 

@@ -1,4 +1,4 @@
-' More members that the main program's (010) screens call: list parents, party types and parties
+' Members that the main program's (010) screens call: list parents, party types and parties
 ' by their keys, a case party's age and address text, a case's payment plans, a query's fields by
 ' the object they are filled from, saved reports by their row, a charge list's numbering.
 Namespace FENRIZA.Court.Business

@@ -1,4 +1,4 @@
-' More members that the main program's (010) screens call: the parents of child lists, a case's
+' Members that the main program's (010) screens call: the parents of child lists, a case's
 ' parties by type and count, a bond's parties typed in, a printed document's record, a party's
 ' names.
 Namespace FENRIZA.Court.Business

@@ -1,4 +1,4 @@
-' Columns of a charge that the main program's (010) charge screens read and write (added in Schema/Court.sql),
+' Columns of a charge that the main program's (010) charge screens read and write (in Schema/Court.sql),
 ' and its citation's removal.
 Namespace FENRIZA.Court.Business
 

@@ -1,4 +1,4 @@
-' More columns that the main program's (010) screens read and write (added in Schema/Court.sql):
+' Columns that the main program's (010) screens read and write (in Schema/Court.sql):
 ' case types, party types, redemptions, compliance types, fees and their GL accounts, parties'
 ' marriages and employment, check accounts, e-filing, field defaults, citations.
 Namespace FENRIZA.Court.Business

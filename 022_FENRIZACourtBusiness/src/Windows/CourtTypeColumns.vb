@@ -1,4 +1,4 @@
-' Court type, presentation, redaction and result report columns that the main program's (010) screens read (added in Schema/Court.sql).
+' Court type, presentation, redaction and result report columns that the main program's (010) screens read (in Schema/Court.sql).
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCourtTypeCourtResultReport

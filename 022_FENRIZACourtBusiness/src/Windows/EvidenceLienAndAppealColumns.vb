@@ -1,5 +1,5 @@
 ' Columns of the business objects that the main program's (010) screens read and write, with
-' their columns added in Schema/Court.sql.
+' their columns in Schema/Court.sql.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cEvidence

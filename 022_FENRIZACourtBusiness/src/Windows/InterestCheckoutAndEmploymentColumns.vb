@@ -1,5 +1,5 @@
 ' Interest type, item checkout, GL detail, remote signature, party phone and employment columns
-' that the main program's (010) screens read and write (added in Schema/Court.sql).
+' that the main program's (010) screens read and write (in Schema/Court.sql).
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cInterestType

@@ -1,4 +1,4 @@
-' More columns that the main program's (010) screens read and write (added in Schema/Court.sql).
+' Columns that the main program's (010) screens read and write (in Schema/Court.sql).
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cCaseLien

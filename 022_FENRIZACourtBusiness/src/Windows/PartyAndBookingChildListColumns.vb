@@ -1,4 +1,4 @@
-' Parent keys and file bytes of the child lists of PartyAndBookingChildLists.vb (added in Schema/Court.sql).
+' Parent keys and file bytes of the child lists of PartyAndBookingChildLists.vb (in Schema/Court.sql).
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cPartyTest

@@ -1,4 +1,4 @@
-' More child lists that the main program's (010) screens use: a party's tests, prescriptions and
+' Child lists that the main program's (010) screens use: a party's tests, prescriptions and
 ' employment, a jail booking's parties, images, documents and charges, a redemption's holder fees
 ' and recordings (each by its parent's key), and the collection classes of these records
 ' (Generated/ holds none); the images and documents of a booking hold their file's bytes

@@ -1,4 +1,4 @@
-' More members that the main program's (010) screens call: a party's check name, phone and
+' Members that the main program's (010) screens call: a party's check name, phone and
 ' addresses, attorneys turned on and off for a case party, lookups as tables, who made or changed
 ' a record, reopenings' charges and parties, a court type's fees.
 Namespace FENRIZA.Court.Business

@@ -1,4 +1,4 @@
-' More members that the main program's (010) screens call: a party's names in order, a query's
+' Members that the main program's (010) screens call: a party's names in order, a query's
 ' fields filled from saved answers, the alternate e-recording procedures, a bond's posting docket,
 ' a charge's current statute fields, a container's sub-container.
 Namespace FENRIZA.Court.Business

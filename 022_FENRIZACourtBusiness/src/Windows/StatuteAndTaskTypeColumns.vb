@@ -1,4 +1,4 @@
-' Statute, task type and case columns that the main program's (010) screens read (added in Schema/Court.sql).
+' Statute, task type and case columns that the main program's (010) screens read (in Schema/Court.sql).
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cStatute

@@ -1,4 +1,4 @@
-' More members that the main program's (010) screens call: a query's program controls, lookups by
+' Members that the main program's (010) screens call: a query's program controls, lookups by
 ' their state (OBTS) code, a party's active address, a judge's name, an exhibit's presenter,
 ' hearing and index text, and a defendant's traffic school elections.
 Namespace FENRIZA.Court.Business
