@@ -1,4 +1,4 @@
-' Small computed members of the code-table objects.
+' Computed members of the code-table objects.
 Namespace FENRIZA.Court.Business
 
     Partial Public Class cFieldDefault
