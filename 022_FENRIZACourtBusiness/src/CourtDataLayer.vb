@@ -57,7 +57,7 @@ Namespace FENRIZA.Court.Business
         Public Property VerDateString As String = ""
 
         ''' <summary>
-        ''' Connects to an MSSQL database (pDirectConnect; remoting is no longer offered) and checks
+        ''' Connects to an MSSQL database (pDirectConnect alone; remoting is refused) and checks
         ''' that it is a court database.
         ''' </summary>
         Public Sub New(ByVal pDirectConnect As Boolean, ByVal pConnectionString As String, ByVal pUseRemoting As Boolean, ByVal pCommandTimeout As Integer)
