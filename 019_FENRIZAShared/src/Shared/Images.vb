@@ -1,4 +1,4 @@
-' FENRIZA.Shared: TIFF pages and compression, and
+' Stand-in for the product's FENRIZA.Shared library: TIFF pages and compression, and
 ' PDF pages (PDFsharp to build and split documents, PdfPig to read the images of scanned
 ' pages). No PDF renderer, Ghostscript or OCR engine is to be had here: a page is turned into
 ' an image by taking the scanned image it holds (a page with none gives a blank page of its

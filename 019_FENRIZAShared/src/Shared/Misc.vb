@@ -1,4 +1,4 @@
-' FENRIZA.Shared: mail through the system's mail
+' Stand-in for the product's FENRIZA.Shared library: mail through the system's mail
 ' client (here a pickup folder of .eml files), screen capture, passwords, sorting and the cash
 ' drawer (a device; this machine has none).
 Imports System.Drawing
