@@ -1,4 +1,4 @@
-' FENRIZA.SharedRemoting: smaller pieces its
+' FENRIZA.SharedRemoting: pieces its
 ' callers use (progress events, text replacements of screens, insert script generation,
 ' reading rows into objects).
 Imports System.Reflection
