@@ -210,12 +210,10 @@ Partial Public Class ucCaseFees
                     ViewHeight = viewSize
                     pnlFees.Height = ViewHeight
                 End If
-                ' y holds the fee button's left edge, not a vertical position, and x holds the
-                ' probation box's left edge. Both move right by 170 for each new column, and xy.Y
-                ' restarts at 3.
-                Dim x As Integer = 6
-                Dim y As Integer = 36
-                Dim xy As New Drawing.Point(y, 3)
+                ' Both left edges move right by 170 for each new column, and xy.Y restarts at 3.
+                Dim probationBoxLeft As Integer = 6
+                Dim feeButtonLeft As Integer = 36
+                Dim xy As New Drawing.Point(feeButtonLeft, 3)
                 Dim xyHold As Drawing.Point = xy
                 Dim feeButton As Touch.LookupButton
                 Dim lblProbation As PictureBox = Nothing
@@ -279,7 +277,7 @@ Partial Public Class ucCaseFees
                     feeButton.Location = xy
                     feeButton.Tag = fee
                     lblProbation = New PictureBox
-                    lblProbation.Location = New Drawing.Point(x, xy.Y + 15)
+                    lblProbation.Location = New Drawing.Point(probationBoxLeft, xy.Y + 15)
                     lblProbation.Size = New System.Drawing.Size(24, 24)
                     lblProbation.Tag = fee
                     If fee.ConditionOfProbation Then
@@ -298,15 +296,15 @@ Partial Public Class ucCaseFees
                     ' Each fee adds two controls, its button and its probation box, so half the
                     ' control count is the number of fees placed so far.
                     If CaseFees.Count > CInt(pnlFees.Controls.Count / 2) Then
-                        xy = New Drawing.Point(y, xy.Y + feeButton.Height + 6)
+                        xy = New Drawing.Point(feeButtonLeft, xy.Y + feeButton.Height + 6)
                     End If
                     ' When a column is full, pnlFees grows by one 170-pixel column. PageDown and
                     ' PageUp then slide the panel by the same 170 to show it.
                     If ButtonCount Mod controlsPerPanel = 0 Then
                         pnlFees.Width += 170
-                        y += 170
-                        x += 170
-                        xy = New Drawing.Point(y, 3)
+                        feeButtonLeft += 170
+                        probationBoxLeft += 170
+                        xy = New Drawing.Point(feeButtonLeft, 3)
                     End If
                 Next
                 ' For example, 15 fees shown at 6 per column gives Ceiling(2.5) = 3 pages.
