@@ -231,9 +231,9 @@ Public Class ucCompliances
             ComplianceAdded = Nothing
             If selectedListItem IsNot Nothing Then
                 If selectedListItem.Compliance IsNot Nothing Then
-                    Dim x As cCaseCompliance
-                    x = selectedListItem.Compliance
-                    With x
+                    Dim caseCompliance As cCaseCompliance
+                    caseCompliance = selectedListItem.Compliance
+                    With caseCompliance
                         .DateActionOrdered = Me.OrderDateConverter.DateValue
                         .DateActionIssued = Me.IssueDateConverter.DateValue
                         .RequiredBy = Me.RequiredByConverter.DateValue
@@ -285,10 +285,10 @@ Public Class ucCompliances
                     selectedID = selectedListItem.Compliance.CaseComplianceID
                 Else
                     'creates a new compliance 
-                    Dim x As cCaseCompliance = Me.MainCase.CaseCompliances.CreateNew()
+                    Dim caseCompliance As cCaseCompliance = Me.MainCase.CaseCompliances.CreateNew()
                     ' A null Compliance marks the blank add row, so the first edit on that row
                     ' creates and saves a new compliance.
-                    With x
+                    With caseCompliance
                         .DateActionOrdered = Me.OrderDateConverter.DateValue
                         .DateActionIssued = Me.IssueDateConverter.DateValue
                         .RequiredBy = Me.RequiredByConverter.DateValue
@@ -328,10 +328,10 @@ Public Class ucCompliances
                         Call .Save()
                     End With
 
-                    selectedID = x.CaseComplianceID
+                    selectedID = caseCompliance.CaseComplianceID
 
                     'set selected action with new action
-                    selectedListItem.Compliance = x
+                    selectedListItem.Compliance = caseCompliance
                     ' The blank entry now holds the saved compliance, so SetupDisplay is told to
                     ' append a fresh blank add row after it.
                     ComplianceAdded = True
