@@ -216,7 +216,7 @@ Partial Public Class ucCaseFees
                 Dim xy As New Drawing.Point(feeButtonLeft, 3)
                 Dim xyHold As Drawing.Point = xy
                 Dim feeButton As Touch.LookupButton
-                Dim lblProbation As PictureBox = Nothing
+                Dim probationBox As PictureBox = Nothing
                 pnlFees.Controls.Clear()
                 If _detail IsNot Nothing Then
                     _detail.Visible = False
@@ -276,20 +276,20 @@ Partial Public Class ucCaseFees
 
                     feeButton.Location = xy
                     feeButton.Tag = fee
-                    lblProbation = New PictureBox
-                    lblProbation.Location = New Drawing.Point(probationBoxLeft, xy.Y + 15)
-                    lblProbation.Size = New System.Drawing.Size(24, 24)
-                    lblProbation.Tag = fee
+                    probationBox = New PictureBox
+                    probationBox.Location = New Drawing.Point(probationBoxLeft, xy.Y + 15)
+                    probationBox.Size = New System.Drawing.Size(24, 24)
+                    probationBox.Tag = fee
                     If fee.ConditionOfProbation Then
-                        lblProbation.Image = My.Resources.Check2_24
-                        lblProbation.BackColor = Drawing.Color.Gainsboro
+                        probationBox.Image = My.Resources.Check2_24
+                        probationBox.BackColor = Drawing.Color.Gainsboro
                     Else
-                        lblProbation.Image = Nothing
-                        lblProbation.BackColor = Drawing.Color.Silver
+                        probationBox.Image = Nothing
+                        probationBox.BackColor = Drawing.Color.Silver
                     End If
 
                     AddButton(feeButton)
-                    AddProbationButton(lblProbation)
+                    AddProbationButton(probationBox)
                     If ButtonCount = 1 Then
                         lb = TryCast(pnlFees.Controls(pnlFees.Controls.Count - 1), Touch.LookupButton)
                     End If
