@@ -1049,7 +1049,7 @@ Public Class frmCitationEntry
             Me._refreshingtemplates = True
 
             Dim vl As New Infragistics.Win.ValueList
-            Dim found As Boolean = False
+            Dim selectFirstItem As Boolean = False
 
             If Not Me.CurrentCitation Is Nothing Then
                 If Me.CurrentCitation.TemplateID > 0 Then
@@ -1111,7 +1111,7 @@ Public Class frmCitationEntry
             Me._refreshingtemplates = False 'we can now consider processing the selectedindexchanged
 
             'Now to set the selected Citation Type
-            found = False
+            selectFirstItem = False
             ' Here the flag is already clear, so assigning Value writes the chosen pair back
             ' through ToolValueChanged.
             If Me.CurrentCitation Is Nothing OrElse _
@@ -1124,26 +1124,26 @@ Public Class frmCitationEntry
                     If cboCitationType.ValueList.FindByDataValue(sTemplateSelected) IsNot Nothing Then
                         cboCitationType.Value = sTemplateSelected
                     Else
-                        found = True
+                        selectFirstItem = True
                     End If
                 Else
-                    found = True
+                    selectFirstItem = True
                 End If
 
             Else
                 Dim sval As String = String.Format("{0}.{1}", CurrentCitation.TemplateID, CurrentCitation.TemplateHighlightID)
-                Dim b As Boolean = False
+                Dim templateMatched As Boolean = False
 
                 For i As Integer = 0 To cboCitationType.ValueList.ValueListItems.Count - 1
                     If DirectCast(cboCitationType.ValueList.ValueListItems.GetItem(i), Infragistics.Win.ValueListItem).DataValue.ToString() = sval Then
                         cboCitationType.Value = sval
-                        b = True
+                        templateMatched = True
                         Exit For
                     End If
                 Next
 
-                If Not b Then
-                    found = True
+                If Not templateMatched Then
+                    selectFirstItem = True
                 End If
 
             End If
@@ -1153,7 +1153,7 @@ Public Class frmCitationEntry
 
             'older versions of infragistics does not have -1 acceptable, newer versions show as an open field.
             'So... let's just set it to the first item if there are items in the collection.
-            If found Then
+            If selectFirstItem Then
                 If vl.ValueListItems.Count > 0 Then
                     ' Going through -1 makes selecting item 0 a real change even when it was
                     ' already selected.
