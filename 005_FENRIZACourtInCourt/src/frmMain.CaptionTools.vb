@@ -140,8 +140,8 @@ Partial Public Class frmMain
         Dim _printQueries As cCourtTypeQueries = Nothing
 
         Dim selCase As cCase = Me.GetSelectedCase
-        If selCase IsNot Nothing AndAlso CType(selCase.CourtType, cCourtType) IsNot Nothing Then
-            _printQueries = CType(selCase.CourtType, cCourtType).CourtTypeQueries
+        If selCase IsNot Nothing AndAlso selCase.CourtType IsNot Nothing Then
+            _printQueries = selCase.CourtType.CourtTypeQueries
         End If
 
         ' A new case collection and cleared headers mean this run reports only its own
@@ -330,9 +330,9 @@ Partial Public Class frmMain
         Me.pnlForms.Controls.Clear()
 
 
-        If currentCase IsNot Nothing AndAlso CType(currentCase.CourtType, cCourtType) IsNot Nothing Then
+        If currentCase IsNot Nothing AndAlso currentCase.CourtType IsNot Nothing Then
 
-            Dim _ucPrintForms As Touch.LookPanelPage = New Touch.LookPanelPage("Print Reports", "CourtForms", True, CType(currentCase.CourtType, cCourtType).CourtTypeQueries)
+            Dim _ucPrintForms As Touch.LookPanelPage = New Touch.LookPanelPage("Print Reports", "CourtForms", True, currentCase.CourtType.CourtTypeQueries)
             Dim _newFont As Font = New Font("Microsoft Sans Serif", 9.0!, System.Drawing.GraphicsUnit.Point)
             _ucPrintForms.Font = _newFont
             AddHandler _ucPrintForms.Done, AddressOf HandleDoneClicked

@@ -617,7 +617,7 @@ Partial Public Class ucPartyGrid
     ''' </summary>
     Private Sub SetupDisplay()
 
-        If CType(CourtGlobals.Globals Is Nothing OrElse CourtGlobals.Globals.Settings Is Nothing, Boolean) Then
+        If CourtGlobals.Globals Is Nothing OrElse CourtGlobals.Globals.Settings Is Nothing Then
             _partyRowOrder = New CPartyRowOrder(False, False, False)
         Else
             With CourtGlobals.Globals.Settings
@@ -693,7 +693,7 @@ Partial Public Class ucPartyGrid
                 ' Sorting newest first means the phone row shows the most recently modified
                 ' number.
                 .PartyPhones.Sort("ModifyDate DESC")
-                PhoneNumber = CType(.PartyPhones.Items(0), cPartyPhone).PhoneNumber
+                PhoneNumber = .PartyPhones.Items(0).PhoneNumber
             End If
 
         End With
