@@ -159,8 +159,7 @@ Public Class FENRIZA_Date_String_Converter_WithTimeEditor
     Private Function GetTimeString() As String
         ' A missing hour control gives an empty hour, a missing minute control gives "0" and a
         ' missing AM/PM control gives no designator.
-        Dim valToSet As String = String.Format("{0}:{1}:00 {2}", If(Hours_Ten_Control IsNot Nothing, Hours_Ten_Control.Text, ""), If(Minutes_Ten_Control IsNot Nothing, Minutes_Ten_Control.Text, "0"), If(AMPM_Control IsNot Nothing, Me.AMPM_Control.Text, ""))
-        Return valToSet
+        Return String.Format("{0}:{1}:00 {2}", If(Hours_Ten_Control IsNot Nothing, Hours_Ten_Control.Text, ""), If(Minutes_Ten_Control IsNot Nothing, Minutes_Ten_Control.Text, "0"), If(AMPM_Control IsNot Nothing, Me.AMPM_Control.Text, ""))
     End Function
 
     Private Property FormatString As String

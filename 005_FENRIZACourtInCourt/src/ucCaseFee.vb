@@ -339,8 +339,7 @@ Public Class ucCaseFee
         If Not _loading Then
             If Me.ChargeCountComboBox.Items.Count > 0 Then
                 ' SelectedValue is the CaseChargeID key, so choosing "None" stores 0.
-                Dim selected As Integer = Convert.ToInt32(Me.ChargeCountComboBox.SelectedValue)
-                CaseFee.CaseChargeID = selected
+                CaseFee.CaseChargeID = Convert.ToInt32(Me.ChargeCountComboBox.SelectedValue)
                 CaseFee.Save()
             End If
         End If

@@ -113,8 +113,7 @@ Public Class ucSentenceStatuses
                     If Not cc Is Nothing AndAlso Not cc.ParentCase Is Nothing Then
                         ' A prosecutor sequence number of 3 shows as the case number followed by "
                         ' CNT 3".
-                        Dim sParentCharge As String = cc.ParentCase.CaseNumber & " CNT " & cc.ProsecutorSequenceNumber.ToString
-                        row(fgCol.ParentCharge) = sParentCharge
+                        row(fgCol.ParentCharge) = cc.ParentCase.CaseNumber & " CNT " & cc.ProsecutorSequenceNumber.ToString
                     End If
 
                     row(fgCol.CaseNumber) = .CaseNumber

@@ -87,8 +87,7 @@ Public Class ucSummaryCaseChargeItem
         ' Each nonblank line is budgeted 15 pixels plus 6 for padding, so 4 lines give a scroll
         ' height of 66. Splitting on CR and LF separately with empty entries removed keeps a CRLF
         ' pair from counting twice.
-        Dim hi As Integer = (lines.Length * 15) + 6
-        pnlSentencingText.AutoScrollMinSize = New Size(0, hi)
+        pnlSentencingText.AutoScrollMinSize = New Size(0, (lines.Length * 15) + 6)
         ReDim Preserve lines(-1)
         lines = Nothing
     End Sub

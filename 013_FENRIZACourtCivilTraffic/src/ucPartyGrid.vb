@@ -918,8 +918,7 @@ Partial Public Class ucPartyGrid
         If fgParty.Row < 0 Then Exit Sub
         Dim r As C1.Win.C1FlexGrid.Row = fgParty.Rows(fgParty.Row)
         If r Is Nothing OrElse r.UserData Is Nothing Then Exit Sub
-        Dim s As String = r.UserData.ToString()
-        RaiseEvent HighlightSection(s, EventArgs.Empty)
+        RaiseEvent HighlightSection(r.UserData.ToString(), EventArgs.Empty)
     End Sub
     ''' <summary>
     ''' Enter and Tab on the last row hand focus to the next step. Shift+Tab is passed through so
@@ -1192,8 +1191,7 @@ Partial Public Class ucPartyGrid
         End If
 
 
-        Dim s As String = r.UserData.ToString()
-        RaiseEvent HighlightSection(s, EventArgs.Empty)
+        RaiseEvent HighlightSection(r.UserData.ToString(), EventArgs.Empty)
     End Sub
     Private Sub LoadPartyGrid()
         Dim r As C1.Win.C1FlexGrid.Row = Nothing
