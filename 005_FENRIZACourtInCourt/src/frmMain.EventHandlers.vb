@@ -627,25 +627,25 @@ Partial Public Class frmMain
         If bond Is Nothing Then
             Exit Sub
         End If
-        Dim bondType As cLookups = Nothing
-        Dim boundTypelist = CourtGlobals.Globals.BondTypes
-        bondType = ucProcessAction_Touch.CreateLookups(boundTypelist.Select(Function(y) y.ToBaseItem()).ToList(), "BondTypeCode", "Description")
+        Dim bondTypeLookups As cLookups = Nothing
+        Dim bondTypeList = CourtGlobals.Globals.BondTypes
+        bondTypeLookups = ucProcessAction_Touch.CreateLookups(bondTypeList.Select(Function(y) y.ToBaseItem()).ToList(), "BondTypeCode", "Description")
 
 
         Dim lookupItem As cLookup = Nothing
         Dim lookups = New List(Of cLookup)()
         ' Preloads the current type so the picker opens with it selected.
         If bond.BondType IsNot Nothing Then
-            If (bondType.FirstOrDefault(Function(x)
+            If (bondTypeLookups.FirstOrDefault(Function(x)
                                             Return x.Code = bond.BondType.Code
                                         End Function)) IsNot Nothing Then
-                lookups.Add(bondType.FirstOrDefault(Function(x)
+                lookups.Add(bondTypeLookups.FirstOrDefault(Function(x)
                                                         Return x.Code = bond.BondType.Code
                                                     End Function))
             End If
         End If
 
-        lookups = PopLookups("Bond Types", bondType, lookups, False)
+        lookups = PopLookups("Bond Types", bondTypeLookups, lookups, False)
 
         ' Only a single picked type is kept. Choosing none or several clears the bond type,
         ' and the bond is saved in either case.
@@ -661,7 +661,7 @@ Partial Public Class frmMain
         Me.ChargesGrid.Invalidate()
         Me.ChargesGrid.Update()
         ' The temporary lookup list built for the picker is disposed here.
-        bondType.Dispose()
+        bondTypeLookups.Dispose()
         lookups.Clear()
     End Sub
 
