@@ -211,7 +211,7 @@ Partial Public Class frmMain
         ' the sentencing and prosecutor controls only if they were already created. Any other
         ' value is ignored.
         Select Case FENRIZALib.Conversion.CIntFromObj(cboChargeFilter.SelectedValue)
-            Case 0
+            Case ChargeFilterEnum.ALL
                 If _munisentencing IsNot Nothing AndAlso _munisentencing.ChargeFilter <> ChargeFilterEnum.ALL Then
                     _munisentencing.ChargeFilter = ChargeFilterEnum.ALL
                 End If
@@ -223,7 +223,7 @@ Partial Public Class frmMain
                 If ChargeFilter <> ChargeFilterEnum.ALL Then
                     ChargeFilter = ChargeFilterEnum.ALL
                 End If
-            Case 1
+            Case ChargeFilterEnum.ALLSAVE_DROPPED_ABANDONED
                 If _munisentencing IsNot Nothing AndAlso _munisentencing.ChargeFilter <> ChargeFilterEnum.ALLSAVE_DROPPED_ABANDONED Then
                     _munisentencing.ChargeFilter = ChargeFilterEnum.ALLSAVE_DROPPED_ABANDONED
                 End If
@@ -236,7 +236,7 @@ Partial Public Class frmMain
                     ChargeFilter = ChargeFilterEnum.ALLSAVE_DROPPED_ABANDONED
                 End If
 
-            Case 2
+            Case ChargeFilterEnum.NONDISPOSED
                 If _munisentencing IsNot Nothing AndAlso _munisentencing.ChargeFilter <> ChargeFilterEnum.NONDISPOSED Then
                     _munisentencing.ChargeFilter = ChargeFilterEnum.NONDISPOSED
                 End If
