@@ -377,7 +377,7 @@ Partial Public Class frmMain
         '"Newly Created Cases" are cases that are created in the code above using the paste case to selected events function.
         'In order to display certain documents (such as TR219s) when the documents are not in pending print status
         '(because they are in "Save and Print Next Case" process from On Print in InCourt, would prefer not to have to change the entire programming structure 
-        'of the software, this solution was created on 3/9/2021 to resolve a customer issue.
+        'of the software, this solution was created to resolve a customer issue.
         'The above solution uses _courtDocketManager.NewCaseIds, which is initialized in CourtResultChanged and results in a list of 
         'newly created case IDs that have been created. 
         'This function is called if that variable has cases in it. Not all performed actions would display documents once created because they aren't necessary.

@@ -131,7 +131,7 @@ Public Class ucCourtAppearance
 		' type "XY" that group is "CourtAppearanceXY".
 		Dim lookupgroup As String = "CourtAppearance"
 		If firstCase IsNot Nothing Then
-			' 07/09/2024 Make the "Court Appearance Lookup Group" use the County Code (PG).
+			' Make the "Court Appearance Lookup Group" use the County Code (PG).
 			lookupgroup = If(CourtGlobals.Globals.Lookups.Any(Function(x) x.LookupGroup = "CourtAppearance" & firstCase.CourtType.CourtType), "CourtAppearance" & firstCase.CourtType.CourtType, "CourtAppearance")
 			If _firstEvent IsNot Nothing Then
                 ' Only the first case's event is kept; SaveCourtAppearance writes the codes and
@@ -357,7 +357,7 @@ Public Class ucCourtAppearance
                                 ' Unticking clears the time, so a later tick gets a new one.
                                 ce.DefendantPresentDate = Date.MinValue
                             End If
-                            ' 04/23/2024 If the defendant's present flag is changed and they have an atrorney, they might both have the same entry 
+                            ' If the defendant's present flag is changed and they have an atrorney, they might both have the same entry 
                             ' in the case party present grids, so the defendant's attorney case event must take the defendant's time, 
                             ' when the defendant's change is made
                             For Each courtcase In AllCases
@@ -372,7 +372,7 @@ Public Class ucCourtAppearance
                                     If Not (courtcase.CaseEvents.GetByEventID(ce.EventID).Present AndAlso courtcase.CaseEvents.GetByEventID(ce.EventID).DefAttyPresentDate <> Date.MinValue) OrElse editTime Then
                                         courtcase.CaseEvents.GetByEventID(ce.EventID).DefendantPresentDate = ce.DefendantPresentDate
                                         courtcase.CaseEvents.GetByEventID(ce.EventID).Save()
-                                        ' 04/22/2024 fire the event to update the case appearnace grids when the defendant's case grid is changed
+                                        ' fire the event to update the case appearnace grids when the defendant's case grid is changed
                                         RaiseEvent CourtAppearanceChanged(courtcase.CaseEvents.GetByEventID(ce.EventID))
                                     End If
                                 End If
@@ -398,7 +398,7 @@ Public Class ucCourtAppearance
                             Else
                                 ce.DefAttyPresentDate = Date.MinValue
                             End If
-                            ' 04/23/2024 If the defendant attornery's present flag is changed make the same changed to  all cases where
+                            ' If the defendant attornery's present flag is changed make the same changed to  all cases where
                             'they are the defendatnt attorney and that have the same case event
 
                             For Each courtcase In AllCases
@@ -407,7 +407,7 @@ Public Class ucCourtAppearance
                                     If Not (courtcase.CaseEvents.GetByEventID(ce.EventID).DefAttyPresent AndAlso courtcase.CaseEvents.GetByEventID(ce.EventID).DefAttyPresentDate <> Date.MinValue) OrElse editTime Then
                                         courtcase.CaseEvents.GetByEventID(ce.EventID).DefAttyPresentDate = ce.DefAttyPresentDate
                                         courtcase.CaseEvents.GetByEventID(ce.EventID).Save()
-                                        ' 04/22/2024 fire the event to update the case appearnace grids when the defendant's case grid is changed
+                                        ' fire the event to update the case appearnace grids when the defendant's case grid is changed
                                         RaiseEvent CourtAppearanceChanged(courtcase.CaseEvents.GetByEventID(ce.EventID))
                                     End If
                                 End If
@@ -430,7 +430,7 @@ Public Class ucCourtAppearance
                             Else
                                 ce.PltfAttyPresentDate = Date.MinValue
                             End If
-                            ' 04/23/2024 If the plaintiff attornery's present flag is changed make the same changed to  all cases where
+                            ' If the plaintiff attornery's present flag is changed make the same changed to  all cases where
                             'they are the plaintiff attorney and that have the same case event
                             For Each courtcase In AllCases
                                 If courtcase.PlaintiffAttorneyID = cp.PartyID AndAlso courtcase.CaseEvents.GetByEventID(ce.EventID) IsNot Nothing Then
@@ -438,7 +438,7 @@ Public Class ucCourtAppearance
                                     If Not (courtcase.CaseEvents.GetByEventID(ce.EventID).PltfAttyPresent AndAlso courtcase.CaseEvents.GetByEventID(ce.EventID).PltfAttyPresentDate <> Date.MinValue) OrElse editTime Then
                                         courtcase.CaseEvents.GetByEventID(ce.EventID).PltfAttyPresentDate = ce.PltfAttyPresentDate
                                         courtcase.CaseEvents.GetByEventID(ce.EventID).Save()
-                                        ' 04/22/2024 fire the event to update the case appearnace grids when the defendant's case grid is changed
+                                        ' fire the event to update the case appearnace grids when the defendant's case grid is changed
                                         RaiseEvent CourtAppearanceChanged(courtcase.CaseEvents.GetByEventID(ce.EventID))
                                     End If
                                 End If

@@ -257,7 +257,7 @@ Partial Public Class ucCitationGrid
 
 
 #End Region
-    'moved here so that the office "save" code could check this as well.
+    'Shared so that the office "save" code can check this as well.
     Public Shared Function CitationValid(ByVal pcontrol As Control, ByVal ptemplate As cTemplate) As String
         ' A missing control or template returns "", which the caller counts as valid.
         If pcontrol Is Nothing OrElse ptemplate Is Nothing Then Return ""
