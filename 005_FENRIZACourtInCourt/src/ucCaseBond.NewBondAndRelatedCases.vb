@@ -86,13 +86,13 @@ Partial Public Class ucCaseBond
             Dim bFound As Boolean = False
             ' Only the first matching bond is copied from. Exit For stops at the first one held in
             ' memory.
-            For lCounter As Integer = 0 To Me.CaseBondIDs1.Count - 1
+            For lCounter As Integer = 0 To Me.CaseBondIDs.Count - 1
                 ' A sibling bond already held by the parent case is preferred, so its unsaved
                 ' edits on this screen are copied rather than the stored row.
-                If Me.CaseBond.ParentCase.CaseBonds.Contains(Me.CaseBondIDs1(lCounter)) Then
+                If Me.CaseBond.ParentCase.CaseBonds.Contains(Me.CaseBondIDs(lCounter)) Then
                     'Case is in this same user interface. Use the copy in memory
                     Me.bUpdatingCasebond = True
-                    Dim existingBond As CourtEntities.cCaseBond = Me.CaseBond.ParentCase.CaseBonds(Me.CaseBondIDs1(lCounter))
+                    Dim existingBond As CourtEntities.cCaseBond = Me.CaseBond.ParentCase.CaseBonds(Me.CaseBondIDs(lCounter))
                     Me.CaseBond.Defendant = existingBond.Defendant
                     Me.CaseBond.Depositor = existingBond.Depositor
                     Me.CaseBond.Insurer = existingBond.Insurer
@@ -108,7 +108,7 @@ Partial Public Class ucCaseBond
                 'need to load the case bond
                 Dim tBond As CourtEntities.cCaseBond = New CourtEntities.cCaseBond(Globals.Database, Globals)
                 ' Index 0 always exists here, because the count checked above is greater than 0.
-                tBond.Load(Me.CaseBondIDs1(0))
+                tBond.Load(Me.CaseBondIDs(0))
                 Me.bUpdatingCasebond = True
                 With tBond
                     Me.CaseBond.Defendant = .Defendant
@@ -124,7 +124,7 @@ Partial Public Class ucCaseBond
     End Sub
 
     Private Sub ClearNumbers()
-        Me.CaseBondIDs1.Clear()
+        Me.CaseBondIDs.Clear()
     End Sub
 
     ''' <summary>
@@ -134,8 +134,8 @@ Partial Public Class ucCaseBond
     Private Function CheckForExistingCaseBonds1(ByVal psBondNumber As String) As Integer
         Me.ClearNumbers()
         If psBondNumber.Trim.Length > 0 Then
-            Me.CaseBondIDs1 = CourtEntities.cCaseBond.CaseBondIDsByBondNumber(psBondNumber)
-            Return Me.CaseBondIDs1.Count
+            Me.CaseBondIDs = CourtEntities.cCaseBond.CaseBondIDsByBondNumber(psBondNumber)
+            Return Me.CaseBondIDs.Count
         End If
         Return 0
     End Function

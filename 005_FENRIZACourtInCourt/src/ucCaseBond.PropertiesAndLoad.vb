@@ -59,16 +59,16 @@ Partial Public Class ucCaseBond
     Public Property DoSameAsDefendantCheck As Boolean = True
 
 
-    Private Property CaseBondIDs1() As List(Of Integer)
+    Private Property CaseBondIDs() As List(Of Integer)
         Get
             ' The list is created on first read, so this getter never returns Nothing.
-            If _CaseBondIDs1 Is Nothing Then
-                _CaseBondIDs1 = New List(Of Integer)
+            If _CaseBondIDs Is Nothing Then
+                _CaseBondIDs = New List(Of Integer)
             End If
-            Return _CaseBondIDs1
+            Return _CaseBondIDs
         End Get
         Set(ByVal value As List(Of Integer))
-            _CaseBondIDs1 = value
+            _CaseBondIDs = value
         End Set
     End Property
     Private _PaymentType As New Business.cTransactionPayment(Nothing, Nothing)

@@ -59,7 +59,7 @@ Partial Public Class ucCaseBond
     ''' No list is created here, so the field stays Nothing until one is assigned. Calling Add or
     ''' looping over it with For Each before that throws a NullReferenceException.
     ''' </summary>
-    Private _CaseBondIDs1 As List(Of Integer)
+    Private _CaseBondIDs As List(Of Integer)
     Private bLoaded As Boolean
 
     Private bInitcboReceiptNumber As Boolean
