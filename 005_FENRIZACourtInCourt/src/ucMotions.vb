@@ -101,11 +101,11 @@ Public Class ucMotions
 
     Private Sub DeleteButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RemoveButton.Click
         If fgMotions.Row > 0 Then
-            Dim me1 As MotionEntry = TryCast(fgMotions.Rows(fgMotions.Row).DataSource, MotionEntry)
-            If me1 IsNot Nothing AndAlso me1.Motion IsNot Nothing Then
+            Dim selectedEntry As MotionEntry = TryCast(fgMotions.Rows(fgMotions.Row).DataSource, MotionEntry)
+            If selectedEntry IsNot Nothing AndAlso selectedEntry.Motion IsNot Nothing Then
                 ' Remove the motion from the list and from the case.
-                _motionList.Remove(me1)
-                me1.Motion.Delete(True)
+                _motionList.Remove(selectedEntry)
+                selectedEntry.Motion.Delete(True)
                 ' Update the tab with how many motions,
                 ' update the screen without clearing add/edit, and
                 ' clear add/edit before the display is updated so the reselected row fills it;
@@ -122,25 +122,25 @@ Public Class ucMotions
     ' or clear add/edit and return it to the non-edited "add" mode.
     Private Sub Grid_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgMotions.AfterSelChange
         If fgMotions.Row > 0 Then
-            Dim me1 As MotionEntry = TryCast(fgMotions.Rows(fgMotions.Row).DataSource, MotionEntry)
+            Dim selectedEntry As MotionEntry = TryCast(fgMotions.Rows(fgMotions.Row).DataSource, MotionEntry)
             Try
                 _updating = True
-                If me1 IsNot Nothing Then
-                    If me1.Motion IsNot Nothing Then
-                        With me1.Motion
+                If selectedEntry IsNot Nothing Then
+                    If selectedEntry.Motion IsNot Nothing Then
+                        With selectedEntry.Motion
                             TypeComboBox.SelectedValue = .MotionTypeID
                             ByComboBox.SelectedValue = .MotionByID
                             ResultComboBox.SelectedValue = .MotionResultID
                             CommentTextBox.Text = .Comment
                             ConditionsTextBox.Text = .Conditions
                         End With
-                        LoadFgCharges(me1.Motion)
+                        LoadFgCharges(selectedEntry.Motion)
 
                         _updating = False
                         ' The Finally block still runs on this early return and clears _updating.
                         Return
                     Else
-                        LoadFgCharges(me1.Motion)
+                        LoadFgCharges(selectedEntry.Motion)
                     End If
                 Else
                     ' The blank row has no motion, so the charges grid is emptied and the edit
@@ -168,12 +168,12 @@ Public Class ucMotions
             ' Get the selected motion entry from the grid.
             If fgMotions.Row > 0 Then
                 ' selected motion entry
-                Dim me1 As MotionEntry = TryCast(fgMotions.Rows(fgMotions.Row).DataSource, MotionEntry)
+                Dim selectedEntry As MotionEntry = TryCast(fgMotions.Rows(fgMotions.Row).DataSource, MotionEntry)
                 Dim newmotionID As Int32 = 0
                 Dim newMotion As Boolean = False
-                If me1 IsNot Nothing Then
-                    If me1.Motion IsNot Nothing Then
-                        With me1.Motion
+                If selectedEntry IsNot Nothing Then
+                    If selectedEntry.Motion IsNot Nothing Then
+                        With selectedEntry.Motion
                             ' The blank combo entry has value 0, and with no selection
                             ' SelectedValue is Nothing, which Convert.ToInt32 also turns into 0.
                             .MotionTypeID = Convert.ToInt32(TypeComboBox.SelectedValue)
@@ -183,12 +183,12 @@ Public Class ucMotions
                             .Conditions = ConditionsTextBox.Text
                             .Save()
                         End With
-                        newmotionID = me1.Motion.CaseMotionID
+                        newmotionID = selectedEntry.Motion.CaseMotionID
                     Else
                         ' The first change made on the blank row creates and saves the motion at
                         ' once. Fields not yet chosen are saved as 0 or as empty text.
-                        Dim newm1 As cCaseMotion = MainCase.CaseMotions.CreateNew
-                        With newm1
+                        Dim createdMotion As cCaseMotion = MainCase.CaseMotions.CreateNew
+                        With createdMotion
                             .MotionTypeID = Convert.ToInt32(TypeComboBox.SelectedValue)
                             .MotionByID = Convert.ToInt32(ByComboBox.SelectedValue)
                             .MotionResultID = Convert.ToInt32(ResultComboBox.SelectedValue)
@@ -200,8 +200,8 @@ Public Class ucMotions
                             .Conditions = ConditionsTextBox.Text
                             .Save()
                         End With
-                        newmotionID = newm1.CaseMotionID
-                        me1.Motion = newm1
+                        newmotionID = createdMotion.CaseMotionID
+                        selectedEntry.Motion = createdMotion
                         newMotion = True
                     End If
                     ' A new motion now fills what was the blank row, so a new blank row is
@@ -212,13 +212,13 @@ Public Class ucMotions
                     ' SetupDisplay has just moved the selection to the first data row, so the
                     ' saved motion's row is found again by CaseMotionID and reselected.
                     If newmotionID > 0 Then
-                        Dim me2 As MotionEntry = Nothing
+                        Dim rowEntry As MotionEntry = Nothing
                         ' Enumerate the rows and select the row of the saved motion
                         For Each r As C1.Win.C1FlexGrid.Row In fgMotions.Rows
                             If r.Index > 0 Then
-                                me2 = TryCast(r.DataSource, MotionEntry)
-                                If me2 IsNot Nothing AndAlso Not me2.Motion Is Nothing Then
-                                    If me2.Motion.CaseMotionID = newmotionID Then
+                                rowEntry = TryCast(r.DataSource, MotionEntry)
+                                If rowEntry IsNot Nothing AndAlso Not rowEntry.Motion Is Nothing Then
+                                    If rowEntry.Motion.CaseMotionID = newmotionID Then
                                         fgMotions.Row = r.Index
                                         Exit For
                                     End If
