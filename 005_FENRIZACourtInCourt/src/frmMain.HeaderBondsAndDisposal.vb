@@ -124,11 +124,11 @@ Partial Public Class frmMain
         btnEditBond.Visible = False
         btnAddBond.Visible = False
         ' We only want to show the Add/Edit bond button if there is only one charge selected because it is a lot of work to manage if you have a case with multiple defendants and there are multiple charges that are selected.  To lot of logic to manage.
-        Dim tempCharges As List(Of cCaseCharge) = GetSelectedCharges()
-        If tempCharges.Count = 1 Then
-            Dim tempcharge As cCaseCharge = tempCharges.FirstOrDefault()
+        Dim selectedCharges As List(Of cCaseCharge) = GetSelectedCharges()
+        If selectedCharges.Count = 1 Then
+            Dim selectedCharge As cCaseCharge = selectedCharges.FirstOrDefault()
             btnAddBond.Visible = True
-            If tempcharge.CaseBond IsNot Nothing Then
+            If selectedCharge.CaseBond IsNot Nothing Then
                 btnEditBond.Visible = True
             End If
         End If
@@ -139,16 +139,16 @@ Partial Public Class frmMain
         ' We only want to deal with one charge and one defendant for first time adding.  Even though we can handle multiple defendants for the same bond but we don't want to go there.
         If SelectedCharges.Count = 1 Then
             Dim Charge As cCaseCharge = SelectedCharges.FirstOrDefault()
-            ' tempCases holds every loaded case of the same defendant as the charge's parent case.
+            ' Every loaded case of the same defendant as the charge's parent case.
             ' The bond dialog is given all of them, so Charge.ParentCase must be set.
-            Dim tempCases As List(Of cCase) = _caseList.Where(Function(c) c.DefendantID = Charge.ParentCase.DefendantID).ToList()
-            Using bond As New ucCaseBond(Charge, tempCases)
+            Dim defendantCases As List(Of cCase) = _caseList.Where(Function(c) c.DefendantID = Charge.ParentCase.DefendantID).ToList()
+            Using bond As New ucCaseBond(Charge, defendantCases)
                 Using touch As New frmTouch(bond, False)
                     touch.Text = "Case Bond"
                     touch.Size = New Size(850, 800)
                     If touch.ShowDialog() = DialogResult.OK Then
                         ' Sets all the action bonds to have the same case bond collection object.  This will allow us to not have to correct state changes.  Then save.
-                        SetRelatedCaseBondParentCollection(bond.CaseBond, tempCases)
+                        SetRelatedCaseBondParentCollection(bond.CaseBond, defendantCases)
                         bond.Save()
                         ' Invalidate then Update repaints the grid immediately so the saved bond
                         ' shows at once.
