@@ -11,7 +11,7 @@ Partial Public Class ucCitationGrid
   Private Sub lblClearCitation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblClearCitation.Click
 
     If Not Citation Is Nothing Then
-      Dim tempcopy As Business.cCitation = Citation
+      Dim citationToClear As Business.cCitation = Citation
       Citation = Nothing
 
       Dim ignorenames As New List(Of String)
@@ -39,13 +39,13 @@ Partial Public Class ucCitationGrid
       ' A blank citation is copied over the current one, which clears the entered data. The listed
       ' fields are kept, so IDs, case and docket links, check-out, TCATS state and the violation
       ' date survive.
-      newcitation.CopyTo(tempcopy.ToBaseItem, ignorenames.ToArray)
-      If Not tempcopy.ParentCase Is Nothing Then
+      newcitation.CopyTo(citationToClear.ToBaseItem, ignorenames.ToArray)
+      If Not citationToClear.ParentCase Is Nothing Then
         ' Jurisdiction and agency are reset to the parent case's values, not to blank.
-        tempcopy.JurisdictionID = tempcopy.ParentCase.JurisdictionID
-        tempcopy.AgencyID = tempcopy.ParentCase.AgencyID
+        citationToClear.JurisdictionID = citationToClear.ParentCase.JurisdictionID
+        citationToClear.AgencyID = citationToClear.ParentCase.AgencyID
       End If
-      Citation = tempcopy
+      Citation = citationToClear
 
       ' The lookups are cleared directly. The vehicle boxes are reloaded from the cleared
       ' citation.
