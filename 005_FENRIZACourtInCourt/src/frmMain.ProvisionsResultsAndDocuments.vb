@@ -11,13 +11,13 @@ Partial Public Class frmMain
 
         If _loading Then Exit Sub
         ' Every selected charge receives the same provision list.
-        Dim cases = GetSelectedChargesFromChargeSelection.ToList
+        Dim selectedCharges = GetSelectedChargesFromChargeSelection.ToList
         Dim iCount As Integer
-        Dim uc As cCaseChargeSentenceProvision
+        Dim provision As cCaseChargeSentenceProvision
 
         ' All five flat fields are cleared first so slots beyond the new selection do not keep old
         ' codes; with 4 selected before and 2 now, fields 3 and 4 become empty.
-        For Each oCharge In cases
+        For Each oCharge In selectedCharges
             With oCharge
                 For i = 1 To 5
                     .ToBaseItem.FieldByName("SentenceProvision" & i.ToString) = ""
@@ -31,26 +31,26 @@ Partial Public Class frmMain
             ' Only the first five selections fit the flat fields; the collection rows below are
             ' not capped, so 7 selections give fields 1-5 filled and 7 rows.
             If iItemNumber > 5 Then Exit For
-            For Each oCharge In cases
+            For Each oCharge In selectedCharges
                 oCharge.ToBaseItem.FieldByName("SentenceProvision" & iItemNumber.ToString) = item.Code
             Next
         Next item
 
-        uc = Nothing
+        provision = Nothing
         iCount = 0
 
         ' Each charge's rows are rebuilt from the current selection and the charge saved, so the
         ' flat fields and the rows are stored together.
-        For Each oCharge In cases
+        For Each oCharge In selectedCharges
             iCount = 0
             'delete the current provisions
             oCharge.CaseChargeSentenceProvisions.DeleteAllItemsInCollection(True)
             'add the new provisions
             For Each item In lkpProvisions.SelectedItems
-                uc = oCharge.CaseChargeSentenceProvisions.CreateNew
-                uc.SentenceProvision = item.Code
+                provision = oCharge.CaseChargeSentenceProvisions.CreateNew
+                provision.SentenceProvision = item.Code
                 iCount += 1
-                uc.Sequence = iCount
+                provision.Sequence = iCount
             Next item
             oCharge.Save()
         Next
@@ -77,13 +77,13 @@ Partial Public Class frmMain
         Handles lkpSpecialProvisions.SelectedItemsChanged
 
         If _loading Then Exit Sub
-        Dim cases = GetSelectedChargesFromChargeSelection.ToList
+        Dim selectedCharges = GetSelectedChargesFromChargeSelection.ToList
 
         Dim iCount As Integer
-        Dim uc As cCaseChargeSpecialSentenceProvision
+        Dim provision As cCaseChargeSpecialSentenceProvision
 
         ' Same scheme as the standard provisions, with seven flat fields instead of five.
-        For Each oCharge In cases
+        For Each oCharge In selectedCharges
             With oCharge
                 For i = 1 To 7
                     .ToBaseItem.FieldByName("SpecialSentenceProvision" & i.ToString) = ""
@@ -96,24 +96,24 @@ Partial Public Class frmMain
             iItemNumber += 1
             ' Selections beyond the seventh get collection rows but no flat field.
             If iItemNumber > 7 Then Exit For
-            For Each oCharge In cases
+            For Each oCharge In selectedCharges
                 oCharge.ToBaseItem.FieldByName("SpecialSentenceProvision" & iItemNumber.ToString) = item.Code
             Next
         Next item
 
-        uc = Nothing
+        provision = Nothing
         iCount = 0
 
-        For Each oCharge In cases
+        For Each oCharge In selectedCharges
             iCount = 0
             'delete the current provisions
             oCharge.CaseChargeSpecialSentenceProvisions.DeleteAllItemsInCollection(True)
             'add the new provisions
             For Each item In lkpSpecialProvisions.SelectedItems
-                uc = oCharge.CaseChargeSpecialSentenceProvisions.CreateNew
-                uc.SpecialSentenceProvision = item.Code
+                provision = oCharge.CaseChargeSpecialSentenceProvisions.CreateNew
+                provision.SpecialSentenceProvision = item.Code
                 iCount += 1
-                uc.Sequence = iCount
+                provision.Sequence = iCount
             Next item
             oCharge.Save()
         Next
