@@ -1568,9 +1568,9 @@ Public Class ucCaseInfo
                         MessageBox.Show("This case has no first plaintiff!", "No Plaintiff", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                 Case fgPlea
-                    Dim cp As cCaseCharge = TryCast(fgCaseInfo.Rows(fgCaseInfo.Row).UserData, cCaseCharge)
-                    If Not cp Is Nothing Then
-                        InitializePleaCombo(selCase, cp)
+                    Dim pleaCharge As cCaseCharge = TryCast(fgCaseInfo.Rows(fgCaseInfo.Row).UserData, cCaseCharge)
+                    If Not pleaCharge Is Nothing Then
+                        InitializePleaCombo(selCase, pleaCharge)
                         fgCaseInfo.Cols(e.Col).Editor = _pleaCombo
                     End If
                 Case fgCaseEventRemarkIndex
