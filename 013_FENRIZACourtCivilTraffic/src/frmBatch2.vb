@@ -390,8 +390,7 @@ Public Class frmBatch2
                     End If
                     Dim strSearchCrit As String = String.Empty
                     For ndx_a As Integer = 0 To Me.arySearchInfo.Length - 1 Step 1
-                        Dim strValue As String = arySearchInfo(ndx_a)
-                        strSearchCrit &= strValue
+                        strSearchCrit &= arySearchInfo(ndx_a)
                         If ndx_a < Me.arySearchInfo.Length - 1 Then strSearchCrit &= "|"
                     Next
                     Me.ListOfSearchFields(ndx) = strSearchCrit
