@@ -83,8 +83,7 @@ Partial Public Class frmEditPresentTimes
 	Private Sub btnDefToday_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefToday.Click, btnDefAttyToday.Click, btnPltfAttyToday.Click
 		Dim btn As Button = TryCast(sender, System.Windows.Forms.Button)
 		If btn IsNot Nothing Then
-			Dim d As DateTime = CourtGlobals.Globals.Database.GetCurrentDateTime
-			SetTime(d, btn.Tag.ToString)
+			SetTime(CourtGlobals.Globals.Database.GetCurrentDateTime, btn.Tag.ToString)
 		End If
 	End Sub
 	Private Sub btnDefClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefClear.Click, btnDefAttyClear.Click, btnPltfAttyClear.Click
