@@ -336,16 +336,16 @@ Partial Public Class ucCitationGrid
     End If
     ' The current citation's ID is excluded so that it does not match itself. With no current
     ' citation the ID is 0.
-    Dim tempcitation As cCitation = cCitation.CitationExists(pcitationnumber.Trim, currentcitationid)
+    Dim existingCitation As cCitation = cCitation.CitationExists(pcitationnumber.Trim, currentcitationid)
     ' Duplicates are only reported when a parent case is known, directly or through the charge.
     ' Without one, the number is treated as a valid new number.
-    If Not tempcitation Is Nothing AndAlso Not pParentCase Is Nothing Then
+    If Not existingCitation Is Nothing AndAlso Not pParentCase Is Nothing Then
       Dim mb As New Text.StringBuilder
-      mb.AppendLine(String.Format("Citation number {0} already exists in the database.", tempcitation.CitationNumber))
+      mb.AppendLine(String.Format("Citation number {0} already exists in the database.", existingCitation.CitationNumber))
       'current citation number already exists
 
-      If tempcitation.CaseID > 0 Then
-        mb.AppendLine(String.Format("It is assigned to case number {0}.", cCase.CaseNumberFromCaseID(tempcitation.CaseID)))
+      If existingCitation.CaseID > 0 Then
+        mb.AppendLine(String.Format("It is assigned to case number {0}.", cCase.CaseNumberFromCaseID(existingCitation.CaseID)))
         mb.AppendLine("Would you like to copy the citation information?")
         If MessageBox.Show(mb.ToString, "Citation Number Found On Different Case", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.No Then
           Return CitationNumberValidationAnswer.Ignore
@@ -354,13 +354,13 @@ Partial Public Class ucCitationGrid
           ' A statute is filled in only when the found citation has none. The court statute is
           ' tried first and then the prosecutor statute, each only if it requires a citation, and
           ' the initial statute is the last fallback.
-          If tempcitation.StatuteID <= 0 AndAlso Not parentcharge Is Nothing Then
+          If existingCitation.StatuteID <= 0 AndAlso Not parentcharge Is Nothing Then
             If Not parentcharge.CourtStatute Is Nothing AndAlso parentcharge.CourtStatute.CitationRequired Then
-              tempcitation.StatuteID = parentcharge.CourtStatuteID
+              existingCitation.StatuteID = parentcharge.CourtStatuteID
             ElseIf Not parentcharge.ProsecutorStatute Is Nothing AndAlso parentcharge.ProsecutorStatute.CitationRequired Then
-              tempcitation.StatuteID = parentcharge.ProsecutorStatuteID
+              existingCitation.StatuteID = parentcharge.ProsecutorStatuteID
             ElseIf Not parentcharge.InitialStatute Is Nothing Then
-              tempcitation.StatuteID = parentcharge.InitialStatuteID
+              existingCitation.StatuteID = parentcharge.InitialStatuteID
             End If
           End If
 
@@ -371,8 +371,8 @@ Partial Public Class ucCitationGrid
             pcurrentcitation = New cCitation(Business.CourtDataLayer.DataBaseShared, CourtGlobals.Globals)
           End If
           pcurrentcitation.AssignCitationToCase(pParentCase, Nothing, parentcharge)
-          tempcitation.CopyTo(pcurrentcitation, Split(ignores, ","))
-          pcurrentcitation.CitationNumber = tempcitation.CitationNumber
+          existingCitation.CopyTo(pcurrentcitation, Split(ignores, ","))
+          pcurrentcitation.CitationNumber = existingCitation.CitationNumber
           Return CitationNumberValidationAnswer.CreateNewCitationWithCitationNumber
         End If
       Else
@@ -381,8 +381,8 @@ Partial Public Class ucCitationGrid
         If mbresult = Windows.Forms.DialogResult.Yes Then
           ' The unassigned citation takes over from the current one and becomes the caller's
           ' citation.
-          tempcitation.AssignCitationToCase(pParentCase, pcurrentcitation, parentcharge)
-          pcurrentcitation = tempcitation
+          existingCitation.AssignCitationToCase(pParentCase, pcurrentcitation, parentcharge)
+          pcurrentcitation = existingCitation
 
           Return CitationNumberValidationAnswer.UseUnassignedCitation
         Else
@@ -506,21 +506,21 @@ Partial Public Class ucCitationGrid
     ' Citation is read here before any null check, so it must already be set when the officer
     ' changes.
     If Citation.OfficerID > 0 Then
-      Dim tmppo As cPartyOfficer = CourtGlobals.Globals.PartyOfficers.GetByID(Convert.ToInt32(ttbOfficer.Value))
-      If Not tmppo Is Nothing Then
-        lblOfficerName.Text = tmppo.DisplayName
-        lblOfficerBadgeNumber.Text = tmppo.BadgeNumber
+      Dim officer As cPartyOfficer = CourtGlobals.Globals.PartyOfficers.GetByID(Convert.ToInt32(ttbOfficer.Value))
+      If Not officer Is Nothing Then
+        lblOfficerName.Text = officer.DisplayName
+        lblOfficerBadgeNumber.Text = officer.BadgeNumber
         ' A mismatch is only reported when both the officer and the citation have an agency. The
         ' message is a warning and does not block the change.
-        If tmppo.AgencyID > 0 AndAlso Not Citation Is Nothing AndAlso Citation.AgencyID > 0 AndAlso tmppo.AgencyID <> Citation.AgencyID Then
-          MessageBox.Show(String.Format("{0} does not belong to agency {1}", tmppo.DisplayName, CourtGlobals.Globals.PartyAgencies.Item(Citation.AgencyID).DisplayName), "Mismatched Officer/Agency", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If officer.AgencyID > 0 AndAlso Not Citation Is Nothing AndAlso Citation.AgencyID > 0 AndAlso officer.AgencyID <> Citation.AgencyID Then
+          MessageBox.Show(String.Format("{0} does not belong to agency {1}", officer.DisplayName, CourtGlobals.Globals.PartyAgencies.Item(Citation.AgencyID).DisplayName), "Mismatched Officer/Agency", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
-        If Not tmppo.Active AndAlso Not _loading Then
-          MessageBox.Show(String.Format("Selected Officer {0} is inactive.", tmppo.DisplayName), "Inactive Officer Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If Not officer.Active AndAlso Not _loading Then
+          MessageBox.Show(String.Format("Selected Officer {0} is inactive.", officer.DisplayName), "Inactive Officer Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
       End If
-      tmppo = Nothing
+      officer = Nothing
     Else
       ' With no officer selected, the labels are cleared and the officer list is reloaded.
       lblOfficerName.Text = String.Empty
@@ -536,18 +536,18 @@ Partial Public Class ucCitationGrid
     If Not _loading Then
 
     If Citation.Officer2ID > 0 Then
-      Dim tmppo As cPartyOfficer = CourtGlobals.Globals.PartyOfficers.GetByID(Convert.ToInt32(ttbOfficer2.Value))
-      If Not tmppo Is Nothing Then
-        lblOfficer2Name.Text = tmppo.DisplayName
-        lblOfficer2BadgeNumber.Text = tmppo.BadgeNumber
-        If tmppo.AgencyID > 0 AndAlso Not Citation Is Nothing AndAlso Citation.AgencyID > 0 AndAlso tmppo.AgencyID <> Citation.AgencyID Then
-          MessageBox.Show(String.Format("{0} does not belong to agency {1}", tmppo.DisplayName, CourtGlobals.Globals.PartyAgencies.Item(Citation.AgencyID).DisplayName), "Mismatched Officer/Agency", MessageBoxButtons.OK, MessageBoxIcon.Information)
+      Dim officer As cPartyOfficer = CourtGlobals.Globals.PartyOfficers.GetByID(Convert.ToInt32(ttbOfficer2.Value))
+      If Not officer Is Nothing Then
+        lblOfficer2Name.Text = officer.DisplayName
+        lblOfficer2BadgeNumber.Text = officer.BadgeNumber
+        If officer.AgencyID > 0 AndAlso Not Citation Is Nothing AndAlso Citation.AgencyID > 0 AndAlso officer.AgencyID <> Citation.AgencyID Then
+          MessageBox.Show(String.Format("{0} does not belong to agency {1}", officer.DisplayName, CourtGlobals.Globals.PartyAgencies.Item(Citation.AgencyID).DisplayName), "Mismatched Officer/Agency", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
-        If Not tmppo.Active AndAlso Not _loading Then
-          MessageBox.Show(String.Format("Selected Officer {0} is inactive.", tmppo.DisplayName), "Inactive Officer Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If Not officer.Active AndAlso Not _loading Then
+          MessageBox.Show(String.Format("Selected Officer {0} is inactive.", officer.DisplayName), "Inactive Officer Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
       End If
-      tmppo = Nothing
+      officer = Nothing
     Else
       lblOfficer2Name.Text = String.Empty
       lblOfficer2BadgeNumber.Text = String.Empty
@@ -638,13 +638,13 @@ Partial Public Class ucCitationGrid
       ttbJurisdiction.Enabled = True
 
     End If
-    Dim tmppa As cPartyAgency = CourtGlobals.Globals.PartyAgencies.Item(CIntFromObj(ttbAgency.Value))
+    Dim agency As cPartyAgency = CourtGlobals.Globals.PartyAgencies.Item(CIntFromObj(ttbAgency.Value))
     With ttbJurisdiction
       .FENRIZASelectedObject = Citation
       .FENRIZAValueFieldName = "JurisdictionID"
       .SetTranslationFromFieldDefaults()
-      If Not tmppa Is Nothing AndAlso Not lockdown Then
-        .FENRIZADisplayClassObject = tmppa.Jurisdictions
+      If Not agency Is Nothing AndAlso Not lockdown Then
+        .FENRIZADisplayClassObject = agency.Jurisdictions
       Else
         .FENRIZADisplayClassObject = CourtGlobals.Globals.Jurisdictions
       End If
