@@ -808,11 +808,11 @@ Public Class ucDockets
 #End Region
 
     Private Sub FlowLayoutPanel1Button_Click(sender As Object, e As EventArgs)
-        Dim tempBtn As CourtControls.Touch.GlassButton = DirectCast(sender, CourtControls.Touch.GlassButton)
-        If SelectedCases IsNot Nothing AndAlso tempBtn IsNot Nothing Then
+        Dim caseButton As CourtControls.Touch.GlassButton = DirectCast(sender, CourtControls.Touch.GlassButton)
+        If SelectedCases IsNot Nothing AndAlso caseButton IsNot Nothing Then
             ' The case is found by the number shown on the button, so the first selected case with
             ' that number wins. The current case is not reloaded.
-            Dim newCase As Business.cCase = (From currentCase In SelectedCases Where (currentCase.CaseNumber = tempBtn.Text)).FirstOrDefault
+            Dim newCase As Business.cCase = (From currentCase In SelectedCases Where (currentCase.CaseNumber = caseButton.Text)).FirstOrDefault
             If newCase IsNot Nothing AndAlso DocketCase.CaseID <> newCase.CaseID Then
                 DocketCase = newCase
             End If
