@@ -281,7 +281,11 @@ Public Class frmSignature
     Private Sub SetDefaultSig()
         If MySystem.TabletPC AndAlso _signature IsNot Nothing Then
             Using p As New Pen(Color.Black, 3)
-                Using g As Graphics = Surface.CreateGraphics
+                ' The surface is not on screen yet, so the image goes into its background, which
+                ' each paint shows until Clear.
+                Me.Surface.BackgroundImageLayout = ImageLayout.None
+                Me.Surface.BackgroundImage = New Bitmap(_signature.Width, _signature.Height)
+                Using g As Graphics = Graphics.FromImage(Me.Surface.BackgroundImage)
                     g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
                     g.InterpolationMode = Drawing2D.InterpolationMode.High
 
@@ -309,6 +313,7 @@ Public Class frmSignature
     Private Sub ClearDrawing()
         Me.points.Clear()
         Me._prev = New Point()
+        Me.Surface.BackgroundImage = Nothing
         Me.Surface.Invalidate(True)
         Me.SurfaceInk.Refresh()
     End Sub
