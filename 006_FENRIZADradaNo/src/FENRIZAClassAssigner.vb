@@ -919,7 +919,7 @@ Public Class FENRIZAClassAssigner
     Public Function ShowLookup(ByVal pControl As System.Windows.Forms.Control) As DialogResult
         ' Needs delInitLookupForm to be set even when the court-code or source delegate is the
         ' one used later. A single-item UC ancestor is preferred; a collection UC is used only
-        ' when none is found, and then its CurrentClassObject is the target.
+        ' when none is found, and then its CurrentClassObject is the target, with no court code.
         Dim Info As FENRIZAClassInfo = GetClassInfoForComponent(pControl)
         Dim retval As DialogResult = DialogResult.Cancel
 
@@ -936,7 +936,6 @@ Public Class FENRIZAClassAssigner
             Else
                 Dim pUcol As FENRIZABaseCollectionUC = Me.GetUCITemFromComponent(Of FENRIZABaseCollectionUC)(pControl)
                 If pUcol IsNot Nothing Then
-                    pCourtCode = pUC.CourtCode
                     Dim pObj As FENRIZABaseClassItem = pUcol.CurrentClassObject
                     If pObj Is Nothing Then Return DialogResult.Cancel
                     Return ShowLookup(pControl, pObj, Info, pCourtCode)

@@ -265,6 +265,30 @@ Public Class ClassAssignerKeyTests
         Assert.Equal(0, lRequests)
     End Sub
 
+    <Fact>
+    Public Sub ALookupOnACollectionControlIsAskedForItsCurrentItem()
+        Dim lAsked As Control = Nothing
+        Dim lAssigner As New FENRIZAClassAssigner
+        Dim lOldInit = StaticInfo.delInitLookupForm
+        StaticInfo.delInitLookupForm = Function(pTable, pField) Nothing
+        Try
+            Using lList As New FENRIZABaseCollectionUC(Nothing) With {.ClassAssigner = lAssigner, .CurrentClassObject = New cLookup With {.Code = "FTA"}}
+                Dim txtCode As New TextBox With {.Name = "txtCode"}
+                lList.Controls.Add(txtCode)
+                lAssigner.SetFENRIZAClassProperty(txtCode, "ClassObject")
+                lAssigner.SetFENRIZAClassField(txtCode, "Code")
+                AddHandler lAssigner.LookupRequestedBeforeForm, Sub(s, e)
+                                                                    lAsked = e.RequestedControl
+                                                                    e.ShowLookup = False
+                                                                End Sub
+                Assert.Equal(DialogResult.Cancel, lAssigner.ShowLookup(txtCode))
+                Assert.Same(txtCode, lAsked)
+            End Using
+        Finally
+            StaticInfo.delInitLookupForm = lOldInit
+        End Try
+    End Sub
+
 End Class
 
 Public Class LookupKeyTests
