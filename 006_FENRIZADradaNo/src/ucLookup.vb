@@ -464,11 +464,13 @@ Public Class ucLookup
          If TypeOf (c) Is ucSearchBox Then
             ucSearchB = CType(c, ucSearchBox)
             If ucSearchB.SearchText <> "" Then
+               Dim SearchCt As Integer = 0
                For Each st As String In ucSearchB.SearchText.Split("|"c)
                   st = st.Trim
                   If Not String.IsNullOrEmpty(st) Then
+                     SearchCt += 1
                      fil = colFils.Item(ucSearchB.SearchField)
-                     fil.ClearFilterConditions()
+                     If SearchCt = 1 Then fil.ClearFilterConditions()
                      fil.FilterConditions.Add(ucSearchB.ComparisonType, st)
                      fil.LogicalOperator = FilterLogicalOperator.Or
                   End If

@@ -306,4 +306,20 @@ Public Class LookupKeyTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ValuesSeparatedByPipesInASearchBoxEachFindTheirRows()
+        Dim lTable As New DataTable
+        lTable.Columns.Add("Code", GetType(String))
+        lTable.Rows.Add("FTA")
+        lTable.Rows.Add("DUI")
+        lTable.Rows.Add("SPD")
+        Using lForm As New frmLookup With {.DataSource = lTable, .ValueFieldName = "Code", .ShowSearch = True}
+            lForm.LookupControl.GridColumns.Add(New FENRIZAColumnInfo("Code"))
+            lForm.Show()
+            lForm.LookupControl.Controls.Find("pnlSearchControls", True).Single.Controls.OfType(Of ucSearchBox).Single.SearchText = "FTA|DUI"
+            lForm.LookupControl.DoSearch()
+            Assert.Equal(2, lForm.LookupControl.GridObject.Rows.VisibleRowCount)
+        End Using
+    End Sub
+
 End Class
