@@ -25,7 +25,7 @@ Module PersistUI
                 Try
                     ' An element that is the same instance as the one in pOldData is left
                     ' unchanged and is not written again.
-                    If pOldData.Contains(p.Name) AndAlso (CType(pOldData(p.Name), FENRIZA.DradaNo.UIPersistElement) Is p) Then Continue For
+                    If pOldData IsNot Nothing AndAlso pOldData.Contains(p.Name) AndAlso (CType(pOldData(p.Name), FENRIZA.DradaNo.UIPersistElement) Is p) Then Continue For
 
                     If CourtGlobal.Globals Is Nothing Then Continue For
 

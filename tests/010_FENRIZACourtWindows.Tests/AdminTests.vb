@@ -217,6 +217,15 @@ Public Class ToolsMenuTests
             Assert.NotNull(CourtGlobal.DataLayer.LoginUser("admin", "admin", True, False, False))
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AWindowsLayoutIsSavedWithNoEarlierLayoutLoaded()
+        Dim lName As String = "frmLayout" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Using lForm As New Form With {.Name = lName}
+            PersistUI.PersistSaveControlData(Nothing, lForm, "")
+        End Using
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM tblUserPreference WHERE ElementName = '" & lName & "|' AND UserID = " & CourtGlobal.CurrentUser.PartyID)))
+    End Sub
 End Class
 
 <Collection("Court")>
