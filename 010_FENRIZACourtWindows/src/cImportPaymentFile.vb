@@ -252,18 +252,18 @@ Public Class cImportPaymentFile
 
 #Region "Sub Routines"
     ''' <summary>
-    ''' The lookup description holds "key=value" pairs separated by "|". Keys match
-    ''' case-insensitively after trimming; values are trimmed and cut at any further "=". Any other
-    ''' key joins the file layout in the order written, which fixes the column order. A recognised
-    ''' key with no "=" throws IndexOutOfRangeException. Calling this again appends the layout a
-    ''' second time.
+    ''' The lookup description (or the setting's value) holds "key=value" pairs separated by "|".
+    ''' Keys match case-insensitively after trimming; values are trimmed and cut at any further "=".
+    ''' Any other key joins the file layout in the order written, which fixes the column order. A
+    ''' recognised key with no "=" throws IndexOutOfRangeException. Calling this again appends the
+    ''' layout a second time.
     ''' </summary>
     Public Sub LoadSetting()
 
         Dim lArray As String()
-        lArray = _lookup.Description.Split("|".ToCharArray)
-        ' The lookup code names the setting in validation messages.
-        _SettingKey = _lookup.Code
+        lArray = If(_lookup IsNot Nothing, _lookup.Description, _Setting.SettingValue).Split("|".ToCharArray)
+        ' The lookup code, or the setting's key, names the setting in validation messages.
+        _SettingKey = If(_lookup IsNot Nothing, _lookup.Code, _Setting.SettingKey)
         For lCount As Integer = 0 To lArray.Length - 1
             Dim keyAndValue() As String = lArray(lCount).Split("=".ToCharArray)
             Select Case keyAndValue(0).ToLower.Trim

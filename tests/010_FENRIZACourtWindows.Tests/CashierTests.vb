@@ -511,6 +511,20 @@ Public Class InterestLiensAndPaymentFileTests
         End Using
         CourtGlobal.Database.ExecuteNonQuery("DELETE FROM tblCheck WHERE CheckName = '" & lCase.CaseNumber & "'")
     End Sub
+
+    ''' <summary>An importer made from a setting reads the file by the setting's layout and names the setting by its key.</summary>
+    <Fact>
+    Public Sub AnImporterMadeFromASettingReadsItsLayout()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath, "cashier_setting_payments.txt")
+        IO.File.WriteAllText(lPath, lCase.CaseNumber.PadRight(20) & "   12.50" & vbCrLf)
+        Dim lSetting As New cSetting(CourtGlobal.Database, CourtGlobal.Globals) With {.SettingKey = "ImportPayment.FIXED", .SettingValue = "Delimeter=fixed|CaseNumber:1,20|Amount:21,8"}
+        Using lFile As New cImportPaymentFile(lSetting) With {.FilePath = lPath}
+            lFile.ValidateFile(Nothing)
+            Assert.Equal(12.5D, lFile.ImportPaymentRecords.Single.TotalPaymentAmount)
+            Assert.Equal("ImportPayment.FIXED", lFile.SettingKey)
+        End Using
+    End Sub
 End Class
 
 <Collection("Court")>
