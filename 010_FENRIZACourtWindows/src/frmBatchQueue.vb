@@ -241,9 +241,9 @@ Public Class frmBatchQueue
         Dim sPredicate As String = GetPredicateByRights()
         ' An unchanged "WHERE" header means no batch type and queue pair gave a filter, and
         ' running the query with a bare WHERE would fail.
-        If sPredicate = "WHERE" & vbNewLine Then
+        If sPredicate = "WHERE" & Environment.NewLine Then
             Dim sb As New StringBuilder()
-            sb.AppendFormat("The combination of BatchType {0} and QueueType {1} produces no results.{2}", Globals.ScanBatchTypes(ScanBatchTypeID).ScanBatchTypeCode, QueueTypeKey, ControlChars.Lf)
+            sb.AppendFormat("The combination of BatchType {0} and QueueType {1} produces no results.{2}", If(ScanBatchTypeID = 0, "ALL", Globals.ScanBatchTypes(ScanBatchTypeID).ScanBatchTypeCode), QueueTypeKey, ControlChars.Lf)
             MessageBox.Show(sb.ToString, "No Results", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Exit Sub
         End If

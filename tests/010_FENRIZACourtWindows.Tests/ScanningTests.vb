@@ -276,6 +276,21 @@ Public Class ScanningTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheBatchQueueWarnsAUserWhoMaySeeNoQueueOfAnyType()
+        ' The queues ask for rights that the user does not have.
+        Exec("UPDATE tblScanBatchQueueType SET RightName = RightName + 'Denied'")
+        Try
+            Dim lShown = CourtFixture.MessagesOf(Sub()
+                                                     Using lQueue As New frmBatchQueue
+                                                     End Using
+                                                 End Sub)
+            Assert.Contains(lShown, Function(m) m.StartsWith("No Results: The combination of BatchType ALL and QueueType ALL produces no results."))
+        Finally
+            Exec("UPDATE tblScanBatchQueueType SET RightName = REPLACE(RightName, 'Denied', '')")
+        End Try
+    End Sub
+
 End Class
 
 ' Citation entry (Case > New From Batch > Citation Entry) on the batches that the transmitter
