@@ -43,8 +43,11 @@ Public Class frmDocumentQueue
         _ucImage.Dock = DockStyle.Fill
         sc.Panel2.Controls.Add(_ucImage)
 
-        ' Signing from the signature on file stays disabled until a real signature exists.
-        If (_user.Signature Is Nothing) OrElse (_user.Signature Is My.Resources.party_signature_blank) Then
+        ' Signing from the signature on file stays disabled until a real signature exists. The blank
+        ' signature is stored as the bytes that ImportSignature makes of the blank image.
+        Dim blankSignature As New cParty(Globals.Database, Globals)
+        blankSignature.ImportSignature(My.Resources.party_signature_blank)
+        If (_user.Signature Is Nothing) OrElse (_user.Signature.SequenceEqual(blankSignature.Signature)) Then
             utmMain.Tools("signfromonfile").SharedProps.Enabled = False
         End If
 

@@ -291,6 +291,21 @@ Public Class ScanningTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SigningFromTheBlankSignatureOnFileStaysOff()
+        ' The blank signature as the queue stores it when the user keeps no signature.
+        Dim lBlank As New cParty(CourtGlobal.Database, CourtGlobal.Globals)
+        lBlank.ImportSignature(Global.FENRIZA.Court.Windows.My.Resources.party_signature_blank)
+        Exec("UPDATE tblParty SET Signature = @p0 WHERE PartyID = @p1", lBlank.Signature, CourtGlobal.Database.CurrentUser.PartyID)
+        Try
+            Using lQueue As New frmDocumentQueue
+                Assert.False(lQueue.utmMain.Tools("signfromonfile").SharedProps.Enabled)
+            End Using
+        Finally
+            Exec("UPDATE tblParty SET Signature = NULL WHERE PartyID = @p0", CourtGlobal.Database.CurrentUser.PartyID)
+        End Try
+    End Sub
+
 End Class
 
 ' Citation entry (Case > New From Batch > Citation Entry) on the batches that the transmitter
