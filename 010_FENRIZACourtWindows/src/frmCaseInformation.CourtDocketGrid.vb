@@ -99,7 +99,7 @@ Partial Public Class frmCaseInformation
             If courtFinalPleaStyle IsNot Nothing Then
                 Dim comboBuilder As New System.Text.StringBuilder
                 comboBuilder.Append(" ")
-                For Each look As cLookup In (From x As cLookup In Globals.Lookups Where x.LookupGroup = "CourtFinalPlea" And x.Active Order By x.DisplayOrder, x.Description).ToList()
+                For Each look As cLookup In (From x As cLookup In courtLookupGroup Where x.Active Order By x.DisplayOrder, x.Description).ToList()
                     comboBuilder.AppendFormat("|{0}", look.Description)
                 Next
                 ' The style is shared by every cell in the column, so replacing its list changes

@@ -459,6 +459,19 @@ Public Class PleaFormAndCalendarGridTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheFinalPleaListIsTheCourtTypesOwn()
+        Dim lCourtType As String = "Z" & Environment.TickCount Mod 100000
+        Exec("INSERT INTO tblLookup (LookupGroup, Code, Description, Active) VALUES (@p0, 'ZP', 'Pleaded as the court type asks', 1)", "CourtFinalPlea" & lCourtType)
+        CourtGlobal.Globals.ClearGlobals("tblLookup")
+        Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(CaseSearchTests.NewCase().CaseID)
+        lForm.fgList.Cols.Add.Name = "CourtFinalPlea"
+        lForm.fgList.Cols.Add.Name = "CaseChargeID"
+        lForm.InitializeCourtFinalPleaStyle()
+        GetType(frmCaseInformation).GetMethod("SetComboListForCourtFinalPleaStyle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lCourtType, 1})
+        Assert.Equal(" |Pleaded as the court type asks", lForm.fgList.Styles("CourtFinalPleaStyle").ComboList)
+    End Sub
+
 End Class
 
 ' The in-court window's court results, statute lookup, dispositions and sentencing codes.
