@@ -202,8 +202,9 @@ Public Class frmEvents
 
     ''' <summary>
     ''' Splits the display name at the first comma and the last space. For example, "Smith, John A"
-    ''' gives FirstName "Smith", LastName "John" and MiddleName "A". Errors are shown and Nothing is
-    ''' returned.
+    ''' gives FirstName "Smith", LastName "John" and MiddleName "A", and the judge is looked up with
+    ''' Smith as the last name and John as the first. A name with no comma is a last name alone.
+    ''' Errors are shown and Nothing is returned.
     ''' </summary>
     Private Shared Function GetJudge(ByRef pGroupByRow As UltraGridGroupByRow) As FENRIZA.Court.Business.cPartyJudge
         Dim pJudge As FENRIZA.Court.Business.cPartyJudge = Nothing
@@ -214,7 +215,7 @@ Public Class frmEvents
             Dim FirstName As String = String.Empty
             Dim MiddleName As String = String.Empty
             Dim LastName As String = String.Empty
-            If ic < JudgeName.Length - 1 Then
+            If ic >= 0 AndAlso ic < JudgeName.Length - 1 Then
                 FirstName = JudgeName.Substring(0, ic)
                 JudgeName = JudgeName.Replace(FirstName & ",", "").Trim
                 Dim issp = JudgeName.LastIndexOf(" ")
@@ -229,11 +230,11 @@ Public Class frmEvents
                     MiddleName = ""
                 End If
             Else
-                ' Reached only when the comma is the last character.
-                FirstName = JudgeName.Substring(0, JudgeName.Length - 1) ' Last name is missing a comma before the First name
+                ' Reached when the comma is the last character or there is none.
+                FirstName = JudgeName.TrimEnd(","c) ' Last name is missing a comma before the First name
             End If
 
-            pJudge = CourtGlobal.Globals.PartyJudges.GetByName(FirstName, LastName, MiddleName)
+            pJudge = CourtGlobal.Globals.PartyJudges.GetByName(LastName, FirstName, MiddleName)
 
         Catch ex As Exception
             ShowError(ex, "")
@@ -267,8 +268,8 @@ Public Class frmEvents
                     pcField = Globals.Lookups.GetByCodeLookupGroup(pGroupByRow.Value.ToString, "CourtRoom")
                 End If
                 ' "Court Room" becomes "CourtRoomID", even though its object comes from the lookup
-                ' table.
-                pcEvent.FieldByName(pGroupByRow.Column.Key.Replace(" ", "").Replace(" ", "") & "ID") = pcField.ID
+                ' table. The blank group of events with none sets 0.
+                pcEvent.FieldByName(pGroupByRow.Column.Key.Replace(" ", "").Replace(" ", "") & "ID") = If(pcField Is Nothing, 0, pcField.ID)
             Else
 
                 pcEvent.FieldByName(pGroupByRow.Column.Key) = pGroupByRow.Value.ToString.Trim
