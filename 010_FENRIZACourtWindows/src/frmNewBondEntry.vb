@@ -30,7 +30,7 @@ Public Class frmNewBondEntry
 	Private Sub frmNewBondEntry_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
 		Call RemoveControlHandlers()
 	End Sub
-	Private Sub frmNewBondEntry_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+	Private Sub frmNewBondEntry_Activated(sender As Object, e As EventArgs)
 		If (Me.MdiParent IsNot Nothing) Then
 			' Assumes the MDI parent is frmMain; any other parent type throws an
 			' InvalidCastException here.
@@ -43,7 +43,7 @@ Public Class frmNewBondEntry
 			System.Windows.Forms.Application.UseWaitCursor = False
 		End If
 	End Sub
-	Private Sub frmNewBondEntry_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+	Private Sub frmNewBondEntry_FormClosing(sender As Object, e As FormClosingEventArgs)
 		' Clear only detaches the control from the panel; it is disposed explicitly below, after
 		' its changes are saved.
 		Me.pnlBase.Controls.Clear()
@@ -55,7 +55,7 @@ Public Class frmNewBondEntry
 		End If
 	End Sub
 
-	Private Sub frmNewBondEntry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+	Private Sub frmNewBondEntry_Load(sender As Object, e As EventArgs)
 
 		Try
 			FreezePainting(Me.pnlBase, True)

@@ -102,6 +102,19 @@ Public Class BatchDocketsAndListReportsTests
         End Using
     End Sub
 
+    ''' <summary>Bond Management opened from the main window holds one bond panel, the one that its close saves and disposes.</summary>
+    <Fact>
+    Public Sub BondManagementHoldsOneBondPanel()
+        Dim lMain As frmMain = CaseSearchTests.MainForm()
+        lMain.ShowBondManagement()
+        Dim lForm As frmNewBondEntry = lMain.MdiChildren.OfType(Of frmNewBondEntry).Last
+        Try
+            Assert.Single(lForm.pnlBase.Controls.OfType(Of ucBondManagement))
+        Finally
+            CourtFixture.MessagesOf(AddressOf lForm.Close)
+        End Try
+    End Sub
+
 End Class
 
 ' Citation entry's queue (Case > New From Batch > Citation Entry, Next Citation): the citation
