@@ -42,7 +42,7 @@ Partial Public Class frmNewCase
 
         ' InputBox returns an empty string when the user cancels, so cancel does nothing.
         If strVal.Length > 0 Then
-            If IsNumeric(strVal.Trim) Then
+            If Integer.TryParse(strVal.Trim, Nothing) Then
                 Dim intVal As Integer = Convert.ToInt32(strVal)
                 Dim NewCaseCharge As cCaseCharge = Nothing
                 ' Zero or a negative count runs no copies, but the extra AddCaseChargeRow

@@ -149,6 +149,32 @@ Public Class NewCaseTests
         Assert.Equal(lTaken - 1, cCase.CaseNumberCount("2024-CT-000042B", lCase.CaseID))
     End Sub
 
+    ''' <summary>A copy count with decimals is refused, as the simple new case screen refuses it, and no charge is copied.</summary>
+    <Fact>
+    Public Sub DuplicateChargesRefusesACountWithDecimals()
+        Using lForm As frmNewCase = OpenNewCase(False)
+            lForm.CaseFile.AgencyID = CourtGlobal.Globals.PartyAgencies.First.PartyID
+            lForm.fgCaseCharges(1, 1) = CourtGlobal.Globals.Statutes.First(Function(s) s.UserDefinedCode = "THEFT").StatuteID
+            Run(lForm, "fgCaseCharges_AfterEdit", lForm.fgCaseCharges, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1))
+            lForm.fgCaseCharges.Select(1, 1)
+            Dim lTimer As New Timer With {.Interval = 100}
+            AddHandler lTimer.Tick, Sub()
+                                        For Each lBox As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso f.Text.StartsWith("Duplicate ")).ToList
+                                            lTimer.Stop()
+                                            lBox.Controls.OfType(Of TextBox).Single.Text = "2.5"
+                                            lBox.DialogResult = DialogResult.OK
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            Try
+                Assert.Equal({"Invalid Value: Value Must Be Numeric"}, CourtFixture.MessagesOf(AddressOf lForm.DuplicateCharges))
+            Finally
+                lTimer.Dispose()
+            End Try
+            Assert.Single(lForm.CaseFile.CaseCharges)
+        End Using
+    End Sub
+
 End Class
 
 <Collection("Court")>
