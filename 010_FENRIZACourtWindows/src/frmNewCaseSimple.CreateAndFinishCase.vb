@@ -398,10 +398,10 @@ Partial Public Class frmNewCaseSimple
 
         Dim tempListSelectCase As Integer = 0
 
-        ' CaseSequenceNumber is copied from the base case on the co-defendant path, so zero
-        ' means a new case. When it is already set, none of these branches run and True is
-        ' still returned.
-        If _case.CaseSequenceNumber = 0 Then
+        ' CaseSequenceNumber is copied from the base case on the co-defendant path, so a case is
+        ' created when it is zero, or when it is a co-defendant case not yet created here. When
+        ' neither holds, none of these branches run and True is still returned.
+        If _case.CaseSequenceNumber = 0 OrElse (CodefendentBaseCaseID > 0 AndAlso Not _CreatedCase) Then
             If chkSeparateCasePerCharge.Checked = True Then
 
                 Dim newCaseCharge As cCaseCharge = Nothing

@@ -448,6 +448,29 @@ Public Class NewCaseSimpleTests
         End Try
     End Sub
 
+    ''' <summary>Create on a co-defendant case, which takes its base case's sequence number, creates the case.</summary>
+    <Fact>
+    Public Sub ACodefendantCaseIsCreated()
+        Dim lBase As cCase = CaseSearchTests.NewCase()
+        Dim lMain As frmMain = CaseSearchTests.MainForm()
+        Dim lCases As Form() = lMain.MdiChildren
+        Try
+            Using lForm As New frmNewCaseSimple(False, 0) With {.CodefendentBaseCaseID = lBase.CaseID}
+                lForm.Show()
+                Application.DoEvents()
+                lForm.fgParties(1, 1) = "DEF"
+                Assert.Empty(NewCaseTests.WithNewParty("Codefendant", Sub() GetType(frmNewCaseSimple).GetMethod("fgParties_AfterEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm.fgParties, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1)})))
+                Dim lNumber As String = lForm.CaseFile.CaseNumber
+                Assert.Empty(CourtFixture.MessagesOf(AddressOf lForm.btnFinishAdd.PerformClick))
+                Assert.Equal("CODEFENDANT", CStr(CourtTestData.Exec("SELECT n.LastOrBusinessName FROM tblCase c JOIN tblPartyName n ON n.PartyID = c.FirstDefendantID WHERE c.CaseNumber = @p0", lNumber)))
+            End Using
+        Finally
+            For Each lOpened As Form In lMain.MdiChildren.Except(lCases).ToList
+                CourtFixture.MessagesOf(AddressOf lOpened.Close)
+            Next
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>The charges grid names the arresting agency that a charge takes from the case.</summary>
