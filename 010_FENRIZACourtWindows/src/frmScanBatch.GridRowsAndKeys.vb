@@ -99,7 +99,7 @@ Partial Public Class frmScanBatch
     End Sub
     Private Sub DeleteCaseDocket(ByVal rowindex As Integer)
         If fg.IsDisposed OrElse fg.Disposing OrElse rowindex < fg.Rows.Fixed OrElse rowindex > fg.Rows.Count - 1 Then Exit Sub
-        Dim thisCaseDocket As cCaseDocket = TryCast(fg.Rows(fg.Row)(eCol.CaseDocket), cCaseDocket)
+        Dim thisCaseDocket As cCaseDocket = TryCast(fg.Rows(rowindex)(eCol.CaseDocket), cCaseDocket)
         If Not thisCaseDocket Is Nothing Then
             Dim tempcase As cCase = Nothing
             Try
@@ -125,7 +125,7 @@ Partial Public Class frmScanBatch
             thisCaseDocket.Delete(True)
         End If
         ' Clears the cell so the row no longer holds the deleted docket.
-        fg.Rows(fg.Row)(eCol.CaseDocket) = Nothing
+        fg.Rows(rowindex)(eCol.CaseDocket) = Nothing
     End Sub
     Private Sub ShowDocumentInViewer(ByVal updateImageCount As Boolean)
         If CurrentDocument Is Nothing Then Exit Sub

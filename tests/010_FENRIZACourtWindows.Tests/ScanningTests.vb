@@ -306,6 +306,22 @@ Public Class ScanningTests
         End Try
     End Sub
 
+    ''' <summary>Delete on a row given while another row is selected deletes the docket of the row given.</summary>
+    <Fact>
+    Public Sub DeleteRowDeletesTheDocketOfTheRowGiven()
+        Using lScan As New frmScanBatch
+            Dim lBatch As Integer = ScanNewBatch(lScan).ScanBatchID
+            Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            lScan.fg.Row = 3
+            lScan.GetType.GetMethod("utmMain_ToolClick", lFlags).Invoke(lScan, {lScan.utmMain, New ToolStripItemClickedEventArgs(lScan.btnStartDocket)})
+            Dim lFirst As Integer = Scalar("SELECT MIN(CaseDocketID) FROM tblCaseDocket WHERE ScanBatchID = @ID", lBatch)
+            lScan.fg.Row = 1
+            CourtFixture.MessagesOf(Sub() lScan.GetType.GetMethod("DeleteRow", lFlags).Invoke(lScan, {3}), DialogResult.Yes)
+            Assert.Equal(1, Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE ScanBatchID = @ID", lBatch))
+            Assert.Equal(1, Scalar("SELECT COUNT(*) FROM tblCaseDocket WHERE CaseDocketID = @ID", lFirst))
+        End Using
+    End Sub
+
 End Class
 
 ' Citation entry (Case > New From Batch > Citation Entry) on the batches that the transmitter
