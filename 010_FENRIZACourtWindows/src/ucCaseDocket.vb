@@ -183,9 +183,10 @@ Partial Public Class ucCaseDocket
             frmLook.LookupControl.ValueFieldName = "DocketCodeID"
             frmLook.LookupControl.ShowSearch = True
             If frmLook.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+              Dim bChanged As Boolean = DocketCodeChanged(CIntFromObj(frmLook.SelectedValue))
               CaseDocket.DocketCodeID = CIntFromObj(frmLook.SelectedValue)
               txtDocketCode.Text = Globals.DocketCodes(CaseDocket.DocketCodeID).DocketCode
-              If DocketCodeChanged(CaseDocket.DocketCodeID) Then
+              If bChanged Then
                 txtDocketText.Text = Globals.DocketCodes(CaseDocket.DocketCodeID).DocketText
               End If
             End If

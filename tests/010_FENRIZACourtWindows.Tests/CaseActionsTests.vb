@@ -210,6 +210,19 @@ Public Class CaseCopiesAndDocketTextTests
         Assert.Equal("MOTION FILED BY DEFENDANT", CaseActionsTests.Scalar("SELECT DocketText FROM tblCaseDocket WHERE CaseID = @CaseID", lCase.CaseID))
     End Sub
 
+    ''' <summary>A different docket code picked in a docket row's lookup fills in that code's docket text.</summary>
+    <Fact>
+    Public Sub ADocketCodePickedInTheLookupFillsInItsDocketText()
+        Dim lCodes As cDocketCode() = CourtGlobal.Globals.DocketCodes.Cast(Of cDocketCode).Where(Function(c) c.DocketText <> "").Take(2).ToArray
+        Using lRow As New ucCaseDocket(New cCaseDocket(CourtGlobal.Database) With {.DocketCodeID = lCodes(0).DocketCodeID})
+            Assert.Empty(CourtFixture.MessagesOf(Sub() AdminTesting.WithDialog(Of FENRIZA.DradaNo.frmLookup)(Sub(l)
+                                                                                                                  l.SelectedValue = lCodes(1).DocketCodeID
+                                                                                                                  l.DialogResult = DialogResult.OK
+                                                                                                              End Sub, Sub() GetType(ucCaseDocket).GetMethod("txtDocketCode_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lRow, {lRow.txtDocketCode, New KeyEventArgs(CourtGlobal.CourtKeys.DoLookup)}))))
+            Assert.Equal(lCodes(1).DocketText, lRow.txtDocketText.Text)
+        End Using
+    End Sub
+
 End Class
 
 ' The Fees tab's fee groups and the judge and documents that Copy Case, Transfer Case and Copy Dockets carry.
