@@ -109,7 +109,7 @@ Partial Public Class ucCaseDocketGridControl
         End If
         ' Signature buttons are all hidden when the control is read-only, or when the selection's
         ' document list is empty or holds any read-only document.
-        If [ReadOnly] OrElse (DocketSelection IsNot Nothing AndAlso DocketSelection.Documents(0) IsNot Nothing AndAlso (DocketSelection.Documents(1).Count() = 0 OrElse DocketSelection.Documents(1).ReadOnlyCount() > 0)) Then
+        If [ReadOnly] OrElse (DocketSelection IsNot Nothing AndAlso DocketSelection.Documents(0) IsNot Nothing AndAlso (DocketSelection.Documents(0).Count() = 0 OrElse DocketSelection.Documents(0).ReadOnlyCount() > 0)) Then
             btnaddSig0.Visible = False
             btnaddSig1.Visible = False
             btnaddSig2.Visible = False
