@@ -219,7 +219,7 @@ Public Class ucCaseReceiptItem
             ' Related fee checkboxes are offered only while something is outstanding on this fee.
             Dim Fees As cRelatedFee() = CourtGlobal.Globals.RelatedFees.GetRelatedFeesByFeeID(_FeeThumb.FeeID, _courtTypeID)
             Dim intHeight As Integer = 15
-            If Fees.Length > 0 Then
+            If Fees IsNot Nothing AndAlso Fees.Length > 0 Then
                 spcMain.Panel2Collapsed = False
                 Dim chkBox As CheckBox = Nothing
                 For Each Fee As cRelatedFee In Fees
