@@ -652,7 +652,7 @@ Public Class ucCitationVerfication
                 If fee.Assessed Then
                     e.Cancel = True
                 End If
-                If DirectCast(fee.Fee, cBaseFee).FeeType = FeeTypes.Fine AndAlso fee.CaseChargeID > 0 Then
+                If fee.Fee IsNot Nothing AndAlso DirectCast(fee.Fee, cBaseFee).FeeType = FeeTypes.Fine AndAlso fee.CaseChargeID > 0 Then
                     'don't cancel edit
                 Else
                     e.Cancel = True

@@ -1105,6 +1105,19 @@ Public Class CodefendantsFieldsAndSearchTests
         End Using
     End Sub
 
+    ''' <summary>Citation verification refuses to edit the base fine of a fee row with no fee chosen.</summary>
+    <Fact>
+    Public Sub CitationVerificationRefusesTheBaseFineOfAFeeWithNoFeeChosen()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.CaseFees.CreateNew()
+        Using lVerify As New ucCitationVerfication()
+            lVerify.CaseObject = lCase
+            Dim lRow As Integer = lVerify.fg.Rows.Fixed
+            Assert.Equal("(not selected)", lVerify.fg(lRow, 1))
+            Assert.False(lVerify.fg.StartEditing(lRow, 3))
+        End Using
+    End Sub
+
 End Class
 
 <Collection("Court")>
