@@ -57,6 +57,15 @@ Partial Public Class ucCitationViewer
             Me.ParentCase = pparentCase
             Me.CaseCharge = pparentcharge
             SetCitationControl(citation)
+            ' A charge whose statute or template is not found leaves no control chosen; the
+            ' standard grid shows the citation then.
+            If _citationControl Is Nothing Then
+                _citationGrid = New ucCitationGrid(citation)
+                _citationGrid.CaseCharge = CaseCharge
+                _citationGrid.Dock = DockStyle.Fill
+                sc.Panel1.Controls.Add(_citationGrid)
+                _citationControl = _citationGrid
+            End If
 
             If _citationControl IsNot Nothing Then
                 _citationControl.ParentCase = pparentCase

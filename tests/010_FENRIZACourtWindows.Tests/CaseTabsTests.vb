@@ -1118,6 +1118,17 @@ Public Class CodefendantsFieldsAndSearchTests
         End Using
     End Sub
 
+    ''' <summary>The citation viewer of a charge with no statute yet says so and shows the citation in the standard grid.</summary>
+    <Fact>
+    Public Sub TheCitationViewerOfAChargeWithNoStatuteShowsTheStandardGrid()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lViewer As ucCitationViewer = Nothing
+        Dim lShown As List(Of String) = CourtFixture.MessagesOf(Sub() lViewer = New ucCitationViewer(lCase.Citations.CreateNew(), lCase, lCase.CaseCharges.CreateNew()))
+        Assert.Equal({"Cannot Display Citation: This citation does not yet have a statue assigned"}, lShown.Distinct)
+        Assert.IsType(Of FENRIZA.Court.CivilTraffic.ucCitationGrid)(lViewer.CitationControl)
+        lViewer.Dispose()
+    End Sub
+
 End Class
 
 <Collection("Court")>
