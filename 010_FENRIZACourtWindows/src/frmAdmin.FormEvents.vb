@@ -82,12 +82,12 @@ Partial Public Class frmAdmin
                 e.Handled = True
 
             Case CourtKeys.DeleteRow, CourtKeys.DeleteRowForce
-                Dim bCanAdd As Boolean = False
-                If CurrentUser.Rights.CanAdd(_ActiveQuery.AccessRightName) Then
-                    bCanAdd = True
+                Dim bCanDelete As Boolean = False
+                If CurrentUser.Rights.CanDelete(_ActiveQuery.AccessRightName) Then
+                    bCanDelete = True
                 End If
 
-                If bCanAdd Then
+                If bCanDelete Then
                     ' Ctrl deletes the whole row from the focused grid's binding source. Shift
                     ' cuts the cell text to the clipboard. With no modifier the cell is just
                     ' cleared.

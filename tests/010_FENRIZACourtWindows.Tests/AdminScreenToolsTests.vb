@@ -188,6 +188,26 @@ Public Class AdminScreenToolsTests
             Assert.Equal(lAll, CType(lForm.bsAdmin.List, DataView).Count)
         End Using
     End Sub
+
+    ''' <summary>Ctrl+Delete, where a site binds it to DeleteRow, on a fee by a user who may add fees but not delete them is refused.</summary>
+    <Fact>
+    Public Sub DeleteRowIsRefusedWithoutTheDeleteRight()
+        Dim lRight As FENRIZALib.FENRIZARight = CourtGlobal.CurrentUser.Rights("Admin_tblFee")
+        Scalar("UPDATE tblCommandMap SET ShortCut = '" & CInt(Keys.Control Or Keys.Delete) & "' WHERE CommandName = 'DeleteRow'")
+        CourtGlobal.Globals.ClearGlobals("tblCommandMap")
+        Dim lKept As FENRIZALib.FENRIZARight.PermissionEnum = lRight.RightPermission
+        lRight.RightPermission = FENRIZALib.FENRIZARight.PermissionEnum.Add
+        Try
+            Using lForm = Opened("Admin_tblFee_3", "FeeCode", "FINE")
+                lForm.fg.Focus()
+                Assert.Equal({"Cannot Delete: You do not have permissions to delete from the Fees admin table."}, CourtFixture.MessagesOf(Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {New KeyEventArgs(Keys.Control Or Keys.Delete)}), DialogResult.No))
+            End Using
+        Finally
+            lRight.RightPermission = lKept
+            Scalar("UPDATE tblCommandMap SET ShortCut = '0' WHERE CommandName = 'DeleteRow'")
+            CourtGlobal.Globals.ClearGlobals("tblCommandMap")
+        End Try
+    End Sub
 End Class
 
 ' Roles and Rights as the Admin menu opens it, and a required field emptied in the admin grid.
