@@ -243,7 +243,7 @@ Public Class frmEditParty
 
     ''' <summary>
     ''' At this point the image control does not exist yet, so SetToolPermissions skips the images
-    ''' tool rights.
+    ''' tool rights; LoadPartyImages applies them.
     ''' </summary>
     Private Sub frmEditParty_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -481,8 +481,8 @@ Public Class frmEditParty
             If Me.ReadOnly Then sFormText = "View " & sFormText & " Detail" Else sFormText = "Edit " & sFormText
             If Me.Party IsNot Nothing Then sFormText &= " - PIN# " & Me.Party.ID.ToString & " (" & Me.Party.DisplayName & ")"
 
-            ' This narrows the images tool only when it runs after LoadPartyImages, which sets
-            ' ShowAddRemoveTools to True.
+            ' This reaches the images tool only when it runs after LoadPartyImages, which sets
+            ' ShowAddRemoveTools from the same right.
             If _ucPartyImages IsNot Nothing Then _ucPartyImages.ShowAddRemoveTools = Globals.Database.CurrentUser.Rights.CanUpdate("AccessPartyType_" + Me._Party.PrimaryPartyType)
 
             Me.Text = sFormText
@@ -809,7 +809,7 @@ Public Class frmEditParty
             _ucPartyImages = New ucPartyImages(_Party, Business.cCaseParty.CaseIDByCasePartyID(Me.CasePartyID))
             _ucPartyImages.Dock = DockStyle.Fill
             Me.pnlPartyImages.Controls.Add(_ucPartyImages)
-            _ucPartyImages.ShowAddRemoveTools = True
+            _ucPartyImages.ShowAddRemoveTools = Globals.Database.CurrentUser.Rights.CanUpdate("AccessPartyType_" + Me._Party.PrimaryPartyType)
         Catch ex As Exception
             CourtGlobal.ShowError(ex)
         End Try

@@ -143,4 +143,24 @@ Public Class PartySearchAndNewCaseChargeTests
         End Using
     End Sub
 
+    ''' <summary>A party whose type the user may only read, its tabs loaded once the editor is shown (as a merge reloads them), offers no Add or Remove on its images.</summary>
+    <Fact>
+    Public Sub ThePartyImagesOfATypeTheUserMayNotUpdateOfferNoAddOrRemove()
+        Dim lParty As New cParty(CourtGlobal.Database, CourtGlobal.Globals) With {.PrimaryPartyType = "DEF", .Active = True}
+        lParty.PartyNames.Add().LastOrBusinessName = "IMAGEREADER"
+        lParty.Save()
+        Dim lRight As FENRIZALib.FENRIZARight = CourtGlobal.CurrentUser.Rights("AccessPartyType_DEF")
+        Dim lKept As FENRIZALib.FENRIZARight.PermissionEnum = lRight.RightPermission
+        lRight.RightPermission = FENRIZALib.FENRIZARight.PermissionEnum.ReadOnly
+        Try
+            Using lForm As New frmEditParty(lParty, False, CourtGlobal.Globals)
+                lForm.Show()
+                lForm.LoadPartyInformation()
+                Assert.False(lForm.Controls.Find("pnlPartyImages", True).Single.Controls.OfType(Of ucPartyImages).Single.ShowAddRemoveTools)
+            End Using
+        Finally
+            lRight.RightPermission = lKept
+        End Try
+    End Sub
+
 End Class
