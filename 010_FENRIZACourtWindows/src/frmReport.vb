@@ -804,14 +804,16 @@ Public Class frmReport
     ''' <summary>
     ''' Signature tools carry Category "signature" and a key of "Signature" plus the QuerySave ID.
     ''' "Signature" is 9 characters, so "Signature42" gives 42. Remote tools carry Category
-    ''' "remotesignature" and fall through to Case Else. ManageSignatures allows any signature;
-    ''' ManageOwnSignature allows only one whose PartyID is the current user's.
+    ''' "remotesignature" and a key of "RemoteSignature" (15 characters) plus the ID, and take the
+    ''' same rights check. ManageSignatures allows any signature; ManageOwnSignature allows only
+    ''' one whose PartyID is the current user's.
     ''' </summary>
     Private Sub utmMain_ToolClick(sender As Object, e As ToolClickEventArgs) Handles utmMain.ToolClick
         Dim bHandled As Boolean = False
-        If String.Compare(e.Tool.SharedProps.Category, "signature", True) = 0 Then
+        Dim bRemote As Boolean = String.Compare(e.Tool.SharedProps.Category, "remotesignature", True) = 0
+        If bRemote OrElse String.Compare(e.Tool.SharedProps.Category, "signature", True) = 0 Then
             Dim bOwnSignature As Boolean = False
-            Dim iQSID As Integer = CIntFromString(e.Tool.Key.Substring(9))
+            Dim iQSID As Integer = CIntFromString(e.Tool.Key.Substring(If(bRemote, 15, 9)))
             If Not Rights.CanAccess("ManageSignatures") Then
                 If CurrentUser.Rights.CanAccess("ManageOwnSignature") AndAlso Me.CurrentReport.QuerySaveHeader.QuerySaves.Contains(iQSID) Then
                     If Me.CurrentReport.QuerySaveHeader.QuerySaves(iQSID).PartyID <> CurrentUser.PartyID Then
@@ -826,7 +828,7 @@ Public Class frmReport
                 End If
             End If
             bHandled = True
-            Me.ManageSignature(iQSID, False)
+            Me.ManageSignature(iQSID, bRemote)
         End If
         If Not bHandled Then
             Select Case e.Tool.Key

@@ -299,6 +299,25 @@ Public Class CalendarsAndReportsTests
         Next
     End Sub
 
+    ''' <summary>A signature chosen from a report's Remote Signature menu by a user who may manage no signature is refused, as one signed in person is.</summary>
+    <Fact>
+    Public Sub ARemoteSignatureIsRefusedWithoutTheSignatureRights()
+        Dim lRights As List(Of FENRIZALib.FENRIZARight) = {"ManageSignatures", "ManageOwnSignature"}.Select(Function(n) CourtGlobal.CurrentUser.Rights(n)).ToList
+        Dim lKept As List(Of FENRIZALib.FENRIZARight.PermissionEnum) = lRights.Select(Function(r) r.RightPermission).ToList
+        lRights.ForEach(Sub(r) r.RightPermission = FENRIZALib.FENRIZARight.PermissionEnum.NoAccess)
+        Try
+            Using lReport As New frmReport
+                Dim lTool As New Infragistics.Win.UltraWinToolbars.ButtonTool("RemoteSignature1")
+                lTool.SharedProps.Category = "remotesignature"
+                lReport.utmMain.Tools.Add(lTool)
+                Assert.Equal({"Insufficient Permissions: You do not have sufficient permissions to manage signatures."}, CourtFixture.MessagesOf(AddressOf lTool.PerformClick))
+            End Using
+        Finally
+            For i As Integer = 0 To lRights.Count - 1
+                lRights(i).RightPermission = lKept(i)
+            Next
+        End Try
+    End Sub
 End Class
 
 ' The calendars, reports, dashboard, options and in-court screens.
