@@ -94,6 +94,12 @@ Public NotInheritable Class Email
                     Next
                 End If
 
+                If Not bcc Is Nothing Then
+                    For Each s As String In bcc
+                        m.AddRecip(s, Nothing, False, True)
+                    Next
+                End If
+
                 If Not attachments Is Nothing Then
                     For Each attachmentPath As String In attachments
                         Try

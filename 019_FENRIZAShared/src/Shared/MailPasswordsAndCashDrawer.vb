@@ -61,6 +61,7 @@ Namespace FENRIZA.Shared.Email
     Public Class Mapi
         Private ReadOnly _To As New List(Of String)
         Private ReadOnly _Cc As New List(Of String)
+        Private ReadOnly _Bcc As New List(Of String)
         Private ReadOnly _Attachments As New List(Of String)
         Private _Error As String = ""
 
@@ -71,9 +72,9 @@ Namespace FENRIZA.Shared.Email
             Return True
         End Function
 
-        Public Sub AddRecip(ByVal pAddress As String, ByVal pName As String, ByVal pCc As Boolean)
+        Public Sub AddRecip(ByVal pAddress As String, ByVal pName As String, ByVal pCc As Boolean, Optional ByVal pBcc As Boolean = False)
             If String.IsNullOrWhiteSpace(pAddress) Then Exit Sub
-            If pCc Then _Cc.Add(pAddress.Trim) Else _To.Add(pAddress.Trim)
+            If pBcc Then _Bcc.Add(pAddress.Trim) Else If pCc Then _Cc.Add(pAddress.Trim) Else _To.Add(pAddress.Trim)
         End Sub
 
         Public Sub Attach(ByVal pFile As String)
@@ -87,6 +88,7 @@ Namespace FENRIZA.Shared.Email
                 Using lMessage As New MailMessage With {.From = New MailAddress("court@localhost"), .Subject = pSubject, .Body = pBody}
                     _To.ForEach(Sub(a) lMessage.To.Add(a))
                     _Cc.ForEach(Sub(a) lMessage.CC.Add(a))
+                    _Bcc.ForEach(Sub(a) lMessage.Bcc.Add(a))
                     _Attachments.ForEach(Sub(f) lMessage.Attachments.Add(New Attachment(f)))
                     Using lClient As New SmtpClient("localhost") With {.DeliveryMethod = SmtpDeliveryMethod.SpecifiedPickupDirectory, .PickupDirectoryLocation = MailPickupDirectory}
                         lClient.Send(lMessage)
@@ -106,6 +108,7 @@ Namespace FENRIZA.Shared.Email
         Public Sub Logoff()
             _To.Clear()
             _Cc.Clear()
+            _Bcc.Clear()
             _Attachments.Clear()
         End Sub
     End Class
