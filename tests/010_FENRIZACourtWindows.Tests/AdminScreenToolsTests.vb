@@ -193,7 +193,7 @@ Public Class AdminScreenToolsTests
     <Fact>
     Public Sub DeleteRowIsRefusedWithoutTheDeleteRight()
         Dim lRight As FENRIZALib.FENRIZARight = CourtGlobal.CurrentUser.Rights("Admin_tblFee")
-        Scalar("UPDATE tblCommandMap SET ShortCut = '" & CInt(Keys.Control Or Keys.Delete) & "' WHERE CommandName = 'DeleteRow'")
+        Exec("UPDATE tblCommandMap SET ShortCut = @p0 WHERE CommandName = 'DeleteRow'", CStr(CInt(Keys.Control Or Keys.Delete)))
         CourtGlobal.Globals.ClearGlobals("tblCommandMap")
         Dim lKept As FENRIZALib.FENRIZARight.PermissionEnum = lRight.RightPermission
         lRight.RightPermission = FENRIZALib.FENRIZARight.PermissionEnum.Add

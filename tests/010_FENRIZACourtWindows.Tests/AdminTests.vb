@@ -224,7 +224,7 @@ Public Class ToolsMenuTests
         Using lForm As New Form With {.Name = lName}
             PersistUI.PersistSaveControlData(Nothing, lForm, "")
         End Using
-        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM tblUserPreference WHERE ElementName = '" & lName & "|' AND UserID = " & CourtGlobal.CurrentUser.PartyID)))
+        Assert.Equal(1, CInt(Exec("SELECT COUNT(*) FROM tblUserPreference WHERE ElementName = @p0 AND UserID = @p1", lName & "|", CourtGlobal.CurrentUser.PartyID)))
     End Sub
 End Class
 
