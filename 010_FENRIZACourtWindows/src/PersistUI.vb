@@ -314,9 +314,9 @@ Module PersistUI
         ' ParentContainerName is stored but not used to match.
         pt2 = CourtGlobal.Globals.PersistTexts.Where(Function(x) x.FormName = pt.FormName AndAlso x.ElementName = pt.ElementName AndAlso x.ParentName = pt.ParentName AndAlso x.ControlName = pt.ControlName).FirstOrDefault
         If pt2 IsNot Nothing Then
-            ' If the text is unchanged and the element is not hidden, the existing record is
-            ' returned without saving.
-            If pt2.TextReplacement = pt.TextReplacement AndAlso Not pt.Hidden Then
+            ' If the text and the hidden state are unchanged, the existing record is returned
+            ' without saving.
+            If pt2.TextReplacement = pt.TextReplacement AndAlso pt2.Hidden = pt.Hidden Then
                 Return pt2.ToPersistText
             Else
                 ' A blank replacement that is not hidden means the default text applies, so the

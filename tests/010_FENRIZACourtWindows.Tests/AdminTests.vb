@@ -226,6 +226,15 @@ Public Class ToolsMenuTests
         End Using
         Assert.Equal(1, CInt(Exec("SELECT COUNT(*) FROM tblUserPreference WHERE ElementName = @p0 AND UserID = @p1", lName & "|", CourtGlobal.CurrentUser.PartyID)))
     End Sub
+
+    <Fact>
+    Public Sub AHiddenTextIsShownAgainWithItsReplacementUnchanged()
+        Dim lText As New FENRIZA.SharedRemoting.PersistText With {.FormName = "frmText" & Guid.NewGuid.ToString("N").Substring(0, 8), .ControlName = "lblName", .ElementName = "lblName", .TextReplacement = "Name", .Hidden = True}
+        PersistUI.PersistTextData(lText)
+        lText.Hidden = False
+        PersistUI.PersistTextData(lText)
+        Assert.False(CBool(Exec("SELECT Hidden FROM tblPersistText WHERE FormName = @p0", lText.FormName)))
+    End Sub
 End Class
 
 <Collection("Court")>
