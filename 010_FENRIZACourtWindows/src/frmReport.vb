@@ -416,13 +416,13 @@ Public Class frmReport
                 End If
             End If
 
-            ' CurrentReport is set to Nothing before Dispose so the setter detaches the event
-            ' handlers and the toolbar while the report is still alive.
+            ' CurrentReport is set to Nothing so the setter detaches the event handlers and the
+            ' toolbar. The report was disposed above when the form owns it (DisposeReport, or the
+            ' cached reports of Queue mode); otherwise it stays with the caller.
             If Me.CurrentReport IsNot Nothing Then
                 Dim cr As IReport = Me.CurrentReport
                 Me.CurrentReport = Nothing
                 cr.ClearQueryFields = True
-                cr.Dispose()
             End If
             If Me.DisposeReport Then
                 If Me._Report IsNot Nothing Then

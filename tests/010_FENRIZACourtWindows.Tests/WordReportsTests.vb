@@ -75,6 +75,18 @@ Public Class ReportQueueTests
         Assert.Equal(1, CInt(CourtGlobal.Database.ExecuteScalar("SELECT COUNT(*) FROM tblCase WHERE CaseID = " & lCase.CaseID)))
     End Sub
 
+    ''' <summary>A report window handed a report that its caller keeps (DisposeReport left False) leaves it undisposed on close.</summary>
+    <Fact>
+    Public Sub AReportKeptByItsCallerOutlivesTheReportWindow()
+        Dim lReport As IReport = bReport.CreateReport(CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CaseEvents", "Report"))
+        Using lForm As New frmReport(lReport)
+            lForm.Show()
+            lForm.Close()
+        End Using
+        Assert.NotNull(lReport.Query)
+        lReport.Dispose()
+    End Sub
+
     ''' <summary>A case's report printed again, as a docket's Print menu prints it, takes up the report saved the first time.</summary>
     <Fact>
     Public Sub ACaseReportPrintedAgainTakesUpItsSavedReport()
