@@ -971,7 +971,8 @@ Public Class frmReport
                                         ' updates the row's Status cell.
                                         Me.CurrentReport = nR
                                         nR.QuerySaveHeader = qsh
-                                        nR.SetDestinationObject(Me.CurrentCase)
+                                        ' The row's own case, as selecting the row loads it.
+                                        nR.SetDestinationObject(If(Me.GlobalCases IsNot Nothing AndAlso Me.GlobalCases.Contains(qsh.CaseID), Me.GlobalCases.GetByCaseID(qsh.CaseID), Nothing))
                                         nR.FinalizeReport(bFinalized, False, False)
                                         Dim aCase As cCase = Nothing
                                         If Me.GlobalCases IsNot Nothing AndAlso Me.GlobalCases.Contains(qsh.CaseID) Then
