@@ -67,10 +67,8 @@ Public Class frmExportOptions
         dialog.SupportMultiDottedExtensions = True
         dialog.ValidateNames = True
         If dialog.ShowDialog = DialogResult.OK Then
+            ' ExportList creates the file from this name, so a cancelled form leaves no file.
             Me.txtFileName.Text = dialog.FileName
-            ' The stream is opened here and kept for ExportList, which creates the file from the
-            ' typed name only when no stream was opened.
-            _fs = dialog.OpenFile
 
         End If
         dialog = Nothing
