@@ -102,7 +102,7 @@ Partial Public Class cWordReport
         End Sub
 
         Private Parent As cWordReport
-        Private _app As Application
+        Friend _app As Application
 
 #Region " Printer Name "
 
@@ -1897,6 +1897,16 @@ Partial Public Class cWordReport
     Public Overloads Sub Dispose()
         Me.Dispose(True)
         GC.SuppressFinalize(Me)
+    End Sub
+    ''' <summary>
+    ''' Quits the Word instance that ReportPrintOptions started for the printer.
+    ''' </summary>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso Me._PrintOptions IsNot Nothing AndAlso CType(Me._PrintOptions, ReportPrintOptions)._app IsNot Nothing Then
+            CType(Me._PrintOptions, ReportPrintOptions)._app.Quit(False)
+            CType(Me._PrintOptions, ReportPrintOptions)._app = Nothing
+        End If
+        MyBase.Dispose(disposing)
     End Sub
 #End Region
     ''' <summary>
