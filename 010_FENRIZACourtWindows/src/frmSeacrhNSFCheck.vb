@@ -370,10 +370,10 @@ Public Class frmSeacrhNSFCheck
 
                 c = CType(C1, ComboBox)
                 If c.Name.StartsWith("cbo") = False OrElse
-                    String.Compare(c.SelectedText, "none", True) = 0 Then Continue For
-                If String.Compare(c.SelectedText, "true", True) = 0 Then
+                    String.Compare(c.Text, "none", True) = 0 Then Continue For
+                If String.Compare(c.Text, "true", True) = 0 Then
                     fieldValue = "1"
-                ElseIf String.Compare(c.SelectedText, "false", True) = 0 Then
+                ElseIf String.Compare(c.Text, "false", True) = 0 Then
                     fieldValue = "0"
                 Else
                     Continue For
