@@ -156,7 +156,7 @@ Public Class frmSeacrhNSFCheck
         Select Case e.KeyData
             Case Keys.Enter
                 If ugTransactions.Focused Then
-                    If TransactionID > 0 Then
+                    If CaseID > 0 OrElse TransactionID > 0 Then
                         Me.DialogResult = System.Windows.Forms.DialogResult.OK
                     Else
                         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel

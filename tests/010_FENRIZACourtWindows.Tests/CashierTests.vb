@@ -365,6 +365,17 @@ Public Class CashierReceiptsAndCloseoutsTests
         Assert.True(lCashier.btnNew.Enabled)
         Assert.DoesNotContain(CashierTests.Through(AddressOf lCashier.Close), Function(m) m.Contains("Transaction in progress") OrElse m.Contains("Invalid Value"))
     End Sub
+    ''' <summary>Enter on a found NSF check row that names a case accepts the row, as a double-click does.</summary>
+    <Fact>
+    Public Sub EnterOnAnNSFCheckSearchRowOfACaseAcceptsIt()
+        Using lForm As New frmSeacrhNSFCheck
+            lForm.Show()
+            lForm.Search("SELECT TOP 1 0 AS TransactionID, 0 AS ReceiptNumber, NULL AS CashierDate, CaseID FROM tblCase ORDER BY CaseID")
+            lForm.ugTransactions.Focus()
+            GetType(frmSeacrhNSFCheck).GetMethod("frmOpenReceipt_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, {lForm, New KeyEventArgs(Keys.Enter)})
+            Assert.Equal(DialogResult.OK, lForm.DialogResult)
+        End Using
+    End Sub
 End Class
 
 <Collection("Court")>
