@@ -216,7 +216,7 @@ Partial Public Class ucCaseDocket
       End Try
     End Sub
 
-    Public Sub txtDocketText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDocketText.KeyDown, txtDocketText.KeyDown
+    Public Sub txtDocketText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDocketText.KeyDown
       Try
         Select Case e.KeyData
           Case System.Windows.Forms.Keys.Tab
@@ -263,7 +263,7 @@ Partial Public Class ucCaseDocket
       End Try
     End Function
 
-    Private Sub txtDocketText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDocketText.TextChanged, txtDocketText.TextChanged
+    Private Sub txtDocketText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDocketText.TextChanged
       Try
         SetNumberLinesOnDocketText()
       Catch ex As Exception
@@ -288,7 +288,7 @@ Partial Public Class ucCaseDocket
     End Sub
 
 
-    Private Sub Control_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, lblAutoDocket.GotFocus, dtpDocketDate.GotFocus, txtDocketText.GotFocus, txtDocketText.GotFocus, txtDocketCode.GotFocus, lblImage.GotFocus
+    Private Sub Control_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, lblAutoDocket.GotFocus, dtpDocketDate.GotFocus, txtDocketText.GotFocus, txtDocketCode.GotFocus, lblImage.GotFocus
       Try
         msSelectedControlName = CType(sender, Control).Name
         If TypeOf sender Is TextBox AndAlso CType(sender, TextBox).Name = "txtDocketText" Then
@@ -309,7 +309,7 @@ Partial Public Class ucCaseDocket
         ShowError(ex, "")
       End Try
     End Sub
-    Private Sub Control_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick, lblAutoDocket.MouseClick, txtDocketText.MouseClick, txtDocketText.MouseClick, txtDocketCode.MouseClick, lblImage.MouseClick, lblSelectEnd.MouseClick
+    Private Sub Control_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick, lblAutoDocket.MouseClick, txtDocketText.MouseClick, txtDocketCode.MouseClick, lblImage.MouseClick, lblSelectEnd.MouseClick
       Try
         If mbSelecting = False Then
           mbSelecting = True

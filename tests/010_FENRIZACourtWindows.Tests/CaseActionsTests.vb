@@ -223,6 +223,22 @@ Public Class CaseCopiesAndDocketTextTests
         End Using
     End Sub
 
+    ''' <summary>Down in a docket row's text steps the selection to the entry before it, one entry per key.</summary>
+    <Fact>
+    Public Sub DownInADocketRowsTextStepsOneEntry()
+        Dim lCase As New cCase(CourtGlobal.Database, CourtGlobal.Globals)
+        lCase.Load(CaseActionsTests.NewCaseWithDockets("FIRST", "SECOND", "THIRD").CaseID)
+        Using lHost As New Form With {.Width = 1000, .Height = 700}
+            Dim lControl As New ucCaseDocketsControl(lCase) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lControl)
+            lHost.Show()
+            Dim lDockets As ucCaseDockets = CType(lControl.pnlDockets.Controls("ucDockets"), ucCaseDockets)
+            Dim lFrom As Integer = lCase.CaseDockets.IndexOf(lDockets.SelecteducCaseDocket.CaseDocket)
+            Assert.Empty(CourtFixture.MessagesOf(Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lDockets.SelecteducCaseDocket.txtDocketText, {New KeyEventArgs(Keys.Down)})))
+            Assert.Equal((lFrom + 2) Mod 3, lCase.CaseDockets.IndexOf(lDockets.SelecteducCaseDocket.CaseDocket))
+        End Using
+    End Sub
+
 End Class
 
 ' The Fees tab's fee groups and the judge and documents that Copy Case, Transfer Case and Copy Dockets carry.
