@@ -152,7 +152,7 @@ Partial Public Class frmScanBatch
         If _allowShowDocumentInViewer Then
             ' CurrentDocument is re-resolved by page sequence against the docket's own page list.
             CurrentDocument = CaseDocket.Documents(0).FirstOrDefault(Function(d) d.PageSequence = PageSequence)
-            Viewer.SetPageNumber(CurrentDocument.PageSequence)
+            Viewer.SetPageNumber(PageSequence)
         End If
         If updateImageCount Then Viewer.UpdateImageCount()
     End Sub
