@@ -187,8 +187,8 @@ Public Class ucImageWithGrid
         If fgDocsGrid.Row >= 0 AndAlso fgDocsGrid.Row < fgDocsGrid.Rows.Count Then
             ' Fetch document set
             Dim docs As FENRIZA.Court.Business.cDocuments = TryCast(fgDocsGrid.Rows(fgDocsGrid.Row).UserData, FENRIZA.Court.Business.cDocuments)
-            ' Rows whose UserData is not a document set, including header rows, leave the viewer
-            ' unchanged.
+            ' Rows that hold neither a document set nor a single document, including header rows,
+            ' leave the viewer unchanged.
             If Not docs Is Nothing Then
                 ' Both are cleared first, so only the one assigned below is set when FirstPage
                 ' runs.
@@ -200,6 +200,9 @@ Public Class ucImageWithGrid
                 Else
                     _viewer.Documents = docs
                 End If
+                _viewer.FirstPage()
+            ElseIf TypeOf fgDocsGrid.Rows(fgDocsGrid.Row).UserData Is FENRIZA.Court.Business.cDocument Then
+                _viewer.CurrentDocument = CType(fgDocsGrid.Rows(fgDocsGrid.Row).UserData, FENRIZA.Court.Business.cDocument)
                 _viewer.FirstPage()
             End If
         End If

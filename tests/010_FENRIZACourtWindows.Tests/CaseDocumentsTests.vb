@@ -172,6 +172,22 @@ Public Class CaseDocumentsTests
         End Using
     End Sub
 
+    ''' <summary>A grid of single documents shows the document of the row picked.</summary>
+    <Fact>
+    Public Sub AGridOfSingleDocumentsShowsTheRowPicked()
+        Dim lSets As cDocuments() = {New cDocuments(CourtGlobal.Database), New cDocuments(CourtGlobal.Database)}
+        For Each lSet As cDocuments In lSets
+            lSet.Add(New cDocument(CourtGlobal.Database) With {.DocumentImage = {1, 2, 3}, .DocumentExtension = "tif", .DocumentSequence = 1, .PageSequence = 1})
+        Next
+        Using lHost As New Form With {.Width = 1000, .Height = 700}, lControl As New ucImageWithGrid("Images", lSets.Select(Function(s) s.First).ToList) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lControl)
+            lHost.Show()
+            lControl.fgDocsGrid.Row = 2
+            lControl.fgDocsGrid.Row = 1
+            Assert.Same(lSets(0), lControl.SplitContainer1.Panel2.Controls.OfType(Of FENRIZA.Court.CivilTraffic.ImageViewer).Single.Documents)
+        End Using
+    End Sub
+
 End Class
 
 ' The case screen's Case File Location (storage items, check out and in), note
