@@ -46,7 +46,6 @@ Public Class ucChargeGrid
         CaseCharge = _caseCharge
 
         AddHandler pttInitialStatuteCode.GotFocus, AddressOf txtStatute_GotFocus
-        AddHandler pttInitialStatuteCode.KeyDown, AddressOf txtStatute_KeyDown
         SetCaseTypeVisibility(False)
     End Sub
 

@@ -210,6 +210,21 @@ Public Class CitationEntryTests
     End Sub
 
     <Fact>
+    Public Sub F8InTheStatuteBoxMovesOneStepOn()
+        Dim lSteps As Integer = 0
+        Dim lStep As ucChargeGrid.NextStepEventHandler = Sub(sender, e) lSteps += 1
+        AddHandler ucChargeGrid.NextStep, lStep
+        Try
+            Using lGrid As New ucChargeGrid()
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lGrid.pttInitialStatuteCode, {New KeyEventArgs(Keys.F8)})
+            End Using
+        Finally
+            RemoveHandler ucChargeGrid.NextStep, lStep
+        End Try
+        Assert.Equal(1, lSteps)
+    End Sub
+
+    <Fact>
     Public Sub PartyKeyedInThePartyGridIsLookedUpAndPicked()
         Dim lLast As String = "ZQ" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
         Dim lParty As New cParty(_DL.DataBase, _DL.Globals) With {.Active = True}
