@@ -113,9 +113,8 @@ Public Class ucTemplateEditor
         PopulateAddNewTableCombo()
         fgQuestions.Rows(0).AllowEditing = False
 
-        ' Deleted objects are skipped when rows are filled, but they still count toward
-        ' Rows.Count.
-        fgQuestions.Rows.Count = 1 + TOs.Count()
+        ' Deleted objects are skipped when rows are filled, and get no row.
+        fgQuestions.Rows.Count = 1 + TOs.Count(Function(o) Not o.IsDeleted)
         fgQuestions.Cols.Fixed = 0
         fgQuestions.Cols(0).Width = 150
 

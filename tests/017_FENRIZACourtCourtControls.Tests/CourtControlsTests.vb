@@ -460,6 +460,20 @@ Public Class TemplateEditorTests
     End Sub
 
     <Fact>
+    Public Sub ADeletedQuestionLeavesTheGrid()
+        Dim lTemplate As New cTemplate(_F.Globals.Database, _F.Globals)
+        lTemplate.Load(NewTemplate())
+        Using lForm As New frmTemplateEditor(lTemplate)
+            lForm.Show()
+            Dim lGrid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(lForm, "fgQuestions")
+            lGrid.Row = 1
+            Click(lForm, "btnDeleteSelected")
+            Assert.Equal(2, lGrid.Rows.Count)
+            Assert.Equal("Second", CStr(lGrid(1, 0)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CancelLeavesTheStoredTemplate()
         Dim lID As Integer = NewTemplate()
         Edit(lID, DialogResult.Cancel)
