@@ -588,7 +588,8 @@ Public Class ucLookup
             If Me.ShowSearch Then
                If Me.ug.Focused Then
                   'Select the first TextBox if none is selected
-                  Me.pnlSearchControls.Controls.Item(Me.pnlSearchControls.Controls.Count - 1).Controls.Item(2).Focus()
+                  CType(Me.pnlSearchControls.Controls.Item(Me.pnlSearchControls.Controls.Count - 1), ucSearchBox).txtSearch.Focus()
+                  Exit Sub
                Else
                   Me.ug.Focus()
                End If

@@ -307,6 +307,26 @@ Public Class LookupKeyTests
     End Sub
 
     <Fact>
+    Public Sub TheFocusOnSearchKeyInTheGridMovesToTheSearchBox()
+        Dim lTable As New DataTable
+        lTable.Columns.Add("Code", GetType(String))
+        lTable.Rows.Add("FTA")
+        Dim lKeys As StaticInfo.DelegateTypeGetKeybindByName = StaticInfo.delGetKeybindByName
+        StaticInfo.delGetKeybindByName = Function(n) If(n = "FocusOnSearch", Keys.F3, Keys.None)
+        Try
+            Using lForm As New frmLookup With {.DataSource = lTable, .ValueFieldName = "Code", .ShowSearch = True}
+                lForm.LookupControl.GridColumns.Add(New FENRIZAColumnInfo("Code"))
+                lForm.Show()
+                lForm.LookupControl.GridObject.Focus()
+                lForm.LookupControl.DoParentKeyDown(lForm, New KeyEventArgs(Keys.F3))
+                Assert.True(lForm.LookupControl.Controls.Find("txtSearch", True).Single.Focused)
+            End Using
+        Finally
+            StaticInfo.delGetKeybindByName = lKeys
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ValuesSeparatedByPipesInASearchBoxEachFindTheirRows()
         Dim lTable As New DataTable
         lTable.Columns.Add("Code", GetType(String))
