@@ -55,7 +55,7 @@ Partial Public Class ucForeclosureRedemption
         Set(value As Business.cCase)
             ' The current case is saved before the identity check, so assigning the same case
             ' again still saves it but returns without rebuilding the display. Assigning Nothing
-            ' saves the old case and then calls SetupDisplay with no case.
+            ' saves the old case and then lets go of it in SetupDisplay.
             If Not _case Is Nothing Then
                 _case.Save()
             End If
@@ -243,8 +243,9 @@ Partial Public Class ucForeclosureRedemption
     Private Sub SetupDisplay()
 
         ' ClassObject is set before the grids are refreshed so the base control works against the
-        ' current case.
-        Me.ClassObject = _case.ToBaseItem
+        ' current case. With no case there is nothing to display.
+        Me.ClassObject = _case?.ToBaseItem
+        If _case Is Nothing Then Return
 
         RefreshFgRedemptionParties(1)
 

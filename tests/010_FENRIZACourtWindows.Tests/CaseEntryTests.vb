@@ -88,6 +88,21 @@ Public Class CaseEntryTests
     End Sub
 
     <Fact>
+    Public Sub AForeclosureRedemptionTabLetsGoOfItsCaseWhenTheCaseIsCleared()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Using lHost As New Form With {.Width = 1400, .Height = 900}
+            Dim lTab As New ucForeclosureRedemption(lCase) With {.Dock = DockStyle.Fill}
+            lHost.Controls.Add(lTab)
+            lHost.Show()
+            Assert.Empty(CourtFixture.MessagesOf(Sub()
+                                                     lTab.CaseObject = lCase
+                                                     lTab.CaseObject = Nothing
+                                                 End Sub))
+            Assert.Null(lTab.ClassObject)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ALegalDescriptionUploadedTwiceKeepsOneDocketAndShowsReplace()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         lCase.CaseParcels.CreateNew()
