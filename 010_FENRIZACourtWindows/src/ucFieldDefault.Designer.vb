@@ -168,7 +168,7 @@ Partial Class ucFieldDefault
         Me.CheckBox1.AutoSize = True
         Me.CheckBox1.Location = New System.Drawing.Point(485, 34)
         Me.CheckBox1.Name = "CheckBox1"
-        Me.fenriZaClassAssigner1.SetFENRIZAClassField(Me.CheckBox1, "FieldVisible")
+        Me.fenriZaClassAssigner1.SetFENRIZAClassField(Me.CheckBox1, "UniqueOn")
         Me.fenriZaClassAssigner1.SetFENRIZAClassProperty(Me.CheckBox1, "FieldDefault")
         Me.CheckBox1.Size = New System.Drawing.Size(75, 17)
         Me.CheckBox1.TabIndex = 9

@@ -293,6 +293,24 @@ Public Class AdminQueriesAndSettingsTests
         Assert.Equal("System", Scalar("SELECT ISNULL(SettingCategory, '') FROM tblSetting WHERE SettingKey = 'AdminEditCategory'"))
         Scalar("DELETE FROM tblSetting WHERE SettingKey = 'AdminEditCategory'")
     End Sub
+
+    ''' <summary>The field default editor's Unique On box shows and sets the field default's UniqueOn, not its visibility.</summary>
+    <Fact>
+    Public Sub TheFieldDefaultEditorsUniqueOnBoxShowsAndSetsUniqueOn()
+        Dim lDefault As New cFieldDefault(CourtGlobal.Database) With {.FieldVisible = True, .UniqueOn = False}
+        Using lHost As New Form
+            Dim lEditor As New ucFieldDefault()
+            lHost.Controls.Add(lEditor)
+            lHost.Show()
+            lEditor.FieldDefault = lDefault
+            Assert.False(lEditor.CheckBox1.Checked)
+            lEditor.CheckBox1.Focus()
+            lEditor.CheckBox1.Checked = True
+            lEditor.chkVisible.Focus()
+        End Using
+        Assert.True(lDefault.UniqueOn)
+        Assert.True(lDefault.FieldVisible)
+    End Sub
 End Class
 
 ' The fee groups' admin screen and the admin screen's child rows.
