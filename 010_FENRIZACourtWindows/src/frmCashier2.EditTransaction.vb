@@ -50,6 +50,7 @@ Partial Public Class frmCashier2
             Dim lReport As IReport
             lReport = bReport.CreateReport(lQuery)
             Dim lForm As New frmReport(lReport)
+            lForm.DisposeReport = True
             lForm.MdiParent = CourtGlobal.HandleToMainForm
             lForm.Text = lQuery.Description & vbNewLine & _transaction.ToString
             lForm.DisplayReport()
