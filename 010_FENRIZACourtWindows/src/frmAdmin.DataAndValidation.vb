@@ -294,8 +294,9 @@ Partial Public Class frmAdmin
 
     Public Shared Function ValidData(pColumn As DataColumn, pcFieldDefault As cFieldDefault, pObject As Object) As Integer
         'Valid Data=0, Invalid Data=1, Required Data Missing=2
-        If pObject Is Nothing And pcFieldDefault.IsRequired Then
-            Return 2 'Required Data Missing
+        If pObject Is Nothing OrElse IsDBNull(pObject) Then
+            If pcFieldDefault.IsRequired Then Return 2 'Required Data Missing
+            Return 0    'Return Valid Data
         End If
         Select Case FENRIZALib.Conversion.ConvertStringToDBType(pColumn.DataType.Name)
             Case DbType.Int16, DbType.Int32, DbType.Int64

@@ -261,6 +261,15 @@ Public Class RightsEditorAndRequiredFieldTests
             Assert.Contains("FTA", lView.Cast(Of DataRowView).Select(Function(r) CStr(r("Code"))))
         End Using
     End Sub
+
+    ''' <summary>An empty number is missing where its field is required and valid where it is not, whether the cell holds a null or no value at all.</summary>
+    <Fact>
+    Public Sub AnEmptyNumberIsMissingOnlyWhereItsFieldIsRequired()
+        Dim lColumn As New DataColumn("FeeBaseAmount", GetType(Integer))
+        Dim lRequired As New cFieldDefault(CourtGlobal.Database, CourtGlobal.Globals) With {.IsRequired = True}
+        Dim lOptional As New cFieldDefault(CourtGlobal.Database, CourtGlobal.Globals)
+        Assert.Equal({2, 0, 0}, {frmAdmin.ValidData(lColumn, lRequired, DBNull.Value), frmAdmin.ValidData(lColumn, lOptional, DBNull.Value), frmAdmin.ValidData(lColumn, lOptional, Nothing)})
+    End Sub
 End Class
 
 ' The Admin menu's screens: a query's court types and a setting's category.
