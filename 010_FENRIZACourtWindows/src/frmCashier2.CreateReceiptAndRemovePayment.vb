@@ -294,6 +294,7 @@ Partial Public Class frmCashier2
                         CType(Globals.OpenCases(nCaseID), cGlobal.OpenCaseInfo).CaseObject.CaseBonds(tpayment.CaseBondID).BondAmountAvailable += detail.TotalFee
                      Else
                         Dim tCaseBond As New cCaseBond(Globals.Database, Globals)
+                        tCaseBond.Load(tpayment.CaseBondID)
                         tCaseBond.BondAmountAvailable += detail.TotalFee
                         tCaseBond.Save()
                         tCaseBond.Dispose()
