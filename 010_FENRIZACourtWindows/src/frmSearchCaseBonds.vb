@@ -112,7 +112,7 @@ Public Class frmSearchCaseBonds
     End Property
     Private Sub LoadCaseBonds()
         If CaseBonds IsNot Nothing Then
-            CaseBonds.Clear()
+            CaseBonds = New cCaseBonds(CourtGlobal.Database, CourtGlobal.Globals)
         End If
         If CurrentCase IsNot Nothing Then
             CaseBonds = _Case.CaseBonds

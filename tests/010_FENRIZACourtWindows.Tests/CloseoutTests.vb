@@ -107,4 +107,18 @@ Public Class CloseoutTests
         End Using
     End Sub
 
+    ''' <summary>The bond search given bonds, then a case chosen twice: it lists the case's bond each time and leaves the bonds it was given as they were.</summary>
+    <Fact>
+    Public Sub ACaseChosenInTheBondSearchLeavesTheBondsItHeldBefore()
+        Dim lHeld As New cCaseBonds(CourtGlobal.Database, CourtGlobal.Globals)
+        lHeld.CreateNew()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        lCase.CaseBonds.CreateNew()
+        Using lSearch As New frmSearchCaseBonds With {.CaseBonds = lHeld}
+            lSearch.CurrentCase = lCase
+            lSearch.CurrentCase = lCase
+            Assert.Equal({1, 1}, {lHeld.Count, lSearch.CaseBonds.Count})
+        End Using
+    End Sub
+
 End Class
