@@ -1227,7 +1227,7 @@ Public Class ucPaymentPlans : Inherits DradaNo.FENRIZAUserControl
                 For i = 1 To sender.Query.QueryAutoDocket.Documents(0).Count()
                     ccd.Documents(0).CreateNew()
                     ccd.Save()
-                    ccd.Documents(0).Items(0).SaveImage(sender.ExportToStream(IReport.ExportFormatType.PortableDocFormat), True, 0, True, "", True, True)
+                    ccd.Documents(0).Items(ccd.Documents(0).Count - 1).SaveImage(sender.ExportToStream(IReport.ExportFormatType.PortableDocFormat), True, 0, True, "", True, True)
 
                 Next
             Next
