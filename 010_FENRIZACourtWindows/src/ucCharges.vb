@@ -1001,12 +1001,12 @@ Public Class ucCharges
 
             Case Keys.Control Or Keys.Shift Or Keys.Up
                 If Not [ReadOnly] AndAlso CourtGlobal.Rights.CanAccess("AllowChargeResequence") Then
-                    IncreaseCountCharge()
+                    DecreaseCountCharge()
                 End If
 
             Case Keys.Control Or Keys.Shift Or Keys.Down
                 If Not [ReadOnly] AndAlso CourtGlobal.Rights.CanAccess("AllowChargeResequence") Then
-                    DecreaseCountCharge()
+                    IncreaseCountCharge()
                 End If
         End Select
     End Sub

@@ -71,6 +71,18 @@ Public Class CaseEntryTests
         Assert.Equal(3, Count("SELECT SUM(ChargeCount) FROM tblCaseCharge WHERE CaseID = @CaseID", lCase.CaseID))
     End Sub
 
+    ''' <summary>The move-up key (Ctrl+Shift+Up) moves the charge up one count, as the tool strip's Move Up does.</summary>
+    <Fact>
+    Public Sub TheMoveUpKeyMovesAChargeUpOneCount()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharges As ucCharges = Tab(Of ucCharges)(CaseSearchTests.OpenCase(lCase.CaseID), "ucCharges")
+        lCharges.AddNewCharge()
+        lCharges.AddNewCharge()
+        Dim lLast As cCaseCharge = lCharges.CurrentCharge
+        GetType(ucCharges).GetMethod("fgCharges_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lCharges, {lCharges.fgCharges, New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.Up)})
+        Assert.Equal(1, lLast.ChargeCount)
+    End Sub
+
     <Fact>
     Public Sub AForeclosureParcelTabOpensAndKeepsTheCountyChosen()
         Dim lCase As cCase = CaseSearchTests.NewCase()
