@@ -739,92 +739,99 @@ Public Class ucCharges
             chg = InputBox("How many times would you like to copy this charge?", "Duplicate " & CurrentCharge.ToString())
             ' InputBox returns an empty string on Cancel, so nothing happens.
             If chg.Length > 0 Then
-
-                _loading = True
-                _PreventRebind = True
-                If IsNumeric(chg.Trim) Then
-
-                    Dim pCC As FENRIZA.Court.Business.cCaseCharge
-                    Dim pCit As FENRIZA.Court.Business.cCitation = Nothing
-                    Dim ocSentenceProv As FENRIZA.Court.Business.cCaseChargeSentenceProvision
-                    Dim ocSpecialSentenceProv As FENRIZA.Court.Business.cCaseChargeSpecialSentenceProvision
-                    Dim ocProbCond As FENRIZA.Court.Business.cCaseChargeProbationCondition
-                    System.Windows.Forms.Application.UseWaitCursor = True
+                Try
                     _loading = True
-                    ' Convert.ToInt32 rejects text that IsNumeric accepts, such as "2.5". A count
-                    ' of 0 or less creates nothing, but the charges are still resequenced and the
-                    ' grid rebound.
-                    NewCharges = Convert.ToInt32(chg)
-                    'Create charges
-                    For iCount As Integer = 1 To NewCharges
+                    _PreventRebind = True
+                    If IsNumeric(chg.Trim) Then
 
-                        pCC = CurrentCharge.ParentCaseCharges.CreateNew
-                        Dim copyCitationID As Integer = 0
-                        Dim copyCitationCaseDocketID As Integer = 0
-                        If Not CurrentCharge.Citation Is Nothing Then
-                            pCC.InitialStatuteID = CurrentCharge.InitialStatuteID
-                            copyCitationID = pCC.CitationID
-                            If Not pCC.Citation Is Nothing Then copyCitationCaseDocketID = pCC.Citation.CaseDocketID
-                        End If
+                        Dim pCC As FENRIZA.Court.Business.cCaseCharge
+                        Dim pCit As FENRIZA.Court.Business.cCitation = Nothing
+                        Dim ocSentenceProv As FENRIZA.Court.Business.cCaseChargeSentenceProvision
+                        Dim ocSpecialSentenceProv As FENRIZA.Court.Business.cCaseChargeSpecialSentenceProvision
+                        Dim ocProbCond As FENRIZA.Court.Business.cCaseChargeProbationCondition
+                        System.Windows.Forms.Application.UseWaitCursor = True
+                        _loading = True
+                        ' Convert.ToInt32 rejects text that IsNumeric accepts, such as "2.5". A count
+                        ' of 0 or less creates nothing, but the charges are still resequenced and the
+                        ' grid rebound.
+                        NewCharges = Convert.ToInt32(chg)
+                        'Create charges
+                        For iCount As Integer = 1 To NewCharges
 
-                        CurrentCharge.CopyTo(pCC, Nothing)
+                            pCC = CurrentCharge.ParentCaseCharges.CreateNew
+                            Dim copyCitationID As Integer = 0
+                            Dim copyCitationCaseDocketID As Integer = 0
+                            If Not CurrentCharge.Citation Is Nothing Then
+                                pCC.InitialStatuteID = CurrentCharge.InitialStatuteID
+                                copyCitationID = pCC.CitationID
+                                If Not pCC.Citation Is Nothing Then copyCitationCaseDocketID = pCC.Citation.CaseDocketID
+                            End If
 
-                        ' CopyTo also copies the source's CitationID. Restoring the value read
-                        ' before the copy keeps each duplicate on its own citation record, or on 0
-                        ' when the source has no citation. The source citation's data is then
-                        ' copied onto that record, and only its docket link is kept.
-                        pCC.CitationID = copyCitationID
-                        ' Each copy gets the collection's count as its temporary number.
-                        ' ResequenceCharges after the loop gives the final numbers.
-                        pCC.InitialSequenceNumber = CurrentCharge.ParentCaseCharges.Count()
-                        pCC.ChargeCount = pCC.InitialSequenceNumber
-                        If Not pCC.Citation Is Nothing Then
-                            pCit = pCC.Citation
-                            CurrentCharge.Citation.CopyTo(pCit, Nothing)
-                            pCit.CaseDocketID = copyCitationCaseDocketID
-                            pCit.Save()
-                        End If
+                            CurrentCharge.CopyTo(pCC, Nothing)
 
-                        'copy the charges sentence provisions to the dup charge
-                        Dim ocCCSP As FENRIZA.Court.Business.cCaseChargeSentenceProvision = Nothing
-                        For i As Integer = 0 To CurrentCharge.CaseChargeSentenceProvisions.Count - 1
-                            ocCCSP = CType(CurrentCharge.CaseChargeSentenceProvisions.ElementAt(i), FENRIZA.Court.Business.cCaseChargeSentenceProvision)
+                            ' CopyTo also copies the source's CitationID. Restoring the value read
+                            ' before the copy keeps each duplicate on its own citation record, or on 0
+                            ' when the source has no citation. The source citation's data is then
+                            ' copied onto that record, and only its docket link is kept.
+                            pCC.CitationID = copyCitationID
+                            ' Each copy gets the collection's count as its temporary number.
+                            ' ResequenceCharges after the loop gives the final numbers.
+                            pCC.InitialSequenceNumber = CurrentCharge.ParentCaseCharges.Count()
+                            pCC.ChargeCount = pCC.InitialSequenceNumber
+                            If Not pCC.Citation Is Nothing Then
+                                pCit = pCC.Citation
+                                CurrentCharge.Citation.CopyTo(pCit, Nothing)
+                                pCit.CaseDocketID = copyCitationCaseDocketID
+                                pCit.Save()
+                            End If
 
-                            ocSentenceProv = pCC.CaseChargeSentenceProvisions.CreateNew
-                            ocCCSP.CopyTo(ocSentenceProv, Nothing)
+                            'copy the charges sentence provisions to the dup charge
+                            Dim ocCCSP As FENRIZA.Court.Business.cCaseChargeSentenceProvision = Nothing
+                            For i As Integer = 0 To CurrentCharge.CaseChargeSentenceProvisions.Count - 1
+                                ocCCSP = CType(CurrentCharge.CaseChargeSentenceProvisions.ElementAt(i), FENRIZA.Court.Business.cCaseChargeSentenceProvision)
+
+                                ocSentenceProv = pCC.CaseChargeSentenceProvisions.CreateNew
+                                ocCCSP.CopyTo(ocSentenceProv, Nothing)
+                            Next
+                            pCC.CaseChargeSentenceProvisions.Save()
+
+                            ocCCSP = Nothing
+
+                            Dim ocCCSSP As FENRIZA.Court.Business.cCaseChargeSpecialSentenceProvision = Nothing
+                            For i As Integer = 0 To CurrentCharge.CaseChargeSpecialSentenceProvisions.Count - 1
+                                ocCCSSP = CType(CurrentCharge.CaseChargeSpecialSentenceProvisions.ElementAt(i), FENRIZA.Court.Business.cCaseChargeSpecialSentenceProvision)
+                                ocSpecialSentenceProv = pCC.CaseChargeSpecialSentenceProvisions.CreateNew
+                                ocCCSSP.CopyTo(ocSpecialSentenceProv, Nothing)
+                            Next
+                            pCC.CaseChargeSpecialSentenceProvisions.Save()
+
+                            'copy the charges probation conditions to the dup charge
+                            Dim ocCCPC As FENRIZA.Court.Business.cCaseChargeProbationCondition = Nothing
+                            For i As Integer = 0 To CurrentCharge.CaseChargeProbationConditions.Count - 1
+                                ocCCPC = CType(CurrentCharge.CaseChargeProbationConditions.ElementAt(i), FENRIZA.Court.Business.cCaseChargeProbationCondition)
+                                ocProbCond = pCC.CaseChargeProbationConditions.CreateNew
+                                ocCCPC.CopyTo(ocProbCond, Nothing)
+                            Next
+                            pCC.CaseChargeProbationConditions.Save()
+
+
+                            pCC.Save()
                         Next
-                        pCC.CaseChargeSentenceProvisions.Save()
-
-                        ocCCSP = Nothing
-
-                        Dim ocCCSSP As FENRIZA.Court.Business.cCaseChargeSpecialSentenceProvision = Nothing
-                        For i As Integer = 0 To CurrentCharge.CaseChargeSpecialSentenceProvisions.Count - 1
-                            ocCCSSP = CType(CurrentCharge.CaseChargeSpecialSentenceProvisions.ElementAt(i), FENRIZA.Court.Business.cCaseChargeSpecialSentenceProvision)
-                            ocSpecialSentenceProv = pCC.CaseChargeSpecialSentenceProvisions.CreateNew
-                            ocCCSSP.CopyTo(ocSpecialSentenceProv, Nothing)
-                        Next
-                        pCC.CaseChargeSpecialSentenceProvisions.Save()
-
-                        'copy the charges probation conditions to the dup charge
-                        Dim ocCCPC As FENRIZA.Court.Business.cCaseChargeProbationCondition = Nothing
-                        For i As Integer = 0 To CurrentCharge.CaseChargeProbationConditions.Count - 1
-                            ocCCPC = CType(CurrentCharge.CaseChargeProbationConditions.ElementAt(i), FENRIZA.Court.Business.cCaseChargeProbationCondition)
-                            ocProbCond = pCC.CaseChargeProbationConditions.CreateNew
-                            ocCCPC.CopyTo(ocProbCond, Nothing)
-                        Next
-                        pCC.CaseChargeProbationConditions.Save()
-
-
-                        pCC.Save()
-                    Next
-                    _loading = True
-                    CurrentCharge.ParentCaseCharges.ResequenceCharges()
+                        _loading = True
+                        CurrentCharge.ParentCaseCharges.ResequenceCharges()
+                        _PreventRebind = False
+                        BindData()
+                        System.Windows.Forms.Application.UseWaitCursor = False
+                    Else
+                        MessageBox.Show("Value Must Be Numeric", "Invalid Value", MessageBoxButtons.OK)
+                    End If
+                Finally
+                    ' A count that fails to convert or a copy that fails partway still leaves the
+                    ' grid free to rebind, and the cursor normal.
+                    _loading = False
                     _PreventRebind = False
-                    BindData()
                     System.Windows.Forms.Application.UseWaitCursor = False
-                Else
-                    MessageBox.Show("Value Must Be Numeric", "Invalid Value", MessageBoxButtons.OK)
-                End If
+                End Try
             End If
 
         End If

@@ -83,6 +83,26 @@ Public Class CaseEntryTests
         Assert.Equal(1, lLast.ChargeCount)
     End Sub
 
+    ''' <summary>A copy count typed as 2.5 copies nothing, and the charges tab still rebinds afterwards.</summary>
+    <Fact>
+    Public Sub AChargeCopiedWithADecimalCountLeavesTheTabRebinding()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lCharges As ucCharges = Tab(Of ucCharges)(CaseSearchTests.OpenCase(lCase.CaseID), "ucCharges")
+        lCharges.AddNewCharge()
+        CourtGlobal.Globals.DontShowError = True
+        Try
+            WithDialog(Of Form)(Sub(f)
+                                    f.Controls.OfType(Of TextBox).Single.Text = "2.5"
+                                    f.AcceptButton.PerformClick()
+                                End Sub, Sub() CaseTabsTests.ToolClick(lCharges, lCharges.CopyCharge))
+        Finally
+            CourtGlobal.Globals.DontShowError = False
+        End Try
+        lCase.CaseCharges.AddCharge(Nothing).Save()
+        lCharges.RefreshControl(lCase)
+        Assert.Equal(2, lCharges.fgCharges.Rows.Count - lCharges.fgCharges.Rows.Fixed)
+    End Sub
+
     <Fact>
     Public Sub AForeclosureParcelTabOpensAndKeepsTheCountyChosen()
         Dim lCase As cCase = CaseSearchTests.NewCase()
