@@ -1488,6 +1488,10 @@ Public Class ucCitationVerfication
                         Else
                             _icitationcontrol = _qaGrid
                             _qaGrid.Citation = pcitation
+                            ' The setter keeps the source objects when the citation is the same, so
+                            ' they are rebuilt here for this citation's case.
+                            _qaGrid.SourceObjects.Clear()
+                            _qaGrid.SourceObjects.Add(pcitation)
                             _qaGrid.CaseCharge = CaseCharge
                             _qaGrid.ParentCase = tmpCase
                             If (tmpCase IsNot Nothing AndAlso tmpCase.FirstDefendant IsNot Nothing AndAlso tmpCase.FirstDefendant.Party IsNot Nothing) Then

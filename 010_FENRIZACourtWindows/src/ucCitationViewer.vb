@@ -422,6 +422,10 @@ Partial Public Class ucCitationViewer
                             Else
                                 _citationControl = _citationQAGrid
                                 _citationQAGrid.Citation = pcitation
+                                ' The setter keeps the source objects when the citation is the same,
+                                ' so they are rebuilt here for this charge and case.
+                                _citationQAGrid.SourceObjects.Clear()
+                                _citationQAGrid.SourceObjects.Add(pcitation)
                                 _citationQAGrid.CaseCharge = CaseCharge
                                 _citationQAGrid.ParentCase = ParentCase
                                 If ParentCase.FirstDefendant IsNot Nothing AndAlso ParentCase.FirstDefendant.Party IsNot Nothing Then

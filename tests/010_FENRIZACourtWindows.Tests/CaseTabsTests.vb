@@ -1129,6 +1129,26 @@ Public Class CodefendantsFieldsAndSearchTests
         lViewer.Dispose()
     End Sub
 
+    ''' <summary>The citation viewer's question grid, shown again for the same citation on its other charge, reads that charge alone.</summary>
+    <Fact>
+    Public Sub TheCitationViewersQuestionGridReadsTheChargeItIsShownFor()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lTemplate As cTemplate = CourtGlobal.Globals.Templates.CreateNew()
+        lTemplate.TemplateKey = "QA" & Environment.TickCount Mod 100000
+        lTemplate.Save()
+        Dim lCitation As cCitation = lCase.Citations.CreateNew()
+        lCitation.TemplateID = lTemplate.TemplateID
+        Dim lCharges As cCaseCharge() = {lCase.CaseCharges.CreateNew(), lCase.CaseCharges.CreateNew()}
+        For Each lCharge As cCaseCharge In lCharges
+            lCharge.InitialStatuteID = CourtGlobal.Globals.Statutes.First(Function(s) s.TemplateID = 0).StatuteID
+        Next
+        Using lViewer As New ucCitationViewer(lCitation, lCase, lCharges(0))
+            lViewer.CaseCharge = lCharges(1)
+            lViewer.CurrentCitation = lCitation
+            Assert.Same(lCharges(1), CType(lViewer.CitationControl, ucCitationQAGrid).SourceObjects.OfType(Of cCaseCharge).Single)
+        End Using
+    End Sub
+
 End Class
 
 <Collection("Court")>
