@@ -319,6 +319,8 @@ Public Class ucCitationVerfication
                             Exit For
                         End If
                     Next
+                    ' With no citation used by a charge, the previous case's citation is dropped.
+                    If (list.Count = 0) Then Citation = Nothing
 
                 End If
 

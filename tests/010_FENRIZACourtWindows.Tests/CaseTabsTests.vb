@@ -1149,6 +1149,24 @@ Public Class CodefendantsFieldsAndSearchTests
         End Using
     End Sub
 
+    ''' <summary>Citation verification of a case whose citation no charge uses holds no citation, not the one of the case verified before.</summary>
+    <Fact>
+    Public Sub CitationVerificationOfACaseWithAnUnusedCitationHoldsNoCitation()
+        Dim lFirst As cCase = CaseSearchTests.NewCase()
+        Dim lCitation As cCitation = lFirst.Citations.CreateNew()
+        lCitation.Save()
+        lFirst.CaseCharges.CreateNew().CitationID = lCitation.CitationID
+        Dim lSecond As cCase = CaseSearchTests.NewCase()
+        lSecond.Citations.CreateNew().Save()
+        Using lVerify As New ucCitationVerfication()
+            lVerify.CaseObject = lFirst
+            Dim lHeld As Reflection.FieldInfo = GetType(ucCitationVerfication).GetField("_citation", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.Same(lCitation, lHeld.GetValue(lVerify))
+            lVerify.CaseObject = lSecond
+            Assert.Null(lHeld.GetValue(lVerify))
+        End Using
+    End Sub
+
 End Class
 
 <Collection("Court")>
