@@ -1172,8 +1172,9 @@ Partial Public Class ucCaseEventsGrid
                             RemoveHandler InCourt.OnCalendarFormCanceled, AddressOf NextCalendarEventFormCanceled
                         End Try
                     End If
-                    ' The location text takes the case ID and the ID of the case's first charge.
-                    If iSequence <= 1 AndAlso courtresult.SwitchToLocation.Trim.Length > 0 Then
+                    ' The location text takes the case ID and the ID of the case's first charge, so a
+                    ' case with no charges has none to build.
+                    If iSequence <= 1 AndAlso courtresult.SwitchToLocation.Trim.Length > 0 AndAlso CurrentCase.CaseCharges.Count > 0 Then
                         ' Use case and casecharge ids to update case
                         courtresult.SwitchToLocation.Trim().Replace("@CaseID", CurrentCase.CaseID.ToString()).Replace("@CaseChargeID", CurrentCase.CaseCharges.Items(0).CaseChargeID.ToString())
                     End If

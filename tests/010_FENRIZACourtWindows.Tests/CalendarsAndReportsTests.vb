@@ -299,6 +299,25 @@ Public Class CalendarsAndReportsTests
         Next
     End Sub
 
+    ''' <summary>A court result that switches to a charge location is taken on the events of a case with no charges.</summary>
+    <Fact>
+    Public Sub ACourtResultWithASwitchLocationIsTakenOnACaseWithNoCharges()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        lCase.ScheduleCaseEvent(PartiesEventsTests.NewEvent(#10/7/2031 9:00:00 AM#))
+        lCase.CaseEvents.Save()
+        Dim lResult = CourtGlobal.Globals.CourtTypes(1).CourtTypeCourtResults.GetByCourtResult("CONT")
+        lResult.SwitchToLocation = "frmCaseInformation(@CaseID).ucCharges(@CaseChargeID)"
+        Try
+            Dim lGrid As ucCaseEventsGrid = CaseSearchTests.OpenCase(lCase.CaseID).Controls.Find("ucCaseEventsGrid", True).OfType(Of ucCaseEventsGrid).Single
+            lGrid.fgCaseEvents.Row = 1
+            lGrid.CaseEvents.Cast(Of cCaseEvent).Single.CourtResult = "CONT"
+            Dim lChanged = GetType(ucCaseEventsGrid).GetMethod("CourtResultChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.Null(Record.Exception(Sub() lChanged.Invoke(lGrid, Nothing)))
+        Finally
+            lResult.SwitchToLocation = ""
+        End Try
+    End Sub
+
     ''' <summary>A signature chosen from a report's Remote Signature menu by a user who may manage no signature is refused, as one signed in person is.</summary>
     <Fact>
     Public Sub ARemoteSignatureIsRefusedWithoutTheSignatureRights()
