@@ -135,22 +135,24 @@ Public Class ucImageWithGrid
 
             Dim r As Row = _fgDocsGrid.Rows(i)
             Dim Docs As FENRIZA.Court.Business.cDocuments = TryCast(r.UserData, FENRIZA.Court.Business.cDocuments)
+            ' A row of the single-documents list holds one document.
+            Dim d As FENRIZA.Court.Business.cDocument = TryCast(r.UserData, FENRIZA.Court.Business.cDocument)
 
             ' An empty set leaves the row's cells blank. Page count covers the whole set, but
             ' source text comes from the first document only.
-            If Not Docs Is Nothing AndAlso Docs.Count > 0 Then
+            If (Not Docs Is Nothing AndAlso Docs.Count > 0) OrElse d IsNot Nothing Then
 
                 caseDocket = Nothing
                 transaction = Nothing
 
-                Dim d As FENRIZA.Court.Business.cDocument = Docs.ElementAt(0)
+                If d Is Nothing Then d = Docs.ElementAt(0)
                 Dim parent As FENRIZA.SharedRemoting.FENRIZABaseClassItem = Nothing
 
                 parent = d.ImageParent
 
                 'Display document information
 
-                r("PageCount") = Docs.PageCount.ToString
+                r("PageCount") = If(Docs Is Nothing, Math.Max(d.PageCount, 1), Docs.PageCount).ToString
 
                 ' Table names match without regard to case. Any other table leaves Source blank.
                 If String.Compare(d.SourceTableName, "tblCaseDocket", True) = 0 Then

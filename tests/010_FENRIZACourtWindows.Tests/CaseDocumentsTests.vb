@@ -172,7 +172,7 @@ Public Class CaseDocumentsTests
         End Using
     End Sub
 
-    ''' <summary>A grid of single documents shows the document of the row picked.</summary>
+    ''' <summary>A grid of single documents shows each row's page count, and the document of the row picked.</summary>
     <Fact>
     Public Sub AGridOfSingleDocumentsShowsTheRowPicked()
         Dim lSets As cDocuments() = {New cDocuments(CourtGlobal.Database), New cDocuments(CourtGlobal.Database)}
@@ -185,6 +185,7 @@ Public Class CaseDocumentsTests
             lControl.fgDocsGrid.Row = 2
             lControl.fgDocsGrid.Row = 1
             Assert.Same(lSets(0), lControl.SplitContainer1.Panel2.Controls.OfType(Of FENRIZA.Court.CivilTraffic.ImageViewer).Single.Documents)
+            Assert.Equal("1", CStr(lControl.fgDocsGrid(1, "PageCount")))
         End Using
     End Sub
 
