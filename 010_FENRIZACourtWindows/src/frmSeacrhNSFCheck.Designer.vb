@@ -539,6 +539,7 @@ Partial Class frmSeacrhNSFCheck
         Me.Controls.Add(Me.ugTransactions)
         Me.Controls.Add(Me.pnlButtons)
         Me.Controls.Add(Me.pnlBase)
+        Me.KeyPreview = True
         Me.Name = "frmSeacrhNSFCheck"
         Me.Text = "Search NSF Checks"
         Me.pnlBase.ResumeLayout(False)
