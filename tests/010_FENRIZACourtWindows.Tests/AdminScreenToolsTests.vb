@@ -468,7 +468,7 @@ Public Class AdminChildRowSavedTests
     Public Sub AChildRowEditedInTheGridIsStoredWhenAnotherParentRowIsChosen()
         Scalar("DELETE FROM tblFee WHERE FeeCode = 'SPLIT'; INSERT INTO tblFee (FeeCode, FeeDescription, Active) VALUES ('SPLIT', 'Split fee', 1)")
         Dim lFeeID As Integer = CInt(Scalar("SELECT FeeID FROM tblFee WHERE FeeCode = 'SPLIT'"))
-        Scalar("INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode) VALUES (" & lFeeID & ", 'CITY')")
+        Exec("INSERT INTO tblFeeDisbursement (FeeID, DisbursementCode, MasterGLID) SELECT @p0, 'CITY', MAX(MasterGLID) FROM tblMasterGL", lFeeID)
         Using lForm = AdminScreenToolsTests.Opened("Admin_tblFee_3", "FeeCode", "SPLIT")
             CType(lForm.bsChildren.Current, DataRowView)("FeePercentage") = 100
             lForm.bsAdmin.Position = If(lForm.bsAdmin.Position = 0, 1, 0)
