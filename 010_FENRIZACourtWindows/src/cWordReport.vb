@@ -1902,9 +1902,10 @@ Partial Public Class cWordReport
     ''' Quits the Word instance that ReportPrintOptions started for the printer.
     ''' </summary>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        If disposing AndAlso Me._PrintOptions IsNot Nothing AndAlso CType(Me._PrintOptions, ReportPrintOptions)._app IsNot Nothing Then
-            CType(Me._PrintOptions, ReportPrintOptions)._app.Quit(False)
-            CType(Me._PrintOptions, ReportPrintOptions)._app = Nothing
+        Dim lOptions As ReportPrintOptions = TryCast(Me._PrintOptions, ReportPrintOptions)
+        If disposing AndAlso lOptions IsNot Nothing AndAlso lOptions._app IsNot Nothing Then
+            lOptions._app.Quit(False)
+            lOptions._app = Nothing
         End If
         MyBase.Dispose(disposing)
     End Sub
