@@ -8,6 +8,7 @@ Public Class frmAddHoldingAccountPayment
 
     Private _usedAmounts As SortedList(Of Int32, Decimal) = New SortedList(Of Int32, Decimal)
     Private _remainingToPay As Decimal = 0D
+    Private _holdingPayments As List(Of Business.cPayment) = New List(Of Business.cPayment)
 
 #End Region
 
@@ -64,11 +65,10 @@ Public Class frmAddHoldingAccountPayment
     End Sub
     ''' <summary>
     ''' Totals the payments already drawn from each holding account, keyed by CaseHoldingAccountID,
-    ''' then removes and disposes those payments from GlobalPayments. OK adds fresh ones from the
-    ''' grid, so the earlier amounts are not counted twice.
+    ''' and keeps those payments. OK removes and disposes them from GlobalPayments and adds fresh
+    ''' ones from the grid, so the earlier amounts are not counted twice; Cancel leaves them.
     ''' </summary>
     Private Sub DetermineUsedAmounts()
-        Dim lstHoldingPayments As List(Of Business.cPayment) = New List(Of Business.cPayment)
         For Each pChild In Me.MasterFinancial.GlobalPayments
             If pChild.CaseHoldingAccountID > 0 Then
                 If Not Me._usedAmounts.ContainsKey(pChild.CaseHoldingAccountID) Then
@@ -76,16 +76,9 @@ Public Class frmAddHoldingAccountPayment
                 Else
                     Me._usedAmounts(pChild.CaseHoldingAccountID) += pChild.PaymentAmount
                 End If
-                lstHoldingPayments.Add(pChild)
+                Me._holdingPayments.Add(pChild)
             End If
         Next
-        ' Walks backwards so that RemoveAt(x) never shifts an entry that has not been visited yet.
-        For x As Integer = lstHoldingPayments.Count - 1 To 0 Step -1
-            Me.MasterFinancial.GlobalPayments.Remove(lstHoldingPayments(x))
-            lstHoldingPayments(x).Dispose()
-            lstHoldingPayments.RemoveAt(x)
-        Next
-        lstHoldingPayments = Nothing
     End Sub
 #End Region
 
@@ -264,6 +257,12 @@ Public Class frmAddHoldingAccountPayment
         End If
 
         amountTotal = 0D
+        ' Walks backwards so that RemoveAt(x) never shifts an entry that has not been visited yet.
+        For x As Integer = Me._holdingPayments.Count - 1 To 0 Step -1
+            Me.MasterFinancial.GlobalPayments.Remove(Me._holdingPayments(x))
+            Me._holdingPayments(x).Dispose()
+            Me._holdingPayments.RemoveAt(x)
+        Next
 
         Dim CHA As Business.cCaseHoldingAccount = Nothing
         For x As Integer = Me.fg.Rows.Fixed To Me.fg.Rows.Count - 1

@@ -259,7 +259,7 @@ Partial Public Class frmCashier2
                   If frm.ShowDialog = DialogResult.OK Then
                      Select Case frm.VoidType
                         Case eVoidType.CANCELED
-                           Exit Select
+                           Exit Sub
                         Case eVoidType.NSF, eVoidType.VOID
                            tpayment.VoidPayment(Me.EditTransactionDate, Globals.Database.CurrentUser.PartyID, frm.VoidType = eVoidType.NSF)
                            UndisposeCaseIfApplicable(tpayment)

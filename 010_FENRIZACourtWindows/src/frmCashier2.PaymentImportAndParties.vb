@@ -105,6 +105,9 @@ Partial Public Class frmCashier2
                 ImportFile.FilePath = selectImportFileDialog.FileName
             Else
                 System.Windows.Forms.MessageBox.Show("No file was specified.", "No File Chosen", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                RemoveHandler UpdateProgress, AddressOf frm.Increment
+                RemoveHandler RestartProgress, AddressOf frm.StartProgress
+                RemoveHandler UpdateMessage, AddressOf frm.ChangeMessage
                 Exit Sub
             End If
 

@@ -531,7 +531,7 @@ Partial Public Class frmChecks
 				If Decimal.TryParse(value, d) Then Return d.ToString(CultureInfo.InvariantCulture)
 			Case "boolean"
 				Dim b As Boolean
-				If Boolean.TryParse(value, b) Then Return b.ToString()
+				If Boolean.TryParse(value, b) Then Return If(b, "1", "0")
 		End Select
 		Return "'" & If(value, String.Empty).Replace("'", "''") & "'"
 	End Function

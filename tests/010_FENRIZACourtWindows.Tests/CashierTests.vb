@@ -376,6 +376,31 @@ Public Class CashierReceiptsAndCloseoutsTests
             Assert.Equal(DialogResult.OK, lForm.DialogResult)
         End Using
     End Sub
+    ''' <summary>Import Payment File with no file chosen in its file dialog, then a receipt taken and posted: it posts as it would without the import begun.</summary>
+    <Fact>
+    Public Sub AReceiptPostsAfterAPaymentFileImportWithNoFileChosen()
+        Dim lCase As cCase = CashierTests.CaseOwing()
+        Dim lCashier As frmCashier2 = CashierTests.Cashier()
+        Using lSelect As New frmSelectImportFile("Imports.Payments")
+            Assert.Equal({"No File Chosen: No file was specified."}, CashierTests.Through(Sub() lCashier.ImportPaymentFile(lSelect.lookup), Sub(f) f.DialogResult = DialogResult.Cancel))
+        End Using
+        CashierTests.Through(Sub() lCashier.AddCase(lCase.CaseID, True))
+        CashierTests.Pay(lCashier, "CASH", "150.00", "")
+        Dim lShown = CashierTests.Post(lCashier)
+        Assert.Equal("Complete: Receipt Complete. Receipt Number " & lCashier.CurrentTransaction?.ReceiptNumber, lShown.LastOrDefault)
+    End Sub
+    ''' <summary>Add Holding Account Payment opened on a receipt that has a holding-account payment, then cancelled: the payment stays on the receipt.</summary>
+    <Fact>
+    Public Sub AHoldingAccountPaymentStaysWhenItsDialogIsCancelled()
+        Dim lMF As New cMasterFinancial(CourtGlobal.Globals)
+        Dim lPayment As New cPayment(CourtGlobal.Database, CourtGlobal.Globals) With {.CaseHoldingAccountID = 1, .PaymentAmount = 25D}
+        lMF.GlobalPayments.Add(lPayment)
+        Using lAdd As New frmAddHoldingAccountPayment(lMF, 25D)
+            lAdd.Show()
+            lAdd.btnCancel.PerformClick()
+        End Using
+        Assert.Equal({lPayment}, lMF.GlobalPayments.ToArray)
+    End Sub
 End Class
 
 <Collection("Court")>
