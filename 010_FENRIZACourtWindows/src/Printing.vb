@@ -114,7 +114,7 @@ Public NotInheritable Class Printing
 
     ''' <summary>
     ''' The report's properties are passed to ByRef parameters. VB copies the dialog's copies,
-    ''' collate and from-page values back into pcReport after the call.
+    ''' collate and page range values back into pcReport after the call.
     ''' </summary>
     Public Shared Function GetPrinterInfo(ByVal printerType As Printers, ByVal pcReport As IReport) As String
 
@@ -912,10 +912,9 @@ Public NotInheritable Class Printing
     End Function
 
     ''' <summary>
-    ''' Same as the other SetPrinter, plus page options and the session cache. pToPage is ByVal,
-    ''' so only the copies, collate and from-page changes reach the caller.
+    ''' Same as the other SetPrinter, plus page options and the session cache.
     ''' </summary>
-    Public Shared Function SetPrinter(ByVal printerType As Printers, ByRef pCopies As Short, ByRef pCollate As Boolean, ByRef pFromPage As Integer, ByVal pToPage As Integer) As String
+    Public Shared Function SetPrinter(ByVal printerType As Printers, ByRef pCopies As Short, ByRef pCollate As Boolean, ByRef pFromPage As Integer, ByRef pToPage As Integer) As String
 
         Dim sPrinterName As String = String.Empty
         Dim sPrinterType As String = [Enum].GetName(GetType(Printers), printerType)

@@ -460,7 +460,7 @@ Public Class frmReport
                 For Each rr As Row In Me.fgDocuments.Rows
                     If rr.UserData IsNot Nothing Then
                         Dim qsh As cQuerySaveHeader = rr.UserData
-                        dt = Me.fgDocuments.Rows(Me.fgDocuments.Row)("DataTable")
+                        dt = rr("DataTable")
                         If Me.LocalReports.Contains(qsh.QueryID.ToString) Then
                             nR = TryCast(Me.LocalReports(qsh.QueryID.ToString), IReport)
                             If nR IsNot Nothing Then
@@ -1190,8 +1190,9 @@ Public Class frmReport
             ' This synthetic selection event has OldRange.r1 = -1, which always differs from the
             ' new row, so the handler reloads the current row's document. Because OldRange.r1 is
             ' not above zero, the same-query shortcut is skipped. The handler acts only in Queue
-            ' mode.
+            ' mode; in Report mode HideLoading shows the signed document in the new browser.
             Me.fgDocuments_AfterSelChange(Me, New RangeEventArgs(rng, Me.fgDocuments.Selection))
+            If Me.Mode = enumMode.Report Then Me.HideLoading()
             Application.UseWaitCursor = False
         End If
     End Sub
@@ -1345,7 +1346,6 @@ Public Class frmReport
                     Me.CurrentReport.QuerySaveHeader = Nothing
                 End If
                 If Me.CurrentCase IsNot Nothing Then
-                    Me.CurrentCase.Dispose()
                     Me.CurrentCase = Nothing
                 End If
                 For Each rr As Row In Me.fgDocuments.Rows

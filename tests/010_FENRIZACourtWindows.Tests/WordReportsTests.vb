@@ -116,6 +116,27 @@ Public Class ReportQueueTests
         Assert.Equal(lHeaders(0).QuerySaveHeaderID, lHeaders(1).QuerySaveHeaderID)
     End Sub
 
+    ''' <summary>Moving on in the queue from a row of a case that the queue shares leaves that open case undisposed, for the next row and the queue's close.</summary>
+    <Fact>
+    Public Sub MovingOnInTheQueueLeavesItsSharedCaseOpen()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCaseID As Integer = CaseSearchTests.NewCase().CaseID
+        For i As Integer = 1 To 2
+            Exec("INSERT INTO tblQuerySaveHeader (CaseID, SourceTableName, SourceTableID, QueryID, FinalizeStatus, ClerkPartyID, CreateDate) SELECT @p0, 'tblCase', @p0, MIN(QueryID), 2, @p1, GETDATE() FROM tblQuery WHERE QueryKey = 'CaseEvents' AND QueryType = 'Report'", lCaseID, CourtGlobal.Database.CurrentUser.PartyID)
+        Next
+        ' As the case's pending documents are gathered for the queue.
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(lCaseID)
+        lCase.QuerySaveHeaders.Refresh()
+        Dim lCases As New cCases(CourtGlobal.Database, CourtGlobal.Globals)
+        lCases.Add(lCase)
+        Using lQueue As New frmReport(lCase.QuerySaveHeaders.Cast(Of cQuerySaveHeader).ToArray, lCases)
+            lQueue.Show()
+            lQueue.fgDocuments.Row = lQueue.fgDocuments.Rows.Fixed + 1
+            Assert.False(lCase.IsDisposed)
+            lQueue.Close()
+        End Using
+    End Sub
+
 End Class
 
 <Collection("Court")>
@@ -217,6 +238,25 @@ Public Class PrintMenusTests
             Assert.Empty(lShown)
         End Using
         Assert.Contains(lCase.CaseNumber & "  W-" & lCase.CaseNumber, lText)
+    End Sub
+
+    ''' <summary>A report printed again in the session takes the page range chosen in the print dialog, its last page as well as its first.</summary>
+    <Fact>
+    Public Sub AReportTakesTheWholePageRangeChosenForTheSession()
+        Dim lReport As IReport = bReport.CreateReport(CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("CaseEvents", "Report"))
+        ' The choice that the print dialog keeps for the session: one copy of pages 2 to 3.
+        Printing._bPromptToPrint = True
+        Printing._PrinterName = "Court printer"
+        Printing._Copies = 1
+        Printing._FromPage = 2
+        Printing._ToPage = 3
+        Try
+            Assert.Equal("Court printer", Printing.SetPrinter(Printing.Printers.Report, lReport.NumberCopies, lReport.Collate, lReport.FromPage, lReport.ToPage))
+            Assert.Equal({2, 3}, {lReport.FromPage, lReport.ToPage})
+        Finally
+            Printing.ClearPrintVariables()
+            lReport.Dispose()
+        End Try
     End Sub
 
 End Class
