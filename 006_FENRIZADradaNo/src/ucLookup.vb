@@ -95,9 +95,10 @@ Public Class ucLookup
          If Not Me.MyAutoCompleteSource Is Nothing AndAlso Me.MyAutoCompleteSource.Count > 0 Then
 
             'Don't search based on the filter value given
-            Dim answerTbl As DataTable = CType(answer, DataTable)
-            ' Walks backwards because RemoveAt shifts the later rows down. When DataSource is
-            ' itself a DataTable, the rows are removed from that same table.
+            Dim answerTbl As DataTable = CType(answer, DataTable).Copy
+            answer = answerTbl
+            ' Walks backwards because RemoveAt shifts the later rows down. The rows are removed
+            ' from a copy, so a DataTable given as DataSource keeps them.
             For iRow As Integer = answerTbl.Rows.Count - 1 To 0 Step -1
                If Not Me.MyAutoCompleteSource.Contains(CStrFromObj(answerTbl.Rows(iRow).Item(MyAutoCompleteSourceDisplayFieldName))) Then
                   answerTbl.Rows.RemoveAt(iRow)
@@ -588,7 +589,7 @@ Public Class ucLookup
             If Me.ShowSearch Then
                If Me.ug.Focused Then
                   'Select the first TextBox if none is selected
-                  CType(Me.pnlSearchControls.Controls.Item(Me.pnlSearchControls.Controls.Count - 1), ucSearchBox).txtSearch.Focus()
+                  If Me.pnlSearchControls.Controls.Count > 0 Then CType(Me.pnlSearchControls.Controls.Item(Me.pnlSearchControls.Controls.Count - 1), ucSearchBox).txtSearch.Focus()
                   Exit Sub
                Else
                   Me.ug.Focus()

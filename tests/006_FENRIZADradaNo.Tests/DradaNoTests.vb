@@ -327,6 +327,41 @@ Public Class LookupKeyTests
     End Sub
 
     <Fact>
+    Public Sub TheFocusOnSearchKeyInTheGridWithoutSearchBoxesLeavesTheGridFocused()
+        Dim lTable As New DataTable
+        lTable.Columns.Add("Code", GetType(String))
+        lTable.Rows.Add("FTA")
+        Dim lKeys As StaticInfo.DelegateTypeGetKeybindByName = StaticInfo.delGetKeybindByName
+        StaticInfo.delGetKeybindByName = Function(n) If(n = "FocusOnSearch", Keys.F3, Keys.None)
+        Try
+            Using lForm As New frmLookup With {.DataSource = lTable, .ValueFieldName = "Code", .ShowSearch = True}
+                lForm.LookupControl.GridColumns.Add(New FENRIZAColumnInfo("Code") With {.ShowOnSearch = False})
+                lForm.Show()
+                lForm.LookupControl.GridObject.Focus()
+                lForm.LookupControl.DoParentKeyDown(lForm, New KeyEventArgs(Keys.F3))
+                Assert.True(lForm.LookupControl.GridObject.Focused)
+            End Using
+        Finally
+            StaticInfo.delGetKeybindByName = lKeys
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheAutoCompleteSourceNarrowsTheGridAndLeavesTheGivenTableWhole()
+        Dim lTable As New DataTable
+        lTable.Columns.Add("Code", GetType(String))
+        lTable.Rows.Add("FTA")
+        lTable.Rows.Add("DUI")
+        Using lForm As New frmLookup With {.DataSource = lTable, .ValueFieldName = "Code"}
+            lForm.LookupControl.MyAutoCompleteSource = New AutoCompleteStringCollection From {"DUI"}
+            lForm.LookupControl.MyAutoCompleteSourceDisplayFieldName = "Code"
+            lForm.Show()
+            Assert.Equal(1, lForm.LookupControl.GridObject.Rows.Count)
+            Assert.Equal(2, lTable.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ValuesSeparatedByPipesInASearchBoxEachFindTheirRows()
         Dim lTable As New DataTable
         lTable.Columns.Add("Code", GetType(String))
