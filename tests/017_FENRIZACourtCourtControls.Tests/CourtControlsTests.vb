@@ -311,6 +311,16 @@ Public Class PopLookupsTests
             Assert.Equal({"A", "C"}, lForm.SelectedItems.Select(Function(l) l.Code).ToArray)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub APanelMadeWithASetShowsAButtonForEachActiveItem()
+        Using lForm As New Form With {.Height = 600}, lPanel As New Touch.LookupPanel("Plea", Lookups("G", "NG", "xOLD")) With {.Height = 500}
+            lForm.Controls.Add(lPanel)
+            lForm.Show()
+            lPanel.InitializePanel()
+            Assert.Equal({"G", "NG"}, Buttons(lForm).Select(Function(b) b.Lookup.Code).ToArray)
+        End Using
+    End Sub
 End Class
 
 <Collection("Court")>

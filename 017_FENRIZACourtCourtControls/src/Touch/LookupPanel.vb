@@ -11,8 +11,8 @@ Public Class LookupPanel
     ' Runs InitializeComponent first so lblTitle exists before Title is set.
     MyClass.New()
     Me.Title = panelName
-    ' A set given here bypasses LookupGroup loading and leaves _lookupGroup empty; since _lookups
-    ' is set, InitializePanel builds no buttons from it.
+    ' A set given here bypasses LookupGroup loading and leaves _lookupGroup empty; InitializePanel
+    ' builds the buttons from it.
     _lookups = group
   End Sub
   Public Sub New()
@@ -83,7 +83,7 @@ Public Class LookupPanel
           Me.AllowMultiple = True
         Case Else
       End Select
-      ' Rebuilds buttons only if no lookup set is held yet.
+      ' Rebuilds buttons only if no lookup set is held yet, or the set was given without a group.
       InitializePanel()
     End Set
   End Property
@@ -320,9 +320,10 @@ Public Class LookupPanel
 
 #Region "Methods"
   Public Sub InitializePanel()
-    ' Returns at once while a lookup set is held, so buttons are built only when _lookups is
-    ' Nothing. Setting LookupGroup clears it so the next call can rebuild.
-    If _lookups IsNot Nothing Then Exit Sub
+    ' Returns at once while a set loaded for LookupGroup is held, so those buttons are built only
+    ' when _lookups is Nothing. Setting LookupGroup clears it so the next call can rebuild. The
+    ' buttons of a set given to the constructor, which has no group, are rebuilt on every call.
+    If _lookups IsNot Nothing AndAlso _lookupGroup <> "" Then Exit Sub
     Me.pnlButtons.SuspendLayout()
     ClearButtons()
     List.Visible = False
@@ -331,7 +332,7 @@ Public Class LookupPanel
       Case PanelDisplayMode.Default, PanelDisplayMode.MultipleSelections
         If Me.DesignMode Then Exit Select
         If Not Me._shown Then Exit Select
-        If Me._lookupGroup = "" Then Exit Select
+        If Me._lookupGroup = "" AndAlso _lookups Is Nothing Then Exit Select
         ' Height left for buttons after 12 pixels and the 55-pixel Other button. For a height of
         ' 138 that is 138 - 12 - 55 = 71, and 71 / 61 gives 1 button.
         Dim intVisibleSpace As Integer = Me.pnlButtons.Height - 12 - 55
