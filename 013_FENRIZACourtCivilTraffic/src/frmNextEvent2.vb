@@ -687,8 +687,8 @@ Public Class frmNextEvent2
                 ' Finding a duplicate sets unique to False but does not end the method, so the
                 ' limit prompt below can still appear for it. Nothing after this point can set
                 ' unique back to True for a duplicate.
-                For nextRow As Integer = fgSelectedEvents.Rows.Fixed To fgSelectedEvents.Rows.Count - 1
-                    If FENRIZALib.Conversion.CIntFromObj(fgSelectedEvents.Rows(nextRow).UserData) = selectedEventID Then
+                For Each chosenEvent As cEvent In Me.SelectedEvents.Items
+                    If chosenEvent.EventID = selectedEventID Then
                         MessageBox.Show("That event is already chosen", "Duplicate Event", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         unique = False
                     End If

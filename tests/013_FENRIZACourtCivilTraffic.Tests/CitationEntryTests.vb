@@ -380,4 +380,22 @@ Public Class CitationEntryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnEventGivenToTheEventDialogIsNotChosenAgainFromItsGrid()
+        Dim lStart As Date = Date.Today.AddHours(9)
+        Dim lEvent As New cEvent(_DL.DataBase, _DL.Globals) With {.EventTypeID = 1, .StartDateTime = lStart, .EndDateTime = lStart.AddHours(1), .Active = True, .CourtRoomCode = "A"}
+        lEvent.Save()
+        Using lForm As New frmNextEvent2(lEvent)
+            lForm.Show()
+            Dim lGrid As Object = GetType(frmNextEvent2).GetProperty("fgEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm)
+            For i As Integer = 0 To lGrid.Rows.Count - 1
+                If lEvent.EventID.Equals(lGrid.Rows(i).UserData) Then lGrid.Row = i
+            Next
+            Using lTimer As Timer = CloseMessageBoxes()
+                GetType(frmNextEvent2).GetMethod("AddfgEventsRowTofgSelectedEvents", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)
+            End Using
+            Assert.Equal({lEvent.EventID}, lForm.SelectedEvents.Items.Select(Function(e) e.EventID).ToArray)
+        End Using
+    End Sub
+
 End Class
