@@ -80,7 +80,16 @@ Public Class frmExportOptions
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ExportList()
+        Try
+            ExportList()
+        Catch ex As Exception
+            ' A file that could not be created or written is closed, and the dialog stays open so
+            ' that OK can try again.
+            If Not _fs Is Nothing Then _fs.Close()
+            _fs = Nothing
+            Application.UseWaitCursor = False
+            MessageBox.Show(ex.Message, "Cannot Export List", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
     End Sub
 

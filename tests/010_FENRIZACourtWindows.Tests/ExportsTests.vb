@@ -142,6 +142,30 @@ Public Class ExportsTests
     End Sub
 
     <Fact>
+    Public Sub ExportListToAMissingFolderIsRefusedAndAnotherFileNameThenExports()
+        Dim lMain As frmMain = CaseSearchTests.MainForm
+        lMain.OpenList(QueryOf("ExportCases").QueryID)
+        Dim lList As frmCaseInformation = lMain.MdiChildren.OfType(Of frmCaseInformation).Last
+        Dim lFile As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".txt")
+        Dim lResult As DialogResult
+        Dim lWaiting As Boolean
+        Dim lShown = CourtFixture.MessagesOf(Sub() WithDialog(Of frmExportOptions)(Sub(d)
+                                                                                               d.txtFileName.Text = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N"), "list.txt")
+                                                                                               d.btnOK.PerformClick()
+                                                                                               lResult = d.DialogResult
+                                                                                               lWaiting = Application.UseWaitCursor
+                                                                                               d.txtFileName.Text = lFile
+                                                                                               d.btnOK.PerformClick()
+                                                                                           End Sub, Sub() lList.btnExportList.PerformClick()))
+        Assert.Equal(DialogResult.None, lResult)
+        Assert.False(lWaiting)
+        Assert.Equal(2, lShown.Count)
+        Assert.StartsWith("Cannot Export List: ", lShown(0))
+        Assert.Equal(": Export Complete", lShown(1))
+        Assert.NotEmpty(File.ReadAllText(lFile))
+    End Sub
+
+    <Fact>
     Public Sub WorkbookImportedIntoTheImportListsTable()
         Dim lFile As String = Workbook({"CaseNumber", "PartyName", "CaseStatus"}, {"IMP-1", "Doe, Jane", "OPEN"}, {"IMP-2", "Roe's Garage", "CLOS"})
         Assert.Equal(2, New cImportFile(QueryOf("tblImportedCase"), lFile).ImportFile())
