@@ -1133,9 +1133,9 @@ Public Class frmNextEvent2
         Dim okToSave As Boolean = True
 
         'First check and see if the event is already chosen (from our list of chosen events)
-        For i As Integer = fgSelectedEvents.Rows.Fixed To fgSelectedEvents.Rows.Count - 1
+        For Each chosenEvent As cEvent In SelectedEvents.Items
 
-          If CIntFromObj(fgSelectedEvents.Rows(i).UserData) = eventID Then
+          If chosenEvent.EventID = eventID Then
             MessageBox.Show("That event is already chosen", "Duplicate Event", MessageBoxButtons.OK, MessageBoxIcon.Information)
             okToSave = False
           End If

@@ -52,6 +52,16 @@ Public Class PartiesEventsTests
     End Sub
 
     <Fact>
+    Public Sub AnEventTheSelectionOpensWithIsNotChosenAgainFromItsGrid()
+        Dim lEvent As cEvent = NewEvent(Date.Today.AddHours(10))
+        Using lForm As New frmNextEvent2(lEvent)
+            lForm.Show()
+            Assert.Contains("Duplicate Event: That event is already chosen", PickEvent(lForm, lEvent))
+            Assert.Equal({lEvent.EventID}, lForm.SelectedEvents.Items.Select(Function(e) e.EventID).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub APartyAddedOnThePartiesTabIsStoredShownAndRemoved()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
