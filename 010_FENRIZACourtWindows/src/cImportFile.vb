@@ -12,6 +12,8 @@ Public Class cImportFile
     Private _FileName As String
     Private _SQLFields As String = String.Empty
 
+    Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
+
 #End Region
 
 #Region " Public Constructors "
@@ -153,6 +155,8 @@ Public Class cImportFile
 
         ''create excel COM objects, open file and determine number of sheets
         Dim ApExcel As New Microsoft.Office.Interop.Excel.Application
+        Dim ExcelPid As Integer = 0
+        If ApExcel.Hwnd <> 0 Then GetWindowThreadProcessId(New IntPtr(ApExcel.Hwnd), ExcelPid)
         Dim ApWorkBook As Microsoft.Office.Interop.Excel.Workbook = ApExcel.Workbooks.Open(_FileName)
         Dim EndOfFile As Boolean = False
 
@@ -252,14 +256,13 @@ Public Class cImportFile
         'Cleanup
         If Not ApExcel Is Nothing Then
 
-            ' This terminates every Excel process on the machine that has no main window, not only
-            ' the one opened here.
+            ' Only the Excel process opened here is terminated, and only while it has no main window.
             Dim ApProcesses As Process() = Process.GetProcessesByName("Excel")
 
             'loop thru each process and terminate it
             For Each ApProcess As Process In ApProcesses
 
-                If ApProcess.MainWindowHandle.ToInt32 = 0 Then
+                If ExcelPid > 0 AndAlso ApProcess.Id = ExcelPid AndAlso ApProcess.MainWindowHandle.ToInt32 = 0 Then
                     'kill the excel process
                     ApProcess.Kill()
                 End If

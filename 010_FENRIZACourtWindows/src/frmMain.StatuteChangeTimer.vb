@@ -25,10 +25,10 @@ Partial Public Class frmMain
             If sc.Status <> ServiceControllerStatus.Stopped Then
                 sc.Stop()
             End If
-            ' WaitForStatus has no timeout here, so this blocks until the service reports Stopped.
-            ' If Stop throws, the wait and the start are skipped and the outer Catch swallows the
-            ' error.
-            sc.WaitForStatus(ServiceControllerStatus.Stopped)
+            ' WaitForStatus gives up after 30 seconds, so a service that hangs while stopping holds
+            ' the UI thread no longer than that. If Stop throws or the wait times out, the start is
+            ' skipped, the outer Catch swallows the error and the status check below reports it.
+            sc.WaitForStatus(ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
             Try
                 ' A failed start is ignored here; the status check below reports it to the user.
                 sc.Start()

@@ -875,12 +875,13 @@ Public Class ucCaseReopens
                                     ' An inactive judge only blocks the reopen.
                                     If ifrm.Party.Active Then
                                         reopenAdded = Me.AddReopen
-                                        ' Restores the previous judge and division on the case
-                                        ' object. No Save follows here.
+                                        ' Restores and saves the previous judge and division, so the
+                                        ' stored case matches the case object again.
                                         If reopenAdded = False Then
                                             'if a reopen was not added then set the judgeID back so to not jeopardize 
                                             _parentcase.JudgeID = oldJudgeID
                                             _parentcase.DivisionID = oldDivisionID
+                                            _parentcase.Save()
                                         End If
                                     Else
                                         MessageBox.Show("You selected a judge that is not active!", "Re-Open Case", MessageBoxButtons.OK, MessageBoxIcon.Warning)

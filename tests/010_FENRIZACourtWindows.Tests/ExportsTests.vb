@@ -190,6 +190,22 @@ Public Class ExportsTests
         Assert.Equal("OPEN", Scalar("SELECT CaseStatus FROM tblImportedCase WHERE CaseNumber = 'IMP-3' AND PartyName IS NULL AND FileName = @File", "@File", lFile))
     End Sub
 
+    ''' <summary>A windowless spreadsheet process of another job still runs after a workbook is imported.</summary>
+    <Fact>
+    Public Sub AnotherWindowlessSpreadsheetProcessOutlivesAnImport()
+        Dim lExe As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N"), "Excel")
+        Directory.CreateDirectory(Path.GetDirectoryName(lExe))
+        File.Copy("/bin/sleep", lExe)
+        Using lOther As Process = Process.Start(lExe, "120")
+            Try
+                Assert.Equal(1, New cImportFile(QueryOf("tblImportedCase"), Workbook({"IMP-4", "Doe, John", "OPEN"})).ImportFile())
+                Assert.False(lOther.WaitForExit(1000))
+            Finally
+                If Not lOther.HasExited Then lOther.Kill()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A Word document (.docx) of the paragraphs given.</summary>
     Private Shared Function WordFile(ParamArray pParagraphs As String()) As MemoryStream
         Dim lStream As New MemoryStream
