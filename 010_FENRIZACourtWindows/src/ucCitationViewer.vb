@@ -379,6 +379,7 @@ Partial Public Class ucCitationViewer
                                 _citationGrid.Dock = DockStyle.Fill
                                 sc.Panel1.Controls.Add(_citationGrid)
                             Else
+                                _citationGrid.Citation = pcitation
                                 _citationGrid.SetRequiredFields()
                             End If
                             _citationGrid = _citationGrid

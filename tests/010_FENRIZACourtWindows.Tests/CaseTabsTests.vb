@@ -1167,6 +1167,52 @@ Public Class CodefendantsFieldsAndSearchTests
         End Using
     End Sub
 
+    ''' <summary>The citation viewer's standard grid, shown again for another citation, takes that citation's highlight.</summary>
+    <Fact>
+    Public Sub TheCitationViewerTakesTheHighlightOfTheCitationItShows()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lTemplate As cTemplate = CourtGlobal.Globals.Templates.CreateNew()
+        lTemplate.TemplateKey = "HL" & Environment.TickCount Mod 100000
+        lTemplate.ControlName = "ucCitationGrid"
+        lTemplate.Save()
+        Dim lHighlights As cTemplateHighlight() = {lTemplate.TemplateHighlights.CreateNew(), lTemplate.TemplateHighlights.CreateNew()}
+        Dim lCitations As cCitation() = {lCase.Citations.CreateNew(), lCase.Citations.CreateNew()}
+        For i As Integer = 0 To 1
+            lHighlights(i).HighlightDescription = "Highlight " & i
+            lHighlights(i).Save()
+            lCitations(i).TemplateID = lTemplate.TemplateID
+            lCitations(i).TemplateHighlightID = lHighlights(i).TemplateHighlightID
+        Next
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.InitialStatuteID = CourtGlobal.Globals.Statutes.First(Function(s) s.TemplateID = 0).StatuteID
+        Using lViewer As New ucCitationViewer(lCitations(0), lCase, lCharge)
+            lViewer.CurrentCitation = lCitations(1)
+            Assert.Equal(lHighlights(1).TemplateHighlightID, lViewer.TemplateHighlightID)
+        End Using
+    End Sub
+
+    ''' <summary>Citation verification with a charge chosen, of a case with no citation, shows the question grid of the charge's template.</summary>
+    <Fact>
+    Public Sub CitationVerificationOfAChargeWithNoCitationShowsItsQuestionGrid()
+        Dim lCase As cCase = CaseSearchTests.NewCase()
+        Dim lTemplate As cTemplate = CourtGlobal.Globals.Templates.CreateNew()
+        lTemplate.TemplateKey = "QA" & Environment.TickCount Mod 100000
+        lTemplate.Save()
+        Dim lStatute As cStatute = CourtGlobal.Globals.Statutes.First(Function(s) s.TemplateID = 0)
+        Dim lCharge As cCaseCharge = lCase.CaseCharges.CreateNew()
+        lCharge.InitialStatuteID = lStatute.StatuteID
+        lStatute.TemplateID = lTemplate.TemplateID
+        Try
+            Using lVerify As New ucCitationVerfication()
+                lVerify.CaseCharge = lCharge
+                lVerify.CaseObject = lCase
+                Assert.True(lVerify.pnlCitationGrid.Controls.OfType(Of ucCitationQAGrid).Single.Visible)
+            End Using
+        Finally
+            lStatute.TemplateID = 0
+        End Try
+    End Sub
+
 End Class
 
 <Collection("Court")>
