@@ -1477,14 +1477,14 @@ Public Class ucCitationVerfication
 
                             _qaGrid.SourceObjects.Add(pcitation)
 
-                            If (tmpCase.FirstDefendant IsNot Nothing AndAlso tmpCase.FirstDefendant.Party IsNot Nothing) Then
+                            If (tmpCase IsNot Nothing AndAlso tmpCase.FirstDefendant IsNot Nothing AndAlso tmpCase.FirstDefendant.Party IsNot Nothing) Then
                                 _qaGrid.SourceObjects.Add(tmpCase.FirstDefendant.Party)
                                 _qaGrid.SourceObjects.Add(tmpCase.FirstDefendant.PrimaryPartyName)
                                 _qaGrid.SourceObjects.Add(tmpCase.FirstDefendant.CurrentAddress)
                                 _qaGrid.SourceObjects.Add(tmpCase.FirstDefendant.Party.PrimaryPhone)
                             End If
 
-                            If pcitation.ParentCaseCharge IsNot Nothing Then
+                            If pcitation IsNot Nothing AndAlso pcitation.ParentCaseCharge IsNot Nothing Then
                                 _qaGrid.SourceObjects.Add(pcitation.ParentCaseCharge)
                             End If
                         Else
@@ -1503,7 +1503,7 @@ Public Class ucCitationVerfication
                                 _qaGrid.SourceObjects.Add(tmpCase.FirstDefendant.Party.PrimaryPhone)
                             End If
 
-                            If pcitation.ParentCaseCharge IsNot Nothing Then
+                            If pcitation IsNot Nothing AndAlso pcitation.ParentCaseCharge IsNot Nothing Then
                                 _qaGrid.SourceObjects.Add(pcitation.ParentCaseCharge)
                             End If
                         End If
