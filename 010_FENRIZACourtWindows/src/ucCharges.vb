@@ -590,7 +590,7 @@ Public Class ucCharges
                 ' A court-type-specific lookup group such as "CourtActionTaken" plus the court
                 ' type code takes precedence over the shared group. Codes with no lookup entry
                 ' show the raw code.
-                If CourtGlobal.Globals.Lookups.LookupGroupExists("CourtActionTaken" & .ParentCase.CourtTypeCode) Then
+                If .ParentCase IsNot Nothing AndAlso CourtGlobal.Globals.Lookups.LookupGroupExists("CourtActionTaken" & .ParentCase.CourtTypeCode) Then
                     If CourtGlobal.Globals.Lookups.GetByCode(.CourtActionTaken, "CourtActionTaken" & .ParentCase.CourtTypeCode) IsNot Nothing Then
                         fgRow.Item(colCourtActionTaken) = CourtGlobal.Globals.Lookups.GetByCode(.CourtActionTaken, "CourtActionTaken" & .ParentCase.CourtTypeCode).Description
                     Else

@@ -204,6 +204,23 @@ Public Class CaseEntryTests
         Assert.Equal("DISP", lCharges.fgCharges(lCharges.fgCharges.Rows.Fixed, "ChargeStatus"))
     End Sub
 
+    ''' <summary>The charges grid of charges held by no case shows their row.</summary>
+    <Fact>
+    Public Sub TheChargesGridShowsAChargeHeldByNoCase()
+        Dim lCharges As New cCaseCharges(CourtGlobal.Database, CourtGlobal.Globals)
+        lCharges.CreateNew()
+        Dim lGrid As ucCharges = Nothing
+        CourtGlobal.Globals.DontShowError = True
+        Try
+            lGrid = New ucCharges(lCharges)
+        Finally
+            CourtGlobal.Globals.DontShowError = False
+        End Try
+        ' The charge points column is the row's last one filled.
+        Assert.Equal("0", Convert.ToString(lGrid.fgCharges(lGrid.fgCharges.Rows.Fixed, 13)))
+        lGrid.Dispose()
+    End Sub
+
 End Class
 
 ' Two cases open side by side in the main window's tabs, a date typed on the first one's General page.
