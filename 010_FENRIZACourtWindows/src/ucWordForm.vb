@@ -1025,6 +1025,7 @@ Public Class ucWordForm
         If _template.IsSigned
             QueueButton.Visible = False
             OpenCompleteButton.Visible = True
+            AsWordToolStripMenuItem.Enabled = _wordCompleteCopy IsNot Nothing
             EditButton.Visible = False
             CancelButton.Visible = False
             CompleteAndPrintButton.Visible = False
@@ -1113,7 +1114,7 @@ Public Class ucWordForm
 
     Private Sub AsWordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AsWordToolStripMenuItem.Click
         ' _wordCompleteCopy is filled only by CompleteTemplate, and the Open button is shown only
-        ' for signed templates.
+        ' for signed templates; HideShowEdit enables this item only while the copy is held.
         OpenFile(_wordCompleteCopy, ".docx")
     End Sub
     Private Sub OpenFile(fileContent As Byte(), ByVal extension As String)
