@@ -1093,10 +1093,10 @@ Public Class frmNextEvent2
         ' UserData holds the event ID the row was added with, used as the key into SelectedEvents.
         ' The cEvent is disposed before it leaves the collection and its grid row is removed.
         Dim eventListID As Integer = CIntFromObj(fgSelectedEvents.Rows(fgSelectedEvents.Row).UserData)
-        Dim dr As DialogResult = MessageBox.Show($"Are you sure you wish to unselect {SelectedEvents.Item(eventListID).JudgeName}'s {SelectedEvents.Item(eventListID).EventTypeCode} event on {SelectedEvents.Item(eventListID).StartDateTime.ToShortDateString}?", "Confirm Removal", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        Dim dr As DialogResult = MessageBox.Show($"Are you sure you wish to unselect {SelectedEvents.GetByID(eventListID).JudgeName}'s {SelectedEvents.GetByID(eventListID).EventTypeCode} event on {SelectedEvents.GetByID(eventListID).StartDateTime.ToShortDateString}?", "Confirm Removal", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
         If dr = DialogResult.Yes Then
-          SelectedEvents.Item(eventListID).Dispose()
+          SelectedEvents.GetByID(eventListID).Dispose()
           SelectedEvents.Remove(eventListID)
           fgSelectedEvents.Rows.Remove(fgSelectedEvents.Row)
           fgSelectedEvents.Invalidate()

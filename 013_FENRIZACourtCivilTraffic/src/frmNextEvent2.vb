@@ -648,10 +648,10 @@ Public Class frmNextEvent2
                fgSelectedEvents.Row <= fgSelectedEvents.Rows.Count - 1 Then
 
                 ' UserData here is the EventID copied from fgEvents, and it is the value passed to
-                ' SelectedEvents' indexer and to Remove.
+                ' SelectedEvents.GetByID and to Remove.
                 Dim selectedRowEventIndex As Integer = FENRIZALib.Conversion.CIntFromObj(fgSelectedEvents.Rows(fgSelectedEvents.Row).UserData)
-                If MessageBox.Show(String.Format("Are you sure you wish to unselect {0}'s {1} event on {2}?", Me.SelectedEvents(selectedRowEventIndex).JudgeName, Me.SelectedEvents(selectedRowEventIndex).EventTypeCode, Me.SelectedEvents(selectedRowEventIndex).StartDateTime.ToShortDateString), "Confirm Removal", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
-                    Me.SelectedEvents(selectedRowEventIndex).Dispose()
+                If MessageBox.Show(String.Format("Are you sure you wish to unselect {0}'s {1} event on {2}?", Me.SelectedEvents.GetByID(selectedRowEventIndex).JudgeName, Me.SelectedEvents.GetByID(selectedRowEventIndex).EventTypeCode, Me.SelectedEvents.GetByID(selectedRowEventIndex).StartDateTime.ToShortDateString), "Confirm Removal", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+                    Me.SelectedEvents.GetByID(selectedRowEventIndex).Dispose()
                     Me.SelectedEvents.Remove(selectedRowEventIndex)
                     fgSelectedEvents.Rows.Remove(fgSelectedEvents.Row)
                     fgSelectedEvents.Invalidate()

@@ -62,6 +62,28 @@ Public Class PartiesEventsTests
     End Sub
 
     <Fact>
+    Public Sub AnEventChosenInTheSelectionIsUnselectedAgain()
+        Dim lEvent As cEvent = NewEvent(Date.Today.AddHours(11))
+        Using lForm As New frmNextEvent2(CType(Nothing, cEvent))
+            lForm.Show()
+            Dim lFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim lEvents = CType(GetType(frmNextEvent2).GetProperty("fgEvents", lFlags).GetValue(lForm), C1.Win.C1FlexGrid.C1FlexGrid)
+            lEvents.Row = lEvents.Rows.Cast(Of C1.Win.C1FlexGrid.Row).ToList.FindIndex(Function(r) lEvent.EventID.Equals(r.UserData))
+            CourtFixture.MessagesOf(Sub() GetType(frmNextEvent2).GetMethod("AddfgEventsRowTofgSelectedEvents", lFlags).Invoke(lForm, Nothing))
+            Dim lSelected = CType(GetType(frmNextEvent2).GetProperty("fgSelectedEvents", lFlags).GetValue(lForm), C1.Win.C1FlexGrid.C1FlexGrid)
+            lSelected.Row = lSelected.Rows.Fixed
+            CourtGlobal.Globals.DontShowError = True
+            Try
+                CourtFixture.MessagesOf(Sub() GetType(frmNextEvent2).GetMethod("pbRemove_Click", lFlags).Invoke(lForm, {Nothing, EventArgs.Empty}), DialogResult.Yes)
+            Finally
+                CourtGlobal.Globals.DontShowError = False
+            End Try
+            Assert.Equal(0, lForm.SelectedEvents.Count)
+            Assert.Equal(lSelected.Rows.Fixed, lSelected.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub APartyAddedOnThePartiesTabIsStoredShownAndRemoved()
         Dim lCase As cCase = CaseSearchTests.NewCase()
         Dim lForm As frmCaseInformation = CaseSearchTests.OpenCase(lCase.CaseID)
