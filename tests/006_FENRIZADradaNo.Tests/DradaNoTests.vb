@@ -306,8 +306,10 @@ Public Class LookupKeyTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub TheFocusOnSearchKeyInTheGridMovesToTheSearchBox()
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub TheFocusOnSearchKeyInTheGridMovesToTheSearchBoxWhereThereIsOne(ByVal pShowOnSearch As Boolean)
         Dim lTable As New DataTable
         lTable.Columns.Add("Code", GetType(String))
         lTable.Rows.Add("FTA")
@@ -315,31 +317,15 @@ Public Class LookupKeyTests
         StaticInfo.delGetKeybindByName = Function(n) If(n = "FocusOnSearch", Keys.F3, Keys.None)
         Try
             Using lForm As New frmLookup With {.DataSource = lTable, .ValueFieldName = "Code", .ShowSearch = True}
-                lForm.LookupControl.GridColumns.Add(New FENRIZAColumnInfo("Code"))
+                lForm.LookupControl.GridColumns.Add(New FENRIZAColumnInfo("Code") With {.ShowOnSearch = pShowOnSearch})
                 lForm.Show()
                 lForm.LookupControl.GridObject.Focus()
                 lForm.LookupControl.DoParentKeyDown(lForm, New KeyEventArgs(Keys.F3))
-                Assert.True(lForm.LookupControl.Controls.Find("txtSearch", True).Single.Focused)
-            End Using
-        Finally
-            StaticInfo.delGetKeybindByName = lKeys
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub TheFocusOnSearchKeyInTheGridWithoutSearchBoxesLeavesTheGridFocused()
-        Dim lTable As New DataTable
-        lTable.Columns.Add("Code", GetType(String))
-        lTable.Rows.Add("FTA")
-        Dim lKeys As StaticInfo.DelegateTypeGetKeybindByName = StaticInfo.delGetKeybindByName
-        StaticInfo.delGetKeybindByName = Function(n) If(n = "FocusOnSearch", Keys.F3, Keys.None)
-        Try
-            Using lForm As New frmLookup With {.DataSource = lTable, .ValueFieldName = "Code", .ShowSearch = True}
-                lForm.LookupControl.GridColumns.Add(New FENRIZAColumnInfo("Code") With {.ShowOnSearch = False})
-                lForm.Show()
-                lForm.LookupControl.GridObject.Focus()
-                lForm.LookupControl.DoParentKeyDown(lForm, New KeyEventArgs(Keys.F3))
-                Assert.True(lForm.LookupControl.GridObject.Focused)
+                If pShowOnSearch Then
+                    Assert.True(lForm.LookupControl.Controls.Find("txtSearch", True).Single.Focused)
+                Else
+                    Assert.True(lForm.LookupControl.GridObject.Focused)
+                End If
             End Using
         Finally
             StaticInfo.delGetKeybindByName = lKeys
