@@ -12,8 +12,6 @@ Public Class cImportFile
     Private _FileName As String
     Private _SQLFields As String = String.Empty
 
-    Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
-
 #End Region
 
 #Region " Public Constructors "
@@ -156,7 +154,7 @@ Public Class cImportFile
         ''create excel COM objects, open file and determine number of sheets
         Dim ApExcel As New Microsoft.Office.Interop.Excel.Application
         Dim ExcelPid As Integer = 0
-        If ApExcel.Hwnd <> 0 Then GetWindowThreadProcessId(New IntPtr(ApExcel.Hwnd), ExcelPid)
+        If ApExcel.Hwnd <> 0 Then NativeMethods.GetWindowThreadProcessId(New IntPtr(ApExcel.Hwnd), ExcelPid)
         Dim ApWorkBook As Microsoft.Office.Interop.Excel.Workbook = ApExcel.Workbooks.Open(_FileName)
         Dim EndOfFile As Boolean = False
 

@@ -7,8 +7,6 @@ Partial Public Class frmNewCase
     Inherits FENRIZA.DradaNo.FENRIZAForm
 
 #Region "Helper Methods"
-    Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
-
     Private Shared Sub ReleaseObject(obj As Object)
         If obj IsNot Nothing Then
             Try
@@ -56,7 +54,7 @@ Partial Public Class frmNewCase
                 Try
                     xlApp = New Microsoft.Office.Interop.Excel.Application
                     xlApp.Visible = False
-                    If xlApp.Hwnd <> 0 Then GetWindowThreadProcessId(New IntPtr(xlApp.Hwnd), excelPid)
+                    If xlApp.Hwnd <> 0 Then NativeMethods.GetWindowThreadProcessId(New IntPtr(xlApp.Hwnd), excelPid)
                     xlWorkbooks = xlApp.Workbooks
                     ' Each workbook is opened read-only and written to the temp file as CSV, so
                     ' the source spreadsheet is never changed.

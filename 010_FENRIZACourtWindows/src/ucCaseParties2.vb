@@ -1181,7 +1181,7 @@ Public Class ucCaseParties2
 
         xlApp = New Excel.Application()
         xlApp.Visible = False
-        If xlApp.Hwnd <> 0 Then GetWindowThreadProcessId(New IntPtr(xlApp.Hwnd), excelPid)
+        If xlApp.Hwnd <> 0 Then NativeMethods.GetWindowThreadProcessId(New IntPtr(xlApp.Hwnd), excelPid)
         xlBooks = xlApp.Workbooks
         ' The workbook is opened read-only (third argument True), so the source file is not
         ' changed.
@@ -1320,8 +1320,6 @@ Public Class ucCaseParties2
     mailImports.Clear()
     mailImports = Nothing
   End Sub
-
-  Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
 
   ''' <summary>
   ''' ReleaseComObject lowers the runtime wrapper's count so Excel can exit. Release the objects in
