@@ -61,7 +61,7 @@ Public Class WordFormsTests
     End Sub
 
     <Fact>
-    Public Sub SigningTwoSelectedNoticesFillsEachWithItsOwnCase()
+    Public Sub SigningTwoSelectedNoticesFillsEachWithItsOwnCaseAndKeepsNoWordCopyForANoticeShownAgain()
         Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("NoticeToAppear", "Report")
         Dim lTemplate As New cDocumentTemplate(CourtGlobal.Database, CourtGlobal.Globals)
         lTemplate.Load(lQuery.DocumentTemplateID)
@@ -86,32 +86,6 @@ Public Class WordFormsTests
                 Dim lWordCopy As String = Text.Encoding.UTF8.GetString(CType(GetType(ucWordForm).GetField("_wordCompleteCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lWord), Byte()))
                 Assert.Contains(lSecond.CaseNumber, lWordCopy)
                 Assert.DoesNotContain(lFirst.CaseNumber, lWordCopy)
-                Assert.Empty(CourtFixture.MessagesOf(Sub() lForm.Close()))
-            End Using
-        Finally
-            Exec("UPDATE tblParty SET Signature = NULL WHERE PartyID = @p0", lParty)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ASignedNoticeShownAgainOffersNoWordCopyItDoesNotHold()
-        Dim lQuery As cQuery = CourtGlobal.Globals.Queries.GetByQueryKeyQueryType("NoticeToAppear", "Report")
-        Dim lTemplate As New cDocumentTemplate(CourtGlobal.Database, CourtGlobal.Globals)
-        lTemplate.Load(lQuery.DocumentTemplateID)
-        lTemplate.FieldList = "{""Lists"":[],""SingleValues"":[{""Display"":""Signature"",""Field"":""Signature"",""Hidden"":false,""Sign"":true,""Value"":""""}]}"
-        Dim lParty As Integer = CourtGlobal.Globals.LoggedInParty.PartyID
-        Using lImage As New Drawing.Bitmap(60, 20), lPng As New IO.MemoryStream
-            lImage.Save(lPng, Drawing.Imaging.ImageFormat.Png)
-            Exec("UPDATE tblParty SET Signature = @p0 WHERE PartyID = @p1", lPng.ToArray, lParty)
-        End Using
-        Try
-            Using lForm As New frmWordForm
-                lForm.AddSingleTemplates(lTemplate, lQuery, Nothing, CaseSearchTests.NewCase(), Nothing)
-                lForm.AddSingleTemplates(lTemplate, lQuery, Nothing, CaseSearchTests.NewCase(), Nothing)
-                lForm.Show()
-                lForm.SelectAllCheckbox.Checked = True
-                Dim lWord As ucWordForm = lForm.Panel2.Controls.OfType(Of ucWordForm).Single
-                CourtFixture.MessagesOf(Sub() lWord.SignButton.DropDownItems.Cast(Of ToolStripItem).First(Function(i) CStr(i.Tag) = CStr(lParty)).PerformClick())
                 Assert.True(lWord.AsWordToolStripMenuItem.Enabled)
                 ' The second notice, signed above, is shown anew: its Word copy was not kept.
                 lForm.fgDocuments.Select(2, 1)
