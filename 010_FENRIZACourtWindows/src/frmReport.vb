@@ -1012,8 +1012,9 @@ Public Class frmReport
 
     ''' <summary>
     ''' In Report mode, an empty printer choice cancels. In Queue mode, answering No to either
-    ''' confirmation cancels everything. The printer dialog is shown once, for the first printed
-    ''' row, and its copies, collation and page range apply to all rows.
+    ''' confirmation, or cancelling the printer dialog, cancels everything. The printer dialog is
+    ''' shown once, for the first printed row, and its copies, collation and page range apply to
+    ''' all rows.
     ''' </summary>
     Private Sub PrintDocuments()
         Printing.ClearPrintVariables()
@@ -1075,11 +1076,12 @@ Public Class frmReport
                                 Me.CurrentReport.Collate = Printing._Collate
                                 Me.CurrentReport.FromPage = Printing._FromPage
                                 Me.CurrentReport.ToPage = Printing._ToPage
-                                Me.CurrentReport.PrintReport()
+                                If sPrinterName.Length > 0 Then Me.CurrentReport.PrintReport()
                                 Me.CurrentReport.Query.ClearQueryFieldValues(False)
                                 Me.CurrentReport = savedReport
                                 nR.QuerySaveHeader = Nothing
                                 nR.Dispose()
+                                If sPrinterName.Length = 0 Then Exit For
                             End If
                         End If
                     Next

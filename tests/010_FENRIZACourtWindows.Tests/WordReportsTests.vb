@@ -137,6 +137,41 @@ Public Class ReportQueueTests
         End Using
     End Sub
 
+    ''' <summary>Cancelling the printer dialog when the queue prints its selected documents prints none of them and asks no more.</summary>
+    <Fact>
+    Public Sub CancellingThePrinterDialogOfTheQueuesPrintStopsItThere()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCaseID As Integer = CaseSearchTests.NewCase().CaseID
+        For i As Integer = 1 To 2
+            Exec("INSERT INTO tblQuerySaveHeader (CaseID, SourceTableName, SourceTableID, QueryID, FinalizeStatus, ClerkPartyID, CreateDate) SELECT @p0, 'tblCase', @p0, MIN(QueryID), 2, @p1, GETDATE() FROM tblQuery WHERE QueryKey = 'CaseEvents' AND QueryType = 'Report'", lCaseID, CourtGlobal.Database.CurrentUser.PartyID)
+        Next
+        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(lCaseID)
+        lCase.QuerySaveHeaders.Refresh()
+        Dim lCases As New cCases(CourtGlobal.Database, CourtGlobal.Globals)
+        lCases.Add(lCase)
+        Dim lDialogs As New List(Of String)
+        Using lQueue As New frmReport(lCase.QuerySaveHeaders.Cast(Of cQuerySaveHeader).ToArray, lCases)
+            lQueue.Show()
+            Dim lClick = Sub(pKey As String) GetType(frmReport).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lQueue, {lQueue.utmMain, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(lQueue.utmMain.Tools(pKey), Nothing)})
+            lClick("btnSelectAll")
+            Dim lTimer As New Timer With {.Interval = 100}
+            AddHandler lTimer.Tick, Sub()
+                                        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(w) w.Modal AndAlso w.Visible AndAlso w.GetType.Name <> "MessageBoxForm").ToList
+                                            lDialogs.Add(f.Text)
+                                            f.DialogResult = DialogResult.Cancel
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            Try
+                CourtFixture.MessagesOf(Sub() lClick("btnPrint"), DialogResult.Yes)
+            Finally
+                lTimer.Dispose()
+            End Try
+            lQueue.Close()
+        End Using
+        Assert.Equal({"Print"}, lDialogs)
+    End Sub
+
 End Class
 
 <Collection("Court")>
