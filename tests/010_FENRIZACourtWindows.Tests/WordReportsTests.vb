@@ -119,17 +119,8 @@ Public Class ReportQueueTests
     ''' <summary>Moving on in the queue from a row of a case that the queue shares leaves that open case undisposed, for the next row and the queue's close.</summary>
     <Fact>
     Public Sub MovingOnInTheQueueLeavesItsSharedCaseOpen()
-        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
-        Dim lCaseID As Integer = CaseSearchTests.NewCase().CaseID
-        For i As Integer = 1 To 2
-            Exec("INSERT INTO tblQuerySaveHeader (CaseID, SourceTableName, SourceTableID, QueryID, FinalizeStatus, ClerkPartyID, CreateDate) SELECT @p0, 'tblCase', @p0, MIN(QueryID), 2, @p1, GETDATE() FROM tblQuery WHERE QueryKey = 'CaseEvents' AND QueryType = 'Report'", lCaseID, CourtGlobal.Database.CurrentUser.PartyID)
-        Next
-        ' As the case's pending documents are gathered for the queue.
-        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(lCaseID)
-        lCase.QuerySaveHeaders.Refresh()
-        Dim lCases As New cCases(CourtGlobal.Database, CourtGlobal.Globals)
-        lCases.Add(lCase)
-        Using lQueue As New frmReport(lCase.QuerySaveHeaders.Cast(Of cQuerySaveHeader).ToArray, lCases)
+        Dim lCase As cCase = Nothing
+        Using lQueue As frmReport = QueueOfTwoPendingDocuments(lCase)
             lQueue.Show()
             lQueue.fgDocuments.Row = lQueue.fgDocuments.Rows.Fixed + 1
             Assert.False(lCase.IsDisposed)
@@ -140,17 +131,8 @@ Public Class ReportQueueTests
     ''' <summary>Cancelling the printer dialog when the queue prints its selected documents prints none of them and asks no more.</summary>
     <Fact>
     Public Sub CancellingThePrinterDialogOfTheQueuesPrintStopsItThere()
-        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
-        Dim lCaseID As Integer = CaseSearchTests.NewCase().CaseID
-        For i As Integer = 1 To 2
-            Exec("INSERT INTO tblQuerySaveHeader (CaseID, SourceTableName, SourceTableID, QueryID, FinalizeStatus, ClerkPartyID, CreateDate) SELECT @p0, 'tblCase', @p0, MIN(QueryID), 2, @p1, GETDATE() FROM tblQuery WHERE QueryKey = 'CaseEvents' AND QueryType = 'Report'", lCaseID, CourtGlobal.Database.CurrentUser.PartyID)
-        Next
-        Dim lCase As cCase = CourtGlobal.Globals.OpenGlobalCase(lCaseID)
-        lCase.QuerySaveHeaders.Refresh()
-        Dim lCases As New cCases(CourtGlobal.Database, CourtGlobal.Globals)
-        lCases.Add(lCase)
         Dim lDialogs As New List(Of String)
-        Using lQueue As New frmReport(lCase.QuerySaveHeaders.Cast(Of cQuerySaveHeader).ToArray, lCases)
+        Using lQueue As frmReport = QueueOfTwoPendingDocuments(Nothing)
             lQueue.Show()
             Dim lClick = Sub(pKey As String) GetType(frmReport).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lQueue, {lQueue.utmMain, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(lQueue.utmMain.Tools(pKey), Nothing)})
             lClick("btnSelectAll")
@@ -171,6 +153,20 @@ Public Class ReportQueueTests
         End Using
         Assert.Equal({"Print"}, lDialogs)
     End Sub
+
+    ''' <summary>The report queue of a new case's two pending documents, gathered as the case's pending documents are gathered for the queue.</summary>
+    Private Shared Function QueueOfTwoPendingDocuments(ByRef pCase As cCase) As frmReport
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim lCaseID As Integer = CaseSearchTests.NewCase().CaseID
+        For i As Integer = 1 To 2
+            Exec("INSERT INTO tblQuerySaveHeader (CaseID, SourceTableName, SourceTableID, QueryID, FinalizeStatus, ClerkPartyID, CreateDate) SELECT @p0, 'tblCase', @p0, MIN(QueryID), 2, @p1, GETDATE() FROM tblQuery WHERE QueryKey = 'CaseEvents' AND QueryType = 'Report'", lCaseID, CourtGlobal.Database.CurrentUser.PartyID)
+        Next
+        pCase = CourtGlobal.Globals.OpenGlobalCase(lCaseID)
+        pCase.QuerySaveHeaders.Refresh()
+        Dim lCases As New cCases(CourtGlobal.Database, CourtGlobal.Globals)
+        lCases.Add(pCase)
+        Return New frmReport(pCase.QuerySaveHeaders.Cast(Of cQuerySaveHeader).ToArray, lCases)
+    End Function
 
 End Class
 
