@@ -100,31 +100,28 @@ Partial Public Class ProgramTests
             Page().Save(ms, Drawing.Imaging.ImageFormat.Bmp)
             signature = ms.ToArray
         End Using
-        ' The magistrate's stored signature is taken, so no pad is asked for.
-        Dim cmd As Data.Common.DbCommand = CSTGlobal.Database.GetCommand("UPDATE tblParty SET Signature = @Signature WHERE PartyID = @PartyID")
+        ' The magistrate's stored signature is taken, so no pad is asked for. The magistrate is a user
+        ' of this test's own, as the administrator's signature is set and cleared by 010's tests.
+        Dim login As String = "MAG" & New Random().Next(100000, 999999)
+        Dim cmd As Data.Common.DbCommand = CSTGlobal.Database.GetCommand("INSERT INTO tblParty (PartyCode, PrimaryPartyType, UserLogin, UserGUID, UserRoleID, UserActive, Active, CreateDate, Signature) VALUES (@Login, 'USER', @Login, 0, 1, 1, 1, GETDATE(), @Signature)")
+        cmd.Parameters.Add(CSTGlobal.Database.Param("@Login", login))
         cmd.Parameters.Add(CSTGlobal.Database.Param("@Signature", signature))
-        cmd.Parameters.Add(CSTGlobal.Database.Param("@PartyID", CSTGlobal.Database.CurrentUser.PartyID))
         CSTGlobal.Database.ExecuteNonQuery(cmd)
-        Try
-            Dim batch As CitationScanTransmitter.Core.cBatch = bBatch.CreateBatch("SO", "clerk", 0, 0, False, False)
-            bBatch.UpdateOfficerSignature(batch.BatchID, signature)
-            Dim shown As Boolean = False
-            Using host As New Form, info As New BatchInfo
-                host.Controls.Add(info)
-                host.Show()
-                info.SetCheckToAllowOfficerToSign(Function() True)
-                info.SetCheckToAllowMagistrateToSign(Function() True)
-                AddHandler info.ShowCitationImage, Sub() shown = True
-                info.Batch = bBatch.GetCitationsForBatch(batch)
-                info.btnMagSig.PerformClick()
-            End Using
-            Assert.True(shown)
-            Assert.NotNull(bBatch.GetMagistrateSignature(batch.BatchID))
-        Finally
-            cmd = CSTGlobal.Database.GetCommand("UPDATE tblParty SET Signature = NULL WHERE PartyID = @PartyID")
-            cmd.Parameters.Add(CSTGlobal.Database.Param("@PartyID", CSTGlobal.Database.CurrentUser.PartyID))
-            CSTGlobal.Database.ExecuteNonQuery(cmd)
-        End Try
+        CSTGlobal.DataLayer.LoginUser(login, "", True, False, True)
+        Dim batch As CitationScanTransmitter.Core.cBatch = bBatch.CreateBatch("SO", "clerk", 0, 0, False, False)
+        bBatch.UpdateOfficerSignature(batch.BatchID, signature)
+        Dim shown As Boolean = False
+        Using host As New Form, info As New BatchInfo
+            host.Controls.Add(info)
+            host.Show()
+            info.SetCheckToAllowOfficerToSign(Function() True)
+            info.SetCheckToAllowMagistrateToSign(Function() True)
+            AddHandler info.ShowCitationImage, Sub() shown = True
+            info.Batch = bBatch.GetCitationsForBatch(batch)
+            info.btnMagSig.PerformClick()
+        End Using
+        Assert.True(shown)
+        Assert.NotNull(bBatch.GetMagistrateSignature(batch.BatchID))
     End Sub
 
 End Class
