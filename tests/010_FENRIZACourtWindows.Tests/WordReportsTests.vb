@@ -134,8 +134,7 @@ Public Class ReportQueueTests
         Dim lDialogs As New List(Of String)
         Using lQueue As frmReport = QueueOfTwoPendingDocuments(Nothing)
             lQueue.Show()
-            Dim lClick = Sub(pKey As String) GetType(frmReport).GetMethod("utmMain_ToolClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lQueue, {lQueue.utmMain, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(lQueue.utmMain.Tools(pKey), Nothing)})
-            lClick("btnSelectAll")
+            lQueue.utmMain.Tools("btnSelectAll").PerformClick()
             Dim lTimer As New Timer With {.Interval = 100}
             AddHandler lTimer.Tick, Sub()
                                         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(w) w.Modal AndAlso w.Visible AndAlso w.GetType.Name <> "MessageBoxForm").ToList
@@ -145,7 +144,7 @@ Public Class ReportQueueTests
                                     End Sub
             lTimer.Start()
             Try
-                CourtFixture.MessagesOf(Sub() lClick("btnPrint"), DialogResult.Yes)
+                CourtFixture.MessagesOf(Sub() lQueue.utmMain.Tools("btnPrint").PerformClick(), DialogResult.Yes)
             Finally
                 lTimer.Dispose()
             End Try
